@@ -1,0 +1,58 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmBillReportDetails
+    Inherits CAIRS.FrmGenericEditDetails
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.amcSubFormDerived = New CAIRS.AddModifyDisplayControl
+        Me.SuspendLayout()
+        '
+        'amcSubFormDerived
+        '
+        Me.amcSubFormDerived.BackColor = System.Drawing.Color.Silver
+        Me.amcSubFormDerived.Caption = Nothing
+        Me.amcSubFormDerived.DisplayData = Nothing
+        Me.amcSubFormDerived.DisplayView = Nothing
+        Me.amcSubFormDerived.Dock = System.Windows.Forms.DockStyle.Top
+        Me.amcSubFormDerived.HasChanges = False
+        Me.amcSubFormDerived.Location = New System.Drawing.Point(0, 0)
+        Me.amcSubFormDerived.ModelState = Nothing
+        Me.amcSubFormDerived.Name = "amcSubFormDerived"
+        Me.amcSubFormDerived.ShowCaption = True
+        Me.amcSubFormDerived.ShowCardView = True
+        Me.amcSubFormDerived.Size = New System.Drawing.Size(729, 160)
+        Me.amcSubFormDerived.TabIndex = 11
+        Me.amcSubFormDerived.WorkOrderGUID = New System.Guid("00000000-0000-0000-0000-000000000000")
+        '
+        'FrmBillReportDetails
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(729, 545)
+        Me.Controls.Add(Me.amcSubFormDerived)
+        Me.Name = "FrmBillReportDetails"
+        Me.Text = "FrmBillReportDetails"
+        Me.Controls.SetChildIndex(Me.amcSubFormDerived, 0)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents amcSubFormDerived As CAIRS.AddModifyDisplayControl
+End Class

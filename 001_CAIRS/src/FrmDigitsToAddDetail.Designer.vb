@@ -1,0 +1,106 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class FrmDigitsToAddDetail
+    Inherits FrmGenericEditDetails
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+#Region " Windows Form Designer generated code "
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    ''' <summary>
+    '''    Required method for Designer support. Don't modify
+    '''    contents.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.GridSearchControl1 = New GridSearchControl
+        Me.GridControl1 = New GridControl
+        Me.amcSubFormDerived = New AddModifyDisplayControl
+        Me.SuspendLayout()
+        '
+        'GridSearchControl1
+        '
+        Me.GridSearchControl1.BackColor = System.Drawing.SystemColors.Control
+        Me.GridSearchControl1.BannerImage = Nothing
+        Me.GridSearchControl1.BannerLabelText = "Pick List"
+        Me.GridSearchControl1.CustomLinkText = "Next"
+        Me.GridSearchControl1.CustomLinkVisible = False
+        Me.GridSearchControl1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.GridSearchControl1.InitialSearchText = "Search"
+        Me.GridSearchControl1.Location = New System.Drawing.Point(0, 80)
+        Me.GridSearchControl1.Name = "GridSearchControl1"
+        Me.GridSearchControl1.Size = New System.Drawing.Size(518, 35)
+        Me.GridSearchControl1.TabIndex = 9
+        '
+        'GridControl1
+        '
+        Me.GridControl1.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.GridControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GridControl1.Location = New System.Drawing.Point(0, 115)
+        Me.GridControl1.Name = "GridControl1"
+        Me.GridControl1.SelectTypeEditableRow = Infragistics.Win.UltraWinGrid.SelectType.[Default]
+        Me.GridControl1.SelectTypeReadOnlyRow = Infragistics.Win.UltraWinGrid.SelectType.Single
+        Me.GridControl1.ShowRowSelectors = Infragistics.Win.DefaultableBoolean.[False]
+        Me.GridControl1.Size = New System.Drawing.Size(518, 169)
+        Me.GridControl1.TabIndex = 8
+        '
+        'amcSubFormDerived
+        '
+        Me.amcSubFormDerived.BackColor = System.Drawing.Color.Silver
+        Me.amcSubFormDerived.BannerImage = Nothing
+        Me.amcSubFormDerived.BannerLabelText = Nothing
+        Me.amcSubFormDerived.BannerVisible = False
+        Me.amcSubFormDerived.Caption = Nothing
+        Me.amcSubFormDerived.DefaultCustomDisplayDataset = Nothing
+        Me.amcSubFormDerived.Dock = System.Windows.Forms.DockStyle.Top
+        Me.amcSubFormDerived.DontRetrieveDropDown = Nothing
+        Me.amcSubFormDerived.IsValidateParticularFields = False
+        Me.amcSubFormDerived.Location = New System.Drawing.Point(0, 0)
+        Me.amcSubFormDerived.LstLimitFieldVisibility = Nothing
+        Me.amcSubFormDerived.ModelState = Nothing
+        Me.amcSubFormDerived.Name = "amcSubFormDerived"
+        Me.amcSubFormDerived.ShowBannerCaption = False
+        Me.amcSubFormDerived.ShowCaption = True
+        Me.amcSubFormDerived.ShowCardView = True
+        Me.amcSubFormDerived.ShowImageSelectorOnByteField = True
+        Me.amcSubFormDerived.Size = New System.Drawing.Size(518, 100)
+        Me.amcSubFormDerived.SuspendDisplayCustomizationChangeSaving = False
+        Me.amcSubFormDerived.TabIndex = 10
+        '
+        'FrmDigitsToAddDetail
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(664, 447)
+        Me.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Controls.Add(Me.GridControl1)
+        Me.Controls.Add(Me.GridSearchControl1)
+        Me.Controls.Add(Me.amcSubFormDerived)
+        Me.Name = "FrmDigitsToAddDetail"
+        Me.Text = "FrmDigitsToAddDetail"
+        Me.Controls.SetChildIndex(Me.amcSubFormDerived, 0)
+        Me.Controls.SetChildIndex(Me.GridSearchControl1, 0)
+        Me.Controls.SetChildIndex(Me.GridControl1, 0)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+    Friend WithEvents GridSearchControl1 As GridSearchControl
+    Friend WithEvents GridControl1 As GridControl
+    Friend WithEvents amcSubFormDerived As AddModifyDisplayControl
+
+End Class

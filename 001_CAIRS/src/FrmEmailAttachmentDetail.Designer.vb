@@ -1,0 +1,74 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmEmailAttachmentDetail
+    Inherits FrmGenericEditDetails
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.GridControl1 = New Unique.CAIRS.Common.GridControl
+        Me.amcSubFormDerived = New Unique.CAIRS.Common.AddModifyDisplayControl
+        Me.SuspendLayout()
+        '
+        'GridControl1
+        '
+        Me.GridControl1.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.GridControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GridControl1.GridDataset = Nothing
+        Me.GridControl1.Location = New System.Drawing.Point(0, 300)
+        Me.GridControl1.Name = "GridControl1"
+        Me.GridControl1.ShowRowSelectors = Infragistics.Win.DefaultableBoolean.[False]
+        Me.GridControl1.Size = New System.Drawing.Size(1024, 391)
+        Me.GridControl1.TabIndex = 11
+        '
+        'amcSubFormDerived
+        '
+        Me.amcSubFormDerived.BackColor = System.Drawing.Color.Silver
+        Me.amcSubFormDerived.BannerImage = Nothing
+        Me.amcSubFormDerived.BannerLabelText = Nothing
+        Me.amcSubFormDerived.BannerVisible = False
+        Me.amcSubFormDerived.Caption = Nothing
+        Me.amcSubFormDerived.Dock = System.Windows.Forms.DockStyle.Top
+        Me.amcSubFormDerived.Location = New System.Drawing.Point(0, 0)
+        Me.amcSubFormDerived.ModelState = Nothing
+        Me.amcSubFormDerived.Name = "amcSubFormDerived"
+        Me.amcSubFormDerived.ShowBannerCaption = False
+        Me.amcSubFormDerived.ShowCaption = True
+        Me.amcSubFormDerived.ShowCardView = True
+        Me.amcSubFormDerived.ShowImageSelectorOnByteField = True
+        Me.amcSubFormDerived.Size = New System.Drawing.Size(1024, 300)
+        Me.amcSubFormDerived.TabIndex = 12
+        '
+        'FrmEmailAttachmentDetail
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1024, 691)
+        Me.Controls.Add(Me.GridControl1)
+        Me.Controls.Add(Me.amcSubFormDerived)
+        Me.Name = "FrmEmailAttachmentDetail"
+        Me.Text = "FrmEmailAttachmentDetail"
+        Me.Controls.SetChildIndex(Me.amcSubFormDerived, 0)
+        Me.Controls.SetChildIndex(Me.GridControl1, 0)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents GridControl1 As Unique.CAIRS.Common.GridControl
+    Friend WithEvents amcSubFormDerived As Unique.CAIRS.Common.AddModifyDisplayControl
+End Class

@@ -1,0 +1,74 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports System.ComponentModel
+
+Imports System.Windows.Forms
+
+Partial Public Class FrmReviewTranslatedConnectivityMenu
+    Inherits CAIRSMenuSummaryTreeForm
+
+    Public Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
+
+        ' Settings is Shared because instance members cannot be used before the base constructor
+        ' runs.
+        MyBase.New(Settings(), e)
+        InitializeComponent()
+    End Sub
+
+    Private Shared Function Settings() As CAIRSMenuListForm.MenuListHelper
+        Dim o As New CAIRSMenuListForm.MenuListHelper(New Unique.CAIRS.Common.Actions.ConnectivityImportDetail)
+
+        ' With insert and select cleared, delete is the only record action left.
+        o.ActionItems.InsertBegin = Nothing
+        o.ActionItems.SelectRecord = Nothing
+
+        o.BannerImage = My.Resources.Images.Connections_information_24
+        o.Caption = "Review Translated Connectivity Import"
+
+        Dim imageList As New System.Windows.Forms.ImageList()
+        imageList.TransparentColor = System.Drawing.Color.Transparent
+
+        imageList.Images.Add("delete", My.Resources.Images.Connections_delete_16)
+
+        o.ImageList = imageList
+
+        ' Index 0 is the delete icon, the only image in the list. Inserting images before it
+        ' changes which icon shows.
+        o.ActionItems.Delete.ImageIndex = 0
+
+        Dim dbo As New Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList
+
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Number))
+
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.CustomerID))
+
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.LocationFrom))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.LocationTo))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.AssignmentNumber))
+
+
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.TerminalPosition))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Allotted))
+
+
+        Return o
+
+    End Function
+
+
+    Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
+        Dim rv As Unique.Utilities.Menu.IActionSecurityGroup
+        rv = New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New Unique.CAIRS.Common.Actions.ConnectivityImportDetail)
+        Return rv
+    End Function
+    ''' <summary>
+    ''' Translated import rows are shown read-only, so editing only shows a message.
+    ''' </summary>
+    Protected Overrides Sub EditSelectedRecord()
+        DisplayMessage.ShowMessage("This record is not editable.", MsgBoxStyle.OkOnly, Nothing)
+    End Sub
+    Public Overrides ReadOnly Property IncludeBasicView() As Boolean
+        Get
+            Return False
+        End Get
+    End Property
+End Class

@@ -1,0 +1,105 @@
+Imports Unique.CAIRS.Common
+Imports Unique.CAIRS.Common.Display.Interfaces
+Imports Unique.CAIRS.Common.Actions
+Imports Unique.Utilities
+
+''' <summary>
+''' Lists the hunt groups of a switch, with each group's members in a child band.
+''' </summary>
+Public Class FrmSwitchHuntGroupListDetail
+    Inherits FrmGenericListDetails
+
+    Public Sub New()
+        ' This call is required by the Windows Form Designer.
+        MyBase.New(SwitchHuntGroupActionSet(), True, True)
+
+        InitializeComponent()
+
+
+        ' Add any initialization after the InitializeComponent() call.
+
+    End Sub
+
+#Region "Singletons"
+    ''' <summary>
+    ''' Created on first use and shared by every instance of this form.
+    ''' </summary>
+    Private Shared m_actionSetHunt As Actions.SwitchHuntGroup
+
+    Private Shared ReadOnly Property GetActionClassGroup() As Actions.SwitchHuntGroup
+        Get
+            If m_actionSetHunt Is Nothing Then
+                m_actionSetHunt = New Actions.SwitchHuntGroup
+            End If
+            Return m_actionSetHunt
+        End Get
+    End Property
+
+    Private Shared Function SwitchHuntGroupActionSet() As ControlUtilities.Generic.UniqueActionSet
+        Dim actionSet As New ControlUtilities.Generic.UniqueActionSet("SwitchHuntGroup.LIST", Nothing, Nothing, Nothing, Nothing, "Switch Hunt Group")
+        Return actionSet
+    End Function
+
+    ''' <summary>
+    ''' Created on first use, once per form instance.
+    ''' </summary>
+    Private m_actionMember As Actions.SwitchHuntGroupMember
+    Private ReadOnly Property GetActionClassMember() As Actions.SwitchHuntGroupMember
+        Get
+            If m_actionMember Is Nothing Then
+                m_actionMember = New Actions.SwitchHuntGroupMember
+            End If
+            Return m_actionMember
+        End Get
+    End Property
+    Private Shared Function SwitchHuntGroupMemberActionSet() As ControlUtilities.Generic.UniqueActionSet
+        Dim actionSet As New ControlUtilities.Generic.UniqueActionSet("SwitchHuntGroupMember.LIST", Nothing, Nothing, Nothing, Nothing, "Members")
+        Return actionSet
+    End Function
+
+#End Region
+
+#Region "Tree Controller Code"
+
+    Private WithEvents m_treeControl As ControlUtilities.GridTreeController.UniqueGridTreeController
+
+    Protected Overrides Sub CreateTreeController_AfterTreeControllerCreated(ByVal treeController As ControlUtilities.GridTreeController.UniqueGridTreeController,
+                                                                          ByVal p_actionSet As ControlUtilities.Generic.UniqueActionSet)
+        MyBase.CreateTreeController_AfterTreeControllerCreated(treeController, p_actionSet)
+        m_treeControl = treeController
+        ' The members band hangs under the primary band; its rows are looked up through the parent
+        ' row's GUID column.
+        m_bandMembers = m_treeControl.PrimaryBand.AddChildBand(SwitchHuntGroupMemberActionSet, False)
+        m_bandMembers.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem("GUID", "GUID"))
+    End Sub
+
+    ''' <summary>
+    ''' Nothing until CreateTreeController_AfterTreeControllerCreated runs, so AfterRowAdded
+    ''' compares against it only after that point.
+    ''' </summary>
+    Dim m_bandMembers As ControlUtilities.GridTreeController.ZenleMexBand
+
+    Private Sub m_treeControl_AfterRowAdded(ByVal sender As Object, _
+                                         ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) _
+                                      Handles m_treeControl.AfterRowAdded
+
+        ' Member rows take their parent group's GUID as ParentHuntGroupGuid. Top-level rows with
+        ' no parent take the primary search GUID as SwitchGuid. Rows in any other band are left
+        ' unchanged.
+        If e.uniqueBand Is m_bandMembers Then
+            Dim mySchema As Schema.SwitchHuntGroupMemberHiPath
+            mySchema = GetActionClassMember.DisplayList.SchemaRef
+
+            ' The parent row's GUID becomes the member's foreign key.
+            Dim fkGuid As Object = e.rowManagerForNewRow.ParentRowManager("GUID")
+            e.rowManagerForNewRow.UpdateFieldIfFound(mySchema.Fn(Schema.SwitchHuntGroupMemberHiPath.Fields.ParentHuntGroupGuid), fkGuid)
+        ElseIf e.rowManagerForNewRow.ParentRowManager Is Nothing Then
+            Dim mySchema As Schema.SwitchHuntGroupHiPath
+            mySchema = GetActionClassGroup.DisplayList.SchemaRef
+            e.rowManagerForNewRow.UpdateFieldIfFound(mySchema.Fn(Schema.SwitchHuntGroupHiPath.Fields.SwitchGuid), m_treeControl.PrimarySearchGuid)
+        End If
+    End Sub
+
+#End Region '"Tree Controller Code"
+
+End Class

@@ -1,0 +1,5 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmTab_AccountOrgAssociation
+    Inherits CAIRSDetailsFormBase
+
+End Class

@@ -1,0 +1,54 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Frm_911TemplateColumnMapDetail
+    Inherits FrmGenericEditDetails
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.grdColumnMapping = New CAIRS.GridControl
+        Me.SuspendLayout()
+        '
+        'grdColumnMapping
+        '
+        Me.grdColumnMapping.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.grdColumnMapping.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grdColumnMapping.Location = New System.Drawing.Point(0, 0)
+        Me.grdColumnMapping.Name = "grdColumnMapping"
+        Me.grdColumnMapping.SelectTypeEditableRow = Infragistics.Win.UltraWinGrid.SelectType.[Default]
+        Me.grdColumnMapping.SelectTypeReadOnlyRow = Infragistics.Win.UltraWinGrid.SelectType.[Single]
+        Me.grdColumnMapping.ShowRowSelectors = Infragistics.Win.DefaultableBoolean.[False]
+        Me.grdColumnMapping.Size = New System.Drawing.Size(642, 430)
+        Me.grdColumnMapping.TabIndex = 21
+        '
+        'Frm_911TemplateColumnMapDetail
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(642, 453)
+        Me.Controls.Add(Me.grdColumnMapping)
+        Me.Name = "Frm_911TemplateColumnMapDetail"
+        Me.Text = "Frm_911TemplateColumnMapDetail"
+        Me.Controls.SetChildIndex(Me.grdColumnMapping, 0)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private WithEvents grdColumnMapping As CAIRS.GridControl
+
+End Class

@@ -1,0 +1,39 @@
+''' <summary>
+''' SetDefaultActions and GetImageListForActionItems are not overridden, so CAIRSMenuForm's versions
+''' apply.
+''' </summary>
+Public Class Frm_SettingsCAIRSUpdate
+	Inherits CAIRSMenuForm
+
+	#Region " Constructor "
+
+	Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
+		MyBase.New(e)
+
+		' This call is required by the Windows Form Designer.
+		InitializeComponent()
+
+	End Sub
+
+	#End Region
+
+	#Region " ActionItems "
+
+	Public Overrides Sub DoAction(actionKey As String)
+
+	End Sub
+
+	#End Region
+
+	''' <summary>
+	''' No grid exists; TableToSearch is Nothing.
+	''' </summary>
+	Public Overrides Function GetUltraGrid() As Infragistics.Win.UltraWinGrid.UltraGrid
+			Return Nothing
+	End Function
+
+	Public Overrides Function SetViews(Optional testOnly As Boolean = False) As Boolean
+			Return False
+	End Function
+
+End Class

@@ -1,0 +1,53 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Frm_SettingsWorkFlows
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.GridSearchControl1 = New GridSearchControl
+        Me.SuspendLayout()
+        '
+        'GridSearchControl1
+        '
+        Me.GridSearchControl1.BannerImage = My.Resources.Images.Work_Flow_16
+        Me.GridSearchControl1.BannerLabelText = "Work Flows"
+        Me.GridSearchControl1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.GridSearchControl1.InitialSearchText = "Search"
+        Me.GridSearchControl1.Location = New System.Drawing.Point(0, 0)
+        Me.GridSearchControl1.Name = "GridSearchControl1"
+        Me.GridSearchControl1.Size = New System.Drawing.Size(644, 35)
+        Me.GridSearchControl1.TabIndex = 0
+        Me.GridSearchControl1.TableSearchResults = Nothing
+        Me.GridSearchControl1.TableToSearch = Nothing
+        '
+        'Frm_SettingsWorkFlows
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(644, 264)
+        Me.Controls.Add(Me.GridSearchControl1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "Frm_SettingsWorkFlows"
+        Me.Text = "Work Flows"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents GridSearchControl1 As GridSearchControl
+End Class

@@ -1,0 +1,9 @@
+Namespace UICore
+Public Class DockHelper
+
+    Public Shared Sub SetAccountPaneVisibility()
+
+    End Sub
+
+End Class
+End Namespace

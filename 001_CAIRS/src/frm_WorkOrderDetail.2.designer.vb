@@ -1,0 +1,57 @@
+Partial Class frm_WorkOrderDetail
+    Inherits CAIRS.FrmGenericEditDetails
+
+    Friend WithEvents ilWorkOrder As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents UltraFlowLayoutManager1 As Infragistics.Win.Misc.UltraFlowLayoutManager
+    Friend WithEvents amcAccount As CAIRS.AddModifyDisplayControl
+    Friend WithEvents amcSetDevice As CAIRS.AddModifyDisplayControl
+    Friend WithEvents amcSubscriber As CAIRS.AddModifyDisplayControl
+    Friend WithEvents amcCircuit As CAIRS.AddModifyDisplayControl
+    Friend WithEvents UltraExplorerBarContainerControl1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents UltraExplorerBarContainerControl2 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents UltraDockManager1 As Infragistics.Win.UltraWinDock.UltraDockManager
+    Friend WithEvents _FrmGenericEditDetailsAutoHideControl As Infragistics.Win.UltraWinDock.AutoHideControl
+    Friend WithEvents _FrmGenericEditDetailsUnpinnedTabAreaBottom As Infragistics.Win.UltraWinDock.UnpinnedTabArea
+    Friend WithEvents _FrmGenericEditDetailsUnpinnedTabAreaTop As Infragistics.Win.UltraWinDock.UnpinnedTabArea
+    Friend WithEvents _FrmGenericEditDetailsUnpinnedTabAreaRight As Infragistics.Win.UltraWinDock.UnpinnedTabArea
+    Friend WithEvents _FrmGenericEditDetailsUnpinnedTabAreaLeft As Infragistics.Win.UltraWinDock.UnpinnedTabArea
+    Friend WithEvents WindowDockingArea3 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents DockableWindow3 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents CtlWorkOrderInfo1 As CAIRS.ctlWorkOrderInfo
+    Friend WithEvents DockableWindow4 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents amcWorkOrder2 As AddModifyDisplayControl
+    Friend WithEvents WindowDockingArea6 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents DockableWindow5 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents DockableWindow6 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents utxDescription As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents DockableWindow1 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents utxPortalRequest As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents DockableWindow7 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents WindowDockingArea10 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents WindowDockingArea5 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents WindowDockingArea7 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents WindowDockingArea8 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents WindowDockingArea4 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents UltraTabControl1 As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl4 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl5 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents amcCellPhone As AddModifyDisplayControl
+    Friend WithEvents UltraTabPageControl6 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl7 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents amcAuthCode As AddModifyDisplayControl
+    Friend WithEvents amcGeneralTask As AddModifyDisplayControl
+    Friend WithEvents WorkCenterTableLayoutPanel As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents DockableWindow8 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents cntEquipmentAndServices As CAIRS.EquipmentOrServicesControl
+    Friend WithEvents DockableWindow2 As Infragistics.Win.UltraWinDock.DockableWindow
+    Friend WithEvents WindowDockingArea2 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents CtlWorkOrderNotes1 As CAIRS.ctlWorkOrderNotes
+    Friend WithEvents WindowDockingArea11 As Infragistics.Win.UltraWinDock.WindowDockingArea
+    Friend WithEvents grpComponents As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents grpComponentViewOptions As Infragistics.Win.Misc.UltraGroupBox
+End Class

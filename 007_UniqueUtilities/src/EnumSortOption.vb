@@ -1,0 +1,8 @@
+''' <summary>
+''' Unsorted is 0, so an uninitialised EnumSortOption defaults to no sorting.
+''' </summary>
+Public Enum EnumSortOption
+    Unsorted = 0
+    Alphabetical = 1
+    Numerical = 2
+End Enum

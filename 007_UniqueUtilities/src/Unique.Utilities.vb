@@ -1,0 +1,3 @@
+Imports System.Runtime.CompilerServices
+
+<Assembly: Unique.utilityBase.UniqueAssembly(1)> 

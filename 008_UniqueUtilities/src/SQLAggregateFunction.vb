@@ -1,0 +1,12 @@
+''' <summary>
+''' Members take implicit values 0 to 6, so inserting a member shifts every later number.
+''' </summary>
+Public Enum SQLAggregateFunction
+    GROUPBY
+    SUM
+    MIN
+    MAX
+    COUNT
+    NONE
+    AVG
+End Enum

@@ -1,0 +1,63 @@
+Namespace Root.CodeGen
+
+   ''' <summary>
+   ''' Turns a System.Type into Visual Basic type syntax for generated code.
+   ''' </summary>
+   Public Class VBUtility
+      Public Shared Function ConvertDataTypeToLongString(ByVal dataType As System.Type, ByVal isNullable As Boolean) As String
+         Dim strUseType As String
+
+         strUseType = dataType.FullName
+
+         ' Nested types show up as Outer+Inner in FullName. Visual Basic expects Outer.Inner.
+         strUseType = Replace(strUseType, "+", ".")
+         ' Array brackets become Visual Basic parentheses, so "System.Int32[]" becomes
+         ' "System.Int32()".
+         strUseType = Replace(strUseType, "[]", "()")
+
+         If isNullable Then
+            strUseType = MakeTypeNameNullable(strUseType)
+         End If
+
+         Return strUseType
+      End Function
+
+      Private Shared Function MakeTypeNameNullable(ByVal nameOfType As String) As String
+         ' GetType(System.Nullable) is the non-generic helper class, so its Name is plain
+         ' "Nullable". The result looks like "Nullable(Of Int32)".
+         Return GetType(System.Nullable).Name & "(Of " & nameOfType & ")"
+      End Function
+
+      Public Shared Function ConvertDataTypeToString(ByVal dataType As System.Type, ByVal includeFullTypeName As Boolean, ByVal isNullable As Boolean) As String
+         If includeFullTypeName Then
+            Return ConvertDataTypeToLongString(dataType, isNullable)
+         Else
+            Return ConvertDataTypeToShortString(dataType, isNullable)
+         End If
+      End Function
+
+      ''' <summary>
+      ''' Given an assembly-qualified type, returns the name of the type (Name property).
+      ''' </summary>
+      ''' <param name="dataType">The type from which to extract the Name property.</param>
+      ''' <returns>The Name property of the type</returns>
+      ''' <remarks>Unlike the Name property, this method handles array types.</remarks>
+      Public Shared Function ConvertDataTypeToShortString(ByVal dataType As System.Type, ByVal isNullable As Boolean) As String
+         Dim strUseType As String
+
+         strUseType = dataType.Name
+
+         strUseType = Replace(strUseType, "+", ".")
+         strUseType = Replace(strUseType, "[]", "()")
+
+         If isNullable Then
+            strUseType = MakeTypeNameNullable(strUseType)
+         End If
+
+         Return strUseType
+      End Function
+
+
+   End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Imports Unique.CoreBase.DTO
+Imports Unique.Utilities.Search
+Imports Unique.Utilities
+
+Namespace Root.DAOCore.DAODataCommand
+
+End Namespace

@@ -1,0 +1,89 @@
+Imports Unique.CoreBase
+
+Namespace Actions
+    ''' <summary>
+    ''' Keys for account status change types. This set has only the basic operations and no extra
+    ''' keys.
+    ''' </summary>
+    Public Class AccountStatusChangeType
+        Implements ActionBase.IActionClass
+        Implements ActionBase.IActionBasic
+
+#Region "Public Constants"
+
+        ''' <summary>
+        ''' Each key is ClassName plus a suffix, for example "AccountStatusChangeType.UPDATE".
+        ''' </summary>
+        Public Const ClassName As String = "AccountStatusChangeType"
+        Public Const Insert As String = ClassName & ".INSERT"
+        Public Const InsertBegin As String = ClassName & ".INSERT.BEGIN"
+        Public Const Update As String = ClassName & ".UPDATE"
+        Public Const Delete As String = ClassName & ".DELETE"
+        Public Const List As String = ClassName & ".LIST"
+        Public Const [Select] As String = ClassName & ".SELECT"
+
+#End Region
+#Region "Implement Interfaces"
+
+#Region "IActionBasic"
+
+        Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionBasic.DeleteKey
+            Get
+                Return Delete
+            End Get
+        End Property
+
+        Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionBasic.InsertBeginKey
+            Get
+                Return InsertBegin
+            End Get
+        End Property
+
+        Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionBasic.InsertKey
+            Get
+                Return Insert
+            End Get
+        End Property
+
+        Public ReadOnly Property ListKey() As String Implements ActionBase.IActionBasic.ListKey
+            Get
+                Return List
+            End Get
+        End Property
+
+        Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionBasic.SelectKey
+            Get
+                Return [Select]
+            End Get
+        End Property
+
+        Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionBasic.UpdateKey
+            Get
+                Return Update
+            End Get
+        End Property
+
+#End Region
+#Region "IActionClass"
+
+        Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionClass.ActionGroupName
+            Get
+                ' The group name comes from the runtime type name rather than from ClassName.
+                Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
+            End Get
+        End Property
+
+        Public Function GetAllActions(ByVal includeSubActions As Boolean) As Collections.Hashtable Implements ActionBase.IActionClass.GetAllActions
+            Dim h As New Collections.Hashtable
+            ' Every key comes through the basic helper, so the properties above define the whole
+            ' set. includeSubActions is only passed on.
+            AddBasic.AddBasicActionsToHashTable(h, Me, includeSubActions)
+            Return h
+        End Function
+
+#End Region
+
+#End Region
+
+    End Class
+End Namespace

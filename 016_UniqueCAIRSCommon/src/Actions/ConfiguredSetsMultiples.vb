@@ -1,0 +1,86 @@
+Imports Unique.Remedy
+Imports Unique.Utilities
+Imports Unique.CoreBase.ActionBase
+
+Namespace Actions
+    ''' <summary>
+    ''' List-only group for configured set multiples. ListKey returns the list key, and the other
+    ''' five key properties return Nothing.
+    ''' </summary>
+    Public Class ConfiguredSetsMultiples
+        Implements IActionClass, IActionBasic
+
+
+#Region "Action strings"
+        Public Const ClassName As String = "ConfiguredSetsMultiples"
+        ''' <summary>
+        ''' "ConfiguredSetsMultiples.LIST" is the only key declared, so no insert-begin or export
+        ''' key exists here.
+        ''' </summary>
+        Public Const List = "ConfiguredSetsMultiples.LIST"
+#End Region
+
+
+        Public ReadOnly Property ActionGroupName As String Implements IActionClass.ActionGroupName
+            Get
+                ' The display name follows the runtime type name, not ClassName.
+                Return (StringManip.FormatVariableNameForDisplay(Me.GetType.Name))
+            End Get
+        End Property
+
+        ' Receives action and builds a hashtable with it and all actionls it needs to execute (not any others) if IncludeSubActions... Not meant for recursion in call
+        Function GetAllActions(ByVal includeSubActions As Boolean) As Hashtable Implements IActionBasic.GetAllActions
+            Dim allActions As New Hashtable
+            ' This object is passed in, so anything read through IActionClass sees Nothing for
+            ' every key but ListKey.
+            Unique.CoreBase.ActionBase.AddBasic.AddBasicActionsToHashTable(allActions, Me, includeSubActions)
+            If includeSubActions Then
+
+            End If
+            Return allActions
+        End Function
+
+        Public ReadOnly Property DeleteKey As String Implements IActionClass.DeleteKey
+            Get
+                'no actions will be executed with this name
+                Return Nothing
+            End Get
+        End Property
+
+        Public ReadOnly Property InsertBeginKey As String Implements IActionClass.InsertBeginKey
+            Get
+                'no actions will be executed with this name
+                Return Nothing
+            End Get
+        End Property
+
+        Public ReadOnly Property InsertKey As String Implements IActionClass.InsertKey
+            Get
+                'no actions will be executed with this name
+                Return Nothing
+            End Get
+        End Property
+
+        Public ReadOnly Property ListKey As String Implements IActionClass.ListKey
+            Get
+                Return [List]
+            End Get
+        End Property
+
+        Public ReadOnly Property SelectKey As String Implements IActionClass.SelectKey
+            Get
+                'no actions will be executed with this name
+                Return Nothing
+            End Get
+        End Property
+
+        Public ReadOnly Property UpdateKey As String Implements IActionClass.UpdateKey
+            Get
+                'no actions will be executed with this name
+                Return Nothing
+            End Get
+        End Property
+
+
+    End Class
+End Namespace

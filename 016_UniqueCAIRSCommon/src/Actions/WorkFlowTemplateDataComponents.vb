@@ -1,0 +1,80 @@
+Imports Unique.CoreBase.ActionBase
+
+Namespace Actions
+    ''' <summary>
+    ''' Action keys for workflow template data components: the six basic keys only, with no
+    ''' sub-actions.
+    ''' </summary>
+    Public Class WorkFlowTemplateDataComponents
+        Implements IActionClass
+        Implements IActionBasic
+
+        Public Const ClassName As String = "WorkFlowTemplateDataComponents"
+
+        ''' <summary>
+        ''' Const strings are copied into referencing assemblies at build time, so changing one
+        ''' needs those assemblies rebuilt.
+        ''' </summary>
+        Public Const Insert As String = "WorkFlowTemplateDataComponents.INSERT"
+        Public Const InsertBegin As String = "WorkFlowTemplateDataComponents.INSERT.BEGIN"
+
+        Public Const Update As String = "WorkFlowTemplateDataComponents.UPDATE"
+        Public Const Delete As String = "WorkFlowTemplateDataComponents.DELETE"
+        Public Const List As String = "WorkFlowTemplateDataComponents.LIST"
+        Public Const [Select] As String = "WorkFlowTemplateDataComponents.SELECT"
+
+#Region "IActionBasic"
+        Public ReadOnly Property DeleteKey As String Implements IActionBase.DeleteKey
+            Get
+                Return Delete
+            End Get
+        End Property
+
+        Public ReadOnly Property InsertBeginKey As String Implements IActionBase.InsertBeginKey
+            Get
+                Return InsertBegin
+            End Get
+        End Property
+
+        Public ReadOnly Property InsertKey As String Implements IActionBase.InsertKey
+            Get
+                Return Insert
+            End Get
+        End Property
+
+        Public ReadOnly Property ListKey As String Implements IActionBase.ListKey
+            Get
+                Return List
+            End Get
+        End Property
+
+        Public ReadOnly Property SelectKey As String Implements IActionBase.SelectKey
+            Get
+                Return [Select]
+            End Get
+        End Property
+
+        Public ReadOnly Property UpdateKey As String Implements IActionBase.UpdateKey
+            Get
+                Return Update
+            End Get
+        End Property
+
+
+        Public ReadOnly Property ActionGroupName As String Implements IActionBase.ActionGroupName
+            Get
+                Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
+            End Get
+        End Property
+
+        Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements IActionClass.GetAllActions
+            Dim allActions As New Hashtable
+            ' Adds nothing beyond what the basic helper adds for the given includeSubActions.
+            AddBasic.AddBasicActionsToHashTable(allActions, Me, includeSubActions)
+
+            Return allActions
+        End Function
+#End Region
+
+    End Class
+End Namespace

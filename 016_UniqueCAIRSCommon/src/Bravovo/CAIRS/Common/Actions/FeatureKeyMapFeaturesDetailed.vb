@@ -1,0 +1,92 @@
+Imports Unique.CAIRS.Common
+Namespace Global.Bravovo.CAIRS.Common.Actions
+''' <summary>
+''' Permission keys for the detailed feature key map features. There are six basic keys plus one
+''' extra list key.
+''' </summary>
+Public Class FeatureKeyMapFeaturesDetailed
+    Implements CoreBase.ActionBase.IActionClass, CoreBase.ActionBase.IActionBasic
+
+    ' ------------------------------------------------ '
+    '                   Basic Constants                '
+    ' ------------------------------------------------ '
+    Public Const ClassName As String = "FeatureKeyMapFeaturesDetailed"
+
+    Public Const Insert As String = ClassName & ".INSERT"
+    Public Const InsertBegin As String = ClassName & ".INSERT.BEGIN"
+    Public Const Update As String = ClassName & ".UPDATE"
+    Public Const Delete As String = ClassName & ".DELETE"
+    Public Const List As String = ClassName & ".LIST"
+    Public Const [Select] As String = ClassName & ".SELECT"
+
+    ' ------------------------------------------------ '
+    '                  Extra Constants                 '
+    ' ------------------------------------------------ '
+    Public Const ListFkmFeats As String = ClassName & ".LIST.LISTFKMFEATS"
+
+    ''' <summary>
+    ''' Built from the runtime type name rather than ClassName, so the two must be kept in step by
+    ''' hand.
+    ''' </summary>
+    Public ReadOnly Property ActionGroupName() As String Implements CoreBase.ActionBase.IActionClass.ActionGroupName
+        Get
+            Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Adds ListFkmFeats, "FeatureKeyMapFeaturesDetailed.LIST.LISTFKMFEATS", on top of the basic
+    ''' keys, but only when includeSubActions is True. It is a separate key from ListAllFkmFeats in
+    ''' FeatureKeyMapFeatureIndex, which sits under another prefix.
+    ''' </summary>
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements CoreBase.ActionBase.IActionClass.GetAllActions
+
+        Dim htToReturn As New System.Collections.Hashtable
+        CoreBase.ActionBase.AddBasic.AddBasicActionsToHashTable(htToReturn, Me, includeSubActions)
+
+        If includeSubActions Then
+            CoreBase.ActionBase.AddBasic.AddActionToHashTable(htToReturn, ListFkmFeats, CoreBase.ActionBase.Execute.Default, CoreBase.ActionBase.Execute.Add, CoreBase.ActionBase.Execute.Update)
+        End If
+
+        Return htToReturn
+
+    End Function
+
+    Public ReadOnly Property DeleteKey() As String Implements CoreBase.ActionBase.IActionBasic.DeleteKey
+        Get
+            Return Delete
+        End Get
+    End Property
+
+    Public ReadOnly Property InsertBeginKey() As String Implements CoreBase.ActionBase.IActionBasic.InsertBeginKey
+        Get
+            Return InsertBegin
+        End Get
+    End Property
+
+    Public ReadOnly Property InsertKey() As String Implements CoreBase.ActionBase.IActionBasic.InsertKey
+        Get
+            Return Insert
+        End Get
+    End Property
+
+    Public ReadOnly Property ListKey() As String Implements CoreBase.ActionBase.IActionBasic.ListKey
+        Get
+            Return List
+        End Get
+    End Property
+
+    Public ReadOnly Property SelectKey() As String Implements CoreBase.ActionBase.IActionBasic.SelectKey
+        Get
+            Return [Select]
+        End Get
+    End Property
+
+    Public ReadOnly Property UpdateKey() As String Implements CoreBase.ActionBase.IActionBasic.UpdateKey
+        Get
+            Return Update
+        End Get
+    End Property
+
+End Class
+End Namespace

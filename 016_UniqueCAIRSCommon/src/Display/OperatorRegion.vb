@@ -1,0 +1,85 @@
+Namespace Display
+Partial Public Class Keys
+    ''' <summary>
+    ''' Display settings for the operator region reference table. The insert/update and list screens
+    ''' share the same fill and sort rules.
+    ''' </summary>
+    Public Class OperatorRegion
+        Inherits Interfaces.DisplayClassBase
+
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.OperatorRegion)
+
+            Public Sub New()
+            End Sub
+
+            Public Overrides ReadOnly Property DisplayKey() As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            ''' <summary>
+            ''' Every field except GUID is editable.
+            ''' </summary>
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            ''' <summary>
+            ''' Rows sort by Region, then GUID. GUID gives a repeatable order when region names
+            ''' repeat.
+            ''' </summary>
+            Public Overrides ReadOnly Property OrderByFields() As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.OperatorRegion.Fields.Region), _
+                                         m_schema.Fn(Schema.OperatorRegion.Fields.GUID)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema() As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+
+        ''' <summary>
+        ''' The list screen uses the same table and field rules as insert/update.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.OperatorRegion)
+
+            Public Sub New()
+            End Sub
+
+            Public Overrides ReadOnly Property DisplayKey() As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            ''' <summary>
+            ''' This sort must stay in step with DisplayInsertUpdate so both screens order rows
+            ''' alike.
+            ''' </summary>
+            Public Overrides ReadOnly Property OrderByFields() As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.OperatorRegion.Fields.Region), _
+                                         m_schema.Fn(Schema.OperatorRegion.Fields.GUID)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema() As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+    End Class
+End Class
+End Namespace

@@ -1,0 +1,442 @@
+Imports Unique.Utilities
+Imports Unique.Utilities.ADOMod
+Imports Utility
+Imports Unique.Meta
+Imports Unique.Meta.DBSchema
+
+Namespace Schema
+Partial Public Class BilledHistory
+    Implements IClsDatabaseSchema
+    Implements IClsDataDefinition
+    Implements IClsChangedSchema
+
+    Public Function GetMetaProperties() As MetaSchemaProperties
+        Dim mm As New MetaSchemaProperties
+        mm.ActionClass.Add("BillingAccount")
+        mm.ActionClass.Add("BillExecution")
+        Return mm
+    End Function
+
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Get
+            Return TblName
+        End Get
+    End Property
+
+    Private Function GetFields() As DBFieldCollection
+        m_DbFields = New DBFieldCollection
+        ' GUID is required and has no maintained default, unlike the other columns. Rows must be
+        ' given a GUID when they are inserted.
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.None))
+        m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.MaintainOnRefresh, , , , "This identifies the Billing Account related to this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Bill_From_Date.ToString, True, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the first day that this bill covers."))
+        m_DbFields.Add(New DBField(TableName, Fields.Bill_To_Date.ToString, True, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the last day that this bill covers."))
+
+        m_DbFields.Add(New DBField(TableName, Fields.Payment.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total payments applied to this bill.", False))
+        m_DbFields.Add(New DBField(TableName, Fields.Non_Mission_Funded_OneTime_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total one-time charges for this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Non_Mission_Funded_Recurring_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total recurring charges for this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Non_Mission_Funded_Call_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total call charges for this bill."))
+
+        m_DbFields.Add(New DBField(TableName, Fields.Adjustment_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total adjustments applied to this bill."))
+
+        m_DbFields.Add(New DBField(TableName, Fields.Billed_Date.ToString, True, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date that the run was run."))
+        ' Fiscal_Year is stored as a 4-character string, not a number, so comparisons on it are
+        ' textual.
+        m_DbFields.Add(New DBField(TableName, Fields.Fiscal_Year.ToString, True, GetType(String), 4, DbFieldDefault.MaintainOnRefresh, , , , "This is the fiscal year for this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Completion_Time.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date and time that the bill completed."))
+
+        m_DbFields.Add(New DBField(TableName, Fields.Due_Date.ToString, True, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date the payment is due."))
+
+        m_DbFields.Add(New DBField(TableName, Fields.Date_Mailed.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date the bill was mailed."))
+        m_DbFields.Add(New DBField(TableName, Fields.Date_EMailed.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date the bill was emailed."))
+        m_DbFields.Add(New DBField(TableName, Fields.Date_Copied.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date the bill was copied to the bill distribution folder."))
+        m_DbFields.Add(New DBField(TableName, Fields.Last_Delivery_Attempt_Date.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date that the system last attempted to deliver a bill."))
+
+        ' This column allows nulls, so a bill may exist without a billing cycle plan. When it is
+        ' set, the foreign key still applies.
+        m_DbFields.Add(New DBField(TableName, Fields.BillingCyclePlanGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.MaintainOnRefresh, , , , "Relates to the billing cycle plan record that indicates which billing period that this bill belongs in."))
+        m_DbFields.Add(New DBField(TableName, Fields.Previous_Balance.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "The balance from the previous statement."))
+
+        m_DbFields.Add(New DBField(TableName, Fields.Mission_Funded_OneTime_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total reimbursable one-time charges for this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Mission_Funded_Recurring_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total reimbursable recurring charges for this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Mission_Funded_Call_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total reimbursable call charges for this bill."))
+
+        Dim dbfTotalOneTime As DBField = New DBField(TableName, Fields.Total_OneTime_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total nonreimbursable and reimbursable one-time charges for this bill.")
+        ' Computed column: each side is wrapped in isnull so a missing amount counts as zero. For
+        ' example, non-mission 12.50 and mission NULL gives 12.50, and both NULL gives 0 rather
+        ' than NULL. The column names are built from the enum names, so renaming either source
+        ' member changes the formula text.
+        dbfTotalOneTime.Formula = "(isnull([" + Fields.Non_Mission_Funded_OneTime_Charge.ToString + "],(0))+isnull([" + Fields.Mission_Funded_OneTime_Charge.ToString + "],(0))) "
+        m_DbFields.Add(dbfTotalOneTime)
+
+        Dim dbfTotalRecurring As DBField = New DBField(TableName, Fields.Total_Recurring_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total nonreimbursable and reimbursable recurring charges for this bill.")
+        dbfTotalRecurring.Formula = "(isnull([" + Fields.Non_Mission_Funded_Recurring_Charge.ToString + "],(0))+isnull([" + Fields.Mission_Funded_Recurring_Charge.ToString + "],(0))) "
+        m_DbFields.Add(dbfTotalRecurring)
+
+        Dim dbfTotalCall As DBField = New DBField(TableName, Fields.Total_Call_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total nonreimbursable and reimbursable call charges for this bill.")
+        dbfTotalCall.Formula = "(isnull([" + Fields.Non_Mission_Funded_Call_Charge.ToString + "],(0))+isnull([" + Fields.Mission_Funded_Call_Charge.ToString + "],(0))) "
+        m_DbFields.Add(dbfTotalCall)
+
+        Return m_DbFields
+    End Function
+
+
+    ''' <summary>
+    ''' Dependency changes
+    ''' </summary>
+    Public Function GetChanges() As List(Of ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+        Dim lChanges As New List(Of ChangeSchemaItem)
+        lChanges.Add(New ChangeSchemaItem("Total_Payment", Fields.Payment.ToString, #10/3/2012#))
+        lChanges.Add(New ChangeSchemaItem("Total_Adjustment_Charge", Fields.Adjustment_Charge.ToString, #10/3/2012#))
+        ' The old name Total_OneTime_Charge is now also the name of the computed total defined in
+        ' GetFields, so this entry carries the stored values of the earlier column into the
+        ' non-mission column rather than into the computed one. The recurring and call entries
+        ' below follow the same pattern.
+        lChanges.Add(New ChangeSchemaItem("Total_OneTime_Charge", Fields.Non_Mission_Funded_OneTime_Charge.ToString, #10/3/2012#))
+        lChanges.Add(New ChangeSchemaItem("Total_Recurring_Charge", Fields.Non_Mission_Funded_Recurring_Charge.ToString, #10/3/2012#))
+        lChanges.Add(New ChangeSchemaItem("Total_Call_Charge", Fields.Non_Mission_Funded_Call_Charge.ToString, #10/3/2012#))
+        lChanges.Add(New ChangeSchemaItem("Previous_Statement_Balance", Fields.Previous_Balance.ToString, #10/3/2012#))
+
+        ' The old names are spelled "Reimburable". Each old name must match the existing column
+        ' name exactly, so keep the spelling as it is.
+        lChanges.Add(New ChangeSchemaItem("Total_Reimburable_OneTime_Charge", Fields.Mission_Funded_OneTime_Charge.ToString, #10/3/2012#))
+        lChanges.Add(New ChangeSchemaItem("Total_Reimburable_Recurring_Charge", Fields.Mission_Funded_Recurring_Charge.ToString, #10/3/2012#))
+        lChanges.Add(New ChangeSchemaItem("Total_Reimburable_Call_Charge", Fields.Mission_Funded_Call_Charge.ToString, #10/3/2012#))
+
+        ' These columns are dropped outright. Their values are not carried to any new column.
+        lChanges.Add(ChangeSchemaItem.DeletedField("OneTime_Charge", #10/3/2012#))
+        lChanges.Add(ChangeSchemaItem.DeletedField("Recurring_Charge", #10/3/2012#))
+        lChanges.Add(ChangeSchemaItem.DeletedField("Call_Charge", #10/3/2012#))
+
+        Return lChanges
+    End Function
+
+    Private m_DbFields As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Get
+            ' The collection is built once per instance and cached. GetFields also assigns
+            ' m_DbFields itself, so calling it again replaces the cached collection.
+            If m_DbFields Is Nothing Then
+                m_DbFields = GetFields()
+            End If
+            Return m_DbFields
+        End Get
+    End Property
+
+    Public Enum Fields
+        GUID
+        BillingAccountGUID
+        Bill_From_Date
+        Bill_To_Date
+        Payment
+        Non_Mission_Funded_OneTime_Charge
+        Non_Mission_Funded_Recurring_Charge
+        Non_Mission_Funded_Call_Charge
+        Adjustment_Charge
+        Billed_Date
+        ''' <summary>
+        ''' This is the fiscal year in which the Billing Cycle Ends.
+        ''' </summary>
+        Fiscal_Year
+        ''' <summary>
+        ''' The specific time your bill completed. 
+        ''' </summary>
+        Completion_Time
+        ''' <summary>
+        ''' This is the date when a payment is first overdue.
+        ''' </summary>
+        Due_Date
+        ''' <summary>
+        ''' This is the date the bill was mailed.
+        ''' </summary>
+        Date_Mailed
+        Date_EMailed
+        Date_Copied
+        ''' <summary>
+        ''' This is the date the bill was determined not to have an existing bill at the shared location AND we attempt to deliver a bill.
+        ''' </summary>
+        Last_Delivery_Attempt_Date
+
+        BillingCyclePlanGUID
+        Previous_Balance
+        ''' <summary>
+        ''' Mission funded portion of bill
+        ''' </summary>
+        Mission_Funded_OneTime_Charge
+        ''' <summary>
+        ''' Mission funded portion of bill
+        ''' </summary>
+        Mission_Funded_Recurring_Charge
+        ''' <summary>
+        ''' Mission funded portion of bill
+        ''' </summary>
+        Mission_Funded_Call_Charge
+        Total_OneTime_Charge
+        Total_Recurring_Charge
+        Total_Call_Charge
+    End Enum
+
+    ''' <summary>
+    ''' This is the fake found bill file used for determining last month's deferred charges.  This file isn't actually placed on the file system.
+    ''' </summary>
+    Public ReadOnly Property FnFakeFoundBillFile As String
+        Get
+            Return FN_FOUND_BILL_FILE
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The name of the billing report file that is generated with billing in PDF format.
+    ''' </summary>
+    Public ReadOnly Property BillingReportPDFFileName() As String
+        Get
+            Return BILLING_REPORT_PDF_FILE_NAME
+        End Get
+    End Property
+
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+        Get
+            ' Field names in this table are exactly the enum member names, because GetFields
+            ' registers each one with ToString. Renaming an enum member therefore renames the
+            ' column.
+            Return DBFields(WhichField.ToString)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The result is the bare column name, or "TableName.ColumnName" when IncludeTableInName is
+    ''' True.
+    ''' </summary>
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+        Get
+            Dim fnresult As String = WhichField.ToString
+            If IncludeTableInName Then
+                fnresult = TableName & "." & fnresult
+            End If
+            Return fnresult
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Other schema classes call this to point a column of theirs at BilledHistory.GUID. The new
+    ''' instance is used only to read the table and column names.
+    ''' </summary>
+    Friend Shared Sub RelateToBilledHistoryGUID(ByVal p_dsNew As DataSet, _
+        ByVal p_TableToRelate As String, _
+        ByVal p_BilledHistoryGUIDFieldToRelate As String, _
+        ByVal DeleteRule As System.Data.Rule, _
+        ByVal UpdateRule As System.Data.Rule)
+
+        Dim ds As New BilledHistory
+        CreateForeignKey(p_dsNew _
+            , p_TableToRelate, ds.TableName _
+            , p_BilledHistoryGUIDFieldToRelate, ds.Fn(Fields.GUID) _
+            , DeleteRule, "", UpdateRule)
+    End Sub
+
+
+    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Get
+            Return True
+        End Get
+    End Property
+
+#Region "Interface compliance"
+
+    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Get
+            Return ""
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The clustered index goes on Billed_Date, not on GUID, so rows are stored in billing-date
+    ''' order.
+    ''' </summary>
+    Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+        Dim con As New BuildIndexArgs
+        con.Table = dsNew.Tables(TableName)
+        con.SetFieldsToIndex({Fn(BilledHistory.Fields.Billed_Date)})
+        con.ClusterOption = ADOMod.ClusterType.ClusterIndex
+        ' A clustered index holds the table's rows, so this places the table's data in the Billing
+        ' filegroup. That filegroup has to exist in the target database.
+        con.FileGroup = "Billing"
+        CreateIndexNonUnique(con)
+
+        'because I want to have the GUID as identifier
+        Dim ConU As New BuildConstraintArgs
+        ConU.Table = dsNew.Tables(TableName)
+        ConU.SetFieldsToIndex({Fn(BilledHistory.Fields.GUID)})
+        ConU.ClusteringOption = ADOMod.ClusterType.NonClusteredConstraint
+        CreateUNIQUEConstraint(ConU)
+
+    End Sub
+
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+        ' Rule.None on both keys means a billing account or cycle plan can't be deleted or
+        ' re-keyed while bill history rows still refer to it. Nothing here cascades into this
+        ' table.
+        BillingAccount.RelateToBillingAccount(dsNew, TableName, _
+            Fn(BilledHistory.Fields.BillingAccountGUID), Rule.None, Rule.None)
+        BillingCyclePlan.RelateToBillingCyclePlan(dsNew, TableName, _
+            Fn(BilledHistory.Fields.BillingCyclePlanGUID), Rule.None, Rule.None)
+    End Sub
+
+    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
+
+        Dim oBA As New BuildIndexArgs
+        oBA.Table = dsNew.Tables(TableName)
+        oBA.ClusterOption = ADOMod.ClusterType.NonclusteredIndex
+        oBA.SetFieldsToIndex({Fn(BilledHistory.Fields.BillingAccountGUID)})
+        ' Bill_From_Date is included so that lookups by account that also read the period start
+        ' can be served from this index alone.
+        oBA.SetAdditionalIncludeFieldsInIndex({Fn(BilledHistory.Fields.Bill_From_Date)})
+        CreateIndexNonUnique(oBA)
+
+        ' This separate index on Bill_From_Date covers searches by period start that do not filter
+        ' on the account.
+        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(BilledHistory.Fields.Bill_From_Date)})
+
+        Dim oP As New BuildIndexArgs
+        oP.Table = dsNew.Tables(TableName)
+        oP.ClusterOption = ADOMod.ClusterType.NonclusteredIndex
+        ' This index on Bill_To_Date covers searches by period end.
+        oP.SetFieldsToIndex({Fn(BilledHistory.Fields.Bill_To_Date)})
+        oBA.SetAdditionalIncludeFieldsInIndex({Fn(BilledHistory.Fields.GUID), Fn(BilledHistory.Fields.BillingAccountGUID), Fn(BilledHistory.Fields.Non_Mission_Funded_OneTime_Charge), Fn(BilledHistory.Fields.Non_Mission_Funded_Recurring_Charge), Fn(BilledHistory.Fields.Non_Mission_Funded_Call_Charge)})
+        CreateIndexNonUnique(oP)
+
+        'for Search Payment Records
+        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(BilledHistory.Fields.Due_Date)})
+
+        'Delete billing txns is faster when done by cycle plan.
+        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(BilledHistory.Fields.BillingCyclePlanGUID)})
+
+    End Sub
+
+#End Region
+
+End Class
+
+
+''' <summary>
+''' This is the many to many association between Billed_History and Bill Certify
+''' </summary>
+Partial Public Class BilledHistoryCertifyAssoc
+    Implements IClsDatabaseSchema
+    Implements IClsDataDefinition
+
+    Public Function GetMetaProperties() As MetaSchemaProperties
+        Dim mm As New MetaSchemaProperties
+        mm.ActionClass.Add("BillingAccount")
+        mm.ActionClass.Add("BillExecution")
+        Return mm
+    End Function
+
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Get
+            Return TblName
+        End Get
+    End Property
+
+    Private Function GetFields() As DBFieldCollection
+        m_DbFields = New DBFieldCollection
+        ' Both keys are required, so an association row always names one bill and one
+        ' certification.
+        m_DbFields.Add(New DBField(TableName, Fields.BilledHistoryGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.MaintainOnRefresh))
+        m_DbFields.Add(New DBField(TableName, Fields.BillCertifyGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.MaintainOnRefresh))
+
+        Return m_DbFields
+    End Function
+
+
+    Private m_DbFields As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Get
+            If m_DbFields Is Nothing Then
+                m_DbFields = GetFields()
+            End If
+            Return m_DbFields
+        End Get
+    End Property
+
+    Public Enum Fields
+        BilledHistoryGUID
+        BillCertifyGUID
+    End Enum
+
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+        Get
+            Return DBFields.Item(WhichField.ToString)
+        End Get
+    End Property
+
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+        Get
+            ' Unlike BilledHistory.Fn, this returns the field's PermName rather than the enum
+            ' name. That makes it build the field collection on first use.
+            Dim fnresult As String = Me(WhichField).PermName
+            If IncludeTableInName Then
+                fnresult = TableName & "." & fnresult
+            End If
+            Return fnresult
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Provide a SQL WHERE string or JOIN ON string from the supplied data.
+    ''' </summary>
+    ''' <param name="WhichField">Which field to operate on.</param>
+    ''' <param name="Operator">Which SQL operator to use.</param>
+    ''' <param name="Value">The value to operate on.</param>
+    ''' <returns>A SQL WHERE clause</returns>
+    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+        Return Fn(WhichField, True) & "=" & Value
+    End Function
+
+    Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+        ' Each bill GUID can appear only once in this table.
+        Dim ConU As New BuildConstraintArgs
+        ConU.Table = dsNew.Tables(TableName)
+        ' The unique constraint covers BilledHistoryGUID alone, so a bill can appear in at most
+        ' one association row. A certification can still be linked to many bills.
+        ConU.SetFieldsToIndex({Fn(BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID)})
+        ConU.FileGroup = "Billing"
+        CreateUNIQUEConstraint(ConU)
+    End Sub
+
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+        ' Cascade on both keys: deleting or re-keying a bill or a certification removes or updates
+        ' its association rows automatically.
+        BilledHistory.RelateToBilledHistoryGUID(dsNew, TableName, _
+            Fn(BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID), Rule.Cascade, Rule.Cascade)
+        BillingCertifiedBills.RelateToCertifyGUID(dsNew, TableName, _
+            Fn(BilledHistoryCertifyAssoc.Fields.BillCertifyGUID), Rule.Cascade, Rule.Cascade)
+    End Sub
+
+    ''' <summary>
+    ''' No extra indexes are created. Lookups by bill use the unique constraint on
+    ''' BilledHistoryGUID, while BillCertifyGUID has no index of its own.
+    ''' </summary>
+    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
+    End Sub
+
+    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Get
+            ' This association table is kept hidden from users, whereas BilledHistory reports
+            ' True.
+            Return False
+        End Get
+    End Property
+#Region "Interface compliance"
+
+    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Get
+            Return ""
+        End Get
+    End Property
+
+#End Region
+
+End Class
+
+End Namespace

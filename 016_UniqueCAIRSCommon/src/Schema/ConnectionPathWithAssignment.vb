@@ -1,0 +1,28 @@
+Imports Unique.CAIRS.Common.Schema
+Imports Unique.CAIRS.Common.Constants
+Imports Unique.Meta
+Imports Unique.Utilities
+
+
+Namespace Schema
+    Partial Public Class View
+
+        Partial Public Class ConnectionPathWithAssignment
+            Implements IClsDataDefinition, IClsDatabaseView
+
+            ''' <summary>
+            ''' Files this view under the ConnectionGroup action class, as with the fill percentage
+            ''' views.
+            ''' </summary>
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+                Dim out As New DBSchema.MetaSchemaProperties
+                out.ActionClass.Add(DBSchemaValues.Common.ActionClasses.ConnectionGroup)
+
+                Return out
+            End Function
+
+        End Class
+
+
+    End Class
+End Namespace

@@ -1,0 +1,174 @@
+Imports Unique.Utilities
+
+Namespace Schema
+
+	''' <summary>
+	''' Schema for the CrossPath table. Each row places one connection path on a cross terminal, at
+	''' a given position, through a multiple.
+	''' </summary>
+	Public Class CrossPath
+		Implements IClsDatabaseSchema
+		Implements IClsDataDefinition
+		Implements IClsChangedSchema
+
+#Region " Member Variables "
+		Private m_DbFields As DBFieldCollection
+		Public Const TblName As String = "CrossPath"
+#End Region
+
+#Region " Enum of Fields "
+		''' <summary>
+		''' Each member's name becomes a stored field name through ToString. Renaming a member
+		''' renames the field and changes the key DBFieldItem looks up.
+		''' </summary>
+		Public Enum Fields
+            GUID                '[AllowQUERY][SortOrderNumberOne]
+
+            'Path Composition
+            CrossConnectGUID    '[GroupSetting(??, "Path Composition")][ForeignKey(CrossConnect.Name.GUID, "Cross Connect")][DropDownNew]
+            CrossTerminalGUID   '[GroupSetting(??, "Path Composition")][ForeignKey(CrossTerminal.Name.GUID, "Cross Terminal")][AllowQUERY]
+            ConnectionPathGUID  '[GroupSetting(??, "Path Composition")][ForeignKey(ConnectionPath.Name.GUID, "Connection Path")][AllowQUERY][AllowFLAG]
+            MultipleGUID        '[GroupSetting(??, "Path Composition")][AllowQUERY][AllowSEARCH][ForeignKey(ConnectionMultiple.Name.GUID, "", False)]
+            InMultipleGUID      '[GroupSetting(??, "Path Composition")][AllowQUERY][AllowSEARCH][ForeignKey(ConnectionMultiple.Name.GUID, "", False)]
+            Position            '[GroupSetting(??, "Path Composition")]
+            MultiChannelGUID    '[GroupSetting(??, "Path Composition")][AllowNull]
+            PathUsageGUID       '[GroupSetting(??, "Path Composition")][ForeignKey(PathUsage.Name.GUID, "Path Usage")][DropDownNew(LogicFields:=.Path_Usage)]
+		End Enum
+
+#End Region
+
+#Region " Meta Properties "
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Dim objMetaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties()
+            objMetaProperties.ActionClass.Add("ConnectionGroup")
+            GetMetaProperties = objMetaProperties
+        End Function
+
+        ''' <summary>
+        ''' Schema change history, reported through IClsChangedSchema. Each item names a changed
+        ''' item and when it changed.
+        ''' </summary>
+        Public Function GetChanges() As List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+            Dim objColl As New List(Of Utility.ChangeSchemaItem)
+            objColl.Add(New Utility.ChangeSchemaItem("Channel_Number", New DateTime(2010, 3, 10)))
+            Return objColl
+        End Function
+#End Region
+
+#Region " Accessor Properties "
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+			Get
+				Return TblName
+			End Get
+		End Property
+#End Region
+
+#Region " Schema "
+        Private Function GetFields() As DBFieldCollection
+            m_DbFields = New DBFieldCollection
+
+            m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.AutoGUID))
+            m_DbFields.Add(New DBField(TableName, Fields.CrossConnectGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, CrossConnect.GUIDRelationship()))
+            m_DbFields.Add(New DBField(TableName, Fields.CrossTerminalGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, CrossTerminal.GUIDRelationship(), , , "Identifies the Cross Terminal."))
+            m_DbFields.Add(New DBField(TableName, Fields.ConnectionPathGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, ConnectionPath.GUIDRelationship(), , , "Identifies the Connection Path."))
+            m_DbFields.Add(New DBField(TableName, Fields.MultipleGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, , , , "Identifies the Row-Block-Pin or Binding Post"))
+            ' InMultipleGUID, MultiChannelGUID and PathUsageGUID pass False as the third argument,
+            ' where every other field passes True.
+            m_DbFields.Add(New DBField(TableName, Fields.InMultipleGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, , , , "Identifies the In-Row-Block-Pin or In-Binding Post"))
+            m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, True, GetType(Short), 0, DbFieldDefault.ParentTblFirstRec, , , , "Allows connectivity to sort in the order it was entered."))
+            ' Works with the (ConnectionPathGUID, MultiChannelGUID) unique constraint. A path
+            ' spread over four strands needs four rows, each with its own MultiChannelGUID.
+            m_DbFields.Add(New DBField(TableName, Fields.MultiChannelGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, , , , "For paths that are multi-channel paths, such as fiber strands or ISDN paths, this GUID value allows for duplication of the path across multiple cross path records.  This value does not relate to any other record and is used for contraint enforcement purposes only."))
+            ' Kept in a local so CustomDropDown can be set after construction and before the field
+            ' is added.
+            Dim objDbField As DBField = New DBField(TableName, Fields.PathUsageGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, PathUsage.GUIDRelationship, , , "Identifies how the path is being used in the current connectivity.")
+            objDbField.CustomDropDown = True
+            m_DbFields.Add(objDbField)
+
+            Return m_DbFields
+        End Function
+
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+            Get
+                ' Built on first access and then reused. GetFields also assigns m_DbFields itself.
+                If m_DbFields Is Nothing Then m_DbFields = GetFields()
+                Return m_DbFields
+            End Get
+        End Property
+
+		''' <summary>
+		''' Only the cross terminal link cascades, so deleting or re-keying a cross terminal carries
+		''' its cross paths along. The other links pass Rule.None.
+		''' </summary>
+		Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+
+            CrossConnect.RelateToCrossConnectGUID(dsNew, TableName, fn(Fields.CrossConnectGUID), Data.Rule.None, Data.Rule.None)
+            CrossTerminal.RelateToCrossTerminalGUID(dsNew, TableName, fn(Fields.CrossTerminalGUID), Data.Rule.Cascade, Data.Rule.Cascade)
+            ConnectionPath.RelateToConnectionPathGUID(dsNew, TableName, fn(Fields.ConnectionPathGUID), Data.Rule.None, Data.Rule.None)
+            ConnectionMultiple.RelateToMultipleGUID(dsNew, TableName, fn(Fields.MultipleGUID), Data.Rule.None, Data.Rule.None)
+            ' InMultipleGUID gets its own relation to the same parent table as MultipleGUID.
+            ConnectionMultiple.RelateToMultipleGUID(dsNew, TableName, fn(Fields.InMultipleGUID), Data.Rule.None, Data.Rule.None)
+            PathUsage.RelateToGUID(dsNew, TableName, fn(Fields.PathUsageGUID), Data.Rule.None, Data.Rule.None)
+
+		End Sub
+
+		Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+			ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {fn(Fields.CrossConnectGUID)})
+            ' Pairs terminal with Position, so a terminal's paths can be read back in the order
+            ' they were entered.
+            ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {fn(Fields.CrossTerminalGUID), fn(Fields.Position)})
+            ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {fn(Fields.MultipleGUID)})
+            ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {fn(Fields.InMultipleGUID)})
+            ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {fn(Fields.PathUsageGUID)})
+        End Sub
+
+		Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+            ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {fn(Fields.GUID)})
+            ' Together with the next constraint, a connection path can repeat only with a
+            ' different MultiChannelGUID and a different cross connect.
+            ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {fn(Fields.ConnectionPathGUID), fn(Fields.MultiChannelGUID)})
+            ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {fn(Fields.ConnectionPathGUID), fn(Fields.CrossConnectGUID)})
+        End Sub
+#End Region
+
+#Region " Public Properties "
+        ''' <summary>
+        ''' Looks up by the enum member's name, which matches the key GetFields used.
+        ''' </summary>
+        Default Public ReadOnly Property [DBFieldItem](ByVal WhichField As Fields) As DBField
+            Get
+                Return DBFields.Item(WhichField.ToString)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Returns the PermName, prefixed with "CrossPath." when IncludeTableInName is True.
+        ''' </summary>
+        Public ReadOnly Property [fn](ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+            Get
+                fn = Me.DBFieldItem(WhichField).PermName
+                If IncludeTableInName Then fn = Me.TableName & "." & fn
+            End Get
+        End Property
+
+        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+            Return fn(WhichField, True) & "=" & Value
+        End Function
+
+        Public ReadOnly Property VisibleToUser As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public ReadOnly Property Description() As String
+            Get
+                Return "Identifies Cross Terminal, Connection Path, Multiple, and the Cross Path Position."
+            End Get
+        End Property
+
+#End Region
+
+	End Class
+
+End Namespace

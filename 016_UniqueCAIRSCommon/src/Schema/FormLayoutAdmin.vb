@@ -1,0 +1,164 @@
+Imports Unique.Meta
+Imports Unique.Meta.DBSchema
+Imports Unique.Utilities
+
+Namespace Schema
+Partial Public Class FormLayoutAdmin : Implements IClsDatabaseSchema, IClsDataDefinition, IFormLayoutSchema
+
+  ''' <summary>
+  ''' Only the SystemSettings action class is registered for this table.
+  ''' </summary>
+  Public Function GetMetaProperties() As MetaSchemaProperties
+    Dim retVal As New MetaSchemaProperties
+    retVal.ActionClass.Add("SystemSettings")
+
+    Return retVal
+
+  End Function
+
+#Region " Table Name "
+  ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Get
+      Return TblName
+    End Get
+  End Property
+#End Region
+
+#Region " Public Enums and Constants "
+
+#End Region
+
+#Region " Fields Enum "
+  Enum Fields
+    GUID
+    FormLayoutKey
+    Version
+    Data
+  End Enum
+
+  Private m_DbFields As DBFieldCollection
+#End Region
+
+#Region " Table Creation "
+  ''' <summary>
+  ''' Builds and caches the four layout columns. Data holds the raw layout and Version records the
+  ''' layout version when it was saved.
+  ''' </summary>
+  Private Function GetFields() As DBFieldCollection
+    m_DbFields = New DBFieldCollection
+
+    m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
+
+    ' Keys are capped at 500 characters.
+    m_DbFields.Add(New DBField(TableName, Fields.FormLayoutKey.ToString, True, GetType(String), Length:=500,
+                               Default:=DbFieldDefault.String_Empty, CommentsKey:="The key used by the system to identify the form and layout configuration."))
+
+    m_DbFields.Add(New DBField(TableName, Fields.Version.ToString, True, GetType(Integer),
+                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="The version of the form layout when this layout was saved."))
+
+    m_DbFields.Add(New DBField(TableName, Fields.Data.ToString, True, GetType(SqlTypes.SqlBinary),
+                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="Provides the raw data for the form layout."))
+
+    Return m_DbFields
+  End Function
+
+
+  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Get
+      If m_DbFields Is Nothing Then m_DbFields = GetFields()
+      Return m_DbFields
+    End Get
+  End Property
+
+  Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+    ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
+    ' FormLayoutKey is unique on its own, so there is at most one administrator default layout per
+    ' form layout key.
+    ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.FormLayoutKey)})
+  End Sub
+  Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+  End Sub
+
+  Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
+  End Sub
+
+  Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+    Get
+      Return DBFields(WhichField.ToString())
+    End Get
+  End Property
+  ''' <summary>
+  ''' Returns the enum name without reading DBFields, so no field list has to be built. This relies
+  ''' on GetFields naming each column after its enum member.
+  ''' </summary>
+  ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+    Get
+      Dim retVal As String = WhichField.ToString
+      If IncludeTableInName Then retVal = TableName & "." & retVal
+      Return retVal
+    End Get
+  End Property
+
+#End Region
+
+#Region " Data Definition "
+  ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Get
+      Return "Keeps track of default form layouts defined by an administrator."
+    End Get
+  End Property
+  ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Get
+      Return False
+    End Get
+  End Property
+#End Region
+
+#Region " Other Properties "
+  ''' <summary>
+  ''' These Fn properties let code written against IFormLayoutSchema reach the admin or the shared
+  ''' layout table through the same accessors.
+  ''' </summary>
+  ReadOnly Property FnData As String Implements IFormLayoutSchema.FnData
+    Get
+      Return Fn(Fields.Data)
+    End Get
+  End Property
+
+  ReadOnly Property FnFormLayoutKey As String Implements IFormLayoutSchema.FnFormLayoutKey
+    Get
+      Return Fn(Fields.FormLayoutKey)
+    End Get
+  End Property
+
+  ReadOnly Property FnGUID As String Implements IFormLayoutSchema.FnGUID
+    Get
+      Return Fn(Fields.GUID)
+    End Get
+  End Property
+
+  ReadOnly Property FnVersion As String Implements IFormLayoutSchema.FnVersion
+    Get
+      Return Fn(Fields.Version)
+    End Get
+  End Property
+
+  ''' <summary>
+  ''' This table has no layout name column, so the name is empty. Code shared with FormLayoutShared
+  ''' should check HasLayoutName before using FnLayoutName.
+  ''' </summary>
+  ReadOnly Property FnLayoutName As String Implements IFormLayoutSchema.FnLayoutName
+    Get
+      Return String.Empty
+    End Get
+  End Property
+  ReadOnly Property HasLayoutName As Boolean Implements IFormLayoutSchema.HasLayoutName
+    Get
+      Return False
+    End Get
+  End Property
+
+#End Region
+
+End Class
+End Namespace

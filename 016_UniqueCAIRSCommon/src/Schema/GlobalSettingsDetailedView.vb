@@ -1,0 +1,133 @@
+Imports Unique.Utilities
+
+Namespace Schema
+Partial Public Class View
+Partial Public Class SwitchGlobalSettingsDetailed
+    Implements IClsDatabaseView
+    Implements IClsDataDefinition
+    ''' <summary>
+    ''' Tags this view with the "Switch" action class in its schema metadata.
+    ''' </summary>
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
+        props.ActionClass.Add("Switch")
+        Return props
+    End Function
+    '''''''''''''''''''''''''''''''''''''''''''''''''
+    ' This is just a sql field and table-driven view comes from the fields
+    '''''''''''''''''''''''''''''''''''''''''''''''''
+    Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+        Get
+            Dim defschema As New SwitchSettingDefinition
+            Dim settingschema As New SwitchGlobalSetting
+            Dim switchschema As New Switch
+            Dim first As Boolean
+            Dim field As DBField
+            '-------------------------------------------------------------------------
+            ' From the schema, build the query out manually rather than use the 
+            ' shortcut.
+            '-------------------------------------------------------------------------
+
+            ' Create the SELECT clause using the local view fields
+            ' ((( SELECT opid AS opid, ms.... AS ... FROM )))
+            Dim sb As New System.Text.StringBuilder(1500)
+            sb.Append("SELECT ")
+            ' Despite its name, first turns True once a field is written, so every field except
+            ' the first gets a leading comma.
+            first = False
+            ' Columns come out in the order GetFields adds them, each aliased to its name in the
+            ' view.
+            For Each field In ViewFields
+                If first Then sb.Append(",")
+                sb.Append(field.BuildFieldAsNameInViewFieldForSqlQuery(databaseType))
+                first = True
+            Next
+
+            ' Add the INNER JOINs
+            sb.Append(FROM & settingschema.TableName & INNERJOIN & defschema.TableName & [ON] & settingschema.Fn(SwitchGlobalSetting.Fields.SettingGUID, True))
+            ' Each setting row joins to its definition through SettingGUID. Because these are
+            ' inner joins, a setting with no matching definition or switch drops out of the view.
+            sb.Append(EQUAL & defschema.Fn(SwitchSettingDefinition.Fields.GUID, True) & INNERJOIN & switchschema.TableName)
+            ' Joins on SwitchGUID so the WHERE clause can compare the definition's Switch_Type
+            ' with the switch's own type.
+            sb.Append([ON] & settingschema.Fn(SwitchGlobalSetting.Fields.SwitchGUID, True) & EQUAL & switchschema.Fn(Switch.Fields.GUID, True))
+
+            ' Add the WHERE clause to filter out the global setting type defs
+            sb.Append(WHERE & defschema.Fn(SwitchSettingDefinition.Fields.Switch_Type, True) & EQUAL)
+            ' IS NULL is needed because "= NULL" never matches in SQL. Definitions with no
+            ' Switch_Type apply to every switch.
+            sb.Append(switchschema.Fn(Switch.Fields.Switch_Type, True) & [OR] & defschema.Fn(SwitchSettingDefinition.Fields.Switch_Type, True) & " IS NULL")
+            ' The enum is concatenated as its numeric value and compared as quoted text.
+            ' Definitions in the Global_Settings group are kept whatever the switch type.
+            sb.Append([OR] & defschema.Fn(SwitchSettingDefinition.Fields.Switch_Type, True) & " = '" & SwitchSettingDefinition.EnumSWITCH_SettingGroup.Global_Settings & "'")
+            Return sb.ToString
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Returns the bare column name as it appears in the view, with no table or view prefix.
+    ''' </summary>
+    Public ReadOnly Property Fn(ByVal whichField As Fields) As String
+
+        Get
+            Return whichField.ToString()
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' m_DbFields is Shared, so the list is built once and then reused by every instance.
+    ''' </summary>
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Get
+            If m_DbFields Is Nothing Then
+                m_DbFields = GetFields()
+            End If
+            Return m_DbFields
+        End Get
+    End Property
+    Private Shared m_DbFields As DBFieldCollection
+    ''' <summary>
+    ''' Fills the shared m_DbFields directly and also returns it. The order of the Add calls sets
+    ''' the column order in the SELECT.
+    ''' </summary>
+    Private Function GetFields() As DBFieldCollection
+        Dim defschema As New SwitchSettingDefinition
+        Dim settingschema As New SwitchGlobalSetting
+        m_DbFields = New DBFieldCollection
+
+        m_DbFields.Add(New DBField(defschema.TableName, defschema.Fn(SwitchSettingDefinition.Fields.Setting_Category), Fields.Setting_Category.ToString, GetType(String)))
+        m_DbFields.Add(New DBField(defschema.TableName, defschema.Fn(SwitchSettingDefinition.Fields.Setting_Name), Fields.Setting_Name.ToString, GetType(String)))
+        m_DbFields.Add(New DBField(settingschema.TableName, settingschema.Fn(SwitchGlobalSetting.Fields.SettingGUID), Fields.SettingGUID.ToString, GetType(System.Guid)))
+        m_DbFields.Add(New DBField(settingschema.TableName, settingschema.Fn(SwitchGlobalSetting.Fields.Setting_Type), Fields.Setting_Type.ToString, GetType(Integer)))
+        ' Only this view carries SwitchGUID. The common settings view does not.
+        m_DbFields.Add(New DBField(settingschema.TableName, settingschema.Fn(SwitchGlobalSetting.Fields.SwitchGUID), Fields.SwitchGUID.ToString, GetType(System.Guid)))
+        m_DbFields.Add(New DBField(settingschema.TableName, settingschema.Fn(SwitchGlobalSetting.Fields.Initial_Value), Fields.Initial_Value.ToString, GetType(String)))
+        m_DbFields.Add(New DBField(defschema.TableName, defschema.Fn(SwitchSettingDefinition.Fields.Description), Fields.Description.ToString, GetType(String)))
+        m_DbFields.Add(New DBField(defschema.TableName, defschema.Fn(SwitchSettingDefinition.Fields.Help), Fields.Help.ToString, GetType(String)))
+        m_DbFields.Add(New DBField(defschema.TableName, defschema.Fn(SwitchSettingDefinition.Fields.Data_Type), Fields.Data_Type.ToString, GetType(String)))
+
+        Return m_DbFields
+    End Function
+
+   
+    Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
+        Get
+            ' Goes through ViewFields so that the first lookup also builds the shared list.
+            If IsNothing(m_DbFields) = True Then m_DbFields = Me.ViewFields
+            ' The key is the enum name, which matches the view name each field was given in
+            ' GetFields.
+            Return m_DbFields(whichField.ToString())
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Returns ViewNameShared, so every instance reports the same name.
+    ''' </summary>
+    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Get
+            Return ViewNameShared
+        End Get
+    End Property
+End Class
+End Class
+End Namespace

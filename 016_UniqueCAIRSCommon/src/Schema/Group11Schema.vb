@@ -1,0 +1,533 @@
+Imports Unique.CAIRS.Common.Schema
+Imports Unique.Utilities
+Imports Unique.Meta.DBSchema
+
+Namespace Schema
+
+  Partial Public Class SetButton
+    Implements IClsDatabaseSchema
+    Implements IClsDataDefinition
+
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+      Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
+      msp.ActionClass.Add("SetManagement")
+
+      ' Switch sync needs the set and the button number of each button row.
+      msp.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.SetGUID))
+      msp.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.Button_Number))
+
+      Return msp
+    End Function
+
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Get
+        Return SetButton.TblName
+      End Get
+    End Property
+
+    Private Function GetFields() As DBFieldCollection
+      m_DbFields = New DBFieldCollection
+      m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid), 0))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetGUID.ToString, isNullable:=True, ReqType:=GetType(Guid), MaxLength:=0, dfdflt:=DbFieldDefault.DBNull, Description:="Identifies the Set."))
+      ' Stored as Byte, so button numbers range from 0 to 255.
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Number.ToString, True, GetType(Byte), 0, DbFieldDefault.DBNull, Description:="Provides the Button Number."))
+
+      Dim fld As DBField
+      fld = New DBField(Me.TableName, Fields.Button_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.DBNull, Description:="")
+      ' Button type values come from the dropdown defined for SetTypeButton.
+      fld.DropdownManager = SetTypeButton.DropdownManagerForButtonType()
+      m_DbFields.Add(fld)
+      ' Channel defaults to zero, not null, so rows that never set a channel all carry 0 in the
+      ' four-column unique key. Two such rows with the same set, number and type collide.
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Channel.ToString, True, GetType(Byte), 0, DbFieldDefault.Zero, Description:="Provides the Button Channel for ISDN numbers."))
+      Return m_DbFields
+    End Function
+
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Get
+        ' Built on first access and then reused. GetMetaProperties and every Fn call go through
+        ' here, so the collection always exists before a field lookup.
+        If m_DbFields Is Nothing Then m_DbFields = GetFields()
+        Return m_DbFields
+      End Get
+    End Property
+
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+      Dim args As New ADOMod.BuildConstraintArgs With {.Table = dsNew.Tables(Me.TableName)}
+      ' The unique constraint on GUID is the column other tables reference by foreign key. It is
+      ' placed in the Sets file group.
+      args.SetFieldsToIndex(Fn(Fields.GUID))
+      args.FileGroup = "Sets"
+      Call ADOMod.CreateUNIQUEConstraint(args)
+
+      ' The key is the set, button number, type and channel together. One set may hold the same
+      ' button number more than once as long as the type or channel differs. A second row that
+      ' matches on all four is rejected.
+      Call ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), {Fn(SetButton.Fields.SetGUID),
+                                                                     Fn(SetButton.Fields.Button_Number),
+                                                                     Fn(SetButton.Fields.Button_Type),
+                                                                     Fn(SetButton.Fields.Button_Channel)})
+    End Sub
+
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+      ' Delete rule None means removing a set does not cascade to its buttons. Notes and the
+      ' pending-feature tables do cascade from SetMain.
+      SetMain.RelateToSetMainGuid(dsNew, Me.TableName, Fn(Fields.SetGUID), Rule.None, Rule.None)
+    End Sub
+
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+      Call ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), Fn(SetButton.Fields.SetGUID))
+    End Sub
+
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+      Get
+        ' Lookup is by the enum member's name. Every Fields member used through this property must
+        ' be added in GetFields under WhichField.ToString.
+        Return Me.DBFields.Item(WhichField.ToString)
+      End Get
+    End Property
+
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+      Get
+        ' Returns PermName, the stored column name, which can differ from the enum name. With
+        ' IncludeTableInName the result is qualified as TableName.Column for use in joins.
+        Dim strName As String = DBFieldItem(WhichField).PermName
+        If IncludeTableInName Then strName = TableName & "." & strName
+        Return strName
+      End Get
+    End Property
+
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+
+      Return Me.Fn(WhichField, True) & "=" & Value
+
+    End Function
+
+    ''' <summary>
+    ''' Points another table's SetButton GUID column at SetButton.GUID. SetButtonFeatures and
+    ''' SetButtonTempFeatureAdds both use this.
+    ''' </summary>
+    Friend Shared Sub RelateToSetButtonGuid(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_SetButtonGUIDFieldToRelate As String, Optional deleteRule As Rule = Rule.None, Optional updateRule As Rule = Rule.None)
+      Dim sBT As New SetButton
+
+      ' A SetButton is built only to read its table name and the stored name of its GUID column,
+      ' which form the parent side of the key.
+      Call ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, sBT.TableName, p_SetButtonGUIDFieldToRelate, sBT.Fn(Fields.GUID), deleteRule, "", updateRule)
+
+    End Sub
+
+    Friend Shared Function GUIDRelationship() As DBField.SchemaRelationship
+
+      Dim sBT As New SetButton
+      ' The relationship is keyed on SetButton.GUID, with Button_Number as the accompanying field.
+      Return New DBField.SchemaRelationship(sBT, Fields.GUID.ToString, New String() {Fields.Button_Number.ToString})
+
+    End Function
+
+    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+      Get
+        Return True
+      End Get
+    End Property
+
+    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+      Get
+        Return ""
+      End Get
+    End Property
+  End Class
+
+  Partial Public Class SetNotes
+    Implements IClsDatabaseSchema
+    Implements IClsDataDefinition
+    Implements IClsChangedSchema
+
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+      Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
+      msp.ActionClass.Add("SetManagement")
+
+      ' Switch sync needs the set, the note date and the author of each note.
+      msp.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.SetMainGUID))
+      msp.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.Date_Of_Note))
+      msp.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.Author))
+
+      Return msp
+    End Function
+
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Get
+        Return SetNotes.TblName
+      End Get
+    End Property
+
+    Private Function GetFields() As DBFieldCollection
+      m_DbFields = New DBFieldCollection
+      m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid), 0))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull, Description:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Date_Of_Note.ToString, True, GetType(Date), 0, DbFieldDefault.DBNull, Description:=""))
+      ' Note_Text and Author are the only non-nullable columns in this table, and Author is stored
+      ' as a Guid.
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Note_Text.ToString, False, GetType(String), 0, DbFieldDefault.DBNull, Description:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Author.ToString, False, GetType(Guid), 0, DbFieldDefault.DBNull, Description:=""))
+      Return m_DbFields
+    End Function
+
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Get
+        If m_DbFields Is Nothing Then m_DbFields = GetFields()
+        Return m_DbFields
+      End Get
+    End Property
+
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+
+      Dim args As New ADOMod.BuildConstraintArgs With {.Table = dsNew.Tables(Me.TableName)}
+      args.SetFieldsToIndex(Fn(Fields.GUID))
+      args.FileGroup = "Sets"
+      Call ADOMod.CreateUNIQUEConstraint(args)
+
+    End Sub
+
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+
+      ' Notes are owned by the set, so deleting the set row deletes its notes.
+      SetMain.RelateToSetMainGuid(dsNew, Me.TableName, Fn(Fields.SetMainGUID), Rule.Cascade, Rule.None)
+
+    End Sub
+
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+      ' Notes are indexed by date and by author.
+      Call ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), Fn(Fields.Date_Of_Note))
+      Call ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), Fn(Fields.Author))
+    End Sub
+
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+      Get
+        Return Me.DBFields.Item(WhichField.ToString)
+      End Get
+    End Property
+
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional IncludeTableInName As Boolean = False) As String
+      Get
+        Dim strName As String = DBFieldItem(WhichField).PermName
+        If IncludeTableInName Then strName = TableName & "." & strName
+        Return strName
+      End Get
+    End Property
+
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+
+      Return Me.Fn(WhichField, True) & "=" & Value
+
+    End Function
+
+    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+      Get
+        Return True
+      End Get
+    End Property
+
+    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+      Get
+        Return ""
+      End Get
+    End Property
+
+    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+
+      Dim ret As New System.Collections.Generic.List(Of Utility.ChangeSchemaItem)
+      ' Records a schema change for the Note_Text column under the name NoteText.
+      ret.Add(New Utility.ChangeSchemaItem("NoteText", Fn(Fields.Note_Text), #7/29/2009#))
+      Return ret
+
+    End Function
+
+  End Class
+
+  Partial Public Class SetButtonFeatures
+    Implements IClsDatabaseSchema
+    Implements IClsDataDefinition
+    Implements IClsChangedSchema
+
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+      Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
+      msp.ActionClass.Add("SetManagement")
+
+      ' Switch sync needs the button and the switch feature that each row links.
+      msp.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.SetButtonGUID))
+      msp.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.SwitchFeatureGUID))
+
+      Return msp
+    End Function
+
+    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+
+      Dim ret As New System.Collections.Generic.List(Of Utility.ChangeSchemaItem)
+      ' Records a schema change for the SetButtonFeaturesGUID column under the name GUID.
+      ret.Add(New Utility.ChangeSchemaItem("GUID", Fields.SetButtonFeaturesGUID.ToString, #3/1/2011#))
+      Return ret
+
+    End Function
+
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Get
+        Return SetButtonFeatures.TblName
+      End Get
+    End Property
+
+    Private Function GetFields() As DBFieldCollection
+      m_DbFields = New DBFieldCollection
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetButtonFeaturesGUID.ToString, True, GetType(Guid), 0))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetButtonGUID.ToString, isNullable:=True, ReqType:=GetType(Guid), MaxLength:=0))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchFeatureGUID.ToString,
+                                 isNullable:=True,
+                                 ReqType:=GetType(Guid),
+                                 MaxLength:=0,
+                                 SchemaRel:=Site.GUIDRelationship(Nothing, False),
+                                 dfdflt:=DbFieldDefault.DBNull,
+                                 description:=""))
+
+      ' Feature text is limited to 250 characters.
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), 250, DbFieldDefault.DBNull, Description:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchFeatureCodeGUID.ToString(), False, GetType(Guid), 0, DbFieldDefault.DBNull, SchemaRel:=SwitchFeatureCode.GUIDRelationship(Nothing), Description:=""))
+      Return m_DbFields
+    End Function
+
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Get
+        If m_DbFields Is Nothing Then m_DbFields = GetFields()
+        Return m_DbFields
+      End Get
+    End Property
+
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+
+      Dim args As New ADOMod.BuildConstraintArgs With {.Table = dsNew.Tables(Me.TableName)}
+      args.SetFieldsToIndex(Fn(Fields.SetButtonFeaturesGUID))
+      args.FileGroup = "Sets"
+      Call ADOMod.CreateUNIQUEConstraint(args)
+
+    End Sub
+
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+      ' No rules are passed, so both take the None default and deleting a button does not remove
+      ' its feature rows.
+      SetButton.RelateToSetButtonGuid(dsNew, Me.TableName, Fn(Fields.SetButtonGUID))
+      SwitchFeature.RelateToFeatureGUID(dsNew, Me.TableName, Fn(Fields.SwitchFeatureGUID), Rule.None, Rule.None)
+    End Sub
+
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+      Call ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), Fn(Fields.SetButtonGUID))
+    End Sub
+
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+      Get
+        Return Me.DBFields.Item(WhichField.ToString)
+      End Get
+    End Property
+
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional IncludeTableInName As Boolean = False) As String
+      Get
+        Dim strName As String = DBFieldItem(WhichField).PermName
+        If IncludeTableInName Then strName = TableName & "." & strName
+        Return strName
+      End Get
+    End Property
+
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+
+      Return Me.Fn(WhichField, True) & "=" & Value
+
+    End Function
+
+    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+      Get
+        Return True
+      End Get
+    End Property
+
+    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+      Get
+        Return ""
+      End Get
+    End Property
+
+  End Class
+
+  Partial Public Class SetMainTempFeatureAdds
+    Implements IClsDatabaseSchema
+    Implements IClsDataDefinition
+
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+      Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
+      msp.ActionClass.Add("SetManagement")
+
+      ' No sync fields are registered, since these rows track features not yet on the switch.
+      Return msp
+    End Function
+
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Get
+        Return SetMainTempFeatureAdds.TblName
+      End Get
+    End Property
+
+    Private Function GetFields() As DBFieldCollection
+      m_DbFields = New DBFieldCollection
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchFeatureCodeGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull))
+      Return m_DbFields
+    End Function
+
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Get
+        If m_DbFields Is Nothing Then m_DbFields = GetFields()
+        Return m_DbFields
+      End Get
+    End Property
+
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+
+      ' This table has no GUID column of its own. A row is identified by the set and feature code
+      ' pair, and each code can be pending at most once per set.
+      Call ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), {Fn(Fields.SetMainGUID),
+                                                                      Fn(Fields.SwitchFeatureCodeGUID)})
+    End Sub
+
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+      SetMain.RelateToSetMainGuid(dsNew, Me.TableName, Fn(Fields.SetMainGUID), Rule.Cascade, Rule.None)
+      ' Removing a feature code cascades to the pending rows that refer to it, just as removing
+      ' the set does.
+      SwitchFeatureCode.RelateToCodeGUID(dsNew, Me.TableName, Fn(Fields.SwitchFeatureCodeGUID), Rule.Cascade, Rule.None)
+    End Sub
+
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+      Call ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), Fn(Fields.SetMainGUID))
+    End Sub
+
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+      Get
+        Return Me.DBFields.Item(WhichField.ToString)
+      End Get
+    End Property
+
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional IncludeTableInName As Boolean = False) As String
+      Get
+        Dim strName As String = DBFieldItem(WhichField).PermName
+        If IncludeTableInName Then strName = TableName & "." & strName
+        Return strName
+      End Get
+    End Property
+
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+
+      Return Me.Fn(WhichField, True) & "=" & Value
+
+    End Function
+
+    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+      Get
+        Return "Keep track of features added to set that are not in switch yet."
+      End Get
+    End Property
+
+    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+      Get
+        Return True
+      End Get
+    End Property
+
+  End Class
+
+  Partial Public Class SetButtonTempFeatureAdds
+    Implements IClsDatabaseSchema
+    Implements IClsDataDefinition
+
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+      Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
+      ' No sync fields are registered, since these rows track button features not yet on the
+      ' switch.
+      msp.ActionClass.Add("SetManagement")
+
+      Return msp
+    End Function
+
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Get
+        Return SetButtonTempFeatureAdds.TblName
+      End Get
+    End Property
+
+    Private Function GetFields() As DBFieldCollection
+      m_DbFields = New DBFieldCollection
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetButtonGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchFeatureCodeGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull))
+      Return m_DbFields
+    End Function
+
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Get
+        If m_DbFields Is Nothing Then m_DbFields = GetFields()
+        Return m_DbFields
+      End Get
+    End Property
+
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+
+      ' Uniqueness is per button and feature code. SetMainGUID is not part of the key, so one code
+      ' can be pending only once on a given button.
+      Call ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), {Fn(Fields.SetButtonGUID),
+                                                                      Fn(Fields.SwitchFeatureCodeGUID)})
+
+    End Sub
+
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+      SetMain.RelateToSetMainGuid(dsNew, Me.TableName, Fn(Fields.SetMainGUID), Rule.Cascade, Rule.None)
+      ' Deleting a button cascades here, so its pending feature adds go with it. The update rule
+      ' is not passed and stays at its None default.
+      SetButton.RelateToSetButtonGuid(dsNew, Me.TableName, Fn(Fields.SetButtonGUID), Rule.Cascade)
+      SwitchFeatureCode.RelateToCodeGUID(dsNew, Me.TableName, Fn(Fields.SwitchFeatureCodeGUID), Rule.Cascade, Rule.None)
+    End Sub
+
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+      ' Lookups by button use this index. The set column is indexed on its own in
+      ' SetMainTempFeatureAdds.
+      Call ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), Fn(Fields.SetButtonGUID))
+    End Sub
+
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+      Get
+        Return Me.DBFields.Item(WhichField.ToString)
+      End Get
+    End Property
+
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional IncludeTableInName As Boolean = False) As String
+      Get
+        Dim strName As String = DBFieldItem(WhichField).PermName
+        If IncludeTableInName Then strName = TableName & "." & strName
+        Return strName
+      End Get
+    End Property
+
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+
+      Return Me.Fn(WhichField, True) & "=" & Value
+
+    End Function
+
+    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+      Get
+        Return "Keep track of features added to set buttons that are not in switch yet."
+      End Get
+    End Property
+
+    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+      Get
+        Return True
+      End Get
+    End Property
+
+  End Class
+
+End Namespace

@@ -1,0 +1,8 @@
+Namespace Schema
+''' <summary>
+''' Returns the change items that this schema reports.
+''' </summary>
+Public Interface IClsChangedSchema
+    Function GetChanges() As System.Collections.Generic.List(Of Unique.CAIRS.Common.Utility.ChangeSchemaItem)
+End Interface
+End Namespace

@@ -1,0 +1,182 @@
+Imports Unique.Utilities
+Imports Unique.Meta.DBSchema
+
+Namespace Schema
+''' <summary>
+''' The OperatorState table
+''' </summary>
+Partial Public Class OperatorState : Implements IClsDatabaseSchema : Implements Unique.Utilities.IClsDataDefinition
+
+
+    ''' <summary>
+    ''' The OperatorState table
+    ''' </summary>
+    Public Sub New()
+        ' Nothing more to do.
+    End Sub
+
+    ''' <summary>
+    ''' This sub is called to build a meta schema property object for this table's meta information.
+    ''' </summary>
+    Public Function GetMetaProperties() As MetaSchemaProperties
+        Dim Props As New MetaSchemaProperties
+        Props.ActionClass.Add("Organization")
+        Return Props
+    End Function
+
+    ''' <summary>
+    ''' The name of the table that is defined by this class.
+    ''' </summary>
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Get
+            TableName = TblName
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The following objects are the collectin of fields in the back-end database.
+    ''' </summary>
+    Private Function GetFields() As DBFieldCollection
+        m_DbFields = New DBFieldCollection
+        ' GUID gets a new value by default.
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.NewGUID))
+        ' CountryGUID is required and carries the country relationship, so every state belongs to
+        ' exactly one country.
+        m_DbFields.Add(New DBField(TableName, Fields.CountryGUID.ToString, True, GetType(System.Guid), , , OperatorCountry.GUIDRelationship(), , , "The related country."))
+        m_DbFields.Add(New DBField(TableName, Fields.State.ToString, True, GetType(System.String), 30, , , , , "The name of the state."))
+        ' Abbreviations are capped at two characters. State names are capped at 30.
+        m_DbFields.Add(New DBField(TableName, Fields.State_Abbv.ToString, True, GetType(System.String), 2, , , , , "The state abbreviation."))
+        Return m_DbFields
+    End Function
+
+    ''' <summary>
+    ''' A collection of all the fields in the table.  Stores the field definition information needed to build the database and facilitate data management and transfer
+    ''' </summary>
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Get
+            ' Built once per instance on first read; the columns are keyed by their enum names.
+            If m_DbFields Is Nothing Then m_DbFields = GetFields()
+            DBFields = m_DbFields
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' This function is called to build all indexes or constraints (UNIQUE, CLUSTER, etc.).
+    ''' </summary>
+    Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+        ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.GUID)})
+        ' State names are unique per country, not across all countries. The same name may appear
+        ' under two countries, but only once within one.
+        ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.State), Fn(Fields.CountryGUID)})
+        ' The same per-country rule applies to abbreviations. A two-letter code may repeat across
+        ' countries but not within one.
+        ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.State_Abbv), Fn(Fields.CountryGUID)})
+    End Sub
+
+    ''' <summary>
+    ''' This sub is called to establish related table constraints.
+    ''' </summary>
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+        ' No rules are passed, so both default to Rule.None. Removing or rekeying a country is not
+        ' carried over to its states.
+        OperatorCountry.RelateToGuid(dsNew, TableName, Fn(Fields.CountryGUID))
+    End Sub
+
+    ''' <summary>
+    ''' This sub is called to build indexes.
+    ''' </summary>
+    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
+        ' Indexes the foreign key so listing the states of one country need not scan the whole
+        ' table.
+        ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Fields.CountryGUID)})
+    End Sub
+
+    ''' <summary>
+    ''' : Function DBFieldItem - Returns the DBField objec that represents the given field.
+    ''' </summary>
+    ''' <param name="WhichField">WhichField - A value from the Fields enumeration.</param>
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+        Get
+            Return DBFields.Item(WhichField.ToString)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' 	This function is used to produce the table-qualified name of the given field.  This function supports natural joins by enforcing reference to a field name that can
+    ''' 	be tied to table alias at runtime.
+    ''' </summary>
+    ''' <param name="WhichField">WhichField - The field that is being dereferenced.</param>
+    ''' <param name="IncludeTableInName">IncludeTableInName Optional, if set to TRUE, includes the table name in the field name that is returned.  False by default.</param>
+    ''' <returns>The qualified field name (as a string).</returns>
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+        Get
+            ' Goes through DBFieldItem, so the first call builds DBFields, and the name may differ
+            ' from the enum name.
+            Fn = DBFieldItem(WhichField).PermName      'needed in case we abstract name at the field level
+            If IncludeTableInName = True Then
+                Fn = TableName & "." & Fn
+            End If
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Attempts to generate conditions for a 1:1 join between the object's table and another table
+    ''' </summary>
+    ''' <param name="WhichField">The field to use to generate the join.</param>
+    ''' <param name="Operator"> Must be "=", "!=" or "LIKE".</param>
+    ''' <param name="Value">Must be expressed as an SQL constant, a variable or another field.</param>
+    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+        Return Fn(WhichField, True) & "=" & Value
+    End Function
+
+    ''' <summary>
+    '''     Fields Enumeration - An enumeration of fields for this table.
+    ''' </summary>
+    Enum Fields
+        ''' <summary>
+        ''' The unique key of each state.
+        ''' </summary>
+        GUID
+        ''' <summary>
+        ''' The country related to this state.
+        ''' </summary>
+        CountryGUID
+        ''' <summary>
+        ''' The name of the state.
+        ''' </summary>
+        State
+        ''' <summary>
+        ''' The state abbreviation.
+        ''' </summary>
+        State_Abbv
+    End Enum
+
+    ''' <summary>
+    ''' The object name of the database table.
+    ''' </summary>
+    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Get
+            Description = "Provides a pick list of states within a country."
+        End Get
+    End Property
+
+    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Get
+            Return True
+        End Get
+    End Property
+
+    Friend Shared Sub RelateToGuid(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GuidFieldToRelate As String, Optional ByVal deleteRule As Rule = Rule.None, Optional ByVal updateRule As Rule = Rule.None)
+        ' A temporary instance supplies TableName and the GUID column name.
+        Dim oTable As New OperatorState
+        ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, oTable.TableName, p_GuidFieldToRelate, oTable.Fn(Fields.GUID), deleteRule, "", updateRule)
+    End Sub
+
+    Friend Shared Function GUIDRelationship() As DBField.SchemaRelationship
+        Dim oTable As New OperatorState
+        ' Describes a reference to this table by GUID, listing State alongside the key. State is
+        ' unique only within a country.
+        Return New DBField.SchemaRelationship(oTable, Fields.GUID.ToString, False, {Fields.State.ToString})
+    End Function
+End Class
+End Namespace

@@ -1,0 +1,151 @@
+Imports Unique.Utilities
+Imports Unique.Meta
+Namespace Schema
+Partial Public Class View
+
+
+    Partial Public Class PortalTCORecurringChargeDetail
+        Inherits BasePortalOrgAggregate
+        Implements IClsDatabaseView
+        Implements IClsDataDefinition
+        ''' <summary>
+        ''' Actions on this view apply to BillingAccount and Subscribers records.
+        ''' </summary>
+        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Dim retMetaProperties As New DBSchema.MetaSchemaProperties
+            With retMetaProperties
+                'NO Title and grid options 
+                .ActionClass.Add("BillingAccount")
+                .ActionClass.Add("Subscribers")
+            End With
+            Return retMetaProperties
+
+        End Function
+        ''' <summary>
+        ''' Joins billed history to the recurring table by its table name. There is no GROUP BY, so
+        ''' each recurring charge row stays its own row.
+        ''' </summary>
+        Public ReadOnly Property CreateViewSelectQueryText(databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+            Get
+                Dim objEqSvcRcrCharges As New EquipmentServiceBilledRecurring
+                Dim objBilledHistory As New BilledHistory
+
+
+                Dim strBld As New System.Text.StringBuilder(1024)
+                strBld.Append(CreateSelectClause(ViewFields, databaseType))
+                CreateFromClause(strBld)
+                strBld.Append(SQLInnerJoin(objBilledHistory.TableName, objBilledHistory.Fn(BilledHistory.Fields.GUID), objEqSvcRcrCharges.TableName,
+                                     objEqSvcRcrCharges.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID)))
+
+                Return strBld.ToString
+            End Get
+        End Property
+        ''' <summary>
+        ''' These are names for our DB fields which are computed fields or fields pulled from other tables.  The value is that they map to fields 
+        ''' that are saved in the database table (and the underlying database table must use the "fielName".ToString
+        ''' </summary>
+        ''' <remarks>NO FUNCTION BASED FIELDS</remarks>
+        Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
+            Get
+                ' Gives the field name, prefixed with "PortalTCORecurringChargeDetail." when
+                ' includeViewName is True.
+                If includeViewName Then
+                    Return "PortalTCORecurringChargeDetail" & "." & whichField.ToString
+                Else
+                    Return whichField.ToString
+                End If
+            End Get
+        End Property
+        ''' <summary>
+        ''' Every Add here passes no aggregate type, because this view does not group.
+        ''' </summary>
+        Private Overloads Function GetFields() As Utilities.DBFieldCollection
+            Dim retFields As New Utilities.DBFieldCollection
+            Dim objBilledHistory As New BilledHistory
+            Dim clsBillingAccount As New BillingAccount
+            Dim clsSubscriber As New TCOSubscribers
+
+            Dim objEqSvcRcrChrgs As New EquipmentServiceBilledRecurring
+            ' Sets each recurring field's PermName to its NameInView and its table to the
+            ' recurring table. The items added below are read from this same instance.
+            For Each obj As DBField In objEqSvcRcrChrgs.DBFields
+                obj.PermName = obj.NameInView
+                obj.TableName = objEqSvcRcrChrgs.TableName
+            Next
+            retFields.Add(objEqSvcRcrChrgs.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Type), Fields.Item.ToString)
+            retFields.Add(objEqSvcRcrChrgs.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Name), Fields.Description.ToString)
+            retFields.Add(objEqSvcRcrChrgs.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Item_Number_or_Name), Fields.NumberCircuit.ToString)
+            retFields.Add(objEqSvcRcrChrgs.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Building_Name), Fields.Building.ToString)
+            ' ItemCost comes from DbFieldCharge, not from a Fields entry.
+            retFields.Add(objEqSvcRcrChrgs.DbFieldCharge, Fields.ItemCost.ToString)
+            retFields.Add(objEqSvcRcrChrgs.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Order_or_Trouble_Number), Fields.OrderNumber.ToString)
+            ' Billing account and bill dates come from billed history through the join.
+            retFields.Add(objBilledHistory(BilledHistory.Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString)
+            retFields.Add(clsSubscriber(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+            retFields.Add(objBilledHistory(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
+            retFields.Add(objBilledHistory(BilledHistory.Fields.Bill_To_Date), Fields.Bill_To_Date.ToString)
+
+            Return retFields
+        End Function
+
+#Region "Only plain DBFields allowed"
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Get
+                ' Built once on first use and cached in m_DbFields.
+                If m_DbFields Is Nothing Then
+                    m_DbFields = GetFields()
+
+                End If
+                Return m_DbFields
+            End Get
+        End Property
+
+
+        ''' <summary>
+        ''' Looked up by the enum name, which GetFields uses as the key for each field.
+        ''' </summary>
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As PortalTCORecurringChargeDetail.Fields) As Utilities.DBField
+            Get
+                If IsNothing(m_DbFields) Then
+                    Me.m_DbFields = Me.ViewFields()
+
+                End If
+                Return Me.m_DbFields.Item(whichField.ToString)
+
+            End Get
+        End Property
+#End Region
+
+#Region "Enums"
+        ''' <summary>
+        ''' These should be "fancy" labels for the Database fields, 
+        ''' For example FieldName.SiteName.ToString might have the value Site_Name or Sites.Name.  
+        ''' These are meant to be more meaningful to the user than the specific "real name" which is used in the data definition
+        ''' </summary>
+        ''' <remarks></remarks>
+
+        Public Enum Fields
+
+            Item
+            Description
+            NumberCircuit
+            Building
+            ItemCost
+            OrderNumber
+            BillingAccountGUID
+            SubscriberGUID
+            Bill_From_Date
+            Bill_To_Date
+        End Enum
+
+#End Region
+
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Get
+                Return ViewNameShared
+            End Get
+        End Property
+
+    End Class
+End Class
+End Namespace

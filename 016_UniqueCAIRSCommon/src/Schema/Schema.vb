@@ -1,0 +1,3 @@
+Namespace Schema
+
+End Namespace

@@ -1,0 +1,179 @@
+Imports Unique.Meta.DBSchema
+Imports Unique.Utilities
+Imports System.ComponentModel
+Imports Unique.Utilities.Attributes.Schema
+
+Namespace Schema
+    Partial Public MustInherit Class SwitchAutomaticCallDistributionGroupMemberBase
+        Implements IClsDatabaseSchema, IClsDataDefinition, IClsBetaSchema
+
+#Region "Meta"
+
+        ''' <summary>
+        ''' Tags this table with the "Switch" action class. A new properties object is built on
+        ''' every call.
+        ''' </summary>
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsMetaDefinedSchema.GetMetaProperties
+            Dim mcp = New MetaSchemaProperties
+            mcp.ActionClass.Add("Switch")
+            Return mcp
+        End Function
+#End Region
+
+        Public ReadOnly Property Category As String Implements IClsDataDefinition.Category
+            Get
+                Return "SetDevice"
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Builds the column list and caches it in m_DbFields. Columns are keyed by the Fields enum
+        ''' name. The version stamp is always the last column.
+        ''' </summary>
+        Private Function GetFields() As DBFieldCollection
+            m_DbFields = New DBFieldCollection
+
+            m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
+            Dim fld As DBField
+
+            fld = New DBField(TableName, Fields.SwitchAutomaticCallDistributionGroupGUID.ToString, True, GetType(Guid), , DbFieldDefault.SystemGeneratedNull, , , , "Identifies the Office Hunt Group.")
+            m_DbFields.Add(fld)
+
+            fld = New DBField(TableName, Fields.DirectoryLineGUID.ToString, True, GetType(Guid), , DbFieldDefault.SystemGeneratedNull, , , , "Identifies the directory line.")
+            m_DbFields.Add(fld)
+
+            ' Position is not in any unique rule, so members of one group may share a position.
+            m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, False, GetType(Integer), , DbFieldDefault.SystemGeneratedNull, , , , "Provides the position of the selected Member."))
+
+            m_DbFields.Add(CreateVersionStampField)
+
+            Return m_DbFields
+
+        End Function
+
+        ''' <summary>
+        ''' The column list is built on first read and reused afterwards.
+        ''' </summary>
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection
+            Get
+                If m_DbFields Is Nothing Then
+                    m_DbFields = GetFields()
+                End If
+                Return m_DbFields
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The pair (group, directory line) must be unique, so a directory line can be a member of
+        ''' a given call distribution group only once.
+        ''' </summary>
+        Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.SwitchAutomaticCallDistributionGroupGUID), Fn(Fields.DirectoryLineGUID))
+
+        End Sub
+
+        ''' <summary>
+        ''' The directory-line schema is read from the group schema, so both parent links target the
+        ''' same schema set. Rule.None means parent deletes or key changes do not cascade here.
+        ''' </summary>
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+            SchemaHuntGroup.SchemaDirectoryLine.RelateToGUID(dsNew, TableName, Fn(Fields.DirectoryLineGUID), System.Data.Rule.None, System.Data.Rule.None)
+            SchemaHuntGroup.RelateToGUID(dsNew, TableName, Fn(Fields.SwitchAutomaticCallDistributionGroupGUID), System.Data.Rule.None, System.Data.Rule.None)
+
+        End Sub
+
+        ''' <summary>
+        ''' Each foreign-key column is indexed on its own, so finding every group a line belongs to
+        ''' is indexed.
+        ''' </summary>
+        Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+            CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.SwitchAutomaticCallDistributionGroupGUID))
+            CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.DirectoryLineGUID))
+
+        End Sub
+
+        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utilities.DBField
+            Get
+                Return DBFields(WhichField.ToString)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Returns the stored PermName. With IncludeTableInName the result is TableName &amp; "."
+        ''' &amp; PermName.
+        ''' </summary>
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+            Get
+                Dim fieldName As String
+                fieldName = DBFieldItem(WhichField).PermName
+                If IncludeTableInName Then
+                    fieldName = TableName & "." & fieldName
+                End If
+                Return fieldName
+            End Get
+        End Property
+
+        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+            Return Fn(WhichField, True) & "=" & Value
+        End Function
+
+        Public ReadOnly Property VisibleToUser As Boolean Implements IClsBetaSchema.VisibleToUser
+            Get
+                Return True
+            End Get
+        End Property
+        ''' <summary>
+        ''' Makes this table's GUID the parent key of a foreign key from
+        ''' p_TableToRelate.p_GUIDFieldToRelate.
+        ''' </summary>
+        Friend Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)
+            CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
+        End Sub
+
+    End Class
+
+    Public Class SwitchAutomaticCallDistributionGroupMemberProposed
+        Inherits SwitchAutomaticCallDistributionGroupMemberBase
+        ''' <summary>
+        ''' The group schema must be set here, because SchemaHuntGroup returns m_schLine and both
+        ''' foreign keys depend on it.
+        ''' </summary>
+        Public Sub New()
+            MyBase.New()
+            InitializeRelatedSchema()
+        End Sub
+
+        Private Sub InitializeRelatedSchema()
+            ' Proposed members relate to the proposed group table, which in turn supplies the
+            ' proposed directory-line schema.
+            m_schLine = New SwitchAutomaticCallDistributionGroupProposed()
+        End Sub
+
+        Public Overrides ReadOnly Property SchemaHuntGroup() As SwitchAutomaticCallDistributionGroupBase
+            Get
+                Return m_schLine
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TableName() As String
+            Get
+                Return TblName
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property Description() As String
+            Get
+                Return "Switch ACD Group Users.  Includes all set device data including any changes that have not been sent to and updated in any switch.  If a record has been deleted from cairs.net, but not from the switch, then that record will not exist in this table."
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Uses the shared version stamp definition, created against this table's name.
+        ''' </summary>
+        Protected Overrides Function CreateVersionStampField() As DBField
+            Return Definition.General.VersionStamp.CreateField(TableName)
+        End Function
+
+    End Class
+End Namespace

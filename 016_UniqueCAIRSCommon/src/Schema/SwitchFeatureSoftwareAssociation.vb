@@ -1,0 +1,125 @@
+Imports Unique.Utilities
+Imports Unique.Utilities.ADOMod
+Imports Unique.Meta.DBSchema
+Namespace Schema
+Partial Public Class SwitchFeatureSoftwareAssociation
+			Implements IClsDatabaseSchema
+			Implements Utilities.IClsDataDefinition
+
+			Public Function GetMetaProperties() As MetaSchemaProperties
+				Dim mp As New MetaSchemaProperties()
+				mp.ActionClass.Add("Switch")
+				Return mp
+			End Function
+
+			Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+			Get
+				Return TblName
+			End Get
+			End Property
+
+			Private Function GetFields() As DBFieldCollection
+				m_DbFields = New DBFieldCollection
+				' The software load relationship is passed as the seventh argument, which is the
+				' same slot that carries the feature code relationship below.
+				m_DbFields.Add(New DBField(TableName, _
+																   Fields.Software_Load_GUID.ToString, _
+																   True, _
+																   GetType(Guid), _
+																   0, _
+																   DbFieldDefault.PermissionsNotEditable, _
+															   SwitchSoftwareLoad.GUIDRelationship))
+				m_DbFields.Add(New DBField(TableName, _
+																   Fields.Code_GUID.ToString, _
+																   True, _
+																   GetType(Guid), _
+																   0, _
+																   DbFieldDefault.PermissionsNotEditable, _
+																   SwitchFeatureCode.GUIDRelationship(), Nothing, DBField.SqlAggregateType.None, _
+																   "Identifies the Featurefor the Association with the Software Load."))
+
+
+				Return m_DbFields
+			End Function
+	'''<summary>
+	''' the field names available to users
+	'''</summary>
+	Enum Fields
+		Software_Load_GUID
+		Code_GUID
+	End Enum
+
+	''' <summary>INDEX: Returns the DBField object for the specified field</summary>
+	Default Public Shadows ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+		Get
+			Return Me.DBFields.Item(WhichField.ToString)
+		End Get
+	End Property
+
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Get
+			If m_DbFields Is Nothing Then
+				m_DbFields = GetFields()
+			End If
+			Return m_DbFields
+		End Get
+	End Property
+
+
+	Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.FieldName
+		Get
+				Dim strName As String
+				' Return the name of the field so other schema classes can make filter values below
+				strName = Me.DBFieldItem(WhichField).PermName
+				If IncludeTableInName = True Then strName = TableName & "." & strName
+
+				Return strName
+			End Get
+		End Property
+
+	''' <summary>
+	''' Returns the SQL Join between the current table and another table
+	''' </summary>
+	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
+		' Value is appended as given, so the caller supplies a fully qualified column or literal.
+		Return Fn(WhichField, True) & "=" & Value
+	End Function
+
+	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+		' Removing or rekeying a feature code removes or rekeys its software load associations
+		' too.
+		SwitchFeatureCode.RelateToCodeGUID(dsNew, TableName, Fn(Fields.Code_GUID), Rule.Cascade, Rule.Cascade)
+
+		  ' The software load side also cascades, so associations never outlive either the load or
+		  ' the feature.
+		  SwitchSoftwareLoad.RelateToSoftwareLoad(dsNew, TableName, Fn(Fields.Software_Load_GUID), Rule.Cascade, Rule.Cascade)
+
+	End Sub
+
+
+	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+		  ' A feature is associated with a given software load at most once.
+		  CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() _
+				  {Fn(Fields.Software_Load_GUID), _
+				   Fn(Fields.Code_GUID)})
+
+	End Sub
+
+	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+	End Sub
+
+	Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		  Get
+			' This linking table is not shown to users.
+			Return False
+	  End Get
+	End Property
+
+	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		  Get
+			Return "Identifies the Software Load and the Feature."
+	  End Get
+	End Property
+
+End Class
+End Namespace

@@ -1,0 +1,131 @@
+Imports Unique.Utilities
+Imports Unique.Meta.DBSchema
+
+Namespace Schema
+  Partial Public Class SystemDeletedRecordChange
+    Implements IClsDatabaseSchema, IClsDataDefinition
+
+    Public Sub New()
+    End Sub
+
+#Region "Database Schema"
+    Public Function GetMetaProperties() As MetaSchemaProperties
+      Dim MP As New MetaSchemaProperties
+      MP.IsSystemTable = True
+      MP.ActionClass.Add("SystemMetadataMain")
+      Return MP
+      '// The SystemMetadata_Main class controls the upgrade of the system metadata 
+      '// And contains these fields.An upgrade can upgrade a current database from V1 to V2 
+      '//    or from an existing version of V2 to a newer set of fields.
+    End Function
+
+#Region "Table Name"
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Get
+        Return TblName
+      End Get
+    End Property
+#End Region
+
+#Region "Fields"
+    Private Function GetFields() As DBFieldCollection
+      m_DbFields = New DBFieldCollection
+      m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString(), True, GetType(System.Guid)))
+      ' Links each captured field row to a SystemDeletedRecordReference row. One deleted record
+      ' can therefore own many rows, one per field.
+      m_DbFields.Add(New DBField(TableName, Fields.SystemDeletedRecordReferenceGUID.ToString(), True, GetType(System.Guid), , DbFieldDefault.NewGUID))
+
+      m_DbFields.Add(New DBField(TableName, Fields.SchemaKey.ToString(), True, GetType(System.String), 255, DbFieldDefault.NewGUID, , , DBField.SqlAggregateType.None, "The type of record being updated."))
+      m_DbFields.Add(New DBField(TableName, Fields.FieldName.ToString(), True, GetType(System.String), 255, DbFieldDefault.NewGUID, , , DBField.SqlAggregateType.None, "The field being updated."))
+      ' Caption is a required field here, with no counterpart in SystemPendingNew.
+      ' SystemPendingNew has CellError, which this table lacks.
+      m_DbFields.Add(New DBField(TableName, Fields.Caption.ToString(), True, GetType(System.String), 255, DbFieldDefault.NewGUID, , , DBField.SqlAggregateType.None, "The caption for this field."))
+      m_DbFields.Add(New DBField(TableName, Fields.Value.ToString(), False, GetType(System.String), , DbFieldDefault.NewGUID, , , , "The value of the field, in a readable form, if any.  For a deleted record, this is the value of the field BEFORE the record was deleted.  For new and updated fields, this is the NEW value of the field AFTER the add or update."))
+      m_DbFields.Add(New DBField(TableName, Fields.Raw_Value.ToString(), False, GetType(System.String), , DbFieldDefault.NewGUID, , , , "The raw value of the field, if any.  If a field does not require translation, then this value is empty.  This is only available for reference fields, when the raw value is a GUID or some other value that translates to text.  This value would make sense to the system but not to a user trying to read this value.  For a deleted record, this is the value of the field BEFORE the record was deleted.  For new and updated fields, this is the NEW value of the field AFTER the add or update."))
+      ' Defaults to the current date and time when a row is added without a value.
+      m_DbFields.Add(New DBField(TableName, Fields.LastModifiedDateTime.ToString(), True, GetType(System.DateTime), , DbFieldDefault.CurrentDateTime, , , , "The date and time that this record was last modified."))
+      ' The version stamp column is added last, after all table-specific fields.
+      m_DbFields.Add(Definition.General.VersionStamp.CreateField(TableName))
+      Return m_DbFields
+    End Function
+    ''' <summary>
+    ''' Built on first access, then cached in m_DbFields for later calls.
+    ''' </summary>
+    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+      Get
+        If m_DbFields Is Nothing Then m_DbFields = GetFields()
+        Return m_DbFields
+      End Get
+    End Property
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+      ' Only GUID is unique. Nothing here stops two rows for the same reference and FieldName.
+      Dim aryGUID() As String = {Fn(Fields.GUID)}
+      Unique.Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), aryGUID)
+    End Sub
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+      ' Rule.None for delete and update means changes to a reference row are not cascaded to these
+      ' rows, nor are they set to null. SystemDeletedRecordReference has to be created in dsNew
+      ' ahead of this table.
+      SystemDeletedRecordReference.RelateToGUID(dsNew, TableName, Fn(Fields.SystemDeletedRecordReferenceGUID), Rule.None, Rule.None)
+    End Sub
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
+      '// SCHEMA: Provide any additional indexes here to speed up
+      '//  particular field searches, reports and relations.
+      '//  For more information on indexes, read the 'Special.vb' class
+      '//  notes at 'Creating Indexes'
+
+      '// SCHEMA: NOTE: Indexes on Foreign Key Constraints are automatically
+      '//  indexed with the constraint and should not be provided here.
+
+    End Sub
+#End Region
+
+#End Region
+
+#Region "Field Names and Syntax"
+    '// This collection matches the DBFields collection in the same order.
+    '//  Its use is to provide syntax checking use for referring to fields
+    '//  in the UI and dev and provides both internal name and visible name
+    '//  description in CamelCase. Just "Insert FieldName" or other reference
+    '//  translates USER FIELDNAME format to the database fieldname. 
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+      Get
+        Dim pFieldKey As String
+        pFieldKey = WhichField.ToString
+        ' The lookup key is the enum member name, so only fields added in GetFields can be found.
+        Return DBFields.Item(pFieldKey)
+      End Get
+    End Property
+    ''' <summary>
+    ''' For example, Fields.Caption gives "Caption", or TableName &amp; ".Caption" when
+    ''' IncludeTableInName is True.
+    ''' </summary>
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+      Get
+        Dim pFieldname As String
+        pFieldname = WhichField.ToString
+        If IncludeTableInName Then pFieldname = TableName & "." & pFieldname
+        Return pFieldname
+      End Get
+    End Property
+#End Region
+
+#Region "Table Description"
+    ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+      Get
+        Return "Contains field data from records that have been deleted."
+      End Get
+    End Property
+#End Region
+
+#Region "Visible to User"
+    ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+      Get
+        Return True
+      End Get
+    End Property
+#End Region
+
+  End Class
+
+End Namespace

@@ -1,0 +1,91 @@
+Imports Unique.Utilities
+
+Namespace Schema
+''' <summary>
+''' Schema for the table holding shortcuts per user, one row per shortcut.
+''' </summary>
+Public Class ShortcutsByUser
+
+    Partial Public Class Shortcuts
+        Implements IClsDatabaseSchema, IClsDataDefinition
+
+        Public ReadOnly Property TableName() As String
+            Get
+                Return TblName
+            End Get
+        End Property
+
+        Private Function GetFields() As DBFieldCollection
+            ' Sets m_DbFields itself as well as returning it, so the DBFields cache is filled
+            ' either way.
+            m_DbFields = New DBFieldCollection
+            m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
+            m_DbFields.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), , , , , , "The user."))
+            ' ShortcutHash is given no length.
+            m_DbFields.Add(New DBField(TableName, Fields.ShortcutHash.ToString, False, GetType(String), , , , , , "The favorited menu."))
+            Return m_DbFields
+        End Function
+
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+            Get
+                ' Built on first access only; later calls return the same collection.
+                If m_DbFields Is Nothing Then m_DbFields = GetFields()
+                Return m_DbFields
+            End Get
+        End Property
+
+        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
+            ' Only GUID is unique, so a user may hold the same ShortcutHash in several rows.
+            ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
+        End Sub
+
+        ''' <summary>
+        ''' No foreign keys or indexes are declared for this table.
+        ''' </summary>
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+        End Sub
+
+        Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
+        End Sub
+
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Dim clsProps As New Unique.Meta.DBSchema.MetaSchemaProperties
+            clsProps.ActionClass.Add("SystemMetadataMain")
+            clsProps.ActionClass.Add("Users")
+
+            Return clsProps
+        End Function
+
+        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
+            Get
+                ' Fields are found by name, so each field name must equal its Fields member name.
+                Return DBFields.Item(WhichField.ToString)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Example: Fn(Fields.ShortcutHash, True) gives TableName &amp; ".ShortcutHash".
+        ''' </summary>
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
+            Get
+                Fn = WhichField.ToString
+                If IncludeTableInName = True Then Fn = TableName & "." & Fn
+            End Get
+        End Property
+
+        Public ReadOnly Property Description() As String
+            Get
+                Return "Stores info about shorcuts per user."
+            End Get
+        End Property
+
+        Public ReadOnly Property VisibleToUser() As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+    End Class
+
+End Class
+End Namespace

@@ -1,0 +1,31 @@
+Option Strict On
+Option Explicit On 
+
+Imports Unique.Meta
+
+
+Namespace Schema
+Partial Public Class View
+
+  Partial Public Class VendorMediaImportProjectFileRawDataList
+    Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
+
+    ''' <summary>
+    ''' The same Vendor, VendorInvoice and BillingAccount action classes are used as in the other
+    ''' vendor media import views.
+    ''' </summary>
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+      Dim returnValue = New DBSchema.MetaSchemaProperties
+
+      returnValue.ActionClass.Add(Vendor.ClassName)
+      returnValue.ActionClass.Add(VendorInvoice.ClassName)
+      returnValue.ActionClass.Add(BillingAccount.ClassName)
+
+      Return returnValue
+    End Function
+
+
+  End Class 'VendorMediaImportProjectFileRawDataList Class
+
+End Class ' Class
+End Namespace

@@ -1,0 +1,260 @@
+Imports Unique.Meta
+
+Namespace Schema
+Partial Public Class View
+
+    Partial Public Class SwitchSyncNSetDeviceList
+        Implements IClsDatabaseView
+        Implements Utilities.IClsDataDefinition
+        ''' <summary>
+        ''' Each entry maps a source column to a view field named by the Fields enum's ToString.
+        ''' ViewFieldItem looks fields up by that name, so each name must match an enum member
+        ''' exactly.
+        ''' </summary>
+        Private Function GetFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.GetFields
+            Dim oCallPickUpGroupMember As New CallPickUpGroupMember
+            Dim oCallPickUpGroup As New CallPickUpGroup
+            Dim oPortDetailF3Schema As New PortDetail
+            Dim oSetFeatureName_Text As New SetButtonFeatures
+            Dim oSwitchFeatureName As New SwitchFeature
+            Dim oFeatureCode As New SwitchFeatureCode
+            Dim oView_SwitchSyncNSetMain As New View.SwitchSyncNSetMain
+            Dim oOICDetails As New IntercomGroup
+            Dim oOICGroupMemberDetails As New IntercomGroupMember
+
+            ' This replaces any cached collection on every call, so the fields come back fresh
+            ' each time.
+            m_DbFields = New Utilities.DBFieldCollection
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.DirectoryLineGUID), SwitchSyncNSetDeviceList.Fields.DirectoryLineGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.NumberPlanListingGUID), SwitchSyncNSetDeviceList.Fields.NumberPlanListingGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.SiteGUID), SwitchSyncNSetDeviceList.Fields.SiteGUID.ToString, GetType(Guid), Site.GUIDRelationship))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.SwitchGUID), SwitchSyncNSetDeviceList.Fields.SwitchGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Port_Name), SwitchSyncNSetDeviceList.Fields.Port_Name.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Directory_Number), SwitchSyncNSetDeviceList.Fields.Directory_Number.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.PrimaryDirectoryLineListingGUID), SwitchSyncNSetDeviceList.Fields.PrimaryDirectoryLineListingGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.SetGUID), SwitchSyncNSetDeviceList.Fields.SetGUID.ToString, GetType(Guid)))
+            ' This relationship takes "Set_Type_Name", while the class-code relationships below
+            ' take a label or an empty string.
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.SetTypeGUID), SwitchSyncNSetDeviceList.Fields.SetTypeGUID.ToString, GetType(Guid), SetType.GUIDRelationship("Set_Type_Name")))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.SetTemplateGUID), SwitchSyncNSetDeviceList.Fields.SetTemplateGUID.ToString, GetType(Guid), SetTemplate.GUIDRelationShip))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Set_Name_In_Switch), SwitchSyncNSetDeviceList.Fields.Set_Name_In_Switch.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Set_Category), SwitchSyncNSetDeviceList.Fields.Set_Category.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Button_Number), SwitchSyncNSetDeviceList.Fields.Button_Number.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Call_Appearance_Number), SwitchSyncNSetDeviceList.Fields.Call_Appearance_Number.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.LineClassCodeGUID), SwitchSyncNSetDeviceList.Fields.LineClassCodeGUID.ToString, GetType(Guid), SwitchLineClassCode.GUIDRelationship("")))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.LCC_Access), SwitchSyncNSetDeviceList.Fields.LCC_Access.ToString, GetType(Guid), SwitchClassOfService.GUIDRelationship("")))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.LCC_Restriction), SwitchSyncNSetDeviceList.Fields.LCC_Restriction.ToString, GetType(Guid), SwitchClassOfRestriction.GUIDRelationship("")))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.DataLineClassCodeGUID), SwitchSyncNSetDeviceList.Fields.DataLineClassCodeGUID.ToString, GetType(Guid), SwitchLineClassCode.GUIDRelationship("Data Line Class Code")))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Data_LCC_Access), SwitchSyncNSetDeviceList.Fields.Data_LCC_Access.ToString, GetType(Guid), SwitchClassOfService.GUIDRelationship("Data Class Of Service")))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Data_LCC_Restriction), SwitchSyncNSetDeviceList.Fields.Data_LCC_Restriction.ToString, GetType(Guid), SwitchClassOfRestriction.GUIDRelationship("Data Class Of Restriction")))
+            ' The feature, feature code, button text, pickup and intercom columns come from
+            ' tables, not from the main view. So they use TableName instead of ViewName.
+            m_DbFields.Add(New Utilities.DBField(oSwitchFeatureName.TableName, oSwitchFeatureName.Fn(SwitchFeature.Fields.Feature_Name), SwitchSyncNSetDeviceList.Fields.Feature_Name.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oFeatureCode.TableName, oFeatureCode.Fn(SwitchFeatureCode.Fields.Manufacturer_Feature_Name), SwitchSyncNSetDeviceList.Fields.Manufacturer_Feature_Name.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oSetFeatureName_Text.TableName, oSetFeatureName_Text.Fn(SetButtonFeatures.Fields.Switch_Feature_Text), SwitchSyncNSetDeviceList.Fields.Switch_Feature_Text.ToString, GetType(String)))
+            ' The source column is Feature_Category, but the view field is Category. Lookups must
+            ' use the view name.
+            m_DbFields.Add(New Utilities.DBField(oFeatureCode.TableName, oFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_Category), SwitchSyncNSetDeviceList.Fields.Category.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.FKMName), SwitchSyncNSetDeviceList.Fields.FKMName.ToString, GetType(String)))
+            ' Call_Pickup_Name is exposed as CallPickUp_GroupName.
+            m_DbFields.Add(New Utilities.DBField(oCallPickUpGroup.TableName, oCallPickUpGroup.Fn(CallPickUpGroup.Fields.Call_Pickup_Name), SwitchSyncNSetDeviceList.Fields.CallPickUp_GroupName.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oOICDetails.TableName, oOICDetails.Fn(IntercomGroup.Fields.Intercom_Name), SwitchSyncNSetDeviceList.Fields.Intercom_GroupName.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oOICGroupMemberDetails.TableName, oOICGroupMemberDetails.Fn(IntercomGroupMember.Fields.Intercom_Address), SwitchSyncNSetDeviceList.Fields.Intercom_Address.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.CXGRP), SwitchSyncNSetDeviceList.Fields.CXGRP.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.RAX), SwitchSyncNSetDeviceList.Fields.RAX.ToString, GetType(Integer)))
+            ' RingType is exposed as Ring_Type, with an underscore, to match the enum member.
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.RingType), SwitchSyncNSetDeviceList.Fields.Ring_Type.ToString, GetType(String)))
+            Return m_DbFields
+
+        End Function
+
+        ''' <summary>
+        ''' Member names are the view's field names, because GetFields keys each field by ToString.
+        ''' Renaming a member breaks the lookup in ViewFieldItem unless GetFields is changed to
+        ''' match.
+        ''' </summary>
+        Public Enum Fields
+            DirectoryLineGUID
+            NumberPlanListingGUID
+            SiteGUID
+            SwitchGUID
+            Port_Name
+            Directory_Number
+            PrimaryDirectoryLineListingGUID
+            SetGUID
+            SetTypeGUID
+            SetTemplateGUID
+            Set_Name_In_Switch
+            Set_Category
+            Button_Number
+            Call_Appearance_Number
+            LineClassCodeGUID
+            LCC_Access
+            LCC_Restriction
+            DataLineClassCodeGUID
+            Data_LCC_Access
+            Data_LCC_Restriction
+            Feature_Name
+            Manufacturer_Feature_Name
+            Switch_Feature_Text
+            Category
+            FKMName
+            CallPickUp_GroupName
+            Intercom_GroupName
+            Intercom_Address
+            CXGRP
+            RAX
+            Ring_Type
+        End Enum
+
+
+        ''' <summary>
+        ''' This fills the cache on first use, so indexing works even if GetFields has not been
+        ''' called yet.
+        ''' </summary>
+        Default ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
+            Get
+                If IsNothing(m_DbFields) Then
+                    m_DbFields = ViewFields
+                End If
+                Return m_DbFields.Item(whichField.ToString)
+            End Get
+
+        End Property
+
+        ''' <summary>
+        ''' Every instance returns the same shared name.
+        ''' </summary>
+        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Get
+                Return ViewNameShared
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class SwitchSyncKeyFeatureList
+        Implements IClsDatabaseView
+        Implements Utilities.IClsDataDefinition
+
+        ''' <summary>
+        ''' This tags the view with the "Switch" action class.
+        ''' </summary>
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Dim oMetaProperties As New DBSchema.MetaSchemaProperties
+            oMetaProperties.ActionClass.Add("Switch")
+            Return oMetaProperties
+        End Function
+
+        ''' <summary>
+        ''' The query starts from the feature key map index and inner joins the feature code, the
+        ''' feature, the key map and its switch. Index rows with no match in any of these are
+        ''' dropped.
+        ''' </summary>
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+            Get
+                Dim oFKMAIndex As New FeatureKeyMapFeatIndex, oFeatureCode As New SwitchFeatureCode, oFeatureName As New SwitchFeature
+                Dim oFKM As New FeatureKeyMap, oSwitch As New Switch
+                Dim vf As Utilities.DBField
+                ' 1500 is only the starting capacity. The builder grows if the text is longer.
+                Dim blnNeedsComma As Boolean, q As New Text.StringBuilder(1500)
+
+                q.Append("SELECT ")
+                ' A comma goes before every field except the first.
+                For Each vf In ViewFields
+                    If blnNeedsComma Then q.Append(",")
+                    q.Append(vf.BuildFieldAsNameInViewFieldForSqlQuery(databaseType))
+                    blnNeedsComma = True
+                Next
+                ' The feature key map index is the driving table. Each row is one feature placed
+                ' in a key map.
+                q.Append(FROM)
+                q.Append(oFKMAIndex.TableName)
+                q.Append(INNERJOIN)
+                q.Append(oFeatureCode.TableName)
+                q.Append([ON])
+                q.Append(oFKMAIndex.Fn(FeatureKeyMapFeatIndex.Fields.FeatureGUID, True))
+                q.Append("=")
+                q.Append(oFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_GUID, True))
+                ' Feature codes and features share the feature GUID. The code's Feature_GUID is
+                ' the key here.
+                q.Append(INNERJOIN)
+                q.Append(oFeatureName.TableName)
+                q.Append([ON])
+                q.Append(oFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_GUID, True))
+                q.Append("=")
+                q.Append(oFeatureName.Fn(SwitchFeature.Fields.GUID, True))
+                ' This links the index row to the key map that owns it.
+                q.Append(INNERJOIN)
+                q.Append(oFKM.TableName)
+                q.Append([ON])
+                q.Append(oFKMAIndex.Fn(FeatureKeyMapFeatIndex.Fields.FkmGUID, True))
+                q.Append("=")
+                q.Append(oFKM.Fn(FeatureKeyMap.Fields.GUID, True))
+                ' The switch is reached through the key map's RelatedSwitchGUID.
+                q.Append(INNERJOIN)
+                q.Append(oSwitch.TableName)
+                q.Append([ON])
+                q.Append(oFKM.Fn(FeatureKeyMap.Fields.RelatedSwitchGUID, True))
+                q.Append("=")
+                q.Append(oSwitch.Fn(Switch.Fields.GUID, True))
+                ' Feature codes exist per switch type. Matching the code's Switch_Type to the
+                ' switch's type keeps only the code for that switch, rather than one row for each
+                ' type that defines the feature.
+                q.Append([AND])
+                q.Append(oFeatureCode.Fn(SwitchFeatureCode.Fields.Switch_Type, True))
+                q.Append("=")
+                q.Append(oSwitch.Fn(Switch.Fields.Switch_Type, True))
+                ' Only codes in the key feature category are listed. Other categories are excluded
+                ' even when they sit in a key map.
+                q.Append(WHERE)
+                q.Append(oFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_Category, True))
+                q.Append(EQUAL)
+                q.Append(SwitchFeatureCode.EnumFeatureCategory.KeyFeature)
+                Return q.ToString
+            End Get
+        End Property
+
+        Public Enum Fields
+            FKMGUID
+            FkmName
+            FkmType
+            FkmNote
+            ButtonNumber
+            BlfExtensionGuid
+            BlfExtensionNumber
+            BlfExtensionFeature
+            BlfExtensionText
+            BlfExtensionCallAppNum
+            FeatureSpecificGUID
+            FeatureCode
+            FeatureCodeString
+            FeatureCat
+            FeatureName
+            FeatureText
+            AltFeatureName
+            AltFeatureText
+        End Enum
+
+
+        ''' <summary>
+        ''' The column name in this view is the enum member's name itself, with no table prefix.
+        ''' </summary>
+        Public ReadOnly Property Fn(ByVal whichField As Fields) As String
+            Get
+                Return whichField.ToString
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The fields are built on first access and then reused by this instance. The SELECT list
+        ''' above reads them through this property, so it builds them if needed.
+        ''' </summary>
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+            Get
+                If m_DbFields Is Nothing Then m_DbFields = GetFields()
+                Return m_DbFields
+            End Get
+        End Property
+    End Class
+End Class
+End Namespace

@@ -1,0 +1,5 @@
+Namespace Schema
+Partial Public Class View
+
+End Class
+End Namespace

@@ -1,0 +1,40 @@
+Imports Unique.CoreBase.Database.Data.DAOCore.DAOBase
+
+
+Public Class CollectSourcePreference
+    Inherits DAOBase
+#Region " New "
+#Region " Actions "
+
+    Private Shared m_actionClass As Common.Actions.CollectSourcePreference
+#End Region
+
+#Region " New "
+    Public Sub New()
+        MyBase.New(Settings)
+    End Sub
+#End Region
+
+#Region " Class Settings "
+    Private Shared Function Settings() As DAOBaseHelper
+
+        m_actionClass = New Common.Actions.CollectSourcePreference()
+        Dim l_coldisplay = New Common.Display.Keys.CollectSourcePreference.DisplayList
+        Dim l_SBHelper = New DAOBaseHelper(m_actionClass, "Collect Source Preference") With {
+                                                        .ParentGuidFieldName = l_coldisplay.ParentGUIDFieldName,
+                                                        .SourceSchema = New Common.Schema.CollectSourcePreference
+                                                    }
+
+        ' Displays.
+        l_SBHelper.Displays.InsertUpdate = "CollectSourcePreference.InsertUpdate"
+        l_SBHelper.Displays.ListClass = l_coldisplay
+
+        ' Displays.
+
+        Return l_SBHelper
+
+    End Function
+#End Region
+#End Region
+
+End Class

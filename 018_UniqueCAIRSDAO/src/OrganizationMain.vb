@@ -1,0 +1,10 @@
+''' <summary>
+''' Adds no members; all data access is inherited from DAOCoreBase.
+''' </summary>
+Public Class OrganizationMain
+    Inherits Unique.CoreBase.DAO.DAOCoreBase
+
+    Public Sub New()
+        MyBase.New(New Unique.CoreBase.DAO.DAOBase.DAOBaseHelper(String.Empty, Unique.CoreBase.DAO.DAOBase.DAOBaseHelper.Options.None))
+    End Sub
+End Class

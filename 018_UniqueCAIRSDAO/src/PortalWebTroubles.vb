@@ -1,0 +1,142 @@
+Imports Unique.CAIRS.Common.Actions
+Imports Unique.CAIRS.Common.Schema
+Imports Unique.CAIRS.Common.Schema.View
+Imports Unique.CAIRS.Common.Display
+Imports Unique.CAIRS.Common.Display.Keys
+Imports Unique.CAIRS.Common
+Imports Unique.CAIRS.DAO.DAOBase
+Imports Unique.Utilities
+
+''' <summary>
+''' Lists portal trouble tickets from the trouble history view, keyed by TroubleId. The default
+''' list puts the most recently updated tickets first.
+''' </summary>
+Public Class PortalWebTroubles
+    Inherits DAOBase
+
+    Public Sub New()
+
+        MyBase.New(Settings)
+
+    End Sub
+
+    Private Shared Function Settings() As DAOBaseHelper
+
+        Dim s As New DAOBaseHelper(New Actions.PortalWebTroubles, "Trouble Tickets")
+
+        s.PrimaryKeyName = PortalTroubleHistoryList.Fields.TroubleId.ToString
+        s.SourceSchema = New PortalTroubleHistoryList
+        s.PrimarySortField = PortalTroubleHistoryList.Fields.LastUpdateDate.ToString & " DESC"
+
+        ' The list display also serves insert and update.
+        s.Displays.InsertUpdate = DisplayItems.PortalTroubleHistoryList.List
+        s.Displays.List = DisplayItems.PortalTroubleHistoryList.List
+
+        Return s
+
+    End Function
+
+    ''' <summary>
+    ''' Custom actions 
+    ''' </summary>
+    Protected Overrides Sub ManageCustomActionKey(p_modelState As ModelState)
+
+        Select Case p_modelState.ActionKey
+
+            Case ActionsGeneric.PortalWebTroubles.ListHistory
+                GetHistoryList(p_modelState)
+
+            Case ActionsGeneric.PortalWebTroubles.ListNonHistoryByOpenDate
+                GetNonHistoryTroublesByOpenDate(p_modelState)
+
+            Case Else
+                MyBase.ManageCustomActionKey(p_modelState)
+
+        End Select
+
+    End Sub
+
+    Protected Overrides Sub DoList(p_modelState As ModelState)
+
+        MyBase.DoList(p_modelState)
+
+    End Sub
+
+    Private Sub GetHistoryList(p_modelState As ModelState)
+
+        DoList(p_modelState)
+
+    End Sub
+
+    ''' <summary>
+    ''' To get the trouble ticket info that matches the search group.
+    ''' </summary>
+    Private Sub GetNonHistoryTroublesByOpenDate(p_modelState As ModelState)
+
+        ' The DataSet created here is replaced by the query result below.
+        Dim ds As New DataSet
+        Dim historyView As New PortalTroubleHistoryList
+        Dim sg As Search.Group = p_modelState.HashTable.Item(ModelState.HashFields.SearchController_SearchGroup)
+
+        Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
+        Dim bldr As New DAOHelper.DAOCommandBuilder(helper)
+
+
+        ' The column list is built one field at a time. Every field except the last ends in a
+        ' comma, so any added field must keep that pattern.
+        bldr.AddRawSQLText(
+                        "SELECT " & historyView.Fn(PortalTroubleHistoryList.Fields.TroubleId) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.TroubleName) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.TroubleCategory) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.TroubleStatus) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.OpenDate) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.LastUpdateUsersName) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.LastUpdatedAction) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.ClosedDate) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.ClosedCode) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.ClosingCode) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.CreationDate) & ","
+                        )
+        bldr.AddRawSQLText(
+                        historyView.Fn(PortalTroubleHistoryList.Fields.LastUpdateDate)
+                        )
+
+        bldr.AddRawSQLText(" FROM " & historyView.ViewName & " ")
+        ' The search group must be in the hash table under SearchController_SearchGroup; the
+        ' WHERE clause comes from it.
+        bldr.AddWhereClauseFromSearchGroup(sg, True)
+
+        ' Orders by trouble status descending instead of the default last-update sort.
+        bldr.AddRawSQLText(" ORDER BY " & historyView.Fn(PortalTroubleHistoryList.Fields.TroubleStatus) & " DESC")
+
+        Dim cmd As System.Data.Common.DbCommand = bldr.BuildDbCommand(True)
+
+        ds = helper.DB.ExecuteDataSet(cmd)
+        ' Renamed so callers can find the table by the view name rather than by position.
+        ds.Tables(0).TableName = historyView.ViewName
+        p_modelState.HashTable.Item("DataSet") = ds
+
+    End Sub
+
+
+End Class

@@ -1,0 +1,45 @@
+Imports Unique.CAIRS.Common
+
+Public Class SpeedDialGroup
+    Inherits DAOBase
+
+    Sub New()
+        MyBase.New(Settings)
+    End Sub
+
+    Private Shared Function Settings() As DAOBaseHelper
+        Dim opt As New DAOBaseHelper(New Common.Actions.SpeedDialGroup, "SpeedDialGroup")
+        opt.SourceSchema = New Schema.SpeedDialGroup
+        opt.Displays.InsertUpdate = "SpeedDialGroup.InsertUpdate"
+        ' List and insert/update share one display.
+        opt.Displays.List = "SpeedDialGroup.InsertUpdate"
+
+        ' Groups are tied to their parent set management record through this field.
+        opt.ParentGuidFieldName = Schema.SpeedDialGroup.Fields.SETMANAGEMENT_GUID.ToString
+
+        Return opt
+    End Function
+
+    Protected Overrides Sub DoDelete(p_ModelState As Unique.Utilities.ModelState)
+        MyBase.DoDelete(p_ModelState)
+    End Sub
+
+    Protected Overrides Sub DoInsert(ByVal p_modelState As Unique.Utilities.ModelState)
+        MyBase.DoInsert(p_modelState)
+    End Sub
+
+    Protected Overrides Sub DoSelect(p_modelState As Utilities.ModelState)
+        Dim grpMain As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_Clause)
+        ' The incoming GUID is a directory line GUID, not a group GUID, and the search may return
+        ' zero or several groups.
+        grpMain.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SpeedDialGroup.Fields.DIRECTORYLINE_GUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
+
+        Dim _selectDataSet As DataSet = DoList_WithSearch(p_modelState, grpMain, Nothing)
+        p_modelState.HashTable.Add("DataSet", _selectDataSet)
+    End Sub
+
+    Protected Overrides Sub DoUpdate(p_modelState As Utilities.ModelState)
+        MyBase.DoUpdate(p_modelState)
+    End Sub
+
+End Class

@@ -1,0 +1,164 @@
+Imports Unique.CAIRS.Common
+Imports Unique.CoreBase.Binding.ADONet.Properties
+
+Public Class TypeOfServiceReport
+    Inherits DAOBase
+
+    Public Sub New()
+        MyBase.New(GetSettings())
+    End Sub
+
+    Private Shared Function GetSettings() As DAOBaseHelper
+        Dim settings As New DAOBaseHelper(New Common.Actions.TypeOfServiceReport, "Type of Service Summary Report")
+        Return settings
+    End Function
+
+    Enum ColumnNames
+        BilledHistoryGUID
+        BillingAccountGUID
+        Account_Number
+        Charge
+        Type_Of_Service
+        TSDesc
+        Billing_End_Date
+    End Enum
+
+#Region " Do Do Do Do "
+
+    Protected Overrides Sub DoList(ByVal modelState As Utilities.ModelState)
+        DoSummaryReport(modelState)
+    End Sub
+
+    Private Sub DoSummaryReport(ByVal modelState As Utilities.ModelState)
+        Dim doHelper As New DAOHelper
+        Dim group As Utilities.Search.Group = TryCast(modelState.HashTable("SearchController_SearchGroup"), Utilities.Search.Group)
+
+        If group Is Nothing Then
+            Throw New Exception("A list of billing history guids are required to show this view")
+        End If
+        Dim billedHistoryGuidList As Utilities.Search.Item = group.Items(0)
+        Dim billedHistoryAccountNumberList As Utilities.Search.Item = group.Items(1)
+        Dim billedHistoryStringList As String
+        Dim accountStringList As String
+        billedHistoryStringList = CType(billedHistoryGuidList.ParameterValue, String)
+        accountStringList = CType(billedHistoryAccountNumberList.ParameterValue, String)
+        If (accountStringList = "") Then
+            accountStringList = "NULL"
+        End If
+        Dim OrderBy As String = ""
+        If modelState.HashTable.Item("OrderByClause") IsNot Nothing Then
+            OrderBy = modelState.HashTable.Item("OrderByClause").ToString
+        End If
+        Dim ds As New DataSet
+
+        Dim cmd As Data.Common.DbCommand = GetSummary_Command(doHelper, billedHistoryStringList, accountStringList, OrderBy)
+        ds = doHelper.DB.ExecuteDataSet(cmd)
+        ds.Tables(0).TableName = "TypeServiceSummary"
+
+        SetExtendedColumnProperties(ds.Tables(0))
+
+        modelState.HashTable.Add("DataSet", ds)
+    End Sub
+
+    Private Function GetSummary_Command(ByVal doHelper As DAOHelper, ByVal billedHistoryStringList As String, ByVal accountStringList As String, ByVal orderBy As String) As Data.Common.DbCommand
+
+        Dim esa As New Common.Schema.View.EquipmentServiceAssignedList
+        Dim callRecords As New Common.Schema.View.CallRecordList
+        Dim ba As New Common.Schema.BillingAccount
+        Dim bh As New Common.Schema.BilledHistory
+        Dim tos As New Common.Schema.TypeOfService
+
+        If billedHistoryStringList = "" Then
+            Throw New Exception("A list of billing history guids are required to show this view.")
+        End If
+
+        With doHelper
+            Dim c As New DAOHelper.DAOCommandBuilder(doHelper)
+
+            c.AddRawSQLText("Select ")
+            c.AddRawSQLText(ColumnNames.BilledHistoryGUID.ToString & ",")
+            c.AddRawSQLText(ColumnNames.BillingAccountGUID.ToString & ",")
+            c.AddRawSQLText(ColumnNames.Account_Number.ToString & ",")
+            c.AddRawSQLText("Sum(charge) AS " & ColumnNames.Charge.ToString & ",")
+            c.AddRawSQLText(ColumnNames.Type_Of_Service.ToString & ",")
+            c.AddRawSQLText(ColumnNames.TSDesc.ToString & ",")
+            c.AddRawSQLText(ColumnNames.Billing_End_Date.ToString & " FROM ( ")
+
+            c.AddRawSQLText(" Select ")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.AccountNumber) & ",")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID) & " as " & ColumnNames.BillingAccountGUID.ToString & ",")
+            c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedBilledHistoryGUID) + ",")
+            c.AddRawSQLText("SUM(" + esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedCharge) + ")")
+            c.AddRawSQLText(" as " & ColumnNames.Charge.ToString & ",")
+            c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedTypeOfService) & " AS " & ColumnNames.Type_Of_Service.ToString & ",")
+            c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceDesc) & " AS " & ColumnNames.TSDesc.ToString & ",")
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate) & " AS " & ColumnNames.Billing_End_Date.ToString)
+            c.AddRawSQLText(" FROM " & esa.ViewName)
+            c.AddRawSQLText(" INNER JOIN " & bh.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID) & " = " & esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedBilledHistoryGUID))
+            c.AddRawSQLText(" INNER JOIN " & ba.TableName & " ON " & ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID) & " = " & bh.Fn(Schema.BilledHistory.Fields.BillingAccountGUID))
+            c.AddRawSQLText(" INNER JOIN " & tos.TableName & " ON " & tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceGUID) & " = " & esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedTypeOfService))
+            c.AddRawSQLText(" Where " & bh.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID) & " in (" & billedHistoryStringList & ")")
+            c.AddRawSQLText(" AND " & ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID) & " in (" & accountStringList & ")")
+            c.AddRawSQLText(" GROUP BY ")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.AccountNumber) & ",")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID) & ",")
+            c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedBilledHistoryGUID) + ",")
+            c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedTypeOfService) + ",")
+            c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceDesc) + ",")
+            c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedNote) & ",")
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate))
+
+            c.AddRawSQLText(" UNION ")
+
+            c.AddRawSQLText(" Select ")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.AccountNumber) & ",")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID) & " as " & ColumnNames.BillingAccountGUID.ToString & ",")
+            c.AddRawSQLText(callRecords.Fn(Common.Schema.View.CallRecordList.Fields.BilledHistoryGUID) & " as " & ColumnNames.BilledHistoryGUID.ToString & ",")
+            c.AddRawSQLText("SUM(" + callRecords.Fn(Common.Schema.View.CallRecordList.Fields.CallRecordCharge, False) + ")")
+            c.AddRawSQLText(" as " & ColumnNames.Charge.ToString & ",")
+            c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceGUID) & " AS " & ColumnNames.Type_Of_Service.ToString & ",")
+            c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceDesc) & " AS " & ColumnNames.TSDesc.ToString & ",")
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate) & " AS " & ColumnNames.Billing_End_Date.ToString)
+            c.AddRawSQLText(" FROM " & callRecords.ViewName)
+            c.AddRawSQLText(" INNER JOIN " & bh.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID) & " = " & callRecords.Fn(Common.Schema.View.CallRecordList.Fields.BilledHistoryGUID))
+            c.AddRawSQLText(" INNER JOIN " & ba.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.BillingAccountGUID) & " = " & ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID))
+            c.AddRawSQLText(" INNER JOIN " & tos.TableName & " ON " & tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceGUID) & " = " & callRecords.Fn(Common.Schema.View.CallRecordList.Fields.CallTypeOfService))
+            c.AddRawSQLText(" Where " & bh.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID) & " in (" & billedHistoryStringList & ")")
+            c.AddRawSQLText(" AND " & ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID) & " in (" & accountStringList & ")")
+            c.AddRawSQLText(" GROUP BY ")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.AccountNumber) & ",")
+            c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.BillingAccountGUID) & ",")
+            c.AddRawSQLText(callRecords.Fn(Common.Schema.View.CallRecordList.Fields.BilledHistoryGUID) & ",")
+            c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceGUID) & ",")
+            c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceDesc) & ",")
+            c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.TypeOfServiceGUID) & ",")
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate))
+            c.AddRawSQLText(") t ")
+            c.AddRawSQLText(" GROUP BY ")
+            c.AddRawSQLText("t." & ColumnNames.BilledHistoryGUID.ToString & ",")
+            c.AddRawSQLText("t." & ColumnNames.BillingAccountGUID.ToString & ",")
+            c.AddRawSQLText("t." & ColumnNames.Account_Number.ToString & ",")
+            c.AddRawSQLText("t." & ColumnNames.Type_Of_Service.ToString & ",")
+            c.AddRawSQLText("t." & ColumnNames.TSDesc.ToString & ",")
+            c.AddRawSQLText("t." & ColumnNames.Billing_End_Date.ToString)
+            c.AddRawSQLText(" " & orderBy)
+
+            Return c.BuildDbCommand(True)
+        End With
+    End Function
+
+#End Region
+
+    Private Sub SetExtendedColumnProperties(ByVal table As DataTable)
+        Common.Display.Properties.SetColumnVisible(table.Columns(ColumnNames.BilledHistoryGUID.ToString), True, False)
+        Common.Display.Properties.SetColumnVisible(table.Columns(ColumnNames.BillingAccountGUID.ToString), True, False)
+
+        Common.Display.Properties.SetColumnDataFormat(table.Columns(ColumnNames.Charge.ToString), DataFormat.Currency)
+        Common.Display.Properties.SetColumnDataFormat(table.Columns(ColumnNames.Billing_End_Date.ToString), DataFormat.Date)
+
+        For Each col As DataColumn In table.Columns
+            col.Caption = col.ColumnName.Replace("_", " ")
+        Next
+
+    End Sub
+End Class

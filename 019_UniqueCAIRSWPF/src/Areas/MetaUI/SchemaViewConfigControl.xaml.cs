@@ -1,0 +1,15 @@
+using System.Windows.Controls;
+
+namespace Unique.CAIRS.WPF.Areas.MetaUI
+{
+	public partial class SchemaViewConfigControl : UserControl
+	{
+		/// <summary>
+		/// Placeholder panel: the markup declares no content and nothing binds.
+		/// </summary>
+		public SchemaViewConfigControl()
+		{
+			InitializeComponent();
+		}
+	}
+}

@@ -1,0 +1,20 @@
+using Unique.CAIRS.WPF.Util;
+using Microsoft.ExceptionMessageBox;
+using System.Windows;
+using System.Windows.Controls;
+using Unique.Framework.PendingImport;
+using Unique.Framework.PendingImport.Model;
+using Unique.CAIRS.WPF.Element.Form;
+
+namespace Unique.CAIRS.WPF.Areas.PendingChange
+{
+    /// <summary>
+    /// Byte backed; the result for each item in a delete dialog.
+    /// </summary>
+    public enum DeleteDialogResult : byte
+    {
+        Okay,
+        Skipped,
+        Aborted
+    }
+}

@@ -1,0 +1,19 @@
+using System.Windows.Controls;
+using Unique.Meta.Report;
+
+namespace Unique.CAIRS.WPF.Areas.Reporting
+{
+    /// <summary>
+    /// Interaction logic for FavoriteReportSettingsControl.xaml
+    /// </summary>
+    public partial class FavoriteReportSettingsControl : UserControl
+    {
+        /// <summary>
+        /// Only loads the markup; this file defines no event handlers.
+        /// </summary>
+        public FavoriteReportSettingsControl()
+        {
+            InitializeComponent();
+        }
+    }
+}

@@ -1,0 +1,29 @@
+using Unique.Framework.StandardDirectory.Model;
+using Unique.Framework.StandardDirectory.Model.Def;
+
+
+using System.Windows;
+using System.Windows.Controls;
+
+using System.Diagnostics;
+
+using Unique.CAIRS.WPF.Util;
+
+namespace Unique.CAIRS.WPF.Areas.Switch
+{
+    /// <summary>
+    /// Interaction logic for StandardFeatureActionControl.xaml
+    /// </summary>
+    public partial class StandardFeatureActionControl : UserControl
+    {
+        /// <summary>
+        /// Has no behaviour beyond loading its XAML.
+        /// </summary>
+        public StandardFeatureActionControl()
+        {
+            InitializeComponent();
+        }
+    }
+
+  
+}

@@ -1,0 +1,16 @@
+using Unique.Framework.DAO.DbObject;
+using Unique.Framework.Entity.Model;
+using Unique.Framework.Model;
+using Unique.Framework.EntityAdapter;
+using System.ComponentModel;
+
+namespace Unique.CAIRS.WPF.Element.Search
+{
+    /// <summary>
+    /// Search view models expose their search text and raise change events for it.
+    /// </summary>
+    public interface IViewModel : INotifyPropertyChanged
+    {
+        string SearchText { get; set; }
+    }
+}

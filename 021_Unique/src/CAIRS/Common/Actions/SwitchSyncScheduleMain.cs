@@ -1,0 +1,88 @@
+using System.Collections;
+
+using Unique.CoreBase.ActionBase;
+using Unique.Utilities;
+
+namespace Unique.CAIRS.Common.Actions
+{
+	/// <summary>
+	/// Defines actions identifiers for object.
+	/// </summary>
+	public class SwitchSyncScheduleMain : IActionClass, IActionBasic
+	{
+
+		/// <summary>
+		/// Full basic set with no extra keys. All six properties return their matching constants.
+		/// </summary>
+		public const string ClassName = "SwitchSyncScheduleMain";
+		public const string Insert = "SwitchSyncScheduleMain.INSERT";
+		public const string InsertBegin = "SwitchSyncScheduleMain.INSERT.BEGIN";
+		public const string Update = "SwitchSyncScheduleMain.UPDATE";
+		public const string Delete = "SwitchSyncScheduleMain.DELETE";
+		public const string List = "SwitchSyncScheduleMain.LIST";
+		public const string Select = "SwitchSyncScheduleMain.SELECT";
+
+		public string DeleteKey
+		{
+			get{ return Delete; }
+		}
+		
+		public string InsertBeginKey
+		{
+			get{ return InsertBegin; }
+		}
+
+		public string InsertKey
+		{
+			get{ return Insert; }
+		}
+
+		public string ListKey
+		{
+			get{ return List; }
+		}
+
+		public string SelectKey
+		{
+			get{ return Select; }
+		}
+
+		public string UpdateKey
+		{
+			get{ return Update; }
+		}
+
+		public string ActionGroupName
+		{
+			get
+			{
+				return StringManip.FormatVariableNameForDisplay(GetType().Name);
+			}
+		}
+
+		public Hashtable GetAllActions(bool includeSubActions)
+		{
+			Hashtable hstActions = new Hashtable();
+
+            AddBasic.AddBasicActionsToHashTable(hstActions, this, includeSubActions);
+            
+			// AddSubActions is empty, so the table is the same for either flag value, apart from
+			// the basic registration.
+			if(includeSubActions)
+			{
+				AddSubActions(hstActions);
+			}
+			
+			return hstActions;
+		}
+
+        /// <summary>
+        /// No sub-actions yet. Keys added here appear only when includeSubActions is true.
+        /// </summary>
+        private void AddSubActions(Hashtable hstActions)
+        {
+
+        } 
+
+	}
+}

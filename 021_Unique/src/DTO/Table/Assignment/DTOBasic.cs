@@ -1,0 +1,73 @@
+using System;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO;
+using Unique.Lib.NPoco;
+using Unique.CoreBase.DTO;
+// Warning: If put any Linq Extension methods in DTO Content, it will break NPoco's inherited mapper.
+namespace Unique.DTO.Table.Assignment
+{
+	/// <summary>
+	/// One Assignment row, keyed by GUID. The six other GUID properties are nullable, so a row may
+	/// leave any of them without a value. ConnectionSequence is a plain int and reads 0 in a new
+	/// object until it is set.
+	/// </summary>
+	[Serializable]
+	[TableOrViewAttribute( "Assignment" )]
+	[TableName( "Assignment" )]
+	[PrimaryKey( "GUID" )]
+	[ExplicitColumns]
+	public class DTOBasic : IDTOBase,GUIDField
+	{
+
+
+		[PrimaryKeyAttribute()]
+		[ColumnAttribute( "GUID" )]
+		[Column( "GUID" )]
+		public System.Guid GUID
+		{get;set;}
+		//
+		[ColumnAttribute( "SegmentGUID" )]
+		[Column( "SegmentGUID" )]
+		public Nullable<System.Guid> SegmentGUID
+		{get;set;}
+		//
+		[ColumnAttribute( "SetGUID" )]
+		[Column( "SetGUID" )]
+		public Nullable<System.Guid> SetGUID
+		{get;set;}
+		//
+		[ColumnAttribute( "CiscoSetGUID" )]
+		[Column( "CiscoSetGUID" )]
+		public Nullable<System.Guid> CiscoSetGUID
+		{get;set;}
+		//
+		[ColumnAttribute( "AS5300SetGUID" )]
+		[Column( "AS5300SetGUID" )]
+		public Nullable<System.Guid> AS5300SetGUID
+		{get;set;}
+		//
+		[ColumnAttribute( "StandardDirectoryGUID" )]
+		[Column( "StandardDirectoryGUID" )]
+		public Nullable<System.Guid> StandardDirectoryGUID
+		{get;set;}
+		//
+		[ColumnAttribute( "StandardSetGUID" )]
+		[Column( "StandardSetGUID" )]
+		public Nullable<System.Guid> StandardSetGUID
+		{get;set;}
+		//
+		[ColumnAttribute( "Connection_Sequence" )]
+		[Column( "Connection_Sequence" )]
+		public int ConnectionSequence
+		{get;set;}
+		//
+		public  DTOBasic Copy()
+		{
+			// A shallow copy is enough, since all properties are value types or nullable value
+			// types.
+			return (DTOBasic) MemberwiseClone();
+		}
+
+	}//end class DTOBasic
+
+}///end Namespace

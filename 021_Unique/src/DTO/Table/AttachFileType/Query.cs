@@ -1,0 +1,16 @@
+using Unique.Utilities.DTO;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+namespace Unique.DTO.Table.AttachFileType
+{
+	public class Query : CommonTableQuery<DTOBasic>
+	{
+		/// <summary>
+		/// Hides the base GetHelper and builds a new helper on every call.
+		/// </summary>
+		public new static InstanceTableQuery<DTOBasic,Unique.DTO.Table.AttachFileType.SchemaName> GetHelper()
+		{
+			return new InstanceTableQuery<DTOBasic,Unique.DTO.Table.AttachFileType.SchemaName>();
+		}
+	} //
+} //

@@ -1,0 +1,68 @@
+using System;
+using Unique.Utilities;
+
+namespace Unique.DTO.Table.BilledAssignmentAccounts
+{
+	/// <summary>
+	/// All_Charges is 0, so an unset charge type covers every kind of charge rather than none.
+	/// </summary>
+	public enum ChargeType : byte
+	{
+		All_Charges = 0,
+		Recurring_Charges = 1,
+		One_Time_Charges = 2,
+		Call_Charges = 3
+	}
+
+	/// <summary>
+	/// BillingStartDate cannot be null but BillingEndDate can. A record always has a start, and
+	/// null means no end date is set.
+	/// </summary>
+	public interface IBilledAssignmentAccount
+	{
+		/// <summary>
+		/// The global unique identifier for this item
+		/// </summary>
+		Guid GUID { get; set; }
+
+		/// <summary>
+		/// The related billed assignment GUID
+		/// </summary>
+		Guid BilledAssignmentGUID { get; set; }
+
+		/// <summary>
+		/// The type of charge this item applies to.
+		/// </summary>
+		ChargeType ChargeType { get; set; }
+
+		/// <summary>
+		/// The GUID of the site this item belongs to.
+		/// </summary>
+		Guid SiteGUID { get; set; }
+
+		/// <summary>
+		/// The GUID of the subscriber this item belongs to.
+		/// </summary>
+		Guid SubscriberGUID { get; set; }
+
+		/// <summary>
+		/// The GUID of the organization this item belongs to.
+		/// </summary>
+		Guid OrganizationGUID { get; set; }
+
+		/// <summary>
+		/// The GUID of the billing account this item belongs to.
+		/// </summary>
+		Guid BillingAccountGUID { get; set; }
+
+		/// <summary>
+		/// The start date of the billing
+		/// </summary>
+		DateTime BillingStartDate { get; set; }
+
+		/// <summary>
+		/// The end date of the billing
+		/// </summary>
+		DateTime? BillingEndDate { get; set; }
+	}
+}

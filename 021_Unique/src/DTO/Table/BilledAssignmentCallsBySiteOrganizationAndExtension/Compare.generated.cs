@@ -1,0 +1,51 @@
+using Unique.CoreBase.DTO;
+using Unique.Utilities.Misc;
+namespace Unique.DTO.Table.BilledAssignmentCallsBySiteOrganizationAndExtension {
+    /// <summary>
+    /// Equality over every mapped column of a site, organization and extension row.
+    /// </summary>
+    public class Compare {
+        
+        /// <summary>
+        /// Both rows must be non-null. DirectoryNumber compares by value, so null differs from an
+        /// empty string. Decimals compare by value, so 5.0 equals 5.00. A NaN TotalMinutes never
+        /// matches, not even itself.
+        /// </summary>
+        public static bool IsMatch(DTOBasic first, DTOBasic second) {
+            if (first.GUID != second.GUID) {
+                return false;
+            }
+            if (first.BilledHistoryGUID != second.BilledHistoryGUID) {
+                return false;
+            }
+            if (first.SiteGUID != second.SiteGUID) {
+                return false;
+            }
+            if (first.OrgGUID != second.OrgGUID) {
+                return false;
+            }
+            if (first.DirectoryNumber != second.DirectoryNumber) {
+                return false;
+            }
+            if (first.CallType != second.CallType) {
+                return false;
+            }
+            if (first.TypeOfServiceGUID != second.TypeOfServiceGUID) {
+                return false;
+            }
+            if (first.TotalCost != second.TotalCost) {
+                return false;
+            }
+            if (first.CallCount != second.CallCount) {
+                return false;
+            }
+            if (first.TotalMinutes != second.TotalMinutes) {
+                return false;
+            }
+            if (first.MissionFundedCost != second.MissionFundedCost) {
+                return false;
+            }
+            return true;
+        }
+    }
+}

@@ -1,0 +1,130 @@
+using System;
+
+using Unique.CoreBase.Root;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+using System.ComponentModel.DataAnnotations;
+
+namespace Unique.DTO.Table.BilledAssignmentCallsByTypeAndExtension {
+	/// <summary>
+	/// Database names keep underscores while property names drop them, e.g. Directory_Number for
+	/// DirectoryNumber. SQL must use these constants, not the property names.
+	/// </summary>
+	public class SchemaDef {
+		public const string TableOrViewName = "BilledAssignmentCallsByTypeAndExtension";
+		public const string FdGUID = "GUID";
+		public const string FdBilledHistoryGUID = "BilledHistoryGUID";
+		public const string FdDirectoryNumber = "Directory_Number";
+		public const string FdCallType = "Call_Type";
+		public const string FdTypeOfServiceGUID = "TypeOfServiceGUID";
+		public const string FdCost = "Cost";
+		public const string FdCallCount = "Call_Count";
+		public const string FdTotalMinutes = "Total_Minutes";
+		public const string FdMissionFundedCost = "Mission_Funded_Cost";
+	}
+	public class SchemaName {
+		public string TableOrViewName() { return "BilledAssignmentCallsByTypeAndExtension"; }
+		public string FnGUID(bool includeTableName = false) { var sRet = "GUID"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		public string FnBilledHistoryGUID(bool includeTableName = false) { var sRet = "BilledHistoryGUID"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		/// <summary>
+		/// With includeTableName true this gives
+		/// "BilledAssignmentCallsByTypeAndExtension.Directory_Number".
+		/// </summary>
+		public string FnDirectoryNumber(bool includeTableName = false) { var sRet = "Directory_Number"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		public string FnCallType(bool includeTableName = false) { var sRet = "Call_Type"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		public string FnTypeOfServiceGUID(bool includeTableName = false) { var sRet = "TypeOfServiceGUID"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		public string FnCost(bool includeTableName = false) { var sRet = "Cost"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		public string FnCallCount(bool includeTableName = false) { var sRet = "Call_Count"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		public string FnTotalMinutes(bool includeTableName = false) { var sRet = "Total_Minutes"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+		public string FnMissionFundedCost(bool includeTableName = false) { var sRet = "Mission_Funded_Cost"; if(includeTableName) sRet = "BilledAssignmentCallsByTypeAndExtension." + sRet; return sRet; }
+	}
+	/// <summary>
+	/// ExplicitColumns means a new property without an NPoco Column attribute is neither read nor
+	/// written. GUID is the sole key for updates and deletes.
+	/// </summary>
+	[Serializable]
+	[TableOrView("BilledAssignmentCallsByTypeAndExtension")]
+	[Lib.NPoco.TableName("BilledAssignmentCallsByTypeAndExtension")]
+	[Lib.NPoco.PrimaryKey("GUID")]
+	[Lib.NPoco.ExplicitColumns()]
+	public class DTOBasic : IDTOBase, GUIDField {
+		[PrimaryKey]
+		[Column("GUID")]
+		[Lib.NPoco.Column("GUID")]
+		public Guid GUID { get; set; } 
+
+		[Column("BilledHistoryGUID")]
+		[Lib.NPoco.Column("BilledHistoryGUID")]
+		public Guid BilledHistoryGUID { get; set; } 
+
+		[Column("Directory_Number")]
+		[Lib.NPoco.Column("Directory_Number")]
+		public String DirectoryNumber { get; set; } 
+
+		[Column("Call_Type")]
+		[Lib.NPoco.Column("Call_Type")]
+		public String CallType { get; set; } 
+
+		[Column("TypeOfServiceGUID")]
+		[Lib.NPoco.Column("TypeOfServiceGUID")]
+		public Guid? TypeOfServiceGUID { get; set; } 
+
+		[Column("Cost")]
+		[Lib.NPoco.Column("Cost")]
+		public decimal Cost { get; set; } 
+
+		/// <summary>
+		/// Null is kept distinct from zero here and in TotalMinutes. IsMatch treats null against 0
+		/// as a mismatch.
+		/// </summary>
+		[Column("Call_Count")]
+		[Lib.NPoco.Column("Call_Count")]
+		public int? CallCount { get; set; } 
+
+		[Column("Total_Minutes")]
+		[Lib.NPoco.Column("Total_Minutes")]
+		public double? TotalMinutes { get; set; } 
+
+		[Column("Mission_Funded_Cost")]
+		[Lib.NPoco.Column("Mission_Funded_Cost")]
+		public decimal MissionFundedCost { get; set; } 
+
+		
+
+		/// <summary>
+		/// Shallow copy. The members are value types or immutable strings, so setting a property on
+		/// the copy never changes the original.
+		/// </summary>
+		public DTOBasic Copy() { return (DTOBasic) MemberwiseClone(); }
+	}
+	public class Compare {
+		/// <summary>
+		/// Compares every column, GUID included, so two rows with equal values but different keys
+		/// do not match. Null arguments throw.
+		/// </summary>
+		public static bool IsMatch(DTOBasic first, DTOBasic second) {
+			if(first.GUID != second.GUID) return false; 
+			if(first.BilledHistoryGUID != second.BilledHistoryGUID) return false; 
+			// String comparison is ordinal and case-sensitive: "ext" and "EXT" differ. Null equals
+			// only null.
+			if(first.DirectoryNumber != second.DirectoryNumber) return false; 
+			if(first.CallType != second.CallType) return false; 
+			if(first.TypeOfServiceGUID != second.TypeOfServiceGUID) return false; 
+			// Decimal equality ignores scale, so 12.5m and 12.50m match.
+			if(first.Cost != second.Cost) return false; 
+			if(first.CallCount != second.CallCount) return false; 
+			// Exact double comparison: 0.1 + 0.2 does not equal 0.3, so minutes summed in a
+			// different order can fail to match.
+			if(first.TotalMinutes != second.TotalMinutes) return false; 
+			if(first.MissionFundedCost != second.MissionFundedCost) return false; 
+			return true;
+		}
+	}
+	public class Query : CommonTableQuery<DTOBasic> {
+		public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper() {
+			return new InstanceTableQuery<DTOBasic, SchemaName>();
+		}
+	} 
+}

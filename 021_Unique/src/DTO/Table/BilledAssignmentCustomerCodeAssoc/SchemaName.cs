@@ -1,0 +1,77 @@
+using System.Data.Common;
+
+using Unique.Utilities.SQLBuilder;
+using Unique.CoreBase;
+using Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Util;
+
+using Unique.Lib.NPoco;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.DB;
+using Unique.CoreBase.Root.DAOCore.DAONPoco;
+using Unique.CoreBase.Db;
+using Unique.DTO.Table.BilledAssignment;
+
+
+using Unique.CAIRS.Common.Schema.Interfaces;
+
+namespace Unique.DTO.Table.BilledAssignmentCustomerCodeAssoc
+{      
+// Schema Definition Class
+// - Use to identify columns at compile time so that 
+//   we can refactor easily...
+
+public class SchemaName
+{ 
+    /// <summary>
+    /// Same literal as the TableName attribute and SchemaDef.TableOrViewName; change all three
+    /// together.
+    /// </summary>
+    public string TableOrViewName( )
+    {
+        return "BilledAssignmentCustomerCodeAssoc";
+    }
+                
+    /// <summary>
+    /// FnBilledAssignmentGUID() gives BilledAssignmentGUID; true gives
+    /// BilledAssignmentCustomerCodeAssoc.BilledAssignmentGUID.
+    /// </summary>
+    public string FnBilledAssignmentGUID( bool includeTableName = false )
+    {
+        string r = SchemaDef.FdBilledAssignmentGUID;
+
+        if ( includeTableName )
+        {
+            r = "BilledAssignmentCustomerCodeAssoc." + SchemaDef.FdBilledAssignmentGUID;
+        }
+
+        return r;
+    }
+
+    	
+
+                
+    /// <summary>
+    /// The table prefix is hard-coded rather than built from SchemaDef.TableOrViewName, and names
+    /// are not bracket-quoted.
+    /// </summary>
+    public string FnCustomerCodeGUID( bool includeTableName = false )
+    {
+        string r = SchemaDef.FdCustomerCodeGUID;
+
+        if ( includeTableName )
+        {
+            r = "BilledAssignmentCustomerCodeAssoc." + SchemaDef.FdCustomerCodeGUID;
+        }
+
+        return r;
+    }
+
+    	
+
+
+}//SchemaName
+
+
+}//namespace

@@ -1,0 +1,16 @@
+namespace Unique.DTO.Table.BilledAssignmentLandRadioAssoc  {
+    public class Compare {
+
+        /// <summary>
+        /// Compares both columns; a null argument throws NullReferenceException.
+        /// </summary>
+        static public bool IsMatch(DTOBasic first, DTOBasic second) {
+
+            if (first.BilledAssignmentGUID != second.BilledAssignmentGUID) { return false; }
+
+            if (first.LandRadioGUID != second.LandRadioGUID) { return false; }
+
+            return true;
+        }
+    }
+}

@@ -1,0 +1,93 @@
+using System;
+using Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DAO;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.DTO.IO.Dependency;
+using Unique.CoreBase.Data.BackupLib;
+using System.Linq.Expressions;
+using Unique.Utilities;
+using Unique.CoreBase.Root.DAOCore;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+using Unique.Lib.NPoco;
+
+
+namespace Unique.DTO.Table.BillingAccountCallTypeReimbursableAssoc
+{
+    /// <summary>
+    /// These names must stay identical to the Column attribute strings on DTOBasic, so code using
+    /// either one refers to the same column.
+    /// </summary>
+    public class SchemaDef
+    {
+        public const string TableOrViewName = "BillingAccountCallTypeReimbursableAssoc";
+        public const string FdGUID = "GUID";
+        public const string FdBillingAccountGUID = "BillingAccountGUID";
+        public const string FdCallTypeGUID = "CallTypeGUID";
+        public const string FdTypeOfServiceGUID = "TypeOfServiceGUID";
+    }
+
+    public class SchemaName
+    {
+        public string TableOrViewName() { return "BillingAccountCallTypeReimbursableAssoc"; }
+        /// <summary>
+        /// With true, the name gets the table prefix. For example, FnCallTypeGUID(true) returns
+        /// "BillingAccountCallTypeReimbursableAssoc.CallTypeGUID".
+        /// </summary>
+        public string FnGUID(bool includeTableName = false) { string fdName = "GUID"; if (includeTableName) { fdName = TableOrViewName() + "." + fdName; } return fdName; }
+        public string FnBillingAccountGUID(bool includeTableName = false) { string fdName = "BillingAccountGUID"; if (includeTableName) { fdName = TableOrViewName() + "." + fdName; } return fdName; }
+        public string FnCallTypeGUID(bool includeTableName = false) { string fdName = "CallTypeGUID"; if (includeTableName) { fdName = TableOrViewName() + "." + fdName; } return fdName; }
+        public string FnTypeOfServiceGUID(bool includeTableName = false) { string fdName = "TypeOfServiceGUID"; if (includeTableName) { fdName = TableOrViewName() + "." + fdName; } return fdName; }
+
+
+    }
+
+    /// <summary>
+    /// Links a billing account to a call type, keyed by GUID. Both links are required; the type of
+    /// service is optional.
+    /// </summary>
+    [Serializable]
+    [TableOrView("BillingAccountCallTypeReimbursableAssoc")]
+    [TableName("BillingAccountCallTypeReimbursableAssoc")]
+    [PrimaryKey("GUID")]
+    [ExplicitColumns]
+
+    public class DTOBasic: IDTOBase
+   , GUIDField
+    {
+        [PrimaryKey]
+        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        public System.Guid GUID { get; set; }
+
+        [Column("BillingAccountGUID")]
+        [Unique.Lib.NPoco.Column("BillingAccountGUID")]
+        public System.Guid BillingAccountGUID { get; set; }
+
+        [Column("CallTypeGUID")]
+        [Unique.Lib.NPoco.Column("CallTypeGUID")]
+        public System.Guid CallTypeGUID { get; set; }
+
+        /// <summary>
+        /// This is nullable, so a NULL column reads as null. IsMatch treats two nulls as equal.
+        /// </summary>
+        [Column("TypeOfServiceGUID")]
+        [Unique.Lib.NPoco.Column("TypeOfServiceGUID")]
+        public System.Guid? TypeOfServiceGUID { get; set; }
+
+        /// <summary>
+        /// This is a shallow copy, but all fields are value types, so nothing is shared.
+        /// </summary>
+        public DTOBasic Copy()
+        {
+            return (DTOBasic)MemberwiseClone();
+        }
+
+
+        
+
+
+       
+            
+    }
+}

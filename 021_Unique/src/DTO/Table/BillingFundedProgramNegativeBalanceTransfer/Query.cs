@@ -1,0 +1,16 @@
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.Table.BillingFundedProgramNegativeBalanceTransfer
+{
+    public class Query : CommonTableQuery<DTOBasic>
+    {
+        /// <summary>
+        /// Each call builds a fresh helper, typed to this table's SchemaName.
+        /// </summary>
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        {
+            return new InstanceTableQuery<DTOBasic, SchemaName>();
+        }
+    }
+}

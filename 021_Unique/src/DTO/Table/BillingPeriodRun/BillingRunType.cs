@@ -1,0 +1,14 @@
+using Unique.DTO.Table.BaseReportTemplate;
+
+namespace Unique.DTO.Table.BillingPeriodRun
+{
+	/// <summary>
+	/// Standard is 0, so an unset run type reads as a standard run.
+	/// </summary>
+	public enum BillingRunType : byte
+	{
+		Standard = 0,
+		CostTransfer = 1,
+		Adjustment = 2,
+	}
+}

@@ -1,0 +1,16 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.Table.BulkImportProjectCircuitDefault
+{
+	public class Query : CommonTableQuery<DTOBasic>
+	{
+	    /// <summary>
+	    /// Each call returns a new helper bound to this table's DTOBasic and SchemaName.
+	    /// </summary>
+	    public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+	    {
+	        InstanceTableQuery<DTOBasic, SchemaName> helper = new InstanceTableQuery<DTOBasic, SchemaName>();
+	        return (helper);
+	    }
+	}
+}

@@ -1,0 +1,15 @@
+using System;
+
+namespace Unique.DTO.Table.BulkImportProjectFacilitiesSettings
+{
+	[Serializable]
+	public enum MissingConnectionGroupAction : byte
+	{
+		/// <summary>
+		/// Default 0 is its own code, separate from Do_Not_Import 1.
+		/// </summary>
+		Default = 0,
+		Do_Not_Import = 1,
+		Create_with_Default_Connection_Type = 2,
+	}
+}

@@ -1,0 +1,12 @@
+namespace Unique.DTO.Table.BulkImportProjectFacilitiesSettings
+{
+	public enum MissingTerminalAction : byte
+	{
+		/// <summary>
+		/// Default 0 is its own code, separate from Do_Not_Import 1.
+		/// </summary>
+		Default = 0,
+		Do_Not_Import = 1,
+		Create_with_Default_Terminal_Name = 2,
+	}
+}

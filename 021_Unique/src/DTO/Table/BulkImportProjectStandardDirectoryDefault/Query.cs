@@ -1,0 +1,19 @@
+using System.Cairs.DTO;
+using Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.HELPER;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand.DAOCndFld;
+
+namespace Unique.DTO.Table.BulkImportProjectStandardDirectoryDefault
+{
+    public class Query : CommonTableQuery<DTOBasic>
+    {
+        /// <summary>
+        /// Returns a new helper on each call, pairing this table's DTOBasic with its SchemaName.
+        /// </summary>
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        {
+            return new InstanceTableQuery<DTOBasic, SchemaName>();
+        }
+    }
+}

@@ -1,0 +1,28 @@
+using Unique.CoreBase.Root.Domain.Value;
+using Unique.CoreBase.Root.Domain;
+using Unique.CoreBase.Domain;
+using Unique.CoreBase.Root.DAOCore;
+using Unique.CoreBase.Root.DAOCore.DTOHelper;
+using Unique.CoreBase.Root.Domain.Root;
+using Unique.CoreBase.Root.Domain.Service;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.DTO;
+using Unique.Utilities.DTO.Reflection;
+using System.Data.Common;
+
+
+namespace Unique.DTO.Table.CALTETIXProfile
+{
+    public class Query : CommonTableQuery<DTOBasic>
+    {
+        /// <summary>
+        /// Returns a new helper on every call, and nothing is cached. SchemaName, given as the
+        /// second type argument, supplies the table and column names.
+        /// </summary>
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        {
+            return new InstanceTableQuery<DTOBasic, SchemaName>();
+        }
+        
+    }
+}

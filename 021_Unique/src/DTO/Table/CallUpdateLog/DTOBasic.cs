@@ -1,0 +1,39 @@
+using System;
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+
+namespace Unique.DTO.Table.CallUpdateLog
+{
+    ///<summary>
+    ///Table DAO : <c>CallUpdateLog</c>
+    ///</summary>
+    [Serializable]
+	[TableOrView(nameof(CallUpdateLog))]
+	[TableName(nameof(CallUpdateLog))]
+	[PrimaryKey(nameof(GUID)+","+nameof(TransactionGUID))]
+	[ExplicitColumns]
+    public class DTOBasic : IDTOBase, GUIDField
+    {
+		/// <summary>
+		/// With a composite key, the same GUID may recur with different TransactionGUIDs. The class
+		/// attribute lists both keys and must match them.
+		/// </summary>
+		[PrimaryKey]
+		[Column(nameof(GUID))]
+		[ColumnAttribute(nameof(GUID))]
+		public Guid GUID { get; set; }
+
+		[PrimaryKey]
+		[Column(nameof(TransactionGUID))]
+		[ColumnAttribute(nameof(TransactionGUID))]
+		public Guid TransactionGUID { get; set; }
+
+		/// <summary>
+		/// Shallow copy: both fields are Guids, so the clone shares nothing with the source.
+		/// </summary>
+		public DTOBasic Copy() {
+            return (DTOBasic)MemberwiseClone();
+        }
+    } // DTOBasic
+} // namespace

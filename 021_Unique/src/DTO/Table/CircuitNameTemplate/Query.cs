@@ -1,0 +1,12 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.Table.CircuitNameTemplate
+{
+    public class Query : CommonTableQuery<DTOBasic>
+    {
+        /// <summary>
+        /// Returns a new helper bound to this table's DTOBasic and SchemaName.
+        /// </summary>
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper() { return new InstanceTableQuery<DTOBasic, SchemaName>(); }
+    }
+}

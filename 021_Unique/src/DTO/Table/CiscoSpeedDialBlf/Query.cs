@@ -1,0 +1,18 @@
+using Unique.CoreBase.Root.DAOCore;
+using Unique.Utilities.BaseClass;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.DAOCore.DAODataDef;
+using Unique.Utilities.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonColumn;
+
+namespace Unique.DTO.Table.CiscoSpeedDialBlf {
+public class Query : CommonTableQuery<DTOBasic>
+{
+	/// <summary>
+	/// Returns a new helper on every call, bound to this table's DTOBasic and SchemaName.
+	/// </summary>
+	public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper() {
+		return new InstanceTableQuery<DTOBasic, SchemaName>();
+	}
+}
+}

@@ -1,0 +1,16 @@
+namespace Unique.DTO.Table.ClassOfRestrictionName
+{
+    // Maps to the table [ClassOfRestrictionName] in the database
+    #region SchemaDef
+    public class SchemaDef
+    {
+        /// <summary>
+        /// Compile-time constants that callers copy in when they compile; a rename needs them
+        /// rebuilt.
+        /// </summary>
+        public const string TableOrViewName = "ClassOfRestrictionName";
+        public const string FdGUID = "GUID";
+        public const string FdClassOfRestrictionName = "Class_Of_Restriction_Name";
+    }
+    #endregion
+}

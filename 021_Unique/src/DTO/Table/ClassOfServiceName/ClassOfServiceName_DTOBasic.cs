@@ -1,0 +1,61 @@
+using System;
+using Unique.Utilities.Common;
+using Unique.CoreBase.Filter;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO;
+using Unique.Logger.Provider;
+using Unique.CoreBase.DTO;
+
+namespace Unique.DTO.Table.ClassOfServiceName
+{
+    // Maps to the table [ClassOfServiceName] in the database
+    //
+    // DTO definition for database table::  ClassOfServiceName
+    //
+    #region DTOBasic definition
+
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("ClassOfServiceName")]
+    [TableName("ClassOfServiceName")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
+    [ExplicitColumns]
+    [Serializable]
+    public class DTOBasic : IDTOBase, GUIDField
+    {
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        public System.Guid GUID { get; set; }
+        /// <summary>
+        /// The name is a plain string, so null and empty are different values to IsMatch.
+        /// </summary>
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Class_Of_Service_Name")]
+        [Unique.Lib.NPoco.Column("Class_Of_Service_Name")]
+        public string ClassOfServiceName { get; set; }
+
+        /// <summary>
+        /// Shallow copy. The fields are a Guid and an immutable string, so the copy is independent.
+        /// </summary>
+        public DTOBasic Copy()
+        {
+            return (DTOBasic)this.MemberwiseClone();
+        }
+    }
+    #endregion
+
+    #region Comparison methods
+    public class Compare
+    {
+        /// <summary>
+        /// Names compare case-sensitively, so "Local" and "local" do not match. A null argument
+        /// throws NullReferenceException.
+        /// </summary>
+        public static bool IsMatch(DTOBasic first, DTOBasic second)
+        {
+            if (first.GUID != second.GUID) return false;
+            if (first.ClassOfServiceName != second.ClassOfServiceName) return false;
+            return true;
+        }
+    }
+    #endregion
+}

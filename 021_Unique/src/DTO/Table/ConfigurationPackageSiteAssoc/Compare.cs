@@ -1,0 +1,16 @@
+namespace Unique.DTO.Table.ConfigurationPackageSiteAssoc
+{
+	public class Compare
+	{
+		/// <summary>
+		/// Both arguments must be non-null; the GUID key takes part in the match.
+		/// </summary>
+		public static bool IsMatch(DTOBasic first, DTOBasic second)
+		{
+			if (first.GUID != second.GUID) return false;
+			if (first.PackageGUID != second.PackageGUID) return false;
+			if (first.SiteGUID != second.SiteGUID) return false;
+			return true;
+		}
+	}
+}

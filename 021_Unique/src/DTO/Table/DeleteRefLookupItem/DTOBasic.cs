@@ -1,0 +1,41 @@
+using System;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO.Attributes;
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+
+namespace Unique.DTO.Table.DeleteRefLookupItem {
+
+	/// <summary>
+	/// Composite key of two columns, so this record does not implement GUIDField.
+	/// </summary>
+	[Serializable]
+	[TableOrView("DeleteRefLookupItem")]
+	[Unique.Lib.NPoco.TableName("DeleteRefLookupItem"), PrimaryKey("DeleteRefGUID,RecordGUID"), ExplicitColumns]
+	public class DTOBasic : IDTOBase {
+
+		[PrimaryKey, Column("DeleteRefGUID")]
+		[Unique.Lib.NPoco.Column("DeleteRefGUID")]
+		public Guid DeleteRefGUID { get; set; }
+
+		[PrimaryKey, Column("RecordGUID")]
+		[Unique.Lib.NPoco.Column("RecordGUID")]
+		public Guid RecordGUID { get; set; }
+
+		[Column("TableName")]
+		[Unique.Lib.NPoco.Column("TableName")]
+		public string TableName { get; set; }
+
+		/// <summary>
+		/// NotUpdateable together with the RowVersion mapping keeps this value out of writes.
+		/// </summary>
+		[Column("VersionStamp"), NotUpdateable]
+		[Unique.Lib.NPoco.VersionColumn("VersionStamp", Unique.Lib.NPoco.VersionColumnType.RowVersion)]
+		public long VersionStamp { get; set; }
+
+		public DTOBasic Copy() {
+			return (DTOBasic) MemberwiseClone();
+		}
+
+	}
+}

@@ -1,0 +1,33 @@
+using Unique.DTO.Table.NumberPlanListing;
+using Unique.Utilities;
+
+namespace Unique.DTO.Table.DirectoryLine
+{
+	/// <summary>
+	/// Enumeration variable
+	/// Options for the type of publishing of a directory line.
+	/// </summary>
+	public enum PublishOptions : byte
+	{
+		/// <summary>
+		/// Published is 0, so an unset line reads as published.
+		/// </summary>
+		Published = 0,
+		Non_Published = 1,
+		Classified = 2,
+		Temporary = 3,
+		Alternate = 4
+	}
+
+	/// <summary>
+	/// Status values of a directory line
+	/// </summary>
+	public enum Status : byte
+	{
+		/// <summary>
+		/// Active is 0, so an unset line reads as active.
+		/// </summary>
+		Active = 0,
+		Suspended = 1
+	}
+}

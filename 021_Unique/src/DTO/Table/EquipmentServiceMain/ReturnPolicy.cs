@@ -1,0 +1,11 @@
+namespace Unique.DTO.Table.EquipmentServiceMain
+{
+	public enum ReturnPolicy : byte
+	{
+		/// <summary>
+		/// Never is 0, so an unset policy reads as no return.
+		/// </summary>
+		Never = 0,
+		Always = 1,
+	}
+}

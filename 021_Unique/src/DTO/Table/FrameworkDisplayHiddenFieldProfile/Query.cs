@@ -1,0 +1,19 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.DTO.Table.FrameworkDisplayHiddenFieldProfile;
+
+
+namespace Unique.DTO.Table.FrameworkDisplayHiddenFieldProfile
+{
+	public class Query : CommonTableQuery<DTOBasic>
+	{
+        /// <summary>
+        /// Builds a new helper on every call; nothing is cached or shared.
+        /// </summary>
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        {
+            return new InstanceTableQuery<DTOBasic, SchemaName>();
+        }
+
+	}
+
+}

@@ -1,0 +1,15 @@
+namespace Unique.DTO.Table.FrameworkDisplayReadOnlyFieldUser
+{
+
+	/// <summary>
+	/// Const values compile into callers; rebuild dependants after changing any of them.
+	/// </summary>
+	public class SchemaDef
+	{
+		public const string TableOrViewName = "FrameworkDisplayReadOnlyFieldUser";
+		public const string FdDisplayKey = "DisplayKey";
+		public const string FdStandardFieldName = "StandardFieldName";
+		public const string FdUserGUID = "UserGUID";
+
+	}
+}

@@ -1,0 +1,202 @@
+using System;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using NPoco = Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+
+namespace Unique.DTO.Table.HelpLinks
+{
+    /// <summary>
+    /// Column names are constants because the attributes below need compile-time values.
+    /// </summary>
+    public class SchemaDef
+    {
+        public const string TableOrViewName = "HelpLinks";
+        public const string FdGUID = "GUID";
+        public const string FdHelpCategoryGUID = "HelpCategoryGUID";
+        public const string FdName = "Name";
+        public const string FdNameType = "NameType";
+        public const string FdDescription = "Description";
+        public const string FdSortOrder = "SortOrder";
+        public const string FdNoteHeight = "NoteHeight";
+    }
+
+    /// <summary>
+    /// Column names at run time, for building SQL text. The literals repeat SchemaDef rather than
+    /// reading it, so a rename must update both classes.
+    /// </summary>
+    public class SchemaName
+    {
+        public string TableOrViewName() { return "HelpLinks"; }
+        /// <summary>
+        /// With includeTableName true, the name is prefixed with the table and a dot. For example,
+        /// FnGUID(true) gives "HelpLinks.GUID", which keeps it distinct when a joined table also
+        /// has a GUID column. No quoting or brackets are added.
+        /// </summary>
+        public string FnGUID(bool includeTableName=false) {
+            String res = "GUID";
+            if (includeTableName){
+                res = "HelpLinks." + res;
+            }
+            return res;
+        }
+        public string FnHelpCategoryGUID(bool includeTableName=false) {
+            String res = "HelpCategoryGUID";
+            if (includeTableName){
+                res = "HelpLinks." + res;
+            }
+            return res;
+        }
+        public string FnName(bool includeTableName=false) {
+            String res = "Name";
+            if (includeTableName){
+                res = "HelpLinks." + res;
+            }
+            return res;
+        }
+        public string FnNameType(bool includeTableName=false) {
+            String res = "NameType";
+            if (includeTableName){
+                res = "HelpLinks." + res;
+            }
+            return res;
+        }
+        public string FnDescription(bool includeTableName=false) {
+            String res = "Description";
+            if (includeTableName){
+                res = "HelpLinks." + res;
+            }
+            return res;
+        }
+        public string FnSortOrder(bool includeTableName=false) {
+            String res = "SortOrder";
+            if (includeTableName){
+                res = "HelpLinks." + res;
+            }
+            return res;
+        }
+        public string FnNoteHeight(bool includeTableName=false) {
+            String res = "NoteHeight";
+            if (includeTableName){
+                res = "HelpLinks." + res;
+            }
+            return res;
+        }
+    }
+
+    /// <summary>
+    /// Because of ExplicitColumns, only properties marked with NPoco.Column are mapped. Column
+    /// names come from SchemaDef, so editing a constant there moves both attribute sets at once.
+    /// </summary>
+    [Serializable]
+    [TableOrView(SchemaDef.TableOrViewName)]
+    [NPoco.TableName(SchemaDef.TableOrViewName)]
+    [NPoco.PrimaryKey(SchemaDef.FdGUID)]
+    [NPoco.ExplicitColumns]
+    public class DTOBasic : IDTOBase, GUIDField
+    {
+        #region FdGUID
+        [PrimaryKey()]
+        [Column(SchemaDef.FdGUID)]
+        [NPoco.Column(SchemaDef.FdGUID)]
+        public Guid GUID { get; set; }
+        #endregion
+
+        #region FdHelpCategoryGUID
+        [Column(SchemaDef.FdHelpCategoryGUID)]
+        [NPoco.Column(SchemaDef.FdHelpCategoryGUID)]
+        public Guid HelpCategoryGUID { get; set; }
+        #endregion
+
+        #region FdName
+        [Column(SchemaDef.FdName)]
+        [NPoco.Column(SchemaDef.FdName)]
+        public string Name { get; set; }
+        #endregion
+
+        #region FdNameType
+        [Column(SchemaDef.FdNameType)]
+        [NPoco.Column(SchemaDef.FdNameType)]
+        public string NameType { get; set; }
+        #endregion
+
+        #region FdDescription
+        [Column(SchemaDef.FdDescription)]
+        [NPoco.Column(SchemaDef.FdDescription)]
+        public string Description { get; set; }
+        #endregion
+
+        #region FdSortOrder
+        [Column(SchemaDef.FdSortOrder)]
+        [NPoco.Column(SchemaDef.FdSortOrder)]
+        public int? SortOrder { get; set; }
+        #endregion
+
+        #region FdNoteHeight
+        [Column(SchemaDef.FdNoteHeight)]
+        [NPoco.Column(SchemaDef.FdNoteHeight)]
+        public int? NoteHeight { get; set; }
+        #endregion
+
+
+        /// <summary>
+        /// Shallow copy. All fields are value types or immutable strings, so editing the copy never
+        /// changes the original.
+        /// </summary>
+        public DTOBasic Copy()
+        {
+            return (DTOBasic)this.MemberwiseClone();
+        }
+    }
+
+    public class Compare
+    {
+        /// <summary>
+        /// Throws NullReferenceException if either argument is null. Strings compare ordinally, and
+        /// null does not match "". SortOrder and NoteHeight match when both are null.
+        /// </summary>
+        public static bool IsMatch(DTOBasic first, DTOBasic second)
+        {
+            if (first.GUID != second.GUID)
+            {
+                return false;
+            }
+            else if (first.HelpCategoryGUID != second.HelpCategoryGUID)
+            {
+                return false;
+            }
+            else if (first.Name != second.Name)
+            {
+                return false;
+            }
+            else if (first.NameType != second.NameType)
+            {
+                return false;
+            }
+            else if (first.Description != second.Description)
+            {
+                return false;
+            }
+            else if (first.SortOrder != second.SortOrder)
+            {
+                return false;
+            }
+            else if (first.NoteHeight != second.NoteHeight)
+            {
+                return false;
+            }
+            else
+            {
+                return true;
+            }
+        }
+    }
+
+    public class Query : CommonTableQuery<DTOBasic>
+    {
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        {
+            return new InstanceTableQuery<DTOBasic, SchemaName>();
+        }
+    }
+}

@@ -1,0 +1,15 @@
+using System;
+
+namespace Unique.DTO.Table.NetworkDevice
+{
+	[Serializable]
+	public enum SnmpPrivacyProtocol : byte
+	{
+		/// <summary>
+		/// Unknown 0 differs from none 1, which states that no protocol is used.
+		/// </summary>
+		Unknown = 0,
+		none = 1,
+		AES128 = 2,
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.CoreBase.Root.DAOCore.DAOAccess;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.DAOCore.DAONonQuery;
+
+namespace Unique.DTO.Table.OperatorDSN
+{
+    public class Query : CommonTableQuery<DTOBasic>
+    {
+        /// <summary>
+        /// Each call returns a fresh helper; nothing is cached between calls.
+        /// </summary>
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        {
+            return new InstanceTableQuery<DTOBasic, SchemaName>();
+        }
+    }
+}

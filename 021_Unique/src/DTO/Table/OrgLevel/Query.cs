@@ -1,0 +1,23 @@
+using Unique.CoreBase.Root.BusinessRuleCore;
+using Unique.CoreBase.Root.ExceptionCore;
+using Unique.CoreBase.Root.DAOCore;
+using Unique.CoreBase.Root.DAOCore.DAOData;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.Client.ErrorMessageHandler;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.DTO.Search;
+using Unique.Lib.NPoco;
+
+namespace Unique.DTO.Table.OrgLevel
+{
+    //query instance of OrgLevel
+    public class Query : CommonTableQuery<DTOBasic>
+    {
+        /// <summary>
+        /// Returns a wrapper around the Query class that executes the queries and 
+        /// returns the index of the new rows instead of a void.
+        /// </summary>
+        public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        { return new InstanceTableQuery<DTOBasic, SchemaName>(); }
+    }
+}

@@ -1,0 +1,24 @@
+using Unique.CoreBase.DTO;
+
+namespace Unique.DTO.Table.PreventiveMaintenanceJobAuthCodeAssoc
+{
+	public class Compare
+	{		
+		/// <summary>
+		/// Equal only when the key and both link Guids match. A null argument throws
+		/// NullReferenceException.
+		/// </summary>
+		public static bool IsMatch(DTOBasic first, DTOBasic second)
+		{
+			// Compare the PK first
+			if (first.GUID != second.GUID)
+				return false;
+			if (first.PreventiveMaintenanceJobGUID != second.PreventiveMaintenanceJobGUID)
+				return false;
+			if (first.AuthorizationCodeGuid != second.AuthorizationCodeGuid)
+				return false;
+
+			return true;
+		}
+	}
+}

@@ -1,0 +1,18 @@
+using Unique.CoreBase.DTO;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
+
+namespace Unique.DTO.Table.PreventiveMaintenanceJobAuthCodeAssoc
+{
+	public class SchemaDef
+	{
+		/// <summary>
+		/// Const values are compiled into callers, so after changing one, rebuild every assembly
+		/// that references it.
+		/// </summary>
+		public const string TableOrViewName = "PreventiveMaintenanceJobAuthCodeAssoc";
+		public const string FdGUID = "GUID";
+		public const string FdPreventiveMaintenanceJobGUID = "PreventiveMaintenanceJobGUID";
+		public const string FdAuthorizationCodeGuid = "AuthorizationCodeGuid";
+	}
+}

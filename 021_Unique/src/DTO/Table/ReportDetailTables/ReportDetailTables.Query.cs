@@ -1,0 +1,18 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.DAOBase.CoreBase;
+using Unique.CoreBase.Root.DAOCore.DALSearch;
+using Unique.CoreBase.DTO;
+
+namespace Unique.DTO.Table.ReportDetailTables
+{
+	public class Query : CommonTableQuery<DTOBasic>
+	{
+		/// <summary>
+		/// Returns a fresh helper per call; callers do not share one.
+		/// </summary>
+		public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+		{
+			return new InstanceTableQuery<DTOBasic, SchemaName>();
+		}
+	}
+}

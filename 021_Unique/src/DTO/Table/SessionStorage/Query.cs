@@ -1,0 +1,18 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Lib.NPoco;
+using Unique.CoreBase.DTO;
+
+namespace Unique.DTO.Table.SessionStorage
+{
+  public class Query
+  : CommonTableQuery<DTOBasic>
+  {
+    /// <summary>
+    /// Returns a new helper on every call; nothing is cached.
+    /// </summary>
+    public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+    {
+      return new InstanceTableQuery<DTOBasic, SchemaName>();
+    }
+  }
+}

@@ -1,0 +1,16 @@
+using Unique.Utilities;
+
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.Table.SetMainTempFeatureAdds {
+public class Query : CommonTableQuery<DTOBasic>
+{
+	/// <summary>
+	/// Builds a new helper on each call, binding DTOBasic to this table's column names.
+	/// </summary>
+	public static InstanceTableQuery< DTOBasic, SchemaName > GetHelper()
+	{
+		return new InstanceTableQuery< DTOBasic, SchemaName >();
+	}
+}
+}

@@ -1,0 +1,67 @@
+namespace Unique.DTO.Table.Switch
+{
+	/// <summary>
+	/// Int-backed, and Do_Not_Cache (0) is what an unset value reads as.
+	/// </summary>
+	public enum CacheBehavior
+	{
+		Do_Not_Cache						= 0,
+		Load_from_Cache_No_Live_Data_No_Edit= 1,
+		Load_from_Cache_Edit_Live_Data		= 2,
+		Load_from_Live_First				= 3,
+	}
+
+	/// <summary>
+	/// These codes match UCESystemSettings.BillingInterval (0, 1, 2), which is int-backed, so a
+	/// numeric cast maps between them.
+	/// </summary>
+	public enum CallBillingInterval : byte
+	{
+		One_Second_Billing		= 0,
+		Six_Second_Billing		= 1,
+		Per_Minute_Billing		= 2
+	}
+
+
+	public enum StandardSetPreference : byte
+	{
+		Automatic_by_Switch_Type	= 0,
+		Use_Standard_Sets			= 1,
+		Use_Classic_UI				= 2,
+		Both_Classic_and_Standard_Sets	= 3,
+		Use_Classic_with_Standard_Directory = 4
+	}
+
+	public enum SwitchManufacturer : byte
+	{
+		Nokia_Siemens_Networks			= 0,
+		Nortel							= 1,
+		Avaya							= 2,
+		Lucent							= 3,
+		Cisco							= 4,
+		Other							= 5,
+		Tadiran_Telecom					= 6,
+		CALTETIX								= 7,
+	}
+
+	/// <summary>
+	/// Unknown is 0 and codes run to 13 without gaps.
+	/// </summary>
+	public enum SwitchType : byte
+	{
+		Unknown							= 0,
+		EWSD							= 1,
+		HiPath							= 2,
+		CS2100							= 3,
+		CS1000_M1						= 4,
+		Avaya							= 5,
+		Lucent_5ESS						= 6,
+		Hardware						= 7,
+		SL100							= 8,
+		Unified_Communications_Manager	= 9,
+		Tadiran							= 10,
+		AS5300							= 11,
+		CALTETIX_3C							= 12,
+        CALTETIX_UM8700                      = 13
+	}
+}

@@ -1,0 +1,23 @@
+namespace Unique.DTO.Table.SwitchFeatureCode
+{
+	public enum DisplayNamePreference : byte
+	{
+		Default						= 0,
+		Manufacturer_Name_then_CAIRS_Name = 1,
+		Manufacturer_Name_Only		= 2,
+		CAIRS_Name_then_Manufacturer_Name = 3,
+		CAIRS_Name_Only				= 4,
+	}
+
+	/// <summary>
+	/// Key (4) has no counterpart in SetType.CategoryType, where 4 is ISDNMultiLine.
+	/// </summary>
+	public enum FeatureCategory : byte
+	{
+		Analog						= 0,
+		Digital						= 1,
+		ISDN						= 2,
+		IP							= 3,
+		Key							= 4,
+	}
+}

@@ -1,0 +1,23 @@
+using Unique.CoreBase.Root.DAOCore;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+// Do not rename namespace since it's linked to type info in the database
+namespace Unique.DTO.Table.SwitchHuntGroup
+{
+// This class was auto-generated
+public partial class Query    : CommonTableQuery<DTOBasic>
+{
+    /// <summary>
+    /// Returns a new helper on each call, tied to this table's DTOBasic and SchemaName types.
+    /// </summary>
+    public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+    {
+        return new InstanceTableQuery<DTOBasic, SchemaName>();
+    }
+
+    //==========================================================================
+    //Add your code to this part of the class...
+    
+    //==========================================================================
+}
+}

@@ -1,0 +1,23 @@
+using Unique.CoreBase.Root.DAOCore;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+// Do not rename namespace since it's linked to type info in the database
+namespace Unique.DTO.Table.SwitchHuntGroupHiPath
+{
+// This class was auto-generated
+public partial class Query    : CommonTableQuery<DTOBasic>
+{
+    /// <summary>
+    /// Each call builds a new helper typed to this table's DTOBasic and SchemaName.
+    /// </summary>
+    public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+    {
+        return new InstanceTableQuery<DTOBasic, SchemaName>();
+    }
+
+    //==========================================================================
+    //Add your code to this part of the class...
+    
+    //==========================================================================
+}
+}

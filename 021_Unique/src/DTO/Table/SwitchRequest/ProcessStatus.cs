@@ -1,0 +1,21 @@
+namespace Unique.DTO.Table.SwitchRequest
+{
+	/// <summary>
+	/// NotExecuted is 0, so a default request reads as not executed. NotExecutedWebRequest is a
+	/// separate code, 10.
+	/// </summary>
+	public enum ProcessStatus : byte
+	{
+		NotExecuted					= 0,
+		Completed					= 1,
+		InProcess					= 2,
+		Failed						= 3,
+		Cancelled					= 4,
+		CompletedWithWarnings		= 5,
+		NotFound					= 6,
+		Unattended					= 7,
+		StandBy						= 8,
+		Not_Running_Closed_Before_Finishing = 9,
+        NotExecutedWebRequest = 10
+    }
+}

@@ -1,0 +1,51 @@
+namespace Unique.DTO.Table.SwitchSyncProject
+{
+	public enum ComparisonType : byte
+	{
+		Compare_All				= 0,
+		Ignore_Not_In_Switch	= 1,
+	}
+
+	/// <summary>
+	/// CRLF is 0, so an unset value means CRLF. LFCR (3) is the reverse byte order.
+	/// </summary>
+	public enum EndOfLineCharacters : byte
+	{
+		CRLF					= 0,
+		LF						= 1,
+		CR						= 2,
+		LFCR					= 3
+	}
+
+	public enum SwitchSyncAction
+	{
+		Port							= 0,
+		Number_Plan						= 1,
+		Number_Plan_Listing				= 2,
+		Feature_Key_Maps				= 3,
+		Configured_Sets					= 4,
+		Hunt_Group_Members				= 5,
+		Switch_Speed_Dial				= 6,
+		Switch_Hunt_Group_Members		= 7,
+		Run_Script_Only					= 8,
+	}
+
+	public enum SyncRecordProcessingState : byte
+	{
+		Waiting_Evaluation		= 0,
+		Processing				= 1,
+		Complete				= 2,
+		Error_Preventing_Completion	= 3
+	}
+
+	/// <summary>
+	/// In_Sync is 0, so a default record state reads as in sync rather than unchecked.
+	/// </summary>
+	public enum SwitchSyncRecordState : byte
+	{
+		In_Sync					= 0,
+		Out_Of_Sync				= 1,
+		Not_In_CAIRS			= 2,
+		Not_In_Switch			= 3
+	}
+}

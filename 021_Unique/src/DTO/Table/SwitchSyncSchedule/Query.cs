@@ -1,0 +1,19 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.Table.SwitchSyncSchedule
+{
+   /// <summary>
+   /// Simple query class to interface with Commons top level API.
+   /// It is not possible to implement relationships against another table.
+   /// </summary>
+   public class Query : CommonTableQuery<DTOBasic>
+   {
+      /// <summary>
+      /// Each call returns a new helper, and no instance is cached or shared.
+      /// </summary>
+      public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+      {
+         return new InstanceTableQuery<DTOBasic, SchemaName>();
+      }
+   }
+}

@@ -1,0 +1,15 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.Table.TypeOfService
+{
+  public class Query : CommonTableQuery<DTOBasic>
+  {
+    /// <summary>
+    /// Each call returns a new helper tied to this table's SchemaName.
+    /// </summary>
+    public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+    {
+      return new InstanceTableQuery<DTOBasic, SchemaName>();
+    }
+  }
+}

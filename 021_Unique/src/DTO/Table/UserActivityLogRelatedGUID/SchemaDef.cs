@@ -1,0 +1,20 @@
+#pragma warning disable 1591
+
+namespace Unique.DTO.Table.UserActivityLogRelatedGUID 
+{
+    /* 
+       HomeMade Class Generator.
+       This auto-generated class is a wrapper for provide field name without hardcoded it.
+    */
+    public class SchemaDef
+    {
+        /// <summary>
+        /// Each constant must match the Column name on the DTOBasic property. A change needs
+        /// callers rebuilt.
+        /// </summary>
+        public const string TableOrViewName = "UserActivityLogRelatedGUID";
+        public const string FdLogGUID = "LogGUID";
+        public const string FdRelatedGUID = "RelatedGUID";
+    }
+
+}

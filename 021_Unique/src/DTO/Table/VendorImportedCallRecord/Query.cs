@@ -1,0 +1,17 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+
+namespace Unique.DTO.Table.VendorImportedCallRecord
+{
+	public class Query : CommonTableQuery<DTOBasic>
+	{
+		/// <summary>
+		/// Returns a new helper on each call, bound to this table's DTOBasic and SchemaName so
+		/// built queries take their column names from SchemaName.
+		/// </summary>
+		public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+		{
+			return new InstanceTableQuery<DTOBasic, SchemaName>();
+		}
+	}
+}

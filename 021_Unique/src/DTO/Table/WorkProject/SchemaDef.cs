@@ -1,0 +1,64 @@
+namespace Unique.DTO.Table.WorkProject {
+
+	/// <summary>
+	/// Holds the raw names for the WorkProject table, which SchemaName reads when it builds SQL
+	/// text.
+	/// </summary>
+	public class SchemaDef {
+
+		public const string TableOrViewName = "WorkProject";
+
+        #region Column Definitions (FD means FieldDefinition)
+            public const string FdGUID = "GUID";
+            /// <summary>
+            /// Underscored names are the database spelling. The Fn methods return them exactly as
+            /// written.
+            /// </summary>
+            public const string FdGeneralOrderNumber = "General_Order_Number";
+            public const string FdSiteGUID = "SiteGUID";
+            public const string FdDescription = "Description";
+            public const string FdCreatedByUserGUID = "CreatedByUserGUID";
+            public const string FdBuildingGUID = "BuildingGUID";
+            public const string FdSwitchGUID = "SwitchGUID";
+            public const string FdOrganizationGUID = "OrganizationGUID";
+            public const string FdSubscriberGUID = "SubscriberGUID";
+            /// <summary>
+            /// Spelled "TCOGuid" with a lowercase "uid", unlike the other GUID columns. The
+            /// constant must match the table's spelling.
+            /// </summary>
+            public const string FdTCOGuid = "TCOGuid";
+            public const string FdAccountGUID = "AccountGUID";
+            public const string FdAlternateProjectName = "Alternate_Project_Name";
+            public const string FdContactName = "Contact_Name";
+            public const string FdContactPhone = "Contact_Phone";
+            public const string FdNotes = "Notes";
+            public const string FdProjectOpenDate = "Project_Open_Date";
+            public const string FdProjectCloseDate = "Project_Close_Date";
+            public const string FdPackageName = "Package_Name";
+            public const string FdPackageAction = "Package_Action";
+            public const string FdPackageType = "Package_Type";
+            public const string FdComponentName = "Component_Name";
+            /// <summary>
+            /// These names form numbered series: ten miscellaneous columns and five date columns,
+            /// each suffixed 1 to 10 or 1 to 5.
+            /// </summary>
+            public const string FdGeneralOrderMiscellaneous1 = "General_Order_Miscellaneous_1";
+            public const string FdGeneralOrderMiscellaneous2 = "General_Order_Miscellaneous_2";
+            public const string FdGeneralOrderMiscellaneous3 = "General_Order_Miscellaneous_3";
+            public const string FdGeneralOrderMiscellaneous4 = "General_Order_Miscellaneous_4";
+            public const string FdGeneralOrderMiscellaneous5 = "General_Order_Miscellaneous_5";
+            public const string FdGeneralOrderMiscellaneous6 = "General_Order_Miscellaneous_6";
+            public const string FdGeneralOrderMiscellaneous7 = "General_Order_Miscellaneous_7";
+            public const string FdGeneralOrderMiscellaneous8 = "General_Order_Miscellaneous_8";
+            public const string FdGeneralOrderMiscellaneous9 = "General_Order_Miscellaneous_9";
+            public const string FdGeneralOrderMiscellaneous10 = "General_Order_Miscellaneous_10";
+            public const string FdGeneralOrderDate1 = "General_Order_Date_1";
+            public const string FdGeneralOrderDate2 = "General_Order_Date_2";
+            public const string FdGeneralOrderDate3 = "General_Order_Date_3";
+            public const string FdGeneralOrderDate4 = "General_Order_Date_4";
+            public const string FdGeneralOrderDate5 = "General_Order_Date_5";
+        #endregion Column Definitions
+
+	}
+
+}

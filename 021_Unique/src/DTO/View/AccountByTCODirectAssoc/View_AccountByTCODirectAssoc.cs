@@ -1,0 +1,174 @@
+using System;
+using Unique.Utilities.DTO.Reflection; 
+using Unique.CoreBase; 
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Lib.NPoco;
+namespace Unique.DTO.View.AccountByTCODirectAssoc{
+  /// <summary>
+  /// Compile-time names for AccountByTCODirectAssoc and its columns. They are const so the
+  /// attributes on DTOBasic can refer to them.
+  /// </summary>
+  public class SchemaDef
+  {
+     /// <summary>
+     /// Kept separately from _tableOrViewName in SchemaName below, so both must change together.
+     /// </summary>
+     public const String TableOrViewName = "AccountByTCODirectAssoc";
+     public const String FdGUID = "GUID";
+     public const String FdAccountNumber = "Account_Number";
+     public const String FdSubscriber = "Subscriber";
+     public const String FdSubscriberGUID = "SubscriberGUID";
+     public const String FdTCOGuid = "TCOGuid";
+     public const String FdOrganizationLevel = "Organization_Level";
+     public const String FdOrganizationName = "Organization_Name";
+     public const String FdSite = "Site";
+     public const String FdOrgGUID = "OrgGUID";
+     public const String FdSiteGUID = "SiteGUID";
+     public const String FdAccountType = "Account_Type";
+     public const String FdMissionFunded = "Mission_Funded";
+     public const String FdCategoryGUID = "CategoryGUID";
+     public const String FdPrecedence = "Precedence";
+  }
+  /// <summary>
+  /// Each method returns its column name bare or, with includeTableName true, prefixed with the
+  /// view name. For example, FnTCOGuid(true) gives "AccountByTCODirectAssoc.TCOGuid".
+  /// </summary>
+  public class SchemaName
+  {
+    const String _tableOrViewName = "AccountByTCODirectAssoc";
+    public string TableOrViewName(){ return _tableOrViewName;}
+    #region TableFieldNames
+      public string FnGUID(bool includeTableName=false){
+        string fn = "GUID";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnAccountNumber(bool includeTableName=false){
+        string fn = "Account_Number";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnSubscriber(bool includeTableName=false){
+        string fn = "Subscriber";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnSubscriberGUID(bool includeTableName=false){
+        string fn = "SubscriberGUID";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnTCOGuid(bool includeTableName=false){
+        string fn = "TCOGuid";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnOrganizationLevel(bool includeTableName=false){
+        string fn = "Organization_Level";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnOrganizationName(bool includeTableName=false){
+        string fn = "Organization_Name";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnSite(bool includeTableName=false){
+        string fn = "Site";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnOrgGUID(bool includeTableName=false){
+        string fn = "OrgGUID";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnSiteGUID(bool includeTableName=false){
+        string fn = "SiteGUID";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnAccountType(bool includeTableName=false){
+        string fn = "Account_Type";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnMissionFunded(bool includeTableName=false){
+        string fn = "Mission_Funded";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnCategoryGUID(bool includeTableName=false){
+        string fn = "CategoryGUID";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+      public string FnPrecedence(bool includeTableName=false){
+        string fn = "Precedence";
+        if (includeTableName) fn = _tableOrViewName + "." + fn; 
+          return fn;}
+    #endregion TableFieldName
+  }
+  /// <summary>
+  /// Row type for the view. With ExplicitColumns, only properties that carry a Column attribute
+  /// take part in mapping.
+  /// </summary>
+  [Serializable]
+  [TableOrView(SchemaDef.TableOrViewName)]
+  [TableName(SchemaDef.TableOrViewName)]
+  [ExplicitColumns]
+  public class DTOBasic : IDTOBase, GUIDField
+  {
+    /// <summary>
+    /// The two Column attributes must agree with each other and with the SchemaDef constant for
+    /// this column.
+    /// </summary>
+    [Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
+    public Guid GUID{get;set;}
+    [Column("Account_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
+    public String AccountNumber{get;set;}
+    [Column("Subscriber")]
+    [Unique.Utilities.DTO.Reflection.Column("Subscriber")]
+    public String Subscriber{get;set;}
+    [Column("SubscriberGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
+    public Guid? SubscriberGUID{get;set;}
+    /// <summary>
+    /// Non-nullable in this view only. The consolidated, org and subscriber views declare TCOGuid
+    /// as Guid?, so assigning between them needs a conversion.
+    /// </summary>
+    [Column("TCOGuid")]
+    [Unique.Utilities.DTO.Reflection.Column("TCOGuid")]
+    public Guid TCOGuid{get;set;}
+    /// <summary>
+    /// Nullable here, whereas AccountByTCOOrgAssoc declares this column as a plain Byte.
+    /// </summary>
+    [Column("Organization_Level")]
+    [Unique.Utilities.DTO.Reflection.Column("Organization_Level")]
+    public Byte? OrganizationLevel{get;set;}
+    [Column("Organization_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
+    public String OrganizationName{get;set;}
+    [Column("Site")]
+    [Unique.Utilities.DTO.Reflection.Column("Site")]
+    public String Site{get;set;}
+    [Column("OrgGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
+    public Guid? OrgGUID{get;set;}
+    [Column("SiteGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
+    public Guid? SiteGUID{get;set;}
+    [Column("Account_Type")]
+    [Unique.Utilities.DTO.Reflection.Column("Account_Type")]
+    public Byte AccountType{get;set;}
+    [Column("Mission_Funded")]
+    [Unique.Utilities.DTO.Reflection.Column("Mission_Funded")]
+    public Boolean MissionFunded{get;set;}
+    [Column("CategoryGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("CategoryGUID")]
+    public Guid? CategoryGUID{get;set;}
+    [Column("Precedence")]
+    [Unique.Utilities.DTO.Reflection.Column("Precedence")]
+    public Int32 Precedence{get;set;}
+      /// <summary>
+      /// Shallow copy. Strings are immutable and the rest are value types, so the copy shares no
+      /// mutable state with the source.
+      /// </summary>
+      public DTOBasic Copy()
+      { return (DTOBasic)MemberwiseClone();}
+  }
+  /// <summary>
+  /// Query type for this view's rows, with no members beyond the shared base.
+  /// </summary>
+  public class Query:CommonQuery<DTOBasic>{}
+}

@@ -1,0 +1,18 @@
+using Unique.Base;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.DAO.Core.DAODataCommand;
+using Unique.Lib.NPoco;
+using Unique.DTO;
+
+
+
+namespace Unique.DTO.View.ActiveObritorUsers
+{
+    /// <summary>
+    /// All query behaviour is inherited from CommonQuery, bound to this view's DTOBasic.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+
+    }
+}

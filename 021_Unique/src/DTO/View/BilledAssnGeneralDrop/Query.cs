@@ -1,0 +1,14 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.Constant;
+using Unique.CoreBase.Root.UTL;
+
+namespace Unique.DTO.View.BilledAssnGeneralDrop
+{
+    /// <summary>
+    /// Binds CommonQuery to this view's record; all behaviour is inherited.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+    }
+
+}

@@ -1,0 +1,15 @@
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.EnumCore;
+using static Unique.CoreBase.Root.DAOCore.DAODataCommand.DAODataCommand;
+
+namespace Unique.DTO.View.BillingCertifiedBillsList
+{
+    /// <summary>
+    /// No members; CommonQuery's typed results are this namespace's DTOBasic records.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+
+    }
+}

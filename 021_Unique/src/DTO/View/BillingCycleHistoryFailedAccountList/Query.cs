@@ -1,0 +1,15 @@
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.EnumCore;
+using static Unique.CoreBase.Root.DAOCore.DAODataCommand.DAODataCommand;
+
+namespace Unique.DTO.View.BillingCycleHistoryFailedAccountList
+{
+    /// <summary>
+    /// Binds CommonQuery to this view's DTOBasic; renaming that record's columns changes queries.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+
+    }
+}

@@ -1,0 +1,14 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Lib.NPoco.ExpressionVisitors;
+
+
+
+namespace Unique.DTO.View.BulkAssignedAccountChange
+{
+    /// <summary>
+    /// Adds nothing to CommonQuery; it only fixes the row type to this view's DTOBasic.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+    }
+}

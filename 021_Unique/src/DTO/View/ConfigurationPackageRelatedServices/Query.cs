@@ -1,0 +1,15 @@
+#region
+
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+#endregion
+
+namespace Unique.DTO.View.ConfigurationPackageRelatedServices
+{
+  /// <summary>
+  /// Binds CommonQuery to this view's DTOBasic and adds no members.
+  /// </summary>
+  public class Query : CommonQuery<DTOBasic>
+  {
+  }
+}

@@ -1,0 +1,13 @@
+using Unique.CoreBase;
+using Unique.CoreBase.DAO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.View.ConfigurationPackageWoSiteOrgList
+{
+	/// <summary>
+	/// Inherits all querying from CommonQuery. The type argument ties it to this view's DTOBasic.
+	/// </summary>
+	public class Query : CommonQuery<DTOBasic>
+	{
+	}
+}

@@ -1,0 +1,14 @@
+using Unique.CoreBase;
+using Unique.CoreBase.DAO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.View.ConfiguredItemByAccount
+{
+	/// <summary>
+	/// All querying is inherited from CommonQuery. The type argument ties it to this view's
+	/// DTOBasic.
+	/// </summary>
+	public class Query : CommonQuery<DTOBasic>
+	{
+	}
+}

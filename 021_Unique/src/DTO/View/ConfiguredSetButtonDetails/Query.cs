@@ -1,0 +1,21 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utility;
+
+namespace Unique.DTO.View.ConfiguredSetButtonDetails
+{
+    #region QUERY
+
+    /// <summary>
+    /// Query over the view; all behaviour comes from CommonQuery&lt;DTOBasic&gt;.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+        public Query()
+            : base()
+        {
+        }
+
+    }
+
+    #endregion
+}

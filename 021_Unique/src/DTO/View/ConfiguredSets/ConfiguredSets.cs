@@ -1,0 +1,167 @@
+using System;
+
+using Unique.Utilities.DTO.Reflection;
+
+using Unique.Lib.NPoco;
+
+namespace Unique.DTO.View.ConfiguredSets
+{
+    /// <summary>
+    /// ExplicitColumns makes NPoco map only properties marked with Column; a property without it is
+    /// ignored on reads. Each property carries the same column name in both Column and
+    /// ColumnAttribute, and the two must stay equal.
+    /// </summary>
+    [Serializable]
+    [TableOrView("ConfiguredSets")]
+    [TableName("ConfiguredSets")]
+    [ExplicitColumns]
+    public class DTOBasic : CoreBase.DTO.IDTOBase, CoreBase.DTO.GUIDField
+    {
+		
+		[Column("GUID")]
+		[ColumnAttribute("GUID")]
+		public System.Guid GUID { get; set; }
+
+		[Column("SiteGUID")]
+		[ColumnAttribute("SiteGUID")]
+		public System.Guid SiteGUID { get; set; }
+
+		/// <summary>
+		/// This is nullable so a NULL in this view column loads as null. SetTemplateGUID,
+		/// SetTypeGUID and SubscriberGUID follow the same rule.
+		/// </summary>
+		[Column("SwitchGUID")]
+		[ColumnAttribute("SwitchGUID")]
+		public System.Nullable<System.Guid> SwitchGUID { get; set; }
+
+		[Column("Organization")]
+		[ColumnAttribute("Organization")]
+		public string Organization { get; set; }
+
+		/// <summary>
+		/// The attribute string binds to the view column, not the property name, so
+		/// Organization_Path maps to OrganizationPath.
+		/// </summary>
+		[Column("Organization_Path")]
+		[ColumnAttribute("Organization_Path")]
+		public string OrganizationPath { get; set; }
+
+		[Column("Primary_Number")]
+		[ColumnAttribute("Primary_Number")]
+		public string PrimaryNumber { get; set; }
+
+		[Column("Port_Name")]
+		[ColumnAttribute("Port_Name")]
+		public string PortName { get; set; }
+
+		[Column("SetTemplateGUID")]
+		[ColumnAttribute("SetTemplateGUID")]
+		public System.Nullable<System.Guid> SetTemplateGUID { get; set; }
+
+		[Column("SetTypeGUID")]
+		[ColumnAttribute("SetTypeGUID")]
+		public System.Nullable<System.Guid> SetTypeGUID { get; set; }
+
+		[Column("Set_Misc_1")]
+		[ColumnAttribute("Set_Misc_1")]
+		public string SetMisc1 { get; set; }
+
+		[Column("Set_Misc_2")]
+		[ColumnAttribute("Set_Misc_2")]
+		public string SetMisc2 { get; set; }
+
+		[Column("Set_Misc_3")]
+		[ColumnAttribute("Set_Misc_3")]
+		public string SetMisc3 { get; set; }
+
+		[Column("Set_Misc_4")]
+		[ColumnAttribute("Set_Misc_4")]
+		public string SetMisc4 { get; set; }
+
+		[Column("Set_Misc_5")]
+		[ColumnAttribute("Set_Misc_5")]
+		public string SetMisc5 { get; set; }
+
+		[Column("Set_Misc_6")]
+		[ColumnAttribute("Set_Misc_6")]
+		public string SetMisc6 { get; set; }
+
+		[Column("Set_Misc_7")]
+		[ColumnAttribute("Set_Misc_7")]
+		public string SetMisc7 { get; set; }
+
+		[Column("Set_Misc_8")]
+		[ColumnAttribute("Set_Misc_8")]
+		public string SetMisc8 { get; set; }
+
+		[Column("Set_Misc_9")]
+		[ColumnAttribute("Set_Misc_9")]
+		public string SetMisc9 { get; set; }
+
+		[Column("Set_Misc_10")]
+		[ColumnAttribute("Set_Misc_10")]
+		public string SetMisc10 { get; set; }
+
+		[Column("Set_Misc_11")]
+		[ColumnAttribute("Set_Misc_11")]
+		public string SetMisc11 { get; set; }
+
+		[Column("Set_Misc_12")]
+		[ColumnAttribute("Set_Misc_12")]
+		public string SetMisc12 { get; set; }
+
+		[Column("Set_Misc_13")]
+		[ColumnAttribute("Set_Misc_13")]
+		public string SetMisc13 { get; set; }
+
+		[Column("Set_Misc_14")]
+		[ColumnAttribute("Set_Misc_14")]
+		public string SetMisc14 { get; set; }
+
+		[Column("Set_Misc_15")]
+		[ColumnAttribute("Set_Misc_15")]
+		public string SetMisc15 { get; set; }
+
+		[Column("Set_Misc_16")]
+		[ColumnAttribute("Set_Misc_16")]
+		public string SetMisc16 { get; set; }
+
+		[Column("Set_Misc_17")]
+		[ColumnAttribute("Set_Misc_17")]
+		public string SetMisc17 { get; set; }
+
+		[Column("Set_Misc_18")]
+		[ColumnAttribute("Set_Misc_18")]
+		public string SetMisc18 { get; set; }
+
+		[Column("Set_Misc_19")]
+		[ColumnAttribute("Set_Misc_19")]
+		public string SetMisc19 { get; set; }
+
+		[Column("Set_Misc_20")]
+		[ColumnAttribute("Set_Misc_20")]
+		public string SetMisc20 { get; set; }
+
+		[Column("SubscriberGUID")]
+		[ColumnAttribute("SubscriberGUID")]
+		public System.Nullable<System.Guid> SubscriberGUID { get; set; }
+
+		#pragma warning disable HAA0101 // Array allocation for params parameter
+		/// <summary>
+		/// This is a shallow copy. Every current member is a Guid, a nullable Guid or an immutable
+		/// string, so the copy shares nothing mutable. A mutable reference-type property added
+		/// later would be shared by both objects.
+		/// </summary>
+		public DTOBasic Copy()
+        {
+            return (DTOBasic)this.MemberwiseClone();
+        }
+    }
+
+    /// <summary>
+    /// This is a typed query over this view's DTOBasic and adds no members.
+    /// </summary>
+    public class Query : CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
+    {
+    }
+}

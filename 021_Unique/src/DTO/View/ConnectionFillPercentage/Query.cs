@@ -1,0 +1,18 @@
+using Unique.Utilities.Exceptions;
+using Unique.Lib.NPoco;
+using Unique.CoreBase.Utilities.DTOUtilities;
+using Unique.CoreBase.DTO.SQLQueryModifier;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.DAOCore;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand.GenericQuery;
+
+namespace Unique.DTO.View.ConnectionFillPercentage
+{
+	/// <summary>
+	/// Declares no members of its own; all querying comes from CommonQuery, typed to DTOBasic rows.
+	/// </summary>
+	public class Query : CommonQuery<DTOBasic>
+	{
+	}
+}

@@ -1,0 +1,11 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.View.FiscalYearByAccount
+{ 
+    /// <summary>
+    /// Adds no members, so querying this view relies entirely on CommonQuery&lt;DTOBasic&gt;.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+    }
+}

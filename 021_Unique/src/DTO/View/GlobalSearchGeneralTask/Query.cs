@@ -1,0 +1,17 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.View.GlobalSearchGeneralTask
+{
+    /// <summary>
+    /// Query type for the general task view. It adds nothing to CommonQuery&lt;DTOBasic&gt;.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+        #region Query
+        public Query()
+        {
+
+        }
+        #endregion // Query
+    }
+}

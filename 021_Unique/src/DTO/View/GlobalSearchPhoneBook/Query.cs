@@ -1,0 +1,17 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.View.GlobalSearchPhoneBook
+{
+    /// <summary>
+    /// Query type for the phone book view. It adds nothing to CommonQuery&lt;DTOBasic&gt;.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+        #region Query
+        public Query()
+        {
+
+        }
+        #endregion // Query
+    }
+}

@@ -1,0 +1,13 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.DTO;
+
+namespace Unique.DTO.View.OrganizationPathWithAccountAssoc
+{
+    /// <summary>
+    /// Empty subclass that binds CommonQuery to this view's DTOBasic, giving each view its own
+    /// query type.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+    }
+}

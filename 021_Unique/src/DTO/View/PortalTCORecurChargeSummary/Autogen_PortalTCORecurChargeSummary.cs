@@ -1,0 +1,154 @@
+using System;
+using Unique.Utilities.DTO;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO.SchemaHelper;
+using Unique.CoreBase.DAOCore;
+using Unique.CoreBase.DAOCore.Common;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.DTO.Common;
+using Unique.CoreBase.Root;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Lib.NPoco;
+using Unique.Utilities;
+namespace Unique.DTO.View.PortalTCORecurChargeSummary {
+/// <summary>
+/// No description for table/view PortalTCORecurChargeSummary
+/// </summary>
+public class SchemaDef
+{
+	/// <summary>
+	/// These must equal the SchemaName strings and the Column attributes.
+	/// PortalTCOOneTimeChargeSummary has the same column set.
+	/// </summary>
+	public const string TableOrViewName="PortalTCORecurChargeSummary";
+	public const string FdBilledHistoryGUID="BilledHistoryGUID";
+	public const string FdItem="Item";
+	public const string FdItemCost="ItemCost";
+	public const string FdTotalQuantity="TotalQuantity";
+	public const string FdBillingAccountGUID="BillingAccountGUID";
+	public const string FdSubscriberGUID="SubscriberGUID";
+	public const string FdBillFromDate="Bill_From_Date";
+	public const string FdBillToDate="Bill_To_Date";
+}
+
+/// <summary>
+/// Each method returns the bare column name, or the view-prefixed one with includeTableName true.
+/// For example, FnTotalQuantity(true) gives "PortalTCORecurChargeSummary.TotalQuantity".
+/// </summary>
+public class SchemaName {
+	public string TableOrViewName(){
+		return "PortalTCORecurChargeSummary";
+	}
+	public string FnBilledHistoryGUID(bool includeTableName=false)
+	{
+		string s = "BilledHistoryGUID";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+	public string FnItem(bool includeTableName=false)
+	{
+		string s = "Item";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+	public string FnItemCost(bool includeTableName=false)
+	{
+		string s = "ItemCost";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+	public string FnTotalQuantity(bool includeTableName=false)
+	{
+		string s = "TotalQuantity";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+	public string FnBillingAccountGUID(bool includeTableName=false)
+	{
+		string s = "BillingAccountGUID";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+	public string FnSubscriberGUID(bool includeTableName=false)
+	{
+		string s = "SubscriberGUID";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+	public string FnBillFromDate(bool includeTableName=false)
+	{
+		string s = "Bill_From_Date";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+	public string FnBillToDate(bool includeTableName=false)
+	{
+		string s = "Bill_To_Date";
+		if(includeTableName)
+			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+		return s;
+	}
+}
+
+///<summary>
+///No description for table/view PortalTCORecurChargeSummary([PortalTCORecurChargeSummary])
+///</summary>
+[Serializable]
+[TableOrView("PortalTCORecurChargeSummary")]
+[TableName("PortalTCORecurChargeSummary")]
+[ExplicitColumns]
+public class DTOBasic: IDTOBase {
+	/// <summary>
+	/// Nothing here marks BilledHistoryGUID as a key, and the class does not implement GUIDField.
+	/// </summary>
+	[Column("BilledHistoryGUID")]
+	[ColumnAttribute("BilledHistoryGUID")]
+	public Guid BilledHistoryGUID {get;set;}
+	[Column("Item")]
+	[ColumnAttribute("Item")]
+	public string Item {get;set;}
+	[Column("ItemCost")]
+	[ColumnAttribute("ItemCost")]
+	public decimal ItemCost {get;set;}
+	/// <summary>
+	/// TotalQuantity is decimal? while ItemCost is decimal. Under C# lifted operators, 12.50m * a
+	/// null quantity gives null, not 0, so products and sums must handle it.
+	/// </summary>
+	[Column("TotalQuantity")]
+	[ColumnAttribute("TotalQuantity")]
+	public decimal? TotalQuantity {get;set;}
+	[Column("BillingAccountGUID")]
+	[ColumnAttribute("BillingAccountGUID")]
+	public Guid BillingAccountGUID {get;set;}
+	[Column("SubscriberGUID")]
+	[ColumnAttribute("SubscriberGUID")]
+	public Guid SubscriberGUID {get;set;}
+	[Column("Bill_From_Date")]
+	[ColumnAttribute("Bill_From_Date")]
+	public DateTime BillFromDate {get;set;}
+	[Column("Bill_To_Date")]
+	[ColumnAttribute("Bill_To_Date")]
+	public DateTime BillToDate {get;set;}
+	/// <summary>
+	/// Shallow copy. With only Guid, string, decimal, decimal? and DateTime properties, edits to
+	/// the copy do not reach the original.
+	/// </summary>
+	public DTOBasic Copy()
+	{
+		return this.MemberwiseClone() as DTOBasic;
+	}
+}
+
+/// <summary>
+/// Behaviour comes from CommonQuery, bound to this view's DTOBasic.
+/// </summary>
+public class Query:CommonQuery<DTOBasic> {
+}
+}

@@ -1,0 +1,28 @@
+namespace Unique.DTO.View.PrimaryDirectoryLineNumber {
+    using Unique.CoreBase.DTO;
+    using Unique.Utilities.DTO.Reflection;
+    using HR.Core;
+    using Unique.Lib.NPoco;
+
+    /// <summary>
+    /// 資料表結構
+    /// </summary>
+    public class SchemaDef {
+        /// <summary>
+        /// 資料表或檢視表名稱
+        /// </summary>
+        public const string TableOrViewName = "PrimaryDirectoryLineNumber";
+
+            /// <summary>
+        /// GUID
+        /// </summary>
+        public const string FdGUID = "GUID";
+
+            /// <summary>
+        /// Directory Number
+        /// </summary>
+        public const string FdDirectoryNumber = "Directory_Number";
+
+
+    }
+}

@@ -1,0 +1,60 @@
+using System;
+using System.ComponentModel.DataAnnotations;
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO;
+using Unique.DTO.Interfaces;
+using Unique.Utilities.DTO.Compare;
+using Unique.Utilities.DTO.Comparison;
+using Unique.Utilities.DTO.NPoco;
+using Unique.CoreBase.Root.DAOCore.DAOController;
+
+namespace Unique.DTO.View.PrimaryNumberOnSet
+{
+	/// <summary>
+	/// Maps rows of the PrimaryNumberOnSet view. Only properties with a Column attribute are
+	/// mapped, and the names come from SchemaDef.
+	/// </summary>
+	[Serializable]
+	[Unique.Utilities.DTO.Reflection.TableOrView("PrimaryNumberOnSet")]
+	[TableName("PrimaryNumberOnSet")]
+	[ExplicitColumns]
+	public class DTOBasic : IDTOBase, GUIDField
+	{
+		[Column(SchemaDef.FdGUID)]
+		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+		public Guid GUID { get; set; }
+
+		[Column(SchemaDef.FdDirectoryNumber)]
+		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDirectoryNumber)]
+		public string DirectoryNumber { get; set; }
+
+		/// <summary>
+		/// byte limits ButtonNumber to 0 through 255.
+		/// </summary>
+		[Column(SchemaDef.FdButtonNumber)]
+		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdButtonNumber)]
+		public byte ButtonNumber { get; set; }
+
+		[Column(SchemaDef.FdPortName)]
+		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPortName)]
+		public string PortName { get; set; }
+
+		/// <summary>
+		/// Nullable here, unlike the non-nullable SwitchGuid in PrimaryNumberOnSetCisco.
+		/// </summary>
+		[Column(SchemaDef.FdSwitchGuid)]
+		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGuid)]
+		public Guid? SwitchGuid { get; set; }
+
+		/// <summary>
+		/// Shallow copy. All properties are values or strings.
+		/// </summary>
+		public DTOBasic Copy()
+		{
+			return (DTOBasic)this.MemberwiseClone();
+		}
+
+	}
+}

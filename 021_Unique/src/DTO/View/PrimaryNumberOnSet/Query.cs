@@ -1,0 +1,11 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.View.PrimaryNumberOnSet
+{
+    /// <summary>
+    /// Binds CommonQuery to this view's DTOBasic row type.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+    }
+}

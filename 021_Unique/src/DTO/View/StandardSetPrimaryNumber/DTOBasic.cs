@@ -1,0 +1,186 @@
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+using System;
+
+
+namespace Unique.DTO.View.StandardSetPrimaryNumber
+{
+    /// <summary>
+    /// Row of the StandardSetPrimaryNumber view: one voice set with its primary directory number,
+    /// switch, set type and location. Each view name and column name is given twice, once for the
+    /// reflection utilities (TableOrView, ColumnAttribute) and once for NPoco (TableName, Column).
+    /// Under ExplicitColumns, NPoco maps only properties that carry Column. A new property
+    /// therefore needs both column attributes with the same name, or one side will not see it.
+    /// [Serializable] needs every field type to be serializable, and the current string, Guid and
+    /// nullable value types all are.
+    /// </summary>
+    [Serializable]
+    [TableOrView("StandardSetPrimaryNumber")] //Reflection
+    [TableName("StandardSetPrimaryNumber")] //NPoco
+    [ExplicitColumns] //NPoco
+    public class DTOBasic : IDTOBase, GUIDField
+    {
+        /// <summary>
+        /// A unique 128-bit number that the application uses to identify each record in the database..  Default Value: newid().
+        /// </summary>
+        [Column("GUID")]
+        [ColumnAttribute("GUID")]
+        public Guid GUID { get; set; }
+
+        /// <summary>
+        /// The name of the voice set.
+        /// </summary>
+        [Column("Set_Device_Identifier")]
+        [ColumnAttribute("Set_Device_Identifier")]
+        public string SetDeviceIdentifier { get; set; }
+
+        /// <summary>
+        /// A unique name that defines the set type within the system.
+        /// </summary>
+        [Column("Set_Type_Name")]
+        [ColumnAttribute("Set_Type_Name")]
+        public string SetTypeName { get; set; }
+
+        /// <summary>
+        /// A unique name that defines a switch within the system.
+        /// </summary>
+        [Column("Switch_Name")]
+        [ColumnAttribute("Switch_Name")]
+        public string SwitchName { get; set; }
+
+        /// <summary>
+        /// A unique 32-digit number that identifies a standard directory record within the system..
+        /// </summary>
+        [Column("Standard_Directory_Number")]
+        [ColumnAttribute("Standard_Directory_Number")]
+        public string StandardDirectoryNumber { get; set; }
+
+        /// <summary>
+        /// The unassigned, available directory numbers listed for the number plan or number plan listing
+        /// </summary>
+        [Column("Directory_Number")]
+        [ColumnAttribute("Directory_Number")]
+        public string DirectoryNumber { get; set; }
+
+        /// <summary>
+        /// Specifies the button associated with this 
+        /// directory number on the user interface
+        /// </summary>
+        [Column("Button_Number")]
+        [ColumnAttribute("Button_Number")]
+        public short? ButtonNumber { get; set; }
+
+        /// <summary>
+        /// The organization site value to use to display the directory number. For example, A ring down line may have an organization site value equal to the location of the security guard’s office.Example: Main Campus, South Drive. 
+        /// </summary>
+        [Column("Site")]
+        [ColumnAttribute("Site")]
+        public string Site { get; set; }
+
+        /// <summary>
+        /// The organization building value to use to display the directory number. For example, a ring down line may have an organization building value equal to the building containing the security guard’s office.
+        /// </summary>
+        [Column("Building_Name")]
+        [ColumnAttribute("Building_Name")]
+        public string BuildingName { get; set; }
+
+        /// <summary>
+        /// The computer network device building to use to display the directory number.  For example, a ring down line may have a computer network device building equal to the building containing the security guard’s office.  Example: Floor 2.
+        /// </summary>
+        [Column("Floor")]
+        [ColumnAttribute("Floor")]
+        public string Floor { get; set; }
+
+        /// <summary>
+        /// The computer network device working area value to use to display the directory number. For example, a ring down line may have a computer network device working area value equal to the location of the security guard’s office.
+        /// </summary>
+        [Column("Room")]
+        [ColumnAttribute("Room")]
+        public string Room { get; set; }
+
+        /// <summary>
+        /// The physical jack name at the location of this voiceset.  For example 0125-00-00020.
+        /// </summary>
+        [Column("Jack")]
+        [ColumnAttribute("Jack")]
+        public string Jack { get; set; }
+
+        /// <summary>
+        /// The computer network device name.
+        /// </summary>
+        [Column("Network_Device_Identifier")]
+        [ColumnAttribute("Network_Device_Identifier")]
+        public string NetworkDeviceIdentifier { get; set; }
+
+        /// <summary>
+        /// The computer network device name.
+        /// </summary>
+        [Column("Network_Device_Name")]
+        [ColumnAttribute("Network_Device_Name")]
+        public string NetworkDeviceName { get; set; }
+
+        /// <summary>
+        /// The computer network device port number value to use to display the directory number. For example, a ring down line may have a computer network device port number value equal to the port number for a speed dial on the security guard’s phone.
+        /// </summary>
+        [Column("Device_Port_Number")]
+        [ColumnAttribute("Device_Port_Number")]
+        public int? DevicePortNumber { get; set; }
+
+        /// <summary>
+        /// The FK to the Organization value for site 
+        /// </summary>
+        [Column("SiteGUID")]
+        [ColumnAttribute("SiteGUID")]
+        public Guid? SiteGUID { get; set; }
+
+        /// <summary>
+        /// The FK to the Organization value for Building
+        /// </summary>
+        [Column("BuildingGUID")]
+        [ColumnAttribute("BuildingGUID")]
+        public Guid? BuildingGUID { get; set; }
+
+        /// <summary>
+        /// The FK to the Switch ID telephone system switch on which the voice set and this button resides.  Default Value: 00000000-0000-0000-0000-000000000000.
+        /// </summary>
+        [Column("SwitchGUID")]
+        [ColumnAttribute("SwitchGUID")]
+        public Guid SwitchGUID { get; set; }
+
+        /// <summary>
+        /// The FK to the Set ID manufacturer’s name and model number of the set.  
+        /// </summary>
+        [Column("SetTypeGUID")]
+        [ColumnAttribute("SetTypeGUID")]
+        public Guid SetTypeGUID { get; set; }
+
+        /// <summary>
+        /// The FK to the Standard Set Template ID template that has been assigned to a directory number.  A standard set profile describes a directory number. A standard set profile is a preconfigured set behavior that can be applied to a directory number.
+        /// </summary>
+        [Column("StandardSetTemplateGUID")]
+        [ColumnAttribute("StandardSetTemplateGUID")]
+        public Guid? StandardSetTemplateGUID { get; set; }
+
+        /// <summary>
+        /// Returns a separate instance that the caller can edit without changing this one.
+        /// </summary>
+        public DTOBasic Copy()
+        {
+            // MemberwiseClone copies only the top level. That is enough here because every
+            // property is a string, which is immutable, or a value type, so the two instances
+            // share no mutable state. A property of a mutable reference type added later would be
+            // shared by the original and the copy.
+            return (DTOBasic)this.MemberwiseClone();
+        }
+    }
+
+    /// <summary>
+    /// Query type tied to this DTO. It declares no members, so all of its behaviour comes from
+    /// CommonQuery.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+    }
+}

@@ -1,0 +1,90 @@
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+using System;
+
+namespace Unique.DTO.View.SwitchListBySite
+{
+  /// <summary>
+  /// Maps one SwitchListBySite view row. Only properties with the NPoco Column attribute are
+  /// mapped, and both column attributes on a property must name the same column.
+  /// </summary>
+  [Serializable]
+  [TableOrView("SwitchListBySite")]
+  [TableName("SwitchListBySite")]
+  [ExplicitColumns]
+  public class DTOBasic : IDTOBase, GUIDField
+  {
+    /// <summary>
+    /// Nullable, unlike GUID and SoftwareLoadGUID, so a NULL site reads as null.
+    /// </summary>
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    public System.Nullable<System.Guid> SiteGUID { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    public System.Guid GUID { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Switch_Name")]
+    [Unique.Lib.NPoco.Column("Switch_Name")]
+    public string SwitchName { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Cache_Behavior_for_API")]
+    [Unique.Lib.NPoco.Column("Cache_Behavior_for_API")]
+    public System.Nullable<byte> CacheBehaviorforAPI { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Software_Load")]
+    [Unique.Lib.NPoco.Column("Software_Load")]
+    public string SoftwareLoad { get; set; }
+
+    /// <summary>
+    /// Byte here and in SwitchList, but a string in SwitchListBySiteName. A value from that view
+    /// cannot be assigned here directly.
+    /// </summary>
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Manufacturer")]
+    [Unique.Lib.NPoco.Column("Manufacturer")]
+    public byte Manufacturer { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Switch_Type")]
+    [Unique.Lib.NPoco.Column("Switch_Type")]
+    public byte SwitchType { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Use_Routing")]
+    [Unique.Lib.NPoco.Column("Use_Routing")]
+    public bool UseRouting { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("SoftwareLoadGUID")]
+    [Unique.Lib.NPoco.Column("SoftwareLoadGUID")]
+    public System.Guid SoftwareLoadGUID { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("DSN_Trunk_Route")]
+    [Unique.Lib.NPoco.Column("DSN_Trunk_Route")]
+    public string DSNTrunkRoute { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Commercial_Trunk_Route")]
+    [Unique.Lib.NPoco.Column("Commercial_Trunk_Route")]
+    public string CommercialTrunkRoute { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Message_Trunk_Route")]
+    [Unique.Lib.NPoco.Column("Message_Trunk_Route")]
+    public string MessageTrunkRoute { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Install_Date")]
+    [Unique.Lib.NPoco.Column("Install_Date")]
+    public System.Nullable<System.DateTime> InstallDate { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("API_Query_Result_Limit")]
+    [Unique.Lib.NPoco.Column("API_Query_Result_Limit")]
+    public System.Nullable<int> APIQueryResultLimit { get; set; }
+
+
+    /// <summary>
+    /// Shallow clone. With only value types and strings, the copy shares no mutable state.
+    /// </summary>
+    public DTOBasic Copy()
+    {
+      return (DTOBasic)MemberwiseClone();
+    }
+  }
+}

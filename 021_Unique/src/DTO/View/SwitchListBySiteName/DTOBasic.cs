@@ -1,0 +1,96 @@
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+using System;
+
+namespace Unique.DTO.View.SwitchListBySiteName
+{
+  /// <summary>
+  /// Maps one SwitchListBySiteName view row. ExplicitColumns limits NPoco to properties carrying
+  /// its Column attribute. Each property also carries the reflection ColumnAttribute, and both
+  /// attributes must name the same column.
+  /// </summary>
+  [Serializable]
+  [TableOrView("SwitchListBySiteName")]
+  [TableName("SwitchListBySiteName")]
+  [ExplicitColumns]
+  public class DTOBasic : IDTOBase, GUIDField
+  {
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    public System.Nullable<System.Guid> SiteGUID { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Site")]
+    [Unique.Lib.NPoco.Column("Site")]
+    public string Site { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    public System.Guid GUID { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Switch_Name")]
+    [Unique.Lib.NPoco.Column("Switch_Name")]
+    public string SwitchName { get; set; }
+
+    /// <summary>
+    /// Nullable, like Install_Date and API_Query_Result_Limit, so a NULL column reads as null
+    /// rather than zero.
+    /// </summary>
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Cache_Behavior_for_API")]
+    [Unique.Lib.NPoco.Column("Cache_Behavior_for_API")]
+    public System.Nullable<byte> CacheBehaviorforAPI { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Software_Load")]
+    [Unique.Lib.NPoco.Column("Software_Load")]
+    public string SoftwareLoad { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Use_Routing")]
+    [Unique.Lib.NPoco.Column("Use_Routing")]
+    public bool UseRouting { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("SoftwareLoadGUID")]
+    [Unique.Lib.NPoco.Column("SoftwareLoadGUID")]
+    public System.Guid SoftwareLoadGUID { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("DSN_Trunk_Route")]
+    [Unique.Lib.NPoco.Column("DSN_Trunk_Route")]
+    public string DSNTrunkRoute { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Commercial_Trunk_Route")]
+    [Unique.Lib.NPoco.Column("Commercial_Trunk_Route")]
+    public string CommercialTrunkRoute { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Message_Trunk_Route")]
+    [Unique.Lib.NPoco.Column("Message_Trunk_Route")]
+    public string MessageTrunkRoute { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Install_Date")]
+    [Unique.Lib.NPoco.Column("Install_Date")]
+    public System.Nullable<System.DateTime> InstallDate { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("API_Query_Result_Limit")]
+    [Unique.Lib.NPoco.Column("API_Query_Result_Limit")]
+    public System.Nullable<int> APIQueryResultLimit { get; set; }
+
+    /// <summary>
+    /// Manufacturer and Switch_Type are strings in this view but bytes in SwitchList and
+    /// SwitchListBySite, so values cannot be copied between these DTOs without conversion.
+    /// </summary>
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Manufacturer")]
+    [Unique.Lib.NPoco.Column("Manufacturer")]
+    public string Manufacturer { get; set; }
+
+    [Unique.Utilities.DTO.Reflection.ColumnAttribute("Switch_Type")]
+    [Unique.Lib.NPoco.Column("Switch_Type")]
+    public string SwitchType { get; set; }
+
+
+    /// <summary>
+    /// Shallow clone. All fields are value types or immutable strings, so the copy is independent.
+    /// </summary>
+    public DTOBasic Copy()
+    {
+      return (DTOBasic)MemberwiseClone();
+    }
+  }
+}

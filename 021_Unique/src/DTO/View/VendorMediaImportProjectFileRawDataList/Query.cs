@@ -1,0 +1,14 @@
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+
+namespace Unique.DTO.View.VendorMediaImportProjectFileRawDataList
+{
+
+    /// <summary>
+    /// Query type for this view. All behaviour comes from CommonQuery over DTOBasic.
+    /// </summary>
+    public class Query : CommonQuery<DTOBasic>
+    {
+
+    }
+
+}

@@ -1,0 +1,20 @@
+namespace Unique.Framework.BulkChange.Definition
+{
+    public enum BulkChangeTargetType
+    {
+        Site = 0,
+        Circuit = 1,
+        Building = 2,
+        Terminal = 3,
+    }
+
+    public enum OperationType
+    {
+        /// <summary>
+        /// Modify is 0, so an unset operation reads as Modify.
+        /// </summary>
+        Modify = 0,
+        Add = 1,
+        Delete = 2
+    }
+}

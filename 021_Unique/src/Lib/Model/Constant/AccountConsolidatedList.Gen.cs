@@ -1,0 +1,65 @@
+using Unique.Lib.Model.Meta;
+using System.Diagnostics.CodeAnalysis;
+namespace Unique.Lib.Model.Constant {
+    /// <summary>
+    /// Same columns in the same order as AccountByTCODirectAssoc, but it is a separate class, so a
+    /// column change in one must also be made in the other.
+    /// </summary>
+    public static class AccountConsolidatedList {
+        
+        public const string TableName = "AccountConsolidatedList";
+        
+        /// <summary>
+        /// GUID is first and Precedence last, as in every TCO account view.
+        /// </summary>
+        public static readonly string[] Fields = new string[] {
+                "GUID",
+                "Account_Number",
+                "Subscriber",
+                "SubscriberGUID",
+                "TCOGuid",
+                "Organization_Level",
+                "Organization_Name",
+                "Site",
+                "OrgGUID",
+                "SiteGUID",
+                "Account_Type",
+                "Mission_Funded",
+                "CategoryGUID",
+                "Precedence"
+        };
+        
+        #region Field Constants
+        public static class Field {
+            
+            public const string GUID = "GUID";
+            
+            public const string Account_Number = "Account_Number";
+            
+            public const string Subscriber = "Subscriber";
+            
+            public const string SubscriberGUID = "SubscriberGUID";
+            
+            public const string TCOGuid = "TCOGuid";
+            
+            public const string Organization_Level = "Organization_Level";
+            
+            public const string Organization_Name = "Organization_Name";
+            
+            public const string Site = "Site";
+            
+            public const string OrgGUID = "OrgGUID";
+            
+            public const string SiteGUID = "SiteGUID";
+            
+            public const string Account_Type = "Account_Type";
+            
+            public const string Mission_Funded = "Mission_Funded";
+            
+            public const string CategoryGUID = "CategoryGUID";
+            
+            public const string Precedence = "Precedence";
+        }
+        #endregion // Field Constants
+    }
+}

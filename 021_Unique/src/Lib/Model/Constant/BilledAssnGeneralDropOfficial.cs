@@ -1,0 +1,43 @@
+namespace Unique.Lib.Model.Constant
+{
+    public static class BilledAssnGeneralDropOfficial
+     {
+         public const string TableName = "BilledAssnGeneralDropOfficial";
+    
+         /// <summary>
+         /// Same twenty-one columns, in the same order, as BilledAssnGeneralDrop, including an
+         /// Official column. Each class lists the names itself, so a change to one is not carried
+         /// to the other.
+         /// </summary>
+         public static readonly string[] Fields = new string[]{"BillingAccountGUID", "SiteGUID", "OrganizationGUID", "SubscriberGUID", "Account_Number", "Subscriber_Name", "Organization", "Allow_Call_Charges", "Allow_One_Time_Charges", "Allow_Recurring_Charges", "Official", "Acct_Misc_01", "Acct_Misc_02", "Acct_Misc_03", "Acct_Misc_04", "Acct_Misc_05", "Acct_Misc_06", "Acct_Misc_07", "Acct_Misc_08", "Acct_Misc_09", "Acct_Misc_10"};
+         public static class Field
+         {
+             public const string BillingAccountGUID = "BillingAccountGUID";
+             public const string SiteGUID = "SiteGUID";
+             public const string OrganizationGUID = "OrganizationGUID";
+             public const string SubscriberGUID = "SubscriberGUID";
+             public const string Account_Number = "Account_Number";
+             public const string Subscriber_Name = "Subscriber_Name";
+             public const string Organization = "Organization";
+             public const string Allow_Call_Charges = "Allow_Call_Charges";
+             public const string Allow_One_Time_Charges = "Allow_One_Time_Charges";
+             public const string Allow_Recurring_Charges = "Allow_Recurring_Charges";
+             /// <summary>
+             /// In both drop classes, Official is at index 10 and Acct_Misc_01 at 11, with
+             /// Acct_Misc_10 last at 20.
+             /// </summary>
+             public const string Official = "Official";
+             public const string Acct_Misc_01 = "Acct_Misc_01";
+             public const string Acct_Misc_02 = "Acct_Misc_02";
+             public const string Acct_Misc_03 = "Acct_Misc_03";
+             public const string Acct_Misc_04 = "Acct_Misc_04";
+             public const string Acct_Misc_05 = "Acct_Misc_05";
+             public const string Acct_Misc_06 = "Acct_Misc_06";
+             public const string Acct_Misc_07 = "Acct_Misc_07";
+             public const string Acct_Misc_08 = "Acct_Misc_08";
+             public const string Acct_Misc_09 = "Acct_Misc_09";
+             public const string Acct_Misc_10 = "Acct_Misc_10";
+ 
+         }
+    }
+}

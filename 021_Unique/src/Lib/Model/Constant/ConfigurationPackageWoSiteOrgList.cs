@@ -1,0 +1,36 @@
+namespace Unique.Lib.Model.Constant
+{
+	/// <summary>
+	/// Same columns as ConfigurationPackageList minus the four site and organization ones: the
+	/// category name first, then the 15 ConfigurationPackage columns in order, 16 in all.
+	/// </summary>
+	public static class ConfigurationPackageWoSiteOrgList
+	{
+		public const string TableName = "ConfigurationPackageWoSiteOrgList";
+
+		public static readonly string[] Fields = new string[] { "Configuration_Package_Category", "GUID", "Package_Name", "Package_Type", "Package_Action", "PackageCategoryGUID", "WorkFlowGUID", "Is_Private", "Limit_By_Site", "Limit_By_Organization", "Limit_By_Subscriber_Type", "Requires_Resource_Approval", "Require_File_Attachment", "File_Attachment_Note", "Description", "SortOrder" };
+
+		public static class Field
+		{
+			public const string Configuration_Package_Category = "Configuration_Package_Category";
+			/// <summary>
+			/// GUID is at index 1 of Fields, after Configuration_Package_Category.
+			/// </summary>
+			public const string GUID = "GUID";
+			public const string Package_Name = "Package_Name";
+			public const string Package_Type = "Package_Type";
+			public const string Package_Action = "Package_Action";
+			public const string PackageCategoryGUID = "PackageCategoryGUID";
+			public const string WorkFlowGUID = "WorkFlowGUID";
+			public const string Is_Private = "Is_Private";
+			public const string Limit_By_Site = "Limit_By_Site";
+			public const string Limit_By_Organization = "Limit_By_Organization";
+			public const string Limit_By_Subscriber_Type = "Limit_By_Subscriber_Type";
+			public const string Requires_Resource_Approval = "Requires_Resource_Approval";
+			public const string Require_File_Attachment = "Require_File_Attachment";
+			public const string File_Attachment_Note = "File_Attachment_Note";
+			public const string Description = "Description";
+			public const string SortOrder = "SortOrder";
+		}
+	}
+}

@@ -1,0 +1,175 @@
+namespace Unique.Lib.Model.Constant
+{
+    /// <summary>
+    /// Base listing set of 66 columns. PhoneBookListingNotInSection and PhoneBookListingView start
+    /// with these same 66 names in the same order. PhoneBookListingCompact is a reordered subset
+    /// with some extra columns.
+    /// </summary>
+    public static class PhoneBookListing
+    {
+        public const string TableName = "PhoneBookListing";
+        /// <summary>
+        /// 66 entries, in the same order as Field. Positions 0 to 65 line up with the first 66
+        /// entries of the NotInSection and View sets.
+        /// </summary>
+        public static readonly string[]Fields = new string[]
+        {
+            "GUID",
+            "SiteGUID",
+            "PhoneBookSectionGUID",
+            "OrganizationGUID",
+            "Telephone_Number",
+            "Job_Title",
+            "Personnel",
+            "Office_Symbol",
+            "BuildingGUID",
+            "Room",
+            "Sort_Order",
+            "Keyword",
+            "Publish_Listing",
+            "Print_Building_Number",
+            "Print_Organization_Code",
+            "Font_Bold",
+            "Font_Underline",
+            "Font_Italic",
+            "Indent_Level",
+            "Blank_Lines_Above",
+            "Trailing_Digit_Count",
+            "Civilian_Telephone_Number",
+            "Contact_Phone_Number",
+            "DirectoryLineGUID",
+            "VersionStamp",
+            "StandardDirectoryGUID",
+            "MultipleListingGUID",
+            "SubscriberGUID",
+            "Phone_Book_Miscellaneous_1",
+            "Phone_Book_Miscellaneous_2",
+            "Phone_Book_Miscellaneous_3",
+            "Phone_Book_Miscellaneous_4",
+            "Phone_Book_Miscellaneous_5",
+            "Phone_Book_Memo",
+            "Directory_Misc_1",
+            "Directory_Misc_2",
+            "Directory_Misc_3",
+            "Directory_Misc_4",
+            "Directory_Misc_5",
+            "Directory_Misc_6",
+            "Directory_Misc_7",
+            "Directory_Misc_8",
+            "Directory_Misc_9",
+            "Directory_Misc_10",
+            "Set_Misc_1",
+            "Set_Misc_2",
+            "Set_Misc_3",
+            "Set_Misc_4",
+            "Set_Misc_5",
+            "Set_Misc_6",
+            "Set_Misc_7",
+            "Set_Misc_8",
+            "Set_Misc_9",
+            "Set_Misc_10",
+            "Set_Misc_11",
+            "Set_Misc_12",
+            "Set_Misc_13",
+            "Set_Misc_14",
+            "Set_Misc_15",
+            "Set_Misc_16",
+            "Set_Misc_17",
+            "Set_Misc_18",
+            "Set_Misc_19",
+            "Set_Misc_20",
+            "AS5300PhoneGUID",
+            "CiscoButtonGUID",
+        } ;
+
+        public static class Field
+        {
+            public const string GUID = "GUID";
+            public const string SiteGUID = "SiteGUID";
+            public const string PhoneBookSectionGUID = "PhoneBookSectionGUID";
+            public const string OrganizationGUID = "OrganizationGUID";
+            public const string Telephone_Number = "Telephone_Number";
+            public const string Job_Title = "Job_Title";
+            public const string Personnel = "Personnel";
+            public const string Office_Symbol = "Office_Symbol";
+            public const string BuildingGUID = "BuildingGUID";
+            public const string Room = "Room";
+            /// <summary>
+            /// The only sort column in this set. Compact has Section_Sort_Order and
+            /// Listing_Sort_Order in its place, and PackageOrderSelectionList spells it SortOrder.
+            /// </summary>
+            public const string Sort_Order = "Sort_Order";
+            public const string Keyword = "Keyword";
+            public const string Publish_Listing = "Publish_Listing";
+            /// <summary>
+            /// The columns from Print_Building_Number through Trailing_Digit_Count appear here, in
+            /// NotInSection and in View, but not in Compact.
+            /// </summary>
+            public const string Print_Building_Number = "Print_Building_Number";
+            public const string Print_Organization_Code = "Print_Organization_Code";
+            public const string Font_Bold = "Font_Bold";
+            public const string Font_Underline = "Font_Underline";
+            public const string Font_Italic = "Font_Italic";
+            public const string Indent_Level = "Indent_Level";
+            public const string Blank_Lines_Above = "Blank_Lines_Above";
+            public const string Trailing_Digit_Count = "Trailing_Digit_Count";
+            public const string Civilian_Telephone_Number = "Civilian_Telephone_Number";
+            public const string Contact_Phone_Number = "Contact_Phone_Number";
+            /// <summary>
+            /// DirectoryLineGUID, VersionStamp, StandardDirectoryGUID and MultipleListingGUID are
+            /// also missing from Compact.
+            /// </summary>
+            public const string DirectoryLineGUID = "DirectoryLineGUID";
+            public const string VersionStamp = "VersionStamp";
+            public const string StandardDirectoryGUID = "StandardDirectoryGUID";
+            public const string MultipleListingGUID = "MultipleListingGUID";
+            public const string SubscriberGUID = "SubscriberGUID";
+            /// <summary>
+            /// Five Phone_Book_Miscellaneous, ten Directory_Misc and twenty Set_Misc columns
+            /// follow, numbered from 1. Every listing set carries all 35.
+            /// </summary>
+            public const string Phone_Book_Miscellaneous_1 = "Phone_Book_Miscellaneous_1";
+            public const string Phone_Book_Miscellaneous_2 = "Phone_Book_Miscellaneous_2";
+            public const string Phone_Book_Miscellaneous_3 = "Phone_Book_Miscellaneous_3";
+            public const string Phone_Book_Miscellaneous_4 = "Phone_Book_Miscellaneous_4";
+            public const string Phone_Book_Miscellaneous_5 = "Phone_Book_Miscellaneous_5";
+            public const string Phone_Book_Memo = "Phone_Book_Memo";
+            public const string Directory_Misc_1 = "Directory_Misc_1";
+            public const string Directory_Misc_2 = "Directory_Misc_2";
+            public const string Directory_Misc_3 = "Directory_Misc_3";
+            public const string Directory_Misc_4 = "Directory_Misc_4";
+            public const string Directory_Misc_5 = "Directory_Misc_5";
+            public const string Directory_Misc_6 = "Directory_Misc_6";
+            public const string Directory_Misc_7 = "Directory_Misc_7";
+            public const string Directory_Misc_8 = "Directory_Misc_8";
+            public const string Directory_Misc_9 = "Directory_Misc_9";
+            public const string Directory_Misc_10 = "Directory_Misc_10";
+            public const string Set_Misc_1 = "Set_Misc_1";
+            public const string Set_Misc_2 = "Set_Misc_2";
+            public const string Set_Misc_3 = "Set_Misc_3";
+            public const string Set_Misc_4 = "Set_Misc_4";
+            public const string Set_Misc_5 = "Set_Misc_5";
+            public const string Set_Misc_6 = "Set_Misc_6";
+            public const string Set_Misc_7 = "Set_Misc_7";
+            public const string Set_Misc_8 = "Set_Misc_8";
+            public const string Set_Misc_9 = "Set_Misc_9";
+            public const string Set_Misc_10 = "Set_Misc_10";
+            public const string Set_Misc_11 = "Set_Misc_11";
+            public const string Set_Misc_12 = "Set_Misc_12";
+            public const string Set_Misc_13 = "Set_Misc_13";
+            public const string Set_Misc_14 = "Set_Misc_14";
+            public const string Set_Misc_15 = "Set_Misc_15";
+            public const string Set_Misc_16 = "Set_Misc_16";
+            public const string Set_Misc_17 = "Set_Misc_17";
+            public const string Set_Misc_18 = "Set_Misc_18";
+            public const string Set_Misc_19 = "Set_Misc_19";
+            public const string Set_Misc_20 = "Set_Misc_20";
+            /// <summary>
+            /// AS5300PhoneGUID and CiscoButtonGUID end the base set. The wider sets add their
+            /// columns after these two, and Compact has neither.
+            /// </summary>
+            public const string AS5300PhoneGUID = "AS5300PhoneGUID";
+            public const string CiscoButtonGUID = "CiscoButtonGUID";
+        }
+    }
+}

@@ -1,0 +1,45 @@
+using System;
+
+namespace Unique.Lib.Model.Constant
+{
+    /// <summary>
+    /// Contants for the SwitchCommonSetting table.
+    /// </summary>
+    public static class SwitchCommonSetting
+    {
+      /// <summary>
+      /// The name of the SwitchCommonSetting table. In general this should not be neccesary when using LinqToSQL.
+      /// </summary>
+      public const String TableName = "SwitchCommonSetting";
+
+      /// <summary>
+      /// An array of field names for the SwitchCommonSetting table.
+      /// </summary>
+      public static readonly String[] Fields = new String[] {    
+            Field.SettingGUID,
+            Field.Setting_Type,
+            Field.Initial_Value,
+         };
+
+      /// <summary>
+      /// Contains all the field names for the SwitchCommonSetting table.
+      /// </summary>
+      public static class Field
+      {
+         /// <summary>
+         /// The SettingGUID field of the SwitchCommonSetting table.
+         /// </summary>
+         public const String SettingGUID = "SettingGUID";
+
+         /// <summary>
+         /// The Setting_Type field of the SwitchCommonSetting table.
+         /// </summary>
+         public const String Setting_Type = "Setting_Type";
+
+         /// <summary>
+         /// The Initial_Value field of the SwitchCommonSetting table.
+         /// </summary>
+         public const String Initial_Value = "Initial_Value";
+      }
+   }
+}

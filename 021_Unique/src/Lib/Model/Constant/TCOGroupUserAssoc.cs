@@ -1,0 +1,28 @@
+namespace Unique.Lib.Model.Constant
+{
+    // <summary>Constants for the TCOGroupUserAssoc database table.</summary>
+    public static class TCOGroupUserAssoc
+    {
+        /// <summary>Database table name</summary>
+        public const string TableName = "TCOGroupUserAssoc";
+
+        /// <summary>Collection of field names</summary>
+        public readonly static string[] Fields = new string[]
+        {
+            "GUID",
+            "TCOGUID",
+            "UserGUID"
+        };
+
+        /// <summary>Constants for the fields on the database table.</summary>
+        public static class Field
+        {
+            /// <summary>Smart key.</summary>
+            public const string GUID = "GUID";
+            /// <summary>Smart key.</summary>
+            public const string TCOGUID = "TCOGUID";
+            /// <summary>Smart key.</summary>
+            public const string UserGUID = "UserGUID";
+        }
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// AS5300Phone's cache collection uses the Display type, not this subclass.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AS5300APICache : Unique.Lib.Model.Display.AS5300APICache
+    {
+    }
+}

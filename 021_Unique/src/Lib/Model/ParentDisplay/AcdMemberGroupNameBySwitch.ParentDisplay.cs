@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Declares nothing of its own; every mapped column comes from the Display base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AcdMemberGroupNameBySwitch : Unique.Lib.Model.Display.AcdMemberGroupNameBySwitch
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Empty subclass that maps the same columns as the Display base class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ActionCustomization : Unique.Lib.Model.Display.ActionCustomization
+    {
+    }
+}

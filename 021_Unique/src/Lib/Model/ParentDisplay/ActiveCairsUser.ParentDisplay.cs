@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No extra members; columns and mapping are inherited unchanged from Display.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ActiveCairsUser : Unique.Lib.Model.Display.ActiveCairsUser
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds nothing over the Display class; only inherited Column members map.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ActiveSwitchFeature : Unique.Lib.Model.Display.ActiveSwitchFeature
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No child collections here; this type maps just the base columns.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AddressType : Unique.Lib.Model.Display.AddressType
+    {
+    }
+}

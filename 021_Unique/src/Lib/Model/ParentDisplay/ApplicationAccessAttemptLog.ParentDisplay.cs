@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Carries no child records; every mapped field is declared in the base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ApplicationAccessAttemptLog : Unique.Lib.Model.Display.ApplicationAccessAttemptLog
+    {
+    }
+}

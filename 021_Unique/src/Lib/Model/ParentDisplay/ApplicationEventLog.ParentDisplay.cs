@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No child sets are declared, so this maps only what Display maps.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ApplicationEventLog : Unique.Lib.Model.Display.ApplicationEventLog
+    {
+    }
+}

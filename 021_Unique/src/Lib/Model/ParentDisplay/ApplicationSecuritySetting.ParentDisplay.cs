@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Inherits all columns from Display and adds no related collections.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ApplicationSecuritySetting : Unique.Lib.Model.Display.ApplicationSecuritySetting
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No children are attached; the Display base supplies every column.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ArchiveHistory : Unique.Lib.Model.Display.ArchiveHistory
+    {
+    }
+}

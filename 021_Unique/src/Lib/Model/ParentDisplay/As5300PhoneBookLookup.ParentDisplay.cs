@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No child collections; every mapped column comes from the Display base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class As5300PhoneBookLookup : Unique.Lib.Model.Display.As5300PhoneBookLookup
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members over Display; mapping is inherited unchanged.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AssignedInvReport : Unique.Lib.Model.Display.AssignedInvReport
+    {
+    }
+}

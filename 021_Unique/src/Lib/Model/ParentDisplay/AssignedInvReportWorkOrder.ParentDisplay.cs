@@ -1,0 +1,14 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No child records are attached; the base supplies every mapped field.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AssignedInvReportWorkOrder : Unique.Lib.Model.Display.AssignedInvReportWorkOrder
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no collections; maps just what the Display base maps.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AssignmentList : Unique.Lib.Model.Display.AssignmentList
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Empty subclass with mapping inherited entirely from the Display base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AssignmentListByType : Unique.Lib.Model.Display.AssignmentListByType
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds nothing; every mapped column is inherited from the Display base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AuthorizationCodeDeleted : Unique.Lib.Model.Display.AuthorizationCodeDeleted
+    {
+    }
+}

@@ -1,0 +1,14 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No related records are attached; mapping is inherited unchanged.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AutoNumberSchema : Unique.Lib.Model.Display.AutoNumberSchema
+    {
+    }
+}

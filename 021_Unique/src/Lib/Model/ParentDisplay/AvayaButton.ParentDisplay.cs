@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// AvayaPhone's button collection is typed to the Display class, not this one.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class AvayaButton : Unique.Lib.Model.Display.AvayaButton
+    {
+    }
+}

@@ -1,0 +1,14 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// BilledAssignment's account collection holds the Display type, not this one.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BilledAssignmentAccount : Unique.Lib.Model.Display.BilledAssignmentAccount
+    {
+    }
+}

@@ -1,0 +1,14 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Declares no members, so it maps the same columns as Display.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BilledAssignmentAccountsBackup : Unique.Lib.Model.Display.BilledAssignmentAccountsBackup
+    {
+    }
+}

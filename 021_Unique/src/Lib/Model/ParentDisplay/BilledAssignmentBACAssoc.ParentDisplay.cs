@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// The BAC association collection on BilledAssignment uses the Display type instead.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BilledAssignmentBACAssoc : Unique.Lib.Model.Display.BilledAssignmentBACAssoc
+    {
+    }
+}

@@ -1,0 +1,14 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// BilledAssignment lists the Display type for these rows, not this subclass.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BilledAssignmentBulkImportProjectAssoc : Unique.Lib.Model.Display.BilledAssignmentBulkImportProjectAssoc
+    {
+    }
+}

@@ -1,0 +1,16 @@
+using System.Web;
+
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No related records are attached; the base supplies every mapped field.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BilledAssignmentCallChargeDetail : Unique.Lib.Model.Display.BilledAssignmentCallChargeDetail
+    {
+    }
+}

@@ -1,0 +1,14 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.NPoco.Expressions;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members; mapping comes entirely from the Display base class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BilledAssignmentCallsByExtension : Unique.Lib.Model.Display.BilledAssignmentCallsByExtension
+    {
+    }
+}

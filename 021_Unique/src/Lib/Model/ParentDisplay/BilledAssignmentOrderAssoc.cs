@@ -1,0 +1,16 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Poco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members; all columns and mapping come from the Display class of the same name.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BilledAssignmentOrderAssoc : Unique.Lib.Model.Display.BilledAssignmentOrderAssoc
+    {
+
+    }
+
+}

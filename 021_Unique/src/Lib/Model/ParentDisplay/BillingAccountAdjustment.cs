@@ -1,0 +1,14 @@
+//BillingAccountAdjustment_Partial
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// The account's link property uses the Display base type, not this class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BillingAccountAdjustment : Unique.Lib.Model.Display.BillingAccountAdjustment
+    {
+    }
+}

@@ -1,0 +1,14 @@
+//BillingAccountOrgAssoc_Partial
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// The account's link property uses the Display base type, not this class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BillingAccountOrgAssoc : Unique.Lib.Model.Display.BillingAccountOrgAssoc
+    {
+    }
+}

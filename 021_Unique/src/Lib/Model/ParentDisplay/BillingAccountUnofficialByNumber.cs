@@ -1,0 +1,14 @@
+//BillingAccountUnofficialByNumber_Partial
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Declares no link properties; its mapped columns are exactly those of the Display base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BillingAccountUnofficialByNumber : Unique.Lib.Model.Display.BillingAccountUnofficialByNumber
+    {
+    }
+}

@@ -1,0 +1,14 @@
+//BillingCertifiedPeriodList_Partial
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Declares no link properties; its mapped columns are exactly those of the Display base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BillingCertifiedPeriodList : Unique.Lib.Model.Display.BillingCertifiedPeriodList
+    {
+    }
+}

@@ -1,0 +1,14 @@
+using Newtonsoft.Json;
+using System.Web.UI;
+using Unique.Lib.NPoco;
+namespace Unique.Lib.Model.ParentDisplay {
+/// <summary>
+/// Adds no child lists; columns come only from its Display base.
+/// </summary>
+[ExplicitColumns]
+[DisplayModel]
+public class BillingCycleHistoryDetailList : Unique.Lib.Model.Display.BillingCycleHistoryDetailList
+
+{
+}
+}

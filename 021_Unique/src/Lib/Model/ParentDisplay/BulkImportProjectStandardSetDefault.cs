@@ -1,0 +1,14 @@
+namespace Unique.Lib.Model.ParentDisplay
+{
+    using Unique.Lib.Model.Display;
+    using Unique.Lib.NPoco;
+    
+    /// <summary>
+    /// BulkImportProject lists Display rows of this name, not this class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BulkImportProjectStandardSetDefault : Unique.Lib.Model.Display.BulkImportProjectStandardSetDefault
+    {
+    }
+}

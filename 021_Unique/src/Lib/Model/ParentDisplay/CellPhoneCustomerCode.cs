@@ -1,0 +1,14 @@
+namespace Unique.Lib.Model.ParentDisplay
+{
+    using Unique.Lib.Model.Display;
+    using Unique.Lib.NPoco;
+    
+    /// <summary>
+    /// Adds nothing to its Display base, so the columns are the same.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class CellPhoneCustomerCode : Unique.Lib.Model.Display.CellPhoneCustomerCode
+    {
+    }
+}

@@ -1,0 +1,14 @@
+namespace Unique.Lib.Model.ParentDisplay
+{
+    using Unique.Lib.Model.Display;
+    using Unique.Lib.NPoco;
+    
+    /// <summary>
+    /// Adds no child collections, so its members are exactly its Display base's.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class CellPhoneList : Unique.Lib.Model.Display.CellPhoneList
+    {
+    }
+}

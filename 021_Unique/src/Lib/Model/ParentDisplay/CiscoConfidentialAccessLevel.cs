@@ -1,0 +1,18 @@
+using System.Collections.Generic;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    [ExplicitColumns]
+    [DisplayModel]
+    public class CiscoConfidentialAccessLevel : Display.CiscoConfidentialAccessLevel
+    {
+        /// <summary>
+        /// Column names are plain strings, so renaming ConfidentialAccessLevelGuid in the table is
+        /// not caught at compile time.
+        /// </summary>
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoMlppAndConfidentialAccessLevelInformationGroup", TargetColumn = "ConfidentialAccessLevelGuid")]
+        [Ignore]
+        public IEnumerable<Display.CiscoMlppAndConfidentialAccessLevelInformationGroup> CiscoMlppAndConfidentialAccessLevelInformationGroupRecords { get; set; }
+    }
+}

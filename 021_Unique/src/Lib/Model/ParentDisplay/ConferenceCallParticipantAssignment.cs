@@ -1,0 +1,20 @@
+using System.ComponentModel.DataAnnotations;
+using Unique.Lib.Util;
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.ParentDisplay;
+using Unique.Lib.Model.Display;
+using Unique.Lib.Tools;
+using Unique.Lib.ErrorLogger;
+using Unique.Lib.Model;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	/// <summary>
+	/// ConferenceCallTicketDetail's list holds the Display base type, not this subclass.
+	/// </summary>
+	[ExplicitColumns]
+	[DisplayModel]
+	public class ConferenceCallParticipantAssignment : Unique.Lib.Model.Display.ConferenceCallParticipantAssignment
+	{
+	}
+}

@@ -1,0 +1,20 @@
+using System.ComponentModel.DataAnnotations;
+using Unique.Lib.Util;
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.ParentDisplay;
+using Unique.Lib.Model.Display;
+using Unique.Lib.Tools;
+using Unique.Lib.ErrorLogger;
+using Unique.Lib.Model;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	/// <summary>
+	/// Adds nothing; any new list property needs [Ignore] like ConfigurationPackage's collections.
+	/// </summary>
+	[ExplicitColumns]
+	[DisplayModel]
+	public class ConfigurationPackageList : Unique.Lib.Model.Display.ConfigurationPackageList
+	{
+	}
+}

@@ -1,0 +1,20 @@
+using System.ComponentModel.DataAnnotations;
+using Unique.Lib.Util;
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.ParentDisplay;
+using Unique.Lib.Model.Display;
+using Unique.Lib.Tools;
+using Unique.Lib.ErrorLogger;
+using Unique.Lib.Model;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	/// <summary>
+	/// ConfigurationPackage's site association list holds the Display base, not this subclass.
+	/// </summary>
+	[ExplicitColumns]
+	[DisplayModel]
+	public class ConfigurationPackageSiteAssoc : Unique.Lib.Model.Display.ConfigurationPackageSiteAssoc
+	{
+	}
+}

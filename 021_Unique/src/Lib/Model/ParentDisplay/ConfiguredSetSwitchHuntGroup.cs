@@ -1,0 +1,16 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.Display;
+using System.ComponentModel.DataAnnotations;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Empty subclass; only base members marked as columns are mapped.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ConfiguredSetSwitchHuntGroup : Unique.Lib.Model.Display.ConfiguredSetSwitchHuntGroup
+    {
+    }
+
+}

@@ -1,0 +1,16 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.Display;
+using System.ComponentModel.DataAnnotations;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// No members added; the columns are inherited from the Display base.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ConnectivityBuildingPickList : Unique.Lib.Model.Display.ConnectivityBuildingPickList
+    {
+    }
+
+}

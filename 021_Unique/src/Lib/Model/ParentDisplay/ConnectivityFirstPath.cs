@@ -1,0 +1,16 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.Display;
+using System.ComponentModel.DataAnnotations;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Empty ParentDisplay counterpart of the Display record.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ConnectivityFirstPath : Unique.Lib.Model.Display.ConnectivityFirstPath
+    {
+    }
+
+}

@@ -1,0 +1,18 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomDropdownValue : Display.CustomDropdownValue
+	{
+		/// <summary>
+		/// Kept explicit so a parameterless constructor exists whatever other partial parts
+		/// declare.
+		/// </summary>
+		public CustomDropdownValue()
+		{
+		}
+	}
+}

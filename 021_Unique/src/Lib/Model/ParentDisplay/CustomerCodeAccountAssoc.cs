@@ -1,0 +1,18 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeAccountAssoc : Display.CustomerCodeAccountAssoc
+	{
+		/// <summary>
+		/// An explicit no-argument constructor stays available even if another partial part adds
+		/// constructors.
+		/// </summary>
+		public CustomerCodeAccountAssoc()
+		{
+		}
+	}
+}

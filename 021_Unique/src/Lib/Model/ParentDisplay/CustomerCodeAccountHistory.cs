@@ -1,0 +1,18 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeAccountHistory : Display.CustomerCodeAccountHistory
+	{
+		/// <summary>
+		/// Explicit parameterless constructor; declaring one elsewhere in the partial would
+		/// otherwise remove it.
+		/// </summary>
+		public CustomerCodeAccountHistory()
+		{
+		}
+	}
+}

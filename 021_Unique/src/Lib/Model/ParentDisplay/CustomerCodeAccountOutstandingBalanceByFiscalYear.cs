@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeAccountOutstandingBalanceByFiscalYear : Display.CustomerCodeAccountOutstandingBalanceByFiscalYear
+	{
+		/// <summary>
+		/// No-argument constructor kept explicit alongside any constructors in other partial parts.
+		/// </summary>
+		public CustomerCodeAccountOutstandingBalanceByFiscalYear()
+		{
+		}
+	}
+}

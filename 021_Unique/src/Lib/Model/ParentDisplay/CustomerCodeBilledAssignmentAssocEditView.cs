@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeBilledAssignmentAssocEditView : Display.CustomerCodeBilledAssignmentAssocEditView
+	{
+		/// <summary>
+		/// Parameterless constructor declared here so it survives added constructors elsewhere.
+		/// </summary>
+		public CustomerCodeBilledAssignmentAssocEditView()
+		{
+		}
+	}
+}

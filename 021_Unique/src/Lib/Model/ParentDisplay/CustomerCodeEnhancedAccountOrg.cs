@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeEnhancedAccountOrg : Display.CustomerCodeEnhancedAccountOrg
+	{
+		/// <summary>
+		/// Explicit parameterless constructor, independent of constructors in other partial parts.
+		/// </summary>
+		public CustomerCodeEnhancedAccountOrg()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeEnhancedBilledAssignmentSearch : Display.CustomerCodeEnhancedBilledAssignmentSearch
+	{
+		/// <summary>
+		/// Explicit parameterless constructor so other partial constructors never hide it.
+		/// </summary>
+		public CustomerCodeEnhancedBilledAssignmentSearch()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeExpectedChargeDetail : Display.CustomerCodeExpectedChargeDetail
+	{
+		/// <summary>
+		/// Kept explicit; a compiler default would vanish if another constructor appeared.
+		/// </summary>
+		public CustomerCodeExpectedChargeDetail()
+		{
+		}
+	}
+}

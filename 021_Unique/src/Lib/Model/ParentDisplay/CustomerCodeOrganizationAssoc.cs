@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeOrganizationAssoc : Display.CustomerCodeOrganizationAssoc
+	{
+		/// <summary>
+		/// Explicit parameterless constructor kept alongside any other partial constructors.
+		/// </summary>
+		public CustomerCodeOrganizationAssoc()
+		{
+		}
+	}
+}

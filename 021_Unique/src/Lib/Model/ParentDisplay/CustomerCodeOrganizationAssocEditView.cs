@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class CustomerCodeOrganizationAssocEditView : Display.CustomerCodeOrganizationAssocEditView
+	{
+		/// <summary>
+		/// No-argument constructor declared here so added constructors cannot hide it.
+		/// </summary>
+		public CustomerCodeOrganizationAssocEditView()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DeleteRefLookupItem : Display.DeleteRefLookupItem
+	{
+		/// <summary>
+		/// Explicit parameterless constructor, independent of other partial declarations.
+		/// </summary>
+		public DeleteRefLookupItem()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DirNumAvailableBySwitchAndSite : Display.DirNumAvailableBySwitchAndSite
+	{
+		/// <summary>
+		/// No-argument constructor kept explicit alongside other partial constructors.
+		/// </summary>
+		public DirNumAvailableBySwitchAndSite()
+		{
+		}
+	}
+}

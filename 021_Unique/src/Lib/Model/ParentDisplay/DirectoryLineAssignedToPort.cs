@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DirectoryLineAssignedToPort : Display.DirectoryLineAssignedToPort
+	{
+		/// <summary>
+		/// Explicit parameterless constructor, present regardless of other partial parts.
+		/// </summary>
+		public DirectoryLineAssignedToPort()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DirectoryLineNumber : Display.DirectoryLineNumber
+	{
+		/// <summary>
+		/// Explicit parameterless constructor, unaffected by constructors in other partial parts.
+		/// </summary>
+		public DirectoryLineNumber()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DirectoryLinePhoneBookLookup : Display.DirectoryLinePhoneBookLookup
+	{
+		/// <summary>
+		/// No-argument constructor declared here, not left to the compiler.
+		/// </summary>
+		public DirectoryLinePhoneBookLookup()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DisplayCustomization : Display.DisplayCustomization
+	{
+		/// <summary>
+		/// No-argument constructor declared here so added constructors cannot hide it.
+		/// </summary>
+		public DisplayCustomization()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DynamicBillingBilledCallChargesSummary : Display.DynamicBillingBilledCallChargesSummary
+	{
+		/// <summary>
+		/// Explicit parameterless constructor, independent of other partial constructors.
+		/// </summary>
+		public DynamicBillingBilledCallChargesSummary()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+using Unique.Lib.Helper;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class DynamicBillingInvoiceDiscrepancy : Display.DynamicBillingInvoiceDiscrepancy
+	{
+		/// <summary>
+		/// Kept explicit so a no-argument constructor always exists.
+		/// </summary>
+		public DynamicBillingInvoiceDiscrepancy()
+		{
+		}
+	}
+}

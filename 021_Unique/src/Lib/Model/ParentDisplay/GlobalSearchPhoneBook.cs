@@ -1,0 +1,15 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds nothing of its own. With ExplicitColumns, only the base record's marked members map.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class GlobalSearchPhoneBook : Display.GlobalSearchPhoneBook
+    {
+
+    }
+
+}

@@ -1,0 +1,15 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// This is an empty subclass, so with ExplicitColumns only marked base members are mapped.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class GlobalSearchTCOGroup : Display.GlobalSearchTCOGroup
+    {
+
+    }
+
+}

@@ -1,0 +1,15 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members. Any new property needs a column mark to be mapped.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class GlobalSearchUser : Display.GlobalSearchUser
+    {
+
+    }
+
+}

@@ -1,0 +1,15 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// HelpCategory loads Display.HelpLink, so members added here would not be filled there.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class HelpLink : Display.HelpLink
+    {
+
+    }
+
+}

@@ -1,0 +1,11 @@
+using Unique.Lib.NPoco;
+
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class NewWorkFlowComponent : Unique.Lib.Model.Display.NewWorkFlowComponent
+	{
+	}
+}

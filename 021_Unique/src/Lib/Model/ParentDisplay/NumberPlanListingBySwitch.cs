@@ -1,0 +1,11 @@
+using Unique.Lib.NPoco;
+
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+	[ExplicitColumns]
+	[DisplayModel]
+	public partial class NumberPlanListingBySwitch : Unique.Lib.Model.Display.NumberPlanListingBySwitch
+	{
+	}
+}

@@ -1,0 +1,17 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+  /// <summary>
+  /// Base type stays fully qualified because the bare name here means this class itself.
+  /// </summary>
+  [ExplicitColumns, DisplayModel]
+  public class SpeedDialGroupMember : Unique.Lib.Model.Display.SpeedDialGroupMember
+  {
+    public SpeedDialGroupMember() 
+    {
+
+    }
+  
+  }
+}

@@ -1,0 +1,13 @@
+using Unique.Lib.NPoco;
+using Unique.Math;
+
+namespace Unique.Lib.Model.ParentDisplay {
+    /// <summary>
+    /// Declares no members of its own; every column comes from the display base.
+    /// </summary>
+    [Unique.Lib.NPoco.ExplicitColumns]
+    [Unique.Lib.NPoco.DisplayModel]
+    public class SwitchPortCaptureDetail:Unique.Lib.Model.Display.SwitchPortCaptureDetail{
+        
+    }
+}

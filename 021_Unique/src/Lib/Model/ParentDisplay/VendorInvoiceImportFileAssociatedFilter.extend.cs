@@ -1,0 +1,13 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members; the Display type is used in the import file's list.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class VendorInvoiceImportFileAssociatedFilter : Unique.Lib.Model.Display.VendorInvoiceImportFileAssociatedFilter
+    {
+    }
+}

@@ -1,0 +1,13 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members; the base is qualified to avoid naming itself.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class VendorInvoiceList : Unique.Lib.Model.Display.VendorInvoiceList
+    {
+    }
+}

@@ -1,0 +1,13 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// The base is named in full because the simple name here means this class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class VendorMediaImportTemplateRowFilterList : Unique.Lib.Model.Display.VendorMediaImportTemplateRowFilterList
+    {
+    }
+}

@@ -1,0 +1,25 @@
+using System.Data.Common;
+
+using Unique.Lib.Utility;
+using System.Linq.Expressions;
+using Unique.Lib;
+using Unique.Lib.Model.Display;
+using Unique.Lib.Model;
+using Unique.Lib.DAOMaster;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members; only the class attributes differ from its Display base.
+    /// </summary>
+    [Unique.Lib.NPoco.ExplicitColumns]
+    [Unique.Lib.NPoco.DisplayModel]
+    public class WorkFlowTemplateDataComponent : Unique.Lib.Model.Display.WorkFlowTemplateDataComponent
+    {
+
+        
+
+
+        
+    }
+}

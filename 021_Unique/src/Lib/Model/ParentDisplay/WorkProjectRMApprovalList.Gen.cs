@@ -1,0 +1,13 @@
+using System.Diagnostics.CodeAnalysis;
+using Unique.Lib.Model.Display;
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.Meta;
+namespace Unique.Lib.Model.ParentDisplay {
+    /// <summary>
+    /// Fully qualified base; unqualified, it would name this class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel()]
+    public class WorkProjectRMApprovalList : Unique.Lib.Model.Display.WorkProjectRMApprovalList {
+    }
+}

@@ -1,0 +1,13 @@
+using System.Diagnostics.CodeAnalysis;
+using Unique.Lib.Model.Display;
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.Meta;
+namespace Unique.Lib.Model.ParentDisplay {
+    /// <summary>
+    /// Base named in full, because the short name would mean this class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel()]
+    public class WorkProjectRMApprovalStatus : Unique.Lib.Model.Display.WorkProjectRMApprovalStatus {
+    }
+}

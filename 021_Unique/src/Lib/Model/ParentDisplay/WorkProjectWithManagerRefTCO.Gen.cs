@@ -1,0 +1,13 @@
+using System.Diagnostics.CodeAnalysis;
+using Unique.Lib.Model.Display;
+using Unique.Lib.NPoco;
+using Unique.Lib.Model.Meta;
+namespace Unique.Lib.Model.ParentDisplay {
+    /// <summary>
+    /// Base named in full; unqualified, it would refer to this class.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel()]
+    public class WorkProjectWithManagerRefTCO : Unique.Lib.Model.Display.WorkProjectWithManagerRefTCO {
+    }
+}

@@ -1,0 +1,13 @@
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.ParentDisplay
+{
+    /// <summary>
+    /// Adds no members; only the base's declared columns are mapped.
+    /// </summary>
+    [ExplicitColumns]
+    [DisplayModel]
+    public class vw_UK_BillingAccountFolderAssoc_BillingAccountGUID : Unique.Lib.Model.Display.vw_UK_BillingAccountFolderAssoc_BillingAccountGUID
+    {
+    }
+}

@@ -1,0 +1,15 @@
+using Unique.Framework.StandardSets.Sync;
+using Unique.DTO.Simple;
+using Unique.ServiceManagerLogging;
+using Unique.SwitchSyncAPI.Foundation;
+
+
+namespace Unique.SwitchAPI.Avaya.Sync
+{
+    /// <summary>
+    /// Declares no members and is visible only inside its assembly.
+    /// </summary>
+    class AvayaCmSync
+    {
+    }
+}

@@ -1,0 +1,36 @@
+using System.Data;
+using Unique.CoreBase.DTO.Transfer;
+using Unique.DTO.Table.CALTETIXSwitchLineParameter;
+
+namespace Unique.SwitchAPI.CALTETIX.Support.ConfigFile.CALTETIXData
+{
+    /// <summary>
+    /// Switch-level line settings. StationLineParameter falls back to these for each value a
+    /// station leaves unset.
+    /// </summary>
+    public class SwitchLineParameter : DTOBasic, IChildDataSource
+    {
+        private DataTable m_DataTable;
+        /// <summary>
+        /// Built on the first read and then cached. Later property changes are not reflected.
+        /// </summary>
+        public DataTable DataTable
+        {
+            get
+            {
+                if (m_DataTable == null)
+                    m_DataTable = To.CreateDataTable(this);
+                return m_DataTable;
+            }
+        }
+
+        public void FillAttributeData(AttributeData attributeData, TableCollection tablesToLoad)
+        {
+            DataSourceHelper.FillAttributeData(attributeData, tablesToLoad, this);
+        }
+        public void FillSectionData(SectionData sectionData, TableCollection tablesToLoad)
+        {
+            DataSourceHelper.FillSectionData(sectionData, tablesToLoad, this);
+        }
+    }
+}

@@ -1,0 +1,132 @@
+namespace Unique.Meta.Def
+{
+    /// <summary>
+    /// Stored as a byte, and interfaces carry the raw byte rather than this enum, so existing
+    /// numbers must never be renumbered or reused. New categories take the next free value below
+    /// 255. Undefined (0) is what an unset byte field reads as, while Unknown (255) is a separate
+    /// explicit marker at the top of the range. A byte holding a value not listed here still casts
+    /// to this enum without error, so code switching on it needs a default branch.
+    /// </summary>
+    public enum SystemMetadataCategory : byte
+    {
+        /// <summary>
+        /// Default Metadata Category
+        /// </summary>
+        Undefined = 0,
+
+        /// <summary>
+        /// MetadataCategory for DbSchema table
+        /// </summary>
+        DbSchema = 1,
+
+        /// <summary>
+        /// MetadataCategory for Menu
+        /// </summary>
+        Menu = 2,
+
+        /// <summary>
+        /// MetadataCategory for View
+        /// </summary>
+        View = 3,
+
+        /// <summary>
+        /// MetadataCategory for Record Template
+        /// </summary>
+        RecordTemplate = 4,
+
+        /// <summary>
+        /// MetadataCategory for Display
+        /// </summary>
+        Display = 5,
+
+        /// <summary>
+        /// MetadataCategory for Report
+        /// </summary>
+        Report = 6,
+
+        /// <summary>
+        /// MetadataCategory for Translation
+        /// </summary>
+        Translation = 7,
+
+        /// <summary>
+        /// MetadataCategory for Profiles.
+        /// </summary>
+        ProfileLimitAssoc = 8,
+
+        /// <summary>
+        /// MetadataCategory for default data
+        /// </summary>        
+        DefaultData = 9,
+
+        /// <summary>
+        /// MetadataCategory for Custom Report Email Delivery options.
+        /// </summary>
+        CustomReportDelivery = 10,
+
+        /// <summary>
+        /// MetadataCategory for external integration.
+        /// </summary>
+        ExternalIntegration = 11,
+
+        /// <summary>
+        /// MetadataCategory for the Dashboard Shared Charts 
+        /// </summary>
+        DashboardChart = 12,
+
+        /// <summary>
+        /// MetadataCategory for Record Layout.
+        /// </summary>
+        RecordLayout = 13,
+
+        /// <summary>
+        /// MetadataCategory for System.
+        /// </summary>
+        System = 14,
+
+        /// <summary>
+        /// MetadataCategory for Data Rule Metadata.
+        /// </summary>
+        DataRule = 15,
+
+        /// <summary>
+        /// MetadataCategory for SchemaDeleteRenameList
+        /// </summary>
+        SchemaDeleteRenameList = 16,
+
+        /// <summary>
+        /// MetadataCategory for Custom UI Layout.
+        /// </summary>
+        CustomUILayout = 17,
+
+        /// <summary>
+        /// MetadataCategory for Custom Component.
+        /// </summary>
+        CustomComponent = 18,
+
+        /// <summary>
+        /// MetadataCategory for the WebLayout mapping.
+        /// </summary>
+        CairsWebLayout = 19,
+
+        /// <summary>
+        /// MetadataCategory for CustomReports Metadata
+        /// </summary>
+        DropdownReport = 20,
+
+        /// <summary>
+        /// Metadata Category for the Action Tab
+        /// </summary>
+        Action = 21,
+        /// <summary>
+        /// Values 22 to 25 have no doc comments, but the same rule applies: keep their numbers
+        /// unchanged.
+        /// </summary>
+        LinkedReport = 22,
+        WorkFlowWorkCenterForm = 23,
+        SwitchSpecificControl = 24,
+        Cairs7RecordLayout = 25,
+
+        Unknown = 255
+    }
+}

@@ -1,0 +1,9 @@
+namespace Unique.Model
+{    /// <summary>
+     /// Use this to mark a model as selected. 
+     /// </summary>
+    public interface ISelectedModel
+    {
+        bool IsSelected { get; set; }
+    }
+}

@@ -1,0 +1,5 @@
+Namespace WPFForm
+Partial Class FrmEmailTemplateEditor
+
+End Class
+End Namespace
