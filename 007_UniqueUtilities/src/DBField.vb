@@ -648,7 +648,7 @@ Public Class DBField
     End Property
 
 
-    Public ReadOnly Property PermName(ByVal includeTableName As Boolean) As String
+    Public ReadOnly Property PermName(ByVal includeTableName As Boolean) As String Implements IDbField.PermName
         Get
             ' An empty or Nothing TableName gives the bare name even when qualification is
             ' requested.
@@ -665,7 +665,7 @@ Public Class DBField
             Return PermName & ElementNumber.ToString()
         End Get
     End Property
-    Public Property IsRequired() As Boolean
+    Public Property IsRequired() As Boolean Implements IDbField.IsRequired
         Get
             Return m_IsRequired
         End Get
@@ -682,7 +682,7 @@ Public Class DBField
         End Set
     End Property
 
-    Public ReadOnly Property MaxLength() As Integer
+    Public ReadOnly Property MaxLength() As Integer Implements IDbField.MaxLength
         Get
             Return m_MaxLength
         End Get
@@ -729,7 +729,7 @@ Public Class DBField
         End Get
     End Property
 
-    Public ReadOnly Property FieldDefaultValue() As DbFieldDefault
+    Public ReadOnly Property FieldDefaultValue() As DbFieldDefault Implements IDbField.FieldDefaultValue
         Get
             Return Me.m_FieldDefaultValue
         End Get
@@ -846,7 +846,7 @@ Public Class DBField
         Return dbf
     End Function
     Private m_formula As String
-    Public Property Formula() As String
+    Public Property Formula() As String Implements IDbField.Formula
         Get
             Return m_formula
         End Get
@@ -855,7 +855,7 @@ Public Class DBField
         End Set
     End Property
     Private m_formulaIsPersisted As Boolean?
-    Public Property FormulaIsPersisted() As Boolean
+    Public Property FormulaIsPersisted() As Boolean Implements IDbField.FormulaIsPersisted
         Get
             ' An unset value reads as True.
             Return Me.m_formulaIsPersisted.GetValueOrDefault(True)

@@ -13,6 +13,17 @@ Public Enum DbFieldDefault
     Default1400 = 7
     Default5000 = 8
     BilledAssignmentItemTypeNumber = 9
+    ' The same defaults under the names that DBField and the schema classes use.
+    Guid = NEWID
+    Date_Now = TimeStamp
+    OmitFieldDefault = None
+    boolean_False = NumberZero
+    int_1 = NumberOne
+    int_100 = NumberOneHundred
+    int_2000 = Default2000
+    int_1400 = Default1400
+    int_5000 = Default5000
+    int_12 = BilledAssignmentItemTypeNumber
 End Enum
 
 ''' <summary>
@@ -57,5 +68,11 @@ Public Interface IDbField
     ''' An implementation that never sets a default reports NEWID, because NEWID is 0.
     ''' </summary>
     ReadOnly Property FieldDefaultValue As DbFieldDefault
+
+    ReadOnly Property PermNameWithElement(ByVal ElementNumber As Integer) As String
+
+    Property ReplacementTextForNullValue() As String
+
+    Property IncludeTableNameWhenBuildingTextForDbView() As Boolean
 
 End Interface

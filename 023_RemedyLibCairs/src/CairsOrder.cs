@@ -2,9 +2,9 @@ namespace Remedy.Lib.Cairs
 {
 	#region | Using  |
 
-	using Remedy.Lib.Models;
-	using Remedy.Lib.Remedy;
-	using Remedy.Lib.Util;
+	using global::Remedy.Lib.Models;
+	using global::Remedy.Lib.Remedy;
+	using global::Remedy.Lib.Util;
 	using System;
 	using System.Collections.Generic;
 	using System.Reflection;

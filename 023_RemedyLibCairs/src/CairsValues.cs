@@ -2,7 +2,7 @@ namespace Remedy.Lib.Cairs
 {
     #region | Using  |
 
-    using Remedy.Lib.Models;
+    using global::Remedy.Lib.Models;
     using System;
     using System.Linq;
     using Unique.DTO.Table.XSeries;

@@ -447,7 +447,7 @@ Public Class MenuItem
         ' Runs of characters that are not letters, digits or whitespace become one space, and the
         ' "goto " prefix is added. For example, "Sales/Orders" gives "goto Sales Orders".
         ' Regex.Replace throws ArgumentNullException when Name is Nothing, as it is for the root.
-        AddVoiceCommands(Text.RegularExpressions.Regex.Replace(Name, "[^A-Za-z0-9\s]+", " ")) '' replace everything but characters & spaces with a space
+        AddVoiceCommands(System.Text.RegularExpressions.Regex.Replace(Name, "[^A-Za-z0-9\s]+", " ")) '' replace everything but characters & spaces with a space
     End Sub
 
     Public Sub AddVoiceCommandsWithNoDefaultPrefix(ParamArray p_voiceCommands() As String)

@@ -159,7 +159,7 @@ Public class DocumentModelToFlowDocumentConverter
             Catch ex As Exception
                 ' A bad font family name is reported only under a debugger; otherwise the run
                 ' keeps its inherited font.
-                If Diagnostics.Debugger.IsAttached Then Debug.Assert(False, "Failed to convert font family.", ex.ToString())
+                If System.Diagnostics.Debugger.IsAttached Then Debug.Assert(False, "Failed to convert font family.", ex.ToString())
             End Try
         End If
         If modelText.FontSize.HasValue Then run.FontSize = modelText.FontSize.Value

@@ -51,9 +51,10 @@ Namespace Pattern
             ' Start the thread which will perform the various q actions.
             m_consumerThread = New Thread(AddressOf ManageConsumerActionAsync)
             m_consumerThread.Start()
+            AddHandler SystemEventsManager.SystemShutdown, AddressOf Shutdown
         End Sub
 
-        Private Sub Shutdown(sender As System.Object, e As System.EventArgs) Handles SystemEventsManager.SystemShutdown
+        Private Sub Shutdown(sender As System.Object, e As System.EventArgs)
             StopConsumer()
         End Sub
 

@@ -6,7 +6,7 @@ Namespace SearchIndex
         ''' <summary>
         ''' Gives the ID's text; a Nothing ID of a reference type throws.
         ''' </summary>
-        Public Overrides Function ToString() As String
+        Public Overrides Function ToString() As String Implements INodeData.IDToString
             Return Me.ID.ToString
         End Function
     End Class

@@ -1,4 +1,5 @@
 using Newtonsoft.Json;
+using Newtonsoft.Json.Linq;
 using System;
 using System.Data;
 
@@ -17,18 +18,38 @@ namespace Unique.CAIRS.API.Utility.Json
         public override object ReadJson(JsonReader reader, Type objectType, object existingValue, JsonSerializer serializer)
         {
             DataSet ds = new DataSet();
-           
-            string text = string.Empty;
 
-            while (true)
+            // Reads back the shape WriteJson writes; a column takes the type of its first value.
+            JObject set = JObject.Load(reader);
+            foreach (JObject table in set["Tables"] ?? new JArray())
             {
-                text = reader.ReadAsString();
-
-                if(string.IsNullOrEmpty(text))
-                    { break; }
+                DataTable dt = ds.Tables.Add();
+                foreach (JObject row in table["Rows"] ?? new JArray())
+                {
+                    DataRow dr = dt.Rows.Add();
+                    foreach (JProperty cell in row.Properties())
+                    {
+                        if (!dt.Columns.Contains(cell.Name))
+                            dt.Columns.Add(cell.Name, ColumnType(cell.Value.Type));
+                        dr[cell.Name] = cell.Value.Type == JTokenType.Null ? DBNull.Value : cell.Value.ToObject(dt.Columns[cell.Name].DataType);
+                    }
+                }
             }
+            ds.AcceptChanges();
             return ds;
 
+        }
+
+        private static Type ColumnType(JTokenType type)
+        {
+            switch (type)
+            {
+                case JTokenType.Integer: return typeof(long);
+                case JTokenType.Float: return typeof(double);
+                case JTokenType.Boolean: return typeof(bool);
+                case JTokenType.Date: return typeof(DateTime);
+                default: return typeof(string);
+            }
         }
 
         public override void WriteJson(JsonWriter writer, object value, JsonSerializer serializer)
