@@ -569,6 +569,12 @@ Public Class DBField
                         Return "5000"
                     Case DbFieldDefault.int_12
                         Return "12"
+                    Case DbFieldDefault.MinusOne
+                        Return "-1"
+                    Case DbFieldDefault.Two_Hundred
+                        Return "200"
+                    Case DbFieldDefault.isNine
+                        Return "9"
                     Case Else
                         Throw New Exception("The specified default, " & fieldDefault.ToString() & " is not implemented for the selected data provider.")
                 End Select
@@ -597,6 +603,12 @@ Public Class DBField
                         Return "5000"
                     Case DbFieldDefault.int_12
                         Return "12"
+                    Case DbFieldDefault.MinusOne
+                        Return "-1"
+                    Case DbFieldDefault.Two_Hundred
+                        Return "200"
+                    Case DbFieldDefault.isNine
+                        Return "9"
                     Case Else
                         Throw New Exception("The specified default, " & fieldDefault.ToString() & " is not implemented for the selected data provider.")
                 End Select
@@ -623,6 +635,12 @@ Public Class DBField
                         Return "5000"
                     Case DbFieldDefault.int_12
                         Return "12"
+                    Case DbFieldDefault.MinusOne
+                        Return "-1"
+                    Case DbFieldDefault.Two_Hundred
+                        Return "200"
+                    Case DbFieldDefault.isNine
+                        Return "9"
                     Case Else
                         Throw New Exception("The specified default, " & fieldDefault.ToString() & " is not implemented for Oracle.")
                 End Select

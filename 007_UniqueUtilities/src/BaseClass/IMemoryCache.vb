@@ -10,6 +10,7 @@ Public Interface IMemoryCache
     ''' Generic overload gives callers a typed value without casting the Object result.
     ''' </summary>
     Function GetValue(Of DataType)(key As String) As DataType
+    Default Property Item(key As String) As Object
 End Interface
 
 ''' <summary>
@@ -30,5 +31,6 @@ Public Interface ISessionCache
     Sub AddToCache(key As String, value As Object, isCertificateUser As Boolean?)
 
     Property ItemByUser(key As String, userNameOverride As String) As Object
+    Default Overloads Property Item(key As String, isCertificateUser As Boolean?) As Object
 End Interface
 End Namespace

@@ -73,7 +73,7 @@ Friend Class WebIdentitySessionMemoryCache : Implements ISessionCache
         Return DirectCast(Me(key), DataType)
     End Function
 
-    Default Public Property Item(ByVal key As String) As Object
+    Default Public Property Item(ByVal key As String) As Object Implements IMemoryCache.Item
         Get
             Return Me(key, Nothing)
         End Get
@@ -81,7 +81,7 @@ Friend Class WebIdentitySessionMemoryCache : Implements ISessionCache
             Me(key, Nothing) = value
         End Set
     End Property
-    Default Public Property Item(ByVal key As String, ByVal isCertificateUser As Boolean?) As Object
+    Default Public Property Item(ByVal key As String, ByVal isCertificateUser As Boolean?) As Object Implements ISessionCache.Item
         Get
             Dim slist As Dictionary(Of String, Object) = Me.GetSession(isCertificateUser)
             Dim sessionObject As Object = Nothing

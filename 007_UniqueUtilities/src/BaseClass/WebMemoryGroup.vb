@@ -84,7 +84,7 @@ Namespace BaseClass
         End Function
 
 
-        Default Public Property Item(ByVal key As String) As Object
+        Default Public Property Item(ByVal key As String) As Object Implements IMemoryCache.Item
             Get
                 Return HttpContext.Current.Session(key)
             End Get
@@ -93,7 +93,7 @@ Namespace BaseClass
             End Set
         End Property
 
-        Default Public Property Item(ByVal key As String, ByVal isCertificateUser As Boolean?) As Object
+        Default Public Property Item(ByVal key As String, ByVal isCertificateUser As Boolean?) As Object Implements ISessionCache.Item
             Get
                 Return Me(key)
             End Get
@@ -152,7 +152,7 @@ Namespace BaseClass
             Return DirectCast(Me(key), DataType)
         End Function
 
-        Default Public Property Item(ByVal key As String) As Object
+        Default Public Property Item(ByVal key As String) As Object Implements IMemoryCache.Item
             Get
                 Return Me.Cache(key)
             End Get

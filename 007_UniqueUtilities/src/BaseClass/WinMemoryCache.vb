@@ -37,7 +37,7 @@ Friend Class WinMemoryCache
     End Function
 
 
-    Default Public Property Item(key As String) As Object
+    Default Public Property Item(key As String) As Object Implements IMemoryCache.Item
         Get
             Dim retVal As Object = Nothing
             ' A missing key gives Nothing instead of throwing.
@@ -49,7 +49,7 @@ Friend Class WinMemoryCache
         End Set
     End Property
 
-    Default Public Property Item(key As String, isCertificateUser As Boolean?) As Object
+    Default Public Property Item(key As String, isCertificateUser As Boolean?) As Object Implements ISessionCache.Item
         Get
             Return Item(key)
         End Get

@@ -15,6 +15,8 @@ Public Enum Operative
    LessThan
    LessThanEqual
    [In]
+   Contains = [Like]
+   NotContains = NotLike
 End Enum
 
 End Namespace

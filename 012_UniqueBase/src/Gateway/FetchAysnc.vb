@@ -59,7 +59,7 @@ Namespace Gateway
 
 			AddHandler client.FetchCompleted, AddressOf WebAsyncCompleted
 
-			Dim ser As Serialization = _ser
+			Dim ser As Utilities.Serialize = _ser
 
 			client.FetchAsync(GetType(BO).Assembly.GetName().Name, GetType(BO).FullName, ser.SerializeBinary(search))
 
@@ -75,7 +75,7 @@ Namespace Gateway
 
 			AddHandler client.FetchCompleted, AddressOf WebAsyncCompleted
 
-			Dim ser As Serialization = _ser
+			Dim ser As Utilities.Serialize = _ser
 
 			client.FetchAsync(GetType(BO).Assembly.GetName().Name, GetType(BO).FullName, ser.SerializeBinary(search))
 

@@ -59,7 +59,7 @@ Namespace Gateway
 
 			AddHandler client.ListCompleted, AddressOf WebAsyncCompleted
 
-			Dim ser As Serialization = _ser
+			Dim ser As Utilities.Serialize = _ser
 
 			client.ListAsync(GetType(LO).Assembly.GetName().Name, GetType(LO).FullName, ser.SerializeBinary(search))
 
@@ -75,7 +75,7 @@ Namespace Gateway
 
 			AddHandler client.ListCompleted, AddressOf WebAsyncCompleted
 
-			Dim ser As Serialization = _ser
+			Dim ser As Utilities.Serialize = _ser
 
 			client.ListAsync(GetType(LO).Assembly.GetName().Name, GetType(LO).FullName, ser.SerializeBinary(search))
 

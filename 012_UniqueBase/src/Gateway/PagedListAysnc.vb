@@ -64,7 +64,7 @@ Namespace Gateway
 
 			AddHandler client.PagedListCompleted, AddressOf WebAsyncCompleted
 
-			Dim ser As Serialization = _ser
+			Dim ser As Utilities.Serialize = _ser
 
 			client.PagedListAsync(GetType(LO).Assembly.GetName().Name, GetType(LO).FullName, ser.SerializeBinary(search), pageNumber, pageSize)
 
@@ -80,7 +80,7 @@ Namespace Gateway
 
 			AddHandler client.PagedListCompleted, AddressOf WebAsyncCompleted
 
-			Dim ser As Serialization = _ser
+			Dim ser As Utilities.Serialize = _ser
 
 			client.PagedListAsync(GetType(LO).Assembly.GetName().Name, GetType(LO).FullName, ser.SerializeBinary(search), pageNumber, pageSize)
 

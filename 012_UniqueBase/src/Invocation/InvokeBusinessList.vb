@@ -30,7 +30,7 @@ Namespace Invocation
         End Function
 
         Public Function KeyValueList(ByVal queryInfo As Unique.Utilities.Search.ISearchCriteria) As IEnumerable(Of IKeyValue)
-            Return List(queryInfo).
+            Return CType(List(queryInfo), IEnumerable).
                 Cast(Of Object)().
                 Select(Function(l) l).
                 Cast(Of IKeyValue)().

@@ -31,7 +31,7 @@ Namespace Display
 
                     ' Every field is read-only once the record exists. An empty DataFields adds no
                     ' rows.
-                    For Each sf As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                    For Each sf As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                         Dim vis As Schema.BaseDisplayCustomization.Visibility
                         ' Only an exact System.Guid data type is hidden; every other type is
                         ' shown.

@@ -25,7 +25,7 @@ Partial Public Class Keys
                 ' Fields whose view name contains "_Misc_" are the only ones left editable on an
                 ' existing run. Dictionary.Add throws on a key already present. A Guid-typed field
                 ' whose name also contains "_Misc_" would therefore fail here.
-                For Each dataField As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                For Each dataField As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                     If dataField.NameInView.Contains("_Misc_") Then activeAndUpdateableFieldsList.Add(dataField.NameInView, CustomListFieldOptions.NewEditable)
                 Next
 

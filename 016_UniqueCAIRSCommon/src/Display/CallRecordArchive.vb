@@ -50,7 +50,7 @@ Namespace Display
 
             Private Sub Fill_CallRecordArchive_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
                 Dim _cd As New Schema.CallRecordArchive
-                For Each dbf As Utilities.DBField In _cd.DBFields
+                For Each dbf As Unique.Utilities.DBField In _cd.DBFields
                     ' The "GUID" field is added read-only and hidden, and every other field is
                     ' added editable and visible. Both flags test the same PermName, so they stay
                     ' in step.

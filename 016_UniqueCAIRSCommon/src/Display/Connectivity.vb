@@ -119,7 +119,7 @@ Namespace Display
                 ''' </summary>
                 Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                     Dim customDic As New System.Collections.Generic.Dictionary(Of String, DisplayItemBase.CustomListFieldOptions)
-                    Dim fields As Utilities.DBFieldCollection = SchemaRef.ViewFields
+                    Dim fields As Unique.Utilities.DBFieldCollection = SchemaRef.ViewFields
 
                     ' Dictionary.Add throws ArgumentException if two entries resolve to the same
                     ' view name.

@@ -14,7 +14,7 @@ Partial Public Class Keys
             Dim importDetailSchema As New Schema.CrossImportDetail
             displaySchema.SourceSchema = importDetailSchema
 
-            For Each dbField As Utilities.DBField In displaySchema.SourceSchema.DataFields
+            For Each dbField As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                 Dim PermName As String = dbField.PermName
                 Dim VisibleValue As Schema.BaseDisplayCustomization.Visibility
                 Dim ReadonlyValue As Schema.BaseDisplayCustomization.IsReadonly

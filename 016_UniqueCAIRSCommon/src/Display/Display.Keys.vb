@@ -56,7 +56,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 ' No key-specific layout is built here. Every key gets the base default schema.
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
@@ -96,7 +96,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -146,7 +146,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 ' No key-specific layout is built here. List, InsertUpdate and SelectForWorkOrder
                 ' all get the base default schema.
                 FillDisplaySchemaDefault(displaySchema, displayKey)
@@ -185,7 +185,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -257,7 +257,7 @@ Namespace Display
                 ' from the SourceSchema assigned in Fill_EmailLogging.
                 Dim view As New Schema.View.EmailLoggingWithCount
                 ' Fields are added in the order view.ViewFields yields them.
-                For Each field As Utilities.DBField In view.ViewFields
+                For Each field As Unique.Utilities.DBField In view.ViewFields
                     Select Case field.NameInView
                         ' These seven fields are shown but locked for existing records. Each
                         ' field's NameInView is compared with view.Fn(..., False). Select Case
@@ -343,7 +343,7 @@ Namespace Display
             ''' <param name="displayKey">display key</param>
             Private Sub Fill_EmailAttachment_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim table As New Schema.EmailAttachment()
-                For Each field As Utilities.DBField In table.DBFields
+                For Each field As Unique.Utilities.DBField In table.DBFields
                     ' Every column of the table is added. Only GUID is locked and hidden, so a
                     ' column added to Schema.EmailAttachment shows up editable on this layout with
                     ' no change here.
@@ -415,7 +415,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -453,7 +453,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -491,7 +491,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -536,7 +536,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -585,7 +585,7 @@ Namespace Display
             ''' <param name="displayKey">display key</param>
             Private Sub Fill_Manufacturer_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim table As New Schema.Manufacturer()
-                For Each field As Utilities.DBField In table.DBFields
+                For Each field As Unique.Utilities.DBField In table.DBFields
                     ' Every column of the table is added. Only GUID is locked and hidden, so a
                     ' column added to Schema.Manufacturer shows up editable on this layout with no
                     ' change here.
@@ -665,7 +665,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -706,7 +706,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -745,7 +745,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
 
@@ -775,7 +775,7 @@ Namespace Display
                     Return String.Empty
                 End Get
             End Property
-            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 FillDisplaySchemaDefault(displaySchema, displayKey)
             End Sub
         End Class

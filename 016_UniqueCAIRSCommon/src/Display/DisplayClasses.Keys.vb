@@ -24,7 +24,7 @@ Namespace Display
             End Property
 
             Public Overrides Sub FillDisplaySchema(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
-                Dim schemaObj As Utilities.IClsDataDefinition = New Schema.SwitchSpeedDialGroupDataSync
+                Dim schemaObj As Unique.Utilities.IClsDataDefinition = New Schema.SwitchSpeedDialGroupDataSync
 
                 ' displayKey is passed through but never branched on. Every key, List or
                 ' otherwise, gets the same layout and no key is rejected.
@@ -35,7 +35,7 @@ Namespace Display
                 displaySchema.SourceSchema = New Schema.SwitchSpeedDialGroupDataSync
             End Sub
 
-            Private Sub Fill_SyncResults(displaySchema As Defaults.DisplaySchemaData, displayKey As String, schemaObj As Utilities.IClsDataDefinition)
+            Private Sub Fill_SyncResults(displaySchema As Defaults.DisplaySchemaData, displayKey As String, schemaObj As Unique.Utilities.IClsDataDefinition)
                 ' Every field of the sync schema is added and all are read-only for existing
                 ' records; only visibility varies between them.
                 For Each f As DBField In schemaObj.DataFields
@@ -87,11 +87,11 @@ Namespace Display
             Public Overrides Sub FillDisplaySchema(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
                 ' This display is built from the HiPath variant of the hunt-group member schema,
                 ' both for the fields and for SourceSchema.
-                Dim schemaObj As Utilities.IClsDataDefinition = New Schema.SwitchHuntGroupMemberDataSyncHiPath
+                Dim schemaObj As Unique.Utilities.IClsDataDefinition = New Schema.SwitchHuntGroupMemberDataSyncHiPath
                 Fill_SyncResults(displaySchema, displayKey, schemaObj)
                 displaySchema.SourceSchema = New Schema.SwitchHuntGroupMemberDataSyncHiPath
             End Sub
-            Private Sub Fill_SyncResults(displaySchema As Defaults.DisplaySchemaData, displayKey As String, schemaObj As Utilities.IClsDataDefinition)
+            Private Sub Fill_SyncResults(displaySchema As Defaults.DisplaySchemaData, displayKey As String, schemaObj As Unique.Utilities.IClsDataDefinition)
                 For Each f As DBField In schemaObj.DataFields
                     If f.NameInView.Contains("GUID") Then
                         If f.Relationship IsNot Nothing Then
@@ -130,7 +130,7 @@ Namespace Display
                 End Get
             End Property
             Public Overrides Sub FillDisplaySchema(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
-                Dim schemaObj As Utilities.IClsDataDefinition = New Schema.CallPickUpGroupDataSync
+                Dim schemaObj As Unique.Utilities.IClsDataDefinition = New Schema.CallPickUpGroupDataSync
 
                 ' Same rules as the other sync result displays: every field is read-only for
                 ' existing records, and GUID columns are visible only when they carry a
@@ -138,7 +138,7 @@ Namespace Display
                 Fill_SyncResults(displaySchema, displayKey, schemaObj)
                 displaySchema.SourceSchema = New Schema.CallPickUpGroupDataSync
             End Sub
-            Private Sub Fill_SyncResults(displaySchema As Defaults.DisplaySchemaData, displayKey As String, schemaObj As Utilities.IClsDataDefinition)
+            Private Sub Fill_SyncResults(displaySchema As Defaults.DisplaySchemaData, displayKey As String, schemaObj As Unique.Utilities.IClsDataDefinition)
                 For Each f As DBField In schemaObj.DataFields
                     If f.NameInView.Contains("GUID") Then
                         If f.Relationship IsNot Nothing Then
@@ -186,7 +186,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(displaySchema As Common.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub FillDisplaySchema(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 ' The layout comes entirely from FillDisplaySchemaDefault, with no per-field
                 ' visibility or read-only rules in this class.
                 FillDisplaySchemaDefault(displaySchema, displayKey)
@@ -286,7 +286,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Fill_SystemSettings(displaySchema, displayKey)
             End Sub
 
@@ -378,7 +378,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Fill_RecordLocking(displaySchema, displayKey)
             End Sub
 
@@ -456,7 +456,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Fill_UserSettings(displaySchema, displayKey)
             End Sub
 
@@ -570,7 +570,7 @@ Namespace Display
                 End Get
             End Property
 
-            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+            Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Fill_AutoNumberSchemaMain(displaySchema, displayKey)
             End Sub
 

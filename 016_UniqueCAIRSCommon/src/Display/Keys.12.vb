@@ -45,7 +45,7 @@ Namespace Display
         Dim sSchema = New Schema.UCE_RateGroups
         ' Fields are matched on NameInView against the name Fn returns for GUID. A field whose
         ' view name differs from that result is treated as an ordinary column and shown.
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_RateGroups.Fields.GUID, False)
               ' Hidden columns are still passed as Editable. Only the Visibility argument
@@ -67,7 +67,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_RateGroup_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_RateGroups
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_RateGroups.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -137,7 +137,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_Rates_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_Rates
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_Rates.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -158,7 +158,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_Rates_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_Rates
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_Rates.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -225,7 +225,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_RateTypes_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_RateTypes
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_RateTypes.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -238,7 +238,7 @@ Namespace Display
 
       Private Sub Fill_UCE_RateTypes_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_RateTypes
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_RateTypes.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -299,7 +299,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_ZoneGroup_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_ZoneGroups
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_ZoneGroups.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -312,7 +312,7 @@ Namespace Display
 
       Private Sub Fill_UCE_ZoneGroup_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_ZoneGroups
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_ZoneGroups.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -377,7 +377,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_ZoneTimes_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_ZoneTimes
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_ZoneTimes.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -397,7 +397,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_ZoneTimes_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_ZoneTimes
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_ZoneTimes.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -462,7 +462,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_CallTypes_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_CallTypes
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_CallTypes.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -475,7 +475,7 @@ Namespace Display
 
       Private Sub Fill_UCE_CallTypes_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_CallTypes
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_CallTypes.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -538,7 +538,7 @@ Namespace Display
       ''' </summary>
       Private Sub Fill_UCE_DigitsToAdd_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim sSchema = New Schema.UCE_DigitsToAdd
-        For Each field As Utilities.DBField In sSchema.DBFields
+        For Each field As Unique.Utilities.DBField In sSchema.DBFields
           Select Case field.NameInView
             Case sSchema.Fn(Schema.UCE_DigitsToAdd.Fields.GUID, False)
               Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, sSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)

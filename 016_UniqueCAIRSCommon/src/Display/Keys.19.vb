@@ -115,7 +115,7 @@ Namespace Display
                 ' Three id columns are hidden: AssignmentGUID, ConnectionGUID and PathGUID. Every
                 ' other column in the view is shown.
                 Dim connectionList As New View.ConnectionPathAssignmentList
-                For Each dbfield As Utilities.DBField In connectionList.ViewFields
+                For Each dbfield As Unique.Utilities.DBField In connectionList.ViewFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     ' Matching here is on dbfield.NameInView, while the import-detail fills match
                     ' on dbfield.PermName. A column added to the hidden list must be matched the
@@ -140,7 +140,7 @@ Namespace Display
 
             Private Sub Fill_Connectivity_ListByBuilding(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim buildingAssignmentList As New View.BuildingAssignmentList
-                For Each dbfield As Utilities.DBField In buildingAssignmentList.ViewFields
+                For Each dbfield As Unique.Utilities.DBField In buildingAssignmentList.ViewFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     ' A Guid column is shown only when NestedReferenceExists reports true for its
                     ' relationship. Every non-Guid column is always shown, and every column is
@@ -158,7 +158,7 @@ Namespace Display
 
             Private Sub Fill_Connectivity_ListByConnectionWithBP(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim buildingAssignmentList As New View.BuildingAssignmentList
-                For Each dbfield As Utilities.DBField In buildingAssignmentList.ViewFields
+                For Each dbfield As Unique.Utilities.DBField In buildingAssignmentList.ViewFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     ' Same view, same visibility rule and same read-only setting as the ByBuilding
                     ' fill. The two keys are kept as separate fills, so changing one leaves the
@@ -176,7 +176,7 @@ Namespace Display
 
             Private Sub Fill_Connectivity_ListByFillPercentage(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim FillPercentageList As New View.BuildingFillPercentage
-                For Each Field As Utilities.DBField In FillPercentageList.ViewFields
+                For Each Field As Unique.Utilities.DBField In FillPercentageList.ViewFields
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, Field, BaseDisplayCustomization.IsReadonly.ForExistingRecords, FillPercentageList.ViewName, BaseDisplayCustomization.Visibility.TrueValue)
                 Next
                 displaySchema.SourceSchema = FillPercentageList
@@ -187,7 +187,7 @@ Namespace Display
             End Sub
             Private Sub Fill_Connectivity_ListByConnectionFillPercentage(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim FillPercentageList As New View.ConnectionFillPercentage
-                For Each Field As Utilities.DBField In FillPercentageList.ViewFields
+                For Each Field As Unique.Utilities.DBField In FillPercentageList.ViewFields
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, Field, BaseDisplayCustomization.IsReadonly.ForExistingRecords, FillPercentageList.ViewName, BaseDisplayCustomization.Visibility.TrueValue)
                 Next
                 displaySchema.SourceSchema = FillPercentageList
@@ -212,7 +212,7 @@ Namespace Display
                 ' SourceSchema is assigned before the loop because the loop reads its DataFields
                 ' and TableOrViewName; moving this line below the loop would iterate whatever
                 ' schema the caller left there.
-                For Each dbfield As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                For Each dbfield As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                     Dim [readOnly] As BaseDisplayCustomization.IsReadonly
                     Dim visible As BaseDisplayCustomization.Visibility
                     [readOnly] = BaseDisplayCustomization.IsReadonly.ForExistingRecords
@@ -244,7 +244,7 @@ Namespace Display
             Private Sub Fill_Connectivity_ListByImportPath(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 ' The table name and SourceSchema both come from the import-by-path view.
                 Dim importByPath As New View.ConnectivityImportByPath
-                For Each field As Utilities.DBField In importByPath.ViewFields
+                For Each field As Unique.Utilities.DBField In importByPath.ViewFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     ' Guid columns are hidden and all others are shown. No per-field exceptions
                     ' exist, so a Guid column that should appear needs an explicit Case.
@@ -364,7 +364,7 @@ Namespace Display
             Private Sub Fill_ConnectivityImportRawDetail_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim importDataDetail As New View.ConnectivityImportRawDetail
                 displaySchema.SourceSchema = importDataDetail
-                For Each dbfield As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                For Each dbfield As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     ' Visibility follows data type only: Guid columns are hidden, everything else
                     ' is shown.
@@ -383,7 +383,7 @@ Namespace Display
                 ' the edit form.
                 Dim importDataDetail As New Schema.CrossImportRawDetail
                 displaySchema.SourceSchema = importDataDetail
-                For Each dbfield As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                For Each dbfield As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     Dim [readOnly] As BaseDisplayCustomization.IsReadonly
                     ' This is the only fill in this file that makes fields editable. Only GUID is
@@ -467,7 +467,7 @@ Namespace Display
             Private Sub Fill_ConnectivityImportDetail_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim ConnectivityImportDetailList As New View.ConnectivityImportDetailList
                 displaySchema.SourceSchema = ConnectivityImportDetailList
-                For Each dbfield As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                For Each dbfield As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     Dim [readonly] As BaseDisplayCustomization.IsReadonly
                     [readonly] = True
@@ -487,7 +487,7 @@ Namespace Display
             Private Sub Fill_ConnectivityImportDetail_ListByConnectivity(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim ConnectivityImportDetailList As New View.ConnectivityImportDetail
                 displaySchema.SourceSchema = ConnectivityImportDetailList
-                For Each dbfield As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                For Each dbfield As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                     Dim visib As BaseDisplayCustomization.Visibility
                     Dim [readonly] As BaseDisplayCustomization.IsReadonly
                     [readonly] = True

@@ -286,7 +286,7 @@ Partial Public Class Keys
         ''' <summary>
         ''' Same as the overload below, using the schema's table or view name.
         ''' </summary>
-        Public Shared Function GetDisplayKey(ByVal sch As Utilities.IClsDataDefinition) As String
+        Public Shared Function GetDisplayKey(ByVal sch As Unique.Utilities.IClsDataDefinition) As String
             Return GetDisplayKey(sch.TableOrViewName)
         End Function
         ''' <summary>
@@ -360,11 +360,11 @@ Partial Public Class Keys
         Public Class DisplayList
             Inherits Interfaces.DisplayItemBase
 
-            Private SchemaRef As Utilities.IClsDataDefinition
-            Public Sub New(sch As Utilities.IClsDataDefinition)
+            Private SchemaRef As Unique.Utilities.IClsDataDefinition
+            Public Sub New(sch As Unique.Utilities.IClsDataDefinition)
                 SchemaRef = sch
             End Sub
-            Public Overrides ReadOnly Property GetSchema() As Utilities.IClsDataDefinition
+            Public Overrides ReadOnly Property GetSchema() As Unique.Utilities.IClsDataDefinition
                 Get
                     Return SchemaRef
                 End Get

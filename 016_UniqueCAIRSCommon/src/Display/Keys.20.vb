@@ -28,7 +28,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = viewSchema
 
             Dim hideField As Boolean
-            For Each f As Utilities.DBField In displaySchema.SourceSchema.DataFields
+            For Each f As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                 Select Case f.NameInView
                     ' The match is on NameInView against the view-side names that viewSchema.Fn
                     ' returns with False, not on PermName.
@@ -65,7 +65,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = viewSchema
 
             Dim hideField As Boolean
-            For Each f As Utilities.DBField In displaySchema.SourceSchema.DataFields
+            For Each f As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
 
                 Select Case f.NameInView
 
@@ -103,7 +103,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = viewSchema
 
             Dim hideField As Boolean
-            For Each f As Utilities.DBField In displaySchema.SourceSchema.DataFields
+            For Each f As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
 
                 ' Hidden columns are picked by data type, not by name. Every column whose DataType
                 ' is exactly System.Guid is hidden and read-only, so a Guid column later added to
@@ -193,7 +193,7 @@ Partial Public Class Keys
 
             Dim schema As New Schema.NumberPlanSiteAssociation
 
-            For Each f As Utilities.DBField In schema.DBFields
+            For Each f As Unique.Utilities.DBField In schema.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, f,
                                   BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                   schema.TableName,
@@ -298,7 +298,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = ov
 
             With ov
-                For Each f As Utilities.DBField In .DbFields
+                For Each f As Unique.Utilities.DBField In .DbFields
                     ' GUID is matched by a literal string, while Switch_Name comes from the Fields
                     ' enum's ToString. Both tests are plain string comparisons, so evaluating both
                     ' sides of And has no side effect.
@@ -545,7 +545,7 @@ Partial Public Class Keys
 
             Dim tableSchema As New Schema.DirectoryLine
 
-            For Each f As Utilities.DBField In tableSchema.DBFields
+            For Each f As Unique.Utilities.DBField In tableSchema.DBFields
 
                 Select Case f.PermName
                     Case Schema.DirectoryLine.Fields.SetButtonGUID.ToString,
@@ -578,7 +578,7 @@ Partial Public Class Keys
 
             Dim tableSchema As New Schema.DirectoryLine
 
-            For Each f As Utilities.DBField In tableSchema.DBFields
+            For Each f As Unique.Utilities.DBField In tableSchema.DBFields
 
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, f,
                                           Schema.BaseDisplayCustomization.IsReadonly.Editable,
@@ -649,7 +649,7 @@ Partial Public Class Keys
 
             Dim tableSchema As New Schema.DirectoryLineProperties
 
-            For Each f As Utilities.DBField In tableSchema.DBFields
+            For Each f As Unique.Utilities.DBField In tableSchema.DBFields
                 Select Case f.PermName
                     Case Schema.DirectoryLineProperties.Fields.FeaturePackageGUID.ToString,
                         Schema.DirectoryLineProperties.Fields.SwitchGUID.ToString,
@@ -679,7 +679,7 @@ Partial Public Class Keys
 
             Dim tableSchema As New Schema.DirectoryLineProperties
 
-            For Each f As Utilities.DBField In tableSchema.DBFields
+            For Each f As Unique.Utilities.DBField In tableSchema.DBFields
 
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, f,
                                       Schema.BaseDisplayCustomization.IsReadonly.Editable,
@@ -750,7 +750,7 @@ Partial Public Class Keys
 
             Dim tableSchema As New Schema.SubscriberDirectoryAssoc
 
-            For Each f As Utilities.DBField In tableSchema.DBFields
+            For Each f As Unique.Utilities.DBField In tableSchema.DBFields
 
                 Select Case f.PermName
                     Case Schema.SubscriberDirectoryAssoc.Fields.DirectoryLineGUID.ToString
@@ -778,7 +778,7 @@ Partial Public Class Keys
 
             Dim tableSchema As New Schema.SubscriberDirectoryAssoc
 
-            For Each f As Utilities.DBField In tableSchema.DBFields
+            For Each f As Unique.Utilities.DBField In tableSchema.DBFields
 
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, f,
                                           Schema.BaseDisplayCustomization.IsReadonly.Editable,

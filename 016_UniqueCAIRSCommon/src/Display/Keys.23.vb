@@ -622,7 +622,7 @@ Namespace Display
             Private Sub Fill_ConfigurationPackage_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
                 Dim configPkg As New Schema.ConfigurationPackage
 
-                For Each field As Utilities.DBField In configPkg.DBFields
+                For Each field As Unique.Utilities.DBField In configPkg.DBFields
                     ' Only a field whose PermName equals "GUID" is locked and hidden. Every other
                     ' table field is editable and visible on the insert/update screen.
                     Dim isGuid As Boolean = (field.PermName = "GUID")
@@ -639,7 +639,7 @@ Namespace Display
                 ' This replaces the table schema set in Fill_ConfigurationPackage, so the List
                 ' screen reads from the view.
                 displaySchema.SourceSchema = configPkgList
-                For Each field As Utilities.DBField In configPkgList.ViewFields
+                For Each field As Unique.Utilities.DBField In configPkgList.ViewFields
                     ' Here a column is hidden by its data type, not its name. Every Guid-typed
                     ' view column is hidden, including any foreign key columns, while all other
                     ' columns stay visible. Every column is read-only for existing records.
@@ -714,7 +714,7 @@ Namespace Display
                 ' Fields come from the base ConfigurationPackage table, the same as in
                 ' ConfigurationPackage.Fill_ConfigurationPackage_InsertUpdate.
                 Dim configPkg As New Schema.ConfigurationPackage
-                For Each field As Utilities.DBField In configPkg.DBFields
+                For Each field As Unique.Utilities.DBField In configPkg.DBFields
                     Dim isGuid As Boolean = (field.PermName = "GUID")
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, field, FillReadOnlyBooleanToEnum(isGuid), configPkg.TableName, FillVisibleBooleanToEnum(Not isGuid))
                 Next
@@ -728,7 +728,7 @@ Namespace Display
                 ' of the same type.
                 Dim configPkgList As New Schema.View.ConfigurationPackageWoSiteOrgList
                 displaySchema.SourceSchema = configPkgList
-                For Each field As Utilities.DBField In configPkgList.ViewFields
+                For Each field As Unique.Utilities.DBField In configPkgList.ViewFields
                     ' The column is hidden by data type, as in
                     ' ConfigurationPackage.Fill_ConfigurationPackage_List. Every Guid-typed column
                     ' of the view is hidden, not only the one named GUID.

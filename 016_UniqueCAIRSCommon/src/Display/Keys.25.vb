@@ -13,7 +13,7 @@ Namespace Display
 			Private Sub Fill_PortalCallsByCallType_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim portalCallsByCallType As New Schema.View.PortalCallsByCallType
 
-				For Each field As Utilities.DBField In portalCallsByCallType.ViewFields
+				For Each field As Unique.Utilities.DBField In portalCallsByCallType.ViewFields
 					Dim fieldVisibility As Schema.BaseDisplayCustomization.Visibility
 					Select Case field.NameInView
 						' Only BilledHistoryGUID is hidden, matched by its name in the view. Any
@@ -101,7 +101,7 @@ Namespace Display
 			Private Sub Fill_PortalCallsByExtension_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim PortalCallsByExtension As New Schema.View.PortalCallsByExtension
 
-				For Each field As Utilities.DBField In PortalCallsByExtension.ViewFields
+				For Each field As Unique.Utilities.DBField In PortalCallsByExtension.ViewFields
 					' Only the field whose PermName is exactly "GUID" is hidden. Any other
 					' Guid-typed column in this view stays visible, unlike the running balance
 					' list, which hides by data type.
@@ -166,7 +166,7 @@ Namespace Display
 
 				' This loops over the table's DBFields rather than view fields, because the source
 				' is a table schema and not a view.
-				For Each field As Utilities.DBField In portalChargesOneTime.DBFields
+				For Each field As Unique.Utilities.DBField In portalChargesOneTime.DBFields
 					Dim visibility As Schema.BaseDisplayCustomization.Visibility
 					' Two rules hide a column: any Guid-typed field, and the item number or name
 					' field. Every other field in the billed one-time table is shown, so a new
@@ -238,7 +238,7 @@ Namespace Display
 			Private Sub Fill_PortalChargesRecurring_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim portalChargesRecurring As New Schema.EquipmentServiceBilledRecurring
 
-				For Each field As Utilities.DBField In portalChargesRecurring.DBFields
+				For Each field As Unique.Utilities.DBField In portalChargesRecurring.DBFields
 					Dim visibility As Schema.BaseDisplayCustomization.Visibility
 					' Same hiding rules as the one-time charges list: Guid-typed fields and the
 					' item number or name field are hidden, and everything else is shown.
@@ -307,7 +307,7 @@ Namespace Display
 			Private Sub Fill_PortalCurrentCharges_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim PortalCurrentCharges As New Schema.View.PortalCurrentCharges
 
-				For Each field As Utilities.DBField In PortalCurrentCharges.ViewFields
+				For Each field As Unique.Utilities.DBField In PortalCurrentCharges.ViewFields
 					Fill__SingleField(displaySchema.DisplayTable, displayKey, field,
 						Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, PortalCurrentCharges.ViewName, FillVisibleBooleanToEnum(field.PermName <> "GUID"))
 				Next
@@ -364,7 +364,7 @@ Namespace Display
 			Private Sub Fill_PortalCurrentChargesTotal_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim PortalCurrentChargesTotal As New Schema.View.PortalCurrentChargesTotal
 
-				For Each field As Utilities.DBField In PortalCurrentChargesTotal.ViewFields
+				For Each field As Unique.Utilities.DBField In PortalCurrentChargesTotal.ViewFields
 					Fill__SingleField(displaySchema.DisplayTable, displayKey, field,
 						Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, PortalCurrentChargesTotal.ViewName, FillVisibleBooleanToEnum(field.PermName <> "GUID"))
 				Next
@@ -423,7 +423,7 @@ Namespace Display
 			Private Sub Fill_PortalRunningBalance_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim PortalRunningBalance As New Schema.View.PortalRunningBalance
 
-				For Each field As Utilities.DBField In PortalRunningBalance.ViewFields
+				For Each field As Unique.Utilities.DBField In PortalRunningBalance.ViewFields
 					Fill__SingleField(displaySchema.DisplayTable, displayKey, field,
 						Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, PortalRunningBalance.ViewName, FillVisibleBooleanToEnum(field.DataType IsNot GetType(Guid)))
 				Next

@@ -205,11 +205,11 @@ Partial Public Class Keys
                     Fill_ServiceExceptionLog_Select(displaySchema, displayKey)
 
                 Case Else
-                    ' Unknown keys raise Utilities.UniqueException here. SetButton and the
+                    ' Unknown keys raise Unique.Utilities.UniqueException here. SetButton and the
                     ' configured-set classes raise System.Exception, and ServiceProvider uses
                     ' ThrowDisplayItemClassNotFoundException. A caller that catches one type will
                     ' not catch the others.
-                    Throw New Utilities.UniqueException("Display key not available:  Key name = " & displayKey)
+                    Throw New Unique.Utilities.UniqueException("Display key not available:  Key name = " & displayKey)
             End Select
         End Sub
         ''' <summary>
@@ -220,7 +220,7 @@ Partial Public Class Keys
             Dim tableSchema As New Schema.ServiceExceptionLog
             displaySchema.SourceSchema = tableSchema
 
-            Dim fields As Utilities.DBFieldCollection = tableSchema.DBFields
+            Dim fields As Unique.Utilities.DBFieldCollection = tableSchema.DBFields
 
             ' GUID goes in first and hidden, so every row keeps its key without the user seeing
             ' it.
@@ -237,7 +237,7 @@ Partial Public Class Keys
             Dim tableSchema As New Schema.ServiceExceptionLog
             displaySchema.SourceSchema = tableSchema
 
-            Dim fields As Utilities.DBFieldCollection = tableSchema.DBFields
+            Dim fields As Unique.Utilities.DBFieldCollection = tableSchema.DBFields
 
             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, tableSchema(Schema.ServiceExceptionLog.Fields.GUID), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, tableSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
 
@@ -261,7 +261,7 @@ Partial Public Class Keys
             Dim tableSchema As New Schema.ServiceExceptionLog
             displaySchema.SourceSchema = tableSchema
 
-            Dim fields As Utilities.DBFieldCollection = tableSchema.DBFields
+            Dim fields As Unique.Utilities.DBFieldCollection = tableSchema.DBFields
 
             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, tableSchema(Schema.ServiceExceptionLog.Fields.GUID), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, tableSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
 
@@ -389,8 +389,8 @@ Partial Public Class Keys
         Private Sub Fill_ServiceProvider_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim tableSchema As New Schema.ServiceProvider
 
-            Dim fields As Utilities.DBFieldCollection = tableSchema.DBFields
-            For Each field As Utilities.DBField In fields
+            Dim fields As Unique.Utilities.DBFieldCollection = tableSchema.DBFields
+            For Each field As Unique.Utilities.DBField In fields
                 ' Only a field whose name equals "GUID" is read-only and hidden. Every other
                 ' ServiceProvider column is visible, so adding a column to the schema adds it to
                 ' this form.
@@ -402,7 +402,7 @@ Partial Public Class Keys
         Private Sub Fill_ServiceProvider_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim tableSchema As New Schema.ServiceProvider
 
-            Dim fields As Utilities.DBFieldCollection = tableSchema.DBFields
+            Dim fields As Unique.Utilities.DBFieldCollection = tableSchema.DBFields
 
 
             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, tableSchema(Schema.ServiceProvider.Fields.GUID), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, tableSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -476,8 +476,8 @@ Partial Public Class Keys
             ' read from the second, so changes made to one are not seen through the other.
             displaySchema.SourceSchema = New Schema.SetButton
             Dim tableSchema As New Schema.SetButton
-            Dim fields As Utilities.DBFieldCollection = tableSchema.DBFields
-            For Each field As Utilities.DBField In fields
+            Dim fields As Unique.Utilities.DBFieldCollection = tableSchema.DBFields
+            For Each field As Unique.Utilities.DBField In fields
                 ' Every SetButton column is added as editable but with visibility FalseValue, so
                 ' this layout contributes no visible column.
                 Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, tableSchema.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -488,8 +488,8 @@ Partial Public Class Keys
         Private Sub Fill_SetButton_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SetButton
             Dim tableSchema As New Schema.SetButton
-            Dim fields As Utilities.DBFieldCollection = tableSchema.DBFields
-            For Each field As Utilities.DBField In fields
+            Dim fields As Unique.Utilities.DBFieldCollection = tableSchema.DBFields
+            For Each field As Unique.Utilities.DBField In fields
                 ' Any field whose name contains "GUID" anywhere is marked read-only and hidden,
                 ' not only the exact "GUID" key. String.Contains is ordinal and case-sensitive, so
                 ' a name with lowercase "guid" stays visible and editable.
@@ -546,8 +546,8 @@ Partial Public Class Keys
             Dim viewSchema As New Schema.View.MultipleAppearanceListings
             displaySchema.SourceSchema = viewSchema
 
-            Dim fields As Utilities.DBFieldCollection = viewSchema.ViewFields
-            For Each field As Utilities.DBField In fields
+            Dim fields As Unique.Utilities.DBFieldCollection = viewSchema.ViewFields
+            For Each field As Unique.Utilities.DBField In fields
                 ' Columns come from the view's ViewFields, not a table. All are read-only for
                 ' existing records, and only the field named exactly "GUID" is hidden.
                 Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, viewSchema.ViewName, Keys.FillVisibleBooleanToEnum(field.PermName <> "GUID"))
@@ -601,8 +601,8 @@ Partial Public Class Keys
             Dim viewSchema As New Schema.View.ConfiguredSetDeviceProperties
             displaySchema.SourceSchema = viewSchema
 
-            Dim fields As Utilities.DBFieldCollection = viewSchema.ViewFields
-            For Each field As Utilities.DBField In fields
+            Dim fields As Unique.Utilities.DBFieldCollection = viewSchema.ViewFields
+            For Each field As Unique.Utilities.DBField In fields
                 ' All fields are editable. Two are hidden: "GUID", and the name FnPrimaryTable
                 ' returns for SetMain's Hybrid_Digital field with False passed. Both are kept in
                 ' the display table so they can still be read and written.

@@ -29,7 +29,7 @@ Partial Public Class Keys
             End Get
         End Property
 
-        Private Sub Fill_ConfiguredSetsButtonProperties(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_ConfiguredSetsButtonProperties(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             ' Each branch must end with Exit Sub. Without it, control falls through End Select
             ' into the Throw, even for a known key.
             Select Case displayKey
@@ -41,7 +41,7 @@ Partial Public Class Keys
             ' Only get here if the caller has not implemented a display key in the case statement
             Throw New Exception("Display key not available: Key name = " & displayKey)
         End Sub
-        Private Sub Fill_ConfiguredSetsButtonProperties_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_ConfiguredSetsButtonProperties_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             ' The source schema is assigned before any field is added. Each field is tagged with
             ' the view name, and the display table gets the same name once the loop ends.
             Dim viewSchema As New Schema.View.ConfiguredSetButtonProperties
@@ -108,7 +108,7 @@ Partial Public Class Keys
             ' Only get here if the caller has not implemented a display key in the case statement
             Throw New Exception("Display key not available: Key name = " & displayKey)
         End Sub
-        Private Sub Fill_ConfiguredSetFeatures_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_ConfiguredSetFeatures_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             ' Fields stay read-only for existing records. Only the field named exactly "GUID" is
             ' hidden.
             Dim viewSchema As New Schema.View.ConfiguredSetFeatures
@@ -169,7 +169,7 @@ Partial Public Class Keys
             ' Only get here if the caller has not implemented a display key in the case statement
             Throw New Exception("Display key not available: Key name = " & displayKey)
         End Sub
-        Private Sub Fill_ActiveSwitchFeatures_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_ActiveSwitchFeatures_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim viewSchema As New Schema.View.ActiveSwitchFeatures
             displaySchema.SourceSchema = viewSchema
             For Each f As DBField In viewSchema.ViewFields
@@ -228,7 +228,7 @@ Partial Public Class Keys
             ' Only get here if the caller has not implemented a display key in the case statement
             Throw New Exception("Display key not available: Key name = " & displayKey)
         End Sub
-        Private Sub Fill_ConfiguredSetsSwitchHunt_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_ConfiguredSetsSwitchHunt_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim viewSchema As New Schema.View.ConfiguredSetSwitchHuntGroup
             displaySchema.SourceSchema = viewSchema
             For Each f As DBField In viewSchema.ViewFields
@@ -763,7 +763,7 @@ Partial Public Class Keys
             ' Only get here if the caller has not implemented a display key in the case statement
             Throw New Exception("Display key not available: Key name = " & displayKey)
         End Sub
-        Private Sub Fill_MultilineHuntGroupManagment_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_MultilineHuntGroupManagment_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim viewSchema As New Schema.View.MultilineHuntGroupManagment
             displaySchema.SourceSchema = viewSchema
             ' Fields and the table name below are read from this second instance of the same view

@@ -11,7 +11,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = New Schema.View.MultilineHuntGroupManagment()
 
             Dim multilineHuntGroupManagment As New Schema.View.MultilineHuntGroupManagment
-            For Each dbf As Utilities.DBField In multilineHuntGroupManagment.ViewFields
+            For Each dbf As Unique.Utilities.DBField In multilineHuntGroupManagment.ViewFields
                 ' SwitchGUID and SiteGUID are always hidden, even though their PermName is not
                 ' "GUID". Every other field is hidden only when its PermName is "GUID". Read-only
                 ' status still follows the PermName = "GUID" test for every field, these two
@@ -94,7 +94,7 @@ Partial Public Class Keys
         Private Sub Fill_SetButtonFeatures_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SetButtonFeatures()
             Dim buttonFeatures As New Schema.SetButtonFeatures
-            For Each dbf As Utilities.DBField In buttonFeatures.DBFields
+            For Each dbf As Unique.Utilities.DBField In buttonFeatures.DBFields
                 ' Only the field with PermName "GUID" is read-only, and it is also the only hidden
                 ' field.
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, dbf, FillReadOnlyBooleanToEnum(dbf.PermName = "GUID"), buttonFeatures.TableName, FillVisibleBooleanToEnum(dbf.PermName <> "GUID"))
@@ -104,7 +104,7 @@ Partial Public Class Keys
         Private Sub Fill_SetButtonFeatures_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SetButtonFeatures()
             Dim buttonFeatures As New Schema.SetButtonFeatures
-            For Each dbf As Utilities.DBField In buttonFeatures.DBFields
+            For Each dbf As Unique.Utilities.DBField In buttonFeatures.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, dbf, FillReadOnlyBooleanToEnum(dbf.PermName = "GUID"), buttonFeatures.TableName, FillVisibleBooleanToEnum(dbf.PermName <> "GUID"))
             Next
             displaySchema.DisplayTable.TableName = buttonFeatures.TableName
@@ -208,7 +208,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = New Schema.View.ConfiguredSetButtonDetails()
 
             Dim multilineHuntGroupManagment As New Schema.View.ConfiguredSetButtonDetails
-            For Each dbf As Utilities.DBField In multilineHuntGroupManagment.ViewFields
+            For Each dbf As Unique.Utilities.DBField In multilineHuntGroupManagment.ViewFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, dbf, Schema.BaseDisplayCustomization.IsReadonly.Editable, multilineHuntGroupManagment.ViewName, FillVisibleBooleanToEnum(Not IsFieldHidden(dbf.PermName)))
             Next
             displaySchema.DisplayTable.TableName = multilineHuntGroupManagment.ViewName
@@ -624,7 +624,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = New Schema.SetNotes()
 
             Dim SetNotes As New Schema.SetNotes
-            For Each dbf As Utilities.DBField In SetNotes.DBFields
+            For Each dbf As Unique.Utilities.DBField In SetNotes.DBFields
                 ' Every note field is read-only once the record exists. The table name comes from
                 ' SourceSchema, so SourceSchema must be assigned before this loop.
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, dbf, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, displaySchema.SourceSchema.TableOrViewName, FillVisibleBooleanToEnum(dbf.PermName <> "GUID"))
@@ -637,7 +637,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = New Schema.SetNotes()
 
             Dim SetNotes As New Schema.SetNotes
-            For Each dbf As Utilities.DBField In SetNotes.DBFields
+            For Each dbf As Unique.Utilities.DBField In SetNotes.DBFields
                 ' This reads the table name from SourceSchema as well, so it depends on the
                 ' assignment above. Only the "GUID" field is read-only and hidden.
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, dbf, FillReadOnlyBooleanToEnum(dbf.PermName = "GUID"), displaySchema.SourceSchema.TableOrViewName, FillVisibleBooleanToEnum(dbf.PermName <> "GUID"))
@@ -700,7 +700,7 @@ Partial Public Class Keys
             displaySchema.SourceSchema = Set_Template
             Dim Set_VISIBLE As Schema.BaseDisplayCustomization.Visibility
             Dim Set_Read_Only As Schema.BaseDisplayCustomization.IsReadonly
-            For Each dbset_Template As Utilities.DBField In Set_Template.DBFields
+            For Each dbset_Template As Unique.Utilities.DBField In Set_Template.DBFields
                 ' This matches on NameInView, while the other layouts test PermName. Every field
                 ' is read-only for existing records, and only the one named "GUID" is hidden.
                 Select Case dbset_Template.NameInView()
@@ -723,7 +723,7 @@ Partial Public Class Keys
         Private Sub Fill_SetTemplate_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 
             Dim Set_Template As New Schema.SetTemplate()
-            For Each dbset_Template As Utilities.DBField In Set_Template.DBFields
+            For Each dbset_Template As Unique.Utilities.DBField In Set_Template.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, dbset_Template, FillReadOnlyBooleanToEnum(dbset_Template.PermName = "GUID"), Set_Template.TableName, FillVisibleBooleanToEnum(dbset_Template.PermName <> "GUID"))
             Next
             displaySchema.DisplayTable.TableName = Set_Template.TableName

@@ -1083,7 +1083,7 @@ Namespace Display
                 ' is hidden and read-only for existing records, and every other field is visible
                 ' and editable. A field added to Schema.PortGroup therefore shows on this form
                 ' with no change here.
-                For Each oDBField As Utilities.DBField In oTemp.DBFields
+                For Each oDBField As Unique.Utilities.DBField In oTemp.DBFields
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, _
                          oDBField, _
                           IIf(oDBField.PermName = "GUID", _

@@ -115,7 +115,7 @@ Namespace Display
                 displaySchema.SourceSchema = New Schema.PortDetail
                 With New Schema.PortDetail
                     With .DBFields
-                        For Each item As Utilities.DBField In .DBFields
+                        For Each item As Unique.Utilities.DBField In .DBFields
                             ' Every schema field goes on the screen, so a field added to the
                             ' schema appears here without further change. GUID is the only field
                             ' hidden and locked once the record exists. IIf evaluates both
@@ -215,7 +215,7 @@ Namespace Display
                 displaySchema.SourceSchema = New View.PortAssignedBySwitchAndSite
                 With New View.PortAssignedBySwitchAndSite
                     With .ViewFields
-                        For Each item As Utilities.DBField In .ViewFields
+                        For Each item As Unique.Utilities.DBField In .ViewFields
                             ' Every view field is placed, with the same rule as the port detail
                             ' edit screen: GUID hidden and locked for existing records, everything
                             ' else visible and editable.
@@ -307,7 +307,7 @@ Namespace Display
                 displaySchema.SourceSchema = New View.PortAvailableBySwitchAndSite
                 With New View.PortAvailableBySwitchAndSite
                     With .ViewFields
-                        For Each item As Utilities.DBField In .ViewFields
+                        For Each item As Unique.Utilities.DBField In .ViewFields
                             ' Same per-field rule as the other edit screens: only GUID is hidden
                             ' and locked for existing records.
                             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, item, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.IsReadonly.ForExistingRecords, BaseDisplayCustomization.IsReadonly.Editable), .ViewName, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.Visibility.FalseValue, BaseDisplayCustomization.Visibility.TrueValue))

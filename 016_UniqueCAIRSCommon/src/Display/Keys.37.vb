@@ -18,7 +18,7 @@ Namespace Display
             ''' lists in step when a field is added, removed or moved if both screens are meant to
             ''' show the same set.
             ''' </summary>
-            Private Sub Fill_Switch_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+            Private Sub Fill_Switch_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
                 displaySchema.SourceSchema = New Unique.CAIRS.Common.Schema.Switch()
 
                 ' This instance lives only for the length of the With block. It supplies the
@@ -141,7 +141,7 @@ Namespace Display
             ''' name the same Unique.CAIRS.Common.Schema.Switch.Fields, so either form selects the
             ''' same column.
             ''' </summary>
-            Private Sub Fill_Switch_Select(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+            Private Sub Fill_Switch_Select(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
                 ' The full schema path is needed because a bare Switch here would resolve to this
                 ' enclosing display class rather than the schema class. SourceSchema receives its
                 ' own new instance.

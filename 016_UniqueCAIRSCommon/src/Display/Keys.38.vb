@@ -348,7 +348,7 @@ Namespace Display
 
                 Dim fields = tbl.DBFields
                 ' Field order follows DBFields order.
-                For Each fld As Utilities.DBField In fields
+                For Each fld As Unique.Utilities.DBField In fields
                     Dim visValue As Schema.BaseDisplayCustomization.Visibility
                     Dim roValue As Schema.BaseDisplayCustomization.IsReadonly
                     ' Matches on the field's PermName against the name from tbl.Fn, so a renamed

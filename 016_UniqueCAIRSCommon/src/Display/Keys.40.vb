@@ -101,7 +101,7 @@ Partial Public Class Keys
             End Get
         End Property
 #End Region
-        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
 
             Fill_SwitchSettingDefinition(displaySchema, displayKey)
         End Sub
@@ -184,7 +184,7 @@ Partial Public Class Keys
             End Get
         End Property
 #End Region
-        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
 
             Fill_SwitchGlobalSetting(displaySchema, displayKey)
         End Sub
@@ -287,7 +287,7 @@ Partial Public Class Keys
             End Get
         End Property
 #End Region
-        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
 
             Fill_SwitchCommonSetting(displaySchema, displayKey)
         End Sub

@@ -135,7 +135,7 @@ Partial Public Class Keys
             ' comes from SourceSchema.
             displaySchema.SourceSchema = New Schema.SwitchScriptMain()
             Dim mainTable As New Schema.SwitchScriptMain()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next
@@ -153,7 +153,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchScript_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchScriptMain()
             Dim mainTable As New Schema.SwitchScriptMain()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next
@@ -228,7 +228,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchScriptCode_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchScriptCode()
             Dim mainTable As New Schema.SwitchScriptCode()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next
@@ -243,7 +243,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchScriptCode_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchScriptCode()
             Dim mainTable As New Schema.SwitchScriptCode()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next
@@ -318,7 +318,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchScriptParameter_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchScriptParameter()
             Dim mainTable As New Schema.SwitchScriptParameter()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next
@@ -330,7 +330,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchScriptParameter_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchScriptParameter()
             Dim mainTable As New Schema.SwitchScriptParameter()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next
@@ -405,7 +405,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchScriptRelease_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchScriptRelease()
             Dim mainTable As New Schema.SwitchScriptRelease()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next
@@ -417,7 +417,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchScriptRelease_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchScriptRelease()
             Dim mainTable As New Schema.SwitchScriptRelease()
-            For Each field As Utilities.DBField In mainTable.DBFields
+            For Each field As Unique.Utilities.DBField In mainTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords,
                                      displaySchema.SourceSchema.TableOrViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
             Next

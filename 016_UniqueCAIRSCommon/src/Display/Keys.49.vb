@@ -135,7 +135,7 @@ Namespace Display
 				'By default the columns get visible and editable. Then with every column, dependent on it
 				'This can also be achieved differently, by having a Look-Up Table for each Action (displayKey)
 				'and then use it to look at the field-name that is to be treated, and handle action accordingly
-				For Each item As Utilities.DBField In theData.DBFields
+				For Each item As Unique.Utilities.DBField In theData.DBFields
 					'By default set to Visible-True, Editable
 					Dim editability As BaseDisplayCustomization.IsReadonly
 					Dim visibility As BaseDisplayCustomization.Visibility
@@ -293,7 +293,7 @@ Namespace Display
 			End Sub
 
 			Private Sub Fill_Terminal_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
-				For Each item As Utilities.DBField In displaySchema.SourceSchema.DataFields
+				For Each item As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
 					' GUID is the only field passed True for read-only and False for visible;
 					' every other field of the source schema is editable and shown. This loop
 					' reads SourceSchema, so it depends on Fill_Terminal having set it first.
@@ -307,7 +307,7 @@ Namespace Display
 				'By default the columns get visible and editable. Then with every column, dependent on it
 				'This can also be achieved differently, by having a Look-Up Table for each Action (displayKey)
 				'and then use it to look at the field-name that is to be treated, and handle action accordingly
-				For Each item As Utilities.DBField In displaySchema.SourceSchema.DataFields
+				For Each item As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
 					'by default set to Visible-True, Editable
 					Dim editability As BaseDisplayCustomization.IsReadonly
 					Dim visibility As BaseDisplayCustomization.Visibility
@@ -344,7 +344,7 @@ Namespace Display
 				' Terminal table.
 				displaySchema.SourceSchema = theData
 
-				For Each item As Utilities.DBField In theData.ViewFields
+				For Each item As Unique.Utilities.DBField In theData.ViewFields
 					' Every column in this list is read-only for existing records; the Select
 					' below only decides whether a column is shown.
 					Dim editability As BaseDisplayCustomization.IsReadonly = BaseDisplayCustomization.IsReadonly.ForExistingRecords
@@ -430,7 +430,7 @@ Namespace Display
 
 			Private Sub Fill_TerminalType_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim theData As New Schema.TerminalType
-				Dim fields As Utilities.DBFieldCollection = theData.DBFields
+				Dim fields As Unique.Utilities.DBFieldCollection = theData.DBFields
 				' The list adds only GUID and Terminal_Type, whatever other fields the schema
 				' holds.
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, theData(Schema.TerminalType.Fields.GUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, theData.TableName, BaseDisplayCustomization.Visibility.FalseValue)
@@ -440,7 +440,7 @@ Namespace Display
 
 			Private Sub Fill_TerminalType_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim theData As New Schema.TerminalType
-				For Each item As Utilities.DBField In theData.DBFields
+				For Each item As Unique.Utilities.DBField In theData.DBFields
 					' This applies the same GUID rule as the Terminal insert/update layout, but it
 					' reads the fields from a new TerminalType instance rather than from
 					' SourceSchema.
@@ -508,7 +508,7 @@ Namespace Display
 				'By default the columns get visible and editable. Then with every column, dependent on it
 				'This can also be achieved differently, by having a Look-Up Table for each Action (displayKey)
 				'and then use it to look at the field-name that is to be treated, and handle action accordingly
-				For Each item As Utilities.DBField In theData.ViewFields
+				For Each item As Unique.Utilities.DBField In theData.ViewFields
 					'by default set to Visible-True, Editable
 					Dim editability As BaseDisplayCustomization.IsReadonly
 					Dim visibility As BaseDisplayCustomization.Visibility

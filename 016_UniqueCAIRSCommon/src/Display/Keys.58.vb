@@ -57,7 +57,7 @@ Namespace Display
 
                 ' Example: for a schema with a Guid id, Sort_Order and one text field, the list
                 ' shows only the text field, but all three are still passed on below.
-                For Each dbField As Utilities.DBField In sourceSchema.DBFields
+                For Each dbField As Unique.Utilities.DBField In sourceSchema.DBFields
                     ' This is an exact Type match with Is. A field whose DataType is Nullable(Of
                     ' Guid) is a different Type, so it falls through to the other branches.
                     If dbField.DataType Is GetType(Guid) Then
@@ -102,7 +102,7 @@ Namespace Display
                 Dim isReadonly As Schema.BaseDisplayCustomization.IsReadonly
                 Dim isVisible As Schema.BaseDisplayCustomization.Visibility
 
-                For Each dbField As Utilities.DBField In sourceSchema.DBFields
+                For Each dbField As Unique.Utilities.DBField In sourceSchema.DBFields
                     ' Same exact Type test as the list layout. Only Guid-typed fields are hidden
                     ' here.
                     If dbField.DataType Is GetType(Guid) Then

@@ -870,7 +870,7 @@ Namespace Display
 			Private Sub Fill_TdmToVoipConversionAssociations_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim translationSchema As New TDMToVoipTranslationMain
 
-				For Each field As Utilities.DBField In translationSchema.DBFields
+				For Each field As Unique.Utilities.DBField In translationSchema.DBFields
 					' Only the field named GUID is read-only and hidden. Every other field of the
 					' translation table is shown and editable.
 					Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Keys.FillReadOnlyBooleanToEnum(field.PermName = "GUID"), translationSchema.TableName, Keys.FillVisibleBooleanToEnum(field.PermName <> "GUID"))
@@ -888,7 +888,7 @@ Namespace Display
 			Private Sub Fill_TdmToVoipConversionAssociations_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim translationSchema As New TDMToVoipTranslationMain
 
-				For Each field As Utilities.DBField In translationSchema.DBFields
+				For Each field As Unique.Utilities.DBField In translationSchema.DBFields
 					' Every field gets ForExistingRecords regardless of name, so rows that already
 					' exist cannot be edited in the list. Only the GUID field is hidden.
 					Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, translationSchema.TableName, Keys.FillVisibleBooleanToEnum(field.PermName <> "GUID"))
@@ -972,7 +972,7 @@ Namespace Display
 			Private Sub Fill_TdmToVoipConversionAssociations_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim itemsSchema As New Schema.TDMToVoipTranslationItems
 
-				For Each field As Utilities.DBField In itemsSchema.DBFields
+				For Each field As Unique.Utilities.DBField In itemsSchema.DBFields
 					' Read-only follows the field name GUID, while visibility follows the column
 					' type. Every Guid-typed column is therefore hidden, even one that stays
 					' editable.
@@ -988,7 +988,7 @@ Namespace Display
 			Private Sub Fill_TdmToVoipConversionAssociations_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 				Dim itemsSchema As New Schema.TDMToVoipTranslationItems
 
-				For Each field As Utilities.DBField In itemsSchema.DBFields
+				For Each field As Unique.Utilities.DBField In itemsSchema.DBFields
 					' Every field in the items list is Editable, unlike the translation list,
 					' which locks existing records. Guid-typed columns are hidden here as well.
 					Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, field, Schema.BaseDisplayCustomization.IsReadonly.Editable, itemsSchema.TableName, Keys.FillVisibleBooleanToEnum(field.DataType IsNot GetType(Guid)))

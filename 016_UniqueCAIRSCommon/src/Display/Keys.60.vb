@@ -31,7 +31,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' The edit display passes ForExistingRecords, while both list displays for work orders
         ' pass Editable. The read-only mode therefore differs between editing a work order here
         ' and editing it in the list.
@@ -70,7 +70,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' The record lists (work orders, cell phones, circuits, hardware, directories, Cisco and
         ' CALTETIX3C phones) call Fill_SkipGuidWithoutRelationship. The project default lists call
         ' Fill_SkipGuidField instead.
@@ -125,7 +125,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' Default lists call Fill_SkipGuidField with Editable. This is the same helper the edit
         ' displays use, but with a different read-only mode.
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
@@ -175,7 +175,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' Facilities settings is the only settings or defaults list here that calls
         ' Fill_SkipGuidWithoutRelationship. Accounting settings and all the default lists call
         ' Fill_SkipGuidField.
@@ -223,7 +223,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -292,7 +292,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -337,7 +337,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -397,7 +397,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' Same ForExistingRecords mode as the other bulk import edit displays. The cell phone list
         ' below uses Editable.
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
@@ -430,7 +430,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidWithoutRelationship(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -477,7 +477,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -518,7 +518,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' Circuit edits use ForExistingRecords, while the circuit list uses Editable.
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
       End Sub
@@ -550,7 +550,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidWithoutRelationship(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -597,7 +597,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -638,7 +638,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' Hardware edits use ForExistingRecords, while the hardware list uses Editable.
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
       End Sub
@@ -670,7 +670,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidWithoutRelationship(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -717,7 +717,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -758,7 +758,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' Directory edits use ForExistingRecords, while the directory list uses Editable.
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
       End Sub
@@ -790,7 +790,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidWithoutRelationship(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -837,7 +837,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -878,7 +878,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' Cisco phone edits use ForExistingRecords, while the Cisco list uses Editable.
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
       End Sub
@@ -910,7 +910,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidWithoutRelationship(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -953,7 +953,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' CALTETIX3C edits use ForExistingRecords and keep SkipFillSchema False, unlike the CALTETIX3C list.
         Fill_SkipGuidField(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
       End Sub
@@ -985,7 +985,7 @@ Partial Public Class Keys
         End Get
       End Property
 
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         Fill_SkipGuidWithoutRelationship(displaySchema, displayKey, CAIRS.Common.Schema.BaseDisplayCustomization.IsReadonly.Editable)
       End Sub
 
@@ -1046,7 +1046,7 @@ Partial Public Class Keys
       ''' per-field map. Every field gets the default passed to Fill_CustomList, except the fields
       ''' named in fieldOptions.
       ''' </summary>
-      Public Overrides Sub Fill(displaySchema As Metadata.Defaults.DisplaySchemaData, displayKey As String)
+      Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
         ' A new dictionary is built on each call, so repeated Fill calls do not share or pile up
         ' field options.
         Dim fieldOptions As Dictionary(Of String, CustomListFieldOptions) = New Dictionary(Of String, CustomListFieldOptions)()

@@ -20,7 +20,7 @@ Namespace Display
                 ''' Edit layout for a transfer. Every field starts editable, and the three Last_Push
                 ''' fields become read-only once the record exists.
                 ''' </summary>
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     ' Keys are field names from SchemaRef.Fn, mapped to per-field options.
                     ' Dictionary.Add throws ArgumentException on a repeated key, so each field may
                     ' be listed only once.
@@ -64,7 +64,7 @@ Namespace Display
                     End Get
                 End Property
 
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     Dim exclude As New Generic.Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions)
                     exclude.Add(SchemaRef.Fn(Schema.AliFileTransferLog.Fields.Guid, False), Interfaces.DisplayItemBase.CustomListFieldOptions.NewExcluded)
                     exclude.Add(SchemaRef.Fn(Schema.AliFileTransferLog.Fields.Messages, False), Interfaces.DisplayItemBase.CustomListFieldOptions.NewHidden)
@@ -147,7 +147,7 @@ Namespace Display
                     End Get
                 End Property
 
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     Me.Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
                 End Sub
 
@@ -192,7 +192,7 @@ Namespace Display
                     End Get
                 End Property
 
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     Me.Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
                 End Sub
 
@@ -217,7 +217,7 @@ Namespace Display
                     End Get
                 End Property
 
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     Me.Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
                 End Sub
 
@@ -262,7 +262,7 @@ Namespace Display
                     End Get
                 End Property
 
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     Dim exclude As Generic.Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions) = New Generic.Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions)
                     ' GUID and SwitchGuid stay in the layout but are hidden and read-only for
                     ' existing rows.
@@ -309,7 +309,7 @@ Namespace Display
                     End Get
                 End Property
 
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     Dim exclude As Generic.Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions) = New Generic.Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions)
                     ' GUID and SwitchGUID are kept but hidden and read-only for existing rows.
                     exclude.Add(SchemaRef.Fn(Schema.View.CiscoMenuList.Fields.GUID, False), Interfaces.DisplayItemBase.CustomListFieldOptions.NewHiddenReadOnlyForExisting)
@@ -430,7 +430,7 @@ Namespace Display
                     End Get
                 End Property
 
-                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, displayKey As String)
+                Public Overloads Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                     Dim exclude As Generic.Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions) = New Generic.Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions)
 
                     exclude.Add(SchemaRef.Fn(Schema.BulkImportProject.Fields.Import_Type, False), Interfaces.DisplayItemBase.CustomListFieldOptions.NewReadOnlyForExisting)

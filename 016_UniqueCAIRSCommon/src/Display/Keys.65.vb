@@ -22,7 +22,7 @@ Partial Public Class Keys
                 End Get
             End Property
 
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
@@ -51,7 +51,7 @@ Partial Public Class Keys
                     Return List
                 End Get
             End Property
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
             Public Overrides ReadOnly Property ParentGUIDFieldName As String
@@ -101,7 +101,7 @@ Partial Public Class Keys
             ''' other field falls back to NewEditable. Adding the same key twice to
             ''' readonlyCustomizations throws ArgumentException when the layout is built.
             ''' </summary>
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Dim readonlyCustomizations As New Dictionary(Of String, CustomListFieldOptions)
                 readonlyCustomizations.Add(SchemaRef.Fn(Schema.NetworkDevice.Fields.SNMP_Authentication_Password), CustomListFieldOptions.NewHiddenReadOnlyForExisting)
                 readonlyCustomizations.Add(SchemaRef.Fn(Schema.NetworkDevice.Fields.SNMP_Privacy_Password), CustomListFieldOptions.NewHiddenReadOnlyForExisting)
@@ -164,7 +164,7 @@ Partial Public Class Keys
             ''' fields is NewReadOnlyForExisting rather than NewEditable, so an existing device's
             ''' fields are read-only here but editable in the insert layout.
             ''' </summary>
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Dim readonlyCustomizations As New Dictionary(Of String, CustomListFieldOptions)
                 readonlyCustomizations.Add(SchemaRef.Fn(Schema.NetworkDevice.Fields.SNMP_Authentication_Password), CustomListFieldOptions.NewHiddenReadOnlyForExisting)
                 readonlyCustomizations.Add(SchemaRef.Fn(Schema.NetworkDevice.Fields.SNMP_Privacy_Password), CustomListFieldOptions.NewHiddenReadOnlyForExisting)
@@ -216,7 +216,7 @@ Partial Public Class Keys
                 End Get
             End Property
 
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
@@ -242,7 +242,7 @@ Partial Public Class Keys
                     Return List
                 End Get
             End Property
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
@@ -288,7 +288,7 @@ Partial Public Class Keys
                 End Get
             End Property
 
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
@@ -316,7 +316,7 @@ Partial Public Class Keys
                     Return List
                 End Get
             End Property
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
@@ -366,7 +366,7 @@ Partial Public Class Keys
                 End Get
             End Property
 
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
@@ -392,7 +392,7 @@ Partial Public Class Keys
                     Return List
                 End Get
             End Property
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
@@ -558,7 +558,7 @@ Partial Public Class Keys
             ''' schema rather than through a shared fill helper. This lets the WSDL template path
             ''' have its own rule while every other field follows the GUID rule below.
             ''' </summary>
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
 
                 Dim remedySchema = New Schema.RemedyInterface
                 displaySchema.SourceSchema = remedySchema 'Must set this before calling functions like SchemaRef() and OptionalSchema() and AddAttachementList*()
@@ -607,7 +607,7 @@ Partial Public Class Keys
                     Return List
                 End Get
             End Property
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 ' Fields of an existing interface are read-only in the list. New rows take the
                 ' GUID-skipping defaults rather than the per-field rules of the insert layout.
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
@@ -651,7 +651,7 @@ Partial Public Class Keys
                 End Get
             End Property
 
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
             End Sub
 
@@ -677,7 +677,7 @@ Partial Public Class Keys
                     Return List
                 End Get
             End Property
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 ' This list uses Editable, while the insert layout for the same table uses
                 ' ForExistingRecords.
                 Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
@@ -730,7 +730,7 @@ Partial Public Class Keys
             ''' added to the schema therefore stays hidden, and read-only for existing records,
             ''' until it is listed here.
             ''' </summary>
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Dim hiddenFields As CustomListFieldOptions = CustomListFieldOptions.NewHiddenReadOnlyForExisting
                 Dim readonlyFields As CustomListFieldOptions = CustomListFieldOptions.NewReadOnlyForExisting
                 Dim editableFields As CustomListFieldOptions = CustomListFieldOptions.NewEditable
@@ -796,7 +796,7 @@ Partial Public Class Keys
                 End Get
             End Property
 
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidDataType(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
             End Sub
 
@@ -836,7 +836,7 @@ Partial Public Class Keys
                 End Get
             End Property
 
-            Public Overrides Sub Fill(displaySchema As Keys.Defaults.DisplaySchemaData, displayKey As String)
+            Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
                 Fill_SkipGuidDataType(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
             End Sub
 

@@ -251,7 +251,7 @@ Partial Public Class Keys
 
                 ' Each data field gets exactly one Fill__SingleField call, with the visibility and
                 ' read-only state chosen by the Select Case below.
-                For Each fld As Utilities.DBField In allFields
+                For Each fld As Unique.Utilities.DBField In allFields
 
                     Dim nameInView = fld.NameInView
 
@@ -467,7 +467,7 @@ Partial Public Class Keys
 
                 ' Each data field gets exactly one Fill__SingleField call, with the visibility and
                 ' read-only state chosen by the Select Case below.
-                For Each fld As Utilities.DBField In allFields
+                For Each fld As Unique.Utilities.DBField In allFields
 
                     Dim nameInView = fld.NameInView
 

@@ -8,10 +8,10 @@ Partial Public Class Keys
         ''' Fills one grid column for each field of the AccountStatusChangeType table. Fields whose
         ''' type is Guid are read-only and hidden. Every other field is editable and visible.
         ''' </summary>
-        Private Sub Fill_AccountStatusChangeType_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_AccountStatusChangeType_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim i As New Unique.CAIRS.Common.Schema.AccountStatusChangeType
 
-            For Each ff As Utilities.DBField In i.DBFields
+            For Each ff As Unique.Utilities.DBField In i.DBFields
                 ' One flag drives both settings, so a Guid column is never shown and no other
                 ' column is ever locked.
                 Dim gridReadonly As Boolean = False
@@ -68,7 +68,7 @@ Partial Public Class Keys
             End Get
         End Property
 
-        Private Sub Fill_BillingAccountFunding(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFunding(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             ' The table schema is set before dispatch. List and ListSummary replace it with the
             ' view schema, so it stays in effect only for InsertUpdate.
             displaySchema.SourceSchema = New Schema.BillingAccountFunding()
@@ -99,9 +99,9 @@ Partial Public Class Keys
         ''' Edit form over the BillingAccountFunding table. Fields are matched by PermName, not by
         ''' their name in a view.
         ''' </summary>
-        Private Sub Fill_BillingAccountFunding_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFunding_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim boafs As New Schema.BillingAccountFunding
-            For Each ff As Utilities.DBField In boafs.DBFields
+            For Each ff As Unique.Utilities.DBField In boafs.DBFields
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
                 Dim read As Schema.BaseDisplayCustomization.IsReadonly
 
@@ -139,11 +139,11 @@ Partial Public Class Keys
         ''' Grid over the BillingAccountFundingList view. This replaces the table schema set by the
         ''' dispatcher.
         ''' </summary>
-        Private Sub Fill_BillingAccountFunding_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFunding_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim boafs As New Schema.View.BillingAccountFundingList
             displaySchema.SourceSchema = boafs
 
-            For Each ff As Utilities.DBField In boafs.ViewFields
+            For Each ff As Unique.Utilities.DBField In boafs.ViewFields
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
                 ' Matching uses NameInView, because view columns may be named differently from the
                 ' table fields.
@@ -173,11 +173,11 @@ Partial Public Class Keys
         ''' Hides the same four GUID columns as the List fill and uses the same view. The only
         ''' difference is that it sets SkipFillSchema.
         ''' </summary>
-        Private Sub Fill_BillingAccountFunding_ListSummary(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFunding_ListSummary(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim boafs As New Schema.View.BillingAccountFundingList
             displaySchema.SourceSchema = boafs
 
-            For Each ff As Utilities.DBField In boafs.ViewFields
+            For Each ff As Unique.Utilities.DBField In boafs.ViewFields
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
                 Select Case ff.NameInView
                     Case boafs.Fn(Schema.View.BillingAccountFundingList.Fields.BilledHistoryGUID)
@@ -236,7 +236,7 @@ Partial Public Class Keys
         ''' <summary>
         ''' The table schema is used for both keys, and neither fill replaces it.
         ''' </summary>
-        Private Sub Fill_BillingAccountFundingLocation(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingLocation(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.BillingAccountFundingLocation()
             Select Case displayKey
 
@@ -255,7 +255,7 @@ Partial Public Class Keys
         ''' Only these two fields get display entries. Any other column of the table gets no entry
         ''' in this grid.
         ''' </summary>
-        Private Sub Fill_BillingAccountFundingLocation_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingLocation_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim i As New Schema.BillingAccountFundingLocation
 
             ' The GUID is hidden. Only the location name is shown, and it can be edited in the
@@ -270,9 +270,9 @@ Partial Public Class Keys
         ''' Adds every table field. Only the field named exactly "GUID" is hidden and locked; the
         ''' rest are visible and editable.
         ''' </summary>
-        Private Sub Fill_BillingAccountFundingLocation_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingLocation_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim i As New Schema.BillingAccountFundingLocation
-            For Each ff As Utilities.DBField In i.DBFields
+            For Each ff As Unique.Utilities.DBField In i.DBFields
                 ' The comparison is on PermName with the default binary compare, so a field named
                 ' in different case, such as "Guid", stays visible and editable.
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, ff, FillReadOnlyBooleanToEnum(ff.PermName = "GUID"), i.TableName, FillVisibleBooleanToEnum(ff.PermName <> "GUID"))
@@ -312,7 +312,7 @@ Partial Public Class Keys
         End Property
 
 
-        Private Sub Fill_BillingAccountFundingType(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingType(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.BillingAccountFundingType()
             Select Case displayKey
 
@@ -330,7 +330,7 @@ Partial Public Class Keys
         ''' <summary>
         ''' Same layout as the location list: a hidden GUID and one editable name column.
         ''' </summary>
-        Private Sub Fill_BillingAccountFundingType_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingType_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim i As New Schema.BillingAccountFundingType
 
             Fill__SingleField(displaySchema.DisplayTable, displayKey, i.DBFields.Item(Schema.BillingAccountFundingType.Fields.GUID), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, i.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -342,9 +342,9 @@ Partial Public Class Keys
         ''' <summary>
         ''' Every field except "GUID" is visible and editable. GUID is locked and hidden.
         ''' </summary>
-        Private Sub Fill_BillingAccountFundingType_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingType_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim i As New Schema.BillingAccountFundingType
-            For Each ff As Utilities.DBField In i.DBFields
+            For Each ff As Unique.Utilities.DBField In i.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, ff, FillReadOnlyBooleanToEnum(ff.PermName = "GUID"), i.TableName, FillVisibleBooleanToEnum(ff.PermName <> "GUID"))
             Next
             displaySchema.DisplayTable.TableName = i.TableName
@@ -381,7 +381,7 @@ Partial Public Class Keys
             End Get
         End Property
 
-        Private Sub Fill_BillingAccountFundingMethod(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingMethod(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.BillingAccountFundingMethod()
             Select Case displayKey
 
@@ -399,7 +399,7 @@ Partial Public Class Keys
         ''' <summary>
         ''' Same layout as the other lookup lists: a hidden GUID and one editable method column.
         ''' </summary>
-        Private Sub Fill_BillingAccountFundingMethod_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingMethod_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim i As New Schema.BillingAccountFundingMethod
 
             Fill__SingleField(displaySchema.DisplayTable, displayKey, i.DBFields.Item(Schema.BillingAccountFundingMethod.Fields.GUID), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, i.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
@@ -411,9 +411,9 @@ Partial Public Class Keys
         ''' <summary>
         ''' Every field except "GUID" is visible and editable. GUID is locked and hidden.
         ''' </summary>
-        Private Sub Fill_BillingAccountFundingMethod_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingAccountFundingMethod_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim i As New Schema.BillingAccountFundingMethod
-            For Each ff As Utilities.DBField In i.DBFields
+            For Each ff As Unique.Utilities.DBField In i.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, ff, FillReadOnlyBooleanToEnum(ff.PermName = "GUID"), i.TableName, FillVisibleBooleanToEnum(ff.PermName <> "GUID"))
             Next
             displaySchema.DisplayTable.TableName = i.TableName
@@ -461,7 +461,7 @@ Partial Public Class Keys
         ''' Unlike the other dispatchers, this one sets no SourceSchema before branching. Each fill
         ''' sets its own view schema.
         ''' </summary>
-        Private Sub Fill_BillingCertifiedBills(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingCertifiedBills(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Select Case displayKey
 
                 Case InsertUpdate
@@ -483,11 +483,11 @@ Partial Public Class Keys
         ''' The edit form is built on the certified bills list view, not on a table. All fields are
         ''' read-only for existing records.
         ''' </summary>
-        Private Sub Fill_BillingCertifiedBills_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingCertifiedBills_InsertUpdate(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim cbl As New Schema.View.BillingCertifiedBillsList
             displaySchema.SourceSchema = cbl
 
-            For Each ff As Utilities.DBField In cbl.ViewFields
+            For Each ff As Unique.Utilities.DBField In cbl.ViewFields
                 ' Under VB precedence, Is binds before Not, so a column is visible exactly when
                 ' its type is not Guid.
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, ff, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, cbl.ViewName, FillVisibleBooleanToEnum(Not ff.DataType Is GetType(System.Guid)))
@@ -499,11 +499,11 @@ Partial Public Class Keys
         ''' <summary>
         ''' Same column rules as InsertUpdate and the same view. This fill also sets SkipFillSchema.
         ''' </summary>
-        Private Sub Fill_BillingCertifiedBills_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingCertifiedBills_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim bcbls As New Schema.View.BillingCertifiedBillsList
             displaySchema.SourceSchema = bcbls
 
-            For Each ff As Utilities.DBField In bcbls.ViewFields
+            For Each ff As Unique.Utilities.DBField In bcbls.ViewFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, ff, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, bcbls.ViewName, FillVisibleBooleanToEnum(Not ff.DataType Is GetType(System.Guid)))
             Next
             displaySchema.DisplayTable.TableName = bcbls.ViewName
@@ -514,11 +514,11 @@ Partial Public Class Keys
         ''' Reached through the ListUnCert key. It uses the uncertified view with the same rules:
         ''' Guid columns hidden, everything read-only once the record exists.
         ''' </summary>
-        Private Sub Fill_BillingUncertifiedBills_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingUncertifiedBills_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim cbl As New Schema.View.BillingUncertifiedBillsList
             displaySchema.SourceSchema = cbl
 
-            For Each ff As Utilities.DBField In cbl.ViewFields
+            For Each ff As Unique.Utilities.DBField In cbl.ViewFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, ff, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, cbl.ViewName, FillVisibleBooleanToEnum(Not ff.DataType Is GetType(System.Guid)))
             Next
             displaySchema.DisplayTable.TableName = cbl.ViewName
@@ -529,11 +529,11 @@ Partial Public Class Keys
         ''' Reached through the ListPeriod key. It uses the certified period view with the same
         ''' Guid-hidden, read-only rules.
         ''' </summary>
-        Private Sub Fill_BillingPeriod_List(ByVal displaySchema As Unique.CAIRS.Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Private Sub Fill_BillingPeriod_List(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim cbl As New Schema.View.BillingCertifiedPeriodList
             displaySchema.SourceSchema = cbl
 
-            For Each ff As Utilities.DBField In cbl.ViewFields
+            For Each ff As Unique.Utilities.DBField In cbl.ViewFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, ff, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, cbl.ViewName, FillVisibleBooleanToEnum(Not ff.DataType Is GetType(System.Guid)))
             Next
             displaySchema.DisplayTable.TableName = cbl.ViewName
@@ -566,7 +566,7 @@ Partial Public Class Keys
         ''' No per-key field rules are defined here. The default fill builds the schema from the
         ''' item class returned below.
         ''' </summary>
-        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Common.Defaults.DisplaySchemaData, ByVal displayKey As String)
+        Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, ByVal displayKey As String)
             Me.FillDisplaySchemaDefault(displaySchema, displayKey)
         End Sub
 

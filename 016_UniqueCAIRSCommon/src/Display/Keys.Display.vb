@@ -343,7 +343,7 @@ Partial Public Class Keys
 			Dim sv As New Schema.UCE_CallDialRateZoneAssoc
 			' Iterates DBFields, meaning table columns, whereas the view-based classes here
 			' iterate ViewFields.
-			For Each c As Utilities.DBField In sv.DBFields
+			For Each c As Unique.Utilities.DBField In sv.DBFields
 				Dim vi As Schema.BaseDisplayCustomization.Visibility
 				Dim ir As Schema.BaseDisplayCustomization.IsReadonly
 				Select Case c.NameInView
@@ -376,7 +376,7 @@ Partial Public Class Keys
 		''' </summary>
 		Private Sub Fill_UCE_CallDialRateZoneAssoc_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 			Dim sv As New Schema.UCE_CallDialRateZoneAssoc
-			For Each c As Utilities.DBField In sv.DBFields
+			For Each c As Unique.Utilities.DBField In sv.DBFields
 				Dim vi As Schema.BaseDisplayCustomization.Visibility
 				Dim ir As Schema.BaseDisplayCustomization.IsReadonly
 				Select Case c.NameInView
@@ -462,7 +462,7 @@ Partial Public Class Keys
 		''' </summary>
 		Private Sub Fill_UCECallDialRateZoneList_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 			Dim sv As New Schema.View.UCECallDialRateZoneList
-			For Each c As Utilities.DBField In sv.ViewFields
+			For Each c As Unique.Utilities.DBField In sv.ViewFields
 				Dim vi As Schema.BaseDisplayCustomization.Visibility
 				Dim ir As Schema.BaseDisplayCustomization.IsReadonly
 				Select Case c.NameInView

@@ -73,7 +73,7 @@ Namespace Display
             Private Sub Fill_PortAssigned_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 displaySchema.SourceSchema = New Schema.View.PortAssigned
                 Dim oView = New Schema.View.PortAssigned
-                For Each field As Utilities.DBField In oView.ViewFields
+                For Each field As Unique.Utilities.DBField In oView.ViewFields
                     Dim [readOnly] As Schema.BaseDisplayCustomization.IsReadonly
                     Dim Visible As Schema.BaseDisplayCustomization.Visibility
                     ' Guid columns are found by data type here, not by a "GUID" substring in the
@@ -101,7 +101,7 @@ Namespace Display
             Private Sub Fill_PortAssigned_List(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
                 displaySchema.SourceSchema = New Schema.View.PortAssigned
                 Dim oView = New Schema.View.PortAssigned
-                For Each field As Utilities.DBField In oView.ViewFields
+                For Each field As Unique.Utilities.DBField In oView.ViewFields
                     ' The PortDetail GUID name is mapped through this view's Fn before comparing.
                     ' The matching field is skipped before Fill__SingleField, so it is absent, not
                     ' just hidden.

@@ -12,7 +12,7 @@ Partial Public Class Keys
         Private Sub Fill_PortAvailable_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.View.PortAvailable
             Dim oView = New Schema.View.PortAvailable
-            For Each field As Utilities.DBField In oView.ViewFields
+            For Each field As Unique.Utilities.DBField In oView.ViewFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field,
                                   FillReadOnlyBooleanToEnum(field.PermName.Contains("GUID")),
                                   oView.ViewName,
@@ -29,7 +29,7 @@ Partial Public Class Keys
         Private Sub Fill_PortAvailable_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.View.PortAvailable
             Dim oView = New Schema.View.PortAvailable
-            For Each field As Utilities.DBField In oView.ViewFields
+            For Each field As Unique.Utilities.DBField In oView.ViewFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field,
                                   FillReadOnlyBooleanToEnum(field.PermName.Contains("GUID")),
                                   oView.ViewName,

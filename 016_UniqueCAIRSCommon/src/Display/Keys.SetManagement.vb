@@ -54,7 +54,7 @@ Partial Public Class Keys
                 ' are added.
                 Dim viewSchema = SchemaRef
                 displaySchema.SourceSchema = viewSchema
-                For Each _DBField As Utilities.DBField In viewSchema.ViewFields
+                For Each _DBField As Unique.Utilities.DBField In viewSchema.ViewFields
                     ' NameInView is compared with the enum member names. Renaming a member without
                     ' renaming the view column sends that field to Case Else.
                     Select Case _DBField.NameInView

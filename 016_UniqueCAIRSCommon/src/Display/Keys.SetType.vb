@@ -26,7 +26,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetDevice_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetType
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				' Rule shared by the InsertUpdate builders. The column named exactly "GUID" gets
 				' True for read-only and False for visible, and every other column gets the
 				' opposite. Columns are added in DBFields order.
@@ -64,7 +64,7 @@ Partial Public Class Keys
 			' so it has to run after the dispatcher. Columns and names then come from ViewFields
 			' and ViewName, not from DBFields and TableName.
 			displaySchema.SourceSchema = schemaInfo
-			For Each field As Utilities.DBField In schemaInfo.ViewFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.ViewFields
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
 				 BaseDisplayCustomization.IsReadonly.ForExistingRecords, schemaInfo.ViewName, BaseDisplayCustomization.Visibility.TrueValue)
 			Next
@@ -127,7 +127,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetTypeButton_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetTypeButton
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
 				 FillReadOnlyBooleanToEnum(field.PermName = "GUID"), schemaInfo.TableName, _
 				 FillVisibleBooleanToEnum(field.PermName <> "GUID"))
@@ -177,7 +177,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetTypeBySwitchType_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetTypeBySwitchType
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				' SetTypeGUID and SwitchType are hidden but stay editable. GUID is handled
 				' differently in the Else branch, where it is read-only and hidden.
 				If field.PermName = Schema.SetTypeBySwitchType.Fields.SetTypeGUID.ToString OrElse _
@@ -240,7 +240,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetTypeVirtualButton_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetTypeVirtualButton
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				If field.PermName = Schema.SetTypeVirtualButton.Fields.GUID.ToString OrElse _
 				 field.PermName = Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString Then
 					Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
@@ -326,7 +326,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetTypeImage_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetTypeImage
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
 				 FillReadOnlyBooleanToEnum(field.PermName = "GUID"), schemaInfo.TableName, _
 				 FillVisibleBooleanToEnum(field.PermName <> "GUID"))
@@ -384,7 +384,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetType_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetType
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
 				 FillReadOnlyBooleanToEnum(field.PermName = "GUID"), schemaInfo.TableName, _
 				 FillVisibleBooleanToEnum(field.PermName <> "GUID"))
@@ -393,7 +393,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetType_Export(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetType
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				' Export uses the same column rule as InsertUpdate: GUID is read-only and hidden,
 				' and every other column is shown.
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
@@ -448,7 +448,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_AllowedHardFeatures_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetTypeGroupAllowedHardFeature
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				' Every column here is editable, GUID included. Only SetTypeBySwitchGUID is
 				' hidden. This differs from the GUID rule used by the other InsertUpdate builders.
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
@@ -501,7 +501,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_AllowedSoftFeatures_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetTypeGroupAllowedSoftFeature
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
 				 FillReadOnlyBooleanToEnum(field.PermName = "GUID"), schemaInfo.TableName, _
 				 FillVisibleBooleanToEnum(field.PermName <> "GUID"))
@@ -552,7 +552,7 @@ Partial Public Class Keys
 		End Sub
 		Private Sub Fill_SetTypeVirtualButtonFeatures_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 			Dim schemaInfo As New Schema.SetTypeVirtualButtonFeature
-			For Each field As Utilities.DBField In schemaInfo.DBFields
+			For Each field As Unique.Utilities.DBField In schemaInfo.DBFields
 				Fill__SingleField(displaySchema.DisplayTable, displayKey, field, _
 				 FillReadOnlyBooleanToEnum(field.PermName = "GUID"), schemaInfo.TableName, _
 				 FillVisibleBooleanToEnum(field.PermName <> "GUID"))

@@ -72,7 +72,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchFeature_ListDetailed(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Common.Schema.View.SwitchFeaturesDetailed
             Dim oView = New Common.Schema.View.SwitchFeaturesDetailed
-            For Each field As Utilities.DBField In oView.ViewFields
+            For Each field As Unique.Utilities.DBField In oView.ViewFields
                 If field.NameInView = oView(Schema.View.SwitchFeaturesDetailed.Fields.Feature_Name) OrElse field.NameInView = oView(Schema.View.SwitchFeaturesDetailed.Fields.Manufacturer_Feature_Name) Then
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, field,
                                       Schema.BaseDisplayCustomization.IsReadonly.Editable,
@@ -93,7 +93,7 @@ Partial Public Class Keys
         Private Sub Fill_SwitchFeature_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             displaySchema.SourceSchema = New Schema.SwitchFeature
             Dim oTable = New Schema.SwitchFeature
-            For Each field As Utilities.DBField In oTable.DBFields
+            For Each field As Unique.Utilities.DBField In oTable.DBFields
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, field,
                                   Schema.BaseDisplayCustomization.IsReadonly.Editable,
                                   oTable.TableName, Schema.BaseDisplayCustomization.Visibility.TrueValue)

@@ -72,7 +72,7 @@ Namespace Display
             ''' </summary>
             Private Sub Fill_SwitchFeatureCode_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim oTable = New Schema.SwitchFeatureCode
-                For Each field As Utilities.DBField In oTable.DBFields
+                For Each field As Unique.Utilities.DBField In oTable.DBFields
                     Dim visible As Schema.BaseDisplayCustomization.Visibility
                     ' Fields are matched by PermName against the table's Fn mapping. The first
                     ' matching Case wins.

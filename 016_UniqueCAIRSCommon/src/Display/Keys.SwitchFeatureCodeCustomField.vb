@@ -65,7 +65,7 @@ Namespace Display
             ''' </summary>
             Private Sub Fill_SwitchFeatureCodeCustomField_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim oTable = New Schema.SwitchFeatureCodeCustomField
-                For Each field As Utilities.DBField In oTable.DBFields
+                For Each field As Unique.Utilities.DBField In oTable.DBFields
                     Dim visible = Schema.BaseDisplayCustomization.Visibility.TrueValue
                     ' Hiding depends on the data type only, so a Guid field cannot be made visible
                     ' by its name.

@@ -65,7 +65,7 @@ Namespace Display
             ''' </summary>
             Private Sub Fill_SwitchFeatureCodeCustomFldList_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim oTable = New Schema.SwitchFeatureCodeCustomFieldList
-                For Each field As Utilities.DBField In oTable.DBFields
+                For Each field As Unique.Utilities.DBField In oTable.DBFields
                     ' Visible is the default, and only a Guid data type turns it off.
                     Dim visible = Schema.BaseDisplayCustomization.Visibility.TrueValue
                     If field.DataType Is GetType(System.Guid) Then

@@ -69,7 +69,7 @@ Namespace Display
             Private Sub Fill_SwitchFeatureDependency_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 Dim _
                    oTable = New Schema.SwitchFeatureDependency
-                For Each field As Utilities.DBField In oTable.DBFields
+                For Each field As Unique.Utilities.DBField In oTable.DBFields
                     Dim visible As Schema.BaseDisplayCustomization.Visibility
                     ' The match is on NameInView against the table's Fn mapping, so a field whose
                     ' view name differs from that mapping stays hidden.

@@ -60,8 +60,8 @@ Partial Public Class Keys
 
                 Dim sourceName As String = displaySchema.SourceSchema.TableOrViewName
                 Dim displayTable As DataTable = displaySchema.DisplayTable
-                Dim dbFields As Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
-                For Each dbField As Utilities.DBField In dbFields
+                Dim dbFields As Unique.Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
+                For Each dbField As Unique.Utilities.DBField In dbFields
 
                     Dim visibleInView As Schema.BaseDisplayCustomization.Visibility, readonlyInView As Schema.BaseDisplayCustomization.IsReadonly
 

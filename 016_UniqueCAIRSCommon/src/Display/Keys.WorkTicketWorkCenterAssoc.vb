@@ -28,7 +28,7 @@ Partial Public Class Keys
                 Dim displayTable As DataTable = displaySchema.DisplayTable
                 Dim sourceName As String = displaySchema.SourceSchema.TableOrViewName
 
-                For Each dbField As Utilities.DBField In displaySchema.SourceSchema.DataFields
+                For Each dbField As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
                     Dim visibleInView As Schema.BaseDisplayCustomization.Visibility, readonlyInView As Schema.BaseDisplayCustomization.IsReadonly
 
                     ' Select Case takes the first matching case, so a column named "GUID" is

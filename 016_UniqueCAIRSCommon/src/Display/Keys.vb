@@ -9,7 +9,7 @@ Partial Public Class Keys
     ''' Keeps the enum form for callers and hands booleans to Fill__SingleFieldOld, which builds the
     ''' row.
     ''' </summary>
-    Private Shared Sub Fill__SingleField(ByVal displaySchema As DataTable, ByVal displayKey As String, ByVal fld As Utilities.DBField, ByVal readOnlyValue As BaseDisplayCustomization.IsReadonly, ByVal tableName As String, Optional ByVal visibility As BaseDisplayCustomization.Visibility = BaseDisplayCustomization.Visibility.TrueValue)
+    Private Shared Sub Fill__SingleField(ByVal displaySchema As DataTable, ByVal displayKey As String, ByVal fld As Unique.Utilities.DBField, ByVal readOnlyValue As BaseDisplayCustomization.IsReadonly, ByVal tableName As String, Optional ByVal visibility As BaseDisplayCustomization.Visibility = BaseDisplayCustomization.Visibility.TrueValue)
         ' Only ForExistingRecords is stored as read-only and only TrueValue as visible. Any other
         ' IsReadonly value is stored as editable, and any other Visibility value as hidden.
         Fill__SingleFieldOld(displaySchema, displayKey, fld, readOnlyValue = BaseDisplayCustomization.IsReadonly.ForExistingRecords, tableName, visibility = BaseDisplayCustomization.Visibility.TrueValue)
@@ -44,7 +44,7 @@ Partial Public Class Keys
     ''' adds a second row with a later position. The displaySchema table must have the columns named
     ''' through DisplayCustomization.
     ''' </summary>
-    Private Shared Sub Fill__SingleFieldOld(ByVal displaySchema As DataTable, ByVal displayKey As String, ByVal fld As Utilities.DBField, ByVal isReadOnly As Boolean, ByVal tableName As String, Optional ByVal isVisible As Boolean = True)
+    Private Shared Sub Fill__SingleFieldOld(ByVal displaySchema As DataTable, ByVal displayKey As String, ByVal fld As Unique.Utilities.DBField, ByVal isReadOnly As Boolean, ByVal tableName As String, Optional ByVal isVisible As Boolean = True)
         Dim displayCustomization As New DisplayCustomization
         Dim row As DataRow
         row = displaySchema.NewRow
@@ -64,9 +64,9 @@ Partial Public Class Keys
     ''' Every column is read-only for existing records; only visibility varies. The first Case that
     ''' matches NameInView wins, so a field listed in two Cases takes the earlier one's settings.
     ''' </summary>
-    Private Shared Sub Fill_DirectoryDefault(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String, ByVal obj As Utilities.IClsDataDefinition)
+    Private Shared Sub Fill_DirectoryDefault(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String, ByVal obj As Unique.Utilities.IClsDataDefinition)
         displaySchema.SourceSchema = obj
-        For Each fld As Utilities.DBField In obj.DataFields
+        For Each fld As Unique.Utilities.DBField In obj.DataFields
             Select Case fld.NameInView
 
                 ' These are hidden regardless of PermName. Case Else would show them unless their
@@ -129,7 +129,7 @@ Partial Public Class Keys
 
         ' SourceSchema now refers to appearanceList, so the names from appearanceList.Fn below are
         ' compared against fields of the same schema.
-        For Each fld As Utilities.DBField In displaySchema.SourceSchema.DataFields
+        For Each fld As Unique.Utilities.DBField In displaySchema.SourceSchema.DataFields
 
             ' Both locals are set in every branch below. VB keeps the value of a local declared
             ' inside a loop without an initializer from one pass to the next. A new Case that set
@@ -195,7 +195,7 @@ Partial Public Class Keys
     Private Shared Sub Fill_TerminalConnectionPath_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         Dim con As New ConnectionMultiple
         displaySchema.SourceSchema = con
-        For Each fld As Utilities.DBField In con.DBFields
+        For Each fld As Unique.Utilities.DBField In con.DBFields
             ' Only a field whose PermName is exactly "GUID" is hidden and read-only for existing
             ' records. Every other field, including names such as "FrameGUID", stays visible and
             ' editable. This is stricter than the Contains test used for directory listings.

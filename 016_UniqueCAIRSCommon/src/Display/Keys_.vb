@@ -584,7 +584,7 @@ Partial Public Class Keys
             ' A second view instance is used for field lookup. Its ViewName, not SourceSchema,
             ' names the display table.
             Dim objView As New CallRecordArchiveList
-            For Each field As Utilities.DBField In objView.ViewFields
+            For Each field As Unique.Utilities.DBField In objView.ViewFields
                 ' Every archive view field is added read-only for existing records. Guid-typed
                 ' fields and Duration are hidden and all others are shown, so SiteGUID, OrgGUID
                 ' and BACGUID stay in the table for the limits below but are never displayed.
@@ -644,7 +644,7 @@ Partial Public Class Keys
 
         Private Sub Fill_CallRecord_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
             Dim theSchemaObject As New Schema.CallRecord
-            Dim theField As Utilities.DBField
+            Dim theField As Unique.Utilities.DBField
             For Each theField In theSchemaObject.DBFields
                 ' Only the field whose PermName is exactly "GUID" is read-only and hidden. Every
                 ' other CallRecord column is editable and visible in the insert/update form, so a

@@ -102,9 +102,9 @@ Namespace Display
 
                 Dim billedHist As New Schema.BilledHistory
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = billedHist.DBFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = billedHist.DBFields()
                 ' Fields are added to the display table in the order DBFields() returns them.
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
 
                     ' Matching compares NameInView with Fn(). A field whose view name differs from
                     ' the Fn result falls through to Case Else and is shown.
@@ -138,9 +138,9 @@ Namespace Display
                 displaySchema.SourceSchema = withBalance
 
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = withBalance.ViewFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = withBalance.ViewFields()
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
 
                     Select Case df.NameInView
 
@@ -177,9 +177,9 @@ Namespace Display
 
 
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = summDate.ViewFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = summDate.ViewFields()
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
                     vis = Schema.BaseDisplayCustomization.Visibility.TrueValue
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, df, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, summDate.ViewName, vis)
 
@@ -202,9 +202,9 @@ Namespace Display
 
 
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = summFullAcct.ViewFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = summFullAcct.ViewFields()
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
                     vis = Schema.BaseDisplayCustomization.Visibility.TrueValue
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, df, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, summFullAcct.ViewName, vis)
                 Next
@@ -223,9 +223,9 @@ Namespace Display
                 displaySchema.SourceSchema = details
 
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = details.ViewFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = details.ViewFields()
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
 
                     Select Case df.NameInView
 
@@ -295,9 +295,9 @@ Namespace Display
                 displaySchema.SkipFillSchema = True
 
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = view.ViewFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = view.ViewFields()
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
 
                     Select Case df.NameInView
 
@@ -333,9 +333,9 @@ Namespace Display
                 displaySchema.SkipFillSchema = True
 
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = view.ViewFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = view.ViewFields()
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
 
                     Select Case df.NameInView
 

@@ -65,8 +65,8 @@ Namespace Display
             Private Sub Fill_BillingCyclePlan_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 
                 Dim totalCharge As New Schema.BillingCyclePlan
-                Dim fields As Utilities.DBFieldCollection = totalCharge.DBFields()
-                For Each df As Utilities.DBField In fields
+                Dim fields As Unique.Utilities.DBFieldCollection = totalCharge.DBFields()
+                For Each df As Unique.Utilities.DBField In fields
 
                     ' Both variables are declared inside the loop and set in every Case branch, so
                     ' no value carries over from the previous field.
@@ -97,9 +97,9 @@ Namespace Display
                 Dim billPlan As New Schema.BillingCyclePlan()
 
                 Dim vis As Schema.BaseDisplayCustomization.Visibility
-                Dim fields As Utilities.DBFieldCollection = billPlan.DBFields()
+                Dim fields As Unique.Utilities.DBFieldCollection = billPlan.DBFields()
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
 
                     Select Case df.NameInView
 

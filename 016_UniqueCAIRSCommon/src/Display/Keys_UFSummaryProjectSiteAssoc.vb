@@ -59,9 +59,9 @@ Namespace Display
             Private Sub FillUFSummaryProjectSiteAssoc_InsertUpdate(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 
                 Dim UFSumALPPrjAssoc As New Schema.UFSummaryProjectSiteAssoc
-                Dim fields As Utilities.DBFieldCollection = UFSumALPPrjAssoc.DBFields
+                Dim fields As Unique.Utilities.DBFieldCollection = UFSumALPPrjAssoc.DBFields
 
-                For Each df As Utilities.DBField In fields
+                For Each df As Unique.Utilities.DBField In fields
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, df, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, UFSumALPPrjAssoc.TableName, Schema.BaseDisplayCustomization.Visibility.TrueValue)
 
                 Next

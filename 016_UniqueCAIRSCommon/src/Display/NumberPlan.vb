@@ -65,8 +65,8 @@ Partial Public Class Keys
         ''' </summary>
         Private Sub Fill_DialingPlan_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
             Dim numberPlanSchema As New NumberPlanMain
-            Dim dbFields As Utilities.DBFieldCollection = numberPlanSchema.DBFields
-            For Each dbField As Utilities.DBField In dbFields
+            Dim dbFields As Unique.Utilities.DBFieldCollection = numberPlanSchema.DBFields
+            For Each dbField As Unique.Utilities.DBField In dbFields
                 ' String.Contains is case-sensitive, so only the exact text "Convert" drops a
                 ' field.
                 If Not dbField.NameInView.Contains("Convert") Then

@@ -62,7 +62,7 @@ Partial Public Class Keys
         Private Sub Fill_DirectoryNumber_List(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
             Dim listingSchema As New Schema.NumberPlanListing
             displaySchema.SourceSchema = listingSchema
-            Dim dbField As Utilities.DBField
+            Dim dbField As Unique.Utilities.DBField
 
             For Each dbField In displaySchema.SourceSchema.DataFields
                 ' The Select below matches on NameInView, while the read-only test further down

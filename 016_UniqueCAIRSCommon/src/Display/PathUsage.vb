@@ -57,7 +57,7 @@ Partial Public Class Keys
         ''' </summary>
         Private Sub Fill_PathUsage_List(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
             Dim pathUsageSchema As New Schema.PathUsage
-            Dim dbFields As Utilities.DBFieldCollection = pathUsageSchema.DBFields
+            Dim dbFields As Unique.Utilities.DBFieldCollection = pathUsageSchema.DBFields
             Fill__SingleField(displaySchema.DisplayTable, displayKey, pathUsageSchema(Schema.PathUsage.Fields.GUID), IsReadonly.ForExistingRecords, pathUsageSchema.TableName, Visibility.FalseValue)
             Fill__SingleField(displaySchema.DisplayTable, displayKey, pathUsageSchema(Schema.PathUsage.Fields.Path_Usage), IsReadonly.Editable, pathUsageSchema.TableName, Visibility.TrueValue)
             displaySchema.DisplayTable.TableName = pathUsageSchema.TableName

@@ -25,7 +25,7 @@ Partial Public Class Keys
 
                 Dim TableOrViewName As String = displaySchema.SourceSchema.TableOrViewName
                 Dim ActualDataList As DataTable = displaySchema.DisplayTable
-                Dim FieldList As Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
+                Dim FieldList As Unique.Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
 
                 Dim Vis As Schema.BaseDisplayCustomization.Visibility
                 Dim IsReadonly As Schema.BaseDisplayCustomization.IsReadonly
@@ -35,7 +35,7 @@ Partial Public Class Keys
                 Dim RDSchema As New Schema.VendorMediaImportProjectFileRawDataRow
                 Dim nColRowData As String = RDSchema.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Row_Data)
 
-                For Each FieldDef As Utilities.DBField In FieldList
+                For Each FieldDef As Unique.Utilities.DBField In FieldList
                     ' Select Case takes the first match. If ParentGUIDFieldName ever equals
                     ' "GUID", "VersionStamp" or the Row_Data name, the earlier Case wins.
                     Select Case FieldDef.NameInView
@@ -106,7 +106,7 @@ Partial Public Class Keys
 
                 Dim TableOrViewName As String = displaySchema.SourceSchema.TableOrViewName
                 Dim ActualDataList As DataTable = displaySchema.DisplayTable
-                Dim FieldList As Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
+                Dim FieldList As Unique.Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
 
                 Dim Vis As Schema.BaseDisplayCustomization.Visibility
                 Dim IsReadonly As Schema.BaseDisplayCustomization.IsReadonly
@@ -114,7 +114,7 @@ Partial Public Class Keys
                 Dim RDSchema As New Schema.VendorMediaImportProjectFileRawDataRow
                 Dim nColRowData As String = RDSchema.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Row_Data)
 
-                For Each FieldDef As Utilities.DBField In FieldList
+                For Each FieldDef As Unique.Utilities.DBField In FieldList
                     ' The check is on the data type, not the name, so every Guid column is hidden,
                     ' including the parent link column. It runs first, so a Guid-typed column
                     ' never reaches the Row_Data branch. Only an exact Guid type matches; a

@@ -22,7 +22,7 @@ Partial Public Class Keys
 
                 Dim TableOrViewName As String = displaySchema.SourceSchema.TableOrViewName
                 Dim ActualDataList As DataTable = displaySchema.DisplayTable
-                Dim FieldList As Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
+                Dim FieldList As Unique.Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
 
                 Dim Vis As Schema.BaseDisplayCustomization.Visibility
                 Dim IsReadonly As Schema.BaseDisplayCustomization.IsReadonly
@@ -32,7 +32,7 @@ Partial Public Class Keys
 
                 ' Each field in the source schema gets exactly one Fill__SingleField call. Its
                 ' visibility and read-only mode are picked by the exact text of NameInView.
-                For Each FieldDef As Utilities.DBField In FieldList
+                For Each FieldDef As Unique.Utilities.DBField In FieldList
                     Select Case FieldDef.NameInView
                         ' "GUID" is a literal; the other names come from the view's Fields enum
                         ' through ToString. If an enum member is renamed, that field no longer
@@ -96,14 +96,14 @@ Partial Public Class Keys
 
                 Dim TableOrViewName As String = displaySchema.SourceSchema.TableOrViewName
                 Dim ActualDataList As DataTable = displaySchema.DisplayTable
-                Dim FieldList As Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
+                Dim FieldList As Unique.Utilities.DBFieldCollection = displaySchema.SourceSchema.DataFields
 
                 Dim Vis As Schema.BaseDisplayCustomization.Visibility
 
                 Dim RDSchema As New Schema.VendorMediaImportProjectFileRawDataRow
                 Dim nColRowData As String = RDSchema.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Row_Data)
 
-                For Each FieldDef As Utilities.DBField In FieldList
+                For Each FieldDef As Unique.Utilities.DBField In FieldList
                     ' The list also hides ProjectGUID and TemplateGUID. The edit form does not
                     ' name them, so they are visible there.
                     Select Case FieldDef.NameInView

@@ -38,13 +38,13 @@ Namespace Schema
 
 		End Enum
 
-		Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
 			Dim Ret As New Unique.Meta.DBSchema.MetaSchemaProperties
 			Ret.ActionClass.Add("SetManagement")
 			Return Ret
 		End Function
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -64,7 +64,7 @@ Namespace Schema
 
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -108,13 +108,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description As String
 			Get
 				Return "Stores data that is cached from the switch."
 			End Get
 		End Property
 
-		ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		ReadOnly Property VisibleToUser As Boolean
 			Get
 				' The cache table is hidden from users, unlike AS5300Phone.
 				Return False

@@ -16,7 +16,7 @@ Namespace Schema
 Partial Public Class View
 
     Partial Public Class AS5300AccountingView
-        Implements Global.Unique.Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Global.Unique.Utilities.IClsDataDefinition
 
         ''' <summary>
@@ -48,7 +48,7 @@ Partial Public Class View
         ''' join is left outer, so a phone without billing data still appears with nulls. A phone
         ''' with several BilledAssignmentAccounts rows appears once per row.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim strSQLBuilder As New StringBuilder(1024)
                 strSQLBuilder.Append(View.CreateSelectClause(ViewFields, databaseType))
@@ -107,7 +107,7 @@ Partial Public Class View
                 End If
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -115,7 +115,7 @@ Partial Public Class View
         ''' <summary>
         ''' Collection of fields in this view. This is being used by the DAO object to create the DataTable for this bean.
         ''' </summary>
-        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first use and reused on later calls.
                 If m_DbFields Is Nothing Then
@@ -132,11 +132,25 @@ Partial Public Class View
                 Return m_DbFields(whichField.ToString)
             End Get
         End Property
-        ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
+        ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Directory_Number
+            Organization_Name
+            Account_Number
+            Site
+            Billing_Start_Date
+            Billing_End_Date
+            Switch_Name
+            Domain
+            Type
+            First_Name
+            Last_Name
+        End Enum
     End Class
 End Class
 End Namespace

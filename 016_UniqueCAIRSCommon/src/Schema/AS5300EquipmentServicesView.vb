@@ -17,14 +17,14 @@ Imports Unique.Meta.DBSchema
 Namespace Schema
 Partial Public Class View
     Partial Public Class AS5300EquipmentServicesView
-        Implements Global.Unique.Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Global.Unique.Utilities.IClsDataDefinition
 
         ''' <summary>
         ''' Each call returns a new properties object holding one ActionClass entry,
         ''' "SetManagement".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("SetManagement")
             Return props
@@ -63,7 +63,7 @@ Partial Public Class View
         ''' order must be kept. With left outer joins, a phone with three assigned items gives three
         ''' rows, and a phone with none gives one row with nulls.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim strSQLBuilder As New StringBuilder(1024)
                 strSQLBuilder.Append(View.CreateSelectClause(ViewFields, databaseType))
@@ -105,12 +105,12 @@ Partial Public Class View
                 End If
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first use and reused on later calls.
                 If m_DbFields Is Nothing Then
@@ -125,11 +125,28 @@ Partial Public Class View
                 Return m_DbFields(whichField.ToString)
             End Get
         End Property
-        ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
+        ReadOnly Property TableOrViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Switch_Name
+            First_Name
+            Last_Name
+            Directory_Number
+            EquipmentServiceType
+            Equipment_Name
+            Quantity
+            Adjusted_One_Time_Cost
+            Adjusted_Recurring_Cost
+            Install_Date
+            Delete_Date
+            Serial_Number
+            Location
+            Notes
+        End Enum
     End Class
 End Class
 End Namespace

@@ -60,7 +60,7 @@ Namespace Schema
 
 		End Enum
 
-		Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
 			Dim Ret As New Unique.Meta.DBSchema.MetaSchemaProperties
 			Ret.ActionClass.Add("SetManagement")
@@ -70,7 +70,7 @@ Namespace Schema
 			Ret.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.User_Directory_Number))
 			Return Ret
 		End Function
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -112,7 +112,7 @@ Namespace Schema
 
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The field list is built once per instance on first use and then reused.
 				If m_DbFields Is Nothing Then
@@ -166,13 +166,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description As String
 			Get
 				Return "The list of AS5300 SIP users.  This list is populated by a switch sync with an AS5300 switch."
 			End Get
 		End Property
 
-		ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get

@@ -88,7 +88,7 @@ Partial Public Class View
         ''' <summary>
         ''' The field list is built on first use and reused for the life of this instance.
         ''' </summary>
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -138,7 +138,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

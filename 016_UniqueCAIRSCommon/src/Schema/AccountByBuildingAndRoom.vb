@@ -12,7 +12,7 @@ Partial Public Class View
         ''' A new MetaSchemaProperties is built on each call, so changes to one returned list never
         ''' reach later callers.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties
 
             metaProperties.ActionClass.Add("BillingAccount")

@@ -13,7 +13,7 @@ Partial Public Class View
 
 
 #Region "Overrides"
-        Public Overrides ReadOnly Property ViewName() As String
+        Public Overrides ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -110,7 +110,7 @@ Partial Public Class View
 
         End Function
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and cached in m_DbFields. Later calls return the same
                 ' collection.

@@ -12,7 +12,7 @@ Partial Public Class View
         ''' A new MetaSchemaProperties is built on each call, listing the action classes tied to
         ''' this view.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
 
             metaProperties.ActionClass.Add("BillingAccount")
@@ -22,7 +22,7 @@ Partial Public Class View
     End Function
 
 #Region "Overrides"
-    Public Overrides ReadOnly Property ViewName() As String
+    Public Overrides ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
             Return ViewNameShared
         End Get
@@ -109,7 +109,7 @@ Partial Public Class View
             Return "CAST(NULL AS NVARCHAR(" & length & "))"
         End Function
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If Me.m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

@@ -13,7 +13,7 @@ Partial Public Class View
         Implements IClsDatabaseView, IClsDataDefinition
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties
 
             metaProperties.ActionClass.Add("BillingAccount")
@@ -24,7 +24,7 @@ Partial Public Class View
         End Function
 
 #Region "Overrides"
-        Public Overrides ReadOnly Property ViewName() As String
+        Public Overrides ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -116,7 +116,7 @@ Partial Public Class View
 
         End Function
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If Me.m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

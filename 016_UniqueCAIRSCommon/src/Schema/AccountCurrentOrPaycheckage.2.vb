@@ -124,7 +124,7 @@ Namespace Schema
 
                 Return m_DbFields
             End Function
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built once per instance, on first use, then reused.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -138,7 +138,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

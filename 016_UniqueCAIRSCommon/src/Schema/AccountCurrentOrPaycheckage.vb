@@ -9,7 +9,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tagged with the same two account action classes as the other account views.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim props = New MetaSchemaProperties
             props.ActionClass.Add("BillingAccount")
             props.ActionClass.Add("BilledAssignmentAccount")

@@ -7,13 +7,13 @@ Imports Unique.Utilities
 Namespace Schema
   Partial Public Class View
     Partial Public Class AccountLastCurrentDueDate
-      Implements CoreBase.Root.DAOCore.IClsDatabaseView
+      Implements IClsDatabaseView
       Implements IClsDataDefinition
 
       ''' <summary>
       ''' This lists the same two action classes as the other billing account views.
       ''' </summary>
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("BillingAccount")
         properties.ActionClass.Add("BilledAssignmentAccount")

@@ -11,7 +11,7 @@ Partial Public Class View
         Implements IClsDataDefinition
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props = New MetaSchemaProperties
             props.ActionClass.Add("BillingAccount")
             props.ActionClass.Add("BilledAssignmentAccount")
@@ -125,7 +125,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -143,7 +143,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -13,7 +13,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tagged with both account action classes, the same pair the other account views use.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props = New MetaSchemaProperties
             props.ActionClass.Add("BillingAccount")
             props.ActionClass.Add("BilledAssignmentAccount")
@@ -115,7 +115,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -132,7 +132,7 @@ Partial Public Class View
                 Return m_DbFields.Item(whichField.ToString())
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

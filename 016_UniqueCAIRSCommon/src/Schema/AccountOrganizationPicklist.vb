@@ -44,7 +44,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     Dim sc = New ViewSchema
@@ -85,7 +85,7 @@ Partial Public Class View
 
         End Function
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

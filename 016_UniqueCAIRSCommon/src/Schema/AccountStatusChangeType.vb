@@ -13,7 +13,7 @@ Partial Public Class AccountStatusChangeType
     End Function
 #End Region
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             ' TblName is Shared so that RelateToGUID can use it without an instance.
             Return TblName
@@ -30,7 +30,7 @@ Partial Public Class AccountStatusChangeType
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once and cached, so all callers share the same field collection.
             If m_DbFields Is Nothing Then
@@ -76,13 +76,13 @@ Partial Public Class AccountStatusChangeType
     End Function
 
 #Region "Schema Vars"
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides a list of account status change types when changing the account status."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -125,5 +125,9 @@ Partial Public Class AccountStatusChangeType
         Return tmpRel
     End Function
 #End Region
+    Public Enum Fields
+        GUID
+        Status_Change_Type
+    End Enum
 End Class
 End Namespace

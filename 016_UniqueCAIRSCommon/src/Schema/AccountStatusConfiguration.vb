@@ -41,14 +41,14 @@ Partial Public Class AccountStatusConfiguration
         WorkFlowGUID
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retProperties As New Meta.DBSchema.MetaSchemaProperties
         retProperties.ActionClass.Add("BillingAccount")
         retProperties.ActionClass.Add("BillingCycleHistory")
         Return retProperties
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -74,7 +74,7 @@ Partial Public Class AccountStatusConfiguration
         m_DbFields.Add(New DBField(TableName, Fields.Override_Default_Actions.ToString, True, GetType(Boolean), , , , , , "Determines whether the default actions that cairs.net normally performs are overridden (are not performed) for this type of status change."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -122,12 +122,12 @@ Partial Public Class AccountStatusConfiguration
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Determines what actions are performed when the status of a billing account changes."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -15,7 +15,7 @@ Partial Public Class AccountStatusManagement
     End Function
 #End Region
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -56,7 +56,7 @@ Partial Public Class AccountStatusManagement
         Return tmpList
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -106,17 +106,39 @@ Partial Public Class AccountStatusManagement
     End Function
 
 #Region "Schema Vars"
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Manages changes to account status."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 #End Region
+    Public Enum Fields
+        GUID
+        UserGUID
+        BillingAccountGUID
+        Status
+        Date_Requested
+        AccountStatusChangeTypeGUID
+        Date_Applied
+        Note
+        PersonGUid
+        DateApplied
+        DateRequested
+        AccountGUID
+        billing_account_guid
+        change_type
+        EffectiveDate
+        DocuTapeAcctStatus
+        AccountNumber
+        DateCreated
+        AccountStatusId
+        ReasonCode
+    End Enum
 End Class
 End Namespace

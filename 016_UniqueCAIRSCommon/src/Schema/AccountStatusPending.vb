@@ -80,7 +80,7 @@ Partial Public Class View
             End Get
 
         End Property
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props = New MetaSchemaProperties
             ' Tagged with both account action classes, the same pair the other account views use.
             props.ActionClass.Add("BillingAccount")
@@ -106,7 +106,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -114,7 +114,7 @@ Partial Public Class View
                 Return m_DbFields
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

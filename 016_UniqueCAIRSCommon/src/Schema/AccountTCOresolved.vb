@@ -11,7 +11,7 @@ Partial Public Class View
         Inherits BaseAccountConsolidation
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
 
             metaProperties.ActionClass.Add("Subscribers")
@@ -79,7 +79,7 @@ Partial Public Class View
 
         End Function
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If Me.m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -98,7 +98,7 @@ Partial Public Class View
         End Property
 
 #Region "Overrides"
-        Public Overrides ReadOnly Property ViewName() As String
+        Public Overrides ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
   Partial Public Class View
     Partial Public Class AcctBalanceAndPendingPayment
-      Implements CoreBase.Root.DAOCore.IClsDatabaseView
+      Implements IClsDatabaseView
       Implements IClsDataDefinition
 
       Public Enum Fields
@@ -27,7 +27,7 @@ Namespace Schema
         Total_Adjustment_Charge
       End Enum
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("BillingAccount")
         properties.ActionClass.Add("BilledAssignmentAccount")
@@ -39,7 +39,7 @@ Namespace Schema
       ''' Produces one row per consolidated charges row. It adds a latest-bill flag, the amount past
       ''' due and the balance after pending payments.
       ''' </summary>
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim ConsolidatedSchemaRef As New Schema.View.PortalConsolidatedCharges
           Dim lastBillSchemaRef As New Schema.View.AcctLastBillProcessed
@@ -185,7 +185,7 @@ Namespace Schema
         Return m_DbFields
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -201,7 +201,7 @@ Namespace Schema
           Return m_DbFields(whichField.ToString)
         End Get
       End Property
-      Public ReadOnly Property ViewName() As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

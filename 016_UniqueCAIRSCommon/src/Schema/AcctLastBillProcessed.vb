@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
   Partial Public Class View
     Partial Public Class AcctLastBillProcessed
-      Implements CoreBase.Root.DAOCore.IClsDatabaseView
+      Implements IClsDatabaseView
       Implements IClsDataDefinition
 
       Public Enum Fields
@@ -19,7 +19,7 @@ Namespace Schema
       ''' <summary>
       ''' Adds BillExecution to the two action classes the other views list.
       ''' </summary>
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("BillingAccount")
         properties.ActionClass.Add("BilledAssignmentAccount")
@@ -33,7 +33,7 @@ Namespace Schema
       ''' Bill_To_Date. Two rows sharing the latest date both appear. Rows with a NULL Bill_To_Date
       ''' never match, because = against NULL is not true.
       ''' </summary>
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim Bill_HistorySchemaRef As New BilledHistory
           'view SqlString
@@ -102,7 +102,7 @@ Namespace Schema
         Return m_DbFields
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -118,7 +118,7 @@ Namespace Schema
           Return m_DbFields(whichField.ToString)
         End Get
       End Property
-      Public ReadOnly Property ViewName() As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

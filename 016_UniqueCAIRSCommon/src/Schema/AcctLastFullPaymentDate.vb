@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
   Partial Public Class View
     Partial Public Class AcctLastFullPaymentDate
-      Implements CoreBase.Root.DAOCore.IClsDatabaseView
+      Implements IClsDatabaseView
       Implements IClsDataDefinition
 
       Public Enum Fields
@@ -16,7 +16,7 @@ Namespace Schema
         Last_Full_Payment_Date
       End Enum
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("BillingAccount")
         properties.ActionClass.Add("BilledAssignmentAccount")
@@ -28,7 +28,7 @@ Namespace Schema
       ''' Reads from the PortalConsolidatedCharges view by name, so that view must exist in the
       ''' database before this one is created.
       ''' </summary>
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim ConsolidatedSchemaRef As New Schema.View.PortalConsolidatedCharges
           'view SqlString
@@ -93,7 +93,7 @@ Namespace Schema
         Return m_DbFields
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -114,7 +114,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

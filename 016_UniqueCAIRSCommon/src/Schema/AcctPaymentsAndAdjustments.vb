@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
   Partial Public Class View
     Partial Public Class AcctPaymentsAndAdjustments
-      Implements CoreBase.Root.DAOCore.IClsDatabaseView
+      Implements IClsDatabaseView
       Implements IClsDataDefinition
 
       Public Enum Fields
@@ -17,7 +17,7 @@ Namespace Schema
         Amount_Received
       End Enum
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("BillingAccount")
         properties.ActionClass.Add("BilledAssignmentAccount")
@@ -30,7 +30,7 @@ Namespace Schema
       ''' columns, in the same order and with compatible types: BillingAccountGUID, Received_Date,
       ''' Amount_Received. The column names come from the first select.
       ''' </summary>
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           'view SqlString
           Dim selectQuery As New StringBuilder(1024)
@@ -128,7 +128,7 @@ Namespace Schema
         Return fieldCollection
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -144,7 +144,7 @@ Namespace Schema
           Return m_DbFields(whichField.ToString)
         End Get
       End Property
-      Public ReadOnly Property ViewName() As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

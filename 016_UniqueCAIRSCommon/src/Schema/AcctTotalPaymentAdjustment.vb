@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
   Partial Public Class View
     Partial Public Class AcctTotalPaymentAdjustment
-      Implements CoreBase.Root.DAOCore.IClsDatabaseView
+      Implements IClsDatabaseView
       Implements IClsDataDefinition
 
       Public Enum Fields
@@ -16,7 +16,7 @@ Namespace Schema
         Total_Pending_Payment_Amount
       End Enum
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("BillingAccount")
         properties.ActionClass.Add("BilledAssignmentAccount")
@@ -28,7 +28,7 @@ Namespace Schema
       ''' Sums every pending row per account from AcctPaymentsAndAdjustments. For example, payments
       ''' of 50 and 30 plus a -20 adjustment, shown as 20, total 100.
       ''' </summary>
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim PaymentsAndAdjustments As New Schema.View.AcctPaymentsAndAdjustments
 
@@ -78,7 +78,7 @@ Namespace Schema
         Return m_DbFields
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -94,7 +94,7 @@ Namespace Schema
           Return m_DbFields(whichField.ToString)
         End Get
       End Property
-      Public ReadOnly Property ViewName() As String Implements CoreBase.Root.DAOCore.IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

@@ -25,7 +25,7 @@ Public Class ActionCustomization
 #End Region
 
 #Region "IClsDatabaseSchema Implementation"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim TableDef As New Meta.DBSchema.MetaSchemaProperties
 
         TableDef.ActionClass.Add("SystemSettings")
@@ -34,7 +34,7 @@ Public Class ActionCustomization
     End Function
 
     '// Properties Unique to IClsDataBaseSchema
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -46,7 +46,7 @@ Public Class ActionCustomization
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -112,14 +112,14 @@ Public Class ActionCustomization
 #End Region
 
 #Region "IClsDataDefinition"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             '// Set to True If Not Hidden.
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides the capability to Customize Actions.  Provides a Custom Name and Action Key, and Help Information regarding Action Customization."
         End Get

@@ -22,7 +22,7 @@ Namespace Schema
 		''' System table in the "Users" action class. It is the parent for
 		''' UserActivityLog.ActionGUID.
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim t_metaProp As New Meta.DBSchema.MetaSchemaProperties
 			With t_metaProp
 				.IsSystemTable = True
@@ -32,7 +32,7 @@ Namespace Schema
 		End Function
 
 #Region " SQL Identifiers "
-		Public Shadows ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public Shadows ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -60,7 +60,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -143,7 +143,7 @@ Namespace Schema
 		''' <summary>
 		''' Visible to User.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -152,7 +152,7 @@ Namespace Schema
 		''' <summary>
 		''' Table description.
 		''' </summary>
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Provides an Action Key for the User Activity Log."
 			End Get

@@ -20,7 +20,7 @@ Namespace Schema
 		''' What Metadata is associated with this table?  Not all properties may be set.
 		''' </summary>
 		''' <returns>MetaSchemaProperties</returns>
-		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim m As New MetaSchemaProperties
 
 			m.ActionClass.Add("Users")
@@ -31,7 +31,7 @@ Namespace Schema
 		''' This can be overriden if the name returned for the table would be different.
 		''' </summary>
 		''' <returns></returns>
-		Public ReadOnly Property TableOrViewName As String Implements IClsDataDefinition.TableOrViewName
+		Public ReadOnly Property TableOrViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -56,7 +56,7 @@ Namespace Schema
 		''' <summary>
 		''' Built on the first read and then reused. GetFields also assigns m_DbFields itself.
 		''' </summary>
-		Public ReadOnly Property DataFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
+		Public ReadOnly Property DataFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				'Looks to see if fields are set, if not set it!
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -108,7 +108,7 @@ Namespace Schema
 		''' What Metadata is associated with this table?  Not all properties may be set.
 		''' </summary>
 		''' <returns>MetaSchemaProperties</returns>
-		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			' Carries the same "Users" action class as ActionSecurity and the report schemas, and
 			' is a fresh instance per call.
 			Dim m As New MetaSchemaProperties
@@ -121,7 +121,7 @@ Namespace Schema
 		''' This can be overriden if the name returned for the table would be different.
 		''' </summary>
 		''' <returns></returns>
-		Public ReadOnly Property TableOrViewName As String Implements IClsDataDefinition.TableOrViewName
+		Public ReadOnly Property TableOrViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -155,7 +155,7 @@ Namespace Schema
 				Return DataFields(WhichField.ToString)
 			End Get
 		End Property
-		Public ReadOnly Property DataFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
+		Public ReadOnly Property DataFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				'Looks to see if fields are set, if not set it!
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()

@@ -6,13 +6,13 @@ Partial Public Class Address
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Properties As New Unique.Meta.DBSchema.MetaSchemaProperties
         Properties.ActionClass.Add("Address")
         Return Properties
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -38,7 +38,7 @@ Partial Public Class Address
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -69,7 +69,7 @@ Partial Public Class Address
         End Get
     End Property
 
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim functionReturnValue As String = Nothing
             functionReturnValue = DBFieldItem(WhichField).PermName
@@ -78,17 +78,17 @@ Partial Public Class Address
         End Get
     End Property
 
-    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements Utilities.IClsDataDefinition.SQLJoin
+    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides address information that relates to other data in the database including subscriber data"
         End Get
@@ -142,5 +142,27 @@ Partial Public Class Address
 
     End Function
 
+    Public Enum Fields
+        GUID
+        Address_Label
+        Street
+        City
+        State_Province
+        Zip_Postal
+        ZipPlus4
+        Country_Region
+        Address_Type
+        Address_GUID
+        BuildingNumber
+        Building
+        State
+        ZipCode
+        CountryCode
+        Name
+        FirstLine
+        BusinessAddressId
+        Line1
+        Line2
+    End Enum
 End Class
 End Namespace

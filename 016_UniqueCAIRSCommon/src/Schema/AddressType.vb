@@ -5,13 +5,13 @@ Partial Public Class AddressType
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Properties As New Unique.Meta.DBSchema.MetaSchemaProperties
         Properties.ActionClass.Add("Address")
         Return Properties
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -26,7 +26,7 @@ Partial Public Class AddressType
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -56,7 +56,7 @@ Partial Public Class AddressType
         End Get
     End Property
 
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim functionReturnValue As String = Nothing
             functionReturnValue = DBFieldItem(WhichField).PermName
@@ -65,7 +65,7 @@ Partial Public Class AddressType
         End Get
     End Property
 
-    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements Utilities.IClsDataDefinition.SQLJoin
+    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
@@ -79,18 +79,22 @@ Partial Public Class AddressType
         Return Results
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' This table is not visible to the user, unlike the other tables defined alongside it.
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Type descriptions for multiple address records."
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        Address_Type
+    End Enum
 End Class
 End Namespace

@@ -9,13 +9,13 @@ Namespace Schema
         ''' <summary>
         ''' Uses the same action class as AliFileTransferLog, so both tables belong to one feature.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p_SchemaProperties As New Meta.DBSchema.MetaSchemaProperties
             p_SchemaProperties.ActionClass.Add("SwitchSyncProject")
             Return p_SchemaProperties
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Contains the information required to automatically transfer an ALI file from CAIRS to an E911 server"
             End Get
@@ -78,7 +78,7 @@ Namespace Schema
             Return New DBField.DropdownManagerClass(GetType(PushMode))
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -99,7 +99,7 @@ Namespace Schema
         Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 
         End Sub
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -148,7 +148,7 @@ Namespace Schema
             Return lstChanges
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

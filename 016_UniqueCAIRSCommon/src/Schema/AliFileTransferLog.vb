@@ -26,7 +26,7 @@ Namespace Schema
             Log_Type
             Messages
         End Enum
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p_SchemaProperties As New Meta.DBSchema.MetaSchemaProperties
             p_SchemaProperties.ActionClass.Add("SwitchSyncProject")
             Return p_SchemaProperties
@@ -50,20 +50,20 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Contains the logs for the ALI File Transfer CES process"
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -110,7 +110,7 @@ Namespace Schema
             ADOMod.CreateIndexNonUnique(p_BuildArgs)
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -6,7 +6,7 @@ Partial Public Class ApplicationAccessAttemptLog
 	Inherits BaseSecurityTable
 	Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-	Public Overridable Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+	Public Overridable Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 		Dim ret As New Meta.DBSchema.MetaSchemaProperties
 		' Flagged as a system table, tied to the Users and ServiceExceptionLog action classes.
 		ret.IsSystemTable = True
@@ -17,7 +17,7 @@ Partial Public Class ApplicationAccessAttemptLog
 		Return ret
 	End Function
 
-	Public Overridable ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+	Public Overridable ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -40,7 +40,7 @@ Partial Public Class ApplicationAccessAttemptLog
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then m_DbFields = GetFields()
 			Return m_DbFields
@@ -97,17 +97,25 @@ Partial Public Class ApplicationAccessAttemptLog
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Enter table description"
 		End Get
 	End Property
 
-	Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		Get
 			Return True
 		End Get
 	End Property
 
+    Public Enum Fields
+        GUID
+        ApplicationKey
+        Attempt_Date_and_Time
+        User_Name
+        Location
+        Was_Attempt_Successful
+    End Enum
 End Class
 End Namespace

@@ -98,7 +98,7 @@ End Function
 ''' Creates a MetaSchemaProperties record so that Meta works properly
 ''' for this class
 ''' </summary>
-Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim metaProps As New MetaSchemaProperties()
 		metaProps.ActionClass.Add("ServiceExceptionLog")
 		metaProps.ActionClass.Add("ServiceManagerConfiguration")
@@ -111,7 +111,7 @@ End Function
 ''' Holds the instantiated list of DBFields
 ''' </summary>
 ''' <remarks></remarks>
-Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 				' The column list is built on first use, and later calls return that same
 				' collection.
@@ -125,7 +125,7 @@ End Property
 ''' Holds the Name of this table.
 ''' </summary>
 ''' <remarks></remarks>
-Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
         Return TblName
     End Get
@@ -205,7 +205,7 @@ Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTa
 End Property
 
 
-Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+Public ReadOnly Property Description() As String
 		
 	Get
         Return "Enter table description"
@@ -214,7 +214,7 @@ Public ReadOnly Property Description() As String Implements Utilities.IClsDataDe
 	End Get
 End Property
 
-Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+Public ReadOnly Property VisibleToUser() As Boolean
 	Get
 		Return  True
 	End Get

@@ -10,14 +10,14 @@ Partial Public Class ApplicationSecuritySettings
 	''' Marks this table for the "SystemSettings" action class only. Unlike the attempt log,
 	''' IsSystemTable is left unset here.
 	''' </summary>
-	Public Overridable Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+	Public Overridable Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 		Dim ret As New Meta.DBSchema.MetaSchemaProperties
 		ret.ActionClass.Add("SystemSettings")
 
 		Return ret
 	End Function
 
-	Public Overridable ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+	Public Overridable ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -70,7 +70,7 @@ Partial Public Class ApplicationSecuritySettings
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 			' Built once on first access and cached. Later changes to GetFields take effect only
 			' for a new instance.
@@ -122,17 +122,43 @@ Partial Public Class ApplicationSecuritySettings
 
 	End Sub
 
-	Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Security Settings by Application.  These settings determine what the security requirements are."
 		End Get
 	End Property
 
-	Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		Get
 			Return True
 		End Get
 	End Property
 
+    Public Enum Fields
+        GUID
+        Application_Key
+        Application_Display_Name
+        Security_Configuration_Option
+        Maximum_Invalid_Password_Attempts
+        Password_Attempt_Window_in_Minutes
+        Minimum_Password_Length
+        Minimum_Required_Numeric_Password_Characters
+        Minimum_Required_Password_Letters
+        Minimum_Required_Upper_Case_Password_Letters
+        Minimum_Required_Lower_Case_Password_Letters
+        Minimum_Required_Password_Symbol_Characters
+        Allowed_Password_Symbols
+        Password_Strength_Regular_Expression
+        Password_Strength_Description
+        Additional_Password_Instructions
+        Allow_Password_Reset_By_Email
+        Require_Administrator_Approval_After_Registration
+        Allow_Remember_Password
+        Does_Password_Expire
+        Password_Expiration_Days
+        Minimum_Hours_Before_Next_Password_Change
+        Require_Different_Password_than_Previous_Count
+        Use_Password_Restriction_List
+    End Enum
 End Class
 End Namespace

@@ -9,7 +9,7 @@ Namespace Schema
         Public Sub New()
         End Sub
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' A new properties object is built on every call, so a caller may change the result
             ' without affecting later calls.
             GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
@@ -17,7 +17,7 @@ Namespace Schema
             GetMetaProperties.ActionClass.Add("ActiveCalls")
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first read and then cached in m_DbFields. Later reads
                 ' return the same collection.
@@ -94,16 +94,46 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = "Identifies the User and the Archive. Provides Date and Time the Archive was created, the Number or Records in Archive History, Call Type, and the From and To for Date and Time for the Search."
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            User_GUID
+            Is_Archive
+            Archive_Date
+            Number_Of_Records
+            Call_Type
+            From_Date
+            To_Date
+            Is_Aggregated
+            Elapsed_Time
+            Status
+            Error_Message
+            ArchiveHistGUID
+            UserGUID
+            ArchiveFromDate
+            ArchiveToDate
+            NumberOfRecordsArchived
+            ArchiveFlag
+            ArchiveDate
+            Deleted
+            CallTypes
+            StatusFlag
+            ArchiveHistoryID
+            PrjGuid
+            Stat
+            ErrorMessage
+            IsAggregateArchive
+            IsAggregate
+        End Enum
     End Class
 End Namespace

@@ -113,7 +113,7 @@ Partial Public Class View
 		End Property
 
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' Built on first access and kept for the life of this instance.
 				If m_DbFields Is Nothing Then

@@ -13,7 +13,7 @@ Partial Public Class View
     ''' <summary>
     ''' Same action classes as the equipment service item view; returns a new set on each call.
     ''' </summary>
-    Public Overloads Function GetMetaProperties() As MetaSchemaProperties
+    Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim props As New MetaSchemaProperties
       props.ActionClass.Add("BillingAccount")
       props.ActionClass.Add("BillingReportTemplate")

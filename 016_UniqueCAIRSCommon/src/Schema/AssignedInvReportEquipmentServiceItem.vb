@@ -15,7 +15,7 @@ Partial Public Class View
 		''' Returns a new set on each call. The action classes are plain strings, so a renamed class
 		''' is not caught at compile time.
 		''' </summary>
-		Public Overloads Function GetMetaProperties() As MetaSchemaProperties
+		Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 			props.ActionClass.Add("BillingAccount")
 			props.ActionClass.Add("BillingReportTemplate")
@@ -152,7 +152,7 @@ Partial Public Class View
 		End Property
 
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()

@@ -29,12 +29,12 @@ Public Class Assignment
     ''' <summary>
     ''' Ties this table to the "SetManagement" action class in the schema metadata.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim toReturn As New Meta.DBSchema.MetaSchemaProperties
         toReturn.ActionClass.Add("SetManagement")
         Return toReturn
     End Function
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -72,7 +72,7 @@ Public Class Assignment
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Builds the field list on first use. Fn and DBFieldItem depend on this.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -82,13 +82,13 @@ Public Class Assignment
     ''' <summary>
     ''' Adds nothing. The shared helpers below create the keys that involve this table.
     ''' </summary>
-    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
     End Sub
     ''' <summary>
     ''' One single-column non-unique index per link column. GUID is left out because the unique
     ''' constraint covers it.
     ''' </summary>
-    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Assignment.Fields.AS5300SetGUID)})
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Assignment.Fields.CiscoSetGUID)})
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Assignment.Fields.SegmentGUID)})
@@ -96,7 +96,7 @@ Public Class Assignment
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Assignment.Fields.StandardDirectoryGUID)})
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Assignment.Fields.StandardSetGUID)})
     End Sub
-    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Assignment.Fields.GUID)})
     End Sub
     Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
@@ -155,13 +155,13 @@ Public Class Assignment
     End Function
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies Directory Main, Directory Extension for the selected Subscriber, " &
         "Circuit, Segment, Set, Any Other Device."

@@ -13,7 +13,7 @@ Partial Public Class View
 		''' <summary>
 		''' Tags this view with the SetManagement action class, as the other set views do.
 		''' </summary>
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 			props.ActionClass.Add("SetManagement")
 			Return props

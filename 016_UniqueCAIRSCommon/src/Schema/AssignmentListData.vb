@@ -13,7 +13,7 @@ Public Class AssignmentListData
     ''' </summary>
     Public Const TblName As String = "AssignmentListData"
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ogProperties As Unique.Meta.DBSchema.MetaSchemaProperties = New Unique.Meta.DBSchema.MetaSchemaProperties()
         ogProperties.ActionClass.Add("SetManagement")
         Return ogProperties
@@ -32,7 +32,7 @@ Public Class AssignmentListData
         AS5300GUID
     End Enum
 
-    Public ReadOnly Property TableOrViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -55,7 +55,7 @@ Public Class AssignmentListData
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+    Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and cached, so every caller shares one collection until
             ' something calls GetFields again.

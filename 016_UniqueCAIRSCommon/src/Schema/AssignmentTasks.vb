@@ -6,13 +6,13 @@ Namespace Schema
 
     Partial Public Class WorkOrderAssetReservation
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oRet As New MetaSchemaProperties
             oRet.ActionClass.Add("WorkOrder")
             Return oRet
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return WorkOrderAssetReservation.TblName
             End Get
@@ -27,7 +27,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.ReservedTime.ToString, True, GetType(System.DateTime), , , , , , ""))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built once per instance and then reused. GetFields also
                 ' assigns m_DbFields itself, so calling it again replaces the cached collection.
@@ -71,12 +71,12 @@ Namespace Schema
         ''' <summary>
         ''' This is the only table in this file that returns True here.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Insures Key Information is reserved when it is generated in a Work Order.  This insures that any asset placed in a Work Order is available for that Work Order."
             End Get
@@ -85,7 +85,7 @@ Namespace Schema
 
     Partial Public Class WorkOrderOrgAssoc
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oRet As New MetaSchemaProperties
             ' Two action classes are listed, so this table belongs to both the WorkOrder and
             ' Organization groupings.
@@ -93,7 +93,7 @@ Namespace Schema
             oRet.ActionClass.Add("Organization")
             Return oRet
         End Function
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return WorkOrderOrgAssoc.TblName
             End Get
@@ -104,7 +104,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.OrgGUID.ToString, True, GetType(System.Guid), , , , , Unique.Utilities.DBField.SqlAggregateType.none, "Identifies the Organization associated with the Work Order.", False))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -138,12 +138,12 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As WorkOrderOrgAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Me.Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Work Order and the Organization related to the Work Order."
             End Get
@@ -152,7 +152,7 @@ Namespace Schema
 #Region " WOWorkCenter "
     Partial Public Class WorkOrderWorkCenterAssoc
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oRet As New MetaSchemaProperties
             oRet.ActionClass.Add("WorkOrder")
             ' The link from SentToUserGUID to UserLookup exists only as metadata.
@@ -160,7 +160,7 @@ Namespace Schema
             oRet.CustomRelationshipList.Add(ForeignKeyDefinition.NewSingle(TableName, Fn(WorkOrderWorkCenterAssoc.Fields.SentToUserGUID, False), "UserLookup", UserLookup.Fields.GUID.ToString))
             Return oRet
         End Function
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return WorkOrderWorkCenterAssoc.TblName
             End Get
@@ -186,7 +186,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.IsRequiredInWorkFlow.ToString, True, GetType(Boolean), , Unique.Utilities.DbFieldDefault.False, , , , "Indicates whether this Work Center was defined as Required in the Work Flow."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -254,12 +254,12 @@ Namespace Schema
             Dim WorkCenterMSSchema As New WorkOrderWorkCenterAssoc
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, WorkCenterMSSchema.TableName, p_OrderWorkCenterGUIDFieldToRelate, WorkCenterMSSchema.Fn(WorkOrderWorkCenterAssoc.Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Work Order, the Work Center, the Work Order/Work Center Association, and the Person the Work Order was Sent To. Provides information on the Current Status, the current Time Frame, and the current Position in the Time Frame. Allows the Current User to input information regarding the Work Order."
             End Get
@@ -271,7 +271,7 @@ Namespace Schema
 
     Partial Public Class OrderTroubleActivity
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oRet As New MetaSchemaProperties
             oRet.ActionClass.Add("WorkOrder")
             ' As with SentToUserGUID above, the UserGUID link to UserLookup is metadata only, with
@@ -279,7 +279,7 @@ Namespace Schema
             oRet.CustomRelationshipList.Add(ForeignKeyDefinition.NewSingle(TableName, Fn(OrderTroubleActivity.Fields.UserGUID, False), "UserLookup", UserLookup.Fields.GUID.ToString))
             Return oRet
         End Function
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return OrderTroubleActivity.TblName
             End Get
@@ -297,7 +297,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.UserGUID.ToString, False, GetType(System.Guid), , Unique.Utilities.DbFieldDefault.None, , , , "Identifies the User that changed the Status."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -335,12 +335,12 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As OrderTroubleActivity.Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Me.Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Stores the activity of Order Troubles"
             End Get

@@ -13,7 +13,7 @@ Partial Public Class AttachFileType
     ''' <summary>
     ''' Uses the same single action class, "Building", as Terminal.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mi As New Unique.Meta.DBSchema.MetaSchemaProperties
         With mi
             .ActionClass.Add("Building")
@@ -21,7 +21,7 @@ Partial Public Class AttachFileType
         Return mi
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return AttachFileType.TblName
         End Get
@@ -38,7 +38,7 @@ Partial Public Class AttachFileType
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once, on first use.
             If m_DbFields Is Nothing Then

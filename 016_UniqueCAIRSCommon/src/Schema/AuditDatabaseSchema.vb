@@ -12,7 +12,7 @@ Namespace Schema
         ''' Saved column layouts for dynamic views, one row per subscriber and view. All five tables
         ''' in this file register under the same "Subscribers" action class.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Subscribers")
         End Function
@@ -36,12 +36,12 @@ Namespace Schema
             Return m_DbFields
         End Function
 #Region "Properties"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and then reused. GetFields also assigns
                 ' m_DbFields itself, so calling it again replaces the cached collection with a
@@ -92,17 +92,23 @@ Namespace Schema
             End Get
         End Property
 #End Region
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' All five tables here return False.
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Allows subscribers to save column orders in Dynamic Views in SP"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            SubscriberGUID
+            DynamicViewsGUID
+            JsonColumnDefs
+        End Enum
     End Class
 #End Region
 
@@ -115,7 +121,7 @@ Namespace Schema
         ''' <summary>
         ''' Categorized help links; each row belongs to one HelpCategory row.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Subscribers")
         End Function
@@ -138,12 +144,12 @@ Namespace Schema
             Return m_DbFields
         End Function
 #Region "Properties"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -178,16 +184,25 @@ Namespace Schema
             End Get
         End Property
 #End Region
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Allows Subscriber to save links in categories"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            HelpCategoryGUID
+            Name
+            NameType
+            Description
+            SortOrder
+            NoteHeight
+        End Enum
     End Class
 #End Region
 #Region "Subscriber Help Files"
@@ -199,7 +214,7 @@ Namespace Schema
         ''' Help files stored in the database itself, grouped under HelpCategory in the same way as
         ''' HelpLinks.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Subscribers")
         End Function
@@ -224,12 +239,12 @@ Namespace Schema
             Return m_DbFields
         End Function
 #Region "Properties"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -260,16 +275,27 @@ Namespace Schema
             End Get
         End Property
 #End Region
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Allows Subscriber to save files in categories"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            HelpCategoryGUID
+            Name
+            NameType
+            Extension
+            Description
+            FileData
+            SortOrder
+            NoteHeight
+        End Enum
     End Class
 #End Region
 #Region "Logos"
@@ -280,7 +306,7 @@ Namespace Schema
         ''' <summary>
         ''' Logos the portal can show, kept as file data in the table.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Subscribers")
         End Function
@@ -301,12 +327,12 @@ Namespace Schema
             Return m_DbFields
         End Function
 #Region "Properties"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -338,16 +364,23 @@ Namespace Schema
             End Get
         End Property
 #End Region
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Allows Subscriber to save files in categories"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            FileName
+            Extension
+            FileData
+            Selected
+        End Enum
     End Class
 #End Region
 #Region "SPFilesToDownload"
@@ -358,7 +391,7 @@ Namespace Schema
         ''' <summary>
         ''' Files offered to download at registration, stored whole as binary data.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Subscribers")
         End Function
@@ -376,12 +409,12 @@ Namespace Schema
             Return m_DbFields
         End Function
 #Region "Properties"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -414,16 +447,22 @@ Namespace Schema
             End Get
         End Property
 #End Region
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Allows TCO's to download files when they register to SP"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            FileName
+            Extension
+            FileData
+        End Enum
     End Class
 #End Region
 End Namespace

@@ -9,14 +9,14 @@ Namespace Schema
         ''' <summary>
         ''' A new object on each call, so changes to it don't carry over to the next call.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim prop = New Meta.DBSchema.MetaSchemaProperties()
             prop.ActionClass.Add("BillingAccount")
             prop.ActionClass.Add("AuthorizationCodes")
             Return prop
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -61,7 +61,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first read and then kept, so every caller shares one collection.
                 ' GetFields also assigns m_DbFields itself, so calling it directly replaces the
@@ -73,16 +73,16 @@ Namespace Schema
             End Get
         End Property
 
-        Public Sub CreateTableConstraints(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             ' The constraint uses the bare column name, because DataTable columns carry no table
             ' prefix. dsNew must already hold a table named TableName.
             ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.GUID)})
         End Sub
 
-        Public Sub CreateForeignKeyConstraints(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
         End Sub
 
-        Public Sub CreateIndexes(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 
         End Sub
 
@@ -108,18 +108,43 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Storage for authorization codes after they are deleted"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            Authorization_Code
+            Switch_Name
+            Account_Number
+            Organization
+            Subscriber
+            Class_Of_Service_Name
+            Class_Of_Restriction_Name
+            Class_Of_Service
+            Class_Of_Restriction
+            Months_Before_Reuse
+            Expiration_Date
+            Miscellaneous_1
+            Miscellaneous_2
+            Miscellaneous_3
+            Miscellaneous_4
+            Miscellaneous_5
+            Sent_To_Switch
+            Withdraw_From_Switch
+            User_Name
+            Delete_Date
+            DeletedBy
+            DeletedOn
+        End Enum
     End Class
 
 End Namespace

@@ -30,7 +30,7 @@ Partial Public Class AuthorizedApp
     ''' <summary>
     ''' The table is grouped under the "Maintenance" action class.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Props As MetaSchemaProperties
 
         Props = New MetaSchemaProperties
@@ -39,13 +39,13 @@ Partial Public Class AuthorizedApp
 
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Allow an Application access to the LORVEBEX API"
         End Get
     End Property
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -69,7 +69,7 @@ Partial Public Class AuthorizedApp
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -126,11 +126,16 @@ Partial Public Class AuthorizedApp
     ''' <summary>
     ''' The table is visible to users so authorized apps can be maintained.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        Name
+        Authorized
+    End Enum
 End Class
 
 End Namespace

@@ -9,7 +9,7 @@ Public Class AutoNumberPeerAssociation
     Implements Unique.Utilities.IClsDataDefinition
 
 #Region "Metadata"
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim mp As New Unique.Meta.DBSchema.MetaSchemaProperties
         mp.ActionClass.Add("SystemSettings")
 
@@ -23,7 +23,7 @@ Public Class AutoNumberPeerAssociation
         To_Component
     End Enum
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -40,7 +40,7 @@ Public Class AutoNumberPeerAssociation
     End Property
 
     Private m_DbFields As Unique.Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The field collection is built on first access and reused after that. Fn and
             ' DBFieldItem both go through this property.
@@ -85,13 +85,13 @@ Public Class AutoNumberPeerAssociation
     End Function
 #End Region 'Fields
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Relates components together so they can update increment count toegther"
         End Get

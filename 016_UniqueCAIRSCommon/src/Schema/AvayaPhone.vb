@@ -25,7 +25,7 @@ Partial Public Class AvayaPhone
     End Function
 
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim prop As New MetaSchemaProperties
         With prop
             .ActionClass.Add("SetManagement")
@@ -96,19 +96,19 @@ Partial Public Class AvayaPhone
     End Property
 
 #Region "Get Table Properties"
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Avaya base phone record"
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' The field list is built on first access and then reused. GetFields also assigns
             ' m_DbFields itself.
@@ -117,7 +117,7 @@ Partial Public Class AvayaPhone
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

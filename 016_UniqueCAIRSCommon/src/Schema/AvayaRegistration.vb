@@ -18,7 +18,7 @@ Namespace Schema
         ''' The switch sync needs the registration ID and the owning SIP user's GUID. The names go
         ''' through Fn, so they always match the enum member names that serve as column names.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim _Meta As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             _Meta.ActionClass.Add("SetManagement")
@@ -38,7 +38,7 @@ Namespace Schema
 			Return l
 		End Function
 
-		ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+		ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -95,7 +95,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' m_DbFields is Shared, so the first instance to read DBFields builds the
 				' collection for every instance.
@@ -167,7 +167,7 @@ Namespace Schema
 		''' <summary>
 		''' Returns the Field name
 		''' </summary>
-		ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+		ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 			Get
 				' Fn(Fields.Handle) gives "Handle". With IncludeTableInName it gives TableName &
 				' ".Handle".
@@ -177,13 +177,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description As String
 			Get
 				Return "Avaya registration records in Session Manager and/or status station (cm) data"
 			End Get
 		End Property
 
-		ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get

@@ -13,7 +13,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim _Meta As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             _Meta.ActionClass.Add("SetManagement")
@@ -25,7 +25,7 @@ Namespace Schema
             Return _Meta
         End Function
 
-        ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -49,7 +49,7 @@ Namespace Schema
              Nothing, DBField.SqlAggregateType.Count, "The GUID to the Avaya Switch."))
             Return m_DbFields
         End Function
-        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -96,7 +96,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns the Field name
         ''' </summary>
-        ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+        ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
                 Dim strName As String = WhichField.ToString
                 If IncludeTableInName Then strName = TableName & "." & strName
@@ -104,13 +104,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Avaya users in Session Manager"
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -80,7 +80,7 @@ Namespace Schema
             End Property
 
             Dim m_DbFields As DBFieldCollection
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -98,12 +98,16 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                SetButtonGUID
+                BFTN
+            End Enum
         End Class
 
     End Class

@@ -19,7 +19,7 @@ Namespace Schema
             OrganizationGUID
         End Enum
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim props = New Unique.Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("BillingAccount")
             Return props
@@ -35,7 +35,7 @@ Namespace Schema
         ''' </summary>
         Protected MustOverride ReadOnly Property TypeDescription As String 'for descriptions
 
-        Public ReadOnly Property Category As String Implements Utilities.IClsDataDefinition.Category
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return "BillDiscrepancy"
             End Get
@@ -59,7 +59,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built on first use and reused by later calls.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -103,7 +103,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsBetaSchema.Description, Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 ' With TypeDescription "call record" this reads "Relates to a call record that
                 ' should have been billed to a different account."
@@ -111,13 +111,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsBetaSchema.VisibleToUser, Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get
         End Property
 
-        Public MustOverride ReadOnly Property TableName As String
+        Public MustOverride ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 
     End Class
 

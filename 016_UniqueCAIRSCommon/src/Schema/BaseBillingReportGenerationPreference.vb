@@ -16,7 +16,7 @@ Namespace Schema
         ''' Both subclasses inherit this pair of action classes unchanged; a list specific to one
         ''' table would need an override.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IDbSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim prop As New Unique.Meta.DBSchema.MetaSchemaProperties()
             prop.ActionClass.Add("BillingAccount")
             prop.ActionClass.Add("BillingCycleHistory")
@@ -48,7 +48,7 @@ Namespace Schema
             GetFields_AddAdditionalFields(m_DbFields)
             Return m_DbFields
         End Function
-        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The first access builds the collection and later calls return the same instance,
                 ' so changes to GetFields show only in a fresh object.
@@ -93,13 +93,13 @@ Namespace Schema
                 If IncludeTableInName Then Fn = TableName & "." & Fn
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Allows the administrator to customize which reports get generated for Subscriber Portal."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -117,6 +117,18 @@ Namespace Schema
             Return ret
         End Function
 
+        Public Enum Fields
+            GUID
+            Mailed_Report_PDF_To_File
+            Mailed_Report_PDF_To_Printer
+            Account_Summary_XLS
+            Call_Detail_XLS
+            Call_Detail_Tab_Delimited
+            One_Time_Charges_Tab_Delimited
+            Recurring_Charges_Tab_Delimited
+            Report_To_Xml
+            Combined_Detail_XLS
+        End Enum
     End Class
 
 End Namespace

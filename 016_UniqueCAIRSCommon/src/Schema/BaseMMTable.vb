@@ -6,13 +6,13 @@ Namespace Schema
 Public MustInherit Class BaseMMTable
     Implements IClsProductSchema
 
-    Public ReadOnly Property Category() As String Implements IClsProductSchema.Category
+    Public ReadOnly Property Category() As String Implements IClsBetaSchema.Category
         Get
             Return "MoraleMinder"
         End Get
     End Property
 
-    Public ReadOnly Property LibraryName() As String Implements IClsProductSchema.LibraryName
+    Public ReadOnly Property LibraryName() As String
         Get
             Return "MoraleMinderModel"
         End Get

@@ -12,7 +12,7 @@ Namespace Schema
     Implements IClsDataDefinition
     Implements IClsChangedSchema
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim p As New MetaSchemaProperties
       p.ActionClass.Add("BillingReportConfiguration")
       Return p
@@ -86,7 +86,7 @@ Namespace Schema
     ''' </summary>
     Protected MustOverride Sub GetFields(ByVal allFields As DBFieldCollection)
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' Cached on first use. Later calls return this same collection, so changes made to it
         ' persist for the life of the instance.
@@ -115,9 +115,9 @@ Namespace Schema
       CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {FnBase(BaseFields.GUID)})
     End Sub
 
-    Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 
-    Public MustOverride ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public MustOverride ReadOnly Property Description() As String
 
     Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
       ' The cascade key is created before any key a derived class adds.
@@ -156,7 +156,7 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get

@@ -13,15 +13,15 @@ Namespace Schema
 
 #Region " Abstract Properties "
 
-		Public MustOverride ReadOnly Property TableOrViewName As String Implements IClsDataDefinition.TableOrViewName
-		Public MustOverride ReadOnly Property DataFields As DBFieldCollection Implements IClsDataDefinition.DataFields
+		Public MustOverride ReadOnly Property TableOrViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
+		Public MustOverride ReadOnly Property DataFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 
 #End Region
 		''' <summary>
 		''' What Metadata is associated with this table?  Not all properties may be set.
 		''' </summary>
 		''' <returns>MetaSchemaProperties</returns>
-		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			' A new instance is built on each call, so a caller that adds to it changes no other
 			' caller's copy.
 			Dim m As New MetaSchemaProperties
@@ -98,7 +98,7 @@ Namespace Schema
 		''' What Metadata is associated with this table?  Not all properties may be set.
 		''' </summary>
 		''' <returns>MetaSchemaProperties</returns>
-		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim m As New MetaSchemaProperties
 
 			m.ActionClass.Add("Users")
@@ -109,7 +109,7 @@ Namespace Schema
 		''' This can be overriden if the name returned for the table would be different.
 		''' </summary>
 		''' <returns></returns>
-		Public Overridable ReadOnly Property TableOrViewName As String Implements IClsDataDefinition.TableOrViewName
+		Public Overridable ReadOnly Property TableOrViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return "ReportSummary"
 			End Get
@@ -137,7 +137,7 @@ Namespace Schema
 		''' <summary>
 		''' GetFields is overridable, so fields added by a derived class land in this cache too.
 		''' </summary>
-		Public ReadOnly Property DataFields As DBFieldCollection Implements IClsDataDefinition.DataFields
+		Public ReadOnly Property DataFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				'Looks to see if fields are set, if not set it!
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()

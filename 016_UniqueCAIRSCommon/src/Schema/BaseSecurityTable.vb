@@ -7,13 +7,13 @@ Namespace Schema
         Implements IClsProductSchema
 
 
-        Public ReadOnly Property Category As String Implements IClsProductSchema.Category
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return "Security"
             End Get
         End Property
 
-        Public ReadOnly Property LibraryName As String Implements IClsProductSchema.LibraryName
+        Public ReadOnly Property LibraryName As String
             Get
                 Return "SecurityModel"
             End Get

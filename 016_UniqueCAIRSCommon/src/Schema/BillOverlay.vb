@@ -100,7 +100,7 @@ Partial Public Class BillOverlay
     ''' <summary>
     ''' Action names are matched as text, so each one must match a registered action name exactly.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         'MetaProperties is an object that simply stores all of the properties that need to be
         'specified for the Action and Pipeline classes associated with the table.  All action and
@@ -137,7 +137,7 @@ Partial Public Class BillOverlay
 
 #Region " Populate Fields "
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -186,7 +186,7 @@ Partial Public Class BillOverlay
         Return Me.m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If Me.m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
             Return Me.m_DbFields
@@ -222,7 +222,7 @@ Partial Public Class BillOverlay
 
     End Sub
 
-    Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField Implements Unique.Utilities.IClsDataDefinition.DBFieldItem
+    Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField
         Get
             Return Me.DBFields(WhichField.ToString)
         End Get
@@ -232,7 +232,7 @@ Partial Public Class BillOverlay
     ''' This returns the field's PermName, prefixed with the table name and a dot when
     ''' IncludeTableInName is True.
     ''' </summary>
-    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Unique.Utilities.IClsDataDefinition.Fn
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim PermName As String = Me.DBFieldItem(WhichField).PermName
             If IncludeTableInName Then Return Me.TableName & "." & PermName
@@ -244,17 +244,17 @@ Partial Public Class BillOverlay
     ''' Value is appended unchanged after "=", so it must already be valid SQL text, such as a
     ''' quoted literal or a qualified column.
     ''' </summary>
-    Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements Unique.Utilities.IClsDataDefinition.SQLJoin
+    Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Stores data related to Billing Report Elements."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -7,7 +7,7 @@ Partial Public Class View
     Partial Public Class BillSummaryOfRecurringCharges
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return "BillSummaryOfRecurringCharges"
             End Get

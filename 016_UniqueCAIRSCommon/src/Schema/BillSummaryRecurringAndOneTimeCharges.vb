@@ -12,7 +12,7 @@ Partial Public Class View
         ''' Lists the action classes this view belongs to, "BillingAccount" and
         ''' "BillingReportTemplate". Each call returns a new object.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties
             metaProperties.ActionClass.Add("BillingAccount")
             metaProperties.ActionClass.Add("BillingReportTemplate")
@@ -135,7 +135,7 @@ Partial Public Class View
         ''' Built on first access and cached in m_DbFields. Later calls return that same collection
         ''' instance.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -149,12 +149,34 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            Total_Bills
+            Fiscal_Year
+            Fiscal_Month
+            Billing_Period_Start_Date
+            Billing_Period_End_Date
+            Equipment_or_Service_Name
+            Organization_Path
+            Total_One_Time_Charge
+            Total_Recurring_Charge
+            Total_Quantity
+            FiscalYr
+            FiscalMonth
+            EquipID
+            MonthlyTotal
+            OneTimeTotal
+            StartDate
+            EndDate
+            MACSUM
+            MACS
+            UnbilledOneTime
+        End Enum
     End Class
 
 

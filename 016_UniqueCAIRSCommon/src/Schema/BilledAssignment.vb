@@ -20,7 +20,7 @@ Partial Public Class BilledAssignment
     ''' Marks the table for both billing action classes. Sync reads Item_Number_or_Name. Every
     ''' column is marked non-editable, and new rows cannot be created from a report.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim returnObject = New DBSchema.MetaSchemaProperties
 
         returnObject.ActionClass.Add("BillingAccount")
@@ -42,7 +42,7 @@ Partial Public Class BilledAssignment
         Next
     End Sub
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -100,7 +100,7 @@ Partial Public Class BilledAssignment
 
     End Function 'GetFields
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -194,13 +194,13 @@ Partial Public Class BilledAssignment
 
     'VisibleToUser  ReadOnly Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property 'IClsDataDefinition.VisibleToUser ReadOnly Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "?"
         End Get
@@ -273,5 +273,66 @@ Partial Public Class BilledAssignment
         End Select
 
     End Function
+    Public Enum Fields
+        Item_Number_or_Name
+        Item_Type
+        Type
+        ItemCode
+        Number
+        CustomerCodeGUID
+        GuidBilledNameOrNumber
+        PhoneListType
+        DeleteFlag
+        ItemType
+        Name
+        AssnType
+        GUID
+        ParentGUID
+        INSTALL_DATE
+        DELETE_DATE
+        SiteGUID
+        BillingEndDate
+        ParentBilledAssignmentGuid
+        ItemGUID
+        BillingStartDate
+        BillingLastUpdate
+        BilledAssignmentParentGUID
+        BasType
+        InstallDate
+        DeleteDate
+        Customer_Code_GUID
+        Number_Or_Name
+        AssignmentGuid
+        ProductCatalogId
+        DtcBilledAssignmentActivityCreateDt
+        ChargeType
+        BilledAssignmentGuid
+        BillingTypeGUID
+        ToDate
+        Directory_Number
+        Parent_GUID
+        UniqueCreatedDate
+        AssignType
+        BilledAsignment_GUID
+        DevName
+        Type_GUID
+        Effective
+        UniqueID
+        BilledAssBillingAcctGuid
+        BilledAssBAType
+        BilledAssCustRequestServDate
+        SubscriberGuid
+        BilledAssignmentProcessTypeID
+        PrimaryKey
+        AssignmentName
+        AssignmentType
+        GUID_Component_Parent
+        Delete_Flag
+        End_Date
+        Active_Date
+        Billed_Assignment_Status
+        Last_Billed_Date
+        BuildingGUID
+    End Enum
 End Class
 End Namespace

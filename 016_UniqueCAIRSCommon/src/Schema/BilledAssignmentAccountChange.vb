@@ -11,7 +11,7 @@ Namespace Schema
         ''' Tags the table with the "BillingAccount" action class; the base report class uses the
         ''' same tag.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p As New DBSchema.MetaSchemaProperties
             p.ActionClass.Add("BillingAccount")
             Return p
@@ -33,7 +33,7 @@ Namespace Schema
             Return l
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -79,7 +79,7 @@ Namespace Schema
         ''' <summary>
         ''' Built once on first read. Later reads return the same collection.
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -137,13 +137,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Keeps track of all changes to account management records so that billing can be adjusted."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -20,7 +20,7 @@ Namespace Schema
       Return ThisTable
     End Function
 
-    Public ReadOnly Overloads Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Overloads Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -60,7 +60,7 @@ Namespace Schema
 
 #End Region
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' The field collection is built once, on first read, and then cached. Later reads return
         ' the same collection object, so any change made to one of its fields is seen by every
@@ -158,13 +158,13 @@ Namespace Schema
       Return New DBField.DropdownManagerClass(GetType(DTO.Table.BilledAssignmentAccounts.ChargeType))
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Accounting Entries for all item types that have accounts for equipment and services or accounts for calls."
       End Get
@@ -226,6 +226,63 @@ Namespace Schema
         Return Fn(Fields.GUID)
       End Get
     End Property
+      Public Enum Fields
+          BilledAssignmentGUID
+          BillingAccountGUID
+          GUID
+          ChargeType
+          SiteGUID
+          SubscriberGUID
+          OrganizationGUID
+          Billing_Start_Date
+          Billing_End_Date
+          THRU_DATE
+          ChangeType
+          EndDate
+          Site_GUID
+          BillingAccount_GUID
+          Organization_GUID
+          Subscriber_GUID
+          StartDate
+          ActiveStartDate
+          AccountGUID
+          SubAcctGUID
+          PayorTermGUID
+          ID
+          ActiveEndDate
+          ChargeTypeByte
+          BilledAssignmentFK
+          billing_account_guid
+          end_date
+          start_date
+          BillingEndDate
+          BilledAssignAcctId
+          BillingAcctGuid
+          DtcBilledAccountState
+          DtcBilledAccountActivityStartDt
+          DtcBilledAccountActivityEndDt
+          BilledAssignment_GUID
+          charge_type
+          Call_Date
+          BilledAssignmentAccountGuid
+          PercentOneTimeCharge
+          ItemAssociatedGuid
+          ItemAssociatedType
+          AssignedFromDate
+          BACAccountGUIDFK
+          BilledAssAcctsAssBAGuid
+          BilledAssAcctsAssBillAfterGuid
+          BilledAssAcctsAssEntityGuid
+          BilledAssAcctAverable
+          NumberGuid
+          AssignmentGuid
+          AccountUseType
+          sGuid
+          Billed_Assignment_GUID
+          Org_Data_GUID
+          Acct_Remarks_1
+          Acct_Remarks_2
+      End Enum
   End Class
 
 End Namespace

@@ -16,7 +16,7 @@ Namespace Schema
       Return ThisTable
     End Function
 
-    Public ReadOnly Overloads Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Overloads Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -40,7 +40,7 @@ Namespace Schema
 #End Region
 
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If IsNothing(m_DbFields) Then m_DbFields = GetFields()
         Return m_DbFields
@@ -89,13 +89,13 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "?"
       End Get

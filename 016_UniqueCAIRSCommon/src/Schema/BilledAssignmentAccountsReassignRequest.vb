@@ -34,7 +34,7 @@ Namespace Schema
     End Function
 
 
-    Public ReadOnly Overloads Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Overloads Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -75,7 +75,7 @@ Namespace Schema
     End Function
 #End Region
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If IsNothing(m_DbFields) Then m_DbFields = GetFields()
         Return m_DbFields
@@ -139,17 +139,42 @@ Namespace Schema
       Return Fn(WhichField, True) + "=" + [Value]
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Holds requests to reassign assignments to new accounts."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
+      Public Enum Fields
+          Reassign_Parameters
+          Date_time
+          Records_Processed
+          GUID
+          NewChargeType
+          NewSiteGUID
+          NewSubscriberGUID
+          NewOrganizationGUID
+          NewBillingAccountGUID
+          New_Billing_Start_Date
+          New_Billing_End_Date
+          Status
+          Records_Skipped
+          RequestStatus
+          SearchParameters
+          RequestDate
+          ChargeType
+          Site_GUID
+          SubscriberGUID
+          OrgGUID
+          BillingAccountGuid
+          StartDate
+          StopDate
+      End Enum
   End Class
 
 End Namespace

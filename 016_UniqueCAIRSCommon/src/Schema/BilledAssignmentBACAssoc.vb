@@ -16,7 +16,7 @@ Public Class BilledAssignmentBACAssoc
 
 #Region "IClsDatabaseSchema Implementation"
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         ' Only the two ActionClass entries common to every BilledAssignment association; this
         ' table adds no entry of its own.
         Dim Properties As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -26,7 +26,7 @@ Public Class BilledAssignmentBACAssoc
     End Function
 
     'Tablename for this schema
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName As String Implements IClsBilledAssignmentAssociationSchema.TableName, Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -43,7 +43,7 @@ Public Class BilledAssignmentBACAssoc
 
     'Collection of fields for this schema
     Dim m_DbFields As DBFieldCollection
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access and then reused for the life of this instance.
             If m_DbFields Is Nothing Then

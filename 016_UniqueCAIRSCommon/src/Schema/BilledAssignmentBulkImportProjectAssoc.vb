@@ -30,7 +30,7 @@ Partial Public Class BilledAssignmentBulkImportProjectAssoc
     ''' The action class names are plain strings, and nothing checks them against real class names
     ''' at compile time.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsMetaSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim props As New Meta.DBSchema.MetaSchemaProperties
 
@@ -48,7 +48,7 @@ Partial Public Class BilledAssignmentBulkImportProjectAssoc
 
 #Region "TABLE PROPERTIES"
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -63,7 +63,7 @@ Partial Public Class BilledAssignmentBulkImportProjectAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -117,13 +117,13 @@ Partial Public Class BilledAssignmentBulkImportProjectAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Relates bulk import project to billing data."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -156,6 +156,10 @@ Partial Public Class BilledAssignmentBulkImportProjectAssoc
         End Get
     End Property
 
+    Public Enum Fields
+        BulkImportProjectGUID
+        BilledAssignmentGUID
+    End Enum
 End Class
 
 End Namespace

@@ -19,7 +19,7 @@ Namespace Schema
         ''' Returns the action class names BillingAccount and BilledAssignmentAccount for this
         ''' table. A new object is built on each call.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim p_objProperties As New DBSchema.MetaSchemaProperties
 
             p_objProperties.ActionClass.Add("BillingAccount")
@@ -32,7 +32,7 @@ Namespace Schema
         ''' Shadows hides any inherited TableName. This is the member that IClsDataDefinition binds
         ''' to.
         ''' </summary>
-        Public Shadows ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public Shadows ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -89,7 +89,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built once on first access, and later calls return the same
                 ' instance.
@@ -140,13 +140,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of the costs for each call that is billed."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -9,7 +9,7 @@ Public MustInherit Class BilledAssignmentCallSummaryBase
 	Implements Unique.Utilities.IClsDataDefinition
 
 	#Region " Database Schema Methods "
-	Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 		Dim meta As New Unique.Meta.DBSchema.MetaSchemaProperties
 		meta.ActionClass.Add("BillingAccount")
 		meta.ActionClass.Add("BilledAssignmentAccount")
@@ -24,12 +24,12 @@ Public MustInherit Class BilledAssignmentCallSummaryBase
 	Protected Friend Function GetFields() As Unique.Utilities.DBFieldCollection
 		Return FieldDef.DataFields()
 	End Function
-	Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 			Return GetFields()
 		End Get
 	End Property
-	Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get
@@ -40,9 +40,9 @@ Public MustInherit Class BilledAssignmentCallSummaryBase
 	Public MustOverride Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 	Public MustOverride Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	Public MustOverride Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
-	Public MustOverride ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+	Public MustOverride ReadOnly Property Description() As String
 
-	Public MustOverride ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+	Public MustOverride ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 
 	' Object for getting information on the fields
 	Public MustOverride ReadOnly Property FieldDef() As CallSummaryFieldDefinition

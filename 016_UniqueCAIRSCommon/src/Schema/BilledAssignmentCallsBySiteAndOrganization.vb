@@ -211,6 +211,18 @@ Namespace Schema
         End Class
 
 
+        Public Enum Fields
+            BilledHistoryGUID
+            SiteGUID
+            OrgGUID
+            TypeOfServiceGUID
+            GUID
+            Total_Cost
+            Mission_Funded_Cost
+            Call_Count
+            Total_Minutes
+            Call_Type
+        End Enum
     End Class
 
 End Namespace

@@ -202,6 +202,19 @@ Namespace Schema
             End Property
         End Class
 
+        Public Enum Fields
+            BilledHistoryGUID
+            SiteGUID
+            OrgGUID
+            TypeOfServiceGUID
+            GUID
+            Mission_Funded_Cost
+            Directory_Number
+            Call_Type
+            Total_Cost
+            Call_Count
+            Total_Minutes
+        End Enum
     End Class
 
 End Namespace

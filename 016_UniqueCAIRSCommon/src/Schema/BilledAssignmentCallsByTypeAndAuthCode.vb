@@ -231,6 +231,13 @@ Namespace Schema
         End Class
 
 
+        Public Enum Fields
+            BilledHistoryGUID
+            TypeOfServiceGUID
+            GUID
+            Call_Type
+            Authorization_Code
+        End Enum
     End Class
 
 End Namespace

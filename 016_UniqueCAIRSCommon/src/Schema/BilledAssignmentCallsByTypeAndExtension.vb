@@ -241,6 +241,17 @@ Namespace Schema
         End Class
 
 
+        Public Enum Fields
+            BilledHistoryGUID
+            TypeOfServiceGUID
+            GUID
+            Call_Type
+            Directory_Number
+            Cost
+            Call_Count
+            Total_Minutes
+            Mission_Funded_Cost
+        End Enum
     End Class
 
 End Namespace

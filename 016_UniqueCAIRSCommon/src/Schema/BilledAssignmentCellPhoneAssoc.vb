@@ -12,7 +12,7 @@ Partial Public Class BilledAssignmentCellPhoneAssoc
 	Implements IClsDataDefinition
 	Implements IClsBilledAssignmentAssociationSchema
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		GetMetaProperties = New MetaSchemaProperties
 		With GetMetaProperties
 			.ActionClass.Add("BilledAssignmentAccount")
@@ -23,7 +23,7 @@ Partial Public Class BilledAssignmentCellPhoneAssoc
 	''' <summary>
 	''' One property serves both interfaces, so the two table names cannot diverge.
 	''' </summary>
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+	Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -35,7 +35,7 @@ Partial Public Class BilledAssignmentCellPhoneAssoc
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' Fields are built once on first use and cached in m_DbFields.
 			If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -103,13 +103,13 @@ Partial Public Class BilledAssignmentCellPhoneAssoc
 	''' <summary>
 	''' Allows this schema to be utilized by the system or client, and have an entity created to add/view/update records.
 	''' </summary>
-	Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		Get
 			Return False
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Relates the billed assignment record to a cell phone record.  This allows for managing billing and related information."
 		End Get

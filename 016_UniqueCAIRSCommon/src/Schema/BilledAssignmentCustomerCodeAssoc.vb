@@ -16,7 +16,7 @@ Public Class BilledAssignmentCustomerCodeAssoc
 
 #Region "IClsDatabaseSchema Implementation"
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         ' Every BilledAssignment association adds BillingAccount and BilledAssignmentAccount;
         ' BillingCustomerCode is the entry specific to this table.
         Dim Properties As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -27,7 +27,7 @@ Public Class BilledAssignmentCustomerCodeAssoc
     End Function
 
     'Tablename for this schema
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName As String Implements IClsBilledAssignmentAssociationSchema.TableName, Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Public Class BilledAssignmentCustomerCodeAssoc
 
     'Collection of fields for this schema
     Dim m_DbFields As DBFieldCollection
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access and then reused for the life of this instance.
             If m_DbFields Is Nothing Then

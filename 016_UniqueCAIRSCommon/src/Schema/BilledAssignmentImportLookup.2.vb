@@ -106,7 +106,7 @@ Namespace Schema
 					Return whichField.ToString
 				End Get
 			End Property
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' Built on first use and kept in m_DbFields.
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -120,11 +120,21 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
+			Public Enum Fields
+			    GUID
+			    Item_Number_or_Name
+			    Item_Type
+			    Building_Name
+			    Site
+			    Port_Name
+			    PortDescription
+			    IsParent
+			End Enum
 		End Class
 	End Class
 End Namespace

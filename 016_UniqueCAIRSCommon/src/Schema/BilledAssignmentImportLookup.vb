@@ -11,7 +11,7 @@ Namespace Schema
             ''' Registers the same two action classes as the other billing account views:
             ''' BillingAccount and BilledAssignmentAccount.
             ''' </summary>
-            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim schProperties As New MetaSchemaProperties
                 schProperties.ActionClass.Add("BillingAccount")
                 schProperties.ActionClass.Add("BilledAssignmentAccount")

@@ -7,14 +7,14 @@ Partial Public Class BilledAssignmentLandRadioAssoc
 		LandRadioGUID
 	End Enum
 
-	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 		' Names "LandRadio" as the action class, so actions on this link table go through the
 		' radio's actions.
 		GetMetaProperties.ActionClass.Add("LandRadio")
 	End Function
 
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+	Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -25,7 +25,7 @@ Partial Public Class BilledAssignmentLandRadioAssoc
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.LandRadioGUID.ToString, True, GetType(Guid), , , , , , ""))
 		Return m_DbFields
 	End Function
-	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then m_DbFields = GetFields()
 			Return m_DbFields
@@ -97,12 +97,12 @@ Partial Public Class BilledAssignmentLandRadioAssoc
 			Return Unique.DTO.Table.BilledAssignment.ItemType.Radio
 		End Get
 	End Property
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return False
 		End Get
 	End Property
-	Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "?"
 		End Get

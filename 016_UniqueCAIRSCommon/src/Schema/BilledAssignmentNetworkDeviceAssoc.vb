@@ -16,7 +16,7 @@ Partial Public Class BilledAssignmentNetworkDeviceAssoc
     ''' The action class names are plain strings, so renaming one of those classes will not be
     ''' caught at compile time.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsMetaSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim props As New Meta.DBSchema.MetaSchemaProperties
 
@@ -34,7 +34,7 @@ Partial Public Class BilledAssignmentNetworkDeviceAssoc
 
 #Region "TABLE PROPERTIES"
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -49,7 +49,7 @@ Partial Public Class BilledAssignmentNetworkDeviceAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -104,13 +104,13 @@ Partial Public Class BilledAssignmentNetworkDeviceAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Relates network devices to billing data."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -143,6 +143,10 @@ Partial Public Class BilledAssignmentNetworkDeviceAssoc
         End Get
     End Property
 
+    Public Enum Fields
+        BilledAssignmentGUID
+        NetworkDeviceGUID
+    End Enum
 End Class
 
 End Namespace

@@ -27,7 +27,7 @@ Partial Public Class BilledAssignmentSetMainAssoc
     ''' "BillingAccount" and "BilledAssignmentAccount" are shared by all five association tables.
     ''' The third action class names the linked record's area.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim response As New Meta.DBSchema.MetaSchemaProperties()
         response.ActionClass.Add("BillingAccount")
         response.ActionClass.Add("BilledAssignmentAccount")
@@ -39,7 +39,7 @@ Partial Public Class BilledAssignmentSetMainAssoc
     ''' One member serves both interfaces, so the data definition and the association lookup always
     ''' see the same table name.
     ''' </summary>
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -60,7 +60,7 @@ Partial Public Class BilledAssignmentSetMainAssoc
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The list is built on first access and then shared by DBFieldItem, Fn and every later
             ' caller.
@@ -210,7 +210,7 @@ Partial Public Class BilledAssignmentSetButtonAssoc
 
 
 #Region "Component-Required Implementations"
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim response As New Meta.DBSchema.MetaSchemaProperties()
         response.ActionClass.Add("BillingAccount")
         response.ActionClass.Add("BilledAssignmentAccount")
@@ -218,7 +218,7 @@ Partial Public Class BilledAssignmentSetButtonAssoc
         Return response
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -233,7 +233,7 @@ Partial Public Class BilledAssignmentSetButtonAssoc
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -347,7 +347,7 @@ Partial Public Class BilledAssignmentCircuitAssoc
 
 
 #Region "Component-Required Implementations"
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim response As New Meta.DBSchema.MetaSchemaProperties()
         response.ActionClass.Add("BillingAccount")
         response.ActionClass.Add("BilledAssignmentAccount")
@@ -358,7 +358,7 @@ Partial Public Class BilledAssignmentCircuitAssoc
         Return response
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -373,7 +373,7 @@ Partial Public Class BilledAssignmentCircuitAssoc
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -490,7 +490,7 @@ Partial Public Class BilledAssignmentSegmentAssoc
 
 
 #Region "Component-Required Implementations"
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim response As New Meta.DBSchema.MetaSchemaProperties()
         response.ActionClass.Add("BillingAccount")
         response.ActionClass.Add("BilledAssignmentAccount")
@@ -500,7 +500,7 @@ Partial Public Class BilledAssignmentSegmentAssoc
         Return response
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -515,7 +515,7 @@ Partial Public Class BilledAssignmentSegmentAssoc
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -629,7 +629,7 @@ Partial Public Class BilledAssignmentOrgAssoc
 
 
 #Region "Component-Required Implementations"
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim response As New Meta.DBSchema.MetaSchemaProperties()
         response.ActionClass.Add("BillingAccount")
         response.ActionClass.Add("BilledAssignmentAccount")
@@ -637,7 +637,7 @@ Partial Public Class BilledAssignmentOrgAssoc
         Return response
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -652,7 +652,7 @@ Partial Public Class BilledAssignmentOrgAssoc
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields

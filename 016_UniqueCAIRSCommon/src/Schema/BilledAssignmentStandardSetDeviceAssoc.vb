@@ -15,7 +15,7 @@ Partial Public Class BilledAssignmentStandardSetDeviceAssoc
     ''' The action class names are plain strings, so a rename of one of those classes must be made
     ''' here by hand.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsMetaSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim props As New Meta.DBSchema.MetaSchemaProperties
 
@@ -33,7 +33,7 @@ Partial Public Class BilledAssignmentStandardSetDeviceAssoc
 
 #Region "TABLE PROPERTIES"
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -48,7 +48,7 @@ Partial Public Class BilledAssignmentStandardSetDeviceAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -102,13 +102,13 @@ Partial Public Class BilledAssignmentStandardSetDeviceAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Relates standard set to billing data."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -141,6 +141,10 @@ Partial Public Class BilledAssignmentStandardSetDeviceAssoc
         End Get
     End Property
 
+    Public Enum Fields
+        BilledAssignmentGUID
+        StandardSetGUID
+    End Enum
 End Class
 
 End Namespace

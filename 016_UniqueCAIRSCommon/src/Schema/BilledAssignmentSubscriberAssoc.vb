@@ -14,7 +14,7 @@ Public Class BilledAssignmentSubscriberAssoc
     'This class implements the IClsBilledAssignmentAssociationSchema interface which provides a means to group all the 
     'BilledAssignment<XYZ>Assoc tables together so that they can be processed in code based on the common properties defined in the interface
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         ' Every BilledAssignment association adds BillingAccount and BilledAssignmentAccount;
         ' Subscribers is the entry specific to this table.
         Dim Properties As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -25,7 +25,7 @@ Public Class BilledAssignmentSubscriberAssoc
     End Function
 
     'Tablename for this schema
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName As String Implements IClsBilledAssignmentAssociationSchema.TableName, Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -42,7 +42,7 @@ Public Class BilledAssignmentSubscriberAssoc
 
     'Collection of fields for this schema
     Dim m_DbFields As DBFieldCollection
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access and then reused for the life of this instance.
             If m_DbFields Is Nothing Then

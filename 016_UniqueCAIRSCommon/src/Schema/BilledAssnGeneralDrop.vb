@@ -19,7 +19,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -33,7 +33,7 @@ Namespace Schema
             ''' Lists the action classes linked to this view: BillingAccount and
             ''' BilledAssignmentAccount.
             ''' </summary>
-            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
                 metaProperties.ActionClass.Add("BillingAccount")
                 metaProperties.ActionClass.Add("BilledAssignmentAccount")
@@ -98,7 +98,7 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -116,7 +116,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

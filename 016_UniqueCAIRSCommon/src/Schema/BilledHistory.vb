@@ -10,14 +10,14 @@ Partial Public Class BilledHistory
     Implements IClsDataDefinition
     Implements IClsChangedSchema
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mm As New MetaSchemaProperties
         mm.ActionClass.Add("BillingAccount")
         mm.ActionClass.Add("BillExecution")
         Return mm
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -112,7 +112,7 @@ Partial Public Class BilledHistory
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built once per instance and cached. GetFields also assigns
             ' m_DbFields itself, so calling it again replaces the cached collection.
@@ -235,7 +235,7 @@ Partial Public Class BilledHistory
     End Sub
 
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -243,7 +243,7 @@ Partial Public Class BilledHistory
 
 #Region "Interface compliance"
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get
@@ -325,14 +325,14 @@ Partial Public Class BilledHistoryCertifyAssoc
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mm As New MetaSchemaProperties
         mm.ActionClass.Add("BillingAccount")
         mm.ActionClass.Add("BillExecution")
         Return mm
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -350,7 +350,7 @@ Partial Public Class BilledHistoryCertifyAssoc
 
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -420,7 +420,7 @@ Partial Public Class BilledHistoryCertifyAssoc
     Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' This association table is kept hidden from users, whereas BilledHistory reports
             ' True.
@@ -429,7 +429,7 @@ Partial Public Class BilledHistoryCertifyAssoc
     End Property
 #Region "Interface compliance"
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get

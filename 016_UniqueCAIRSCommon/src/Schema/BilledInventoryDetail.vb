@@ -12,7 +12,7 @@ Partial Public Class View
         ''' Lists the action classes this view belongs to, "BillingAccount" and
         ''' "BillingReportTemplate". Each call returns a new object.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties
             metaProperties.ActionClass.Add("BillingAccount")
             metaProperties.ActionClass.Add("BillingReportTemplate")

@@ -62,7 +62,7 @@ Namespace Schema
             CategoryGUID
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim out = New MetaSchemaProperties
             With out
                 .ActionClass.Add("BillingAccount")
@@ -71,7 +71,7 @@ Namespace Schema
             Return out
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -109,7 +109,7 @@ Namespace Schema
         End Property
 
         ' Cache the schema.
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first use and then reused by this instance. Each New BillingAccount
                 ' builds its own collection.
@@ -267,13 +267,13 @@ Namespace Schema
             Return sr
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Subscriber and provides the Account Number associated with the Subscriber.  Also provides account data - Toll Charges, One Time Charges, and Recurring Charges."
             End Get

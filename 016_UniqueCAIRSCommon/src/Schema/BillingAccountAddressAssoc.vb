@@ -7,14 +7,14 @@ Partial Public Class BillingAccountAddressAssoc
     ''' Tagged with both the BillingAccount and Address action classes because each row links one of
     ''' each.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Properties As New Unique.Meta.DBSchema.MetaSchemaProperties
         Properties.ActionClass.Add("BillingAccount")
         Properties.ActionClass.Add("Address")
         Return Properties
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -30,7 +30,7 @@ Partial Public Class BillingAccountAddressAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -72,7 +72,7 @@ Partial Public Class BillingAccountAddressAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim functionReturnValue As String = Nothing
             functionReturnValue = DBFieldItem(WhichField).PermName
@@ -81,20 +81,25 @@ Partial Public Class BillingAccountAddressAssoc
         End Get
     End Property
 
-    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements Utilities.IClsDataDefinition.SQLJoin
+    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Link Billing Accounts to Address entries."
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        AddressGUID
+        BillingAccountGUID
+    End Enum
 End Class
 End Namespace

@@ -10,7 +10,7 @@ Partial Public Class BillingAccountAdjustment
     ''' Each instance builds its own field list; TblName is the value every column, constraint and
     ''' foreign key below is tied to.
     ''' </summary>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -77,7 +77,7 @@ Partial Public Class BillingAccountAdjustment
     ''' <summary>
     ''' Built on first read and reused after that for the life of the instance.
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -174,19 +174,19 @@ Partial Public Class BillingAccountAdjustment
 
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Allows making an Adjustment to a Billing Account."
         End Get
     End Property
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As New MetaSchemaProperties
         props.ActionClass.Add("BillingAccount")
         Return props

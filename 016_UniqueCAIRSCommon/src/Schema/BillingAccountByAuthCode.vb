@@ -3,7 +3,7 @@ Namespace Schema
 		Partial Public Class BillingAccountByAuthCode
 			Implements IClsDatabaseView
 			Implements Utilities.IClsDataDefinition
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 				Dim Result As New Meta.DBSchema.MetaSchemaProperties
 				Result.ActionClass.Add("BillingAccount")
 				Result.ActionClass.Add("AuthorizationCodes")
@@ -63,7 +63,7 @@ Namespace Schema
 				Return m_DbFields
 			End Function
 
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -75,11 +75,17 @@ Namespace Schema
 					Return m_DbFields(whichField.ToString)
 				End Get
 			End Property
-			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
+			Public Enum Fields
+			    GUID
+			    Account_Number
+			    AuthCodeGUID
+			    Authorization_Code
+			End Enum
 		End Class
 	End Class
 End Namespace

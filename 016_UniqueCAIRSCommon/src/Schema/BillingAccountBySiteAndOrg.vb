@@ -2,7 +2,7 @@ Namespace Schema
 	Partial Public Class View
 		Partial Public Class BillingAccountBySiteAndOrg
 			Implements IClsDatabaseView, Utilities.IClsDataDefinition
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 				Dim Result As New Meta.DBSchema.MetaSchemaProperties
 				Result.ActionClass.Add("BillingAccount")
 				Result.ActionClass.Add("BilledAssignmentAccount")

@@ -19,14 +19,14 @@ Public Class BillingAccountCallTypeReimbursableAssoc
     ''' <summary>
     ''' Only the BillingAccount action class, unlike the funding tables.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ClassOverride As New Meta.DBSchema.MetaSchemaProperties
         ClassOverride.ActionClass.Add("BillingAccount")
 
         GetMetaProperties = ClassOverride
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -66,7 +66,7 @@ Public Class BillingAccountCallTypeReimbursableAssoc
     End Function
 
     Protected m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -139,14 +139,14 @@ Public Class BillingAccountCallTypeReimbursableAssoc
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Used to override the type of service for various call types for a specific account."
 
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

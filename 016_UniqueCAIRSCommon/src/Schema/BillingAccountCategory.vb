@@ -14,7 +14,7 @@ Partial Public Class BillingAccountCategory
     End Function
 #End Region
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -35,7 +35,7 @@ Partial Public Class BillingAccountCategory
     ''' Built once on first use and cached. GetFields replaces the cache, so it is only called while
     ''' the cache is Nothing.
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -130,14 +130,14 @@ Partial Public Class BillingAccountCategory
     End Function
 
 #Region "Schema Vars"
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides Account Category for catgorizing the accounts."
         End Get
@@ -145,5 +145,12 @@ Partial Public Class BillingAccountCategory
 #End Region
 
 
+    Public Enum Fields
+        GUID
+        Category
+        Description
+        Name
+        BillingAccountCategoryId
+    End Enum
 End Class
 End Namespace

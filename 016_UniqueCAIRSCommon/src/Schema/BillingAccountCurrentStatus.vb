@@ -5,7 +5,7 @@ Partial Public Class View
     Partial Public Class BillingAccountCurrentStatus
         Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim property1 As New Meta.DBSchema.MetaSchemaProperties
             property1.ActionClass.Add("BillingAccount")
             property1.ActionClass.Add("BilledAssignmentAccount")
@@ -75,7 +75,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -93,7 +93,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -5,13 +5,13 @@ Imports Unique.Meta.DBSchema
 Namespace Schema
 	Partial Public Class BillingAccountEquipmentServiceReimbursableAssociation : Implements IClsDatabaseSchema, IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 			props.ActionClass.Add("BillingAccount")
 			Return props
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -32,7 +32,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 	
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Built on first access and cached, so later calls return the same collection.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -99,18 +99,25 @@ Namespace Schema
 		End Function
 
 #Region "Table Description"
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Used to override the type of service for various equipment and service types for a specific account."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				' Shown to users, unlike funding documents.
 				Return True
 			End Get
 		End Property
 #End Region
+		Public Enum Fields
+		    GUID
+		    BillingAccountGUID
+		    EquipmentServiceTypeGUID
+		    TypeOfServiceGUID
+		    BillingAccountTypeGuid
+		End Enum
 	End Class
 
 End Namespace

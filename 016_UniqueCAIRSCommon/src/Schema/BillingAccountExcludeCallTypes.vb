@@ -6,7 +6,7 @@ Namespace Schema
 Partial Public Class BillingAccountExcludeCallTypes
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             ' Holds the per-account setting that decides whether a call type appears on the
             ' printed bill.
@@ -14,7 +14,7 @@ Partial Public Class BillingAccountExcludeCallTypes
         End Get
     End Property
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As New MetaSchemaProperties
         props.ActionClass.Add("BillingAccount")
         Return props
@@ -48,7 +48,7 @@ Partial Public Class BillingAccountExcludeCallTypes
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -122,13 +122,13 @@ Partial Public Class BillingAccountExcludeCallTypes
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Used to exclude various call types from printed bill."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -3,7 +3,7 @@ Namespace Schema
 		Partial Public Class BillingAccountFullOrgAssoc
             Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim Result As New Meta.DBSchema.MetaSchemaProperties
 				Result.ActionClass.Add("BillingAccount")
 				Result.ActionClass.Add("BilledAssignmentAccount")
@@ -62,7 +62,7 @@ Namespace Schema
 					Return whichField.ToString
 				End Get
 			End Property
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -75,11 +75,15 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
+			Public Enum Fields
+			    BillingAccountGUID
+			    OrganizationGUID
+			End Enum
 		End Class
 	End Class
 End Namespace

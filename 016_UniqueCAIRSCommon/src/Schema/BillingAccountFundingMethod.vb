@@ -15,7 +15,7 @@ Public Class BillingAccountFundingMethod
     ''' <summary>
     ''' Puts this table under the BillingAccount and BillingAccountFunding action classes.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ClassOverride As New Meta.DBSchema.MetaSchemaProperties
         ClassOverride.ActionClass.Add("BillingAccount")
         ClassOverride.ActionClass.Add("BillingAccountFunding")
@@ -23,7 +23,7 @@ Public Class BillingAccountFundingMethod
         GetMetaProperties = ClassOverride
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -58,7 +58,7 @@ Public Class BillingAccountFundingMethod
     ''' <summary>
     ''' Created on first access and cached for this instance.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -137,13 +137,13 @@ Public Class BillingAccountFundingMethod
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, PayMeth.TableName, p_PaymentTypeFieldToRelate, PayMeth.Fn(Fields.GUID), DeleteRule, , UpdateRule)
     End Sub
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get

@@ -21,7 +21,7 @@ Partial Public Class View
         ''' Lists the action class names tied to this view. Each Add appends one entry in the order
         ''' shown.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim myProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             myProperties.ActionClass.Add("BillingAccount")
             myProperties.ActionClass.Add("BilledAssignmentAccount")
@@ -117,7 +117,7 @@ Partial Public Class View
 		''' A collection of DBFields where each one belongs to a table involved in this view, and contains the properties that describe each
 		''' column in this view.
 		''' </summary>
-		Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -136,7 +136,7 @@ Partial Public Class View
 				Return m_DbFields.Item(whichField.ToString)
 			End Get
 		End Property
-		Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return View.BillingAccountOfficialByNumber.ViewNameShared
 			End Get

@@ -7,14 +7,14 @@ Namespace Schema
 Partial Public Class BillingAccountOrgAssoc
     Implements IClsDatabaseSchema, IClsDataDefinition, IClsOrganizationAssociationSchema, IClsAccountAssociationSchema
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             ' Link table with one row per pairing of a billing account and an organization.
             Return TblName
         End Get
     End Property
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As New MetaSchemaProperties
         props.ActionClass.Add("BillingAccount")
         props.ActionClass.Add("Organization")
@@ -41,7 +41,7 @@ Partial Public Class BillingAccountOrgAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -116,7 +116,7 @@ Partial Public Class BillingAccountOrgAssoc
 
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' Hidden from users; rows are managed through the account and organization.
             Return False
@@ -132,7 +132,7 @@ Partial Public Class BillingAccountOrgAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Establishes the Association between Billing Accounts and Organizations."
         End Get

@@ -8,7 +8,7 @@ Namespace Schema
 
         Partial Public Class BillingAccountStatusByMostRecentDateApplied
             Implements IClsDatabaseView, Utilities.IClsDataDefinition
-            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaProperties As New Meta.DBSchema.MetaSchemaProperties
 
                 MetaProperties.ActionClass.Add("BillingAccount")
@@ -101,7 +101,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -118,11 +118,16 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                Status
+                Date_Applied
+            End Enum
         End Class
     End Class
 End Namespace

@@ -19,7 +19,7 @@ Partial Public Class BillingAccountSubscriberAssoc
     End Function
 #End Region
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class BillingAccountSubscriberAssoc
     ''' Built once on first use and cached in m_DbFields. GetFields is only reached while the cache
     ''' is Nothing.
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -106,13 +106,13 @@ Partial Public Class BillingAccountSubscriberAssoc
 #End Region
 
 #Region "Schema Vars"
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Subscriber and provides the associated Account Number."
         End Get

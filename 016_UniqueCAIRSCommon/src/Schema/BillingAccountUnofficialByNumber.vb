@@ -39,7 +39,7 @@ Partial Public Class View
 		''' A collection of DBFields where each one belongs to a table involved in this view, and contains the properties that describe each
 		''' column in this view.
 		''' </summary>
-		Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' Built once per instance and then cached, so later calls return the same
 				' collection object.
@@ -65,7 +65,7 @@ Partial Public Class View
 		''' <summary>
 		''' Comes from the shared name, so instances never differ.
 		''' </summary>
-		Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return View.BillingAccountUnofficialByNumber.ViewNameShared
 			End Get

@@ -55,13 +55,13 @@ Namespace Schema
     End Enum
 #Region "Table Definition"
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return clsDatabase.ClsTables.BillingCustomerCode.TblName
       End Get
     End Property
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
       Dim props As New MetaSchemaProperties
 
@@ -165,7 +165,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' The collection is built once, on first access. GetFields replaces m_DbFields, so calling
         ' it again throws away the cached collection.
@@ -221,13 +221,13 @@ Namespace Schema
 
 #End Region
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Customer Codes are associated to many billed assignments (which represent phone numbers and are associated with billing information) and allow the user to update all related accounts as a group."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get

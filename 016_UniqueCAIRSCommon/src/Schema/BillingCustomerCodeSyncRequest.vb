@@ -26,13 +26,13 @@ Namespace Schema
 
 #Region "Table Definition"
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return clsDatabase.ClsTables.BillingCustomerCodeSyncRequest.TblName
       End Get
     End Property
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
       Dim props As New MetaSchemaProperties
 
@@ -54,7 +54,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' The collection is built once, on first access. GetFields replaces m_DbFields, so calling
         ' it again throws away the cached collection.
@@ -109,13 +109,13 @@ Namespace Schema
 
 #End Region
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Enter table description"
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get

@@ -52,7 +52,7 @@ Public Class BillingCycleHistory
         ManualStart
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mprops As New Meta.DBSchema.MetaSchemaProperties
         With mprops
             .ActionClass.Add("BillingAccount")
@@ -74,7 +74,7 @@ Public Class BillingCycleHistory
         Return chgItems
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -113,7 +113,7 @@ Public Class BillingCycleHistory
 
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and reused for the rest of this instance's life.
             If Me.m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
@@ -171,12 +171,12 @@ Public Class BillingCycleHistory
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Keeps track of each billing cycle that has been run."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

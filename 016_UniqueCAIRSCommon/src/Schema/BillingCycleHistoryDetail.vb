@@ -18,7 +18,7 @@ Public Class BillingCycleHistoryDetail
         BilledHistoryGUID
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mprops As New Meta.DBSchema.MetaSchemaProperties
         With mprops
             .ActionClass.Add("BillingAccount")
@@ -27,7 +27,7 @@ Public Class BillingCycleHistoryDetail
         Return mprops
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Public Class BillingCycleHistoryDetail
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If Me.m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
             Return Me.m_DbFields
@@ -98,12 +98,12 @@ Public Class BillingCycleHistoryDetail
     End Function
 
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Allows the system to show which bills ran for a specific billing cycle history record."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' This table does not appear in user-facing listings.
             Return False

@@ -62,7 +62,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements IClsDatabaseView.Fn
+			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
 				Get
 					If includeViewName Then
 						' Qualifies the field with the class name, for example
@@ -80,7 +80,7 @@ Namespace Schema
 			''' </summary>
 			''' <value></value>
 			''' <returns></returns>
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The collection is built once per instance, on first access, and reused
 					' afterwards.
@@ -92,7 +92,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Overloads Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+			Public ReadOnly Overloads Property ViewFieldItem(ByVal whichField As Fields) As DBField
 				Get
 					' Goes through ViewFields so the cache is filled before the lookup by enum
 					' name.
@@ -101,12 +101,29 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
 
+			Public Enum Fields
+			    BillingCycleHistoryGUID
+			    BilledHistoryGUID
+			    BillingAccountGUID
+			    Account_Number
+			    Account_Type
+			    Bill_From_Date
+			    Bill_To_Date
+			    Total_Payment
+			    Total_OneTime_Charge
+			    Total_Recurring_Charge
+			    Total_Call_Charge
+			    Total_Adjustment_Charge
+			    BillCycleHistoryGuid
+			    GUID
+			    HistoryGUID
+			End Enum
 		End Class
 
 
@@ -121,7 +138,7 @@ Namespace Schema
 			''' The class names are plain strings, so renaming those classes does not update this
 			''' list.
 			''' </summary>
-			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim metaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
 				metaSchemaProperties.ActionClass.Add("BillingAccount")
 				metaSchemaProperties.ActionClass.Add("BilledAssignmentAccount")
@@ -161,7 +178,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements IClsDatabaseView.Fn
+			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
 				Get
 					If includeViewName Then
 						Return Me.GetType.Name & "." & whichField.ToString
@@ -176,7 +193,7 @@ Namespace Schema
 			''' </summary>
 			''' <value></value>
 			''' <returns></returns>
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -186,19 +203,28 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Overloads Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+			Public ReadOnly Overloads Property ViewFieldItem(ByVal whichField As Fields) As DBField
 				Get
 					If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields
 					Return m_DbFields.Item(whichField.ToString)
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
 
+			Public Enum Fields
+			    BillingCycleHistoryGUID
+			    BillingAccountGUID
+			    Account_Number
+			    Status
+			    Error_Message
+			    Technical_Details
+			    BillingCycleHistoryRef
+			End Enum
 		End Class
 	End Class
 
@@ -212,7 +238,7 @@ Namespace Schema
 
 #Region "IClsDatabaseView Members"
 
-			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim metaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
 				metaSchemaProperties.ActionClass.Add("BillingAccount")
 				metaSchemaProperties.ActionClass.Add("BillingFiscalYear")
@@ -295,7 +321,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements IClsDatabaseView.Fn
+			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
 				Get
 					If includeViewName Then
 						Return Me.GetType.Name & "." & whichField.ToString
@@ -310,7 +336,7 @@ Namespace Schema
 			''' </summary>
 			''' <value></value>
 			''' <returns></returns>
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -320,14 +346,14 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Overloads Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+			Public ReadOnly Overloads Property ViewFieldItem(ByVal whichField As Fields) As DBField
 				Get
 					If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields
 					Return m_DbFields.Item(whichField.ToString)
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -335,6 +361,15 @@ Namespace Schema
 
 #End Region
 
+			Public Enum Fields
+			    GUID
+			    Fiscal_Year_Name
+			    Fiscal_Year_Start_Date
+			    Fiscal_Year_End_Date
+			    Default_Account
+			    Total_Accounts
+			    Total_Billing_Periods
+			End Enum
 		End Class
 	End Class
 
@@ -346,7 +381,7 @@ Namespace Schema
 			Public Sub New()
 			End Sub
 
-			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim metaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
 				metaSchemaProperties.ActionClass.Add("Building")
 				Return metaSchemaProperties
@@ -441,7 +476,7 @@ Namespace Schema
 			''' <summary>
 			''' Unlike the other views, this Fn has no option to prefix the view name.
 			''' </summary>
-			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDatabaseView.Fn
+			Public Overloads ReadOnly Property Fn(ByVal whichField As Fields) As String
 				Get
 					Return whichField.ToString
 				End Get
@@ -452,7 +487,7 @@ Namespace Schema
 			''' </summary>
 			''' <value></value>
 			''' <returns></returns>
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()

@@ -16,7 +16,7 @@ Namespace Schema
 			''' <summary>
 			''' Lists the same two action classes as the other billing views.
 			''' </summary>
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim m_Meta As New Meta.DBSchema.MetaSchemaProperties
 				m_Meta.ActionClass.Add("BillingAccount")
 				m_Meta.ActionClass.Add("BilledAssignmentAccount")

@@ -22,7 +22,7 @@ Public Class BillingCycleHistoryFailedAccount
         Technical_Details
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mprops As New Meta.DBSchema.MetaSchemaProperties
         With mprops
             .ActionClass.Add("BillingAccount")
@@ -41,7 +41,7 @@ Public Class BillingCycleHistoryFailedAccount
         Return chgItems
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -62,7 +62,7 @@ Public Class BillingCycleHistoryFailedAccount
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If Me.m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
             Return Me.m_DbFields
@@ -114,12 +114,12 @@ Public Class BillingCycleHistoryFailedAccount
     End Function
 
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Keeps track of errors creating bills for accounts."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

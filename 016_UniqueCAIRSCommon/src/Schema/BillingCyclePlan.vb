@@ -9,7 +9,7 @@ Namespace Schema
     Implements IClsDataDefinition
     Implements IClsChangedSchema
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim p As New MetaSchemaProperties
       p.ActionClass.Add("BillingReportConfiguration")
       Return p
@@ -23,7 +23,7 @@ Namespace Schema
     End Function
 
 #Region "Table connection"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return Schema.BillingCyclePlan.TblName
       End Get
@@ -49,7 +49,7 @@ Namespace Schema
       Return m_DbFields
     End Function
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -110,13 +110,13 @@ Namespace Schema
       Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return ""
       End Get

@@ -21,7 +21,7 @@ Partial Public Class BillingDiscrepancyAdjustmentRequest
         Last_Status
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ClassNames = New Meta.DBSchema.MetaSchemaProperties()
         ClassNames.ActionClass.Add("BillingAccount")
         ClassNames.ActionClass.Add("BillExecution")
@@ -37,7 +37,7 @@ Partial Public Class BillingDiscrepancyAdjustmentRequest
         End Get
     End Property
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -61,7 +61,7 @@ Partial Public Class BillingDiscrepancyAdjustmentRequest
         m_DbFields.Add(Fld)
         Return m_DbFields
     End Function
-    ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -102,7 +102,7 @@ Partial Public Class BillingDiscrepancyAdjustmentRequest
         End Get
     End Property
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "When billed charges of any type were applied to the wrong account because of incorrect billing information " & _
                 "that was in the system but has been corrected, then requests are added to this table from cairs.net to find charges " & _
@@ -110,7 +110,7 @@ Partial Public Class BillingDiscrepancyAdjustmentRequest
         End Get 'Description 
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

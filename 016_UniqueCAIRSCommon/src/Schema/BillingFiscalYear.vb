@@ -10,7 +10,7 @@ Partial Public Class BillingFiscalYear
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -23,7 +23,7 @@ Partial Public Class BillingFiscalYear
         DefaultAccountGUID
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim return_properties As New DBSchema.MetaSchemaProperties
 
         return_properties.ActionClass.Add("BillingAccount")
@@ -111,7 +111,7 @@ Partial Public Class BillingFiscalYear
         End Function
 
     End Class
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -152,13 +152,13 @@ Partial Public Class BillingFiscalYear
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Fiscal Years for billing"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

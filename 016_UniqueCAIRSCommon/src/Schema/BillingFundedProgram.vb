@@ -15,7 +15,7 @@ Partial Public Class BillingFundedProgram
     ''' Tags this table with the "BillingAccount" action class, the same one the other billing
     ''' tables here use.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
         Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
         oMetaProperties.ActionClass.Add("BillingAccount")
         Return oMetaProperties
@@ -24,7 +24,7 @@ Partial Public Class BillingFundedProgram
 #End Region
 
 #Region "Schema"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -42,7 +42,7 @@ Partial Public Class BillingFundedProgram
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -78,7 +78,7 @@ Partial Public Class BillingFundedProgram
     ''' Unlike the other tables, this returns the enum member name itself, not the stored PermName.
     ''' DBFieldItem is not consulted.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.FieldName
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Fn = WhichField.ToString
             If IncludeTableInName Then Fn = TableName & "." & Fn
@@ -88,14 +88,14 @@ Partial Public Class BillingFundedProgram
     ''' <summary>
     ''' Get the database schema description for this collection
     ''' </summary>
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
 #Region "Methods to Access"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -134,6 +134,11 @@ Partial Public Class BillingFundedProgram
         retLst.Add(Utility.ChangeSchemaItem.DeletedField("Funding_Updated_Date", New Date(2018, 9, 29)))
         Return retLst
     End Function
+    Public Enum Fields
+        GUID
+        Funded_Program
+        Mission_Funded
+    End Enum
 End Class
 
 End Namespace

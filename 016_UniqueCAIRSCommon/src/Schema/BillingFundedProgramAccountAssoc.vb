@@ -13,7 +13,7 @@ Namespace Schema
         ''' <summary>
         ''' Declares BillingAccount as the action class for this table's metadata.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Props As New Meta.DBSchema.MetaSchemaProperties
             Props.ActionClass.Add("BillingAccount")
             Return Props
@@ -44,7 +44,7 @@ Namespace Schema
 #End Region
 
 #Region " Metadata "
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -90,7 +90,7 @@ Namespace Schema
             Return Changes
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 'CHECK FOR BLANK
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -127,7 +127,7 @@ Namespace Schema
             End With
         End Sub
         'WHICHFIELD USEFUL FOR MANUAL FIELD ASSOCIATION
-        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.DBFieldItem
+        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utilities.DBField
             Get
                 Return DBFields.Item(WhichField.ToString)
             End Get
@@ -145,13 +145,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Billing accounts related to a funded program."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

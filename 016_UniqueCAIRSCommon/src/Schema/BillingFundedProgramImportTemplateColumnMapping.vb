@@ -45,7 +45,7 @@ Partial Public Class BillingFundedProgramImportTemplateColumnMapping
   End Enum
 
 
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
     Dim objPropertiesToReturn As New Unique.Meta.DBSchema.MetaSchemaProperties
 
@@ -60,7 +60,7 @@ Partial Public Class BillingFundedProgramImportTemplateColumnMapping
   End Function
 
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -99,7 +99,7 @@ Partial Public Class BillingFundedProgramImportTemplateColumnMapping
 
   End Function
 
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
 
       ' Built on first read and reused for the life of this instance.
@@ -162,7 +162,7 @@ Partial Public Class BillingFundedProgramImportTemplateColumnMapping
 
 #End Region
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Column mapping for Funded Program Import Template"
     End Get
@@ -170,7 +170,7 @@ Partial Public Class BillingFundedProgramImportTemplateColumnMapping
 
 #End Region
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get

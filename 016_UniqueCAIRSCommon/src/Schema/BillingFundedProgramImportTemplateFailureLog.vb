@@ -26,7 +26,7 @@ Partial Public Class BillingFundedProgramImportTemplateFailureLog
   End Enum
 
 
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
     Dim objPropertiesToReturn As New Unique.Meta.DBSchema.MetaSchemaProperties
 
@@ -41,7 +41,7 @@ Partial Public Class BillingFundedProgramImportTemplateFailureLog
   End Function
 
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -63,7 +63,7 @@ Partial Public Class BillingFundedProgramImportTemplateFailureLog
 
   End Function
 
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
 
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -123,7 +123,7 @@ Partial Public Class BillingFundedProgramImportTemplateFailureLog
 
 #End Region
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Keeps track of any rows that failed to import, and the reason why the import failed for that row.  This data gets cleared from the database before each new import, so all failures relate to the last attempted import."
     End Get
@@ -131,7 +131,7 @@ Partial Public Class BillingFundedProgramImportTemplateFailureLog
 
 #End Region
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get

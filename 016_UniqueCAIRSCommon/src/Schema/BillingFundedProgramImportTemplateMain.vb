@@ -10,7 +10,7 @@ Namespace Schema
         ''' <summary>
         ''' Declares BillingAccount as the action class for this table's metadata.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Props As New Meta.DBSchema.MetaSchemaProperties
             Props.ActionClass.Add("BillingAccount")
             Return Props
@@ -47,7 +47,7 @@ Namespace Schema
 #End Region
 
 #Region " Metadata "
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -68,7 +68,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 'CHECK FOR BLANK
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -109,7 +109,7 @@ Namespace Schema
             GUIDRelationship = New Utilities.DBField.SchemaRelationship(template, Fields.GUID.ToString, New String() {Fields.Template_Name.ToString()})
         End Function
         'WHICHFIELD USEFUL FOR MANUAL FIELD ASSOCIATION
-        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.DBFieldItem
+        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utilities.DBField
             Get
                 Return DBFields.Item(WhichField.ToString)
             End Get
@@ -127,13 +127,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Tracks templates for importing Funded Program data."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

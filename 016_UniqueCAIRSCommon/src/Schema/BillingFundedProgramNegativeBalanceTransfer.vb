@@ -44,7 +44,7 @@ Partial Public Class BillingFundedProgramNegativeBalanceTransfer
   ''' <summary>
   ''' Returns the meta properties for the class.
   ''' </summary>
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
     Dim objPropertiesToReturn As New Unique.Meta.DBSchema.MetaSchemaProperties
 
@@ -61,7 +61,7 @@ Partial Public Class BillingFundedProgramNegativeBalanceTransfer
   ''' <summary>
   ''' Returns the table name for the class.
   ''' </summary>
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -97,7 +97,7 @@ Partial Public Class BillingFundedProgramNegativeBalanceTransfer
   ''' <summary>
   ''' Returns the field definitions for the table.
   ''' </summary>
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
 
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -170,7 +170,7 @@ Partial Public Class BillingFundedProgramNegativeBalanceTransfer
 
 #End Region
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Enter table description"
     End Get
@@ -178,7 +178,7 @@ Partial Public Class BillingFundedProgramNegativeBalanceTransfer
 
 #End Region
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get

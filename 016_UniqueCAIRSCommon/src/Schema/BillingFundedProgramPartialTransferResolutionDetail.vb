@@ -20,7 +20,7 @@ Namespace Schema
             Return table
         End Function
 
-        Public Overridable ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public Overridable ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -60,7 +60,7 @@ Namespace Schema
         ''' <summary>
         ''' Collection of db fields (columns in this case) for this table.
         ''' </summary>
-        Public Overridable ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DbFields
+        Public Overridable ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -124,7 +124,7 @@ Namespace Schema
         End Property
 
 #Region "attributes of the table from IClsDBSchema"
-        Public Overridable ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public Overridable ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get

@@ -23,7 +23,7 @@ Partial Public Class BillingFundedProgramPartialTransferResolutionMain
   ''' <summary>
   ''' Returns the meta properties for the class.
   ''' </summary>
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
     Dim objPropertiesToReturn As New Unique.Meta.DBSchema.MetaSchemaProperties
 
@@ -40,7 +40,7 @@ Partial Public Class BillingFundedProgramPartialTransferResolutionMain
   ''' <summary>
   ''' Returns the table name for the class.
   ''' </summary>
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -64,7 +64,7 @@ Partial Public Class BillingFundedProgramPartialTransferResolutionMain
   ''' <summary>
   ''' Returns the field definitions for the table.
   ''' </summary>
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
 
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -130,7 +130,7 @@ Partial Public Class BillingFundedProgramPartialTransferResolutionMain
 
 #End Region
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Keeps track of partial transfer resolutions from the FB50."
     End Get
@@ -138,7 +138,7 @@ Partial Public Class BillingFundedProgramPartialTransferResolutionMain
 
 #End Region
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get

@@ -22,13 +22,13 @@ Namespace Schema
 
 #Region " SchemaManager Interface "
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim Props As New MetaSchemaProperties
       Props.ActionClass.Add("ActiveCalls")
       Return Props
     End Function
 
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -44,7 +44,7 @@ Namespace Schema
 
     End Function
 
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' Built on first access and then kept for the life of this instance.
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -91,13 +91,13 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Tracks billed calls that needed to be rebilled so the charge could be transferred to the correct account."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get

@@ -29,7 +29,7 @@ Partial Public Class BillingPeriod
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim rv As New MetaSchemaProperties()
         rv.ActionClass.Add("BillingAccount")
         Return rv
@@ -51,7 +51,7 @@ Partial Public Class BillingPeriod
         Return lc
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -76,7 +76,7 @@ Partial Public Class BillingPeriod
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' GetFields assigns m_DbFields itself, so the collection is built once per instance on
             ' first access and reused after that. Calling GetFields again would replace it with a
@@ -127,13 +127,13 @@ Partial Public Class BillingPeriod
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Billing Periods for Funded Program Billing"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -198,12 +198,12 @@ Partial Public Class BillingPeriodRun
 
     Public Sub New()
     End Sub
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim rv As New MetaSchemaProperties()
         rv.ActionClass.Add("BillingAccount")
         Return rv
     End Function
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -274,7 +274,7 @@ Partial Public Class BillingPeriodRun
 
         Return lc
     End Function
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -316,13 +316,13 @@ Partial Public Class BillingPeriodRun
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Represents data that was added to a Billing Period.  Keeps track of each occasion that data was added to the billing period."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

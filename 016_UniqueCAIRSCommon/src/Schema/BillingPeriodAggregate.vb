@@ -65,7 +65,7 @@ Partial Public Class BillingPeriodAggregate
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -135,7 +135,7 @@ Partial Public Class BillingPeriodAggregate
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The collection is built on first use. Later calls return the same instance.
             If m_DbFields Is Nothing Then
@@ -183,12 +183,12 @@ Partial Public Class BillingPeriodAggregate
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Description = "Sub-Total of charges in a billing period"
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -205,5 +205,47 @@ Partial Public Class BillingPeriodAggregate
 
 
 
+    Public Enum Fields
+        BillingAccountGUID
+        BillingFundedProgramGUID
+        FundedAccountAssocGUID
+        CurrencyExchangeRateMainGUID
+        CustomerCodeGUID
+        ExchangeRateTypeGUID
+        OrganizationGUID
+        SiteGUID
+        SubscriberGUID
+        TypeOfServiceGUID
+        VendorGUID
+        VendorInvoiceGUID
+        Billing_Action_Type
+        BillingRunGUID
+        GUID
+        Site
+        Funded_Program
+        Account_Number
+        Customer_Code
+        Vendor_Name
+        Invoice_Number
+        Exchange_Rate_Type
+        Billing_Currency
+        Organization_Name
+        Type_of_Service_ID
+        Call_Type
+        Cost_Type
+        ChargeType
+        Is_Mission_Funded
+        Total_Amount
+        Foreign_Currency_Total_Amount
+        Exchange_Rate
+        CurrencyExchangeRateDetailGUID
+        Validated
+        Validated_Date
+        Calculation_Logic
+        CallcostLogic
+        Cost
+        CostType
+        BillingActionType
+    End Enum
 End Class
 End Namespace

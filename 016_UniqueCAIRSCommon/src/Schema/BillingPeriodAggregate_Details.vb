@@ -8,7 +8,7 @@ Namespace Schema
 Partial Public Class BillingPeriodAggregate_Details
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim MetaSchemaPropertiesLets As New MetaSchemaProperties
 
@@ -145,7 +145,7 @@ Partial Public Class BillingPeriodAggregate_Details
     ''' The field list is built on first read and then reused; later reads return the same
     ''' collection rather than rebuilding it.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -199,13 +199,13 @@ Partial Public Class BillingPeriodAggregate_Details
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Sub-Total of charges in a billing period grouped by all aggregated fields"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -214,7 +214,7 @@ Partial Public Class BillingPeriodAggregate_Details
     ''' <summary>
     ''' This reads TblName through the class name, so every instance reports the same table.
     ''' </summary>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return BillingPeriodAggregate_Details.TblName
         End Get
@@ -235,5 +235,44 @@ Partial Public Class BillingPeriodAggregate_Details
         Public TypeOfService As New TypeOfService
     End Class
 
+    Public Enum Fields
+        Item_Number_or_Name
+        BillingAccountGUID
+        BillingFundedProgramGUID
+        FundedAccountAssocGUID
+        CustomerCodeGUID
+        Customer_Code
+        Account_Number
+        GUID
+        BillingRunGUID
+        Invoice_Number
+        Invoice_Date
+        Item_Type
+        Call_Type
+        Vendor_Name
+        Organization_Name
+        Tariff
+        Total_Amount
+        Has_Detail
+        VendorGUID
+        OrganizationGUID
+        Site
+        Funded_Program
+        Exchange_Rate_Type
+        Billing_Currency
+        Type_of_Service_ID
+        Billing_Action_Type
+        Cost_Type
+        ChargeType
+        Is_Mission_Funded
+        Foreign_Currency_Total_Amount
+        Exchange_Rate
+        SiteGUID
+        TypeOfServiceGUID
+        VendorInvoiceGUID
+        ExchangeRateTypeGUID
+        CurrencyExchangeRateMainGUID
+        CurrencyExchangeRateDetailGUID
+    End Enum
 End Class
 End Namespace

@@ -12,7 +12,7 @@ Partial Public Class BillingPeriodEmail
     ''' Tags this table with the "BillingAccount" action class, the same one the other billing
     ''' tables here use.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
         Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
         oMetaProperties.ActionClass.Add("BillingAccount")
         Return oMetaProperties
@@ -21,7 +21,7 @@ Partial Public Class BillingPeriodEmail
 #End Region
 
 #Region "Schema"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Partial Public Class BillingPeriodEmail
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -89,7 +89,7 @@ Partial Public Class BillingPeriodEmail
     ''' Returns the field's stored PermName, not the enum name. With IncludeTableInName the result
     ''' is TableName &amp; "." &amp; PermName.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.FieldName
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Fn = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then Fn = TableName & "." & Fn
@@ -109,18 +109,24 @@ Partial Public Class BillingPeriodEmail
     ''' <summary>
     ''' Get the database schema description for this collection
     ''' </summary>
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Stores the email log for Billing Period"
         End Get
     End Property
 
 #Region "Methods to Access"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 #End Region
+    Public Enum Fields
+        GUID
+        BillingPeriodGUID
+        CustomerCodeGUID
+        Log_Message
+    End Enum
 End Class
 End Namespace

@@ -12,13 +12,13 @@ Partial Public MustInherit Class BillingPeriodReportBase
     ''' Subclasses supply the table, and GetFields reads it while building fields. The override must
     ''' not depend on DBFields, or it would recurse.
     ''' </summary>
-    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     ''' <summary>
     ''' Inserted into column descriptions and Description. "FB60" gives "Keeps a history of FB60
     ''' reports for each billing period."
     ''' </summary>
     Public MustOverride ReadOnly Property ReportName As String
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p As New DBSchema.MetaSchemaProperties
         p.ActionClass.Add("BillingAccount")
         Return p
@@ -93,7 +93,7 @@ Partial Public MustInherit Class BillingPeriodReportBase
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -164,13 +164,13 @@ Partial Public MustInherit Class BillingPeriodReportBase
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Keeps a history of " & ReportName & " reports for each billing period."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

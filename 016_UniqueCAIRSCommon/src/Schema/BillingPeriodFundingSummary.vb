@@ -118,7 +118,7 @@ Partial Public Class View
         ''' The fields are built once per instance, and the same collection drives both the select
         ''' and the GROUP BY clauses.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -134,7 +134,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return Unique.CAIRS.Common.Schema.View.ViewNameShared
             End Get

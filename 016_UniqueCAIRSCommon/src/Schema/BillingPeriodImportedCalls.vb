@@ -10,7 +10,7 @@ Namespace Schema
 	''' </summary>
 	Public Class BillingPeriodImportedCalls
 		Implements Utilities.IClsDataDefinition
-		Implements CoreBase.IClsDatabaseSchema
+		Implements IClsDatabaseSchema
 		Implements Utility.IClsChangedSchema
 		Public Sub New()
 		End Sub
@@ -20,7 +20,7 @@ Namespace Schema
 		''' then the target table and column. Most target tables are passed as string literals, so
 		''' renaming one of those tables also means updating its literal here.
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim oProp As New Meta.DBSchema.MetaSchemaProperties
 			oProp.ActionClass.Add("BillingAccount")
 			oProp.ActionClass.Add("VendorInvoice")
@@ -77,7 +77,7 @@ Namespace Schema
 			Return oProp
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return Me.TblName
 			End Get
@@ -284,7 +284,7 @@ Namespace Schema
 
 		Private m_DbFields As Utilities.DBFieldCollection
 
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built once per instance on first access, then reused by DBFieldItem and every
 				' other caller.
@@ -296,7 +296,7 @@ Namespace Schema
 		''' <summary>
 		''' Create the table constraints on the dataset, specifying the table to the routine.
 		''' </summary>
-		Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements CoreBase.IClsDatabaseSchema.CreateTableConstraints
+		Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 			' Nonclustered index placed on the "Billing" filegroup.
 			Dim buildIndexArgs = New Utilities.ADOMod.BuildIndexArgs With {
 				.Table = dsNew.Tables(Me.TableName),
@@ -311,7 +311,7 @@ Namespace Schema
 			Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), Fn(Fields.GUID))
 		End Sub
 
-		Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements CoreBase.IClsDatabaseSchema.CreateForeignKeyConstraints
+		Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 			' Both billing-run references point at BillingPeriodRun's GUID. Rule.None for update
 			' and delete means changes to a run are not passed on to these rows.
 			Call BillingPeriodRun.RelateToGUID(dsNew, Me.TableName, Fn(Fields.BillingRunGUID), Rule.None, Rule.None)
@@ -321,7 +321,7 @@ Namespace Schema
 		''' <summary>
 		''' Create the indexes for this table, as needed.
 		''' </summary>
-		Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements CoreBase.IClsDatabaseSchema.CreateIndexes
+		Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 			' Neither ClusterOption nor FileGroup is set, so this index uses the BuildIndexArgs
 			' defaults rather than the "Billing" filegroup.
 			Dim buildIndexArgs = New Utilities.ADOMod.BuildIndexArgs With {
@@ -531,13 +531,13 @@ Namespace Schema
 		''' this class does with BillingAccount.TblName.
 		''' </summary>
 		Public Const TblName As String = "BillingPeriodImportedCalls"
-		Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Manage calls that have already been billed and released or calls that have been rebilled because they were billed incorrectly."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

@@ -11,7 +11,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties()
             props.ActionClass.Add("BillingAccount")
             props.ActionClass.Add("VendorInvoice")
@@ -69,7 +69,7 @@ Namespace Schema
             Return changes
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -224,7 +224,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access and kept in m_DbFields; later reads return the same
                 ' collection and its DBField objects.
@@ -303,13 +303,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "When data in the VendorInvoiceImportedCharge gets billed, it gets copied into this table.  When the billing period is released, the original data in that table is deleted."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -8,7 +8,7 @@ Partial Public Class BillingPeriodImportedTransfer
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -45,7 +45,7 @@ Partial Public Class BillingPeriodImportedTransfer
         Vendor_Charge_Miscellaneous_10
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim return_properties As New DBSchema.MetaSchemaProperties
 
         return_properties.ActionClass.Add("BillingAccount")
@@ -96,7 +96,7 @@ Partial Public Class BillingPeriodImportedTransfer
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first use and then reused. GetFields also assigns
             ' m_DbFields itself, so calling it again replaces the cached collection.
@@ -161,13 +161,13 @@ Partial Public Class BillingPeriodImportedTransfer
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Manage call details from a template that used Summarize Data for Billing option. For records already billed and released or calls that have been rebilled because they were billed incorrectly."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -10,14 +10,14 @@ Namespace Schema
         ''' Lists the vendor invoice and billing account table names in ActionClass, next to this
         ''' table's own schema.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Schema = New Meta.DBSchema.MetaSchemaProperties
             Schema.ActionClass.Add(BillingAccount.TblName)
             Schema.ActionClass.Add(VendorInvoice.TblName)
             Return Schema
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -95,7 +95,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns a fields object that can be used to enumerate the fields within the BillingPeriodInvoice Table
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and then reused. Callers all share one
                 ' collection, so changes made through this property are seen by every later
@@ -160,13 +160,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "A vendor invoice, with discrepancies, that is transferred to the billing run."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -14,7 +14,7 @@ Namespace Schema
       ''' Builds a new instance on every call, so callers can add to ActionClass without affecting
       ''' other callers.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
          Dim props = New MetaSchemaProperties
          props.ActionClass.Add("BillingAccount")
          props.ActionClass.Add("VendorInvoice")
@@ -33,7 +33,7 @@ Namespace Schema
          Return retVal
       End Function
 
-      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
          Get
             Return TblName
          End Get
@@ -70,7 +70,7 @@ Namespace Schema
       ''' <summary>
       ''' Built once on first access and then cached for the life of this instance.
       ''' </summary>
-      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
          Get
             If m_DbFields Is Nothing Then
                m_DbFields = GetFields()
@@ -83,7 +83,7 @@ Namespace Schema
       ''' GUID is the key that RelateToGuid points other tables at. A foreign key to it relies on
       ''' this uniqueness.
       ''' </summary>
-      Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+      Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
          Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
 
       End Sub
@@ -92,7 +92,7 @@ Namespace Schema
       ''' Cascade on both delete and update. Deleting a vendor invoice removes its import files, and
       ''' through the associated filters table's own cascade, their filters as well.
       ''' </summary>
-      Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+      Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
          Call BillingPeriodInvoice.RelateToGUID(dsNew, Me.TableName, Me.Fn(BillingPeriodInvoiceImportFile.Fields.BillingPeriodVendorInvoiceGUID), System.Data.Rule.Cascade, System.Data.Rule.Cascade)
       End Sub
@@ -100,12 +100,12 @@ Namespace Schema
       ''' <summary>
       ''' Not unique, because one vendor invoice can have several imported files.
       ''' </summary>
-      Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+      Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
          Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(Fields.BillingPeriodVendorInvoiceGUID)})
 
       End Sub
 
-      Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Unique.CAIRS.Common.Schema.BillingPeriodInvoiceImportFile.Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.DBFieldItem
+      Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Unique.CAIRS.Common.Schema.BillingPeriodInvoiceImportFile.Fields) As Utilities.DBField
          Get
 
             ' Looks the field up by the enum member's name, the same key GetFields used when
@@ -118,7 +118,7 @@ Namespace Schema
       ''' For example, Fn(Fields.File_Name, True) returns TableName &amp; ".File_Name", and with
       ''' False just "File_Name".
       ''' </summary>
-      Public ReadOnly Property Fn(ByVal WhichField As BillingPeriodInvoiceImportFile.Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+      Public ReadOnly Property Fn(ByVal WhichField As BillingPeriodInvoiceImportFile.Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
          Get
 
             Dim RetVal As String
@@ -129,7 +129,7 @@ Namespace Schema
          End Get
       End Property
 
-      Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
 
          Get
             Return "A billed copy of the original file information for a vendor invoice."
@@ -137,7 +137,7 @@ Namespace Schema
       End Property
 
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get

@@ -15,14 +15,14 @@ Namespace Schema
       ''' Builds a new instance on every call, so callers can add to ActionClass without affecting
       ''' other callers.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
          Dim props = New MetaSchemaProperties
          props.ActionClass.Add("BillingAccount")
          props.ActionClass.Add("VendorInvoice")
          Return props
       End Function
 
-      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
          Get
             Return TblName
          End Get
@@ -43,7 +43,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
          Get
             If m_DbFields Is Nothing Then
                m_DbFields = GetFields()
@@ -52,34 +52,34 @@ Namespace Schema
          End Get
       End Property
 
-      Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+      Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
          Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
          ' An associated GUID may appear only once per import file, whatever its FilterType. The
          ' same GUID cannot be recorded under two filter types for one file.
          Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.BillingPeriodInvoiceImportFileGUID), Fn(Fields.AssociatedGUID)})
       End Sub
 
-      Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+      Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
          ' Cascade: deleting or re-keying an import file row removes or updates its filter rows
          ' with it.
          BillingPeriodInvoiceImportFile.RelateToGuid(dsNew, Me.TableName, Fn(Fields.BillingPeriodInvoiceImportFileGUID), System.Data.Rule.Cascade, System.Data.Rule.Cascade)
       End Sub
 
-      Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+      Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
          ' Not unique, because one import file can have many filter rows. The unique constraint
          ' above already covers the pair of columns.
          Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(Fields.BillingPeriodInvoiceImportFileGUID)})
 
       End Sub
 
-      Default Public ReadOnly Property DBFieldItem(ByVal WhichField As BillingPeriodInvoiceImportFileAssociatedFilters.Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.DBFieldItem
+      Default Public ReadOnly Property DBFieldItem(ByVal WhichField As BillingPeriodInvoiceImportFileAssociatedFilters.Fields) As Utilities.DBField
          Get
 
             Return DBFields(WhichField.ToString)
          End Get
       End Property
 
-      Public ReadOnly Property Fn(ByVal WhichField As BillingPeriodInvoiceImportFileAssociatedFilters.Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+      Public ReadOnly Property Fn(ByVal WhichField As BillingPeriodInvoiceImportFileAssociatedFilters.Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
          Get
 
             Dim RetVal As String
@@ -99,7 +99,7 @@ Namespace Schema
          Return String.Concat(Fn(WhichField, True), "=", Value)
       End Function
 
-      Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
 
          Get
             Return "Related filters for the active calls import related to the BillingPeriodInvoiceImportFile."
@@ -107,7 +107,7 @@ Namespace Schema
       End Property
 
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get

@@ -28,7 +28,7 @@ Partial Public Class BillingPeriodNumberAggregate
     Dim XXX As New List(Of Utility.ChangeSchemaItem)
     Return XXX
   End Function
-  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return Me.TblName
     End Get
@@ -87,7 +87,7 @@ Partial Public Class BillingPeriodNumberAggregate
 
     Return m_DbFields
   End Function
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       ' Fields are built once, on first access, and reused after that.
       If m_DbFields Is Nothing Then
@@ -135,16 +135,37 @@ Partial Public Class BillingPeriodNumberAggregate
       Return XXX
     End Get
   End Property
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Sub-Total of charges in a billing period"
     End Get
   End Property
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
   End Property
+    Public Enum Fields
+        Item_Number_or_Name
+        GUID
+        BillingRunGUID
+        Customer_Code
+        Invoice_Number
+        Invoice_Date
+        Item_Type
+        Call_Type
+        Vendor_Name
+        Organization_Name
+        Device_Type
+        Purchase_Tracking_Number
+        Tariff
+        Total_Amount
+        Has_Detail
+        VendorGUID
+        OrganizationGUID
+        CustomerCodeGUID
+        BillingPeriodNumberAggregateId
+    End Enum
 End Class
 
 End Namespace

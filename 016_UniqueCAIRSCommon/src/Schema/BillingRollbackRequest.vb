@@ -14,14 +14,14 @@ Partial Public Class BillingRollbackRequest
         Rollback_Date
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ClassNames = New Meta.DBSchema.MetaSchemaProperties()
         ClassNames.ActionClass.Add("BillingAccount")
         ClassNames.ActionClass.Add("BillExecution")
         Return ClassNames
     End Function
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -47,7 +47,7 @@ Partial Public Class BillingRollbackRequest
         Return m_DbFields
     End Function
 
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -108,13 +108,13 @@ Partial Public Class BillingRollbackRequest
         Return String.Concat(Fn(WhichField, True), "=", Value)
     End Function
 
-    ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

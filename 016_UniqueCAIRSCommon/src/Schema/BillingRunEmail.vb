@@ -8,7 +8,7 @@ Partial Public Class BillingRunEmail
     Implements IClsDataDefinition
 #Region "Schema Definition"
 #Region "IClsDatabaseSchema"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
         Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
         oMetaProperties.ActionClass.Add("BillingAccount")
         Return oMetaProperties
@@ -17,7 +17,7 @@ Partial Public Class BillingRunEmail
 #End Region
 
 #Region "Schema"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -43,7 +43,7 @@ Partial Public Class BillingRunEmail
     ''' The first read builds the field list through GetFields. Later reads return the same
     ''' collection.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -85,7 +85,7 @@ Partial Public Class BillingRunEmail
             Return DBFields.Item(WhichField.ToString)
         End Get
     End Property
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.FieldName
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Fn = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then Fn = TableName & "." & Fn
@@ -104,18 +104,25 @@ Partial Public Class BillingRunEmail
     ''' <summary>
     ''' Get the database schema description for this collection
     ''' </summary>
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Stores the email log for Billing Run"
         End Get
     End Property
 
 #Region "Methods to Access"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 #End Region
+    Public Enum Fields
+        GUID
+        BillingRunGUID
+        CustomerCodeGUID
+        Activity_Date
+        Log_Message
+    End Enum
 End Class
 End Namespace

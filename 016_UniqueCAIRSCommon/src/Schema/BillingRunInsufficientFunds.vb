@@ -8,7 +8,7 @@ Partial Public Class BillingRunInsufficientFunds
 
 #Region "Schema Definition"
 #Region "IClsDatabaseSchema"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
         Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
         oMetaProperties.ActionClass.Add("BillingAccount")
         Return oMetaProperties
@@ -18,7 +18,7 @@ Partial Public Class BillingRunInsufficientFunds
 #End Region
 
 #Region "Schema"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Partial Public Class BillingRunInsufficientFunds
     ''' <summary>
     ''' The first read builds the list through GetFields. Later reads return the same collection.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -90,7 +90,7 @@ Partial Public Class BillingRunInsufficientFunds
     ''' Resolves the stored PermName for an enum member. Members not added in GetFields have no
     ''' entry to resolve.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.FieldName
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Fn = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then Fn = TableName & "." & Fn
@@ -109,18 +109,24 @@ Partial Public Class BillingRunInsufficientFunds
     ''' <summary>
     ''' Get the database schema description for this collection
     ''' </summary>
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Stores the insufficient funds for the funding program associated to a customer code when doing a cost transfer."
         End Get
     End Property
 
 #Region "Methods to Access"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 #End Region
+    Public Enum Fields
+        GUID
+        BillingRunGUID
+        CustomerCodeGUID
+        Insufficient_Funds
+    End Enum
 End Class
 End Namespace

@@ -18,14 +18,14 @@ Partial Public Class BillingGlobalInfo
 
 #Region " Database Schema "
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Props As New MetaSchemaProperties
         Props.ActionClass.Add("BillingAccount")
 
         GetMetaProperties = Props
     End Function
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -61,7 +61,7 @@ Partial Public Class BillingGlobalInfo
         Return m_DbFields
     End Function
 
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built only on first access. Later calls return the same collection, so every lookup
             ' through DBFieldItem and Fn sees one field list per instance.
@@ -131,18 +131,34 @@ Partial Public Class BillingGlobalInfo
 
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        Contact
+        Street
+        City
+        State_Province
+        Zip_Postal
+        Country_Region
+        Contact_Number
+        Web_Site
+        Bill_Icon
+        Bill_Notice_Title
+        Certify_Notice_Text
+        Fiscal_Year_End_Date
+        CertifyBillsText
+    End Enum
 End Class
 
 Partial Public Class BillingCertifiedBills
@@ -151,7 +167,7 @@ Partial Public Class BillingCertifiedBills
 
 #Region " Database Schema "
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Props As New MetaSchemaProperties
         Props.ActionClass.Add("BillingAccount")
         ' Adds this table's own name as an action class alongside "BillingAccount".
@@ -160,7 +176,7 @@ Partial Public Class BillingCertifiedBills
         GetMetaProperties = Props
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -182,7 +198,7 @@ Partial Public Class BillingCertifiedBills
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -257,17 +273,24 @@ Partial Public Class BillingCertifiedBills
 #End Region
 
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        SubscriberGUID
+        Certified_Date
+        Certification_Notes
+        CertifyID
+    End Enum
 End Class
 
 

@@ -20,7 +20,7 @@ Partial Public Class View
         ''' <summary>
         ''' Uses the same action class names as the certified list.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim myProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             myProperties.ActionClass.Add("BillingAccount")
             myProperties.ActionClass.Add("BilledAssignmentAccount")
@@ -87,7 +87,7 @@ Partial Public Class View
 		''' A collection of DBFields where each one belongs to a table involved in this view, and contains the properties that describe each
 		''' column in this view.
 		''' </summary>
-		Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' Built once per instance and then cached. Later calls return the same collection.
 				If m_DbFields Is Nothing Then
@@ -96,6 +96,16 @@ Partial Public Class View
 				Return m_DbFields
 			End Get
 		End Property
+		Public Enum Fields
+		    BilledHistoryGuid
+		    BillingAccountGuid
+		    BillingCyclePlanGUID
+		    Account_Number
+		    Fiscal_Year
+		    From_Date
+		    To_Date
+		    BillingCyclePeriod
+		End Enum
 	End Class
 End Class
 End Namespace

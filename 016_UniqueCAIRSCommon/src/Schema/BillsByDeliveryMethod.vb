@@ -15,7 +15,7 @@ Namespace Schema
 #End Region
 #Region "Public Methods"
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim m_Meta As New Meta.DBSchema.MetaSchemaProperties
                 m_Meta.ActionClass.Add("BillingAccount")
                 m_Meta.ActionClass.Add("BilledAssignmentAccount")
@@ -137,7 +137,7 @@ Namespace Schema
 
                 Return m_DbFields
             End Function
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -150,7 +150,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -32,7 +32,7 @@ Namespace Schema
         End Sub
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             '#############################################################################################################################
             'Sub:  GetMetaProperties
             '
@@ -69,7 +69,7 @@ Namespace Schema
 
 #Region "Table / Database Info"
         Public Const TblName As String = "Building"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -228,7 +228,7 @@ Namespace Schema
         ''' GUIDRelationship) builds its own field collection the first time its fields are read.
         ''' </summary>
         Dim m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Fields are built on first access and then reused. GetFields assigns m_DbFields
                 ' itself, so calling it again would replace the collection that earlier callers
@@ -437,12 +437,12 @@ Namespace Schema
 #End Region
 
 #Region "Schema Info"
-        Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Building, Building Type, and the Site.  Provides the Building name and the Directory Building name.  In addition it allows the user to add custom information. (if not the same)"
             End Get
@@ -462,7 +462,7 @@ Namespace Schema
         'Summary:  BuildingType definition Class
         '#############################################################################################################################
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             '#############################################################################################################################
             'Sub:  GetMetaProperties
             '
@@ -477,7 +477,7 @@ Namespace Schema
 
 #Region "Table / Database Info"
         Public Const TblName As String = "BuildingType"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -502,7 +502,7 @@ Namespace Schema
         End Function
 
         Dim m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -635,12 +635,12 @@ Namespace Schema
 #End Region
 
 #Region "Schema Info"
-        Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides Building Types for catgorizing the buildings.  Also provides Building Name (plus Directory Name), Description and allows additional spaces for adding custom information."
             End Get

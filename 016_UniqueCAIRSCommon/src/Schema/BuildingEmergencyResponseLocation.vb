@@ -19,7 +19,7 @@ Namespace Schema
             Emergency_Location_Room
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mp As New Meta.DBSchema.MetaSchemaProperties
 
             mp.ActionClass.Add("Building")
@@ -39,7 +39,7 @@ Namespace Schema
             Return l
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -63,7 +63,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -106,13 +106,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "The Emergency Response Location for 911."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -17,7 +17,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -32,7 +32,7 @@ Namespace Schema
             ''' <summary>
             ''' Files this view under the Building action class.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim out As New DBSchema.MetaSchemaProperties
                 out.ActionClass.Add(Constants.DBSchemaValues.Common.ActionClasses.Building)
                 Return out
@@ -168,7 +168,7 @@ Namespace Schema
                 Return out
             End Function
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -189,7 +189,7 @@ Namespace Schema
             ''' <summary>
             ''' Overrides the base class so the shared view name is returned.
             ''' </summary>
-            Public Overrides ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public Overrides ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -2,7 +2,7 @@ Namespace Schema
 	Partial Public Class View
 		Partial Public Class BulkAssignedAccountChange
 			Implements IClsDatabaseView, Utilities.IClsDataDefinition
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 				Dim Result As New Meta.DBSchema.MetaSchemaProperties
 				Result.ActionClass.Add("BillingAccount")
 				Result.ActionClass.Add("BilledAssignmentAccount")
@@ -71,7 +71,7 @@ Namespace Schema
 			''' <summary>
 			''' Built on first use and kept in m_DbFields.
 			''' </summary>
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -84,11 +84,25 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
+			Public Enum Fields
+			    GUID
+			    BilledAssignmentGUID
+			    Item_Number_or_Name
+			    Item_Type
+			    ChargeType
+			    SiteGUID
+			    SubscriberGUID
+			    OrganizationGUID
+			    BillingAccountGUID
+			    Billing_Start_Date
+			    Billing_End_Date
+			    Bill_To_Date
+			End Enum
 		End Class
 	End Class
 End Namespace

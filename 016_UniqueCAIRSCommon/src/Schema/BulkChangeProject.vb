@@ -29,13 +29,13 @@ Namespace Schema
 		''' <summary>
 		''' Unlike the customer code tables, the action class is this table's own name.
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add(TblName)
 		End Function
 
 
-		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -72,7 +72,7 @@ Namespace Schema
 		End Function
 
 		Private m_DbFields As Utilities.DBFieldCollection
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -108,13 +108,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Bulk update project."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

@@ -16,14 +16,14 @@ Namespace Schema
 
 
 #Region "Metadata Properties"
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim oRet As New MetaSchemaProperties
 			oRet.IsSystemTable = True
 			oRet.ActionClass.Add("SystemMetadataMain")
 			Return oRet
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -43,7 +43,7 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.SystemDataChangeGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.AppHardCoded, Nothing, Nothing, 0, "Relates to SystemDataChange."))
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -92,18 +92,22 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Association table for SystemBulkEdit and SystemDataChange."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 #End Region
 
+		Public Enum Fields
+		    SystemBulkEditGUID
+		    SystemDataChangeGUID
+		End Enum
 	End Class
 End Namespace

@@ -16,7 +16,7 @@ Namespace Schema
 		Private m_DbFields As DBFieldCollection
 		Private Const TblName As String = "BulkImportCALTETIX3CPhone"
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -72,7 +72,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Built on first access only; later calls return the same cached collection.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -221,13 +221,13 @@ Namespace Schema
 			Return oProps
 		End Function
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Tracks each record in an CALTETIX bulk phone import project."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

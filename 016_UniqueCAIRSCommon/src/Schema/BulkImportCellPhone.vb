@@ -20,7 +20,7 @@ Namespace Schema
 #End Region
 
 #Region "GUI Name"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -93,7 +93,7 @@ Namespace Schema
             Return lst
         End Function
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("CellPhone")
             props.ActionClass.Add("BulkImportProject")
@@ -191,7 +191,7 @@ Namespace Schema
         ''' <summary>
         ''' The field list is built on first access and then reused.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -268,13 +268,13 @@ Namespace Schema
         End Property
 #End Region
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -87,7 +87,7 @@ Partial Public Class BulkImportCircuit
         ImportedRecordGUID
     End Enum
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -208,7 +208,7 @@ Partial Public Class BulkImportCircuit
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' GetFields stores the new collection in m_DbFields before filling it. Anything that
             ' reads DBFields while the fields are being built gets the partly filled collection
@@ -294,7 +294,7 @@ Partial Public Class BulkImportCircuit
     ''' ImportedRecordGUID and BulkImportFileGUID have no foreign key above. Their links to
     ''' StandardSetDevice and BulkImportFile exist only in these meta relationships.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim res As New Meta.DBSchema.MetaSchemaProperties
         res.ActionClass.Add("BulkImportProject")
         res.ActionClass.Add("BulkImportFile")
@@ -336,13 +336,13 @@ Partial Public Class BulkImportCircuit
     End Property
 
 #End Region
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

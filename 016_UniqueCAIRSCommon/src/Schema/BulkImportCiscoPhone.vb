@@ -21,7 +21,7 @@ Namespace Schema
 
       Return L
     End Function
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim P As New Unique.Meta.DBSchema.MetaSchemaProperties
       P.ActionClass.Add("BulkImportProject")
       P.ActionClass.Add("BulkImportFile")
@@ -36,7 +36,7 @@ Namespace Schema
       Return P
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -77,7 +77,7 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.SystemDataChangeGUID.ToString, False, GetType(Guid), Nothing, DbFieldDefault.None, Nothing, Nothing, DBField.SqlAggregateType.[Default], "Reference to the data change record that was created, if this record was imported successfully.  The data change reference can be used by the system to determine if the imported set was also provisioned in the switch."))
       Return m_DbFields
     End Function
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' The field list is built once, on first access, and cached. GetFields rebuilds a fresh
         ' collection each time it is called.
@@ -158,12 +158,12 @@ Namespace Schema
         End If
       End Get
     End Property
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
       Get
         Return "Enter table description"
       End Get
     End Property
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
@@ -208,5 +208,27 @@ Namespace Schema
 #End Region
 
 
+      Public Enum Fields
+          BulkImportFileGUID
+          BulkImportProjectGUID
+          ImportedRecordGUID
+          SystemDataChangeGUID
+          GUID
+          Import_Status
+          Import_Process_Notes
+          StandardSetTemplateGUID
+          Standard_Directory_Number
+          MAC_Address
+          Cisco_Device_Name
+          Button_Number
+          SiteGUID
+          OrganizationGUID
+          SubscriberGUID
+          CustomerCodeGUID
+          AccountGUID
+          Billing_Start_Date
+          Billing_End_Date
+          ConfiguredSetGUID
+      End Enum
   End Class
 End Namespace

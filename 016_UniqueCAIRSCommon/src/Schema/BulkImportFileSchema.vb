@@ -57,7 +57,7 @@ Namespace Schema
             Return List
 
         End Function
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Meta.DBSchema.MetaSchemaProperties
 
             Properties.ActionClass.Add(TblName)
@@ -66,7 +66,7 @@ Namespace Schema
             Return Properties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -92,7 +92,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance on first use; GetFields also stores the collection in
                 ' m_DbFields itself.
@@ -145,13 +145,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Tracks standard import projects.  Multiple files can be included in a project, with each file having a different template."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -219,7 +219,7 @@ BulkImportProject.Fields.Import_Project_Creation_Date_Time.ToString
         End Function
 
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Meta.DBSchema.MetaSchemaProperties
 
             Properties.ActionClass.Add("BulkImportProject")
@@ -227,7 +227,7 @@ BulkImportProject.Fields.Import_Project_Creation_Date_Time.ToString
             Return Properties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -256,7 +256,7 @@ BulkImportProject.Fields.Import_Project_Creation_Date_Time.ToString
 
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -303,13 +303,13 @@ BulkImportProject.Fields.Import_Project_Creation_Date_Time.ToString
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Import file for Bulk Import project."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -353,13 +353,13 @@ BulkImportFile.Fields.Import_Project_File_Name.ToString
             Error_Detail
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Meta.DBSchema.MetaSchemaProperties
             Properties.ActionClass.Add("Users")
             Return Properties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -381,7 +381,7 @@ BulkImportFile.Fields.Import_Project_File_Name.ToString
         End Function
 
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -425,12 +425,12 @@ BulkImportFile.Fields.Import_Project_File_Name.ToString
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Keeps a record of emails sent related to a Standard Report"
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

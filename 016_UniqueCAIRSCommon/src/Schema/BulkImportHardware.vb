@@ -17,7 +17,7 @@ Namespace Schema
 			Return Changes
 		End Function
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim Props As New MetaSchemaProperties
 
 			Props.ActionClass.Add("Hardware")
@@ -35,7 +35,7 @@ Namespace Schema
 
 #Region "Database"
 
-		Public ReadOnly Property TableName As String
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -95,7 +95,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields As DBFieldCollection
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -174,13 +174,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Enter table description"
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
@@ -223,6 +223,40 @@ Namespace Schema
 		End Property
 
 
+		Public Enum Fields
+		    ImportedRecordGUID
+		    BulkImportFileGUID
+		    GUID
+		    Import_Status
+		    Import_Process_Notes
+		    Hardware_Identifier
+		    Hardware_Purchase_Date
+		    HardwareTypeGUID
+		    VendorGUID
+		    SiteGUID
+		    OrganizationGUID
+		    SubscriberGUID
+		    CustomerCodeGUID
+		    AccountGUID
+		    Billing_Start_Date
+		    Billing_End_Date
+		    Hardware_Manufacturer
+		    Hardware_Model_Number
+		    Hardware_Model_Description
+		    Hardware_User_Name
+		    Hardware_User_Phone
+		    Hardware_User_Email
+		    Hardware_Memo
+		    Hardware_Date_1
+		    Hardware_Date_2
+		    Hardware_Date_3
+		    Hardware_Misc_1
+		    Hardware_Misc_2
+		    Hardware_Misc_3
+		    Hardware_Misc_4
+		    Hardware_Misc_5
+		    BulkImportProjectGUID
+		End Enum
 	End Class
 
 End Namespace

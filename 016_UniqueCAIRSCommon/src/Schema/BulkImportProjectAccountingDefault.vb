@@ -20,13 +20,13 @@ Partial Public Class BulkImportProjectAccountingDefault
 
 #Region " Table Definition "
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mp As New MetaSchemaProperties
         mp.ActionClass.Add("BulkImportProject")
         Return mp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -70,7 +70,7 @@ Partial Public Class BulkImportProjectAccountingDefault
         m_DbFields.Add(New DBField(TableName, Fields.Billing_End_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.Zero, , , , "The date that the customer code or account stops being billed for charges related to the billed assignment."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Builds the field list on first use only, so later calls share one collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -125,13 +125,13 @@ Partial Public Class BulkImportProjectAccountingDefault
 
 #Region " Table properties "
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides default values for accounting fields to use during the import process."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

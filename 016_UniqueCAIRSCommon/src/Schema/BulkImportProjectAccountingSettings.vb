@@ -12,14 +12,14 @@ Namespace Schema
 Partial Public Class BulkImportProjectAccountingSettings
    Implements IClsDatabaseSchema, IClsDataDefinition
 
-   Public Function GetMetaProperties() As MetaSchemaProperties
+   Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim props As New MetaSchemaProperties
       props.ActionClass.Add(NameOf(BulkImportProject))
 
       Return props
    End Function
 
-   Public ReadOnly Property TableName As String
+   Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return BulkImportProjectAccountingSettings.TblName
       End Get
@@ -46,7 +46,7 @@ Partial Public Class BulkImportProjectAccountingSettings
       Return m_DbFields
    End Function
 
-   Public ReadOnly Property DBFields As DBFieldCollection
+   Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -92,17 +92,22 @@ Partial Public Class BulkImportProjectAccountingSettings
       End Get
    End Property
 
-   Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+   Public ReadOnly Property Description As String
       Get
          Return "Provides default values for accounting fields to use during the import process."
       End Get
    End Property
 
-   Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser As Boolean
       Get
          Return True
       End Get
    End Property
 
+    Public Enum Fields
+        GUID
+        BulkImportProjectGUID
+        Conflicting_Billing_Action
+    End Enum
 End Class
 End Namespace

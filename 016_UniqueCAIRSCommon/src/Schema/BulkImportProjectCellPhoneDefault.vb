@@ -8,7 +8,7 @@ Namespace Schema
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim objReturn As New Meta.DBSchema.MetaSchemaProperties
       objReturn.ActionClass.Add("BulkImportProject")
       ' These relationships are declared by the target table's name, and the column names are
@@ -20,7 +20,7 @@ Namespace Schema
       Return objReturn
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -82,7 +82,7 @@ Namespace Schema
 
       Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' The field list is built once, on first access, and reused by this instance. GetFields
         ' also assigns m_DbFields itself, so calling it directly replaces the cached list.
@@ -129,17 +129,57 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Provides default values for cell phone fields to use during the import process."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
+      Public Enum Fields
+          CellPhoneTypeGUID
+          OrganizationGUID
+          SiteGUID
+          SubscriberGUID
+          GUID
+          BulkImportProjectGUID
+          Sim_Number
+          PIN_Number
+          Vendor
+          Service_Provider
+          Publishing_Option
+          End_User
+          Job_Title
+          Order_Number
+          Purchase_Order_Number
+          Cell_Phone_Install_Date
+          Purchase_Tracking_Number
+          Tariff
+          Cell_Misc_1
+          Cell_Misc_2
+          Cell_Misc_3
+          Cell_Misc_4
+          Cell_Misc_5
+          Cell_Misc_6
+          Cell_Misc_7
+          Cell_Misc_8
+          Cell_Misc_9
+          Cell_Misc_10
+          Cell_Misc_11
+          Cell_Misc_12
+          Cell_Misc_13
+          Cell_Misc_14
+          Cell_Misc_15
+          Cell_Date_1
+          Cell_Date_2
+          Cell_Date_3
+          Cell_Date_4
+          Cell_Date_5
+      End Enum
   End Class
 End Namespace

@@ -66,7 +66,7 @@ Public Partial Class BulkImportProjectCircuitDefault
         Notes
     End Enum
 
-    Public Function GetMetaProperties() As global.Unique.Meta.DBSchema.MetaSchemaProperties Implements Global.Unique.Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As global.Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim mdx As New Meta.DBSchema.MetaSchemaProperties
         ' The metadata names BulkImportProject as the action class, the same table this one is
         ' linked to in CreateForeignKeyConstraints.
@@ -74,7 +74,7 @@ Public Partial Class BulkImportProjectCircuitDefault
         Return mdx
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Global.Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -151,7 +151,7 @@ Public Partial Class BulkImportProjectCircuitDefault
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Global.Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The field list is built on first use and then cached, so every later call returns
             ' the same collection.
@@ -207,7 +207,7 @@ Public Partial Class BulkImportProjectCircuitDefault
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Global.Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides default values for circuit fields to use during the import process."
         End Get
@@ -216,7 +216,7 @@ Public Partial Class BulkImportProjectCircuitDefault
     ''' <summary>
     ''' Always True, so this table is shown to users.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Global.Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

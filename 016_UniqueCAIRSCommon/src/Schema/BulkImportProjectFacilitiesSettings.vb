@@ -19,14 +19,14 @@ Partial Public Class BulkImportProjectFacilitiesSettings
    ''' Lists BulkImportProject as the action class in this table's metadata, the same as the other
    ''' bulk import settings tables.
    ''' </summary>
-   Public Function GetMetaProperties() As MetaSchemaProperties
+   Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim props As New MetaSchemaProperties
       props.ActionClass.Add(NameOf(BulkImportProject))
 
       Return props
    End Function
 
-   Public ReadOnly Property TableName As String
+   Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return BulkImportProjectFacilitiesSettings.TblName
       End Get
@@ -116,7 +116,7 @@ Partial Public Class BulkImportProjectFacilitiesSettings
       Return m_DbFields
    End Function
 
-   Public ReadOnly Property DBFields As DBFieldCollection
+   Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          ' The field list is built on first access and reused after that.
          If m_DbFields Is Nothing Then
@@ -177,17 +177,37 @@ Partial Public Class BulkImportProjectFacilitiesSettings
       End Get
    End Property
 
-   Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+   Public ReadOnly Property Description As String
       Get
          Return "Enter table description"
       End Get
    End Property
 
-   Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser As Boolean
       Get
          Return True
       End Get
    End Property
 
+    Public Enum Fields
+        GUID
+        BulkImportProjectGUID
+        Connectivity_Import_Option
+        Cross_Direction
+        Missing_Terminal_Path_Assoc_Action
+        Assigned_Connection_Path_Action
+        Missing_Building_Action
+        DefaultBuildingTypeGUID
+        Missing_Terminal_Action
+        Default_Terminal_Name
+        Missing_Connection_Group_Action
+        DefaultConnectionTypeGUID
+        Default_Start_Path_Number
+        Default_End_Path_Number
+        Missing_Connection_Path_Action
+        Group_Separator
+        Path_Separator
+        ConnectivityImportOption
+    End Enum
 End Class
 End Namespace

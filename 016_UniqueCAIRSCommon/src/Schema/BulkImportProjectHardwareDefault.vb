@@ -10,13 +10,13 @@ Namespace Schema
     Partial Public Class BulkImportProjectHardwareDefault
         Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim result As New MetaSchemaProperties
             result.ActionClass.Add("BulkImportProject")
             Return result
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -83,7 +83,7 @@ Namespace Schema
         End Function
 
         Dim m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and then reused, so every caller sees
                 ' the same DBField instances.
@@ -130,13 +130,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides default values for hardware fields to use during the import process."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -24,7 +24,7 @@ Namespace Schema
         Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oReturn As New MetaSchemaProperties
 
             oReturn.ActionClass.Add("BulkImportProject")
@@ -39,7 +39,7 @@ Namespace Schema
             Return oReturn
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -73,7 +73,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once, on first access, and reused for the life of this
                 ' instance.
@@ -99,17 +99,30 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides default values for standard set fields to use during the import process."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            BulkImportProjectGUID
+            StandardSetTemplateGUID
+            SwitchGUID
+            OrganizationGUID
+            SiteGUID
+            Standard_Set_Miscellaneous_1
+            Standard_Set_Miscellaneous_2
+            Standard_Set_Miscellaneous_3
+            Standard_Set_Miscellaneous_4
+            Standard_Set_Miscellaneous_5
+        End Enum
     End Class
 
 End Namespace

@@ -29,7 +29,7 @@ Namespace Schema
       ''' <summary>
       ''' Returns meta properties with all defaults, because nothing is set on the new object.
       ''' </summary>
-      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
          Dim ms As New Unique.Meta.DBSchema.MetaSchemaProperties
 
@@ -50,7 +50,7 @@ Namespace Schema
          End Get
       End Property
 
-      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsAccountUserSchema.TableName
+      Public ReadOnly Property TableName() As String Implements IClsAccountUserSchema.TableName, IClsDataDefinition.TableOrViewName
          Get
             Return TblName
          End Get
@@ -135,7 +135,7 @@ Namespace Schema
          Return m_DbFields
       End Function
 
-      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DbFields
+      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
          Get
 
 
@@ -272,13 +272,13 @@ Namespace Schema
          End Get
       End Property
 
-      Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
          Get
             Return "Provides default values for imported data in which this information is not specified."
          End Get
       End Property
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get

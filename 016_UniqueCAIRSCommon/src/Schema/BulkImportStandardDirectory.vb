@@ -41,7 +41,7 @@ Namespace Schema
             End With : Return SchemaProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -92,7 +92,7 @@ Namespace Schema
             Return Me.m_DbFields
         End Function
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once on first access and reused afterwards. GetFields
                 ' also assigns m_DbFields itself, so the assignment here only repeats the same
@@ -187,13 +187,13 @@ Namespace Schema
             End Get
         End Property
         '/// Object definition is for describing the table and to explain what it represents
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -235,6 +235,23 @@ Namespace Schema
                 Return Fn(Fields.SubscriberGUID)
             End Get
         End Property
+        Public Enum Fields
+            SystemDataChangeGUID
+            ImportedRecordGUID
+            BulkImportFileGUID
+            GUID
+            Import_Status
+            Import_Process_Notes
+            Standard_Directory_Number
+            SiteGUID
+            OrganizationGUID
+            SubscriberGUID
+            CustomerCodeGUID
+            AccountGUID
+            Billing_Start_Date
+            Billing_End_Date
+            BulkImportProjectGUID
+        End Enum
     End Class
 
     Partial Public Class BulkImportProjectStandardDirectoryDefault
@@ -249,7 +266,7 @@ Namespace Schema
             End With : Return SchemaProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -280,7 +297,7 @@ Namespace Schema
             Return Me.m_DbFields
         End Function
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access and cached, the same way as the import record table.
                 If m_DbFields Is Nothing Then
@@ -336,18 +353,29 @@ Namespace Schema
             End Get
         End Property
         '/// Object definition is for describing the table and to explain what it represents
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides default values for standard directory fields to use during the import process."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            BulkImportProjectGUID
+            SiteGUID
+            OrganizationGUID
+            Standard_Directory_Miscellaneous_1
+            Standard_Directory_Miscellaneous_2
+            Standard_Directory_Miscellaneous_3
+            Standard_Directory_Miscellaneous_4
+            Standard_Directory_Miscellaneous_5
+        End Enum
     End Class
 
 End Namespace

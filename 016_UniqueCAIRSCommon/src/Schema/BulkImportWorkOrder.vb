@@ -20,14 +20,14 @@ Namespace Schema
         ''' <summary>
         ''' Returns default meta properties with nothing set for this table.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Return New Meta.DBSchema.MetaSchemaProperties
         End Function
 
         ''' <summary>
         ''' One property serves both interfaces, so both always report the same name.
         ''' </summary>
-        Public ReadOnly Property TableName As String Implements IClsAccountUserSchema.TableName, IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsAccountUserSchema.TableName, IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -131,7 +131,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once, on first access, and the same instance is returned
                 ' afterwards. GetFields assigns m_DbFields itself, so calling it directly rebuilds
@@ -254,5 +254,65 @@ Namespace Schema
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            Import_Status
+            Import_Process_Notes
+            Order_Number
+            General_Order_Number
+            SiteGUID
+            WorkFlowGUID
+            Description
+            Open_Date
+            Close_Date
+            BuildingGUID
+            SwitchGUID
+            OrganizationGUID
+            SubscriberGUID
+            CustomerCodeGUID
+            AccountGUID
+            Alternate_Order_Number
+            Contact_Name
+            Contact_Phone
+            TCOGuid
+            Due_Date
+            WorkOrderCategoryGUID
+            Note_Subject
+            Note_Text
+            Note_Category
+            Order_Trouble_Misc_1
+            Order_Trouble_Misc_2
+            Order_Trouble_Misc_3
+            Order_Trouble_Misc_4
+            Order_Trouble_Misc_5
+            Order_Trouble_Misc_6
+            Order_Trouble_Misc_7
+            Order_Trouble_Misc_8
+            Order_Trouble_Misc_9
+            Order_Trouble_Misc_10
+            Order_Trouble_Misc_11
+            Order_Trouble_Misc_12
+            Order_Trouble_Misc_13
+            Order_Trouble_Misc_14
+            Order_Trouble_Misc_15
+            Order_Trouble_Misc_16
+            Order_Trouble_Misc_17
+            Order_Trouble_Misc_18
+            Order_Trouble_Misc_19
+            Order_Trouble_Misc_20
+            Order_Trouble_Misc_21
+            Order_Trouble_Misc_22
+            Order_Trouble_Misc_23
+            Order_Trouble_Misc_24
+            Order_Trouble_Misc_25
+            Order_Trouble_Misc_26
+            Order_Trouble_Misc_27
+            Order_Trouble_Misc_28
+            Order_Trouble_Misc_29
+            Order_Trouble_Misc_30
+            BulkImportProjectGUID
+            BulkImportFileGUID
+            ImportedRecordGUID
+        End Enum
     End Class
 End Namespace

@@ -13,7 +13,7 @@ Namespace Schema
 
     Private m_DbFields As DBFieldCollection
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
       Dim ObjMsp As New Meta.DBSchema.MetaSchemaProperties
 
@@ -40,7 +40,7 @@ Namespace Schema
 
     End Enum
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -64,7 +64,7 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
 
         ' The collection is built on first use and then reused. GetFields also assigns m_DbFields,
@@ -132,7 +132,7 @@ Namespace Schema
 
 
     Public ReadOnly Property VisibleToUser As Boolean _
-      Implements IClsDataDefinition.VisibleToUser
+
       Get
         Return False
       End Get
@@ -140,7 +140,7 @@ Namespace Schema
 
 
     Public ReadOnly Property Description As String _
-      Implements IClsDataDefinition.Description
+
 
       Get
         Return "Stores Business Hours"

@@ -27,7 +27,7 @@ Namespace Schema
             ''' for every type.
             ''' </summary>
             Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-            Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
 
                     Dim sqlSelect As New Text.StringBuilder(1024)
@@ -124,7 +124,7 @@ Namespace Schema
             ''' </summary>
             ''' <value>DBFieldCollection</value>
             ''' <returns>DBFieldCollection of this list</returns>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built on first use and kept. Later calls on the same
                     ' instance return that same collection.
@@ -159,7 +159,7 @@ Namespace Schema
             ''' </summary>
             ''' <value>String</value>
             ''' <returns>Name of the view as stored in the database.</returns>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -192,7 +192,7 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IMetaSchemaObject.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add("Connectivity")
                 Return MetaSchemaProperties
@@ -231,7 +231,7 @@ Namespace Schema
             ''' </summary>
             ''' <value>DBFieldCollection</value>
             ''' <returns>DBFieldCollection of this list</returns>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = GetFields()
@@ -280,7 +280,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -303,7 +303,7 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IMetaSchemaObject.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add("Connectivity")
                 Return MetaSchemaProperties
@@ -382,7 +382,7 @@ Namespace Schema
             ''' </summary>
             ''' <value>String</value>
             ''' <returns>Name of the view as stored in the database.</returns>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
 
@@ -414,7 +414,7 @@ Namespace Schema
             ''' <value>DBFieldCollection</value>
             ''' <returns>DBFieldCollection of this view</returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = GetFields()
@@ -473,7 +473,7 @@ Namespace Schema
                 Path_Number = ConnectionPath.Fields.Path_Number.ToString
             End Sub
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IMetaSchemaObject.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add("Connectivity")
                 Return MetaSchemaProperties
@@ -680,7 +680,7 @@ Namespace Schema
             ''' <value>DBFieldCollection</value>
             ''' <returns>DBFieldCollection of this view</returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = GetFields()
@@ -712,11 +712,27 @@ Namespace Schema
             ''' </summary>
             ''' <value>String</value>
             ''' <returns>Name of the view as stored in the database.</returns>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                BuildingGUID
+                TerminalGUID
+                ConnectionGroupGUID
+                ConnectionPathGUID
+                Site
+                Building_Name
+                Building_Type
+                Terminal_Name
+                Terminal_Type
+                Connection_Name
+                Connection_Type
+                Start_Path_Number
+                End_Path_Number
+            End Enum
         End Class
 #End Region
 

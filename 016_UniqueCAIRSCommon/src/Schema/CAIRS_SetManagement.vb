@@ -6,7 +6,7 @@ Partial Public Class SetTypeBySwitchType
    Implements IClsDataDefinition
    Implements IClsChangedSchema
 
-   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
       With pSchemaProperties
          .ActionClass.Add(Actions.Name.SetManagement)
@@ -18,7 +18,7 @@ Partial Public Class SetTypeBySwitchType
          Return pSchemaProperties
       End With
    End Function
-   Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+   Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return TblName
       End Get
@@ -47,7 +47,7 @@ Partial Public Class SetTypeBySwitchType
 
       End With
    End Function
-   Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFieldCollection
+   Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -126,7 +126,7 @@ Partial Public Class SetTypeBySwitchType
          Return ReturnValue
       End Get
    End Property
-  Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsDataDefinition.SQLJoin
+  Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
     ' Value is concatenated as given, so the caller must pass a ready SQL operand such as a
     ' qualified field name.
     Return Fn(WhichField, True) & "=" & Value
@@ -144,14 +144,14 @@ Partial Public Class SetTypeBySwitchType
       Return pSchemaRelationship
    End Function
 
-   Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser() As Boolean
       Get
          Return True
       End Get
    End Property
 
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies Set Types and establishes the relationship to the Switch."
         End Get
@@ -179,7 +179,7 @@ Partial Public Class SetTypeGroupAllowedHardFeature
    Implements IClsDatabaseSchema
    Implements IClsDataDefinition
 
-   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
       With pSchemaProperties
          .ActionClass.Add(Actions.Name.SetManagement)
@@ -188,7 +188,7 @@ Partial Public Class SetTypeGroupAllowedHardFeature
          Return pSchemaProperties
       End With
    End Function
-   Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+   Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return TblName
       End Get
@@ -207,7 +207,7 @@ Partial Public Class SetTypeGroupAllowedHardFeature
          Return m_DbFields
       End With
    End Function
-   Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFieldCollection
+   Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -275,18 +275,18 @@ Partial Public Class SetTypeGroupAllowedHardFeature
       End Get
    End Property
 
-  Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsDataDefinition.SQLJoin
+  Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
     Return Fn(WhichField, True) & "=" & Value
 
   End Function
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
   End Property
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Identifies the Set Type and defines which Hard Features are allowed for use."
     End Get
@@ -297,7 +297,7 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
    Implements IClsDatabaseSchema
    Implements IClsDataDefinition
 
-   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
       With pSchemaProperties
          .ActionClass.Add(Actions.Name.SetManagement)
@@ -306,7 +306,7 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
          Return pSchemaProperties
       End With
    End Function
-   Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+   Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return TblName
       End Get
@@ -324,7 +324,7 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
          Return m_DbFields
       End With
    End Function
-   Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFieldCollection
+   Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -392,18 +392,18 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
       End Get
    End Property
 
-  Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsDataDefinition.SQLJoin
+  Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
     Return Fn(WhichField, True) & "=" & Value
 
   End Function
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
   End Property
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Identifies the Set Type and defines which Soft Features are allowed."
     End Get

@@ -7,7 +7,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -25,7 +25,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TblName, Fields.CALTETIX_Emergency_Group_CallerId.ToString, False, GetType(String), 50))
             Return m_DbFields
         End Function
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oProperties As New DBSchema.MetaSchemaProperties
             oProperties.ActionClass.Add(TblName)
             oProperties.ActionClass.Add("CALTETIXDevice")
@@ -38,7 +38,7 @@ Namespace Schema
             Return oProperties
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access, then reused. Later calls return the same collection
                 ' instance.
@@ -83,13 +83,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Holds the sync data from the CALTETIX Emergency Group."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -108,6 +108,13 @@ Namespace Schema
             Dim NewItem As New DBField.SchemaRelationship(Schema, Fields.GUID.ToString, New String() {Fields.CALTETIX_Emergency_Group_Name.ToString})
             Return NewItem
         End Function
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            CALTETIX_Emergency_Group_Name
+            CALTETIX_Emergency_Group_Number
+            CALTETIX_Emergency_Group_CallerId
+        End Enum
     End Class
 
 

@@ -5,7 +5,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -24,7 +24,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oProperties As New DBSchema.MetaSchemaProperties
             oProperties.ActionClass.Add(TblName)
             oProperties.ActionClass.Add("CALTETIXDevice")
@@ -38,7 +38,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once on first access, and the same collection is returned afterwards.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -80,13 +80,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -104,5 +104,10 @@ Namespace Schema
             Dim NewItem As New DBField.SchemaRelationship(Schema, Fields.GUID.ToString, New String() {Fields.CALTETIX_Pickup_Group_Name.ToString})
             Return NewItem
         End Function
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            CALTETIX_Pickup_Group_Name
+        End Enum
     End Class
 End Namespace

@@ -5,7 +5,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -34,7 +34,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oProperties As New DBSchema.MetaSchemaProperties
             oProperties.ActionClass.Add(TblName)
             oProperties.ActionClass.Add("CALTETIXDevice")
@@ -48,7 +48,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Lazily built on first access. Later reads return the same collection.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -92,13 +92,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -116,5 +116,16 @@ Namespace Schema
             Dim NewItem As New DBField.SchemaRelationship(Schema, Fields.GUID.ToString, New String() {Fields.CALTETIX_Telephony_Area_Name.ToString})
             Return NewItem
         End Function
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            CALTETIX_Telephony_Area_Name
+            CALTETIX_Telephony_Area_Country_Code
+            CALTETIX_Telephony_Area_Area_Code
+            CALTETIX_Telephony_Area_Pbx_Number
+            CALTETIX_Telephony_Area_Default_PSTN_Service
+            CALTETIX_Telephony_Area_Country_Default
+            CALTETIX_Telephony_Area_System_Default
+        End Enum
     End Class
 End Namespace

@@ -40,7 +40,7 @@ Namespace Schema
 
 		Public Const TblName As String = "CALTETIXAddress"
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 
 			props.ActionClass.Add(TblName)
@@ -64,7 +64,7 @@ Namespace Schema
 		End Function
 
 
-		ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+		ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -103,7 +103,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The fields are built on first read and reused after that.
 				If m_DbFields Is Nothing Then
@@ -154,13 +154,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Sync with CALTETIX Address.  CALTETIX related table: Address"
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

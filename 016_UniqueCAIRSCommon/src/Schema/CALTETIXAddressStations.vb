@@ -90,7 +90,7 @@ Partial Public Class View
 #End Region
 
 #Region "ViewFields"
-        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and cached in m_DbFields, so every later call returns the
                 ' same collection.
@@ -116,12 +116,28 @@ Partial Public Class View
 #End Region
 
 #Region "ViewName"
-        ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 #End Region
+        Public Enum Fields
+            CALTETIXStationGUID
+            CALTETIXAddressGUID
+            CALTETIXDeviceGUID
+            SwitchGUID
+            CALTETIX_Station_Name
+            CALTETIX_Port
+            CALTETIXProfileGUID
+            CALTETIXZoneGUID
+            CALTETIXPickupGroupGUID
+            CALTETIXTelephonyAreaGUID
+            CALTETIX_Station_In_Service
+            CALTETIX_Station_Drop_Loop_Current
+            CALTETIX_Station_Stutter_Dial_Tone
+            CALTETIX_Station_Hot_Desk_Enabled
+        End Enum
     End Class
 End Class
 End Namespace

@@ -88,7 +88,7 @@ Partial Class View
 #End Region
 
 #Region "ViewFields"
-        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and cached in m_DbFields, so every later call returns the
                 ' same collection.
@@ -114,12 +114,27 @@ Partial Class View
 #End Region
 
 #Region "ViewName"
-        ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 #End Region
+        Public Enum Fields
+            CALTETIXUserGUID
+            CALTETIXAddressGUID
+            SwitchGUID
+            CALTETIX_User_Domain_Name
+            CALTETIX_User_First_Name
+            CALTETIX_User_Last_Name
+            CALTETIX_User_Sync_With_PDC
+            CALTETIX_User_Phonetic_First_Name
+            CALTETIX_User_Phonetic_Last_Name
+            CALTETIXUserProfileGUID
+            CALTETIX_User_Administrator
+            CALTETIX_User_Licensed
+            CALTETIX_User_Licensed_Mailbox_User
+        End Enum
     End Class
 End Class
 End Namespace

@@ -19,7 +19,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -53,7 +53,7 @@ Namespace Schema
         End Function
 
         Dim m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and then reused for this instance.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -106,14 +106,14 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies a config file that needs to be generated or updated based on changes to the CALTETIX 3C data."
             End Get
         End Property
 
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

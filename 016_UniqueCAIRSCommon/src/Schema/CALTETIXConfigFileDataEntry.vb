@@ -24,7 +24,7 @@ Namespace Schema
             Return objMetaSchema
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -62,7 +62,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once on first access and reused for every later call on
                 ' this instance.
@@ -102,13 +102,13 @@ Namespace Schema
                 Return strTblName
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Defines data entries, both attributes and elements, of an CALTETIX Config file."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -251,5 +251,23 @@ Namespace Schema
                 dictSorted.Add(sch.TableName & "-" & fieldItem.CustomName & ":" & fieldItem.PermName, fieldItem)
             End Sub
         End Class
+        Public Enum Fields
+            GUID
+            CALTETIXConfigFileGUID
+            Position
+            Key_Type
+            Element
+            Attribute
+            Value_Text
+            Comparison_No_Match_Value_Text
+            Value_Data_Source
+            Key_Data_Source
+            Comparison_Include_Option
+            Comparison_Data_Source
+            Comparison_Value
+            Comparison_Search_Type
+            Group_with_Next_Entry
+            Sync_from_File_to_cairs_system
+        End Enum
     End Class
 End Namespace

@@ -31,7 +31,7 @@ Public Class CALTETIXDevice
     ''' SwitchGUID and CALTETIX_Device_Name, the same pair that is unique per row in
     ''' CreateTableConstraints.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MetaSchema As New MetaSchemaProperties
         MetaSchema.ActionClass.Add(TblName)
         MetaSchema.ActionClass.Add("CALTETIXStation")
@@ -44,7 +44,7 @@ Public Class CALTETIXDevice
         Return MetaSchema
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -74,7 +74,7 @@ Public Class CALTETIXDevice
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first access only and reused on later calls.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -123,13 +123,13 @@ Public Class CALTETIXDevice
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Holds the sync data from the CALTETIX device.  CALTETIX related table: NetworkInterface"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -9,7 +9,7 @@ Namespace Schema
         ''' Sync metadata. The sync needs CALTETIX_LAN_Name and SwitchGUID, the same pair that forms the
         ''' per-switch unique key below. Unlike CALTETIXUser, AssociationIncluded is not set here.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim r As New Unique.Meta.DBSchema.MetaSchemaProperties
             r.ActionClass.Add("CALTETIX_LAN")
             r.ActionClass.Add("CALTETIXDevice")
@@ -19,7 +19,7 @@ Namespace Schema
             r.SwitchSyncProps.FieldsNeededBySync.Add(Fn(CALTETIXLan.Fields.SwitchGUID))
             Return r
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -51,7 +51,7 @@ Namespace Schema
         ''' <summary>
         ''' Built once per instance, on first read.
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -101,12 +101,12 @@ Namespace Schema
                 Return r
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Sync from CALTETIX LAN"
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

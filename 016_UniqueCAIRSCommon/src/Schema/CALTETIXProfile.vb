@@ -14,7 +14,7 @@ Namespace Schema
         Implements IClsDataDefinition
 
 #Region "TABLE DEFINITION"
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             'If any metadata properties are different from the default properties, then put those specific properties in the function below.
             Dim cSchemaProps As New DBSchema.MetaSchemaProperties
             ' Unlike CALTETIXRealmOrDomain and CALTETIXSwitchLineParameter, this table lists itself as an
@@ -36,7 +36,7 @@ Namespace Schema
             Return cSchemaProps
         End Function
         Const TblName As String = "CALTETIXProfile"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -82,7 +82,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once per instance on first access, and later calls
                 ' return the same collection.
@@ -167,13 +167,13 @@ Namespace Schema
         '------------------------------------------------------------------------------------------------------------------
         '   Description
         '------------------------------------------------------------------------------------------------------------------
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -14,7 +14,7 @@ Namespace Schema
         Implements IClsDataDefinition
 
 #Region "TABLE DEFINITION"
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             'If any metadata properties are different from the default properties, then put those specific properties in the function below.
             Dim cSchemaProps As New DBSchema.MetaSchemaProperties
             ' Sync is enabled, but no FieldsNeededBySync are added. CALTETIXProfile, by contrast, lists
@@ -26,7 +26,7 @@ Namespace Schema
             Return cSchemaProps
         End Function
         Const TblName As String = "CALTETIXRealmOrDomain"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once per instance on first access, and later calls
                 ' return the same collection.
@@ -130,13 +130,13 @@ Namespace Schema
         '------------------------------------------------------------------------------------------------------------------
         '   Description
         '------------------------------------------------------------------------------------------------------------------
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Realm or Domain, which is related to a Station Authorization record."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -20,7 +20,7 @@ Partial Public Class CALTETIXSetTypeOrUserAgent
         Return oretval
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class CALTETIXSetTypeOrUserAgent
         m_DbFields.Add(New DBField(TableName, Fields.Disabled.ToString, True, GetType(Boolean), , DbFieldDefault.BITFALSE, , , , "Indicates whether or not this set type is disabled."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -89,13 +89,13 @@ Partial Public Class CALTETIXSetTypeOrUserAgent
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "An CALTETIX set type or other user agent, which can be related to a generic cairs.net set type."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -28,7 +28,7 @@ Public Class CALTETIXStation
     ''' Sync needs station name, port and SwitchGUID. Row uniqueness is enforced on SwitchGUID,
     ''' CALTETIXDeviceGUID and CALTETIX_Port instead, and the name is not part of it.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MetaSchema As New MetaSchemaProperties
         MetaSchema.ActionClass.Add("CALTETIXDevice")
         MetaSchema.ActionClass.Add(TblName)
@@ -46,7 +46,7 @@ Public Class CALTETIXStation
         Return MetaSchema
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -79,7 +79,7 @@ Public Class CALTETIXStation
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first access and cached in m_DbFields. GetFields also
             ' assigns that field when it runs.
@@ -140,13 +140,13 @@ Public Class CALTETIXStation
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Holds the sync data from the CALTETIX station.  CALTETIX related table: InsideLine"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

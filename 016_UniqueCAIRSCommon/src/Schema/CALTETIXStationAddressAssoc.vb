@@ -9,7 +9,7 @@ Namespace Schema
         ''' This is the link table between stations and addresses. It is flagged for sync as both an
         ''' association and a child. Unlike CALTETIXUser and CALTETIXLan, it lists no FieldsNeededBySync.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim r As New Unique.Meta.DBSchema.MetaSchemaProperties
             r.SwitchSyncProps.Included = True
             r.SwitchSyncProps.ChildIncluded = True
@@ -19,7 +19,7 @@ Namespace Schema
             r.ActionClass.Add("CALTETIXStation")
             Return r
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -53,7 +53,7 @@ Namespace Schema
         ''' <summary>
         ''' Built once per instance, on first read.
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -114,12 +114,12 @@ Namespace Schema
                 Return r
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "The addresses related to a station in the CALTETIX, and related properties."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

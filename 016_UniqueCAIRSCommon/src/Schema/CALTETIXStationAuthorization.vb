@@ -5,7 +5,7 @@ Namespace Schema
 	Partial Public Class CALTETIXStationAuthorization
         Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retVal As New MetaSchemaProperties
             ' SwitchSyncProps.Included is set here and in CALTETIXStationLineParameter, but not in the
             ' two config-file tables.
@@ -14,7 +14,7 @@ Namespace Schema
             retVal.ActionClass.Add("CALTETIXStation")
             Return retVal
         End Function
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -51,7 +51,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

@@ -9,14 +9,14 @@ Namespace Schema
         ''' Each call builds a new MetaSchemaProperties, so a caller can change the result without
         ''' affecting later calls.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retVal As New MetaSchemaProperties
             retVal.ActionClass.Add("CALTETIXConfigFile")
             retVal.ActionClass.Add("CALTETIXStation")
             Return retVal
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -47,7 +47,7 @@ Namespace Schema
         ''' The collection is built on first access and then cached. Later calls return the same
         ''' instance.
         ''' </summary>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

@@ -10,7 +10,7 @@ Namespace Schema
         ''' Each call builds a new MetaSchemaProperties. SwitchSyncProps.Included is set here as it
         ''' is for authorization.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retVal As New MetaSchemaProperties
             retVal.SwitchSyncProps.Included = True
             retVal.ActionClass.Add("CALTETIXDevice")
@@ -21,7 +21,7 @@ Namespace Schema
         ''' Overrides the base class property instead of naming the interface in an Implements
         ''' clause.
         ''' </summary>
-        Public Overrides ReadOnly Property TableName() As String
+        Public Overrides ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -47,7 +47,7 @@ Namespace Schema
         ''' The collection is built on first access and then cached. Later calls return the same
         ''' instance.
         ''' </summary>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

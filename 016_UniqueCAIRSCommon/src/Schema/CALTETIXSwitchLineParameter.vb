@@ -11,7 +11,7 @@ Namespace Schema
         Implements IClsDataDefinition
 
 #Region "TABLE DEFINITION"
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             'If any metadata properties are different from the default properties, then put those specific properties in the function below.
             Dim cSchemaProps As New DBSchema.MetaSchemaProperties
             ' SwitchSyncProps is left at its default here, whereas CALTETIXProfile and CALTETIXRealmOrDomain
@@ -25,7 +25,7 @@ Namespace Schema
         ''' Overrides the base property, so code in CALTETIXLineParameterBase that reads TableName gets
         ''' this table's name.
         ''' </summary>
-        Public Overrides ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public Overrides ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once per instance on first access, and later calls
                 ' return the same collection.
@@ -125,13 +125,13 @@ Namespace Schema
         '------------------------------------------------------------------------------------------------------------------
         '   Description
         '------------------------------------------------------------------------------------------------------------------
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides default values for line parameters at the switch level.  If parameters are not specified for an individual station, they will default to these values."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

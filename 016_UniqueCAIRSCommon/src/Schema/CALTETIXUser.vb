@@ -13,7 +13,7 @@ Namespace Schema
         ''' CALTETIXStation. The two columns the sync reads below are the same pair that forms the
         ''' per-switch unique key in CreateTableConstraints.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim r As New Unique.Meta.DBSchema.MetaSchemaProperties
             r.ActionClass.Add(TblName)
             r.ActionClass.Add("CALTETIXDevice")
@@ -29,7 +29,7 @@ Namespace Schema
             r.CustomRelationshipList.Add(Unique.Meta.DBSchema.ForeignKeyDefinition.NewSingle(Me.TableName, Me.Fn(CALTETIXUser.Fields.GUID), "SwitchSyncRequest", SwitchSyncRequest.Fields.SyncRecordGUID.ToString))
             Return r
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -73,7 +73,7 @@ Namespace Schema
         ''' <summary>
         ''' Built on first read and then cached. Each New CALTETIXUser builds its own collection.
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -135,12 +135,12 @@ Namespace Schema
                 Return r
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -24,7 +24,7 @@ Partial Public Class CALTETIXUserAddressAssoc
         Return oretval
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class CALTETIXUserAddressAssoc
         m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_User_Address_Offer_Calls.ToString, True, GetType(Boolean), , DbFieldDefault.BLANK))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Builds the field list on first access and caches it. GetFields also assigns
             ' m_DbFields itself, so calling it again replaces the cached collection.
@@ -96,13 +96,13 @@ Partial Public Class CALTETIXUserAddressAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "The addresses related to a user in the CALTETIX, and related properties."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -27,7 +27,7 @@ Namespace Schema
 
 		Public Const TblName As String = "CALTETIXZone"
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 
 			props.ActionClass.Add(TblName)
@@ -48,7 +48,7 @@ Namespace Schema
 		End Function
 
 
-		ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+		ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -70,7 +70,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -111,13 +111,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Sync from CALTETIX Zone"
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

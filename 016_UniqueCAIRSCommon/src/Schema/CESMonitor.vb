@@ -30,13 +30,13 @@ Public Class CESMonitor
   End Enum
 
   Public Const TblName As String = "CESMonitor"
-  Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
   End Property
 
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim ret As New Unique.Meta.DBSchema.MetaSchemaProperties
     'Provide properties / settings for this table.
     ret.ActionClass.Add("ServiceExceptionLog")
@@ -66,7 +66,7 @@ Public Class CESMonitor
   ''' <summary>
   ''' Built lazily on first access and reused for the life of this instance.
   ''' </summary>
-  Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then
         m_DbFields = GetFields()

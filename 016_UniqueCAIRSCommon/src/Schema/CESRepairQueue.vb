@@ -9,7 +9,7 @@ Partial Public Class CESRepairQueue : Implements IClsDatabaseSchema, IClsDataDef
   ''' Registers both the Users and SystemSettings action classes, where the System tables register
   ''' only SystemSettings.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim retVal As New MetaSchemaProperties
     retVal.ActionClass.Add("Users")
     retVal.ActionClass.Add("SystemSettings")
@@ -19,7 +19,7 @@ Partial Public Class CESRepairQueue : Implements IClsDatabaseSchema, IClsDataDef
   End Function
 
 #Region " Table Name "
-  ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -59,7 +59,7 @@ Partial Public Class CESRepairQueue : Implements IClsDatabaseSchema, IClsDataDef
   End Function
 
 
-  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       ' The field list is built on first use and then reused. DBFieldItem and Fn both read it
       ' through here.
@@ -106,12 +106,12 @@ Partial Public Class CESRepairQueue : Implements IClsDatabaseSchema, IClsDataDef
 #End Region
 
 #Region " Data Definition "
-  ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+  ReadOnly Property VisibleToUser As Boolean
     Get
       Return True
     End Get
   End Property
-  ReadOnly Property Description As String Implements IClsDataDefinition.Description
+  ReadOnly Property Description As String
     Get
       Return ""
     End Get

@@ -279,7 +279,7 @@ Partial Public Class View
 #End Region
 
 #Region " ViewFields "
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         ' The field collection is built once per instance and reused. Later changes to GetFields
         ' affect only new instances.
@@ -324,7 +324,7 @@ Partial Public Class View
     End Property
 #End Region
 
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return View.EquipmentServiceBilledRecurringHistory.ViewNameShared
       End Get
@@ -349,7 +349,7 @@ Partial Public Class View
     ''' Like what context ribbon to open when a row is double clicked in a grid
     ''' built by a generic form. 
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim ms As New MetaSchemaProperties
       ' Names the action classes a generic form uses when a row of this view is acted on, for
       ' example a double click in a grid.
@@ -485,7 +485,7 @@ Partial Public Class View
 #End Region
 
 #Region " ViewFields "
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         ' Built once per instance; later reads return the same collection.
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -504,7 +504,7 @@ Partial Public Class View
 #End Region
 
 #Region " ViewName "
-    Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+    Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get

@@ -8,7 +8,7 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IMetaSchemaObject.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add("SetManagement")
                 Return MetaSchemaProperties
@@ -54,7 +54,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If (IsNothing(m_DbFields)) Then
                         m_DbFields = GetFields()
@@ -83,7 +83,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return (ViewNameShared)
                 End Get
@@ -96,7 +96,7 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IMetaSchemaObject.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add("SetManagement")
                 Return MetaSchemaProperties
@@ -146,7 +146,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If (IsNothing(Me.m_DbFields)) Then
                         Me.m_DbFields = Me.GetFields()

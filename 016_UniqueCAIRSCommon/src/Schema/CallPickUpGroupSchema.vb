@@ -12,7 +12,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' Each schema class in these files registers only the switch action class as its
             ' action class.
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -23,7 +23,7 @@ Namespace Schema
 
 
 #Region " IClsDataDefinition Members"
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return CallPickUpGroup.TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), MaxLength:=255, Relationship:=Nothing, FieldDescription:="Provides a Description for the selected Call Pick Up Group."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and reused for the life of this
                 ' instance.
@@ -181,7 +181,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
             Get
                 ' This table is listed for ad-hoc reports. CallPickUpGroupMember and
                 ' CallPickUpGroupDataSync return False.
@@ -194,7 +194,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
             Get
                 Return "Identifies the Switch and provides the Group Name and Description."
             End Get
@@ -215,7 +215,7 @@ Namespace Schema
     End Class
 
     Partial Public Class CallPickUpGroupMember
-        Implements Unique.Utilities.IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
+        Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
 
 #Region " IClsDatabaseSchema Members"
@@ -224,7 +224,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
             properties.ActionClass.Add(Unique.CAIRS.Common.Schema.EN_Switch.ActionClassSwitch)
             Return properties
@@ -233,7 +233,7 @@ Namespace Schema
 
 
 #Region " IClsDataDefinition Members"
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return CallPickUpGroupMember.TblName
             End Get
@@ -319,7 +319,7 @@ Namespace Schema
             Return m_DbFields
 
         End Function
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -426,7 +426,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
             Get
                 ' Members are hidden from ad-hoc reports, while the group table is shown.
                 Return False
@@ -438,7 +438,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
             Get
                 Return "Identifies the Call Pickup Group and provides the Telephone Number for the Group. Also provides a Description."
             End Get
@@ -454,7 +454,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
             properties.ActionClass.Add(Unique.CAIRS.Common.Schema.EN_Switch.ActionClassSwitch)
             Return properties
@@ -463,7 +463,7 @@ Namespace Schema
 
 
 #Region " IClsDataDefinition Members"
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return CallPickUpGroupDataSync.TblName
             End Get
@@ -502,7 +502,7 @@ Namespace Schema
             Return m_DbFields
 
         End Function
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -554,13 +554,13 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
             Get
                 Return "Data for Call Pick Up Group Data Sync Project comparison"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
             Get
                 Return False
             End Get

@@ -10,7 +10,7 @@ Partial Public Class View
 	Partial Public Class CallPickUpLinkLEN
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 			props.ActionClass.Add("SetManagement")
 			Return props
@@ -82,7 +82,7 @@ Partial Public Class View
 				End If
 			End Get
 		End Property
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -102,11 +102,20 @@ Partial Public Class View
 				Return m_DbFields(whichField.ToString)
 			End Get
 		End Property
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
+		Public Enum Fields
+		    GUID
+		    Call_Pickup_Name
+		    Lowest_Link_LEN
+		    SwitchGUID
+		    LogicalEndBeginning
+		    LogicalEndEnd
+		    CallPickUpGroupGUID
+		End Enum
 	End Class
 End Class
 End Namespace

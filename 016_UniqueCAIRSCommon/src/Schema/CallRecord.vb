@@ -5,7 +5,7 @@ Partial Public Class CallRecord
     Implements IClsDatabaseSchema
     Implements Unique.Utilities.IClsDataDefinition
     Implements IClsChangedSchema
-    Public Overridable Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Overridable Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim clsTmp As New Unique.Meta.DBSchema.MetaSchemaProperties
         With clsTmp.ActionClass
             .Add("ActiveCalls")
@@ -43,7 +43,7 @@ Partial Public Class CallRecord
     End Function
 
 
-    Public Overridable ReadOnly Property TableName As String
+    Public Overridable ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -189,7 +189,7 @@ Partial Public Class CallRecord
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first use and then reused. GetFields itself assigns m_DbFields, so calling
             ' it again replaces the cached collection.
@@ -430,5 +430,106 @@ Partial Public Class CallRecord
             Return "Identifies the Billing Account Code and provides detail information regarding the Call Record - Date and Time, Extension, Call Type, Auth Code, State or Country, City , Called Number, Trunk, Cost, Duration, and Billed Information."
         End Get
     End Property
+    Public Enum Fields
+        Extension
+        GUID
+        BACGUID
+        BASGUID
+        OrgGUID
+        SiteGUID
+        SwitchGUID
+        Call_Date
+        Commercial_Number
+        Call_Type
+        Auth_Code
+        Country
+        State
+        City
+        Called_Number
+        Trunk
+        Cost
+        Duration
+        BilledHistoryGUID
+        Extension_Updated
+        Foreign_Currency
+        Cell_Phone_Imported
+        VendorMediaImportProjectGUID
+        VendorMediaImportPrjFileGUID
+        VendorMediaImportPrjGroupGUID
+        Call_Duration
+        Minutes
+        Year_Month
+        IsBilled
+        Date_Called
+        Is_Priced
+        SubscriberGUID
+        BillingRunGUID
+        CustomerCodeGUID
+        TIME_DISPATCHED
+        PHONE
+        TYPE
+        BillingAccountGUID
+        OrganizationGUID
+        TelephoneExtension
+        CallType
+        Foreign_Currency_Cost
+        Number
+        CallDate
+        BillHistoryGuid
+        BillingAccountCodeGuid
+        BillingOrgGuid
+        BillExtStatus
+        BillingAccountSubGuid
+        BillingSiteGuid
+        AuthCode
+        ImportedDate
+        Reimbursable
+        BilledHistoryRecordGUID
+        ChargeSummaryGUID
+        TotalCallCharge
+        ChargeType
+        BillingResource
+        CallChargeOrigin
+        BilledDialledNumber
+        UTCDateTime
+        TelephoneNumber
+        PKID
+        ConvertedUsing
+        Bill
+        Chosen
+        VendorMediaImportProjectGroupGUID
+        VendorMediaProjectFileGUID
+        CellPhoneImport
+        CallCost
+        OriginalVendorMediaImportFileGUID
+        BilledPeriod
+        CallTypeRef
+        BillingExecutionGUID
+        DirectoryNumber
+        CallDurationMinutes
+        CallStartDateTime
+        CallRecordGUID
+        CallDateTimeStart
+        CallingPhone
+        Org
+        UseDateTime
+        EndTime
+        ChargeableDuration
+        DialedDigits
+        OperatingStationTollTicketNumberGUID
+        DirectoryCallRecordGUID
+        EmergencyEventGUID
+        RecordType
+        CallTypeRecord_Object_GUID
+        CallRecordSubData_Object_GUID
+        BillingHistGuid
+        RecordId
+        CallDuration
+        CallCostWithTax
+        StartDate
+        CallingNumberCBC
+        CalledNumberCBC
+        CallDurationFormatted
+    End Enum
 End Class
 End Namespace

@@ -66,7 +66,7 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built on first access and reused afterwards, so every
                     ' caller gets the same collection instance.
@@ -78,7 +78,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewFieldItem(whichField As Fields) As Utilities.DBField Implements IClsDatabaseView.ViewFieldItem
+            ReadOnly Property ViewFieldItem(whichField As Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -88,7 +88,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

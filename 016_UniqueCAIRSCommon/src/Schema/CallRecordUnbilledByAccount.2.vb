@@ -105,7 +105,7 @@ Partial Public Class CallRecordUnbilledByAccount
   ''' </summary>
   ''' <value></value>
   ''' <remarks></remarks>
-  Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.DbFields
+  Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -117,7 +117,7 @@ Partial Public Class CallRecordUnbilledByAccount
   ''' </summary>
   ''' <value></value>
   ''' <remarks></remarks>
-  Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.Name
+  Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
     Get
       Return ViewNameShared
     End Get

@@ -10,7 +10,7 @@ Partial Public Class View
 		''' Registers this view under the ActiveCalls action class. A new properties object is built
 		''' on every call.
 		''' </summary>
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("ActiveCalls")
 			Return metaProps

@@ -14,7 +14,7 @@ Partial Public Class View
 			SubscriberGUID
 		End Enum
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("ActiveCalls")
 			Return metaProps
@@ -78,7 +78,7 @@ Partial Public Class View
 		End Property
 
 
-		Public ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String Implements IClsDataDefinition.Fn
+		Public ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String
 			Get
 				If includeViewName Then
 					Return "CallRecordUpdateDirectoryLineListing." & whichField.ToString()
@@ -88,14 +88,14 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
 			Get
 				' populate the list if it hasn't already been done
 				If IsNothing(m_DbFields) Then m_DbFields = ViewFields
@@ -104,7 +104,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

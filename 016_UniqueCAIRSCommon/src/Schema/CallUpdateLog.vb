@@ -6,7 +6,7 @@ Namespace Schema
         Public Sub New()
         End Sub
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' A new properties object is built on every call, so a caller may change the result
             ' without affecting later calls.
             GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
@@ -14,7 +14,7 @@ Namespace Schema
             GetMetaProperties.ActionClass.Add("ActiveCalls")
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -30,7 +30,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first read and then cached. GetFields also writes
                 ' m_DbFields itself, so both paths leave the same collection in the cache.
@@ -69,16 +69,20 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = "Keeps track of which call existed before a call record update."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            TransactionGUID
+        End Enum
     End Class
 End Namespace

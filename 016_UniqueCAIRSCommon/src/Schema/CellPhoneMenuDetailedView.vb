@@ -116,7 +116,7 @@ Namespace Schema
 				    End If
 			    End Get
 		    End Property
-		    Public Overridable Overloads ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		    Public Overridable Overloads ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			    Get
                     ' Built once per instance and cached. Every later call returns the same
                     ' collection object, so changes to it affect this instance's query text as
@@ -133,13 +133,53 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
 			    End Get
 		    End Property
-		    ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+		    ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			    Get
 				    Return ViewNameShared
 			    End Get
 		    End Property
 #End Region
 
+            Public Enum Fields
+                GUID
+                SiteGUID
+                Site
+                CellPhoneType
+                Vendor
+                Service_Provider
+                Organization
+                Subscriber_First_Name
+                Subscriber_Last_Name
+                Subscriber_Email
+                Telephone_Number
+                Publishing_Option
+                Job_Title
+                Order_Number
+                Purchase_Order_Number
+                Purchase_Tracking_Number
+                Tariff
+                Cell_Misc_1
+                Cell_Misc_2
+                Cell_Misc_3
+                Cell_Misc_4
+                Cell_Misc_5
+                Cell_Misc_6
+                Cell_Misc_7
+                Cell_Misc_8
+                Cell_Misc_9
+                Cell_Misc_10
+                Cell_Misc_11
+                Cell_Misc_12
+                Cell_Misc_13
+                Cell_Misc_14
+                Cell_Misc_15
+                Cell_Date_1
+                Cell_Date_2
+                Cell_Date_3
+                Cell_Date_4
+                Cell_Date_5
+                End_User
+            End Enum
         End Class
 
     End Class

@@ -17,14 +17,14 @@ Public Class CellPhoneType
     End Enum
 #End Region
 #Region "Methods"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim toReturn As New Meta.DBSchema.MetaSchemaProperties
         toReturn.ActionClass.Add("CellPhone")
         ' Calling Fn here builds the field list. The type name is marked as needed by switch sync.
         toReturn.SwitchSyncProps.FieldsNeededBySync.Add(Fn(CellPhoneType.Fields.Cell_Phone_Type))
         Return toReturn
     End Function
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -40,14 +40,14 @@ Public Class CellPhoneType
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
         End Get
     End Property
 
-    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         Dim buildArgs As New ADOMod.BuildConstraintArgs()
         buildArgs.Table = dsNew.Tables(TableName)
         ' The GUID constraint goes through the argument form so it can be placed in the "Sets"
@@ -60,13 +60,13 @@ Public Class CellPhoneType
         ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.Cell_Phone_Type)})
     End Sub
 
-    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
     End Sub
 
     ''' <summary>
     ''' Adds nothing, because both columns already carry unique constraints.
     ''' </summary>
-    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
     Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
         Get
@@ -87,13 +87,13 @@ Public Class CellPhoneType
     End Function
 #End Region
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Maintain a list of cell phone types to relate to cell phones."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

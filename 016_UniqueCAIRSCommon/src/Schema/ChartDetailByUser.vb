@@ -20,7 +20,7 @@ Public Enum Fields
     <DBFieldDefinition("", Indexed:=True, FieldMaxSize:=MetadataKeyLength, DefaultValue:=DbFieldDefault.None, Description:="The sub key to be used to look up the record.")> SubKey
 End Enum
 
-Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
         Return TblName
     End Get
@@ -41,7 +41,7 @@ Private Function GetFields() As DBFieldCollection
     Return m_DbFields
 End Function
 
-Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
         If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -62,7 +62,7 @@ End Sub
     Public Sub CreateIndexes(ByVal dsNew As Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 
     End Sub
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim SchemaInfo As New MetaSchemaProperties
         SchemaInfo.ActionClass.Add("SystemMetadataMain")
         Return SchemaInfo
@@ -85,13 +85,13 @@ Public ReadOnly Property Fn(ByVal WhichField As ChartDetailByUser.Fields, Option
     End Get
 End Property
 
-Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+Public ReadOnly Property Description As String
     Get
 Return "To save the chart details for a user"
     End Get
 End Property
 
-Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+Public ReadOnly Property VisibleToUser As Boolean
     Get
         Return True
     End Get

@@ -16,7 +16,7 @@ Namespace Schema
 
 #Region " Table Schema "
 
-	Public ReadOnly Property TableName As String
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -40,7 +40,7 @@ Namespace Schema
 	''' <summary>
 	''' Built once on first read; later reads return the same instance.
 	''' </summary>
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -108,7 +108,7 @@ Namespace Schema
 		End Get
 	End Property
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim metaProperties As New MetaSchemaProperties
 		' Only in the Users group; the chart and last-URL tables are also in SystemMetadataMain.
 		metaProperties.ActionClass.Add("Users")
@@ -120,6 +120,11 @@ Namespace Schema
     
 #End Region
 
+			Public Enum Fields
+			    GUID
+			    UserGUID
+			    ChartGrid
+			End Enum
 		End Class
 
 	End Class

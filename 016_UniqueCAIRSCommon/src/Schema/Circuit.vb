@@ -16,7 +16,7 @@ Namespace Schema
         ''' Collects the metadata for this table: its action class, the connectivity control, the
         ''' fields that switch sync needs, and permission to attach work orders.
         ''' </summary>
-        Function GetMetaProperties() As UniqueMeta.MetaSchemaProperties
+        Function GetMetaProperties() As UniqueMeta.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim lProps As New UniqueMeta.MetaSchemaProperties
             lProps.ActionClass.Add(TblName)
             lProps.CustomControlList.Add(CreateCrossConnectControlMetadata)
@@ -99,7 +99,7 @@ Namespace Schema
             Return lItems
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -177,7 +177,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on the first access and reused after that. GetFields
                 ' runs only while m_DbFields is Nothing.
@@ -227,7 +227,7 @@ Namespace Schema
         ''' <summary>
         ''' IncludeTableInName defaults to False, which returns the bare column name.
         ''' </summary>
-        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
                 ' Returns the field's PermName, not the enum text. With IncludeTableInName set,
                 ' the result is TableName & "." & PermName.
@@ -239,7 +239,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsDataDefinition.SQLJoin
+        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' The field is always qualified with the table name. Value is appended after "=" as
             ' given.
             Return Fn(WhichField, True) & "=" & Value
@@ -264,13 +264,13 @@ Namespace Schema
             Return New DBField.SchemaRelationship(Schema, Fields.GUID.ToString, New String() {Fields.Circuit_Name.ToString})
         End Function
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Identifies Circuits and provides detail information regarding a selected circuit.  This includes the Circuit Name, Type, Description, Site Association, Default Needed Paths, Trouble Restoration Priority, and other information that can be added into four available fields.  Includes a capability of converting Cairs-32 information.  In addition it Identifies the TCO resposible, the BAC (Billing Acccount Code) and provides information regarding Offical or Unoffical use for Billing."
             End Get
@@ -287,5 +287,81 @@ Namespace Schema
         End Property
 
 
+        Public Enum Fields
+            GUID
+            Circuit_Misc_1
+            Circuit_Misc_2
+            Circuit_Misc_3
+            Circuit_Misc_4
+            Circuit_Misc_5
+            Circuit_Misc_6
+            Circuit_Misc_7
+            Circuit_Misc_8
+            Circuit_Misc_9
+            Circuit_Misc_10
+            Circuit_Misc_11
+            Circuit_Misc_12
+            Circuit_Misc_13
+            Circuit_Misc_14
+            Circuit_Misc_15
+            Circuit_Misc_16
+            Circuit_Misc_17
+            Circuit_Misc_18
+            Circuit_Misc_19
+            Circuit_Misc_20
+            Circuit_Name
+            CircuitTypeGUID
+            SiteGUID
+            OrganizationGUID
+            SubscriberGUID
+            TCOGuid
+            Circuit_Description
+            Default_Needed_Paths
+            Trouble_Restoration_Priority
+            Bandwidth
+            Official
+            Notes
+            Circuit_Misc_21
+            Circuit_Misc_22
+            Circuit_Misc_23
+            Circuit_Misc_24
+            Circuit_Misc_25
+            Circuit_Misc_26
+            Circuit_Misc_27
+            Circuit_Misc_28
+            Circuit_Misc_29
+            Circuit_Misc_30
+            Circuit_Misc_31
+            Circuit_Misc_32
+            Circuit_Misc_33
+            Circuit_Misc_34
+            Circuit_Misc_35
+            Circuit_Misc_36
+            Circuit_Misc_37
+            Circuit_Misc_38
+            Circuit_Misc_39
+            Circuit_Misc_40
+            CircuitNumber
+            PRIMARY_ORG_GUID
+            Site_Guid
+            Organization_GUID
+            Subscriber_Profile_Guid
+            Name
+            WorkOrderNum
+            WorkOrderSubNum
+            WorkOrderSuffixNum
+            ParentSiteGUID
+            CircuitType_GUID
+            CircuitGuid
+            WorkPackage_GUID
+            Location_Building_MISC_Key
+            Site_Organization_MISC_Key
+            CreatedBy
+            RecordGUID
+            Site
+            Circuit_Type_GUID
+            Subscriber_GUID
+            TCO_GUID
+        End Enum
     End Class
 End Namespace

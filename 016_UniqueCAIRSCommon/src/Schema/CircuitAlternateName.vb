@@ -6,7 +6,7 @@ Namespace Schema
 
     Partial Public Class CircuitAlternateName
         Implements IClsDatabaseSchema, IClsDataDefinition
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oProps As New DBSchema.MetaSchemaProperties
             oProps.ActionClass.Add("Circuit")
             ' Sync needs only Alternate_Name from this table.
@@ -20,7 +20,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -35,7 +35,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), 0, 2))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -73,15 +73,24 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return ""
             End Get
         End Property
+        Public Enum Fields
+            Alternate_Name
+            GUID
+            CircuitGUID
+            Description
+            AlternateCircuitNameType
+            CircuitMainGUID
+            Alternate_Circuit_Name
+        End Enum
     End Class
 End Namespace

@@ -24,7 +24,7 @@ Partial Public Class CircuitList
   ''' Create the Meta data for this record.
   ''' </returns>
   ''' <remarks></remarks>
-  Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim ReturnProperties As New DBSchema.MetaSchemaProperties
 
     ' A new MetaSchemaProperties is built on every call. Its action class is "Circuit".
@@ -94,7 +94,7 @@ Partial Public Class CircuitList
   ''' </summary>
   ''' <value></value>
   ''' <remarks></remarks>
-  Public ReadOnly Property ViewFields() As DBFieldCollection
+  Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
     Get
       ' The field collection is built once on first use and reused afterwards.
       If m_DbFields Is Nothing Then m_DbFields = GetFields()

@@ -10,13 +10,13 @@ Namespace Schema
         ''' Sync is given Circuit_Type by its stored column name, not qualified with the table. The
         ''' same "Circuit" action class is used by CircuitAlternateName and Segment.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oProps As New DBSchema.MetaSchemaProperties
             oProps.ActionClass.Add("Circuit")
             oProps.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.Circuit_Type))
             Return oProps
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -27,7 +27,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Circuit_Type.ToString, True, GetType(String), 50, 2, , , , "Allows the Alternate Name to be put into the system."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first read and then reused. GetFields also assigns m_DbFields itself.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -87,15 +87,20 @@ Namespace Schema
             GUIDRelationship = New Unique.Utilities.DBField.SchemaRelationship(ITCType, CircuitType.Fields.GUID.ToString, New String() {CircuitType.Fields.Circuit_Type.ToString})
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return ""
             End Get
         End Property
+        Public Enum Fields
+            Circuit_Type
+            GUID
+            Circuit_Type_Name
+        End Enum
     End Class
 End Namespace

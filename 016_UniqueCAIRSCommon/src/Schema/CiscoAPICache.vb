@@ -14,7 +14,7 @@ Namespace Schema
         ''' Marks the table for the "SetManagement" action class; no custom relationships or switch
         ''' sync are declared here.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim retval As New Meta.DBSchema.MetaSchemaProperties
 
             retval.ActionClass.Add("SetManagement")
@@ -23,7 +23,7 @@ Namespace Schema
         End Function
 
         Const TblName As String = "CiscoAPICache"
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' Builds the field list on first access only; later calls return the same
                 ' collection.
@@ -104,13 +104,13 @@ Namespace Schema
                 Return str
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Stores data that is cached from the switch."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get

@@ -191,7 +191,7 @@ Partial Public Class View
       ''' caller.
       ''' </summary>
       Private Shared m_DbFields As Utilities.DBFieldCollection
-      Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
          Get
             If m_DbFields Is Nothing Then
                m_DbFields = Me.GetFields
@@ -219,7 +219,7 @@ Partial Public Class View
 
 #End Region 'Properties & Methods
 
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements Meta.IClsMetaView.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
          Dim metaProperties As New MetaSchemaProperties
          metaProperties.ActionClass.Add("Switch") ' CR9713
          Return metaProperties
@@ -234,7 +234,7 @@ Partial Public Class View
    ''' <summary>
    ''' Same action class registration as CiscoAccountingView.
    ''' </summary>
-   Public Function GetMetaProperties() As MetaSchemaProperties Implements Meta.IClsMetaView.GetMetaProperties
+   Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim metaProperties As New MetaSchemaProperties
       metaProperties.ActionClass.Add("Switch") ' CR9713
       Return metaProperties

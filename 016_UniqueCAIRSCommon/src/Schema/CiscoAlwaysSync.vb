@@ -19,7 +19,7 @@ Partial Public Class CiscoAlwaysSync
     Return Metadata
   End Function
 
-  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -43,7 +43,7 @@ Partial Public Class CiscoAlwaysSync
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       ' Built once per instance. Later reads return the same collection.
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -88,16 +88,22 @@ Partial Public Class CiscoAlwaysSync
     End Get
   End Property
 
-  Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description As String
     Get
       Return "Table holding CUCM guids to always sync with a changes only sync."
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser As Boolean
     Get
       Return True
     End Get
   End Property
+    Public Enum Fields
+        GUID
+        SwitchGuid
+        CucmGuid
+        DeleteOnSyncSuccess
+    End Enum
 End Class
 End Namespace

@@ -116,13 +116,13 @@ Partial Public Class CiscoCertificateOperation
     End Get
   End Property
 
-  Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description As String
     Get
       Return "Certificate Operation used for the Cisco."
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser As Boolean
     Get
       Return True
     End Get
@@ -151,7 +151,7 @@ Partial Public Class CiscoCertificateOperation
     End Get
   End Property
 
-  Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       ' Built once per instance on first read.
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -159,11 +159,16 @@ Partial Public Class CiscoCertificateOperation
     End Get
   End Property
 
-  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
   End Property
 #End Region
+    Public Enum Fields
+        Certificate_Operation
+        GUID
+        SwitchGUID
+    End Enum
 End Class
 End Namespace

@@ -123,13 +123,13 @@ Partial Public Class CiscoCertificationAuthorityProxyFunctionInformationGroup
     End Get
   End Property
 
-  Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description As String
     Get
       Return "Certifcation Authority Proxy Function Information Group used for the Cisco Sync."
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser As Boolean
     Get
       Return True
     End Get
@@ -157,7 +157,7 @@ Partial Public Class CiscoCertificationAuthorityProxyFunctionInformationGroup
     End Get
   End Property
 
-  Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       ' Field definitions are built on first read and then reused.
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -165,11 +165,24 @@ Partial Public Class CiscoCertificationAuthorityProxyFunctionInformationGroup
     End Get
   End Property
 
-  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
   End Property
 #End Region
+    Public Enum Fields
+        CiscoPhoneGuid
+        CertificationOperationGuid
+        AuthenticationModeGuid
+        RSAKeySizeGuid
+        ECKeySizeGuid
+        GUID
+        Authentication_String
+        Key_Order
+        Operation_Completes_By
+        Certificate_Operation_Status
+        Note
+    End Enum
 End Class
 End Namespace

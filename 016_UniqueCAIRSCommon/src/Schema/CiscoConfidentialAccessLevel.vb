@@ -15,7 +15,7 @@ Partial Public Class CiscoConfidentialAccessLevel
 #Region "Schema"
 
 #Region "TableName"
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -23,7 +23,7 @@ Partial Public Class CiscoConfidentialAccessLevel
 #End Region
 
 #Region "Properties"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Prop As New MetaSchemaProperties()
         ' Marks this list for the "SetManagement" action. Phone models and templates add none.
         Prop.ActionClass.Add("SetManagement")
@@ -44,7 +44,7 @@ Partial Public Class CiscoConfidentialAccessLevel
         Return m_DbFields
     End Function
 #End Region
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -106,13 +106,13 @@ Partial Public Class CiscoConfidentialAccessLevel
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Confidential Access Level used for the Cisco."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -194,7 +194,7 @@ Partial Public Class View
       ''' collection.
       ''' </summary>
       Private Shared m_DbFields As Utilities.DBFieldCollection
-      Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
          Get
             If m_DbFields Is Nothing Then
                m_DbFields = Me.GetFields
@@ -229,7 +229,7 @@ Partial Public Class View
       ''' <summary>
       ''' Registers Switch as the only action class, the same as CiscoAccountingView.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements Meta.IClsMetaView.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
          Dim metaProperties As New MetaSchemaProperties
          metaProperties.ActionClass.Add("Switch")
          Return metaProperties

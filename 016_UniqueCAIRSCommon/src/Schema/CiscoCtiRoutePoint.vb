@@ -24,7 +24,7 @@ Partial Public Class CiscoCtiRoutePoint
         Return retVal
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -118,7 +118,7 @@ Partial Public Class CiscoCtiRoutePoint
         CiscoCallingSearchSpace.RelateToGUID(dsNew, Me.TableName, Fn(Fields.CallingPartyTransformationCssGuid), Rule.None, Rule.None)
     End Sub
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -176,13 +176,13 @@ Partial Public Class CiscoCtiRoutePoint
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Cisco CTI Phones table gives us a list of CTI devices in the CUCM"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -198,5 +198,33 @@ Partial Public Class CiscoCtiRoutePoint
         Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, TmpTableClass.TableName, p_GUIDFieldToRelate, _
                                       TmpTableClass.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
+    Public Enum Fields
+        GUID
+        CUCMGUID
+        Device_Name
+        SwitchGUID
+        IP_Address
+        Description
+        DevicePoolGuid
+        CommonDeviceConfigurationGuid
+        CallingSearchSpaceGuid
+        LocationGuid
+        UserLocaleGuid
+        MediaResourceGroupListGuid
+        NetworkHoldMohAudioSourceGuid
+        UserHoldMohAudioSourceGuid
+        CallingPartyTransformationCssGuid
+        GeolocationGuid
+        Use_Device_Pool_Calling_Party_Transformation_CSS
+        Sync_Status
+        Status_Date
+        Registration_Status
+        CTI_Miscellaneous_1
+        CTI_Miscellaneous_2
+        CTI_Miscellaneous_3
+        CTI_Miscellaneous_4
+        CTI_Miscellaneous_5
+        Use_Trusted_Relay_Point
+    End Enum
 End Class
 End Namespace

@@ -45,21 +45,21 @@ Public Class CiscoDataChange
 #End Region
 
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MetaProperties As New MetaSchemaProperties
         ' Returns properties with no action class, unlike the template table.
         Return MetaProperties
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
     End Property
 
     Private m_DbFields As DBFieldCollection 'you can cache the fields and overwrite one themebers edits when they are done but I'm avoiding this now to save memory until someone needs it
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field collection is built lazily once per instance and then reused, so any edits
             ' persist until the instance is discarded.
@@ -126,14 +126,14 @@ Public Class CiscoDataChange
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Table holding the cisco queue info to lookup changes in the cisco for the syncs."
         End Get
     End Property
 
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

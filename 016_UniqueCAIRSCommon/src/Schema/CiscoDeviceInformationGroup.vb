@@ -31,7 +31,7 @@ Partial Public Class CiscoDeviceInformationGroup
     ''' <summary>
     ''' Return the meta properties of this table.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         ' A fresh set of meta properties is built on each call. Changes made by a caller do not
         ' persist between calls.
         Dim MetaProps As New MetaSchemaProperties
@@ -355,7 +355,7 @@ Partial Public Class CiscoDeviceInformationGroup
 #Region " IClsDataDefinition "
 
     '-- Description of how this table differs and why we use it. --
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             ' This text is what IClsDataDefinition reports as the table's description.
             Return "Device Pools used for the Cisco Sync."
@@ -365,7 +365,7 @@ Partial Public Class CiscoDeviceInformationGroup
     ''' <summary>
     '''   This table can be made visible to the user.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' The value is always True, so the table is always offered as visible to the user.
             Return True
@@ -396,7 +396,7 @@ Partial Public Class CiscoDeviceInformationGroup
     ''' <summary>
     '''   Return the collection of fields.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' The fields are built once, on first access, and cached. GetFields assigns m_DbFields
             ' itself and returns the same instance, so this assignment stores that same collection
@@ -410,7 +410,7 @@ Partial Public Class CiscoDeviceInformationGroup
     ''' <summary>
     '''   Return the name of the table.
     ''' </summary>
-    Public ReadOnly Property TableName() As String
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             ' Every field, relation and constraint in this class is keyed by this name. It must
             ' match the table's name in the dataset passed to the constraint methods.
@@ -420,6 +420,48 @@ Partial Public Class CiscoDeviceInformationGroup
 
 #End Region
 
+    Public Enum Fields
+        CiscoPhoneGuid
+        DevicePoolGuid
+        CommonDeviceConfigurationGuid
+        SoftkeyTemplateGuid
+        CommonPhoneProfileGuid
+        CallingSearchSpaceGuid
+        AARCallingSearchSpaceGuid
+        MediaResourceGroupListGuid
+        UserHoldMohAudioSourceGuid
+        NetworkHoldMohAudioSourceGuid
+        LocationGuid
+        AARGroupGuid
+        UserLocaleGuid
+        NetworkLocaleGuid
+        OwnerUserIdGuid
+        ServicesProvisioningGuid
+        GeolocationGuid
+        GUID
+        Device_Is_Enabled
+        Device_Is_Trusted
+        Device_Name
+        Description
+        Built_In_Bridge
+        Privacy
+        Device_Mobility_Mode
+        Owner
+        Phone_Personalization
+        Phone_Load_Name
+        SingleButtonBargeGuid
+        Join_Across_Lines
+        User_Trusted_Relay_Point
+        BLF_Audible_Alert_Setting_Phone_Idle
+        BLF_Audible_Alert_Setting_Phone_Busy
+        Always_Use_Prime_Line
+        Always_Use_Prime_Line_for_Voice_Message
+        Allow_Control_of_Device_from_CTI
+        Logged_Into_Hunt_Group
+        Remote_Device
+        Protected_Device
+        Require_Off_Premise_Location
+    End Enum
 End Class
 End Namespace
 

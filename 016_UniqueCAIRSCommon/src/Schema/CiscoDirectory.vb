@@ -8,7 +8,7 @@ Namespace Schema
     Public Class CiscoDirectory
         Implements Utilities.IClsDataDefinition, IClsDatabaseSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim retval As New Meta.DBSchema.MetaSchemaProperties
 
             retval.ActionClass.Add("SetManagement")
@@ -26,7 +26,7 @@ Namespace Schema
         End Function
 
         Const TblName As String = "CiscoDirectory"
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -106,13 +106,13 @@ Namespace Schema
                 Return str
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "The directory listing in the Cisco Call Manager."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -18,7 +18,7 @@ Namespace Schema
 
         Private m_DbFields As DBFieldCollection
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProps As New MetaSchemaProperties
             NewProps.ActionClass.Add("SetManagement")
             NewProps.SwitchSyncProps.Included = True
@@ -61,12 +61,12 @@ Namespace Schema
                 Return DBFields(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Do Not Disturb group for the Cisco."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -83,7 +83,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Lazily built on first access and cached. GetFields also assigns m_DbFields.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -91,7 +91,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

@@ -17,7 +17,7 @@ Namespace Schema
             ''' prefixes them. Columns from unaliased tables are passed with the table name.
             ''' </summary>
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-                Implements IClsDataDefinition.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sqlLoginTable As New DTO.Table.CiscoExtensionMobilityLogin.SchemaName
                     Dim sqlPhoneAssociation As New DTO.Table.StandardSetCiscoPhoneAssoc.SchemaName

@@ -15,7 +15,7 @@ Namespace Schema
             ''' <summary>
             ''' Tags this view with the CiscoPhone action class.
             ''' </summary>
-            Public Overloads Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Overloads Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim metaProp = New Meta.DBSchema.MetaSchemaProperties
                 metaProp.ActionClass.Add(CAIRSActionClassProperties.CiscoPhone.ToString)
                 Return metaProp
@@ -34,7 +34,7 @@ Namespace Schema
                 Return result
             End Function
 
-            Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     ' Built once on first access and then reused.
                     If m_DbFields Is Nothing Then
@@ -77,14 +77,14 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return "CiscoGatewayEndpointAndDomain"
                 End Get
             End Property
 
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-                Implements IClsDataDefinition.CreateViewSelectQueryText
+
                 Get
                     Dim sqlCiscoPhone As New DTO.Table.CiscoPhone.SchemaName
                     Dim sqlGatewayMember As New DTO.Table.CiscoGatewayMember.SchemaName
@@ -126,6 +126,15 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum Fields
+                CiscoPhoneGuid
+                Endpoint_Name
+                Gateway_Domain
+                Description
+                Unit_Product_Name
+                Subunit_Product_Name
+                Port_Information
+            End Enum
         End Class
     End Class
 

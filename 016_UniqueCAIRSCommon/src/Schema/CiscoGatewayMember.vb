@@ -79,7 +79,7 @@ Namespace Schema
 		''' Built on first access and cached in m_DbFields, so later calls on the same instance
 		''' return the same collection.
 		''' </summary>
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -113,13 +113,13 @@ Namespace Schema
 
 		End Function
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "MGCP members in the CUCM.  Relates back to members respective Gateway Domain, (CiscoGateway)."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -190,7 +190,7 @@ Namespace Schema
 
 		Private m_DbFields As DBFieldCollection
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get

@@ -26,7 +26,7 @@ Namespace Schema
             Return CL
         End Function
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProps As New MetaSchemaProperties
             NewProps.ActionClass.Add("SetManagement")
             Return NewProps
@@ -76,12 +76,12 @@ Namespace Schema
                 Return DBFields(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Geolocation used for the Cisco."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -98,7 +98,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Lazily built and cached on first access. GetFields also writes m_DbFields
                 ' itself.
@@ -107,7 +107,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

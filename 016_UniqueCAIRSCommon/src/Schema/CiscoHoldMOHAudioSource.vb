@@ -14,7 +14,7 @@ Namespace Schema
             ChangeList.Add(ChangeItem)
             Return ChangeList
         End Function
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProperties As New Meta.DBSchema.MetaSchemaProperties
             ' Tags the table with the "SetManagement" action class, as each of the other Cisco
             ' tables here is tagged.
@@ -100,7 +100,7 @@ Namespace Schema
             End Get
         End Property
         '=================================================================================================
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance on first access. GetFields both assigns m_DbFields and
                 ' returns it, so calling it again would replace the collection.
@@ -109,12 +109,17 @@ Namespace Schema
             End Get
         End Property
         '=================================================================================================
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
         '=================================================================================================
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            Hold_MOH_Audio_Source
+        End Enum
     End Class
     '=================================================================================================
 End Namespace

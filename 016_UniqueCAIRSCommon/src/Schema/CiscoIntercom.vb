@@ -15,7 +15,7 @@ Namespace Schema
 
 #Region " Interface Implementations"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements ISchemaProvider.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MetaPropsObj As New MetaSchemaProperties
 
       With MetaPropsObj
@@ -139,13 +139,13 @@ Namespace Schema
     ''' </summary>
     ''' <value>A ReadOnly String property: its the description of this schema</value>
     '''-----------------------------------------------------------------------------
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Table for all cisco intercom records."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
@@ -174,7 +174,7 @@ Namespace Schema
 
 #Region "IDataDefinition Member"
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 
       Get
         ' The collection is built on first read and then kept. GetFields also assigns m_DbFields,
@@ -185,7 +185,7 @@ Namespace Schema
 
     End Property
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 
       Get
         Return Me.TblName
@@ -195,6 +195,20 @@ Namespace Schema
 
 #End Region
 
+      Public Enum Fields
+          Intercom_Number
+          SwitchIndex
+          Alerting_Name
+          ASCII_Alerting_Name
+          Unassigned
+          StandardButtonGUID
+          GUID
+          Description
+          Route_Partition
+          Calling_Search_Space
+          PresenceGroupGuid
+          Auto_Answer
+      End Enum
   End Class
 
   Partial Public Class CiscoBlfDirectedCallPark
@@ -204,7 +218,7 @@ Namespace Schema
 
 #Region " Interface Implementations"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements ISchemaProvider.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MetaPropsObj As New MetaSchemaProperties
 
       With MetaPropsObj
@@ -306,13 +320,13 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Table for all cisco BLF Directed Call Park records."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
@@ -331,7 +345,7 @@ Namespace Schema
 
 #Region "IDataDefinition Member"
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 
       Get
         ' The collection is built on first read. A direct GetFields call replaces the cache.
@@ -341,7 +355,7 @@ Namespace Schema
 
     End Property
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 
       Get
         Return Me.TblName
@@ -351,6 +365,15 @@ Namespace Schema
 
 #End Region
 
+      Public Enum Fields
+          Directory_Number_Partition_Label
+          SwitchIndex
+          Label
+          ASCII_Label
+          Unassigned
+          StandardButtonGUID
+          GUID
+      End Enum
   End Class
 
   Partial Public Class CiscoSpeedDialBlf
@@ -362,7 +385,7 @@ Namespace Schema
     ''' <summary>
     ''' This class does not implement IClsChangedSchema, so it has no GetChanges list.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements ISchemaProvider.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MetaPropsObj As New MetaSchemaProperties
 
       With MetaPropsObj
@@ -449,13 +472,13 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Table for all cisco BLF speed dial records."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
@@ -474,7 +497,7 @@ Namespace Schema
 
 #Region "IDataDefinition Member"
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 
       Get
         ' The collection is built on first read. A direct GetFields call replaces the cache.
@@ -484,7 +507,7 @@ Namespace Schema
 
     End Property
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 
       Get
         Return Me.TblName
@@ -494,6 +517,16 @@ Namespace Schema
 
 #End Region
 
+      Public Enum Fields
+          Directory_Number
+          Destination
+          SwitchIndex
+          Label
+          ASCII_Label
+          Unassigned
+          StandardButtonGUID
+          GUID
+      End Enum
   End Class
 
 End Namespace

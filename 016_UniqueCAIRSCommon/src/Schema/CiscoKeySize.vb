@@ -17,7 +17,7 @@ Partial Public Class CiscoKeySize
         Return Retval
     End Function
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Retval As New Unique.Meta.DBSchema.MetaSchemaProperties
         Retval.ActionClass.Add("SetManagement")
         Return Retval
@@ -93,13 +93,13 @@ Partial Public Class CiscoKeySize
 
     Private m_DbFields As DBFieldCollection
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Description = "Key Size used for the Cisco."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             VisibleToUser = True
         End Get
@@ -126,7 +126,7 @@ Partial Public Class CiscoKeySize
     ''' Builds the field list on first read. GetFields also assigns m_DbFields, so later reads reuse
     ''' the same collection.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -135,7 +135,7 @@ Partial Public Class CiscoKeySize
         End Get
     End Property
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get

@@ -29,7 +29,7 @@ Namespace Schema
         End Function
 
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim col As New Unique.Meta.DBSchema.MetaSchemaProperties
             col.ActionClass.Add("SetManagement")
             Return col
@@ -95,13 +95,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Location used for the Cisco Sync."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -126,7 +126,7 @@ Namespace Schema
         End Property
 
         Private m_DbFields As DBFieldCollection
-        ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first read and reused for the life of this instance.
                 If m_DbFields Is Nothing Then
@@ -135,7 +135,7 @@ Namespace Schema
                 Return m_DbFields
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

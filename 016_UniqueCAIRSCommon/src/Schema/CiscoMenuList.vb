@@ -18,12 +18,12 @@ Imports Unique.Meta.DBSchema
 Namespace Schema
 Partial Public Class View
     Partial Public Class CiscoMenuList
-        Implements Global.Unique.Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Global.Unique.Utilities.IClsDataDefinition
         ''' <summary>
         ''' Each call returns a new properties object holding one ActionClass entry, "Switch".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Switch")
             Return props
@@ -79,7 +79,7 @@ Partial Public Class View
         ''' The SELECT text has no WHERE clause. Only the Switch join is inner, so every phone whose
         ''' SwitchGUID matches a switch is listed.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim strSQLBuilder As New StringBuilder(1024)
                 strSQLBuilder.Append(View.CreateSelectClause(ViewFields, databaseType))
@@ -153,7 +153,7 @@ Partial Public Class View
         ''' <summary>
         ''' Collection of fields in this view. This is being used by the DAO object to create the DataTable for this bean.
         ''' </summary>
-        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -171,19 +171,50 @@ Partial Public Class View
         ''' One property serves both interfaces, so ViewName and TableOrViewName always return the
         ''' same name.
         ''' </summary>
-        ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName, Utilities.IClsDataDefinition.TableOrViewName
+        ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            CUCMGUID
+            Switch_Name
+            SwitchGUID
+            Site_Name
+            OrganizationGUID
+            Organization_Name
+            MAC_Address
+            Phone_Model
+            Phone_Template
+            Directory_Number
+            NumberPlanName
+            Button_Number
+            End_User
+            Device_Name
+            Description
+            Device_Pool
+            IP_Address
+            Status
+            Status_Date
+            CUCM_Miscellaneous_1
+            CUCM_Miscellaneous_2
+            CUCM_Miscellaneous_3
+            CUCM_Miscellaneous_4
+            CUCM_Miscellaneous_5
+            Publishing
+            Number
+            SchemaEligibilityPhoneNumber
+            DirectoryNumber
+        End Enum
     End Class
     Partial Public Class CiscoMenuListPrimary
-        Implements Global.Unique.Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Global.Unique.Utilities.IClsDataDefinition
         ''' <summary>
         ''' Returns the same single ActionClass entry, "Switch", as CiscoMenuList.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Switch")
             Return props

@@ -201,7 +201,7 @@ Partial Public Class View
       ''' Changing a field object taken from it changes it for all callers.
       ''' </summary>
       Private Shared m_DbFields As Utilities.DBFieldCollection
-      Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
          Get
             If m_DbFields Is Nothing Then
                m_DbFields = Me.GetFields
@@ -223,7 +223,7 @@ Partial Public Class View
       ''' <summary>
       ''' Name of the View
       ''' </summary>
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
          Get
             Return CiscoMenuListPrimary.ViewNameShared
          End Get

@@ -94,7 +94,7 @@ Namespace Schema
 		''' <summary>
 		''' Gets the associated database fields.
 		''' </summary>
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Built once per instance on first access; later calls return the cached
 				' collection.
@@ -177,7 +177,7 @@ Namespace Schema
 		''' <summary>
 		''' Gets the table description.
 		''' </summary>
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Mlpp And Confidential Access Level Information for the Cisco."
 			End Get
@@ -185,7 +185,7 @@ Namespace Schema
 		''' <summary>
 		''' Whether or not the record should be visible by default in the application
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -210,7 +210,7 @@ Namespace Schema
 
 
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get

@@ -66,7 +66,7 @@ Namespace Schema
         ''' <summary>
         ''' Gets the associated database fields.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance on first access and cached after that.
                 If m_DbFields Is Nothing Then
@@ -151,14 +151,14 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "MLPP Domain used for the Cisco."
             End Get
         End Property
 
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -181,7 +181,7 @@ Namespace Schema
 
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

@@ -25,7 +25,7 @@ Partial Public Class CiscoMlppPreemption
 #Region "Schema"
 
 #Region "TableName"
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -33,7 +33,7 @@ Partial Public Class CiscoMlppPreemption
 #End Region
 
 #Region "Properties"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Prop As New MetaSchemaProperties()
         ' Marks this list for the "SetManagement" action, like the confidential access levels.
         Prop.ActionClass.Add("SetManagement")
@@ -50,7 +50,7 @@ Partial Public Class CiscoMlppPreemption
         Return m_DbFields
     End Function
 #End Region
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -110,13 +110,13 @@ Partial Public Class CiscoMlppPreemption
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "MLPP Preemption used for the Cisco."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

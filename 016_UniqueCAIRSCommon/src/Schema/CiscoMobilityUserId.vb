@@ -30,7 +30,7 @@ Namespace Schema
         End Function
 
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim col As New Unique.Meta.DBSchema.MetaSchemaProperties
             col.ActionClass.Add("SetManagement")
             Return col
@@ -77,13 +77,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Mobility User ID used for the Cisco Sync."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -107,7 +107,7 @@ Namespace Schema
         End Property
 
         Private m_DbFields As DBFieldCollection
-        ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance, on first access.
                 If m_DbFields Is Nothing Then
@@ -116,7 +116,7 @@ Namespace Schema
                 Return m_DbFields
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

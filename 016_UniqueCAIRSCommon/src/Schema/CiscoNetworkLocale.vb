@@ -16,7 +16,7 @@ Namespace Schema
 
 		Private m_DbFields As DBFieldCollection
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProps As New MetaSchemaProperties
             NewProps.ActionClass.Add("SetManagement")
             Return NewProps
@@ -67,12 +67,12 @@ Namespace Schema
                 Return DBFields(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Network Locale used for the Cisco Sync."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -89,7 +89,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first use and then cached. GetFields also assigns m_DbFields, so
                 ' calling it again replaces the cached collection.
@@ -98,7 +98,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

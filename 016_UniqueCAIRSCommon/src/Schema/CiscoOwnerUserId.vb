@@ -33,7 +33,7 @@ Namespace Schema
             Return col
         End Function
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim col As New Unique.Meta.DBSchema.MetaSchemaProperties
             col.ActionClass.Add("SetManagement")
             Return col
@@ -109,13 +109,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Owner User ID used for the Cisco Sync."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -139,7 +139,7 @@ Namespace Schema
         End Property
 
         Private m_DbFields As DBFieldCollection
-        ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first read, then reused by this instance.
                 If m_DbFields Is Nothing Then
@@ -148,7 +148,7 @@ Namespace Schema
                 Return m_DbFields
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

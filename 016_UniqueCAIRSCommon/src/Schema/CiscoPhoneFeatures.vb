@@ -20,12 +20,12 @@ Namespace Schema
         ''' </summary>
         Public Const TblName As String = "CiscoDnDOption"
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "DND Option used for the Cisco."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -56,7 +56,7 @@ Namespace Schema
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance on first use; each new instance builds its own
                 ' collection.
@@ -65,7 +65,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return CiscoDnDOption.TblName
             End Get
@@ -152,7 +152,7 @@ Namespace Schema
         ''' Ties the table to the "SetManagement" action class. It is not part of any interface
         ''' listed on the class.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties()
             ret.ActionClass.Add("SetManagement")
             Return ret
@@ -175,12 +175,12 @@ Namespace Schema
 
         Public Const TblName As String = "CiscoDnDIncomingCallAlert"
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "DND Incoming Call Alert used for the Cisco."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -206,14 +206,14 @@ Namespace Schema
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return CiscoDnDIncomingCallAlert.TblName
             End Get
@@ -288,7 +288,7 @@ Namespace Schema
             Return ret
         End Function
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties()
             ret.ActionClass.Add("SetManagement")
             Return ret
@@ -319,13 +319,13 @@ Namespace Schema
         ''' </summary>
         Public Const TblName As String = "CiscoGateway"
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "All MGCP's in the CUCM."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -352,14 +352,14 @@ Namespace Schema
 
         Private m_DbFields As DBFieldCollection
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return CiscoGateway.TblName
             End Get
@@ -438,7 +438,7 @@ Namespace Schema
             ' No extra indexes required.
         End Sub
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties()
             ret.ActionClass.Add("SetManagement")
             Return ret
@@ -469,13 +469,13 @@ Namespace Schema
         ''' </summary>
         Public Const TblName As String = "CiscoGatewayUnitData"
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Unit information for CiscoGateway records.  Specifies names of units and subunits on gateway."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -503,14 +503,14 @@ Namespace Schema
 
         Private m_DbFields As DBFieldCollection
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return CiscoGatewayUnitData.TblName
             End Get
@@ -567,7 +567,7 @@ Namespace Schema
             ' No extra indexes required.
         End Sub
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties()
             ret.ActionClass.Add("SetManagement")
             Return ret

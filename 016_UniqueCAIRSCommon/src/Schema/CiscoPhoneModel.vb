@@ -19,7 +19,7 @@ Partial Public Class CiscoPhoneModel
     ''' TblName is set elsewhere in this class. Every field, constraint and key below uses this
     ''' name, so changing it renames the whole table.
     ''' </summary>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -27,7 +27,7 @@ Partial Public Class CiscoPhoneModel
 #End Region
 
 #Region "Properties"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Prop As New MetaSchemaProperties()
         Return Prop
     End Function
@@ -44,7 +44,7 @@ Partial Public Class CiscoPhoneModel
         Return m_DbFields
     End Function
 #End Region
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first read and then cached. GetFields replaces m_DbFields, so calling it
             ' again discards earlier DBField objects.
@@ -102,13 +102,13 @@ Partial Public Class CiscoPhoneModel
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Cisco Phone Model List"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

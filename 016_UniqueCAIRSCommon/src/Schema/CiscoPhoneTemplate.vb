@@ -15,7 +15,7 @@ Partial Public Class CiscoPhoneTemplate
 #Region "Schema"
 
 #Region "TableName"
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -23,7 +23,7 @@ Partial Public Class CiscoPhoneTemplate
 #End Region
 
 #Region "Properties"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Prop As New MetaSchemaProperties()
         Return Prop
     End Function
@@ -38,7 +38,7 @@ Partial Public Class CiscoPhoneTemplate
         Return m_DbFields
     End Function
 #End Region
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once and cached. Calling GetFields again replaces the cached collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -92,13 +92,13 @@ Partial Public Class CiscoPhoneTemplate
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Cisco Phone Template List"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -23,7 +23,7 @@ Namespace Schema
             Return lstChanges
         End Function
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objProperties As New MetaSchemaProperties
             objProperties.ActionClass.Add("SetManagement")
             Return objProperties
@@ -72,12 +72,12 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Presence Group used for the Cisco."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -96,7 +96,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once, on first access, and then reused; GetFields also
                 ' assigns m_DbFields itself.
@@ -105,10 +105,15 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
+        Public Enum Fields
+            Presence_Group
+            GUID
+            SwitchGUID
+        End Enum
     End Class
 End Namespace

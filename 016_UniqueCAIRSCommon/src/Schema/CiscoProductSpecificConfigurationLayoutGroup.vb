@@ -13,7 +13,7 @@ Partial Public Class CiscoProductSpecificConfigurationLayoutGroup
 #Region "Table Properties Implementation"
 
 #Region "General Table Data"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         ' A new properties object is returned on each call, so a caller changing it does not
         ' affect other callers.
         Dim RetProps As New MetaSchemaProperties
@@ -158,13 +158,13 @@ Partial Public Class CiscoProductSpecificConfigurationLayoutGroup
 
 #Region " Table Presentation Requirements "
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Product Specific Configuration Group for Cisco."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -191,7 +191,7 @@ Partial Public Class CiscoProductSpecificConfigurationLayoutGroup
     ''' <summary>
     ''' The field list is built on first access and then reused for later reads.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -200,7 +200,7 @@ Partial Public Class CiscoProductSpecificConfigurationLayoutGroup
         End Get
     End Property
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return CiscoProductSpecificConfigurationLayoutGroup.TblName
         End Get

@@ -12,7 +12,7 @@ Namespace Schema
         ''' the cached collection. Only GUID gets a generated default; every other column uses
         ''' SetValue.
         ''' </summary>
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.NewGuid))
             m_DbFields.Add(New DBField(TableName, Fields.CiscoPhoneGuid.ToString, True, GetType(System.Guid), , DbFieldDefault.SetValue, , , , "CiscoPhone record guid"))
@@ -112,7 +112,7 @@ Namespace Schema
         ''' Built on first access and cached afterwards, so later changes to GetFields are not seen
         ''' by an instance that has already read this.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -120,7 +120,7 @@ Namespace Schema
                 DBFields = m_DbFields
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -128,7 +128,7 @@ Namespace Schema
         ''' <summary>
         ''' Marks the table for SetManagement actions and includes it in switch sync.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
 
             oMetaProperties.ActionClass.Add("SetManagement")
@@ -140,6 +140,24 @@ Namespace Schema
             oMetaProperties.SwitchSyncProps.AddRequiredParent("CiscoPhone", Fn(Fields.CiscoPhoneGuid), "")
             Return oMetaProperties
         End Function
+        Public Enum Fields
+            GUID
+            CiscoPhoneGuid
+            PacketCaptureModeGuid
+            Packet_Capture_Duration
+            PresenceGroupGuid
+            Sip_Dial_Rules
+            Mtp_Preferred_Originating_Codec
+            DeviceSecurityProfileGuid
+            ReroutingCallingSearchSpaceGuid
+            SubscribeCallingSearchSpaceGuid
+            Sip_Profile
+            CiscoUserGuid
+            Media_Termination_Point_Required
+            Unattended_Port
+            RFC2833_Disabled
+            Require_Dtmf_Reception
+        End Enum
     End Class
 
     Partial Public Class CiscoPacketCaptureMode
@@ -147,7 +165,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.NewGuid))
             m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), , DbFieldDefault.SetValue, , , , "Relates to the switch that this relates to."))
@@ -171,7 +189,7 @@ Namespace Schema
         ''' Registers only the SetManagement action class. Switch sync properties are left at their
         ''' defaults.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
 
             oMetaProperties.ActionClass.Add("SetManagement")
@@ -238,7 +256,7 @@ Namespace Schema
                 Return Name
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -246,11 +264,16 @@ Namespace Schema
                 DBFields = m_DbFields
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            Packet_Capture_Mode
+        End Enum
     End Class
 
     Partial Public Class CiscoDeviceSecurityProfile
@@ -258,7 +281,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.NewGuid))
             m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), , DbFieldDefault.SetValue, , , , "Relates to the switch that this relates to."))
@@ -338,7 +361,7 @@ Namespace Schema
                 Return Name
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -346,17 +369,22 @@ Namespace Schema
                 DBFields = m_DbFields
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
         End Property
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
 
             oMetaProperties.ActionClass.Add("SetManagement")
 
             Return oMetaProperties
         End Function
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            Device_Security_Profile
+        End Enum
     End Class
 End Namespace

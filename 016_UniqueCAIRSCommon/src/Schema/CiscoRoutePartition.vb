@@ -24,13 +24,13 @@ Namespace Schema
         Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oReturn As New Unique.Meta.DBSchema.MetaSchemaProperties
             oReturn.ActionClass.Add("SetManagement")
             Return oReturn
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once, on first access, and then cached on this instance.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -83,17 +83,24 @@ Namespace Schema
             Return New Unique.Utilities.DBField.SchemaRelationship(oInstance, CiscoRoutePartition.Fields.GUID.ToString, New String() {CiscoRoutePartition.Fields.Name.ToString})
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Cisco route partitions by switch.  Filled during cisco table syncs.  Linked to CiscoButton (optional).  Required for provisioning if DN in CUCM is in a route partition."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            Name
+            CucmGuidString
+            Description
+        End Enum
     End Class
 
 End Namespace

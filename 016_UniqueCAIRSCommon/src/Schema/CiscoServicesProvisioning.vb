@@ -24,7 +24,7 @@ Namespace Schema
             Return CL
         End Function
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProps As New MetaSchemaProperties
             NewProps.ActionClass.Add("SetManagement")
             Return NewProps
@@ -72,12 +72,12 @@ Namespace Schema
                 Return DBFields(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Service Provisioning used for the Cisco."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -95,7 +95,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Created once on first access and cached afterwards. GetFields also sets
                 ' m_DbFields directly.
@@ -104,7 +104,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

@@ -113,7 +113,7 @@ Namespace Schema
 #End Region
 
 #Region "DataDefinition"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim tmpProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
 
             tmpProps.ActionClass.Add("SetManagement")
@@ -200,13 +200,13 @@ Namespace Schema
 #End Region
 
 #Region "IClsDataDefinition Implementation"
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Description = "Device Information Group for Extension Mobility profiles."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 VisibleToUser = True
             End Get
@@ -222,7 +222,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field collection is built on first access and cached. Later reads return the
                 ' same collection instance.
@@ -231,7 +231,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -279,7 +279,7 @@ Namespace Schema
 #End Region
 
 #Region "DataDefinition"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim tmpProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
 
             tmpProps.ActionClass.Add("SetManagement")
@@ -364,13 +364,13 @@ Namespace Schema
 #End Region
 
 #Region "IClsDataDefinition Implementation"
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Description = "Device Pools used for the Cisco Sync."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 VisibleToUser = True
             End Get
@@ -383,7 +383,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field collection is built on first access and cached. Later reads return the
                 ' same collection instance.
@@ -392,7 +392,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -428,7 +428,7 @@ Namespace Schema
 
 #End Region
 #Region "DataDefinition"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim tmpProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
 
             tmpProps.ActionClass.Add("SetManagement")
@@ -503,13 +503,13 @@ Namespace Schema
 #End Region
 
 #Region "IClsDataDefinition Implementation"
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Description = "Common Device Configuration used for the Cisco Sync."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 VisibleToUser = True
             End Get
@@ -522,7 +522,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field collection is built on first access and cached. Later reads return the
                 ' same collection instance.
@@ -531,7 +531,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get

@@ -4,13 +4,13 @@ Namespace Schema
 	Partial Public Class ClassOfServiceName
 		Implements IClsDatabaseSchema, Utilities.IClsDataDefinition
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 			metaProps.ActionClass.Add("Switch")
 			Return metaProps
 		End Function
 
-		Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -25,7 +25,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built once and cached. GetFields also assigns m_DbFields itself.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -68,13 +68,13 @@ Namespace Schema
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
 
-		Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Provides common names for class of service that are not switch-specific"
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
@@ -98,5 +98,10 @@ Namespace Schema
 			Return schema
 		End Function
 
+		Public Enum Fields
+		    GUID
+		    Class_Of_Service_Name
+		    Name
+		End Enum
 	End Class
 End Namespace

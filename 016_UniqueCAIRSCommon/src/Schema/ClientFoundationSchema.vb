@@ -29,7 +29,7 @@ Public Enum Fields
     <DBFieldDefinition("", DefaultValue:=DbFieldDefault.None, Description:="The month.")> Month
 End Enum
 
-Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
         Return TblName
     End Get
@@ -57,7 +57,7 @@ End Function
 ''' <summary>
 ''' The collection is built on first access and cached. Later reads return that same instance.
 ''' </summary>
-Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
         If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -76,7 +76,7 @@ End Sub
     Public Sub CreateIndexes(ByVal dsNew As Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 
     End Sub
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim SchemaInfo As New MetaSchemaProperties
         SchemaInfo.ActionClass.Add("SystemMetadataMain")
         ' The link to SystemMetadataMain is recorded as a custom relationship in the meta
@@ -104,13 +104,13 @@ Public ReadOnly Property Fn(ByVal WhichField As MetadataStatistics.Fields, Optio
     End Get
 End Property
 
-Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+Public ReadOnly Property Description As String
     Get
         Return "Tracks statistical information about metadata"
     End Get
 End Property
 
-Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+Public ReadOnly Property VisibleToUser As Boolean
     Get
         Return True
     End Get

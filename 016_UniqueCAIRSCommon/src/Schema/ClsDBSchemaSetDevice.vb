@@ -13,14 +13,14 @@ Namespace Schema
   ''' <summary>
   ''' Marks this schema as handled by the "Switch" action class.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsBetaSchema.GetMetaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
    Dim ThisMetaProperties As New MetaSchemaProperties
    ThisMetaProperties.ActionClass.Add("Switch")
    Return ThisMetaProperties
   End Function
 
 
-  Public ReadOnly Property Category As String Implements IClsDataDefinition.Category
+  Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
    Get
     Return "SetDevice"
    End Get
@@ -73,7 +73,7 @@ Namespace Schema
    Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
    Get
     ' The collection is built once on first access and reused. GetFields also assigns m_DbFields
     ' itself, so calling it again replaces the cached collection.
@@ -169,7 +169,7 @@ Namespace Schema
    Return SQLString
   End Function
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsBetaSchema.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
    Get
     Return True
    End Get
@@ -182,6 +182,21 @@ Namespace Schema
    ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, Me.TableName, p_GUIDFieldToRelate, Me.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
   End Sub
 
+     Public Enum Fields
+         GUID
+         SwitchSiteGUID
+         SwitchGUID
+         SetTemplateGUID
+         PortGUID
+         Port_Description
+         FeatureKeyMapGUID
+         SetFeatureGroupGUID
+         Primary_Number_Button
+         Hybrid_Digital
+         Set_Name_In_Switch
+         ExtraFieldGroupGUID
+         Switch_Install_Status
+     End Enum
  End Class
 
  Partial Public Class SetMainProposed
@@ -248,13 +263,13 @@ Namespace Schema
   ''' <summary>
   ''' Marks this schema as handled by the "Switch" action class.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsBetaSchema.GetMetaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
    Dim ThisMetaProperties As New MetaSchemaProperties
    ThisMetaProperties.ActionClass.Add("Switch")
    Return ThisMetaProperties
   End Function
 
-  Public ReadOnly Property Category As String Implements IClsDataDefinition.Category
+  Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
    Get
     Return "SetDevice"
    End Get
@@ -273,7 +288,7 @@ Namespace Schema
    Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
    Get
     ' The collection is built once on first access and then reused.
     If m_DbFields Is Nothing Then
@@ -338,7 +353,7 @@ Namespace Schema
    End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsBetaSchema.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
    Get
     Return True
    End Get
@@ -348,6 +363,9 @@ Namespace Schema
    ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
   End Sub
 
+     Public Enum Fields
+         GUID
+     End Enum
  End Class
 
  Partial Public Class SetFeatureGroupProposed
@@ -385,13 +403,13 @@ Namespace Schema
   ''' <summary>
   ''' Marks this schema as handled by the "Switch" action class.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsBetaSchema.GetMetaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
    Dim ThisMetaProperties As New MetaSchemaProperties
    ThisMetaProperties.ActionClass.Add("Switch")
    Return ThisMetaProperties
   End Function
 
-  Public ReadOnly Property Category As String Implements IClsDataDefinition.Category
+  Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
    Get
     Return "SetDevice"
    End Get
@@ -423,7 +441,7 @@ Namespace Schema
    Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
    Get
     ' The collection is built once on first access and then reused.
     If m_DbFields Is Nothing Then
@@ -502,7 +520,7 @@ Namespace Schema
   End Property
 
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsBetaSchema.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
    Get
     Return True
    End Get

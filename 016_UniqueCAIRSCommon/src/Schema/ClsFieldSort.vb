@@ -122,7 +122,7 @@ Partial Public Class SwitchSyncKeyFeatureList
 	''' <value></value>
 	''' <returns>The name of this class in the data store.</returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+	Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 		Get
 			Return ViewNameShared
 		End Get

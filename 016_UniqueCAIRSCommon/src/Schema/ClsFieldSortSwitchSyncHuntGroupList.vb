@@ -57,7 +57,7 @@ Partial Public Class SwitchSyncHuntGroupList
 	''' </summary>
 	''' <returns>The meta properties</returns>
 	''' <remarks></remarks>
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim metaProperties As MetaSchemaProperties = New MetaSchemaProperties
 		metaProperties.ActionClass.Add("Switch")
 		Return metaProperties
@@ -98,7 +98,7 @@ Partial Public Class SwitchSyncHuntGroupList
 	''' </summary>
 	''' <returns>a string that represents an SQL Query statement for the database engine</returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+	Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 		Get
 			' The joins start at the directory line and go to number plan listing, set button,
 			' set, hunt group member and hunt group, then port.
@@ -196,7 +196,7 @@ Partial Public Class SwitchSyncHuntGroupList
 	''' <value></value>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.ViewFields
+	Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 		Get
 			' Built once per instance and reused after that. GetFields also stores its result into
 			' m_DbFields.
@@ -225,7 +225,7 @@ Partial Public Class SwitchSyncHuntGroupList
 	''' <value></value>
 	''' <returns>The name of this class in the data store.</returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+	Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 		Get
 			Return ViewNameShared
 		End Get

@@ -43,7 +43,7 @@ Partial Public Class IntercomGroupsBySet
 	''' </summary>
 	''' <returns>The meta properties</returns>
 	''' <remarks></remarks>
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim metaProperties As MetaSchemaProperties = New MetaSchemaProperties
 		metaProperties.ActionClass.Add("Switch")
 		Return metaProperties
@@ -55,7 +55,7 @@ Partial Public Class IntercomGroupsBySet
 	''' </summary>
 	''' <returns>a string that represents an SQL Query statement for the database engine</returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+	Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 		Get
 			Dim sm As SetMain = New SetMain
 			Dim sb As SetButton = New SetButton

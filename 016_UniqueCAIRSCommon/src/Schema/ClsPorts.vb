@@ -42,7 +42,7 @@ Partial Public Class PortsAll
 	''' </summary>
 	''' <returns>The meta properties</returns>
 	''' <remarks></remarks>
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim metaProperties As MetaSchemaProperties = New MetaSchemaProperties
 		metaProperties.ActionClass.Add("Switch")
 		Return metaProperties
@@ -76,7 +76,7 @@ Partial Public Class PortsAll
 	''' </summary>
 	''' <returns>a string that represents an SQL Query statement for the database engine</returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+	Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 		Get
 			Dim pg As PortGroup = New PortGroup
 			Dim pd As PortDetail = New PortDetail
@@ -124,7 +124,7 @@ Partial Public Class PortsAll
 	''' <value></value>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.ViewFields
+	Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 		Get
 			' Built on first use and reused for the life of this instance.
 			If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -152,7 +152,7 @@ Partial Public Class PortsAll
 	''' <value></value>
 	''' <returns>The name of this class in the data store.</returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+	Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 		Get
 			Return ViewNameShared
 		End Get

@@ -7,7 +7,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Meta.DBSchema.MetaSchemaProperties
             'Add one or more action classes to the list.  Generally only one is needed
             'the Switch - marks for comparison
@@ -15,7 +15,7 @@ Namespace Schema
             Return MetaProps
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -71,7 +71,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on the first access only. Later calls, including Fn and
                 ' DBFieldItem, reuse the same collection.
@@ -119,13 +119,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Data for Switch Speed Dial Group Data Sync Project comparison"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 ' The comparison table is kept out of the user's table list.
                 Return False
@@ -138,7 +138,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Meta.DBSchema.MetaSchemaProperties
             'Add one or more action classes to the list.  Generally only one is needed
             'the Switch - marks for comparison
@@ -159,7 +159,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -174,7 +174,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -220,13 +220,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return ""
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 ' Unlike the sync table, ACD groups are shown to the user.
                 Return True
@@ -256,6 +256,12 @@ Namespace Schema
             Return New DBField.SchemaRelationship(rTbl, Fields.GUID.ToString, New String() {Fields.Name.ToString})
         End Function
 #End Region
+        Public Enum Fields
+            Name
+            GUID
+            SwitchGUID
+            Distribution_Type
+        End Enum
     End Class
 
     Partial Public Class AutomaticCallDistributionMember
@@ -263,7 +269,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Meta.DBSchema.MetaSchemaProperties
             'Add one or more action classes to the list.  Generally only one is needed
             'the Switch - marks for comparison
@@ -279,7 +285,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -308,7 +314,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -354,13 +360,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return ""
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -381,6 +387,28 @@ Namespace Schema
         End Sub
 
 #End Region
+        Public Enum Fields
+            Position
+            GUID
+            DirLineGUID
+            AcdGroupGUID
+            Is_Primary
+            NameID
+            AcdLoginID
+            AutomaticCallDistributionGuid
+            ACDID
+            ACDGroupID
+            DirectoryLineGUID
+            AgentGroupNumber
+            DefaultAgentGroupFlag
+            IsPrimary
+            AcdGuid
+            NumberPlanListingGuid
+            IsListOnly
+            DirectoryLine
+            ACDSkill
+            IsDefaultInstrument
+        End Enum
     End Class
 
 

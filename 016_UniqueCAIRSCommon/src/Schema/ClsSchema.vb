@@ -107,13 +107,13 @@ Partial Public Class CiscoExtensionMobilityLogin
 		End Get
 	End Property
 
-	Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Extension mobility logins linked to respective ciscophone records."
 		End Get
 	End Property
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get
@@ -126,7 +126,7 @@ Partial Public Class CiscoExtensionMobilityLogin
 	''' <value></value>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 			' Built on first use; later calls return the same collection.
 			If m_DbFields Is Nothing Then
@@ -156,7 +156,7 @@ Partial Public Class CiscoExtensionMobilityLogin
 	''' <value></value>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return CiscoExtensionMobilityLogin.TblName
 		End Get
@@ -266,13 +266,13 @@ Partial Public Class CiscoSpeedDial
 		End Get
 	End Property
 
-	Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Table for all cisco speed dial records."
 		End Get
 	End Property
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get
@@ -285,7 +285,7 @@ Partial Public Class CiscoSpeedDial
 	''' <value></value>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 			' Built on first use; later calls return the same collection.
 			If m_DbFields Is Nothing Then
@@ -301,7 +301,7 @@ Partial Public Class CiscoSpeedDial
 	''' <value></value>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return CiscoSpeedDial.TblName
 		End Get

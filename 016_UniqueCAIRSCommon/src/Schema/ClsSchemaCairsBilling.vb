@@ -9,7 +9,7 @@ Namespace Schema
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema
 
 #Region "Implementation"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oProp As New MetaSchemaProperties()
 
             ' Both the account and bill-run action classes are tied to this table.
@@ -18,7 +18,7 @@ Namespace Schema
 
             Return oProp
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -69,7 +69,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field collection is built once, on first read. Later reads return the same
                 ' collection, so changes made to it by callers persist for this instance.
@@ -166,13 +166,13 @@ Namespace Schema
             ' pass it already in SQL form, such as a quoted literal or another qualified column.
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Keeps track of the sub-folder where bills for an account are stored."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -194,7 +194,7 @@ Namespace Schema
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema
 
 #Region "Implementation"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oProp As New MetaSchemaProperties()
 
             oProp.ActionClass.Add("BillingAccount")
@@ -202,7 +202,7 @@ Namespace Schema
 
             Return oProp
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -248,7 +248,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -339,13 +339,13 @@ Namespace Schema
         Public Function SQLJoin(WhichField As BilledHistoryFolderAssoc.Fields, [Operator] As String, Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "The name of the folder that a specific bill's files were copied to.  This folder is a subfolder under the account folder."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -369,7 +369,7 @@ Namespace Schema
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema, IClsChangedSchema
 
 #Region "Implementation"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oProp As New MetaSchemaProperties()
 
             oProp.ActionClass.Add("BillingAccount")
@@ -379,7 +379,7 @@ Namespace Schema
 
             Return oProp
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -440,7 +440,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -554,13 +554,13 @@ Namespace Schema
 
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Contain all of the payments and or funding received for an account.  This table handles all transactions either debit or credit to this account."
             End Get

@@ -36,7 +36,7 @@ Namespace Schema
             Remote_File_Path
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim propCollectSourceSchema As New MetaSchemaProperties
             '..Add tables that have data related to the source.
             propCollectSourceSchema.ActionClass.Add("CollectSource")
@@ -47,7 +47,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns the table name
         ''' </summary>
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -81,7 +81,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns the database fields, which are based on the enum Fields
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once per instance, on first read. GetFields also assigns
                 ' m_DbFields itself, so calling it again replaces the cached collection.
@@ -151,7 +151,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Block of data collected during a collection session.  A data block may be a single day, single file, or a single CES service process."
             End Get
@@ -160,7 +160,7 @@ Namespace Schema
         ''' <summary>
         ''' Indicates whether this table is visible to the User.  If False, then this is tables is for CAIRS internal use only
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -12,7 +12,7 @@ Public Class CollectBlockLastProcessed
 
 #Region "METADATA PROPERTIES"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objMetaProps = New MetaSchemaProperties()
 
         ' The action class is stored as the name of ACTIONS.CollectSource, so renaming that member
@@ -36,7 +36,7 @@ Public Class CollectBlockLastProcessed
     ''' Returns the name of this table.
     ''' </summary>
     ''' <remarks>Must equal the name of the class.</remarks>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             ' This is taken from the class name, so renaming the class renames the table.
             Return TblName
@@ -151,7 +151,7 @@ Public Class CollectBlockLastProcessed
     ''' <summary>
     ''' The field list is built on first read and cached for the life of the instance.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -228,7 +228,7 @@ Public Class CollectBlockLastProcessed
     ''' </summary>
     ''' <value>String</value>
     ''' <remarks>This method is used to populate documentation for the user.</remarks>
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Keeps track of the last record processed in each collect block."
         End Get
@@ -239,7 +239,7 @@ Public Class CollectBlockLastProcessed
     ''' </summary>
     ''' <value>Boolean</value>
     ''' <remarks>This value is used to populate user documentation.</remarks>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -12,7 +12,7 @@ Public Class CollectErrorLog
 
 #Region "METADATA PROPERTIES"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objMetaProps = New MetaSchemaProperties()
 
         ' The action class is stored as the enum member's name, so renaming it changes the stored
@@ -30,7 +30,7 @@ Public Class CollectErrorLog
     ''' Returns the name of this table.
     ''' </summary>
     ''' <remarks>Must equal the name of the class.</remarks>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -112,7 +112,7 @@ Public Class CollectErrorLog
     End Function
 
     Dim m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first read and cached for the life of the instance.
             If m_DbFields Is Nothing Then
@@ -187,7 +187,7 @@ Public Class CollectErrorLog
     ''' </summary>
     ''' <value>String</value>
     ''' <remarks>This method is used to populate documentation for the user.</remarks>
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
@@ -198,7 +198,7 @@ Public Class CollectErrorLog
     ''' </summary>
     ''' <value>Boolean</value>
     ''' <remarks>This value is used to populate user documentation.</remarks>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -35,7 +35,7 @@ Namespace Schema
             Location_Grace_Period_Interval_Type
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim propCollectSourceSchema As New MetaSchemaProperties
             '..Add tables that have data related to the source.
             propCollectSourceSchema.ActionClass.Add("CollectSource")
@@ -46,7 +46,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns the table name
         ''' </summary>
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -78,7 +78,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns the database fields, which are based on the enum Fields
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once per instance, on first read. GetFields also assigns
                 ' m_DbFields itself, so calling it again replaces the cached collection.
@@ -141,7 +141,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Preferences by collect location."
             End Get
@@ -150,7 +150,7 @@ Namespace Schema
         ''' <summary>
         ''' Indicates whether this table is visible to the User.  If False, then this is tables is for CAIRS internal use only
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

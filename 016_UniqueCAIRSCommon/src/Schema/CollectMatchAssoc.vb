@@ -16,7 +16,7 @@ Public Class CollectMatchAssoc
     ''' The action class is stored as the enum member's name, so renaming ACTIONS.MatchSource
     ''' changes the text that is stored.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objMetaProps = New MetaSchemaProperties()
 
         objMetaProps.ActionClass.Add(CollectMatchAssoc.ACTIONS.MatchSource.ToString)
@@ -32,7 +32,7 @@ Public Class CollectMatchAssoc
     ''' Returns the name of this table.
     ''' </summary>
     ''' <remarks>Must equal the name of the class.</remarks>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             ' This comes from the class name through TblName, so renaming the class renames the
             ' table that every constraint and index below targets.
@@ -124,7 +124,7 @@ Public Class CollectMatchAssoc
     ''' <summary>
     ''' The field list is built once per instance on first read and reused after that.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -206,7 +206,7 @@ Public Class CollectMatchAssoc
     ''' </summary>
     ''' <value>String</value>
     ''' <remarks>This method is used to populate documentation for the user.</remarks>
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Relates a collection source to a match source."
         End Get
@@ -217,7 +217,7 @@ Public Class CollectMatchAssoc
     ''' </summary>
     ''' <value>Boolean</value>
     ''' <remarks>This value is used to populate user documentation.</remarks>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

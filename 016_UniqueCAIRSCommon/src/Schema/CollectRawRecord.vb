@@ -14,7 +14,7 @@ Public Class CollectRawRecord
 
 #Region "METADATA PROPERTIES"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objMetaProps = New MetaSchemaProperties()
 
         ' The action class is stored as the enum member's name, so renaming it changes the stored
@@ -35,7 +35,7 @@ Public Class CollectRawRecord
     ''' Returns the name of this table.
     ''' </summary>
     ''' <remarks>Must equal the name of the class.</remarks>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             ' This is taken from the class name, so renaming the class renames the table that
             ' RelateToGUID and GUIDRelationship point other tables at.
@@ -132,7 +132,7 @@ Public Class CollectRawRecord
     End Function
 
     Dim m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -222,7 +222,7 @@ Public Class CollectRawRecord
     ''' </summary>
     ''' <value>String</value>
     ''' <remarks>This method is used to populate documentation for the user.</remarks>
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "A single raw record collected during a session.  Record separators include null (0), carriage return (13), and line feed characters (10).  Empty records are not captured."
         End Get
@@ -233,7 +233,7 @@ Public Class CollectRawRecord
     ''' </summary>
     ''' <value>Boolean</value>
     ''' <remarks>This value is used to populate user documentation.</remarks>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -12,7 +12,7 @@ Public Class CollectRecordAssociation
 
 #Region "METADATA PROPERTIES"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objMetaProps = New MetaSchemaProperties()
 
         ' The action class is stored as the enum member's name, so renaming it changes the stored
@@ -30,7 +30,7 @@ Public Class CollectRecordAssociation
     ''' Returns the name of this table.
     ''' </summary>
     ''' <remarks>Must equal the name of the class.</remarks>
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -115,7 +115,7 @@ Public Class CollectRecordAssociation
     End Function
 
     Dim m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built once per instance on first read and then reused.
             If m_DbFields Is Nothing Then
@@ -195,7 +195,7 @@ Public Class CollectRecordAssociation
     ''' </summary>
     ''' <value>String</value>
     ''' <remarks>This method is used to populate documentation for the user.</remarks>
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Associates collected raw records to any other record in the system."
         End Get
@@ -206,7 +206,7 @@ Public Class CollectRecordAssociation
     ''' </summary>
     ''' <value>Boolean</value>
     ''' <remarks>This value is used to populate user documentation.</remarks>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -34,7 +34,7 @@ Namespace Schema
             Session_End_Date
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim propCollectSourceSchema As New MetaSchemaProperties
             '..Add tables that have data related to the source.
             propCollectSourceSchema.ActionClass.Add("CollectSource")
@@ -45,7 +45,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns the table name
         ''' </summary>
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -73,7 +73,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns the database fields, which are based on the enum Fields
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once per instance, on first read. GetFields also assigns
                 ' m_DbFields itself, so calling it again replaces the cached collection.
@@ -144,7 +144,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Tracks a session for a collection source, which may include when the remote service is started, an activity date which is updated while the service is running, and an end date if the service is stopped through a standard shutdown process and not an unexpected error."
             End Get
@@ -153,7 +153,7 @@ Namespace Schema
         ''' <summary>
         ''' Indicates whether this table is visible to the User.  If False, then this is tables is for CAIRS internal use only
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

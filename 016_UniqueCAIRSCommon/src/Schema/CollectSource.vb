@@ -16,13 +16,13 @@ Namespace Schema
     Partial Public Class CollectSource
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objProperties As New MetaSchemaProperties
             objProperties.ActionClass.Add(TblName)
             Return objProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -44,7 +44,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -89,12 +89,12 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies a source of collected data.  These records can be added by remote collection processes such as UCE."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -111,18 +111,25 @@ Namespace Schema
             ' collect source.
             Return New DBField.SchemaRelationship(objSchema, CollectSource.Fields.GUID.ToString, {Fields.Collection_Source_Name.ToString})
         End Function
+        Public Enum Fields
+            GUID
+            Collection_Source_Name
+            SiteGUID
+            SwitchGUID
+            Description
+        End Enum
     End Class
 
     Partial Public Class CollectSourcePreference
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objProperties As New MetaSchemaProperties
             objProperties.ActionClass.Add("CollectSource")
             Return objProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -148,7 +155,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -187,29 +194,36 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Preferences related to a collection source."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            CollectSourceGUID
+            Erase_Old_Data_Interval
+            Erase_Interval_Type
+            Preferred_Block_Start_Option
+        End Enum
     End Class
 
     Partial Public Class CollectLocation
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objProperties As New MetaSchemaProperties
             objProperties.ActionClass.Add("CollectSource")
             Return objProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -242,7 +256,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -282,12 +296,12 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Location where data was collected for a collect source."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -306,6 +320,17 @@ Namespace Schema
             ' location.
             Return New DBField.SchemaRelationship(objSchema, CollectLocation.Fields.GUID.ToString, {CollectLocation.Fields.Location_Computer_Name.ToString})
         End Function
+        Public Enum Fields
+            GUID
+            Location_Computer_Name
+            Location_IP_Address
+            Location_IPv6_Address
+            Location_Date_Added
+            Location_Last_Start_Date
+            Location_Last_Check_In_Date
+            Location_Latest_Expected_Check_In_Date
+            Location_Last_End_Date
+        End Enum
     End Class
 
 End Namespace

@@ -36,7 +36,7 @@ Namespace Schema
       ''' <summary>
       ''' Ties this view to the "Subscribers" action class.
       ''' </summary>
-      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retVar As New Meta.DBSchema.MetaSchemaProperties
         retVar.ActionClass.Add("Subscribers")
 
@@ -131,7 +131,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' Use existing field definitions if they are already defined for instance of view object (such as from a prior call to this procedure, or by UpdateDbFieldsToReferenceCurrentTable()
           If m_DbFields Is Nothing Then
@@ -155,7 +155,7 @@ Namespace Schema
 
       Private Const ViewNameShared As String = "ComponentSubscriberView" ' default view name
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

@@ -11,7 +11,7 @@ Partial Public Class View
 	''' </summary>
 	Partial Public Class ConfSetSyncOtherPrimaryApp
 		Implements IClsDatabaseView, IClsDataDefinition, IClsDependentViews
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 			props.ActionClass.Add("SetManagement")
 			Return props
@@ -44,7 +44,7 @@ Partial Public Class View
 		''' <summary>
 		''' Unique view name
 		''' </summary>
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -52,7 +52,7 @@ Partial Public Class View
 		''' <summary>
 		''' DB Fields
 		''' </summary>
-		Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()

@@ -8,7 +8,7 @@ Partial Public Class ConferenceCallParticipantAssignment
 
 #Region " META Properties "
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p As New Meta.DBSchema.MetaSchemaProperties()
         p.ActionClass.Add("ActiveCalls")
         Return p
@@ -18,7 +18,7 @@ Partial Public Class ConferenceCallParticipantAssignment
 
 #Region " Table Name         "
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -52,7 +52,7 @@ Partial Public Class ConferenceCallParticipantAssignment
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Fields are built on first access and reused afterwards. Fn, DBFieldItem and the
             ' constraint methods all read through this property.
@@ -146,5 +146,31 @@ Partial Public Class ConferenceCallParticipantAssignment
 
         Return listOfChanges
     End Function
+    Public Enum Fields
+        GUID
+        Conference_Call_Detail_GUID
+        ParticipantGUID
+        Not_Available
+        No_Answer
+        Participant_Name
+        Participant_Phone_Number
+        Connect_Date_Time
+        UTC_Connect_Date_Time
+        CallRecordGUID
+        ParticipantName
+        ConnectedToRequestorHyperlink
+        ConnectedToRequestorDateTime
+        ConnectedToRequestorButton
+        ConferenceGUID
+        AGENTKEY
+        CONNECTIONTIME
+        CONNECTIONTIME_ZULU
+        UTCOpenForParticipant
+        PKID
+        CallTicketConferenceDetailGUID
+        ConferenceParticipantMasterGUID
+        EndForBoth
+        ToTollTicketConferenceCallGuid
+    End Enum
 End Class
 End Namespace

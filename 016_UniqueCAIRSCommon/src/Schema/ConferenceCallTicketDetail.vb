@@ -9,7 +9,7 @@ Partial Public Class ConferenceCallTicketDetail
     ''' <summary>
     ''' Same action-class tag as the regular toll ticket detail table.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
         Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("ActiveCalls")
@@ -18,7 +18,7 @@ Partial Public Class ConferenceCallTicketDetail
 
     End Function
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -71,7 +71,7 @@ Partial Public Class ConferenceCallTicketDetail
 
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -118,7 +118,7 @@ Partial Public Class ConferenceCallTicketDetail
     End Function
 #End Region
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
@@ -163,7 +163,7 @@ Partial Public Class ConferenceCallTicketDetail
 #End Region
 
 #Region "IClsDatabaseSchema Implementation"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -10,7 +10,7 @@ Partial Public Class ConferenceParticipantMaster
 
 #Region " META Properties "
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p As New Meta.DBSchema.MetaSchemaProperties()
         p.ActionClass.Add("ActiveCalls")
         Return p
@@ -20,7 +20,7 @@ Partial Public Class ConferenceParticipantMaster
 
 #Region " Table Name         "
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class ConferenceParticipantMaster
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once per instance on first use. GUIDRelationship creates a new instance, so it
             ' pays for this build each time it is called.
@@ -130,5 +130,15 @@ Partial Public Class ConferenceParticipantMaster
         Return SchemaRel
     End Function
 
+    Public Enum Fields
+        GUID
+        Name
+        Phone_Number
+        Rank
+        Location
+        PhoneNumber
+        CalledNumber
+        PKID
+    End Enum
 End Class
 End Namespace

@@ -8,7 +8,7 @@ Partial Public Class ConfigurationPackage
     Implements Utilities.IClsDataDefinition
     Implements IClsChangedSchema
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props = New MetaSchemaProperties
 
         props.ActionClass.Add(TblName)
@@ -16,7 +16,7 @@ Partial Public Class ConfigurationPackage
         Return props
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -76,7 +76,7 @@ Partial Public Class ConfigurationPackage
         Return changes
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DbFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access only. Later reads return the same collection, so changes made
             ' to it last for this instance.
@@ -148,7 +148,7 @@ Partial Public Class ConfigurationPackage
                                 t.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Used to create packages that combine equipment, services, and other items needed " &
                    "to create a new set device, circuit, subscriber, or other assignment type."
@@ -158,7 +158,7 @@ Partial Public Class ConfigurationPackage
     ''' <summary>
     ''' Shown to users, unlike the site and organization association tables.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -9,13 +9,13 @@ Namespace Schema
             Sort_Order
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim Ret As New Meta.DBSchema.MetaSchemaProperties()
             Ret.ActionClass.Add("ConfigurationPackage")
             Return Ret
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -32,7 +32,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -77,13 +77,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides a method of creating custom categories for configuration packages"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -16,7 +16,7 @@ Namespace Schema
             Return MetaProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built only on first use. GetFields also assigns m_DbFields
                 ' itself, so calling it again replaces the cached collection.
@@ -83,13 +83,13 @@ Namespace Schema
         ''' <summary>
         ''' Description of this table for the schema tables.
         ''' </summary>
-        ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Fields that can be filled out for an Configuration Package.  These fields are used when creating the assignment related to the package."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -403,6 +403,31 @@ Namespace Schema
         End Class
 #End Region
 
+        Public Enum Fields
+            GUID
+            PackageGUID
+            Sort_Position
+            Display_Name
+            Field_Name
+            Custom_Field_Name
+            Availability
+            WorkFlowCustomFieldGUID
+            Textbox_Lines
+            Required_Field
+            Help_Text
+            ConfigPackageGUID
+            Category
+            Sequence
+            CustomFieldLabel
+            FieldType
+            ConfigurationGUID
+            TableOrder
+            Caption
+            FieldName
+            DisplayKey
+            Visibility
+            Configuration_Package_Guid
+        End Enum
     End Class
 
 

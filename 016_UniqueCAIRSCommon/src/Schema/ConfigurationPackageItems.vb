@@ -17,13 +17,13 @@ Namespace Schema
             Sort_Position
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim Ret As New Meta.DBSchema.MetaSchemaProperties()
             Ret.ActionClass.Add("ConfigurationPackage")
             Return Ret
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -42,7 +42,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built once per instance on first use. GetFields also assigns
                 ' m_DbFields itself.
@@ -128,13 +128,13 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

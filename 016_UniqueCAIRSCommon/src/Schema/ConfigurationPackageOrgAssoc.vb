@@ -11,7 +11,7 @@ Partial Public Class ConfigurationPackageOrgAssoc
     ''' <summary>
     ''' Registers both linked tables as action classes.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props = New MetaSchemaProperties
 
         props.ActionClass.Add("ConfigurationPackage")
@@ -20,7 +20,7 @@ Partial Public Class ConfigurationPackageOrgAssoc
         Return props
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -37,7 +37,7 @@ Partial Public Class ConfigurationPackageOrgAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DbFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access only. Later reads share the same collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -89,13 +89,13 @@ Partial Public Class ConfigurationPackageOrgAssoc
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Relates Configuration Packages to one or more organizations"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get

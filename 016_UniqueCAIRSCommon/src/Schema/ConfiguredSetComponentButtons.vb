@@ -137,7 +137,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and then reused by this instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -158,12 +158,23 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                SetMainGUID
+                Button_Number
+                NumberPlanListingGUID
+                Directory_Number
+                Options
+                Intercom_Name
+                Intercom_Address
+                Call_Pickup_Name
+                CPU_Options
+            End Enum
         End Class
 
 

@@ -12,7 +12,7 @@ Namespace Schema
 
 #Region "MetaProperties"
 
-        Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oRet As New Unique.Meta.DBSchema.MetaSchemaProperties
             oRet.ActionClass.Add("SetManagement")
 
@@ -118,7 +118,7 @@ Namespace Schema
 
 #Region "Fields - Overridable To Customize"
 
-        ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -207,7 +207,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Fields are built on first access and cached. Later calls return the same
                 ' collection.
@@ -270,7 +270,7 @@ Namespace Schema
 #End Region
 
 #Region "Description"
-        ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
@@ -280,7 +280,7 @@ Namespace Schema
 
 #Region "VisibleToUser"
 
-        ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get

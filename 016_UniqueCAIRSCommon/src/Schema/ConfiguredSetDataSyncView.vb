@@ -74,7 +74,7 @@ Namespace Schema
             End Property
 
             'ERROR! this needs to be consistent or the metadata will break
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -83,7 +83,7 @@ Namespace Schema
             ''' <summary>
             ''' Build fields as below, otherwise if called by the dbview collection's LoadViewFields it gets shared fields only
             ''' </summary>
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields

@@ -14,7 +14,7 @@ Namespace Schema
 			Implements IClsDataDefinition
             Implements IClsPrimaryRecord
 #Region "Meta Properties"
-			Public Function GetMetaProperties() As MetaSchemaProperties Implements IRepository.GetMetaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim props As New MetaSchemaProperties
 
 				props.ActionClass.Add("SetManagement")
@@ -174,7 +174,7 @@ Namespace Schema
                     End If
                 End Get
             End Property
-            Public Overridable Overloads ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+            Public Overridable Overloads ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -188,7 +188,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -211,7 +211,7 @@ Namespace Schema
 			''' <summary>
 			''' Carries the same SetManagement action class as ConfiguredSetDevice.
 			''' </summary>
-			Public Function GetMetaProperties() As MetaSchemaProperties Implements IRepository.GetMetaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim props As New MetaSchemaProperties
 
 				props.ActionClass.Add("SetManagement")

@@ -19,7 +19,7 @@ Namespace Schema
         Public Class ConfiguredSetSwitchHuntGroup
             Implements IClsDatabaseView
 
-            Public Overloads Function GetMetaProperties() As MetaSchemaProperties
+            Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
                 Dim metaProps As New MetaSchemaProperties
                 metaProps.ActionClass.Add("SetManagement")
@@ -113,7 +113,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -121,7 +121,7 @@ Namespace Schema
             End Property
 
             'ERROR! this needs to be consistent or the metadata will break
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -15,7 +15,7 @@ Namespace Schema
             ''' Tags this view with the SetManagement action class. ConfiguredSetsLocation returns
             ''' the same tag.
             ''' </summary>
-            Public Overrides Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Overrides Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("SetManagement")
                 Return mp
@@ -159,14 +159,14 @@ Namespace Schema
             ''' <summary>
             ''' Built on first access and cached. Later calls return the same collection.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -185,7 +185,7 @@ Namespace Schema
             ''' <summary>
             ''' Same SetManagement action class as ConfiguredSets, so both views carry one tag.
             ''' </summary>
-            Public Overrides Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Overrides Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("SetManagement")

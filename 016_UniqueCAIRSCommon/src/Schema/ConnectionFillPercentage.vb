@@ -21,7 +21,7 @@ Namespace Schema
                 Total_Paths_In_Group
             End Enum
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim out As New DBSchema.MetaSchemaProperties
                 out.ActionClass.Add(Constants.DBSchemaValues.Common.ActionClasses.ConnectionGroup)
                 Return out
@@ -114,7 +114,7 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built lazily, once per instance.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -129,7 +129,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -148,7 +148,7 @@ Namespace Schema
                 Combined_Total
             End Enum
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim out As New DBSchema.MetaSchemaProperties
                 out.ActionClass.Add(Constants.DBSchemaValues.Common.ActionClasses.ConnectionGroup)
                 Return out
@@ -228,7 +228,7 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -242,7 +242,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -254,7 +254,7 @@ Namespace Schema
             Inherits BaseFillPercentage
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim out As New DBSchema.MetaSchemaProperties
                 out.ActionClass.Add(Constants.DBSchemaValues.Common.ActionClasses.ConnectionGroup)
                 Return out
@@ -327,7 +327,7 @@ Namespace Schema
                 Return out
             End Function
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -347,7 +347,7 @@ Namespace Schema
             ''' <summary>
             ''' Overrides the base class so the shared view name is returned.
             ''' </summary>
-            Public Overrides ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public Overrides ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

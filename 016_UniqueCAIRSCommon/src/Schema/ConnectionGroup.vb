@@ -7,7 +7,7 @@ Namespace Schema
 Partial Public Class ConnectionGroup
     Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties = New MetaSchemaProperties
         ' Registers this table as an action class and adds the range-insert command keyed
         ' "ConnectionPath.INSERT".
@@ -63,7 +63,7 @@ Partial Public Class ConnectionGroup
         Return arNewFields
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -109,7 +109,7 @@ Partial Public Class ConnectionGroup
         m_DbFields.Add(New DBField(TableName, Fields.Connection_Group_Description.ToString, False, GetType(String), 0, DbFieldDefault.NULL, , , , "Provides a field to add a large note to a connection group record if needed."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built once per instance on first access; GetFields assigns
             ' m_DbFields itself, so later reads reuse the same collection.
@@ -196,7 +196,7 @@ Partial Public Class ConnectionGroup
     ''' <summary>
     '''   Class is visible to the User
     ''' </summary>
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -205,10 +205,47 @@ Partial Public Class ConnectionGroup
     ''' <summary>
     '''   Class Description
     ''' </summary>
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Connection Type and the Device Main. Provides the Connection Name, Definition, and Path Definition."
         End Get
     End Property
+    Public Enum Fields
+        Connection_Misc_1
+        Connection_Misc_2
+        Connection_Misc_3
+        Connection_Misc_4
+        Connection_Misc_5
+        Connection_Misc_6
+        Connection_Misc_7
+        Connection_Misc_8
+        Connection_Misc_9
+        Connection_Misc_10
+        Connection_Misc_11
+        Connection_Misc_12
+        Connection_Misc_13
+        Connection_Misc_14
+        Connection_Misc_15
+        Connection_Misc_16
+        Connection_Misc_17
+        Connection_Misc_18
+        Connection_Misc_19
+        Connection_Misc_20
+        GUID
+        SiteGUID
+        Connection_Name
+        ConnectionTypeGUID
+        Bandwidth
+        Connection_Definition
+        Path_Definition
+        Connection_Group_Description
+        Name
+        ConnectionName
+        CONNECTION_TYPE_GUID
+        ID
+        ConnectionGroup
+        ConnectionGroupName
+        Connection_Group_Name
+    End Enum
 End Class
 End Namespace

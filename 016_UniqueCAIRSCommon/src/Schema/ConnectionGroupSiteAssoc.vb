@@ -32,7 +32,7 @@ Namespace Schema
         ''' Registers under both the "ConnectionGroup" and the "Site" action classes, because rows
         ''' belong to both sides.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objMetaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties()
             objMetaProperties.ActionClass.Add("ConnectionGroup")
             objMetaProperties.ActionClass.Add("Site")
@@ -41,7 +41,7 @@ Namespace Schema
 #End Region
 
 #Region " Accessor Properties "
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -64,7 +64,7 @@ Namespace Schema
         ''' <summary>
         ''' Built lazily on first access and cached after that.
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

@@ -36,7 +36,7 @@ Partial Public Class View
 
 #Region "Schema specific code"
 
-    Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -86,7 +86,7 @@ Partial Public Class View
     ''' <summary>
     ''' Built on first access and reused for the life of this instance.
     ''' </summary>
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields

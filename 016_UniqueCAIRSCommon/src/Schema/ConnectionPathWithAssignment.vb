@@ -14,7 +14,7 @@ Namespace Schema
             ''' Files this view under the ConnectionGroup action class, as with the fill percentage
             ''' views.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim out As New DBSchema.MetaSchemaProperties
                 out.ActionClass.Add(DBSchemaValues.Common.ActionClasses.ConnectionGroup)
 

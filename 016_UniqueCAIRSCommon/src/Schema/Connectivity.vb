@@ -15,7 +15,7 @@ Partial Public Class View
     ''' Registers the view name as its action class. ConnectivityMainWithPort registers the same
     ''' name as a literal.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim metaprop = New MetaSchemaProperties
       metaprop.ActionClass.Add(Connectivity.ViewNameShared)
       Return metaprop
@@ -85,7 +85,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -189,7 +189,7 @@ Partial Public Class View
     ''' Reports the view name, so building filtering runs against this view and not the CrossConnect
     ''' table.
     ''' </summary>
-    Public ReadOnly Property TableName As String Implements IClsBuildingSchema.TableName
+    Public ReadOnly Property TableName As String Implements IClsBuildingSchema.TableName, Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return ViewNameShared
       End Get

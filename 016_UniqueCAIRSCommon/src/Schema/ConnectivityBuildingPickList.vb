@@ -36,13 +36,13 @@ Partial Public Class View
 		''' <summary>
 		''' Meta Schema Properties
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim msp As New Meta.DBSchema.MetaSchemaProperties
 			msp.ActionClass.Add("Connectivity")
 			Return msp
 		End Function
 
-		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim bldg As New Building
 				Dim term As New Terminal
@@ -76,13 +76,13 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+		Public ReadOnly Property Fn(ByVal whichField As Fields) As String
 			Get
 				Return whichField.ToString
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If IsNothing(m_DbFields) Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -131,14 +131,14 @@ Partial Public Class View
 		End Function
 
 
-		Public Readonly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		Public Readonly Property ViewFieldItem(ByVal whichField As Fields) As DBField
 			Get
 				If IsNothing(m_DbFields) Then m_DbFields = ViewFields
 				Return m_DbFields.Item(whichField.ToString)
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

@@ -26,7 +26,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields
@@ -37,7 +37,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName, IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -51,7 +51,7 @@ Namespace Schema
       ''' <summary>
       ''' Ties this view to the "Connectivity" action class.
       ''' </summary>
-      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retVar As New Meta.DBSchema.MetaSchemaProperties
         retVar.ActionClass.Add("Connectivity")
 
@@ -106,7 +106,7 @@ Namespace Schema
       ''' Built once and then cached in the Shared field, so changes to GetFields show only after a
       ''' restart or a reset of m_DbFields.
       ''' </summary>
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' Use existing field definitions if they are already defined for instance of view object (such as from a prior call to this procedure, or by UpdateDbFieldsToReferenceCurrentTable()
           If m_DbFields Is Nothing Then
@@ -188,7 +188,7 @@ Namespace Schema
 
       Private Const ViewNameShared As String = "ConnectivityImportDetailList"
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

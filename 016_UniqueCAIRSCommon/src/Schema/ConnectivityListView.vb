@@ -64,7 +64,7 @@ Partial Public Class View
         ''' <e d="10/14/2009" 
         '''          ticket="DE8983">added meta properties method to controls exception</e>
         ''' </history>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim _metaProperties As New Meta.DBSchema.MetaSchemaProperties
             _metaProperties.ActionClass.Add("Connectivity")
             Return _metaProperties
@@ -130,7 +130,7 @@ Partial Public Class View
         ''' <summary>
         ''' Builds and returns the per table field collection.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The collection is built once per instance and kept, and later calls reuse it.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -138,7 +138,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields
@@ -146,13 +146,44 @@ Partial Public Class View
                 Return m_DbFields.Item(whichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName, IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
      
         
+        Public Enum Fields
+            GUID
+            AssignmentGUID
+            Cross_Site
+            Building
+            Terminal
+            Connection
+            Path
+            PathUsageGUID
+            Terminal_Position
+            Path_Position
+            Binding_Post
+            Frame
+            Row
+            Block
+            Pin
+            In_Binding_Post
+            In_Frame
+            In_Row
+            In_Block
+            In_Pin
+            BuildingGUID
+            ConnectionGUID
+            DedicatedPlant
+            Floor
+            Room
+            Jack
+            Connectivity_Misc_1
+            Connectivity_Misc_2
+            Connectivity_Misc_3
+        End Enum
     End Class
 
 End Class

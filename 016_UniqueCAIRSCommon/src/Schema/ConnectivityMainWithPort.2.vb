@@ -48,7 +48,7 @@ Partial Public Class View
 
 #End Region
 
-		Public Readonly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		Public Readonly Property ViewFieldItem(ByVal whichField As Fields) As DBField
 			Get
 				If IsNothing(m_DbFields) Then m_DbFields = ViewFields
 				Return m_DbFields.Item(whichField.ToString)
@@ -129,7 +129,7 @@ Partial Public Class View
 
 		End Function
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

@@ -19,7 +19,7 @@ Partial Public Class View
     ''' Uses the same action class as the Connectivity view. The literal must follow
     ''' Connectivity.ViewNameShared if that name changes.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim metaprop = New MetaSchemaProperties
       metaprop.ActionClass.Add("Connectivity")
       Return metaprop
@@ -87,7 +87,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields

@@ -142,7 +142,7 @@ Partial Public Class View
         Return m_DbFields.Item(whichField.ToString)
       End Get
     End Property
-    ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -189,7 +189,7 @@ Partial Public Class View
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim metaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
       metaProperties.ActionClass.Add("Connectivity")
       Return metaProperties
@@ -283,7 +283,7 @@ Partial Public Class View
 
     End Function
 
-    ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -296,7 +296,7 @@ Partial Public Class View
         Return m_DbFields.Item(whichField.ToString)
       End Get
     End Property
-    ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -337,7 +337,7 @@ Partial Public Class View
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim metaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
       metaProperties.ActionClass.Add("Connectivity")
       Return metaProperties
@@ -410,7 +410,7 @@ Partial Public Class View
 
     End Function
 
-    ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -423,7 +423,7 @@ Partial Public Class View
         Return m_DbFields.Item(whichField.ToString)
       End Get
     End Property
-    ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -449,7 +449,7 @@ Partial Public Class View
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim metaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
       metaProperties.ActionClass.Add("Connectivity")
       Return metaProperties
@@ -501,7 +501,7 @@ Partial Public Class View
       End Get
     End Property
 
-    ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields

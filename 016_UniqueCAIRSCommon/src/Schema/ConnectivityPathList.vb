@@ -26,13 +26,13 @@ Partial Public Class View
 		''' <summary>
 		''' Meta Schema Properties
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim msp As New Meta.DBSchema.MetaSchemaProperties
 			msp.ActionClass.Add("Connectivity")
 			Return msp
 		End Function
 
-		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim cp As New CrossPath
 				Dim pl As New ConnectionPath
@@ -55,13 +55,13 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+		Public ReadOnly Property Fn(ByVal whichField As Fields) As String
 			Get
 				Return whichField.ToString
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' The field list is built on first use and then reused for this instance.
 				If IsNothing(m_DbFields) Then m_DbFields = GetFields()

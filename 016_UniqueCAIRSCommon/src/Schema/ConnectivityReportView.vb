@@ -104,12 +104,40 @@ Partial Public Class View
         ''' <e d="10/14/2009" 
         '''          ticket="DE8983">added meta properties method to controls exception</e>
         ''' </history>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim _metaProperties As New Meta.DBSchema.MetaSchemaProperties
             _metaProperties.ActionClass.Add("Connectivity")
             Return _metaProperties
         End Function
 
+        Public Enum Fields
+            GUID
+            BuildingGUID
+            ConnectionGUID
+            Previous_Site
+            Previous_Building
+            Previous_Terminal
+            Previous_Connection
+            Previous_Path
+            Next_Site
+            Next_Building
+            Next_Terminal
+            Next_Connection
+            Next_Path
+            CLLI
+            SetGuid
+            InventoryModuleGuid
+            Set_Guid
+            Circuit_Guid
+            Dedicated_Plant_ID
+            Circuit_Name
+            Segment_Number
+            Directory_Number
+            Port_Name
+            Terminal_Position
+            Path_Position
+            Site
+        End Enum
     End Class
 End Class
 End Namespace

@@ -2,11 +2,11 @@ Namespace Schema
     Partial Public Class ControlNumberAutomaticCreationLog
         Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseSchema
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New Unique.Meta.DBSchema.MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("ActiveCalls")
         End Function
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -45,7 +45,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -87,14 +87,14 @@ Namespace Schema
                 Return RetStr
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 ' Every table needs a description, and this one still returns the generic
                 ' placeholder.
                 Return "Enter table description"
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -23,7 +23,7 @@ Partial Public Class ControlNumberBillingAssoc
     '----------------------------------------------------------------------------------------
     ''' <summary>The name of the table in the database.</summary>
     '----------------------------------------------------------------------------------------
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class ControlNumberBillingAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 ' Fields are built once on first access and then reused.
@@ -106,13 +106,13 @@ Partial Public Class ControlNumberBillingAssoc
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
     
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Association table for associating a TCO to an organization and Billing account for Toll Tickets so that the correct organization / billing account will get billed."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -178,5 +178,19 @@ Partial Public Class ControlNumberBillingAssoc
             Return Fn(Fields.TCOGUID)
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        TCOGUID
+        OrgGUID
+        BACGUID
+        CtrlNumAssocGUID
+        ControlNumberGUID
+        BillingOrganization
+        AccountNumber
+        BillingOrganizationGuid
+        CtlNumBillGuid
+        CtlNumGuid
+        OrganizationGUID
+    End Enum
 End Class
 End Namespace

@@ -7,11 +7,11 @@ Namespace Schema
         ''' <summary>
         ''' Registers "ActiveCalls" as this table's action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New Unique.Meta.DBSchema.MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("ActiveCalls")
         End Function
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -34,7 +34,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Builds the field list on first access and reuses it after that.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -102,13 +102,13 @@ Namespace Schema
                                 ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Control Numbers assigned and used with toll ticket"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

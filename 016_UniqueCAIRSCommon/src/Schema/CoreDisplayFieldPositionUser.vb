@@ -20,7 +20,7 @@ Namespace Schema
       Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -43,7 +43,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' Built once on first access, because GetFields stores the collection in m_DbFields.
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -125,14 +125,14 @@ Namespace Schema
 #End Region
 
 #Region "Description"
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of display field positioning at the user level.  This allows individual users to rearrange the order in which fields appear."
       End Get
     End Property
 #End Region
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return False
       End Get

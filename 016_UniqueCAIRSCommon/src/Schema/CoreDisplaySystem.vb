@@ -24,7 +24,7 @@ Namespace Schema
       Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -43,7 +43,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' GetFields also stores the collection in m_DbFields, so the column list is built on first
         ' access and reused after that.
@@ -121,14 +121,14 @@ Namespace Schema
 #End Region
 
 #Region "Description"
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of display customization at the system level."
       End Get
     End Property
 #End Region
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return False
       End Get

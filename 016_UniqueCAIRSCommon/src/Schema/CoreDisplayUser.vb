@@ -21,7 +21,7 @@ Namespace Schema
       Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -41,7 +41,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' GetFields assigns m_DbFields itself, so the columns are built once per instance.
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -117,14 +117,14 @@ Namespace Schema
 #End Region
 
 #Region "Description"
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of display customization at the user level.  This allows individual users to hide fields that they don't want to see."
       End Get
     End Property
 #End Region
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return False
       End Get

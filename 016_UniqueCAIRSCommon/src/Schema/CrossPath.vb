@@ -38,7 +38,7 @@ Namespace Schema
 #End Region
 
 #Region " Meta Properties "
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objMetaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties()
             objMetaProperties.ActionClass.Add("ConnectionGroup")
             GetMetaProperties = objMetaProperties
@@ -56,7 +56,7 @@ Namespace Schema
 #End Region
 
 #Region " Accessor Properties "
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -88,7 +88,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access and then reused. GetFields also assigns m_DbFields itself.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()

@@ -13,13 +13,13 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsDatabaseSchema
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IDbSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim prop As New Unique.Meta.DBSchema.MetaSchemaProperties()
             prop.ActionClass.Add("BillingAccount")
             prop.ActionClass.Add("BillingReportConfiguration")
             Return prop
         End Function
-        ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -37,7 +37,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Conversion_Direction.ToString, True, GetType(Byte), 0, DbFieldDefault.Custom, Nothing, Nothing, Nothing, "Determines the direction of the conversion.  Either System to Foreign or Foreign to System.", False, New DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CurrencyExchangeRateMain.ConversionDirection)))
             Return m_DbFields
         End Function
-        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -72,12 +72,12 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Provides the currency exchange rate used in some billing reports and in dynamic billing."
             End Get
         End Property
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -93,6 +93,15 @@ Namespace Schema
             Dim tbl As New CurrencyExchangeRateDetail
             Return New DBField.SchemaRelationship(tbl, Fields.GUID.ToString(), Fields.Exchange_Rate.ToString)
         End Function
+        Public Enum Fields
+            GUID
+            CurrencyExchangeRateMainGUID
+            Exchange_Rate
+            Starting_Date
+            Conversion_Direction
+            Currency_Exchange_Rate_GUID
+            Currency_Exchange_Rate_Main_GUID
+        End Enum
     End Class
 
 

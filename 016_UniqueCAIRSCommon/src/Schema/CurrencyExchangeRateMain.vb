@@ -16,13 +16,13 @@ Namespace Schema
         ''' <summary>
         ''' Uses the same action classes as CurrencyExchangeRateDetail.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IDbSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim prop As New Unique.Meta.DBSchema.MetaSchemaProperties()
             prop.ActionClass.Add("BillingAccount")
             prop.ActionClass.Add("BillingReportConfiguration")
             Return prop
         End Function
-        ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Exchange_Rate_Miscellaneous_5.ToString, False, GetType(String), 255, DbFieldDefault.ProgramControlOrBlank, Nothing, Nothing, Nothing, "Extra information about the currency exchange rate."))
             Return m_DbFields
         End Function
-        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -81,12 +81,12 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Identifies a foreign currency used in vendor imports."
             End Get
         End Property
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -105,6 +105,20 @@ Namespace Schema
             ' Pairs the GUID key with Billing_Currency, the unique name column.
             Return New DBField.SchemaRelationship(tbl, Fields.GUID.ToString(), Fields.Billing_Currency.ToString)
         End Function
+        Public Enum Fields
+            GUID
+            Billing_Currency
+            Currency_Culture
+            Currency_Symbol
+            Default_Conversion_Direction
+            Exchange_Rate_Miscellaneous_1
+            Exchange_Rate_Miscellaneous_2
+            Exchange_Rate_Miscellaneous_3
+            Exchange_Rate_Miscellaneous_4
+            Exchange_Rate_Miscellaneous_5
+            Billing_Currency_Culture
+            Billing_Currency_Symbol
+        End Enum
     End Class
 
 

@@ -20,7 +20,7 @@ Public Class CustomDropdownField
         Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -45,7 +45,7 @@ Public Class CustomDropdownField
         Me.DBFields.Add(New DBField(TableName, Fields.Field_Name.ToString, True, GetType(String), 256, DbFieldDefault.NOT_SET, Nothing, Nothing, DBField.SqlAggregateType.NOT_SET, "The field that the custom dropdown values from the CustomDropdownFieldValues table are for."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access, then reused by this instance.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -102,7 +102,7 @@ Public Class CustomDropdownField
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, o.TableName, p_FieldToRelate, o.Fn(Fields.GUID, False), DeleteRule, "", UpdateRule)
     End Sub
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return False
         End Get
@@ -112,7 +112,7 @@ Public Class CustomDropdownField
         GUID
         Field_Name
     End Enum
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides the capability for the user to create custom dropdowns for text fields."
         End Get

@@ -20,7 +20,7 @@ Public Class CustomDropdownFieldValues
         Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Public Class CustomDropdownFieldValues
         Me.DBFields.Add(New DBField(TableName, Fields.Sort.ToString, False, GetType(Integer), , DbFieldDefault.NOT_SET, Nothing, Nothing, DBField.SqlAggregateType.NOT_SET, "Provides the ability to control the sort order of items in the dropdown."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -80,7 +80,7 @@ Public Class CustomDropdownFieldValues
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(Fields.CustomDropdownMainGUID), Fn(Fields.Sort), Fn(Fields.Value)})
     End Sub
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return False
         End Get
@@ -93,7 +93,7 @@ Public Class CustomDropdownFieldValues
         Notes
         Sort
     End Enum
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides the values that are entered for a custom dropdown."
         End Get

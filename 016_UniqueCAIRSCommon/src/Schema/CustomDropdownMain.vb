@@ -13,14 +13,14 @@ Partial Public Class CustomDropdownMain
     ''' <summary>
     ''' Grouped under the "FieldCustomization" action class, the same as CustomDropdownValues.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim sc As New MetaSchemaProperties
         sc.ActionClass.Add("FieldCustomization")
         Return sc
     End Function
 
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -32,7 +32,7 @@ Partial Public Class CustomDropdownMain
       Return Me.DBFields.Item(WhichField.ToString)
     End Get
   End Property
-  ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -64,17 +64,17 @@ Partial Public Class CustomDropdownMain
   ''' <summary>
   ''' No parent table. CustomDropdownValues references this table's GUID.
   ''' </summary>
-  Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, IClsDataDefinition.CreateForeignKeyConstraints
+  Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
   End Sub
 
-  Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+  Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
     ' A second row for the same table and field pair is rejected.
     CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.Table_Name), Fn(Fields.Field_Name)})
   End Sub
 
 
-    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
 
@@ -94,13 +94,13 @@ Partial Public Class CustomDropdownMain
 
 #Region "Constants and Custom properties and functions"
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Deprecated - This table exists only so that data can be converted into the new table, CustomDropdownField"
         End Get

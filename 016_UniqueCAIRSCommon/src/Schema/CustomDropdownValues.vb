@@ -12,14 +12,14 @@ Partial Public Class CustomDropdownValues
     ''' <summary>
     ''' Uses the same "FieldCustomization" action class as its parent, CustomDropdownMain.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim sc As New MetaSchemaProperties
         sc.ActionClass.Add("FieldCustomization")
         Return sc
     End Function
 
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -31,7 +31,7 @@ Partial Public Class CustomDropdownValues
       Return Me.DBFields.Item(WhichField.ToString)
     End Get
   End Property
-  ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -66,7 +66,7 @@ Partial Public Class CustomDropdownValues
   ''' The relation is created with the default None rules, so CustomDropdownMain rows that still
   ''' have values here are not cascaded.
   ''' </summary>
-  Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, IClsDataDefinition.CreateForeignKeyConstraints
+  Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
     ' need a foreign key contraint so that we can't add records to target tables that relate to parent records that don't exist.
     ' VS won't let you create these from the schema, so we create them from the database layer here.
     ' if this FK constraint ever gets removed, code must be revised everywhere to make sure parent table records are created
@@ -74,13 +74,13 @@ Partial Public Class CustomDropdownValues
     CustomDropdownMain.RelateToCustomDropdownMainGUID(dsNew, TableName, Fn(Fields.CustomDropdownMainGUID))
   End Sub
 
-  Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+  Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         ' Only GUID is unique. The same Value may appear more than once under one dropdown.
         CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
   End Sub
 
 
-    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
 #Region "Constants and Custom properties and functions"
@@ -88,13 +88,13 @@ Partial Public Class CustomDropdownValues
     ''' <summary>
     ''' Hidden from users, even though the parent CustomDropdownMain table is visible.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Deprecated - This table exists only so that data can be converted into the new table, CustomDropdownFieldValues"
         End Get

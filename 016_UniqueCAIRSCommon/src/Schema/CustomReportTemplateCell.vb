@@ -14,7 +14,7 @@ Partial Public Class CustomReportTemplateCell
 	Public Sub New()
 	End Sub
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		GetMetaProperties = New MetaSchemaProperties
 		GetMetaProperties.ActionClass.Add("CustomReportTemplate")
 	End Function
@@ -28,7 +28,7 @@ Partial Public Class CustomReportTemplateCell
 		Return changes
 	End Function
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -76,7 +76,7 @@ Partial Public Class CustomReportTemplateCell
 		Return Def.UIConcepts.Grid.Border.DropdownStyle()
 	End Function
 
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' The field list is built once, on first access, and then cached. GetFields itself
 			' overwrites m_DbFields, so calling it again rebuilds the list.
@@ -400,5 +400,32 @@ Partial Public Class CustomReportTemplateCell
 
 	End Class
 
+    Public Enum Fields
+        GUID
+        CustomReportTemplateGUID
+        RowGUID
+        ColumnGUID
+        Cell_Text
+        Data_Position
+        Data_Category
+        Special_Data_Value
+        Related_Table_Data
+        Related_Field_Data
+        WorkOrderCustomFieldGUID
+        Data_Aggregate_Option
+        Bottom_Border_Style
+        Right_Border_Style
+        Multiply_By
+        Font_Size
+        Font_Bold
+        Font_Italic
+        Font_Underline
+        Wrap_Text
+        WorkFlowCustomFieldGUID
+        DataAggregateOption
+        RelatedTableGUID
+        RelatedFieldGUID
+        SpecialDataValue
+    End Enum
 End Class
 End Namespace

@@ -15,7 +15,7 @@ Namespace Schema
     ''' <summary>
     ''' Shares the "CustomReportTemplate" action class with the template and row tables.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim sProperties As New Meta.DBSchema.MetaSchemaProperties()
       sProperties.ActionClass.Add("CustomReportTemplate")
       Return sProperties
@@ -26,7 +26,7 @@ Namespace Schema
     ''' Defines cairs.net table name
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -74,7 +74,7 @@ Namespace Schema
     ''' Initializes the DBFields for this table.
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -140,7 +140,7 @@ Namespace Schema
     ''' A user-friendly description of this record type.
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of the individual columns in a custom report template"
       End Get
@@ -151,7 +151,7 @@ Namespace Schema
     ''' Determines if the data in this table should be shown to the user in Reports and eHelp lists.
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         ' Columns are hidden from Reports and eHelp lists; only the template table is shown.
         Return False
@@ -181,6 +181,15 @@ Namespace Schema
 
     End Function
 
+      Public Enum Fields
+          GUID
+          CustomReportTemplateGUID
+          Column_Index
+          Column_Width
+          ColumnCaption
+          Value
+          ColumnIndex
+      End Enum
   End Class
 
 End Namespace

@@ -22,7 +22,7 @@ Namespace Schema
 		''' Gets a SchemaBase.MetaSchemaProperties object containing class-specific information
 		''' about the schema.
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			' All three custom report template tables register the same action class,
 			' "CustomReportTemplate", so they are grouped under one action.
 			Dim sProperties As New Meta.DBSchema.MetaSchemaProperties()
@@ -35,7 +35,7 @@ Namespace Schema
 		''' Defines cairs.net table name
 		''' </summary>
 		''' ----------------------------------------------------------------------------------------------------
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -104,7 +104,7 @@ Namespace Schema
 		''' Initializes the DBFields for this table.
 		''' </summary>
 		''' ----------------------------------------------------------------------------------------------------
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 			Get
 				' The field collection is built lazily on first access and then reused.
 				If m_DbFields Is Nothing Then
@@ -178,7 +178,7 @@ Namespace Schema
 		''' A user-friendly description of this record type.
 		''' </summary>
 		''' ----------------------------------------------------------------------------------------------------
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of user-defined custom report templates by system."
 			End Get
@@ -189,7 +189,7 @@ Namespace Schema
 		''' Determines if the data in this table should be shown to the user in Reports and eHelp lists.
 		''' </summary>
 		''' ----------------------------------------------------------------------------------------------------
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -222,6 +222,18 @@ Namespace Schema
 
 		End Function
 
+		Public Enum Fields
+		    GUID
+		    Report_Template_Name
+		    Description
+		    System_ID
+		    Page_Report_When_Out_Of_Space
+		    Top_Level_Data_Fill_Behavior
+		    Type
+		    Header_Last_First_Page
+		    Display_Option
+		    ReportTemplateName
+		End Enum
 	End Class
 
 End Namespace

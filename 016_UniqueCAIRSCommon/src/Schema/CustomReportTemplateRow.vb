@@ -15,7 +15,7 @@ Namespace Schema
     ''' <summary>
     ''' Shares the "CustomReportTemplate" action class with the template and column tables.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim sProperties As New Meta.DBSchema.MetaSchemaProperties()
       sProperties.ActionClass.Add("CustomReportTemplate")
       Return sProperties
@@ -26,9 +26,9 @@ Namespace Schema
     ''' from raw ticks, and the last two renames share the same value. When a field is renamed, add
     ''' an entry here rather than editing an existing one.
     ''' </summary>
-    Public Function GetChanges() As System.Collections.Generic.List(Of Unique.CAIRS.Common.Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
 
-      Dim returnValue As New System.Collections.Generic.List(Of Unique.CAIRS.Common.Utility.ChangeSchemaItem)
+      Dim returnValue As New System.Collections.Generic.List(Of Utility.ChangeSchemaItem)
 
       ' Keep_With_Next_Row now lives under Keep_With_Previous_Row.
       returnValue.Add(New Unique.CAIRS.Common.Utility.ChangeSchemaItem("Keep_With_Next_Row", Fields.Keep_With_Previous_Row.ToString, New DateTime(635488128000000000)))
@@ -46,7 +46,7 @@ Namespace Schema
     ''' Defines cairs.net table name
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -130,7 +130,7 @@ Namespace Schema
     ''' Initializes the DBFields for this table.
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -196,7 +196,7 @@ Namespace Schema
     ''' A user-friendly description of this record type.
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of the individual rows in a custom report template"
       End Get
@@ -207,7 +207,7 @@ Namespace Schema
     ''' Determines if the data in this table should be shown to the user in Reports and eHelp lists.
     ''' </summary>
     ''' ----------------------------------------------------------------------------------------------------
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         ' Rows are hidden from Reports and eHelp lists; only the template table is shown.
         Return False
@@ -240,6 +240,21 @@ Namespace Schema
 
     End Function
 
+      Public Enum Fields
+          Keep_With_Previous_Row
+          Include_On_First_Page_Only
+          Include_On_Last_Page_Only
+          GUID
+          CustomReportTemplateGUID
+          Row_Index
+          Row_Height
+          Allow_Automatic_Shrinking
+          Skip_If_No_Data
+          RowCaption
+          CallDrillBackField
+          IsTotalRow
+          RowIndex
+      End Enum
   End Class
 
 End Namespace

@@ -32,14 +32,14 @@ Namespace Schema
 		''' The table is grouped under both the BillingAccount and BillingCustomerCode action
 		''' classes, which are the two tables it links.
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("BillingAccount")
 			GetMetaProperties.ActionClass.Add("BillingCustomerCode")
 		End Function
 
 
-		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -79,7 +79,7 @@ Namespace Schema
 		''' The collection is built on first read and kept for the life of this instance, so later
 		''' reads return the same collection.
 		''' </summary>
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -134,13 +134,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Relates the customer code to the accounts that are billed for the related charges."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

@@ -14,7 +14,7 @@ Partial Public Class CustomerCodeBilledAssignmentAssoc
 
 #Region "Table Definition"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim _metaProperties As New MetaSchemaProperties
         _metaProperties.ActionClass.Add("BillingAccount")
         _metaProperties.ActionClass.Add("BilledAssignmentAccount")
@@ -30,7 +30,7 @@ Partial Public Class CustomerCodeBilledAssignmentAssoc
 
     End Function
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -96,7 +96,7 @@ Partial Public Class CustomerCodeBilledAssignmentAssoc
 
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built once and cached. GetFields assigns m_DbFields itself, so calling it again
             ' replaces the cached collection rather than adding to it.
@@ -155,13 +155,13 @@ Partial Public Class CustomerCodeBilledAssignmentAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

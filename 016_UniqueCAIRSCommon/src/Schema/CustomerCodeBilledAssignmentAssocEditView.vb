@@ -15,7 +15,7 @@ Partial Public Class View
         Public Sub New()
         End Sub
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New DBSchema.MetaSchemaProperties
             metaProperties.ActionClass.Add("BillingAccount")
             metaProperties.ActionClass.Add("BillingCustomerCode")

@@ -16,7 +16,7 @@ Namespace Schema
     ''' Files this table under the "SystemSettings" action class instead of its own table name,
     ''' which the field-customization tables use.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim sc As New MetaSchemaProperties
       sc.ActionClass.Add("SystemSettings")
       Return sc
@@ -24,7 +24,7 @@ Namespace Schema
 
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -50,7 +50,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
       Get
         ' The field list is built on first access and then reused. Edits to GetFields only take
         ' effect for new instances.
@@ -59,7 +59,7 @@ Namespace Schema
       End Get
     End Property
 
-    Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+    Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
       CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
       ' One address can be stored once per customer code and send-to type. Email_Type is not part
       ' of the key, so the same address and send-to type cannot be listed again under a second
@@ -67,7 +67,7 @@ Namespace Schema
       CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.CustomerCodeGUID), Fn(Fields.Send_To_Type), Fn(Fields.Email_Address)})
     End Sub
 
-    Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, IClsDataDefinition.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
       ' need a foreign key contraint so that we can't add records to target tables that relate to parent records that don't exist.
       ' VS won't let you create these from the schema, so we create them from the database layer here.
       ' if this FK constraint ever gets removed, code must be revised everywhere to make sure parent table records are created
@@ -76,20 +76,20 @@ Namespace Schema
     End Sub
 
 
-    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+    Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
       ' Non-unique index on the parent reference, since one customer code can have many rows.
       CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(Fields.CustomerCodeGUID)})
     End Sub
 
 #Region "Constants and Custom properties and functions"
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Stores the email addresses which will be receiving emails based on send TO type"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

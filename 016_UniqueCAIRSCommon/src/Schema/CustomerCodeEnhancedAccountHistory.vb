@@ -100,7 +100,7 @@ Partial Public Class View
         ''' Builds the whole statement: a select clause from ViewFields for the given database type,
         ''' followed by the FROM and join chain.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim sBuilder As New System.Text.StringBuilder(1024)
                 sBuilder.Append(CreateSelectClause(ViewFields, databaseType))
@@ -141,7 +141,7 @@ Partial Public Class View
         ''' <summary>
         ''' Built once per instance on first access and reused afterwards.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -163,7 +163,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -16,7 +16,7 @@ Partial Public Class View
         ''' Lists the business classes that act on rows of this view: billing account and billing
         ''' customer code.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New DBSchema.MetaSchemaProperties
             metaProperties.ActionClass.Add("BillingAccount")
             metaProperties.ActionClass.Add("BillingCustomerCode")
@@ -50,7 +50,7 @@ Partial Public Class View
         ''' name followed by the two sides of its ON condition. Adding or removing a join shifts
         ''' every later index and its argument.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim sBuilder As New System.Text.StringBuilder(1024)
                 sBuilder.Append(CreateSelectClause(ViewFields, databaseType))
@@ -116,7 +116,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -134,7 +134,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

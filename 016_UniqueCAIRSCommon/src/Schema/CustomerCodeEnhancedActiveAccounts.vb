@@ -16,7 +16,7 @@ Partial Public Class View
         ''' Names the same two action classes as the other views: billing account and billing
         ''' customer code.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New DBSchema.MetaSchemaProperties
             metaProperties.ActionClass.Add("BillingAccount")
             metaProperties.ActionClass.Add("BillingCustomerCode")
@@ -68,7 +68,7 @@ Partial Public Class View
         ''' Same join chain as the account history view, followed by a filter on the association's
         ''' billing dates.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim sBuilder As New System.Text.StringBuilder(1024)
                 sBuilder.Append(CreateSelectClause(ViewFields, databaseType))
@@ -109,7 +109,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -127,7 +127,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

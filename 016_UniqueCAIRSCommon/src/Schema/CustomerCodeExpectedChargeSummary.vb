@@ -12,7 +12,7 @@ Partial Public Class View
 
 
     Partial Public Class CustomerCodeExpectedChargeSummary
-		Implements Utilities.IClsDatabaseView
+		Implements IClsDatabaseView
 		Implements Utilities.IClsDataDefinition
         Implements Unique.CAIRS.Common.Schema.IClsChangedSchema
 

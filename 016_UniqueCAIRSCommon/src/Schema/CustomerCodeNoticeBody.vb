@@ -25,7 +25,7 @@ Namespace Schema
 
 		End Enum
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("BillingAccount")
 			GetMetaProperties.ActionClass.Add("BillingCustomerCode")
@@ -36,7 +36,7 @@ Namespace Schema
 		''' One property serves both interfaces, so the HTML note code and the data definition
 		''' always use the same table.
 		''' </summary>
-		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName, IClsHTMLNoteSchema.TableName
+		Public ReadOnly Property TableName As String Implements IClsHTMLNoteSchema.TableName, IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -58,7 +58,7 @@ Namespace Schema
 		End Function
 
 		Private m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -102,13 +102,13 @@ Namespace Schema
 			SQLJoin = Fn(WhichField, True) & "=" & Value
 		End Function
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Stores the document body for Customer Code notices."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				' Hidden from users, while the parent template table is visible.
 				Return False

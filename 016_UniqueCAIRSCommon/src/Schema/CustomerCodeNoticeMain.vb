@@ -24,14 +24,14 @@ Namespace Schema
 
 		End Enum
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("BillingAccount")
 			GetMetaProperties.ActionClass.Add("BillingCustomerCode")
 		End Function
 
 
-		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -54,7 +54,7 @@ Namespace Schema
 		End Function
 
 		Private m_DbFields As Utilities.DBFieldCollection
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -97,13 +97,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "The main table that tracks Customer Code notices"
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

@@ -31,7 +31,7 @@ Partial Public Class CustomerCodeOrganizationAssoc
 #Region " Public Properties "
 
     'Description of table in database
-    Public ReadOnly Property TableName As String
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return CustomerCodeOrganizationAssoc.TblName
         End Get
@@ -48,7 +48,7 @@ Partial Public Class CustomerCodeOrganizationAssoc
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -110,12 +110,12 @@ Partial Public Class CustomerCodeOrganizationAssoc
 #End Region
 #Region " Constants "
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Relates customer codes to organizations."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -16,13 +16,13 @@ Namespace Schema
 			SiteGUID
 		End Enum
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("BillingCustomerCode")
 			GetMetaProperties.ActionClass.Add("BillingAccount")
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -59,7 +59,7 @@ Namespace Schema
 		End Function
 
 		Private m_DbFields As Utilities.DBFieldCollection
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -104,13 +104,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Relates customer codes to sites."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

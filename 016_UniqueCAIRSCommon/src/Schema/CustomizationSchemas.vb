@@ -24,7 +24,7 @@ Namespace Schema
 		''' TblName is the single source of the table name. Constraints, indexes and Fn all read it
 		''' through this property.
 		''' </summary>
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -47,7 +47,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Builds the field list once per instance and reuses it. GetFields also assigns
 				' m_DbFields, so calling GetFields directly replaces the cached list.
@@ -101,7 +101,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Defines the type of exchange rate to use as a default for a record that is related to the billing process."
 			End Get
@@ -109,7 +109,7 @@ Namespace Schema
 		''' <summary>
 		''' Returns True, unlike the framework settings tables in this file, which all return False.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -128,6 +128,11 @@ Namespace Schema
 			Return New DBField.SchemaRelationship(MySchema, Fields.GUID.ToString(), Fields.Exchange_Rate_Type.ToString())
 		End Function
 
+		Public Enum Fields
+		    GUID
+		    Exchange_Rate_Type
+		    DefaultCurrencyExchangeRateMainGUID
+		End Enum
 	End Class
 
 	Partial Public Class FrameworkFieldCustomName
@@ -146,7 +151,7 @@ Namespace Schema
 			Return Ret
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -160,7 +165,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -201,18 +206,22 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of custom field names.  Applies only to framework business objects."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				' Returns False, so this table is not marked as visible to users.
 				Return False
 			End Get
 		End Property
 
+		Public Enum Fields
+		    StandardFieldName
+		    CustomFieldName
+		End Enum
 	End Class
 
 	Partial Public Class FrameworkDisplayHiddenFieldSystem
@@ -230,7 +239,7 @@ Namespace Schema
 			Return Ret
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -246,7 +255,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -287,17 +296,21 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of which fields are hidden in a display at a system level."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
+		Public Enum Fields
+		    DisplayKey
+		    StandardFieldName
+		End Enum
 	End Class
 
 	Partial Public Class FrameworkDisplayHiddenFieldProfile
@@ -315,7 +328,7 @@ Namespace Schema
 			Return Ret
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -332,7 +345,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -365,17 +378,22 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of which fields are hidden in a display at a profile level."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
+		Public Enum Fields
+		    DisplayKey
+		    StandardFieldName
+		    ProfileGUID
+		End Enum
 	End Class
 
 	Partial Public Class FrameworkDisplayHiddenFieldUser
@@ -393,7 +411,7 @@ Namespace Schema
 			Return Ret
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -410,7 +428,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -443,17 +461,22 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of which fields are hidden in a display at a user level."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
+		Public Enum Fields
+		    DisplayKey
+		    StandardFieldName
+		    UserGUID
+		End Enum
 	End Class
 
 	Partial Public Class FrameworkDisplayReadOnlyFieldProfile
@@ -471,7 +494,7 @@ Namespace Schema
 			Return Ret
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -488,7 +511,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -521,17 +544,22 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of which fields are read-only in a display at a profile level."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
+		Public Enum Fields
+		    DisplayKey
+		    StandardFieldName
+		    ProfileGUID
+		End Enum
 	End Class
 
 	Partial Public Class FrameworkDisplayReadOnlyFieldUser
@@ -549,7 +577,7 @@ Namespace Schema
 			Return Ret
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -602,7 +630,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -635,17 +663,22 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of which fields are read-only in a display at a user level."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
+		Public Enum Fields
+		    DisplayKey
+		    StandardFieldName
+		    UserGUID
+		End Enum
 	End Class
 
 End Namespace

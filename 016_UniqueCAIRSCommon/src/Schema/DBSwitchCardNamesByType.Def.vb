@@ -22,13 +22,13 @@ Public Class SwitchCardNamesByType
 #End Region
 #Region "DBFields"
     Private m_DbFields As DBFieldCollection
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ret As New MetaSchemaProperties
         ret.ActionClass.Add("Switch")
         Return ret
     End Function
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -42,7 +42,7 @@ Public Class SwitchCardNamesByType
 		m_DbFields.Add(New DBField(TableName, Fields.Card_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides a Card Name."))
 		Return m_DbFields
     End Function
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -84,13 +84,13 @@ Public Class SwitchCardNamesByType
 		SQLJoin = Fn(WhichField, True) & "=" & Value
 		End Function
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             VisibleToUser = True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides a Switch Type, a Card Type, and a Card Name."
         End Get

@@ -22,13 +22,13 @@ Public Class SwitchConnectionKeyDefinition
 #End Region
 #Region "DBFields"
     Private m_DbFields As DBFieldCollection
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ret As New MetaSchemaProperties
         ret.ActionClass.Add("Switch")
         Return ret
     End Function
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Public Class SwitchConnectionKeyDefinition
 		m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, True, GetType(String), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides the Description for the Switch Connection Key Definition."))
 		Return m_DbFields
     End Function
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built on first use and reused for the life of this instance.
             If m_DbFields Is Nothing Then
@@ -109,13 +109,13 @@ Public Class SwitchConnectionKeyDefinition
                                 {Fields.Connection_Key.ToString, Fields.Description.ToString})
     End Function
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             VisibleToUser = True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides the Connection Key and the Switch Connection Definition."
         End Get

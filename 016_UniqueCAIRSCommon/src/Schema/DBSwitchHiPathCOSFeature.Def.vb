@@ -26,13 +26,13 @@ Public Class SwitchHiPathCOSFeature
 #End Region
 #Region "DBFields"
     Private m_DbFields As DBFieldCollection
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ret As New MetaSchemaProperties
         ret.ActionClass.Add("Switch")
         Return ret
     End Function
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -53,7 +53,7 @@ Public Class SwitchHiPathCOSFeature
         m_DbFields.Add(New DBField(TableName, Fields.Data.ToString, True, GetType(Boolean), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Whether or not this feature is a data feature."))
         Return m_DbFields
     End Function
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -90,13 +90,13 @@ Public Class SwitchHiPathCOSFeature
 		SQLJoin = Fn(WhichField, True) & "=" & Value
 		End Function
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "List of COS features specifically for the HiPath switch type."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             VisibleToUser = True
         End Get

@@ -24,13 +24,13 @@ Public Class SwitchReports
 #End Region
 #Region "DBFields"
     Private m_DbFields As DBFieldCollection
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ret As New MetaSchemaProperties
         ret.ActionClass.Add("Switch")
         Return ret
     End Function
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -49,7 +49,7 @@ Public Class SwitchReports
 		m_DbFields.Add(New DBField(TableName, Fields.Report_Data_Size.ToString, False, GetType(Integer), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:=""))
 		Return m_DbFields
     End Function
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -89,13 +89,13 @@ Public Class SwitchReports
 		SQLJoin = Fn(WhichField, True) & "=" & Value
 		End Function
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             VisibleToUser = True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get

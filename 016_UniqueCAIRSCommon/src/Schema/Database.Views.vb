@@ -166,7 +166,7 @@ Namespace Schema
             ''' Built on first access and cached in m_DbFields, so later calls return the same
             ''' collection.
             ''' </summary>
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -227,7 +227,7 @@ Namespace Schema
             ''' <summary>
             ''' Every instance has run SetSharedVariables in its constructor before this is read.
             ''' </summary>
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -330,7 +330,7 @@ Namespace Schema
                     End If
                 End Get
             End Property
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -364,7 +364,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -443,7 +443,7 @@ Namespace Schema
                     End If
                 End Get
             End Property
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -459,7 +459,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -505,7 +505,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -7,7 +7,7 @@ Namespace Schema
 
     Public Class GeneralTaskMain : Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMeta As New Meta.DBSchema.MetaSchemaProperties
             oMeta.ActionClass.Add("WorkOrder")
             ' Of the three tables here, only general tasks allow work order attachments. All three
@@ -67,7 +67,7 @@ Namespace Schema
 
             Return lstChanges
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access and kept in m_DbFields for every later call.
                 If m_DbFields Is Nothing Then
@@ -121,7 +121,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return Me.TblName
             End Get
@@ -202,12 +202,12 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of general tasks. General tasks allow general work orders to be created and monitored."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -242,7 +242,7 @@ Namespace Schema
     End Class
 
     Public Class BilledAssignmentGeneralTaskAssoc : Implements IClsDatabaseSchema, IClsDataDefinition, IClsBilledAssignmentAssociationSchema
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMeta As New Meta.DBSchema.MetaSchemaProperties
             oMeta.ActionClass.Add("WorkOrder")
             Return oMeta
@@ -281,7 +281,7 @@ Namespace Schema
         End Property
 
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -308,7 +308,7 @@ Namespace Schema
         ''' One property serves both interfaces, so the association schema always reports the same
         ''' name as the data definition.
         ''' </summary>
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+        Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
             Get
                 Return Me.TblName
             End Get
@@ -373,13 +373,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Relates the billed assignment record to a general task " & _
                     "record.  This allows for managing billing and related information."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' Hidden from users. This table holds only the two GUID link columns.
                 Return False
@@ -395,7 +395,7 @@ Namespace Schema
     End Class
 
     Public Class PreventiveMaintenanceJobType : Implements IClsDatabaseSchema, IClsDataDefinition
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             ' Lists "WorkOrder" as the action class. Unlike GeneralTaskMain, it does not set
             ' AllowWorkOrderAttachment.
             Dim oMeta As New Meta.DBSchema.MetaSchemaProperties
@@ -409,7 +409,7 @@ Namespace Schema
         End Enum
 
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -431,7 +431,7 @@ Namespace Schema
             Return m_DbFields
         End Function
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return Me.TblName
             End Get
@@ -474,12 +474,12 @@ Namespace Schema
         End Property
 
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Jobe types to categorize preventive maintenance."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

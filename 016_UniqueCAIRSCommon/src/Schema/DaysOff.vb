@@ -13,7 +13,7 @@ Namespace Schema
 
     Private m_DbFields As DBFieldCollection
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
       Dim ObjMsp As New Meta.DBSchema.MetaSchemaProperties
 
@@ -38,7 +38,7 @@ Namespace Schema
 
     End Enum
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -58,7 +58,7 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
 
         ' The collection is built once on first use. GetFields also sets m_DbFields, so calling it
@@ -126,7 +126,7 @@ Namespace Schema
 
 
     Public ReadOnly Property VisibleToUser As Boolean _
-      Implements IClsDataDefinition.VisibleToUser
+
       Get
         Return False
       End Get
@@ -134,7 +134,7 @@ Namespace Schema
 
 
     Public ReadOnly Property Description As String _
-      Implements IClsDataDefinition.Description
+
 
       Get
         Return "Stores Days Off"

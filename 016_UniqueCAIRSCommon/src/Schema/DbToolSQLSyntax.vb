@@ -17,14 +17,14 @@ Namespace Schema
 
 
 #Region "Metadata Properties"
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			' Unlike the other tables here, IsSystemTable is not set.
 			Dim oRet As New MetaSchemaProperties
 			oRet.ActionClass.Add("SystemMetadataMain")
 			Return oRet
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -51,7 +51,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -92,12 +92,12 @@ Namespace Schema
 				Return fldnm
 			End Get
 		End Property
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Table holding DB SQL changes related to meta schema file import"
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				' This table is hidden from users, unlike the other three.
 				Return False
@@ -105,6 +105,16 @@ Namespace Schema
 		End Property
 #End Region
 
+		Public Enum Fields
+		    GUID
+		    MetaFileImportGUID
+		    Status
+		    Query_Type
+		    Instance
+		    RunOrder
+		    Syntax
+		    Message
+		End Enum
 	End Class
 
 End Namespace

@@ -11,7 +11,7 @@ Namespace Schema
             TableName
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim oReturn As New Meta.DBSchema.MetaSchemaProperties
             oReturn.ActionClass.Add("Maintenance")
             Return oReturn
@@ -34,7 +34,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public Overloads ReadOnly Property TableName As String
+        Public Overloads ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -42,7 +42,7 @@ Namespace Schema
 
 #Region "DB Fields"
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and cached. GetFields also assigns
                 ' m_DbFields itself, so calling it directly replaces the cached collection.
@@ -95,13 +95,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property [Description] As String Implements Utilities.IClsDataDefinition.Description
+        ReadOnly Property [Description] As String
             Get
                 Return "Contains parent tables that will be copied to the archive database."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -120,7 +120,7 @@ Namespace Schema
             Status
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim oReturn As New Meta.DBSchema.MetaSchemaProperties
             oReturn.ActionClass.Add("SystemSettings")
             Return oReturn
@@ -155,7 +155,7 @@ Namespace Schema
         End Function
 
         ''' <summary> Returns the table name. </summary>
-        Public Overloads ReadOnly Property TableName As String
+        Public Overloads ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -163,7 +163,7 @@ Namespace Schema
 
 #Region "DB Fields"
         ''' <summary> Returns ALL fields for this table </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -200,13 +200,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property [Description] As String Implements Utilities.IClsDataDefinition.Description
+        ReadOnly Property [Description] As String
             Get
                 Return "Keeps track of the archive databases."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -233,7 +233,7 @@ Namespace Schema
         End Function
 
         ''' <summary> Returns the table name. </summary>
-        Public Overloads ReadOnly Property TableName As String
+        Public Overloads ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -241,7 +241,7 @@ Namespace Schema
 
 #Region "DB Fields"
         ''' <summary> Returns ALL fields for this table </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -269,7 +269,7 @@ Namespace Schema
 
 #End Region
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim oReturn As New Meta.DBSchema.MetaSchemaProperties
             oReturn.ActionClass.Add("Maintenance")
             Return oReturn
@@ -289,13 +289,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property [Description] As String Implements Utilities.IClsDataDefinition.Description
+        ReadOnly Property [Description] As String
             Get
                 Return "Associates a DeleteRefGUID to SystemDataChangeGUID for disconnecting and reconnecting records."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -322,7 +322,7 @@ Namespace Schema
         End Function
 
         ''' <summary> Returns the table name. </summary>
-        Public Overloads ReadOnly Property TableName As String
+        Public Overloads ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -330,7 +330,7 @@ Namespace Schema
 
 #Region "DB Fields"
         ''' <summary> Returns ALL fields for this table </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -357,7 +357,7 @@ Namespace Schema
 
 #End Region
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim oReturn As New Meta.DBSchema.MetaSchemaProperties
             oReturn.ActionClass.Add("Hardware")
             ' Sync is told that it needs Hardware_Type. Renaming or removing this field affects
@@ -380,13 +380,13 @@ Namespace Schema
             End Get
         End Property
 
-        ReadOnly Property [Description] As String Implements Utilities.IClsDataDefinition.Description
+        ReadOnly Property [Description] As String
             Get
                 Return "Types of hardware."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -13,7 +13,7 @@ Namespace Schema
         ''' <summary>
         ''' Places delete records under the Maintenance action class only.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Meta.DBSchema.MetaSchemaProperties
             metaProps.ActionClass.Add("Maintenance")
             Return metaProps
@@ -33,7 +33,7 @@ Namespace Schema
             Changes.Add(ChangeSchemaItem.RenamedField("DeleteDate", "DeleteStartDate", New DateTime(2019, 2, 12)))
             Return Changes
         End Function
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -60,7 +60,7 @@ Namespace Schema
             m_DbFields.Add(Definition.General.VersionStamp.CreateField(TableName))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -105,13 +105,13 @@ Namespace Schema
                 Return strFieldName
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Holds deleted record information."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -131,7 +131,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Meta.DBSchema.MetaSchemaProperties
             metaProps.ActionClass.Add("Maintenance")
             Return metaProps
@@ -146,7 +146,7 @@ Namespace Schema
             Changes.Add(ChangeSchemaItem.DeletedField("RecordName", New DateTime(2019, 2, 8)))
             Return Changes
         End Function
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -174,7 +174,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -222,13 +222,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Contains deleted record information related to the DeleteRef table."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -14,7 +14,7 @@ Namespace Schema
 Public Class DirectoryAlternateName
     Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim result As New MetaSchemaProperties
         With result
             .ActionClass.Add("DirectoryLine")
@@ -25,7 +25,7 @@ Public Class DirectoryAlternateName
         Return result
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Public Class DirectoryAlternateName
     End Function
 
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Fields are built on first access and then kept for the life of this instance.
             If m_DbFields Is Nothing Then
@@ -86,7 +86,7 @@ Public Class DirectoryAlternateName
         End Get
     End Property
 
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim Result As String = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then
@@ -103,12 +103,12 @@ Public Class DirectoryAlternateName
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Directory Line and provides an Alternate Names."
         End Get

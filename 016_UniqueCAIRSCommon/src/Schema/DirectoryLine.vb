@@ -8,7 +8,7 @@ Imports Unique.Meta.DBSchema
 Namespace Schema
     Partial Public Class DirectoryLine
         Implements IClsDatabaseSchema, IClsDataDefinition, Schema.IClsChangedSchema
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
             ' Registering the table name here lets the client side search for it.
             GetMetaProperties.ActionClass.Add(TblName) '  Adding tblname to ActionClass allows them to search for it on the client side
@@ -17,7 +17,7 @@ Namespace Schema
             GetMetaProperties.SwitchSyncProps.FieldsNeededBySync.Add(Fn(DirectoryLine.Fields.SetButtonGUID))
 
         End Function
-        ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -140,7 +140,7 @@ Namespace Schema
 
         Private m_DbFields As DBFieldCollection
 
-        ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once and cached. GetFields replaces m_DbFields with a
                 ' new collection, so calling it again would throw away the cached fields.
@@ -228,13 +228,13 @@ Namespace Schema
             Return New DBField.SchemaRelationship(ict, DirectoryLine.Fields.GUID.ToString, {DirectoryLine.Fields.NumberPlanListingGUID.ToString})
         End Function
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Identifes Dial Plan Number, Extension for a Directory Line, the Switch, Hunt Group, Port, Customer Group, and Customer Subgroup.  " & _
                     "Provides the Class of Service, Class of Restriction, Troulbe Restoration Priority, Yearly Audit Date and Time, Installation Date and Time, and Information " & _

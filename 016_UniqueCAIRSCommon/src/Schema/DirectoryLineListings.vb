@@ -14,7 +14,7 @@ Namespace Schema
 Public Class DirectoryLineListings
     Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim result As New MetaSchemaProperties
         With result
             .ActionClass.Add("DirectoryLine")
@@ -22,7 +22,7 @@ Public Class DirectoryLineListings
         Return result
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -45,7 +45,7 @@ Public Class DirectoryLineListings
     End Function
 
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -90,7 +90,7 @@ Public Class DirectoryLineListings
         End Get
     End Property
 
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim Result As String = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then
@@ -114,12 +114,12 @@ Public Class DirectoryLineListings
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Contains the directory listings for directory lines"
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -13,7 +13,7 @@ Partial Public Class View
 		''' Registers "Organization" as the only action class, the same value
 		''' PhoneBookListingNotInSection uses.
 		''' </summary>
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim prop As New DBSchema.MetaSchemaProperties
 			prop.ActionClass.Add("Organization")
 			Return prop

@@ -33,7 +33,7 @@ Partial Public Class DirectoryLineProperties
                          dirLineProperties.Fn(Fields.GUID), Rule.None, "", Rule.Cascade)
     End Sub
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -174,7 +174,7 @@ Partial Public Class DirectoryLineProperties
 
         Return oReturn
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' Built once per instance on first read, then reused.
             If m_DbFields Is Nothing Then
@@ -291,13 +291,13 @@ Partial Public Class DirectoryLineProperties
 
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get

@@ -16,7 +16,7 @@ Partial Public Class View
         ''' <summary>
         ''' Both views in this file report under the SetManagement action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnVal As New Meta.DBSchema.MetaSchemaProperties
             returnVal.ActionClass.Add("SetManagement")
             Return returnVal
@@ -54,6 +54,20 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
+        Public Enum Fields
+            GUID
+            SiteGUID
+            SwitchGUID
+            DirectoryLineGUID
+            Primary_Number
+            Port_Name
+            Button_Number
+            Button_Type
+            Directory_Number
+            Is_Primary_Appearance
+            SwitchName
+            Line_SetNumber
+        End Enum
     End Class
 
     Partial Public Class DirectoryNumberAppearances
@@ -63,7 +77,7 @@ Partial Public Class View
         Public Sub New()
         End Sub
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnVal As New Meta.DBSchema.MetaSchemaProperties
             returnVal.ActionClass.Add("SetManagement")
             Return returnVal
@@ -87,7 +101,7 @@ Partial Public Class View
         ''' The lookup is by enum name, which matches only because every field was added with
         ''' Fields.X.ToString as its view name.
         ''' </summary>
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As View.DirectoryNumberAppearances.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As View.DirectoryNumberAppearances.Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = ViewFields
                 Return m_DbFields.Item(whichField.ToString)
@@ -98,7 +112,7 @@ Partial Public Class View
         ''' The view returns one row per directory line on a set's button. A set with two buttons,
         ''' each carrying a line, gives two rows, both with the same Primary_Number.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim viewSetMain As New SetMain
                 Dim viewPrimaryNumber As New PrimaryNumberOnSet
@@ -149,7 +163,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The list is built once and reused. GetFields also assigns m_DbFields itself.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -192,7 +206,7 @@ Partial Public Class View
         End Function
 
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -13,7 +13,7 @@ Namespace Schema
             ''' Builds the SELECT text for the view. The plain columns come from ViewFields,
             ''' followed by three membership flags and the account label.
             ''' </summary>
-            Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String
+            Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim telSet As New SetMain
                     Dim numbPlanList As New NumberPlanListing
@@ -194,7 +194,7 @@ Namespace Schema
             ''' <summary>
             ''' GetFields runs on first access only. Later calls return the same cached collection.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DbFields
+            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
 
                     If m_DbFields Is Nothing Then

@@ -16,7 +16,7 @@ Namespace Schema
 
 #Region " Table Schema "
 
-			Public ReadOnly Property TableName As String
+			Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 				Get
 					Return TblName
 				End Get
@@ -45,7 +45,7 @@ Namespace Schema
             ''' Built on first read and then reused; every later read returns the same collection
             ''' instance.
             ''' </summary>
-            Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+            Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -114,7 +114,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim metaProperties As New MetaSchemaProperties
 				' Listed under both SystemMetadataMain and Users, while ChartGridByUser is listed
 				' only under Users.
@@ -128,6 +128,12 @@ Namespace Schema
     
 #End Region
 
+			Public Enum Fields
+			    GUID
+			    UserGUID
+			    ChartKey
+			    MenuKey
+			End Enum
 		End Class
 
 	End Class

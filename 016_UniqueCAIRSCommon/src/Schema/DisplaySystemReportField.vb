@@ -24,7 +24,7 @@ Namespace Schema
             Return p
         End Function
 
-        Public ReadOnly Property TableName As String Implements ISchemaBase.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -45,7 +45,7 @@ Namespace Schema
             End With
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements ISchemaBase.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access and cached per instance. Later reads return the same
                 ' collection.
@@ -100,13 +100,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -10,14 +10,14 @@ Namespace Schema
         End Sub
 
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' A new properties object is built on every call, so a caller may change the result
             ' without affecting later calls.
             GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("ActiveCalls")
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -38,7 +38,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 DBFields = m_DbFields
@@ -83,16 +83,27 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = "Finding duplicate calls and remove them unless it is billprocessed"
             End Get
         End Property
+        Public Enum Fields
+            topGUID
+            currentGUID
+            BillProcessed
+            projectGUID
+            shouldDelete
+            PrjGUID
+            CurrGUID
+            Status
+            ShouldGo
+        End Enum
     End Class
 End Namespace

@@ -11,14 +11,14 @@ Namespace Schema
         End Sub
 
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' A new properties object is built on every call, so a caller may change the result
             ' without affecting later calls.
             GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("ActiveCalls")
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -36,7 +36,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 DBFields = m_DbFields
@@ -87,16 +87,22 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = "This table is for detecting any duplicate project remain in DuplicateCall table which should be erased."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Project_Start_Date
+            PrjGUID
+            PrjStart
+        End Enum
     End Class
 End Namespace

@@ -29,7 +29,7 @@ Partial Public Class DynamicBillingCustomReportElement
         Suffix_Text
     End Enum 'Fields
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProps As New Meta.DBSchema.MetaSchemaProperties
 
         oProps.ActionClass.Add("BillingAccount")
@@ -38,7 +38,7 @@ Partial Public Class DynamicBillingCustomReportElement
         Return oProps
     End Function
 
-    Public ReadOnly Property TableName() As String
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -66,7 +66,7 @@ Partial Public Class DynamicBillingCustomReportElement
         Return m_dbfields
     End Function 'GetFields    
 
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and cached; later reads return the same collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -117,13 +117,13 @@ Partial Public Class DynamicBillingCustomReportElement
         End Get
     End Property 'Fn
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Defines an element in a dynamic billing report section."
         End Get
     End Property 'Description
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

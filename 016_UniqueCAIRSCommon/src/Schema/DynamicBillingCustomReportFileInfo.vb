@@ -38,14 +38,14 @@ Namespace Schema
 
 #Region "Table Properties"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim returnValue As New MetaSchemaProperties
       returnValue.ActionClass.Add("BillingAccount")
       returnValue.ActionClass.Add("BillingReportTemplate")
       Return returnValue
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return DynamicBillingCustomReportFileInfo.TblName
       End Get
@@ -81,7 +81,7 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -134,13 +134,13 @@ Namespace Schema
 #Region " Helper Functions"
 
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Defines an element of the custom report file.  These elements are combined to form the file name."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get

@@ -41,14 +41,14 @@ Namespace Schema
 
 #Region "Table Properties"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim returnValue As New MetaSchemaProperties
       returnValue.ActionClass.Add("BillingAccount")
       returnValue.ActionClass.Add("BillingReportTemplate")
       Return returnValue
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return DynamicBillingCustomReportMain.TblName
       End Get
@@ -81,7 +81,7 @@ Namespace Schema
     ''' <summary>
     ''' Built on first access and then reused.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -136,13 +136,13 @@ Namespace Schema
 #Region " Helper Functions"
 
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Represents a single custom dynamic billing report."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get

@@ -26,7 +26,7 @@ Partial Public Class DynamicBillingCustomReportSection
         Section_Style
     End Enum 'Fields
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProps As New Meta.DBSchema.MetaSchemaProperties
 
         oProps.ActionClass.Add("BillingAccount")
@@ -35,7 +35,7 @@ Partial Public Class DynamicBillingCustomReportSection
         Return oProps
     End Function
 
-    Public ReadOnly Property TableName() As String
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -63,7 +63,7 @@ Partial Public Class DynamicBillingCustomReportSection
     ''' <summary>
     ''' Built on first access and cached; later reads return the same collection.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -112,13 +112,13 @@ Partial Public Class DynamicBillingCustomReportSection
         End Get
     End Property 'Fn
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Defines a section in a dynamic billing custom report."
         End Get
     End Property 'Description
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

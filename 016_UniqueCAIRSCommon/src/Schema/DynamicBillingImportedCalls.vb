@@ -108,7 +108,7 @@ Partial Class View
 
 #Region "ViewFields"
 
-        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and cached in m_DbFields, so every later call returns the
                 ' same collection.
@@ -120,13 +120,37 @@ Partial Class View
 
 #Region "ViewName"
 
-        ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            Call_Date_and_Time
+            Extension
+            Commercial_Number
+            Account_Number
+            Funded_Program
+            Customer_Code
+            Organization_Name
+            Vendor_Name
+            Invoice_Number
+            Call_Type
+            Cost
+            Foreign_Currency
+            Duration_In_Seconds
+            Is_Mission_Funded
+            Type_Of_Service_ID
+            BillingRunGUID
+            BillingPeriodGUID
+            BillingAccountGUID
+            OrganizationGUID
+            SiteGUID
+            TypeOfServiceGUID
+            VendorGUID
+        End Enum
     End Class
 End Class
 End Namespace

@@ -126,7 +126,7 @@ Dim join As New DAOSqlJoin(sql)
 #End Region
 #Region "ViewFields"
 
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built on first use and cached in m_DbFields, so every later call returns the
                     ' same collection.
@@ -138,13 +138,36 @@ Dim join As New DAOSqlJoin(sql)
 
 #Region "ViewName"
 
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 #End Region
 
+            Public Enum Fields
+                GUID
+                Billing_Start_Date
+                Billing_End_Date
+                Fiscal_Year_Name
+                Billing_Run_Type
+                Creation_Date
+                Completion_Date
+                Commit_Date
+                Release_Date
+                Available_Date
+                Site
+                Funded_Program
+                Account_Number
+                Vendor_Name
+                Organization_Name
+                Type_of_Service_ID
+                Billing_Action_Type
+                Cost_Type
+                Is_Mission_Funded
+                Total_Amount
+                Foreign_Currency_Total_Amount
+            End Enum
         End Class
     End Class
 End Namespace

@@ -8,7 +8,7 @@ Namespace Schema
 Public Class DynamicViews
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProp As New Meta.DBSchema.MetaSchemaProperties
         oProp.ActionClass.Add("Subscribers")
         Return oProp
@@ -20,7 +20,7 @@ Public Class DynamicViews
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -43,7 +43,7 @@ Public Class DynamicViews
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -95,13 +95,13 @@ Public Class DynamicViews
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Contains data to distinguish Dynamic Views in SP"
         End Get

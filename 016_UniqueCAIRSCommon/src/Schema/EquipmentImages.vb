@@ -20,12 +20,12 @@ Namespace Schema
 
 #Region "IClsDatabaseSchema Implementation"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties()
             GetMetaProperties.ActionClass.Add("EquipmentServiceMain")
         End Function
 
-        ReadOnly Property TableName() As String
+        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -47,7 +47,7 @@ Namespace Schema
 
         Private m_DbFields As DBFieldCollection
 
-        ReadOnly Property DBFields() As DBFieldCollection
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -96,13 +96,13 @@ Namespace Schema
 
 #End Region
 
-        ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

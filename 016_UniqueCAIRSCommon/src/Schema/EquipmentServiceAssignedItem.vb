@@ -50,7 +50,7 @@ Partial Public Class EquipmentServiceAssignedItem
     End Function
 #End Region
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim oRet As New MetaSchemaProperties
         oRet.ActionClass.Add("BillingAccount")
         oRet.ActionClass.Add("BilledAssignmentAccount")
@@ -62,7 +62,7 @@ Partial Public Class EquipmentServiceAssignedItem
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -112,7 +112,7 @@ Partial Public Class EquipmentServiceAssignedItem
     End Function
 
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access and reused after that.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -197,7 +197,7 @@ Partial Public Class EquipmentServiceAssignedItem
         Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, oSchema.TableName, p_BilledAssignmentItemGUIDFieldToRelate, oSchema.Fn(EquipmentServiceAssignedItem.Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -40,7 +40,7 @@ Partial Public Class View
 
 #End Region
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pps As New Meta.DBSchema.MetaSchemaProperties
       pps.ActionClass.Add("EquipmentServiceMain")
       pps.ActionClass.Add("EquipmentServiceItem")
@@ -86,7 +86,7 @@ Partial Public Class View
     End Property
 
 #Region "IClsDatabaseView.ViewFields"
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -108,7 +108,7 @@ Partial Public Class View
 #End Region
 
 #Region "ViewName"
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get

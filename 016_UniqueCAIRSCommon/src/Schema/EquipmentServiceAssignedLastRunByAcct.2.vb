@@ -60,7 +60,7 @@ Partial Public Class View
     ''' <value></value>
     ''' <returns>The 'EquipmentServiceAssignedLastRunByAcct' view fields. </returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         ' The field list is built on first read and reused by this instance after that.
         If m_DbFields Is Nothing Then
@@ -91,7 +91,7 @@ Partial Public Class View
 #End Region
 
 #Region "ViewName"
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get

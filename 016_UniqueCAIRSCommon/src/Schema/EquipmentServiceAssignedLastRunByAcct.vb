@@ -11,7 +11,7 @@ Namespace Schema
     Partial Public Class EquipmentServiceAssignedLastRunByAcct
       Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         metaProperties.ActionClass.Add("EquipmentServiceMain")
         metaProperties.ActionClass.Add("EquipmentServiceItem")

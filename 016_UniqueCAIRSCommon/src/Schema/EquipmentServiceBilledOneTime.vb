@@ -14,7 +14,7 @@ Partial Public Class EquipmentServiceBilledOneTime
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition, IBilledAssignmentItemEquipmentBase, IClsChangedSchema
 
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim rValue As DBSchema.MetaSchemaProperties = New DBSchema.MetaSchemaProperties()
         rValue.ActionClass.Add("BillingAccount")
         rValue.ActionClass.Add("BilledAssignmentAccount")
@@ -54,19 +54,19 @@ Partial Public Class EquipmentServiceBilledOneTime
     ''' Interface members map the generic charge names onto this table's columns; the charge amount
     ''' is One_Time_Charge.
     ''' </summary>
-    Public ReadOnly Property DbFieldCharge() As DBField Implements IBilledAssignmentItemChargeBase.DbFieldCharge
+    Public ReadOnly Property DbFieldCharge() As DBField
         Get
             Return DBFieldItem(Fields.One_Time_Charge)
         End Get
     End Property
 
-    Public ReadOnly Property DbFieldGuid() As DBField Implements IBilledAssignmentItemChargeBase.DbFieldGuid
+    Public ReadOnly Property DbFieldGuid() As DBField
         Get
             Return DBFieldItem(Fields.GUID)
         End Get
     End Property
 
-    Public ReadOnly Property FnGuid() As String Implements IBilledAssignmentItemChargeBase.FnGuid
+    Public ReadOnly Property FnGuid() As String
         Get
             Return Fn(Fields.GUID)
         End Get
@@ -75,7 +75,7 @@ Partial Public Class EquipmentServiceBilledOneTime
     ''' <summary>
     ''' Callers that ask for the charge amount receive One_Time_Charge.
     ''' </summary>
-    Public ReadOnly Property FnChargeAmount() As String Implements IBilledAssignmentItemChargeBase.FnChargeAmount
+    Public ReadOnly Property FnChargeAmount() As String
         Get
             Return Fn(Fields.One_Time_Charge)
         End Get
@@ -89,25 +89,25 @@ Partial Public Class EquipmentServiceBilledOneTime
             Return Fn(Fields.Mission_Funded_One_Time_Charge, includeTableInName)
         End Get
     End Property
-    Public ReadOnly Property FnBilledAssignmentItemGUID() As String Implements IBilledAssignmentItemChargeBase.FnBilledAssignmentItemGUID
+    Public ReadOnly Property FnBilledAssignmentItemGUID() As String
         Get
             Return Fn(Fields.EquipmentServiceAssignedItemGUID)
         End Get
     End Property
-    Public ReadOnly Property FnBilledHistoryGUID() As String Implements IBilledAssignmentItemChargeBase.FnBilledHistoryGUID
+    Public ReadOnly Property FnBilledHistoryGUID() As String
         Get
             Return Fn(Fields.BilledHistoryGUID)
         End Get
     End Property
 
 
-    Public ReadOnly Property DbFieldOrgGuid() As DBField Implements IBilledAssignmentItemChargeBase.DbFieldOrgGuid
+    Public ReadOnly Property DbFieldOrgGuid() As DBField
         Get
             Return DBFieldItem(Fields.OrganizationGUID)
         End Get
     End Property
 
-    Public ReadOnly Property FnOrgGUID() As String Implements IBilledAssignmentItemChargeBase.FnOrgGUID
+    Public ReadOnly Property FnOrgGUID() As String
         Get
             Return Fn(Fields.OrganizationGUID)
         End Get
@@ -129,7 +129,7 @@ Partial Public Class EquipmentServiceBilledOneTime
     Private Sub IBilledAssignmentItemChargeBase_RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, _
         ByVal p_GUIDFieldToRelate As String, _
         ByVal DeleteRule As Rule, _
-        ByVal UpdateRule As Rule) Implements IBilledAssignmentItemChargeBase.RelateToGUID
+        ByVal UpdateRule As Rule)
         Me.RelateToChargeGUID(p_dsNew, p_TableToRelate, p_GUIDFieldToRelate, DeleteRule, UpdateRule)
     End Sub
 
@@ -320,7 +320,7 @@ Partial Public Class EquipmentServiceBilledOneTime
     End Property
 #Region "Standard COde for all Schema Classes"
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -656,7 +656,7 @@ Partial Public Class EquipmentServiceBilledOneTime
 
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built once on first access and then cached. GetFields creates
             ' instances of several other schema classes, so later calls reuse the same collection
@@ -733,13 +733,13 @@ Partial Public Class EquipmentServiceBilledOneTime
     End Function
 
     <Browsable(False)> _
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "For each one-time charge billed, a record is added to this table to keep track of when the item was billed and the total charge."
         End Get
@@ -759,5 +759,54 @@ Partial Public Class EquipmentServiceBilledOneTime
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, schema.TableName, p_GUIDFieldToRelate, schema.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
 
+    Public Enum Fields
+        EquipmentServiceAssignedItemGUID
+        Order_or_Trouble_Number
+        Item_Number_or_Name
+        Item_Type
+        One_Time_Charge
+        GUID
+        Mission_Funded_One_Time_Charge
+        BilledHistoryGUID
+        OrganizationGUID
+        Equipment_or_Service_Name
+        Equipment_or_Service_Description
+        Building_Name
+        Equipment_or_Service_Type
+        Install_Date
+        Is_Service_Type
+        Alternate_Order_Number
+        Organization_Name
+        Organization_Path
+        Quantity
+        Serial_Number
+        Site_Name
+        SiteGUID
+        Site_Code
+        Organization_Abbreviation
+        TypeOfServiceGUID
+        Is_Charge_Reimbursable
+        Type_of_Service_ID
+        Vendor_Name
+        Location
+        Part_Name
+        Is_Automatic_Adjustment
+        Unit_Cost
+        ITEM_NBR_NAME
+        BILL_DTTM
+        ItemName
+        EquipmentAssignmentGUID
+        BillingHistoryGUID
+        UnitCost
+        IsChargeReimbursable
+        BillingPeriodGUID
+        AccountCode
+        TelephoneNumber
+        ActionDate
+        RevUpgradeReimburseOneTimeCharge
+        RevUpgradeMissionFundedOneTimeCharge
+        Description
+        ChargeQuantity
+    End Enum
 End Class
 End Namespace

@@ -613,6 +613,57 @@ Partial Public Class EquipmentServiceBilledRecurring
 		CreateForeignKey(p_dsNew, p_TableToRelate, EsBr.TableName, p_GUIDFieldToRelate, EsBr.Fn(Fields.GUID), DeleteRule, , UpdateRule)
 	End Sub
 
+    Public Enum Fields
+        EquipmentServiceAssignedItemGUID
+        Order_or_Trouble_Number
+        Item_Number_or_Name
+        Item_Type
+        GUID
+        Recurring_Charge
+        Mission_Funded_Recurring_Charge
+        BilledHistoryGUID
+        OrganizationGUID
+        Equipment_or_Service_Name
+        Equipment_or_Service_Description
+        Building_Name
+        Equipment_or_Service_Type
+        Install_Date
+        Is_Service_Type
+        Alternate_Order_Number
+        Organization_Name
+        Organization_Path
+        Quantity
+        Serial_Number
+        Site_Name
+        SiteGUID
+        Site_Code
+        Organization_Abbreviation
+        TypeOfServiceGUID
+        Is_Charge_Reimbursable
+        Type_of_Service_ID
+        Vendor_Name
+        Location
+        Part_Name
+        Is_Automatic_Adjustment
+        Unit_Cost
+        Bill_To_Date
+        ITEM_NBR_NAME
+        BILL_STA_DT
+        ItemEquipmentType
+        ServiceBillableItemGUID
+        AccountHistoryGUID
+        Billed_From_Date
+        Billed_To_Date
+        BilledAssignmentAccountGUID
+        BillingHistoryGUID
+        EquipmentServiceHistoryGUID
+        ItemName
+        ItemCount
+        ReimbursableChargeAmount
+        MissionFundedChargeAmount
+        BillingAccount_GUID
+        Bill_From_Date
+    End Enum
 End Class
 
 End Namespace

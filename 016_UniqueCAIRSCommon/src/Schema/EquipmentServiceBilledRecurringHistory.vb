@@ -22,7 +22,7 @@ Partial Public Class View
     ''' This view defines only metadata here: the two action classes that use it, the same pair
     ''' named by the by-account views.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pps As New Meta.DBSchema.MetaSchemaProperties
 
       pps.ActionClass.Add("EquipmentServiceMain")

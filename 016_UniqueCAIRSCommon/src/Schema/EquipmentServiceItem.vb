@@ -14,7 +14,7 @@ Partial Public Class EquipmentServiceItem
   Implements IClsDataDefinition
   Implements IClsChangedSchema
 
-  Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim AProp As New DBSchema.MetaSchemaProperties
     ' Links this schema to EquipmentServiceMain by type name. Renaming that class changes the
     ' registered value.
@@ -22,7 +22,7 @@ Partial Public Class EquipmentServiceItem
     Return AProp
   End Function
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -55,7 +55,7 @@ Partial Public Class EquipmentServiceItem
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       ' GetFields also assigns m_DbFields, so the collection is built on first read and the same
       ' instance is returned afterwards.
@@ -132,13 +132,13 @@ Partial Public Class EquipmentServiceItem
   ''' </summary>
   ''' <returns></returns>
   ''' <remarks></remarks>
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
   End Property
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Identifies the Billable Cost and the Related and Unrelated Assignments.  Provides One-Time Costs, Date and Time of installation, and the most recent Billed Date and Time for an Item Selected."
     End Get
@@ -182,6 +182,53 @@ Partial Public Class EquipmentServiceItem
       New String() {Fields.Equipment_or_Service_ID.ToString, Fields.Serial_Number.ToString, Fields.Property_Identifier.ToString})
   End Function
 
+    Public Enum Fields
+        GUID
+        EquipmentServiceMainGUID
+        Equipment_or_Service_ID
+        Property_Identifier
+        WarehouseGUID
+        VendorGUID
+        Serial_Number
+        Purchase_Order_Number
+        SiteGUID
+        Item_Status
+        Total_Quantity_Available
+        Rack
+        Shelf
+        Bin
+        Item_Information_1
+        Item_Information_2
+        Item_Information_3
+        Item_Information_4
+        UseQty
+        Status
+        Description
+        BillableCostGuid
+        SerialNumber
+        PropertyId
+        Name
+        PartNumber
+        TotalQuantityAvailable
+        EquipmentServiceAssignedItemGUID
+        ItemID
+        EquipmentorServiceMainGUID
+        NumberofUnits
+        Entity_Name
+        Billable_Cost_GUID
+        Package
+        Entity_Guid
+        Suggested_Sell
+        BillableID
+        Cost
+        ServiceTypeGUID
+        EquipmentGUID
+        BillableTypeGUID
+        Quantity
+        ParentGUID
+        Equipment_Service_Main_GUID
+        Equipment_Spec_GUID
+    End Enum
 End Class
 
 End Namespace

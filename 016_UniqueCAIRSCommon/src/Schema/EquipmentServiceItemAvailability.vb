@@ -11,7 +11,7 @@ Namespace Schema
     Partial Public Class EquipmentServiceItemAvailability
       Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         metaProperties.ActionClass.Add("EquipmentServiceMain")
         metaProperties.ActionClass.Add("EquipmentServiceItem")
@@ -54,7 +54,7 @@ Namespace Schema
       ''' View Schema fields
       ''' </summary>
       ''' <remarks></remarks>
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -121,7 +121,7 @@ Namespace Schema
       ''' <summary>
       ''' Name of a view
       ''' </summary>
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

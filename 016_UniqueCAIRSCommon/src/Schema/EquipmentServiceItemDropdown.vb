@@ -63,7 +63,7 @@ Namespace Schema
         Public Main As New EquipmentServiceMain
       End Class
 
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim metaProperties = New MetaSchemaProperties()
         metaProperties.ActionClass.Add("EquipmentServiceMain")
         metaProperties.ActionClass.Add("EquipmentServiceItem")
@@ -89,7 +89,7 @@ Namespace Schema
       ''' <summary>
       ''' Gets or sets a collection of fields defined for current class
       ''' </summary>
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -109,11 +109,22 @@ Namespace Schema
       ''' <summary>
       ''' Name of a view
       ''' </summary>
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
       End Property
+        Public Enum Fields
+            GUID
+            Equipment_or_Service_ID
+            Serial_Number
+            Property_Identifier
+            BilledAssignmentGUID
+            PrimaryKey
+            Name
+            SerialNumber
+            TotalQuantityAvailable
+        End Enum
     End Class
   End Class
 End Namespace

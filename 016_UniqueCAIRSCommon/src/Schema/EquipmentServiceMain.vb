@@ -17,7 +17,7 @@ Partial Public Class EquipmentServiceMain
     Implements IClsDataDefinition
     Implements IClsChangedSchema
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim gg As New Meta.DBSchema.MetaSchemaProperties()
         gg.ActionClass.Add(TblName)
         Return gg
@@ -35,7 +35,7 @@ Partial Public Class EquipmentServiceMain
     End Function
 
 
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
             Return TblName
 		End Get
@@ -130,7 +130,7 @@ Partial Public Class EquipmentServiceMain
     ''' The field list is built lazily on first access and cached in m_DbFields, so every later
     ''' DBFields, Fn or indexer call reuses the same collection instead of adding the fields again.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             'the problem I am having is that at design time, "distinct" calls to New InfraClientsVendor or other classes that implement this interface generate multiple calls to New.New calls GetFields, which adds multiple versions of the control arrays.Since GetFields is not a Multi-Use Only sub, there's no check to prevent rewriting the control arrays.I am not sure why there's a check.Perhaps it would be better to create a "GetFields" accessor that is protected against re-fielding. The DBFields accessor is part of the generic interface.My suggestion is to 1)turn off the "check" on GetFields, then 2) replace all references to GetFields with a call to a "check" in the DBFields accessor like this...
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -224,13 +224,13 @@ Partial Public Class EquipmentServiceMain
         Return New DBField.SchemaRelationship(tdf, Fields.GUID.ToString, New String() {Fields.Equipment_or_Service_Name.ToString})
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Vendor, Service Provider, or Manufacturer. Provides Equipment Name or Type of Service, Part Name and Part Number, Abbreviation for item (if any), and Category of Item or Service. Also provides One Time Cost and/or Recurrung Cost and the Billable Cost of Items or Services Provided."
         End Get
@@ -286,5 +286,58 @@ Partial Public Class EquipmentServiceMain
         End Function
     End Class
 
+    Public Enum Fields
+        Equipment_or_Service_Name
+        EquipmentServiceTypeGUID
+        GUID
+        One_Time_Cost
+        Recurring_Cost
+        Zero_Cost_Billing_Policy
+        Vendor_Import_Charge_Billing_Policy
+        System_Charge_Billing_Policy
+        Part_Number
+        Part_Name
+        Description
+        VendorGUID
+        Vendor_Equipment_Name
+        ServiceProviderGUID
+        ManufacturerGUID
+        Abbreviation
+        Medium_Safety_Stock_Level
+        Low_Safety_Stock_Level
+        TypeOfServiceGUID
+        ReportCategoryGUID
+        Category
+        Notes
+        ES_Misc_1
+        ES_Misc_2
+        ES_Misc_3
+        ES_Misc_4
+        ES_Misc_5
+        GUIDEquipmentServiceType
+        BillableCostTypeGuid
+        OneTimeCost
+        MonthlyCost
+        UNIT_OF_MEASURE
+        EquipmentOrServiceTypeGUID
+        SAFETY_STOCK_LEVEL
+        ContactVendorGUID
+        EquipmentServiceName
+        EquipmentorServiceName
+        VendorEquipmentName
+        Subcost_Name
+        Equipment_Service_Type_Guid
+        Service_Cost_Name
+        Is_Tax
+        Tax_Calculation_Type
+        EquipmentGUID
+        BillableDescription
+        BillableID
+        EquipmentServiceTypeName
+        Name
+        Speed_Class
+        Equipment_Manufacturer_GUID
+        Equipment_Model_GUID
+    End Enum
 End Class
 End Namespace

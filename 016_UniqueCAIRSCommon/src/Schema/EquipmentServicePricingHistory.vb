@@ -8,13 +8,13 @@ Namespace Schema
     Public Class EquipmentServicePricingHistory : Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("EquipmentServiceMain")
             Return props
         End Function
         Public Const TblName As String = "Equipment_Service_Pricing_History"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access. GetFields assigns m_DbFields itself, so this assignment
                 ' stores the same collection.
@@ -100,12 +100,12 @@ Namespace Schema
                 Return fieldName
             End Get
         End Property
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Historical pricing of Billable Cost Equipment and Services."
             End Get

@@ -7,13 +7,13 @@ Namespace Schema
     Public Class EquipmentServiceSetTypeAssoc : Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("EquipmentServiceMain")
             Return props
         End Function
         Public Const TblName As String = "Equipment_Service_Set_Type_Assoc"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -32,7 +32,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -82,12 +82,12 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Establishes the Association between Billing Costs and the Set Type."
             End Get

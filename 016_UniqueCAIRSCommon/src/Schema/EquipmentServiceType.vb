@@ -5,13 +5,13 @@ Namespace Schema
     Partial Public Class EquipmentServiceType : Implements IClsDatabaseSchema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("EquipmentServiceMain")
             Return props
         End Function
         Public Const TblName As String = "Equipment_Service_Type"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -64,7 +64,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -143,12 +143,12 @@ Namespace Schema
             Dim temp As New EquipmentServiceType
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, temp.TableName, p_BillableCostTypeFieldToRelate, temp.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Allows the selection of Billable Cost Types for both Equipment and Services to define how to categorize these costs in your System."
             End Get

@@ -15,7 +15,7 @@ Partial Public Class EventType
     End Function
 
     ''This property will get the table name
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -35,7 +35,7 @@ Partial Public Class EventType
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The field list is built once on first use and reused afterwards.
             If m_DbFields Is Nothing Then
@@ -58,7 +58,7 @@ Partial Public Class EventType
     Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         'nothing to do
     End Sub
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim mp As New Meta.DBSchema.MetaSchemaProperties
         mp.ActionClass.Add("Note")
         Return mp
@@ -84,13 +84,13 @@ Partial Public Class EventType
     End Property
 
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Notification Types."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -113,5 +113,10 @@ Partial Public Class EventType
     End Function
 
 
+    Public Enum Fields
+        GUID
+        Name
+        IsSystemType
+    End Enum
 End Class
 End Namespace

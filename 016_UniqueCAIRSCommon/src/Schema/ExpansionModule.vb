@@ -30,7 +30,7 @@ Namespace Schema
 
         End Enum
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             'Set Action Classes so that this schema has the proper permissions
@@ -184,13 +184,13 @@ Namespace Schema
         End Function
 
         '//DB fields interface
-        Public ReadOnly Property DataFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 Return DBFields
             End Get
         End Property
 
-        Public ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TableName
             End Get

@@ -31,7 +31,7 @@ Namespace Schema
             Switch_Type
         End Enum
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -63,7 +63,7 @@ Namespace Schema
         ''' Returns a Collection of our DB fields
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built only once per instance; later reads return the same
                 ' collection.
@@ -72,18 +72,18 @@ Namespace Schema
             End Get
         End Property
 
-        Public Sub CreateTableConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateTableConstraints
+        Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             ' GUID must be unique within this table in the DataSet.
             Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.GUID)})
         End Sub
 
-        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Ties RelatedSwitchGUID to the switch table. It must stay in step with the
             ' Switch.GUIDRelationship given to the field.
             Switch.RelateToGroupGUID(dsNew, TableName, Fn(Fields.RelatedSwitchGUID))
         End Sub
 
-        Public Sub CreateIndexes(dsNew As DataSet) Implements Schema.IClsDatabaseSchema.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
         ''' <summary>
@@ -136,7 +136,7 @@ Namespace Schema
                                                                         {Fields.Feature_Key_Map.ToString})
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -146,7 +146,7 @@ Namespace Schema
         ''' Table description
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = ""
             End Get

@@ -1,6 +1,6 @@
 Namespace Schema
     Partial Public Class FeatureKeyMapDataSync
-        Implements SChema.IClsDatabaseSchema
+        Implements IClsDatabaseSchema
         Implements Utilities.IClsDataDefinition
 
         ''' <summary>
@@ -14,7 +14,7 @@ Namespace Schema
 
 #Region "DB Schema Definition"
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -64,14 +64,14 @@ Namespace Schema
         ''' Returns a Collection of our DB fields
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public Sub CreateTableConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateTableConstraints
+        Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             ' Uses the enum name directly, so it relies on GUID being the column name.
             Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {SwitchSyncCommonFields.GUID.ToString})
         End Sub
@@ -79,10 +79,10 @@ Namespace Schema
         ''' <summary>
         ''' No foreign keys, although mirrored columns carry their source relationships.
         ''' </summary>
-        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
         End Sub
 
-        Public Sub CreateIndexes(dsNew As DataSet) Implements Schema.IClsDatabaseSchema.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             ' Rows are looked up by sync project.
             Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), {Fn(SwitchSyncCommonFields.SyncProjectGUID)})
         End Sub
@@ -128,7 +128,7 @@ Namespace Schema
         ''' Table description
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = "Data for FKM Data Sync Project comparison"
             End Get
@@ -138,7 +138,7 @@ Namespace Schema
         ''' <summary>
         ''' Hidden from users, unlike the other tables here.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get

@@ -1,6 +1,6 @@
 Namespace Schema
     Partial Public Class FeatureKeyMapFeatIndex
-        Implements SChema.IClsDatabaseSchema
+        Implements IClsDatabaseSchema
         Implements Utilities.IClsDataDefinition
 
         ''' <summary>
@@ -30,7 +30,7 @@ Namespace Schema
         End Enum
 
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -79,7 +79,7 @@ Namespace Schema
         ''' Returns a Collection of our DB fields
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -90,17 +90,17 @@ Namespace Schema
         ''' Only GUID is unique. Nothing here stops two rows in one key map from having the same
         ''' Button_Number.
         ''' </summary>
-        Public Sub CreateTableConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateTableConstraints
+        Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), {Fn(Fields.GUID)})
         End Sub
 
-        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' One foreign key to the key map and one to the feature.
             FeatureKeyMap.RelateToFKMGuid(dsNew, TableName, Fn(Fields.FkmGUID))
             SwitchFeature.RelateToFeatureGUID(dsNew, TableName, Fn(Fields.FeatureGUID))
         End Sub
 
-        Public Sub CreateIndexes(dsNew As DataSet) Implements Schema.IClsDatabaseSchema.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             ' Two separate single-column indexes, not one composite index. A lookup by key map
             ' plus button uses only one of them.
             Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), {Fn(Fields.FkmGUID)})
@@ -145,7 +145,7 @@ Namespace Schema
                 Me.Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -155,7 +155,7 @@ Namespace Schema
         ''' Table description
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = ""
             End Get

@@ -12,7 +12,7 @@ Namespace Schema
         ''' Both link columns are flagged as needed by switch sync, so sync reads every row with its
         ''' package and code.
         ''' </summary>
-        Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oRet As New Unique.Meta.DBSchema.MetaSchemaProperties
             oRet.ActionClass.Add("SetManagement")
             oRet.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.FeaturePkgGuid))
@@ -24,7 +24,7 @@ Namespace Schema
 
 #Region "Fields - Overridable To Customize"
 
-        ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -41,7 +41,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -101,7 +101,7 @@ Namespace Schema
 
 #Region "VisibleToUser"
 
-        ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
@@ -110,7 +110,7 @@ Namespace Schema
 #End Region
 
 #Region "Description"
-        ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return ""
             End Get
@@ -118,6 +118,13 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            FeaturePkgGuid
+            FeatureCodeGuid
+            GUID
+            SwitchFeatureGUID
+            FeatPkgGUID
+        End Enum
     End Class
 
 End Namespace

@@ -2,7 +2,7 @@ Imports Unique.Utilities.DBField
 
 Namespace Schema
     Partial Public Class FeaturePackages
-        Implements SChema.IClsDatabaseSchema
+        Implements IClsDatabaseSchema
         Implements Utilities.IClsDataDefinition
         Implements IClsChangedSchema
 
@@ -25,7 +25,7 @@ Namespace Schema
             Category
         End Enum
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -51,26 +51,26 @@ Namespace Schema
         ''' Returns a Collection of our DB fields
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public Sub CreateTableConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateTableConstraints
+        Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             ' Only Guid is unique. The same Feature_Package name may appear more than once for a
             ' switch.
             Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.Guid)})
         End Sub
 
-        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements SChema.IClsDatabaseSchema.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Passes TblName and the enum name rather than TableName and Fn. For the key to land
             ' on the column, SwitchGuid's PermName must equal its enum name.
             Switch.RelateToGroupGUID(dsNew, TblName, Fields.SwitchGuid.ToString)
         End Sub
 
-        Public Sub CreateIndexes(dsNew As DataSet) Implements Schema.IClsDatabaseSchema.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             ' One composite index in the order SwitchGuid, Category, Feature_Package. It serves
             ' lookups that start with SwitchGuid.
             Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Fields.SwitchGuid), Fn(Fields.Category), Fn(Fields.Feature_Package)})
@@ -134,7 +134,7 @@ Namespace Schema
             Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, _this.TableName, p_SetTypeGUIDFieldToRelate, _this.Fn(Fields.Guid), deleteRule, updateRule:=updateRule)
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -144,7 +144,7 @@ Namespace Schema
         ''' Table description
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Description = ""
             End Get

@@ -11,14 +11,14 @@ Namespace Schema
         ''' <summary>
         ''' Unlike the dropdown tables, this table uses its own table name as its action class.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim sc As New MetaSchemaProperties
             sc.ActionClass.Add(TblName)
             Return sc
         End Function
 
 
-  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -30,7 +30,7 @@ Namespace Schema
       Return Me.DBFields.Item(WhichField.ToString)
     End Get
   End Property
-  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -81,17 +81,17 @@ Namespace Schema
   ''' <summary>
   ''' This table has no parent. Other tables point to it through RelateToFieldCustomizationGUID.
   ''' </summary>
-  Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, IClsDataDefinition.CreateForeignKeyConstraints
+  Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
   End Sub
 
-  Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+  Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
     ' Allows at most one customization row per original field within a table.
     CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.Table_Name), Fn(Fields.Original_Field_Name)})
     CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
   End Sub
 
 
-  Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+  Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
   End Sub
 
 #Region "support for table relationships"
@@ -111,13 +111,13 @@ Namespace Schema
     ''' <summary>
     ''' Hidden from users, while CustomerCodeEmailSendTo and CustomDropdownMain return True.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides the capability for the user to create custom names for Fields that reflect their specific location terminology"
         End Get
@@ -125,6 +125,37 @@ Namespace Schema
 
 #End Region
 
+    Public Enum Fields
+        GUID
+        Original_Field_Name
+        Table_Name
+        Custom_Field_Name
+        Mask
+        Minimum_Length
+        Maximum_Length
+        Data_Type
+        Is_Drop_Down
+        Is_Currency
+        Required_By_Admin
+        Required_By_System
+        Custom_Field_Help
+        Visible_In_SP
+        IsDropDown
+        TableName
+        FieldName
+        CustomFieldName
+        MaxLength
+        MinLength
+        RequiredByAdmin
+        Is_Money
+        CustomFieldLabel
+        IsRequired
+        IsCurrency
+        TableNameInView
+        FieldNameInView
+        ViewField
+        CustomCaption
+    End Enum
 End Class
 
 

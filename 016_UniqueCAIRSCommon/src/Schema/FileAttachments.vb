@@ -7,13 +7,13 @@ Namespace Schema
 Partial Public Class FileAttachments
     Implements IClsChangedSchema, IClsDataDefinition, IClsDatabaseSchema
 
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MetaProps As New DBSchema.MetaSchemaProperties
         MetaProps.ActionClass.Add(TblName)
         Return MetaProps
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -43,7 +43,7 @@ Partial Public Class FileAttachments
         End With
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -100,13 +100,13 @@ Partial Public Class FileAttachments
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Table to store all file attachments"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

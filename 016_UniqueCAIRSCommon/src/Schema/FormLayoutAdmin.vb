@@ -8,7 +8,7 @@ Partial Public Class FormLayoutAdmin : Implements IClsDatabaseSchema, IClsDataDe
   ''' <summary>
   ''' Only the SystemSettings action class is registered for this table.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim retVal As New MetaSchemaProperties
     retVal.ActionClass.Add("SystemSettings")
 
@@ -17,7 +17,7 @@ Partial Public Class FormLayoutAdmin : Implements IClsDatabaseSchema, IClsDataDe
   End Function
 
 #Region " Table Name "
-  ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -63,7 +63,7 @@ Partial Public Class FormLayoutAdmin : Implements IClsDatabaseSchema, IClsDataDe
   End Function
 
 
-  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -102,12 +102,12 @@ Partial Public Class FormLayoutAdmin : Implements IClsDatabaseSchema, IClsDataDe
 #End Region
 
 #Region " Data Definition "
-  ReadOnly Property Description As String Implements IClsDataDefinition.Description
+  ReadOnly Property Description As String
     Get
       Return "Keeps track of default form layouts defined by an administrator."
     End Get
   End Property
-  ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+  ReadOnly Property VisibleToUser As Boolean
     Get
       Return False
     End Get

@@ -8,7 +8,7 @@ Partial Public Class FormLayoutShared : Implements IClsDatabaseSchema, IClsDataD
   ''' <summary>
   ''' Only the SystemSettings action class is registered for this table.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim retVal As New MetaSchemaProperties
     retVal.ActionClass.Add("SystemSettings")
 
@@ -17,7 +17,7 @@ Partial Public Class FormLayoutShared : Implements IClsDatabaseSchema, IClsDataD
   End Function
 
 #Region " Table Name "
-  ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -67,7 +67,7 @@ Partial Public Class FormLayoutShared : Implements IClsDatabaseSchema, IClsDataD
   End Function
 
 
-  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -106,13 +106,13 @@ Partial Public Class FormLayoutShared : Implements IClsDatabaseSchema, IClsDataD
 #End Region
 
 #Region " Data Definition "
-  ReadOnly Property Description As String Implements IClsDataDefinition.Description
+  ReadOnly Property Description As String
     Get
       Return "Keeps track of shared form layouts defined by users that have permission to create shared layouts.  " &
              "Only users with permission to view shared layouts may use them."
     End Get
   End Property
-  ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+  ReadOnly Property VisibleToUser As Boolean
     Get
       Return False
     End Get

@@ -11,14 +11,14 @@ Namespace Schema
 
 		' In an entity-relationship sense, it could be both an entity and a relationship, but within this scheme, it will always be an entity.
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New MetaSchemaProperties
 			props.ActionClass.Add("BillingAccount")
 			props.ActionClass.Add("BillingAccountFunding")
 			Return props
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -35,7 +35,7 @@ Namespace Schema
 
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Built on first access and then reused, so GetFields runs once per instance
 				' unless m_DbFields is cleared.
@@ -86,17 +86,21 @@ Namespace Schema
 			Return sqlWhere
 		End Function
 #Region "Table Description"
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				' Hidden from users, and its Description is empty.
 				Return False
 			End Get
 		End Property
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return ""
 			End Get
 		End Property
 #End Region
+		Public Enum Fields
+		    GUID
+		    BillingAccountFundingGUID
+		End Enum
 	End Class
 End Namespace

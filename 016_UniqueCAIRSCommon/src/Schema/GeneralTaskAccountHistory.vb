@@ -23,7 +23,7 @@ Namespace Schema
             ''' FROM and the joins. Every join is a left outer join, so a task with no type, status,
             ''' organization, site, subscriber or billing link still gives a row with nulls.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim selectClause As New StringBuilder(1024)
                     selectClause.Append(View.CreateSelectClause(ViewFields, databaseType))
@@ -73,7 +73,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built once per instance and then reused.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -89,7 +89,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

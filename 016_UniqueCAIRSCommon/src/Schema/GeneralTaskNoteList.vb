@@ -25,7 +25,7 @@ Namespace Schema
             ''' Tags the view with the action class "WorkOrder". A new instance is returned on each
             ''' call, so a caller that changes it does not affect other callers.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim properties As New MetaSchemaProperties
                 properties.ActionClass.Add("WorkOrder")
                 Return properties
@@ -77,7 +77,7 @@ Namespace Schema
 
 #Region "Public Shared Readonly Methods"
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim selectClause As New StringBuilder(1024)
                     selectClause.Append(View.CreateSelectClause(ViewFields, databaseType))
@@ -118,7 +118,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' GetFields runs only on the first access; later calls return the same
                     ' collection.
@@ -136,7 +136,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -144,6 +144,36 @@ Namespace Schema
 
 #End Region
 
+            Public Enum Fields
+                GUID
+                Task_Name
+                SiteGUID
+                Site
+                Note_Date_and_Time
+                Author
+                Note_Text
+                Note_Subject
+                Note_Category
+                Priority_Number
+                Task_Subject
+                Open_Date
+                Due_Date
+                Close_Date
+                General_Task_Type
+                General_Task_Status
+                Estimated_Hours_To_Complete
+                Estimated_Days_To_Complete
+                Organization_Name
+                General_Task_Misc_1
+                General_Task_Misc_2
+                General_Task_Misc_3
+                General_Task_Misc_4
+                General_Task_Misc_5
+                Task_Description
+                Vendor_Award_Date
+                Delivery_Date
+                gtId
+            End Enum
         End Class
 
     End Class

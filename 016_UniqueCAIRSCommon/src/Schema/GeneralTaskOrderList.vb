@@ -17,7 +17,7 @@ Namespace Schema
             ''' Returns a new instance on each call, with the same "WorkOrder" action class as
             ''' GeneralTaskNoteList.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim properties As New MetaSchemaProperties
                 properties.ActionClass.Add("WorkOrder")
                 Return properties

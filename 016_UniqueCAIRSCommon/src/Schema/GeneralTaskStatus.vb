@@ -19,7 +19,7 @@ Public Class GeneralTaskStatus
         Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -36,7 +36,7 @@ Public Class GeneralTaskStatus
         Me.DBFields.Add(New DBField(TableName, Fields.General_Task_Status.ToString, True, GetType(String), 50, DbFieldDefault.NOT_SET, Nothing, Nothing, DBField.SqlAggregateType.NOT_SET, "The status of general task."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -83,7 +83,7 @@ Public Class GeneralTaskStatus
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Maintain a list of general task statuses to relate to general tasks."
         End Get
@@ -91,7 +91,7 @@ Public Class GeneralTaskStatus
     ''' <summary>
     ''' If true then the table has relevant data to the problem customer. If false then it is only required for system processing and should NEVER be interacted with.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' Shown to users, unlike the custom dropdown tables.
             Return True

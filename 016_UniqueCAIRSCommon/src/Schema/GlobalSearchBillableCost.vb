@@ -48,7 +48,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the "GlobalSearch" action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mtp As New Meta.DBSchema.MetaSchemaProperties()
             mtp.ActionClass.Add("GlobalSearch")
             Return mtp
@@ -175,7 +175,7 @@ Partial Public Class View
         ''' <summary>
         ''' Built on first use and cached, so GetFields runs once per instance.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -192,7 +192,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

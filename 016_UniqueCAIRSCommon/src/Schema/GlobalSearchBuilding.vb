@@ -14,7 +14,7 @@ Namespace Schema
             ''' <summary>
             ''' Tags this view with the GlobalSearch action class.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim metaProp = New Meta.DBSchema.MetaSchemaProperties
                 metaProp.ActionClass.Add(CAIRSActionClassProperties.GlobalSearch.ToString)
 
@@ -58,7 +58,7 @@ Namespace Schema
             End Function
 
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-                                                                                Implements IClsDataDefinition.CreateViewSelectQueryText
+
                 Get
                     Dim tabSch As New Building
                     Dim tabSch_Site As New Site
@@ -93,7 +93,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -114,7 +114,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return View.GlobalSearchBuilding.ViewNameShared
                 End Get

@@ -7,13 +7,13 @@ Partial Public Class GlobalSearchDeltaImportLog
 #Region "Schema Items"
 #End Region
 #Region "Properties"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retVal As New Meta.DBSchema.MetaSchemaProperties
         retVal.IsSystemTable = True
         retVal.ActionClass.Add("Users")
         Return retVal
     End Function
-    Public ReadOnly Property [TableName]() As String
+    Public ReadOnly Property [TableName]() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return GlobalSearchDeltaImportLog.TblName
         End Get
@@ -30,7 +30,7 @@ Partial Public Class GlobalSearchDeltaImportLog
         Return m_DbFields
     End Function
     ''' <summary>The collection of database fields that define the structure of this table.</summary>
-    Public ReadOnly Property [DBFields]() As DBFieldCollection
+    Public ReadOnly Property [DBFields]() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -73,13 +73,13 @@ Partial Public Class GlobalSearchDeltaImportLog
         End Get
     End Property
 
-    Public ReadOnly Property [Description]() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property [Description]() As String
         Get
             Return "GlobalSearchDeltaImportLog table keeps track of incremental changes to the system since the last time the Solr search index was performed."
         End Get
     End Property
 
-    Public ReadOnly Property [VisibleToUser]() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property [VisibleToUser]() As Boolean
         Get
             Return True
         End Get

@@ -14,7 +14,7 @@ Namespace Schema
             ''' Tags this view with the GlobalSearch action class, like the site and building search
             ''' views.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim metaProp = New Meta.DBSchema.MetaSchemaProperties
                 metaProp.ActionClass.Add(CAIRSActionClassProperties.GlobalSearch.ToString)
 

@@ -14,7 +14,7 @@ Namespace Schema
             ''' <summary>
             ''' Tags this view with the GlobalSearch action class.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim metaProp = New Meta.DBSchema.MetaSchemaProperties
                 metaProp.ActionClass.Add(CAIRSActionClassProperties.GlobalSearch.ToString)
 
@@ -48,7 +48,7 @@ Namespace Schema
             ''' Reads the site table alone with no joins, so every site row is returned.
             ''' </summary>
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-                                                                                Implements IClsDataDefinition.CreateViewSelectQueryText
+
                 Get
                     Dim tabSch As New Site
 
@@ -76,7 +76,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -97,7 +97,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return View.GlobalSearchSite.ViewNameShared
                 End Get

@@ -8,7 +8,7 @@ Partial Public Class SwitchGlobalSettingsDetailed
     ''' <summary>
     ''' Tags this view with the "Switch" action class in its schema metadata.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
         Return props
@@ -77,7 +77,7 @@ Partial Public Class SwitchGlobalSettingsDetailed
     ''' <summary>
     ''' m_DbFields is Shared, so the list is built once and then reused by every instance.
     ''' </summary>
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -123,11 +123,36 @@ Partial Public Class SwitchGlobalSettingsDetailed
     ''' <summary>
     ''' Returns ViewNameShared, so every instance reports the same name.
     ''' </summary>
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
             Return ViewNameShared
         End Get
     End Property
+    Public Enum Fields
+        Setting_Category
+        Setting_Name
+        SettingGUID
+        Setting_Type
+        SwitchGUID
+        Initial_Value
+        Description
+        Help
+        Data_Type
+        InitialValue
+        DataType
+        _6
+        _5
+        SwitchSettingDefinitionGuid
+        NewValue
+        Name
+        ScreenID
+        Category
+        ManagementPrivilegeDesc
+        Value96NExt
+        SwitchSoftwareName
+        SwitchSoftwareVersion
+        SwitchSettingType
+    End Enum
 End Class
 End Class
 End Namespace

@@ -8,7 +8,7 @@ Namespace Schema
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
       msp.ActionClass.Add("SetManagement")
 
@@ -19,7 +19,7 @@ Namespace Schema
       Return msp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return SetButton.TblName
       End Get
@@ -43,7 +43,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' Built on first access and then reused. GetMetaProperties and every Fn call go through
         ' here, so the collection always exists before a field lookup.
@@ -124,17 +124,75 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return ""
       End Get
     End Property
+      Public Enum Fields
+          SetGUID
+          Button_Number
+          GUID
+          Button_Type
+          Button_Channel
+          ButtonNumber
+          ButtonType
+          SetButtonGroup
+          ButtonChannel
+          BtnNumber
+          BtnType
+          Button
+          BtnNum
+          BtnChannel
+          BnNumber
+          BnButtonType
+          SetButton_SetMain_GUID
+          SetButton_GUID
+          PortGUID
+          FeatureKeyMapGUID
+          ButtonText
+          Number
+          Channel
+          ButtonTypeId
+          NameKey
+          SetButtonGUID
+          SetDeviceGUID
+          SetCardGUID
+          SetID
+          ButtonKind
+          SetMainGUID
+          ButtonName
+          Set_GUID
+          feature_guid
+          keymap_guid
+          VirtualNumber
+          SetTypeGUID
+          Row
+          Column
+          SetButtonLineNo
+          SetButtonPosition
+          SetButtonTypeID
+          SetButtonID
+          Position
+          ButtonLabel
+          Directory_Line_GUID
+          ButtonGUID
+          VMGuid
+          PATNumberPlanButtonNumber
+          NumberPlanButtonNumber
+          PortAppearance_Position
+          PortAppearance_Number
+          FunctionKey
+          _Button
+          _Port
+          Program_Key_Type_
+      End Enum
   End Class
 
   Partial Public Class SetNotes
@@ -142,7 +200,7 @@ Namespace Schema
     Implements IClsDataDefinition
     Implements IClsChangedSchema
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
       msp.ActionClass.Add("SetManagement")
 
@@ -154,7 +212,7 @@ Namespace Schema
       Return msp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return SetNotes.TblName
       End Get
@@ -172,7 +230,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -221,13 +279,13 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return ""
       End Get
@@ -242,6 +300,15 @@ Namespace Schema
 
     End Function
 
+      Public Enum Fields
+          SetMainGUID
+          Date_Of_Note
+          Author
+          GUID
+          Note_Text
+          SetGuid
+          ConfigurationGUID
+      End Enum
   End Class
 
   Partial Public Class SetButtonFeatures
@@ -249,7 +316,7 @@ Namespace Schema
     Implements IClsDataDefinition
     Implements IClsChangedSchema
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
       msp.ActionClass.Add("SetManagement")
 
@@ -269,7 +336,7 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return SetButtonFeatures.TblName
       End Get
@@ -293,7 +360,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -340,25 +407,40 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return ""
       End Get
     End Property
 
+      Public Enum Fields
+          SetButtonGUID
+          SwitchFeatureGUID
+          SetButtonFeaturesGUID
+          Switch_Feature_Text
+          SwitchFeatureCodeGUID
+          SwitchFeature_GUID
+          SwitchFeatureCode_GUID
+          State
+          SetButton_GUID
+          setbuttons_guid
+          feature_status
+          feature_value
+          SetCode
+      End Enum
   End Class
 
   Partial Public Class SetMainTempFeatureAdds
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
       msp.ActionClass.Add("SetManagement")
 
@@ -366,7 +448,7 @@ Namespace Schema
       Return msp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return SetMainTempFeatureAdds.TblName
       End Get
@@ -379,7 +461,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -425,25 +507,29 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Keep track of features added to set that are not in switch yet."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
+      Public Enum Fields
+          SetMainGUID
+          SwitchFeatureCodeGUID
+      End Enum
   End Class
 
   Partial Public Class SetButtonTempFeatureAdds
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
       ' No sync fields are registered, since these rows track button features not yet on the
       ' switch.
@@ -452,7 +538,7 @@ Namespace Schema
       Return msp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return SetButtonTempFeatureAdds.TblName
       End Get
@@ -466,7 +552,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -516,18 +602,24 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Keep track of features added to set buttons that are not in switch yet."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
+      Public Enum Fields
+          SetMainGUID
+          SetButtonGUID
+          SwitchFeatureCodeGUID
+          TempFeatureGUID
+      End Enum
   End Class
 
 End Namespace

@@ -22,7 +22,7 @@ Partial Public Class Hardware
 
 #Region "Table Name Properties"
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Props As MetaSchemaProperties
 
         Props = New MetaSchemaProperties
@@ -35,7 +35,7 @@ Partial Public Class Hardware
         Return Props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -80,7 +80,7 @@ Partial Public Class Hardware
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first use and cached. Later calls reuse the same
             ' collection.
@@ -114,13 +114,13 @@ Partial Public Class Hardware
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Keeps track of Hardware."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -176,6 +176,41 @@ Partial Public Class Hardware
 
 #End Region   'DB Mandatory Code
 
+    Public Enum Fields
+        Hardware_Identifier
+        GUID
+        Hardware_Purchase_Date
+        HardwareTypeGUID
+        VendorGUID
+        OrganizationGUID
+        SiteGUID
+        Hardware_Manufacturer
+        Hardware_Model_Number
+        Hardware_Model_Description
+        Hardware_User_Name
+        Hardware_User_Phone
+        Hardware_User_Email
+        Hardware_Memo
+        Hardware_Date_1
+        Hardware_Date_2
+        Hardware_Date_3
+        Hardware_Misc_1
+        Hardware_Misc_2
+        Hardware_Misc_3
+        Hardware_Misc_4
+        Hardware_Misc_5
+        HardwareKey
+        DirectoryNumber
+        Organization
+        Radio_ID
+        HardwareGuid
+        Equipment_Flag
+        Platform_Name
+        Assigned_Org_GUID
+        Hardware_Type_GUID
+        Assigned_Site_GUID
+        Manufacturer_GUID
+    End Enum
 End Class
 
 ''' <summary>
@@ -190,7 +225,7 @@ Partial Public Class BilledAssignmentHardwareAssoc
 
 #Region "Table Name Properties"
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Props As MetaSchemaProperties
 
         Props = New MetaSchemaProperties
@@ -204,7 +239,7 @@ Partial Public Class BilledAssignmentHardwareAssoc
         Return Props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsBilledAssignmentAssociationSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsBilledAssignmentAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -223,7 +258,7 @@ Partial Public Class BilledAssignmentHardwareAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -323,14 +358,14 @@ Partial Public Class BilledAssignmentHardwareAssoc
 
 #End Region   'IClsBilledAssignmentAssociationSchema Interface
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' This link table is hidden from users.
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "?"
         End Get
@@ -342,6 +377,10 @@ Partial Public Class BilledAssignmentHardwareAssoc
             Return Me
         End Get
     End Property
+    Public Enum Fields
+        BilledAssignmentGUID
+        HardwareGUID
+    End Enum
 End Class
 
 

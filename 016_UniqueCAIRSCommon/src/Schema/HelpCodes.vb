@@ -4,14 +4,14 @@ Namespace Schema
         Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
 #Region "IClsDatabaseSchema Members"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim mProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             mProperties.ActionClass.Add("Users") 'Used for new development only.
             Return mProperties
         End Function
 
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -33,7 +33,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first use and then reused for the life of the
                 ' instance.
@@ -93,27 +93,31 @@ Namespace Schema
 #End Region
 
 #Region "IClsDataDefinition Members"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            Standard_Name
+            Custom_Name
+        End Enum
     End Class
     Partial Public Class CoreDisplayKey
         Inherits BaseSecurityTable
         Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
 #Region "IClsDatabaseSchema Members"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim mProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             mProperties.ActionClass.Add("Users") 'Used for new development only.
             Return mProperties
         End Function
 
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -130,7 +134,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first use and then reused for the life of the
                 ' instance.
@@ -196,7 +200,7 @@ Namespace Schema
         End Sub
 
 #Region "IClsDataDefinition Members"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' This table is not shown to users, unlike the other three.
                 Return False
@@ -205,6 +209,10 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            Display_Key
+        End Enum
     End Class
 
 
@@ -213,7 +221,7 @@ Namespace Schema
         Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
 #Region "IClsDatabaseSchema Members"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim mProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             ' Both import staging tables use the same action class.
             mProperties.ActionClass.Add("ConnectionGroup")
@@ -221,7 +229,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -252,7 +260,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first use and then reused for the life of the
                 ' instance.
@@ -324,7 +332,7 @@ Namespace Schema
 #End Region
 
 #Region "IClsDataDefinition Members"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -332,18 +340,44 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            CrossConnectGUID
+            TerminalGUID
+            Terminal_Position
+            ConnectionPathGUID
+            Path_Position
+            Channel_Number
+            PathUsageGUID
+            Import_Status
+            Import_Notes
+            CrossImportGuid
+            ID
+            OfficialName
+            Cross
+            Comments
+            Update
+            Path
+            CrossConnect
+            ConnectedTerminal
+            ConnectionPath
+            ConnectionGUID
+            BuildingSiteGUID
+            BuildingGUID
+            PathGuid
+        End Enum
     End Class
     Partial Public Class CrossImportRawDetail
         Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
 #Region "IClsDatabaseSchema Members"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim mProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             mProperties.ActionClass.Add("ConnectionGroup")
             Return mProperties
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -376,7 +410,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first use and then reused for the life of the
                 ' instance.
@@ -449,7 +483,7 @@ Namespace Schema
 #End Region
 
 #Region "IClsDataDefinition Members"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -465,5 +499,33 @@ Namespace Schema
         Friend Shared Function GetImportStatusDropdown() As Unique.Utilities.DBField.DropdownManagerClass
             Return New Utilities.DBField.DropdownManagerClass(GetType(ImportStatus))
         End Function
+        Public Enum Fields
+            GUID
+            CrossConnectGUID
+            SiteGUID
+            Building_Name
+            Terminal_Name
+            Terminal_Position
+            Connection_Name
+            Connection_Path_Number
+            Path_Position
+            Channel_Number
+            PathUsageGUID
+            Import_Status
+            Import_Notes
+            Cross
+            Handled
+            Notes
+            Site
+            BuildingAddress
+            Terminal
+            ConnectionCable
+            Pair
+            ID
+            CableEmployeeNumber
+            Style
+            LastUpdate
+            ZCablePair
+        End Enum
     End Class
 End Namespace

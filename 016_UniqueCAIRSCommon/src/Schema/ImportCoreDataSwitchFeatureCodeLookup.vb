@@ -11,13 +11,13 @@ Namespace Schema
 Partial Public Class ImportCoreDataSwitchFeatureCodeLookup
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New MetaSchemaProperties()
         properties.ActionClass.Add("Switch")
         Return properties
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -34,7 +34,7 @@ Partial Public Class ImportCoreDataSwitchFeatureCodeLookup
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -79,16 +79,25 @@ Partial Public Class ImportCoreDataSwitchFeatureCodeLookup
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        CodeGUID
+        XMLFileCodeGUID
+        ImportedSwitchFeatureCodeGUID
+        ExistingSwitchFeatureCodeGUID
+        CodeValue
+        FunctionalCodeGUID
+    End Enum
 End Class
 End Namespace

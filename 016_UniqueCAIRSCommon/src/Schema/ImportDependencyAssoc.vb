@@ -8,7 +8,7 @@ Partial Public Class ImportDependencyAssoc
     Implements IClsDataDefinition
 
 
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("Import")
 
@@ -54,7 +54,7 @@ Partial Public Class ImportDependencyAssoc
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.DestField))
     End Sub
 
-    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first access and then reused. GetFields also assigns
             ' m_DbFields itself.
@@ -85,7 +85,7 @@ Partial Public Class ImportDependencyAssoc
     End Function
 
     Public Shared ReadOnly Property TblName As String = "ImportDependencyAssoc"
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -99,13 +99,13 @@ Partial Public Class ImportDependencyAssoc
         DefaultValue
     End Enum
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "This table stores the information needed for storing the dependency fields map. Dependency fields are used to resolve conflicts when looking up GUID value for a given text field value."
         End Get

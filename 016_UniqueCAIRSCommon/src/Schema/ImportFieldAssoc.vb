@@ -8,7 +8,7 @@ Partial Public Class ImportFieldAssoc
     Implements IClsDataDefinition
 
 
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("Import")
 
@@ -54,7 +54,7 @@ Partial Public Class ImportFieldAssoc
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.ImportProjGUID))
     End Sub
 
-    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once on first access and cached in m_DbFields.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -81,7 +81,7 @@ Partial Public Class ImportFieldAssoc
     End Function
 
     Public Shared ReadOnly Property TblName As String = "ImportFieldAssoc"
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -95,13 +95,13 @@ Partial Public Class ImportFieldAssoc
         DefaultValue
     End Enum
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Stores the external field to internal field mapping for an import project. Also keeps track of the default value"
         End Get

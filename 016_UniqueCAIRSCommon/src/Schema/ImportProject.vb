@@ -8,7 +8,7 @@ Partial Public Class ImportProject
     Implements IClsDataDefinition
 
 
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         properties.ActionClass.Add("Import")
 
@@ -52,7 +52,7 @@ Partial Public Class ImportProject
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.ProjectName))
     End Sub
 
-    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -79,7 +79,7 @@ Partial Public Class ImportProject
     End Function
 
     Public Shared ReadOnly Property TblName As String = "ImportProject"
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -115,13 +115,13 @@ Partial Public Class ImportProject
         Return New DBField.SchemaRelationship(ip, ImportProject.Fields.GUID.ToString(), {ImportProject.Fields.ProjectName.ToString()})
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Used to store the Import Projects information."
         End Get

@@ -67,7 +67,7 @@ Partial Public Class ImportedCallRecordBilledByAccount
   ''' Create the Meta data for this record.
   ''' </returns>
   ''' <remarks></remarks>
-  Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim ReturnProperties As New DBSchema.MetaSchemaProperties
 
     ' A new MetaSchemaProperties is built on every call. Its action class is "ActiveCalls".
@@ -141,7 +141,7 @@ Partial Public Class ImportedCallRecordBilledByAccount
   ''' </summary>
   ''' <value></value>
   ''' <remarks></remarks>
-  Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.DbFields
+  Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -153,7 +153,7 @@ Partial Public Class ImportedCallRecordBilledByAccount
   ''' </summary>
   ''' <value></value>
   ''' <remarks></remarks>
-  Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.Name
+  Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
     Get
       Return ViewNameShared
     End Get

@@ -52,7 +52,7 @@ Public Class InMemory
         ''' Built on first access and reused for the life of this instance. GetFields also assigns
         ''' m_DbFields itself.
         ''' </summary>
-        Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -186,7 +186,7 @@ Public Class InMemory
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -250,7 +250,7 @@ Public Class InMemory
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -357,7 +357,7 @@ Public Class InMemory
             Return dbFields
         End Function
 
-        Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -425,7 +425,7 @@ Public Class InMemory
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -498,7 +498,7 @@ Public Class InMemory
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -590,7 +590,7 @@ Public Class InMemory
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

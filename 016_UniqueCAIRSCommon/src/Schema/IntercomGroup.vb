@@ -14,13 +14,13 @@ Namespace Schema
       SwitchGUID
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim myMetaInfo As New Meta.DBSchema.MetaSchemaProperties
       myMetaInfo.ActionClass.Add("Switch")
       Return myMetaInfo
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -39,7 +39,7 @@ Namespace Schema
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -114,13 +114,13 @@ Namespace Schema
       End If
       Return relship
     End Function
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Identifies the Switch.  Provides the Group Nameand Description for the selected Intercom Group."
       End Get

@@ -17,7 +17,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
             properties.ActionClass.Add(Unique.CAIRS.Common.Schema.EN_Switch.ActionClassSwitch)
             Return properties
@@ -26,7 +26,7 @@ Namespace Schema
 
 
 #Region " IClsDataDefinition Members"
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return IntercomGroupMember.TblName
             End Get
@@ -50,7 +50,7 @@ Namespace Schema
             Return m_DbFields
 
         End Function
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -141,7 +141,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
             Get
                 ' Unlike CallPickUpGroupMember, intercom members are listed for ad-hoc reports.
                 Return True
@@ -153,7 +153,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
             Get
                 Return "Identifies the Itercom Group Member and provides the Telephon Number for that Member."
             End Get

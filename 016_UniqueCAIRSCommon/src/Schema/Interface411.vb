@@ -17,7 +17,7 @@ Namespace Schema
 
 		End Sub
 
-	    Public Function GetMetaProperties() As MetaSchemaProperties
+	    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 	        Dim Props As New MetaSchemaProperties
 
 	        Props.ActionClass.Add("SwitchSyncProject")
@@ -26,7 +26,7 @@ Namespace Schema
 
 	    End Function
 
-        Public ReadOnly Property TableName As String
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -73,7 +73,7 @@ Namespace Schema
             Return m_DbFields
 
         End Function
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Built once and then cached. GetFields assigns m_DbFields itself, so calling it
 				' again replaces the cached collection.

@@ -11,7 +11,7 @@ Namespace Schema
         Sub New()
 
         End Sub
-	    Public Function GetMetaProperties() As MetaSchemaProperties
+	    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 	        Dim Props As New MetaSchemaProperties
 
 	        Props.ActionClass.Add("SwitchSyncProject")
@@ -23,7 +23,7 @@ Namespace Schema
 
 	    End Function
 
-        Public ReadOnly Property TableName As String
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -40,7 +40,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(Guid), , DbFieldDefault.Computer, , , , "Site GUID"))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Lazily built and cached. GetFields also assigns m_DbFields directly.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()

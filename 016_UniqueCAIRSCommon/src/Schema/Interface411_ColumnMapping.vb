@@ -14,7 +14,7 @@ Namespace Schema
 
 		End Sub
 
-	    Public Function GetMetaProperties() As MetaSchemaProperties
+	    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 	        Dim Props As New MetaSchemaProperties
 
 	        Props.ActionClass.Add("SwitchSyncProject")
@@ -23,7 +23,7 @@ Namespace Schema
 
 	    End Function
 
-        Public ReadOnly Property TableName As String
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -47,7 +47,7 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.Custom_Name.ToString, False, GetType(String), , DbFieldDefault.Computer, , , , "Custom name for the custom column mapping"))
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Lazily built and cached. Later calls return the same collection.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()

@@ -8,7 +8,7 @@ Imports System.Runtime.CompilerServices
 Namespace Schema
 	Public Class Interface911
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim toRet = New Meta.DBSchema.MetaSchemaProperties
 
             toRet.ActionClass.Add("SwitchSyncProject")
@@ -58,7 +58,7 @@ Namespace Schema
         ''' <summary>
         ''' Fn puts this in front of the field name when a table-qualified name is asked for.
         ''' </summary>
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -108,7 +108,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first read and then reused, so every caller of this
                 ' instance shares the same DBFieldCollection.
@@ -234,13 +234,13 @@ Namespace Schema
 #Region "User Table Properties"
        
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Contains template information for all 911 interfaces"
             End Get

@@ -17,13 +17,13 @@ Namespace Schema
 
     Public Class Interface911CSVLastGenerated
         Implements IClsDatabaseSchema, IClsDataDefinition
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim X As New DBSchema.MetaSchemaProperties
             X.ActionClass.Add("SwitchSyncProject")
             Return X
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -64,7 +64,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once, on first access, and later calls reuse it.
                 ' GetFields also assigns m_DbFields itself, so this assignment stores the same
@@ -170,13 +170,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Snapshot of the last generated 911 CSV format list."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

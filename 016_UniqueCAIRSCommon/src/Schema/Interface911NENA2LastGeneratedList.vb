@@ -9,7 +9,7 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IDBSchema.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim MetaProperties As New Meta.DBSchema.MetaSchemaProperties()
 
 			MetaProperties.ActionClass.Add("SwitchSyncProject")
@@ -20,7 +20,7 @@ Namespace Schema
 		''' <summary>
 		''' Base Name of the Table. Should use in all SQL Statements and on every form that makes use of this table.
 		''' </summary>
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -84,7 +84,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Builds the field list lazily on first access. Later calls return the same
 				' collection.
@@ -138,17 +138,58 @@ Namespace Schema
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Snapshot of the last generated 911 NENA2 format list."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
+		Public Enum Fields
+		    GUID
+		    Interface911GUID
+		    DirectoryLineGUID
+		    Function_Code
+		    NPA
+		    Calling_Number
+		    House_Number
+		    House_Suffix
+		    Prefix_Directional
+		    Street_Name
+		    Street_Suffix
+		    Post_Directional
+		    Community_Name
+		    State
+		    Location
+		    Customer_Name
+		    Class_Of_Service
+		    Type_Of_Service
+		    Exchange
+		    ESN
+		    Main_NPA
+		    Main_Number
+		    Order_Number
+		    Extract_Date
+		    County_ID
+		    Company_ID
+		    Source_ID
+		    Zip_Code
+		    Zip_4
+		    General_Use
+		    Customer_Code
+		    Comments
+		    X_Coord
+		    Y_Coord
+		    Z_Coord
+		    Cell_ID
+		    Sector_ID
+		    Tar_CODE
+		    Reserved
+		End Enum
 	End Class
 End Namespace

@@ -9,7 +9,7 @@ Namespace Schema
 
 #Region " Schema Class - don't add any code here!"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim Properties As New MetaSchemaProperties()
 
       ' add any MetaProperties here
@@ -20,7 +20,7 @@ Namespace Schema
 
 #End Region
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -63,7 +63,7 @@ Namespace Schema
 
 #Region "Schema"
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' GetFields also assigns m_DbFields itself, so the collection is built only on the first
         ' access per instance.
@@ -137,13 +137,13 @@ Namespace Schema
       Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Custom Column Mapping table for Interface 911"
       End Get

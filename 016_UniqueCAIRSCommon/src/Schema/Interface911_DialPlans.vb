@@ -8,7 +8,7 @@ Namespace Schema
 
 #Region " Schema Class - don't add any code here!"
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim Properties As New MetaSchemaProperties()
 
       ' add any MetaProperties here
@@ -19,7 +19,7 @@ Namespace Schema
 
 #End Region
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -40,7 +40,7 @@ Namespace Schema
 
 #Region "Schema"
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' GetFields assigns m_DbFields too, so the list is built once per instance.
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -104,13 +104,13 @@ Namespace Schema
       Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "GUID relationship table used for associating multiple dial plans to 911 interface templates"
       End Get

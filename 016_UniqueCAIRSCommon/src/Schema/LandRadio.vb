@@ -44,7 +44,7 @@ Partial Public Class LandRadio
 		Radio_Misc_4
 		Radio_Misc_5
 	End Enum
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		GetMetaProperties = New MetaSchemaProperties
 		GetMetaProperties.ActionClass.Add(TblName)
 		GetMetaProperties.AllowWorkOrderAttachment = True
@@ -54,7 +54,7 @@ Partial Public Class LandRadio
 		GetMetaProperties.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.Radio_Serial_Number))
 	End Function
 
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -112,7 +112,7 @@ Partial Public Class LandRadio
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' The field list is built on first access and then reused for the life of this
 			' instance.
@@ -164,12 +164,12 @@ Partial Public Class LandRadio
 		End Get
 	End Property
 
-	Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Keeps track of Land Radios."
 		End Get
 	End Property
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get

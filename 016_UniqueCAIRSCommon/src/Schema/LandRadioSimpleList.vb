@@ -17,7 +17,7 @@ Namespace Schema
             ''' <summary>
             ''' Tags this view with the LandRadio action class.
             ''' </summary>
-            Public Overloads Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Overloads Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim metaProp = New Meta.DBSchema.MetaSchemaProperties
                 metaProp.ActionClass.Add(CAIRSActionClassProperties.LandRadio.ToString)
                 Return metaProp
@@ -52,7 +52,7 @@ Namespace Schema
             End Function
 
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-                Implements IClsDataDefinition.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     ' The select list follows the order of GetFields.
                     Dim sbSelectQuery As New StringBuilder(1024)
@@ -118,7 +118,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -128,7 +128,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     ' Same value that FnLandRadio and FnAdditional use as their prefix.
                     Return Me.ViewNameShared

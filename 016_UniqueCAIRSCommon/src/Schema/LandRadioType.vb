@@ -13,7 +13,7 @@ Namespace Schema
 Public Class LandRadioType
     Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim result As New MetaSchemaProperties
         With result
             .ActionClass.Add("LandRadio")
@@ -23,7 +23,7 @@ Public Class LandRadioType
         Return result
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -38,7 +38,7 @@ Public Class LandRadioType
     End Function
 
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -74,7 +74,7 @@ Public Class LandRadioType
         End Get
     End Property
 
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             ' This returns the enum name directly instead of PermName, so it never forces DBFields
             ' to be built. It stays correct only while enum names equal the field names.
@@ -90,12 +90,12 @@ Public Class LandRadioType
         Radio_Type
     End Enum
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Types of land radios."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

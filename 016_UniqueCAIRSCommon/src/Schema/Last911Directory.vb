@@ -15,7 +15,7 @@ Partial Public Class Last911Directory
 
 #Region " Meta Properties and Constructor "
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProperties As New Meta.DBSchema.MetaSchemaProperties
         oProperties.ActionClass.Add("Switch")
         Return oProperties
@@ -25,7 +25,7 @@ Partial Public Class Last911Directory
 
 #Region " GetDBFields "
 
-    Public ReadOnly Property TableName As String
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -43,7 +43,7 @@ Partial Public Class Last911Directory
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -104,13 +104,13 @@ Partial Public Class Last911Directory
 
 #End Region
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -16,7 +16,7 @@ Namespace Schema
 
 #Region " Table Schema "
 
-	Public ReadOnly Property TableName As String
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -40,7 +40,7 @@ Namespace Schema
 	''' <summary>
 	''' Built on first read and reused afterwards.
 	''' </summary>
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -110,7 +110,7 @@ Namespace Schema
         End Get
     End Property
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim metaProperties As New MetaSchemaProperties
 		' Same two groups as DisplayChartsByUser: SystemMetadataMain and Users.
 		metaProperties.ActionClass.Add("SystemMetadataMain")
@@ -123,6 +123,11 @@ Namespace Schema
     
 #End Region
 
+			Public Enum Fields
+			    GUID
+			    UserGUID
+			    Url
+			End Enum
 		End Class
 
 	End Class

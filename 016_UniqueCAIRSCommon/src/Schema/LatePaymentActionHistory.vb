@@ -19,14 +19,14 @@ Namespace Schema
 
 #Region " SchemaManager Interface "
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim Props As New Unique.Meta.DBSchema.MetaSchemaProperties
       Props.ActionClass.Add("BillingAccount")
       Props.ActionClass.Add("BillingCycleHistory")
       Return Props
     End Function
 
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -45,7 +45,7 @@ Namespace Schema
 
     End Function
 
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -92,13 +92,13 @@ Namespace Schema
       Return Me.Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "History of all late payment actions taken on an account."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get

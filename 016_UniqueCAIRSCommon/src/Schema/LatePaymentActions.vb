@@ -69,7 +69,7 @@ Namespace Schema
     End Enum
     Public Const TblName As String = "LatePaymentActions"
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim Props As New MetaSchemaProperties
       Props.ActionClass.Add("BillingAccount")
       Props.ActionClass.Add("BillingCycleHistory")
@@ -87,7 +87,7 @@ Namespace Schema
       Return Changes
     End Function
 
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -116,7 +116,7 @@ Namespace Schema
 
     End Function
 
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -167,13 +167,13 @@ Namespace Schema
       Return Me.Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Configuration information that determines how to delinquent accounts."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get

@@ -24,7 +24,7 @@ Partial Public Class LatePaymentNoticeBody
         DocumentBodyHTML
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retProperties As New Meta.DBSchema.MetaSchemaProperties
         retProperties.ActionClass.Add("BillingAccount")
         retProperties.ActionClass.Add("BillingCycleHistory")
@@ -41,7 +41,7 @@ Partial Public Class LatePaymentNoticeBody
         Return objChanges
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsHTMLNoteSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsHTMLNoteSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -56,7 +56,7 @@ Partial Public Class LatePaymentNoticeBody
         m_DbFields.Add(New DBField(TableName, Fields.DocumentBodyHTML.ToString, False, GetType(String), , , , , , "The actual document body text."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once on first use; GetFields also assigns m_DbFields, so later calls reuse the
             ' same collection.
@@ -112,12 +112,12 @@ Partial Public Class LatePaymentNoticeBody
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Stores the document body for late payment notices."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' Hidden from users.
             Return False

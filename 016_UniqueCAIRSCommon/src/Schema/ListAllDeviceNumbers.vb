@@ -12,7 +12,7 @@ Partial Public Class View
         Implements IClsDataDefinition
         Implements IClsDependentViews
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("SetManagement")
             Return props
@@ -129,7 +129,7 @@ Partial Public Class View
 
         End Function
 
-        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
             Get
 
@@ -148,19 +148,19 @@ Partial Public Class View
 
         End Property
 
-        ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
             Get
                 Return ViewFields(whichField.ToString)
             End Get
         End Property
 
-        ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return SharedViewName
             End Get
         End Property
 
-        ReadOnly Property Fn(whichField As Fields) As String Implements IClsDataDefinition.Fn
+        ReadOnly Property Fn(whichField As Fields) As String
             Get
                 Return whichField.ToString
             End Get

@@ -20,7 +20,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objProperties As Unique.Meta.DBSchema.MetaSchemaProperties
 
             objProperties = New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -31,7 +31,7 @@ Namespace Schema
             GetMetaProperties = objProperties
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -101,7 +101,7 @@ Namespace Schema
         End Function
 
 
-        ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once on first access and reused after that.
                 If IsNothing(m_DbFields) Then
@@ -180,13 +180,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "PIN data for Morale Minder Enterprise Calls"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

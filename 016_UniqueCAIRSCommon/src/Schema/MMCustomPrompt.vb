@@ -17,7 +17,7 @@ Partial Public Class MMCustomPrompt : Inherits BaseMMTable : Implements IClsData
     ''' <summary>
     ''' This sub is called to build a meta schema property object for this table's meta information.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         ' Unlike the other tables here, this one is tied to the SystemSettings action class.
         Dim Props As New MetaSchemaProperties
         Props.ActionClass.Add("SystemSettings")
@@ -27,7 +27,7 @@ Partial Public Class MMCustomPrompt : Inherits BaseMMTable : Implements IClsData
     ''' <summary>
     ''' The name of the table that is defined by this class.
     ''' </summary>
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -48,7 +48,7 @@ Partial Public Class MMCustomPrompt : Inherits BaseMMTable : Implements IClsData
     ''' <summary>
     ''' A collection of all the fields in the table.  Stores the field definition information needed to build the database and facilitate data management and transfer
     ''' </summary>
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The collection is built on the first read and reused afterwards on this instance.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -126,13 +126,13 @@ Partial Public Class MMCustomPrompt : Inherits BaseMMTable : Implements IClsData
     ''' <summary>
     ''' The object name of the database table.
     ''' </summary>
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Description = "Keeps track of customized line manager prompts."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

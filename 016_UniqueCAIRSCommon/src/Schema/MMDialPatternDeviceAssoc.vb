@@ -13,7 +13,7 @@ Imports Unique.Utilities
 Namespace Schema
 	Partial Public Class MMDialPatternDeviceAssoc
 		Inherits Unique.CAIRS.Common.BaseMMTable
-		Implements Unique.CAIRS.Common.IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
+		Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 		
 		''' <summary>
 		''' A link table with one row per dial pattern and line device pair. Besides these two keys
@@ -23,14 +23,14 @@ Namespace Schema
 			DialPatternGUID
 			LineDeviceGUID
 		End Enum
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim props As New Meta.DBSchema.MetaSchemaProperties
 			With props
 				.ActionClass.Add("SetManagement")
 			End With
 			Return props
 		End Function
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -43,7 +43,7 @@ Namespace Schema
 			End With
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -51,20 +51,20 @@ Namespace Schema
 				Return m_DbFields
 			End Get
 		End Property
-		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateTableConstraints
+		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 			' The unique key is the pair, so a pattern can be linked to a given device only once.
 			' A pattern may still link to many devices, and a device to many patterns.
 			CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(MMDialPatternDeviceAssoc.Fields.DialPatternGUID), Fn(MMDialPatternDeviceAssoc.Fields.LineDeviceGUID))
 		End Sub
 		
-		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateForeignKeyConstraints
+		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 			' Cascade is passed as both the delete and the update rule for both keys. Removing or
 			' re-keying a pattern or a line device therefore carries through to its link rows.
 			MMAllowedDialPattern.RelateToGUID(dsNew, TableName, Fn(MMDialPatternDeviceAssoc.Fields.DialPatternGUID), Rule.Cascade, Rule.Cascade)
 			MMLineDevice.RelateToGUID(dsNew, TableName, Fn(MMDialPatternDeviceAssoc.Fields.LineDeviceGUID), Rule.Cascade, Rule.Cascade)
 		End Sub
 		
-		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateIndexes
+		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 			' The unique key lists DialPatternGUID first. This index leads with LineDeviceGUID
 			' instead, for lookups by device, and carries DialPatternGUID as an additional field.
 			Dim indexArgs As New Unique.Utilities.ADOMod.BuildIndexArgs
@@ -88,7 +88,7 @@ Namespace Schema
 				Return name
 			End Get
 		End Property
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Associates dialing plans with the devices that those patterns can be dialed from."
 			End Get
@@ -96,7 +96,7 @@ Namespace Schema
 		''' <summary>
 		''' Hidden from users, since the table holds nothing but keys to other records.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get

@@ -17,7 +17,7 @@ Partial Public Class MMEventLog : Inherits BaseMMTable : Implements IClsDatabase
     ''' <summary>
     ''' This sub is called to build a meta schema property object for this table's meta information.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         ' The event log is tied to two action classes, Users and ServiceExceptionLog, where the
         ' other tables in this set list only one.
         Dim Props As New MetaSchemaProperties
@@ -29,7 +29,7 @@ Partial Public Class MMEventLog : Inherits BaseMMTable : Implements IClsDatabase
     ''' <summary>
     ''' The name of the table that is defined by this class.
     ''' </summary>
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -60,7 +60,7 @@ Partial Public Class MMEventLog : Inherits BaseMMTable : Implements IClsDatabase
     ''' <summary>
     ''' A collection of all the fields in the table.  Stores the field definition information needed to build the database and facilitate data management and transfer
     ''' </summary>
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The collection is built on the first read and reused by every later read on this
             ' instance.
@@ -199,13 +199,13 @@ Partial Public Class MMEventLog : Inherits BaseMMTable : Implements IClsDatabase
     ''' <summary>
     ''' The object name of the database table.
     ''' </summary>
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Description = "Enter table description"
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -8,11 +8,11 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("SystemSettings")
 		End Function
-		Public ReadOnly Property TableName As String
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -28,7 +28,7 @@ Namespace Schema
 			LineManagerGUID
 		End Enum
 
-		Public ReadOnly Property DBFields() As DBFieldCollection
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The field list is built on first read and kept in m_DbFields, so every later
 				' read returns that same collection.
@@ -78,12 +78,12 @@ Namespace Schema
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
 
-		ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of local settings specific to a single line manager."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -95,11 +95,11 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("SystemSettings")
 		End Function
-		Public ReadOnly Property TableName As String
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -114,7 +114,7 @@ Namespace Schema
 			Disable_PIN_Requirement
 		End Enum
 
-		Public ReadOnly Property DBFields() As DBFieldCollection
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -169,12 +169,12 @@ Namespace Schema
 			End Get
 		End Property
 
-		ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of settings that apply to all Moraleminder systems in the enterprise."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -186,11 +186,11 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("SetManagement")
 		End Function
-		Public ReadOnly Property TableName As String
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -203,7 +203,7 @@ Namespace Schema
 			_VersionStamp
 		End Enum
 
-		Public ReadOnly Property DBFields() As DBFieldCollection
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -264,12 +264,12 @@ Namespace Schema
 				DeleteRule, "", UpdateRule)
 		End Sub
 
-		ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return "Represents a Morale Minder Line Manager.  In an enterprise system, there could be many line managers.  Each line manager will register itself with the central enterprise system when it comes online the first time."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -280,11 +280,11 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("SystemSettings")
 		End Function
-		Public ReadOnly Property TableName As String
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -296,7 +296,7 @@ Namespace Schema
 			_VersionStamp
 		End Enum
 
-		Public ReadOnly Property DBFields() As DBFieldCollection
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -345,12 +345,12 @@ Namespace Schema
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
 
-		ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return "Enter table description"
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -362,11 +362,11 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("SetManagement")
 		End Function
-		Public ReadOnly Property TableName As String
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
 			End Get
@@ -379,7 +379,7 @@ Namespace Schema
 			LineManagerGUID
 		End Enum
 
-		Public ReadOnly Property DBFields() As DBFieldCollection
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -445,12 +445,12 @@ Namespace Schema
 				DeleteRule, "", UpdateRule)
 		End Sub
 
-		ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return "Identifies devices that provide voice channels to the line manager services."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

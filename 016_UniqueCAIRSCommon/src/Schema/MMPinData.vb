@@ -13,7 +13,7 @@ Imports Unique.Utilities
 Namespace Schema
 	Partial Public Class MMPinData
 		Inherits Unique.CAIRS.Common.BaseMMTable
-		Implements Unique.CAIRS.Common.IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
+		Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 		
 		''' <summary>
 		''' VersionStamp is not built from this enum name in GetFields; its field comes from
@@ -30,14 +30,14 @@ Namespace Schema
 			UserReferenceGUID
 			VersionStamp
 		End Enum
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim props As New Meta.DBSchema.MetaSchemaProperties
 			With props
 				.ActionClass.Add("SetManagement")
 			End With
 			Return props
 		End Function
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -59,7 +59,7 @@ Namespace Schema
 			End With
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -71,20 +71,20 @@ Namespace Schema
 		''' These are three separate single-column keys. Because UserReferenceGUID is unique, a user
 		''' can own at most one PIN record, and no PIN can be held by two records.
 		''' </summary>
-		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateTableConstraints
+		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 			 CreateUNIQUEConstraint(dsnew.Tables(TableName), fn(MMPinData.Fields.GUID))
 			 CreateUNIQUEConstraint(dsnew.Tables(TableName), fn(MMPinData.Fields.PIN))
 			 CreateUNIQUEConstraint(dsnew.Tables(TableName), fn(MMPinData.Fields.UserReferenceGUID))
 		End Sub
 	 
-		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateForeignKeyConstraints
+		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 			' Rule.None is passed as both the delete and the update rule. Removing or changing a
 			' user reference is therefore not carried on to its PIN record, unlike the cascading
 			' links in MMDialPatternDeviceAssoc.
 			UserReference.RelateToGUID(dsNew, TableName, Fn(MMPinData.Fields.UserReferenceGUID), Rule.None, Rule.None)
 		End Sub
 	 
-		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateIndexes
+		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 		End Sub
 
 		Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
@@ -99,13 +99,13 @@ Namespace Schema
 				Return name
 			End Get
 		End Property
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			 Get
 				 Return "PIN data for Morale Minder Enterprise Calls"
 			 End Get
 		 End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

@@ -13,7 +13,7 @@ Imports Unique.Utilities
 Namespace Schema
 	Partial Public Class MMSecurityLevel
 		Inherits Unique.CAIRS.Common.BaseMMTable
-		Implements Unique.CAIRS.Common.IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
+		Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 		
 		Public Enum Fields
 			Security_Level
@@ -23,14 +23,14 @@ Namespace Schema
 		''' Files this table under the "SystemSettings" action class. The other three tables here
 		''' use "SetManagement".
 		''' </summary>
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim props As New Meta.DBSchema.MetaSchemaProperties
 			With props
 				.ActionClass.Add("SystemSettings")
 			End With
 			Return props
 		End Function
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -48,7 +48,7 @@ Namespace Schema
 			End With
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -56,16 +56,16 @@ Namespace Schema
 				Return m_DbFields
 			End Get
 		End Property
-		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateTableConstraints
+		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 			' Each Security_Level value may appear only once. Being a Byte, a level ranges from 0
 			' to 255.
 			CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(MMSecurityLevel.Fields.Security_Level))
 		End Sub
 		
-		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateForeignKeyConstraints
+		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 		End Sub
 		
-		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements Unique.CAIRS.Common.IClsDatabaseSchema.CreateIndexes
+		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 		End Sub
 		
 		Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
@@ -84,12 +84,12 @@ Namespace Schema
 				Return name
 			End Get
 		End Property
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Defines security levels for calls.  Higher security levels have all of the calling privileges of lower security levels."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

@@ -34,13 +34,13 @@ Namespace Schema
         End Enum
 #Region "IClsDatabaseSchema Implementation"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties()
             GetMetaProperties.ActionClass.Add("EquipmentServiceMain")
             GetMetaProperties.ActionClass.Add(TblName)
         End Function
 
-        ReadOnly Property TableName() As String
+        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -87,7 +87,7 @@ Namespace Schema
         ''' Built on first access and then cached, so all callers on one instance share the same
         ''' DBFieldCollection.
         ''' </summary>
-        ReadOnly Property DBFields() As DBFieldCollection
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -175,12 +175,12 @@ Namespace Schema
             GUIDRelationship = New DBField.SchemaRelationship(x, Manufacturer.Fields.GUID.ToString, Manufacturer.Fields.Manufacturer_Name.ToString)
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides detailed Manufacturer information related to any specific Item - Manufacturer Name, " & _
                         "Shipping and Billing Address or Addresses, City, State, Country,  " & _

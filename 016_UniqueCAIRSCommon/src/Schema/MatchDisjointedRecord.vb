@@ -9,13 +9,13 @@ Partial Public Class MatchDisjointedRecord
     ''' <summary>
     ''' Registers "MatchSource" as the action class. A new object is returned on each call.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval = New MetaSchemaProperties
         retval.ActionClass.Add("MatchSource")
         Return retval
     End Function
 
-    Public ReadOnly Property TableName As String Implements ITableDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -67,7 +67,7 @@ Partial Public Class MatchDisjointedRecord
     ''' <summary>
     ''' Determines which fields will be loaded into the database class
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements ITableDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -140,13 +140,13 @@ Partial Public Class MatchDisjointedRecord
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "When matching records, provides a way to link child data that is collected after parent data is collected."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -4,13 +4,13 @@ Namespace Schema
 Partial Public Class MatchPattern
 	Implements IClsDatabaseSchema, IClsDataDefinition
 
-	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim Output As New Meta.DBSchema.MetaSchemaProperties()
 		Output.ActionClass.Add("Switch")
 		Return Output
 	End Function
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -34,7 +34,7 @@ Partial Public Class MatchPattern
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -107,5 +107,15 @@ Partial Public Class MatchPattern
 		Return New Utilities.DBField.SchemaRelationship(theTable, Fields.GUID.ToString, {Fields.Pattern_Name.ToString})
 	End Function
 
+    Public Enum Fields
+        GUID
+        MatchSourceGUID
+        Pattern_Name
+        Match_Pattern_Order
+        Lines_Per_Record
+        Destination_Table
+        Existing_Record_Action
+        Processed_Record_Type
+    End Enum
 End Class
 End Namespace

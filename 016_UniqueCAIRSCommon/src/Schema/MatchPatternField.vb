@@ -9,13 +9,13 @@ Partial Public Class MatchPatternField
     ''' <summary>
     ''' Registers "MatchSource" as the action class. A new object is returned on each call.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval = New MetaSchemaProperties
         retval.ActionClass.Add("MatchSource")
         Return retval
     End Function
 
-    Public ReadOnly Property TableName As String Implements ITableDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -54,7 +54,7 @@ Partial Public Class MatchPatternField
     ''' <summary>
     ''' Determines which fields will be loaded into the database class
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements ITableDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first read and then cached. Another call to GetFields would replace the
             ' cached collection.
@@ -118,13 +118,13 @@ Partial Public Class MatchPatternField
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Field associations for match patterns.  Associations must be related to a match pattern line."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

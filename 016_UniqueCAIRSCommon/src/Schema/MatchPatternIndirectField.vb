@@ -35,13 +35,13 @@ Namespace Schema
 
 #End Region
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements ISchemaEntity.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim ActionClasses As New Meta.DBSchema.MetaSchemaProperties
       ActionClasses.ActionClass.Add(Meta.ConvertMetaName(GetType(clsMatchSource).Name))
       Return ActionClasses
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -62,7 +62,7 @@ Namespace Schema
 
     Private m_DbFields As DBFieldCollection
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' GetFields also assigns m_DbFields, so the collection is built once per instance on first
         ' use.
@@ -104,14 +104,14 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Advanced field matching allows a field to be set to a specific value when other fields meet specific criteria.  " & vbNewLine &
           "This is useful in call records when a call type is set based on a called number matching a specific pattern or range of trunk values."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
@@ -185,7 +185,7 @@ Namespace Schema
     Public Const TblName As String = "MatchPatternIndirectCriteria"
 
 #End Region
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements ISchemaEntity.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim ActionClasses As New Meta.DBSchema.MetaSchemaProperties
       ' This is the same action class as MatchPatternIndirectField, so both tables register under
       ' clsMatchSource.
@@ -193,7 +193,7 @@ Namespace Schema
       Return ActionClasses
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -217,7 +217,7 @@ Namespace Schema
 
     Private m_DbFields As DBFieldCollection
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -254,13 +254,13 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "The criteria that determines whether or not the advanced field value should be used or not."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get

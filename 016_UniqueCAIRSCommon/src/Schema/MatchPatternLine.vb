@@ -12,13 +12,13 @@ Partial Public Class MatchPatternLine
 		Return Changes
 	End Function
 
-	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim Output As New Meta.DBSchema.MetaSchemaProperties()
 		Output.ActionClass.Add("Switch")
 		Return Output
 	End Function
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -38,7 +38,7 @@ Partial Public Class MatchPatternLine
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -107,5 +107,12 @@ Partial Public Class MatchPatternLine
 		Return New Utilities.DBField.SchemaRelationship(theTable, Fields.GUID.ToString, {Fields.Line_Identifier_Name.ToString})
 	End Function
 
+    Public Enum Fields
+        GUID
+        MatchPatternGUID
+        Line_Identifier_Name
+        Line_Number
+        Line_Sort_Order
+    End Enum
 End Class
 End Namespace

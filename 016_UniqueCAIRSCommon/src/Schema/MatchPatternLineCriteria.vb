@@ -10,13 +10,13 @@ Partial Public Class MatchPatternLineCriteria
     ''' Registers "Switch" as the action class for this table. A new object is built on each call,
     ''' so changes made to the returned value are not kept.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval = New MetaSchemaProperties
         retval.ActionClass.Add("Switch")
         Return retval
     End Function
 
-    Public ReadOnly Property TableName As String Implements ITableDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -53,7 +53,7 @@ Partial Public Class MatchPatternLineCriteria
     ''' <summary>
     ''' Determines which fields will be loaded into the database class
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements ITableDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first read and then cached. GetFields also assigns m_DbFields, so calling
             ' it again replaces the cached set.
@@ -115,13 +115,13 @@ Partial Public Class MatchPatternLineCriteria
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "The matching criteria for the related line.  If no matching criteria is specified for a line, the line will only be used if there is a line number specified."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -18,13 +18,13 @@ Partial Public Class MatchSource
 	''' <summary>
 	''' All three match tables register the same single "Switch" action class.
 	''' </summary>
-	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim Output As New Meta.DBSchema.MetaSchemaProperties()
 		Output.ActionClass.Add("Switch")
 		Return Output
 	End Function
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -50,7 +50,7 @@ Partial Public Class MatchSource
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -128,5 +128,16 @@ Partial Public Class MatchSource
 		Return New Utilities.DBField.SchemaRelationship(theTable, Fields.GUID.ToString, {Fields.Match_Source_Name.ToString})
 	End Function
 
+    Public Enum Fields
+        Match_Source_Data_Format
+        GUID
+        Match_Source_Name
+        Match_Source_Disabled
+        Existing_Record_Action
+        Destination_Table
+        Match_Delimiter
+        Delimiter_Translation_Type
+        Match_Source_Description
+    End Enum
 End Class
 End Namespace

@@ -21,13 +21,13 @@ Namespace Schema
 		''' Unlike the other tables here, IsSystemTable is left unset and the action class is
 		''' "SystemSettings" rather than "Users".
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim t_metaProp As New Meta.DBSchema.MetaSchemaProperties
 			t_metaProp.ActionClass.Add("SystemSettings")
 			Return t_metaProp
 		End Function
 #Region " SQL Identifiers "
-		Public Shadows ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public Shadows ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -53,7 +53,7 @@ Namespace Schema
 			End Get
 		End Property
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -118,7 +118,7 @@ Namespace Schema
 		''' <summary>
 		''' Visible to User.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -127,7 +127,7 @@ Namespace Schema
 		''' <summary>
 		''' Table description.
 		''' </summary>
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Provides the capability to Customize Menus, and provides a Custom Menu Name and Help for Menu Construction.  " & _
 				"Also allows Visibility for Menu Customization and provides a Default Value."

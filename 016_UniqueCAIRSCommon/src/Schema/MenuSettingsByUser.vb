@@ -16,7 +16,7 @@ Namespace Schema
 
 #Region " Table Schema "
 
-    Public ReadOnly Property TableName As String
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -48,7 +48,7 @@ Namespace Schema
                 ''' <summary>
                 ''' Built on first read; the same instance is returned afterwards.
                 ''' </summary>
-                Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+                Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -118,7 +118,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim metaProperties As New MetaSchemaProperties
                 ' Registered only in the Users metadata group.
                 metaProperties.ActionClass.Add("Users")
@@ -130,6 +130,16 @@ Namespace Schema
     
 #End Region
 
+			Public Enum Fields
+			    GUID
+			    UserGUID
+			    SystemMenusSelected
+			    FavoriteMenusSelected
+			    ShowMenuButtons
+			    ShowDark
+			    ShowModern
+			    CollapseMenus
+			End Enum
 		End Class
 
 	End Class

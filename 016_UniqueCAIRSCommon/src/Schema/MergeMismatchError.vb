@@ -20,7 +20,7 @@ Namespace Schema
         Public Const TableName As String = "MergeMismatchError"
 
         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties _
-            Implements Utilities.IClsDataDefinition.GetMetaProperties
+ Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Building")
         End Function

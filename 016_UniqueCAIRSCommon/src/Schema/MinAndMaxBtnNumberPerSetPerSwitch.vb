@@ -17,7 +17,7 @@ Namespace Schema
             ''' <summary>
             ''' Tags the view with the SetManagement action class, as the other set views here do.
             ''' </summary>
-            Public Overloads Function GetMetaProperties() As MetaSchemaProperties
+            Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
                 Dim metaProps As New MetaSchemaProperties
                 metaProps.ActionClass.Add("SetManagement")

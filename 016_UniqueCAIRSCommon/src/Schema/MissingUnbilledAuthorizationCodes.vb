@@ -12,7 +12,7 @@ Namespace Schema
             ''' <summary>
             ''' Tags this view with the ActiveCalls action class.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MetaProperties As New DBSchema.MetaSchemaProperties
                 MetaProperties.ActionClass.Add("ActiveCalls")
                 Return MetaProperties
@@ -96,7 +96,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -119,7 +119,7 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            ReadOnly Property ViewFieldItem(whichField As Fields) As Utilities.DBField Implements IClsDatabaseView.ViewFieldItem
+            ReadOnly Property ViewFieldItem(whichField As Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -127,12 +127,17 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                Total_Count
+                SiteGUID
+                Authorization_Code
+            End Enum
         End Class
      
     End Class

@@ -24,7 +24,7 @@ Partial Public Class View
 			IsBilled
 		End Enum
 
-		Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
 			Get
 				' populate the list if it hasn't already been done
 				If IsNothing(m_DbFields) Then m_DbFields = ViewFields
@@ -33,7 +33,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

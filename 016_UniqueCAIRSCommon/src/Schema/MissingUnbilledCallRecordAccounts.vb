@@ -9,7 +9,7 @@ Namespace Schema
             Implements IClsDatabaseView, IClsDataDefinition
 
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MetaProperties As New DBSchema.MetaSchemaProperties
                 MetaProperties.ActionClass.Add("ActiveCalls")
                 Return MetaProperties
@@ -185,7 +185,7 @@ Namespace Schema
 
             End Sub
 
-            ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()

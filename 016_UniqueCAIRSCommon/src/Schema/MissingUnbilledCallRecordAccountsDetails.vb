@@ -13,7 +13,7 @@ Partial Public Class View
 
 		End Sub
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("ActiveCalls")
 			Return metaProps
@@ -180,7 +180,7 @@ Partial Public Class View
 		''' "MissingUnbilledCallRecordAccountsDetails.Extension". Otherwise only "Extension" is
 		''' returned.
 		''' </summary>
-		Public ReadOnly Property Fn(whichField As CallRecord.Fields, Optional includeViewName As Boolean = False) As String Implements IClsDataDefinition.Fn
+		Public ReadOnly Property Fn(whichField As CallRecord.Fields, Optional includeViewName As Boolean = False) As String
 			Get
 				If includeViewName Then
 					Return "MissingUnbilledCallRecordAccountsDetails." & whichField.ToString()
@@ -190,14 +190,14 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFieldItem(whichField As CallRecord.Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(whichField As CallRecord.Fields) As DBField
 			Get
 				' populate the list if it hasn't already been done
 				If IsNothing(m_DbFields) Then m_DbFields = ViewFields
@@ -206,7 +206,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

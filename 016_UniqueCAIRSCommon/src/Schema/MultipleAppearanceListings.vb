@@ -13,7 +13,7 @@ Namespace Schema
             ''' primary listing that at least one such line points at. Is_Primary_Appearance tells
             ''' the two apart.
             ''' </summary>
-            Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+            Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim ThisTable As SetMain = New SetMain
                     Dim PrimaryNumber As PrimaryNumberOnSet = New PrimaryNumberOnSet
@@ -96,7 +96,7 @@ Namespace Schema
 
             ' each view is instanced once only before it's used. This makes sure that the same object 
             ' is not used twice on the same query.
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -116,7 +116,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

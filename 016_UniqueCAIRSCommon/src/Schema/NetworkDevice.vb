@@ -6,14 +6,14 @@ Partial Public Class NetworkDevice
     Implements IClsDatabaseSchema, IClsDataDefinition
 
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Result As New MetaSchemaProperties
         Result.ActionClass.Add(TblName)
         Return Result
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -90,7 +90,7 @@ Partial Public Class NetworkDevice
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' GetFields also assigns m_DbFields, so the collection is built once and then reused.
             ' Calling GetFields again would replace it with a new collection.
@@ -147,13 +147,13 @@ Partial Public Class NetworkDevice
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Tracks network devices, for connectivity to the network."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -10,7 +10,7 @@ Namespace Schema
 	Public Class NetworkDeviceConnection
 		Implements IClsDatabaseSchema, IClsDataDefinition
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim m As New Unique.Meta.DBSchema.MetaSchemaProperties
 			' Only "NetworkDevice" is registered as an action class for this table.
 			m.ActionClass.Add("NetworkDevice")
@@ -18,7 +18,7 @@ Namespace Schema
 			Return m
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return Me.TblName
 			End Get
@@ -54,7 +54,7 @@ Namespace Schema
 			Return Me.m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If Me.m_DbFields Is Nothing Then
 					Me.m_DbFields = Me.GetFields
@@ -133,12 +133,12 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Connects ports between network devices."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get

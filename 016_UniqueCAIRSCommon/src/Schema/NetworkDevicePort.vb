@@ -11,7 +11,7 @@ Namespace Schema
 	Public Class NetworkDevicePort
 		Implements IClsDatabaseSchema, IClsDataDefinition
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim m As New Unique.Meta.DBSchema.MetaSchemaProperties
 			' Both "NetworkDevice" and this table's own name are registered as action classes.
 			m.ActionClass.Add("NetworkDevice")
@@ -20,7 +20,7 @@ Namespace Schema
 			Return m
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return Me.TblName
 			End Get
@@ -54,7 +54,7 @@ Namespace Schema
 			Return Me.m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If Me.m_DbFields Is Nothing Then
 					Me.m_DbFields = Me.GetFields
@@ -126,7 +126,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Port for a device.  Within a network, Trunk (incoming) ports may only connect to Access (outgoing) ports.  " & vbCrLf &
       "Trunk ports also connect to and provide service from both internal and external networks, such as the Internet.  " & vbCrLf &
@@ -136,7 +136,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get

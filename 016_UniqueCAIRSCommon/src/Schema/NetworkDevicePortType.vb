@@ -11,14 +11,14 @@ Namespace Schema
 	Public Class NetworkDevicePortType
 		Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim m As New Unique.Meta.DBSchema.MetaSchemaProperties
 			m.ActionClass.Add(Me.TblName)
 
 			Return m
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return Me.TblName
 			End Get
@@ -35,7 +35,7 @@ Namespace Schema
 			Return Me.m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' The field list is built on first access and cached on this instance, so later
 				' calls return the same collection.
@@ -95,13 +95,13 @@ Namespace Schema
 				Return s
 			End Get
 		End Property
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Tracks types of network device ports, such as fiber, ethernet, or coax, for example."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get

@@ -9,13 +9,13 @@ Partial Public Class NetworkDeviceType
     ''' <summary>
     ''' Registers this table's name as its action class in the meta schema properties.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MetaProps As New DBSchema.MetaSchemaProperties
         MetaProps.ActionClass.Add(TblName)
         Return MetaProps
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -61,7 +61,7 @@ Partial Public Class NetworkDeviceType
     ''' The field list is built on first read and then reused. Reading m_DbFields directly before
     ''' this runs returns Nothing.
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -140,13 +140,13 @@ Partial Public Class NetworkDeviceType
     End Property
 
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -23,7 +23,7 @@ Namespace Schema
 #End Region
 
 #Region "IClsTableConst"
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -52,7 +52,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first read and kept for the life of this instance.
                 ' Each New Note builds its own collection.
@@ -120,13 +120,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "A new note table to replace all other notes tables."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -147,6 +147,22 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            NoteText
+            NoteHTML
+            GUID
+            NoteDate
+            Subject
+            AuthorName
+            RelatedRecordGUID
+            CategoryGUID
+            TroubleTicketGUID
+            Created_Date
+            Last_Modified_Date
+            Note_Category_GUID
+            Note_Subject
+            Note_Text
+        End Enum
     End Class
 
     Partial Public Class NoteCategory
@@ -167,7 +183,7 @@ Namespace Schema
 #End Region
 
 #Region "IClsTableConst"
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -187,7 +203,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -250,13 +266,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Category for notes."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -276,5 +292,12 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            NoteTemplateHTML
+            GUID
+            CategoryName
+            SchemaKey
+            Note_Category_Desc
+        End Enum
     End Class
 End Namespace

@@ -21,7 +21,7 @@ Namespace Schema
 #End Region
 
 #Region "IClsTableConst"
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -56,7 +56,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -124,13 +124,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "A notification table."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -150,6 +150,22 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            NotificationId
+            Title
+            Message
+            UserGUID
+            CreationDate
+            UnixCreationDate
+            IsRead
+            DateRead
+            UnixDateRead
+            EventTypeGUID
+            EncodedHeading
+            SchemaKey
+            SchemaGUID
+        End Enum
     End Class
 
 
@@ -171,7 +187,7 @@ Namespace Schema
 #End Region
 
 #Region "IClsTableConst"
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -191,7 +207,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -257,13 +273,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Subscribe to events and recieve notifications."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -283,6 +299,12 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            UserGUID
+            EventTypeGUID
+            IsSubscribed
+        End Enum
     End Class
 
 End Namespace

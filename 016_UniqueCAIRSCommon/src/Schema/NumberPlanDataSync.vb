@@ -21,13 +21,13 @@ Namespace Schema
         End Function
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("Switch")
             Return props
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return Me.TblName
             End Get
@@ -86,7 +86,7 @@ Namespace Schema
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If Me.m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
                 Return Me.m_DbFields
@@ -108,13 +108,13 @@ Namespace Schema
             Return Me.Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get

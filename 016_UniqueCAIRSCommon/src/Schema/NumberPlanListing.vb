@@ -18,7 +18,7 @@ Namespace Schema
         ''' Builds a new metadata object on each call. The custom relationships link records by the
         ''' Directory_Number value rather than by this table's GUID.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim retVal As New MetaSchemaProperties
 
             With retVal
@@ -39,7 +39,7 @@ Namespace Schema
         End Function
 #End Region
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -87,7 +87,7 @@ Namespace Schema
                 Return DBFields(WhichField.ToString())
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -167,12 +167,12 @@ Namespace Schema
             Return retVal
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides information regarding the identity of the Number Plan and the identity of the Switch associated to the plan.  In addition it defines the number type for the plan and the Directory numbers for the plan."
 

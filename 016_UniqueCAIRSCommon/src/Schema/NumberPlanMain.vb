@@ -6,7 +6,7 @@ Namespace Schema
     Partial Public Class NumberPlanMain
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("Switch")
 
@@ -42,7 +42,7 @@ Namespace Schema
             Standard_Directory_Sync_Option
         End Enum
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -58,7 +58,7 @@ Namespace Schema
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once on first access and reused by the indexer, Fn and the schema methods.
                 If m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
@@ -174,13 +174,13 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides detailed information regarding the Number Plan incl. - identification, conversion data from cairs32, country codes, DSN exchange, reuse interim times, and other identifying information."
             End Get
@@ -196,6 +196,35 @@ Namespace Schema
             Return New DBField.DropdownManagerClass(GetType(DTO.Table.NumberPlanMain.StandardDirectorySyncOption))
         End Function
 
+        Public Enum Fields
+            GUID
+            Number_Plan_Name
+            Number_Plan_Type
+            PrimaryBillingSiteGUID
+            Dial_Length
+            Country_Code
+            Area_Code
+            Directory_Number_Mask
+            DSN_Exchange
+            Months_Before_Reuse
+            Official
+            Cairs_Prefix
+            Switch_Prefix
+            Base_Digits
+            Interface_911_Prefix
+            Standard_Directory_Link_Option
+            Standard_Directory_Prefix
+            DirectoryMask
+            PrimaryKey
+            AreaCode
+            DN_Main
+            NumberPlanName
+            TypeGUID
+            Name
+            NumberLabel
+            NumberPlanTypeID
+            DialPlanType
+        End Enum
     End Class
 
 End Namespace

@@ -16,7 +16,7 @@ Namespace Schema
 
 #Region " Interface Implementation "
 #Region "Meta Class"
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim retVal As New MetaSchemaProperties
 
             With retVal
@@ -74,7 +74,7 @@ Namespace Schema
             Return fieldCollection
 
         End Function
-        Public ReadOnly Property DbFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DbFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_dbFields Is Nothing Then
                     m_dbFields = GetFields()
@@ -90,7 +90,7 @@ Namespace Schema
                 Return DbFields(whichField.ToString())
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -106,7 +106,7 @@ Namespace Schema
             Next
             Return dt
         End Function
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Internally used for Number Plan Listing."
             End Get
@@ -123,7 +123,7 @@ Namespace Schema
         End Sub
         Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -13,7 +13,7 @@ Namespace Schema
 
 #Region " Interface Implementation "
 #Region "Meta Class"
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim retVal As New MetaSchemaProperties
 
             With retVal
@@ -34,7 +34,7 @@ Namespace Schema
             NumberPlanGUID
             SiteGUID
         End Enum
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -44,7 +44,7 @@ Namespace Schema
                 Return DBFields(WhichField.ToString())
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -122,12 +122,12 @@ Namespace Schema
         ''' Hidden from users. The association is reached through the number plan rather than listed
         ''' as a table of its own.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Establishes the association between the Number Plan and the Site."
             End Get

@@ -17,7 +17,7 @@ Namespace Schema
 
 #Region " DBField Properties"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnProperties As New MetaSchemaProperties()
             returnProperties.ActionClass.Add("Switch")
             Return returnProperties
@@ -168,7 +168,7 @@ Namespace Schema
 
 #Region "DBField Properties"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnProperties As New MetaSchemaProperties()
             returnProperties.ActionClass.Add("Switch")
             Return returnProperties
@@ -298,7 +298,7 @@ Namespace Schema
 
 #Region " DBField Properties"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnProperties As New MetaSchemaProperties()
             returnProperties.ActionClass.Add("Switch")
             Return returnProperties
@@ -571,7 +571,7 @@ Namespace Schema
 
 #Region " DBField Properties"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnProperties As New MetaSchemaProperties()
             ' Tagged "SystemSettings", whereas the number plan tables use "Switch".
             returnProperties.ActionClass.Add("SystemSettings")

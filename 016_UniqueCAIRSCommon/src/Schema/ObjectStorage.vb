@@ -8,7 +8,7 @@ Namespace Schema
         ''' Maintenance action class only. Unlike the UM8700 tables, this one is not marked for
         ''' switch sync.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ReturnVal As New Unique.Meta.DBSchema.MetaSchemaProperties
             With ReturnVal
                 .ActionClass.Add("Maintenance")
@@ -16,7 +16,7 @@ Namespace Schema
             Return ReturnVal
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -34,7 +34,7 @@ Namespace Schema
             GetFields = m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
                 Return m_DbFields
@@ -71,16 +71,20 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Object storage"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            ObjectKey
+            ObjectValue
+        End Enum
     End Class
 End Namespace

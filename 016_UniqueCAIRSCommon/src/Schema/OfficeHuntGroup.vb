@@ -17,13 +17,13 @@ Namespace Schema
       SwitchGUID
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim myMetaInfo As New Meta.DBSchema.MetaSchemaProperties
       myMetaInfo.ActionClass.Add("Switch")
       Return myMetaInfo
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -48,7 +48,7 @@ Namespace Schema
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -114,13 +114,13 @@ Namespace Schema
       Return New Utilities.DBField.SchemaRelationship([myClass], Fields.GUID.ToString, Fields.Office_Hunt_Name.ToString)
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Identifies the Switch and provides the Group Name and the Description."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get

@@ -17,13 +17,13 @@ Namespace Schema
       [Position]
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim myMetaInfo As New Meta.DBSchema.MetaSchemaProperties
       myMetaInfo.ActionClass.Add("Switch")
       Return myMetaInfo
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -53,7 +53,7 @@ Namespace Schema
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         ' The field list is built once, on first access, and cached. GetFields also assigns
         ' m_DbFields itself.
@@ -107,13 +107,13 @@ Namespace Schema
       Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Identifies the Office Hunt Group, the Telephone Number, and the Forwarding Telephone Number. Also provides a Description."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get

@@ -28,13 +28,13 @@ Partial Public Class OperatorDSN
         Notes
     End Enum
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Props As New MetaSchemaProperties
         Props.ActionClass.Add("Organization")
         Return Props
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -65,7 +65,7 @@ Partial Public Class OperatorDSN
         m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), Note:="Additional notes."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and reused afterwards, so every caller sees the same DBField
             ' instances.
@@ -120,13 +120,13 @@ Partial Public Class OperatorDSN
     End Function
 
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

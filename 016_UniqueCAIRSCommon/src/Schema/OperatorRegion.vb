@@ -17,7 +17,7 @@ Partial Public Class OperatorRegion : Implements IClsDatabaseSchema : Implements
     ''' <summary>
     ''' This sub is called to build a meta schema property object for this table's meta information.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim Props As New MetaSchemaProperties
         Props.ActionClass.Add("Organization")
         Return Props
@@ -26,7 +26,7 @@ Partial Public Class OperatorRegion : Implements IClsDatabaseSchema : Implements
     ''' <summary>
     ''' The name of the table that is defined by this class.
     ''' </summary>
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -48,7 +48,7 @@ Partial Public Class OperatorRegion : Implements IClsDatabaseSchema : Implements
     ''' <summary>
     ''' A collection of all the fields in the table.  Stores the field definition information needed to build the database and facilitate data management and transfer
     ''' </summary>
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built once per instance on first read; GetFields keys each column by its enum name.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -141,13 +141,13 @@ Partial Public Class OperatorRegion : Implements IClsDatabaseSchema : Implements
     ''' <summary>
     ''' The object name of the database table.
     ''' </summary>
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Description = "Provides a pick list of regions."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -244,7 +244,7 @@ Namespace Schema
 
     End Class
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim mp As New MetaSchemaProperties
       mp.ActionClass.Add("WorkOrder")
       mp.ActionClass.Add("WorkOrderMain")
@@ -267,7 +267,7 @@ Namespace Schema
       Return ccr
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName, IClsAccountUserSchema.TableName
+    Public ReadOnly Property TableName() As String Implements IClsAccountUserSchema.TableName, IClsDataDefinition.TableOrViewName
       Get
         Return OrderTrouble.TblName
       End Get
@@ -355,7 +355,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -453,13 +453,13 @@ Namespace Schema
 #End Region
 
 #Region " Data "
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Main Site for Work Order.  Identifies the Site, the User, and the Work Flow. Provides Work Oreder Number and Description, " & _
                "Date, Time, and Status Information relating to Work Orders.  Also provides Time Frame Location, Action Type, and Assignment Type."
@@ -510,5 +510,34 @@ Namespace Schema
       Dim l As List(Of Utility.ChangeSchemaItem) = New List(Of Utility.ChangeSchemaItem)
       Return l
     End Function
+      Public Enum Fields
+          Order_Number
+          Alternate_Order_Number
+          GUID
+          SiteGUID
+          WorkFlowGUID
+          CurrentTimeFrame
+          Description
+          Created_By_User_GUID
+          Last_Opened_By_User_GUID
+          Last_Opened
+          Open_Date
+          Close_Date
+          System_Open_Date
+          System_Close_Date
+          Current_Status
+          BuildingGUID
+          SwitchGUID
+          OrganizationGUID
+          SubscriberGUID
+          CustomerCodeGUID
+          AccountGUID
+          Contact_Name
+          Contact_Phone
+          TCOGuid
+          Due_Date
+          Portal_Request
+          WorkOrderCategoryGUID
+      End Enum
   End Class
 End Namespace

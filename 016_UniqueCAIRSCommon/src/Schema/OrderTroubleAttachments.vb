@@ -11,7 +11,7 @@ Namespace Schema
 
     Private m_DbFields As DBFieldCollection
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
       Dim ObjMsp As New Meta.DBSchema.MetaSchemaProperties
 
@@ -32,7 +32,7 @@ Namespace Schema
 
     End Enum
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -57,7 +57,7 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
 
         ' The collection is built once on first use. GetFields also sets m_DbFields, so calling it
@@ -120,7 +120,7 @@ Namespace Schema
 
 
     Public ReadOnly Property VisibleToUser As Boolean _
-      Implements IClsDataDefinition.VisibleToUser
+
       Get
         Return False
       End Get
@@ -128,7 +128,7 @@ Namespace Schema
 
 
     Public ReadOnly Property Description As String _
-      Implements IClsDataDefinition.Description
+
 
       Get
         Return "Identifies the Work Order, the Work Center, the Work Order/Work Center Association, and the Person the Work Order was Sent To. Provides information on the Current Status, the current Time Frame, and the current Position in the Time Frame. Allows the Current User to input information regarding the Work Order."

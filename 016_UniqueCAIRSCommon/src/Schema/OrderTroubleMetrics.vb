@@ -17,13 +17,13 @@ Public Class OrderTroubleMetrics
         UserGUID
     End Enum
 	Private Const TblName As String = "OrderTroubleMetrics"
-	Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+	Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 		Dim retProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 		retProps.ActionClass.Add("WorkOrder")
 
 		Return retProps
 	End Function
-	Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -43,7 +43,7 @@ Public Class OrderTroubleMetrics
         End With
 		Return m_DbFields
 	End Function
-	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -82,13 +82,13 @@ Public Class OrderTroubleMetrics
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 		Return Fn(WhichField, True) & "=" & Value
 	End Function
-	Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return False
 		End Get
 	End Property
 
-	Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "."
 		End Get

@@ -16,13 +16,13 @@ Public Class OrderTroubleWorkCenterAssoc
 		IncludeInWorkFlow
 	End Enum
 	Private Const TblName As String = "OrderTroubleWorkCenterAssoc"
-	Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+	Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 		Dim retProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 		retProps.ActionClass.Add("WorkOrder")
 		retProps.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewSingle(TableName, Fn(OrderTroubleWorkCenterAssoc.Fields.AssignedUserGUID), "UserLookup", UserLookup.Fields.GUID.ToString))
 		Return retProps
 	End Function
-	Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -44,7 +44,7 @@ Public Class OrderTroubleWorkCenterAssoc
 		End With
 		Return m_DbFields
 	End Function
-	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 
 
@@ -103,13 +103,13 @@ Public Class OrderTroubleWorkCenterAssoc
 		' Qualifies the field with the table name and appends Value exactly as passed.
 		Return Fn(WhichField, True) & "=" & Value
 	End Function
-	Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return False
 		End Get
 	End Property
 
-	Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Identifies the Work Order, the Work Center, the Work Order/Work Center Association, and the Person the Work Order was Sent To. Provides information on the Current Status, the current Time Frame, and the current Position in the Time Frame. Allows the Current User to input information regarding the Work Order."
 		End Get

@@ -107,7 +107,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built on first access and reused afterwards, so GetFields
                     ' runs once per instance.
@@ -119,7 +119,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
                 Get
                     ' This goes through ViewFields so the cache is filled first. The lookup key is
                     ' the enum name, which works only because GetFields uses the same name as each
@@ -163,7 +163,7 @@ Namespace Schema
             ''' <summary>
             ''' The name of the view
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -175,7 +175,7 @@ Namespace Schema
         Partial Class DynamicBillingBilledCallsSummary
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mdbs As New Meta.DBSchema.MetaSchemaProperties
                 mdbs.ActionClass.Add("BillingAccount")
                 mdbs.ActionClass.Add("BillingCustomerCode")
@@ -275,7 +275,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
                     Return m_DbFields
@@ -285,7 +285,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields()
                     Return m_DbFields.Item(whichField.ToString)
@@ -317,7 +317,7 @@ Namespace Schema
             ''' <summary>
             ''' The name of the view
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -329,7 +329,7 @@ Namespace Schema
         Partial Class DynamicBillingBilledCallChargesSummary
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mdbs As New Meta.DBSchema.MetaSchemaProperties
                 mdbs.ActionClass.Add("BillingAccount")
                 mdbs.ActionClass.Add("BillingCustomerCode")
@@ -422,7 +422,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
                     Return m_DbFields
@@ -432,7 +432,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields()
                     Return m_DbFields.Item(whichField.ToString)
@@ -470,7 +470,7 @@ Namespace Schema
             ''' <summary>
             ''' The name of the view
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -482,7 +482,7 @@ Namespace Schema
         Partial Class DynamicBillingCallChargeTransfer
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mdbs As New Meta.DBSchema.MetaSchemaProperties
                 mdbs.ActionClass.Add("BillingAccount")
                 Return mdbs
@@ -573,7 +573,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
                     Return m_DbFields
@@ -583,7 +583,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields()
                     Return m_DbFields.Item(whichField.ToString)
@@ -620,7 +620,7 @@ Namespace Schema
             ''' <summary>
             ''' The name of the view
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -632,7 +632,7 @@ Namespace Schema
         Partial Class BillingPeriodMenuListView
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mdbs As New Meta.DBSchema.MetaSchemaProperties
                 mdbs.ActionClass.Add("BillingAccount")
                 Return mdbs
@@ -697,7 +697,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
                     Return m_DbFields
@@ -707,7 +707,7 @@ Namespace Schema
             ''' <summary>
             ''' Places to access all the fields in this view
             ''' </summary>
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields()
                     Return m_DbFields.Item(whichField.ToString)
@@ -734,7 +734,7 @@ Namespace Schema
             ''' <summary>
             ''' The name of the view
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -31,7 +31,7 @@ Partial Public Class OrgData
         Return lst
     End Function
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim returnMeta = New Meta.DBSchema.MetaSchemaProperties
         returnMeta.AlwaysAllowRead = True
         returnMeta.ActionClass.Add("Organization")
@@ -44,7 +44,7 @@ Partial Public Class OrgData
         Return returnMeta
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -56,7 +56,7 @@ Partial Public Class OrgData
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -192,17 +192,73 @@ Partial Public Class OrgData
         Return returnRelationship
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides information regarding the identity of the Organization including the Name, Code Number, Level Number and the identity of the parent organization (if any). Also provides the capability to convert Cairs 32 data."
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        ParentGUID
+        Organization_Level
+        Code
+        Organization_Name
+        Organization_Path
+        Abbreviation
+        Sort_Position
+        Org_Misc_1
+        Org_Misc_2
+        Org_Misc_3
+        Org_Misc_4
+        Org_Misc_5
+        CommandingOfficerGUID
+        ResourceManagerGUID
+        Billing_Rollup
+        Inactive
+        WorkCenter_GUID
+        LaborGroup_GUID
+        OrgName
+        RECORD_GUID
+        PhoneNumber
+        ParentID
+        DepthLevel
+        LongDescription
+        Org_ID
+        Name
+        ParentOrganizationGUID
+        IsBillingRollup
+        Level
+        OrgData_Direction
+        LevelOrder
+        OrgCode
+        OrgGuid
+        OrgLevelGUID
+        LevelNum
+        OrgDataGUID
+        OrgDataResourceManager
+        OrgDataBasicName
+        Id
+        OrganizationGUID
+        OrganizationName
+        OrganizationLevel
+        OrganizationOffset
+        OrgId
+        PrimaryKey
+        Full_NM
+        OrgShortName
+        Tracking_Center_Name
+        Field01
+        Field02
+        Object_GUID
+        Org_GUID
+        TableName
+    End Enum
 End Class
 End Namespace

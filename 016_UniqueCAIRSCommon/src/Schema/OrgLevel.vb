@@ -5,13 +5,13 @@ Partial Public Class OrgLevel
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim returnMeta = New Meta.DBSchema.MetaSchemaProperties
         returnMeta.ActionClass.Add("Organization")
         Return returnMeta
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -27,7 +27,7 @@ Partial Public Class OrgLevel
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once on first use. GetFields also assigns m_DbFields itself, so the assignment
             ' here repeats the same collection.
@@ -103,7 +103,7 @@ Partial Public Class OrgLevel
 #End Region
 
 #Region "Public Shared ReadOnly Property VisibleToUser() As Boolean"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -111,11 +111,20 @@ Partial Public Class OrgLevel
 #End Region
 
 #Region "Public Shared ReadOnly Property Description() As String"
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides information on the Organization identity and level."
         End Get
     End Property
 #End Region
+    Public Enum Fields
+        GUID
+        LevelNumber
+        LevelName
+        ORG_LVL
+        Level
+        Name
+        LevelGUID
+    End Enum
 End Class
 End Namespace

@@ -27,7 +27,7 @@ Namespace Schema
 			OrgGUID = 1001
 			TCOGUID
 		End Enum
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim result As New DBSchema.MetaSchemaProperties()
 			result.ActionClass.Add("Organization")
 			result.ActionClass.Add("TCOMain")
@@ -35,7 +35,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -46,7 +46,7 @@ Namespace Schema
 				Return DBFields(WhichField.ToString)
 			End Get
 		End Property
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -117,13 +117,13 @@ Namespace Schema
 				Return Fn(Fields.TCOGUID)
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Provides information regarding the Organizations tied to TCO Groups"
 			End Get

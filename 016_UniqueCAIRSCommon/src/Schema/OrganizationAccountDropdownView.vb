@@ -9,7 +9,7 @@ Namespace Schema
             ''' <summary>
             ''' Marks "Organization" as the action class in this view's metadata.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add("Organization")
                 Return MetaSchemaProperties
@@ -81,7 +81,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached in m_DbFields for the life of this instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields, IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = GetFields()
@@ -102,12 +102,22 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                GUID
+                Organization_Name
+                Organization_Path
+                Account_Number
+                Organization_Code
+                Organization_Abbreviation
+                BillingAccountGUID
+                Inactive
+            End Enum
         End Class
     End Class
 End Namespace

@@ -94,7 +94,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached in m_DbFields for the life of this instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields, IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = GetFields()
@@ -115,11 +115,17 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                ParentOrganizationGUID
+                ChildOrganizationGUID
+                ParentOrganizationName
+                ChildOrganizationName
+            End Enum
         End Class
     End Class
 End Namespace

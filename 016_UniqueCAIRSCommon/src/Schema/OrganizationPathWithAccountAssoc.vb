@@ -9,7 +9,7 @@ Namespace Schema
             ''' Marks "Organization" as the action class in this view's metadata. No other property
             ''' is set.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add("Organization")
                 Return MetaSchemaProperties

@@ -31,7 +31,7 @@ Namespace Schema
       Return p_MetaProperties
    End Function
 
-   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return TblName
       End Get
@@ -49,7 +49,7 @@ Namespace Schema
       Return m_DbFields
    End Function
 
-   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          ' Built on first use and cached. GetFields also assigns m_DbFields itself, so both paths
          ' leave the same collection.
@@ -117,13 +117,13 @@ Namespace Schema
 #End Region
 
 #Region "Description"
-   Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+   Public ReadOnly Property Description() As String
       Get
          Return "This table keeps track of the records imported through 'Import External Data'. This data can later be used to Undo an Import"
       End Get
    End Property
 
-   Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser() As Boolean
       Get
          Return True
       End Get
@@ -168,7 +168,7 @@ End Class
       Return p_MetaProperties
    End Function
 
-   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return TblName
       End Get
@@ -182,7 +182,7 @@ End Class
       Return m_DbFields
    End Function
 
-   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          ' Built once on first use, as in ImportLogMain.
          If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -245,13 +245,13 @@ End Class
 #End Region
 
 #Region "Description"
-   Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+   Public ReadOnly Property Description() As String
       Get
          Return "Holds the GUIDs of imported records, so that they can be used to UNDO the import operation. Child table of ImportLogMain"
       End Get
    End Property
 
-   Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser() As Boolean
       Get
          Return True
       End Get
@@ -295,7 +295,7 @@ End Class
       Return p_MetaProperties
    End Function
 
-   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return TblName
       End Get
@@ -331,7 +331,7 @@ End Class
       Return New DBField.DropdownManagerClass(GetType(Email_Resend_Status))
    End Function
 
-   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          ' Built once on first use; later calls return the same collection.
          If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -390,13 +390,13 @@ End Class
 #End Region
 
 #Region "Description"
-   Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+   Public ReadOnly Property Description() As String
       Get
          Return "Keeps a log of all emails that failed to send."
       End Get
    End Property
 
-   Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser() As Boolean
       Get
          Return True
       End Get
@@ -470,7 +470,7 @@ End Class
       Return p_MetaProperties
    End Function
 
-   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+   ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
          Return TblName
       End Get
@@ -492,7 +492,7 @@ End Class
 
 #End Region
 
-   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+   ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
          ' Built once on first use; later calls return the same collection.
          If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -549,13 +549,13 @@ End Class
 #End Region
 
 #Region "Description"
-   Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+   Public ReadOnly Property Description() As String
       Get
          Return "Enter table description"
       End Get
    End Property
 
-   Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser() As Boolean
       Get
          Return True
       End Get

@@ -17,19 +17,19 @@ Namespace Schema
     Partial Public Class PassthroughDevice : Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition, IClsChangedSchema
 
 #Region "Meta Properties"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New MetaSchemaProperties
             ' All three switch tables register the same "Switch" action class.
             p.ActionClass.Add("Switch")
             Return p
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return PassthroughDevice.TblName
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Passthrough devices are any device placed between a server and another server or client such as a data buffer or switch."
             End Get
@@ -89,7 +89,7 @@ Namespace Schema
 
 #Region "DBField Related properties"
         Private m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Builds the field list on first use and keeps it. GetFields also assigns
                 ' m_DbFields itself, so each instance builds the list only once.
@@ -138,7 +138,7 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -158,6 +158,25 @@ Namespace Schema
             lchangeList.Add(New ChangeSchemaItem("Device_Name", Fn(Fields.Passthrough_Device_Name), New Date(2016, 9, 12)))
             Return lchangeList
         End Function
+        Public Enum Fields
+            GUID
+            Passthrough_Device_Name
+            SiteGUID
+            Device_Type
+            User_Name
+            Password
+            Enable_Secret
+            IP_Address
+            Install_Date
+            Description
+            Settings
+            Commands
+            RSAKey_File_Path
+            RSAKey_Passphrase
+            SSH_Authentication_Method
+            Node_User_Name
+            Node_Password
+        End Enum
     End Class 'Passthrough_Device
 
 End Namespace

@@ -10,7 +10,7 @@ Partial Public Class View
         ''' <summary>
         ''' Actions on this view apply only to Switch records.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim retMetaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             With retMetaProperties
                 .ActionClass.Add("Switch")
@@ -41,6 +41,14 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
+        Public Enum Fields
+            GUID
+            Site
+            Device_Name
+            Device_Type
+            Install_Date
+            Description
+        End Enum
     End Class
 End Class
 End Namespace

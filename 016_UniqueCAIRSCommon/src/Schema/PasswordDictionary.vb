@@ -22,7 +22,7 @@ Public Class PasswordDictionary
     ''' <summary>
     ''' Retrieves the table name for this class
     ''' </summary>
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Public Class PasswordDictionary
     ''' <summary>
     ''' Returns a list of DBFields for this specific table
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -83,13 +83,13 @@ Public Class PasswordDictionary
 #End Region
 
 #Region "Description"
-    ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description() As String
         Get
             Return "List of words that cannot be included in any password."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' The word list is hidden from users.
             Return False

@@ -24,7 +24,7 @@ Namespace Schema
         ''' <summary>
         ''' Registers the same "ConnectionGroup" action class as CrossPath.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objMetaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties()
             objMetaProperties.ActionClass.Add("ConnectionGroup")
             GetMetaProperties = objMetaProperties
@@ -32,7 +32,7 @@ Namespace Schema
 
 #Region " Accessor Properties "
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -52,7 +52,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once on first access, then the same collection is returned.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()

@@ -14,7 +14,7 @@ Partial Public Class PhoneBookListing
 	''' A new properties object is built on every call, so a caller that changes it does not affect
 	''' other callers.
 	''' </summary>
-	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 		Dim SchemProperties As New Meta.DBSchema.MetaSchemaProperties
 
 		SchemProperties.ActionClass.Add("Organization")
@@ -42,7 +42,7 @@ Partial Public Class PhoneBookListing
 	''' The same constant names the DataSet table, so the constraint and index methods can find it
 	''' with dsNew.Tables(TableName).
 	''' </summary>
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsCacheableTable.TableName
+	Public ReadOnly Property TableName() As String Implements IClsCacheableTable.TableName, Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			TableName = TblName
 		End Get
@@ -158,7 +158,7 @@ Partial Public Class PhoneBookListing
 	End Function
 
 	Private m_DbFields As DBFieldCollection
-	Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 		Get
 			' The collection is built on first access and reused afterwards. GetFields also
 			' assigns m_DbFields itself, and any later call to it replaces the cached collection
@@ -238,13 +238,13 @@ Partial Public Class PhoneBookListing
 		Return Fn(WhichField, True) & "=" & Value
 	End Function
 
-	Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Enter table description"
 		End Get
 	End Property
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get
@@ -254,13 +254,13 @@ Partial Public Class PhoneBookListing
 	''' The GUID name is read through Fn, so it follows the field's PermName rather than a fixed
 	''' string.
 	''' </summary>
-	Public ReadOnly Property FnGUID() As String Implements IClsDataDefinition.FnGUID, IClsCacheableTable.FnGUID
+	Public ReadOnly Property FnGUID() As String Implements IClsCacheableTable.FnGUID
 		Get
 			Return Fn(Fields.GUID, False)
 		End Get
 	End Property
 
-	Public ReadOnly Property FnVersionStamp() As String Implements IClsDataDefinition.FnVersionStamp, IClsCacheableTable.FnVersionStamp
+	Public ReadOnly Property FnVersionStamp() As String Implements IClsCacheableTable.FnVersionStamp
 		Get
 			Return "VersionStamp"
 		End Get
@@ -284,5 +284,86 @@ Partial Public Class PhoneBookListing
 		Dim obj As New PhoneBookListing
 		Return New DBField.SchemaRelationship(obj, Fields.GUID.ToString, New String() {Fields.Telephone_Number.ToString})
 	End Function
+    Public Enum Fields
+        GUID
+        SiteGUID
+        PhoneBookSectionGUID
+        OrganizationGUID
+        Telephone_Number
+        Job_Title
+        Personnel
+        Office_Symbol
+        BuildingGUID
+        Room
+        Sort_Order
+        Keyword
+        Publish_Listing
+        Print_Building_Number
+        Print_Organization_Code
+        Font_Bold
+        Font_Underline
+        Font_Italic
+        Indent_Level
+        Blank_Lines_Above
+        Trailing_Digit_Count
+        Civilian_Telephone_Number
+        Contact_Phone_Number
+        DirectoryLineGUID
+        StandardDirectoryGUID
+        MultipleListingGUID
+        SubscriberGUID
+        Phone_Book_Miscellaneous_1
+        Phone_Book_Miscellaneous_2
+        Phone_Book_Miscellaneous_3
+        Phone_Book_Miscellaneous_4
+        Phone_Book_Miscellaneous_5
+        Phone_Book_Memo
+        Directory_Misc_1
+        Directory_Misc_2
+        Directory_Misc_3
+        Directory_Misc_4
+        Directory_Misc_5
+        Directory_Misc_6
+        Directory_Misc_7
+        Directory_Misc_8
+        Directory_Misc_9
+        Directory_Misc_10
+        Set_Misc_1
+        Set_Misc_2
+        Set_Misc_3
+        Set_Misc_4
+        Set_Misc_5
+        Set_Misc_6
+        Set_Misc_7
+        Set_Misc_8
+        Set_Misc_9
+        Set_Misc_10
+        Set_Misc_11
+        Set_Misc_12
+        Set_Misc_13
+        Set_Misc_14
+        Set_Misc_15
+        Set_Misc_16
+        Set_Misc_17
+        Set_Misc_18
+        Set_Misc_19
+        Set_Misc_20
+        AS5300PhoneGUID
+        CiscoButtonGUID
+        PhoneBookName
+        EnsignDisplayKey
+        CiscoDisplayKey
+        BoldEnsignDisplayNameText
+        BoldCiscoDisplayNameText
+        BoldCairsDisplayNameText
+        EnsignShowOnAlphabetic
+        CiscoShowOnAlphabetic
+        CairsShowOnAlphabetic
+        DisplayOrder
+        SiteID
+        PhoneBookSiteGUID
+        RelatedEntityGUID
+        SectionGuid
+    End Enum
 End Class
 End Namespace

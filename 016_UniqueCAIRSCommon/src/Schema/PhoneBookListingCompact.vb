@@ -175,7 +175,7 @@ Partial Public Class View
 		''' GetFields runs once per instance. Later calls return the same collection, so changes
 		''' made to it persist.
 		''' </summary>
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -197,7 +197,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -206,6 +206,79 @@ Partial Public Class View
 #End Region
 
 
+		Public Enum Fields
+		    GUID
+		    SiteGUID
+		    OrganizationGUID
+		    BuildingGUID
+		    SubscriberGUID
+		    PhoneBookSectionGUID
+		    Telephone_Number
+		    Organization_Name
+		    Organization_Path
+		    Site
+		    Building_Name
+		    Job_Title
+		    Personnel
+		    Office_Symbol
+		    Room
+		    Keyword
+		    Publish_Listing
+		    Civilian_Telephone_Number
+		    Contact_Phone_Number
+		    Phone_Book_Miscellaneous_1
+		    Phone_Book_Miscellaneous_2
+		    Phone_Book_Miscellaneous_3
+		    Phone_Book_Miscellaneous_4
+		    Phone_Book_Miscellaneous_5
+		    Phone_Book_Memo
+		    Phone_Book_Section_Name
+		    Phone_Book_Section_Code
+		    Section_Sort_Order
+		    Listing_Sort_Order
+		    First_Name
+		    Last_Name
+		    Frequent_Search_Tag_Title
+		    Directory_Misc_1
+		    Directory_Misc_2
+		    Directory_Misc_3
+		    Directory_Misc_4
+		    Directory_Misc_5
+		    Directory_Misc_6
+		    Directory_Misc_7
+		    Directory_Misc_8
+		    Directory_Misc_9
+		    Directory_Misc_10
+		    Set_Misc_1
+		    Set_Misc_2
+		    Set_Misc_3
+		    Set_Misc_4
+		    Set_Misc_5
+		    Set_Misc_6
+		    Set_Misc_7
+		    Set_Misc_8
+		    Set_Misc_9
+		    Set_Misc_10
+		    Set_Misc_11
+		    Set_Misc_12
+		    Set_Misc_13
+		    Set_Misc_14
+		    Set_Misc_15
+		    Set_Misc_16
+		    Set_Misc_17
+		    Set_Misc_18
+		    Set_Misc_19
+		    Set_Misc_20
+		    SiteName
+		    SiteGuidNullable
+		    SectionLegacyLocation
+		    OrganizationDescription
+		    Number
+		    SignificantNumber
+		    IsPartialNumber
+		    DirectoryGuid
+		    CicsShortName
+		End Enum
 	End Class
 
 #End Region

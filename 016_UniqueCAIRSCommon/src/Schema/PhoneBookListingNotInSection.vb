@@ -16,7 +16,7 @@ Partial Public Class View
 		''' <summary>
 		''' Get meta properties for this Schema Object
 		''' </summary>
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim metaProperties As New DBSchema.MetaSchemaProperties
 			metaProperties.ActionClass.Add("Organization")
 			Return metaProperties
@@ -114,7 +114,7 @@ Partial Public Class View
 		End Property
 
 		Private m_DbFields As Unique.Utilities.DBFieldCollection = Nothing
-		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -145,7 +145,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

@@ -10,14 +10,14 @@ Namespace Schema
 Partial Public Class View
 
     Partial Public Class PhoneBookListingView
-        Implements Unique.Meta.DBSchema.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
 
 #Region "Declarations"
         Private m_DbFields As Unique.Utilities.DBFieldCollection
 #End Region
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' Each call returns a new MetaSchemaProperties, so a caller changing it does not
             ' affect later calls.
             Dim rtn As New Meta.DBSchema.MetaSchemaProperties
@@ -66,7 +66,7 @@ Partial Public Class View
 #End Region
 
 #Region "For option of using view in database."
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Meta.DBSchema.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim PhoneBookListingTable As New PhoneBookListing
                 Dim PhoneBookSectionTable As New PhoneBookSection
@@ -127,7 +127,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDatabase.ViewFields
+        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first access and kept for this instance, so every caller gets the same
                 ' collection object. Changes one caller makes to it are seen by all others.
@@ -138,7 +138,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As PhoneBookListing.Fields) As Utilities.DBField Implements Utilities.IClsDatabase.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As PhoneBookListing.Fields) As Utilities.DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields()
@@ -160,7 +160,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabase.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -171,10 +171,10 @@ Partial Public Class View
     End Class
 
     Partial Public Class PhoneBookListingCompact
-        Implements Meta.DBSchema.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim rtn As New Meta.DBSchema.MetaSchemaProperties
             rtn.ActionClass.Add("Organization")
             Return rtn
@@ -182,14 +182,14 @@ Partial Public Class View
     End Class
 
     Partial Public Class OperatorDSNList
-        Implements Meta.DBSchema.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Utilities.IClsDataDefinition
 
 
 #Region "Declarations"
         Private m_DbFields As Unique.Utilities.DBFieldCollection
 #End Region
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim rtn As New Meta.DBSchema.MetaSchemaProperties
             rtn.ActionClass.Add("Organization")
             Return rtn
@@ -227,7 +227,7 @@ Partial Public Class View
 
 
 #Region "For option of using view in database."
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Meta.DBSchema.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim dsnTable As New OperatorDSN
                 Dim operRegionTable As New OperatorRegion
@@ -269,7 +269,7 @@ Partial Public Class View
             End Get
 
         End Property
-        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDatabase.ViewFields
+        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -278,7 +278,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As OperatorDSNList.Fields) As Utilities.DBField Implements Utilities.IClsDatabase.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As OperatorDSNList.Fields) As Utilities.DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields()
@@ -287,7 +287,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabase.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -299,9 +299,9 @@ Partial Public Class View
 
     Partial Public Class SitePath
         Implements Unique.Utilities.IClsDataDefinition
-        Implements Unique.Meta.DBSchema.IClsDatabaseView
+        Implements IClsDatabaseView
 #Region "Field Names"
-        Public Overloads ReadOnly Property ViewName() As String Implements Unique.Meta.DBSchema.IClsDatabaseView.ViewName
+        Public Overloads ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -310,7 +310,7 @@ Partial Public Class View
 
     End Class
     Partial Public Class SiteInfoWithPath
-        Implements Meta.DBSchema.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Utilities.IClsDataDefinition
 
 
@@ -318,7 +318,7 @@ Partial Public Class View
         Private m_DbFields As Unique.Utilities.DBFieldCollection
 #End Region
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim rtn As New Meta.DBSchema.MetaSchemaProperties
             ' This view registers under "Site", unlike the other views in this file, which use
             ' "Organization".
@@ -352,7 +352,7 @@ Partial Public Class View
 #End Region
 
 #Region "For option of using view in database."
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Meta.DBSchema.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim rtn As New System.Text.StringBuilder(1024)
                 rtn.Append(CreateSelectClause(ViewFields, databaseType))
@@ -379,7 +379,7 @@ Partial Public Class View
             End Get
 
         End Property
-        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDatabase.ViewFields
+        ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     ' Lazily built once per instance and then reused. GetFields runs again only on
@@ -390,7 +390,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDatabase.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields()
@@ -399,12 +399,25 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabase.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 #End Region
+        Public Enum Fields
+            GUID
+            Site_Name
+            Site_Path
+            Site_Level
+            Site_Code
+            ParentGUID
+            SiteGUID
+            SiteName
+            SiteCode
+            ParentSiteGUID
+            SiteLevel
+        End Enum
     End Class
 
 

@@ -13,7 +13,7 @@ Partial Public Class PhoneBookModifyRequest
     ''' Marks the table for the "SetManagement" action class. Switch sync reads SetMainGUID and
     ''' Primary_Number, so rows passed to sync need both columns.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim returnObject = New Unique.Meta.DBSchema.MetaSchemaProperties()
 
         returnObject.ActionClass.Add("SetManagement")
@@ -24,7 +24,7 @@ Partial Public Class PhoneBookModifyRequest
         Return returnObject
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -72,7 +72,7 @@ Partial Public Class PhoneBookModifyRequest
 
     End Function 'GetFields
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first access and then reused. GetFields also assigns
             ' m_DbFields itself.
@@ -135,17 +135,23 @@ Partial Public Class PhoneBookModifyRequest
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property 'IClsDataDefinition.VisibleToUser ReadOnly Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get
     End Property
 
+    Public Enum Fields
+        SetMainGUID
+        Primary_Number
+        GUID
+        Directory_Number
+    End Enum
 End Class 'PhoneBookModifyRequest
 End Namespace

@@ -96,14 +96,14 @@ Namespace Schema
 		''' A fresh MetaSchemaProperties is built on every call, so changes a caller makes to the
 		''' result are not kept between calls.
 		''' </summary>
-		Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			GetMetaProperties = New MetaSchemaProperties
 			GetMetaProperties.ActionClass.Add("Organization")
 		End Function
 
 
 #Region " Standard Properties "
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -212,7 +212,7 @@ Namespace Schema
 		''' The collection is built once per instance on first read and cached in m_DbFields. Later
 		''' reads return that same collection.
 		''' </summary>
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -273,12 +273,12 @@ Namespace Schema
 		End Property
 
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Phone Book Search Criteria"
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

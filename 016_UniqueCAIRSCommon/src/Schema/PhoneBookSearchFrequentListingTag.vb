@@ -5,13 +5,13 @@ Partial Public Class PhoneBookSearchFrequentListingTag
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim returnMeta = New Meta.DBSchema.MetaSchemaProperties
         returnMeta.ActionClass.Add("Organization")
         Return returnMeta
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -33,7 +33,7 @@ Partial Public Class PhoneBookSearchFrequentListingTag
     ''' <summary>
     ''' Built once on first use. GetFields also assigns m_DbFields itself.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -86,17 +86,22 @@ Partial Public Class PhoneBookSearchFrequentListingTag
 #End Region
 
 #Region "Public Shared ReadOnly Property Description() As String Implements IClsDataDefinition.Description"
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 #End Region
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        PhoneBookListingGUID
+        Title
+    End Enum
 End Class
 End Namespace

@@ -38,7 +38,7 @@ Partial Public Class PhoneBookSection
         Return New DBField.SchemaRelationship(Schema, Fields.GUID.ToString, False, New String() {Fields.Phone_Book_Section_Name.ToString})
     End Function
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Props As New MetaSchemaProperties
         Props.ActionClass.Add("Organization")
         Return Props
@@ -54,7 +54,7 @@ Partial Public Class PhoneBookSection
         Return L
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -70,7 +70,7 @@ Partial Public Class PhoneBookSection
         m_DbFields.Add(New DBField(TableName, Fields.New_Page.ToString, True, GetType(Boolean), Note:="Whether or not to start a new page for this section."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -120,13 +120,13 @@ Partial Public Class PhoneBookSection
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Organizational tree for determining the order of a phone book."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -32,7 +32,7 @@ Partial Public Class PortDetail
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -72,7 +72,7 @@ Partial Public Class PortDetail
     End Function
 
     Private m_DbFields As Unique.Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields.Clone
@@ -157,13 +157,13 @@ Partial Public Class PortDetail
         Return l_Relationship
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Port Group and provides Descriptive Information regarding the Port Detail including: Port Name, Card Type, and Card Name."
         End Get

@@ -12,7 +12,7 @@ Partial Public Class PortDetailDataSync
         Return answer
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -51,7 +51,7 @@ Partial Public Class PortDetailDataSync
     End Function
 
     Private m_DbFields As Unique.Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields.Clone
@@ -98,13 +98,13 @@ Partial Public Class PortDetailDataSync
         Return Unique.Utilities.ADOMod.SQLJoin(Fn(WhichField, True), [Operator], Value)
     End Function
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get

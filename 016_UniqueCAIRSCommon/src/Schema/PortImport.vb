@@ -24,7 +24,7 @@ Partial Public Class PortImport
         Return answer
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -52,7 +52,7 @@ Partial Public Class PortImport
     ''' <summary>
     ''' Builds the collection once per instance, on first access.
     ''' </summary>
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields.Clone
@@ -96,13 +96,13 @@ Partial Public Class PortImport
         Return Unique.Utilities.ADOMod.SQLJoin(Fn(WhichField, True), [Operator], Value)
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get

@@ -9,7 +9,7 @@ Namespace Schema
         Partial Public Class CallRecordLastCall
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim schema As New MetaSchemaProperties
                 schema.ActionClass.Add("ActiveCalls")
                 Return schema
@@ -90,7 +90,7 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built on first use and cached in m_DbFields. Later calls
                     ' return the same instance.
@@ -111,7 +111,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -122,7 +122,7 @@ Namespace Schema
         Partial Public Class PortalCallReport
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim schema As New MetaSchemaProperties
                 schema.ActionClass.Add("ActiveCalls")
                 Return schema
@@ -268,7 +268,7 @@ Namespace Schema
                     " = 'TRUE' THEN " & schCallRecord.Fn(Table.CallRecord.Fields.Cost, True) & " ELSE 0 END"
             End Function
 
-            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -284,7 +284,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

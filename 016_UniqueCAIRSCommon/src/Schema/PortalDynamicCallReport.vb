@@ -19,7 +19,7 @@ Namespace Schema
             ''' </summary>
             Public Shared ReadOnly ViewNameShared As String = GetType(PortalDynamicCallReport).Name
             Private m_DbFields As Utilities.DBFieldCollection
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built once on first access and cached for the lifetime of this instance.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -34,7 +34,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -62,7 +62,7 @@ Namespace Schema
             Public Shared ReadOnly ViewNameShared As String = GetType(CallAggregateList).Name
             Private m_DbFields As Utilities.DBFieldCollection
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New DBSchema.MetaSchemaProperties
                 ' Tags this view with the ActiveCalls action class.
                 props.ActionClass.Add("ActiveCalls")
@@ -101,7 +101,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built once on first access and cached for the lifetime of this instance.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -133,7 +133,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -160,7 +160,7 @@ Namespace Schema
             Public Shared ReadOnly ViewNameShared As String = GetType(ArchiveAggregateList).Name
             Private m_DbFields As Utilities.DBFieldCollection
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New DBSchema.MetaSchemaProperties
                 ' Tags the archive view with the same ActiveCalls action class as the live view.
                 props.ActionClass.Add("ActiveCalls")
@@ -197,7 +197,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -225,7 +225,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -299,7 +299,7 @@ Namespace Schema
             ''' </summary>
             Public Shared ReadOnly ViewNameShared As String = GetType(CallRecordArchiveList).Name
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New DBSchema.MetaSchemaProperties
                 ' Uses the same ActiveCalls action class as the aggregate views.
                 props.ActionClass.Add("ActiveCalls")

@@ -58,7 +58,7 @@ Partial Public Class View
         End Function
 
 #Region "Only plain DBFields allowed"
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first use and cached in m_DbFields.
                 If m_DbFields Is Nothing Then
@@ -106,7 +106,7 @@ Partial Public Class View
 
 #End Region
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return Me.ViewNameShared
             End Get

@@ -8,7 +8,7 @@ Partial Public Class View
         ''' <summary>
         ''' Actions on this view apply to BillingAccount and Subscribers records.
         ''' </summary>
-        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim retMetaProperties As New DBSchema.MetaSchemaProperties
             With retMetaProperties
                 'NO Title and grid options 
@@ -75,7 +75,7 @@ Partial Public Class View
         End Function
 
 #Region "Only plain DBFields allowed"
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first use and cached in m_DbFields.
                 If m_DbFields Is Nothing Then
@@ -122,7 +122,7 @@ Partial Public Class View
 
 #End Region
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

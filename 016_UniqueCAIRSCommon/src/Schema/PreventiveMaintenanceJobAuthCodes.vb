@@ -13,7 +13,7 @@ Namespace Schema
 		Partial Public Class PreventiveMaintenanceJobAuthCodes
 			Implements IClsDatabaseView, IClsDataDefinition
 			
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -79,7 +79,7 @@ Namespace Schema
 			''' builder. Every table whose columns GetFields selects must be joined here, or the
 			''' query names a table it never brings in.
 			''' </summary>
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.ViewSelectQueryText
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 				
 					Dim schema As New QuerySchema
@@ -119,7 +119,7 @@ Namespace Schema
 			''' Returns the view column name, optionally qualified; Fields.Switch_Name with
 			''' includeViewName gives "PreventiveMaintenanceJobAuthCodes.Switch_Name".
 			''' </summary>
-			Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String Implements IClsDatabaseView.Fn
+			Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String
 				Get
 					If includeViewName Then
 						Return ViewNameShared & "." & whichField.ToString
@@ -131,7 +131,7 @@ Namespace Schema
 				
 			Private m_DbFields As DBFieldCollection
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' Built on first access, then reused for the life of this instance.
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -139,7 +139,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+			Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
 				Get
 					' Lookup is by enum member name. Org_Type, AuthorizationCodeGuid and
 					' BillingAccountGuid are members that GetFields never adds to the collection.

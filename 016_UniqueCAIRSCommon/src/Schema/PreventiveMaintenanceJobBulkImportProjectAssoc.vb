@@ -24,7 +24,7 @@ Partial Public Class PreventiveMaintenanceJobBulkImportProjectAssoc
 
     End Function
 
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New DBSchema.MetaSchemaProperties
         ' The table belongs to both the WorkOrder and PreventiveMaintenanceJob action classes.
         properties.ActionClass.Add("WorkOrder")
@@ -33,7 +33,7 @@ Partial Public Class PreventiveMaintenanceJobBulkImportProjectAssoc
         Return properties
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -76,7 +76,7 @@ Partial Public Class PreventiveMaintenanceJobBulkImportProjectAssoc
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.BulkImportProjectGUID))
     End Sub
 
-    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Overloads ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -101,13 +101,13 @@ Partial Public Class PreventiveMaintenanceJobBulkImportProjectAssoc
 
     Public Shared ReadOnly Property TblName As String = "PreventiveMaintenanceJobBulkImportProjectAssoc"
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Association between a Preventive Maintenance Job and a Bulk Import Project component"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

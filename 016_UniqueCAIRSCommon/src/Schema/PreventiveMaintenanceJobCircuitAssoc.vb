@@ -23,7 +23,7 @@ Namespace Schema
 		''' </summary>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			' A new meta object is built on each call. This table adds only the WorkOrder action
 			' class.
 			Dim Ret As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -35,7 +35,7 @@ Namespace Schema
 		''' Returns the table name.
 		''' </summary>
 		''' <remarks></remarks>
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -96,7 +96,7 @@ Namespace Schema
 		''' <value></value>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' The collection is built on first use and reused for the life of this instance.
 				If m_DbFields Is Nothing Then
@@ -176,7 +176,7 @@ Namespace Schema
 		''' Contains a brief description of this table.
 		''' </summary>
 		''' <remarks></remarks>
-		Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Association between a Preventive Maintenance Job and a Circuit component."
 			End Get
@@ -186,7 +186,7 @@ Namespace Schema
 		''' If true, then this table make appear in advanced export tasks within CAIRS.  Set to false to hide.
 		''' </summary>
 		''' <remarks></remarks>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

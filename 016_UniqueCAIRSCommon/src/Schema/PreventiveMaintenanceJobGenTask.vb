@@ -15,7 +15,7 @@ Namespace Schema
 			Public Sub New()
 			End Sub
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -30,7 +30,7 @@ Namespace Schema
 			''' <summary>
 			''' Metadata for this view, holding the single action class "WorkOrder".
 			''' </summary>
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim newMeta As New Meta.DBSchema.MetaSchemaProperties
 				newMeta.ActionClass.Add("WorkOrder")
 				Return newMeta
@@ -90,7 +90,7 @@ Namespace Schema
 			''' Writes the SELECT list, FROM and the joins into one builder. Each table selected in
 			''' GetFields needs a join here, or the query names a table it never brings in.
 			''' </summary>
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.ViewSelectQueryText
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 
 					Dim schema As New QuerySchema
@@ -126,7 +126,7 @@ Namespace Schema
 			''' Returns the view column name, optionally qualified; Fields.Site with includeViewName
 			''' gives "PreventiveMaintenanceJobGenTask.Site".
 			''' </summary>
-			Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String Implements IClsDatabaseView.Fn
+			Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String
 				Get
 					If includeViewName Then
 						Return ViewNameShared & "." & whichField.ToString
@@ -138,7 +138,7 @@ Namespace Schema
 
 			Private m_DbFields As DBFieldCollection
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' Built on first access, then reused for the life of this instance.
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -146,7 +146,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+			Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
 				Get
 					' Lookup is by enum member name; every Fields member is added in GetFields, so
 					' each one has a column.

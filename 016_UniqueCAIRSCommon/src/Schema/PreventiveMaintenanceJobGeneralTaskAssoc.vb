@@ -10,14 +10,14 @@ Partial Public Class PreventiveMaintenanceJobGeneralTaskAssoc
     ''' Links one preventive maintenance job to one general task. Each call builds a new
     ''' MetaSchemaProperties, so changes to the result never reach later calls.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MMP As New Unique.Meta.DBSchema.MetaSchemaProperties
         MMP.ActionClass.Add("WorkOrder")
 
         Return MMP
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -37,7 +37,7 @@ Partial Public Class PreventiveMaintenanceJobGeneralTaskAssoc
 
     End Function
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -108,13 +108,13 @@ Partial Public Class PreventiveMaintenanceJobGeneralTaskAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Association between a Preventive Maintenance Job and a General Task component"
         End Get
     End Property
 
-    Public Shadows Readonly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public Shadows Readonly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -10,14 +10,14 @@ Partial Public Class PreventiveMaintenanceJobHardwareAssoc
     ''' Links one preventive maintenance job to one hardware item. A new MetaSchemaProperties comes
     ''' back from each call, so changing it affects only that caller.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MMP As New Unique.Meta.DBSchema.MetaSchemaProperties
         MMP.ActionClass.Add("WorkOrder")
 
         Return MMP
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -37,7 +37,7 @@ Partial Public Class PreventiveMaintenanceJobHardwareAssoc
 
     End Function
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built lazily on first access and shared by every later read.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -110,13 +110,13 @@ Partial Public Class PreventiveMaintenanceJobHardwareAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Association between a Preventive Maintenance Job and a Hardware component"
         End Get
     End Property
 
-    Public Shadows Readonly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public Shadows Readonly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -15,7 +15,7 @@ Namespace Schema
 			''' <summary>
 			''' Metadata for this view, holding the single action class "WorkOrder".
 			''' </summary>
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim newMeta As New Meta.DBSchema.MetaSchemaProperties
 				newMeta.ActionClass.Add("WorkOrder")
 				Return newMeta
@@ -79,6 +79,40 @@ Namespace Schema
 
 			End Function
             
+            Public Enum Fields
+                GUID
+                PreventiveMaintenanceJobGUID
+                Organization_Name
+                RadioType
+                Building
+                Alternate_Location
+                Asset_Type
+                Cage
+                Classification_Code
+                Commodity_Code
+                Condition
+                DoDAAC
+                Dra
+                PWCS_Equipment_Type
+                Radio_Frequency
+                Radio_Manufacturer
+                Radio_Memo
+                Radio_Misc_1
+                Radio_Misc_2
+                Radio_Misc_3
+                Radio_Misc_4
+                Radio_Misc_5
+                Radio_Model_Description
+                Radio_Model_Number
+                Radio_Network
+                Radio_Serial_Number
+                Radio_Transmit
+                Radio_User_Name
+                Radio_User_Phone
+                Radio_Vehicle
+                Room
+                Trunk_Capable
+            End Enum
         End Class
     End Class
 End Namespace

@@ -10,13 +10,13 @@ Partial Public Class PreventiveMaintenanceJobMain
     ''' <summary>
     ''' This defines any schema properties that don't fit within the other schema properties
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim mdp As MetaSchemaProperties = New MetaSchemaProperties()
         mdp.ActionClass.Add("WorkOrder")
         Return mdp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Partial Public Class PreventiveMaintenanceJobMain
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built lazily on first access, and the same collection is returned
             ' after that.
@@ -98,13 +98,13 @@ Partial Public Class PreventiveMaintenanceJobMain
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Describes preventive maintenance jobs that need to be performed, and the interval that they need to be performed at."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -132,6 +132,16 @@ Partial Public Class PreventiveMaintenanceJobMain
     End Function
 
 
+    Public Enum Fields
+        GUID
+        Preventive_Maintenance_Job_Name
+        PreventiveMaintenanceJobTypeGUID
+        Preventive_Maintenance_Job_Description
+        Start_Order_or_Trouble_For_Job
+        Send_Email_For_Job
+        Show_Notification_For_Job
+        Wait_for_Order_to_Close
+    End Enum
 End Class
 
 End Namespace

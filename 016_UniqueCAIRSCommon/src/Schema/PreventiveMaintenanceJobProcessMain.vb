@@ -16,13 +16,13 @@ Namespace Schema
         Private m_DbFields As DBFieldCollection
         Const TblName As String = "tblPreventiveMaintenanceJobProcessMain"
 
-        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ReturnProperties As New Meta.DBSchema.MetaSchemaProperties
             ReturnProperties.ActionClass.Add("WorkOrder")
             Return ReturnProperties
         End Function
 
-        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -65,7 +65,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

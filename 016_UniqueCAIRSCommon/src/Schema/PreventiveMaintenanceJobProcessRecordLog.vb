@@ -23,7 +23,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' A new meta object is built on each call, so these lists are not shared between
             ' callers.
             Dim Ret As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -42,7 +42,7 @@ Namespace Schema
 		''' Returns the table name.
 		''' </summary>
 		''' <remarks></remarks>
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -152,7 +152,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first use and reused for the life of this instance.
                 If m_DbFields Is Nothing Then
@@ -232,7 +232,7 @@ Namespace Schema
 		''' Contains a brief description of this table.
 		''' </summary>
 		''' <remarks></remarks>
-		Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Keeps track of all records created related to preventive maintenance jobs."
 			End Get
@@ -242,7 +242,7 @@ Namespace Schema
 		''' If true, then this table make appear in advanced export tasks within CAIRS.  Set to false to hide.
 		''' </summary>
 		''' <remarks></remarks>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

@@ -25,13 +25,13 @@ Namespace Schema
         ''' Tags the table with the WorkOrder action class, the same value the email and
         ''' process-history tables use.
         ''' </summary>
-        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ReturnProperties As New Meta.DBSchema.MetaSchemaProperties
             ReturnProperties.ActionClass.Add("WorkOrder")
             Return ReturnProperties
         End Function
 
-        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -94,7 +94,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

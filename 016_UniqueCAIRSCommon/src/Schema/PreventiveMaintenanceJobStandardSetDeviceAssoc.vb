@@ -10,7 +10,7 @@ Partial Public Class PreventiveMaintenanceJobStandardSetDeviceAssoc
     ''' Links one preventive maintenance job to one standard set device. Each call builds new
     ''' properties, so additions made by a caller do not persist.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MMP As New Unique.Meta.DBSchema.MetaSchemaProperties
         MMP.ActionClass.Add("WorkOrder")
         ' This table is tagged with the PreventiveMaintenanceJob action class as well as
@@ -20,7 +20,7 @@ Partial Public Class PreventiveMaintenanceJobStandardSetDeviceAssoc
         Return MMP
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -40,7 +40,7 @@ Partial Public Class PreventiveMaintenanceJobStandardSetDeviceAssoc
 
     End Function
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -111,13 +111,13 @@ Partial Public Class PreventiveMaintenanceJobStandardSetDeviceAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Association between a Preventive Maintenance Job and a Standard Set Device component"
         End Get
     End Property
 
-    Public Shadows Readonly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public Shadows Readonly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

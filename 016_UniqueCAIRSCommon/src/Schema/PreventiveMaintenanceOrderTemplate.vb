@@ -85,7 +85,7 @@ Namespace Schema
             Return RetProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName, IClsAccountUserSchema.TableName
+        Public ReadOnly Property TableName As String Implements IClsAccountUserSchema.TableName, IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -177,7 +177,7 @@ Namespace Schema
         ''' Built on first access and then reused, so later calls return the same collection
         ''' instance.
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -236,13 +236,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -10,7 +10,7 @@ Partial Public Class View
         Public Sub New()
         End Sub
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnVal As New Meta.DBSchema.MetaSchemaProperties
             returnVal.ActionClass.Add("SetManagement")
             Return returnVal
@@ -41,7 +41,7 @@ Partial Public Class View
         ''' that is set, and otherwise its lowest button number. For buttons 3, 5 and 7, no primary
         ''' gives 3 and a primary of 5 gives 5, while Possible_Button_Number is 3 in both cases.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim viewSetButton As New SetButton
                 Dim viewSetMain As New SetMain
@@ -71,7 +71,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -85,14 +85,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As View.PrimaryBtnNumberOnConfSet.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As View.PrimaryBtnNumberOnConfSet.Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = ViewFields
                 Return m_DbFields.Item(whichField.ToString)
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -17,7 +17,7 @@ Namespace Schema
 
 #End Region
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("Profiles")
 			metaProps.ActionClass.Add("Users")
@@ -45,7 +45,7 @@ Namespace Schema
 
 #Region " Public Properties "
 
-		Public Overloads ReadOnly Property TableName() As String
+		Public Overloads ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return MyBase.TblName
 			End Get
@@ -61,7 +61,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The field list is built once on first access and then reused. Every lookup
 				' through DBFieldItem and Fn goes through here.
@@ -182,13 +182,13 @@ Namespace Schema
 		''' <summary>
 		''' Profiles are flagged visible to users, while the three association tables return False.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Provides information regarding the current user including Profile Name and Description.  Provides the Name of The System Administrator.  Also provides Limit and Access Restrictions."
 			End Get
@@ -236,7 +236,7 @@ Namespace Schema
 
 #End Region
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("Users")
 			' ProfileGUID and MenuKey are the fields named as needed by sync for this table.
@@ -247,7 +247,7 @@ Namespace Schema
 
 #Region " Public Properties "
 
-		Public Overloads ReadOnly Property TableName() As String
+		Public Overloads ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return MyBase.TblName
 			End Get
@@ -259,7 +259,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -321,13 +321,13 @@ Namespace Schema
 		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 		End Sub
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Establishes an Association between Profile and Menu Key."
 			End Get
@@ -356,7 +356,7 @@ Namespace Schema
 
 #End Region
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("Users")
 			metaProps.ActionClass.Add("Profiles")
@@ -365,7 +365,7 @@ Namespace Schema
 
 #Region " Public Properties "
 
-		Public Overloads ReadOnly Property TableName() As String
+		Public Overloads ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return MyBase.TblName
 			End Get
@@ -377,7 +377,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					' GetFields in this class adds to m_DbFields without creating it, so the
@@ -441,13 +441,13 @@ Namespace Schema
 		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 		End Sub
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Establishes an Association between the Profile and Action."
 			End Get
@@ -466,7 +466,7 @@ Namespace Schema
 
 #End Region
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("Users")
 			metaProps.ActionClass.Add("Site")
@@ -478,7 +478,7 @@ Namespace Schema
 		''' <summary>
 		''' The table name also serves as AssociationTableName for IClsProfileAssociationSchema.
 		''' </summary>
-		Public Overloads ReadOnly Property TableName() As String Implements Interfaces.IClsProfileAssociationSchema.AssociationTableName
+		Public Overloads ReadOnly Property TableName() As String Implements Interfaces.IClsProfileAssociationSchema.AssociationTableName, IClsDataDefinition.TableOrViewName
 			Get
 				Return Me.TblName
 			End Get
@@ -490,7 +490,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public Overloads ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -565,13 +565,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Estalishes as Association between Profile and Site."
 			End Get

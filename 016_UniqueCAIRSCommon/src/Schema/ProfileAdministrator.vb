@@ -19,7 +19,7 @@ Partial Public Class ProfileAdministrator
     ''' Pairs an administered profile with the profile that administers it. Both columns point at
     ''' profiles.
     ''' </summary>
-    Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim Prop As New Meta.DBSchema.MetaSchemaProperties
 		Prop.ActionClass.Add("Users")
 		Return Prop
@@ -28,7 +28,7 @@ Partial Public Class ProfileAdministrator
 
 #Region "Standard Schema Object Properties"
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -45,7 +45,7 @@ Partial Public Class ProfileAdministrator
 		End Get
 	End Property
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -97,13 +97,13 @@ Partial Public Class ProfileAdministrator
 	Public Sub CreateIndexes(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	End Sub
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return False
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Establishes an Association between Profile and the Administrator."
 		End Get

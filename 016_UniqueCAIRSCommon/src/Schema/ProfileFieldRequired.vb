@@ -26,7 +26,7 @@ Namespace Schema
             Return p
         End Function
 
-        Public ReadOnly Property TableName As String Implements ISchemaBase.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Schema
             End With
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements ISchemaBase.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -94,13 +94,13 @@ Namespace Schema
             End If
             Return ReturnValue
         End Function
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Field customization by profile"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -19,7 +19,7 @@ Partial Public Class ProfileFieldRestriction
     ''' Holds per-field restriction flags for a profile. It is keyed by profile, table name and
     ''' field name.
     ''' </summary>
-    Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim Prop As New Meta.DBSchema.MetaSchemaProperties
 		Prop.ActionClass.Add("Users")
 		Return Prop
@@ -28,7 +28,7 @@ Partial Public Class ProfileFieldRestriction
 
 #Region "Standard Schema Object Properties"
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -50,7 +50,7 @@ Partial Public Class ProfileFieldRestriction
 		End Get
 	End Property
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -110,14 +110,14 @@ Partial Public Class ProfileFieldRestriction
 	Public Sub CreateIndexes(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	End Sub
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			' This is the only table in this group that reports itself as visible to users.
 			Return True
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return ""
 		End Get

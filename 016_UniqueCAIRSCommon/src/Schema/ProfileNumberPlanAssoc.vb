@@ -20,7 +20,7 @@ Partial Public Class ProfileNumberPlanAssoc
     ''' Links a profile to a dial plan. The "Users" action class is the only one this table is
     ''' registered under.
     ''' </summary>
-    Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim Prop As New Meta.DBSchema.MetaSchemaProperties
 		Prop.ActionClass.Add("Users")
 		Return Prop
@@ -29,7 +29,7 @@ Partial Public Class ProfileNumberPlanAssoc
 
 #Region "Standard Schema Object Properties"
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -54,7 +54,7 @@ Partial Public Class ProfileNumberPlanAssoc
 	''' <summary>
 	''' The field list is built on first use and then reused by every later call.
 	''' </summary>
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -126,13 +126,13 @@ Partial Public Class ProfileNumberPlanAssoc
         End Get
     End Property
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return False
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
             Return "Establishes an Association between Profile and Number Plan."
 		End Get

@@ -20,7 +20,7 @@ Partial Public Class ProfileOrgAssociation
 	''' Links a profile to an organization. The table is registered under both the "Users" and
 	''' "Organization" action classes.
 	''' </summary>
-	Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As UNIQUE.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Prop As New Meta.DBSchema.MetaSchemaProperties
 		Prop.ActionClass.Add("Users")
 		Prop.ActionClass.Add("Organization")
@@ -30,7 +30,7 @@ Partial Public Class ProfileOrgAssociation
 
 #Region "Standard Schema Object Properties"
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -52,7 +52,7 @@ Partial Public Class ProfileOrgAssociation
 		End Get
 	End Property
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -120,13 +120,13 @@ Partial Public Class ProfileOrgAssociation
 		End Get
 	End Property
 
-   Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+   Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return False
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Establishes an Association between Profile and Organization."
 		End Get

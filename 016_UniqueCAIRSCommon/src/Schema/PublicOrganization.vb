@@ -23,13 +23,13 @@ Namespace Schema
 			GUID
 			Public_Organization_Name = 1001
 		End Enum
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim result As New DBSchema.MetaSchemaProperties()
 			result.ActionClass.Add("Organization")
 			Return result
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -48,7 +48,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -85,13 +85,13 @@ Namespace Schema
 				End If
 			End Get
 		End Property
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "A list of organizations that are available to users outside of cairs.net."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

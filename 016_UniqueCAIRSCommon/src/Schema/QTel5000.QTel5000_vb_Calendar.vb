@@ -12,7 +12,7 @@ Namespace Schema
         ''' Uses the same meta settings as the other QTEL 5000 rate tables, which all register the
         ''' action class "QTel5000RateData".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Meta.DBSchema.MetaSchemaProperties
             MetaProps.ActionClass.Add("QTel5000RateData")
             MetaProps.AllowRawCollection = True
@@ -20,7 +20,7 @@ Namespace Schema
             Return MetaProps
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return QTel5000Calendar.TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and reused afterwards.
                 If m_DbFields Is Nothing Then

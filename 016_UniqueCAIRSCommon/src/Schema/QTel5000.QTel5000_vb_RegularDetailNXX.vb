@@ -12,7 +12,7 @@ Namespace Schema
         ''' Uses the same meta settings as the time-of-day and calendar tables, so all three are
         ''' grouped under one action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Meta.DBSchema.MetaSchemaProperties
             MetaProps.ActionClass.Add("QTel5000RateData")
             MetaProps.AllowRawCollection = True
@@ -20,7 +20,7 @@ Namespace Schema
             Return MetaProps
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return QTel5000RegularDetailNXX.TblName
             End Get
@@ -56,7 +56,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = Me.GetFields

@@ -12,7 +12,7 @@ Namespace Schema
         ''' Defines the information needed for Meta Editing (and Meta-generated editing) of this table.
         ''' </summary>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Meta.DBSchema.MetaSchemaProperties()
             ' Names the action class tied to this table in meta editing.
             metaProps.ActionClass.Add("QTel5000RateData")
@@ -66,7 +66,7 @@ Namespace Schema
             Effective_Date
         End Enum
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -130,7 +130,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first use and reused afterwards. GetFields also
                 ' assigns m_DbFields itself, so calling it directly discards the cached collection
@@ -193,13 +193,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Customer Rate Classification data for QTEL 5000 raw data import."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

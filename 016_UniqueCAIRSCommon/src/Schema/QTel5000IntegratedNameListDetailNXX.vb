@@ -26,14 +26,14 @@ Namespace Schema
         ''' Rows are tied to the QTel5000RateData action. They can be collected as raw data but not
         ''' created from a report.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim schem As New MetaSchemaProperties
             schem.ActionClass.Add("QTel5000RateData")
             schem.AllowRawCollection = True
             schem.AllowNewFromReport = False
             Return schem
         End Function
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -78,7 +78,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.City_or_Country_Name_NX9.ToString, True, GetType(System.String), 10, DbFieldDefault.Null, Nothing, Nothing, DBField.SqlAggregateType.None, "City (or country name for NPA 011) 0-9.", False, Nothing, False, Nothing, Nothing))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first use and cached. Later calls return the same collection.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -126,16 +126,42 @@ Namespace Schema
                 Return strFieldName
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Detail NXX related data for QTEL 5000 raw data import."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            QTel5000MainGUID
+            Area_Code_NPA
+            Record_Sequence_Number_within_NPA
+            Rate_Table_Line_Reference_NX0
+            City_or_Country_Name_NX0
+            Rate_Table_Line_Reference_NX1
+            City_or_Country_Name_NX1
+            Rate_Table_Line_Reference_NX2
+            City_or_Country_Name_NX2
+            Rate_Table_Line_Reference_NX3
+            City_or_Country_Name_NX3
+            Rate_Table_Line_Reference_NX4
+            City_or_Country_Name_NX4
+            Rate_Table_Line_Reference_NX5
+            City_or_Country_Name_NX5
+            Rate_Table_Line_Reference_NX6
+            City_or_Country_Name_NX6
+            Rate_Table_Line_Reference_NX7
+            City_or_Country_Name_NX7
+            Rate_Table_Line_Reference_NX8
+            City_or_Country_Name_NX8
+            Rate_Table_Line_Reference_NX9
+            City_or_Country_Name_NX9
+        End Enum
     End Class
 #End Region
 

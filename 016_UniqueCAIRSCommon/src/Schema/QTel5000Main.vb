@@ -29,7 +29,7 @@ Partial Public Class QTel5000Main
 		l_MetaProps.AllowNewFromReport = False
 		Return l_MetaProps
 	End Function
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -88,7 +88,7 @@ Partial Public Class QTel5000Main
 
 
 	Private m_DbFields As DBFieldCollection
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' Built on first access and reused after that.
 			If m_DbFields Is Nothing Then
@@ -140,7 +140,7 @@ Partial Public Class QTel5000Main
 	End Property
 
 
-	Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Main record for QTEL 5000 raw data import.  All other QTEL 5000 rate imported data is tied to this single main rate table record."
 		End Get

@@ -8,12 +8,12 @@ Namespace Schema
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
 
 #Region "Properties..."
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first read and cached for the life of the instance. GetFields also
                 ' assigns m_DbFields itself, so the assignment here only repeats it.
@@ -169,7 +169,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim dbProp As New Meta.DBSchema.MetaSchemaProperties
 
             ' The link to the action class is by name string, so renaming that class requires
@@ -201,6 +201,51 @@ Namespace Schema
         End Function
 #End Region
 
+        Public Enum Fields
+            GUID
+            Table_Type_Identifier
+            QTel5000MainGUID
+            Client_File_Identification
+            End_Of_Table_Flag
+            Record_Sequence_Number
+            Table_Entry_01
+            Table_Entry_02
+            Table_Entry_03
+            Table_Entry_04
+            Table_Entry_05
+            Table_Entry_06
+            Table_Entry_07
+            Table_Entry_08
+            Table_Entry_09
+            Table_Entry_10
+            Table_Entry_11
+            Table_Entry_12
+            Table_Entry_13
+            Table_Entry_14
+            Table_Entry_15
+            Table_Entry_16
+            Table_Entry_17
+            Table_Entry_18
+            Table_Entry_19
+            Table_Entry_20
+            Table_Entry_21
+            Table_Entry_22
+            Table_Entry_23
+            Table_Entry_24
+            Table_Entry_25
+            Table_Entry_26
+            Table_Entry_27
+            Table_Entry_28
+            Table_Entry_29
+            Table_Entry_30
+            Table_Entry_31
+            Table_Entry_32
+            Table_Entry_33
+            Table_Entry_34
+            Table_Entry_35
+            Table_Entry_36
+            Effective_Date
+        End Enum
     End Class
 
 End Namespace

@@ -19,13 +19,13 @@ Namespace Schema
             Apply_Rate_Modifier_for_Initial_Period
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p_SchemaProperties As New Meta.DBSchema.MetaSchemaProperties
             p_SchemaProperties.ActionClass.Add("QTel5000RateData")
             Return p_SchemaProperties
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -52,7 +52,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once on first access and cached; GetFields also assigns m_DbFields itself.
                 If m_DbFields Is Nothing Then
@@ -107,14 +107,14 @@ Namespace Schema
         End Property
 
 #End Region
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 ' Shown to users; a call type that matches no row here is not billed.
                 Return "Relates a QTel rate classification code to a call type and/or trunk.  Call types with no classification code will not be billed."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

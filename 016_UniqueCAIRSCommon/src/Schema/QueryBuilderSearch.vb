@@ -13,7 +13,7 @@ Public Class QueryBuilderSearch
     ''' <summary>
     ''' Ties this table to the GlobalSearch action class. No custom relationships are registered.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 	Dim SchemaInfo As New MetaSchemaProperties
 	SchemaInfo.ActionClass.Add("GlobalSearch")
         Return SchemaInfo
@@ -40,7 +40,7 @@ Public Class QueryBuilderSearch
         <DBFieldDefinition("", DefaultValue:=DbFieldDefault.None, Description:="The last date and time that this search was used.")> Last_Used_Date
         <DBFieldDefinition("", DefaultValue:=DbFieldDefault.None, Description:="Whether or not the user wants this data to remain in the database permanently.")> Is_Saved
     End Enum
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -58,7 +58,7 @@ Public Class QueryBuilderSearch
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -115,14 +115,14 @@ Public Class QueryBuilderSearch
     End Function
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             'This schema should not show up in the system database selector, it is for internal use only
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
 Return "Manages recent searches and saved searches for the Query Builder throughout the system."
         End Get

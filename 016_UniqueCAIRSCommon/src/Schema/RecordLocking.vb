@@ -11,7 +11,7 @@ Public Class RecordLocking
     ''' <summary>
     ''' Meta properties allow for additional programmatic configuration of a field
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         ' This class adds no DataSet constraint for UserGUID. The link to User_Main exists only in
         ' these meta properties.
         Dim mp As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -31,7 +31,7 @@ Public Class RecordLocking
         Return li
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -52,7 +52,7 @@ Public Class RecordLocking
     End Function
 
     Private m_DbFields As Unique.Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -115,12 +115,12 @@ Public Class RecordLocking
     End Function
 #End Region
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Used for database concurrency management.  This is not an actual lock, but allows the system to provide a warning when another user may be working on a specific record."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' Unlike the other schema classes shown, this table is hidden from users.
             Return False

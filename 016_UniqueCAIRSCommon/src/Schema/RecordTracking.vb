@@ -5,14 +5,14 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements Unique.Utilities.IClsDataDefinition
 
-        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ret = New MetaSchemaProperties()
 
             ret.ActionClass.Add("SystemSettings")
 
             Return ret
         End Function
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return RecordTracking.TblName
             End Get
@@ -38,7 +38,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -79,12 +79,12 @@ Namespace Schema
         Function SQLJoin(ByVal WhichField As RecordTracking.Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Me.Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return ""
             End Get

@@ -14,7 +14,7 @@ Namespace Schema
             retval.ActionClass.Add(TblName)
             Return retval
         End Function
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -72,7 +72,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access and cached. GetFields also assigns m_DbFields, so a repeat
                 ' call would replace the cached collection with a new one.
@@ -150,12 +150,12 @@ Namespace Schema
         End Sub
 
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides basic settings for the Remedy Intergration"
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -348,6 +348,36 @@ Namespace Schema
             End Function
         End Class
 
+        Public Enum Fields
+            GUID
+            Interface_Name
+            Username
+            Password
+            Remedy_Service_Name
+            Remedy_Method
+            Action_Type
+            WorkFlowGUID
+            Remedy_Ticket_Number_Field_Name
+            Qualification
+            Start_Record
+            Max_Limit
+            Load_From_File
+            WSDL_Template_Client_Path_and_File
+            Pseudo_Response_CES_File
+            Debug_Log
+            Run_Interval
+            Notes
+            Pre_Remedy_Service_GUID
+            Post_Remedy_Service_GUID
+            Disabled
+            RemedyMethod
+            RemedyUserName
+            WsEndPoint
+            RemedyPassWord
+            IsWebServiceWsdlTemplateEnabled
+            IsSoapEncoded
+            MethodCallList
+        End Enum
     End Class
 
 End Namespace

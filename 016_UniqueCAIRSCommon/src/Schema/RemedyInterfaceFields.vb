@@ -21,7 +21,7 @@ Partial Public Class RemedyInterfaceFields : Implements IClsDatabaseSchema
         Return _metaProps
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -66,7 +66,7 @@ Partial Public Class RemedyInterfaceFields : Implements IClsDatabaseSchema
     ''' <summary>
     ''' The field collection is built on first use and then reused for the life of this instance.
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -120,13 +120,13 @@ Partial Public Class RemedyInterfaceFields : Implements IClsDatabaseSchema
 
 #End Region
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

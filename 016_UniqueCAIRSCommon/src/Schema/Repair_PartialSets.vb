@@ -20,7 +20,7 @@ Namespace Schema
 
 			
 #Region "Meta Properties"
-			Public Function GetMetaProperties() As MetaSchemaProperties Implements IRepository.GetMetaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim props As New MetaSchemaProperties
 
 				props.ActionClass.Add("SetManagement")
@@ -90,7 +90,7 @@ Namespace Schema
 					End If
 				End Get
 			End Property
-			Public Overridable Overloads ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+			Public Overridable Overloads ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -102,7 +102,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
 				End Get
 			End Property
-			ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+			ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -116,6 +116,13 @@ Namespace Schema
         Return ary
     End Function
 
+			Public Enum Fields
+			    SwitchGUID
+			    SetMainGUID
+			    Port_Group_Name
+			    Port_Name
+			    Primary_Number
+			End Enum
 		End Class
 	End Class
 End Namespace

@@ -27,7 +27,7 @@ Partial Public Class ReportConfigurationCombined
 
 #Region "Methods"
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         'MetaProperties is an object that simply stores all of the properties that need to be
         'specified for the Action and Pipeline classes associated with the table.  All action and
@@ -51,7 +51,7 @@ Partial Public Class ReportConfigurationCombined
 
 #Region " Populate Fields "
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -73,7 +73,7 @@ Partial Public Class ReportConfigurationCombined
         Return Me.m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If Me.m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
             Return Me.m_DbFields
@@ -103,13 +103,13 @@ Partial Public Class ReportConfigurationCombined
         ADOMod.CreateIndexNonUnique(dsNew.Tables(Me.TableName), Fn(Fields.MasterReportConfigurationGUID), Fn(Fields.Sort_Order))
     End Sub
 
-    Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField Implements Unique.Utilities.IClsDataDefinition.DBFieldItem
+    Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField
         Get
             Return Me.DBFields(WhichField.ToString)
         End Get
     End Property
 
-    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Unique.Utilities.IClsDataDefinition.Fn
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim PermName As String = Me.DBFieldItem(WhichField).PermName
             If IncludeTableInName Then Return Me.TableName & "." & PermName
@@ -117,7 +117,7 @@ Partial Public Class ReportConfigurationCombined
         End Get
     End Property
 
-    Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements Unique.Utilities.IClsDataDefinition.SQLJoin
+    Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
@@ -170,13 +170,13 @@ Partial Public Class ReportConfigurationCombined
         End Function
     End Class
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Combines multiple reports together into a single report."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

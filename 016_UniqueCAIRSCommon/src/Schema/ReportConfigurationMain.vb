@@ -51,7 +51,7 @@ Partial Public Class ReportConfigurationMain
     End Function
 
 #Region "Methods"
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         'MetaProperties is an object that simply stores all of the properties that need to be
         'specified for the Action and Pipeline classes associated with the table.  All action and
@@ -75,7 +75,7 @@ Partial Public Class ReportConfigurationMain
 
 #Region " Populate Fields "
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -132,7 +132,7 @@ Partial Public Class ReportConfigurationMain
     End Function
 
 
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If Me.m_DbFields Is Nothing Then Me.m_DbFields = GetFields()
             Return Me.m_DbFields
@@ -154,13 +154,13 @@ Partial Public Class ReportConfigurationMain
     Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
-    Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField Implements Unique.Utilities.IClsDataDefinition.DBFieldItem
+    Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField
         Get
             Return Me.DBFields(WhichField.ToString)
         End Get
     End Property
 
-    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Unique.Utilities.IClsDataDefinition.Fn
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim PermName As String = Me.DBFieldItem(WhichField).PermName
             If IncludeTableInName Then Return Me.TableName & "." & PermName
@@ -168,17 +168,17 @@ Partial Public Class ReportConfigurationMain
         End Get
     End Property
 
-    Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements Unique.Utilities.IClsDataDefinition.SQLJoin
+    Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Keeps track of the configuration for alternate billing reports."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -9,7 +9,7 @@ Namespace Schema
 Public Class ReportDetail
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProp As New Meta.DBSchema.MetaSchemaProperties
         oProp.ActionClass.Add("Subscribers")
         Return oProp
@@ -21,7 +21,7 @@ Public Class ReportDetail
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -51,7 +51,7 @@ Public Class ReportDetail
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -104,13 +104,13 @@ Public Class ReportDetail
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Contains Meta Data for Customizable Views in Subscriber Portal"
         End Get

@@ -35,13 +35,13 @@ Namespace Schema
 			InitialLoadModel
 		End Enum
 
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim result As New DBSchema.MetaSchemaProperties()
 			result.ActionClass.Add("Users")
 			Return result
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -68,7 +68,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -116,12 +116,12 @@ Namespace Schema
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "The bands within a report.  Each level of a grid has a separate report band record.  Most reports only have a single band."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

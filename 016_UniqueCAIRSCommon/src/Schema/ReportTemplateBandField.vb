@@ -11,7 +11,7 @@ Partial Public Class ReportTemplateBandField
 
 #Region " Auto Generated Code - SUBJECT TO CHANGE"
 
-	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
 		Dim MyProps As New Meta.DBSchema.MetaSchemaProperties
 
@@ -127,5 +127,13 @@ Partial Public Class ReportTemplateBandField
 #End Region
 
 
+    Public Enum Fields
+        GUID
+        ReportTemplateBandGUID
+        Field_Name
+        Position
+        Caption
+        Visible
+    End Enum
 End Class
 End Namespace

@@ -10,14 +10,14 @@ Public Class SPMenuManagementGlobal : Implements IClsDatabaseSchema
 
 	Public Const TblName As String = "SPMenuManagementGlobal"
 
-	Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim ret As New DBSchema.MetaSchemaProperties
 		ret.ActionClass.Add("Subscribers")
 		Return ret
 	End Function
 
 	'ADD this line to the schema objects
-	Public ReadOnly Property TableName() As String
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return SPMenuManagementGlobal.TblName
 		End Get
@@ -48,7 +48,7 @@ Public Class SPMenuManagementGlobal : Implements IClsDatabaseSchema
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' The collection is built once per instance, on first access, and the same collection
 			' is returned after that.
@@ -94,13 +94,13 @@ Public Class SPMenuManagementGlobal : Implements IClsDatabaseSchema
 		End Get
 	End Property
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Global Settings for Subscriber Portal Menus"
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -10,14 +10,14 @@ Public Class SPMenuSecurity : Implements IClsDatabaseSchema
 
 	Public Const TblName As String = "SPMenuSecurity"
 
-	Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim ret As New DBSchema.MetaSchemaProperties
 		ret.ActionClass.Add("Subscribers")
 		Return ret
 	End Function
 
 	'ADD this line to the schema objects
-	Public ReadOnly Property TableName() As String
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return SPMenuSecurity.TblName
 		End Get
@@ -44,7 +44,7 @@ Public Class SPMenuSecurity : Implements IClsDatabaseSchema
         Return m_DbFields
     End Function
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' The collection is built once per instance, on first access, and reused after that.
 			If m_DbFields Is Nothing Then
@@ -88,13 +88,13 @@ Public Class SPMenuSecurity : Implements IClsDatabaseSchema
 			Return ret
 		End Get
 	End Property
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Sets the Menu Access Privileges for each subscriber."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -10,7 +10,7 @@ Namespace Schema
 Public Class SPSRFiles
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProp As New Meta.DBSchema.MetaSchemaProperties
         oProp.ActionClass.Add("Subscribers")
         Return oProp
@@ -22,7 +22,7 @@ Public Class SPSRFiles
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -54,7 +54,7 @@ Public Class SPSRFiles
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built on first access and reused by every later call on this
             ' instance.
@@ -100,13 +100,13 @@ Public Class SPSRFiles
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Allows users the ability to add files to download when a TCO is entering a Service Request on the portal"
         End Get

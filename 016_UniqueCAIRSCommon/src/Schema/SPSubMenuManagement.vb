@@ -10,14 +10,14 @@ Public Class SPSubMenuManagement : Implements IClsDatabaseSchema
 
 	Public Const TblName As String = "SPSubMenuManagement"
 
-	Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+	Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim ret As New DBSchema.MetaSchemaProperties
 		ret.ActionClass.Add("Subscribers")
 		Return ret
 	End Function
 
 	'ADD this line to the schema objects
-	Public ReadOnly Property TableName() As String
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return SPSubMenuManagement.TblName
 		End Get
@@ -61,7 +61,7 @@ Public Class SPSubMenuManagement : Implements IClsDatabaseSchema
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -101,13 +101,13 @@ Public Class SPSubMenuManagement : Implements IClsDatabaseSchema
 			Return ret
 		End Get
 	End Property
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Holds the configuration for Sub menu items that are tied to Global Reports in Subscriber Portal"
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

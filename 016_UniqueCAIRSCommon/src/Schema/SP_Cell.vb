@@ -14,7 +14,7 @@ Namespace Schema
 			Public Sub New()
 			End Sub
 
-			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements APIBase.DBSchema.IClsDatabaseView.GetMetaProperties
+			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim m As New DBSchema.MetaSchemaProperties
 				m.ActionClass.Add(MetaConst.ActionClass.Subscribers.ToString)
 				Return m
@@ -43,7 +43,7 @@ Namespace Schema
 			''' FROM names only the cell phone table, so each field in GetFields must come from it.
 			''' Adding a field from another table needs a join here.
 			''' </summary>
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String Implements APIBase.DBSchema.IClsDatabaseView.CreateViewSelectQueryText
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 
 					Dim q As New System.Text.StringBuilder(1024)
@@ -81,7 +81,7 @@ Namespace Schema
 			''' <summary>
 			''' Built once per instance; later calls return the same collection.
 			''' </summary>
-			Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -90,7 +90,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+			Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
 				Get
 					' The key is the enum name, which matches each DBField's alias in GetFields.
 					If IsNothing(m_DbFields) Then m_DbFields = ViewFields
@@ -98,12 +98,19 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements APIBase.DBSchema.IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
 
+			Public Enum Fields
+			    GUID
+			    SiteGUID
+			    OrganizationGUID
+			    Directory_Number
+			    SubscriberGUID
+			End Enum
 		End Class
 
 	End Class

@@ -6,7 +6,7 @@ Namespace Schema
 
 		Partial Public Class SP_Circuit
 			Implements Unique.Utilities.IClsDataDefinition
-			Implements Unique.CAIRS.APIBase.DBSchema.IClsDatabaseView
+			Implements IClsDatabaseView
 
 			''' <summary>
 			''' Maps each view column to its source: identity and circuit name come from Circuit,
@@ -37,7 +37,7 @@ Namespace Schema
 			End Function
 
 
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String Implements APIBase.DBSchema.IClsDatabaseView.CreateViewSelectQueryText
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim q As New System.Text.StringBuilder(1024)
 					' The select list is generated from ViewFields, so every field's table or view
@@ -116,7 +116,7 @@ Namespace Schema
 			''' <summary>
 			''' Built once per instance; later calls return the same collection.
 			''' </summary>
-			Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -125,7 +125,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFieldItem(whichField As Fields) As Utilities.DBField Implements Unique.Utilities.IClsDataDefinition.ViewFieldItem
+			Public ReadOnly Property ViewFieldItem(whichField As Fields) As Utilities.DBField
 				Get
 					' The key is the enum name, which matches the alias given to each DBField in
 					' GetFields.
@@ -134,12 +134,24 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements APIBase.DBSchema.IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
 
+			Public Enum Fields
+			    GUID
+			    SiteGUID
+			    OrganizationGUID
+			    BuildingGUID
+			    Floor
+			    Room
+			    Jack
+			    Circuit_Name
+			    BillingAccountGUID
+			    SubscriberGUID
+			End Enum
 		End Class
 
 	End Class

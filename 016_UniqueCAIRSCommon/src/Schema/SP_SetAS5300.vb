@@ -10,7 +10,7 @@ Namespace Schema
 
 		Partial Public Class SP_SetAS5300
 			Implements Unique.Utilities.IClsDataDefinition
-			Implements APIBase.DBSchema.IClsDatabaseView
+			Implements IClsDatabaseView
 			Implements IClsDependentViews
 
 			Public Sub New()
@@ -19,7 +19,7 @@ Namespace Schema
 			''' <summary>
 			''' Tags the view with the Subscribers action class.
 			''' </summary>
-			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements APIBase.DBSchema.IClsDatabaseView.GetMetaProperties
+			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim m As New DBSchema.MetaSchemaProperties
 				m.ActionClass.Add(MetaConst.ActionClass.Subscribers.ToString)
 				Return m
@@ -52,7 +52,7 @@ Namespace Schema
 			End Function
 
 
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements APIBase.DBSchema.IClsDatabaseView.CreateViewSelectQueryText
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim SchemaAS53Main As New Unique.DTO.Table.AS5300Phone.SchemaName
 					Dim SchemaConnectivity As New Unique.DTO.View.Connectivity.SchemaName
@@ -123,7 +123,7 @@ Namespace Schema
 			End Property
 
 			Private m_DbFields As DBFieldCollection
-			Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -132,14 +132,14 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+			Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
 				Get
 					If IsNothing(m_DbFields) Then m_DbFields = ViewFields
 					Return m_DbFields(whichField.ToString)
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements APIBase.DBSchema.IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -154,6 +154,18 @@ Namespace Schema
 				Return lst
 			End Function
 
+			Public Enum Fields
+			    GUID
+			    SiteGUID
+			    OrganizationGUID
+			    BuildingGUID
+			    Floor
+			    Room
+			    Jack
+			    Primary_Number
+			    SubscriberGUID
+			    SwitchGUID
+			End Enum
 		End Class
 
 	End Class

@@ -10,7 +10,7 @@ Namespace Schema
 
 		Partial Public Class SP_SetCisco
 			Implements Unique.Utilities.IClsDataDefinition
-			Implements APIBase.DBSchema.IClsDatabaseView
+			Implements IClsDatabaseView
 			Implements IClsDependentViews
 
 			Public Sub New()
@@ -20,7 +20,7 @@ Namespace Schema
 			''' Marks this view as part of the Subscribers action class, as the other subscriber
 			''' views do.
 			''' </summary>
-			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements APIBase.DBSchema.IClsDatabaseView.GetMetaProperties
+			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim m As New DBSchema.MetaSchemaProperties
 				m.ActionClass.Add(MetaConst.ActionClass.Subscribers.ToString)
 				Return m

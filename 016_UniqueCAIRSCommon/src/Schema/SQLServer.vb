@@ -16,12 +16,12 @@ Namespace Schema
             Public Const TblName As String = "SuggestedIndexes"
 
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties _
-            Implements Utilities.IClsDataDefinition.GetMetaProperties
+ Implements IClsDataDefinition.GetMetaProperties
                 GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
                 GetMetaProperties.ActionClass.Add("SystemSettings")
             End Function
 
-            Public ReadOnly Property TableOrViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property TableOrViewName As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return TblName
                 End Get

@@ -32,7 +32,7 @@ Public Class UCE_ZoneGroups : Implements IClsDatabaseSchema
     Private m_DbFields As DBFieldCollection
 
 #Region " IClsDatabaseSchema Implementation " 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p_Props As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         ' All four pricing tables register the same ActionClass entry.
@@ -41,7 +41,7 @@ Public Class UCE_ZoneGroups : Implements IClsDatabaseSchema
         Return p_Props
     End Function 'GetMetaProperties
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -74,7 +74,7 @@ Public Class UCE_ZoneGroups : Implements IClsDatabaseSchema
         Return p_CustomChanges
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built on first access and reused by this instance. Every New
             ' instance, such as the ones created in RelateToGroupGUID and GUIDRelationship, builds
@@ -162,13 +162,13 @@ End Sub
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides the name of zones related to zone time schedule."
         End Get
@@ -210,7 +210,7 @@ Public Class UCE_ZoneTimes : Implements IClsDatabaseSchema
     Private m_DbFields As DBFieldCollection
 
 #Region " IClsDatabaseSchema Implementation " 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p_Props As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         p_Props.ActionClass.Add("ActiveCalls")
@@ -218,7 +218,7 @@ Public Class UCE_ZoneTimes : Implements IClsDatabaseSchema
         Return p_Props
     End Function 'GetMetaProperties
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -248,7 +248,7 @@ Public Class UCE_ZoneTimes : Implements IClsDatabaseSchema
 		Return m_DbFields
 	End Function
 
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -308,13 +308,13 @@ Public Class UCE_ZoneTimes : Implements IClsDatabaseSchema
 		Return Fn(WhichField, True) & "=" & Value
 	End Function
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get
 	End Property
 
-	Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Provides the schedules based on Zone Group and Rate Type."
 		End Get
@@ -346,7 +346,7 @@ Public Class UCE_RateGroups : Implements IClsDatabaseSchema
     Private m_DbFields As DBFieldCollection
 
 #Region " IClsDatabaseSchema Implementation "
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p_Props As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         p_Props.ActionClass.Add("ActiveCalls")
@@ -354,7 +354,7 @@ Public Class UCE_RateGroups : Implements IClsDatabaseSchema
         Return p_Props
     End Function 'GetMetaProperties
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -371,7 +371,7 @@ Public Class UCE_RateGroups : Implements IClsDatabaseSchema
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -451,13 +451,13 @@ Public Class UCE_RateGroups : Implements IClsDatabaseSchema
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides the name of rates related to rate pricing."
         End Get
@@ -493,7 +493,7 @@ Public Class UCE_Rates : Implements IClsDatabaseSchema
   Private m_DbFields As DBFieldCollection
 
 #Region " IClsDatabaseSchema Implementation " 
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim p_Props As New Unique.Meta.DBSchema.MetaSchemaProperties
 
     p_Props.ActionClass.Add("ActiveCalls")
@@ -501,7 +501,7 @@ Public Class UCE_Rates : Implements IClsDatabaseSchema
     Return p_Props
   End Function 'GetMetaProperties
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -527,7 +527,7 @@ Public Class UCE_Rates : Implements IClsDatabaseSchema
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -585,13 +585,13 @@ Public Class UCE_Rates : Implements IClsDatabaseSchema
     Return Fn(WhichField, True) & "=" & Value
   End Function
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
   End Property
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Provides the Rates based on Rate Group and Rate Type."
     End Get

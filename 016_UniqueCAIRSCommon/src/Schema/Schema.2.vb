@@ -15,7 +15,7 @@ Namespace Schema
             core.ActionClass.Add(StandardSetTemplate.TblName)
             Return core
         End Function
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -109,7 +109,7 @@ Namespace Schema
                 Return strFN
             End Get
         End Property
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and cached per instance, so later reads
                 ' return the same collection.
@@ -121,13 +121,13 @@ Namespace Schema
 
 #Region "Attributes"
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Holds the set template information for the CALTETIX station.  CALTETIX related table: InsideLine"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -157,7 +157,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -285,7 +285,7 @@ Namespace Schema
                 Return strFN
             End Get
         End Property
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and cached per instance, so later reads
                 ' return the same collection.
@@ -297,13 +297,13 @@ Namespace Schema
 
 #Region "Attributes"
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Primary table for managing UM8700 voicemail systems."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -16,7 +16,7 @@ Namespace Schema
 
     End Sub
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim oMeta As New MetaSchemaProperties
       oMeta.ActionClass.Add("SetManagement")
 
@@ -36,7 +36,7 @@ Namespace Schema
       Return oMeta
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -98,7 +98,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' Fields are built once and cached, so every caller shares the same collection and later
         ' edits to it are seen by all.
@@ -162,12 +162,12 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsSchema.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Cisco Phones table gives us a list of devices in the CUCM"
       End Get
     End Property
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsSchema.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
@@ -210,6 +210,45 @@ Namespace Schema
       Return New DBField.SchemaRelationship(oTempObj, CiscoPhone.Fields.GUID.ToString, CiscoPhone.Fields.Device_Name.ToString)
     End Function
 
+      Public Enum Fields
+          CUCMGUID
+          Device_Name
+          GUID
+          PhoneModelGUID
+          SwitchGUID
+          MAC_Address
+          IP_Address
+          Protocol
+          Registration_Status
+          PhoneTemplateGUID
+          Device_Pool
+          SiteGUID
+          OrganizationGUID
+          End_User
+          Description
+          Sync_Status
+          Status_Date
+          Login_User_ID
+          Device_Class
+          CUCM_Miscellaneous_1
+          CUCM_Miscellaneous_2
+          CUCM_Miscellaneous_3
+          CUCM_Miscellaneous_4
+          CUCM_Miscellaneous_5
+          Publishing
+          GatewayMemberGuid
+          CUCM_GUID
+          Access_Conversation_Unit
+          Config_Menu_Password
+          Diagnostic_Port
+          DTMF_Removed
+          Extension
+          [Interface]
+          SelPhoneTemplate
+          SelDeviceSecurityProfile
+          ProductID
+          SetName
+      End Enum
   End Class
 
 
@@ -225,7 +264,7 @@ Namespace Schema
 
     End Sub
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim oMeta As New MetaSchemaProperties
       oMeta.ActionClass.Add("SetManagement")
       oMeta.SwitchSyncProps.Included = True
@@ -235,7 +274,7 @@ Namespace Schema
       Return oMeta
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -258,7 +297,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -311,12 +350,12 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsSchema.Description
+    Public ReadOnly Property Description As String
       Get
         Return "A directory button on a Cisco Phone."
       End Get
     End Property
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsSchema.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
@@ -325,6 +364,15 @@ Namespace Schema
 
 #End Region
 
+      Public Enum Fields
+          CiscoPhoneGUID
+          GUID
+          Button_Number
+          CiscoDirectoryGUID
+          Line_Registration_Status
+          Unassigned
+          Label
+      End Enum
   End Class
 
 End Namespace

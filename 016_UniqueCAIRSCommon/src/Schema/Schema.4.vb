@@ -12,13 +12,13 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim objMeta As New MetaSchemaProperties
             objMeta.ActionClass.Add("Subscribers")
             Return objMeta
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return HelpHeader.TblName
             End Get
@@ -45,7 +45,7 @@ Namespace Schema
         End Function
 
 
-        ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built once on first access and cached, so every later Fn and DBFieldItem lookup
                 ' reads the same collection.
@@ -136,13 +136,13 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim objMeta As New MetaSchemaProperties
             objMeta.ActionClass.Add("Subscribers")
             Return objMeta
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return SubscriberJobDescription.TblName
             End Get
@@ -163,7 +163,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -244,13 +244,13 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim objMeta As New MetaSchemaProperties
             objMeta.ActionClass.Add("Subscribers")
             Return objMeta
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return SubscriberDirectoryAssoc.TblName
             End Get
@@ -271,7 +271,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

@@ -15,13 +15,13 @@ Namespace Schema
         ''' Each call builds a new properties object, so a caller that changes it does not affect
         ''' later callers.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mcp As New Unique.Meta.DBSchema.MetaSchemaProperties()
             mcp.ActionClass.Add("SystemSettings")
             Return mcp
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -109,13 +109,13 @@ Namespace Schema
 
 #Region "IClsDatasetDefinition Members"
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return ""
             End Get
@@ -129,13 +129,13 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mcp As New Meta.DBSchema.MetaSchemaProperties()
             mcp.ActionClass.Add("SystemSettings")
             Return mcp
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -157,7 +157,7 @@ Namespace Schema
                 Return DBFields.Item(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The first read builds the list. Later reads return the same collection instance.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -208,12 +208,12 @@ Namespace Schema
 
         End Sub
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "This table holds all of the individual user settings.  Such as messages to ignore, color preferences, grid placements and the like."
             End Get
@@ -285,13 +285,13 @@ Namespace Schema
             End Sub
         End Class
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mcp As New Meta.DBSchema.MetaSchemaProperties()
             mcp.ActionClass.Add("SystemSettings")
             Return mcp
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -313,7 +313,7 @@ Namespace Schema
                 Return DBFields.Item(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -366,13 +366,13 @@ Namespace Schema
 
 #Region "IClsDatasetDefinition Members"
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Holds the settings for the number schemas used to automatically create work order numbers, trouble ticket numbers, account codes, auth codes..."
             End Get
@@ -396,13 +396,13 @@ Namespace Schema
     Partial Public Class SystemGUIDSetting
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mcp As New Meta.DBSchema.MetaSchemaProperties()
             mcp.ActionClass.Add("SystemSettings")
             Return mcp
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -427,7 +427,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -468,7 +468,7 @@ Namespace Schema
         End Property
 #Region "IClsDatasetDefinition Members"
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of settings that relate to record guid values from other tables in cairs.net"
 
@@ -482,7 +482,7 @@ Namespace Schema
         ''' <summary>
         ''' This is the only table in this file that returns False here.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get

@@ -14,7 +14,7 @@ Namespace Schema
 		Partial Public Class IntercomGroupsBySet
 			Implements IClsDatabaseView, IClsDataDefinition
 
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field list is built once, on first read, and then cached in m_DbFields.
 					' GetFields also assigns m_DbFields itself.
@@ -42,7 +42,7 @@ Namespace Schema
 				Return m_DbFields
 			End Function
 
-			Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+			Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
 				Get
 					' Fills the cache through ViewFields, so this works whether or not ViewFields
 					' has been read yet. The lookup uses the enum member's name, which is the key
@@ -52,7 +52,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return View.IntercomGroupsBySet.ViewNameShared
 				End Get

@@ -11,13 +11,13 @@ Partial Public Class CircuitNameTemplate
     Implements IClsDatabaseSchema
     Implements Unique.Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim retval As New MetaSchemaProperties
         retval.ActionClass.Add("Circuit")
         Return retval
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -53,7 +53,7 @@ Partial Public Class CircuitNameTemplate
 
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The collection is built once on first access, then cached. Later calls return the
             ' same collection.
@@ -66,7 +66,7 @@ Partial Public Class CircuitNameTemplate
     ''' <summary>
     ''' Creates constraints on table
     ''' </summary>
-    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateTableConstraints, IClsDatabaseSchema.CreateTableConstraints
+    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         ' Each column gets its own constraint, so name and GUID must each be unique by themselves,
         ' not just as a pair. The table must already exist in dsNew under TableName.
         CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn([Fields].Circuit_Name)})
@@ -75,13 +75,13 @@ Partial Public Class CircuitNameTemplate
     ''' <summary>
     ''' Creates constraints involving other tables
     ''' </summary>
-    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateForeignKeyConstraints, IClsDatabaseSchema.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
     End Sub
     ''' <summary>
     ''' Creates indexes on table
     ''' </summary>
-    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDataDefinition.CreateIndexes, IClsDatabaseSchema.CreateIndexes
+    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
     ''' <summary>
     ''' Returns a field object, from enumerator 
@@ -99,7 +99,7 @@ Partial Public Class CircuitNameTemplate
     ''' <param name="WhichField">Which field from the enumerator to return </param>
     ''' <param name="IncludeTableInName">Optional, False by default, if True includes table name, eg table.column </param>
     ''' <remarks>Throws exception if enumerator value is not in database list</remarks>
-    Public ReadOnly Property Fn(WhichField As Fields, Optional IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(WhichField As Fields, Optional IncludeTableInName As Boolean = False) As String
         Get
             ' This goes through the default property, so the name returned is PermName, not the
             ' enum member's name.
@@ -115,7 +115,7 @@ Partial Public Class CircuitNameTemplate
     ''' <param name="WhichField">Which field to check</param>
     ''' <param name="Operator">Operator, eg "=" or " like "</param>
     ''' <param name="Value">Value</param>
-    Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String Implements IClsDataDefinition.SQLJoin
+    Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
         ' No spaces or quoting are added. Operator must carry its own padding, and Value must
         ' already be valid SQL. For example, "=" and "'ABC'" give the qualified column followed
         ' directly by ='ABC'.
@@ -127,18 +127,33 @@ Partial Public Class CircuitNameTemplate
         Return New Unique.Utilities.DBField.SchemaRelationship(rel, Fields.GUID.ToString, New String() {Fields.Circuit_Name.ToString})
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        Circuit_Name
+        Circuit_Name_Prefix
+        Circuit_Name_Starting_Number
+        Circuit_Name_Ending_Number
+        Circuit_Name_Suffix
+        Circuit_Name_Last_Number_Used
+        NumberLength
+        NumberUsed
+        Prefix
+        Suffix
+        AutoCircuitNameTemplateGuid
+        TemplateName
+    End Enum
 End Class
 
 End Namespace

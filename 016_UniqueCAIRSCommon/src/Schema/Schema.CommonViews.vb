@@ -44,7 +44,7 @@ Partial Public Class View
         ''' <summary>
         ''' Built once on first read and cached; later reads return the same collection.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -66,7 +66,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -76,7 +76,7 @@ Partial Public Class View
     Partial Public Class RMSubMain
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim theseProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             theseProperties.ActionClass.Add("Subscribers")
 
@@ -162,7 +162,7 @@ Partial Public Class View
             m_DbFields.Add(schSite(Site.Fields.Site), Fields.Site.ToString, DBField.SqlAggregateType.none)
             Return m_DbFields
         End Function
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -180,7 +180,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -188,7 +188,7 @@ Partial Public Class View
     End Class
     Partial Public Class SubscriberManagerAssocList
         Implements IClsDatabaseView, IClsDataDefinition
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim theseProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             theseProperties.ActionClass.Add("Subscribers")
             Return theseProperties
@@ -233,7 +233,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -281,7 +281,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -297,7 +297,7 @@ Partial Public Class View
 
     Partial Public Class SubscribersTCOResolved
         Implements IClsDatabaseView, IClsDataDefinition
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim theseProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             theseProperties.ActionClass.Add("Subscribers")
             Return theseProperties
@@ -358,7 +358,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -406,7 +406,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -421,7 +421,7 @@ Partial Public Class View
     Partial Public Class TollTicketControlNumbersTCO
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim theseProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             theseProperties.ActionClass.Add("Organization")
             theseProperties.ActionClass.Add("TollTicketMain")
@@ -503,7 +503,7 @@ Partial Public Class View
                 Return whichField.ToString
             End Get
         End Property
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -521,18 +521,33 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Control_Number
+            Status
+            TCOGuid
+            Control_Number_Date
+            TCO
+            TCO_Control_Number_Qty
+            Closing_Operator_Num
+            Closing_Date_Time
+            Toll_Ticket_Number
+            Toll_Ticket_Comment
+            TCO_Name
+            Component
+        End Enum
     End Class
 
 
     Partial Public Class SubCommandingOfficerResolved
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim theseProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             theseProperties.ActionClass.Add("Subscribers")
             Return theseProperties
@@ -606,7 +621,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

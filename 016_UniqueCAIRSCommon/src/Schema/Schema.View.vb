@@ -94,7 +94,7 @@ Namespace Schema
 
 #Region " -- DDL Access --"
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 
 					If (m_DbFields Is Nothing) Then
@@ -119,7 +119,7 @@ Namespace Schema
 
 			End Property
 
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 
 					Return ViewNameShared
@@ -197,7 +197,7 @@ Namespace Schema
 			''' <summary>
 			''' Tags this view with the "GlobalSearch" action class.
 			''' </summary>
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaProp As New Meta.DBSchema.MetaSchemaProperties
 				metaProp.ActionClass.Add("GlobalSearch")
 				Return metaProp
@@ -252,7 +252,7 @@ Namespace Schema
 
 #Region " -- DDL Access --"
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 
 					If (m_DbFields Is Nothing) Then
@@ -274,7 +274,7 @@ Namespace Schema
 
 			End Property
 
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 
 					Return ViewNameShared
@@ -404,7 +404,7 @@ Namespace Schema
 
 #Region " -- DDL --"
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim metaProp As New Meta.DBSchema.MetaSchemaProperties
 				metaProp.ActionClass.Add("GlobalSearch")
 				Return metaProp

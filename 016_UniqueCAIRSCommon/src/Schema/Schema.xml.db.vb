@@ -21,13 +21,13 @@ Public Class XML
 		''' A new MetaSchemaProperties is built on each call, so a caller that changes its
 		''' ActionClass list does not affect later calls.
 		''' </summary>
-		Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+		Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim retval As New DBSchema.MetaSchemaProperties
 			retval.ActionClass.Add("BillingAccount")
 			retval.ActionClass.Add("BillingReportTemplate")
 			Return retval
 		End Function
-		ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
+		ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -58,7 +58,7 @@ Public Class XML
 			#End Region
 			Return m_DbFields
 		End Function
-		ReadOnly Property DataFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+		ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -123,12 +123,12 @@ Public Class XML
 		Public Const TblName As String = "DbWizardSettings"
 
 		#Region "ITable Implementations"
-		Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+		Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim retval As New DBSchema.MetaSchemaProperties
 			retval.ActionClass.Add("Maintenance")
 			Return retval
 		End Function
-		ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
+		ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -143,7 +143,7 @@ Public Class XML
 			#End Region
 			Return m_DbFields
 		End Function
-		ReadOnly Property DataFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+		ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -205,12 +205,12 @@ Public Class XML
 		Public Const TblName As String = "DbWizardConnectionStrings"
 
 		#Region "ITable Implementations"
-		Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+		Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim retval As New DBSchema.MetaSchemaProperties
 			retval.ActionClass.Add("Maintenance")
 			Return retval
 		End Function
-		ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
+		ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -223,7 +223,7 @@ Public Class XML
 			#End Region
 			Return m_DbFields
 		End Function
-		ReadOnly Property DataFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+		ReadOnly Property DataFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields

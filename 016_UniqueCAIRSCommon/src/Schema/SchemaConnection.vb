@@ -11,7 +11,7 @@ Namespace Schema
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
 
 #Region "Define Schema"
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New DBSchema.MetaSchemaProperties
             ret.ActionClass.Add("ConnectionGroup")
             ' Path_Number is the field used to display a path to the user.
@@ -32,7 +32,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property TableName As String
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -60,7 +60,7 @@ Namespace Schema
 
         ' Creates the Connection Entry
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built only on first use. GetFields also assigns m_DbFields
                 ' itself.
@@ -129,32 +129,64 @@ Namespace Schema
             Return New DBField.SchemaRelationship(SchemaClass, Fields.GUID.ToString, {Fields.Path_Number.ToString, Fields.Path_Information.ToString})
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Connection. Provides a Path Number, and Information relating to the Connection Path - Reserved, Working, Protected, or Loaded. Allows three places for User to enter Custom Information."
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            Path_Number
+            Path_Information
+            Path_Misc_1
+            Path_Misc_2
+            ConnectionGroupGUID
+            GUID
+            Reserved
+            Working
+            [Protected]
+            Loaded
+            Path
+            ConnectionGUID
+            Active
+            Reserve
+            InUse
+            BlockAddition
+            PathUsage
+            PathName
+            AssignmentGuid
+            BoxDetailGUID
+            Connection1
+            Guid_ConnectionGroup
+            SeqNo
+            BindingPostNumber
+            ConnectionIndex
+            ConnectionGroup
+            ID
+            PathCount
+            ConnectionPathGUID
+            Connection_Path_Name
+        End Enum
     End Class
 
     Partial Public Class ConnectionMultiple
         Implements IClsDatabaseSchema, IClsDataDefinition
 
 #Region "Define Schema"
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New DBSchema.MetaSchemaProperties
             ret.ActionClass.Add("ConnectionGroup")
             Return ret
         End Function
 
 
-        Public ReadOnly Property TableName As String
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -180,7 +212,7 @@ Namespace Schema
 
         ' Creates the Connection Entry
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -244,18 +276,51 @@ Namespace Schema
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, SchemaClass.TableName, p_FieldToRelate, SchemaClass.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies Connection Path, Terminal, and Frame. Provides information about the Binding Post and the Terminal - Row, Block, and Jack."
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            GUID
+            ConnectionPathGUID
+            TerminalGUID
+            Binding_Post
+            FrameGUID
+            Row_Number
+            Block_Number
+            Pin_Number
+            value_data_to_path
+            to_terminal_number
+            to_frame_number
+            to_building_number
+            term_appearance_key
+            termination_date
+            in_terminal_key
+            terminal_type_key
+            Connection1
+            Building5
+            BindingPostNumber
+            REF_TerminalFrame
+            REF_Connection
+            REF_Terminal
+            BindingPost
+            ConnectionPathNumber
+            ApparanceOrder
+            PairOrder
+            ConnSeqOrder
+            RelSeqOrder
+            ConnectionPath
+            Terminal
+            InFrameGUID
+        End Enum
     End Class
 
 End Namespace

@@ -18,13 +18,13 @@ Namespace Schema
         Implements Unique.Utilities.IClsDataDefinition
         Implements IClsDatabaseSchema
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
             ret.ActionClass.Add("NetworkDevice")
             Return ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -51,7 +51,7 @@ Namespace Schema
         End Function
 #End Region
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built on first use and then cached. GetFields assigns m_DbFields itself, so
                 ' calling it directly would replace the cached collection.
@@ -101,19 +101,25 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Tracks connection paths that connect two network device ports."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
 
+        Public Enum Fields
+            GUID
+            NetworkDeviceConnectionGUID
+            Connection_Sequence
+            ConnectionPathGUID
+        End Enum
     End Class
     'end NetworkDeviceConnectionPath
 
@@ -124,7 +130,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsDatabaseSchema
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
             ' Listed under both action classes, since the row ties a device port to connectivity.
             ret.ActionClass.Add("NetworkDevice")
@@ -132,7 +138,7 @@ Namespace Schema
             Return ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -172,7 +178,7 @@ Namespace Schema
         End Function
 #End Region
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first use and then cached. GetFields assigns m_DbFields itself, so
                 ' calling it directly would replace the cached collection.
@@ -230,13 +236,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of ports used at the distant end of a cross connect.  Connections between these ports and other ports"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -258,6 +264,17 @@ Namespace Schema
                 clsTemp.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            CrossConnectGUID
+            Jack_Port_Number
+            JackAdapterTypeGUID
+            Jack_Adapter_Serial_Number
+            NetworkDevicePortGUID
+            AccessAdapterTypeGUID
+            Access_Adapter_Serial_Number
+            Network_Device_Connection_Note
+        End Enum
     End Class
 #End Region
 
@@ -267,14 +284,14 @@ Namespace Schema
         Implements Unique.Utilities.IClsDataDefinition
         Implements IClsDatabaseSchema
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
             ret.ActionClass.Add("NetworkDevice")
             ret.ActionClass.Add("Connectivity")
             Return ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -296,7 +313,7 @@ Namespace Schema
         End Function
 #End Region
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -336,18 +353,24 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Tracks connection paths related to a connection between a network device port and a cross connect."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            Cross_Path_Sequence
+            CrossNetworkDevicePortGUID
+            ConnectionPathGUID
+        End Enum
     End Class
 #End Region
 
@@ -357,7 +380,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
             ' The action class is the table name itself. The other tables list "NetworkDevice" or
             ' "Connectivity".
@@ -365,7 +388,7 @@ Namespace Schema
             Return ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -388,7 +411,7 @@ Namespace Schema
 #End Region
 
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -432,13 +455,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Tracks network adapter types.  These adapters are generally either a type of GBIC or SFP, and are used when connecting network device ports."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -471,6 +494,12 @@ Namespace Schema
         End Function
 
 
+        Public Enum Fields
+            GUID
+            Network_Device_Adapter_Type
+            MediaTypeGUID
+            WANPortTypeGUID
+        End Enum
     End Class
 #End Region
 

@@ -16,7 +16,7 @@ Namespace Schema
             ''' BillingPeriodInvoice.GUID. Item_Number_or_Name is the column shown to identify a
             ''' row.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim properties As DBSchema.MetaSchemaProperties = New DBSchema.MetaSchemaProperties
                 properties.ActionClass.Add("Subscribers")
                 properties.ActionClass.Add("BillingAccount")
@@ -74,7 +74,7 @@ Namespace Schema
             ''' must keep the same count and order. Changing a column on one side only breaks the
             ''' view or shifts values into the wrong column.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim qs As New View.SchemaPortalDynamicDetail.QuerySchema
                     ' Initial capacity only; the builder grows past 1024 characters as needed.
@@ -175,7 +175,7 @@ Namespace Schema
             ''' Built once on first access and cached in m_DbFields. Later calls return the same
             ''' collection, so the result of GetFields is fixed for the life of the instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -197,7 +197,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -214,6 +214,22 @@ Namespace Schema
                 Return list
             End Function
 
+            Public Enum Fields
+                BillingPeriodGUID
+                VendorInvoiceGUID
+                Item_Number_or_Name
+                Date_and_Time
+                Vendor_Miscellaneous_1
+                Vendor_Miscellaneous_2
+                Vendor_Miscellaneous_3
+                Vendor_Miscellaneous_4
+                Vendor_Miscellaneous_5
+                Vendor_Miscellaneous_6
+                Vendor_Miscellaneous_7
+                Vendor_Miscellaneous_8
+                Vendor_Miscellaneous_9
+                Vendor_Miscellaneous_10
+            End Enum
         End Class
 
 

@@ -33,7 +33,7 @@ Public Class ProfileSwitchAssociation
 #End Region
 
 #Region "IClsDatabaseSchema Implementation"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim TableDef As New Meta.DBSchema.MetaSchemaProperties
 
         TableDef.ActionClass.Add("Users")
@@ -43,7 +43,7 @@ Public Class ProfileSwitchAssociation
     End Function
 
     '// Properties Unique to IClsDataBaseSchema
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -55,7 +55,7 @@ Public Class ProfileSwitchAssociation
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first read and kept, so later reads return the same collection.
             If m_DbFields Is Nothing Then
@@ -196,14 +196,14 @@ Public Class ProfileSwitchAssociation
 #End Region
 
 #Region "IClsDataDefinition"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             '// Set to True If Not Hidden.
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Establishes an Association between Profile and the Switch.  Also provides permission to Log-In to the SMA Switch."
         End Get
@@ -232,7 +232,7 @@ Public Class ProfileSwitchScriptAssociation
 #End Region
 
 #Region "IClsDatabaseSchema Implementation"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim TableDef As New Meta.DBSchema.MetaSchemaProperties
 
         TableDef.ActionClass.Add("Users")
@@ -242,7 +242,7 @@ Public Class ProfileSwitchScriptAssociation
     End Function
 
     '// Properties Unique to IClsDataBaseSchema
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -254,7 +254,7 @@ Public Class ProfileSwitchScriptAssociation
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -323,14 +323,14 @@ Public Class ProfileSwitchScriptAssociation
 #End Region
 
 #Region "IClsDataDefinition"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             '// Set to True If Not Hidden.
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Establishes an Association between Profile and the Switch Script."
         End Get
@@ -357,7 +357,7 @@ Public Class ProfileWorkCenterAssociation
 #End Region
 
 #Region "IClsDatabaseSchema Implementation"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim TableDef As New Meta.DBSchema.MetaSchemaProperties
 
         TableDef.ActionClass.Add("Users")
@@ -366,7 +366,7 @@ Public Class ProfileWorkCenterAssociation
     End Function
 
     '// Properties Unique to IClsDataBaseSchema
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -378,7 +378,7 @@ Public Class ProfileWorkCenterAssociation
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -471,14 +471,14 @@ Public Class ProfileWorkCenterAssociation
 #End Region
 
 #Region "IClsDataDefinition"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             '// Set to True If Not Hidden.
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Establishes an Association between Profile and each Work Center."
         End Get

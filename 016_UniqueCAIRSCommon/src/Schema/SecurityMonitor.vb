@@ -27,13 +27,13 @@ Public Class SecurityMonitor
         System
     End Enum
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim pd As New MetaSchemaProperties
 		pd.ActionClass.Add("Users")
 		Return pd
 	End Function
 
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -63,7 +63,7 @@ Public Class SecurityMonitor
     End Function
 
 	Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -100,7 +100,7 @@ Public Class SecurityMonitor
 		End Get
 	End Property
 
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 		Get
             ' Unlike the other tables, this returns the field's PermName rather than the enum
             ' name, so the column name comes from the field definition.
@@ -119,13 +119,13 @@ Public Class SecurityMonitor
 		SQLJoin = Fn(WhichField, True) & "=" & Value
 	End Function
 
-	Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			Return "Users currently logged into CAIRS.Net"
 		End Get
 	End Property
 
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get

@@ -10,7 +10,7 @@ Partial Public Class Segment
     ''' <summary>
     ''' Sync needs both the owning circuit and the segment number.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProps As New DBSchema.MetaSchemaProperties
         oProps.ActionClass.Add("Circuit")
         oProps.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.CircuitGUID))
@@ -36,7 +36,7 @@ Partial Public Class Segment
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -71,7 +71,7 @@ Partial Public Class Segment
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -130,12 +130,12 @@ Partial Public Class Segment
         Call Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, iSegment.TableName, p_FieldToRelate, iSegment.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get
@@ -149,5 +149,34 @@ Partial Public Class Segment
     End Function
 #End Region
 
+    Public Enum Fields
+        CircuitGUID
+        Segment_Number
+        Segment_Description
+        GUID
+        Local_Circuit_ID
+        OrganizationGUID
+        SubscriberGUID
+        TCOGuid
+        Bandwidth
+        Segment_Miscellaneous_1
+        Segment_Miscellaneous_2
+        Segment_Miscellaneous_3
+        Segment_Miscellaneous_4
+        Segment_Miscellaneous_5
+        DB_Gain
+        Name
+        SegmentTitle
+        CircuitID
+        Guid_Circuit
+        SegmentNumber
+        PrimaryKey
+        Circuit
+        Code
+        Circuit_GUID
+        Organization_GUID
+        Subscriber_GUID
+        TCO_GUID
+    End Enum
 End Class
 End Namespace

@@ -7,14 +7,14 @@ Public Class ServiceExceptionLog
     Implements IClsDatabaseSchema
     Implements Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim mp As New Unique.Meta.DBSchema.MetaSchemaProperties
         mp.ActionClass.Add("SystemSettings")
 
         Return mp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -40,7 +40,7 @@ Public Class ServiceExceptionLog
     End Function
 
     Private m_DbFields As Unique.Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -106,13 +106,13 @@ Public Class ServiceExceptionLog
     End Function
 #End Region
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get

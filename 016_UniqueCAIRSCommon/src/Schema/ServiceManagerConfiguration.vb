@@ -36,13 +36,13 @@ Public Class ServiceManagerConfiguration
   End Enum
 
   Public Const TblName As String = "ServiceManagerConfiguration"
-  Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
   End Property
 
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim ret As New Unique.Meta.DBSchema.MetaSchemaProperties
     'Provide properties / settings for this table.
     ret.ActionClass.Add("ServiceExceptionLog")
@@ -83,7 +83,7 @@ Public Class ServiceManagerConfiguration
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then
         m_DbFields = GetFields()

@@ -10,7 +10,7 @@ Namespace Schema
 		''' is declared only as metadata. CreateForeignKeyConstraints adds no DataSet relation for
 		''' it, and the parent table is named by a literal string.
 		''' </summary>
-		Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim ret = New MetaSchemaProperties()
 
 			ret.ActionClass.Add("SystemSettings")
@@ -27,7 +27,7 @@ Namespace Schema
 
 			Return ret
 		End Function
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return ServiceManagerFeature.TblName
 			End Get
@@ -49,7 +49,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -88,12 +88,12 @@ Namespace Schema
 				End If
 			End Get
 		End Property
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Relates system settings to system features."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get

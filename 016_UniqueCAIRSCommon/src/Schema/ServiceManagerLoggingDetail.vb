@@ -7,7 +7,7 @@ Public Class ServiceManagerLoggingDetail
     Implements IClsDatabaseSchema
     Implements Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim mp As New Unique.Meta.DBSchema.MetaSchemaProperties
         mp.ActionClass.Add("SystemSettings")
 
@@ -15,7 +15,7 @@ Public Class ServiceManagerLoggingDetail
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -42,7 +42,7 @@ Public Class ServiceManagerLoggingDetail
     End Function
 
     Private m_DbFields As Unique.Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -112,13 +112,13 @@ Public Class ServiceManagerLoggingDetail
     End Function
 #End Region
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get

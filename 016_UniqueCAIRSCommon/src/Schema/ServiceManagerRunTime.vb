@@ -50,7 +50,7 @@ End Function
 ''' Creates a MetaSchemaProperties record so that Meta works properly
 ''' for this class
 ''' </summary>
-Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim metaProps As New MetaSchemaProperties()
 		metaProps.ActionClass.Add("ServiceExceptionLog")
 		metaProps.ActionClass.Add("ServiceManagerConfiguration")
@@ -63,7 +63,7 @@ End Function
 ''' Holds the instantiated list of DBFields
 ''' </summary>
 ''' <remarks></remarks>
-Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 				If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -75,7 +75,7 @@ End Property
 ''' Holds the Name of this table.
 ''' </summary>
 ''' <remarks></remarks>
-Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
         Return TblName
     End Get
@@ -147,7 +147,7 @@ Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTa
 End Property
 
 
-Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+Public ReadOnly Property Description() As String
 		
 	Get
         Return "Used to schedule CES processes either for as soon as possible or for a future date and time."
@@ -156,7 +156,7 @@ Public ReadOnly Property Description() As String Implements Utilities.IClsDataDe
 	End Get
 End Property
 
-Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+Public ReadOnly Property VisibleToUser() As Boolean
 	Get
 		Return false
 	End Get

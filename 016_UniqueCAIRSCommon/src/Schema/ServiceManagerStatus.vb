@@ -31,13 +31,13 @@ Public Class ServiceManagerStatus
   End Enum
 
   Public Const TblName As String = "ServiceManagerStatus"
-  Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+  Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
   End Property
 
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim ret As New Unique.Meta.DBSchema.MetaSchemaProperties
     'Provide properties / settings for this table.
     ret.ActionClass.Add("ServiceExceptionLog")
@@ -64,7 +64,7 @@ Public Class ServiceManagerStatus
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then
         m_DbFields = GetFields()

@@ -21,7 +21,7 @@ Namespace Schema
         ''' <summary>
         ''' Define the DB table we are working with
         ''' </summary>
-        ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return Schema.ServiceProvider.TblName
             End Get
@@ -60,7 +60,7 @@ Namespace Schema
         ''' <summary>
         ''' Define the collection of Data fields
         ''' </summary>
-        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once on first access and then reused. GetFields also
                 ' assigns m_DbFields, so calling it again replaces the cached collection with a
@@ -150,15 +150,37 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides detailed Service Provider information related to any specific Service - Service Provider Name, Shipping and Billing Address or Addresses, City, State, Country,  and Postal Code.  Also provides name of Contact at the Service Provider, Contact Information - Telephone, Fax, E-Mail address, Website (if any).  Allows Information Notes to be attached."
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            ServiceProvider_Name
+            Contact
+            Telephone_Number
+            Email_Address
+            Notes
+            Shipping_Address_Line_1
+            Shipping_Address_Line_2
+            Shipping_City
+            Shipping_State
+            Shipping_Country
+            Shipping_Postal_Code
+            Billing_Address_Line_1
+            Billing_Address_Line_2
+            Billing_City
+            Billing_State
+            Billing_Country
+            Billing_Postal_Code
+            Fax_Number
+            Url
+        End Enum
     End Class
 End Namespace

@@ -7,7 +7,7 @@ Namespace Schema
         ''' <summary>
         ''' Maintenance action class only. Not marked for switch sync.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ReturnVal As New Unique.Meta.DBSchema.MetaSchemaProperties
             With ReturnVal
                 .ActionClass.Add("Maintenance")
@@ -15,7 +15,7 @@ Namespace Schema
             Return ReturnVal
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -28,7 +28,7 @@ Namespace Schema
         End Property
 
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
                 Return m_DbFields
@@ -79,16 +79,22 @@ Namespace Schema
         Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Table for session storage.  Particularly when data needs to persist over multiple client/server posts/gets. DELETE RECORDS AFTER YOU'RE FINISHED!"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            LastUpdate
+            Description
+            JsonData
+        End Enum
     End Class
 End Namespace

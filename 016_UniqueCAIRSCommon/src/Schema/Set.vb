@@ -15,13 +15,13 @@ Namespace Schema
     Partial Public MustInherit Class SetButtonBase
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsBetaSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProp As New Meta.DBSchema.MetaSchemaProperties
             MetaProp.ActionClass.Add("SetManagement")
             Return MetaProp
         End Function
 
-        Public ReadOnly Property Category As String
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return "SetDevice"
             End Get
@@ -55,7 +55,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Fields are built once per instance and cached. TableName must return its final
                 ' value before the first access, because every DBField captures it.
@@ -130,7 +130,7 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsBetaSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -144,6 +144,19 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn([Fields].GUID), DeleteRule, "", UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            SetDeviceGUID
+            SetMainGUID
+            SetDirectoryGUID
+            SetAssignedConnectivityGUID
+            SetFeatureGroupGUID
+            SetClassCodeGUID
+            SetOwnershipGUID
+            SetInstallationGUID
+            Button_Number
+            Button_Type
+        End Enum
     End Class
 
     Partial Public Class SetButtonProposed
@@ -243,13 +256,13 @@ Namespace Schema
     Partial Public MustInherit Class SetOwnershipBase
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsBetaSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProp As New Meta.DBSchema.MetaSchemaProperties
             MetaProp.ActionClass.Add("SetManagement")
             Return MetaProp
         End Function
 
-        Public ReadOnly Property Category As String
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return "SetDevice"
             End Get
@@ -268,7 +281,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance and cached. TableName must be settled before the first
                 ' access.
@@ -314,7 +327,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsBetaSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -324,6 +337,13 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn([Fields].GUID), DeleteRule, "", UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            OwnerSiteGUID
+            OrganizationGUID
+            SubscriberGUID
+            TCOGUID
+        End Enum
     End Class
 
     Partial Public Class SetOwnershipProposed
@@ -355,13 +375,13 @@ Namespace Schema
     Partial Public MustInherit Class SetInstallationBase
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsBetaSchema
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProp As New Meta.DBSchema.MetaSchemaProperties
             MetaProp.ActionClass.Add("Switch")
             Return MetaProp
         End Function
 
-        Public ReadOnly Property Category As String
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return "SetDevice"
             End Get
@@ -379,7 +399,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance and cached. Fn also triggers this build because it reads
                 ' PermName.
@@ -427,7 +447,7 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsBetaSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -437,6 +457,12 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn([Fields].GUID), DeleteRule, "", UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            Install_Date
+            Delete_Date
+            Change_Date
+        End Enum
     End Class
 
     Partial Public Class SetInstallationProposed

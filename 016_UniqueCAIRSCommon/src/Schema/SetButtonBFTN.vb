@@ -13,7 +13,7 @@ Partial Public Class SetButtonBFTN
     ''' Marks the table for "SetManagement". Switch sync reads SetButtonGUID and BFTN, so both must
     ''' be present in rows passed to sync.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim returnObject = New DBSchema.MetaSchemaProperties
 
         returnObject.ActionClass.Add("SetManagement")
@@ -22,7 +22,7 @@ Partial Public Class SetButtonBFTN
         Return returnObject
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -55,7 +55,7 @@ Partial Public Class SetButtonBFTN
         Return ChangesList
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 
         Get
             If m_DbFields Is Nothing Then
@@ -106,14 +106,14 @@ Partial Public Class SetButtonBFTN
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Table to manage CS1000 BFTNs on Sets"
         End Get
 
     End Property 'IClsDataDefinition.Description ReadOnly Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' Not listed to users as a table of its own.
             Return False

@@ -13,7 +13,7 @@ Partial Public Class View
         ''' <summary>
         ''' Names "Switch" as the action class for this view.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
 
             props.ActionClass.Add("Switch")
@@ -27,7 +27,7 @@ Partial Public Class View
         ''' Returns the enum member name, which is also the column name given in GetFields. Renaming
         ''' a Fields member therefore renames the view column.
         ''' </summary>
-        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String
             Get
                 Return whichField.ToString
             End Get
@@ -35,7 +35,7 @@ Partial Public Class View
         ''' <summary>
         ''' Goes through ViewFields so the collection is built if it does not exist yet.
         ''' </summary>
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = ViewFields
                 Return m_DbFields.Item(whichField.ToString)
@@ -75,7 +75,7 @@ Partial Public Class View
                 Return sbQuery.ToString
             End Get
         End Property
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -108,13 +108,39 @@ Partial Public Class View
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            GUID
+            SetButtonFeaturesGUID
+            SwitchFeatureGUID
+            SetButtonGUID
+            Feature_Name
+            Manufacturer_Feature_Name
+            Switch_Feature_Text
+            Switch_Type
+            Category
+            Add_Feature_Code
+            Delete_Feature_Code
+            SwitchFeatureCodeGUID
+            SwitchFeatureText
+            FeatureName
+            ManufacturerFeatureName
+            FTGUID
+            NAME
+            FeatureButtonTypeGUID
+            ButtonGUID
+            FeatureCategoryType
+            SetButtonFeaturesID
+            SetButton_GUID
+            FeatureCode
+            FeatureCategory
+        End Enum
     End Class
 
 

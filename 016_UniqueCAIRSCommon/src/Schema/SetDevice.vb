@@ -39,11 +39,70 @@ Partial Public Class View
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property ViewName As String Implements Utilities.IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return Me.ViewNameShared
 			End Get
 		End Property
+		Public Enum Fields
+		    GUID
+		    Set_Type_Name
+		    SetManufacturer
+		    SwitchType
+		    SetProtocol
+		    SetVersion
+		    TotalStandardGroups
+		    TotalSoftGroups
+		    Set_Category
+		    ExpansionModuleGUID
+		    Expansion_Module_Count
+		    Name_In_Switch
+		    Base_Set_Type
+		    TotalFeatureGroups
+		    TotalExpansionGroups
+		    NumAddOns
+		    SetType
+		    SetTypeCategory
+		    SwitchUnitGUID
+		    SetTypeGUID
+		    ExpansionModule1GUID
+		    ExpansionModule2GUID
+		    SetName
+		    SetCategoryId
+		    SetTypeCategoryID
+		    TypeCat
+		    Category
+		    SwitchTypeGuid
+		    CategoryGUID
+		    SetDevice_BaseSetTypeGUID
+		    DeviceCount
+		    SetTypeName
+		    SetTypeCommonName
+		    SwitchGUID
+		    DataSame
+		    Port_Name
+		    Directory_Number
+		    SetMainGUID
+		    Set_Name_In_Switch
+		    Button_Number
+		    Call_Appearance_Number
+		    Manufacturer_Feature_Name
+		    LineClassCodeGUID
+		    LCCAccessGUID
+		    LCCRestrictionGUID
+		    DataLineClassCodeGUID
+		    DataLCCAccessGUID
+		    DataLCCRestrictionGUID
+		    FKMName
+		    Call_Pickup_Group
+		    Intercom_Group
+		    CXGRP
+		    RAX
+		    Ring_Type
+		    Set_Manufacturer
+		    Status
+		    Notes
+		End Enum
 	End Class
 End Class
 End Namespace

@@ -23,11 +23,11 @@ Namespace Schema
         ''' Each concrete table supplies its own name, description and version-stamp column. The
         ''' columns, constraints and keys below are shared by all of them.
         ''' </summary>
-        Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
-        Public MustOverride ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public MustOverride ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description As String
         Protected MustOverride Function CreateVersionStampField() As DBField
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim Props As New Unique.Meta.DBSchema.MetaSchemaProperties
             Props.ActionClass.Add("Switch")
             Return Props
@@ -36,7 +36,7 @@ Namespace Schema
         ''' <summary>
         ''' Comes from BaseTableName rather than the concrete TableName.
         ''' </summary>
-        Public ReadOnly Property Category As String
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return BaseTableName
             End Get
@@ -77,7 +77,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -123,7 +123,7 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

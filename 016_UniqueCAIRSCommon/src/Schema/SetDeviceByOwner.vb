@@ -117,7 +117,7 @@ Partial Public Class View
 
         End Function
 
-        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
             Get
                 ' The collection is built once per instance, and later calls return the same one.
@@ -131,13 +131,13 @@ Partial Public Class View
 
         End Property
 
-        ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 Return ViewFields(whichField.ToString)
             End Get
         End Property
 
-        ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return SharedViewName
             End Get
@@ -147,7 +147,7 @@ Partial Public Class View
         ''' This returns the bare view column name, which is the Fields member name with no table
         ''' prefix.
         ''' </summary>
-        ReadOnly Property Fn(whichField As Fields) As String Implements IClsDataDefinition.Fn
+        ReadOnly Property Fn(whichField As Fields) As String
             Get
                 Return whichField.ToString
             End Get

@@ -11,7 +11,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsBetaSchema
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IClsBetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             ' A new MetaSchemaProperties is built on every call, so a caller may change the
             ' returned lists without affecting later calls.
             Dim p as New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -75,7 +75,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance on first access and cached. Later calls return the same
                 ' collection object, so changes made to its fields stay in place.
@@ -143,7 +143,7 @@ Namespace Schema
         ''' <summary>
         ''' Always True for this table.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -157,6 +157,12 @@ Namespace Schema
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, Me.TableName, _
                 p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
+        Public Enum Fields
+            GUID
+            NumberPlanListingGUID
+            ExtraFieldGroupGUID
+            Switch_Install_Status
+        End Enum
     End Class
 
     Partial Public Class SetDirectoryLineProposed
@@ -212,7 +218,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsBetaSchema
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IClsBetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p as New Unique.Meta.DBSchema.MetaSchemaProperties
 
             p.ActionClass.Add("Switch")
@@ -262,7 +268,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -310,7 +316,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -325,6 +331,12 @@ Namespace Schema
                 p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            SetDirectoryLineGUID
+            Alternate_Name
+            Related_Vendor
+        End Enum
     End Class
 
     Partial Public Class SetDirectoryLineAlternateNameProposed
@@ -379,7 +391,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsBetaSchema
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IClsBetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p as New Unique.Meta.DBSchema.MetaSchemaProperties
 
             ' Only the "Switch" action class, whereas the directory line tables also add
@@ -474,7 +486,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -564,7 +576,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -579,6 +591,19 @@ Namespace Schema
                 p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            COSNameGUID
+            CORNameGUID
+            ClassOfServiceGUID
+            ClassOfServiceDataGUID
+            ClassOfServiceVoiceGUID
+            ClassOfRestrictionGUID
+            ClassOfRestrictionDataGUID
+            ClassOfRestrictionVoiceGUID
+            LineClassCodeGUID
+            DataLineClassCodeGUID
+        End Enum
     End Class
 
     Partial Public Class SetClassCodeProposed

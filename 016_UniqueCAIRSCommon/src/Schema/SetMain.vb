@@ -20,7 +20,7 @@ Partial Public Class SetMain
 
 #Region " public DB properties "
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim propList As New MetaSchemaProperties
 
         propList.ActionClass.Add("SetManagement")
@@ -71,7 +71,7 @@ Partial Public Class SetMain
         Return changes
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -211,7 +211,7 @@ Partial Public Class SetMain
     ''' <summary>
     ''' Built on first read and then reused for the life of the instance.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -319,13 +319,13 @@ Partial Public Class SetMain
 
 #Region " dropdown "
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return ""
         End Get
@@ -1057,6 +1057,199 @@ Partial Public Class SetMain
 
     End Class
 
+    Public Enum Fields
+        SetTypeGUID
+        PortGUID
+        Set_Misc_1
+        Set_Misc_2
+        Set_Misc_3
+        Set_Misc_4
+        Set_Misc_5
+        Set_Misc_6
+        Set_Misc_7
+        Set_Misc_8
+        Set_Misc_9
+        Set_Misc_10
+        Set_Misc_11
+        Set_Misc_12
+        Set_Misc_13
+        Set_Misc_14
+        Set_Misc_15
+        Set_Misc_16
+        Set_Misc_17
+        Set_Misc_18
+        Set_Misc_19
+        Set_Misc_20
+        GUID
+        SiteGUID
+        Set_Device_Identifier
+        SwitchGUID
+        OrganizationGUID
+        SubscriberGUID
+        TCOGuid
+        SetTemplateGUID
+        PortDescription
+        FeatureKeyMapGUID
+        PendingScripts
+        Trouble_Restoration_Priority
+        IP_Address
+        MAC_Address
+        Set_Name_In_Switch
+        Hybrid_Digital
+        Primary_Number_Button
+        Coverage_Path_1
+        Coverage_Path_2
+        EmergencyResponseLocationGUID
+        WoprGuid
+        Music_On_Hold_ID
+        Music_On_Hold_Guid
+        Switch_Port_Name
+        PrimaryButton
+        FKM
+        PortKEY
+        SETTemplate
+        SetType
+        SITE
+        SWITCH
+        SUBSCRIBER
+        CUSTOMER
+        DevCom
+        ComType
+        ComIpe
+        ComIpeSlot
+        CommentID
+        CFSetType
+        SetNotes
+        Recouping
+        ButtonNumber
+        CREADLanguageID
+        Label
+        DevPort
+        SetName
+        CallNumberListingGUID
+        SetDeviceIdentifier
+        CellPhoneLong
+        BA_No
+        SerialShort
+        SerialLong
+        BillingAccount_FK
+        Account
+        SetSerial
+        DeviceName
+        SetID
+        EmployeeName
+        SetHostName
+        SetBox
+        SetPort
+        SetPort_Ip
+        DirectoryNumberMain_PK
+        SetModel
+        InstallerCode
+        NAT
+        NatExtension
+        NATExtensionDefault
+        LAN_IPAddress
+        SubnetMask
+        DefaultGateway
+        DNSserver
+        NetworkSettingsTCP_Port
+        NetworkSettingsUDP_Port
+        TFTPserver
+        TFTP2
+        TFTP3
+        ProvisioningServer
+        ProvisioningURL
+        IPPhoneFeature_Services
+        URL
+        Radio_Paging_Level
+        Ed_Is_Digital
+        LineEquipmentNumber
+        SwitchPortName
+        SetMain_GUID
+        SetMain_USOC
+        S20
+        S30
+        S40
+        S90
+        CenterCode
+        BillingAccountNumber
+        VoiceMailExtentionNumber
+        Beeper
+        SaHostDevice
+        SaPartnerDevice
+        M02
+        SpeedDial1
+        SpeedDial2
+        SpeedDial3
+        C10
+        S70
+        S80
+        C40
+        S3X
+        C20
+        SetSwitchLocation
+        S2X
+        OjApplication
+        Sfp
+        S14
+        PilotNumber
+        Port
+        CrossConnectEditor
+        VersionGuid
+        EquipmentID
+        BuildingGUID
+        GlobalPrimaryKey
+        Hybrid
+        Members
+        SetPerformanceCodeGuid
+        BTN
+        SerialNumber
+        InventoryNumber
+        AccountingCode
+        CustomerCode
+        hii
+        SubType
+        SetMainGUID
+        setL1GUID
+        C2KPrimaryKey
+        SetGUID
+        PortDetail_GUID
+        NewPrimaryNumber
+        IsDataRetrived
+        PrimaryButtonNumber
+        Strand_Taken_Up
+        FeatureKeyMap
+        BuildingEmergencyResponseLocationGuid
+        SetMainSwitchGUID
+        SetMainLastDownloadDate
+        CABLING_ID
+        Port_GUID
+        PrimaryNumberButton
+        Set_Type
+        SwitchSetTypeGUID
+        EigrpConnected
+        PrimaryNumberButtonNumber
+        HybridStatus
+        ExtensionType
+        FeatureKeyMap_Guid
+        DeviceGuid
+        ManualInstruments
+        IsHybridDigital
+        PhoneModel
+        SetMainFk
+        appt_fk
+        AssignmentPointGuid
+        PortDetailGUID
+        DeviceTypeGUID
+        PrimaryKey
+        SetButton_CAIRS
+        Comment
+        Organization_GUID
+        Port_Detail_GUID
+        Set_Type_GUID
+        Site_GUID
+        Switch_GUID
+    End Enum
 End Class
 
 End Namespace

@@ -120,7 +120,7 @@ Namespace Schema
       ''' <value></value>
       ''' <returns></returns>
       ''' <remarks></remarks>
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -157,7 +157,7 @@ Namespace Schema
       ''' <value></value>
       ''' <returns></returns>
       ''' <remarks></remarks>
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

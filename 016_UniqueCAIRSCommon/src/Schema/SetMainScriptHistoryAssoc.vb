@@ -8,7 +8,7 @@ Namespace Schema
 
 #Region "MetaProperties"
 
-        Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oRet As New Unique.Meta.DBSchema.MetaSchemaProperties
             oRet.ActionClass.Add("SetManagement")
 
@@ -18,7 +18,7 @@ Namespace Schema
 
 #Region "Fields - Overridable To Customize"
 
-        ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -37,7 +37,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -94,7 +94,7 @@ Namespace Schema
 
 #Region "VisibleToUser"
 
-        ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
@@ -103,7 +103,7 @@ Namespace Schema
 #End Region
 
 #Region "Description"
-        ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return ""
             End Get
@@ -111,6 +111,11 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            SetMainGUID
+            RequestGUID
+            HistoryItemRequestGUID
+        End Enum
     End Class
 
 End Namespace

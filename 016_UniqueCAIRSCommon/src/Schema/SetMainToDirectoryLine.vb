@@ -11,7 +11,7 @@ Partial Public Class View
         ''' This maps each directory line to the set that owns its button. A line appears only if
         ''' its button and set both exist, while the set type is optional.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim viewSetType As New SQLSchema.SetType
                 Dim selectFieldItem As DBField
@@ -74,14 +74,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As View.SetMainToDirectoryLine.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As View.SetMainToDirectoryLine.Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = ViewFields
                 Return m_DbFields.Item(whichField.ToString)
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -90,7 +90,7 @@ Partial Public Class View
         ''' <summary>
         ''' The field list is built on first use and reused after that.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

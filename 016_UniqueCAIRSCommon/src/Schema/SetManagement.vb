@@ -8,7 +8,7 @@ Partial Public Class View
         Implements IClsDatabaseView
         Implements IClsDataDefinition
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -16,7 +16,7 @@ Partial Public Class View
     End Class
 
     Partial Public Class SetManagementList
-        Implements Unique.Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
         ''' <summary>
@@ -31,7 +31,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim prop As New Meta.DBSchema.MetaSchemaProperties
             'Action Class so object can be saved to DB
             prop.ActionClass.Add("SetManagement")
@@ -42,7 +42,7 @@ Partial Public Class View
         'Interface Methods
         '*************************************************************************************'
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As SetManagementList.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As SetManagementList.Fields) As DBField
             Get
                 'Initialize The fields if neccessary
                 If IsNothing(m_DbFields) = True Then m_DbFields = Me.ViewFields
@@ -52,7 +52,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Unique.Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 ' These instances are used only to supply table and column names for the SQL text
                 ' below.
@@ -136,7 +136,7 @@ _Schema_BilledAssignment.Fn(BilledAssignment.Fields.Item_Type, True), CByte(12),
         'View Field Definition
         '*************************************************************************************'
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once and cached in m_DbFields. ViewFieldItem fills the same cache, so both
                 ' always return the same collection.

@@ -17,19 +17,19 @@ Namespace Schema
         End Enum
 
         Public Const TblName As String = "SetManagement_Custom_Field_Value_Proposed"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim Props As New Unique.Meta.DBSchema.MetaSchemaProperties
             Props.ActionClass.Add("Switch")
             Props.ActionClass.Add("SetManagement")
             Return Props
         End Function
-        Public ReadOnly Property Category As String
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return "SetDevice"
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -56,7 +56,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -116,13 +116,13 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

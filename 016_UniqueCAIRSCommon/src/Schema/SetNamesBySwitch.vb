@@ -6,7 +6,7 @@ Partial Public Class View
 		Implements IClsDatabaseView
 		Implements Unique.Utilities.IClsDataDefinition
 		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties _
-			Implements Unique.Utilities.IClsDatabaseView.GetMetaProperties
+ Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
 			properties.ActionClass.Add("SetManagement")
 			Return properties
@@ -22,7 +22,7 @@ Partial Public Class View
 		''' <summary>
 		''' Default property, so view(Fields.GUID) returns the bare column name "GUID".
 		''' </summary>
-		Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements Utilities.IClsDatabaseView.Fn
+		Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String
 			Get
 				Return whichField.ToString
 			End Get
@@ -39,7 +39,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim currentSetschema As New SetType
 				Dim currentSetTypeBySwitchschema As New SetTypeBySwitchType
@@ -80,7 +80,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' Built on first use and reused afterwards.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -102,7 +102,7 @@ Partial Public Class View
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property ViewName As String Implements Utilities.IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return Me.ViewNameShared
 			End Get

@@ -13,7 +13,7 @@ Partial Public Class SetTemplate
     ''' Tags the table for the SetManagement action class and names Template_Name as the only field
     ''' switch sync needs. Calling Fn here builds DBFields if they are not built yet.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProps As New MetaSchemaProperties
 
         oProps.ActionClass.Add("SetManagement")
@@ -24,7 +24,7 @@ Partial Public Class SetTemplate
     End Function
 
 #Region "Table Name"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -84,7 +84,7 @@ Partial Public Class SetTemplate
     ''' <summary>
     ''' Built on first access and kept for the life of this instance.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -177,17 +177,44 @@ Partial Public Class SetTemplate
 #End Region
 
 #Region "Schema Description"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get
     End Property
 #End Region
+    Public Enum Fields
+        Template_Name
+        GUID
+        SetTypeGUID
+        Set_Name_In_Switch
+        SwitchGUID
+        FkmGUID
+        FeaturePackageGUID
+        Addon_Name_In_Switch
+        Set_Number_Assoc
+        SetType
+        LastConfigureScript
+        FeatureKeyMap
+        Description
+        SetTemplateId
+        Name
+        codeName
+        SetType_GUID
+        SetNameInSwitch
+        TemplateGUID
+        SetTemplateGUID
+        FieldID
+        DefaultValue
+        WriteProtectFlag
+        IsValueVisible
+        InstallationDefaultedFlag
+    End Enum
 End Class
 End Namespace

@@ -9,7 +9,7 @@ Partial Public Class SetTemplateButtonFeature
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProps As New MetaSchemaProperties
 
         oProps.ActionClass.Add("SetManagement")
@@ -23,7 +23,7 @@ Partial Public Class SetTemplateButtonFeature
     End Function
 
 #Region "Table Name"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -65,7 +65,7 @@ Partial Public Class SetTemplateButtonFeature
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -156,17 +156,27 @@ Partial Public Class SetTemplateButtonFeature
 #End Region
 
 #Region "Schema Description"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return ""
         End Get
     End Property
 #End Region
+    Public Enum Fields
+        SetTemplateGUID
+        FeatureGUID
+        GUID
+        SetTypeVirtualButtonGUID
+        Instance_Number
+        Activator
+        Indicator
+        SetTemplate
+    End Enum
 End Class
 End Namespace

@@ -27,7 +27,7 @@ Public Class SetTypeButton
         oProps.SwitchSyncProps.FieldsNeededBySync.Add(Fn(SetTypeButton.Fields.Physical_Button_Number))
         Return oProps
     End Function
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -55,7 +55,7 @@ Public Class SetTypeButton
         m_DbFields.Add(New DBField(TableName, Fields.Text_Alignment.ToString, False, GetType(Short), , DbFieldDefault.MeaningOfBlank, , , , "Allows an authorized administrator or user to set up the Text."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and reused for the life of this instance.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -177,13 +177,13 @@ Public Class SetTypeButton
     End Sub
 #End Region
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies Set Type Buttons and provides information on position and dimensions for the buttons."
         End Get

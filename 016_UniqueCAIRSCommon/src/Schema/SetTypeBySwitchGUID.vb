@@ -5,7 +5,7 @@ Partial Public Class View
 	Partial Public Class SetTypeBySwitchGUID
 		Implements IClsDatabaseView
 		Implements Unique.Utilities.IClsDataDefinition
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
 			properties.ActionClass.Add("SetManagement")
 			Return properties
@@ -24,7 +24,7 @@ Partial Public Class View
 		''' returns set types tied to switches through SetTypeBySwitchType and SetTypeVirtualButton.
 		''' The second returns set types whose SwitchType is 0, which get a null SwitchGUID.
 		''' </summary>
-		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				'only return rows for setTypes with a corresponding record in SetTypeBySwitchType. #63305 , #63745
 				Dim sSql As New System.Text.StringBuilder(1024)
@@ -104,13 +104,13 @@ Partial Public Class View
 		''' With includeViewName the name is qualified by the view; for example, Fn(Fields.Hidden,
 		''' True) gives "SetTypeBySwitchGUID.Hidden".
 		''' </summary>
-		Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Utilities.IClsDatabaseView.Fn
+		Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
 			Get
 				If includeViewName Then Return "SetTypeBySwitchGUID." + whichField.ToString Else Return whichField.ToString
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -157,7 +157,7 @@ Partial Public Class View
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property ViewName As String Implements Utilities.IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return Me.ViewNameShared
 			End Get

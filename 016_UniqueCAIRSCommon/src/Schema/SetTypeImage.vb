@@ -25,7 +25,7 @@ Namespace Schema
         ''' <summary>
         ''' Attaches the SetManagement action class to this schema's permissions.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDatabaseSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             'Set Action Classes so that this schema has the proper permissions
@@ -119,7 +119,7 @@ Namespace Schema
         ''' <summary>
         ''' DB fields interface
         ''' </summary>
-        Public ReadOnly Property DataFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+        Public ReadOnly Property DataFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 Return DBFields
             End Get
@@ -128,7 +128,7 @@ Namespace Schema
         ''' <summary>
         ''' Gets the table or view name
         ''' </summary>
-        Public ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TableName
             End Get

@@ -6,7 +6,7 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 			metaProps.ActionClass.Add("SetManagement")
 			' Sync needs the physical button link and the virtual number to place this row on the
@@ -17,7 +17,7 @@ Namespace Schema
 		End Function
 
 #Region "Tables and Fields"
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -61,7 +61,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The fields are built on first use and kept, and GetFields also stores the
 				' collection itself.
@@ -124,13 +124,13 @@ Namespace Schema
 			ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, vbtn.TableName, p_SetTypeVirtualButtonGUIDFieldToRelate, vbtn.Fn(Fields.GUID), deleteRule, , updateRule)
 		End Sub
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Identifies the Set Type Button and establishes an association with the Switch Type.  In addition it provides the Virtual Button Number and provides the Button Feature the ability to be an Activator or an indicator."
 			End Get

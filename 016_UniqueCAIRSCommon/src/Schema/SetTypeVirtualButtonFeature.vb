@@ -6,7 +6,7 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 			metaProps.ActionClass.Add("SetManagement")
 			' Only the feature code is listed for sync. The virtual button link is not.
@@ -15,7 +15,7 @@ Namespace Schema
 		End Function
 
 #Region "Tables and Fields"
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -45,7 +45,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If (m_DbFields Is Nothing) Then
 					m_DbFields = GetFields()
@@ -95,13 +95,13 @@ Namespace Schema
 #End Region
 #End Region
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Identifies the Set Type Virtual Button Feature and provides the Button Feature the ability to be an activator or an indicator."
 			End Get

@@ -30,7 +30,7 @@ Partial Public Class SetType
         oProps.SwitchSyncProps.FieldsNeededBySync.Add(Fn(SetType.Fields.Set_Type_Name))
         Return oProps
     End Function
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -67,7 +67,7 @@ Partial Public Class SetType
         m_DbFields.Add(New DBField(TableName, Fields.Hidden.ToString, True, GetType(Boolean), , Unique.Utilities.DbFieldDefault.UserDefined, , , , "Indicates whether or not the set type is hidden in Standard Set Type pick list.  This is a useful way to eliminate selections that the customer does not use."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and reused for the life of this instance. Each new SetType
             ' builds its own collection.
@@ -206,13 +206,13 @@ Partial Public Class SetType
         Return oRel
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies Set Types and Provides Set Type Categories."
         End Get

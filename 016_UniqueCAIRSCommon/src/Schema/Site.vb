@@ -11,7 +11,7 @@ Partial Public Class Site
     ''' Builds a fresh MetaSchemaProperties on each call and returns it through the function name.
     ''' Site's own table is registered as its action class.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         GetMetaProperties = New MetaSchemaProperties
         GetMetaProperties.AlwaysAllowRead = True 'Used for DropDownManagers etc.
@@ -23,7 +23,7 @@ Partial Public Class Site
     End Function
 
 #Region "Table Name and Fields"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -39,7 +39,7 @@ Partial Public Class Site
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field collection is built on first access and reused afterwards. GetFields also
             ' assigns m_DbFields itself.
@@ -190,13 +190,13 @@ Partial Public Class Site
     End Function
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Site and the overseeing level for a specified Site.  Provides the Site Description, the Site Code, the Level Number and the Site Registration."
         End Get

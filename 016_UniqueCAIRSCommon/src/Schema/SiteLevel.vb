@@ -9,13 +9,13 @@ Partial Public Class SiteLevel
     ''' <summary>
     ''' Registers the Site table, not SiteLevel's own, as the action class.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
         GetMetaProperties.ActionClass.Add(Site.TblName)
     End Function
 
 #Region "Table Name and Fields"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -27,7 +27,7 @@ Partial Public Class SiteLevel
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -94,13 +94,13 @@ Partial Public Class SiteLevel
 
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Site and provides the Site Name and Level."
         End Get

@@ -75,7 +75,7 @@ Partial Public Class View
         End Property
 
         ' Creates the set of DBFields that define the view
-        Public Shadows ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public Shadows ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field collection is built on first access and reused after that.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -124,12 +124,28 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            SiteGUID
+            OrganizationGUID
+            User_Name
+            First_Name
+            Last_Name
+            Email_Address
+            Authorized
+            Account_Type
+            Date_Added
+            Is_Portal_Administrator
+            Certificate_User_Name
+            Certificate_EDIPI
+            Customer_Code
+        End Enum
     End Class
 End Class
 End Namespace

@@ -18,7 +18,7 @@ Namespace Schema
 		''' Builds a new properties object on every call, tagged with the single action class
 		''' "Switch", so callers never share an instance.
 		''' </summary>
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim oItem As New Meta.DBSchema.MetaSchemaProperties
 
 			oItem.ActionClass.Add("Switch")
@@ -31,7 +31,7 @@ Namespace Schema
 		''' Returns the shared TblName, so instance members and shared code always agree on the
 		''' table name.
 		''' </summary>
-		Public Shadows ReadOnly Property TableName() As String
+		Public Shadows ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -242,7 +242,7 @@ Namespace Schema
 		''' </summary>
 		''' <value></value>
 		''' <remarks></remarks>
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built on first read and reused for the life of this instance, so this property
 				' runs GetFields once per instance.
@@ -332,7 +332,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns true to denote the related schema field is visible to the user.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 'True to denote the related schema field is visible to the user.
                 Return True
@@ -342,7 +342,7 @@ Namespace Schema
         ''' <summary>
         ''' Nullable.
         ''' </summary>
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 'Nullable.
                 Return ""

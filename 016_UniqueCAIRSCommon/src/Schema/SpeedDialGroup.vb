@@ -25,7 +25,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return SpeedDialGroup.TblName
             End Get
@@ -45,7 +45,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and stored in a shared variable, so all
                 ' instances of the class use the same field list.
@@ -117,13 +117,13 @@ Namespace Schema
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, ParentSchema.TableName, p_IntercomGroupGUIDFieldToRelate, ParentSchema.Fn(Fields.GUID), deleteRule, "", updateRule)
         End Sub
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsSchemaHelper.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsSchemaHelper.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return ""
             End Get

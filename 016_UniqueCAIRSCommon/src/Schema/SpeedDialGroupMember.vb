@@ -25,7 +25,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return SpeedDialGroupMember.TblName
             End Get
@@ -45,7 +45,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once and kept in a shared variable for all instances.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -97,13 +97,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsSchemaHelper.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsSchemaHelper.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return ""
             End Get

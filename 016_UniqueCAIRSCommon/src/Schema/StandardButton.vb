@@ -14,7 +14,7 @@ Namespace Schema
         ''' Lists "StandardSetDevice" as an action class alongside this table, and includes buttons
         ''' in switch sync under their required parents.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Result As New Unique.Meta.DBSchema.MetaSchemaProperties()
             Result.ActionClass.Add("StandardSetDevice")
             Result.ActionClass.Add(TblName)
@@ -30,7 +30,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -75,26 +75,26 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             ' GUID is the only uniqueness rule for buttons.
             CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
         End Sub
 
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Cascade for delete and update makes buttons follow their device, while the directory
             ' link uses Rule.None.
             StandardSetDevice.RelateToGUID(dsNew, TableName, Fn(Fields.StandardSetDeviceGUID), Rule.Cascade, Rule.Cascade)
             StandardDirectory.RelateToGUID(dsNew, TableName, Fn(Fields.StandardDirectoryGUID), Rule.None, Rule.None)
         End Sub
 
-        Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.StandardDirectoryGUID))
             ' Composite index for finding a device's buttons by number.
             CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.StandardSetDeviceGUID), Fn(Fields.Button_Number))
@@ -116,13 +116,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Set Button that is independent of any switch-specific implementation."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -146,5 +146,15 @@ Namespace Schema
             Dim clsNewOnly As New StandardButton
             Return New DBField.SchemaRelationship(clsNewOnly, Fields.GUID.ToString, Fields.Button_Number.ToString)
         End Function
+        Public Enum Fields
+            Button_Number
+            StandardSetDeviceGUID
+            StandardDirectoryGUID
+            GUID
+            Is_Primary
+            Button_Type
+            Button_Channel
+            Expansion_Group_Number
+        End Enum
     End Class
 End Namespace

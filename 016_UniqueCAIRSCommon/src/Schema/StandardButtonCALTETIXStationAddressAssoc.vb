@@ -8,7 +8,7 @@ Namespace Schema
         ''' <summary>
         ''' Returns all meta properties associated with this table.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
             Dim mMetaProperties As New Meta.DBSchema.MetaSchemaProperties
             mMetaProperties.SwitchSyncProps.ChildIncluded = True
@@ -26,7 +26,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -49,7 +49,7 @@ Namespace Schema
 
         Dim m_DbFields As Utilities.DBFieldCollection
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built once on first access and kept for the life of this
                 ' instance.
@@ -98,14 +98,14 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Links a standard button record to an CALTETIX Station Address record.  If any GUID value is null, it always means that the related record was deleted."
             End Get
         End Property
 
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

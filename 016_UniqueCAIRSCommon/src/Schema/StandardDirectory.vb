@@ -22,7 +22,7 @@ Partial Public Class StandardDirectory
         VersionStamp                    'Y   Guid                    Record's version tracking GUID - invisible and used for syncing/tracking purposes.
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 
         GetMetaProperties.ActionClass.Add(TblName)
@@ -45,7 +45,7 @@ Partial Public Class StandardDirectory
         GetMetaProperties.CustomControlList.Add(CreateCrossConnectControlMetadata())
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -98,7 +98,7 @@ Partial Public Class StandardDirectory
         AssignmentCrossConnectAssociation.ChildField = CrossConnect.Fields.AssignmentGUID.ToString
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' The field list is built on first access and then reused.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -145,13 +145,13 @@ Partial Public Class StandardDirectory
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Directory Information that is independent of any switch-specific data."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -15,7 +15,7 @@ Partial Public Class StandardDirectoryCiscoDirectoryAssoc
         [SwitchGUID]                'Y    Guid                Reference to the switch related to the cisco record.
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 
         GetMetaProperties.ActionClass.Add("StandardDirectory")
@@ -32,7 +32,7 @@ Partial Public Class StandardDirectoryCiscoDirectoryAssoc
         GetChanges.Add(Utility.ChangeSchemaItem.DeletedField("CiscoDirectoryNumber", #8-13-2019#))
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -52,7 +52,7 @@ Partial Public Class StandardDirectoryCiscoDirectoryAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -92,14 +92,14 @@ Partial Public Class StandardDirectoryCiscoDirectoryAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Links a standard directory record to an Cisco Directory record.  If any GUID value is null, it always means that the related record was deleted."
         End Get
     End Property
 
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

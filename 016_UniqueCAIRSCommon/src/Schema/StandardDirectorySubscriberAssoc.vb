@@ -13,14 +13,14 @@ Partial Public Class StandardDirectorySubscriberAssoc
         [SubscriberGUID]                'Y   Guid                    Relates to associated subscriber.
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
         ' Both parent tables are listed, so the link belongs to actions on either side.
         GetMetaProperties.ActionClass.Add("StandardDirectory")
         GetMetaProperties.ActionClass.Add("Subscribers")
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -36,7 +36,7 @@ Partial Public Class StandardDirectorySubscriberAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -74,13 +74,13 @@ Partial Public Class StandardDirectorySubscriberAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -26,7 +26,7 @@ Public Class StandardFeature
 #End Region
 #Region "ClsSchema Implementation"
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utility.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
         With GetMetaProperties
 
@@ -46,7 +46,7 @@ Public Class StandardFeature
         End With
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utility.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -69,7 +69,7 @@ Public Class StandardFeature
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Utility.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -115,13 +115,13 @@ Public Class StandardFeature
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utility.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Manages features on standard set device buttons."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utility.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             VisibleToUser = True
         End Get

@@ -41,7 +41,7 @@ Public Class StandardFeatureParameter
 
 #Region "ClsSchema Implementation"
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utility.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
         With GetMetaProperties
             .ActionClass.Add("StandardSetDevice")
@@ -69,7 +69,7 @@ Public Class StandardFeatureParameter
         End With
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utility.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -89,7 +89,7 @@ Public Class StandardFeatureParameter
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Utility.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -130,13 +130,13 @@ Public Class StandardFeatureParameter
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utility.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Keeps track of the values for custom feature setting parameters that are needed to configure a feature in a switch."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utility.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             VisibleToUser = True
         End Get

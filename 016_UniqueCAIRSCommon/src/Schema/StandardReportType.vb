@@ -11,13 +11,13 @@ Namespace Schema
         ''' Adds "Users" to the action classes of the returned meta properties. Each call builds a
         ''' new object, so changes to one result do not carry over to the next.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p = New MetaSchemaProperties
             p.ActionClass.Add("Users")
             return p
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -35,7 +35,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access only. Later reads return the same collection, so changes
                 ' made to it stay for the life of this instance.
@@ -85,13 +85,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Standard Report Types to categorize Standard Reports"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -120,5 +120,9 @@ Namespace Schema
             Return New DBField.SchemaRelationship(objStandardReportType, StandardReportType.Fields.GUID.ToString, {StandardReportType.Fields.Standard_Report_Type.ToString})
         End Function
 
+        Public Enum Fields
+            GUID
+            Standard_Report_Type
+        End Enum
     End Class
 End Namespace

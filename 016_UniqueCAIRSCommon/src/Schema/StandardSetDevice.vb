@@ -14,7 +14,7 @@ Namespace Schema
         ''' Builds the metadata for this table: the sync request link, the display field, the sync
         ''' settings, work order attachment and the five screen controls.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Result As New Unique.Meta.DBSchema.MetaSchemaProperties()
 
             Result.ActionClass.Add(TblName)
@@ -109,7 +109,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -161,7 +161,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once per instance, on first access.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -169,7 +169,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
             ' The same identifier may appear on different switches but only once per switch. For
             ' example, "1001" on switch A and on switch B is accepted, while a second "1001" on
@@ -177,7 +177,7 @@ Namespace Schema
             CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.SwitchGUID), Fn(Fields.Set_Device_Identifier))
         End Sub
 
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' All three parent links pass Rule.None for both delete and update, unlike the Cascade
             ' used for buttons.
             SetType.RelateToSetTypeGuid(dsNew, TableName, Fn(Fields.SetTypeGUID), Rule.None, Rule.None)
@@ -189,7 +189,7 @@ Namespace Schema
                                                             Assignment.Fields.StandardSetGUID, Rule.None, Rule.None)
         End Sub
 
-        Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.SetTypeGUID))
             CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.StandardSetTemplateGUID))
             CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.SwitchGUID))
@@ -215,13 +215,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Set Device that is independent of any switch-specific implementation."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -248,6 +248,28 @@ Namespace Schema
             Dim clsNewOnly As New StandardSetDevice
             Return New DBField.SchemaRelationship(clsNewOnly, Fields.GUID.ToString, Fields.Set_Device_Identifier.ToString)
         End Function
+        Public Enum Fields
+            GUID
+            Set_Device_Identifier
+            SwitchGUID
+            StandardSetTemplateGUID
+            SetTypeGUID
+            SiteGUID
+            OrganizationGUID
+            Standard_Set_Miscellaneous_1
+            Standard_Set_Miscellaneous_2
+            Standard_Set_Miscellaneous_3
+            Standard_Set_Miscellaneous_4
+            Standard_Set_Miscellaneous_5
+            StandardSetDeviceKey
+            DeviceName
+            OrgGUID
+            SetName
+            SetGUID
+            SetDeviceIdentifier
+            PrimaryKey
+            BILocation
+        End Enum
     End Class
 
 End Namespace

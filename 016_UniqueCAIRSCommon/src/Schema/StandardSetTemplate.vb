@@ -16,7 +16,7 @@ Namespace Schema
 
 #Region "IClsDatabaseSchema - Table Definition Related"
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
 
             ' The template registers under its own table name. The button and feature tables
@@ -27,7 +27,7 @@ Namespace Schema
 
         End Function
 
-        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -51,7 +51,7 @@ Namespace Schema
 
         End Function
 
-        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Fields are built once on first access and reused for the life of this instance.
                 If m_DbFields Is Nothing Then
@@ -136,13 +136,13 @@ Namespace Schema
 
 #End Region
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -300,7 +300,7 @@ Namespace Schema
 
 #Region "IClsDatabaseSchema - Table Definition Related"
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
 
             ' Registers under the parent template's action class name rather than this table's own
@@ -311,7 +311,7 @@ Namespace Schema
 
         End Function
 
-        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -336,7 +336,7 @@ Namespace Schema
 
         End Function
 
-        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -407,13 +407,13 @@ Namespace Schema
 
 #End Region
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -449,7 +449,7 @@ Namespace Schema
 
 #Region "IClsDatabaseSchema - Table Definition Related"
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
 
             ' Same grouping as the button table: features fall under the template's action class.
@@ -459,7 +459,7 @@ Namespace Schema
 
         End Function
 
-        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -481,7 +481,7 @@ Namespace Schema
 
         End Function
 
-        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -555,13 +555,13 @@ Namespace Schema
 
 #End Region
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Manages features on standard set device buttons."
             End Get
         End Property
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -10,13 +10,13 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements Utilities.IClsDataDefinition
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim mp As New MetaSchemaProperties()
 			mp.ActionClass.Add("StandardSetTemplate")
 			Return mp
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -75,7 +75,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 			Get
 				' Fields are built once on first access and then reused. GetFields also assigns
 				' m_DbFields itself, so calling it again replaces the cached collection.
@@ -87,13 +87,13 @@ Namespace Schema
 
 		End Property
 
-		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 			' Only GUID is unique, so the same button feature and custom field pair may appear on
 			' several rows. That is what lets one parameter hold more than one positioned setting.
 			CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
 		End Sub
 
-		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 			' Deleting or rekeying a button feature cascades here, so parameter rows never outlive
 			' the button feature they configure.
 			StandardSetTemplateButtonFeature.RelateToGUID(dsNew, TableName, Fn(Fields.StandardSetTemplateButtonFeatureGUID), Rule.Cascade, Rule.Cascade)
@@ -102,7 +102,7 @@ Namespace Schema
 			SwitchFeatureCodeCustomField.RelateToCodeFieldGUID(dsNew, TableName, Fn(Fields.SwitchFeatureCodeCustomFieldGUID), Rule.None, Rule.None)
 		End Sub
 
-		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+		Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 			' The button feature column leads this index, so one feature's parameters can be found
 			' and ordered by position from the same index.
 			ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(Fields.StandardSetTemplateButtonFeatureGUID), Fn(Fields.Feature_Setting_Position)})
@@ -134,7 +134,7 @@ Namespace Schema
 		''' the field's PermName, so renaming a member renames the column. Example:
 		''' Fn(Fields.Feature_Setting_Value, True) gives TableName &amp; ".Feature_Setting_Value".
 		''' </summary>
-		Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.FieldName
+		Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 			Get
 				Dim strName As String
 				strName = WhichField.ToString
@@ -143,13 +143,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Keeps track of the values for custom feature setting parameters that are needed to configure a feature in a switch."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get

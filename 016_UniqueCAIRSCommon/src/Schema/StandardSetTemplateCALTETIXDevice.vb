@@ -23,7 +23,7 @@ Namespace Schema
             Return objMetaSchema
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once on first access and reused afterwards.
                 If m_DbFields Is Nothing Then
@@ -86,17 +86,27 @@ Namespace Schema
                 Return strTblName
             End Get
         End Property
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of default values for CALTETIX device records, when using the related standard set template."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            StandardSetTemplateGUID
+            CALTETIX_Set_Type_Name
+            CALTETIX_Device_Type
+            CALTETIX_LAN_ID
+            CALTETIX_Device_Configured
+            CALTETIX_Device_Software_Version
+            CALTETIX_Device_Description
+        End Enum
     End Class
 End Namespace

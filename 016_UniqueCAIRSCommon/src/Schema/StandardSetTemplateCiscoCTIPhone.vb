@@ -71,7 +71,7 @@ Public Class StandardSetTemplateCiscoCtiPhone
 #End Region
 
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim MetaProperties As New MetaSchemaProperties
         ' Ties this table's metadata to the StandardSetTemplate action class.
         MetaProperties.ActionClass.Add("StandardSetTemplate")
@@ -80,14 +80,14 @@ Public Class StandardSetTemplateCiscoCtiPhone
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
     End Property
 
     Private m_DbFields As DBFieldCollection 'you can cache the fields and overwrite one themebers edits when they are done but I'm avoiding this now to save memory until someone needs it
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built on first access and reused afterwards, so edits to its
             ' fields last for the life of this instance. Each new instance builds its own
@@ -171,14 +171,14 @@ Public Class StandardSetTemplateCiscoCtiPhone
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

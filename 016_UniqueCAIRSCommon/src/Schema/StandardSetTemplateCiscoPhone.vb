@@ -25,13 +25,13 @@ Partial Public Class StandardSetTemplateCiscoPhone
         Protocol
     End Enum
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Retval As New Unique.Meta.DBSchema.MetaSchemaProperties
         Retval.ActionClass.Add("StandardSetTemplate")
         Return Retval
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -95,7 +95,7 @@ Partial Public Class StandardSetTemplateCiscoPhone
     ''' <summary>
     ''' Builds the field list on first read and caches it, because GetFields also sets m_DbFields.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -147,13 +147,13 @@ Partial Public Class StandardSetTemplateCiscoPhone
         End Get
     End Property
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

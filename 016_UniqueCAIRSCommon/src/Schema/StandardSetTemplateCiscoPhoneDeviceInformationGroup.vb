@@ -13,7 +13,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneDeviceInformationGroup
     Implements IClsDataDefinition
 
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim Results As New MetaSchemaProperties
 
         Results.ActionClass.Add("StandardSetTemplate")
@@ -24,7 +24,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneDeviceInformationGroup
 
 #Region "Schema Table Definition"
 
-    Public ReadOnly Property TableName() As String
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -93,7 +93,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneDeviceInformationGroup
         Return _DropdownManagerClass
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built once, on first access, and reused after that. GetFields is
             ' the only place it is rebuilt.
@@ -152,17 +152,58 @@ Partial Public Class StandardSetTemplateCiscoPhoneDeviceInformationGroup
             Return _fn
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 #End Region
 
+    Public Enum Fields
+        GUID
+        StandardSetTemplateCiscoPhoneGUID
+        Device_Is_Enabled
+        Device_Is_Trusted
+        Description
+        Device_Pool
+        Common_Device_Configuration
+        Softkey_Template
+        Common_Phone_Profile
+        Calling_Search_Space
+        AAR_Calling_Search_Space
+        Media_Resource_Group_List
+        User_Hold_MOH_Audio_Source
+        Network_Hold_MOH_Audio_Source
+        Location
+        AAR_Group
+        User_Locale
+        Network_Locale
+        Built_In_Bridge
+        Privacy
+        Device_Mobility_Mode
+        Owner
+        Owner_User_Id
+        Phone_Personalization
+        Services_Provisioning
+        Phone_Load_Name
+        Single_Button_Barge
+        Join_Across_Lines
+        User_Trusted_Relay_Point
+        BLF_Audible_Alert_Setting_Phone_Idle
+        BLF_Audible_Alert_Setting_Phone_Busy
+        Always_Use_Prime_Line
+        Always_Use_Prime_Line_for_Voice_Message
+        GeoLocation
+        Allow_Control_of_Device_from_CTI
+        Logged_Into_Hunt_Group
+        Remote_Device
+        Protected_Device
+        Require_Off_Premise_Location
+    End Enum
 End Class
 End Namespace

@@ -10,7 +10,7 @@ Namespace Schema
 Partial Public Class StandardSetTemplateCiscoPhoneDoNotDisturbGroup
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim aA As MetaSchemaProperties
 
         aA = New MetaSchemaProperties
@@ -23,7 +23,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneDoNotDisturbGroup
 
 #Region " Public Shared Members "
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -61,7 +61,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneDoNotDisturbGroup
 
 #Region " Public Shared Members Schema Ref "
 
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			'THE construct is here to stop you from editing THE schema in running time !!
 			If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -113,18 +113,25 @@ Partial Public Class StandardSetTemplateCiscoPhoneDoNotDisturbGroup
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 #End Region
 
+    Public Enum Fields
+        GUID
+        StandardSetTemplateCiscoPhoneGUID
+        Do_Not_Disturb
+        DND_Option
+        DND_Incoming_Call_Alert
+    End Enum
 End Class
 End Namespace

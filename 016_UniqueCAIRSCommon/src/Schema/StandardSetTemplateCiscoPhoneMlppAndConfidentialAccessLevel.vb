@@ -10,7 +10,7 @@ Namespace Schema
 Partial Public Class StandardSetTemplateCiscoPhoneMlppAndConfidentialAccessLevel
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim aA As MetaSchemaProperties
 
         aA = New MetaSchemaProperties
@@ -23,7 +23,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneMlppAndConfidentialAccessLevel
 
 #Region " Public Shared Members "
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -68,7 +68,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneMlppAndConfidentialAccessLevel
 
 #Region " Public Shared Members Schema Ref "
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             'THE construct is here to stop you from editing THE schema in running time !!
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -121,13 +121,13 @@ Partial Public Class StandardSetTemplateCiscoPhoneMlppAndConfidentialAccessLevel
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

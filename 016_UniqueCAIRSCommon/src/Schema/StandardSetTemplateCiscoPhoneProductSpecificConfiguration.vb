@@ -11,7 +11,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneProductSpecificConfiguration
 	''' <summary>
 	''' Creates new meta properties on every call, adding StandardSetTemplate as the action class.
 	''' </summary>
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim dbProps = New MetaSchemaProperties
         dbProps.ActionClass.Add("StandardSetTemplate")
 
@@ -27,7 +27,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneProductSpecificConfiguration
 	''' uses it.
 	''' </summary>
 	Public ReadOnly Property _
-	 TableName() As String Implements IClsDataDefinition.TableName
+	 TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -173,7 +173,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneProductSpecificConfiguration
 		Return New DBField.DropdownManagerClass(GetType(DirectoryLine.Publish_Options))
     End Function
 
-	Public ReadOnly Property DBFields() As DBFieldCollection
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' The collection is built on first access and then reused; GetFields assigns
 			' m_DbFields itself, so calling it again replaces the cached collection.
@@ -295,7 +295,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneProductSpecificConfiguration
 		End Get
 	End Property
 
-	Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		Get
 			Return True
 		End Get

@@ -9,12 +9,12 @@ Partial Public Class StandardSetTemplateCiscoPhoneProtocolSpecificInformationGro
 	Implements IClsDatabaseSchema
 	Implements IClsDataDefinition
 
-	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+	Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
 		GetMetaProperties.ActionClass.Add("StandardSetTemplate")
 	End Function
 
-	Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -82,7 +82,7 @@ Partial Public Class StandardSetTemplateCiscoPhoneProtocolSpecificInformationGro
 	End Function
 
 
-	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -140,5 +140,23 @@ Partial Public Class StandardSetTemplateCiscoPhoneProtocolSpecificInformationGro
 		End Get
 	End Property
 
+    Public Enum Fields
+        GUID
+        StandardSetTemplateCiscoPhoneGUID
+        Packet_Capture_Mode
+        Packet_Capture_Duration
+        BLF_Presence_Group
+        Sip_Dial_Rules
+        Mtp_Preferred_Originating_Codec
+        Device_Security_Profile
+        Rerouting_Calling_Search_Space
+        Subscribe_Calling_Search_Space
+        Sip_Profile
+        Digest_User
+        Media_Termination_Point_Required
+        Unattended_Port
+        RFC2833_Disabled
+        Require_Dtmf_Reception
+    End Enum
 End Class
 End Namespace

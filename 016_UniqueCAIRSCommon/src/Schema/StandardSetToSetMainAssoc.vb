@@ -24,7 +24,7 @@ Public Class StandardSetToSetMainAssoc
 
 #Region "ClsSchema Implementation"
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utility.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
         With GetMetaProperties
             .ActionClass.Add("StandardSetDevice")
@@ -32,7 +32,7 @@ Public Class StandardSetToSetMainAssoc
         End With
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utility.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -48,7 +48,7 @@ Public Class StandardSetToSetMainAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Utility.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' GetFields also assigns m_DbFields itself. The field list is built once per instance,
             ' on first access.
@@ -96,13 +96,13 @@ Public Class StandardSetToSetMainAssoc
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utility.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Description = "Association between standard sets and set main."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utility.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             VisibleToUser = True
         End Get

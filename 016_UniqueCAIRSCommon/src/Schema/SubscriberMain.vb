@@ -14,7 +14,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties
             With metaProperties
 
@@ -196,7 +196,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Fields are built on first access and cached. GetFields assigns m_DbFields
                 ' itself, so calling it again replaces the cached collection with a new one.
@@ -306,13 +306,13 @@ Namespace Schema
             Return Utility.CreateSqlUserField(Fields.First_Name.ToString(), Fields.Last_Name.ToString(), Fields.User_Name.ToString(), Fields.Certificate_User_Name.ToString())
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies MainSite, Subscriber Profile, and Subscriber Account.  Provides User Name, the First and Last Name of the Subscriber, Rank of Subscriber, e-mail address, and Contact Phone Number."
             End Get
@@ -433,7 +433,7 @@ Namespace Schema
         ''' </summary>
         ''' <value></value>
         ''' <remarks></remarks>
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get

@@ -15,7 +15,7 @@ Public Class SubscriberPasswordRequirements : Implements IClsDatabaseSchema
     ''' Each call returns a new MetaSchemaProperties with the "Subscribers" action class, the same
     ''' tag the portal menu tables use.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ret As New DBSchema.MetaSchemaProperties
         ret.ActionClass.Add("Subscribers")
 
@@ -23,7 +23,7 @@ Public Class SubscriberPasswordRequirements : Implements IClsDatabaseSchema
     End Function
 
     'ADD this line to the schema objects
-    Public ReadOnly Property TableName() As String
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return SubscriberPasswordRequirements.TblName
         End Get
@@ -61,7 +61,7 @@ Public Class SubscriberPasswordRequirements : Implements IClsDatabaseSchema
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The collection is built once per instance, on first access, and the same collection
             ' is returned after that.
@@ -112,13 +112,13 @@ Public Class SubscriberPasswordRequirements : Implements IClsDatabaseSchema
     End Function
 
    
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Table with only one row of Password Requirements."
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

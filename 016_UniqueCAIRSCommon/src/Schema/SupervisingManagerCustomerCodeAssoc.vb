@@ -19,7 +19,7 @@ Partial Public Class SupervisingManagerCustomerCodeAssoc
         Return e
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -40,7 +40,7 @@ Partial Public Class SupervisingManagerCustomerCodeAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 ' Fields are built once on first access and then reused.
@@ -87,18 +87,24 @@ Partial Public Class SupervisingManagerCustomerCodeAssoc
     End Property
 
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Relates Supervising Managers to customer codes"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        SupervisingManagerGUID
+        CustomerCodeGUID
+        GUIDSupervisingManager
+    End Enum
 End Class
 
 End Namespace

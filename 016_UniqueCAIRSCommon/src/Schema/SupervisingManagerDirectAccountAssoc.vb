@@ -35,7 +35,7 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -54,7 +54,7 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Fields are built once on first access and then reused; GetFields also assigns
             ' m_DbFields itself.
@@ -117,13 +117,13 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Keeps track of the accounts that supervising managers have permission to."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' Hidden from users.
             Return False
@@ -131,5 +131,12 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
     End Property
 
 
+    Public Enum Fields
+        AccountGUID
+        SupervisingManagerGUID
+        GUID
+        UserGUID
+        AcctGUID
+    End Enum
 End Class
 End Namespace

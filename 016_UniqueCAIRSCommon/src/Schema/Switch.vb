@@ -33,7 +33,7 @@ Namespace Schema
                 Return "Switch"
             End Get
         End Property
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -141,7 +141,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Fields are built on first use and the same collection is returned afterwards.
                 If m_DbFields Is Nothing Then
@@ -244,13 +244,13 @@ Namespace Schema
         End Function
 
 #Region "Resource Tables"
-        ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description() As String
             Get
                 Return "Identifies the Switch And the Software Load, And provides the Switch Name And Type.  Also determines whether to Use Routing And provides Trunk Route for DSN calls, Commerical calls, And Messages.  Allow User to input notes describing information relating to the Switch."
             End Get

@@ -18,13 +18,13 @@ Namespace Schema
 
 
 #Region "Meta Properties"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New MetaSchemaProperties
             p.ActionClass.Add("Switch")
             Return p
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return SwitchAction.TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
 
 #Region "DBField Related properties"
         Private m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first use and kept for later calls.
                 If m_DbFields Is Nothing Then
@@ -95,13 +95,13 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Defines the relationship between a Switch and the scripts"
             End Get
         End Property
 #End Region
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -114,6 +114,18 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, lSA.TableName, p_FieldToRelate, lSA.Fn(Fields.GUID), Rule.Cascade, , Rule.Cascade)
         End Sub
 
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            Action_Name
+            CairsAction
+            SetCategory
+            _1
+            _4
+            Switch_GUID
+            Action
+            Cairs_Action
+        End Enum
     End Class
 End Namespace
 'Namespace Unique.CAIRS.Common.Schema

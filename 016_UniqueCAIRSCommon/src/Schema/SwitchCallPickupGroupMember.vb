@@ -11,7 +11,7 @@ Partial Public MustInherit Class SwitchCallPickupGroupMemberBase
 
 #Region "DbSchema"
 
-  Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim props As New Meta.DBSchema.MetaSchemaProperties()
     props.ActionClass.Add("Switch")
     Return props
@@ -31,7 +31,7 @@ Partial Public MustInherit Class SwitchCallPickupGroupMemberBase
   End Enum
 #End Region
 
-  Public ReadOnly Property Category As String Implements IClsDataDefinition.Category
+  Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
     Get
       Return "SetDevice"
     End Get
@@ -55,7 +55,7 @@ Partial Public MustInherit Class SwitchCallPickupGroupMemberBase
     m_DbFields.Add(CreateVersionStampField)
     Return m_DbFields
   End Function
-  Public ReadOnly Property DBFields() As DBFieldCollection
+  Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then
         m_DbFields = GetFields()

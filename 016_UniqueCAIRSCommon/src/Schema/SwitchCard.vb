@@ -9,7 +9,7 @@ Namespace Schema
     Partial Public Class SwitchCard
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim SchemaProps As New MetaSchemaProperties
 
             ' CAIRS Action Class
@@ -19,7 +19,7 @@ Namespace Schema
             Return SchemaProps
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The fields are built on first access and kept for the life of this instance. Fn
                 ' and DBFieldItem both read through here.
@@ -112,19 +112,27 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return ""
             End Get
         End Property
 
 
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            Name
+            Description
+            Card_Number
+            Switch_GUID
+        End Enum
     End Class
 End Namespace

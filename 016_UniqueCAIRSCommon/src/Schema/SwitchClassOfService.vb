@@ -4,13 +4,13 @@ Namespace Schema
 	Partial Public Class SwitchClassOfService
 		Implements IClsDatabaseSchema, Utilities.IClsDataDefinition
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 			metaProps.ActionClass.Add("Switch")
 			Return metaProps
 		End Function
 
-		Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -26,7 +26,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built once and cached. GetFields itself assigns m_DbFields, so calling it again
 				' replaces the cache.
@@ -115,13 +115,13 @@ Namespace Schema
 			Return schema
 		End Function
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return ""
 			End Get
@@ -220,5 +220,23 @@ Namespace Schema
 		End Class
 
 
+		Public Enum Fields
+		    GUID
+		    SwitchGUID
+		    Class_Of_Service
+		    Description
+		    NameGuid
+		    COS
+		    Switch_GUID
+		    ClassOfService
+		    ValueKey
+		    _2
+		    SwitchClassOfServiceId
+		    SwitchClassOfServiceGuid
+		    ClassOfServiceNameGuid
+		    Name
+		    ClassOfServiceLevel
+		    Fn
+		End Enum
 	End Class
 End Namespace

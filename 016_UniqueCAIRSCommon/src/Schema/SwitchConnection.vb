@@ -6,7 +6,7 @@ Namespace Schema
         ' Data Definition
         Implements Unique.Utilities.IClsDataDefinition
         Implements IClsChangedSchema
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim Meta As New MetaSchemaProperties
             With Meta
                 .ActionClass.Add("Switch")
@@ -47,7 +47,7 @@ Namespace Schema
             Folder_Path_from_CES
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -115,7 +115,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -134,7 +134,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As SwitchConnection.Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Only the switch link cascades. Deleting or rekeying a switch carries through to its
             ' connections.
             Switch.RelateToGroupGUID(dsNew, Me.TableName, Fn(SwitchConnection.Fields.SwitchGUID), System.Data.Rule.Cascade, System.Data.Rule.Cascade)
@@ -144,18 +144,18 @@ Namespace Schema
             PassthroughDevice.RelatePTDeviceMainGuid(dsNew, Me.TableName, Fn(SwitchConnection.Fields.PassthroughDeviceGUID), System.Data.Rule.None, System.Data.Rule.None)
         End Sub
 
-        Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(SwitchConnection.Fields.GUID)})
         End Sub
-        Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements Utilities.IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Connection Key and provides the Computer for the Switch Connection with: Switch Instance Number (Multiple Instances), Connection Type, Computer IP Address, IP Port, Comm Port, Data Bits, Parity, Stop Bits, Baud Rate, and RTS.  It also identifies the Current User Name and Access Code, and Connection Priority."
             End Get

@@ -9,17 +9,17 @@ Partial Public Class SwitchConnectionSetting
     ''' <summary>
     ''' Tags this table with the "Switch" action class, the same tag the other switch tables use.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.ISchemaDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim MetaInformation As New Meta.DBSchema.MetaSchemaProperties
         MetaInformation.ActionClass.Add("Switch")
         Return MetaInformation
     End Function
-    Public ReadOnly Property Category As String Implements Utilities.IClsDataDefinition.Category
+    Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
         Get
             Return "UCE"
         End Get
     End Property
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -96,7 +96,7 @@ Partial Public Class SwitchConnectionSetting
     ''' <summary>
     ''' The field list is built on first access and then reused.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -184,12 +184,12 @@ Partial Public Class SwitchConnectionSetting
         SMA
     End Enum
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Connection Key and provides the Computer for the Switch Connection with: Switch Instance Number (Multiple Instances), Connection Purpose (UCE, WOPR, SMA), Connection Type, Computer IP Address, IP Port, Call Data Collection Directory, Comm Port, Data Bits, Parity, Stop Bits, Baud Rate, RTS, and End of Line character.  It also identifies the Current User Name and Access Code, and Connection Priority."
         End Get

@@ -10,7 +10,7 @@ Partial Public Class SwitchFeature
 	Implements IClsDatabaseSchema
 	Implements Utilities.IClsDataDefinition
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 		Dim mp As New MetaSchemaProperties
 		mp.ActionClass.Add("Switch")
 		' Switch sync needs Feature_Name, so removing or renaming that field affects sync as well
@@ -19,7 +19,7 @@ Partial Public Class SwitchFeature
 		return mp
 	End Function
 
-	Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -64,7 +64,7 @@ Partial Public Class SwitchFeature
 			Return Me.DBFields.Item(WhichField.ToString)
 		End Get
 	End Property
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -75,7 +75,7 @@ Partial Public Class SwitchFeature
 	End Property
 
 
-	Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.FieldName
+	Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 		Get
 			Dim strName As String
 			' Return the name of the field so other schema classes can make filter values below
@@ -100,17 +100,17 @@ Partial Public Class SwitchFeature
 	''' <summary>
 	''' This table points at no other table; other tables point at it through RelateToFeatureGUID.
 	''' </summary>
-	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 	End Sub
 
-	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 		CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
 		' Because feature names are unique, the Feature_Name shown by GUIDRelationship identifies
 		' exactly one feature.
 		CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.Feature_Name)})
 	End Sub
 
-	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	End Sub
 
 	''' <summary>
@@ -138,13 +138,13 @@ Partial Public Class SwitchFeature
 			New String() {SwitchFeature.Fields.Feature_Name.ToString})
 	End Function
 
-	Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		Get
 			Return True
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Provides the Switch feature Name for the selected Feature."
 		End Get

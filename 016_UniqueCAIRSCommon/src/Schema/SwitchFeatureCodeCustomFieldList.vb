@@ -11,7 +11,7 @@ Partial Public Class SwitchFeatureCodeCustomFieldList
     ''' Adds this table to the "Switch" action class. Display_Value is the only field added to the
     ''' list of fields a switch sync needs.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ThisTable As New MetaSchemaProperties
 
         ThisTable.ActionClass.Add("Switch")
@@ -21,7 +21,7 @@ Partial Public Class SwitchFeatureCodeCustomFieldList
         Return ThisTable
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class SwitchFeatureCodeCustomFieldList
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -128,16 +128,27 @@ Partial Public Class SwitchFeatureCodeCustomFieldList
     End Function
 
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Code and provides the Name for the Decision Field.  Also provides Help Information and Allows the ability to pick from a List of Choices."
         End Get
     End Property
+    Public Enum Fields
+        Display_Value
+        CodeFieldGUID
+        Value
+        Preferred_Sort_Order
+        Help
+        ValueToShow
+        Guid
+        LookupValue
+        SwitchFeatureCodeCustomFieldGUID
+    End Enum
 End Class
 End Namespace

@@ -6,13 +6,13 @@ Partial Public Class SwitchFeatureDependency
 	Implements IClsDatabaseSchema
 	Implements Utilities.IClsDataDefinition
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 		Dim mp As New MetaSchemaProperties()
 		mp.ActionClass.Add("Switch")
 		Return mp
 	End Function
 
-	Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -64,7 +64,7 @@ Partial Public Class SwitchFeatureDependency
 		Return New DBField.DropdownManagerClass(GetType(DTO.Table.Switch.SwitchType))
 	End Function
 
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -74,7 +74,7 @@ Partial Public Class SwitchFeatureDependency
 
 	End Property
 
-	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 		' A feature may require the same feature only once per switch type. The same pair may
 		' repeat for other switch types.
 		CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {
@@ -84,7 +84,7 @@ Partial Public Class SwitchFeatureDependency
 	End Sub
 
 
-	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 		' Both ends refer to SwitchFeatureCode, and neither deleting nor rekeying a feature code
 		' cascades into dependency rows on either side.
 		SwitchFeatureCode.RelateToCodeGUID(dsNew, TableName, Fn(Fields.CodeGuid), Rule.None, Rule.None)
@@ -92,7 +92,7 @@ Partial Public Class SwitchFeatureDependency
 
 	End Sub
 
-	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	End Sub
 
 
@@ -114,7 +114,7 @@ Partial Public Class SwitchFeatureDependency
 	End Property
 
 
-	Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.FieldName
+	Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 		Get
 			Dim strName As String
 			' Return the name of the field so other schema classes can make filter values below
@@ -133,13 +133,13 @@ Partial Public Class SwitchFeatureDependency
 		Return Fn(WhichField, True) & "=" & Value
 	End Function
 
-	Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		Get
 			Return True
 		End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Identifies the Feature and the Required Feature, and provides the Switch Type."
 		End Get

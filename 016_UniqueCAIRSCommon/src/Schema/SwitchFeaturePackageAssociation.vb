@@ -7,13 +7,13 @@ Partial Public Class SwitchFeaturePackageAssociation
 			Implements IClsDatabaseSchema
 			Implements Utilities.IClsDataDefinition
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 				Dim mp As New MetaSchemaProperties()
 				mp.ActionClass.Add("Switch")
 				Return mp
 			End Function
 
-			Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+			Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -67,7 +67,7 @@ Partial Public Class SwitchFeaturePackageAssociation
 			End Property
 
 
-			Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+			Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -78,7 +78,7 @@ Partial Public Class SwitchFeaturePackageAssociation
 			End Property
 
 
-			Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.FieldName
+			Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 				Get
 				Dim strName As String
 				' Return the name of the field so other schema classes can make filter values below
@@ -98,7 +98,7 @@ Partial Public Class SwitchFeaturePackageAssociation
 		Return Fn(WhichField, True) & "=" & Value
 	End Function
     
-	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 		' Unlike the software load association, nothing cascades here. Feature code changes are
 		' not carried into package rows.
 		SwitchFeatureCode.RelateToCodeGUID(dsNew, TableName, Fn(Fields.Code_GUID, False), Rule.None, Rule.None)
@@ -109,7 +109,7 @@ Partial Public Class SwitchFeaturePackageAssociation
 	End Sub
 
 
-	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 		' Each feature appears once per package and software load combination.
 		CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() _
 				{Fn(Fields.Package_GUID), _
@@ -118,17 +118,17 @@ Partial Public Class SwitchFeaturePackageAssociation
 
 	End Sub
 
-	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	End Sub
 
-	Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		Get
 				' This linking table is not shown to users.
 				Return False
 		  End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		Get
 			Return "Identifes the Package, the Feature, and the Software Load."
 		End Get

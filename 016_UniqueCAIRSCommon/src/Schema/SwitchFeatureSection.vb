@@ -10,7 +10,7 @@ Partial Public Class SwitchFeatureSection
     ''' Sync needs both the section name and the manufacturer identifier. The identifier is
     ''' optional, so sync may receive it empty.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ThisTable As New MetaSchemaProperties
 
         ThisTable.ActionClass.Add("Switch")
@@ -21,7 +21,7 @@ Partial Public Class SwitchFeatureSection
         Return ThisTable
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -39,7 +39,7 @@ Partial Public Class SwitchFeatureSection
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -88,13 +88,13 @@ Partial Public Class SwitchFeatureSection
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Allows users in standard sets to add features as a group.  Also provides a mechanism to group features in the same way as in the CUCM and other switches that organize features into groups."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -125,5 +125,10 @@ Partial Public Class SwitchFeatureSection
                                               New String() {Fields.Switch_Feature_Section_Name.ToString})
 
     End Function
+    Public Enum Fields
+        Switch_Feature_Section_Name
+        Manufacturer_Section_Identifier
+        GUID
+    End Enum
 End Class
 End Namespace

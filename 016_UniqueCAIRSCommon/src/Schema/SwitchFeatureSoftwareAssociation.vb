@@ -6,13 +6,13 @@ Partial Public Class SwitchFeatureSoftwareAssociation
 			Implements IClsDatabaseSchema
 			Implements Utilities.IClsDataDefinition
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 				Dim mp As New MetaSchemaProperties()
 				mp.ActionClass.Add("Switch")
 				Return mp
 			End Function
 
-			Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+			Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -56,7 +56,7 @@ Partial Public Class SwitchFeatureSoftwareAssociation
 		End Get
 	End Property
 
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -66,7 +66,7 @@ Partial Public Class SwitchFeatureSoftwareAssociation
 	End Property
 
 
-	Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.FieldName
+	Public Overloads ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 		Get
 				Dim strName As String
 				' Return the name of the field so other schema classes can make filter values below
@@ -85,7 +85,7 @@ Partial Public Class SwitchFeatureSoftwareAssociation
 		Return Fn(WhichField, True) & "=" & Value
 	End Function
 
-	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 		' Removing or rekeying a feature code removes or rekeys its software load associations
 		' too.
 		SwitchFeatureCode.RelateToCodeGUID(dsNew, TableName, Fn(Fields.Code_GUID), Rule.Cascade, Rule.Cascade)
@@ -97,7 +97,7 @@ Partial Public Class SwitchFeatureSoftwareAssociation
 	End Sub
 
 
-	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, IClsDataDefinition.CreateTableConstraints
+	Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 		  ' A feature is associated with a given software load at most once.
 		  CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() _
 				  {Fn(Fields.Software_Load_GUID), _
@@ -105,17 +105,17 @@ Partial Public Class SwitchFeatureSoftwareAssociation
 
 	End Sub
 
-	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+	Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	End Sub
 
-	Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser As Boolean
 		  Get
 			' This linking table is not shown to users.
 			Return False
 	  End Get
 	End Property
 
-	Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description As String
 		  Get
 			Return "Identifies the Software Load and the Feature."
 	  End Get

@@ -10,7 +10,7 @@ Partial Public Class View
         Implements IClsDataDefinition
 
 #Region "Properties"
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -73,7 +73,7 @@ Partial Public Class View
                 Return sbQuery.ToString
             End Get
         End Property
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first use and cached in m_DbFields. Later calls return the same
                 ' collection.
@@ -116,6 +116,33 @@ Partial Public Class View
         End Function
 #End Region
 
+        Public Enum Fields
+            GUID
+            Feature_Name
+            FeatureGuid
+            Manufacturer_Feature_Name
+            Switch_Type
+            Category
+            Add_Feature_Code
+            Delete_Feature_Code
+            SwitchGuid
+            Hybrid_Digital
+            Add_Sort_Order
+            Delete_Sort_Order
+            GenericFeatureCodeId
+            StandardLineFeature
+            SwitchFeatureCodeCategory
+            SwitchId
+            COMPONENT_ID
+            SwitchFeatureCodeGuid
+            OrderNo
+            SwitchFeatureGUID
+            SignalingPackageGUID
+            SwitchFeaturesCodeGuid
+            FeatureName
+            FeatureMaskCode
+            FeatureType
+        End Enum
     End Class
 
 

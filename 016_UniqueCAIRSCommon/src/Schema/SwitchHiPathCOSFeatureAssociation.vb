@@ -9,12 +9,12 @@ Partial Public Class SwitchHiPathCOSFeatureAssociation
     ''' <summary>
     ''' Tags this link table with the "Switch" action class.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.ISchemaDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim MetaInformation As New Meta.DBSchema.MetaSchemaProperties
         MetaInformation.ActionClass.Add("Switch")
         Return MetaInformation
     End Function
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -31,7 +31,7 @@ Partial Public Class SwitchHiPathCOSFeatureAssociation
         m_DbFields.Add(New DBField(TableName, Fields.COSFeatureGUID.ToString, True, GetType(Guid), SqlDataType:=SwitchHiPathCOSFeature.GUIDRelationship(), Description:="Relates to the COS Feature record."))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -89,7 +89,7 @@ Partial Public Class SwitchHiPathCOSFeatureAssociation
     End Function
 
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Associatesthe HiPath COS Feature to the switch class of service."
         End Get
@@ -98,7 +98,7 @@ Partial Public Class SwitchHiPathCOSFeatureAssociation
     ''' <summary>
     ''' This link table is hidden from users.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return False
         End Get

@@ -24,7 +24,7 @@ Partial Public MustInherit Class SwitchHuntGroupBase
 
 #Region " Meta Properties and Constructor "
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProperties As New Meta.DBSchema.MetaSchemaProperties
         oProperties.ActionClass.Add("Switch")
 
@@ -47,7 +47,7 @@ Partial Public MustInherit Class SwitchHuntGroupBase
     ''' Each concrete table supplies this, so the same column set can be created under different
     ''' table names.
     ''' </summary>
-    Public MustOverride ReadOnly Property TableName As String
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 
     ''' <summary>
     ''' Fields are added in this order. Every name must match a Fields member because lookups go
@@ -79,7 +79,7 @@ Partial Public MustInherit Class SwitchHuntGroupBase
     ''' The field list is built on first access and cached, so it stays fixed for the life of the
     ''' instance.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -143,11 +143,11 @@ Partial Public MustInherit Class SwitchHuntGroupBase
 
 #End Region
 
-    Public MustOverride ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public MustOverride ReadOnly Property Description As String
 
     Protected MustOverride Function CreateVersionStampField() As DBField
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -13,7 +13,7 @@ Namespace Schema
             Return props
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -30,7 +30,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Name.ToString, True, GetType(String), 35,,,, DBField.SqlAggregateType.None, "Provides the Hunt Group Name for the selected Hunt Group."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -89,12 +89,12 @@ Namespace Schema
         Public Shared Function GUIDRelationship() As DBField.SchemaRelationship
             Return New DBField.SchemaRelationship(New SwitchHuntGroup, SwitchHuntGroupHiPath.Fields.GUID.ToString, Fields.Hunt_Group_Name.ToString)
         End Function
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Switch.  Provides the Hunt Group Name."
 

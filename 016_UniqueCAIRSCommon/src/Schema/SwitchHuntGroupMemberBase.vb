@@ -16,7 +16,7 @@ Partial Public MustInherit Class SwitchHuntGroupMemberBase
 
 #Region " Meta Properties and Constructor "
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProperties As New Meta.DBSchema.MetaSchemaProperties
         oProperties.ActionClass.Add("Switch")
 
@@ -35,7 +35,7 @@ Partial Public MustInherit Class SwitchHuntGroupMemberBase
 
 #Region " GetDBFields "
 
-    Public MustOverride ReadOnly Property TableName As String
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 
     ''' <summary>
     ''' Names passed to DBField must match Fields members, since lookups use Fields.ToString.
@@ -61,7 +61,7 @@ Partial Public MustInherit Class SwitchHuntGroupMemberBase
     ''' <summary>
     ''' The field list is built once on first access and then reused.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -121,11 +121,11 @@ Partial Public MustInherit Class SwitchHuntGroupMemberBase
 
 #End Region
 
-    Public MustOverride ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public MustOverride ReadOnly Property Description As String
 
     Protected MustOverride Function CreateVersionStampField() As DBField
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

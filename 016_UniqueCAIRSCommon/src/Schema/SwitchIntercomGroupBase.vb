@@ -12,13 +12,13 @@ Partial Public MustInherit Class SwitchIntercomGroupBase
     ''' <summary>
     ''' Each call builds a new MetaSchemaProperties that carries only the "Switch" action class.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsMetaDataSchema.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ret As New MetaSchemaProperties
         ret.ActionClass.Add("Switch")
         Return ret
     End Function
 
-    Public ReadOnly Property Category As String
+    Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
         Get
             Return "SetDevice"
         End Get
@@ -62,7 +62,7 @@ Partial Public MustInherit Class SwitchIntercomGroupBase
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Fields are built on first access and then reused.
             If m_DbFields Is Nothing Then
@@ -132,7 +132,7 @@ Partial Public MustInherit Class SwitchIntercomGroupBase
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -153,5 +153,13 @@ Partial Public MustInherit Class SwitchIntercomGroupBase
 
 #End Region
 
+    Public Enum Fields
+        GUID
+        SwitchSiteGUID
+        SwitchGUID
+        Intercom_Group_Name
+        Description
+        Centrex_Group
+    End Enum
 End Class
 End Namespace

@@ -12,13 +12,13 @@ Partial Public MustInherit Class SwitchIntercomGroupMemberBase
     ''' <summary>
     ''' Each call builds a new MetaSchemaProperties that carries only the "Switch" action class.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsMetaDataSchema.GetMetaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ret As New MetaSchemaProperties
         ret.ActionClass.Add("Switch")
         Return ret
     End Function
 
-    Public ReadOnly Property Category As String
+    Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
         Get
             Return "SetDevice"
         End Get
@@ -55,7 +55,7 @@ Partial Public MustInherit Class SwitchIntercomGroupMemberBase
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Fields are built on first access and then reused.
             If m_DbFields Is Nothing Then
@@ -124,7 +124,7 @@ Partial Public MustInherit Class SwitchIntercomGroupMemberBase
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -145,5 +145,11 @@ Partial Public MustInherit Class SwitchIntercomGroupMemberBase
 
 #End Region
 
+    Public Enum Fields
+        GUID
+        SwitchIntercomGroupGUID
+        DirectoryLineGUID
+        Position
+    End Enum
 End Class
 End Namespace

@@ -17,7 +17,7 @@ Namespace Schema
         ''' Defines the meta-data repository relationships between the FNs on this table and other FNs specifically identifying 'User' actions that cause database updates. </summary>
         ''' <returns>Returns the Meta properties defined for the table fields; otherwise, an empty meta-data collection.</returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMP As New Unique.Meta.DBSchema.MetaSchemaProperties
             ' Specify fields for meta data
             oMP.ActionClass.Add("Switch")
@@ -25,7 +25,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' If m_DbFields is nothing then it hasn't been instantiated yet.  Build the fields when the property is first needed
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -201,19 +201,19 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return ""
             End Get
         End Property
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return SwitchLineClassCode.TblName
             End Get

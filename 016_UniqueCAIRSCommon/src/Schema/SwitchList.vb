@@ -12,7 +12,7 @@ Partial Public Class View
         ''' <summary>
         ''' Names "Switch" as the action class that handles the switch list view.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
 
             props.ActionClass.Add("Switch")

@@ -12,7 +12,7 @@ Namespace Schema
         ''' Tying the table to "Switch" groups it with the other switch-action schema objects, which
         ''' do the same.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim Meta As New MetaSchemaProperties
             With Meta
                 .ActionClass.Add("Switch")
@@ -31,7 +31,7 @@ Namespace Schema
             DateToForget
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -63,7 +63,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' GetFields assigns m_DbFields itself, so the collection is built once, on first
                 ' access, and reused after that.
@@ -91,26 +91,26 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As SwitchMemory.Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Both rules cascade, so changes to or deletion of a switch carry through to its
             ' memory rows.
             Switch.RelateToGroupGUID(dsNew, Me.TableName, Fn(SwitchMemory.Fields.SwitchGUID), System.Data.Rule.Cascade, System.Data.Rule.Cascade)
         End Sub
 
-        Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             ' The table has no GUID key. This triple is what identifies a row, so the same Data
             ' can appear only once per category for a switch.
             CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(SwitchMemory.Fields.SwitchGUID), Fn(SwitchMemory.Fields.Category), Fn(SwitchMemory.Fields.Data)})
         End Sub
-        Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements Utilities.IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Switch Memory and the provides the Data for the Switch Memory.  Provides the Category ofinformation and the Date and Time Reference to forget items in the Switch Memory. Also Identifies the current Request currnetly executing in the Switch Memory."
             End Get

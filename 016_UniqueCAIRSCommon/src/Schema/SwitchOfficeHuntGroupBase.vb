@@ -19,7 +19,7 @@ Partial Public MustInherit Class SwitchOfficeHuntGroupBase
 
 #Region " Meta Properties and Constructor "
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProperties As New Meta.DBSchema.MetaSchemaProperties
         oProperties.ActionClass.Add("Switch")
 
@@ -38,7 +38,7 @@ Partial Public MustInherit Class SwitchOfficeHuntGroupBase
 
 #Region " GetDBFields "
 
-    Public MustOverride ReadOnly Property TableName As String
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 
     ''' <summary>
     ''' Office hunt groups keep the hunt group column pattern without the pilot, type, Centrex or
@@ -63,7 +63,7 @@ Partial Public MustInherit Class SwitchOfficeHuntGroupBase
     ''' <summary>
     ''' The field list is built once on first access and cached.
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -120,11 +120,11 @@ Partial Public MustInherit Class SwitchOfficeHuntGroupBase
 
 #End Region
 
-    Public MustOverride ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public MustOverride ReadOnly Property Description As String
 
     Protected MustOverride Function CreateVersionStampField() As DBField
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

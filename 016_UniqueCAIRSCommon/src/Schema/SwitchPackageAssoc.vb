@@ -9,7 +9,7 @@ Partial Public Class SwitchPackageAssoc
     End Sub
 
 #Region " Field Table Definition "
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
 
@@ -20,7 +20,7 @@ Partial Public Class SwitchPackageAssoc
 
 #Region " Field Look-ups "
 
-    Public ReadOnly Property TableName() As String Implements IClsBaseSchema.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -51,7 +51,7 @@ Partial Public Class SwitchPackageAssoc
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsBaseSchema.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             'This code will make it so the field list is lazy loaded.
             If m_DbFields Is Nothing Then
@@ -67,7 +67,7 @@ Partial Public Class SwitchPackageAssoc
     ''' Example: Fn(Fields.Package_GUID, True) gives "SwitchPackageAssoc." followed by that field's
     ''' PermName.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsBaseSchema.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim fieldname As String = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then
@@ -81,7 +81,7 @@ Partial Public Class SwitchPackageAssoc
     ''' This always builds "Table.Field=Value". Value is appended as given, so it must already be a
     ''' valid SQL operand.
     ''' </summary>
-    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsBaseSchema.SQLJoin
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 #End Region
@@ -117,17 +117,22 @@ Partial Public Class SwitchPackageAssoc
 
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' These association rows are hidden from users.
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Switch, Software Load, and Package."
         End Get
     End Property
+    Public Enum Fields
+        Package_GUID
+        SwitchGUID
+        GUID
+    End Enum
 End Class
 End Namespace

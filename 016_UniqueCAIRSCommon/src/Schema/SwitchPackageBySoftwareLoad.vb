@@ -10,13 +10,13 @@ Namespace Schema
 Partial Public Class SwitchPackageBySoftwareLoad
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New MetaSchemaProperties()
         properties.ActionClass.Add("Switch")
         Return properties
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Partial Public Class SwitchPackageBySoftwareLoad
             Return DBFields(WhichField.ToString)
         End Get
     End Property
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -101,16 +101,22 @@ Partial Public Class SwitchPackageBySoftwareLoad
         Return New DBField.SchemaRelationship(s, Fields.PackageGUID.ToString, Fields.Package_Name.ToString)
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Package anf the Software Load, and provides the Name of the Switch Package."
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        PackageGUID
+        Software_Load_GUID
+        Package_Name
+    End Enum
 End Class
 End Namespace

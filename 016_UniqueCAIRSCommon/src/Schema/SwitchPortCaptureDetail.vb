@@ -10,14 +10,14 @@ Partial Public Class SwitchPortCaptureDetail
 
     End Sub
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
 
         Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsBaseSchema.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -47,7 +47,7 @@ Partial Public Class SwitchPortCaptureDetail
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsBaseSchema.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             'This code will make it so the field list is lazy loaded.
             If m_DbFields Is Nothing Then
@@ -86,7 +86,7 @@ Partial Public Class SwitchPortCaptureDetail
     ''' Example: Fn(Fields.Port_Name, True) gives "SwitchPortCaptureDetail." followed by that
     ''' field's PermName.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsBaseSchema.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim fieldname As String = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then
@@ -100,22 +100,30 @@ Partial Public Class SwitchPortCaptureDetail
     ''' This always builds "Table.Field=Value". Value is appended as given, so it must already be a
     ''' valid SQL operand.
     ''' </summary>
-    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsBaseSchema.SQLJoin
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' This is the only one of these four tables shown to users.
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Switch Port Capture Detail and the Switch Port Capture Main and provides Names for each.  Also provides an Assigned Directory Number and a Start Option for the Switch Port Capture Detail."
         End Get
     End Property
+    Public Enum Fields
+        SwitchPortCaptureMainGUID
+        Port_Name
+        GUID
+        Card_Name
+        Assigned_Directory_Number
+        Start_Option
+    End Enum
 End Class
 End Namespace

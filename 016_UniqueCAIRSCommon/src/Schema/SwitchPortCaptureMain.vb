@@ -10,14 +10,14 @@ Partial Public Class SwitchPortCaptureMain
 
     End Sub
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
 
         Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsBaseSchema.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Partial Public Class SwitchPortCaptureMain
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsBaseSchema.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             'This code will make it so the field list is lazy loaded.
             If m_DbFields Is Nothing Then
@@ -84,7 +84,7 @@ Partial Public Class SwitchPortCaptureMain
     ''' Example: Fn(Fields.SwitchGUID, True) gives "SwitchPortCaptureMain." followed by that field's
     ''' PermName.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsBaseSchema.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim fieldname As String = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then
@@ -98,7 +98,7 @@ Partial Public Class SwitchPortCaptureMain
     ''' This always builds "Table.Field=Value". Value is appended as given, so it must already be a
     ''' valid SQL operand such as another qualified column.
     ''' </summary>
-    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsBaseSchema.SQLJoin
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
@@ -112,16 +112,21 @@ Partial Public Class SwitchPortCaptureMain
         Dim its As New SwitchPortCaptureMain
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, its.TableName, p_SwitchPortCaptureMainGUIDFieldToRelate, its.Fn(Fields.GUID), deleteRule, "", updateRule)
     End Sub
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Switch and Associates it with the Switch Port Capture Main.  Also Identifies the Requests for the Switch Port Capture Main."
         End Get
     End Property
+    Public Enum Fields
+        SwitchGUID
+        GUID
+        RequestGUID
+    End Enum
 End Class
 End Namespace

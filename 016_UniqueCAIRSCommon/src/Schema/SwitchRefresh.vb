@@ -9,7 +9,7 @@ Partial Public Class SwitchRefresh
     End Sub
 
 #Region " Field Table Definition "
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
 
@@ -20,7 +20,7 @@ Partial Public Class SwitchRefresh
 
 #Region " Field Look-ups "
 
-    Public ReadOnly Property TableName() As String Implements IClsBaseSchema.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -60,7 +60,7 @@ Partial Public Class SwitchRefresh
         End Get
     End Property
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsBaseSchema.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             'This code will make it so the field list is lazy loaded.
             If m_DbFields Is Nothing Then
@@ -76,7 +76,7 @@ Partial Public Class SwitchRefresh
     ''' Example: Fn(Fields.Switch_Instance_Number, True) gives "SwitchRefresh." followed by that
     ''' field's PermName.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsBaseSchema.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             Dim fieldname As String = DBFieldItem(WhichField).PermName
             If IncludeTableInName Then
@@ -90,7 +90,7 @@ Partial Public Class SwitchRefresh
     ''' This always builds "Table.Field=Value". Value is appended as given, so it must already be a
     ''' valid SQL operand.
     ''' </summary>
-    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsBaseSchema.SQLJoin
+    Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
 #End Region
@@ -123,17 +123,32 @@ Partial Public Class SwitchRefresh
 
 #End Region
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             ' Refresh rows are hidden from users.
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Identifies the Switch and the Switch Request and provides an Instance Number for multipe instances of the Switch Request.  Provides the Date and Time for the last Switch Refresh and the Date and Time for the last Process Check Time. Sends a message to the Current User providing the time for the next Switch Refresh.  Identifies the Request when the Switch Refresh is executing."
         End Get
     End Property
+    Public Enum Fields
+        SwitchGUID
+        Switch_Computer_Name
+        Switch_Instance_Number
+        DateFinished
+        DateScheduled
+        DateStarted
+        ErrorMessage
+        Status
+        RequestGuid
+        Needs_Refresh
+        Last_Refresh_Time
+        Last_Process_Check_Time
+        RequestGUIDCurrentlyExecuting
+    End Enum
 End Class
 End Namespace

@@ -24,7 +24,7 @@ Partial Public Class SwitchReports_EWSD_RemoteDN
         DEST
     End Enum
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Partial Public Class SwitchReports_EWSD_RemoteDN
         m_DbFields.Add(New DBField(TableName, Fields.DEST.ToString, False, GetType(String), , , , , , "DEST Field from Remote DN view from a SDNDAT report", , , , , ))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -81,13 +81,13 @@ Partial Public Class SwitchReports_EWSD_RemoteDN
         ' be a valid SQL operand.
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "This table holds the parsed out REMOTE DN view from a SDNDAT switch report."
         End Get

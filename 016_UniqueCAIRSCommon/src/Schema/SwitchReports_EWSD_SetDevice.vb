@@ -19,7 +19,7 @@ Partial Public Class SwitchReports_EWSD_SetDevice
     Implements IClsDataDefinition
     Implements IClsChangedSchema
 #Region "Schema Properties"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oProps As New MetaSchemaProperties()
         oProps.ActionClass.Add("SwitchSyncProject")
         Return oProps
@@ -29,7 +29,7 @@ Partial Public Class SwitchReports_EWSD_SetDevice
 
 #Region "IClsDataDefinition Implementations"
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -78,7 +78,7 @@ Partial Public Class SwitchReports_EWSD_SetDevice
         List.Add(New ChangeSchemaItem("DataLCCRestriction", New Date(2010, 7, 9)))
         Return List
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built once, on first access, and then reused. GetFields itself
             ' replaces m_DbFields, so calling it again rebuilds the collection.
@@ -153,5 +153,59 @@ Partial Public Class SwitchReports_EWSD_SetDevice
 
 #End Region
 
+    Public Enum Fields
+        SwitchGUID
+        Number
+        Port
+        SetType
+        LineClassCodeGUID
+        LCCAccessGUID
+        LCCRestrictionGUID
+        DataLineClassCodeGUID
+        DataLCCAccessGUID
+        DataLCCRestrictionGUID
+        ButtonNumber
+        CallAppearanceNumber
+        FeatureKeyMap
+        RAX
+        RingType
+        OPTIONS
+        CXGRP
+        CallPickUpGroup
+        IntercomGroup
+        LineSimpleGUID
+        SetMainGUID
+        SetTemplateGUID
+        SetDeviceGUID
+        SetTypeGUID
+        NumberPlanSiteAssociationGUID
+        NumberPlanListingGUID
+        SwitchLineClassCodeGUID
+        ClassOfServiceGUID
+        ClassOfRestrictionGUID
+        DataSwitchLineClassCodeGUID
+        DataClassOfServiceGUID
+        DataClassOfRestrictionGUID
+        PortBoardNo
+        GUID
+        Directory_Number
+        Button_Numbers
+        Extension_Number
+        STN
+        PortNo
+        Set_Name
+        CallAppNum
+        Features
+        LCC
+        DataLCC
+        OFCV
+        Port_Type
+        MAC_GUID
+        MAC_GUID_Difference
+        FKM
+        Pickup_Group
+        Intercom
+        Ring_Type
+    End Enum
 End Class
 End Namespace

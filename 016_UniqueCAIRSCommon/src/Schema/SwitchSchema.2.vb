@@ -9,7 +9,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMetaSchemaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             ' All four Switch request tables register the same "Switch" action class.
             oMetaSchemaProperties.ActionClass.Add("Switch")
@@ -17,7 +17,7 @@ Namespace Schema
         End Function
 
 #Region "Database Layer Definition"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -57,7 +57,7 @@ Namespace Schema
         ''' The field list is built once, on first access. Later calls return the same collection,
         ''' so settings changed through DBFieldItem stay on this instance.
         ''' </summary>
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -151,13 +151,13 @@ Namespace Schema
 
 
 #Region "ExtDefinition"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Switch, Order, Current User, Script, and Precursor.  Provides Switch Request, Date & Time, Current Status, Start Date & Time, and Information regarding the Switch Request Key."
             End Get
@@ -177,14 +177,14 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMetaSchemaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             oMetaSchemaProperties.ActionClass.Add("Switch")
             Return oMetaSchemaProperties
         End Function
 
 #Region "Database Layer Definition"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -205,7 +205,7 @@ Namespace Schema
         ''' <summary>
         ''' The field list is built once, on first access. Later calls return the same collection.
         ''' </summary>
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -262,13 +262,13 @@ Namespace Schema
 
 
 #Region "ExtDefinition"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Switch Request Parameter and Provides the Parameter Name and Value."
             End Get
@@ -281,14 +281,14 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMetaSchemaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             oMetaSchemaProperties.ActionClass.Add("Switch")
             Return oMetaSchemaProperties
         End Function
 
 #Region "Database Layer Definition"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -309,7 +309,7 @@ Namespace Schema
         ''' <summary>
         ''' The field list is built once, on first access. Later calls return the same collection.
         ''' </summary>
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -366,13 +366,13 @@ Namespace Schema
 
 
 #Region "ExtDefinition"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Switch Request Value and Provides the Return Value.  Also sends messages based on situations: Completes the Request, Warning when Switch cannot Complete the Request, Error when an error has occurred."
             End Get
@@ -385,14 +385,14 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim oMetaSchemaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
             oMetaSchemaProperties.ActionClass.Add("Switch")
             Return oMetaSchemaProperties
         End Function
 
 #Region "Database Layer Definition"
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -412,7 +412,7 @@ Namespace Schema
         ''' <summary>
         ''' The field list is built once, on first access. Later calls return the same collection.
         ''' </summary>
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -468,13 +468,13 @@ Namespace Schema
 
 
 #Region "ExtDefinition"
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Idnetifies the Request and Provides Comm Data, Event Data, and Trace Data."
             End Get

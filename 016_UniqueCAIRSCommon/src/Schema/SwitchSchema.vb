@@ -20,14 +20,14 @@ Namespace Schema
         ''' Tags the table with the "Switch" action class. A new properties object is built on every
         ''' call.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProperties As New MetaSchemaProperties
             NewProperties.ActionClass.Add("Switch")
             Return NewProperties
         End Function
 
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, Interfaces.IClsSiteAssociationSchema.TableName
+        Public ReadOnly Property TableName() As String Implements Interfaces.IClsSiteAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Schema
 
         End Property
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built once and cached. GetFields also assigns m_DbFields itself, so any later
                 ' direct call replaces the cached collection.
@@ -112,7 +112,7 @@ Namespace Schema
         End Sub
 
 
-        Public ReadOnly Property RecordGuidFieldName() As String Implements IClsDataDefinition.RecordGuidFieldName, Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+        Public ReadOnly Property RecordGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
             Get
                 ' Returns the enum member name rather than PermName. The switch column is the
                 ' record side of this association, and the site column is given by
@@ -121,7 +121,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property SiteGuidFieldName() As String Implements IClsDataDefinition.SiteGuidFieldName, Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+        Public ReadOnly Property SiteGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
             Get
                 Return Fields.SiteGUID.ToString()
             End Get
@@ -131,13 +131,13 @@ Namespace Schema
         ''' <summary>
         ''' Association rows are hidden from users; the other tables in this file are visible.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Establishes the Association between the Switch and the Site."
             End Get
@@ -151,13 +151,13 @@ Namespace Schema
         ''' Tags the table with the "Switch" action class. A new properties object is built on every
         ''' call.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProperties As New MetaSchemaProperties
             NewProperties.ActionClass.Add("Switch")
             Return NewProperties
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -175,7 +175,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Identifies the Initial Value for specified Switch Global Setting."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -231,13 +231,13 @@ Namespace Schema
             Return (Fn(WhichField, True) & "=" & Value)
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Switch, and provides Setting Type Initial Value for Switch Common Settings."
             End Get
@@ -251,13 +251,13 @@ Namespace Schema
         ''' Tags the table with the "Switch" action class. A new properties object is built on every
         ''' call.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProperties As New MetaSchemaProperties
             NewProperties.ActionClass.Add("Switch")
             Return NewProperties
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -274,7 +274,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Provides the Initial Value for the Switch Common Setting."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -327,13 +327,13 @@ Namespace Schema
             Return (Fn(WhichField, True) & "=" & Value)
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Setting and provides the Setting Type and Inital Value for the Switch Common Settings."
             End Get
@@ -348,13 +348,13 @@ Namespace Schema
         ''' Tags the table with the "Switch" action class. A new properties object is built on every
         ''' call.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim NewProperties As New MetaSchemaProperties
             NewProperties.ActionClass.Add("Switch")
             Return NewProperties
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -387,7 +387,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -448,13 +448,13 @@ Namespace Schema
             Return New DBField.SchemaRelationship(tmpPortGroup, Fields.GUID.ToString, New String() {Fields.Port_Group_Name.ToString})
 
         End Function
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Switch and provides the Port Group Name and Description."
             End Get

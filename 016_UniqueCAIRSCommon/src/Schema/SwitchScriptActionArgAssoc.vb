@@ -3,18 +3,18 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.Meta.DBSchema
 Namespace Schema
     Partial Public Class SwitchScriptActionArgAssoc : Implements IClsDatabaseSchema, IClsDataDefinition
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Switch")
         End Function
 #Region " Table Name "
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
 #End Region
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and kept in m_DbFields. GetFields also
                 ' assigns m_DbFields itself, so every later read returns the same collection.
@@ -74,17 +74,24 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 #End Region
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 VisibleToUser = True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            SwitchScriptActnAssocGUID
+            ScriptGUID
+            Parameter_Name
+            Related_Field
+        End Enum
     End Class
 End Namespace

@@ -18,13 +18,13 @@ Namespace Schema
 
 
 #Region "Meta Properties"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New MetaSchemaProperties
             p.ActionClass.Add("Switch")
             Return p
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return SwitchScriptActionAssoc.TblName
             End Get
@@ -49,7 +49,7 @@ Namespace Schema
 
 #Region "DBField Related properties"
         Private m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -127,13 +127,13 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Table containing the relationships between a script action and which scripts to run"
             End Get
         End Property
 #End Region
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' Hidden from users, unlike PassthroughDevice and SwitchAction.
                 Return False
@@ -146,6 +146,13 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, lSsav.TableName, p_FieldToRelate, lSsav.Fn(Fields.GUID), Rule.Cascade, , Rule.Cascade)
         End Sub
 
+        Public Enum Fields
+            GUID
+            SwitchActionGUID
+            SwitchScriptGUID
+            Process_Order
+            ScriptGUID
+        End Enum
     End Class
 End Namespace
 'Namespace Unique.CAIRS.Common.Schema

@@ -12,7 +12,7 @@ Namespace Schema
     Partial Public Class SwitchScriptCode
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim SchemaProps As New MetaSchemaProperties
 
             ' CAIRS Action Class
@@ -22,7 +22,7 @@ Namespace Schema
             Return SchemaProps
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -102,14 +102,14 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Code Body."
             End Get
@@ -118,6 +118,12 @@ Namespace Schema
 
         Private m_DbFields As DBFieldCollection
 
+        Public Enum Fields
+            ScriptGUID
+            CodeBody
+            GUID
+            UID
+        End Enum
     End Class
 
 

@@ -84,7 +84,7 @@ Namespace Schema
       ''' <value></value>
       ''' <returns></returns>
       ''' <remarks></remarks>
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()

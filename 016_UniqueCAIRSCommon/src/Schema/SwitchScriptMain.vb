@@ -10,7 +10,7 @@ Namespace Schema
     Partial Public Class SwitchScriptMain
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim SchemaProps As New MetaSchemaProperties
 
             ' CAIRS Action Class
@@ -20,7 +20,7 @@ Namespace Schema
             Return SchemaProps
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -87,7 +87,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The fields are built on first access and reused afterwards. Every Fn and
                 ' DBFieldItem call depends on this cache.
@@ -173,14 +173,14 @@ Namespace Schema
             Return New DBField.SchemaRelationship(sc, Fields.GUID.ToString, New String() {Fields.Script_Name.ToString})
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides Script Category and Name, Date and Time of Most Recent Update, Switch Type, Routing Configuration, Data Row State, Related Work Flow Table and Name, and provides Help for Switch Script."
             End Get
@@ -198,5 +198,61 @@ Namespace Schema
             Dim dropdownManager As New DBField.DropdownManagerClass(GetType(SetType.CategoryType))
             Return dropdownManager
         End Function
+        Public Enum Fields
+            GUID
+            Script_Category
+            Script_Name
+            IsPublic
+            SetCategory
+            ReleasePhase
+            Last_Updated_Date
+            SwitchType
+            RoutingConfiguration
+            DefaultWorkOrderRuntime
+            DataRowState
+            RelatedCAIRSTable
+            Related_WorkFlow_Type
+            Related_WorkFlow_Name
+            Script_Help
+            Table
+            ButtonNumber
+            display_order
+            category
+            RequestId
+            MOPCodeName
+            ScriptTypeGuid
+            ScriptId
+            IsExtension
+            ScriptName
+            ScriptDescription
+            Command
+            SoftwareVersion
+            ScriptTableName
+            ScriptStatus
+            TableName
+            ScriptType
+            SwitchGUID
+            SearchGUID
+            SearchName
+            CreatedBy
+            CreatedOn
+            ModifiedBy
+            ModifiedOn
+            Seq
+            ScriptReqStatus
+            ScriptParameters
+            IgnoreDelayEndTime
+            GetGuid
+            ScriptGUID
+            ScriptFileName
+            SwitchTypeID
+            ExecOrder
+            RelatedFieldName
+            RelatedTableName
+            RowState
+            Enabled
+            SwitchScriptMainGuid
+            UID
+        End Enum
     End Class
 End Namespace

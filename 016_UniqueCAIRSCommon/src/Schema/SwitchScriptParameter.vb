@@ -10,13 +10,13 @@ Namespace Schema
         ''' <summary>
         ''' All three tables are tagged with the "Switch" action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim meta As New MetaSchemaProperties
             meta.ActionClass.Add("Switch")
             Return meta
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -44,7 +44,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first use and then reused. GetFields assigns
                 ' m_DbFields itself, so calling it again replaces the collection.
@@ -98,13 +98,13 @@ Namespace Schema
         ''' <summary>
         ''' Parameters are shown to users, while both association tables return False.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Script.  Provides Parameter Name, Sort Position, Default Value, Data Type, and Parameter Display Name. Also provides Help for Switch Script Parameter."
             End Get
@@ -128,19 +128,100 @@ Namespace Schema
                 "", _
                 UpdateRule)
         End Sub
+        Public Enum Fields
+            ScriptGUID
+            Parameter_Name
+            SortPosition
+            IsOptional
+            IsByRef
+            Ignore_On_Change
+            DefaultValue
+            Data_Type
+            RelatedCAIRSTable
+            RelatedCAIRSField
+            Needs_Original_Value
+            Parameter_Display_Name
+            Parameter_Help
+            TABLE
+            FIELD
+            REPLACE_ORIG_BUTTON_REF
+            DEFAULT_VALUE_OBJECT
+            TableName
+            FieldName
+            DestinationTableName
+            DestinationField
+            SwitchScriptRetrieveFromTableName
+            SwitchScriptRetrieveFromFieldName
+            Value
+            GUID
+            Hidden
+            inversion_flag
+            Translate
+            Pound_Key
+            SubframeRequestName
+            Button_Number
+            Field_Name
+            ActiveInScript
+            FieldLabel
+            RequestId
+            RequestBtnNumber
+            RequestBtnType
+            ParameterName
+            ParameterIOR
+            CairsRelatedTable
+            CairsRelatedField
+            SearchItemGuid
+            IsHidden
+            Label
+            ParamId
+            LookupTable
+            IsChanged
+            ParamType
+            LookupFieldList
+            Name
+            ColumnName
+            FieldOriginal
+            ParameterSequence
+            ScriptParameterArgType
+            ScriptParameterInputType
+            ScriptListDefault
+            ScriptListBltValues
+            ValueInput2
+            ValueInput1
+            RestrictToSwitchAtInitializationDrivenByDataFilter
+            RestrictToSwitchBasedOnArgFrom
+            CreatedOn
+            SwitchScriptGUID
+            SwitchScriptMainGuid
+            Description
+            ParameterType
+            FieldSize
+            ValueIfNULL
+            RelatedField
+            Direction
+            ParameterGUID
+            [ReadOnly]
+            AllowDBNull
+            ParameterOrderInScript
+            ScriptXMLQueryData
+            paramName
+            relatedFieldGuid
+            Argument
+            text
+        End Enum
     End Class
 
     Partial Public Class SwitchScriptWorkFlowAssociation
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim meta As New MetaSchemaProperties
             meta.ActionClass.Add("Switch")
             Return meta
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -158,7 +239,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -233,30 +314,38 @@ Namespace Schema
             Return New DBField.SchemaRelationship(WorkFlowRuns, Fields.GUID.ToString, New String() {Fields.Runtime.ToString})
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Estalishes an Association between Switch Script, Cancel Script, and Work Flow. Identifes the Work Flow and the Script. Provides Run Time Information"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Runtime
+            WorkFlowGUID
+            ScriptGUID
+            CancelScriptGUID
+            Switch_Type
+        End Enum
     End Class
 
     Partial Public Class SwitchScriptWorkFlowAssociationFld
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim meta As New MetaSchemaProperties
             meta.ActionClass.Add("Switch")
             Return meta
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -273,7 +362,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -316,18 +405,24 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Script Flow.  Provides the Sort Position for the Script Parameter, Table Name, and Filed Name."
             End Get
         End Property
 
+        Public Enum Fields
+            ScriptWorkFlowGUID
+            Script_Parameter_SortPosition
+            CAIRS_Table_Name
+            CAIRS_Field_Name
+        End Enum
     End Class
 
 End Namespace

@@ -5,14 +5,14 @@ Imports System.Data
 Namespace Schema
     Partial Public Class SwitchScriptWorkFlowAssociationCancelFld : Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Ret As New Meta.DBSchema.MetaSchemaProperties()
             ' Tags the table with the Switch action class, like every other table in this file.
             Ret.ActionClass.Add("Switch")
             Return Ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return SwitchScriptWorkFlowAssociationCancelFld.TblName
             End Get
@@ -33,7 +33,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field collection is built on first access and then reused. Later callers
                 ' share the same instance, so anything added to it stays for this object's
@@ -85,29 +85,35 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' Hidden from users; the release and logging tables return True instead.
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Cancel Script Work Flow. Provides the Sort Position for the Script Parameter and two CAIRS Table Names."
             End Get
         End Property
 
+        Public Enum Fields
+            CancelScriptWorkFlowGUID
+            Script_Parameter_SortPosition
+            CAIRS_Table_Name
+            CAIRS_Field_Name
+        End Enum
     End Class
     Partial Public Class SwitchScriptTableAssoc : Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Ret As New Meta.DBSchema.MetaSchemaProperties()
             Ret.ActionClass.Add("Switch")
             Return Ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return SwitchScriptTableAssoc.TblName
             End Get
@@ -130,7 +136,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -177,13 +183,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Script and the Run From Work Center, and provides the Work Order Runtime and ."
             End Get
@@ -193,16 +199,26 @@ Namespace Schema
             ' Shared so a dropdown can be built without creating a table instance.
             Return New Utilities.DBField.DropdownManagerClass(GetType(SwitchScriptTableAssoc.WorkOrderRuntime))
         End Function
+        Public Enum Fields
+            GUID
+            ScriptGUID
+            WorkOrderRuntime
+            RunFromWorkCenterGUID
+            ParentScriptGUID
+            ExecOrder
+            ScriptAssignmentGUID
+            TableKeyValue
+        End Enum
     End Class
     Partial Public Class SwitchScriptRelease : Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Ret As New Meta.DBSchema.MetaSchemaProperties()
             Ret.ActionClass.Add("Switch")
             Return Ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return SwitchScriptRelease.TblName
             End Get
@@ -224,7 +240,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -282,28 +298,36 @@ Namespace Schema
             Return New DBField.SchemaRelationship(instance, Fields.GUID.ToString, New String() {Fields.Release_Notes.ToString})
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides Version Number, the Release Number, Release Date, and Time, Release Phase.  Allows the User to attach notes."
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Version_Number
+            Release_Number
+            ReleasePhase
+            Release_Date
+            Release_Notes
+        End Enum
     End Class
 
     Partial Public Class SMALogging : Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Ret As New Meta.DBSchema.MetaSchemaProperties()
             Ret.ActionClass.Add("Switch")
             Return Ret
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -325,7 +349,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -374,19 +398,32 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return ""
             End Get
         End Property
 
 
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            SessionID
+            UserGUID
+            Message
+            Origination
+            DateTime
+            Data
+            Switch
+            User
+            DateLogged
+        End Enum
     End Class
 
 End Namespace

@@ -12,13 +12,13 @@ Namespace Schema
 Partial Public Class SwitchSettingDefinition
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New MetaSchemaProperties()
         properties.ActionClass.Add("Switch")
         Return properties
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -52,7 +52,7 @@ Partial Public Class SwitchSettingDefinition
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -107,13 +107,13 @@ Partial Public Class SwitchSettingDefinition
         Return New DBField.SchemaRelationship(s, Fields.GUID.ToString, Fields.Setting_Name.ToString)
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Code Field and provides the Value for the Code Field. Also provides Help Information."
         End Get
@@ -164,5 +164,22 @@ Partial Public Class SwitchSettingDefinition
             Return dt
         End Function
     End Class
+    Public Enum Fields
+        GUID
+        Setting_Type
+        Setting_Category
+        Setting_Name
+        Switch_Type
+        Data_Type
+        Description
+        Help
+        Name
+        ScreenID
+        SettingType
+        SwitchType
+        ManagementPrivilegeDesc
+        Value96NExt
+        SwitchSettingDefinitionGuid
+    End Enum
 End Class
 End Namespace

@@ -64,13 +64,13 @@ Partial Public Class SwitchSettingsCisco
     End Property
 
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Cairs settings for Cisco switches"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -92,7 +92,7 @@ Partial Public Class SwitchSettingsCisco
     End Property
 
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -102,11 +102,22 @@ Partial Public Class SwitchSettingsCisco
     End Property
 
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        SwitchGUID
+        Sync_Only_Changes
+        Sync_Registration_Login_Information
+        Sync_Registration_Extension_Mobility
+        Sync_Product_Specific_Configuration_Layout
+        CanAutoResetDisabledPorts
+        UseEnablePasswordForV2
+        ScanSerialDigAuthorizeStrings
+    End Enum
 End Class
 End Namespace

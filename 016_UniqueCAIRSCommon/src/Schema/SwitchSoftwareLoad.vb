@@ -10,13 +10,13 @@ Namespace Schema
 Partial Public Class SwitchSoftwareLoad
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim properties As New MetaSchemaProperties()
         properties.ActionClass.Add("Switch")
         Return properties
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Partial Public Class SwitchSoftwareLoad
             Return DBFields(WhichField.ToString)
         End Get
     End Property
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The fields are built on first access only. Later calls return the same collection,
             ' so edits to GetFields take effect only for new instances.
@@ -103,16 +103,26 @@ Partial Public Class SwitchSoftwareLoad
         Return New DBField.SchemaRelationship(s, Fields.GUID.ToString, Fields.Software_Load.ToString)
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides the Type of Switch and Software Load."
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        Switch_Type
+        Software_Load
+        SoftwareName
+        SwitchSoftwareLoadGuid
+        SSL_Type
+        SSLSWGUID
+        SoftwareLoad
+    End Enum
 End Class
 End Namespace

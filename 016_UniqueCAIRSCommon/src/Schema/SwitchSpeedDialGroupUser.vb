@@ -13,14 +13,14 @@ Namespace Schema
         ''' Tags this table with the "Switch" action class. A new properties object is built on
         ''' every call.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsMetaDefinedSchema.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mcp = New MetaSchemaProperties
             mcp.ActionClass.Add("Switch")
             Return mcp
         End Function
 #End Region
 
-        Public ReadOnly Property Category As String Implements IClsDataDefinition.Category
+        Public ReadOnly Property Category As String Implements IClsBetaSchema.Category
             Get
                 Return "SetDevice"
             End Get
@@ -55,7 +55,7 @@ Namespace Schema
         ''' <summary>
         ''' The column list is built on first read and then reused for the life of this instance.
         ''' </summary>
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -120,7 +120,7 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsBetaSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -133,6 +133,12 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            SwitchSpeedDialGroupGUID
+            DirectoryLineGUID
+            Position
+        End Enum
     End Class
 
     Public Class SwitchSpeedDialGroupUserProposed

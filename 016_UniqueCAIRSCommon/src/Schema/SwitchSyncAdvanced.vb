@@ -11,14 +11,14 @@ Namespace Schema
 
 #Region "Constructor/Properties"
 #Region "Table Name"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
 #End Region 'Table Name
 #Region "Meta Properties"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim SchMeta As New MetaSchemaProperties()
             'Only put things here to OVERRIDE the default behavior
             SchMeta.ActionClass.Add("Switch")
@@ -40,7 +40,7 @@ Namespace Schema
         ''' Built on first read and then cached, so every lookup after the first access sees the
         ''' same collection.
         ''' </summary>
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -99,12 +99,12 @@ Namespace Schema
                 Return DBFields(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Default advanced options for sync."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -118,14 +118,14 @@ Namespace Schema
 
 #Region "Constructor/Properties"
 #Region "Table Name"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
 #End Region 'Table Name
 #Region "Meta Properties"
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim SchMeta As New MetaSchemaProperties()
             'Only put things here to OVERRIDE the default behavior
             SchMeta.ActionClass.Add("Switch")
@@ -143,7 +143,7 @@ Namespace Schema
         'This information is used in code.  
         'Default data values can be set here as well.  
         Private m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -188,12 +188,12 @@ Namespace Schema
                 Return DBFields(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Advanced options for a single sync process."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -3,18 +3,18 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.Meta.DBSchema
 Namespace Schema
     Partial Public Class SwitchSyncFieldAssociation : Implements IClsDatabaseSchema, IClsDataDefinition
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Switch")
         End Function
 #Region " Table Name "
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
 #End Region
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -75,17 +75,43 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Table for storing Switch Sync external field to internal field associations"
             End Get
         End Property
 #End Region
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 VisibleToUser = True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            SwitchSyncProjectGUID
+            InternalColumnName
+            InternalTableName
+            ExternalColumnName
+            DefaultValue
+            Value
+            DisplayName
+            SwitchSyncGUID
+            DefaultToValue
+            DesignElement
+            InternalFieldName
+            As400Expression
+            CairsDBField
+            SwitchFieldName
+            SwitchTableName
+            ReportViewFieldName
+            CairsTableColumn
+            ExternalTableColumn
+            FieldName
+            InternalName
+            ExternalName
+            InternalValue
+            SyncProjectGUID
+        End Enum
     End Class
 End Namespace

@@ -5,7 +5,7 @@ Namespace Schema
 Partial Public Class SwitchSyncLog
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim metaProps As New Meta.DBSchema.MetaSchemaProperties
 
@@ -15,7 +15,7 @@ Partial Public Class SwitchSyncLog
 
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -59,7 +59,7 @@ Partial Public Class SwitchSyncLog
 
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -114,13 +114,13 @@ Partial Public Class SwitchSyncLog
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "The status of requests for Data Syncs sent to the switch as well as the tally of Out of Sync items for each Data Sync type is held in this table"
         End Get
@@ -139,5 +139,21 @@ Partial Public Class SwitchSyncLog
 
     End Sub
 
+    Public Enum Fields
+        GUID
+        SwitchSyncLogTimestamp
+        SwitchSyncLogGUID
+        Date_Time
+        SyncStatus
+        SyncDetails
+        Time_Completed
+        SwitchType
+        SwitchGUID
+        SyncProjectGUID
+        SyncType
+        RecordsOutofSync
+        RequestID
+        Sync_Parameters
+    End Enum
 End Class
 End Namespace

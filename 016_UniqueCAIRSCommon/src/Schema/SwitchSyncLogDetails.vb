@@ -9,7 +9,7 @@ Partial Public Class SwitchSyncLogDetails
     ''' Tags the table with the "Switch" action class, the same tag every switch sync table here
     ''' carries.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim metaProps As New Meta.DBSchema.MetaSchemaProperties
 
@@ -19,7 +19,7 @@ Partial Public Class SwitchSyncLogDetails
 
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -45,7 +45,7 @@ Partial Public Class SwitchSyncLogDetails
 
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once on first access and then reused; GetFields also stores the collection
             ' itself.
@@ -93,17 +93,24 @@ Partial Public Class SwitchSyncLogDetails
     End Function
 
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
+    Public Enum Fields
+        SwitchSyncLogGUID
+        Timestamp
+        Time_Date_Stamp
+        Time_of_Message
+        Details
+    End Enum
 End Class
 End Namespace

@@ -62,13 +62,13 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property Fn(whichField As SwitchSyncLogFull.Fields) As String Implements IClsDatabaseView.Fn
+      Public ReadOnly Property Fn(whichField As SwitchSyncLogFull.Fields) As String
         Get
           Return whichField.ToString()
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' The collection is built on first use, and later calls return the same instance.
           If m_DbFields Is Nothing Then
@@ -126,7 +126,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
         Get
           ' Going through ViewFields builds the collection if this is called first.
           If IsNothing(m_DbFields) Then
@@ -143,7 +143,7 @@ Namespace Schema
       ''' Gets the view name.
       ''' </summary>
       ''' <value>The view name.</value>
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

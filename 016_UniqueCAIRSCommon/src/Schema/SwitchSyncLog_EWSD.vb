@@ -11,7 +11,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mpMetaProperties As New Meta.DBSchema.MetaSchemaProperties
             mpMetaProperties.ActionClass.Add("SwitchSyncProject")
 
@@ -28,7 +28,7 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, clsSwTbl.TableName, p_FieldToRelate, clsSwTbl.Fn(Fields.GUID, False), Rule.Cascade, "", Rule.Cascade)
         End Sub
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -63,7 +63,7 @@ Namespace Schema
             Return m_DBFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built on first access and reused after that.
                 If m_DBFields Is Nothing Then
@@ -142,13 +142,13 @@ Namespace Schema
         ''' <summary>
         ''' This is always True, so the table is always listed for users.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "The status of requests for Data Syncs sent to the switch as well as the tally of Out of Sync items for each Data Sync type is held in this table"
             End Get

@@ -6,14 +6,14 @@ Partial Public Class SwitchSyncMonthly
     ''' Monthly and yearly patterns share the "Switch" action class, so both fall under the same
     ''' actions.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim o As New Meta.DBSchema.MetaSchemaProperties
         o.ActionClass.Add("Switch")
         Return o
     End Function
 
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -44,7 +44,7 @@ Partial Public Class SwitchSyncMonthly
     End Function
 
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built lazily on first use; later calls return the same collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -97,13 +97,13 @@ Partial Public Class SwitchSyncMonthly
         End Function
 
 
-    Public ReadOnly Property Description As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Table for storing Switch Sync Monthly Recurrence Pattern"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -6,19 +6,19 @@ Imports Unique.Meta.DBSchema
 Namespace Schema
     Partial Public Class SwitchSyncProject : Implements IClsDatabaseSchema, IClsDataDefinition, _
         IClsChangedSchema
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add("Switch")
         End Function
 
 #Region " Table Name "
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
 #End Region
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once and cached in m_DbFields, which GetFields assigns
                 ' directly.
@@ -176,13 +176,13 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Return Fn(WhichField, True) & "=" & Value
         End Function
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Contains Switch Sync Projects"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 VisibleToUser = True
             End Get
@@ -214,5 +214,29 @@ Namespace Schema
             schemaItemLis.Add(New Utility.ChangeSchemaItem("NoofOccurrence", #6/28/2009#))
             Return schemaItemLis
         End Function
+        Public Enum Fields
+            GUID
+            ProjectName
+            SwitchType
+            ScriptGUID
+            Action
+            AutoUpdate
+            SingleRecordSync
+            Description
+            Comparison_Type
+            End_Of_Line_Characters
+            Use_Advanced_Sync_Options
+            SwitchGUID
+            TaskName
+            SyncType
+            IsSingleSetSync
+            EnableAutoUpdate
+            ComparisonType
+            SwitchSyncProjectGUID
+            Script
+            RevisionProcessSearch
+            SwitchSyncScriptGUID
+            SwitchSyncAction
+        End Enum
     End Class
 End Namespace

@@ -17,12 +17,12 @@ Namespace Schema
         ''' Links this table to SwitchSyncProject by the class's type name. Renaming that class
         ''' changes the string stored here.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add(GetType(SwitchSyncProject).Name)
         End Function
 
-        ReadOnly Property TableName As String
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -49,7 +49,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        ReadOnly Property DBFields As DBFieldCollection
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and then reused. Calling GetFields again
                 ' would replace the cached collection with a new one.
@@ -126,13 +126,13 @@ Namespace Schema
         ''' <summary>
         ''' True makes this table visible to users, and its Description text is shown to them.
         ''' </summary>
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "This table holds all Feature Key Map data that has been compared in Cairs to a EWSD switch"
             End Get
@@ -145,12 +145,12 @@ Namespace Schema
     Partial Public Class SwitchSync_EWSD_HuntGroup
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add(GetType(SwitchSyncProject).Name)
         End Function
 
-        ReadOnly Property TableName As String
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -174,7 +174,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        ReadOnly Property DBFields As DBFieldCollection
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -238,13 +238,13 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "This table holds all Hunt Group data that has been compared in Cairs to a EWSD switch"
             End Get
@@ -256,12 +256,12 @@ Namespace Schema
     Partial Public Class SwitchSync_CS2100_Port
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             GetMetaProperties = New MetaSchemaProperties
             GetMetaProperties.ActionClass.Add(GetType(SwitchSyncProject).Name)
         End Function
 
-        ReadOnly Property TableName As String
+        ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -286,7 +286,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        ReadOnly Property DBFields As DBFieldCollection
+        ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -340,13 +340,13 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
         End Function
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "This table holds all port data that has been compared in Cairs to a CS2100 switch"
             End Get

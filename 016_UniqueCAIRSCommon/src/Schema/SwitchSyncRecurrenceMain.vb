@@ -4,13 +4,13 @@ Namespace Schema
 Partial Public Class SwitchSyncRecurrenceMain
     Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProps As New Meta.DBSchema.MetaSchemaProperties
         metaProps.ActionClass.Add("Switch")
         Return metaProps
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -36,7 +36,7 @@ Partial Public Class SwitchSyncRecurrenceMain
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -80,13 +80,13 @@ Partial Public Class SwitchSyncRecurrenceMain
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Table for storing Switch Sync recurrence "
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -101,5 +101,19 @@ Partial Public Class SwitchSyncRecurrenceMain
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, bo.TableName, p_FieldToRelate, bo.Fn(Fields.GUID), DeleteRule, , UpdateRule)
     End Sub
 
+    Public Enum Fields
+        GUID
+        SwitchSyncProjectGUID
+        RecurrencePattern
+        StartTime
+        StartDate
+        EndDateType
+        EndDateContent
+        SwitchSyncRecurrenceMainGUID
+        RecurrenceType
+        RecurrenceMainRecGuid
+        RecurrenceId
+        EndDateValue
+    End Enum
 End Class
 End Namespace

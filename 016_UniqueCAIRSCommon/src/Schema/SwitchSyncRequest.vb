@@ -21,7 +21,7 @@ Partial Public Class SwitchSyncRequest
         Return retList
     End Function
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ThisTable As New MetaSchemaProperties
 
         ' Registered under the general "SwitchSync" class and also under its own table name.
@@ -37,7 +37,7 @@ Partial Public Class SwitchSyncRequest
         Return ThisTable
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -67,7 +67,7 @@ Partial Public Class SwitchSyncRequest
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -118,13 +118,13 @@ Partial Public Class SwitchSyncRequest
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Keeps track of syncs that are requested for CALTETIX switches that have not been completed yet.  This table may eventually manage syncs for other switch types."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -142,5 +142,17 @@ Partial Public Class SwitchSyncRequest
                                                        ThisTable.Fn(Fields.GUID), DeleteRule,
                                                        UpdateRule:=UpdateRule)
     End Sub
+    Public Enum Fields
+        SyncRecordGUID
+        RequestedByUserGUID
+        GUID
+        Request_Date_and_Time
+        Schedule_Date_and_Time
+        SwitchGUID
+        SyncRecordTable
+        SwitchSyncHistoryGUID
+        Delete_Record_During_Sync
+        Sync_Request_Status
+    End Enum
 End Class
 End Namespace

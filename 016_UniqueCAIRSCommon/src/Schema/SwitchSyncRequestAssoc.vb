@@ -7,7 +7,7 @@ Partial Public Class SwitchSyncRequestAssoc
     Implements IClsDataDefinition
 
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ThisTable As New MetaSchemaProperties
 
 
@@ -18,7 +18,7 @@ Partial Public Class SwitchSyncRequestAssoc
         Return ThisTable
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -35,7 +35,7 @@ Partial Public Class SwitchSyncRequestAssoc
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -115,16 +115,21 @@ Partial Public Class SwitchSyncRequestAssoc
             Return strResult
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Links sync requests to data changes."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        SwitchSyncRequestGUID
+        SystemDataChangeGUID
+    End Enum
 End Class
 End Namespace

@@ -40,7 +40,7 @@ Partial Public Class SwitchSyncSchedule
         MonthTheWeekDayType
     End Enum
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -78,7 +78,7 @@ Partial Public Class SwitchSyncSchedule
         m_DbFields.Add(New DBField(TableName, Fields.MonthTheWeekDayType.ToString, True, GetType(Byte), , , , , , "This holds the day of the week enum this Monthly report runs on", , , , , ))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and reused afterwards, so every caller sees the same
             ' collection.
@@ -133,12 +133,12 @@ Partial Public Class SwitchSyncSchedule
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "The scheduling info for various data syncs are held in this table"
         End Get

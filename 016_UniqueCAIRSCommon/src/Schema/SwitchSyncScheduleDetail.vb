@@ -13,7 +13,7 @@ Partial Public Class SwitchSyncScheduleDetail
 
 #Region "MetaSchema"
 
-    Public Shadows Function GetMetaProperties() As MetaSchemaProperties
+    Public Shadows Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New MetaSchemaProperties
 
         GetMetaProperties.ActionClass.Add("SwitchSync")
@@ -25,7 +25,7 @@ Partial Public Class SwitchSyncScheduleDetail
 
 #Region "Enumeration"
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -68,7 +68,7 @@ Partial Public Class SwitchSyncScheduleDetail
 
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -148,13 +148,13 @@ Partial Public Class SwitchSyncScheduleDetail
 
 #Region "Properties"
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Scheduled run times for preventive maintenance jobs.  It is possible to have multiple schedules for a single job.  This allows for more flexibility in scheduling."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

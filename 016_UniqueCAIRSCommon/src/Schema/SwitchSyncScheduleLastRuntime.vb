@@ -13,7 +13,7 @@ Partial Public Class SwitchSyncScheduleLastRuntime
 
 #Region "MetaSchema"
 
-    Public Shadows Function GetMetaProperties() As MetaSchemaProperties
+    Public Shadows Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New MetaSchemaProperties
 
         GetMetaProperties.ActionClass.Add("SwitchSync")
@@ -25,7 +25,7 @@ Partial Public Class SwitchSyncScheduleLastRuntime
 
 #Region "Enumeration"
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -51,7 +51,7 @@ Partial Public Class SwitchSyncScheduleLastRuntime
         End With
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -123,13 +123,13 @@ Partial Public Class SwitchSyncScheduleLastRuntime
 
 #Region "Properties"
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -41,7 +41,7 @@ Partial Public Class SwitchSyncScheduleMain
     ''' <summary>
     ''' Names the switch-sync classes tied to this table. This class's own entry comes from TblName.
     ''' </summary>
-    Public Shadows Function GetMetaProperties() As MetaSchemaProperties
+    Public Shadows Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         GetMetaProperties = New MetaSchemaProperties
 
         GetMetaProperties.ActionClass.Add("SwitchSync")
@@ -53,7 +53,7 @@ Partial Public Class SwitchSyncScheduleMain
 
 #Region "Enumeration"
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -90,7 +90,7 @@ Partial Public Class SwitchSyncScheduleMain
     ''' Later reads on the same instance return the same collection. A change to GetFields shows
     ''' only in instances created after it.
     ''' </summary>
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -163,13 +163,13 @@ Partial Public Class SwitchSyncScheduleMain
 
 #Region "Properties"
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "General information related to a sync schedule for an CALTETIX switch."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -5,13 +5,13 @@ Namespace Schema
 Partial Public Class SwitchSyncScriptArgs
      Implements IClsDatabaseSchema, IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProps As New Meta.DBSchema.MetaSchemaProperties
         metaProps.ActionClass.Add("Switch")
         Return metaProps
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -32,7 +32,7 @@ Partial Public Class SwitchSyncScriptArgs
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -74,13 +74,13 @@ Partial Public Class SwitchSyncScriptArgs
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Table for storing Switch Sync script argument data"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -155,5 +155,12 @@ Partial Public Class SwitchSyncScriptArgs
 
     End Class
 
+    Public Enum Fields
+        GUID
+        SwitchSyncProjectGUID
+        SwitchSyncScriptArgsRecGuid
+        Default_Value
+        Script_Parameter_Name
+    End Enum
 End Class
 End Namespace

@@ -26,7 +26,7 @@ Namespace Schema
       ''' Gets the meta properties.
       ''' </summary>
       ''' <returns>MetaSchemaProperties.</returns>
-      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim returnProperties As New Meta.DBSchema.MetaSchemaProperties()
         returnProperties.ActionClass.Add("Switch")
         Return returnProperties
@@ -239,7 +239,7 @@ Namespace Schema
 
       End Property
 
-      Public ReadOnly Property Fn(whichField As SwitchSyncSetDeviceList.Fields) As String Implements IClsDatabaseView.Fn
+      Public ReadOnly Property Fn(whichField As SwitchSyncSetDeviceList.Fields) As String
         Get
           Return whichField.ToString()
         End Get
@@ -249,7 +249,7 @@ Namespace Schema
       ''' <summary>
       ''' The collection is built on first use, and later calls return the same instance.
       ''' </summary>
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()

@@ -5,14 +5,14 @@ Partial Public Class SwitchSyncYearly
     ''' <summary>
     ''' Shares the "Switch" action class with the monthly pattern table.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim o As New Meta.DBSchema.MetaSchemaProperties
         o.ActionClass.Add("Switch")
         Return o
     End Function
 
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Partial Public Class SwitchSyncYearly
     End Function
 
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Created on first access and reused afterwards.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -93,13 +93,13 @@ Partial Public Class SwitchSyncYearly
     End Function
 
 
-    Public ReadOnly Property Description As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Table for storing Switch Sync Yearly Recurrence Pattern"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

@@ -15,13 +15,13 @@ Namespace Schema
         ''' Tags this table with the "SwitchSyncProject" action class, and the port staging table
         ''' registers the same string, so change both together.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ORd As New Meta.DBSchema.MetaSchemaProperties
             ORd.ActionClass.Add("SwitchSyncProject")
             Return ORd
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -95,7 +95,7 @@ Namespace Schema
             Return ORd
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Builds the field list on first access, and later calls return the same
                 ' collection.
@@ -148,12 +148,12 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "This table holds all Set Device data that has been compared in Cairs to a EWSD switch"
             End Get

@@ -18,7 +18,7 @@ Partial Public Class SwitchHotLineIndex : Implements IClsDatabaseSchema, IClsDat
         DestinationNumber
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As Meta.DBSchema.MetaSchemaProperties
         props = New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
@@ -26,7 +26,7 @@ Partial Public Class SwitchHotLineIndex : Implements IClsDatabaseSchema, IClsDat
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TblName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -53,7 +53,7 @@ Partial Public Class SwitchHotLineIndex : Implements IClsDatabaseSchema, IClsDat
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -101,13 +101,13 @@ Partial Public Class SwitchHotLineIndex : Implements IClsDatabaseSchema, IClsDat
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Hotline Index Table"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
@@ -122,7 +122,7 @@ Partial Public Class SwitchWarmLineIndex : Implements IClsDatabaseSchema, IClsDa
         DestinationNumber
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As Meta.DBSchema.MetaSchemaProperties
         props = New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
@@ -130,7 +130,7 @@ Partial Public Class SwitchWarmLineIndex : Implements IClsDatabaseSchema, IClsDa
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TblName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -152,7 +152,7 @@ Partial Public Class SwitchWarmLineIndex : Implements IClsDatabaseSchema, IClsDa
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -191,13 +191,13 @@ Partial Public Class SwitchWarmLineIndex : Implements IClsDatabaseSchema, IClsDa
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "WarmLine Index"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -20,7 +20,7 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         Ring_Type
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As Meta.DBSchema.MetaSchemaProperties
         props = New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
@@ -28,7 +28,7 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TblName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -60,7 +60,7 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -125,13 +125,13 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         Return New DBField.SchemaRelationship(oInst, Fields.GUID.ToString, New String() {Fields.Hunt_Group_Name.ToString})
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Pilot Memeber and the Switch.  Provides the Hunt Group Name and Description, and provides information regardingthe CX Group."
         End Get
@@ -147,7 +147,7 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         Position
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim props As Meta.DBSchema.MetaSchemaProperties
         props = New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("Switch")
@@ -155,7 +155,7 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TblName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -181,7 +181,7 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -224,13 +224,13 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Identifies the Switch Hunt Group and the Member.  Provides the Position of the selected Humt Group."
         End Get

@@ -8,7 +8,7 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
   ''' <summary>
   ''' Only the SystemSettings action class is registered for this table.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim retVal As New MetaSchemaProperties
     retVal.ActionClass.Add("SystemSettings")
 
@@ -17,7 +17,7 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
   End Function
 
 #Region " Table Name "
-  ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+  ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -152,7 +152,7 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
     Return owner.CustomDropdown(Fn(Fields.Owner_Key))
   End Function
 
-  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+  ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       ' The field list is built on first use and then reused. DBFieldItem and Fn both read it
       ' through here.
@@ -204,12 +204,12 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
 #End Region
 
 #Region " Data Definition "
-  ReadOnly Property Description As String Implements IClsDataDefinition.Description
+  ReadOnly Property Description As String
     Get
       Return "Manages the schedule for the entire cairs.net system."
     End Get
   End Property
-  ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+  ReadOnly Property VisibleToUser As Boolean
     Get
       Return True
     End Get

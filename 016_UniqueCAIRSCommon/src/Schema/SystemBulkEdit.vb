@@ -18,14 +18,14 @@ Namespace Schema
 
 
 #Region "Metadata Properties"
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim oRet As New MetaSchemaProperties
 			oRet.IsSystemTable = True
 			oRet.ActionClass.Add("SystemMetadataMain")
 			Return oRet
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -57,7 +57,7 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.AdditionalInfo.ToString, False, GetType(String), 0, DbFieldDefault.AppHardCoded, Nothing, Nothing, 0, "Any additional information about the Bulk Edit."))
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -102,13 +102,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Contains Bulk Edit that have occurred."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
@@ -125,5 +125,18 @@ Namespace Schema
 			ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, oSchema.TableName, p_GUIDFieldToRelate, oSchema.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
 		End Sub
 
+		Public Enum Fields
+		    GUID
+		    FieldName
+		    NewKey
+		    NewValue
+		    MenuKey
+		    TotalRecords
+		    UserGUID
+		    RootGUID
+		    Status
+		    MenuData
+		    AdditionalInfo
+		End Enum
 	End Class
 End Namespace

@@ -23,7 +23,7 @@ Namespace Schema
 			NewGUID
 		End Enum
 
-		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim props As New Meta.DBSchema.MetaSchemaProperties()
 
 			props.IsSystemTable = True
@@ -35,7 +35,7 @@ Namespace Schema
 			Return props
 		End Function
 
-		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -78,7 +78,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The field list is built on first access. Changes a caller makes to the returned
 				' collection last for the life of this instance.
@@ -126,13 +126,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Keeps track of change details in a way that avoids using JSON formatted strings.  This makes generating reports from this data possible."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get

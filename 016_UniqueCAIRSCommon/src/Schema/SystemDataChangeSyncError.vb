@@ -17,7 +17,7 @@ Namespace Schema
 
 
 #Region "Metadata Properties"
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim oRet As New MetaSchemaProperties
 			oRet.IsSystemTable = True
 			oRet.ActionClass.Add("SystemMetadataMain")
@@ -29,7 +29,7 @@ Namespace Schema
 			Return oRet
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -51,7 +51,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The field list is built on first use and then reused. GetFields also assigns
 				' m_DbFields itself, so calling it again replaces the cached collection.
@@ -103,17 +103,24 @@ Namespace Schema
 				Return fldnm
 			End Get
 		End Property
-		Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description As String
 			Get
 				Return "Keeps track of errors that occur during a sync."
 			End Get
 		End Property
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 #End Region
 
+		Public Enum Fields
+		    ServiceExceptionLogGUID
+		    Error_Date_and_Time
+		    GUID
+		    SystemDataChangeGUID
+		    Is_Critical_Failure
+		End Enum
 	End Class
 End Namespace

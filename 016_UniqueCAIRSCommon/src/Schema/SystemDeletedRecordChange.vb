@@ -9,7 +9,7 @@ Namespace Schema
     End Sub
 
 #Region "Database Schema"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MP As New MetaSchemaProperties
       MP.IsSystemTable = True
       MP.ActionClass.Add("SystemMetadataMain")
@@ -20,7 +20,7 @@ Namespace Schema
     End Function
 
 #Region "Table Name"
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -51,7 +51,7 @@ Namespace Schema
     ''' <summary>
     ''' Built on first access, then cached in m_DbFields for later calls.
     ''' </summary>
-    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -100,7 +100,7 @@ Namespace Schema
     ''' For example, Fields.Caption gives "Caption", or TableName &amp; ".Caption" when
     ''' IncludeTableInName is True.
     ''' </summary>
-    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         Dim pFieldname As String
         pFieldname = WhichField.ToString
@@ -111,7 +111,7 @@ Namespace Schema
 #End Region
 
 #Region "Table Description"
-    ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description() As String
       Get
         Return "Contains field data from records that have been deleted."
       End Get
@@ -119,13 +119,23 @@ Namespace Schema
 #End Region
 
 #Region "Visible to User"
-    ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
     End Property
 #End Region
 
+      Public Enum Fields
+          GUID
+          SystemDeletedRecordReferenceGUID
+          SchemaKey
+          FieldName
+          Caption
+          Value
+          Raw_Value
+          LastModifiedDateTime
+      End Enum
   End Class
 
 End Namespace

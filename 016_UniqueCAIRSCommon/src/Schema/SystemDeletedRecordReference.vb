@@ -13,7 +13,7 @@ Namespace Schema
     End Sub
 
 #Region "Database Schema"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MP As New MetaSchemaProperties
       MP.IsSystemTable = True
       MP.ActionClass.Add("SystemMetadataMain")
@@ -24,7 +24,7 @@ Namespace Schema
     End Function
 
 #Region "Table Name"
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -49,7 +49,7 @@ Namespace Schema
     ''' <summary>
     ''' Built on first access, then the same cached collection is returned.
     ''' </summary>
-    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -107,7 +107,7 @@ Namespace Schema
     ''' For example, Fields.GUID gives "GUID", or TableName &amp; ".GUID" when IncludeTableInName is
     ''' True.
     ''' </summary>
-    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         Dim pFieldname As String
         pFieldname = WhichField.ToString
@@ -118,7 +118,7 @@ Namespace Schema
 #End Region
 
 #Region "Table Description"
-    ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description() As String
       Get
         Return "A reference table for deleted records."
       End Get
@@ -126,7 +126,7 @@ Namespace Schema
 #End Region
 
 #Region "Visible to User"
-    ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
@@ -146,5 +146,11 @@ Namespace Schema
     End Sub
 #End Region
 
+      Public Enum Fields
+          GUID
+          MetadataKey
+          UserGUID
+          ParentGUID
+      End Enum
   End Class
 End Namespace

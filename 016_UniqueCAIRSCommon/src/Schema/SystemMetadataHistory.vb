@@ -10,7 +10,7 @@ Namespace Schema
     Public Class SystemMetadataHistory
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objProperties As New Meta.DBSchema.MetaSchemaProperties
             With objProperties
                 .IsSystemTable = True
@@ -30,7 +30,7 @@ Namespace Schema
             JSONCustom
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -51,7 +51,7 @@ Namespace Schema
             Return m_DbFields
         End Function
         Private m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -85,12 +85,12 @@ Namespace Schema
                 Return strName
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Every time configuration metadata is changed, the new record is recorded in this history table. This ensures that an accidental overwrite of configuration data can be corrected with an undo."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get

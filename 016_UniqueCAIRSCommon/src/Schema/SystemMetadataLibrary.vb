@@ -14,7 +14,7 @@ Namespace Schema
         ''' Marks this as a system table handled through SystemMetadataMain. NameOf keeps the action
         ''' class name in step if that class is renamed.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim objProperties As New Meta.DBSchema.MetaSchemaProperties
             With objProperties
                 .IsSystemTable = True
@@ -37,7 +37,7 @@ Namespace Schema
             JSONCustom
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -63,7 +63,7 @@ Namespace Schema
         ''' Built on first read, then reused for the life of the instance. GetFields also sets the
         ''' backing field itself.
         ''' </summary>
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -101,7 +101,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Provides a libary to mangage metadata configurations."
             End Get
@@ -109,7 +109,7 @@ Namespace Schema
         ''' <summary>
         ''' Hidden from users, unlike the association and profile tables.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get

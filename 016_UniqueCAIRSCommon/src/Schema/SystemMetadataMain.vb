@@ -7,7 +7,7 @@ Namespace Schema
   Public Class SystemMetadataMainPending
     Implements IClsDatabaseSchema, Utilities.IClsDataDefinition
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -32,7 +32,7 @@ Namespace Schema
     End Function
 
     Private m_DbFields As Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         ' The collection is built once on first access and cached. Later reads return the same
         ' collection instance.
@@ -97,19 +97,19 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Pending table to hold future SystemMetaDataMain data."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim ret As New Meta.DBSchema.MetaSchemaProperties
       ret.IsSystemTable = True
       ' The pending table reports the main table's action class rather than its own.
@@ -126,7 +126,7 @@ Namespace Schema
   Public Class SystemMetadataMain
     Implements IClsDatabaseSchema, Utilities.IClsDataDefinition
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -148,7 +148,7 @@ Namespace Schema
     End Function
 
     Private m_DbFields As Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -203,19 +203,19 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of metadata to configure the system."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim ret As New Meta.DBSchema.MetaSchemaProperties
       ret.IsSystemTable = True
       ret.ActionClass.Add(TblName)
@@ -266,7 +266,7 @@ Namespace Schema
   Public Class MetadataByUser
     Implements IClsDatabaseSchema, Utilities.IClsDataDefinition
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -286,7 +286,7 @@ Namespace Schema
     End Function
 
     Private m_DbFields As Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -342,19 +342,19 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of metadata to configure the system by user."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim ret As New Meta.DBSchema.MetaSchemaProperties
       ret.IsSystemTable = True
       ' This table reports the main table's action class rather than its own.
@@ -397,7 +397,7 @@ Namespace Schema
   Public Class LastLayoutByUser
     Implements IClsDatabaseSchema, Utilities.IClsDataDefinition
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -418,7 +418,7 @@ Namespace Schema
     End Function
 
     Private m_DbFields As Utilities.DBFieldCollection
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -463,19 +463,19 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         Return "Keeps track of last layout by user."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim ret As New Meta.DBSchema.MetaSchemaProperties
       ret.IsSystemTable = True
       ' This table reports the main table's action class rather than its own.

@@ -26,7 +26,7 @@ Namespace Schema
 
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ThisMetaSchemaProperties As New MetaSchemaProperties
             ThisMetaSchemaProperties.IsSystemTable = True
             ThisMetaSchemaProperties.ActionClass.Add("SystemMetadataMain")
@@ -35,7 +35,7 @@ Namespace Schema
             Return ThisMetaSchemaProperties
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -58,7 +58,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and reused afterwards; GetFields also
                 ' assigns m_DbFields itself.
@@ -114,13 +114,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Associate Users to Metadata"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -25,7 +25,7 @@ Namespace Schema
     ''' Marks this as a system table and names SystemMetadataMain as its action class. The same
     ''' setup is repeated in each table definition in this folder.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MP As New MetaSchemaProperties
       MP.IsSystemTable = True
       MP.ActionClass.Add("SystemMetadataMain")
@@ -36,7 +36,7 @@ Namespace Schema
     End Function
 
 #Region "Table Name"
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -63,7 +63,7 @@ Namespace Schema
     ''' Built on first access, then the same collection is returned on every later call. GetFields
     ''' also sets m_DbFields itself, so calling it again replaces the cached collection.
     ''' </summary>
-    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -118,7 +118,7 @@ Namespace Schema
     ''' Gives the column name for an enum member. For example, Fields.GUID gives "GUID", or
     ''' TableName &amp; ".GUID" when IncludeTableInName is True.
     ''' </summary>
-    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         Dim pFieldname As String
         pFieldname = WhichField.ToString
@@ -129,7 +129,7 @@ Namespace Schema
 #End Region
 
 #Region "Table Description"
-    ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description() As String
       Get
         Return "A reference table for new records that do not exist yet."
       End Get
@@ -137,7 +137,7 @@ Namespace Schema
 #End Region
 
 #Region "Visible to User"
-    ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
@@ -157,5 +157,12 @@ Namespace Schema
     End Sub
 #End Region
 
+      Public Enum Fields
+          GUID
+          MetadataKey
+          ParentRecordTypes
+          UserGUID
+          ParentGUID
+      End Enum
   End Class
 End Namespace

@@ -9,7 +9,7 @@ Namespace Schema
     End Sub
 
 #Region "Database Schema"
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MP As New MetaSchemaProperties
       MP.IsSystemTable = True
       MP.ActionClass.Add("SystemMetadataMain")
@@ -20,7 +20,7 @@ Namespace Schema
     End Function
 
 #Region "Table Name"
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -60,7 +60,7 @@ Namespace Schema
     ''' <summary>
     ''' Built on first access, then cached in m_DbFields for later calls.
     ''' </summary>
-    ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -116,7 +116,7 @@ Namespace Schema
     ''' For example, Fields.FieldName gives "FieldName", or TableName &amp; ".FieldName" when
     ''' IncludeTableInName is True.
     ''' </summary>
-    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+    ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         Dim pFieldname As String
         pFieldname = WhichField.ToString
@@ -127,7 +127,7 @@ Namespace Schema
 #End Region
 
 #Region "Table Description"
-    ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description() As String
       Get
         Return "Contains the changes for new records that do not exist."
       End Get
@@ -135,12 +135,22 @@ Namespace Schema
 #End Region
 
 #Region "Visible to User"
-    ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
     End Property
 #End Region
 
+      Public Enum Fields
+          GUID
+          SystemNewRecordReferenceGUID
+          SchemaKey
+          FieldName
+          Value
+          Raw_Value
+          LastModifiedDateTime
+          CellError
+      End Enum
   End Class
 End Namespace

@@ -75,7 +75,7 @@ Namespace Schema
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim props As New Meta.DBSchema.MetaSchemaProperties
       ' This is a system table and never shows up for the user.
       props.IsSystemTable = True
@@ -96,7 +96,7 @@ Namespace Schema
     End Function
 
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -130,7 +130,7 @@ Namespace Schema
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -203,7 +203,7 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
       Get
         ' Each sentence starts on its own line. The text begins with a line break, so the first
         ' line shown is empty.
@@ -214,7 +214,7 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get

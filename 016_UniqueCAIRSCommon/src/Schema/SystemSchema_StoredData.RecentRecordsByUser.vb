@@ -10,7 +10,7 @@ Public Class RecentRecordsByUser
     Partial Public Class RecentRecords
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -32,7 +32,7 @@ Public Class RecentRecordsByUser
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access only; later calls return the same collection.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -51,7 +51,7 @@ Public Class RecentRecordsByUser
         Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim clsProps As New Unique.Meta.DBSchema.MetaSchemaProperties
             clsProps.ActionClass.Add("SystemMetadataMain")
             clsProps.ActionClass.Add("Users")
@@ -89,6 +89,14 @@ Public Class RecentRecordsByUser
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            UserGUID
+            Title
+            Url
+            SchemaKey
+            Last_Used
+        End Enum
     End Class
 
 End Class

@@ -9,7 +9,7 @@ Public Class ShortcutsByUser
     Partial Public Class Shortcuts
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -26,7 +26,7 @@ Public Class ShortcutsByUser
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Built on first access only; later calls return the same collection.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -48,7 +48,7 @@ Public Class ShortcutsByUser
         Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         End Sub
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim clsProps As New Unique.Meta.DBSchema.MetaSchemaProperties
             clsProps.ActionClass.Add("SystemMetadataMain")
             clsProps.ActionClass.Add("Users")
@@ -85,6 +85,11 @@ Public Class ShortcutsByUser
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            UserGUID
+            ShortcutHash
+        End Enum
     End Class
 
 End Class

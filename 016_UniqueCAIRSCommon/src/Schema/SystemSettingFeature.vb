@@ -9,7 +9,7 @@ Namespace Schema
         ''' The link from Feature_Related_Setting to SystemSettings.Setting_Name is declared only as
         ''' metadata here. CreateForeignKeyConstraints adds no DataSet relation for it.
         ''' </summary>
-        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ret = New MetaSchemaProperties()
 
             ret.ActionClass.Add("SystemSettings")
@@ -28,7 +28,7 @@ Namespace Schema
 
             Return ret
         End Function
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return SystemSettingFeature.TblName
             End Get
@@ -50,7 +50,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -90,12 +90,12 @@ Namespace Schema
 				End If
 			End Get
 		End Property
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Relates system settings to system features."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -6,7 +6,7 @@ Partial Public Class SystemSettings
 
 #Region "Schema Standard Function"
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim o As New Meta.DBSchema.MetaSchemaProperties
         o.ActionClass.Add(TblName)
         ' Every column except Setting_Value goes into CanEditFields with False, which leaves
@@ -46,7 +46,7 @@ Partial Public Class SystemSettings
         Return l
     End Function
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -59,7 +59,7 @@ Partial Public Class SystemSettings
             Return DBFields(WhichField.ToString())
         End Get
     End Property
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access and cached in m_DbFields.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -119,12 +119,12 @@ Partial Public Class SystemSettings
     Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
         ''---no indexes
     End Sub
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides Setting Name, Value, Category, Description, Data Type, and Minimum and Maximum Number Value. Also provides and Date and Time Limit for Age of Items included in the Security Log."
         End Get

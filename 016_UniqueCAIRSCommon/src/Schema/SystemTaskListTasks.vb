@@ -50,7 +50,7 @@ Namespace Schema
         ''' <summary>
         ''' Built on first read and then reused for the lifetime of this instance.
         ''' </summary>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -98,20 +98,44 @@ Namespace Schema
 
 #End Region
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Task List table. The names of the tasks belonging to their Task Group is also mentioned in this table"
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            TaskGroupGUID
+            Task_Name
+            Task_Number
+            Status
+            Priority
+            Completed
+            Task_URL
+            Task_Description
+            UserGuid
+            Assigned_To
+            Open_Date
+            Close_Date
+            Revision_Date
+            Due_Date
+            Is_Reported
+            SystemTaskListPrimaryKey
+            UserId
+            Tc_Task_Description
+            Tx_Task_Name
+            ActionName
+            GroupGUID
+        End Enum
     End Class
 End Namespace

@@ -60,7 +60,7 @@ Namespace Schema
             Return m_DbFields
 
         End Function
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -120,17 +120,17 @@ Namespace Schema
 
 #End Region
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Identifies the Subscriber and provides a Job Description."
 			End Get
 		End Property
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -185,5 +185,36 @@ Namespace Schema
 			ChangeItems.Add(col01)
 			Return ChangeItems
 		End Function
+		Public Enum Fields
+		    GUID
+		    Telephone_Control_Officer_Group
+		    Job_Title
+		    CommandingOfficerGUID
+		    Control_Number_Qty_Requested
+		    Limit_By_Organization
+		    Limit_Billing_Detail_By_Organization
+		    Limit_By_Account
+		    VIP_TCO
+		    Limit_By_CustomerCode
+		    TCO
+		    Qty
+		    TCOGUID
+		    Proj
+		    Crit
+		    Contr
+		    Threshold
+		    Description
+		    Managers
+		    VipFlag
+		    TCOGroupDescription
+		    TCOCodeAttkID
+		    NumberOfIncidentsPerDay
+		    ControlNumber
+		    PKID
+		    TelephoneControlOfficerGroup
+		    BTN
+		    TCO_Name
+		    TCO_GroupName
+		End Enum
 	End Class
 End Namespace

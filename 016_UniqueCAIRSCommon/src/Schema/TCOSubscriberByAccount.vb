@@ -147,7 +147,7 @@ Partial Public Class View
         ''' Only the direct-account list is used here. It still describes the whole view because
         ''' both halves use the same aliases in the same order.
         ''' </summary>
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields_DirectAccount()
@@ -169,7 +169,7 @@ Partial Public Class View
 
 
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

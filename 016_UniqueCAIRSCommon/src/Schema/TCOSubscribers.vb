@@ -40,7 +40,7 @@ Namespace Schema
 			Return ChangeItems
 		End Function
 
-		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -88,7 +88,7 @@ Namespace Schema
 		End Function
 #End Region
 
-		Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Determines which subscribers are subscriber managers (TCO's), and which TCO record they relate to."
 			End Get
@@ -96,12 +96,12 @@ Namespace Schema
 		''' <summary>
 		''' This link table is hidden from users; only TCOMain is shown.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
 		End Property
-		Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -121,5 +121,11 @@ Namespace Schema
 				Return Fn(Fields.SubscriberGUID)
 			End Get
 		End Property
+		Public Enum Fields
+		    GUID
+		    TCOGUID
+		    SubscriberGUID
+		    SubGUID
+		End Enum
 	End Class
 End Namespace

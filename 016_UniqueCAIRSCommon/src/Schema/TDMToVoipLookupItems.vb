@@ -42,14 +42,14 @@ Namespace Schema
         ''' </summary>
         ''' <returns>MetaSchemaProperties object</returns>
         ''' <remarks>This function is called automatically, and hands the routine defined Extended Properties.</remarks>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New DBSchema.MetaSchemaProperties
             p.ActionClass.Add("Switch")
 
             Return p
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -77,7 +77,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built once on first access and reused afterwards.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -91,7 +91,7 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 
             ' Only GUID is unique here, so the same DN or MACAddress may appear more than once,
             ' within one set or across sets.
@@ -113,7 +113,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
 
                 ' Assigning to the property name sets the return value, so without
@@ -141,13 +141,13 @@ Namespace Schema
 
 #Region "Table Relationships"
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Table for storing spreadsheet rows associated to TDM to Voip Association Sets"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -159,7 +159,7 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Links each row to its owning set through TDMToVoipLookupMainGuid, using the default
             ' Rule.None for both delete and update.
             TDMToVoipLookupMain.RelateToTdmLookupMain(dsNew, TableName, Fn(Fields.TDMToVoipLookupMainGuid))
@@ -169,7 +169,7 @@ Namespace Schema
         ''' A set owns many rows, so the owner key gets a non-unique index rather than a unique
         ''' constraint.
         ''' </summary>
-        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             'Add any non-unique indexes for the table here.
             CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Fields.TDMToVoipLookupMainGuid)})
         End Sub

@@ -29,14 +29,14 @@ Namespace Schema
         ''' </summary>
         ''' <returns>MetaSchemaProperties object</returns>
         ''' <remarks>This function is called automatically, and hands the routine defined Extended Properties.</remarks>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New DBSchema.MetaSchemaProperties
             p.ActionClass.Add("Switch")
 
             Return p
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -51,7 +51,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and cached in m_DbFields; every later
                 ' call returns that same collection.
@@ -66,7 +66,7 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 
             CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.GUID)})
             ' Set names must be unique across rows, since GUIDRelationship pairs each GUID with
@@ -75,7 +75,7 @@ Namespace Schema
 
         End Sub
 
-        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             'Add any non-unique indexes for the table here.
 
         End Sub
@@ -92,7 +92,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
 
                 ' Assigning to the property name sets its return value. When IncludeTableInName is
@@ -126,17 +126,17 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
         End Sub
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Table for storing lookup table for TDM to VoIP conversion"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

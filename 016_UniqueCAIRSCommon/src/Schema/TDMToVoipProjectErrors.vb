@@ -6,12 +6,12 @@ Namespace Schema
 Partial Public Class TDMToVoipProjectErrors
   Implements IClsDatabaseSchema, IClsDataDefinition
 
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     GetMetaProperties = New MetaSchemaProperties
     GetMetaProperties.ActionClass.Add("Switch")
   End Function
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       TableName = TblName
     End Get
@@ -30,7 +30,7 @@ Partial Public Class TDMToVoipProjectErrors
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -73,16 +73,24 @@ Partial Public Class TDMToVoipProjectErrors
     Return Me.Fn(WhichField, True) & "=" & Value
   End Function
 
-  Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Table for storing TDM to VoIP items that failed when doing a bulk conversion"
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
   End Property
+    Public Enum Fields
+        GUID
+        SessionGuid
+        ProjectItemGuid
+        Error_Message
+        Advanced_Call_Stack
+        Warning_Only
+    End Enum
 End Class
 End Namespace

@@ -7,12 +7,12 @@ Partial Public Class TDMToVoipProjectItems
   Implements IClsDatabaseSchema, IClsDataDefinition
 
 
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     GetMetaProperties = New MetaSchemaProperties
     GetMetaProperties.ActionClass.Add("Switch")
   End Function
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       TableName = TblName
     End Get
@@ -44,7 +44,7 @@ Partial Public Class TDMToVoipProjectItems
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -90,13 +90,13 @@ Partial Public Class TDMToVoipProjectItems
     Return Me.Fn(WhichField, True) & "=" & Value
   End Function
 
-  Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Table for storing TDM to VoIP items for projects"
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
@@ -113,5 +113,19 @@ Partial Public Class TDMToVoipProjectItems
     Dim t As New TDMToVoipProjectItems
     ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, t.TableName, p_ProjItemsGUIDFieldToRelate, t.Fn(Fields.GUID, False), deleteRule, "", updateRule)
   End Sub
+    Public Enum Fields
+        GUID
+        ProjectGuid
+        SetMainGuid
+        Selected
+        VoIP_Number
+        Conversion_Status
+        Convert_To_Existing_VoIP_Number
+        Copy_Facilities
+        Copy_Accounting
+        Move_Equipment
+        Delete_TDM_Record
+        Select_Item
+    End Enum
 End Class
 End Namespace

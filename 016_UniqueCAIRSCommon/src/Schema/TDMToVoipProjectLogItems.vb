@@ -3,13 +3,13 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Unique.Meta.DBSchema.MetaSchemaProperties
             Properties.ActionClass.Add("Switch")
             Return Properties
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -42,7 +42,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -80,7 +80,7 @@ Namespace Schema
         ''' Returns the field's PermName. With IncludeTableInName True, table T and field F give
         ''' "T.F".
         ''' </summary>
-        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
                 Dim functionReturnValue As String = Nothing
                 functionReturnValue = DBFieldItem(WhichField).PermName
@@ -89,21 +89,36 @@ Namespace Schema
             End Get
         End Property
 
-        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements Utilities.IClsDataDefinition.SQLJoin
+        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Builds "Table.Field=Value" with Value inserted as given, so the caller must supply
             ' any quoting.
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Table storing item log information for Tdm to VoIP bulk conversion per session."
             End Get
         End Property
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            SessionGuid
+            Conversion_Status
+            Old_Number
+            New_Number
+            Convert_To_Existing_VoIP_Number
+            Copy_Facilities
+            Copy_Accounting
+            Move_Equipment
+            Conversion_Time
+            Conversion_Notes
+            TdmToVoipProjectGuid
+            NewTdmOrVoipNumber
+        End Enum
     End Class
 End Namespace

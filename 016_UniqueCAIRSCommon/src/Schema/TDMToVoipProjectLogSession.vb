@@ -7,12 +7,12 @@ Partial Public Class TDMToVoipProjectLogSession
   Implements IClsDatabaseSchema, IClsDataDefinition
 
 
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     GetMetaProperties = New MetaSchemaProperties
     GetMetaProperties.ActionClass.Add("Switch")
   End Function
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       TableName = TblName
     End Get
@@ -34,7 +34,7 @@ Partial Public Class TDMToVoipProjectLogSession
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -77,13 +77,13 @@ Partial Public Class TDMToVoipProjectLogSession
     Return Me.Fn(WhichField, True) & "=" & Value
   End Function
 
-  Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Table storing session log information for Tdm to VoIP bulk conversion session."
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
@@ -100,5 +100,15 @@ Partial Public Class TDMToVoipProjectLogSession
     Dim t As New TDMToVoipProjectLogSession
     ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, t.TableName, p_FieldToRelate, t.Fn(Fields.GUID, False), DeleteRule, "", UpdateRule)
   End Sub
+    Public Enum Fields
+        GUID
+        ProjectGuid
+        Session_Date
+        Affected_Items_Count
+        Session_Duration_in_Seconds
+        TdmToVoipConversionLogSession_Proj_ID
+        TdmToVoipProjectGuid
+        VersionId
+    End Enum
 End Class
 End Namespace

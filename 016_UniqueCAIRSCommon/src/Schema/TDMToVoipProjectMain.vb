@@ -10,12 +10,12 @@ Partial Public Class TDMToVoipProjectMain
   ''' <summary>
   ''' Tags this table with the "Switch" action class. Each call returns a new MetaSchemaProperties.
   ''' </summary>
-  Public Function GetMetaProperties() As MetaSchemaProperties
+  Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     GetMetaProperties = New MetaSchemaProperties
     GetMetaProperties.ActionClass.Add("Switch")
   End Function
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       TableName = TblName
     End Get
@@ -36,7 +36,7 @@ Partial Public Class TDMToVoipProjectMain
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -86,13 +86,13 @@ Partial Public Class TDMToVoipProjectMain
     Return Me.Fn(WhichField, True) & "=" & Value
   End Function
 
-  Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Table for storing TDM to VoIP Projects"
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get
@@ -131,5 +131,11 @@ Partial Public Class TDMToVoipProjectMain
     Dim t As New TDMToVoipProjectMain
     ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, t.TableName, p_FieldToRelate, t.Fn(Fields.GUID, False), DeleteRule, "", UpdateRule)
   End Sub
+    Public Enum Fields
+        GUID
+        Project_Name
+        Association_Set_for_New
+        Association_Set_for_Existing
+    End Enum
 End Class
 End Namespace

@@ -29,14 +29,14 @@ Namespace Schema
         ''' </summary>
         ''' <returns>MetaSchemaProperties object</returns>
         ''' <remarks>This function is called automatically, and hands the routine defined Extended Properties.</remarks>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New DBSchema.MetaSchemaProperties
             p.ActionClass.Add("Switch")
 
             Return p
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -55,7 +55,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built once on first access and reused afterwards.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -69,7 +69,7 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
             ' Only GUID is unique, so the same OriginalValue may appear more than once, even
             ' within one set.
             CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.GUID)})
@@ -87,7 +87,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
 
                 ' Assigning to the property name sets the return value, so the bare PermName is
@@ -113,13 +113,13 @@ Namespace Schema
 
 #Region "Table Relationships"
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Table for storing translated items associated to TDM to Voip Association Sets"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -131,7 +131,7 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Links each pair to its owning set through TDMToVoipTranslationMainGuid, using the
             ' default Rule.None for delete and update.
             TDMToVoipTranslationMain.RelateToTdmTranslationMain(dsNew, TableName, Fn(Fields.TDMToVoipTranslationMainGuid))
@@ -140,7 +140,7 @@ Namespace Schema
         ''' <summary>
         ''' A set owns many pairs, so the owner key gets a non-unique index.
         ''' </summary>
-        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             'Add any non-unique indexes for the table here.
             CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Fields.TDMToVoipTranslationMainGuid)})
         End Sub

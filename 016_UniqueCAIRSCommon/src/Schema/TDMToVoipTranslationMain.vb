@@ -28,14 +28,14 @@ Namespace Schema
         ''' </summary>
         ''' <returns>MetaSchemaProperties object</returns>
         ''' <remarks>This function is called automatically, and hands the routine defined Extended Properties.</remarks>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New DBSchema.MetaSchemaProperties
             p.ActionClass.Add("Switch")
 
             Return p
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -49,7 +49,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built on first access, then the cached collection is returned on every later
                 ' call.
@@ -64,7 +64,7 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Utilities.IClsDataDefinition.CreateTableConstraints
+        Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 
             CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.GUID)})
             ' Translation names must be unique, since GUIDRelationship pairs each GUID with this
@@ -73,7 +73,7 @@ Namespace Schema
 
         End Sub
 
-        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes, IClsDataDefinition.CreateIndexes
+        Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             'Add any non-unique indexes for the table here.
 
         End Sub
@@ -90,7 +90,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
 
                 ' Assigning to the property name sets its return value. Without IncludeTableInName
@@ -123,17 +123,17 @@ Namespace Schema
         ''' </summary>
         ''' <param name="dsNew"></param>
         ''' <remarks>This is automatically called when a new table is being created</remarks>
-        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints, Utilities.IClsDataDefinition.CreateForeignKeyConstraints
+        Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
         End Sub
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Table for storing translation table names for TDM to VoIP conversion"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

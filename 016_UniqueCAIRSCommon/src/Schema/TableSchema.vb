@@ -34,7 +34,7 @@ Namespace Schema
 
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim metaProperties As New MetaSchemaProperties
             metaProperties.ActionClass.Add("SwitchSync")
@@ -45,7 +45,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -81,7 +81,7 @@ Namespace Schema
         ''' <summary>
         ''' Gets all of the attributes for this schema item (new/constructed version)
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once on first access and cached. Changes made later to
                 ' the returned collection stay in effect for this instance.
@@ -162,13 +162,13 @@ Namespace Schema
         ''' <summary>
         ''' Allows YOU to describe the table: To help with documentation and possibly displayed to the user somehow.
         ''' </summary> 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Shows CALTETIX sync history."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -220,7 +220,7 @@ Namespace Schema
 
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim metaProperties As New MetaSchemaProperties
             metaProperties.ActionClass.Add("SwitchSync")
@@ -229,7 +229,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -253,7 +253,7 @@ Namespace Schema
         ''' <summary>
         ''' Gets all of the attributes for this schema item (new/constructed version)
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If Me.m_DbFields Is Nothing Then
                     Me.m_DbFields = Me.GetFields()
@@ -318,13 +318,13 @@ Namespace Schema
         ''' <summary>
         ''' Allows YOU to describe the table: To help with documentation and possibly displayed to the user somehow.
         ''' </summary> 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -353,7 +353,7 @@ Namespace Schema
 
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim metaProperties As New MetaSchemaProperties
             metaProperties.ActionClass.Add("Switch")
@@ -361,7 +361,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -384,7 +384,7 @@ Namespace Schema
         ''' <summary>
         ''' Gets all of the attributes for this schema item (new/constructed version)
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If Me.m_DbFields Is Nothing Then
                     Me.m_DbFields = Me.GetFields()
@@ -455,13 +455,13 @@ Namespace Schema
         ''' <summary>
         ''' Allows YOU to describe the table: To help with documentation and possibly displayed to the user somehow.
         ''' </summary> 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Table for storing TDM to VoIP conversion associations"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -536,7 +536,7 @@ Namespace Schema
 
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim metaProperties As New MetaSchemaProperties
             metaProperties.ActionClass.Add("Switch")
@@ -544,7 +544,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -572,7 +572,7 @@ Namespace Schema
         ''' <summary>
         ''' Gets all of the attributes for this schema item (new/constructed version)
         ''' </summary>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If Me.m_DbFields Is Nothing Then
                     Me.m_DbFields = Me.GetFields()
@@ -643,13 +643,13 @@ Namespace Schema
         ''' <summary>
         ''' Allows YOU to describe the table: To help with documentation and possibly displayed to the user somehow.
         ''' </summary> 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Table for storing TDM to VoIP conversion associations items"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

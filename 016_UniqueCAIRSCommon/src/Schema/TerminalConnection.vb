@@ -10,7 +10,7 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Implements IClsChangedSchema
 #Region "Meta Schema"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retVal As New Unique.Meta.DBSchema.MetaSchemaProperties()
             retVal.ActionClass.Add("Building")
             Return retVal
@@ -26,7 +26,7 @@ Namespace Schema
 
 		Public Const TblName As String = "TerminalConnection"
 
-		ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -65,7 +65,7 @@ Namespace Schema
 
 		End Function
 
-		ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built once per instance on first access. Every Fields member needs a matching
 				' field added in GetFields for DBFieldItem to find it.
@@ -121,13 +121,13 @@ Namespace Schema
 			' qualified column or a quoted literal.
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Terminal and the Connection.  Also provides Home Termination and Distance measurements (in Ft) and wire guage information."
             End Get

@@ -8,14 +8,14 @@ Namespace Schema
 		Implements Unique.Utilities.IClsDataDefinition
 		Implements IClsDatabaseSchema
 #Region "Meta Schema"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retVal As New Unique.Meta.DBSchema.MetaSchemaProperties()
             retVal.ActionClass.Add("Building")
             Return retVal
         End Function
 #End Region
 		Public Const TblName As String = "TerminalFrame"
-		ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -39,7 +39,7 @@ Namespace Schema
 
 		End Function
 
-		ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built once per instance on first access. GetFields also assigns m_DbFields
 				' itself.
@@ -106,13 +106,13 @@ Namespace Schema
             retval.CustomTranslatedFieldName = p_customTranslatedFieldName
             Return retval
         End Function
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Terminal and provides the Frame Name Associated with the Terminal."
             End Get

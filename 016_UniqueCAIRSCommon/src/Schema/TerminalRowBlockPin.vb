@@ -9,14 +9,14 @@ Namespace Schema
 		Implements Unique.Utilities.IClsDataDefinition
 		Implements IClsDatabaseSchema
 #Region "Meta Schema"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retVal As New Unique.Meta.DBSchema.MetaSchemaProperties()
             retVal.ActionClass.Add("Building")
             Return retVal
         End Function
 #End Region
 		Public Const TblName As String = "TerminalRowBlockPin"
-		ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -52,7 +52,7 @@ Namespace Schema
 
 		End Function
 
-		ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -106,13 +106,13 @@ Namespace Schema
 			Call ADOMod.CreateForeignKeyMultipleKeys(p_dsNew, p_TableToRelate, o.TableName, New String() {p_FrameGuidField, p_RowNumberField, p_BlockNumberField}, _
 			 New String() {o.Fn(Fields.FrameGUID, False), o.Fn(Fields.Row_Number, False), o.Fn(Fields.Block_Number, False)}, DeleteRule, , UpdateRule)
 		End Sub
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies Row Block and Pin information and the Terminal Type.  Also provides the Start Row Number and End Row Number, and the Start Pin Number and End Pin Number."
             End Get

@@ -10,13 +10,13 @@ Namespace Schema
 		Implements IClsDatabaseSchema
 		Public Const TblName As String = "TerminalType"
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retVal As New Unique.Meta.DBSchema.MetaSchemaProperties()
             retVal.ActionClass.Add("Building")
             Return retVal
         End Function
 
-		ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -42,7 +42,7 @@ Namespace Schema
 
 		End Function
 
-		ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' The field list is built once per instance on first access and reused after that.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -114,13 +114,13 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies Terminal Types that can be used in categorizing Terminals."
             End Get

@@ -15,7 +15,7 @@ Partial Public Class Terminal
     ''' Adds "Building" as the only action class for this table. Nothing else in the returned
     ''' properties is set here.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim mi As New Unique.Meta.DBSchema.MetaSchemaProperties
         With mi
             .ActionClass.Add("Building")
@@ -50,7 +50,7 @@ Partial Public Class Terminal
         Return changes
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return Terminal.TblName
         End Get
@@ -104,7 +104,7 @@ Partial Public Class Terminal
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The collection is built once, on first use. Every later call returns the same
             ' instance.
@@ -216,5 +216,51 @@ Partial Public Class Terminal
 
 #End Region
 
+    Public Enum Fields
+        BuildingGUID
+        TerminalTypeGUID
+        Terminal_Name
+        GUID
+        Terminal_ID
+        TerminalNumber
+        Building_GUID
+        t_GUID
+        t_display_name
+        TerminalName
+        Name
+        AddressName
+        REF_TerminalType
+        Terminal
+        Building
+        ID
+        Floor
+        Room
+        MainBuildingGuid
+        TerminalGUID
+        BUI
+        Terminal_Description
+        Terminal_Misc_1
+        Terminal_Misc_2
+        Terminal_Misc_3
+        Terminal_Misc_4
+        Terminal_Misc_5
+        Terminal_Misc_6
+        Terminal_Misc_7
+        Terminal_Misc_8
+        Terminal_Misc_9
+        Terminal_Misc_10
+        Terminal_Misc_11
+        Terminal_Misc_12
+        Terminal_Misc_13
+        Terminal_Misc_14
+        Terminal_Misc_15
+        Terminal_Misc_16
+        Terminal_Misc_17
+        Sort
+        Latitude
+        Longitude
+        Elevation
+        Notes
+    End Enum
 End Class
 End Namespace

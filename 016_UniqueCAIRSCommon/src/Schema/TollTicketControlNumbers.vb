@@ -22,7 +22,7 @@ Partial Public Class TollTicketControlNumbers
     '----------------------------------------------------------------------------------------
     ''' <summary>The name of the table in the database.</summary>
     '----------------------------------------------------------------------------------------
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -52,7 +52,7 @@ Partial Public Class TollTicketControlNumbers
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 ' Fields are built once on first access and then reused.
@@ -103,13 +103,13 @@ Partial Public Class TollTicketControlNumbers
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "List of all regular control numbers created and/or assigned."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -125,5 +125,16 @@ Partial Public Class TollTicketControlNumbers
     Public Function GetChanges() As List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
 
     End Function
+    Public Enum Fields
+        GUID
+        Control_Number
+        Status
+        TCOGuid
+        Date_Stamp_For_Delete_In_13_Months
+        InternalNumber
+        StatusCode
+        ControlNumber
+        Toll_Ticket_Number
+    End Enum
 End Class
 End Namespace

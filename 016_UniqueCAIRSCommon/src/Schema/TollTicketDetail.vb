@@ -10,7 +10,7 @@ Partial Public Class TollTicketDetail
     ''' Tags this table with the "ActiveCalls" action class in its schema metadata. A new instance
     ''' is built on every call, so callers never share one.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
         Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("ActiveCalls")
@@ -19,7 +19,7 @@ Partial Public Class TollTicketDetail
 
     End Function
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -69,7 +69,7 @@ Partial Public Class TollTicketDetail
 
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access only; later calls return the same collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -129,7 +129,7 @@ Partial Public Class TollTicketDetail
 #End Region
 
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Detail information for regular toll tickets"
         End Get
@@ -156,7 +156,7 @@ Partial Public Class TollTicketDetail
 #End Region
 
 #Region "IClsDatabaseSchema Implementation"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

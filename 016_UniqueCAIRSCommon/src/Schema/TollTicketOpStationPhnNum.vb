@@ -13,7 +13,7 @@ Partial Public Class TollTicketOpStationPhnNum
     ''' <summary>
     ''' Registered under two action classes, unlike the other tables here, which register one.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p As New Meta.DBSchema.MetaSchemaProperties()
         p.ActionClass.Add("Organization")
         p.ActionClass.Add("TollTicketMain")
@@ -24,7 +24,7 @@ Partial Public Class TollTicketOpStationPhnNum
 
 #Region " Table Name         "
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -49,7 +49,7 @@ Partial Public Class TollTicketOpStationPhnNum
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Fields are built on first access and reused afterwards.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -128,5 +128,15 @@ Partial Public Class TollTicketOpStationPhnNum
 
         Return listOfChanges
     End Function
+    Public Enum Fields
+        GUID
+        Phone_Number
+        Station
+        CallRecordGUID
+        OperatorStationNumber
+        LabelNumber
+        PhoneNumber
+        PhoneNumberIN
+    End Enum
 End Class
 End Namespace

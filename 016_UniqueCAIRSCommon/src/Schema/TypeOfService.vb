@@ -60,7 +60,7 @@ Partial Public Class TypeOfService
         Recurring
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retProperties As New Meta.DBSchema.MetaSchemaProperties
         retProperties.ActionClass.Add("BillingAccount")
         retProperties.ActionClass.Add("BillingCycleHistory")
@@ -78,7 +78,7 @@ Partial Public Class TypeOfService
         Return objChanges
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -99,7 +99,7 @@ Partial Public Class TypeOfService
         m_DbFields.Add(New DBField(TableName, Fields.Import_Charge_Type_Override.ToString, False, GetType(Byte), , , , , , "If items under a type of service should always be imported as either one-time or recurring charges, then this option forces that charge to import as that charge type in Vendor Invoice media imports.", , (New DBField.EnumDropdownManagerClass(Of ImportChargeTypeOverride)())))
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -145,12 +145,12 @@ Partial Public Class TypeOfService
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Divides charges into different lines of accounting."
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

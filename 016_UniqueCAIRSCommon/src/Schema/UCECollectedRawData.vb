@@ -30,14 +30,14 @@ Namespace Schema
         Private m_DbFields As DBFieldCollection
 
         'CUSTOMIZABLE: You must declare this to assist in compilation of database name, or prevent hard coding of table name
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim result As MetaSchemaProperties = New MetaSchemaProperties()
             ' All four schemas in this file register the same ActiveCalls action class.
             result.ActionClass.Add("ActiveCalls")
             Return result
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -70,7 +70,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built once per instance on first use; Fn and DBFieldItem both go through here,
                 ' so any field lookup triggers the build.
@@ -124,13 +124,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides history of call repricing requests."
             End Get
@@ -152,13 +152,13 @@ Namespace Schema
         Private m_DbFields As DBFieldCollection
 
         'CUSTOMIZABLE: You must declare this to assist in compilation of database name, or prevent hard coding of table name
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim result As MetaSchemaProperties = New MetaSchemaProperties()
             result.ActionClass.Add("ActiveCalls")
             Return result
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -179,7 +179,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = Me.GetFields()
@@ -237,13 +237,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides the switch where digits are appended as prefix of extension."
             End Get
@@ -284,13 +284,13 @@ Namespace Schema
         Private m_DbFields As DBFieldCollection
 
         'CUSTOMIZABLE: You must declare this to assist in compilation of database name, or prevent hard coding of table name
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim result As MetaSchemaProperties = New MetaSchemaProperties()
             result.ActionClass.Add("ActiveCalls")
             Return result
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -312,7 +312,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = Me.GetFields()
@@ -361,13 +361,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides the switch where digits are appended as prefix of extension."
             End Get
@@ -393,7 +393,7 @@ Namespace Schema
         Private m_DbFields As DBFieldCollection
 
         'CUSTOMIZABLE: You must declare this to assist in compilation of database name, or prevent hard coding of table name
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim result As MetaSchemaProperties = New MetaSchemaProperties()
             result.ActionClass.Add("ActiveCalls")
             Return result
@@ -413,7 +413,7 @@ Namespace Schema
         ''' Overridable; both the Date_Time_Collected index and the GUID constraint are placed in
         ''' this filegroup, so an override moves both.
         ''' </summary>
-        Public Overridable ReadOnly Property FileGroup As String Implements IClsBetaSchema.FileGroup
+        Public Overridable ReadOnly Property FileGroup As String
             Get
                 Return "Calls"
             End Get
@@ -436,7 +436,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = Me.GetFields()
@@ -479,19 +479,19 @@ Namespace Schema
 
         End Sub
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies one line of the raw data received from teh switch for a call"
             End Get
         End Property
 
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

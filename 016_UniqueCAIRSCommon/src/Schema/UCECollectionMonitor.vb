@@ -18,13 +18,13 @@ Partial Public Class UCECollectionMonitor
     Minutes_Frequency
   End Enum
 
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
     metaProps.ActionClass.Add("ActiveCalls")
     Return metaProps
   End Function
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -49,7 +49,7 @@ Partial Public Class UCECollectionMonitor
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -103,13 +103,13 @@ Partial Public Class UCECollectionMonitor
     Return Fn(WhichField, True) & "=" & Value
   End Function
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "Settings for tracking call record frequency"
     End Get
   End Property
 
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return True
     End Get

@@ -9,14 +9,14 @@ Partial Public Class UCE_CallDialRateZoneAssoc
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("ActiveCalls")
         Return props
     End Function
 
 #Region " Table Def"
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class UCE_CallDialRateZoneAssoc
     End Function
 #End Region
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -98,7 +98,7 @@ Partial Public Class UCE_CallDialRateZoneAssoc
     ''' Looks the field up by its enum name but returns PermName, qualified with TableName when
     ''' asked.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             'Just make a call to the DBFields values collection and return the Perm name.
             Dim PermName As String = DBFieldItem(WhichField).PermName
@@ -119,17 +119,28 @@ Partial Public Class UCE_CallDialRateZoneAssoc
         Return sJoin
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides association between Call Pricing Group and the Dial Code, Rate Group, and Zone Group."
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        CallPricingGroupGUID
+        DialCodesGroupGUID
+        DialCodeGUID
+        RateGroupsGUID
+        ZoneGroupsGUID
+        DialCodesGUID
+        rateGroupGUID
+        DialCodeGroupGUID
+    End Enum
 End Class
 
 End Namespace

@@ -10,7 +10,7 @@ Partial Public Class UCE_CallPricingGroup
 
 #Region " META Properties "
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p As New Meta.DBSchema.MetaSchemaProperties()
         p.ActionClass.Add("ActiveCalls")
         Return p
@@ -20,7 +20,7 @@ Partial Public Class UCE_CallPricingGroup
 
 #Region " Table Name         "
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             TableName = TblName
         End Get
@@ -51,7 +51,7 @@ Partial Public Class UCE_CallPricingGroup
         Return listOfChanges
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Fields are built on first access and reused afterwards.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -134,5 +134,10 @@ Partial Public Class UCE_CallPricingGroup
 
         Return schemaRel
     End Function
+    Public Enum Fields
+        GUID
+        Call_Pricing_Group
+        Name
+    End Enum
 End Class
 End Namespace

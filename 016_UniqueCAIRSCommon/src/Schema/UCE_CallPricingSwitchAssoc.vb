@@ -11,7 +11,7 @@ Partial Public Class UCE_CallPricingSwitchAssoc : Implements Unique.Utilities.IC
     ''' <summary>
     ''' TblName is not set in this part of the class, so the table name comes from the other part.
     ''' </summary>
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -30,7 +30,7 @@ Partial Public Class UCE_CallPricingSwitchAssoc : Implements Unique.Utilities.IC
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first use. GetFields also stores the collection in m_DbFields, so this
             ' assignment only repeats it.
@@ -107,23 +107,27 @@ Partial Public Class UCE_CallPricingSwitchAssoc : Implements Unique.Utilities.IC
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Meta.DBSchema.MetaSchemaProperties
         msp.ActionClass.Add("ActiveCalls")
         msp.ActionClass.Add("Switch")
         Return msp
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides the association between Call Pricing Groups for Foreign Currency pricing and Switch."
         End Get
     End Property
+    Public Enum Fields
+        CallPricingGroupGUID
+        SwitchGUID
+    End Enum
 End Class
 End Namespace

@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
 Partial Public Class UCE_CallTypePricing : Implements Unique.Utilities.IClsDataDefinition, IClsChangedSchema, IClsDatabaseSchema
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -62,7 +62,7 @@ Partial Public Class UCE_CallTypePricing : Implements Unique.Utilities.IClsDataD
         Return oChanges
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -147,23 +147,54 @@ Partial Public Class UCE_CallTypePricing : Implements Unique.Utilities.IClsDataD
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Meta.DBSchema.MetaSchemaProperties
         msp.ActionClass.Add("ActiveCalls")
         Return msp
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides the default rate tables for pricing various call types."
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        CallTypeGUID
+        CallPricingGroupGUID
+        First_Period
+        First_Cost
+        Other_Period
+        Other_Cost
+        Grace_Time
+        Adjustment
+        DialCodesGroupGUID
+        Use_Zone_Billing
+        FkCallTypeGuid
+        StdAnswerDuration
+        StdUnanswerDuration
+        StdUnansweredPrice
+        StdAnsweredPrice
+        PricePer
+        Calile
+        IsAutoInsert
+        callTypePricingGUID
+        DialCodesGUID
+        UseDistanceRates
+        CallTypesGUID
+        FirstPeriod
+        FirstCost
+        OtherPeriod
+        OtherCost
+        GraceTime
+        UseZoneBilling
+    End Enum
 End Class
 End Namespace

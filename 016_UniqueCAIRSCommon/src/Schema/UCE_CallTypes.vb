@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
 Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinition, IClsChangedSchema, IClsDatabaseSchema
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -39,7 +39,7 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -94,19 +94,19 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Meta.DBSchema.MetaSchemaProperties
         msp.ActionClass.Add("ActiveCalls")
         Return msp
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides the default rate tables for pricing various call types."
         End Get
@@ -155,5 +155,20 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         Return oChanges
     End Function
 
+    Public Enum Fields
+        GUID
+        Call_Type
+        TypeOfServiceGUID
+        Do_Not_Bill
+        TYPE
+        CallType
+        TypeofService
+        CallTypesGUID
+        Call_Record_Type
+        CallTypeGUID
+        Pricing
+        CallTypeAutoBill
+        UCE_CallTypesID
+    End Enum
 End Class
 End Namespace

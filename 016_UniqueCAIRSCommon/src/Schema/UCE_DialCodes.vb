@@ -9,7 +9,7 @@ Partial Public Class UCE_DialCodes
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("ActiveCalls")
         Return props
@@ -17,7 +17,7 @@ Partial Public Class UCE_DialCodes
 
 #Region " Table Def"
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -56,7 +56,7 @@ Partial Public Class UCE_DialCodes
 
 #End Region
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -93,7 +93,7 @@ Partial Public Class UCE_DialCodes
     ''' Returns PermName for the field, with TableName &amp; "." prefixed when IncludeTableInName is
     ''' True.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             'Just make a call to the DBFields values collection and return the Perm name.
             Dim PermName As String = DBFieldItem(WhichField).PermName
@@ -132,13 +132,13 @@ Partial Public Class UCE_DialCodes
         Return sJoin
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides dial codes and call rate and location information."
         End Get
@@ -151,5 +151,21 @@ Partial Public Class UCE_DialCodes
         Return New Utilities.DBField.SchemaRelationship(complex, Fields.GUID.ToString, False, Fields.Code.ToString)
     End Function
 
+    Public Enum Fields
+        GUID
+        DialCodesGroupGUID
+        Code
+        Country
+        State
+        Abbv
+        City
+        DialCodesGUID
+        Prefix
+        DialCodeGUID
+        ExtCode
+        ExchangeRateGUID
+        RateID
+        CallPricingGroupGUID
+    End Enum
 End Class
 End Namespace

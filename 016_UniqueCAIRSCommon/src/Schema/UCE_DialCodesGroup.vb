@@ -13,14 +13,14 @@ Partial Public Class UCE_DialCodesGroup
     ''' Each of these pricing tables adds the same "ActiveCalls" action class, so keep this in step
     ''' with the others.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("ActiveCalls")
         Return props
     End Function
 
 #Region " Table Def"
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -51,7 +51,7 @@ Partial Public Class UCE_DialCodesGroup
         Return lsMods
     End Function
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -86,7 +86,7 @@ Partial Public Class UCE_DialCodesGroup
     ''' Looks the field up by its enum name but returns PermName. With IncludeTableInName the result
     ''' is TableName &amp; "." &amp; PermName.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             'Just make a call to the DBFields values collection and return the Perm name.
             Dim PermName As String = DBFieldItem(WhichField).PermName
@@ -126,13 +126,13 @@ Partial Public Class UCE_DialCodesGroup
         Return sJoin
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides Rate Table name."
         End Get
@@ -147,6 +147,12 @@ Partial Public Class UCE_DialCodesGroup
         Return New Utilities.DBField.SchemaRelationship(complex, Fields.GUID.ToString, False, Fields.Dial_Codes_Group.ToString)
     End Function
 
+    Public Enum Fields
+        GUID
+        Dial_Codes_Group
+        Name
+        DialCodesGroup
+    End Enum
 End Class
 
 End Namespace

@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
 Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefinition, IClsChangedSchema, IClsDatabaseSchema
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -51,7 +51,7 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
         Return oChanges
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -111,20 +111,20 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Meta.DBSchema.MetaSchemaProperties
         ' Lists only ActiveCalls, whereas the switch association also lists Switch.
         msp.ActionClass.Add("ActiveCalls")
         Return msp
     End Function
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides the currency exchange rates."
         End Get
@@ -141,6 +141,22 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
             Fields.Conversion_Date.ToString)
     End Function
 
+    Public Enum Fields
+        GUID
+        CallPricingGroupGUID
+        Conversion_Date
+        Conversion_Rate
+        CurrencyCode
+        ExchangeRateTypeID
+        Rate_Value
+        Base_Call_Pricing_Group
+        Effective_Date
+        EffectiveFromDate
+        DialCodesGroupGUID
+        DateCreated
+        MadeLive
+        Rate
+    End Enum
 End Class
 
 End Namespace

@@ -9,14 +9,14 @@ Partial Public Class UCE_RateTypes
     Public Sub New()
     End Sub
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim props As New Meta.DBSchema.MetaSchemaProperties
         props.ActionClass.Add("ActiveCalls")
         Return props
     End Function
 
 #Region " Table Def"
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -43,7 +43,7 @@ Partial Public Class UCE_RateTypes
     End Function
 #End Region
 
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -80,7 +80,7 @@ Partial Public Class UCE_RateTypes
     ''' Returns PermName for the field, with TableName &amp; "." prefixed when IncludeTableInName is
     ''' True.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
         Get
             'Just make a call to the DBFields values collection and return the Perm name.
             Dim PermName As String = DBFieldItem(WhichField).PermName
@@ -128,18 +128,24 @@ Partial Public Class UCE_RateTypes
         Return New Utilities.DBField.SchemaRelationship(tbl, Fields.GUID.ToString, Fields.Rate_Type.ToString)
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Pricing identifier that associates to Zone Group and Rate Group. Entries depend rate changes throughout the day."
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        Rate_Type
+        ExtRateType
+        RateType
+    End Enum
 End Class
 
 End Namespace

@@ -12,7 +12,7 @@ Partial Public Class UFSummaryProject
     ''' Both action classes are registered on every call. Project_Name is the only field marked as
     ''' needed by sync, so renaming or dropping it affects sync.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p = New MetaSchemaProperties
         p.ActionClass.Add("BillingAccount")
         p.ActionClass.Add("BilledAssignmentAccount")
@@ -24,7 +24,7 @@ Partial Public Class UFSummaryProject
 
 
 #Region "Table Definition"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -50,7 +50,7 @@ Partial Public Class UFSummaryProject
     End Function
 #End Region
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access. Later calls return the same collection, so changes made to it
             ' persist for this instance.
@@ -122,12 +122,12 @@ Partial Public Class UFSummaryProject
 
 #Region "Description"
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Project for UF Summary"
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

@@ -13,7 +13,7 @@ Partial Public Class UFSummaryProjectSiteAssoc
     ''' <summary>
     ''' Adds Site to the two billing action classes used by the project table.
     ''' </summary>
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim p = New MetaSchemaProperties
         p.ActionClass.Add("BillingAccount")
         p.ActionClass.Add("BilledAssignmentAccount")
@@ -25,7 +25,7 @@ Partial Public Class UFSummaryProjectSiteAssoc
 
 
 #Region "Table Definition"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -46,7 +46,7 @@ Partial Public Class UFSummaryProjectSiteAssoc
     End Function
 #End Region
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -133,12 +133,12 @@ Partial Public Class UFSummaryProjectSiteAssoc
     ''' <summary>
     ''' One property serves both interfaces, so the text appears in both places.
     ''' </summary>
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description, Interfaces.IClsSiteAssociationSchema.Description
+    Public ReadOnly Property Description() As String Implements Interfaces.IClsSiteAssociationSchema.Description
         Get
             Return "GUID relationship table used for associating multiple Site to UF Summary Project"
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser, Interfaces.IClsSiteAssociationSchema.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean Implements Interfaces.IClsSiteAssociationSchema.VisibleToUser
         Get
             Return True
         End Get

@@ -8,7 +8,7 @@ Namespace Schema
         ''' Marks this table for switch synchronization. The Go to Answer Mode and NextCPMBID rules
         ''' described below apply during that sync.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ReturnVal As New Unique.Meta.DBSchema.MetaSchemaProperties
             With ReturnVal
                 .SwitchSyncProps.Included = True
@@ -17,7 +17,7 @@ Namespace Schema
             Return ReturnVal
         End Function
 
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				TableName = TblName
             End Get
@@ -52,7 +52,7 @@ Namespace Schema
             GetFields = m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built once on first access and then cached. GetFields also assigns m_DbFields
                 ' itself.
@@ -101,16 +101,31 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "CallProcessor-Specific mailbox information for UM8700 voicemail systems."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            UM8700MailboxGUID
+            Timeout_Seconds
+            Use_Answer_Mode_Call_Processor_Option_Zero
+            Max_Message_Record_Length_Seconds
+            NextCallProcessorMailboxGUID
+            Go_To_Answer_Mode_Enabled
+            Two_Part_Greet_On
+            Use_Speech_Recognition_Timeout_Rules
+            NoASRFallbackCallProcessorMailboxGUID
+            Always_Confirm_Names
+            Speech_Recognition_No_Match_Max
+            Speech_Recognition_Mismatch_Max
+        End Enum
     End Class
 End Namespace

@@ -9,14 +9,14 @@ Namespace Schema
       ''' Includes the table in switch synchronisation and attaches the "CALTETIXAddress" action class.
       ''' The distribution list table uses the same settings.
       ''' </summary>
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
          Dim props As New DBSchema.MetaSchemaProperties
          props.SwitchSyncProps.Included = True
          props.ActionClass.Add("CALTETIXAddress")
          Return props
       End Function
 
-      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
          Get
             Return TblName
          End Get
@@ -91,7 +91,7 @@ Namespace Schema
          Return m_DbFields
       End Function
 
-      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
          Get
             If m_DbFields Is Nothing Then
                m_DbFields = GetFields()
@@ -133,13 +133,13 @@ Namespace Schema
       End Property
 #End Region
 
-      Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
          Get
             Return "Subscriber-Specific mailbox information for UM8700 voicemail systems."
          End Get
       End Property
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get
@@ -150,14 +150,14 @@ Namespace Schema
    Partial Public Class UM8700MailboxDistributionList
       Implements IClsDatabaseSchema, Utilities.IClsDataDefinition
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
          Dim props As New DBSchema.MetaSchemaProperties
          props.SwitchSyncProps.Included = True
          props.ActionClass.Add("CALTETIXAddress")
          Return props
       End Function
 
-      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
          Get
             Return TblName
          End Get
@@ -208,7 +208,7 @@ Namespace Schema
          Return m_DbFields
       End Function
 
-      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
          Get
             If m_DbFields Is Nothing Then
                m_DbFields = GetFields()
@@ -242,13 +242,13 @@ Namespace Schema
       End Property
 #End Region
 
-      Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
          Get
             Return "DistributionList-Specific mailbox information for UM8700 voicemail systems."
          End Get
       End Property
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get

@@ -7,7 +7,7 @@ Namespace Schema
         ''' <summary>
         ''' Marked for switch sync in the same way as the call-processor table.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim ReturnVal As New Unique.Meta.DBSchema.MetaSchemaProperties
             With ReturnVal
                 .SwitchSyncProps.Included = True
@@ -16,7 +16,7 @@ Namespace Schema
             Return ReturnVal
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 TableName = TblName
             End Get
@@ -39,7 +39,7 @@ Namespace Schema
             GetFields = m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
 				Return m_DbFields
@@ -83,16 +83,25 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "UM8700 password reset management."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            UM8700MailboxGUID
+            Request_Date_and_Time
+            Reset_Date_and_Time
+            Email_Date_and_Time
+            Password_Reset_Last_Status
+            Additional_Status_Information
+        End Enum
     End Class
 End Namespace

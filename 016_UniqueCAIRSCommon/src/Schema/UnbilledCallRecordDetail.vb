@@ -26,7 +26,7 @@ Partial Public Class View
 			Billing_End_Date
 		End Enum
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim metaProps As New MetaSchemaProperties
 			metaProps.ActionClass.Add("ActiveCalls")
 			Return metaProps
@@ -121,13 +121,13 @@ Partial Public Class View
 		''' This always returns the bare column alias. Unlike the other views, it has no option to
 		''' add a view prefix.
 		''' </summary>
-		Public ReadOnly Property Fn(whichField As Fields) As String Implements IClsDataDefinition.Fn
+		Public ReadOnly Property Fn(whichField As Fields) As String
 			Get
 				Return whichField.ToString
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -173,7 +173,7 @@ Partial Public Class View
 		End Function
 
 
-		Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
 			Get
 				' populate the list if it hasn't already been done
 				If IsNothing(m_DbFields) Then m_DbFields = ViewFields
@@ -182,7 +182,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

@@ -12,7 +12,7 @@ Partial Public Class View
         ''' Builds the SELECT text for the official directory view. The result is a single SQL
         ''' string: view columns, then computed flags, then joins, then filters.
         ''' </summary>
-        Public Shadows ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public Shadows ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 'Create new class data definitions for each of our tables we're going to join up.
                 Dim sm As New SetMain
@@ -164,7 +164,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Shadows ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public Shadows ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first access and reused afterwards.
                 If m_DbFields Is Nothing Then

@@ -14,7 +14,7 @@ Namespace Schema
     Partial Public Class TCODirectAccountAssoc
         Implements IClsDatabaseSchema, IClsDataDefinition, Interfaces.IClsAccountAssociationSchema
 
-        Function GetMetaProperties() As MetaSchemaProperties
+        Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
 
             ret.ActionClass.Add("Subscribers")
@@ -43,13 +43,13 @@ Namespace Schema
         ''' The record side of the association is the supervising manager, so TCOGUID is reported
         ''' here.
         ''' </summary>
-        Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsRecordAssociationSchema.RecordGuidFieldName
+        Public ReadOnly Property RecordGuidFieldName As String
             Get
                 Return Fn(Fields.TCOGUID)
             End Get
         End Property
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -69,7 +69,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Lazy build: the first access fills the collection and later calls reuse it.
                 ' GetFields also assigns m_DbFields itself, so calling it directly replaces the
@@ -137,7 +137,7 @@ Namespace Schema
     Partial Public Class TCOCustomerCodeAssoc
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Function GetMetaProperties() As MetaSchemaProperties
+        Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
 
             ret.ActionClass.Add("Subscribers")
@@ -152,7 +152,7 @@ Namespace Schema
             CustomerCodeGUID
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -170,7 +170,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -229,7 +229,7 @@ Namespace Schema
     Partial Public Class TCOGroupUserAssoc
         Implements IClsDatabaseSchema, IClsDataDefinition
 
-        Function GetMetaProperties() As MetaSchemaProperties
+        Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
 
             ret.ActionClass.Add("Subscribers")
@@ -244,7 +244,7 @@ Namespace Schema
             UserGUID
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -261,7 +261,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -321,7 +321,7 @@ Namespace Schema
     Partial Public Class ResourceManagerMain
         Implements ISchemaManagerMain, IClsDatabaseSchema, IClsDataDefinition
 
-        Function GetMetaProperties() As MetaSchemaProperties
+        Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
 
             ret.ActionClass.Add("Subscribers")
@@ -335,7 +335,7 @@ Namespace Schema
             Job_Title
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -361,7 +361,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -459,7 +459,7 @@ Namespace Schema
     Partial Public Class RMSubscribers
         Implements ISchemaManagerAssoc, IClsDatabaseSchema, IClsDataDefinition
 
-        Function GetMetaProperties() As MetaSchemaProperties
+        Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
 
             ret.ActionClass.Add("Subscribers")
@@ -473,7 +473,7 @@ Namespace Schema
             SubscriberGUID
         End Enum
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -491,7 +491,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

@@ -112,7 +112,7 @@ Partial Public Class View
         End Function
 
 
-        ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = Me.ViewFields
@@ -121,7 +121,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDatabaseView.Fn
+        ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
                 Dim fieldName As String = Me.ViewFieldItem(WhichField).PermName
                 If IncludeTableInName Then fieldName = Me.ViewName & "." & fieldName

@@ -13,7 +13,7 @@ Namespace Schema
         Implements IClsChangedSchema
         Implements IClsUserInfo
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim output As MetaSchemaProperties = New MetaSchemaProperties
 
             output.ActionClass.Add("Users")
@@ -45,7 +45,7 @@ Namespace Schema
             Return output
         End Function
 
-        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Schema.User.Fields) As DBField Implements IClsDataDefinition.DBFieldItem
+        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Schema.User.Fields) As DBField
             Get
                 ' The collection is keyed by the enum member's name, because GetFields adds every
                 ' field with Fields.X.ToString. A Fields member that GetFields never adds has no
@@ -53,12 +53,12 @@ Namespace Schema
                 Return Me.DBFields.Item(WhichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return Schema.User.TblName
             End Get
         End Property
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once, on first access, and cached for the life of this
                 ' instance. DBFieldItem, Fn and every method that names a column go through this
@@ -69,7 +69,7 @@ Namespace Schema
                 Return m_DbFields
             End Get
         End Property
-        Public ReadOnly Property Fn(ByVal WhichField As Schema.User.Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal WhichField As Schema.User.Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             Get
                 Dim output As String
                 ' The column name comes from the DBField's PermName, not from the enum text.
@@ -81,7 +81,7 @@ Namespace Schema
                 Return output
             End Get
         End Property
-        Public Function SQLJoin(ByVal WhichField As Schema.User.Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsDataDefinition.SQLJoin
+        Public Function SQLJoin(ByVal WhichField As Schema.User.Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Produces "Table.Column=Value". Value is appended exactly as passed, so any quoting
             ' of literals is up to the caller.
             Return Fn(WhichField, True) & "=" & Value

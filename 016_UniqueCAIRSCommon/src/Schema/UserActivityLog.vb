@@ -31,7 +31,7 @@ Namespace Schema
 			Return t_MetaProp
 		End Function
 #Region " Enumerations and Constants "
-		Public Shadows ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public Shadows ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -56,7 +56,7 @@ Namespace Schema
 			End Get
 		End Property
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' Columns are built on first use and kept for the life of this instance.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -166,7 +166,7 @@ Namespace Schema
 		''' <summary>
 		''' Visible to User.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -175,7 +175,7 @@ Namespace Schema
 		''' <summary>
 		''' Table description.
 		''' </summary>
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Identifies the User and provides Activity Date and Time for each Record in the User Activity Log.  Also provides the Source of the User Activity Log."
 			End Get

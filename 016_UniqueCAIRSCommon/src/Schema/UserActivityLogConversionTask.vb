@@ -55,7 +55,7 @@ Namespace Schema
 
         ''' <summary> Gets the meta properties of the table. </summary>
         ''' <returns> The meta schema properties. </returns>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             ' These are the same meta settings as the other activity log tables: a system table
             ' under the "Users" action class.
@@ -69,7 +69,7 @@ Namespace Schema
 
         ''' <summary> The table name. </summary>
         ''' <value> The name of the table. </value>
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -114,7 +114,7 @@ Namespace Schema
 
         ''' <summary> Gets the database fields. </summary>
         ''' <value> A DBFieldCollection. </value>
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and cached. DBFieldItem goes through
                 ' here.
@@ -183,7 +183,7 @@ Namespace Schema
 
         ''' <summary> Gets the description of the table. </summary>
         ''' <value> The description. </value>
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "List of Activity Log conversion tasks"
             End Get
@@ -191,7 +191,7 @@ Namespace Schema
 
         ''' <summary> Gets the visible to user. </summary>
         ''' <value> True if visible to user, false if not. </value>
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

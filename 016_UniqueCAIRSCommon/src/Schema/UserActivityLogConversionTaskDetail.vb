@@ -32,14 +32,14 @@ Partial Public Class UserActivityLogConversionTaskDetail
     ''' Flags this as a system table under the "Users" action class. A new instance is built on
     ''' every call.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retVal As New Meta.DBSchema.MetaSchemaProperties
         retVal.IsSystemTable = True
         retVal.ActionClass.Add("Users")
         Return retVal
     End Function
 
-    Public ReadOnly Property [TableName]() As String
+    Public ReadOnly Property [TableName]() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return UserActivityLogConversionTaskDetail.TblName
         End Get
@@ -68,7 +68,7 @@ Partial Public Class UserActivityLogConversionTaskDetail
     End Function
 
     ''' <summary>The collection of database fields that define the structure of this table.</summary>
-    Public ReadOnly Property [DBFields]() As DBFieldCollection
+    Public ReadOnly Property [DBFields]() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -127,13 +127,13 @@ Partial Public Class UserActivityLogConversionTaskDetail
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property [Description]() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property [Description]() As String
         Get
             Return "This table contains the details of each iteration of the CES process which migrates the activity log from old model state based data structure to the new structure."
         End Get
     End Property
 
-    Public ReadOnly Property [VisibleToUser]() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property [VisibleToUser]() As Boolean
         Get
             Return True
         End Get

@@ -28,7 +28,7 @@ Namespace Schema
 			Return t_metaProp
 		End Function
 #Region " Enumerations and Constants "
-		Public Shadows ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public Shadows ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -46,7 +46,7 @@ Namespace Schema
 			End Get
 		End Property
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -105,7 +105,7 @@ Namespace Schema
 		''' <summary>
 		''' Visible to User.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -114,7 +114,7 @@ Namespace Schema
 		''' <summary>
 		''' Table description.
 		''' </summary>
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Identifies the User Activity Log and stores historical information regarding User Activity. " &
 								"Model State Size limits the amount of historical informatio stored to minimize over use of memeory storage."

@@ -26,7 +26,7 @@ Namespace Schema
 			Return t_metaProp
 		End Function
 #Region " Enumerations and Constants "
-		Public Shadows ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+		Public Shadows ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -43,7 +43,7 @@ Namespace Schema
 			End Get
 		End Property
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -96,7 +96,7 @@ Namespace Schema
 		''' <summary>
 		''' Visible to User.
 		''' </summary>
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get
@@ -105,7 +105,7 @@ Namespace Schema
 		''' <summary>
 		''' Table description.
 		''' </summary>
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Identifies the User Log and the Activity Log."
 			End Get

@@ -25,7 +25,7 @@ Namespace Schema
         ''' This registers the table under the "Users" action class and uses UserName as the field
         ''' shown for a row.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim retVal As New Meta.DBSchema.MetaSchemaProperties
             retVal.ActionClass.Add("Users")
             ' This declares a relationship from GUID to the UserGUID field of UserProfileAssoc, so
@@ -43,7 +43,7 @@ Namespace Schema
 #End Region
 
 #Region "Table Meta Data"
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return UserCertificate.TblName
             End Get
@@ -125,7 +125,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built once and cached. Every later read returns the same
                 ' instance, so the field definitions are shared by all users of this object.
@@ -242,13 +242,13 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Enter table description"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -259,7 +259,7 @@ Namespace Schema
         ''' This records that Last_Password_Change_Date was removed from the table, with the date of
         ''' that change, so schema updates drop the column.
         ''' </summary>
-        Public Function GetChanges() As System.Collections.Generic.List(Of Unique.Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+        Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
             Dim retVal As New List(Of Utility.ChangeSchemaItem)
             retVal.Add(Utility.ChangeSchemaItem.DeletedField("Last_Password_Change_Date", New Date(2014, 9, 23)))
             Return retVal

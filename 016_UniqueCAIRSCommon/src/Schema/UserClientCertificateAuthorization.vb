@@ -23,13 +23,13 @@ Namespace Schema
 			CertificateBytes
 		End Enum
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim pd As New MetaSchemaProperties
 			pd.ActionClass.Add("Users")
 			Return pd
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -57,7 +57,7 @@ Namespace Schema
 		End Function
 
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 			Get
 				' The field list is built on first read and then reused for the life of this
 				' instance.
@@ -100,7 +100,7 @@ Namespace Schema
 		''' This returns the enum member name, or TableName, a dot and that name when
 		''' IncludeTableInName is set, for example TableName &amp; ".SerialNumber".
 		''' </summary>
-		Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.Fn
+		Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
 			Get
 				Dim ret As String = WhichField.ToString
 				If IncludeTableInName Then ret = TableName & "." & ret
@@ -108,13 +108,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Used to authorize clients in applications that use client certificates."
 			End Get
 		End Property
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return False
 			End Get

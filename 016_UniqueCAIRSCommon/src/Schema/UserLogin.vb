@@ -52,7 +52,7 @@ Public Class UserLogin
         Return l_List
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -68,7 +68,7 @@ Public Class UserLogin
         End Get
     End Property
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and cached for the life of this instance.
             If m_DbFields Is Nothing Then
@@ -172,7 +172,7 @@ Public Class UserLogin
             Return False
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides information regarding Authorized Users and which application that user has access to.  Identifies the Current User and provides contact information."
         End Get

@@ -42,7 +42,7 @@ Namespace Schema
       Disabled = 128
     End Enum
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = New MetaSchemaProperties
       With GetMetaProperties
         .ActionClass.Add("Users")
@@ -67,7 +67,7 @@ Namespace Schema
     ''' TableName implements Tablename from the interface. VB names are case-insensitive, so the
     ''' different casing does not matter.
     ''' </summary>
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.Tablename
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         TableName = TblName
       End Get
@@ -106,7 +106,7 @@ Namespace Schema
       End With
       Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' The collection is built once per instance and then reused. GetFields itself assigns
         ' m_DbFields, so calling it again replaces the collection.
@@ -128,7 +128,7 @@ Namespace Schema
     Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
     End Sub
 
-    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
     Public Enum Fields
@@ -155,7 +155,7 @@ Namespace Schema
         Return DBFields(WhichField.ToString)
       End Get
     End Property
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         ' This returns the enum name directly and does not read the field collection. For example,
         ' Fn(Fields.User_Name, True) gives TableName & ".User_Name".
@@ -166,7 +166,7 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Provides a way to reference user information even after a user is deleted.  Unlike the User_Main table, this User Lookup record does not grant any permissions within the system and allows duplicates of anything but the GUID so that the same user could be added back later.  This also makes it possible to delete a User_Main record."
       End Get
@@ -175,7 +175,7 @@ Namespace Schema
     ''' <summary>
     ''' Only the lookup table is visible to users. The association tables return False.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
@@ -212,7 +212,7 @@ Namespace Schema
     Implements IClsDataDefinition
     Implements Interfaces.IClsSiteAssociationSchema
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = New MetaSchemaProperties
       With GetMetaProperties
         .ActionClass.Add("Users")
@@ -221,7 +221,7 @@ Namespace Schema
       End With
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.Tablename
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         TableName = TblName
       End Get
@@ -232,7 +232,7 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -244,7 +244,7 @@ Namespace Schema
       UserGUID
       SiteGUID
     End Enum
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         ' This reads PermName from the DBField, so the first call builds the field collection.
         Fn = Me(WhichField).PermName
@@ -268,7 +268,7 @@ Namespace Schema
       ' relationship, not through a constraint.
       Site.RelateToSiteGuid(dsNew, Me.TableName, Fn(Fields.SiteGUID, False), Rule.None, Rule.None)
     End Sub
-    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Interfaces.IClsSchemaMultiContactor.CreateTableConstraints
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
       ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), Fn(Fields.GUID))
       ' A user can be linked to a given site only once. The row GUID is unique on its own as well.
       ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), Fn(Fields.UserGUID), Fn(Fields.SiteGUID))
@@ -280,7 +280,7 @@ Namespace Schema
     ''' <summary>
     ''' For the association interfaces, the user is the record side of the link.
     ''' </summary>
-    Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsRecordAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String
       Get
         Return Fields.UserGUID.ToString
       End Get
@@ -295,13 +295,13 @@ Namespace Schema
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Establishes an association between a user and a site"
       End Get
@@ -316,7 +316,7 @@ Namespace Schema
     Implements IClsDataDefinition
     Implements Interfaces.IClsOrganizationAssociationSchema
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = New MetaSchemaProperties
       With GetMetaProperties
         .ActionClass.Add("Users")
@@ -325,7 +325,7 @@ Namespace Schema
       End With
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.Tablename
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         TableName = TblName
       End Get
@@ -335,7 +335,7 @@ Namespace Schema
         Return DBFields(WhichField.ToString)
       End Get
     End Property
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -346,7 +346,7 @@ Namespace Schema
       UserGUID
       OrgGUID
     End Enum
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         Fn = Me(WhichField).PermName
         If IncludeTableInName Then
@@ -368,7 +368,7 @@ Namespace Schema
       ' with it. Site and profile links pass Rule.None instead.
       OrgData.RelateToOrganizationGUID(dsNew, TableName, Fn(Fields.OrgGUID, False), Rule.Cascade, Rule.Cascade)
     End Sub
-    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints, Interfaces.IClsSchemaMultiContactor.CreateTableConstraints
+    Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
       ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), Fn(Fields.GUID))
       ' A user can be linked to a given organization only once.
       ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName), Fn(Fields.UserGUID), Fn(Fields.OrgGUID))
@@ -386,19 +386,19 @@ Namespace Schema
         Return Fields.OrgGUID.ToString
       End Get
     End Property
-    Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsRecordAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String
       Get
         Return Fields.UserGUID.ToString
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Establishes an association between a user and an organization"
       End Get
@@ -412,7 +412,7 @@ Namespace Schema
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = New MetaSchemaProperties
       With GetMetaProperties
         .ActionClass.Add("Users")
@@ -423,7 +423,7 @@ Namespace Schema
     End Function
 
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         TableName = TblName
       End Get
@@ -434,7 +434,7 @@ Namespace Schema
         Return DBFields(WhichField.ToString)
       End Get
     End Property
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -447,7 +447,7 @@ Namespace Schema
       UserGUID
       PrecedenceLevel
     End Enum
-    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get
         Fn = Me(WhichField).PermName
         If IncludeTableInName Then
@@ -488,16 +488,16 @@ Namespace Schema
 
     End Sub
 
-    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes, Utilities.IClsDataDefinition.CreateIndexes
+    Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return False
       End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Establishes an Association between the User and their Profile.  Also provides a presedence level for the User Profile."
       End Get

@@ -34,7 +34,7 @@ Public Class UserMaintenanceRequest
     ''' <summary>
     ''' Retrieves the table name for this class
     ''' </summary>
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -60,7 +60,7 @@ Public Class UserMaintenanceRequest
     ''' <summary>
     ''' Returns a list of DBFields for this specific table
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The field list is built once and then reused. GetFields also assigns m_DbFields
             ' itself.
@@ -107,13 +107,13 @@ Public Class UserMaintenanceRequest
 #End Region
 
 #Region "Description"
-    ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description() As String
         Get
             Return "Keeps track of maintenance requests from the user.  For example, the user could reset their password, or any system-specific requests that can be done in the specific application."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' This is the only one of the three security tables shown to users.
             Return True

@@ -16,7 +16,7 @@ Public Class UserReference
         Return l_Properties
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -87,7 +87,7 @@ Public Class UserReference
 
     End Function
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' The field list is built on first access and reused afterwards by this instance.
             If m_DbFields Is Nothing Then
@@ -138,7 +138,7 @@ Public Class UserReference
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "A reference to a user or former user of an application.  The information in this table does not grant a user any login privileges to a system."
         End Get

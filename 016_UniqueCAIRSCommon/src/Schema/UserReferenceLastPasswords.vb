@@ -22,7 +22,7 @@ Public Class UserReferenceLastPasswords
     ''' <summary>
     ''' Retrieves the table name for this class
     ''' </summary>
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -46,7 +46,7 @@ Public Class UserReferenceLastPasswords
     ''' <summary>
     ''' Returns a list of DBFields for this specific table
     ''' </summary>
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -88,13 +88,13 @@ Public Class UserReferenceLastPasswords
 #End Region
 
 #Region "Description"
-    ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description() As String
         Get
             Return "Keeps track of the last passwords used for each user."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' Kept hidden from users because the rows hold password hashes and salts.
             Return False

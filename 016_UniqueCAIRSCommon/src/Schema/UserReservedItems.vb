@@ -7,13 +7,13 @@ Partial Public Class UserReservedItems
 #Region "Schema Items"
 #End Region
 #Region "Properties"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retVal As New Meta.DBSchema.MetaSchemaProperties
         retVal.IsSystemTable = True
         retVal.ActionClass.Add("Users")
         Return retVal
     End Function
-    Public ReadOnly Property [TableName]() As String
+    Public ReadOnly Property [TableName]() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return UserReservedItems.TblName
         End Get
@@ -33,7 +33,7 @@ Partial Public Class UserReservedItems
         Return m_DbFields
     End Function
     ''' <summary>The collection of database fields that define the structure of this table.</summary>
-    Public ReadOnly Property [DBFields]() As DBFieldCollection
+    Public ReadOnly Property [DBFields]() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -89,13 +89,13 @@ Partial Public Class UserReservedItems
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property [VisibleToUser]() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property [VisibleToUser]() As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property [Description]() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property [Description]() As String
         Get
             Return "When users select certain items in cairs this table will hold the information which will then be marked as reserved. If other users select the same item this table will be checked and if item is reserved it will not be available for the second user."
         End Get

@@ -6,7 +6,7 @@ Partial Public Class UserSettingsFavorites
 
 #Region "Schema Standard Function"
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim o As New Meta.DBSchema.MetaSchemaProperties
         ' Grouped under the literal "SystemSettings" action class, not under this table's own
         ' name.
@@ -16,7 +16,7 @@ Partial Public Class UserSettingsFavorites
 
 #End Region
 
-    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -41,7 +41,7 @@ Partial Public Class UserSettingsFavorites
     End Function
 #End Region
 
-    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Created lazily on first access.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -80,16 +80,23 @@ Partial Public Class UserSettingsFavorites
         Return Me.Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides a place for the User to identify favorite settings."
         End Get
     End Property
+    Public Enum Fields
+        GUID
+        UserGUID
+        View_Style
+        Arrangement_Method
+        UserSettingsGUID
+    End Enum
 End Class
 
 End Namespace

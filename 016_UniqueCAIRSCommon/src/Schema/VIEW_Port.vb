@@ -22,7 +22,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     'The GetFields() function is only executed the first time this class is instantiated while the application is alive. All subsequent calls to the class members use this (shared) list of DB fields.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -39,7 +39,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     'This function creates the text for the create view statement
                     Dim pd As PassthroughDevice = New PassthroughDevice
@@ -58,7 +58,7 @@ Namespace Schema
             ''' <summary>
             ''' The name comes from ViewNameShared. Fn's hard-coded prefix must stay equal to it.
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -70,7 +70,7 @@ Namespace Schema
             ''' <summary>
             ''' Registers "Switch" as the only action class for this view.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim schema As New MetaSchemaProperties
                 schema.ActionClass.Add("Switch")
                 Return schema
@@ -82,7 +82,7 @@ Namespace Schema
                 Dim pd As New PortDetail ' This is the class that defines the structure of the Port table
                 Return pd.DBFields
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim str As New System.Text.StringBuilder(1024)
 
@@ -110,7 +110,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' GetFields runs only while m_DbFields is Nothing. After that, the same
                     ' collection is returned on every call.
@@ -127,7 +127,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -135,7 +135,7 @@ Namespace Schema
         End Class
         Partial Public Class PortAssigned
             Implements IClsDatabaseView, IClsDataDefinition
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim schema As New MetaSchemaProperties
                 schema.ActionClass.Add("Switch")
                 Return schema
@@ -178,7 +178,7 @@ Namespace Schema
                 fieldList.Add(New DBField(spnos.ViewName, spnos.Fn(PrimaryNumberOnSet.Fields.Directory_Number), AdditionalFields.Primary_Number.ToString, GetType(String)))
                 Return fieldList
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     'This function creates the text for the create view statement
                     Dim str As New System.Text.StringBuilder(1024)
@@ -203,7 +203,7 @@ Namespace Schema
                     If includeViewName Then Return "PortAssigned." & whichField.ToString Else Return whichField.ToString
                 End Get
             End Property
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' GetFields runs only while m_DbFields is Nothing. Any later change to
                     ' GetFields does not affect a collection that has already been built.
@@ -217,7 +217,7 @@ Namespace Schema
                     Return ViewFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -228,12 +228,12 @@ Namespace Schema
         Partial Public Class PortAssignedBySwitchAndSite
             Implements IClsDatabaseView, IClsDataDefinition ' This just simplifies things when we want to use these special classes and functions
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim schema As New MetaSchemaProperties
                 schema.ActionClass.Add("Switch")
                 Return schema
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     'This function creates the text for the create view statement
 
@@ -294,7 +294,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     'The GetFields() function is only executed the first time this class is instantiated while the application is alive. All subsequent calls to the class members use this (shared) list of DB fields.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -326,22 +326,34 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                PortGroupGUID
+                Port_Name
+                Card_Type
+                SwitchGUID
+                Start_Option
+                Bad
+                SiteGUID
+                Label
+                CrossConnectGUID
+            End Enum
         End Class
 
         <MetaProperties(Context.ForView_Port)>
         Partial Public Class PortAvailableBySwitchAndSite
             Implements IClsDatabaseView, IClsDataDefinition ' This just simplifies things when we want to use these special classes and functions
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim schema As New MetaSchemaProperties
                 schema.ActionClass.Add("Switch")
                 Return schema
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     'This function creates the text for the create view statement
                     Dim pd As New PortDetail  'Table from
@@ -391,7 +403,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     'The GetFields() function is only executed the first time this class is instantiated while the application is alive. All subsequent calls to the class members use this (shared) list of DB fields.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -425,7 +437,7 @@ Namespace Schema
 
                 Return m_DbFields
             End Function
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -447,12 +459,12 @@ Namespace Schema
         <UndocumentedView()>
         Partial Public Class PortAvailBySwitchAndSite_Unrsrv
             Implements IClsDatabaseView, IClsDataDefinition ' This just simplifies things when we want to use these special classes and functions
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim schema As New MetaSchemaProperties
                 schema.ActionClass.Add("Switch")
                 Return schema
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     'This function creates the text for the create view statement
                     Dim pavsws As New PortAvailableBySwitchAndSite
@@ -503,7 +515,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     'The GetFields() function is only executed the first time this class is instantiated while the application is alive. All subsequent calls to the class members use this (shared) list of DB fields.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()

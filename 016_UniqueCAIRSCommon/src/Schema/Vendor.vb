@@ -12,7 +12,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements Unique.Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim objReturn As New MetaSchemaProperties()
             ' The table's own name is listed here with the other two action classes.
             objReturn.ActionClass.Add("EquipmentServiceMain")
@@ -26,7 +26,7 @@ Namespace Schema
         ''' qualified names from Fn. Changing it changes both.
         ''' </summary>
         Public Const TblName As String = "Vendor"
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -97,7 +97,7 @@ Namespace Schema
         End Function
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Builds the field list only once per instance, on first use. Later reads return
                 ' the same collection.
@@ -131,7 +131,7 @@ Namespace Schema
                 Return Me.DBFields.Item(WhichField.ToString())
             End Get
         End Property
-        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String Implements IClsDataDefinition.PermFieldName
+        Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
             ' Returns the db field name
             Get
                 ' The PermName returned here can differ from the enum member name used to find the
@@ -143,7 +143,7 @@ Namespace Schema
                 Return strReturn
             End Get
         End Property
-        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String Implements IClsDataDefinition.SQLJoin
+        Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended exactly as given, so the caller must pass a ready SQL operand such
             ' as another qualified column name from Fn(..., True).
             Return (Me.Fn(WhichField, True) & "=" & Value)
@@ -225,12 +225,12 @@ Namespace Schema
         End Enum
 #End Region 'Enumerations
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return ("Provides detailed Vendor information related to any specific Item - Vendor Name, Shipping and Billing Address or " &
                         "Addresses, City, State, Country,  and Postal Code.  Also provides name of Contact at the Vendor, Contact Information " &

@@ -175,7 +175,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the SQL text to select the fields
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     ' The initial capacity of 1024 is only a sizing hint; the builder grows if the
                     ' query text is longer.
@@ -189,6 +189,52 @@ Namespace Schema
                     Return result.ToString
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                VendorInvoiceFileGUID
+                VendorInvoiceGUID
+                Call_Date
+                Call_Time
+                Extension
+                Customer_Code
+                SiteGUID
+                Site
+                OrganizationGUID
+                Organization_Name
+                Organization_Path
+                Commercial_Number
+                Call_Type
+                Auth_Code
+                Country
+                State
+                City
+                Called_Number
+                Duration_In_Seconds
+                Data_Usage_In_KB
+                Cost
+                Currency_Symbol
+                Billing_Currency
+                Exchange_Rate
+                Tariff
+                Foreign_Currency
+                Vendor_Call_Miscellaneous_1
+                Vendor_Call_Miscellaneous_2
+                Vendor_Call_Miscellaneous_3
+                Vendor_Call_Miscellaneous_4
+                Vendor_Call_Miscellaneous_5
+                Vendor_Call_Miscellaneous_6
+                Vendor_Call_Miscellaneous_7
+                Vendor_Call_Miscellaneous_8
+                Vendor_Call_Miscellaneous_9
+                Vendor_Call_Miscellaneous_10
+                Billing_Run_Creation_Date
+                Invoice_Number
+                Invoice_Date
+                Vendor_Name
+                Customer_Number
+                File_Name
+                ServiceDuration
+            End Enum
         End Class
     End Class
 End Namespace

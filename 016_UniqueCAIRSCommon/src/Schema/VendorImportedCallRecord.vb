@@ -64,7 +64,7 @@ Partial Public Class VendorImportedCallRecord
     ''' The action classes listed here tie this schema to the Vendor, VendorInvoice and ActiveCalls
     ''' actions.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim Schema = New MetaSchemaProperties
         'NOTE:  This schema is also used to activate/deactivate the add new vendor import menu item
         Schema.ActionClass.Add("Vendor")
@@ -83,7 +83,7 @@ Partial Public Class VendorImportedCallRecord
     '----------------------------------------------------------------
     '   Writes the name of the table in a string
     '----------------------------------------------------------------
-    Public ReadOnly Property TableName As String
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -100,7 +100,7 @@ Partial Public Class VendorImportedCallRecord
     '----------------------------------------------------------------
     '   Contains the data definitions for each field
     '----------------------------------------------------------------
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
 
             ' The field list is built once, on first use, and reused after that.
@@ -264,7 +264,7 @@ Partial Public Class VendorImportedCallRecord
     ''' <summary>
     ''' The value here is returned exactly as written for the table description.
     ''' </summary>
-    Public ReadOnly Property Description As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Enter table description"
 
@@ -276,7 +276,7 @@ Partial Public Class VendorImportedCallRecord
     ''' <summary>
     ''' This always returns True, so the table is always reported as visible to users.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
 

@@ -18,7 +18,7 @@ Namespace Schema
         Implements Unique.Utilities.IClsDataDefinition
 
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim _results As New Unique.Meta.DBSchema.MetaSchemaProperties
             With _results
                 ' "BillingAccount" is added to ActionClass ahead of this table's own name.
@@ -92,7 +92,7 @@ Namespace Schema
 #End Region
 
 #Region "Database Schema Definition"
-        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -163,7 +163,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' The fields are built lazily on first access. Later reads return the same shared
                 ' collection.
@@ -219,7 +219,7 @@ Namespace Schema
         ''' The lookup is by the member's name, so it relies on GetFields having added a column with
         ''' exactly that name.
         ''' </summary>
-        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField Implements Unique.Utilities.IClsDataDefinition.DbField
+        Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Unique.Utilities.DBField
             Get
                 Return DBFields.Item(WhichField.ToString)
             End Get
@@ -239,13 +239,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Tracks invoices from vendors.  Provides a way to relate invoices with vendor media import details."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

@@ -8,7 +8,7 @@ Partial Public Class View
 	Partial Public Class VendorInvoiceAllChargeSummary
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -28,7 +28,7 @@ Partial Public Class View
 				Return m_DbFields(whichField.ToString)
 			End Get
 		End Property
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

@@ -7,7 +7,7 @@ Partial Public Class View
         ''' <summary>
         ''' Action classes for this view: Vendor, VendorInvoice and BillingAccount.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim MSP As New Meta.DBSchema.MetaSchemaProperties
             MSP.ActionClass.Add("Vendor")
             MSP.ActionClass.Add("VendorInvoice")
@@ -55,7 +55,7 @@ Partial Public Class View
         ''' There is no WHERE clause, and both joins are left joins, so every Transfer row appears
         ''' in the view.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim SelectQuery As New System.Text.StringBuilder(1024)
 
@@ -78,7 +78,7 @@ Partial Public Class View
 
         'wrapper so we only need to check if m_dbFields is nothing in one place    
         ' This is the function to call 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -92,7 +92,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -111,6 +111,17 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            Vendor_Name
+            Invoice_Number
+            Invoice_Date
+            Discrepancy_Transfer_Amount
+            Foreign_Currency_Discrepancy_Transfer_Amount
+            Bill_Creation_Date
+            Billing_Start_Date
+            Billing_End_Date
+        End Enum
     End Class
 End Class
 End Namespace

@@ -12,12 +12,12 @@ Partial Public Class VendorInvoiceExchangeRate
 		CurrencyExchangeRateTypeGUID
 		CurrencyExchangeRateMainGUID
 	End Enum
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		GetMetaProperties = New MetaSchemaProperties
 		GetMetaProperties.ActionClass.Add("BillingAccount")
 		GetMetaProperties.ActionClass.Add("VendorInvoice")
 	End Function
-	Public ReadOnly Property TableName As String
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return TblName
 		End Get
@@ -34,7 +34,7 @@ Partial Public Class VendorInvoiceExchangeRate
 				, True, GetType(Guid), , DbFieldDefault._DefaultValueToEmptyValue, CurrencyExchangeRateMain.GUIDRelationship, , , "The currency exchange rate to apply."))
 		Return m_DbFields
 	End Function
-	Public ReadOnly Property DBFields() As DBFieldCollection
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			If m_DbFields Is Nothing Then
 				m_DbFields = GetFields()
@@ -70,12 +70,12 @@ Partial Public Class VendorInvoiceExchangeRate
 		End Get
 	End Property
 
-	ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	ReadOnly Property Description() As String
 		Get
 			Return "Enter table description"
 		End Get
 	End Property
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get

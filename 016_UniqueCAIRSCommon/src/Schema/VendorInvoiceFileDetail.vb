@@ -17,7 +17,7 @@ Partial Public Class View
         ''' Built on first read and cached in m_DbFields, so later reads return the same collection
         ''' instead of rebuilding it.
         ''' </summary>
-        Public ReadOnly Property ViewFields As DBFieldCollection
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -39,7 +39,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

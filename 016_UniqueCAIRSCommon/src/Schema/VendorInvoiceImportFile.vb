@@ -9,7 +9,7 @@ Namespace Schema
 
 #Region "Definition"
 
-      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
          Get
             Return TblName
          End Get
@@ -48,7 +48,7 @@ Namespace Schema
          Return m_DbFields
       End Function
 
-      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
          Get
             ' The collection is built once on first access and then reused. GetFields assigns
             ' m_DbFields itself, so calling it again replaces the cached collection.
@@ -100,19 +100,19 @@ Namespace Schema
          Return Me.Fn(WhichField, True) & "=" & Value
       End Function
 
-      Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
          Get
             Return "A single file to be imported in a vendor media import project."
          End Get
       End Property
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get
       End Property
 
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
          Dim result As New MetaSchemaProperties
          ' These class names are plain strings, so renaming those classes will not update them
          ' here.
@@ -191,6 +191,23 @@ Namespace Schema
          End Function
       End Class
 
+       Public Enum Fields
+           GUID
+           VendorInvoiceGUID
+           Local_File_Path
+           File_Name
+           VendorMediaImportTemplateGUID
+           Import_Date
+           Status
+           Record_Upload_Count
+           Record_Import_Count
+           Import_Fail_Count
+           Estimated_Total_Cost
+           Estimated_Foreign_Currency_Total_Cost
+           Uploaded_Import_File
+           Mutual_Import_Path
+           Template_Name
+       End Enum
    End Class
 
 #Region "Supporting Classes"
@@ -200,7 +217,7 @@ Namespace Schema
 
 #Region "Definition"
 
-      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
          Get
             ' This table has its own field list and constraints, kept separate from
             ' VendorInvoiceImportFile. Changes to shared fields such as File_Name must be made in
@@ -225,7 +242,7 @@ Namespace Schema
          Return m_DbFields
       End Function
 
-      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
          Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -266,25 +283,33 @@ Namespace Schema
          Return Me.Fn(WhichField, True) & "=" & Value
       End Function
 
-      Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
          Get
             Return "File to be saved to DB then transfered to a CES server (not shared drive with LORVEBEX)."
          End Get
       End Property
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get
       End Property
 
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
          Dim result As New MetaSchemaProperties
          Return result
       End Function
 
 #End Region
 
+       Public Enum Fields
+           GUID
+           VendorInvoiceGUID
+           File_Name
+           Mutual_Import_Path
+           File_Data
+           File_Data_Size
+       End Enum
    End Class
 
    Partial Public Class VendorInvoiceImportFileAssociatedFilters
@@ -292,7 +317,7 @@ Namespace Schema
 
 #Region "Definition"
 
-      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
          Get
             Return TblName
          End Get
@@ -329,7 +354,7 @@ Namespace Schema
          Return m_DbFields
       End Function
 
-      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
          Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -371,19 +396,19 @@ Namespace Schema
          Return Me.Fn(WhichField, True) & "=" & Value
       End Function
 
-      Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
          Get
             Return "Related filters for the active calls import related to the VendorInvoiceImportFile."
          End Get
       End Property
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return True
          End Get
       End Property
 
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
          Dim result As New MetaSchemaProperties
          result.ActionClass.Add("BillingAccount")
          result.ActionClass.Add("VendorInvoice")
@@ -393,6 +418,11 @@ Namespace Schema
 
 #End Region
 
+       Public Enum Fields
+           VendorInvoiceImportFileGUID
+           FilterType
+           AssociatedGUID
+       End Enum
    End Class
 
 #End Region

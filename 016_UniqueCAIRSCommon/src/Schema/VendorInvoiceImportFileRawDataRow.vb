@@ -5,7 +5,7 @@ Namespace Schema
    Partial Public Class VendorInvoiceImportFileRawDataRow
       Implements IClsDatabaseSchema, IClsDataDefinition
 
-      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
          'Build up a collection class of properties of this table.
 
          Dim metaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
@@ -22,7 +22,7 @@ Namespace Schema
       End Function
 #Region "IClsDataDefinition"
 
-      Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+      Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
          Get
             Return (TblName)
          End Get
@@ -47,7 +47,7 @@ Namespace Schema
          Return m_DbFields
       End Function
 
-      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+      Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
          Get
             ' The field list is built once on first use and then cached; GetFields also sets
             ' m_DbFields itself.
@@ -108,19 +108,28 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+      Public ReadOnly Property Description() As String
          Get
             Return ("Record for each raw imported data row")
          End Get
       End Property
 
-      Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+      Public ReadOnly Property VisibleToUser() As Boolean
          Get
             Return (True)
          End Get
       End Property
 #End Region
 
+       Public Enum Fields
+           GUID
+           VendorInvoiceImportFileGUID
+           Row_Number
+           Row_Data
+           Process_Status
+           Failure_Information_Message
+           Status
+       End Enum
    End Class
 
 

@@ -36,7 +36,7 @@ Partial Public Class VendorInvoiceImportedCharge
         Return li
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -98,7 +98,7 @@ Partial Public Class VendorInvoiceImportedCharge
     End Function
 
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' The collection is built on first read and cached. GetFields also assigns m_DbFields
             ' itself, so the field list is created only once per instance.
@@ -149,17 +149,54 @@ Partial Public Class VendorInvoiceImportedCharge
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Tracks sub-totalled vendor billing data that is billed by number to a call account."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
 
+    Public Enum Fields
+        Item_Number_or_Name
+        BillingRunGUID
+        Vendor_Charge_Miscellaneous_1
+        Vendor_Charge_Miscellaneous_2
+        Vendor_Charge_Miscellaneous_3
+        Vendor_Charge_Miscellaneous_4
+        Vendor_Charge_Miscellaneous_5
+        Vendor_Charge_Miscellaneous_6
+        Vendor_Charge_Miscellaneous_7
+        Vendor_Charge_Miscellaneous_8
+        Vendor_Charge_Miscellaneous_9
+        Vendor_Charge_Miscellaneous_10
+        GUID
+        VendorImportFileGUID
+        Item_Type
+        Commercial_Number
+        Call_Type
+        Cost
+        Foreign_Currency_Cost
+        Tariff
+        Charge_Date_and_Time
+        ChargeType
+        Order_Number
+        Equipment_Name
+        Vendor_Equipment_Name
+        Quantity
+        SiteGUID
+        SubscriberGUID
+        OrganizationGUID
+        CustomerCodeGUID
+        BillingAccountGUID
+        BillingFundedProgramGUID
+        FundedAccountAssocGUID
+        CurrencyExchangeRateDetailGUID
+        VendorImportChargeGUID
+    End Enum
 End Class
 End Namespace

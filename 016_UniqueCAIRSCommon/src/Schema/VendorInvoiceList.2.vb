@@ -64,7 +64,7 @@ Partial Public Class View
         ''' duplicates. The unbilled half leaves out any invoice whose GUID has a
         ''' BillingPeriodInvoice row, so the halves do not overlap by GUID.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim select_query As New System.Text.StringBuilder(1024)
                 ' One schema instance serves both halves, so both halves build their names from
@@ -136,7 +136,7 @@ Partial Public Class View
         End Property
         'wrapper so we only need to check if m_dbFields is nothing in one place    
         ' This is the function to call 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and then reused for the life of this instance.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -154,7 +154,7 @@ Partial Public Class View
                 Return m_DbFields(whichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

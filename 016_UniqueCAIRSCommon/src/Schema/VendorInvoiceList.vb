@@ -22,7 +22,7 @@ Partial Public Class View
         ''' A new properties object is built on every call, so a caller may change its ActionClass
         ''' list without affecting other callers.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New DBSchema.MetaSchemaProperties
             metaProperties.ActionClass.Add("Vendor")
             metaProperties.ActionClass.Add("VendorInvoice")

@@ -7,7 +7,7 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaInfo As New Meta.DBSchema.MetaSchemaProperties
             'associate this schema with these Meta.Action's ActionClass 
             MetaInfo.ActionClass.Add("BillingAccount")
@@ -16,7 +16,7 @@ Namespace Schema
         End Function
 
 #Region " Table "
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -30,7 +30,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Vendor_Invoice_Status.ToString, True, GetType(String), 100, DbFieldDefault.Empty,,, DBField.SqlAggregateType.Count, "Name to identify the status of an invoice."))
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' GetFields both fills m_DbFields and returns it, so the field list is built once
                 ' on first access. Calling GetFields again would replace the cached collection.
@@ -92,13 +92,13 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides a status dropdown for Vendor Invoice records."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -9,7 +9,7 @@ Namespace Schema
 	Partial Public Class VendorMediaImportDelimeter
     Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Meta.DBSchema.IMetaSchema.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim props As New Meta.DBSchema.MetaSchemaProperties
       ' These are the billing-account and vendor-invoice screens that use this table.
       props.ActionClass.Add("BillingAccount")
@@ -17,7 +17,7 @@ Namespace Schema
       Return props
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -35,7 +35,7 @@ Namespace Schema
 		End Function
 
 		Private m_DbFields As DBFieldCollection
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built once on first use and then reused.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -78,13 +78,13 @@ Namespace Schema
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
       Get
         Return "Keeps track of delimiters used for vendor media imports."
       End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
       Get
         Return False
       End Get
@@ -107,6 +107,14 @@ Namespace Schema
                               , _tableToRelate.Fn(VendorMediaImportDelimeter.Fields.GUID, False), DeleteRule, "", UpdateRule)
     End Sub
 
+      Public Enum Fields
+          GUID
+          Delimiter_Name
+          Value
+          ImportDelimeterGUID
+          Name
+          Delimeter
+      End Enum
   End Class
 
 End Namespace

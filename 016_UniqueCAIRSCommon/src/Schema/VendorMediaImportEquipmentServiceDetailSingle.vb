@@ -4,7 +4,7 @@ Partial Public Class View
         Inherits IClsDatabaseView
         Implements Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim MSP As New Meta.DBSchema.MetaSchemaProperties
             MSP.ActionClass.Add("Vendor")
             MSP.ActionClass.Add("VendorInvoice")
@@ -78,7 +78,7 @@ Partial Public Class View
             End With
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim SelectQuery As New System.Text.StringBuilder(1024)
                 SelectQuery.Append(CreateSelectClause(ViewFields, databaseType))
@@ -111,6 +111,27 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            Item_Number_or_Name
+            Equipment_or_Service_Type
+            Equipment_or_Service_Name
+            Part_Name
+            Install_Date
+            Delete_Date
+            Quantity
+            Amount_Billed
+            One_Time_Cost
+            Serial_Number
+            Location
+            Bill_From_Date
+            Bill_To_Date
+            Vendor_Equipment_Name
+            VendorMediaImportProjectGUID
+            VendorMediaImportPrjFileGUID
+            VendorMediaImportPrjGroupGUID
+            VendorMediaImportProjectGroupGuid
+            VendorMediaImportProjectFileGuid
+        End Enum
     End Class
 
 End Class

@@ -15,7 +15,7 @@ Partial Public Class View
     ''' Vendor, VendorInvoice and BillingAccount are the action classes for this view. The other
     ''' vendor media import views use the same three.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim returnValue = New DBSchema.MetaSchemaProperties
 
       returnValue.ActionClass.Add(Vendor.ClassName)
@@ -91,7 +91,7 @@ Partial Public Class View
     End Property
 
     Private m_DbFields As Utilities.DBFieldCollection
-    ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         ' Built once on first use and cached on this instance; later calls return the same
         ' collection.
@@ -117,7 +117,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get

@@ -12,13 +12,13 @@ Namespace Schema
           ''' Registers this table under the BillingAccount and VendorInvoice action classes. The
           ''' other two import tables register under the same pair.
           ''' </summary>
-          Public Function GetMetaProperties() As MetaSchemaProperties
+          Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                GetMetaProperties = New MetaSchemaProperties()
                GetMetaProperties.ActionClass.Add(StoredProcs.ActionClasses.BillingAccount.ToString())
                GetMetaProperties.ActionClass.Add(StoredProcs.ActionClasses.VendorInvoice.ToString())
           End Function
 
-          Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+          Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
                Get
                     Return TblName
                End Get
@@ -65,7 +65,7 @@ Namespace Schema
                Return m_DbFields
           End Function
 
-          Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+          Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                Get
                     ' Built on first access only. Later reads return the same collection until
                     ' GetFields runs again.
@@ -110,12 +110,12 @@ Namespace Schema
                Return Fn(WhichField, True) & "=" & Value
           End Function
 
-          Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+          Public ReadOnly Property Description() As String
                Get
                     Return "A project for importing data from vendor files into the system for billing purposes."
                End Get
           End Property
-          Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+          Public ReadOnly Property VisibleToUser() As Boolean
                Get
                     Return True
                End Get
@@ -143,6 +143,19 @@ Namespace Schema
 
 #End Region
 
+         Public Enum Fields
+             Import_Name
+             GUID
+             VendorGUID
+             ExchangeRateGUID
+             Month
+             Fiscal_Year
+             Default_Install_Date
+             UCEExchangeRateGUID
+             DefaultInstallDate
+             KEY1
+             KEY0
+         End Enum
      End Class
 
 

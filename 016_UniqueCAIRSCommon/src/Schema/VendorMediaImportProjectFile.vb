@@ -23,14 +23,14 @@ Namespace Schema
         ''' <summary>
         ''' The same two action class names are registered on the group and raw data row tables.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
             MetaProps.ActionClass.Add("BillingAccount")
             MetaProps.ActionClass.Add("VendorInvoice")
             Return MetaProps
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return VendorMediaImportProjectFile.TblName
             End Get
@@ -63,7 +63,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -124,13 +124,13 @@ Namespace Schema
 
         'Returns an English language description of the Schema Class.
         'Typically used for developer reference and possible user documentation.
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "A single file to be imported in a vendor media import project."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 'Returns True if the Schema Class should be visible to the user.
                 'Typically used to hide "Join" tables, used for non-intuitive linking scenarios.
@@ -151,6 +151,47 @@ Namespace Schema
             Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, schNew.TableName, p_RelatedGuidFieldName, schNew.Fn(Fields.GUID), DeleteRule, , UpdateRule)
         End Sub
 
+        Public Enum Fields
+            GUID
+            VendorMediaImportProjectGroupGUID
+            Local_File_Path
+            File_Name
+            Import_Date
+            Status
+            Record_Upload_Count
+            Record_Import_Count
+            Import_Fail_Count
+            Total_Cost
+            FileGUID
+            Filename
+            VendorMediaProjectGroupGUID
+            OriginalFilePath
+            TotalRowsImported
+            InvalidRows
+            TotalRows
+            UnbilledRows
+            VendorMediaImportProjectFileGroupGUID
+            VendorMediaImportProjectFilePrimaryKey
+            VendorMediaImportFileFileName
+            VendorMediaImportFileFilePath
+            VendorMediaImportFileStatus
+            VendorMediaImportFileErrorCode
+            VendorMediaImportFileLastDateAccess
+            VendorMediaImportFileRowCountSource
+            VendorMediaImportFileActionAlert
+            ImportDate
+            Cost
+            ImportCount
+            FailCount
+            ImportedFileName
+            ProcessedCount
+            VendorMediaImportProjectFileGuid
+            StatusEnum
+            ErrorCount
+            StartRow
+            EndRow
+            ChargeIDEnd
+        End Enum
     End Class
 
 End Namespace

@@ -14,7 +14,7 @@ Partial Public Class View
     ''' The same Vendor, VendorInvoice and BillingAccount action classes are used as in the other
     ''' vendor media import views.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim returnValue = New DBSchema.MetaSchemaProperties
 
       returnValue.ActionClass.Add(Vendor.ClassName)

@@ -9,14 +9,14 @@ Namespace Schema
         ''' <summary>
         ''' The same two action class names are registered on the group and file tables.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
             MetaProps.ActionClass.Add("BillingAccount")
             MetaProps.ActionClass.Add("VendorInvoice")
             Return MetaProps
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return VendorMediaImportProjectFileRawDataRow.TblName
             End Get
@@ -46,7 +46,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -107,13 +107,13 @@ Namespace Schema
 
         'Returns an English language description of the Schema Class.
         'Typically used for developer reference and possible user documentation.
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Record for each raw imported data row"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 'Returns True if the Schema Class should be visible to the user.
                 'Typically used to hide "Join" tables, used for non-intuitive linking scenarios.
@@ -121,6 +121,27 @@ Namespace Schema
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            VendorMediaImportProjectFileGUID
+            Row_Number
+            Row_Data
+            Import_Group_GUID
+            Import_Processed
+            Failed_Status
+            Data
+            VendorMediaImportFileGUID
+            VendorMediaImportProjectFileRawDataRowPrimaryKey
+            VendorMediaImportFileRawRowContent
+            VendorMediaImportFileRawRowNumber
+            PROJECT_GUID
+            RawRowNumber
+            Raw_Row_Data
+            Processed
+            VendorMediaImportProjectGroupGUID
+            VendorMediaImportGUID
+            FailedStatus
+        End Enum
     End Class
 
 End Namespace

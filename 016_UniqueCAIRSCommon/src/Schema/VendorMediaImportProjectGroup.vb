@@ -12,14 +12,14 @@ Namespace Schema
         ''' <summary>
         ''' The file and raw data row tables register the same two action class names as this table.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
             MetaProps.ActionClass.Add("BillingAccount")
             MetaProps.ActionClass.Add("VendorInvoice")
             Return MetaProps
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return VendorMediaImportProjectGroup.TblName
             End Get
@@ -42,7 +42,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Lazy initialisation. Every later read returns the same collection instance.
                 If m_DbFields Is Nothing Then
@@ -113,13 +113,13 @@ Namespace Schema
 
         'Returns an English language description of the Schema Class.
         'Typically used for developer reference and possible user documentation.
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "A Group of Vendor Media Import Project."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 'Returns True if the Schema Class should be visible to the user.
                 'Typically used to hide "Join" tables, used for non-intuitive linking scenarios.
@@ -252,6 +252,15 @@ Namespace Schema
             End Function
         End Class
 
+        Public Enum Fields
+            GUID
+            VendorMediaImportProjectGUID
+            VendorMediaImportTemplateGUID
+            VendorMediaTemplateGUID
+            VendorMediaMainProjectGUID
+            VendorMediaImportPrimaryKey
+            VendorMediaImportProjectFileGroupGroupGUID
+        End Enum
     End Class
 
 End Namespace

@@ -11,7 +11,7 @@ Public Class VendorMediaImportTemplate
     Implements IClsChangedSchema
 
     Public Const TblName As String = "Vendor_Media_Import_Templates"
-    Public Shadows ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public Shadows ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -109,7 +109,7 @@ Public Class VendorMediaImportTemplate
         Return m_DbFields
     End Function
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -201,13 +201,13 @@ Public Class VendorMediaImportTemplate
         Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, dv.TableName, p_RelatedGuidFieldName, dv.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Provides the Template Name and Media Type.  Also, provides a Delimiter for the Template."
         End Get
@@ -229,7 +229,7 @@ Public Class VendorMediaImportTemplate
 
 
 
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim mp As New DBSchema.MetaSchemaProperties
         mp.ActionClass.Add("BillingAccount")
         mp.ActionClass.Add("VendorInvoice")

@@ -11,13 +11,13 @@ Namespace Schema
           ''' Registers this table under the same BillingAccount and VendorInvoice action classes as
           ''' the other import tables.
           ''' </summary>
-          Public Function GetMetaProperties() As MetaSchemaProperties
+          Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                GetMetaProperties = New MetaSchemaProperties()
                GetMetaProperties.ActionClass.Add(StoredProcs.ActionClasses.BillingAccount.ToString())
                GetMetaProperties.ActionClass.Add(StoredProcs.ActionClasses.VendorInvoice.ToString())
           End Function
 
-          Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+          Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
                Get
                     Return TblName
                End Get
@@ -36,7 +36,7 @@ Namespace Schema
                Return m_DbFields
           End Function
 
-          Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+          Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                Get
                     If m_DbFields Is Nothing Then
                          m_DbFields = GetFields()
@@ -85,12 +85,12 @@ Namespace Schema
                Return Fn(WhichField, True) & "=" & Value
           End Function
 
-          Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+          Public ReadOnly Property Description() As String
                Get
                     Return "Used for translating call types from a name in a vendor media file to a name in cairs.net"
                End Get
           End Property
-          Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+          Public ReadOnly Property VisibleToUser() As Boolean
                Get
                     Return True
                End Get
@@ -99,5 +99,12 @@ Namespace Schema
 #End Region
 
 
+         Public Enum Fields
+             GUID
+             VendorMediaImportTemplateGUID
+             CallTypeGUID
+             Imported_Call_Type
+             ImportedCallType
+         End Enum
      End Class
 End Namespace

@@ -28,7 +28,7 @@ Namespace Schema
             Return MetaProp
         End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -62,7 +62,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and cached per instance. Later reads
                 ' return the same collection.
@@ -130,13 +130,13 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
 
         End Function
-        Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Describes which columns in a vendor media file relate to which columns in cairs.net"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -215,6 +215,28 @@ Namespace Schema
                 Return dt
             End Function
         End Class
+        Public Enum Fields
+            Related_Column_Name
+            EquipmentServiceTypeGUID
+            EquipmentServiceMainGUID
+            EquipmentServiceItemGUID
+            GUID
+            VendorMediaImportTemplateGUID
+            Import_Column_Index
+            Import_Column_Name
+            Alternate_Name
+            Mask
+            Default_Value_If_Empty
+            ColumnIndex
+            CairsRelatedColumnName
+            ImportedColumnName
+            BillableCostTypeGUID
+            BillableCostGUID
+            BillableItemGUID
+            BillableDescription
+            BillableID
+            VendorPartNumber
+        End Enum
     End Class
 
 #End Region

@@ -14,7 +14,7 @@ Partial Public Class View
     ''' <summary>
     ''' The same three action classes are used as in the other vendor media import views.
     ''' </summary>
-    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim returnValue = New DBSchema.MetaSchemaProperties
 
       returnValue.ActionClass.Add(Vendor.ClassName)
@@ -154,7 +154,7 @@ Partial Public Class View
 
 
     Private m_DbFields As Utilities.DBFieldCollection
-    ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -167,7 +167,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get

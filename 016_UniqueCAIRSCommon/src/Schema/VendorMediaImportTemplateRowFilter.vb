@@ -11,7 +11,7 @@ Namespace Schema
             Return MetaProp
         End Function
 
-        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -40,7 +40,7 @@ Namespace Schema
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
             Get
                 ' The collection is built on first access and cached for the life of this
                 ' instance.
@@ -98,13 +98,13 @@ Namespace Schema
             SQLJoin = Fn(WhichField, True) & "=" & Value
 
         End Function
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Allows imported data to be filtered.  If any filters exist for a template then only items that meet the filter criteria are imported."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
@@ -118,6 +118,15 @@ Namespace Schema
             Dim ClsTable As New VendorMediaImportTemplateRowFilter
             Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, ClsTable.TableName, p_RelatedGuidFieldName, ClsTable.Fn(VendorMediaImportTemplateRowFilter.Fields.GUID), DeleteRule, String.Empty, UpdateRule)
         End Sub
+        Public Enum Fields
+            GUID
+            VendorMediaImportTemplateColumnGUID
+            Search_Type
+            Value
+            End_Value
+            Exclude_Matches
+            Order_Of_Execution
+        End Enum
     End Class
 
 #End Region

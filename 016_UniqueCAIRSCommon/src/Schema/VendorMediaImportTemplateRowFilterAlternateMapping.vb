@@ -12,7 +12,7 @@ Namespace Schema
           ''' Registers this table under the same BillingAccount and VendorInvoice action classes as
           ''' the other import tables.
           ''' </summary>
-          Public Function GetMetaProperties() As MetaSchemaProperties
+          Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                GetMetaProperties = New MetaSchemaProperties()
                GetMetaProperties.ActionClass.Add(StoredProcs.ActionClasses.BillingAccount.ToString())
                GetMetaProperties.ActionClass.Add(StoredProcs.ActionClasses.VendorInvoice.ToString())
@@ -34,7 +34,7 @@ Namespace Schema
                GetChanges.Add(Utility.ChangeSchemaItem.RenamedField("BillableItemGUID", Fields.EquipmentServiceItemGUID.ToString, New Date(2020, 5, 4)))
           End Function
 
-          Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+          Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
                Get
                     Return TblName
                End Get
@@ -71,7 +71,7 @@ Namespace Schema
                Return m_DbFields
           End Function
 
-          Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+          Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                Get
                     If m_DbFields Is Nothing Then
                          m_DbFields = GetFields()
@@ -126,12 +126,12 @@ Namespace Schema
                Return Fn(WhichField, True) & "=" & Value
           End Function
 
-          Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+          Public ReadOnly Property Description() As String
                Get
                     Return "Enter table description"
                End Get
           End Property
-          Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+          Public ReadOnly Property VisibleToUser() As Boolean
                Get
                     Return True
                End Get
@@ -139,5 +139,18 @@ Namespace Schema
 
 #End Region
 
+         Public Enum Fields
+             Related_Column_Name
+             EquipmentServiceTypeGUID
+             EquipmentServiceMainGUID
+             EquipmentServiceItemGUID
+             GUID
+             VendorMediaImportTemplateRowFilterGUID
+             VendorMediaImportTemplateColumnGUID
+             Mask
+             BillableCostTypeName
+             ServiceTypeName
+             PartCategoryName
+         End Enum
      End Class
 End Namespace

@@ -9,13 +9,13 @@ Partial Public Class Version
   ''' <summary>
   ''' Tags this table with the "Maintenance" action class and no other.
   ''' </summary>
-  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+  Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
     Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
     metaProps.ActionClass.Add("Maintenance")
     Return metaProps
   End Function
 
-  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+  Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
     Get
       Return TblName
     End Get
@@ -47,7 +47,7 @@ Partial Public Class Version
     Return m_DbFields
   End Function
 
-  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+  Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
     Get
       If m_DbFields Is Nothing Then m_DbFields = GetFields()
       Return m_DbFields
@@ -104,13 +104,13 @@ Partial Public Class Version
   ''' <summary>
   ''' Hidden from users, which is why Description returns an empty string.
   ''' </summary>
-  Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+  Public ReadOnly Property VisibleToUser() As Boolean
     Get
       Return False
     End Get
   End Property
 
-  Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+  Public ReadOnly Property Description() As String
     Get
       Return "" 'Not visible ot users or admins
     End Get

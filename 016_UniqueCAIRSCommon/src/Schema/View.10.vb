@@ -97,13 +97,13 @@ Namespace Schema
                 Circuit_Misc_20
             End Enum
 
-            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
-            Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+            Public ReadOnly Property DataFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     ' The field collection is built on first access and then reused.
                     If m_DbFields Is Nothing Then
@@ -113,7 +113,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property TableOrViewName() As String Implements IClsDatabaseView.TableOrViewName
+            Public ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -161,7 +161,7 @@ Namespace Schema
             ''' <summary>
             ''' The returned action classes are the ones tied to this view.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 '2021-03-17 Added these tables as the org folders were not creating properly.
                 Dim metaProps = New MetaSchemaProperties
                 metaProps.ActionClass.Add("Organization")
@@ -216,7 +216,7 @@ Namespace Schema
             ''' This is the DataFields member of the interface. It fills m_DbFields from DataFields
             ''' only once and returns the same collection after that.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = DataFields
@@ -226,7 +226,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -237,7 +237,7 @@ Namespace Schema
             ''' Every read builds a new collection and replaces m_DbFields. The aliases are the
             ''' Fields enum names, so Closing_Date_time keeps the enum's lower-case t.
             ''' </summary>
-            Public ReadOnly Property DataFields As DBFieldCollection
+            Public ReadOnly Property DataFields As DBFieldCollection Implements IClsDataDefinition.DataFields
                 Get
                     Dim sch As New ViewSchema
                     m_DbFields = New DBFieldCollection()
@@ -272,7 +272,7 @@ Namespace Schema
 
             End Function
 
-            Public ReadOnly Property TableOrViewName As String Implements IClsDatabaseView.TableOrViewName
+            Public ReadOnly Property TableOrViewName As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -330,7 +330,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
                 Get
                     If Me.m_dbFields Is Nothing Then
                         Me.m_dbFields = GetFields()
@@ -353,7 +353,7 @@ Namespace Schema
 
                 Return m_dbFields
             End Function
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -364,7 +364,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property TableOrViewName As String Implements IClsDatabaseView.TableOrViewName
+            Public ReadOnly Property TableOrViewName As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -65,7 +65,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared()
 			End Get
@@ -84,6 +84,32 @@ Partial Public Class View
 
 		End Function
 
+		Public Enum Fields
+		    GUID
+		    ConnectionGUID
+		    ConnectionPathGUID
+		    BuildingGUID
+		    Building_Name
+		    TerminalGUID
+		    Connection_Name
+		    Path_Number
+		    Binding_Post
+		    FrameGuid
+		    Frame_Name
+		    Row_Number
+		    Block_Number
+		    Pin_Number
+		    CrossConnectGUID
+		    Working
+		    Reserved
+		    terminalKEY
+		    terminalPosition
+		    terminalPositionKEY
+		    AppearanceGUID
+		    OppositeGUID
+		    AssignmentDeleted
+		    AssignmentDeviceUse
+		End Enum
 	End Class
 
 
@@ -108,13 +134,13 @@ Partial Public Class View
 		Public Sub New()
 		End Sub
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim res As New MetaSchemaProperties
 			res.ActionClass.Add("Building")
 			Return res
 		End Function
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared()
 			End Get
@@ -160,7 +186,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' Built once per instance. Later calls reuse the same collection.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -215,13 +241,13 @@ Partial Public Class View
 		Public Sub New()
 		End Sub
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim res As New MetaSchemaProperties
 			res.ActionClass.Add("Building")
 			Return res
 		End Function
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared()
 			End Get
@@ -261,7 +287,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -333,13 +359,13 @@ Partial Public Class View
 		Public Sub New()
 		End Sub
 
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim res As New MetaSchemaProperties
 			res.ActionClass.Add("Building")
 			Return res
 		End Function
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared()
 			End Get
@@ -415,7 +441,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields

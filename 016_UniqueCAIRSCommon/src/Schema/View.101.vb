@@ -88,7 +88,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName As String
             Get
                 Return ViewNameShared
             End Get
@@ -104,7 +104,7 @@ Partial Public Class View
     Partial Public Class UCECallTypeList
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim Properties As New MetaSchemaProperties
             Properties.ActionClass.Add("ActiveCalls")
@@ -113,7 +113,7 @@ Partial Public Class View
         End Function
 
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim CallTypesObj As New UCE_CallTypes
                 Dim CallTypePricingObj As New UCE_CallTypePricing
@@ -169,7 +169,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 ' The field list is built once and reused, so later calls share the same
@@ -221,12 +221,27 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            CallTypeGUID
+            Call_Type
+            CallPricingGroupGUID
+            First_Period
+            First_Cost
+            Other_Period
+            Other_Cost
+            Grace_Time
+            Adjustment
+            DialCodesGroupGUID
+            Dial_Codes_Group
+            Use_Zone_Billing
+        End Enum
     End Class
 
 
@@ -263,7 +278,7 @@ Partial Public Class View
 
         End Function
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim Properties As New MetaSchemaProperties
             Properties.ActionClass.Add("ActiveCalls")
@@ -284,7 +299,7 @@ Partial Public Class View
             End If
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim CallDialRateZoneAssocObj As New UCE_CallDialRateZoneAssoc
                 Dim DialCodesObj As New UCE_DialCodes
@@ -306,6 +321,19 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            CallPricingGroupGUID
+            DialCodesGroupGUID
+            Code
+            Country
+            State
+            Abbv
+            City
+            RateGroupsGUID
+            ZoneGroupsGUID
+            DialCode
+        End Enum
     End Class
 #End Region
 #End Region

@@ -21,7 +21,7 @@ Public Partial Class View
         ''' <summary>
         ''' Gets this Class's Database Fields
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The collection is built on first use. Later calls on this instance return the
                 ' same collection.
@@ -32,7 +32,7 @@ Public Partial Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As UCECallDialRateZoneList.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As UCECallDialRateZoneList.Fields) As DBField
             Get
                 ' The field collection is filled through ViewFields if it is not built yet.
                 If IsNothing(m_DbFields) Then
@@ -48,7 +48,7 @@ Public Partial Class View
         '''  Returns the for easy access to data to this view, refeneces a DBSchema constant.
         ''' </summary>
         ''' <returns>View Name</returns>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 ' The name is shared by every instance of this view class.
                 Return ViewNameShared
@@ -131,7 +131,7 @@ Public Partial Class View
 
 
         ''' <param name="whichField">Enumerated field name from Schema Class to translate into string</param>
-        Public ReadOnly Property Fn(ByVal whichField As UnassignedSubBillingAccounts.Fields) As String Implements IClsDatabaseView.Fn
+        Public ReadOnly Property Fn(ByVal whichField As UnassignedSubBillingAccounts.Fields) As String
             Get
                 ' The enum member name is the column name in the view, with no change.
                 Return whichField.ToString
@@ -139,7 +139,7 @@ Public Partial Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The collection is built on first use. Later calls on this instance return the
                 ' same collection.
@@ -174,7 +174,7 @@ Public Partial Class View
         End Function
 
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As UnassignedSubBillingAccounts.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As UnassignedSubBillingAccounts.Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields
@@ -189,7 +189,7 @@ Public Partial Class View
         '''  Returns the for easy access to data to this view, refeneces a DBSchema constant.
         ''' </summary>
         ''' <returns>View Name</returns>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -274,7 +274,7 @@ Public Partial Class View
         '''  This method avoids the use of hard-coded strings in the code that calls this method.
         ''' </summary>
         ''' <param name="whichField">Enumerated field name from this class's Fields enum to translate into string</param>
-        Public ReadOnly Property Fn(whichField As UserActivityLogList.Fields) As String Implements IClsDatabaseView.Fn
+        Public ReadOnly Property Fn(whichField As UserActivityLogList.Fields) As String
             Get
                 ' The enum member name is the column name in the view, with no change.
                 Return whichField.ToString
@@ -282,7 +282,7 @@ Public Partial Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The collection is built on first use. Later calls on this instance return the
                 ' same collection.
@@ -340,7 +340,7 @@ Public Partial Class View
         End Function
 
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As UserActivityLogList.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As UserActivityLogList.Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields
@@ -355,7 +355,7 @@ Public Partial Class View
         '''  Returns the for easy access to data to this view, refeneces a DBSchema constant.
         ''' </summary>
         ''' <returns>View Name</returns>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -430,7 +430,7 @@ Public Partial Class View
         '''  This method avoids the use of hard-coded strings in the code that calls this method.
         ''' </summary>
         ''' <param name="whichField">Enumerated field name from this class's Fields enum to translate into string</param>
-        Public ReadOnly Property Fn(whichField As UserActivityLogRecordList.Fields) As String Implements IClsDatabaseView.Fn
+        Public ReadOnly Property Fn(whichField As UserActivityLogRecordList.Fields) As String
             Get
                 ' The enum member name is the column name in the view, with no change.
                 Return whichField.ToString
@@ -438,7 +438,7 @@ Public Partial Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -484,7 +484,7 @@ Public Partial Class View
 
         End Function
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As UserActivityLogRecordList.Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As UserActivityLogRecordList.Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields
@@ -499,7 +499,7 @@ Public Partial Class View
         '''  Returns the for easy access to data to this view, refeneces a DBSchema constant.
         ''' </summary>
         ''' <returns>View Name</returns>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -522,7 +522,7 @@ Public Partial Class View
         ''' <summary>
         ''' This class shows only its access-role area, Users.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
             Dim clsSchema As New DBSchema.MetaSchemaProperties
             clsSchema.ActionClass.Add("Users")

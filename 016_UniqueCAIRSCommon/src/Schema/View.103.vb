@@ -44,12 +44,22 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                Name
+                DataValue
+                DataDescription
+                SortOrder
+                FieldName
+                SqlValue
+                DisplayName
+                WorkFlowFieldId
+            End Enum
         End Class
 
         Partial Public Class NewWorkFlowFieldView
@@ -61,7 +71,7 @@ Namespace Schema
             ''' This registers the view under the "WorkOrder" action class. It is the same value in
             ''' all three views here.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim oMetaProperties As New DBSchema.MetaSchemaProperties
                 oMetaProperties.ActionClass.Add("WorkOrder")
                 Return oMetaProperties
@@ -202,7 +212,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' GetFields runs only while the cache is empty. Afterwards every caller shares
                     ' the same collection instance.
@@ -211,24 +221,41 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
-            Public ReadOnly Property TableOrViewName() As String
+            Public ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewName
                 End Get
             End Property
+            Public Enum Fields
+                IsOptional
+                IsDataGroup
+                IsComponent
+                Table_Name
+                WorkFlowGUID
+                WorkCenterGUID
+                Time_Frame
+                Field_Name
+                Position
+                Attribute
+                Required
+                Disabled
+                TimeFrame
+                PositionInTimeFrame
+                PositionInGroup
+            End Enum
         End Class
 
         Partial Public Class NewWorkFlowComponents
             Implements IClsDatabaseView
             Implements IClsDataDefinition
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim oMetaProperties As New DBSchema.MetaSchemaProperties
                 oMetaProperties.ActionClass.Add("WorkOrder")
                 Return oMetaProperties
@@ -342,31 +369,49 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
-            Public ReadOnly Property TableOrViewName() As String
+            Public ReadOnly Property TableOrViewName() As String Implements IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                Field_Name
+                Table_Name
+                IsOptional
+                IsDataGroup
+                IsComponent
+                Data_Component
+                WorkFlowGUID
+                WorkCenterGUID
+                Time_Frame
+                Position
+                ComponentName
+                Required
+                Disabled
+                TimeFrame
+                PositionInTimeFrame
+                PositionInGroup
+            End Enum
         End Class
 
         Partial Public Class WorkFlowWorkCenterView
             Implements IClsDatabaseView
             Implements IClsDataDefinition
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim oMetaProperties As New DBSchema.MetaSchemaProperties
                 oMetaProperties.ActionClass.Add("WorkOrder")
                 Return oMetaProperties
@@ -418,7 +463,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields

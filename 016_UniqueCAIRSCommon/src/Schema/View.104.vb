@@ -10,7 +10,7 @@ Namespace Schema
             ''' <summary>
             ''' Marks this view with the "WorkOrder" action class.
             ''' </summary>
-            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim props As New Meta.DBSchema.MetaSchemaProperties
                 With props
@@ -23,7 +23,7 @@ Namespace Schema
             ''' Every column comes from the work order main table, so no join is needed: the text is
             ''' the select list followed by FROM and that one table.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim woMain As New WorkOrderMain
                     Dim siteDef As New Site
@@ -52,7 +52,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the Fields member name, which is also the column's name in the view.
             ''' </summary>
-            Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(ByVal whichField As Fields) As String
                 Get
 
                     Return whichField.ToString
@@ -60,7 +60,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -146,7 +146,7 @@ Namespace Schema
             ''' Fills the collection on first use, then looks the field up by its Fields member
             ''' name.
             ''' </summary>
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = Me.ViewFields
@@ -157,11 +157,77 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                SiteGUID
+                BuildingGUID
+                SwitchGUID
+                OrganizationGUID
+                SubscriberGUID
+                TCOGuid
+                CustomerCodeGUID
+                AccountGUID
+                Contact_Name
+                Contact_Phone
+                WorkOrderCategoryGUID
+                Order_Trouble_Misc_1
+                Order_Trouble_Misc_2
+                Order_Trouble_Misc_3
+                Order_Trouble_Misc_4
+                Order_Trouble_Misc_5
+                Order_Trouble_Misc_6
+                Order_Trouble_Misc_7
+                Order_Trouble_Misc_8
+                Order_Trouble_Misc_9
+                Order_Trouble_Misc_10
+                Order_Trouble_Misc_11
+                Order_Trouble_Misc_12
+                Order_Trouble_Misc_13
+                Order_Trouble_Misc_14
+                Order_Trouble_Misc_15
+                Order_Trouble_Misc_16
+                Order_Trouble_Misc_17
+                Order_Trouble_Misc_18
+                Order_Trouble_Misc_19
+                Order_Trouble_Misc_20
+                Order_Trouble_Misc_21
+                Order_Trouble_Misc_22
+                Order_Trouble_Misc_23
+                Order_Trouble_Misc_24
+                Order_Trouble_Misc_25
+                Order_Trouble_Misc_26
+                Order_Trouble_Misc_27
+                Order_Trouble_Misc_28
+                Order_Trouble_Misc_29
+                Order_Trouble_Misc_30
+                Description
+                Portal_Request
+                RecordGuid
+                BillingAccountGuid
+                HierarchyGUID
+                FacilityGUID
+                WorkOrderDescription
+                PortalRequest
+                ContactName
+                ContactPhone
+                GeneralOrderMiscellaneous1
+                GeneralOrderMiscellaneous2
+                GeneralOrderMiscellaneous3
+                GeneralOrderMiscellaneous4
+                GeneralOrderMiscellaneous5
+                GeneralOrderMiscellaneous6
+                GeneralOrderMiscellaneous7
+                GeneralOrderMiscellaneous8
+                GeneralOrderMiscellaneous9
+                GeneralOrderMiscellaneous10
+                FK_Hidden1
+                GeneralTaskGUID
+            End Enum
         End Class
     End Class
 

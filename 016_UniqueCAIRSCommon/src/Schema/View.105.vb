@@ -40,7 +40,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 ' Returns the shared view name, so every instance reports the same name.
                 Return ViewNameShared
@@ -58,7 +58,7 @@ Partial Public Class View
 
 #Region "Metadata Stuff (draft for now)"
 
-        Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim p As New Meta.DBSchema.MetaSchemaProperties
 
@@ -148,7 +148,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Overrides ReadOnly Property ViewFields() As DBFieldCollection
+        Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' Fields are built once on first use and cached. GetFields also assigns m_DbFields
                 ' itself.
@@ -166,7 +166,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 ' Returns the shared view name, so every instance reports the same name.
                 Return ViewNameShared
@@ -270,7 +270,7 @@ Partial Public Class View
 
 #Region "Metadata Stuff (draft for now)"
 
-        Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 
             Dim p As New Meta.DBSchema.MetaSchemaProperties
 

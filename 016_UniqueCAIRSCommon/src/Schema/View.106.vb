@@ -5,7 +5,7 @@ Partial Public Class View
     Partial Public Class WorkOrderDataField
         Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim retval As New Unique.Meta.DBSchema.MetaSchemaProperties
             retval.ActionClass.Add("WorkOrder")
             Return retval
@@ -17,7 +17,7 @@ Partial Public Class View
         ''' empty ViewFields leaves no columns after SELECT.
         ''' </summary>
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String _
-            Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 
             Get
                 Dim prmtbl As New WorkOrderField
@@ -70,7 +70,7 @@ Partial Public Class View
         ''' <summary>
         ''' Built on first use and cached in m_DbFields.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

@@ -7,7 +7,7 @@ Namespace Schema
     Partial Public Class View
 
         Partial Public Class WorkOrderHeader
-            Implements Unique.Utilities.IClsDataDefinition, Unique.Cairs.APIBase.IClsDatabaseView
+            Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseView
 
 #Region "Fields"
             ''' <summary>
@@ -139,7 +139,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName() As String
+            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -152,7 +152,7 @@ Namespace Schema
         ''' WorkOrderRelatedRecords.
         ''' </summary>
         Public Class WorkOrderLastComponentActivityDate
-            Implements Unique.Cairs.APIBase.IClsDatabaseView, Unique.Utilities.IClsDataDefinition
+            Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
 #Region "Fields"
 
@@ -171,7 +171,7 @@ Namespace Schema
             ''' <summary>
             ''' Places the view under the WorkOrder action class in its meta properties.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim strProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
                 strProperties.ActionClass.Add("WorkOrder")
                 Return strProperties
@@ -182,7 +182,7 @@ Namespace Schema
             ''' The text is a SELECT over the whole WorkOrderRelatedRecords table with a GROUP BY
             ''' and no filter, so every order's related records are included.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Unique.Cairs.APIBase.IClsDatabaseView.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim tblOrderRelated = New WorkOrderRelatedRecords
                     ' 1500 is only the starting capacity. Longer query text still builds, because
@@ -214,7 +214,7 @@ Namespace Schema
             ''' GetFields runs only while m_DbFields is Nothing. Later reads share the cached
             ''' collection, so changes made to it are seen by every later caller.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection
+            Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()

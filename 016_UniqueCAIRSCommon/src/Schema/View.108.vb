@@ -32,7 +32,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -63,7 +63,7 @@ Namespace Schema
                 SiteGUID
                 Site
             End Enum
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties
                 ret.ActionClass.Add("WorkOrder")
                 Return ret
@@ -94,7 +94,7 @@ Namespace Schema
                 ret.Add(oSchema.Site(Site.Fields.Site), Fn(Fields.Site))
                 Return ret
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim oSchema As New ViewSchema
                     Dim ret As New StringBuilder(1024)
@@ -128,7 +128,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built once per instance and then reused, so GetFields runs
                     ' at most once per object.
@@ -137,7 +137,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -175,7 +175,7 @@ Namespace Schema
                 ''' <remarks></remarks>
                 Hold_Date
             End Enum
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties
                 ret.ActionClass.Add("WorkOrder")
                 Return ret
@@ -221,7 +221,7 @@ Namespace Schema
 
                 Return ret
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 'need to pull the last user activity and the correct on hold date.. there can be multiple time a work order is put hold and immediately taken off hold.
                 Get
                     Dim oSchema As New QuerySchema
@@ -274,14 +274,14 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -304,7 +304,7 @@ Namespace Schema
             Inherits IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties
                 ret.ActionClass.Add("WorkOrder")
                 Return ret
@@ -314,7 +314,7 @@ Namespace Schema
             ''' Builds "SELECT &lt;fields&gt; FROM &lt;work order inner join activity&gt; GROUP BY
             ''' &lt;group fields&gt;". Work orders with no activity rows get no row here.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
                 Get
                     Dim oWorkOrder As New WorkOrderMain
                     Dim oWorkOrderActivity As New WorkOrderActivity
@@ -353,7 +353,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -378,11 +378,15 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                orderGUID
+                Last_Activity_Date
+            End Enum
         End Class
 
 
@@ -394,7 +398,7 @@ Namespace Schema
             Inherits IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties
                 ret.ActionClass.Add("WorkOrder")
                 Return ret
@@ -405,7 +409,7 @@ Namespace Schema
             ''' date. Only rows dated at their order's latest activity are returned. That view must
             ''' exist in the database under its ViewName.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
                 Get
                     Dim oWorkOrderActivity As New WorkOrderActivity
                     Dim ov As New View.WorkOrderLastActivity
@@ -439,7 +443,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -464,18 +468,24 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                OrderGUID
+                UserGUID
+                Last_Activity_Date
+            End Enum
         End Class
 
         Partial Public Class TollTicketControlNumbersStatus
             Inherits IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties
                 ret.ActionClass.Add("Organization")
                 ret.ActionClass.Add("TollTicketMain")
@@ -503,7 +513,7 @@ Namespace Schema
             ''' <param name="databaseType">Type of the database.</param>
             ''' <returns>String.</returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
                 Get
                     ' The Status column becomes a CASE over the stored value, and the other fields
                     ' are copied as they are.
@@ -568,13 +578,13 @@ Namespace Schema
                     End If
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -587,13 +597,21 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum Fields
+                GUID
+                Control_Number
+                Status
+                TCOGuid
+                Date_Stamp_For_Delete_In_13_Months
+                ControlNumber
+            End Enum
         End Class
 
 
         Partial Public Class SwitchSyncLogFull
             Inherits IClsDatabaseView
             Implements Utilities.IClsDataDefinition
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties
                 ret.ActionClass.Add("Switch")
                 Return ret

@@ -68,7 +68,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -83,7 +83,7 @@ Partial Public Class View
 	Partial Public Class SwitchSyncSetDeviceButtonList
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim properties As New Meta.DBSchema.MetaSchemaProperties
 			properties.ActionClass.Add("Switch")
 			Return properties
@@ -176,7 +176,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					' The collection is built once and cached in m_DbFields, and later calls reuse
@@ -222,11 +222,31 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
+		Public Enum Fields
+		    DirectoryLineGUID
+		    NumberPlanListingGUID
+		    PrimaryDirectoryLineListing
+		    Directory_Number
+		    SetGUID
+		    Call_Appearance_Number
+		    Button_Number
+		    CallPickUp_GroupName
+		    Ring_Type
+		    ButtonNumber
+		    SetDeviceButtonSetting
+		    SetDevice
+		    ButtonLayout
+		    AssignmentDescription
+		    PageVariant
+		    Comment
+		    SiteText
+		    ButtonCount
+		End Enum
 	End Class
 #End Region
 
@@ -236,7 +256,7 @@ Partial Public Class View
 	Partial Public Class SwitchSyncNSetMain
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim properties As New Meta.DBSchema.MetaSchemaProperties
 			properties.ActionClass.Add("Switch")
 			Return properties
@@ -347,7 +367,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()

@@ -47,7 +47,7 @@ Partial Public Class View
 		''' <exclude />
 		Public ReadOnly Property CreateViewSelectQueryText( _
 		 ByVal databaseType As DBField.EnumDBType) As String _
-		 Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim qs As New QuerySchema
 
@@ -70,7 +70,7 @@ Partial Public Class View
 		Public ReadOnly Property Fn( _
 		 ByVal whichField As Fields, _
 		 Optional ByVal includeViewName As Boolean = False) As String _
-		 Implements IClsDatabaseView.Fn
+
 			Get
 				' With includeViewName the result is qualified by the view name, for example
 				' "CustomerCodeBilledAssignmentAssocEditView.GUID". Otherwise it is just "GUID".
@@ -83,7 +83,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' The field list is built on first access and then reused for the life of this
 				' instance.
@@ -96,7 +96,7 @@ Partial Public Class View
 
 		''' <exclude />
 		Public ReadOnly Property ViewFieldItem( _
-		 ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		 ByVal whichField As Fields) As DBField
 			Get
 				' determine if there are any defined fields, if not create them
 				If IsNothing(m_DbFields) Then
@@ -109,7 +109,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -128,7 +128,7 @@ Partial Public Class View
 		''' <summary>
 		''' The action classes listed here are the only meta properties this view returns.
 		''' </summary>
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim meta As New DBSchema.MetaSchemaProperties
 			meta.ActionClass.Add("BillingAccount")
 			meta.ActionClass.Add("BillingCustomerCode")
@@ -158,7 +158,7 @@ Partial Public Class View
 		''' <exclude />
 		Public ReadOnly Property CreateViewSelectQueryText( _
 		 ByVal databaseType As DBField.EnumDBType) As String _
-		 Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim qs As New QuerySchema
 
@@ -181,7 +181,7 @@ Partial Public Class View
 		Public ReadOnly Property Fn( _
 		 ByVal whichField As Fields, _
 		 Optional ByVal includeViewName As Boolean = False) As String _
-		 Implements IClsDatabaseView.Fn
+
 			Get
 				If includeViewName = True Then
 					Return "CustomerCodeOrganizationAssocEditView." & whichField.ToString
@@ -192,7 +192,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -203,7 +203,7 @@ Partial Public Class View
 
 		''' <exclude />
 		Public ReadOnly Property ViewFieldItem( _
-		 ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		 ByVal whichField As Fields) As DBField
 			Get
 				' determine if there are any defined fields, if not create them
 				If IsNothing(m_DbFields) Then
@@ -215,7 +215,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -229,6 +229,13 @@ Partial Public Class View
 			Return New DBField.SchemaRelationship(vueLookup, CustomerCodeOrganizationAssocEditView.Fields.OrganizationGUID.ToString(), CustomerCodeOrganizationAssocEditView.Fields.Organization_Name.ToString & " + ' ~~~ ' + " & CustomerCodeOrganizationAssocEditView.Fields.Organization_Path.ToString, CustomerCodeOrganizationAssocEditView.Fields.Organization_Name.ToString)
 		End Function
 
+		Public Enum Fields
+		    GUID
+		    OrganizationGUID
+		    CustomerCodeGUID
+		    Organization_Name
+		    Organization_Path
+		End Enum
 	End Class
 
 	''' <exclude/>
@@ -236,7 +243,7 @@ Partial Public Class View
 		''' <exclude />
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim meta As New DBSchema.MetaSchemaProperties
 			meta.ActionClass.Add("BillingAccount")
 			meta.ActionClass.Add("BillingCustomerCode")
@@ -262,7 +269,7 @@ Partial Public Class View
 		''' <exclude />
 		Public ReadOnly Property CreateViewSelectQueryText( _
 		 ByVal databaseType As DBField.EnumDBType) As String _
-		 Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim qs As New QuerySchema
 
@@ -285,7 +292,7 @@ Partial Public Class View
 		Public ReadOnly Property Fn( _
 		 ByVal whichField As BillingAccountByFiscalYearDropdown.Fields, _
 		 Optional ByVal includeViewName As Boolean = False) As String _
-		 Implements IClsDatabaseView.Fn
+
 			Get
 				If includeViewName Then
 					Return "BillingAccountByFiscalYearDropdown." & whichField.ToString
@@ -296,7 +303,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -306,7 +313,7 @@ Partial Public Class View
 		End Property
 		''' <exclude />
 		Public ReadOnly Property ViewFieldItem( _
-		  ByVal whichField As BillingAccountByFiscalYearDropdown.Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		  ByVal whichField As BillingAccountByFiscalYearDropdown.Fields) As DBField
 			Get
 				' determine if there are any defined fields, if not create them
 				If IsNothing(m_DbFields) Then
@@ -318,7 +325,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -339,7 +346,7 @@ Partial Public Class View
 		''' <exclude />
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim meta As New DBSchema.MetaSchemaProperties
 			meta.ActionClass.Add("BillingAccount")
 			meta.ActionClass.Add("BillingCustomerCode")
@@ -375,7 +382,7 @@ Partial Public Class View
 		''' <exclude />
 		Public ReadOnly Property CreateViewSelectQueryText( _
 		 ByVal databaseType As DBField.EnumDBType) As String _
-		 Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim qs As New QuerySchema
 
@@ -403,7 +410,7 @@ Partial Public Class View
 		Public ReadOnly Property Fn( _
 		 ByVal whichField As Fields, _
 		 Optional ByVal includeViewName As Boolean = False) As String _
-		 Implements IClsDatabaseView.Fn
+
 			Get
 				If includeViewName Then
 					Return "CustomerCodeEnhancedBilledAssignmentSearch." & whichField.ToString
@@ -414,7 +421,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -424,7 +431,7 @@ Partial Public Class View
 		End Property
 		''' <exclude />
 		Public ReadOnly Property ViewFieldItem( _
-		  ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		  ByVal whichField As Fields) As DBField
 			Get
 				' determine if there are any defined fields, if not create them
 				If IsNothing(m_DbFields) Then
@@ -436,19 +443,38 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
 
+		Public Enum Fields
+		    GUID
+		    Item_Number_or_Name
+		    Item_Type
+		    Delete_Date
+		    CustomerCodeGUID
+		    Customer_Code
+		    Billing_Start_Date
+		    Billing_End_Date
+		    Configured_Customer_Code_Miscellaneous_1
+		    Configured_Customer_Code_Miscellaneous_2
+		    Configured_Customer_Code_Miscellaneous_3
+		    Configured_Customer_Code_Miscellaneous_4
+		    Configured_Customer_Code_Miscellaneous_5
+		    BilledAssignmentGUID
+		    CurrentRelatedGUID
+		    NumberTypeCode
+		    AssignedEndTime
+		End Enum
 	End Class
 
 	Partial Public Class CustomerCodeTCORelationship
 		''' <exclude />
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 			Dim meta As New DBSchema.MetaSchemaProperties
 			meta.ActionClass.Add("BillingAccount")
 			meta.ActionClass.Add("BillingCustomerCode")
@@ -479,7 +505,7 @@ Partial Public Class View
 		''' <exclude />
 		Public ReadOnly Property CreateViewSelectQueryText( _
 		 ByVal databaseType As DBField.EnumDBType) As String _
-		 Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim qs As New QuerySchema
 
@@ -511,7 +537,7 @@ Partial Public Class View
 		Public ReadOnly Property Fn( _
 		 ByVal whichField As Fields, _
 		 Optional ByVal includeViewName As Boolean = False) As String _
-		 Implements IClsDatabaseView.Fn
+
 			Get
 				If includeViewName Then
 					Return "CustomerCodeTCORelationship." & whichField.ToString
@@ -522,7 +548,7 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -532,7 +558,7 @@ Partial Public Class View
 		End Property
 		''' <exclude />
 		Public ReadOnly Property ViewFieldItem( _
-		  ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+		  ByVal whichField As Fields) As DBField
 			Get
 				' determine if there are any defined fields, if not create them
 				If IsNothing(m_DbFields) Then
@@ -544,12 +570,25 @@ Partial Public Class View
 		End Property
 
 		''' <exclude />
-		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
 
+		Public Enum Fields
+		    TCOGUID
+		    CustomerCodeGUID
+		    SubscriberGUID
+		    Telephone_Control_Officer_Group
+		    Email_Address
+		    Contact_Phone_Number
+		    First_Name
+		    Last_Name
+		    Rank
+		    TCORelationshipGUID
+		    SubscriberRelationshipGUID
+		End Enum
 	End Class
 
 
@@ -560,7 +599,7 @@ Partial Public Class View
 		''' <exclude />
 		Implements IClsDatabaseView, IClsDataDefinition
 
-		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+		Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim meta As New DBSchema.MetaSchemaProperties
 			meta.ActionClass.Add("Vendor")
 			meta.ActionClass.Add("VendorInvoice")

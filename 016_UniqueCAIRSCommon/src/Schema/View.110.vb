@@ -18,7 +18,7 @@ Namespace Schema
             ''' Each call returns a fresh object tagged with the "Switch" action class, so a caller
             ''' that changes its copy leaves other callers unaffected.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim _result As MetaSchemaProperties
 
                 _result = New MetaSchemaProperties
@@ -52,7 +52,7 @@ Namespace Schema
             ''' <value>String</value>
             ''' <returns>String</returns>
             ''' <remarks>This functionality similar to Property only for the Shared Item</remarks>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     ' These instances only supply table, view and column names for the text below;
                     ' no data is read through them.
@@ -214,7 +214,7 @@ Namespace Schema
             ''' <value>String</value>
             ''' <returns>Field Name as String from DbFields</returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property Fn(whichField As Fields) As String Implements IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(whichField As Fields) As String
                 Get
                     ' Column names are the enum member names, so renaming a member renames the
                     ' column it refers to.
@@ -225,7 +225,7 @@ Namespace Schema
             ''' <summary>
             ''' Return the list of DbFields 
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements iClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The list is built once per instance, so an instance that has already read it
                     ' keeps that list.

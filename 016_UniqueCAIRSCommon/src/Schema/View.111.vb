@@ -11,7 +11,7 @@ Partial Public Class View
         ''' ViewFieldItem looks fields up by that name, so each name must match an enum member
         ''' exactly.
         ''' </summary>
-        Private Function GetFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.GetFields
+        Private Function GetFields() As Utilities.DBFieldCollection
             Dim oCallPickUpGroupMember As New CallPickUpGroupMember
             Dim oCallPickUpGroup As New CallPickUpGroup
             Dim oPortDetailF3Schema As New PortDetail
@@ -125,7 +125,7 @@ Partial Public Class View
         ''' <summary>
         ''' Every instance returns the same shared name.
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -139,7 +139,7 @@ Partial Public Class View
         ''' <summary>
         ''' This tags the view with the "Switch" action class.
         ''' </summary>
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim oMetaProperties As New DBSchema.MetaSchemaProperties
             oMetaProperties.ActionClass.Add("Switch")
             Return oMetaProperties
@@ -249,7 +249,7 @@ Partial Public Class View
         ''' The fields are built on first access and then reused by this instance. The SELECT list
         ''' above reads them through this property, so it builds them if needed.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

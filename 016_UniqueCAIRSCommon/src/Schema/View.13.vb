@@ -138,7 +138,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' GetFields runs on first access only; later calls reuse the stored collection.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -170,7 +170,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -192,13 +192,13 @@ Partial Public Class View
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("StandardDirectory")
             props.ActionClass.Add("StandardSetDevice")
             Return props
         End Function
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             Dim sch As New View.StandardDirectoryRelatedSetList.QuerySchema
             Dim objFields As New DBFieldCollection
             ' Each key is the Fields member name, which ViewFieldItem looks up later; the two must
@@ -255,7 +255,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns>DBFieldCollection</returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -282,11 +282,19 @@ Partial Public Class View
         ''' <value>String</value>
         ''' <returns>String</returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Set_Device_Identifier
+            Button_Number
+            Set_Type_Name
+            Switch_Name
+            StandardDirectoryGUID
+        End Enum
     End Class
 
     Partial Public Class StandardDirectoryCiscoSetClassic
@@ -300,14 +308,14 @@ Partial Public Class View
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("CiscoPhone")
             props.ActionClass.Add("StandardDirectory")
             props.ActionClass.Add("StandardSetDevice")
             Return props
         End Function
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             Dim sch As New View.StandardDirectoryCiscoSetClassic.QuerySchema
             Dim objFields As New DBFieldCollection
             objFields.Add(sch.CiscoPhone(CiscoPhone.Fields.GUID), Fields.GUID.ToString)
@@ -369,7 +377,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -396,13 +404,25 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
 
+        Public Enum Fields
+            GUID
+            Button_Number
+            IP_Address
+            MAC_Address
+            Device_Name
+            Sync_Status
+            Line_Registration_Status
+            Phone_Model_Name
+            Switch_Name
+            StandardDirectoryGUID
+        End Enum
     End Class
 
     Partial Public Class StandardDirectoryCiscoSetList
@@ -416,13 +436,13 @@ Partial Public Class View
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("StandardDirectory")
             props.ActionClass.Add("StandardSetDevice")
             Return props
         End Function
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             Dim sch As New View.StandardDirectoryCiscoSetList.QuerySchema
             Dim objFields As New DBFieldCollection
             objFields.Add(sch.SetDevice(StandardSetDevice.Fields.GUID), Fields.GUID.ToString)
@@ -532,7 +552,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns>DBFieldCollection</returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -559,11 +579,24 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns>String</returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            Button_Number
+            IP_Address
+            MAC_Address
+            Device_Name
+            Set_Device_Identifier
+            Sync_Status
+            Status_Date
+            Set_Type_Name
+            Switch_Name
+            StandardDirectoryGUID
+        End Enum
     End Class
 
     Partial Public Class StandardDirectoryCALTETIXSetList
@@ -578,13 +611,13 @@ Partial Public Class View
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("StandardDirectory")
             props.ActionClass.Add("StandardSetDevice")
             Return props
         End Function
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             Dim sch As New View.StandardDirectoryCALTETIXSetList.QuerySchema
             Dim objFields As New DBFieldCollection
             objFields.Add(sch.SetDevice(StandardSetDevice.Fields.GUID), Fields.GUID.ToString)
@@ -629,6 +662,17 @@ Partial Public Class View
         End Property
 #End Region
 
+        Public Enum Fields
+            GUID
+            Button_Number
+            MAC_Address
+            CALTETIX_Device_Name
+            CALTETIX_Station_Name
+            Set_Device_Identifier
+            Set_Type_Name
+            Switch_Name
+            StandardDirectoryGUID
+        End Enum
     End Class
 End Class
 End Namespace

@@ -34,7 +34,7 @@ Namespace Schema
 
 #Region "IClsDatabaseView Implementation"
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 
 				Dim result As New Meta.DBSchema.MetaSchemaProperties
 
@@ -70,7 +70,7 @@ Namespace Schema
 			''' Returns the exact name of the view (ViewName), used in
 			''' SQL queries.
 			''' </summary>
-			ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return Me.ViewNameShared
 				End Get
@@ -79,7 +79,7 @@ Namespace Schema
 			''' <summary>
 			''' Returns fields and their associated properties.
 			''' </summary>
-			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field collection is built once per instance and reused. Changes to
 					' GetFields take effect only for new instances.
@@ -117,6 +117,17 @@ Namespace Schema
 				End Get
 			End Property
 #End Region
+			Public Enum Fields
+			    GUID
+			    Standard_Report_Name
+			    Standard_Report_Type
+			    Standard_Report_Description
+			    File_Name
+			    File_Type
+			    Scheduled_Month
+			    Scheduled_Day_of_Week
+			    Scheduled_Start_Time
+			End Enum
 		End Class
 
 		Partial Public Class StandardDirectoryCALTETIXSetList
@@ -124,13 +135,13 @@ Namespace Schema
 
 #Region "IClsDatabaseView Implementation"
 
-			ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return Me.ViewNameShared
 				End Get
 			End Property
 
-			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field collection is built on first use and cached for the life of the
 					' instance.
@@ -195,7 +206,7 @@ Namespace Schema
 
 #Region "IClsDatabaseView Implementation"
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 
 				Dim result As New Meta.DBSchema.MetaSchemaProperties
 
@@ -258,7 +269,7 @@ WHERE {15} = {16}
 			''' Returns the exact name of the view (ViewName), used in
 			''' SQL queries.
 			''' </summary>
-			ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return Me.ViewNameShared
 				End Get
@@ -267,7 +278,7 @@ WHERE {15} = {16}
 			''' <summary>
 			''' Returns fields and their associated properties.
 			''' </summary>
-			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field collection is built once per instance. Both aliases used in
 					' GetFields must exist in the query text built below.
@@ -305,6 +316,14 @@ WHERE {15} = {16}
 
 #End Region
 
+			Public Enum Fields
+			    Menu_Title
+			    Report_Title
+			    MenuMetaDataKey
+			    MenuMetaDataCategory
+			    ReportMetaDataKey
+			    ReportMetaDataCategory
+			End Enum
 		End Class
 
 		Partial Public Class SystemMetadataFileHistory
@@ -326,7 +345,7 @@ WHERE {15} = {16}
 
 #Region "IClsDatabaseView Implementation"
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 
 				Dim result As New Meta.DBSchema.MetaSchemaProperties
 
@@ -362,7 +381,7 @@ WHERE {15} = {16}
 			''' Returns the exact name of the view (ViewName), used in
 			''' SQL queries.
 			''' </summary>
-			ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return Me.ViewNameShared
 				End Get
@@ -371,7 +390,7 @@ WHERE {15} = {16}
 			''' <summary>
 			''' Returns fields and their associated properties.
 			''' </summary>
-			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+			ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The collection is built on first use and then reused for this instance.
 					If m_DbFields Is Nothing Then
@@ -411,6 +430,12 @@ WHERE {15} = {16}
 #End Region
 
 
+			Public Enum Fields
+			    GUID
+			    SystemMetadataImportFileGuid
+			    MetadataCategory
+			    MetadataKey
+			End Enum
 		End Class
 #End Region
 
@@ -419,7 +444,7 @@ WHERE {15} = {16}
 
 			Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 				Dim result As New Meta.DBSchema.MetaSchemaProperties
 
 				' Ties the view to the WorkOrder action class.
@@ -542,6 +567,45 @@ WHERE {15} = {16}
 
 #End Region
 
+			Public Enum Fields
+			    GUID
+			    Order_Number
+			    Total_One_Time_Cost
+			    Open_Date
+			    Close_Date
+			    Order_Trouble_Misc_1
+			    Order_Trouble_Misc_2
+			    Order_Trouble_Misc_3
+			    Order_Trouble_Misc_4
+			    Order_Trouble_Misc_5
+			    Order_Trouble_Misc_6
+			    Order_Trouble_Misc_7
+			    Order_Trouble_Misc_8
+			    Order_Trouble_Misc_9
+			    Order_Trouble_Misc_10
+			    Order_Trouble_Misc_11
+			    Order_Trouble_Misc_12
+			    Order_Trouble_Misc_13
+			    Order_Trouble_Misc_14
+			    Order_Trouble_Misc_15
+			    Order_Trouble_Misc_16
+			    Order_Trouble_Misc_17
+			    Order_Trouble_Misc_18
+			    Order_Trouble_Misc_19
+			    Order_Trouble_Misc_20
+			    Order_Trouble_Misc_21
+			    Order_Trouble_Misc_22
+			    Order_Trouble_Misc_23
+			    Order_Trouble_Misc_24
+			    Order_Trouble_Misc_25
+			    Order_Trouble_Misc_26
+			    Order_Trouble_Misc_27
+			    Order_Trouble_Misc_28
+			    Order_Trouble_Misc_29
+			    Order_Trouble_Misc_30
+			    IsTroubleTicket
+			    Current_Status
+			End Enum
 		End Class
 
 	End Class

@@ -5,7 +5,7 @@ Partial Public Class View
         Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
-        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built once on first use and cached in m_DbFields, so later
                 ' calls return the same collection.
@@ -29,7 +29,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -44,7 +44,7 @@ Partial Public Class View
         Implements Unique.Utilities.IClsDataDefinition
 
 #Region "Function GetMetaProperties()"
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oMeta As New Meta.DBSchema.MetaSchemaProperties
 
             ' Access to this view is tied to the Subscribers action class.
@@ -94,7 +94,7 @@ Partial Public Class View
         ''' cost type, and an outer join to vendor.
         ''' </summary>
         ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String _
-                                Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim oQ As New View.SchemaPortalConfigurationPackageRelatedServices.QuerySchema
@@ -133,7 +133,7 @@ Partial Public Class View
         End Property
 #End Region
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -152,7 +152,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -202,7 +202,7 @@ Partial Public Class View
 #Region "Methods"
 #Region " Function GetMetaProperties() "
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oMeta As New Meta.DBSchema.MetaSchemaProperties
 
             ' Access to this view is tied to the Subscribers action class, the same as the other
@@ -278,7 +278,7 @@ Partial Public Class View
         ''' and keeps only released runs without rebilled charges.
         ''' </summary>
         ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String _
-            Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim oQ As New View.PortalDynamicCallDetail.QuerySchema
@@ -372,7 +372,7 @@ Partial Public Class View
 
 #End Region
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -389,7 +389,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -435,7 +435,7 @@ Partial Public Class View
 #Region "Methods"
 #Region " Function GetMetaProperties() "
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oMeta As New Meta.DBSchema.MetaSchemaProperties
 
             oMeta.ActionClass.Add("Subscribers")
@@ -499,6 +499,35 @@ Partial Public Class View
 
 #End Region
 
+        Public Enum Fields
+            BillingPeriodGUID
+            VendorInvoiceGUID
+            Item_Number_or_Name
+            Call_Type
+            Cost
+            Charge_Date_and_Time
+            Called_Number
+            Country
+            State
+            City
+            Duration_in_Seconds
+            Data_Usage_In_KB
+            Vendor_Charge_Miscellaneous_1
+            Vendor_Charge_Miscellaneous_2
+            Vendor_Charge_Miscellaneous_3
+            Vendor_Charge_Miscellaneous_4
+            Vendor_Charge_Miscellaneous_5
+            Vendor_Charge_Miscellaneous_6
+            Vendor_Charge_Miscellaneous_7
+            Vendor_Charge_Miscellaneous_8
+            Vendor_Charge_Miscellaneous_9
+            Vendor_Charge_Miscellaneous_10
+            CustomerCodeGUID
+            Customer_Code
+            Vendor_Name
+            Invoice_Date
+            Release_Date
+        End Enum
     End Class
 
 #End Region

@@ -26,7 +26,7 @@ Partial Public Class View
     Inherits IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -45,7 +45,7 @@ Partial Public Class View
     ''' The function name doubles as the return variable, so the base meta properties are returned
     ''' with the Switch action class added.
     ''' </summary>
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = MyBase.GetMetaProperties()
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
@@ -113,7 +113,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements Interface_Schema.ViewFields
+    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         ' The field list is built once and cached in m_DbFields. Later calls return the same
         ' collection.
@@ -153,7 +153,7 @@ Partial Public Class View
     ''' <summary>
     ''' If the fields have not been built yet, ViewFields builds and caches them before the lookup.
     ''' </summary>
-    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements Interface_Schema.ViewFieldItem
+    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
       Get
         If IsNothing(m_DbFields) Then m_DbFields = ViewFields
         ' The lookup uses the enum member's name, so each field must be added under exactly that
@@ -161,11 +161,20 @@ Partial Public Class View
         Return m_DbFields(whichField.ToString)
       End Get
     End Property
-    Public ReadOnly Property ViewName As String Implements Interface_Schema.ViewName
+    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return ViewNameShared
       End Get
     End Property
+      Public Enum Fields
+          GUID
+          Switch_Name
+          Call_Pickup_Name
+          Description
+          Site
+          SiteGUID
+          SwitchGUID
+      End Enum
   End Class
 
 #End Region
@@ -179,7 +188,7 @@ Partial Public Class View
     Inherits IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = MyBase.GetMetaProperties()
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
@@ -213,7 +222,7 @@ Partial Public Class View
     ''' Sets are only listed if they have a button with a directory line and a number plan listing,
     ''' and if they have a site. Those joins are inner.
     ''' </summary>
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim sbSQL As New StringBuilder(1024)
         Dim schema As New QuerySchema
@@ -254,14 +263,14 @@ Partial Public Class View
       End Get
     End Property
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements Interface_Schema.ViewFields
+    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
       End Get
     End Property
 
-    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements Interface_Schema.ViewFieldItem
+    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
       Get
         If IsNothing(m_DbFields) Then m_DbFields = ViewFields
         Return m_DbFields(whichField.ToString)
@@ -269,12 +278,25 @@ Partial Public Class View
     End Property
 
 
-    Public ReadOnly Property ViewName As String Implements Interface_Schema.ViewName
+    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
     End Property
 
+      Public Enum Fields
+          GUID
+          Directory_Number
+          Button_Number
+          Port_Name
+          Call_Pickup_Name
+          Call_Pickup_Description
+          CPU_Options
+          Site
+          Switch_Name
+          SiteGUID
+          SwitchGUID
+      End Enum
   End Class
 #End Region
 #Region "CallPickupGroupMemberDetail"
@@ -283,7 +305,7 @@ Partial Public Class View
     Inherits IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = MyBase.GetMetaProperties()
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
@@ -319,7 +341,7 @@ Partial Public Class View
     ''' members still gives one row with empty member, button, number, set, site and port columns. A
     ''' group whose SwitchGUID has no Switch row is dropped.
     ''' </summary>
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim sbSQL As New StringBuilder(1024)
         Dim schema As New QuerySchema
@@ -357,14 +379,14 @@ Partial Public Class View
       End Get
     End Property
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements Interface_Schema.ViewFields
+    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
       End Get
     End Property
 
-    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements Interface_Schema.ViewFieldItem
+    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
       Get
         If IsNothing(m_DbFields) Then m_DbFields = ViewFields
         Return m_DbFields(whichField.ToString)
@@ -372,13 +394,26 @@ Partial Public Class View
     End Property
 
 
-    Public ReadOnly Property ViewName As String Implements Interface_Schema.ViewName
+    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
     End Property
 
 
+      Public Enum Fields
+          GUID
+          Call_Pickup_Name
+          Call_Pickup_Description
+          Directory_Number
+          Button_Number
+          Port_Name
+          CPU_Options
+          Site
+          Switch_Name
+          SiteGUID
+          SwitchGUID
+      End Enum
   End Class
 #End Region
 #Region "TdmToVoipProjectToSwitch"
@@ -387,7 +422,7 @@ Partial Public Class View
     Inherits IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = MyBase.GetMetaProperties()
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
@@ -403,7 +438,7 @@ Partial Public Class View
     End Property
 
 
-    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements Interface_Schema.ViewFieldItem
+    Overloads ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
       Get
         If IsNothing(m_DbFields) Then m_DbFields = ViewFields
         Return m_DbFields(whichField.ToString)
@@ -437,7 +472,7 @@ Partial Public Class View
     End Property
 
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements Interface_Schema.ViewFields
+    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -481,7 +516,7 @@ Partial Public Class View
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property ViewName As String Implements Interface_Schema.ViewName
+    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return ViewNameShared
       End Get
@@ -500,7 +535,7 @@ Partial Public Class View
     Inherits IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = MyBase.GetMetaProperties()
       GetMetaProperties.ActionClass.Add("Switch")
     End Function

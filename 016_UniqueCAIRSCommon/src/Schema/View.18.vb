@@ -82,7 +82,7 @@ Namespace Schema
             ''' Builds the full SELECT for the view: the field list from ViewFields, then the FROM
             ''' clause and joins.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim tableTDMToVoipProjectItems = New TDMToVoipProjectItems
                     Dim tableSetMain = New SetMain
@@ -162,7 +162,7 @@ Namespace Schema
             ''' Built on first use and then cached. Later calls return the same collection, so
             ''' changes made to it by a caller carry into later queries on this instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -181,11 +181,28 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                ProjectGuid
+                SetMainGuid
+                Selected
+                Old_Number
+                New_Number
+                Conversion_Status
+                Old_Port
+                Old_Set_Type
+                Building_Name
+                Organization_Name
+                Convert_To_Existing_VoIP_Number
+                Copy_Facilities
+                Copy_Accounting
+                Move_Equipment
+            End Enum
         End Class
 
         Partial Public Class CALTETIXStationAddressAssocView
@@ -194,7 +211,7 @@ Namespace Schema
             ''' <summary>
             ''' Lists the action classes tied to this view: CALTETIXStation and CALTETIXAddress.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim r = New MetaSchemaProperties
                 r.ActionClass.Add("CALTETIXStation")
                 r.ActionClass.Add("CALTETIXAddress")
@@ -226,7 +243,7 @@ Namespace Schema
             ''' The select list and FROM must be appended before the join helper runs, because
             ''' DAOSqlJoin writes its joins into the same builder.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim s = New QuerySchema
                     Dim sql = New System.Text.StringBuilder(1024)
@@ -250,7 +267,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -265,11 +282,21 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                CALTETIXStationGUID
+                CALTETIXAddressGUID
+                CALTETIX_Address_Number
+                CALTETIX_Station_Address_Is_Primary_Address
+                CALTETIX_Station_Address_Is_Owner
+                CALTETIX_Station_Address_Do_Not_Disturb
+                CALTETIX_Station_Address_Message_Waiting
+                CALTETIX_Station_Address_Group_Priority
+            End Enum
         End Class
 
         Partial Public Class CALTETIXUserAddresses
@@ -277,7 +304,7 @@ Namespace Schema
             ''' <summary>
             ''' Lists the action classes tied to this view: CALTETIXStation, CALTETIXAddress and CALTETIXUser.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim r = New MetaSchemaProperties
                 r.ActionClass.Add("CALTETIXStation")
                 r.ActionClass.Add("CALTETIXAddress")
@@ -315,7 +342,7 @@ Namespace Schema
             ''' user with no associated address, or an association with no address row, produces no
             ''' row.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim s = New QuerySchema
                     Dim sql = New System.Text.StringBuilder(1024)
@@ -342,7 +369,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -357,11 +384,28 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                CALTETIXUserGUID
+                CALTETIXAddressGUID
+                CALTETIX_Address_Number
+                CALTETIX_Address_FirstName
+                CALTETIX_Address_LastName
+                CALTETIX_Address_Type
+                CALTETIX_Address_Mailbox_Name
+                CALTETIX_Address_Primary
+                CALTETIX_Address_Category
+                CALTETIX_Address_Behavior
+                CALTETIX_Address_Show_In_Phonebook
+                CALTETIX_Address_Aware_In_IVR
+                CALTETIX_Address_AA_Permissions
+                CALTETIX_Address_Recording_Type
+                CALTETIX_Address_Assigned
+            End Enum
         End Class
 
         Partial Public Class CALTETIXUserAddressAssocView
@@ -370,7 +414,7 @@ Namespace Schema
             ''' <summary>
             ''' Lists the action classes tied to this view: CALTETIXStation, CALTETIXAddress and CALTETIXUser.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim r = New MetaSchemaProperties
                 r.ActionClass.Add("CALTETIXStation")
                 r.ActionClass.Add("CALTETIXAddress")
@@ -398,7 +442,7 @@ Namespace Schema
             ''' The select list and FROM come first, then the single inner join to CALTETIXAddress.
             ''' Associations whose address row is missing are dropped.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim s = New QuerySchema
                     Dim sql = New System.Text.StringBuilder(1024)
@@ -424,7 +468,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -439,11 +483,19 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                CALTETIXUserGUID
+                CALTETIX_Address_Number
+                CALTETIX_User_Address_Is_Primary_Address
+                CALTETIX_User_Address_Is_Preferred_Address
+                CALTETIX_User_Address_Include_In_Presence
+                CALTETIX_User_Address_Offer_Calls
+            End Enum
         End Class
 
         Partial Public Class CALTETIXAddressStations

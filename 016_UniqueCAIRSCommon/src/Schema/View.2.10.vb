@@ -13,7 +13,7 @@ Partial Public Class View
         ''' <summary>
         ''' Names "Switch" as the action class for this view.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
 
             props.ActionClass.Add("Switch")
@@ -62,7 +62,7 @@ Partial Public Class View
         ''' With includeViewName the result is qualified, for example "SetFeaturesByButton.GUID".
         ''' The prefix is a fixed literal.
         ''' </summary>
-        Default Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String Implements IClsDataDefinition.Fn
+        Default Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String
             Get
                 If includeViewName Then
                     Return "SetFeaturesByButton." & whichField.ToString
@@ -71,7 +71,7 @@ Partial Public Class View
                 End If
             End Get
         End Property
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -80,19 +80,28 @@ Partial Public Class View
         ''' <summary>
         ''' Goes through ViewFields so the collection is built if it does not exist yet.
         ''' </summary>
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = ViewFields
                 Return m_DbFields.Item(whichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            GUID
+            SetGUID
+            Button_Number
+            Button_Type
+            Button_Channel
+            SwitchFeatureGUID
+            SetMainGUID
+        End Enum
     End Class
 
 

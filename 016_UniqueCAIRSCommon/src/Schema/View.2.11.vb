@@ -7,7 +7,7 @@ Namespace Schema
       Partial Public Class SwitchRequestParameterDetailed
          Implements IClsDatabaseView
          Implements IClsDataDefinition
-         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                Return ViewNameShared
             End Get
@@ -17,7 +17,7 @@ Namespace Schema
          ''' Inner joins throughout: a request parameter appears only if its request has a script
          ''' and that script defines a parameter of the same name.
          ''' </summary>
-         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                Dim request As New SwitchRequest
                Dim parameter As New SwitchRequestParameter
@@ -61,7 +61,7 @@ Namespace Schema
             End Get
          End Property
 
-         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                ' Built once on first access and reused afterwards.
                If m_DbFields Is Nothing Then m_DbFields = GetFields()

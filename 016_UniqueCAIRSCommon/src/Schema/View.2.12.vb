@@ -9,7 +9,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the "Subscribers" action class in its schema metadata.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Subscribers")
             Return props

@@ -82,7 +82,7 @@ Namespace Schema
             ''' <value>String Field Name</value>
             ''' <returns>ViewDataDefinition Field</returns>
             ''' <remarks>If Switch.Schema don't have the missing field, there's an bug after a field loss</remarks>
-            Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
                 Get
                     ' Fills the cache through ViewFields on first use. The lookup is by alias,
                     ' which is the enum member name.
@@ -94,7 +94,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     ' Every instance reports the same shared name, and the device list view joins
                     ' to this view under it.

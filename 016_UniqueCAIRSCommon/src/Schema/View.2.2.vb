@@ -176,7 +176,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' The field list is built on first read and then reused for the life of the
 				' instance.
@@ -194,7 +194,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -222,7 +222,7 @@ Partial Public Class View
 		''' The billed view exposes the column names of VendorImportCallDetailAll, so Fn and
 		''' ViewFieldItem take that enum rather than their own.
 		''' </summary>
-		Private Function GetFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.GetFields
+		Private Function GetFields() As Utilities.DBFieldCollection
 			Return VendorImportCallDetailAll.GetFields
 		End Function
 
@@ -250,7 +250,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -264,7 +264,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -290,7 +290,7 @@ Partial Public Class View
 		''' <summary>
 		''' The unbilled view exposes the same column names as VendorImportCallDetailAll.
 		''' </summary>
-		Private Function GetFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.GetFields
+		Private Function GetFields() As Utilities.DBFieldCollection
 
 			Return VendorImportCallDetailAll.GetFields
 
@@ -319,7 +319,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -333,7 +333,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -370,7 +370,7 @@ Partial Public Class View
 		''' 180. Total_Calls counts distinct call GUIDs, so a call repeated by the join is still
 		''' counted once.
 		''' </summary>
-		Private Function GetFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.GetFields
+		Private Function GetFields() As Utilities.DBFieldCollection
 
 			Dim sch As New ViewSchema
 
@@ -427,7 +427,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -441,7 +441,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -449,6 +449,13 @@ Partial Public Class View
 
 #End Region
 
+		Public Enum Fields
+		    VendorInvoiceGUID
+		    Total_Calls
+		    Total_Duration
+		    Total_Cost
+		    Total_Foreign_Currency_Cost
+		End Enum
 	End Class
 
 
@@ -475,7 +482,7 @@ Partial Public Class View
 		''' The lookup columns come first, followed by every GeneralTask column. Relationship is
 		''' cleared on every entry in the list, including the GeneralTask ones.
 		''' </summary>
-		Private Function GetFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.GetFields
+		Private Function GetFields() As Utilities.DBFieldCollection
 
 			Dim sch As New ViewSchema
 
@@ -577,7 +584,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -595,7 +602,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -628,7 +635,7 @@ Partial Public Class View
 		''' The lookup columns come first, followed by every Hardware column. Relationship is
 		''' cleared on every entry in the list, including the Hardware ones.
 		''' </summary>
-		Private Function GetFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.GetFields
+		Private Function GetFields() As Utilities.DBFieldCollection
 
 			Dim sch As New ViewSchema
 
@@ -721,7 +728,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -739,7 +746,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

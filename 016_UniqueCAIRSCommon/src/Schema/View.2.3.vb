@@ -14,7 +14,7 @@ Namespace Schema
             ''' Links this view's GUID to BillingPeriodImportedCharges.GUID, tying each row to the
             ''' imported charge with the same GUID.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim properties As DBSchema.MetaSchemaProperties = New DBSchema.MetaSchemaProperties
                 properties.ActionClass.Add("BillingPeriod")
                 properties.ActionClass.Add("BillingAccount")

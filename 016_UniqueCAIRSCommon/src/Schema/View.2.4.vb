@@ -12,7 +12,7 @@ Namespace Schema
 Partial Public Class View
 
     Partial Public Class CustomerCodeExpectedChargeDetail_ImportedCharges
-		Implements Utilities.IClsDatabaseView
+		Implements IClsDatabaseView
 		Implements Utilities.IClsDataDefinition
 
         ''' <summary>
@@ -81,7 +81,7 @@ Partial Public Class View
         End Function
 
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.enumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.enumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim qs As New QuerySchema
@@ -210,7 +210,7 @@ Partial Public Class View
 
 
         Dim m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 ' The field list is built once and cached for later calls.
@@ -233,12 +233,24 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            FiscalYearGUID
+            BillingPeriodGUID
+            Item_Number_or_Name
+            Customer_Code
+            Fiscal_Year_Name
+            Vendor_Name
+            Organization_Name
+            Billing_Start_Date
+            Cost
+        End Enum
     End Class
 
 End Class

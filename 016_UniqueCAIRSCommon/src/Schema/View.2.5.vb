@@ -28,7 +28,7 @@ Partial Public Class View
             Functional_Area
             Additional_Fund_Information
         End Enum
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim props = New DBSchema.MetaSchemaProperties
             props.ActionClass.Add("BillingAccount")
             props.ActionClass.Add("BillingAccountFunding")
@@ -82,7 +82,7 @@ Partial Public Class View
             Return "(" & sch.BillingFundedProgramAccountAssoc.Fn(BillingFundedProgramAccountAssoc.Fields.Available_Allotment, True) & " - " & Fields.Pending_Funded_Program_Charges.ToString & " - " & Fields.Total_Funded_Program_Transferred_Cost.ToString & ")"
         End Function
 
-        Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
             Get
                 ' Returns the enum member name, optionally prefixed with the view name.
                 If includeViewName Then Return "FundedProgramUnderfundedTransfersByAccount." & whichField.ToString
@@ -90,14 +90,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields
 
@@ -106,7 +106,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Overloads ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Utilities.IClsDataDefinition.ViewName
+        Public Overloads ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return View.FundedProgramUnderfundedTransfersByAccount.ViewNameShared
             End Get
@@ -250,7 +250,7 @@ Partial Public Class View
         End Enum
 
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim props = New DBSchema.MetaSchemaProperties
             props.ActionClass.Add("BillingAccount")
             props.ActionClass.Add("BillingAccountFunding")
@@ -298,7 +298,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
             Get
                 ' Returns the enum member name, optionally prefixed with the view name.
                 If includeViewName Then Return "FundedProgramResolvedTransferSummary." & whichField.ToString

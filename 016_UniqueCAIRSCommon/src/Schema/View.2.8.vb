@@ -10,7 +10,7 @@ Partial Public Class View
 
     Partial Public Class CellPhoneCustomerCode : Implements IClsDatabaseView, IClsDependentViews
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim s As New Meta.DBSchema.MetaSchemaProperties
             s.ActionClass.Add("CellPhone")
             Return s
@@ -97,7 +97,7 @@ Partial Public Class View
 
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -111,7 +111,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -126,6 +126,23 @@ Partial Public Class View
             lst.Add(New View.SubscribersTCOResolved)
             Return lst
         End Function
+        Public Enum Fields
+            GUID
+            Site
+            Organization_Name
+            Organization_Path
+            Customer_Code
+            Telephone_Number
+            Subscriber
+            Job_Description
+            Cell_Misc_1
+            Cell_Misc_2
+            Cell_Misc_3
+            Cell_Misc_4
+            Cell_Misc_5
+            Fn_CustomerCodes_GUID
+            FK_CellPhoneMainGUID
+        End Enum
     End Class
 
 End Class

@@ -77,7 +77,7 @@ Partial Public Class View
 
         Public Const ViewNameShared As String = "BillingAccountAddressView"
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim schemaInfo As New Meta.DBSchema.MetaSchemaProperties
             schemaInfo.ActionClass.Add("BillingAccount")
             schemaInfo.ActionClass.Add("Address")
@@ -444,7 +444,7 @@ Partial Public Class View
             Public WorkCenter As New WorkCenter
         End Class
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim schemaInfo As New Meta.DBSchema.MetaSchemaProperties
             schemaInfo.ActionClass.Add("WorkOrder")
 

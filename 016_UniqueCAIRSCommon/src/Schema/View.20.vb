@@ -70,7 +70,7 @@ Namespace Schema
 			End Property
 
 
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field list is built once per instance and then reused.
 					If m_DbFields Is Nothing Then
@@ -93,7 +93,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -106,7 +106,7 @@ Namespace Schema
 			Implements IClsDatabaseView
 			Implements IClsDataDefinition
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim metaProperties = New Meta.DBSchema.MetaSchemaProperties()
 
 				metaProperties.ActionClass.Add("BillingAccount")
@@ -266,7 +266,7 @@ Namespace Schema
 			End Property
 
 
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -288,7 +288,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public MustOverride ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public MustOverride ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 
 		End Class
 
@@ -331,7 +331,7 @@ Namespace Schema
 			Implements IClsDatabaseView
 			Implements IClsDataDefinition
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim metaProperties = New Meta.DBSchema.MetaSchemaProperties()
 
 				metaProperties.ActionClass.Add("BillingAccount")

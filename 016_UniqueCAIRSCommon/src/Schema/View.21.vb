@@ -16,7 +16,7 @@ Partial Public Class View
     Partial Public Class BillingRunMenuListView
         Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProps As New MetaSchemaProperties
             metaProps.ActionClass.Add("BillingAccount")
             Return metaProps
@@ -89,7 +89,7 @@ Partial Public Class View
 
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements View.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim q As New QuerySchema
                 Dim sbStatement = New StringBuilder(1024)
@@ -121,7 +121,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -152,7 +152,7 @@ Partial Public Class View
         ''' </summary>
         ''' <value>Returns all viewfields.</value>
         ''' <returns>Collection of all View Fields.</returns>
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field collection is built once per instance and then reused. Any change made
                 ' to the returned collection stays for later callers.
@@ -182,6 +182,43 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            Creation_Date
+            Billing_Run_Type
+            Billing_Start_Date
+            Billing_End_Date
+            Fiscal_Year_Name
+            Invoice_Number
+            Vendor_Name
+            Completion_Date
+            Commit_Date
+            Release_Date
+            Available_Date
+            Effective_Date_For_Exchange_Rate
+            Exchange_Rate_Applied_Date
+            Bill_To_Default_Account
+            BillingRunHasErrors
+            Billing_Run_Misc_1
+            Billing_Run_Misc_2
+            Billing_Run_Misc_3
+            Billing_Run_Misc_4
+            Billing_Run_Misc_5
+            Billing_Run_Misc_6
+            Billing_Run_Misc_7
+            Billing_Run_Misc_8
+            Billing_Run_Misc_9
+            Billing_Run_Misc_10
+            Global_Report_Process_Date
+            Billing_Period_Name
+            CreationDate
+            FinalizeDate
+            ReleaseDate
+            BillingEndDate
+            BillingStartDate
+            InvoiceDate
+            DueDate
+        End Enum
     End Class
 #End Region
 
@@ -193,7 +230,7 @@ Partial Public Class View
         ''' These views name both BillingAccount and VendorInvoice as action classes. The billing
         ''' run list names only BillingAccount.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProps As New MetaSchemaProperties
             metaProps.ActionClass.Add("BillingAccount")
             metaProps.ActionClass.Add("VendorInvoice")
@@ -305,7 +342,7 @@ Partial Public Class View
         ''' </summary>
         ''' <value>Returns all viewfields.</value>
         ''' <returns>Collection of all View Fields.</returns>
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -331,6 +368,14 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            Directory_Number
+            Invoice_Number
+            Invoice_Date
+            Total_Calls
+            CompanyName
+            WirelessNumber
+        End Enum
     End Class
 
     Partial Public Class DynamicEnhancedUnbilledVendorRejectedCalls
@@ -374,7 +419,7 @@ Partial Public Class View
     Partial Public Class DynamicEnhancedBilledVendorCallRejected
         Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProps As New MetaSchemaProperties
             metaProps.ActionClass.Add("BillingAccount")
             metaProps.ActionClass.Add("VendorInvoice")
@@ -470,7 +515,7 @@ Partial Public Class View
         ''' </summary>
         ''' <value>Returns all viewfields.</value>
         ''' <returns>Collection of all View Fields.</returns>
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -494,18 +539,28 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            BillingAccountGUID
+            Item_Number_or_Name
+            Fiscal_Year_Name
+            Billing_Start_Date
+            Billing_End_Date
+            Total_Calls
+            Total_Cost
+            WirelessNumber
+        End Enum
     End Class
 #End Region
 #Region "DynamicEnhancedBilledVendorCallChargeRejected"
     Partial Public Class DynamicEnhancedBilledVendorCallChargeRejected
         Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProps As New MetaSchemaProperties
             metaProps.ActionClass.Add("BillingAccount")
             metaProps.ActionClass.Add("VendorInvoice")
@@ -600,7 +655,7 @@ Partial Public Class View
         ''' </summary>
         ''' <value>Returns all viewfields.</value>
         ''' <returns>Collection of all View Fields.</returns>
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -624,11 +679,21 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            BillingAccountGUID
+            Directory_Number
+            Fiscal_Year_Name
+            Billing_Start_Date
+            Billing_End_Date
+            Total_Call_Charges
+            Total_Cost
+            CellPhoneNumber
+        End Enum
     End Class
 
 #End Region
@@ -639,7 +704,7 @@ Partial Public Class View
         ''' <summary>
         ''' The summary menu names BillingAccount and BillingReportTemplate as its action classes.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProps As New MetaSchemaProperties()
             metaProps.ActionClass.Add("BillingAccount")
             metaProps.ActionClass.Add("BillingReportTemplate")

@@ -15,7 +15,7 @@ Namespace Schema
             ''' Fields are built once per instance on first use and cached in m_DbFields. An
             ''' instance that has already read them keeps the cached set.
             ''' </summary>
-            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -33,7 +33,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -114,7 +114,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -130,7 +130,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -144,6 +144,12 @@ Namespace Schema
                 returnVal.Add(New BillingRunVendorCallTotals())
                 Return returnVal
             End Function
+            Public Enum Fields
+                BillingRunGUID
+                Total_Calls
+                Total_Cost
+                Total_Foreign_Currency_Cost
+            End Enum
         End Class
 
 
@@ -239,7 +245,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -255,7 +261,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public Overloads ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public Overloads ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -362,7 +368,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -378,7 +384,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public Overloads ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public Overloads ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -475,7 +481,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public Overloads ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -491,7 +497,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public Overloads ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public Overloads ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -506,7 +512,7 @@ Namespace Schema
             Inherits Schema.View.BillingPeriodCustomerCodeView
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim returnVal As New Meta.DBSchema.MetaSchemaProperties
                 returnVal.ActionClass.Add("BillingAccount")
                 returnVal.ActionClass.Add("BillingCustomerCode")

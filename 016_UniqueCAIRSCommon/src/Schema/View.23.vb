@@ -18,7 +18,7 @@ Namespace Schema
 				Log_Message
 				BillingRunGUID
 			End Enum
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If (m_DbFields Is Nothing) Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -31,7 +31,7 @@ Namespace Schema
 					Return m_DbFields(whichField.ToString())
 				End Get
 			End Property
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return View.ViewNameShared
 				End Get
@@ -50,7 +50,7 @@ Namespace Schema
 		Partial Public Class BillingRunInsufficientFundsDetails
 			Implements IClsDatabaseView
 			Implements Unique.Utilities.IClsDataDefinition
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaInfo As New Meta.DBSchema.MetaSchemaProperties
 				metaInfo.ActionClass.Add(CairsClassFactory.ClsFactoryDisplayClassName.BillingAccount.ToString())
 				Return metaInfo
@@ -76,7 +76,7 @@ Namespace Schema
 				}
 				Return l_DbFields
 			End Function
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As Unique.Utilities.DBField.EnumDBType) As String
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					' The format arguments are positional, and {0} to {33} must line up with the
 					' list below. Adding or removing a column means renumbering every later
@@ -142,7 +142,7 @@ Namespace Schema
 				Billing_Start_Date
 				Billing_End_Date
 			End Enum
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' GetFields runs once per instance, and the result is cached in m_DbFields.
 					If (m_DbFields Is Nothing) Then m_DbFields = GetFields()
@@ -158,7 +158,7 @@ Namespace Schema
 					Return m_DbFields(whichField.ToString())
 				End Get
 			End Property
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return View.ViewNameShared
 				End Get
@@ -180,7 +180,7 @@ Namespace Schema
 		Partial Public Class BillingRunCustomerCodeEmailStatus
 			Implements IClsDatabaseView
 			Implements Unique.Utilities.IClsDataDefinition
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaInfo As New Meta.DBSchema.MetaSchemaProperties
 				metaInfo.ActionClass.Add(CairsClassFactory.ClsFactoryDisplayClassName.BillingAccount.ToString())
 				metaInfo.ActionClass.Add(CairsClassFactory.ClsFactoryDisplayClassName.BillingCustomerCode.ToString())
@@ -199,7 +199,7 @@ Namespace Schema
 				Return l_DbFields
 			End Function
 
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim selStatement As New StringBuilder(1024)
 					Dim l_Schema As New BillingRunCustomerCodeEmailStatus.QuerySchema()
@@ -226,7 +226,7 @@ Namespace Schema
 				Activity_Date
 				Log_Message
 			End Enum
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If (m_DbFields Is Nothing) Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -239,7 +239,7 @@ Namespace Schema
 					Return m_DbFields(whichField.ToString())
 				End Get
 			End Property
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return View.ViewNameShared
 				End Get
@@ -259,7 +259,7 @@ Namespace Schema
 			Implements IClsDatabaseView
 			Implements Unique.Utilities.IClsDataDefinition
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaInfo As New Meta.DBSchema.MetaSchemaProperties
 				metaInfo.ActionClass.Add(CairsClassFactory.ClsFactoryDisplayClassName.BillingAccount.ToString())
 				metaInfo.ActionClass.Add(CairsClassFactory.ClsFactoryDisplayClassName.BillingCustomerCode.ToString())
@@ -298,7 +298,7 @@ Namespace Schema
 				Return l_DbFields
 			End Function
 
-			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim selStatement As New StringBuilder(1024)
 					Dim l_Schema As New CustomerCodeExpectedChargeDetail.QuerySchema()
@@ -413,7 +413,7 @@ Namespace Schema
 				Customer_Code
 				GUID
 			End Enum
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If (m_DbFields Is Nothing) Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -426,7 +426,7 @@ Namespace Schema
 					Return m_DbFields(whichField.ToString())
 				End Get
 			End Property
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return View.ViewNameShared
 				End Get
@@ -446,7 +446,7 @@ Namespace Schema
 			Implements IClsDatabaseView
 			Implements Unique.Utilities.IClsDataDefinition
 
-			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaInfo As New Meta.DBSchema.MetaSchemaProperties
 				metaInfo.ActionClass.Add(CairsClassFactory.ClsFactoryDisplayClassName.BillingAccount.ToString())
 				metaInfo.ActionClass.Add(CairsClassFactory.ClsFactoryDisplayClassName.BillingCustomerCode.ToString())

@@ -12,7 +12,7 @@ Namespace Schema
 Partial Public Class View
 
     Partial Public Class CustomerCodeExpectedChargeDetail_ImportedCalls
-		Implements Utilities.IClsDatabaseView
+		Implements IClsDatabaseView
 		Implements Utilities.IClsDataDefinition
 
         ''' <summary>
@@ -49,7 +49,7 @@ Partial Public Class View
         ''' billing period and fiscal year. The customer code and organization are then resolved
         ''' through an OUTER APPLY that matches the call to a billed assignment.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.enumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.enumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim qs As New QuerySchema
@@ -181,7 +181,7 @@ Partial Public Class View
 
 
         Dim m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 ' The field list is built on first access and the same collection is returned
@@ -205,12 +205,24 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            Item_Number_or_Name
+            Vendor_Name
+            Organization_Name
+            Fiscal_Year_Name
+            FiscalYearGUID
+            Billing_Start_Date
+            BillingPeriodGUID
+            Cost
+            GUID
+            Customer_Code
+        End Enum
     End Class
 
 End Class

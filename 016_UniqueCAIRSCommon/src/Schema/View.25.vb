@@ -93,7 +93,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built once per instance and reused on later calls.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -111,12 +111,27 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                GUID
+                Fiscal_Year_Name
+                Billed_Customer_Code
+                Expected_Customer_Code
+                CustomerCodeGUID
+                Cost
+                Item_Number_or_Name
+                Number_Start_Date
+                Number_End_Date
+                Billed_Account_Number
+                Expected_Account_Number
+                Account_Start_Date
+                Account_End_Date
+            End Enum
         End Class
 
         'Need this class to be a VIEW with fundedprogramGUID as the key 
@@ -128,7 +143,7 @@ Namespace Schema
             ''' Attaches the BillingAccount and BillingAccountFunding action classes to this view's
             ''' meta properties.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 
                 Dim retVal As New DBSchema.MetaSchemaProperties
                 retVal.ActionClass.Add("BillingAccount")
@@ -204,7 +219,7 @@ Namespace Schema
             ''' <summary>
             ''' This view uses the same two action classes as FundedProgramCallTotal.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim retVal As New DBSchema.MetaSchemaProperties
                 retVal.ActionClass.Add("BillingAccount")
@@ -284,7 +299,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -298,12 +313,37 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                GUID
+                Account_Number
+                Funded_Program
+                Allotment
+                Available_Allotment
+                Funds_Center
+                Fund
+                Functional_Area
+                Fund_Status_Information
+                Additional_Fund_Information
+                Category
+                Allow_Call_Charges
+                Allow_One_Time_Charges
+                Allow_Recurring_Charges
+                Account_Type
+                Mission_Funded
+                Mail_Delivery_Preference
+                EMail_Delivery_Preference
+                User_Miscellaneous_1
+                User_Miscellaneous_2
+                Exclude_From_Financial_Summary
+                Created_Date
+                Funding_Updated_Date
+            End Enum
         End Class
 
 

@@ -15,21 +15,21 @@ Partial Public Class View
         ''' <summary>
         ''' Returns the enum member name, so renaming a member renames the column.
         ''' </summary>
-        Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+        Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
             Get
                 If includeViewName Then Return "FundedProgramCallTotal." & whichField.ToString
                 Return whichField.ToString
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = Me.ViewFields
                 ' Lookup is by enum member name, so aliases in the field collection must equal
@@ -38,7 +38,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Overloads ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Utilities.IClsDataDefinition.ViewName
+        Public Overloads ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return View.FundedProgramCallTotal.ViewNameShared
             End Get

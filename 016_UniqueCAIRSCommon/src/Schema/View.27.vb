@@ -112,7 +112,7 @@ Namespace Schema
 
 			Private m_DbFields As DBFieldCollection
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The collection is built once per instance and cached, so changes made to it
 					' by a caller persist for later calls on this instance.
@@ -141,6 +141,24 @@ Namespace Schema
 				End Get
 			End Property
 
+			Public Enum Fields
+			    GUID
+			    Switch_Name
+			    MAC_Address
+			    End_User
+			    Button_Number
+			    Directory_Number
+			    EquipmentServiceType
+			    Equipment_Name
+			    Quantity
+			    Adjusted_One_Time_Cost
+			    Adjusted_Recurring_Cost
+			    Install_Date
+			    Delete_Date
+			    Serial_Number
+			    Location
+			    Notes
+			End Enum
 		End Class
 
 #End Region
@@ -154,7 +172,7 @@ Namespace Schema
 			Public Sub New()
 			End Sub
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim p As New MetaSchemaProperties
 				p.ActionClass.Add("Switch")
 				Return p
@@ -211,7 +229,7 @@ Namespace Schema
 
 			Private m_DbFields As DBFieldCollection
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -236,6 +254,13 @@ Namespace Schema
 				End Get
 			End Property
 
+			Public Enum Fields
+			    GUID
+			    SwitchGUID
+			    CUCMGUID
+			    Button_Number
+			    CiscoPhoneGUID
+			End Enum
 		End Class
 
 #End Region
@@ -249,7 +274,7 @@ Namespace Schema
 			Public Sub New()
 			End Sub
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim p As New MetaSchemaProperties
 				p.ActionClass.Add("Switch")
 				Return p
@@ -309,7 +334,7 @@ Namespace Schema
 			End Property
 
 			Private m_DbFields As DBFieldCollection
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -345,11 +370,18 @@ Namespace Schema
 					Return m_DbFields(whichField.ToString)
 				End Get
 			End Property
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
+			Public Enum Fields
+			    GUID
+			    Directory_Number
+			    Button_Number
+			    MAC_Address
+			    SwitchGuid
+			End Enum
 		End Class
 
 #End Region
@@ -363,7 +395,7 @@ Namespace Schema
 			Public Sub New()
 			End Sub
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim p As New MetaSchemaProperties
 				p.ActionClass.Add("CiscoPhone")
 				Return p
@@ -384,7 +416,7 @@ Namespace Schema
 
 			Private m_DbFields As DBFieldCollection
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then
 						m_DbFields = GetFields()
@@ -419,7 +451,7 @@ Namespace Schema
 				Return m_DbFields
 			End Function
 
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return "CiscoExtensionMobilityLoginInformation"
 				End Get

@@ -65,7 +65,7 @@ Partial Public Class View
             Return fc
         End Function
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -138,7 +138,7 @@ Partial Public Class View
         ''' Built on the first read and cached in m_DbFields, so later reads return the same
         ''' collection instance.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.FieldCollection
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -168,6 +168,42 @@ Partial Public Class View
         End Property
 
 
+        Public Enum Fields
+            SolrCategory
+            PrimarySearchField_Telephone_Number
+            SecondarySearchField_Sim_Number
+            SecondarySearchField_Publishing_Option
+            SecondarySearchField_Job_Title
+            SecondarySearchField_Order_Number
+            SecondarySearchField_Purchase_Order_Number
+            SecondarySearchField_Cell_Misc_1
+            SecondarySearchField_Cell_Misc_2
+            SecondarySearchField_Cell_Misc_3
+            SecondarySearchField_Cell_Misc_4
+            SecondarySearchField_Cell_Misc_5
+            SecondarySearchField_Cell_Misc_6
+            SecondarySearchField_Cell_Misc_7
+            SecondarySearchField_Cell_Misc_8
+            SecondarySearchField_Cell_Misc_9
+            SecondarySearchField_Cell_Misc_10
+            SecondarySearchField_Cell_Misc_11
+            SecondarySearchField_Cell_Misc_12
+            SecondarySearchField_Cell_Misc_13
+            SecondarySearchField_Cell_Misc_14
+            SecondarySearchField_Cell_Misc_15
+            DateSearchField_Cell_Date_1
+            DateSearchField_Cell_Date_2
+            DateSearchField_Cell_Date_3
+            DateSearchField_Cell_Date_4
+            DateSearchField_Cell_Date_5
+            SecondarySearchField_Site
+            SecondarySearchField_Organization_Name
+            SecondarySearchField_First_Name
+            SecondarySearchField_Last_Name
+            SecondarySearchField_Cell_Phone_Type
+            SecondarySearchField_Vendor_Name
+            SecondarySearchField_ServiceProvider_Name
+        End Enum
     End Class
 
     Partial Public Class GlobalSearchGeneralTask
@@ -178,7 +214,7 @@ Partial Public Class View
         ''' Tags this view with the "GlobalSearch" action class. That tag is the only meta property
         ''' set here.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim propertyList = New Meta.DBSchema.MetaSchemaProperties
 
             propertyList.ActionClass.Add("GlobalSearch")
@@ -199,7 +235,7 @@ Partial Public Class View
             Return fc
         End Function
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -235,7 +271,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.FieldCollection
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -259,6 +295,10 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            SolrCategory
+            PrimarySearchField_Task_Name
+        End Enum
     End Class
 
     Partial Public Class GlobalSearchCircuit
@@ -333,7 +373,7 @@ Partial Public Class View
             Return fc
         End Function
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -392,7 +432,7 @@ Partial Public Class View
         ''' Lazily built and cached like the other views. The first read runs GetFields, and later
         ''' reads reuse it.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.FieldCollection
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -419,6 +459,41 @@ Partial Public Class View
                 Return tblField
             End Get
         End Property
+        Public Enum Fields
+            SolrCategory
+            PrimarySearchField_Circuit_Name
+            SecondarySearchField_Circuit_Description
+            SecondarySearchField_Default_Needed_Paths
+            SecondarySearchField_Trouble_Restoration_Priority
+            SecondarySearchField_Bandwidth
+            SecondarySearchField_Circuit_Misc_1
+            SecondarySearchField_Circuit_Misc_2
+            SecondarySearchField_Circuit_Misc_3
+            SecondarySearchField_Circuit_Misc_4
+            SecondarySearchField_Circuit_Misc_5
+            SecondarySearchField_Circuit_Misc_6
+            SecondarySearchField_Circuit_Misc_7
+            SecondarySearchField_Circuit_Misc_8
+            SecondarySearchField_Circuit_Misc_9
+            SecondarySearchField_Circuit_Misc_10
+            SecondarySearchField_Circuit_Misc_11
+            SecondarySearchField_Circuit_Misc_12
+            SecondarySearchField_Circuit_Misc_13
+            SecondarySearchField_Circuit_Misc_14
+            SecondarySearchField_Circuit_Misc_15
+            SecondarySearchField_Circuit_Misc_16
+            SecondarySearchField_Circuit_Misc_17
+            SecondarySearchField_Circuit_Misc_18
+            SecondarySearchField_Circuit_Misc_19
+            SecondarySearchField_Circuit_Misc_20
+            SecondarySearchField_Notes
+            SecondarySearchField_Site
+            SecondarySearchField_Circuit_Type
+            SecondarySearchField_Organization_Name
+            SecondarySearchField_First_Name
+            SecondarySearchField_Last_Name
+            SecondarySearchField_Telephone_Control_Officer_Group
+        End Enum
     End Class
 
     Partial Public Class GlobalSearchSubscriber

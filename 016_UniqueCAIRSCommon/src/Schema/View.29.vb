@@ -22,7 +22,7 @@ Partial Public Class View
         ''' The meta properties of this view
         ''' </summary>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProps As New MetaSchemaProperties
             ' This tags the view for the GlobalSearch action class.
             metaProps.ActionClass.Add("GlobalSearch")
@@ -103,7 +103,7 @@ Partial Public Class View
         ''' <param name="databaseType"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim ss As New SubscriberMain
                 Dim os As New Site
@@ -182,7 +182,7 @@ Partial Public Class View
         ''' Listing of database columns which comprise the view
         ''' </summary>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and then reused, so later changes to GetFields only show up
                 ' in new instances.
@@ -200,7 +200,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns>DBField</returns>
         ''' <remarks></remarks>
-        Public Overloads ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements Utilities.IClsDatabaseView.ViewFieldItem
+        Public Overloads ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 ' This goes through ViewFields so the cache is filled the same way in both places.
                 If IsNothing(m_DbFields) = True Then
@@ -218,12 +218,48 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            SolrCategory
+            TCOGuid
+            PrimarySearchField_Subscriber_Name
+            SecondarySearchField_Publishing_Option
+            SecondarySearchField_Last_Name
+            SecondarySearchField_First_Name
+            SecondarySearchField_Middle_Name
+            SecondarySearchField_Job_Description
+            SecondarySearchField_Alt_Sub_Number
+            SecondarySearchField_Rank
+            SecondarySearchField_Branch
+            SecondarySearchField_Grade
+            SecondarySearchField_Rate
+            SecondarySearchField_Email_Address
+            SecondarySearchField_User_Name
+            SecondarySearchField_Contact_Phone_Number
+            SecondarySearchField_Key_Word
+            DateSearchField_DateAdded
+            SecondarySearchField_Account_Type
+            SecondarySearchField_Comments
+            SecondarySearchField_Subscriber_Misc_1
+            SecondarySearchField_Subscriber_Misc_2
+            SecondarySearchField_Subscriber_Misc_3
+            SecondarySearchField_Subscriber_Misc_4
+            SecondarySearchField_Subscriber_Misc_5
+            SecondarySearchField_Site
+            SecondarySearchField_Organization_Name
+            SecondarySearchField_Profile_Name
+            SecondarySearchField_Telephone_Control_Officer_Group
+            SecondarySearchField_Commanding_Officer
+            SecondarySearchField_SubscriberNotes
+            SecondarySearchField_Certificate_User_Name
+            SecondarySearchField_Certificate_Serial_Number
+            SecondarySearchField_Certificate_EDIPI
+        End Enum
     End Class
 
     ''' <summary>
@@ -240,7 +276,7 @@ Partial Public Class View
         ''' The meta properties of this view
         ''' </summary>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New MetaSchemaProperties
             metaProps.ActionClass.Add("GlobalSearch")
             Return metaProps

@@ -11,7 +11,7 @@ Namespace Schema
          ''' Marks this view as part of the "Switch" action class, like the other switch script
          ''' views.
          ''' </summary>
-         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Meta.DBSchema.MetaSchemaProperties
             Properties.ActionClass.Add("Switch")
             Return Properties

@@ -66,7 +66,7 @@ Partial Public Class View
         ''' <summary>
         ''' m_DbFields is Shared, so GetFields runs once and every instance shares its result.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -82,11 +82,24 @@ Partial Public Class View
                 Return m_DbFields(whichField.ToString())
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            SwitchScriptActnAssocGUID
+            ScriptGUID
+            Parameter_Name
+            Related_Field
+            SortPosition
+            SwitchScriptActionRDORDO_GUID
+            Sequence
+            ArgName
+            SwitchGUID
+            SwitchScriptActionArg_asGUID
+        End Enum
     End Class
 
 

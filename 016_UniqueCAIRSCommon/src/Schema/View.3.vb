@@ -285,7 +285,7 @@ Namespace Schema
             Public Const ViewNameShared As String = "TCOOrgAccountView"
             Public Const SharedViewName As String = "TCOOrgAccountView"
 
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim returnValue As New Unique.Meta.DBSchema.MetaSchemaProperties
                 returnValue.ActionClass.Add("Subscribers")
                 returnValue.ActionClass.Add("Organization")
@@ -487,7 +487,7 @@ Namespace Schema
             Public Const ViewNameShared As String = "TCOAssociationDetails"
             Public Const SharedViewName As String = "TCOAssociationDetails"
 
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim returnValue As New Unique.Meta.DBSchema.MetaSchemaProperties
                 returnValue.ActionClass.Add("Subscribers")
                 returnValue.ActionClass.Add("Organization")

@@ -11,7 +11,7 @@ Partial Public Class View
         ''' Tags this view with the "GlobalSearch" action class, as the other global search views
         ''' do.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim mtp As New Meta.DBSchema.MetaSchemaProperties()
             mtp.ActionClass.Add("GlobalSearch")
             Return mtp

@@ -90,7 +90,7 @@ Namespace Schema
                 End Get
             End Property
             Private m_DbFields As Utilities.DBFieldCollection
-            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built once per instance and cached. Later calls return the
                     ' same collection, so changes to it are seen by every caller.
@@ -110,11 +110,17 @@ Namespace Schema
                     Return Me.m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return Me.ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                SolrCategory
+                PrimarySearchField_Telephone_Control_Officer_Group
+                SecondarySearchField_Job_Title
+                SecondarySearchField_ConsolidatedSubscribers
+            End Enum
         End Class
         Partial Public Class GlobalSearchRMGroup
             Implements IClsDatabaseView
@@ -195,7 +201,7 @@ Namespace Schema
                 End Get
             End Property
             Private m_DbFields As Utilities.DBFieldCollection
-            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -213,11 +219,17 @@ Namespace Schema
                     Return Me.m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return Me.ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                SolrCategory
+                PrimarySearchField_Resource_Manager
+                SecondarySearchField_Job_Title
+                SecondarySearchField_ConsolidatedSubscribers
+            End Enum
         End Class
 
         Partial Public Class GlobalSearchSupervisingManager
@@ -274,7 +286,7 @@ Namespace Schema
                 End Get
             End Property
             Private m_DbFields As Utilities.DBFieldCollection
-            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -292,11 +304,18 @@ Namespace Schema
                     Return Me.m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return Me.ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                SolrCategory
+                PrimarySearchField_Supervising_Manager_Name
+                SecondarySearchField_Last_Name
+                SecondarySearchField_First_Name
+                SecondarySearchField_Middle_Name
+            End Enum
         End Class
 
         Partial Public Class GlobalSearchCisco
@@ -391,7 +410,7 @@ Namespace Schema
                 End Get
             End Property
             Private m_DbFields As Utilities.DBFieldCollection
-            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -409,11 +428,22 @@ Namespace Schema
                     Return Me.m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return Me.ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                SolrCategory
+                SwitchGUID
+                SecondarySearchField_Switch_Name
+                PrimarySearchField_MAC_Address
+                SecondarySearchField_Phone_Model
+                SecondarySearchField_Phone_Template
+                SecondarySearchField_End_User
+                SecondarySearchField_Directory_Numbers
+            End Enum
         End Class
 
         Partial Public Class GlobalSearchAS5300
@@ -469,7 +499,7 @@ Namespace Schema
                 End Get
             End Property
             Private m_DbFields As Utilities.DBFieldCollection
-            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -487,11 +517,23 @@ Namespace Schema
                     Return Me.m_DbFields(whichField.ToString)
                 End Get
             End Property
-            ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return Me.ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                SolrCategory
+                SwitchGUID
+                SecondarySearchField_Switch_Name
+                PrimarySearchField_User_Directory_Number
+                SecondarySearchField_First_Name
+                SecondarySearchField_Last_Name
+                SecondarySearchField_EMail_Address
+                SecondarySearchField_Domain
+                SecondarySearchField_Type
+            End Enum
         End Class
         Partial Public Class AccountByTCOAndSubscriber
             Inherits BaseAccountConsolidation

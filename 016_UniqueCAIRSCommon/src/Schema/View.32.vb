@@ -37,7 +37,7 @@ Partial Public Class View
 #Region "Create Select Qurery for View"
 
         'Default Recurring database view
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim bh As New BilledHistory
                 Dim bao As New BillingAccount
@@ -142,7 +142,7 @@ Partial Public Class View
 #End Region
 
 #Region "View Name"
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and cached in m_DbFields; later calls return the same
                 ' collection.
@@ -164,7 +164,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -186,7 +186,7 @@ Partial Public Class View
         ''' Registers the BillingAccount and BillingReportTemplate table names as action classes;
         ''' the views below register the same pair.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties
             ret.ActionClass.Add(New BillingAccount().TableName)
             ret.ActionClass.Add(New BillingReportTemplate().TableName)
@@ -234,7 +234,7 @@ Partial Public Class View
 #Region "Create Select Qurery for View"
 
         'Default Recurring database view
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim eqsai As New EquipmentServiceAssignedItem
@@ -330,7 +330,7 @@ Partial Public Class View
 #End Region
 
 #Region "View Name"
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -348,7 +348,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -367,7 +367,7 @@ Partial Public Class View
 
 #Region "Meta Data Information"
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties
             ret.ActionClass.Add(New BillingAccount().TableName)
             ret.ActionClass.Add(New BillingReportTemplate().TableName)
@@ -379,7 +379,7 @@ Partial Public Class View
 #Region "Create Select Qurery for View"
 
         'Default Recurring database view
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim eqsb As New EquipmentServiceBilledOneTime
@@ -445,7 +445,7 @@ Partial Public Class View
 #End Region
 
 #Region "View Name"
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -463,7 +463,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -478,7 +478,7 @@ Partial Public Class View
 
 #Region "Meta Data Information"
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties
             ret.ActionClass.Add(New BillingAccount().TableName)
             ret.ActionClass.Add(New BillingReportTemplate().TableName)
@@ -490,7 +490,7 @@ Partial Public Class View
 #Region "Create Select Qurery for View"
 
         'Default Recurring database view
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim eqsb As New EquipmentServiceBilledRecurring
@@ -549,7 +549,7 @@ Partial Public Class View
 #End Region
 
 #Region "View Name"
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -567,7 +567,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -582,7 +582,7 @@ Partial Public Class View
 
 #Region "Meta Data Information"
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties
             ret.ActionClass.Add(New BillingAccount().TableName)
             ret.ActionClass.Add(New BillingReportTemplate().TableName)
@@ -594,7 +594,7 @@ Partial Public Class View
 #Region "Create Select Qurery for View"
 
         'Default Recurring database view
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim eqsb As New EquipmentServiceBilledRecurring
@@ -671,7 +671,7 @@ Partial Public Class View
 #End Region
 
 #Region "View Name"
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -689,7 +689,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -704,7 +704,7 @@ Partial Public Class View
 
 #Region "Meta Data Information"
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New Meta.DBSchema.MetaSchemaProperties
             ret.ActionClass.Add(New BillingAccount().TableName)
             ret.ActionClass.Add(New BillingReportTemplate().TableName)
@@ -716,7 +716,7 @@ Partial Public Class View
 #Region "Create Select Qurery for View"
 
         'Default Recurring database view
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
 
                 Dim eqsb As New EquipmentServiceBilledOneTime

@@ -32,7 +32,7 @@ Namespace Schema
             Private m_DbFields As DBFieldCollection
             Protected MustOverride Function GetFields() As DBFieldCollection
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' There is no lock here, so concurrent first reads can each call GetFields.
                     ' The last assignment is the one kept.
@@ -42,7 +42,7 @@ Namespace Schema
                     Return m_DbFields
                 End Get
             End Property
-            Public MustOverride ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public MustOverride ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 
             Public MustOverride ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 

@@ -176,7 +176,7 @@ Namespace Schema
 			''' <summary>
 			''' Return a fully built collection of all the fields in this view
 			''' </summary>
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field collection is built once per instance and reused on later calls.
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -196,7 +196,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -301,7 +301,7 @@ Namespace Schema
 			''' <summary>
 			''' Return a fully built collection of all the fields in this view
 			''' </summary>
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -321,7 +321,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -451,7 +451,7 @@ Namespace Schema
 			''' <summary>
 			''' Return a fully built collection of all the fields in this view
 			''' </summary>
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -472,7 +472,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -612,7 +612,7 @@ Namespace Schema
 			'''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 			' Return a fully built collection of all the fields in this view
 			'''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field collection is built once per instance and reused on later calls.
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -634,12 +634,24 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return "BillSummaryOfOneTimeCharges"
 				End Get
 			End Property
 
+			Public Enum Fields
+			    Total_Bills
+			    Fiscal_Year
+			    Fiscal_Month
+			    Billing_Period_Start_Date
+			    Billing_Period_End_Date
+			    Equipment_or_Service_Name
+			    Organization_Path
+			    Total_One_Time_Charge
+			    Total_Recurring_Charge
+			    Total_Quantity
+			End Enum
 		End Class
 
 		Partial Public Class BillSummaryOfRecurringCharges
@@ -768,7 +780,7 @@ Namespace Schema
 			'''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 			' Return a fully built collection of all the fields in this view
 			'''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The field collection is built once per instance and reused on later calls.
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -776,6 +788,18 @@ Namespace Schema
 				End Get
 			End Property
 
+			Public Enum Fields
+			    Total_Bills
+			    Fiscal_Year
+			    Fiscal_Month
+			    Billing_Period_Start_Date
+			    Billing_Period_End_Date
+			    Equipment_or_Service_Name
+			    Organization_Path
+			    Total_One_Time_Charge
+			    Total_Recurring_Charge
+			    Total_Quantity
+			End Enum
 		End Class
 
 

@@ -12,7 +12,7 @@ Partial Public Class View
 
 #Region " BilledInventoryDetail "
     Partial Public Class BilledInventoryDetail
-        Implements Unique.CoreBase.IClsDatabaseView, IClsDataDefinition
+        Implements IClsDatabaseView, IClsDataDefinition
 
         Public Enum Fields
             GUID
@@ -118,7 +118,7 @@ Partial Public Class View
         ''' The view is the one-time rows followed by the recurring rows. UNION ALL keeps every row
         ''' from both parts and does no de-duplication.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements CoreBase.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim SQL As New System.Text.StringBuilder(2 * 512)
                 Dim sch As New ViewSchema
@@ -176,7 +176,7 @@ Partial Public Class View
         ''' The field collection is built on first use and then reused for the life of this
         ''' instance.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements CoreBase.IClsDatabaseView.GetFields
+        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -194,7 +194,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements CoreBase.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -240,7 +240,7 @@ Partial Public Class View
         ''' <summary>
         ''' Lists the action classes this view is tied to.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements CoreBase.IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim T As New DBSchema.MetaSchemaProperties
             With T
                 With .ActionClass
@@ -369,7 +369,7 @@ Partial Public Class View
             End With
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements CoreBase.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim tblAccount As New BillingAccount
                 Dim tblCategory As New BillingAccountCategory

@@ -32,7 +32,7 @@ Namespace Schema
         Return EquipmentServiceUtil.ResolvedCostExpressionWithQuantity(entityOverrideRecur, adjRecur, qty)
       End Function
 
-      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim retStr As New StringBuilder(1024)
 
@@ -80,7 +80,7 @@ Namespace Schema
       ''' The field list is built on first access and reused for the life of this instance. Changes
       ''' made to the returned collection affect later queries.
       ''' </summary>
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -103,7 +103,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -115,7 +115,7 @@ Namespace Schema
       Implements IClsDatabaseView
       Implements IClsDataDefinition
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval As New DBSchema.MetaSchemaProperties
         retval.ActionClass.Add("Vendor")
         retval.ActionClass.Add("VendorInvoice")
@@ -177,7 +177,7 @@ Namespace Schema
         Return String.Concat(originalFieldName, " - DATEDIFF(dd, 0, ", originalFieldName, ")")
       End Function
 
-      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim retStr As New StringBuilder(1024)
 
@@ -223,7 +223,7 @@ Namespace Schema
       End Property
 
       Private m_DbFields As DBFieldCollection
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -242,19 +242,46 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
       End Property
 
+        Public Enum Fields
+            GUID
+            VendorInvoiceFileGUID
+            Call_Date
+            Call_Time
+            Call_Type
+            Extension
+            Commercial_Number
+            Called_Number
+            Cost
+            Foreign_Currency
+            Minutes
+            City
+            State
+            Country
+            File_Name
+            Account_Number
+            Organization_Name
+            Bill_From_Date
+            Bill_To_Date
+            Funded_Program
+            Funds_Center
+            Fund
+            Functional_Area
+            Additional_Fund_Information
+            Duration
+        End Enum
     End Class
 
     Partial Public Class VendorInvoiceCallDetail
       Implements IClsDatabaseView
       Implements IClsDataDefinition
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval As New DBSchema.MetaSchemaProperties
         retval.ActionClass.Add("Vendor")
         retval.ActionClass.Add("VendorInvoice")
@@ -300,7 +327,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim retStr As New StringBuilder(1024)
 
@@ -345,7 +372,7 @@ Namespace Schema
       End Property
 
       Private m_DbFields As DBFieldCollection
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -364,19 +391,47 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
       End Property
 
+        Public Enum Fields
+            GUID
+            Invoice_Number
+            Invoice_Date
+            Vendor_Name
+            Customer_Number
+            Call_Date
+            Call_Type
+            Extension
+            Commercial_Number
+            Called_Number
+            Cost
+            Foreign_Currency
+            Minutes
+            City
+            State
+            Country
+            File_Name
+            Account_Number
+            Organization_Name
+            Bill_From_Date
+            Bill_To_Date
+            Funded_Program
+            Funds_Center
+            Fund
+            Functional_Area
+            Additional_Fund_Information
+        End Enum
     End Class
 
     Partial Public Class VendorInvoiceFailedRowImport
       Implements IClsDatabaseView
       Implements IClsDataDefinition
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval As New DBSchema.MetaSchemaProperties
         retval.ActionClass.Add("Vendor")
         retval.ActionClass.Add("VendorInvoice")
@@ -402,7 +457,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim sch As New ViewSchema
           Dim retStr As New StringBuilder(1024)
@@ -429,7 +484,7 @@ Namespace Schema
       End Property
 
       Private m_DbFields As DBFieldCollection
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -438,6 +493,12 @@ Namespace Schema
         End Get
       End Property
 
+        Public Enum Fields
+            VendorInvoiceGUID
+            File_Name
+            Row_Number
+            Failure_Information_Message
+        End Enum
     End Class
 
   End Class

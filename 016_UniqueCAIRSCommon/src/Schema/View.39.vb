@@ -32,7 +32,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -57,7 +57,7 @@ Partial Public Class View
         ''' <summary>
         ''' These action classes are the ones the view is declared for.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
 
             props.ActionClass.Add("Vendor")
@@ -121,7 +121,7 @@ Partial Public Class View
 
 #Region "Properties"
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim sb As New StringBuilder(1024)
                 sb.Append(CreateSelectClause(ViewFields, databaseType, Nothing, Nothing, False, False, Nothing))
@@ -161,7 +161,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built once per instance and then cached. Any change to
                 ' GetFields only takes effect for instances whose cache is still empty.
@@ -179,7 +179,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -187,6 +187,23 @@ Partial Public Class View
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            Invoice_Number
+            Invoice_Date
+            Vendor_Name
+            Equipment_Name
+            Install_Date
+            Delete_Date
+            Quantity
+            One_Time_Cost
+            Recurring_Cost
+            Equipment_Or_Service_Type
+            Vendor_Equipment_Name
+            Serial_Number
+            Location
+            Notes
+        End Enum
     End Class
 
     Partial Public Class VendorInvoiceEquipmentServiceDetailSingle
@@ -202,7 +219,7 @@ Partial Public Class View
 
 #Region "Methods"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
 
             props.ActionClass.Add("Vendor")
@@ -257,7 +274,7 @@ Partial Public Class View
 
 #Region "Properties"
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim sb As New StringBuilder(1024)
                 sb.Append(CreateSelectClause(ViewFields, databaseType, Nothing, Nothing, False, False, Nothing))
@@ -294,7 +311,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -308,7 +325,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -316,6 +333,26 @@ Partial Public Class View
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            VendorInvoiceFileGUID
+            Item_Number_or_Name
+            Equipment_Name
+            Install_Date
+            Delete_Date
+            Quantity
+            One_Time_Cost
+            Recurring_Cost
+            Imported_Foreign_Currency_One_Time_Cost
+            Imported_Foreign_Currency_Recurring_Cost
+            Equipment_Or_Service_Type
+            Vendor_Equipment_Name
+            Serial_Number
+            Location
+            Notes
+            Part_Number
+            Part_Name
+        End Enum
     End Class
 
 
@@ -338,7 +375,7 @@ Partial Public Class View
 
 #Region "Methods"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
 
             props.ActionClass.Add("Vendor")

@@ -10,7 +10,7 @@ Partial Public Class View
 
     Partial Public Class OutOfRangeButtons : Implements IClsDatabaseView, IClsDependentViews
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim s As New Meta.DBSchema.MetaSchemaProperties
             s.ActionClass.Add("SetManagement")
             Return s
@@ -78,7 +78,7 @@ Partial Public Class View
 
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -92,7 +92,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -106,6 +106,9 @@ Partial Public Class View
             lst.Add(New View.MinAndMaxBtnNumberPerSetPerSwitch)
             Return lst
         End Function
+        Public Enum Fields
+            SetButtonGUID
+        End Enum
     End Class
 
 End Class

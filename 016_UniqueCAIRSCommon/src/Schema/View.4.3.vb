@@ -7,7 +7,7 @@ Namespace Schema
          Implements IClsDatabaseView
          Implements IClsDataDefinition
 
-         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Meta.DBSchema.MetaSchemaProperties
             Properties.ActionClass.Add("Switch")
             Return Properties
@@ -35,7 +35,7 @@ Namespace Schema
          ''' the action's switch. An action gets one row per matching script, and a script repeats
          ''' once for each such action.
          ''' </summary>
-         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                Dim builder As New System.Text.StringBuilder(1024)
                builder.Append(CreateSelectClause(ViewFields, databaseType))
@@ -71,7 +71,7 @@ Namespace Schema
             End Get
          End Property
 
-         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                If m_DbFields Is Nothing Then m_DbFields = GetFields()
                Return m_DbFields
@@ -85,7 +85,7 @@ Namespace Schema
             End Get
          End Property
 
-         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                Return ViewNameShared
             End Get

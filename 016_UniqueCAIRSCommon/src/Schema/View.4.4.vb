@@ -8,7 +8,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the "Switch" action class in its schema metadata.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Switch")
             Return props
@@ -62,7 +62,7 @@ Partial Public Class View
         ''' <summary>
         ''' m_DbFields is Shared, so the list is built once and then reused by every instance.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -103,11 +103,29 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            Setting_Category
+            Setting_Name
+            SettingGUID
+            Setting_Type
+            Initial_Value
+            Description
+            Help
+            Data_Type
+            CommonValue
+            SwitchSettingDefinitionGuid
+            Name
+            ScreenID
+            Category
+            InitialValue
+            ManagementPrivilegeDesc
+            Value96NExt
+        End Enum
     End Class
 End Class
 End Namespace

@@ -195,7 +195,7 @@ Namespace Schema
             ''' ViewName and TableOrViewName both return the same constant, so the view is addressed
             ''' by a single name.
             ''' </summary>
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -239,7 +239,7 @@ Namespace Schema
             ''' <summary>
             ''' Tags this view with the "WorkOrder" action class.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim metaprop As New Meta.DBSchema.MetaSchemaProperties
                 metaprop.ActionClass.Add("WorkOrder")
 

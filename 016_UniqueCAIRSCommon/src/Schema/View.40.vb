@@ -36,7 +36,7 @@ Namespace Schema
 #Region "Public Properties"
 
 			''' <summary>Returns a templated property field or otherwise -- warning, this is not to be used for ordering.</summary>
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The collection is built once per instance and cached. Later calls return the
 					' same collection object, so changes made to it are seen by every caller on
@@ -64,7 +64,7 @@ Namespace Schema
 			End Property
 
 			''' <summary>Returns the name of the view.</summary>
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					' The name comes from the shared ViewNameShared, so every instance reports the
 					' same view name.
@@ -84,7 +84,7 @@ Namespace Schema
 			''' This lists the action classes tied to this view: Vendor, VendorInvoice and
 			''' BillingAccount. A new object is returned on each call.
 			''' </summary>
-			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+			Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
 				metaSchemaProperties.ActionClass.Add("Vendor")
 				metaSchemaProperties.ActionClass.Add("VendorInvoice")
@@ -180,6 +180,59 @@ Namespace Schema
 				Return dbf
 			End Function
 
+			Public Enum Fields
+			    GUID
+			    CallChargeGUID
+			    VendorImportFileGUID
+			    Invoice_Number
+			    Invoice_Date
+			    Vendor_Name
+			    Customer_Number
+			    Item_Number_or_Name
+			    Commercial_Number
+			    Call_Type
+			    Tariff
+			    Charge_Date_and_Time
+			    Cost
+			    Foreign_Currency_Cost
+			    File_Name
+			    Billing_Run_Creation_Date
+			    Billing_Start_Date
+			    Billing_End_Date
+			    Site
+			    Account_Number
+			    Organization_Name
+			    Organization_Path
+			    Subscriber_Name
+			    Customer_Code
+			    Funded_Program
+			    Is_Mission_Funded
+			    Type_of_Service_ID
+			    ChargeType
+			    Equipment_Name
+			    Vendor_Equipment_Name
+			    Quantity
+			    BillingRunGUID
+			    FundedProgramGUID
+			    BillingAccountGUID
+			    OrganizationGUID
+			    SiteGUID
+			    SubscriberGUID
+			    CustomerCodeGUID
+			    TypeOfServiceGUID
+			    VendorGUID
+			    Vendor_Charge_Miscellaneous_1
+			    Vendor_Charge_Miscellaneous_2
+			    Vendor_Charge_Miscellaneous_3
+			    Vendor_Charge_Miscellaneous_4
+			    Vendor_Charge_Miscellaneous_5
+			    Vendor_Charge_Miscellaneous_6
+			    Vendor_Charge_Miscellaneous_7
+			    Vendor_Charge_Miscellaneous_8
+			    Vendor_Charge_Miscellaneous_9
+			    Vendor_Charge_Miscellaneous_10
+			    DialedDirectoryNumberAccountGUID
+			End Enum
 		End Class
 
 

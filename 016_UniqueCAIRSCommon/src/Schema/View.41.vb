@@ -209,7 +209,7 @@ Namespace Schema
             ''' UNION ALL keeps duplicates, so a charge present in both sources shows up twice.
             ''' Nothing here removes the copy.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     ' 1024 is only the starting capacity. The builder grows as the two selects are
                     ' appended.
@@ -236,7 +236,7 @@ Namespace Schema
             ''' Returns the bare field name. With includeViewName set it is prefixed by the view
             ''' name and a dot, so Cost becomes the view name followed by .Cost.
             ''' </summary>
-            Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Utilities.IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
                 Get
                     If includeViewName Then
                         Return ViewNameShared & "." & whichField.ToString
@@ -252,7 +252,7 @@ Namespace Schema
             ''' <summary>
             ''' The field collection is built once per instance and then reused from m_DbFields.
             ''' </summary>
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -265,7 +265,7 @@ Namespace Schema
             ''' Fills the cached collection first if needed, then looks the field up by its enum
             ''' name.
             ''' </summary>
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -274,7 +274,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -301,7 +301,7 @@ Namespace Schema
             ''' <summary>
             ''' Registers the same three action classes as the unbilled and summary views.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
                 GetMetaProperties.ActionClass.Add("Vendor")
                 GetMetaProperties.ActionClass.Add("VendorInvoice")
@@ -328,7 +328,7 @@ Namespace Schema
             ''' <summary>
             ''' Billed rows only: the first half of the combined query, with no union.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String
                 Get
                     Dim str As New StringBuilder(1024)
 
@@ -343,7 +343,7 @@ Namespace Schema
             ''' Same naming rule as the combined view. Field names come from the combined view's
             ''' Fields enum.
             ''' </summary>
-            Public ReadOnly Property Fn(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Unique.Utilities.IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields, Optional ByVal includeViewName As Boolean = False) As String
                 Get
                     If includeViewName Then
                         Return ViewNameShared & "." & whichField.ToString
@@ -355,7 +355,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached per instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -364,7 +364,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -373,7 +373,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -389,7 +389,7 @@ Namespace Schema
             ''' <summary>
             ''' Same action classes as the billed and summary views.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
                 GetMetaProperties.ActionClass.Add("Vendor")
                 GetMetaProperties.ActionClass.Add("VendorInvoice")
@@ -416,7 +416,7 @@ Namespace Schema
             ''' Unbilled rows only: the second half of the combined query, including its outer
             ''' apply.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String
                 Get
                     Dim str As New StringBuilder(1024)
 
@@ -433,7 +433,7 @@ Namespace Schema
             ''' <summary>
             ''' Same naming rule as the combined view.
             ''' </summary>
-            Public ReadOnly Property Fn(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Unique.Utilities.IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields, Optional ByVal includeViewName As Boolean = False) As String
                 Get
                     If includeViewName Then
                         Return ViewNameShared & "." & whichField.ToString
@@ -445,7 +445,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached per instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -454,7 +454,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As View.VendorInvoiceImportedChargeDetailAll.Fields) As Utilities.DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -463,7 +463,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -481,7 +481,7 @@ Namespace Schema
             ''' <summary>
             ''' Same action classes as the detail views.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
                 GetMetaProperties.ActionClass.Add("Vendor")
                 GetMetaProperties.ActionClass.Add("VendorInvoice")
@@ -536,6 +536,24 @@ Namespace Schema
                 Return lobjFields
             End Function
 #End Region
+            Public Enum Fields
+                GUID
+                Invoice_Number
+                Invoice_Date
+                Vendor_Name
+                Directory_Number
+                Commercial_Number
+                Total_Cost
+                Foreign_Currency_Total_Cost
+                Total_Records
+                Site
+                BillingAccountGUID
+                SiteGUID
+                VendorInvoiceGUID
+                AccountGUID
+                DirectoryNumber
+                CustomerAccountGUID
+            End Enum
         End Class
 #End Region
 

@@ -20,13 +20,13 @@ Namespace Schema
             Implements IClsDatabaseView
             Implements IClsDataDefinition
 
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The list is built once per instance and reused on every later call.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -96,7 +96,7 @@ Namespace Schema
         Partial Public Class VendorInvoiceAllChargeSummary
             Implements IClsDatabaseView
             Implements IClsDataDefinition
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim thisTable As New MetaSchemaProperties
                 thisTable.ActionClass.Add("Vendor")
                 thisTable.ActionClass.Add("VendorInvoice")
@@ -339,6 +339,25 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum Fields
+                Billing_Month
+                US_Call_Record_Cost
+                Foreign_Call_Record_Cost
+                US_Recurring_Cost
+                Foreign_Recurring_Cost
+                US_One_Time_Cost
+                Foreign_One_Time_Cost
+                US_Total_Cost
+                Foreign_Total_Cost
+                VendorInvoiceGUID
+                Bill_From_Date
+                Vendor_Name
+                Account_Number
+                Invoice_Number
+                Invoice_Date
+                Bill_To_Date
+                Fiscal_Year
+            End Enum
         End Class
 
     End Class

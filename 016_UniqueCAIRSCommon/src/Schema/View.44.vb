@@ -16,7 +16,7 @@ Partial Public Class View
 
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("EquipmentServiceMain")
             Return props
@@ -251,7 +251,7 @@ Partial Public Class View
         ''' <summary>
         ''' With includeViewName set, the name is prefixed by ViewName and a dot.
         ''' </summary>
-        ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String Implements IClsDataDefinition.Fn
+        ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String
             Get
                 If (includeViewName) Then
                     Return ViewName & "." & whichField.ToString()
@@ -259,7 +259,7 @@ Partial Public Class View
                 Return whichField.ToString
             End Get
         End Property
-        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -268,7 +268,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewFieldItem(whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        ReadOnly Property ViewFieldItem(whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields

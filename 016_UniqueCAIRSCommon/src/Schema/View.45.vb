@@ -338,7 +338,7 @@ Namespace Schema
             ''' Built once on first read and then reused, so later changes to the returned
             ''' collection persist in this instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If (m_DbFields Is Nothing) Then
                         m_DbFields = GetFields()
@@ -392,7 +392,7 @@ Namespace Schema
             ''' </summary>
             ''' <returns></returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, IClsDataDefinition.TableName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     ' The same name serves as the view name and as the table name of the data
                     ' definition.

@@ -226,7 +226,7 @@ Namespace Schema
 
             Private m_DbFields As Utilities.DBFieldCollection
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Fields are built on first access and cached for the instance's lifetime.
                     ' Changes made to the returned collection persist into later calls.
@@ -268,7 +268,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -283,7 +283,7 @@ Namespace Schema
             ''' Lists EquipmentServiceMain and EquipmentServiceItem as the view's action classes. A
             ''' new properties object is built on every call.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim returnProps As New Meta.DBSchema.MetaSchemaProperties
                 returnProps.ActionClass.Add("EquipmentServiceMain")
                 returnProps.ActionClass.Add("EquipmentServiceItem")
@@ -398,7 +398,7 @@ Namespace Schema
 
             Private m_DbFields As Utilities.DBFieldCollection
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If (m_DbFields Is Nothing) Then
                         m_DbFields = GetFields()
@@ -417,7 +417,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -432,7 +432,7 @@ Namespace Schema
             ''' Uses the same action classes as EquipmentServiceItemAssignedView, in a new object
             ''' per call.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim returnProps As New Meta.DBSchema.MetaSchemaProperties
                 returnProps.ActionClass.Add("EquipmentServiceMain")
                 returnProps.ActionClass.Add("EquipmentServiceItem")

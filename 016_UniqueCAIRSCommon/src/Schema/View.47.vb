@@ -115,7 +115,7 @@ Partial Public Class View
         End Property
 #Region " ViewFields "
         Private m_DbFields As DBFieldCollection = Nothing
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field collection is built once per instance and reused. GetFields creates
                 ' new table objects on every call.
@@ -126,7 +126,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = Me.ViewFields
@@ -139,7 +139,7 @@ Partial Public Class View
 #End Region
 #End Region
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -164,7 +164,7 @@ Partial Public Class View
         End Enum
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim myProperties = New MetaSchemaProperties
             myProperties.ActionClass.Add(GetType(EquipmentServiceMain).Name)
             myProperties.ActionClass.Add(GetType(EquipmentServiceItem).Name)
@@ -237,7 +237,7 @@ Partial Public Class View
 #Region " ViewFields "
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -246,7 +246,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = Me.ViewFields
@@ -255,7 +255,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -280,7 +280,7 @@ Partial Public Class View
             Last_Run_Date
         End Enum
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim myProperties = New MetaSchemaProperties
             myProperties.ActionClass.Add(GetType(EquipmentServiceMain).Name)
             myProperties.ActionClass.Add(GetType(EquipmentServiceItem).Name)
@@ -347,7 +347,7 @@ Partial Public Class View
 #Region " ViewFields "
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -356,7 +356,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = Me.ViewFields
@@ -365,7 +365,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -395,7 +395,7 @@ Partial Public Class View
         End Enum
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim myProperties = New MetaSchemaProperties
             myProperties.ActionClass.Add(GetType(EquipmentServiceMain).Name)
             myProperties.ActionClass.Add(GetType(EquipmentServiceItem).Name)
@@ -469,7 +469,7 @@ Partial Public Class View
 #Region " ViewFields "
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -478,7 +478,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = Me.ViewFields
@@ -487,7 +487,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -514,7 +514,7 @@ Partial Public Class View
         End Enum
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim myProperties = New MetaSchemaProperties
             myProperties.ActionClass.Add(GetType(EquipmentServiceMain).Name)
             myProperties.ActionClass.Add(GetType(EquipmentServiceItem).Name)

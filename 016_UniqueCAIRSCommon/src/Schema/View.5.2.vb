@@ -11,7 +11,7 @@ Partial Public Class View
         ''' <summary>
         ''' Groups this view under the same "CellPhone" action class as the other cell phone views.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim s As New Meta.DBSchema.MetaSchemaProperties
             s.ActionClass.Add("CellPhone")
             Return s

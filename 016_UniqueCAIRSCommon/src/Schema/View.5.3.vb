@@ -7,7 +7,7 @@ Namespace Schema
          Implements IClsDatabaseView
          Implements IClsDataDefinition
 
-         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Meta.DBSchema.MetaSchemaProperties
             Properties.ActionClass.Add("Switch")
             Return Properties
@@ -17,7 +17,7 @@ Namespace Schema
          ''' Lists public scripts that have both a related table and a row state, together with
          ''' their association details and an IsAssigned count.
          ''' </summary>
-         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                Dim scriptTable As New SwitchScriptMain
                Dim script As New SwitchScriptTableAssoc
@@ -103,7 +103,7 @@ Namespace Schema
             End Get
          End Property
 
-         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                ' Built once on first access and reused afterwards.
                If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -149,12 +149,15 @@ Namespace Schema
             End Get
          End Property
 
-         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                Return ViewNameShared
             End Get
          End Property
 
+          Public Enum Fields
+              IsAssigned
+          End Enum
       End Class
    End Class
 End Namespace

@@ -88,7 +88,7 @@ Namespace Schema
 
 #Region "   S C H E M A   D E F I N I T I O N   "
 
-      Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -108,7 +108,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' The field list is built on first use and then reused for the life of the instance.
           If m_DbFields Is Nothing Then _
@@ -117,7 +117,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
         Get
           ' Lookup is by the enum member's name, which works only because every field's alias is
           ' set to Fields.X.ToString. A field whose alias differs would not be found.
@@ -129,13 +129,84 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            OrganizationGUID
+            EquipmentServiceAssignedItemGUID
+            BilledHistoryGUID
+            NonMissionFundedCharge
+            MissionFundedCharge
+            Is_Automatic_Adjustment
+            Equipment_or_Service_Name
+            Equipment_or_Service_Description
+            Part_Name
+            Equipment_or_Service_Type
+            Is_Service_Type
+            Install_Date
+            Site_Name
+            Site_Code
+            SiteGUID
+            Serial_Number
+            Quantity
+            Order_or_Trouble_Number
+            Building_Name
+            Organization
+            Organization_Path
+            Organization_Abbreviation
+            Item_Number_or_Name
+            Item_Type
+            TypeOfServiceGUID
+            Is_Charge_Reimbursable
+            Type_of_Service_ID
+            Vendor_Name
+            Location
+            IsRecurring
+            BillingAccountGUID
+            Account_Number
+            EDP_Refresh_Date
+            BilledAccount
+            ServiceYearMonth
+            Charge
+            IsMissionFunded
+            Edl
+            ParentEntityGuid
+            LineItemDescription
+            IsMissionFundedCharge
+            ItemDeleted
+            EquipmentServiceAssignedBilledHistoryGUID
+            EquipmentServiceAssignedCharge
+            EquipmentServiceAssignedTypeOfService
+            EquipmentServiceAssignedNote
+            ChargePeriodCost
+            IsChargePeriodRecurring
+            ServiceId
+            ServicePrice
+            MissionChargeAmount
+            ServiceQuantity
+            Description
+            ServiceDate
+            SerialNumber
+            MACAddress
+            JackName
+            CircuitID
+            StartChargingDate
+            StopChargingDate
+            ServiceStatusText
+            LastRevisedDate
+            LastRevisedUser
+            GeneralNotes
+            BillHistoryID
+            ActCodeBillOffset
+            OccursOnceAndFirstAppearanceInTable
+            NumberOfUnits
+        End Enum
     End Class
 
     Partial Public Class BilledAssignmentAccountByMostRecentBilling
       Implements IClsDatabaseView
       Implements IClsDataDefinition
 
-      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IMetaDBSchema.GetMetaProperties
+      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval As New Unique.Meta.DBSchema.MetaSchemaProperties()
         retval.ActionClass.Add("EquipmentServiceMain")
         retval.ActionClass.Add("BilledAssignmentAccount")
@@ -194,7 +265,7 @@ Namespace Schema
 
 #Region "   S C H E M A   D E F I N I T I O N   "
 
-      Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -210,7 +281,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then _
                     m_DbFields = GetFields()
@@ -218,7 +289,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
         Get
           If IsNothing(m_DbFields) Then _
                     m_DbFields = ViewFields
@@ -234,7 +305,7 @@ Namespace Schema
       Implements IClsDatabaseView
       Implements IClsDataDefinition
 
-      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IMetaDBSchema.GetMetaProperties
+      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim retval As New Unique.Meta.DBSchema.MetaSchemaProperties()
         retval.ActionClass.Add("BillingAccount")
         retval.ActionClass.Add("BilledAssignmentAccount")
@@ -265,7 +336,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then _
                     m_DbFields = GetFields()
@@ -283,7 +354,7 @@ Namespace Schema
         m_DbFields.Add(New DBField(eiab.TableName, eiab.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID), Fields.BilledAssignmentGUID.ToString, GetType(Guid)))
         Return m_DbFields
       End Function
-      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+      Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
         Get
           If IsNothing(m_DbFields) Then _
                     m_DbFields = ViewFields
@@ -293,6 +364,11 @@ Namespace Schema
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            Account_Number
+            BilledAssignmentGUID
+        End Enum
     End Class
 
 

@@ -20,7 +20,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -45,7 +45,7 @@ Partial Public Class View
         Inherits IClsDatabaseView
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             With props
                 .ActionClass.Add("BillingAccount")
@@ -55,7 +55,7 @@ Partial Public Class View
             Return props
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
             Get
                 Dim orgObj As New OrgData
                 Dim bilAssnatObj As New BilledAssignmentAccounts
@@ -77,7 +77,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String
             Get
                 ' Returns only the bare column name, for example Fields.GUID gives "GUID", with no
                 ' view prefix.
@@ -105,7 +105,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once on first use and then reused for this instance.
                 ' GetFields also stores into m_DbFields itself.
@@ -136,7 +136,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return ViewNameShared
             End Get
@@ -155,13 +155,18 @@ Partial Public Class View
             End If
             Return relationship
         End Function
+        Public Enum Fields
+            GUID
+            Organization
+            BilledAssignmentGUID
+        End Enum
     End Class
 
     Partial Public Class BilledAssnSubscriberDrop
         Inherits IClsDatabaseView
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             With props
                 .ActionClass.Add("BillingAccount")
@@ -171,7 +176,7 @@ Partial Public Class View
             Return props
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
             Get
                 Dim subsObj As New ComponentSubscriberView
                 Dim bilAssnatObj As New BilledAssignmentAccounts
@@ -193,7 +198,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String
             Get
                 ' Returns only the bare column name, for example Fields.GUID gives "GUID", with no
                 ' view prefix.
@@ -221,7 +226,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once on first use and then reused for this instance.
                 ' GetFields also stores into m_DbFields itself.
@@ -252,7 +257,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return ViewNameShared
             End Get
@@ -271,6 +276,11 @@ Partial Public Class View
             End If
             Return relationship
         End Function
+        Public Enum Fields
+            GUID
+            Full_Name
+            BilledAssignmentGUID
+        End Enum
     End Class
 
     Partial Public Class BilledAssnGeneralDropOfficial
@@ -278,7 +288,7 @@ Partial Public Class View
         Implements IClsDataDefinition
         Implements IClsDependentViews
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             With props
                 .ActionClass.Add("BillingAccount")
@@ -286,7 +296,7 @@ Partial Public Class View
             Return props
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
             Get
                 Dim billSiteObj As New BillingAccountSiteAssoc
                 Dim fullObj As New BillingAccountFullOrgAssoc
@@ -358,7 +368,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 ' The field list is built once on first use and then reused for this instance.
                 ' GetFields also stores into m_DbFields itself.
@@ -373,7 +383,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return ViewNameShared
             End Get
@@ -395,7 +405,7 @@ Partial Public Class View
         Inherits IClsDatabaseView
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             With props
                 .ActionClass.Add("BillingAccount")
@@ -404,7 +414,7 @@ Partial Public Class View
             Return props
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim subsObj As New SubscriberMain
                 Dim bilObj As New BillingAccountSubscriberAssoc
@@ -466,7 +476,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+        Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String
             Get
                 ' Returns only the bare column name, for example Fields.GUID gives "GUID", with no
                 ' view prefix.
@@ -515,7 +525,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built once on first use and then reused for this instance.
                 ' GetFields also stores into m_DbFields itself.
@@ -524,6 +534,9 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            Subscriber_Name
+        End Enum
     End Class
 
 End Class

@@ -5,7 +5,7 @@ Partial Public Class View
     Partial Public Class BilledAssignmentGetAccountForCallSync
         Implements IClsDatabaseView, Utilities.IClsDataDefinition, IUpdateCalls
 
-        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim property1 As New Meta.DBSchema.MetaSchemaProperties
             property1.ActionClass.Add("BillingAccount")
             property1.ActionClass.Add("BilledAssignmentAccount")
@@ -117,7 +117,7 @@ Partial Public Class View
                 End If
             End Get
         End Property
-        ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -135,7 +135,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -57,7 +57,7 @@ Namespace Schema
             ''' <value></value>
             ''' <returns></returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built once per instance and then reused. GetFields also
                     ' assigns m_DbFields itself, so it must not be called again to refresh a
@@ -88,7 +88,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return "BillingAccountBySiteAndOrg"
                 End Get
@@ -206,7 +206,7 @@ Namespace Schema
             Public Sub New()
             End Sub
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New MetaSchemaProperties
                 props.ActionClass.Add("BillingAccount")
                 props.ActionClass.Add("BilledAssignmentAccount")
@@ -361,7 +361,7 @@ Namespace Schema
             ''' <value></value>
             ''' <returns></returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = Me.GetFields()
@@ -390,7 +390,7 @@ Namespace Schema
             ''' <summary>
             ''' Gets the database view name
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -420,7 +420,7 @@ Namespace Schema
             Public Sub New()
             End Sub
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim props As New MetaSchemaProperties
                 props.ActionClass.Add("BillingAccount")
                 props.ActionClass.Add("BilledAssignmentAccount")

@@ -20,7 +20,7 @@ Namespace Schema
 Partial Public Class View
 
     Partial Public Class AccountBalanceWithStanding
-        Implements Unique.CoreBase.DataViews.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
         ''' <summary>
         ''' Member names become the keys of the two columns GetFields appends. They are also the
@@ -101,7 +101,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The collection is built on first access and cached in m_DbFields. Later calls
                 ' return that same collection, including any changes callers made to its fields.
@@ -121,7 +121,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Unique.CoreBase.DataViews.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -130,7 +130,7 @@ Partial Public Class View
 
     End Class
     Partial Public Class AccountBalanceOfficialComplete
-        Implements Unique.CoreBase.DataViews.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
         Implements IClsDependentViews
 
@@ -148,7 +148,7 @@ Partial Public Class View
             Item_Type
         End Enum
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Unique.CoreBase.DataViews.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim stand As New AccountBalanceWithStanding
                 Dim billOff As New BillingAccountOfficialByNumber
@@ -296,7 +296,7 @@ Partial Public Class View
         ''' </summary>
         ''' <returns>Return Field</returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -311,7 +311,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Unique.CoreBase.DataViews.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -328,7 +328,7 @@ Partial Public Class View
             Return lst
         End Function
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.CoreBase.Interfaces.IClsMeta.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim meta As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             meta.ActionClass.Add("BillingAccount")
@@ -338,7 +338,7 @@ Partial Public Class View
         End Function
     End Class
     Partial Public Class AccountBalanceUnofficialComplete
-        Implements Unique.CoreBase.DataViews.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
         Implements IClsDependentViews
 
@@ -352,7 +352,7 @@ Partial Public Class View
             Close_Date
         End Enum
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Unique.CoreBase.DataViews.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim stand As New AccountBalanceWithStanding
                 Dim tblAssoc As New BillingAccountSubscriberAssoc
@@ -528,7 +528,7 @@ Partial Public Class View
             Return System.Text.RegularExpressions.Regex.Replace(sql, "\s+", " ")
         End Function
 
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -542,7 +542,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements Unique.CoreBase.DataViews.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -558,7 +558,7 @@ Partial Public Class View
             Return lst
         End Function
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.CoreBase.Interfaces.IClsMeta.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim meta As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             meta.ActionClass.Add("BillingAccount")
@@ -572,18 +572,18 @@ Partial Public Class View
     ''' This view is used join other Account view to get Last Status - Change History Subgrid.
     ''' </summary>
     Partial Public Class AccountLastStatus
-        Implements Unique.CoreBase.DataViews.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
 #Region "Get Views"
 
-        Public ReadOnly Property ViewName() As String Implements Unique.CoreBase.DataViews.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Unique.CoreBase.DataViews.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim tblStatusMgmt As New AccountStatusManagement
                 Dim accountGuidField As String = tblStatusMgmt.Fn(AccountStatusManagement.Fields.BillingAccountGUID, False)
@@ -652,7 +652,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -675,7 +675,7 @@ Partial Public Class View
                 End If
             End Get
         End Property
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.CoreBase.Interfaces.IClsMeta.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
             Dim meta As New Unique.Meta.DBSchema.MetaSchemaProperties
 
@@ -687,10 +687,10 @@ Partial Public Class View
 #End Region
     End Class
     Partial Public Class AccountStatusManagementList
-        Implements Unique.CoreBase.DataViews.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.CoreBase.Interfaces.IClsMeta.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
             Dim meta As New Unique.Meta.DBSchema.MetaSchemaProperties
 

@@ -29,7 +29,7 @@ Partial Public Class View
             SubscriberMainGUID
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnObject As New Meta.DBSchema.MetaSchemaProperties
             returnObject.ActionClass.Add("Building")
             Return returnObject
@@ -53,7 +53,7 @@ Partial Public Class View
             Return retFields
         End Function
 
-        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim qs As New QuerySchema
                 Dim mSql As New System.Text.StringBuilder(1024)
@@ -92,7 +92,7 @@ Partial Public Class View
         ''' Built once per instance on first use and reused after that. Later calls get the same
         ''' collection.
         ''' </summary>
-        ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -111,7 +111,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -132,12 +132,12 @@ Partial Public Class View
             Type_Of_Service_ID
             Type_Of_Service_Name
         End Enum
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnObject As New Meta.DBSchema.MetaSchemaProperties
             returnObject.ActionClass.Add("ActiveCalls")
             Return returnObject
         End Function
-        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim tos As New TypeOfService
                 Dim call_types As New UCE_CallTypes
@@ -175,7 +175,7 @@ Partial Public Class View
         End Function
 
         Dim m_DbFields As DBFieldCollection
-        ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -183,7 +183,7 @@ Partial Public Class View
                 Return m_DbFields
             End Get
         End Property
-        ReadOnly Property ViewName() As String Implements Utilities.IClsDatabaseView.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -280,12 +280,12 @@ Partial Public Class View
             Caller_Records_Website_User
             Building_Number
         End Enum
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnObject As New Meta.DBSchema.MetaSchemaProperties
             returnObject.ActionClass.Add("ActiveCalls")
             Return returnObject
         End Function
-        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim callRecordTable As New CallRecord
                 Dim billingAccountTable As New BillingAccount

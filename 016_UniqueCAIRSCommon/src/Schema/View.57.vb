@@ -100,7 +100,7 @@ Namespace Schema
             ''' The text is built in order in one builder: the select list, then FROM, then each
             ''' join DAOSqlJoin appends. 1024 is only the starting capacity.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sb As New StringBuilder(1024)
                     sb.Append(CreateSelectClause(ViewFields, databaseType))
@@ -127,7 +127,7 @@ Namespace Schema
             ''' GetFields runs once per instance, on the first read, and the same collection is
             ''' returned afterward.
             ''' </summary>
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -147,11 +147,66 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                Circuit_Name
+                Circuit_Type
+                Site
+                Organization_Name
+                Organization_Path
+                Circuit_Description
+                Default_Needed_Paths
+                Trouble_Restoration_Priority
+                Bandwidth
+                Circuit_Misc_1
+                Circuit_Misc_2
+                Circuit_Misc_3
+                Circuit_Misc_4
+                Circuit_Misc_5
+                Circuit_Misc_6
+                Circuit_Misc_7
+                Circuit_Misc_8
+                Circuit_Misc_9
+                Circuit_Misc_10
+                Circuit_Misc_11
+                Circuit_Misc_12
+                Circuit_Misc_13
+                Circuit_Misc_14
+                Circuit_Misc_15
+                Circuit_Misc_16
+                Circuit_Misc_17
+                Circuit_Misc_18
+                Circuit_Misc_19
+                Circuit_Misc_20
+                Circuit_Misc_21
+                Circuit_Misc_22
+                Circuit_Misc_23
+                Circuit_Misc_24
+                Circuit_Misc_25
+                Circuit_Misc_26
+                Circuit_Misc_27
+                Circuit_Misc_28
+                Circuit_Misc_29
+                Circuit_Misc_30
+                Circuit_Misc_31
+                Circuit_Misc_32
+                Circuit_Misc_33
+                Circuit_Misc_34
+                Circuit_Misc_35
+                Circuit_Misc_36
+                Circuit_Misc_37
+                Circuit_Misc_38
+                Circuit_Misc_39
+                Circuit_Misc_40
+                Notes
+                SiteGUID
+                OrganizationGUID
+            End Enum
         End Class
 
         Partial Public Class CircuitByActiveAccount
@@ -160,7 +215,7 @@ Namespace Schema
             Public Sub New()
             End Sub
 
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim metaProps As New MetaSchemaProperties
                 metaProps.ActionClass.Add("Circuit")
                 Return metaProps
@@ -234,7 +289,7 @@ Namespace Schema
             ''' The select list goes in before the joins even though DAOSqlJoin is created first,
             ''' because both write to the same builder in call order.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sb As New StringBuilder(1024)
                     Dim schemaHelper As New CircuitViewSchemaHelper
@@ -266,7 +321,7 @@ Namespace Schema
 
 
             Private m_DbFields As DBFieldCollection = Nothing
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -284,7 +339,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -298,7 +353,7 @@ Namespace Schema
             Public Sub New()
             End Sub
 
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim metaProps As New MetaSchemaProperties
                 metaProps.ActionClass.Add("Circuit")
                 Return metaProps
@@ -357,7 +412,7 @@ Namespace Schema
                 Return New DBField(newTableName, fld.PermName, newFieldName, fld.DataType)
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sb As New StringBuilder(1024)
                     sb.Append(CreateSelectClause(ViewFields, databaseType))
@@ -389,7 +444,7 @@ Namespace Schema
 
 
             Private m_DbFields As DBFieldCollection = Nothing
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -398,7 +453,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -413,7 +468,7 @@ Namespace Schema
             Public Sub New()
             End Sub
 
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim metaProps As New MetaSchemaProperties
                 metaProps.ActionClass.Add("Circuit")
                 Return metaProps

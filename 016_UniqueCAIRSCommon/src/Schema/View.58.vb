@@ -120,7 +120,7 @@ Namespace Schema
             End Function
 
             Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String _
-            Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 
                 Get
 
@@ -201,7 +201,7 @@ Namespace Schema
             End Property
 
             Public ReadOnly Property ViewFields() As DBFieldCollection _
-            Implements IClsDataDefinition.ViewFields, IClsDatabaseView.ViewFields
+ Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     ' The collection is built once per instance and reused. Changes to GetFields
@@ -215,7 +215,7 @@ Namespace Schema
             End Property
 
             Public ReadOnly Property ViewName() As String _
-            Implements IClsDataDefinition.ViewName, IClsDatabaseView.ViewName
+ Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 
                 Get
 
@@ -286,7 +286,7 @@ Namespace Schema
             ''' <summary>
             ''' Exposes the single action class "Connectivity" for this view.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim _supportedActions As New Meta.DBSchema.MetaSchemaProperties
 
@@ -345,7 +345,7 @@ Namespace Schema
             End Property
 
             Public ReadOnly Property ViewFields() As DBFieldCollection _
-                Implements IClsDataDefinition.ViewFields, IClsDatabaseView.ViewFields
+ Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     ' The collection is built once per instance. GetFields also assigns m_DbFields
@@ -431,7 +431,7 @@ Namespace Schema
                 End Get
             End Property
             Public ReadOnly Property ViewName() As String _
-                Implements IClsDataDefinition.ViewName, IClsDatabaseView.ViewName
+ Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 
                 Get
 
@@ -481,7 +481,7 @@ Namespace Schema
             ''' <summary>
             ''' Exposes the single action class "Connectivity" for this view.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim _supportedActions As New Meta.DBSchema.MetaSchemaProperties
 
@@ -558,7 +558,7 @@ Namespace Schema
             End Property
 
             Public ReadOnly Property ViewFields() As DBFieldCollection _
-                Implements IClsDataDefinition.ViewFields, IClsDatabaseView.ViewFields
+ Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     ' The collection is built once per instance. GetFields also assigns m_DbFields
@@ -667,7 +667,7 @@ Namespace Schema
                 End Get
             End Property
             Public ReadOnly Property ViewName() As String _
-                Implements IClsDataDefinition.ViewName, IClsDatabaseView.ViewName
+ Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 
                 Get
 
@@ -708,7 +708,7 @@ Namespace Schema
             ''' <summary>
             ''' Exposes the single action class "Connectivity" for this view.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim _supportedActions As New Meta.DBSchema.MetaSchemaProperties
 
@@ -745,7 +745,7 @@ Namespace Schema
             End Property
 
             Public ReadOnly Property ViewFields() As DBFieldCollection _
-                Implements IClsDataDefinition.ViewFields, IClsDatabaseView.ViewFields
+ Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
                 Get
                     ' The collection is built once per instance and reused.

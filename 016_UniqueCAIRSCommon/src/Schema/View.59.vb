@@ -37,7 +37,7 @@ Namespace Schema
                 Connectivity_Misc_3
             End Enum
 
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -62,7 +62,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance and cached in m_DbFields.
                     ' GetFields also assigns m_DbFields before returning it.
@@ -107,7 +107,7 @@ Namespace Schema
                 m_DbFields.Add(New DBField(myCrossConnect.TableName, myCrossConnect.Fn(CrossConnect.Fields.Connectivity_Misc_3), Fields.Connectivity_Misc_3.ToString, GetType(String)))
                 Return m_DbFields
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim myConnectionPath As New ConnectionPath
                     Dim myCrossConnect As New CrossConnect
@@ -189,7 +189,7 @@ Namespace Schema
             End Function
 
 
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -216,7 +216,7 @@ Namespace Schema
             ''' This builds an aggregate SELECT over BuildingAssignmentList. The count counts rows,
             ''' not distinct PathGUID values.
             ''' </summary>
-            ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim myBuildingAssignmentList As New View.BuildingAssignmentList
                     Dim currentDBField As DBField
@@ -275,7 +275,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -305,7 +305,7 @@ Namespace Schema
                 Return objProperties
             End Function
 
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -331,7 +331,7 @@ Namespace Schema
             ''' This view is built on the group view, so BuildingFillPercentage_Group must exist in
             ''' the database before this view is created.
             ''' </summary>
-            ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim myBuildingFillPerc_Group As New View.BuildingFillPercentage_Group
                     Dim currentDBField As DBField

@@ -58,7 +58,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property [ViewName]() As String Implements Unique.Utilities.IClsDataView.ViewName
+			Public ReadOnly Property [ViewName]() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -70,12 +70,12 @@ Namespace Schema
 			Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
 #Region " Schema "
-			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaProperties As New MetaSchemaProperties()
 				metaProperties.ActionClass.Add("SetManagement")
 				Return metaProperties
 			End Function
-			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Unique.Utilities.IClsDataView.CreateViewSelectQueryText
+			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim n As New NumberPlanListing
 					Dim b As New DirectoryLine
@@ -118,7 +118,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property [ViewFields]() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataView.ViewFields
+			Public ReadOnly Property [ViewFields]() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If (m_DbFields Is Nothing) Then
 						m_DbFields = GetFields()
@@ -192,7 +192,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property [ViewName]() As String Implements Unique.Utilities.IClsDataView.ViewName
+			Public ReadOnly Property [ViewName]() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -213,12 +213,12 @@ Namespace Schema
 			Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
 #Region " Schema "
-			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaProperties As New MetaSchemaProperties()
 				metaProperties.ActionClass.Add("SetManagement")
 				Return metaProperties
 			End Function
-			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Unique.Utilities.IClsDataView.CreateViewSelectQueryText
+			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim nm As New NumberPlanMain
 					Dim sta As New NumberPlanSiteAssociation
@@ -249,7 +249,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property [ViewFields]() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataView.ViewFields
+			Public ReadOnly Property [ViewFields]() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If (m_DbFields Is Nothing) Then
 						m_DbFields = GetFields()
@@ -306,7 +306,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property [ViewName]() As String Implements Unique.Utilities.IClsDataView.ViewName
+			Public ReadOnly Property [ViewName]() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -318,12 +318,12 @@ Namespace Schema
 			Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
 #Region " Schema "
-			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaProperties As New MetaSchemaProperties()
 				metaProperties.ActionClass.Add("SetManagement")
 				Return metaProperties
 			End Function
-			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Unique.Utilities.IClsDataView.CreateViewSelectQueryText
+			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 
 					Dim nt As New NumberPlanListing
@@ -363,7 +363,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property [ViewFields]() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataView.ViewFields
+			Public ReadOnly Property [ViewFields]() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If (m_DbFields Is Nothing) Then
 						m_DbFields = GetFields()
@@ -397,7 +397,7 @@ Namespace Schema
 			End Property
 
 
-			Public ReadOnly Property [ViewName]() As String Implements Unique.Utilities.IClsDataView.ViewName
+			Public ReadOnly Property [ViewName]() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -410,12 +410,12 @@ Namespace Schema
 			Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
 #Region " Schema "
-			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+			Public Overloads Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim metaProperties As New MetaSchemaProperties()
 				metaProperties.ActionClass.Add("SetManagement")
 				Return metaProperties
 			End Function
-			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Unique.Utilities.IClsDataView.CreateViewSelectQueryText
+			Public ReadOnly Property [CreateViewSelectQueryText](ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim pd As New PortDetail
 					Dim dnd As New DirectoryLineProperties
@@ -519,7 +519,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property [ViewFields]() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataView.ViewFields
+			Public ReadOnly Property [ViewFields]() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If (m_DbFields Is Nothing) Then
 						m_DbFields = GetFields()

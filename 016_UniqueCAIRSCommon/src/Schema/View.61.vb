@@ -37,7 +37,7 @@ Namespace Schema
 
 
 #Region " IClsDataDefinition Implementations "
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -50,7 +50,7 @@ Namespace Schema
             Implements IClsDatabaseView
             Implements IClsDataDefinition
 
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim prop As New Unique.Meta.DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("SetManagement")
                 Return prop
@@ -83,13 +83,13 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built once per instance and then reused by the query text
                     ' and the field lookups.
@@ -168,7 +168,7 @@ Namespace Schema
             Implements IClsDatabaseView
             Implements IClsDataDefinition
 
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim prop As New Unique.Meta.DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("SetManagement")
                 Return prop
@@ -354,7 +354,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the fields of this view, creating them on first use.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built once per instance. Both the loop in
                     ' CreateViewSelectQueryText and ViewFieldItem read this cached collection.
@@ -430,7 +430,7 @@ Namespace Schema
 
 
 #Region " IClsDataDefinition Implementations "
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -443,7 +443,7 @@ Namespace Schema
             Implements IClsDatabaseView
             Implements IClsDataDefinition
 
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim prop As New Unique.Meta.DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("SetManagement")
                 Return prop
@@ -500,7 +500,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()

@@ -206,7 +206,7 @@ Namespace Schema
             ''' Defines this view's field variable.
             ''' </summary>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field collection is built on first read and kept in m_DbFields. Later
                     ' reads return the same collection without calling GetFields again.
@@ -235,7 +235,7 @@ Namespace Schema
             ''' Defines this view's name.
             ''' </summary>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     ' Every instance returns the same shared view name.
                     Return ViewNameShared
@@ -258,7 +258,7 @@ Namespace Schema
             ''' A new properties object is returned on each call, with "WorkOrder" as its only
             ''' action class.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mSchemaProps As New Meta.DBSchema.MetaSchemaProperties
                 mSchemaProps.ActionClass.Add("WorkOrder")
                 Return mSchemaProps
@@ -350,7 +350,7 @@ Namespace Schema
             ''' Defines this view's field variable.
             ''' </summary>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field collection is built on first read and kept in m_DbFields. Later
                     ' reads return the same collection without calling GetFields again.
@@ -378,7 +378,7 @@ Namespace Schema
             ''' Defines this view's name.
             ''' </summary>
             ''' <remarks></remarks>
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     ' Every instance returns the same shared view name.
                     Return ViewNameShared
@@ -398,7 +398,7 @@ Namespace Schema
             ''' A new properties object is returned on each call, with "WorkOrder" as its only
             ''' action class, the same as PreventiveMaintenanceJobList.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mSchemaProps As New Meta.DBSchema.MetaSchemaProperties
                 mSchemaProps.ActionClass.Add("WorkOrder")
                 Return mSchemaProps

@@ -69,7 +69,7 @@ Namespace Schema
       End Function
 
       'Create View From Join Query
-      ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText, IClsDataDefinition.CreateTableQueryText
+      ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 
         Get
 
@@ -137,7 +137,7 @@ Namespace Schema
       ''' The field set is built on first access and the same collection is returned after that. A
       ''' caller that changes it also changes every later select clause and lookup.
       ''' </summary>
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields, IClsDataDefinition.TableFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
         Get
 
@@ -166,7 +166,7 @@ Namespace Schema
 
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 
         Get
 
@@ -178,6 +178,35 @@ Namespace Schema
 
       End Property
 
+        Public Enum Fields
+            GUID
+            PreventiveMaintenanceJobGUID
+            Circuit_Name
+            Circuit_Description
+            Circuit_Type
+            Site
+            Organization_Name
+            Circuit_Misc_1
+            Circuit_Misc_2
+            Circuit_Misc_3
+            Circuit_Misc_4
+            Circuit_Misc_5
+            Circuit_Misc_6
+            Circuit_Misc_7
+            Circuit_Misc_8
+            Circuit_Misc_9
+            Circuit_Misc_10
+            Circuit_Misc_11
+            Circuit_Misc_12
+            Circuit_Misc_13
+            Circuit_Misc_14
+            Circuit_Misc_15
+            Circuit_Misc_16
+            Circuit_Misc_17
+            Circuit_Misc_18
+            Circuit_Misc_19
+            Circuit_Misc_20
+        End Enum
     End Class
 
 #End Region
@@ -193,7 +222,7 @@ Namespace Schema
       ''' Each call returns a new properties object tagged with the "WorkOrder" action class.
       ''' Changes made by a caller do not carry over to the next call.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim objSchemaProperties As New MetaSchemaProperties
 
@@ -267,7 +296,7 @@ Namespace Schema
       End Function
 
       'Create View From Join Query
-      ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText, IClsDataDefinition.CreateTableQueryText
+      ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 
         Get
 
@@ -338,7 +367,7 @@ Namespace Schema
       ''' The field set is built once and shared by every later call, so changes to the returned
       ''' collection persist.
       ''' </summary>
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields, IClsDataDefinition.TableFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 
         Get
 
@@ -367,7 +396,7 @@ Namespace Schema
 
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 
         Get
 
@@ -377,6 +406,46 @@ Namespace Schema
 
       End Property
 
+        Public Enum Fields
+            GUID
+            PreventiveMaintenanceJobGUID
+            Telephone_Number
+            Sim_Number
+            PIN_Number
+            Vendor
+            Service_Provider
+            Publishing_Option
+            Job_Title
+            Order_Number
+            Purchase_Order_Number
+            Purchase_Tracking_Number
+            Tariff
+            Cell_Misc_1
+            Cell_Misc_2
+            Cell_Misc_3
+            Cell_Misc_4
+            Cell_Misc_5
+            Cell_Misc_6
+            Cell_Misc_7
+            Cell_Misc_9
+            Cell_Misc_10
+            Cell_Misc_11
+            Cell_Misc_12
+            Cell_Misc_13
+            Cell_Misc_14
+            Cell_Misc_15
+            Cell_Date_1
+            Cell_Date_2
+            Cell_Date_3
+            Cell_Date_4
+            Cell_Date_5
+            End_User
+            Site
+            Organization_Name
+            Cell_Phone_Type
+            First_Name
+            Last_Name
+        End Enum
     End Class
 
 #End Region
@@ -392,7 +461,7 @@ Namespace Schema
       ''' Each call returns a new properties object carrying the "WorkOrder" action class, so
       ''' set-device jobs are handled through work orders.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
         Dim objSchemaProperties As New MetaSchemaProperties
 

@@ -164,7 +164,7 @@ Namespace Schema
 
 			Private m_DbFields As Utilities.DBFieldCollection
 
-			Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' The collection is built on first use and cached for this instance. Every
 					' later caller gets the same collection object, so a change made through
@@ -189,7 +189,7 @@ Namespace Schema
 			''' <summary>
 			''' Name of the view or sub select SQL statement.
 			''' </summary>
-			Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -199,7 +199,7 @@ Namespace Schema
 
 		Partial Public Class PreventiveMaintenanceJobAccounts : Implements IClsDatabaseView, IClsDataDefinition
 
-			Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+			Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim result As New DBSchema.MetaSchemaProperties
 				' Marks this view with the WorkOrder action class.
 				result.ActionClass.Add("WorkOrder")
@@ -313,7 +313,7 @@ Namespace Schema
 			''' </summary>
 			''' <param name="databaseType">Pass the database type of the database on which this view is created</param>
 			Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String _
-			Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
 				Get
 					Dim t As QuerySchema = New QuerySchema
 					Dim selectText As New System.Text.StringBuilder(1024)
@@ -354,7 +354,7 @@ Namespace Schema
 
 			Private m_DbFields As Utilities.DBFieldCollection
 
-			Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
 					Return m_DbFields
@@ -374,7 +374,7 @@ Namespace Schema
 			''' <summary>
 			''' Name of the view or sub select SQL statement.
 			''' </summary>
-			Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -384,7 +384,7 @@ Namespace Schema
 
 		Partial Public Class PreventiveMaintenanceJobSubscribers : Implements IClsDatabaseView, IClsDataDefinition
 
-			Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+			Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim result As New DBSchema.MetaSchemaProperties
 				' Marks this view with the WorkOrder action class.
 				result.ActionClass.Add("WorkOrder")

@@ -124,7 +124,7 @@ Namespace Schema
             End Property
 
             Private m_DbFields As DBFieldCollection
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance and then reused. Changes a caller
                     ' makes to it are seen by every later caller on the same instance.
@@ -145,7 +145,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return View.PreventiveMaintenanceJobSubscribers.ViewNameShared
                 End Get
@@ -153,6 +153,48 @@ Namespace Schema
 
 #End Region
 
+            Public Enum Fields
+                GUID
+                PreventiveMaintenanceJobGUID
+                Site
+                Organization_Name
+                Profile_Name
+                Commanding_Officer
+                Account_Type
+                ActiveDirEntry
+                AddedFrom
+                Alt_Sub_Number
+                Authorized
+                Branch
+                CertificateBytes
+                Certificate_EDIPI
+                Certificate_Serial_Number
+                Certificate_User_Name
+                Comments
+                Contact_Phone_Number
+                DateAdded
+                Disabled
+                Email_Address
+                First_Name
+                Middle_Name
+                Last_Name
+                Grade
+                Is_Portal_Administrator
+                Job_Description
+                Last_Login_Date
+                Last_Login_Location
+                Password_Reset
+                Portal_Request
+                Publishing_Option
+                Rank
+                Rate
+                Subscriber_Misc_1
+                Subscriber_Misc_2
+                Subscriber_Misc_3
+                Subscriber_Misc_4
+                Subscriber_Misc_5
+                User_Name
+            End Enum
         End Class
 
 
@@ -267,7 +309,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -276,7 +318,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return View.PreventiveMaintenanceJobHardware.ViewNameShared
                 End Get
@@ -376,7 +418,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -385,7 +427,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return View.PreventiveMaintenanceJobStandardSetDevice.ViewNameShared
                 End Get
@@ -490,7 +532,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -499,7 +541,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return View.PreventiveMaintenanceJobStandardSetImportProject.ViewNameShared
                 End Get

@@ -11,13 +11,13 @@ Namespace Schema
     Partial Public Class RelatedOrdersAndTroubles
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsMetaDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         metaProperties.ActionClass.Add("WorkOrder")
         Return metaProperties
       End Function
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' The field collection is built on first use and then cached for the life of this
           ' instance.
@@ -77,13 +77,13 @@ Namespace Schema
     Partial Public Class PreventiveMaintenanceJobCisco
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsMetaDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         metaProperties.ActionClass.Add("WorkOrder")
         Return metaProperties
       End Function
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -155,7 +155,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -188,18 +188,39 @@ Namespace Schema
         End Get
       End Property
 
+        Public Enum Fields
+            GUID
+            PreventiveMaintenanceJobGUID
+            Site
+            Organization_Name
+            Switch_Name
+            CUCM_Miscellaneous_1
+            CUCM_Miscellaneous_2
+            CUCM_Miscellaneous_3
+            CUCM_Miscellaneous_4
+            CUCM_Miscellaneous_5
+            Device_Name
+            Description
+            Device_Pool
+            MAC_Address
+            Phone_Model
+            Phone_Template
+            End_User
+            IP_Address
+            Publishing
+        End Enum
     End Class
 
     Partial Public Class PreventiveMaintenanceJobAS5300
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsMetaDataDefinition.GetMetaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New MetaSchemaProperties
         metaProperties.ActionClass.Add("WorkOrder")
         Return metaProperties
       End Function
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -265,7 +286,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -292,6 +313,28 @@ Namespace Schema
         End Get
       End Property
 
+        Public Enum Fields
+            GUID
+            PreventiveMaintenanceJobGUID
+            Site
+            Organization_Name
+            Switch_Name
+            Directory_Number
+            Domain
+            Type
+            User_Directory_Number
+            First_Name
+            Last_Name
+            EMail_Address
+            AS5300_Port
+            AS5300_Call_Pickup_Group
+            AS5300_Misc_1
+            AS5300_Misc_2
+            AS5300_Misc_3
+            AS5300_Misc_4
+            AS5300_Misc_5
+            Publishing
+        End Enum
     End Class
 
     Partial Public Class PreventiveMaintenanceJobLandRadio
@@ -330,7 +373,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -348,7 +391,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

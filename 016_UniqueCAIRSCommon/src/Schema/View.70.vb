@@ -49,7 +49,7 @@ Namespace Schema
 
             End Function
 
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -60,7 +60,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -74,7 +74,7 @@ Namespace Schema
             Implements IClsDatabaseView, IClsDataDefinition
 
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim _retVal As New Meta.DBSchema.MetaSchemaProperties
                 _retVal.ActionClass.Add("WorkOrder")
                 Return _retVal
@@ -120,7 +120,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The field list is built once per instance, on first use, and reused by the
                     ' select query and by ViewFieldItem.
@@ -179,7 +179,7 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -188,18 +188,26 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                Current_Status
+                ComponentTypeName
+                Open_Date
+                FormattedOpenDate
+                Close_Date
+                FormattedCloseDate
+            End Enum
         End Class
 
         Partial Public Class SP_SetDevice
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim _retVal As New Meta.DBSchema.MetaSchemaProperties
                 _retVal.ActionClass.Add("Subscribers")
                 Return _retVal
@@ -276,14 +284,14 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDatabaseView.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
                 Get
                     If IsNothing(m_DbFields) Then
                         m_DbFields = ViewFields
@@ -293,7 +301,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -304,7 +312,7 @@ Namespace Schema
         Partial Public Class SP_Circuit
             Implements IClsDatabaseView, IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim _retVal As New Meta.DBSchema.MetaSchemaProperties
                 _retVal.ActionClass.Add("Subscribers")
                 Return _retVal

@@ -76,7 +76,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' The field list is built on first use and then cached for this instance.
           If m_DbFields Is Nothing Then
@@ -196,13 +196,13 @@ Namespace Schema
       End Property
 
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return View.SP_SetCisco.ViewNameShared
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -307,13 +307,13 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return View.SP_AllSets.ViewNameShared
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+      Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()

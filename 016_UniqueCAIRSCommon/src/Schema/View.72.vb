@@ -100,7 +100,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -115,7 +115,7 @@ Partial Public Class View
         Inherits BaseWorkTicketBetaSchema
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
             metaProps.ActionClass.Add("WorkOrder")
             Return metaProps
@@ -153,7 +153,7 @@ Partial Public Class View
             End Get
 
         End Property
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 ' The field collection is built once on first use and then reused. ViewFieldItem
@@ -208,7 +208,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -225,7 +225,7 @@ Partial Public Class View
         Inherits BaseWorkTicketBetaSchema
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
             metaProps.ActionClass.Add("WorkOrder")
             Return metaProps
@@ -266,7 +266,7 @@ Partial Public Class View
                 Return whichField.ToString
             End Get
         End Property
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 If m_DbFields Is Nothing Then
@@ -340,7 +340,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -353,7 +353,7 @@ Partial Public Class View
         Inherits BaseWorkTicketBetaSchema
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
             metaProps.ActionClass.Add("WorkOrder")
             Return metaProps
@@ -388,7 +388,7 @@ Partial Public Class View
                 Return whichField.ToString
             End Get
         End Property
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 If m_DbFields Is Nothing Then
@@ -438,7 +438,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -450,7 +450,7 @@ Partial Public Class View
     Partial Public Class OrganizationPath
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
             metaProps.ActionClass.Add("Organization")
             Return metaProps
@@ -475,7 +475,7 @@ Partial Public Class View
             Return colRet
         End Function ' GetFields
 
-        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 ' The field collection is built once on first use. Its three names must match the
@@ -617,7 +617,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -632,7 +632,7 @@ Partial Public Class View
     Partial Public Class OrganizationDescendantList
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProps As New Unique.Meta.DBSchema.MetaSchemaProperties()
             metaProps.ActionClass.Add("Organization")
             Return metaProps

@@ -32,7 +32,7 @@ Partial Public Class View
         End Function
 
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The first read builds the list, and later reads return the same instance.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -40,7 +40,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -51,7 +51,7 @@ Partial Public Class View
     Partial Public Class ConfiguredSetFeatureButtons
         Implements IClsDatabaseView, IClsDataDefinition
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Switch")
             Return props
@@ -63,7 +63,7 @@ Partial Public Class View
         ''' <param name="databaseType">db Type to create view for.</param>
         ''' <returns>Sql Query definition</returns>
         ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-                           Implements IClsDataDefinition.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim ctrl As New View.ConfiguredSetButtonDetails
                 Dim strSql As String
@@ -92,14 +92,14 @@ Partial Public Class View
         End Function
 
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -122,7 +122,7 @@ Partial Public Class View
             RelatedSwitchGUID
         End Enum
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Switch")
             Return props
@@ -148,7 +148,7 @@ Partial Public Class View
         ''' </summary>
         ''' <param name="databaseType">db Type to create view for.</param>
         ''' <returns>Sql Query definition</returns>
-        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim fComma As Boolean ' first time try is true, then a comma will be added on each subsequent loop
                 Dim strSql As New System.Text.StringBuilder(1500)
@@ -203,7 +203,7 @@ Partial Public Class View
         End Property
 
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -219,7 +219,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -260,7 +260,7 @@ Partial Public Class View
             Key_Word
         End Enum
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Building")
             props.ActionClass.Add("SetManagement")
@@ -272,7 +272,7 @@ Partial Public Class View
         ''' </summary>
         ''' <param name="databaseType">DB Type to create view for</param>
         ''' <returns>DB specific Sql Query definition</returns>
-        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim Assignment As New Assignment
                 Dim CrossConnect As New CrossConnect
@@ -368,7 +368,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -403,7 +403,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -458,7 +458,7 @@ Partial Public Class View
             Set_Name_In_Switch
         End Enum
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New DBSchema.MetaSchemaProperties
             props.ActionClass.Add("SwitchSyncProject")
             Return props
@@ -469,7 +469,7 @@ Partial Public Class View
         ''' </summary>
         ''' <param name="databaseType">db Type to create view for.</param>
         ''' <returns>Sql Query definition</returns>
-        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim SubscriberMain As New SubscriberMain
                 Dim SetButton As New SetButton
@@ -573,7 +573,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

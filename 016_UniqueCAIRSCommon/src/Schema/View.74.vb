@@ -60,7 +60,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((True))> _
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -84,7 +84,7 @@ Namespace Schema
             ''' the meta information at our control schemas
             ''' </summary>
             ''' <remarks></remarks>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim prop As New DBSchema.MetaSchemaProperties()
 
@@ -165,7 +165,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((False))> _
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance and then cached. Changes made to
                     ' the returned collection stay for the life of this instance.
@@ -222,7 +222,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((True))> _
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -245,7 +245,7 @@ Namespace Schema
             ''' the meta information at our control schemas
             ''' </summary>
             ''' <remarks></remarks>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim prop As New DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("ConfigurationPackage")
                 Return prop
@@ -316,7 +316,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((False))> _
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -450,7 +450,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((True))> _
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -472,7 +472,7 @@ Namespace Schema
             ''' the meta information at our control schemas
             ''' </summary>
             ''' <remarks></remarks>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim prop As New DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("ConfigurationPackage")
@@ -525,7 +525,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((False))> _
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -583,7 +583,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((True))> _
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -604,7 +604,7 @@ Namespace Schema
             ''' the meta information at our control schemas
             ''' </summary>
             ''' <remarks></remarks>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim prop As New DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("ConfigurationPackage")
@@ -657,7 +657,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((False))> _
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -701,7 +701,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((True))> _
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -724,7 +724,7 @@ Namespace Schema
             ''' the meta information at our control schemas
             ''' </summary>
             ''' <remarks></remarks>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim prop As New DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("ConfigurationPackage")
@@ -874,7 +874,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((False))> _
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -903,7 +903,7 @@ Namespace Schema
             ''' <returns></returns>
             ''' <remarks></remarks>
             <System.ComponentModel.Browsable((True))> _
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -927,7 +927,7 @@ Namespace Schema
             ''' the meta information at our control schemas
             ''' </summary>
             ''' <remarks></remarks>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim prop As New DBSchema.MetaSchemaProperties
                 prop.ActionClass.Add("ConfigurationPackage")
                 Return prop

@@ -21,7 +21,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' Fields are built once on first use and cached in m_DbFields for the life of the
           ' instance.
@@ -45,7 +45,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -62,7 +62,7 @@ Namespace Schema
     Partial Public Class EmailAttachmentCount
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objReturn As New MetaSchemaProperties
         ' Action classes are plain strings, so renaming the target class is not caught at compile
         ' time.
@@ -71,7 +71,7 @@ Namespace Schema
       End Function
 
 
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim objEmailAttachment As New EmailAttachment
           Dim strQuery As New System.Text.StringBuilder(1024)
@@ -124,7 +124,7 @@ Namespace Schema
       End Function
 
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -134,7 +134,7 @@ Namespace Schema
 
       End Property
 
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -142,12 +142,16 @@ Namespace Schema
 #End Region
 
 
+        Public Enum Fields
+            EmailLogGuid
+            Attachment_Count
+        End Enum
     End Class
 
     Partial Public Class EmailLoggingWithCount
       Implements IClsDatabaseView, IClsDataDefinition, IClsDependentViews
 
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objReturn As New MetaSchemaProperties
         ' The order of the added action classes is kept as written. Both names are plain strings
         ' that the compiler does not check.
@@ -157,7 +161,7 @@ Namespace Schema
       End Function
 
 
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim objEmailAttachmentCount As New View.EmailAttachmentCount
           Dim objEmailLogging As New EmailLogging
@@ -222,7 +226,7 @@ Namespace Schema
       End Function
 
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -244,7 +248,7 @@ Namespace Schema
       End Property
 
 
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -264,6 +268,28 @@ Namespace Schema
       End Function
 #End Region
 
+        Public Enum Fields
+            Attachment_Count
+            GUID
+            Subject
+            Message_Body
+            Send_To
+            Error_Message
+            Error_Details
+            Error_Date
+            Resend_Status
+            Sent_From
+            Successfully_Resent_To
+            Failed_To_Resend_To
+            SendTimeStamp
+            EmailSubject
+            EmailBody
+            ToAddress
+            SendStatusCode
+            FromAddress
+            SendToSuccess
+            SendToFailed
+        End Enum
     End Class
 
 #End Region
@@ -273,7 +299,7 @@ Namespace Schema
     Partial Public Class MultilineHuntGroupManagment
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objReturn As New MetaSchemaProperties
         objReturn.ActionClass.Add("SetManagement")
         Return objReturn
@@ -298,7 +324,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim objSetManagementList As New SetManagementList
           Dim objSetButton As New SetButton
@@ -336,7 +362,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -377,13 +403,32 @@ Namespace Schema
         Return m_DbFields
       End Function
 
-      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
       End Property
 
 
+        Public Enum Fields
+            GUID
+            Hunt_Group_Name
+            Position
+            Number
+            Port_Number
+            Button_Number
+            Set_Device
+            SiteGUID
+            Site
+            SwitchGUID
+            Switch
+            Manufacturer
+            Device_Type
+            SwitchType
+            NumberRecord
+            PositionInGroup
+            SetMainGuid
+        End Enum
     End Class
 #End Region
 
@@ -392,14 +437,14 @@ Namespace Schema
     Partial Public Class OrganizationSearch
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim objReturn As New MetaSchemaProperties
         objReturn.ActionClass.Add("Organization")
         Return objReturn
       End Function
 
 
-      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+      Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
           Dim objOrgData As New OrgData
           Dim objOrgLevel As New OrgLevel

@@ -12,7 +12,7 @@ Namespace Schema
 
 #Region "ViewName properties"
 
-      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -32,7 +32,7 @@ Namespace Schema
       ''' <summary>
       ''' Defines any metadata properties.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim sProperties As MetaSchemaProperties = New MetaSchemaProperties
         sProperties.ActionClass.Add("BillingAccount")
         sProperties.ActionClass.Add("Subscribers")
@@ -89,7 +89,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' Built once per instance and cached in m_DbFields. Later calls return the same
           ' collection, so a change a caller makes to it persists.
@@ -138,7 +138,7 @@ Namespace Schema
 
 #Region "ViewName properties"
 
-      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -158,7 +158,7 @@ Namespace Schema
       ''' <summary>
       ''' Defines any metadata properties.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim sProperties As MetaSchemaProperties = New MetaSchemaProperties
         sProperties.ActionClass.Add("BillingAccount")
         sProperties.ActionClass.Add("Subscribers")
@@ -252,7 +252,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' Built once per instance and cached. Every field carries MIN, COUNT or SUM, and the
           ' group by clause is derived from this same collection.
@@ -277,7 +277,7 @@ Namespace Schema
 
 #Region "ViewName properties"
 
-      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -297,7 +297,7 @@ Namespace Schema
       ''' <summary>
       ''' Defines any metadata properties.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim sProperties As MetaSchemaProperties = New MetaSchemaProperties
         sProperties.ActionClass.Add("BillingAccount")
         sProperties.ActionClass.Add("Subscribers")
@@ -390,7 +390,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If m_DbFields Is Nothing Then
             m_DbFields = GetFields()
@@ -433,7 +433,7 @@ Namespace Schema
 
 #Region "ViewName properties"
 
-      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -452,7 +452,7 @@ Namespace Schema
       ''' <summary>
       ''' Defines any metadata properties.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim sProperties As MetaSchemaProperties = New MetaSchemaProperties
         sProperties.ActionClass.Add("BillingAccount")
         sProperties.ActionClass.Add("Subscribers")
@@ -547,7 +547,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' Built once per instance and cached in m_DbFields, so the source views are only
           ' adjusted on the first call.
@@ -568,7 +568,7 @@ Namespace Schema
         End Get
       End Property
 
-      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -586,7 +586,7 @@ Namespace Schema
       ''' <summary>
       ''' Defines any metadata properties.
       ''' </summary>
-      Public Function GetMetaProperties() As MetaSchemaProperties
+      Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim sProperties As MetaSchemaProperties = New MetaSchemaProperties
         sProperties.ActionClass.Add("BillingAccount")
         sProperties.ActionClass.Add("Subscribers")
@@ -680,7 +680,7 @@ Namespace Schema
 
       End Function
 
-      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+      Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           ' Built once per instance and cached in m_DbFields, so the loop over
           ' AccountConsolidatedList fields runs only on the first call.
@@ -707,7 +707,7 @@ Namespace Schema
 
 #Region "ViewName property"
 
-      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+      Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get

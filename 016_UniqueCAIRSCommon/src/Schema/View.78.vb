@@ -12,7 +12,7 @@ Namespace Schema
             ''' Tags the view as billing-account and subscriber data. Every view in this file adds
             ''' the same two action classes.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.BillingAccount)
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.Subscribers)
@@ -161,7 +161,7 @@ Namespace Schema
             ''' The field list is built once per instance and reused. Later calls return the same
             ''' collection object.
             ''' </summary>
-            ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -184,20 +184,54 @@ Namespace Schema
             ''' <summary>
             ''' The name comes from the shared value, so every instance reports the same view name.
             ''' </summary>
-            ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
 #End Region
+            Public Enum Fields
+                TCOGuid
+                Status
+                GUID
+                Order_Number
+                Close_date
+                Organization
+                Site
+                Reported_By
+                Open_Date
+                Building
+                WorkFlow_Name
+                Trouble_Description
+                SubscriberGUID
+                Contact_Name
+                Contact_Phone
+                Portal_Request
+                SiteGUID
+                OrgGUID
+                BillingAccountGUID
+                PortalCreatedByUserGUID
+                TroubleId
+                LastUpdateDate
+                TroubleName
+                TroubleCategory
+                TroubleStatus
+                OpenDate
+                LastUpdateUsersName
+                LastUpdatedAction
+                ClosedDate
+                ClosedCode
+                ClosingCode
+                CreationDate
+            End Enum
         End Class
         Partial Public Class PortalBilledDateOrgAggregate
             Inherits BasePortalOrgAggregate
             Implements IClsDatabaseView
             Implements Unique.Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.BillingAccount)
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.Subscribers)
@@ -261,7 +295,7 @@ Namespace Schema
                 Return privateFields
             End Function
 
-            ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -279,7 +313,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -287,13 +321,22 @@ Namespace Schema
 
 
 #End Region
+            Public Enum Fields
+                From_Date
+                To_Date
+                Bill_From_Date
+                SubscriberGUID
+                BilledHistoryMaxFromDate
+                AccountNumber
+                GUID
+            End Enum
         End Class
         Partial Public Class PortalAccountsForBilledHistory
             Inherits BasePortalOrgAggregate
             Implements IClsDatabaseView
             Implements Unique.Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.BillingAccount)
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.Subscribers)
@@ -344,7 +387,7 @@ Namespace Schema
                 Return privateFields
             End Function
 
-            ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -362,7 +405,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -370,13 +413,23 @@ Namespace Schema
 
 
 #End Region
+            Public Enum Fields
+                BilledHistoryGUID
+                AccountNumber
+                SubscriberGUID
+                Bill_From_Date
+                Bill_To_Date
+                GUID
+                InvoiceBillFromDate
+                InvoiceBillToDate
+            End Enum
         End Class
         Partial Public Class PortalFiscalYearForBilledHistory
             Inherits BasePortalOrgAggregate
             Implements IClsDatabaseView
             Implements Unique.Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.BillingAccount)
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.Subscribers)
@@ -422,7 +475,7 @@ Namespace Schema
                 Return privateFields
             End Function
 
-            ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -440,7 +493,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -448,13 +501,18 @@ Namespace Schema
 
 
 #End Region
+            Public Enum Fields
+                Fiscal_Year
+                SubscriberGUID
+                FiscalYear
+            End Enum
         End Class
         Partial Public Class PortalPrevPaymentsBilledHistory
             Inherits BasePortalOrgAggregate
             Implements IClsDatabaseView
             Implements Unique.Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.BillingAccount)
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.Subscribers)
@@ -510,7 +568,7 @@ Namespace Schema
                 Return privateFields
             End Function
 
-            ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -528,7 +586,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -536,13 +594,25 @@ Namespace Schema
 
 
 #End Region
+            Public Enum Fields
+                BillingAccountGUID
+                Received_Date
+                Amount_Received
+                Bill_From_Date
+                SubscriberGUID
+                AmountPaid
+                PaidAccountNumber
+                PaymentDate
+                PaidSubscriberGUID
+                BillServicePeriodStart
+            End Enum
         End Class
         Partial Public Class PortalPaymentHistory
             Inherits BasePortalOrgAggregate
             Implements IClsDatabaseView
             Implements Unique.Utilities.IClsDataDefinition
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.BillingAccount)
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.Subscribers)
@@ -604,7 +674,7 @@ Namespace Schema
                 Return privateFields
             End Function
 
-            ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -622,7 +692,7 @@ Namespace Schema
                 End Get
             End Property
 
-            ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -630,6 +700,23 @@ Namespace Schema
 
 
 #End Region
+            Public Enum Fields
+                GUID
+                Account_Number
+                Payment_Type
+                Received_Date
+                Amount_Received
+                Check_Number
+                SubscriberGUID
+                Fiscal_Year
+                PaidAccountNumber
+                ActivityDescription
+                StartDate
+                PaymentDate
+                AmountPaid
+                Interest
+                PaidSubscriberGUID
+            End Enum
         End Class
         Partial Public Class PortalCallDetail
             Implements IClsDatabaseView
@@ -640,7 +727,7 @@ Namespace Schema
             ''' <summary>
             ''' Carries the same billing-account and subscriber tags as the other portal views.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim MetaSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.BillingAccount)
                 MetaSchemaProperties.ActionClass.Add(ReadOnlyFields.ActionClassEnum.Subscribers)

@@ -345,7 +345,7 @@ Partial Public Class View
 
         Private m_DbFields As DBFieldCollection
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New Meta.DBSchema.MetaSchemaProperties
 
             ' The view is marked with the "WorkOrder" action class in its schema metadata.
@@ -354,7 +354,7 @@ Partial Public Class View
             Return properties
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 ' These instances are created only to read their table and view names and to
                 ' qualify their field names.
@@ -409,7 +409,7 @@ Partial Public Class View
         ''' This property implements IClsDataDefinition.DataFields under a different name. Callers
         ''' using the interface see it as DataFields.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

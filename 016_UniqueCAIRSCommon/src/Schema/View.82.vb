@@ -21,13 +21,13 @@ Partial Public Class View
 #End Region
 
 		Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties _
-  Implements Unique.Utilities.IClsDatabaseView.GetMetaProperties
+ Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
 			properties.ActionClass.Add("SetManagement")
 			Return properties
 		End Function
 
-		Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements Utilities.IClsDatabaseView.Fn
+		Default Public ReadOnly Property Fn(ByVal whichField As Fields) As String
 			Get
 				Return whichField.ToString
 			End Get
@@ -40,7 +40,7 @@ Partial Public Class View
 				Return m_DbFields(whichField.ToString)
 			End Get
 		End Property
-		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Unique.Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim currentSetschema As New SetType
 				Dim currentSetTypeBySwitchschema As New SetTypeBySwitchType
@@ -74,7 +74,7 @@ Partial Public Class View
 				Return sSql.ToString()
 			End Get
 		End Property
-		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				' Built once and cached. GetFields also stores its result in m_DbFields itself.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -92,7 +92,7 @@ Partial Public Class View
 			m_DbFields.Add(New Utilities.DBField(currentSetTypeBySwitchschema.TableName, currentSetTypeBySwitchschema.Fn(SetTypeBySwitchType.Fields.SwitchType), Fields.SwitchType.ToString, GetType(Byte)))
 			Return m_DbFields
 		End Function
-		Public ReadOnly Property ViewName As String Implements Utilities.IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return Me.ViewNameShared
 			End Get

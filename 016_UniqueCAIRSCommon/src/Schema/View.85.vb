@@ -60,7 +60,7 @@ Partial Public Class View
             IsSpeedDialGroup 'proposed 05.04.22 - gh #1256 - probably won't need it yet because there's not an easy way to implement it yet
         End Enum
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 ' This returns the shared value so the instance property and any shared use refer
                 ' to the same view.
@@ -166,7 +166,7 @@ Partial Public Class View
         ''' A new MetaSchemaProperties object is built on every call, tagging this view with the
         ''' SetManagement action class.
         ''' </summary>
-        Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+        Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim p As New Unique.Meta.DBSchema.MetaSchemaProperties
             p.ActionClass.Add("SetManagement")
             Return p

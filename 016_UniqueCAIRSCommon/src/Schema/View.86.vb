@@ -14,7 +14,7 @@ Partial Public Class View
         Implements IClsDatabaseView
         Implements IClsDataDefinition(Of Fields)
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 ' Every instance reports the same shared view name.
                 Return ViewNameShared
@@ -96,7 +96,7 @@ Partial Public Class View
         Public Sub New()
         End Sub
 
-        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim rtnVal = New MetaSchemaProperties
 

@@ -15,7 +15,7 @@ Partial Public Class View
         ''' Tags the view with the "CellPhone" action class, the same tag CellPhoneCustomerCode and
         ''' CellPhoneMenuDetailedView use.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim s As New Meta.DBSchema.MetaSchemaProperties
             s.ActionClass.Add("CellPhone")
             Return s
@@ -118,7 +118,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -174,7 +174,7 @@ Partial Public Class View
         End Function
 
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -189,6 +189,31 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            BillingAccountGUID
+            OrganizationGUID
+            Organization
+            GUID
+            SiteGUID
+            Site
+            Telephone_Number
+            Subscriber
+            Job_Description
+            SubscriberGUID
+            Cell_Misc_1
+            Cell_Misc_2
+            Cell_Misc_3
+            Cell_Misc_4
+            Cell_Misc_5
+            Account_Number
+            Billing_Start_Date
+            ResourceManagerGUID
+            TelephoneNumber
+            Site_GUID
+            AccountGUID
+            Org_GUID
+            UserGUID
+        End Enum
     End Class
 End Class
 End Namespace

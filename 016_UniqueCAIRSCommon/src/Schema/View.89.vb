@@ -81,7 +81,7 @@ Partial Public Class View
         End Property
 
         ' Creates the set of DBFields that define the view
-        Public Shadows ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public Shadows ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field collection is built once and cached.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -114,12 +114,21 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            Speed_Dial_Name
+            Port_Number
+            SwitchGUID
+            SwitchType
+            SPEEDDIALGROUPNAME
+            SWITCH_GUID
+        End Enum
     End Class
 End Class
 End Namespace

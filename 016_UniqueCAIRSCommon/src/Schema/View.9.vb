@@ -6,7 +6,7 @@ Partial Public Class View
 
 
   Partial Public Class WorkOrderListViewWithCircuit
-    Implements Utilities.IClsDatabaseView
+    Implements IClsDatabaseView
     Implements Utilities.IClsDataDefinition
     Implements IClsDependentViews
 
@@ -16,7 +16,7 @@ Partial Public Class View
     ''' expanded work-order view. Circuit_Name comes from the related-records table, and the
     ''' Circuit_Misc columns come from the circuit table.
     ''' </summary>
-    Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+    Private Function GetFields() As DBFieldCollection
       ' A new view object is created on every call, and only its name and field lookups are used
       ' below.
       Dim WolvEx As New View.WorkOrderListViewExpanded()

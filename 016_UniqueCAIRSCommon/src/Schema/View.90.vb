@@ -237,7 +237,7 @@ Partial Public Class View
         '*    Collection of Fields 
         '*  VERSION HISTORY:  added 11/6/2012
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The collection is built on first access and reused for the life of the instance.
                 ' Every caller shares this one object, so changing it changes the fields that
@@ -274,7 +274,7 @@ Partial Public Class View
         '*  DESCRIPTION:
         '*    the view name with table aliases
         '*  VERSION HISTORY:  added 11/6/2012
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -292,7 +292,7 @@ Partial Public Class View
         ''' Ties this view to the "Subscribers" and "BillingAccount" action classes, the same pair
         ''' SubscriberMainView uses.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim lcProp As MetaSchemaProperties = New MetaSchemaProperties()
             lcProp.ActionClass.Add("Subscribers")
             lcProp.ActionClass.Add("BillingAccount")
@@ -386,7 +386,7 @@ Partial Public Class View
         '*    Collection of Fields 
         '*  VERSION HISTORY:  added 09/18/2009
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -433,7 +433,7 @@ Partial Public Class View
         '*  DESCRIPTION:
         '*    the view name with table aliases
         '*  VERSION HISTORY:  added 02/24/2016
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -446,7 +446,7 @@ Partial Public Class View
     Partial Public Class SubscriberMainView
         Implements IClsDataDefinition, IClsDatabaseView
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim lcProp As MetaSchemaProperties = New MetaSchemaProperties()
             lcProp.ActionClass.Add("Subscribers")
             lcProp.ActionClass.Add("BillingAccount")
@@ -519,7 +519,7 @@ Partial Public Class View
         '*    Collection of Fields 
         '*  VERSION HISTORY:  added 02/24/2016
 
-        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

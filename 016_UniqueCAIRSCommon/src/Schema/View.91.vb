@@ -46,7 +46,7 @@ Partial Public Class View
 
         End Function
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 ' Fills the cache on first use, so lookups work before ViewFields has been read.
                 If IsNothing(m_DbFields) Then
@@ -61,11 +61,35 @@ Partial Public Class View
         ''' <summary>
         ''' Every instance reports the same shared view name.
         ''' </summary>
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            First_Name
+            Middle_Name
+            Last_Name
+            Rank
+            Email_Address
+            Publishing_Option
+            User_Name
+            ProfileGUID
+            SiteGUID
+            Site
+            OrganizationGUID
+            Organization
+            Account_Type
+            Is_Portal_Administrator
+            Certificate_User_Name
+            Certificate_Serial_Number
+            CertiFicate_EDIPI
+            SubscriberRankDescription
+            PublishingOptionDescription
+            SiteDescription
+            OrgDescription
+        End Enum
     End Class
 
 #Region "SubscriberUnofficialDetail"
@@ -74,7 +98,7 @@ Partial Public Class View
         Implements IClsDataDefinition
         Implements IClsDependentViews
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim re As New MetaSchemaProperties
             re.ActionClass.Add(ActionClass.Subscribers.ToString)
             re.ActionClass.Add(ActionClass.BillingAccount.ToString)
@@ -234,7 +258,7 @@ Partial Public Class View
         ''' Built once on first access and cached in m_DbFields. Later reads return the same
         ''' collection.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = GetFields()
@@ -310,6 +334,33 @@ Partial Public Class View
 
             Return Me.m_DbFields
         End Function
+        Public Enum Fields
+            GUID
+            Last_Name
+            First_Name
+            User_Name
+            Publishing_Option
+            Account_Type
+            Account_Number
+            Street
+            City
+            State_Province
+            Zip_Postal
+            Country_Region
+            Address_Type
+            Directory_Number
+            Building_Name
+            Room
+            Open_Date
+            Close_Date
+            Current_Status
+            Middle_Name
+            Rank
+            Billing_Start_Date
+            Billing_End_Date
+            Disabled
+            Account_TypeSTR
+        End Enum
     End Class
 
 #End Region

@@ -34,7 +34,7 @@ Partial Public Class View
         ''' ViewNameShared backs this instance property, so the instance name and the shared name
         ''' cannot differ.
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared()
             End Get
@@ -202,7 +202,7 @@ Partial Public Class View
         ''' The collection is built once per instance and cached in m_DbFields. ViewFieldItem shares
         ''' this same cache.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -226,7 +226,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared()
             End Get
@@ -243,6 +243,11 @@ Partial Public Class View
             Return tmpList
         End Function
 
+        Public Enum Fields
+            Open_Date
+            Close_Date
+            Current_Status
+        End Enum
     End Class
 #End Region
 
@@ -314,7 +319,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -335,12 +340,25 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared()
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            First_Name
+            Last_Name
+            Note_Text
+            Note_Subject
+            Note_Category
+            Note_Created_By
+            Note_Creation_Date
+            Site
+            SiteGUID
+            Disabled
+        End Enum
     End Class
 #End Region
 
@@ -420,7 +438,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -464,12 +482,26 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared()
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            FeaturePkgGUID
+            Feature_Name
+            FeatureGuid
+            Manufacturer_Feature_Name
+            Switch_Type
+            Category
+            Add_Feature_Code
+            Delete_Feature_Code
+            SwitchGuid
+            SwitchFeatureGuid
+            SwitchFeaturesPackageGUID
+        End Enum
     End Class
 #End Region
 

@@ -14,7 +14,7 @@ Partial Public Class View
         ''' <summary>
         ''' Names "Switch" as the action class for this view.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
 
             props.ActionClass.Add("Switch")
@@ -61,7 +61,7 @@ Partial Public Class View
         ''' With includeViewName the result is qualified, for example "ActiveSwitchFeatures.GUID".
         ''' The prefix is a fixed literal.
         ''' </summary>
-        Default Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String Implements IClsDataDefinition.Fn
+        Default Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String
             Get
                 If includeViewName Then
                     Return "ActiveSwitchFeatures." & whichField.ToString
@@ -70,19 +70,19 @@ Partial Public Class View
                 End If
             End Get
         End Property
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = ViewFields
                 Return m_DbFields.Item(whichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -99,6 +99,10 @@ Partial Public Class View
         End Function
 #End Region
 
+        Public Enum Fields
+            GUID
+            Feature_Name
+        End Enum
     End Class
 
 

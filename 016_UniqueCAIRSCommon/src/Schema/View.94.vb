@@ -40,7 +40,7 @@ Partial Public Class View
                 Return "SwitchView"
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -85,7 +85,7 @@ Partial Public Class View
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Fields are built on first use and kept for the life of this instance.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -135,7 +135,7 @@ Partial Public Class View
         ''' <summary>
         ''' Registers Switch as the action class for this view.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim properties As New MetaSchemaProperties
             properties.ActionClass.Add(NameOf(Switch))
             Return properties
@@ -163,7 +163,7 @@ Partial Public Class View
         ''' <summary>
         ''' The query text comes entirely from the base class.
         ''' </summary>
-        Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+        Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Return MyBase.CreateViewSelectQueryText(databaseType)
             End Get
@@ -182,12 +182,12 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Overrides ReadOnly Property ViewName() As String
+        Public Overrides ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
-        Public Overrides ReadOnly Property ViewFields() As DBFieldCollection
+        Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 Return MyBase.ViewFields
             End Get
@@ -223,7 +223,7 @@ Partial Public Class View
         ''' <summary>
         ''' Registers Switch as the action class for this view.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim properties As New MetaSchemaProperties
             properties.ActionClass.Add(NameOf(Switch))
             Return properties
@@ -259,7 +259,7 @@ Partial Public Class View
                 Return "SwitchSiteNameView"
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -322,7 +322,7 @@ Partial Public Class View
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -376,7 +376,7 @@ Partial Public Class View
         ''' <summary>
         ''' Registers Switch as the action class for this view.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New MetaSchemaProperties
             properties.ActionClass.Add(NameOf(Switch))
             Return properties
@@ -395,7 +395,7 @@ Partial Public Class View
                 Return "SwitchConnectionView"
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String
             Get
                 Return ViewNameShared
             End Get
@@ -430,7 +430,7 @@ Partial Public Class View
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

@@ -65,7 +65,7 @@ Partial Public Class View
 		''' ViewFieldItem ()
 		''' </summary>
 		''' 
-		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
 			Get
 				' The key is the Fields member name, so it must match how the entry was registered
 				' in GetFields.
@@ -81,7 +81,7 @@ Partial Public Class View
 		''' P R O P E R T Y    :    ViewName ()
 		'''
 		''' </summary>
-		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -106,7 +106,7 @@ Partial Public Class View
 		Implements Utilities.IClsDataDefinition
 
 #Region " Initialization "
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
 			' All four hunt group and member views register the same action class.
 			metaProperties.ActionClass.Add("Switch")
@@ -183,7 +183,7 @@ Partial Public Class View
 		'''
 		''' </summary>
 		''' 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If IsNothing(m_DbFields) Then
 					m_DbFields = GetFields()
@@ -236,7 +236,7 @@ Partial Public Class View
 		''' ViewFieldItem ()
 		''' </summary>
 		''' 
-		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
 			Get
 				' This fills the cache through ViewFields on first use. The lookup key is the
 				' Fields member name, so it must match the view name given to the DBField.
@@ -252,7 +252,7 @@ Partial Public Class View
 		''' P R O P E R T Y    :    ViewName ()
 		'''
 		''' </summary>
-		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -276,7 +276,7 @@ Partial Public Class View
 		Implements Utilities.IClsDataDefinition
 
 #Region " Initialization "
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
 			metaProperties.ActionClass.Add("Switch")
 			Return metaProperties
@@ -345,7 +345,7 @@ Partial Public Class View
 		'''
 		''' </summary>
 		''' 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If IsNothing(m_DbFields) Then
 					m_DbFields = GetFields()
@@ -401,7 +401,7 @@ Partial Public Class View
 		''' ViewFieldItem ()
 		''' </summary>
 		''' 
-		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
 			Get
 				' This fills the cache on first use. The key is the Fields member name, which must
 				' match the view name given to the DBField.
@@ -417,7 +417,7 @@ Partial Public Class View
 		''' P R O P E R T Y    :    ViewName ()
 		'''
 		''' </summary>
-		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -446,7 +446,7 @@ Partial Public Class View
 		Implements Utilities.IClsDataDefinition
 
 #Region " Initialization "
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
 			metaProperties.ActionClass.Add("Switch")
 			Return metaProperties
@@ -539,7 +539,7 @@ Partial Public Class View
 		'''
 		''' </summary>
 		''' 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If IsNothing(m_DbFields) Then
 					m_DbFields = GetFields()
@@ -603,7 +603,7 @@ Partial Public Class View
 		''' ViewFieldItem ()
 		''' </summary>
 		''' 
-		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField Implements Utilities.IClsDataDefinition.ViewFieldItem
+		Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Utilities.DBField
 			Get
 				' This fills the cache on first use. The key is the Fields member name, which must
 				' match the view name given to the DBField.
@@ -619,7 +619,7 @@ Partial Public Class View
 		''' P R O P E R T Y    :    ViewName ()
 		'''
 		''' </summary>
-		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -643,7 +643,7 @@ Partial Public Class View
 		Implements Utilities.IClsDataDefinition
 
 #Region " Initialization "
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
 			metaProperties.ActionClass.Add("Switch")
 			Return metaProperties

@@ -33,7 +33,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the table or view name.
             ''' </summary>
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     ' All instances report the same shared view name.
                     Return ViewNameShared
@@ -42,7 +42,7 @@ Namespace Schema
 
 #Region "Get Fields"
             Private m_DbFields As DBFieldCollection
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance on first access and reused
                     ' afterwards.
@@ -156,7 +156,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the table or view name.
             ''' </summary>
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -165,7 +165,7 @@ Namespace Schema
 
 #Region "Get Fields"
             Private m_DbFields As DBFieldCollection
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built on first access and reused for the life of the
                     ' instance. A new instance builds its own.
@@ -297,7 +297,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the table or view name.
             ''' </summary>
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -306,7 +306,7 @@ Namespace Schema
 
 #Region "Get Fields"
             Private m_DbFields As DBFieldCollection
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance on first access.
                     If (m_DbFields Is Nothing) Then
@@ -466,7 +466,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the table or view name.
             ''' </summary>
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -475,7 +475,7 @@ Namespace Schema
 
 #Region "Get Fields"
             Private m_DbFields As DBFieldCollection
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance on first access.
                     If (m_DbFields Is Nothing) Then
@@ -631,7 +631,7 @@ Namespace Schema
 
 #Region "Get Fields"
             Private m_DbFields As DBFieldCollection
-            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance on first access, and GetFields
                     ' returns it for this assignment.
@@ -657,7 +657,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns the table or view name.
             ''' </summary>
-            ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -14,13 +14,13 @@ Namespace Schema
          ''' Tags this view as belonging to the "Switch" action class; no other metadata is set
          ''' here.
          ''' </summary>
-         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As New Meta.DBSchema.MetaSchemaProperties
             Properties.ActionClass.Add("Switch")
             Return Properties
          End Function
 
-         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                Return ViewNameShared
             End Get
@@ -30,7 +30,7 @@ Namespace Schema
          ''' Gives one row per parameter of a public script. The inner join drops scripts that have
          ''' no parameter rows, and a script with three parameters yields three rows.
          ''' </summary>
-         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                Dim scriptMain As New SwitchScriptMain
                Dim parameter As New SwitchScriptParameter
@@ -72,7 +72,7 @@ Namespace Schema
             End Get
          End Property
 
-         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+         Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                ' Built once on first access and kept in m_DbFields, so later calls return the same
                ' collection.

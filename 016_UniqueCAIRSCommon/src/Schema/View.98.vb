@@ -9,7 +9,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the "Maintenance" action class in its schema metadata.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("Maintenance")
             Return props
@@ -58,7 +58,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -108,12 +108,22 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            Open_Date
+            Open_Time
+            GUID
+            Display_or_Table_Name
+            UserGUID
+            User_Name
+            First_Name
+            Last_Name
+        End Enum
     End Class
 
 End Class

@@ -64,7 +64,7 @@ Namespace Schema
                     End If
                 End Get
             End Property
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -77,7 +77,7 @@ Namespace Schema
             ''' <summary>
             ''' Registers Building as the action class for this view.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
                 props.ActionClass.Add("Building")
 
@@ -156,7 +156,7 @@ Namespace Schema
             ''' Built on first use and then cached in m_DbFields. Later calls return the same
             ''' collection.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = Me.GetFields()
@@ -215,7 +215,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -247,7 +247,7 @@ Namespace Schema
             ''' <summary>
             ''' Registers Building as the action class, the same as TerminalAppearanceList.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
                 props.ActionClass.Add("Building")
 
@@ -290,7 +290,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = Me.GetFields()

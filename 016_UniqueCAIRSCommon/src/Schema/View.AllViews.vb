@@ -37,7 +37,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
 
@@ -56,7 +56,7 @@ Namespace Schema
             Public Sub New()
 
             End Sub
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 ' Action classes are given as strings, so renaming those classes is not caught by
                 ' the compiler.
@@ -93,7 +93,7 @@ Namespace Schema
                 Return AllDbFields
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     ' 1024 is only the starting capacity of the builder, and longer SQL text still
                     ' fits.
@@ -126,7 +126,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Fields are built once per instance on first use and reused after that.
                     If m_DbFields Is Nothing Then
@@ -154,7 +154,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
 
@@ -162,6 +162,27 @@ Namespace Schema
             End Property
 
 
+            Public Enum Fields
+                GUID
+                Service_Action_Name
+                Start_Wait_Time_Sec
+                Cycle_Period_Sec
+                Startup_Type
+                Notification_Level
+                Disabled
+                Date_Last_Started
+                Date_Last_Completed
+                Last_Reported_Status
+                Status_Last_Updated_Date
+                Process_Current_Record
+                Total_Records_To_Process
+                Additional_Process_Information
+                Next_Expected_Process_Run_Time
+                LastOnDt
+                StatusStartTimeUTC
+                StatusEndTimeUTC
+                NextRunStart
+            End Enum
         End Class
 
         Partial Public Class ServiceManagerPendingRunRequests
@@ -176,7 +197,7 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("ServiceExceptionLog")
                 mp.ActionClass.Add("ServiceManagerConfiguration")
@@ -197,7 +218,7 @@ Namespace Schema
 
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sb As New System.Text.StringBuilder(1024)
                     sb.Append(CreateSelectClause(Me.ViewFields, databaseType, Nothing, Nothing, False, False, Nothing))
@@ -227,7 +248,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
 
@@ -252,7 +273,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
 
@@ -260,6 +281,12 @@ Namespace Schema
             End Property
 
 
+            Public Enum Fields
+                GUID
+                Service_Action_Name
+                Desired_Run_Date_and_Time
+                ServiceActionName
+            End Enum
         End Class
 
         Partial Public Class UserCertListBySiteAndProfile
@@ -274,13 +301,13 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("Users")
                 Return mp
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String
                 Get
 
                     'Master record is UserCertificate
@@ -327,7 +354,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
 
@@ -397,7 +424,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
 
@@ -418,13 +445,13 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("Users")
                 Return mp
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String
                 Get
 
                     'Master record is UserCertificate
@@ -461,7 +488,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
 
@@ -520,7 +547,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
 
@@ -540,13 +567,13 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("Users")
                 Return mp
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String
                 Get
 
                     'Master record is UserCertificate
@@ -586,7 +613,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
                 Get
                     If m_DbFields Is Nothing Then
 
@@ -642,7 +669,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
                 Get
                     Return ViewNameShared
 
@@ -662,7 +689,7 @@ Namespace Schema
             Public Sub New()
 
             End Sub
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("Users")
                 Return mp
@@ -683,7 +710,7 @@ Namespace Schema
                 Return AllDbFields
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sch As New QuerySchema
                     Dim sb As New System.Text.StringBuilder(1024)
@@ -731,7 +758,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
 
@@ -773,7 +800,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
 
@@ -781,6 +808,14 @@ Namespace Schema
             End Property
 
 
+            Public Enum Fields
+                GUID
+                User_Name
+                First_Name
+                Last_Name
+                Email_Address
+                Phone_Number
+            End Enum
         End Class
 
         Partial Public Class UserProfileSiteMetadataSecurityLimit
@@ -795,7 +830,7 @@ Namespace Schema
 
             End Sub
 
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("Users")
                 Return mp
@@ -812,7 +847,7 @@ Namespace Schema
                 Return dbfields
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sch As New QuerySchema
                     Dim sb As New System.Text.StringBuilder(1024)
@@ -841,6 +876,10 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum Fields
+                ProfileGUID
+                SiteGUID
+            End Enum
         End Class
 
     End Class

@@ -148,7 +148,7 @@ Partial Public Class View
             m_DbFields.Add(New DBField(String.Empty, "null", Nothing, GetType(Decimal), Nothing, DbFieldDefault.userInputValue, Nothing, Fields.Mission_Funded_Call_Charge.ToString))
             Return m_DbFields
         End Function
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -160,7 +160,7 @@ Partial Public Class View
                 Return m_DbFields.Item(whichField.ToString)
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

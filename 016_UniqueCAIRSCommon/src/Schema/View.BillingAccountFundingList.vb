@@ -27,7 +27,7 @@ Namespace Schema
             ''' Lists both the billing account and the assignment account class names as action
             ''' classes for this view.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim myProps As Meta.DBSchema.MetaSchemaProperties = New Meta.DBSchema.MetaSchemaProperties
                 myProps.ActionClass.Add(DataClassType.BillingAccountClassName)
                 myProps.ActionClass.Add(DataClassType.AssignmentAccountClassName)
@@ -169,7 +169,7 @@ Namespace Schema
             ''' <summary>
             ''' Built once per instance, on first use.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -192,7 +192,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -15,7 +15,7 @@ Namespace Schema
             ''' <summary>
             ''' Lists the same two action classes as the funding list view.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim myProps As Meta.DBSchema.MetaSchemaProperties = New Meta.DBSchema.MetaSchemaProperties
                 myProps.ActionClass.Add(DataClassType.BillingAccountClassName)
                 myProps.ActionClass.Add(DataClassType.AssignmentAccountClassName)

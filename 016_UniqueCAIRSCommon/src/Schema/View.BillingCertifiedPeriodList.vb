@@ -31,7 +31,7 @@ Namespace Schema
             ''' On top of the billing and assignment account classes, the certified bills class is
             ''' listed.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim myProps As Meta.DBSchema.MetaSchemaProperties = New Meta.DBSchema.MetaSchemaProperties
 
                 myProps.ActionClass.Add(DataClassType.BillingAccountClassName)
@@ -136,7 +136,7 @@ Namespace Schema
             ''' <summary>
             ''' Built once per instance, on first use.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -155,13 +155,30 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
 
+            Public Enum Fields
+                GUID
+                Fiscal_Year
+                From_Month
+                From_Day
+                To_Month
+                To_Day
+                Total_Certified_Bills
+                Total_Uncertified_Bills
+                CyclePeriod
+                BillingCyclePlanGUID
+                BilledYear
+                BilledMonth
+                BilledDay
+                CertifyUser
+                CertifyDate
+            End Enum
         End Class
 
     End Class

@@ -119,7 +119,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					' Built on first use and kept for the life of this instance.
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -135,12 +135,20 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
 
+			Public Enum Fields
+			    GUID
+			    CustomerCodeGUID
+			    Customer_Code
+			    OrganizationGUID
+			    Organization_Name
+			    Organization_Path
+			End Enum
 		End Class
 
 	End Class

@@ -14,7 +14,7 @@ Partial Public Class View
         ''' Ties this view to the BillingAccount and BillingReportTemplate action classes in the
         ''' meta schema.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim DataDefinition As New Unique.Meta.DBSchema.MetaSchemaProperties
             DataDefinition.ActionClass.Add("BillingAccount")
@@ -87,7 +87,7 @@ Partial Public Class View
         ''' <summary>
         ''' Builds the field list on first read and returns the same collection afterwards.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
 
                 If m_DbFields Is Nothing Then
@@ -110,12 +110,20 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return Me.ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            Add
+            BillingRunGUID
+            Billing_Currency
+            Exchange_Rate
+            Total_Amount
+            Foreign_Currency_Total_Amount
+        End Enum
     End Class
 
 End Class

@@ -125,7 +125,7 @@ Partial Public Class View
         ''' <summary>
         ''' Builds the field list on first read and returns the same collection afterwards.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -147,12 +147,59 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return Me.ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            Add
+            AllottedAmount_sum
+            TotalBilled_sum
+            BillingPeriodGUID
+            Fiscal_Year_Name
+            Completion_Date
+            CustomerCodeGUID
+            Funded_Program
+            GUID
+            Billing_Start_Date
+            Billing_End_Date
+            Site
+            Account_Number
+            Customer_Code
+            Vendor_Name
+            Invoice_Number
+            Exchange_Rate_Type
+            Billing_Currency
+            Exchange_Rate
+            Organization_Name
+            Type_of_Service_ID
+            Billing_Action_Type
+            Cost_Type
+            Is_Mission_Funded
+            Total_Amount
+            Foreign_Currency_Total_Amount
+            SiteGUID
+            BillingFundedProgramGUID
+            BillingAccountGUID
+            VendorGUID
+            OrganizationGUID
+            TypeOfServiceGUID
+            VendorInvoiceGUID
+            ExchangeRateTypeGUID
+            CurrencyExchangeRateMainGUID
+            Billing_Run_Misc_1
+            Billing_Run_Misc_2
+            Billing_Run_Misc_3
+            Billing_Run_Misc_4
+            Billing_Run_Misc_5
+            Billing_Run_Misc_6
+            Billing_Run_Misc_7
+            Billing_Run_Misc_8
+            Billing_Run_Misc_9
+            Billing_Run_Misc_10
+        End Enum
     End Class
 
 End Class

@@ -10,7 +10,7 @@ Partial Public Class View
         Public Sub New()
         End Sub
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim DataDefinition As New Unique.Meta.DBSchema.MetaSchemaProperties
             DataDefinition.ActionClass.Add("BillingAccount")
@@ -107,7 +107,7 @@ Partial Public Class View
         ''' <summary>
         ''' Builds the field list on first read and returns the same collection afterwards.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -129,12 +129,22 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return Me.ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            Add
+            BillingRunGUID
+            Account_Number
+            Organization_Name
+            Customer_Code
+            Total_Calls
+            Total_Cost
+            Total_Foreign_Currency_Cost
+        End Enum
     End Class
 
 End Class

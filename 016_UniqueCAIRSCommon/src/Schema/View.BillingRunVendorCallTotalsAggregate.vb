@@ -14,7 +14,7 @@ Partial Public Class View
         ''' Ties this view to the BillingAccount and VendorInvoice action classes in the meta
         ''' schema.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim DataDefinition As New Unique.Meta.DBSchema.MetaSchemaProperties
             DataDefinition.ActionClass.Add("BillingAccount")
@@ -85,6 +85,13 @@ Partial Public Class View
             End Get
         End Property
 
+        Public Enum Fields
+            Add
+            BillingRunGUID
+            Total_Calls
+            Total_Cost
+            Total_Foreign_Currency_Cost
+        End Enum
     End Class
 
 End Class

@@ -128,7 +128,7 @@ Partial Public Class View
         ''' <summary>
         ''' Returns the name of the database view for this meta data class
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

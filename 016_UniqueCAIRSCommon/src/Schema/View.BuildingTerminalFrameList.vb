@@ -13,7 +13,7 @@ Partial Public Class View
         Public Sub New()
         End Sub
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProp As New Unique.Meta.DBSchema.MetaSchemaProperties
             metaProp.ActionClass.Add("Building")
             Return metaProp
@@ -147,7 +147,7 @@ Partial Public Class View
         ''' <summary>
         ''' Built once from GetFields and cached in m_DbFields.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -185,7 +185,7 @@ Partial Public Class View
         ''' <summary>
         ''' Returns the name of the database view for this meta data class
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -13,7 +13,7 @@ Partial Public Class View
             ''' Builds a new property set on every call and registers the circuit action class on
             ''' it, so no two callers receive the same instance.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
                 Call GetMetaProperties.ActionClass.Add(CircuitByActiveAccount.Action_Circuit)
             End Function

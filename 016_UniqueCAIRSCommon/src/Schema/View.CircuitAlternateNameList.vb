@@ -19,7 +19,7 @@ Partial Public Class View
         End Enum
 
         '---- [Meta Data is used to make this view available for use as a dictionary definition]
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As Unique.Meta.DBSchema.MetaSchemaProperties = New Unique.Meta.DBSchema.MetaSchemaProperties
             '---- Defined Objects that are aware of this view
             Properties.ActionClass.Add("Circuit")
@@ -60,14 +60,14 @@ Partial Public Class View
             End Get
         End Property
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields=GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             Dim Circuit As New Circuit
             Dim CircuitType As New CircuitType
             Dim CircuitAlternateName As New CircuitAlternateName
@@ -89,7 +89,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

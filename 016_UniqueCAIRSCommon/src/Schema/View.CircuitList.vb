@@ -31,7 +31,7 @@ Partial Public Class View
 			TCOGuidResolved
 		End Enum
 
-		Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+		Private Function GetFields() As DBFieldCollection
 			Dim Fields as new CircuitViewSchemaHelper
 			Dim ReturnFields As New DBFieldCollection
 
@@ -98,7 +98,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

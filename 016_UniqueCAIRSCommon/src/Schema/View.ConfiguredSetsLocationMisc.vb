@@ -104,7 +104,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The collection is built once and cached; later calls return the same collection.
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -121,13 +121,55 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
 #End Region
+        Public Enum Fields
+            First_Connection
+            First_Pair
+            Primary_Number
+            GUID
+            SiteGUID
+            OrganizationGUID
+            Building_Name
+            Directory_Building_Name
+            Floor
+            Room
+            Jack
+            Port_Name
+            SwitchGUID
+            Site
+            Switch_Name
+            Organization_Name
+            Trouble_Restoration_Priority
+            Emergency_Location_Building
+            Emergency_Location_Floor
+            Emergency_Location_Room
+            Set_Misc_1
+            Set_Misc_2
+            Set_Misc_3
+            Set_Misc_4
+            Set_Misc_5
+            Set_Misc_6
+            Set_Misc_7
+            Set_Misc_8
+            Set_Misc_9
+            Set_Misc_10
+            Set_Misc_11
+            Set_Misc_12
+            Set_Misc_13
+            Set_Misc_14
+            Set_Misc_15
+            Set_Misc_16
+            Set_Misc_17
+            Set_Misc_18
+            Set_Misc_19
+            Set_Misc_20
+        End Enum
     End Class
 End Class
 End Namespace

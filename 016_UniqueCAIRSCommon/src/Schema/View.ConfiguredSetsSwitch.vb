@@ -20,7 +20,7 @@ Partial Public Class View
 
 #Region "Metadata"
 
-        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim p As New DBSchema.MetaSchemaProperties
             ' Tags the view with the SetManagement action class for metadata consumers.
             p.ActionClass.Add("SetManagement")
@@ -101,14 +101,14 @@ Partial Public Class View
 
 #End Region
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return ViewNameShared
             End Get
@@ -158,6 +158,24 @@ Partial Public Class View
 
 #End Region
 
+        Public Enum Fields
+            GUID
+            SiteGUID
+            SwitchGUID
+            Button_Number
+            Button_Type
+            Directory_Number
+            ClassOfServiceGUID
+            CosGUID
+            ClassOfRestrictionGUID
+            CorGUID
+            Customer_Group
+            Customer_SubGroup
+            Display_Name
+            Primary_Number
+            Port_Name
+            SwitchName
+        End Enum
     End Class
 End Class
 End Namespace

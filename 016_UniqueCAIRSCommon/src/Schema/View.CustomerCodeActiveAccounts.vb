@@ -90,7 +90,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached in m_DbFields.
             ''' </summary>
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -113,7 +113,7 @@ Namespace Schema
 
 #Region "Field & Table Name Members"
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return Me.ViewNameShared
                 End Get
@@ -124,6 +124,20 @@ Namespace Schema
 
 #End Region
 
+            Public Enum Fields
+                GUID
+                Customer_Code
+                Customer_Name
+                Primary_Contact_Number
+                Email_Address
+                Site
+                SiteGUID
+                Account_Number
+                Organization_Name
+                Organization_Path
+                Billing_Start_Date
+                Billing_End_Date
+            End Enum
         End Class
 
     End Class

@@ -123,7 +123,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached in m_DbFields. Later calls return the same collection.
             ''' </summary>
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -146,7 +146,7 @@ Namespace Schema
 
 #Region "Field & Table Name Members"
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return Me.ViewNameShared
                 End Get
@@ -157,6 +157,27 @@ Namespace Schema
 
 #End Region
 
+            Public Enum Fields
+                GUID
+                Customer_Code
+                Close_Date
+                Account_Number
+                Funded_Program
+                Allotment
+                Available_Allotment
+                Funding_Updated_Date
+                Funds_Center
+                Fund
+                Functional_Area
+                Fund_Status_Information
+                Additional_Fund_Information
+                Funded_Program_Guid
+                Billing_Start_Date
+                Billing_End_Date
+                Fiscal_Year_Name
+                SiteGUID
+                BillingProgramGuid
+            End Enum
         End Class
 
     End Class

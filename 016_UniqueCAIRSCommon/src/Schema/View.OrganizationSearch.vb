@@ -71,7 +71,7 @@ Partial Public Class View
 
 		End Function
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -87,11 +87,30 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
+		Public Enum Fields
+		    GUID
+		    ParentGUID
+		    Parent_Name
+		    Level_Name
+		    Code
+		    Organization_Name
+		    Abbreviation
+		    Level_Number
+		    Parent_Level_Number
+		    Sort_Position
+		    Inactive
+		    OrgData_strParent_Name
+		    OrgData_bitLevel
+		    OrgData_strName
+		    OrgData_GUID
+		    OrgData_Status_Display_bitGUID
+		    OrgData_Level
+		End Enum
 	End Class
 
 End Class

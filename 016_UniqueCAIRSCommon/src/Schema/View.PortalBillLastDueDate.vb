@@ -124,7 +124,7 @@ Partial Public Class View
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -138,6 +138,11 @@ Partial Public Class View
 			End Get
 		End Property
 
+		Public Enum Fields
+		    Last_Due_Date
+		    BilledHistoryGUID
+		    BillingAccountGUID
+		End Enum
 	End Class
 
 End Class

@@ -88,7 +88,7 @@ Partial Public Class View
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -102,12 +102,22 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
 
+		Public Enum Fields
+		    BilledHistoryGUID
+		    Call_Type
+		    Total_Duration
+		    Total_Cost
+		    Total_Calls
+		    BillingPeriodGUID
+		    ChargeType
+		    BILLING_ACCOUNT_GUID
+		End Enum
 	End Class
 End Class
 End Namespace

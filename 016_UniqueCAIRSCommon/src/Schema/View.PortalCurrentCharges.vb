@@ -67,7 +67,7 @@ Partial Public Class View
 
 		End Function
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -81,12 +81,19 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
 
+		Public Enum Fields
+		    BilledHistoryGUID
+		    Total_OneTime_Charge
+		    Total_Recurring_Charge
+		    Total_Call_Charge
+		    BillSummaryGuid
+		End Enum
 	End Class
 End Class
 End Namespace

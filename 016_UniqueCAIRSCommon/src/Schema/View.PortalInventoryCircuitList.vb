@@ -15,7 +15,7 @@ Namespace Schema
 			Implements IClsDataDefinition
 			Implements IClsPrimaryRecord
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim retProperties As New MetaSchemaProperties
 				retProperties.ActionClass.Add("Subscribers")
 				Return retProperties
@@ -67,7 +67,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -135,7 +135,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+			Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get

@@ -14,7 +14,7 @@ Namespace Schema
 			Implements IClsDatabaseView
 			Implements IClsDataDefinition
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim retProperties As New MetaSchemaProperties
 				retProperties.ActionClass.Add("Subscribers")
 				Return retProperties
@@ -81,7 +81,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+			Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -95,6 +95,10 @@ Namespace Schema
 				End Get
 			End Property
 
+			Public Enum Fields
+			    Telephone_Number
+			    CustomerCodeGUID
+			End Enum
 		End Class
 
 	End Class

@@ -93,7 +93,7 @@ Partial Public Class View
 
 		End Function
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -107,12 +107,35 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
 		End Property
 
+		Public Enum Fields
+		    BillingAccountGUID
+		    Effective_Date
+		    Non_Mission_Funded_Charge
+		    Non_Mission_Funded_Statement_Balance
+		    Mission_Funded_Charge
+		    Mission_Funded_Statement_Balance
+		    Previous_Balance
+		    Payment
+		    Adjustment
+		    Total_Statement_Balance
+		    PortalAdjReimb
+		    TotalStatementBalance
+		    BILLING_ACCOUNT_GUID
+		    BILLING_PERIOD
+		    REIMBURSABLE_STATEMENT_BALANCE
+		    SAC_CHARGE
+		    SAC_STATEMENT_BALANCE
+		    REIMBURSABLE_CHARGE
+		    PAYMENT_D
+		    REIMBURSABLE_PREVIOUS_BALANCE
+		    RunnningTotal
+		End Enum
 	End Class
 End Class
 End Namespace

@@ -251,7 +251,7 @@ Partial Public Class View
     ''' Built on first access and cached for the life of the instance. Later changes to the field
     ''' lists need a new instance to take effect.
     ''' </summary>
-    Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -274,7 +274,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -293,7 +293,7 @@ Partial Public Class View
 
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
       props.ActionClass.Add("WorkOrder")
       Return props
@@ -370,7 +370,7 @@ Partial Public Class View
 #End Region
 
 #Region "IClsDatabaseView"
-    Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -399,7 +399,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -418,7 +418,7 @@ Partial Public Class View
 
 #Region "Meta"
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
       props.ActionClass.Add("WorkOrder")
       Return props
@@ -512,7 +512,7 @@ Partial Public Class View
 #End Region
 
 #Region "IClsDatabaseView"
-    Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -531,7 +531,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+    Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -555,7 +555,7 @@ Partial Public Class View
     ''' <summary>
     ''' Returns the information about this view
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim props As New Unique.Meta.DBSchema.MetaSchemaProperties
       props.ActionClass.Add("WorkOrder")
       Return props

@@ -22,7 +22,7 @@ Partial Public Class View
         End Enum
 
         '---- [Meta Data is used to make this view available for use as a dictionary definition]
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim Properties As Unique.Meta.DBSchema.MetaSchemaProperties = New Unique.Meta.DBSchema.MetaSchemaProperties
             '---- Defined Objects that are aware of this view
             Properties.ActionClass.Add("Circuit")
@@ -86,7 +86,7 @@ Partial Public Class View
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once, on first use, and cached for the life of the instance.
                 If m_DbFields Is Nothing Then m_DbFields=GetFields()
@@ -94,7 +94,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+        Private Function GetFields() As DBFieldCollection
             Dim Segment As New Segment
             Dim Building As New Building
             Dim FirstPath As New ConnectivityFirstPath
@@ -135,7 +135,7 @@ Partial Public Class View
                 Return AdditionalViewFieldItem(whichField).NameInView
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

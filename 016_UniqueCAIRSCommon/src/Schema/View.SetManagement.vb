@@ -14,7 +14,7 @@ Partial Public Class View
 
         End Sub
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties
             ' Registers this view's name as the action class.
             metaProperties.ActionClass.Add(ViewNameShared)
@@ -34,7 +34,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields, Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first read, then the same collection is returned.
                 If (m_DbFields Is Nothing) Then

@@ -94,7 +94,7 @@ Namespace Schema
                If includeViewName = True Then Return "UserActivityLogDeletedSetList." & whichField.ToString Else Return whichField.ToString
             End Get
          End Property
-         ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+         ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                ' Built once on first use and then reused from m_DbFields.
                If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -107,7 +107,7 @@ Namespace Schema
                Return m_DbFields.Item(whichField.ToString)
             End Get
          End Property
-         ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+         ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                Return ViewNameShared
             End Get

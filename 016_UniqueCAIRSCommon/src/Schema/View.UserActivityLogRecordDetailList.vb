@@ -10,7 +10,7 @@ Namespace Schema
 #End Region
 
 #Region "Properties"
-         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retval As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             retval.ActionClass.Add("Users")
@@ -43,7 +43,7 @@ Namespace Schema
                Return whichField.ToString
             End Get
          End Property
-         Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+         Public ReadOnly Property ViewFields As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                If m_DbFields Is Nothing Then
                   m_DbFields = GetFields()
@@ -85,7 +85,7 @@ Namespace Schema
                Return m_DbFields.Item(whichField.ToString)
             End Get
          End Property
-         ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+         ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                Return ViewNameShared
             End Get

@@ -8,13 +8,13 @@ Partial Public Class View
     Partial Public Class UserProfileSiteMetadataSecurityLimit
         Implements IClsDatabaseView, Utilities.IClsDataDefinition
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Utilities.IClsDataDefinition.ClassName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields, Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first read, then the same collection is returned.
                 If (m_DbFields Is Nothing) Then

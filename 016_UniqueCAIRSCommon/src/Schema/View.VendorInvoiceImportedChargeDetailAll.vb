@@ -45,7 +45,7 @@ Partial Public Class View
             ''' Builds a new property set on each call and registers the vendor, vendor invoice and
             ''' account action classes on it.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
                 Call GetMetaProperties.ActionClass.Add(VendorInvoiceImportedChargeDetailAll.Action_Vendor)
                 Call GetMetaProperties.ActionClass.Add(VendorInvoiceImportedChargeDetailAll.Action_VendorInvoice)

@@ -14,7 +14,7 @@ Namespace Schema
 #End Region
 #End Region
 #Region "Properties"
-         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim retval As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             retval.ActionClass.Add("WorkOrder")
@@ -56,7 +56,7 @@ Namespace Schema
             End Get
          End Property
 
-         ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+         ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                If m_DbFields Is Nothing Then
                   m_DbFields = GetFields()
@@ -105,13 +105,49 @@ Namespace Schema
                Return m_DbFields.Item(whichField.ToString)
             End Get
          End Property
-         ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+         ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                Return ViewNameShared
             End Get
          End Property
 #End Region
 
+          Public Enum Fields
+              GUID
+              OrderGUID
+              WorkCenterName
+              PositionInTimeFrame
+              Time_Frame
+              Current_Status
+              IsOptional
+              Notes
+              SentToUserGUID
+              WorkCenterGUID
+              User_Name
+              Last_Name
+              First_Name
+              User_Job_Title
+              AttnMsg
+              WorkCenterLGGUID
+              CurrentStatus
+              UserGUID
+              TimeFrame
+              HasChanged
+              ControlKeyGUID
+              UserName
+              FirstName
+              LastName
+              JobTitle
+              Name
+              DisplayName
+              WorkCenterStatus
+              CreatedBy_EmailAddress
+              SentToUser
+              OptionalWorkCenter
+              AttentionString
+              Sequence
+              WorkOrderID
+          End Enum
       End Class
    End Class
 End Namespace

@@ -13,7 +13,7 @@ Partial Public Class View
 #End Region
 #Region "Properties"
 
-      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+      Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
          Dim retval As New Unique.Meta.DBSchema.MetaSchemaProperties
 
          retval.ActionClass.Add("WorkOrder")
@@ -73,7 +73,7 @@ Partial Public Class View
          End Get
       End Property
 
-      ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+      ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
          Get
             ' Built once on first use and then reused from m_DbFields.
             If m_DbFields Is Nothing Then

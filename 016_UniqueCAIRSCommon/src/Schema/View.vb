@@ -155,13 +155,13 @@ Partial Public Class View
 
 		#End Region
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements [Utilities].IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim newProp As New Meta.DBSchema.MetaSchemaProperties
 			newProp.ActionClass.Add("BillingAccount")
 			Return newProp
 		End Function
 
-		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements [Utilities].IClsDataDefinition.CreateViewSelectQueryText
+		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim str As New System.Text.StringBuilder(1024)
 				str.Append(CreateSelectClause(Me.ViewFields, databaseType))
@@ -183,7 +183,7 @@ Partial Public Class View
 		''' ViewFields and DataFields share one lazily built collection, so a change made through
 		''' either is seen by both.
 		''' </summary>
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements [Utilities].IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -192,7 +192,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements [Utilities].IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -267,13 +267,13 @@ Partial Public Class View
 
 		#End Region
 
-		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements [Utilities].IClsDataDefinition.GetMetaProperties
+		Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim newProp As New Meta.DBSchema.MetaSchemaProperties
 			newProp.ActionClass.Add("Users")
 			Return newProp
 		End Function
 
-		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements [Utilities].IClsDataDefinition.CreateViewSelectQueryText
+		Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
 			Get
 				Dim schema As New ViewSchema
 				Dim strBuilder As New System.Text.StringBuilder(1024)
@@ -331,7 +331,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements [Utilities].IClsDataDefinition.ViewFields
+		Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then
 					m_DbFields = GetFields()
@@ -340,7 +340,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements [Utilities].IClsDataDefinition.ViewName
+		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get

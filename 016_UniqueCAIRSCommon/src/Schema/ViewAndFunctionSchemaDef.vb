@@ -65,7 +65,7 @@ Namespace Schema
 
             End Function
 
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
 
                 Get
 
@@ -81,11 +81,20 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                GUID
+                WorkFlowGUID
+                Work_Center_Name
+                Time_Frame
+                Optional_Stop
+                PositionInTimeFrame
+                TimeFrame
+            End Enum
         End Class
 
 
@@ -99,7 +108,7 @@ Namespace Schema
             ''' Marks this view with the "WorkOrder" action class, as every view in these files
             ''' does.
             ''' </summary>
-            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim props As New Meta.DBSchema.MetaSchemaProperties
                 With props
@@ -108,7 +117,7 @@ Namespace Schema
                 Return props
             End Function
 
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim fAssoc As New WorkFlowFieldAssociation
                     Dim CustFld As New WorkFlowCustomField()
@@ -149,7 +158,7 @@ Namespace Schema
             ''' The view's column names are the Fields member names, so the member name is returned
             ''' unchanged.
             ''' </summary>
-            Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(ByVal whichField As Fields) As String
                 Get
 
                     Return whichField.ToString
@@ -157,7 +166,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -195,7 +204,7 @@ Namespace Schema
             End Function
 
 
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
 
                 Get
 
@@ -209,11 +218,19 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
+            Public Enum Fields
+                WorkFlowWorkCenterAssocGUID
+                Group_Name
+                Field_Name
+                Required
+                Position
+                WorkCenterGUID
+            End Enum
         End Class
 
         ''' <remarks>SCR #1771</remarks>
@@ -222,7 +239,7 @@ Namespace Schema
             Implements IClsDataDefinition
 
 
-            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim props As New Meta.DBSchema.MetaSchemaProperties
                 With props
@@ -236,7 +253,7 @@ Namespace Schema
             ''' work-center association of its work flow: 3 associations and 4 time frames give 12
             ''' rows.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim fTF As New WorkFlowTimeFrame()
                     Dim fWACP As New WorkFlowWorkCenterAssociation
@@ -255,7 +272,7 @@ Namespace Schema
             ''' This view reuses the time frame table's Fields enum because its columns are exactly
             ''' that table's fields.
             ''' </summary>
-            Public ReadOnly Property Fn(ByVal whichField As WorkFlowTimeFrame.Fields) As String Implements IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(ByVal whichField As WorkFlowTimeFrame.Fields) As String
                 Get
 
                     Return whichField.ToString
@@ -263,7 +280,7 @@ Namespace Schema
             End Property
 
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -281,7 +298,7 @@ Namespace Schema
 
                 Return m_DbFields
             End Function
-            Public ReadOnly Property ViewFieldItem(ByVal whichField As WorkFlowTimeFrame.Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+            Public ReadOnly Property ViewFieldItem(ByVal whichField As WorkFlowTimeFrame.Fields) As DBField
 
                 Get
 
@@ -295,7 +312,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -11,7 +11,7 @@ Partial Public Class View
         Implements IClsDatabaseView, IClsDataDefinition
 
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-        Implements Unique.Utilities.IClsDataDefinition.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 ' The select clause is built from ViewFields, so every table those fields name
                 ' must appear in the joins below. The capacity is only a starting size, and the
@@ -59,7 +59,7 @@ Partial Public Class View
         End Property
 
         ' This version using the enumeration and a SMALL 'OPTIMIZED' private DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first access and then reused for the life of this instance. Changes
                 ' made to the returned collection persist in later reads.
@@ -89,7 +89,7 @@ Partial Public Class View
         ''' One value serves both interfaces' ViewName.
         ''' </summary>
         Public ReadOnly Property ViewName() As String _
-               Implements Unique.CoreBase.Corebase.IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.ViewName
+ Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -135,7 +135,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the action class "Switch".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IMetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaData As New Meta.DBSchema.MetaSchemaProperties
 
             metaData.ActionClass.Add("Switch")
@@ -157,7 +157,7 @@ Partial Public Class View
         End Function
 
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-        Implements Unique.Utilities.IClsDataDefinition.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim stringBuilderStatement As New System.Text.StringBuilder(1024)
 
@@ -190,7 +190,7 @@ Partial Public Class View
         End Property
 
         ' This version using the enumeration and a SMALL 'OPTIMIZED' private DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once per instance and then reused.
                 If m_DbFields Is Nothing Then
@@ -216,7 +216,7 @@ Partial Public Class View
         End Property
 
         Public ReadOnly Property ViewName() As String _
-               Implements Unique.CoreBase.Corebase.IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.ViewName
+ Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -235,6 +235,10 @@ Partial Public Class View
 
         End Function
 
+        Public Enum Fields
+            GUID
+            ACD_Group_Name
+        End Enum
     End Class
 
     Partial Public Class AcdMemberGroupNameBySwitch
@@ -243,7 +247,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the action class "Switch".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IMetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaData As New Meta.DBSchema.MetaSchemaProperties
 
             metaData.ActionClass.Add("Switch")
@@ -264,7 +268,7 @@ Partial Public Class View
         End Function
 
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-        Implements Unique.Utilities.IClsDataDefinition.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim stringBuilderStatement As New System.Text.StringBuilder(1024)
 
@@ -298,7 +302,7 @@ Partial Public Class View
         End Property
 
         ' This version using the enumeration and a SMALL 'OPTIMIZED' private DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once per instance and then reused.
                 If m_DbFields Is Nothing Then
@@ -324,7 +328,7 @@ Partial Public Class View
         End Property
 
         Public ReadOnly Property ViewName() As String _
-               Implements Unique.CoreBase.Corebase.IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.ViewName
+ Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -342,6 +346,11 @@ Partial Public Class View
 
         End Function
 
+        Public Enum Fields
+            GUID
+            ACD_Group_Name
+            SwitchGUID
+        End Enum
     End Class
 
 
@@ -351,7 +360,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the action class "Switch".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IMetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaData As New Meta.DBSchema.MetaSchemaProperties
 
             metaData.ActionClass.Add("Switch")
@@ -382,7 +391,7 @@ Partial Public Class View
         End Function
 
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-        Implements Unique.Utilities.IClsDataDefinition.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim stringBuilderStatement As New System.Text.StringBuilder(1024)
 
@@ -428,7 +437,7 @@ Partial Public Class View
         End Property
 
         ' This version using the enumeration and a SMALL 'OPTIMIZED' private DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once per instance and then reused.
                 If m_DbFields Is Nothing Then
@@ -454,7 +463,7 @@ Partial Public Class View
         End Property
 
         Public ReadOnly Property ViewName() As String _
-               Implements Unique.CoreBase.Corebase.IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.ViewName
+ Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -468,7 +477,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the action class "Switch".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IMetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaData As New Meta.DBSchema.MetaSchemaProperties
 
             metaData.ActionClass.Add("Switch")
@@ -497,7 +506,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim fpf As New FeaturePackageFeatures
                 Dim sfc As New SwitchFeatureCode
@@ -529,7 +538,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' GetFields already stores into m_DbFields, so this assignment stores the same
                 ' collection again.
@@ -568,7 +577,7 @@ Partial Public Class View
         End Function
 
         Public ReadOnly Property ViewName() As String _
-               Implements Unique.CoreBase.Corebase.IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.ViewName
+ Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -582,7 +591,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the action class "Switch".
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IMetaSchema.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaData As New Meta.DBSchema.MetaSchemaProperties
 
             metaData.ActionClass.Add("Switch")

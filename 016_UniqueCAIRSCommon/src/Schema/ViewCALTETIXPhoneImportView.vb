@@ -130,7 +130,7 @@ Partial Public Class View
 	  ''' afterwards. Changes made to it, such as dropdown managers, stay for the life of the
 	  ''' instance.
 	  ''' </summary>
-	  Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+	  Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
 				Return m_DbFields
@@ -150,7 +150,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -158,6 +158,20 @@ Partial Public Class View
 
 #End Region
 
+      Public Enum Fields
+          GUID
+          Set_Template_Name
+          Standard_Directory_Number
+          MAC_Address
+          Button_Number
+          Is_Primary
+          CALTETIX_Address_First_Name
+          CALTETIX_Address_Last_Name
+          CALTETIX_Address_Mailbox_Name
+          CALTETIX_Port
+          CALTETIX_Station_Name
+          CALTETIX_Device_Name
+      End Enum
   End Class
 
 #Region " CALTETIXUserWithAddressAssoc "
@@ -176,7 +190,7 @@ Partial Public Class View
 		''' <summary>
 		''' Lists the action classes for this view's metadata, one entry per class name.
 		''' </summary>
-		Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim result As New Unique.Meta.DBSchema.MetaSchemaProperties
 
 			result.ActionClass.Add("CALTETIXAddress")
@@ -238,14 +252,14 @@ Partial Public Class View
 
 		Private m_DbFields As DBFieldCollection
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
 				Return m_DbFields
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -282,7 +296,7 @@ Partial Public Class View
 		''' <summary>
 		''' Only StandardDirectory is listed as an action class for this view.
 		''' </summary>
-		Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim result As New Unique.Meta.DBSchema.MetaSchemaProperties
 
 			result.ActionClass.Add("StandardDirectory")
@@ -364,7 +378,7 @@ Partial Public Class View
 
 		Private m_DbFields As DBFieldCollection
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
 				Return m_DbFields
@@ -382,7 +396,7 @@ Partial Public Class View
 			End Get
 	  End Property
 
-	  Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+	  Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 	    Get
 	      Return ViewNameShared
 	    End Get
@@ -390,6 +404,21 @@ Partial Public Class View
 
 #End Region
 
+		Public Enum Fields
+		    GUID
+		    Standard_Directory_Number
+		    NumberPlanGUID
+		    NumberPlanListingGUID
+		    Number_Plan_Listing
+		    SiteGUID
+		    OrganizationGUID
+		    Standard_Directory_Miscellaneous_1
+		    Standard_Directory_Miscellaneous_2
+		    Standard_Directory_Miscellaneous_3
+		    Standard_Directory_Miscellaneous_4
+		    Standard_Directory_Miscellaneous_5
+		    StandardDirectoryNumber
+		End Enum
 	End Class
 #End Region
 
@@ -408,7 +437,7 @@ Partial Public Class View
 
 #End Region
 
-		Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+		Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 			Dim result As New Unique.Meta.DBSchema.MetaSchemaProperties
 
 			result.ActionClass.Add("StandardDirectory")
@@ -473,7 +502,7 @@ Partial Public Class View
 
 		Private m_DbFields As DBFieldCollection
 
-		Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+		Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = Me.GetFields()
 				Return m_DbFields
@@ -491,7 +520,7 @@ Partial Public Class View
 			End Get
 		End Property
 
-		Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+		Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 			Get
 				Return ViewNameShared
 			End Get
@@ -499,6 +528,13 @@ Partial Public Class View
 
 #End Region
 
+      Public Enum Fields
+          GUID
+          Standard_Directory_Number
+          Number_Plan_Name
+          Number_Plan_Listing
+          NumberPlanListingGUID
+      End Enum
   End Class
 #End Region
 
@@ -517,7 +553,7 @@ Partial Public Class View
 
 #End Region
 
-    Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Overloads Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
       Dim result As New Unique.Meta.DBSchema.MetaSchemaProperties
 
       result.ActionClass.Add("StandardSetDevice")
@@ -581,6 +617,29 @@ Partial Public Class View
 
 #End Region
 
+      Public Enum Fields
+          GUID
+          Set_Device_Identifier
+          Set_Type_Name
+          Switch_Name
+          Standard_Directory_Number
+          Directory_Number
+          Button_Number
+          Site
+          Building_Name
+          Floor
+          Room
+          Jack
+          Network_Device_Identifier
+          Network_Device_Name
+          Device_Port_Number
+          SiteGUID
+          BuildingGUID
+          SwitchGUID
+          SetTypeGUID
+          StandardSetTemplateGUID
+          SearchNumber
+      End Enum
   End Class
 #End Region
 

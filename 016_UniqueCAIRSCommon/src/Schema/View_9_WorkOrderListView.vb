@@ -203,7 +203,7 @@ Partial Public Class View
         ''' <summary>
         ''' Ties this view to the "WorkOrder" action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As Unique.Meta.DBSchema.MetaSchemaProperties = New Unique.Meta.DBSchema.MetaSchemaProperties()
             metaProperties.ActionClass.Add("WorkOrder")
             Return metaProperties

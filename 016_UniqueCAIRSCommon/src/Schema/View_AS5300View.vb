@@ -15,7 +15,7 @@ Namespace Schema
       ''' The field list is built once, on first use, and the same collection is returned
       ''' afterwards. Changes to GetFields take effect only for instances that have not yet read it.
       ''' </summary>
-      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DBFields, IClsDatabaseView.ViewFields
+      ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If (m_DbFields Is Nothing) Then
             m_DbFields = GetFields()
@@ -41,7 +41,7 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+      ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
@@ -51,14 +51,14 @@ Namespace Schema
     Partial Public Class FundedProgramByAccount
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
         metaProperties.ActionClass.Add("BillingAccount")
         metaProperties.ActionClass.Add("BillingAccountFunding")
         Return metaProperties
       End Function
 
-      Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+      Private Function GetFields() As DBFieldCollection
         Dim v As New FundedProgramByAccount.ViewSchema
         Dim fields As New DBFieldCollection
 
@@ -117,7 +117,7 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DBFields, IClsDatabaseView.ViewFields
+      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If (m_DbFields Is Nothing) Then
             m_DbFields = GetFields()
@@ -136,24 +136,37 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+      ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
       End Property
 
+        Public Enum Fields
+            GUID
+            Funded_Program
+            Allotment
+            Available_Allotment
+            Funding_Updated_Date
+            Account_Number
+            Funds_Center
+            Fund
+            Functional_Area
+            Fund_Status_Information
+            Additional_Fund_Information
+        End Enum
     End Class
     Partial Public Class BillingFundedAccountYear
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
         metaProperties.ActionClass.Add("BillingAccount")
         metaProperties.ActionClass.Add("BillingAccountFunding")
         Return metaProperties
       End Function
 
-      Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+      Private Function GetFields() As DBFieldCollection
         Dim v As New BillingFundedAccountYear.ViewSchema
         Dim fields As New DBFieldCollection
 
@@ -208,7 +221,7 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DBFields, IClsDatabaseView.ViewFields
+      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If (m_DbFields Is Nothing) Then
             m_DbFields = GetFields()
@@ -227,17 +240,32 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+      ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
       End Property
 
+        Public Enum Fields
+            GUID
+            FundedProgramGUID
+            BillingAccountGUID
+            Funds_Center
+            Fund
+            Functional_Area
+            Fund_Status_Information
+            Additional_Fund_Information
+            Fiscal_Year_Name
+            Distribution_FA
+            Allotment
+            Available_Allotment
+            Funding_Updated_Date
+        End Enum
     End Class
     Partial Public Class AS5300MenuList
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+      Private Function GetFields() As DBFieldCollection
         Dim v As New AS5300MenuList.ViewSchema
         Dim fields As New DBFieldCollection
 
@@ -300,7 +328,7 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DBFields, IClsDatabaseView.ViewFields
+      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If (m_DbFields Is Nothing) Then
             m_DbFields = GetFields()
@@ -319,23 +347,52 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+      ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
         Get
           Return ViewNameShared
         End Get
       End Property
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
         metaProperties.ActionClass.Add("SetManagement")
         Return metaProperties
       End Function
 
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            Switch_Name
+            OrganizationGUID
+            Organization_Name
+            Organization_Path
+            User_Directory_Number
+            NumberPlan
+            First_Name
+            Last_Name
+            EMail_Address
+            Domain
+            Type
+            AS5300_Port
+            AS5300_Call_Pickup_Group
+            AS5300_Misc_1
+            AS5300_Misc_2
+            AS5300_Misc_3
+            AS5300_Misc_4
+            AS5300_Misc_5
+            Publishing
+            Number
+            TelephoneNumber
+            extension
+            Set_Number
+            As5300PhoneGuid
+            UserDirectoryNumber
+        End Enum
     End Class
     Partial Public Class AS5300ConnectivityView
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+      Private Function GetFields() As DBFieldCollection
         Dim v As New AS5300ConnectivityView.ViewSchema
         Dim fields As New DBFieldCollection
 
@@ -402,7 +459,7 @@ Namespace Schema
         End Get
       End Property
 
-      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DBFields, IClsDatabaseView.ViewFields
+      ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
         Get
           If (m_DbFields Is Nothing) Then
             m_DbFields = GetFields()
@@ -430,17 +487,35 @@ Namespace Schema
         End Get
       End Property
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
         metaProperties.ActionClass.Add("SetManagement")
         Return metaProperties
       End Function
 
+        Public Enum Fields
+            GUID
+            Directory_Number
+            Building_Name
+            Directory_Building_Name
+            Alternate_Location
+            Floor
+            Room
+            Jack
+            Connectivity_Misc_1
+            Connectivity_Misc_2
+            Connectivity_Misc_3
+            Domain
+            Type
+            First_Name
+            Last_Name
+            Switch_Name
+        End Enum
     End Class
     Partial Public Class AS5300AccountingView
       Implements IClsDatabaseView, IClsDataDefinition
 
-      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+      Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim metaProperties As New Meta.DBSchema.MetaSchemaProperties
         metaProperties.ActionClass.Add("SetManagement")
         Return metaProperties

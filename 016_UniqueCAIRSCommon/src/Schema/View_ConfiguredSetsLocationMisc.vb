@@ -12,7 +12,7 @@ Namespace Schema
             ''' <summary>
             ''' Marks this view as belonging to the SetManagement action class.
             ''' </summary>
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret As New Meta.DBSchema.MetaSchemaProperties
                 ret.ActionClass.Add("SetManagement")
                 Return ret

@@ -15,7 +15,7 @@ Partial Public Class View
 
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim result As New MetaSchemaProperties
             result.ActionClass.Add("WorkOrder")
             Return result
@@ -99,7 +99,7 @@ Partial Public Class View
             Return result
         End Function
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first use and cached, so later calls return the same collection and
                 ' changes made to it persist for this instance.
@@ -141,7 +141,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -154,7 +154,7 @@ Partial Public Class View
         Implements IClsDependentViews
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim result As New MetaSchemaProperties
             result.ActionClass.Add("WorkOrder")
             Return result
@@ -225,7 +225,7 @@ Partial Public Class View
 
         End Function
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -258,7 +258,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -270,7 +270,7 @@ Partial Public Class View
         Implements IClsDataDefinition
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim result As New MetaSchemaProperties
             result.ActionClass.Add("ConfigurationPackage")
             Return result
@@ -338,7 +338,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -372,7 +372,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -384,7 +384,7 @@ Partial Public Class View
         Implements IClsDataDefinition
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim result As New MetaSchemaProperties
             result.ActionClass.Add("ConfigurationPackage")
             Return result
@@ -446,7 +446,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -459,11 +459,25 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            PackageCategoryGUID
+            Package_Action
+            Package_Name
+            Package_Type
+            Is_Private
+            SiteGUID
+            Configuration_Package_Category
+            CategoryGuid
+            ConfigurationPackageCategory
+            IsConfigurationItem
+            PackageAction
+        End Enum
     End Class
 
     Partial Class ConfigurationPackageList
@@ -471,7 +485,7 @@ Partial Public Class View
         Implements IClsDataDefinition
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim result As New MetaSchemaProperties
             result.ActionClass.Add("ConfigurationPackage")
             Return result
@@ -578,7 +592,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
 
-        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields

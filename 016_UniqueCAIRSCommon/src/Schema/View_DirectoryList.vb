@@ -127,12 +127,64 @@ Namespace Schema
             ''' <summary>
             ''' Returns the shared name, so every instance reports the same view name.
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
+            Public Enum Fields
+                GUID
+                SwitchGUID
+                Number
+                Button_Number
+                Primary_Number
+                Last_Name
+                First_Name
+                Middle_Name
+                Alt_Number
+                Rank
+                Publishing
+                Personnel
+                Job_Description
+                Office_Symbol
+                Organization
+                Organization_Path
+                Organization_Abbreviation
+                Organization_Description
+                Class_Of_Service
+                Class_Of_Service_Name
+                Class_Of_Restriction
+                Class_Of_Restriction_Name
+                SiteGUID
+                Site
+                Account_Number
+                Account_Status
+                Billing_Start_Date
+                Billing_End_Date
+                Building
+                BuildingGUID
+                Building_Description
+                Floor
+                Room
+                Install_Date
+                DirectoryLineGUID
+                Set_Misc_1
+                Set_Misc_2
+                Set_Misc_3
+                Set_Misc_4
+                Directory_Misc_1
+                Directory_Misc_2
+                Directory_Misc_3
+                Directory_Misc_4
+                Directory_Misc_5
+                IsMultiLineHuntMember
+                IsMultiLineHuntPrimary
+                IsSpeedDialGroup
+                Official
+                OrderBy1
+                OrderBy2
+            End Enum
         End Class
 
 
@@ -142,7 +194,7 @@ Namespace Schema
             Public Sub New()
             End Sub
 
-            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim MP As New Meta.DBSchema.MetaSchemaProperties
 
                 ' Tags the view with the "SetManagement" action class.

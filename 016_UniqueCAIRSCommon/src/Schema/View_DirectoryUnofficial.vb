@@ -11,7 +11,7 @@ Namespace Schema
             ''' The instance property returns the shared name, so code holding the view through
             ''' IClsDatabaseView gets the same name as code using ViewNameShared.
             ''' </summary>
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -72,7 +72,7 @@ Namespace Schema
             ''' Each call builds a new DBFieldCollection, stores it in m_DbFields and returns it,
             ''' replacing whatever collection was stored before.
             ''' </summary>
-            Private Function GetFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.GetFields
+            Private Function GetFields() As Unique.Utilities.DBFieldCollection
 
                 ' These instances are only used to read table, view and column names through
                 ' TableName, ViewName and Fn. No data is loaded through them.

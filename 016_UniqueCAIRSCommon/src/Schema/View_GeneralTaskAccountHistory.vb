@@ -14,7 +14,7 @@ Namespace Schema
             ''' A new MetaSchemaProperties object is built on every call, so changes a caller makes
             ''' to it do not reach other callers.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
                 Dim m As New MetaSchemaProperties
                 m.ActionClass.Add("WorkOrder")

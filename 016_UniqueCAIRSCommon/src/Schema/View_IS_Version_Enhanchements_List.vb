@@ -62,7 +62,7 @@ Partial Public Class View
             End Get
         End Property
 
-        ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -67,7 +67,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -85,7 +85,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -99,7 +99,7 @@ Namespace Schema
 			Implements IClsDataDefinition
 
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim result As New MetaSchemaProperties
 
 				result.ActionClass.Add("BillingAccount")
@@ -384,7 +384,7 @@ Namespace Schema
 				Return "CASE WHEN " & sch.Fields.DaysPastDue & " IS NULL THEN 0 WHEN " & sch.Fields.DaysPastDue & " < 0 THEN 0 ELSE " & sch.Fields.DaysPastDue & " END"
 			End Function
 
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -398,7 +398,7 @@ Namespace Schema
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
@@ -411,13 +411,13 @@ Namespace Schema
 			Implements IClsDatabaseView
 			Implements IClsDataDefinition
 
-			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+			Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
 					Return ViewNameShared
 				End Get
 			End Property
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 				Dim result As New MetaSchemaProperties
 
 				result.ActionClass.Add("BillingAccount")
@@ -554,7 +554,7 @@ Namespace Schema
 				Return m_DbFields
 			End Function
 
-			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+			Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get
 					If m_DbFields Is Nothing Then m_DbFields = GetFields()
 					Return m_DbFields
@@ -575,7 +575,7 @@ Namespace Schema
 			Implements IClsDatabaseView
 			Implements IClsDataDefinition
 
-			Public Function GetMetaProperties() As MetaSchemaProperties
+			Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim result As New MetaSchemaProperties
 
 				result.ActionClass.Add("BillingAccount")

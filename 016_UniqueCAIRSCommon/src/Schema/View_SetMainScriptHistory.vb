@@ -25,7 +25,7 @@ Namespace Schema
             ''' Built on first read. ViewFieldItem and CreateViewSelectQueryText both go through
             ''' here, so they always see the same columns in the same order.
             ''' </summary>
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If (m_DbFields Is Nothing) Then
                         m_DbFields = GetFields()
@@ -102,14 +102,14 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New MetaSchemaProperties
                 props.ActionClass.Add("Switch")
                 Return props

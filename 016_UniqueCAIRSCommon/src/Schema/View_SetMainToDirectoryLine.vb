@@ -31,7 +31,7 @@ Namespace Schema
             ''' The aliases come from this view's own Fn, whereas DirectoryUnofficial uses the enum
             ''' name directly.
             ''' </summary>
-            Private Function GetFields() As Unique.Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.GetFields
+            Private Function GetFields() As Unique.Utilities.DBFieldCollection
                 Dim objSet As New SetMain
                 Dim objDirectoryLine As New DirectoryLine
                 Dim objSetType As New SetType

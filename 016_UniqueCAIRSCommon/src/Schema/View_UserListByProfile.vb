@@ -22,7 +22,7 @@ Namespace Schema
             ''' </summary>
             Private Shared m_DbFields As DBFieldCollection
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim props As New MetaSchemaProperties
                 props.ActionClass.Add("Users")
                 Return props
@@ -95,7 +95,7 @@ Namespace Schema
             End Enum
 
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If (m_DbFields Is Nothing) Then
                         m_DbFields = GetFields()

@@ -20,7 +20,7 @@ Namespace Schema
             ''' </summary>
             Private Shared m_DbFields As DBFieldCollection
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim props As New MetaSchemaProperties
                 props.ActionClass.Add("Users")
                 Return props
@@ -99,7 +99,7 @@ Namespace Schema
                 SiteGUID
             End Enum
 
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If (m_DbFields Is Nothing) Then
                         m_DbFields = GetFields()
@@ -167,7 +167,7 @@ Namespace Schema
                     Return whichField.ToString
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

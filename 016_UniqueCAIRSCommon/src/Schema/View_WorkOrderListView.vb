@@ -13,13 +13,13 @@ Partial Public Class View
   Partial Public Class WorkOrderListView
     Implements IClsDatabaseView, IClsDataDefinition, IClsDependentViews
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.CoreBase.Root.IClsDatabaseView.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim MetaSchema As New MetaSchemaProperties
       MetaSchema.ActionClass.Add("WorkOrder")
       Return MetaSchema
     End Function
     
-    Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements Unique.Utilities.IClsDataDefinition.CreateViewSelectQueryText
+    Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
 
         ' This is only an initial capacity; the builder grows if the query is longer.
@@ -52,7 +52,7 @@ Partial Public Class View
 #Region "Field Properties"
     Public Const ViewNameShared As String = "WorkOrderListView"
     Private m_DbFields As DBFieldCollection
-    Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+    Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()

@@ -97,13 +97,13 @@ Partial Public Class View
           Return New DBField.DropdownManagerClass(GetType(WorkOrderMain.CurrentStatus))
     End Function
 
-    Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.ViewName
+    Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
     End Property
 
-    Public ReadOnly Property DataFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+    Public ReadOnly Property DataFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
       Get
         ' Fields are built once per instance on first access and reused afterwards.
         If m_DbFields Is Nothing Then
@@ -113,7 +113,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public ReadOnly Property TableOrViewName() As String Implements Unique.CoreBase.Root.IClsDatabaseView.TableOrViewName
+    Public ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
       Get
         Return ViewNameShared
       End Get

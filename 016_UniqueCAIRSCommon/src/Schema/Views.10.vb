@@ -21,7 +21,7 @@ Partial Public Class View
             Appearance_Type                     ' single, multiple primary, multiple secondary
         End Enum
 
-        Private Function GetFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.GetFields
+        Private Function GetFields() As Utilities.DBFieldCollection
 
             Dim oSetButton As New SetButton
             Dim oDirectoryLine As New DirectoryLine
@@ -220,7 +220,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built once per instance on first use and reused afterwards.
                 If m_DbFields Is Nothing Then
@@ -244,7 +244,7 @@ Partial Public Class View
         ''' <summary>
         ''' The name of the view in the database
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -274,13 +274,13 @@ Partial Public Class View
             Connectivity_Misc_3
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oProp As New Meta.DBSchema.MetaSchemaProperties
             oProp.ActionClass.Add("SetManagement")
             Return oProp
         End Function
 
-        Private Function GetFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.GetFields
+        Private Function GetFields() As Utilities.DBFieldCollection
             Dim Fn As New QuerySchema
             Dim oFields As New Utilities.DBFieldCollection
 
@@ -399,7 +399,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once per instance on first use and reused afterwards.
                 If m_DbFields Is Nothing Then
@@ -422,7 +422,7 @@ Partial Public Class View
         ''' <summary>
         ''' The name of the view in the database
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -448,7 +448,7 @@ Partial Public Class View
             StartTime
         End Enum
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim oProp As New Meta.DBSchema.MetaSchemaProperties
             oProp.ActionClass.Add("Switch")
             Return oProp
@@ -492,7 +492,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     ' Built once per instance on first use and reused afterwards.

@@ -117,7 +117,7 @@ Partial Public Class View
         ''' One property serves both interfaces, so the view is also addressed as a table by this
         ''' name.
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -127,7 +127,7 @@ Partial Public Class View
         ''' <summary>
         ''' The field list is built on first read and reused by this instance afterwards.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -230,14 +230,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -357,14 +357,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -476,14 +476,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -590,14 +590,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
         Private m_DbFields As DBFieldCollection
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -739,7 +739,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
             Get
                 Dim retVal As New System.Text.StringBuilder(1024)
                 retVal.Append(CreateSelectClause(ViewFields, databaseType))
@@ -780,13 +780,13 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property ViewName() As String
             Get
                 Return ViewNameShared
             End Get
         End Property
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()

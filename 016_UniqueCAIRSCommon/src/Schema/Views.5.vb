@@ -14,7 +14,7 @@ Partial Public Class View
         End Sub
 
 
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim properties = New Meta.DBSchema.MetaSchemaProperties()
             properties.ActionClass.Add("ActiveCalls")
             Return properties
@@ -331,7 +331,7 @@ Partial Public Class View
         End Function
 
 
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once per instance. Later calls return the same collection, so changes made
                 ' to it by a caller persist.
@@ -342,7 +342,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As PortalCallReport.Fields) As DBField Implements IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As PortalCallReport.Fields) As DBField
             Get
                 If IsNothing(m_DbFields) Then m_DbFields = ViewFields()
 
@@ -353,7 +353,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -24,7 +24,7 @@ Partial Public Class View
         End Enum
 
 #Region "schema implementation"
-        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -61,7 +61,7 @@ Partial Public Class View
 
 #Region "IDatabaseView implementation"
 
-        Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim strSQL As New StringBuilder(1024)
                 strSQL.Append(CreateSelectClause(ViewFields, databaseType))
@@ -90,7 +90,7 @@ Partial Public Class View
         End Property
 
 
-        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built on first use and reused for the life of this instance.
                 ' Later changes to GetFields only show on new instances.
@@ -116,13 +116,13 @@ Partial Public Class View
 
     End Class
     Partial Public Class FeatureKeyMapFeaturesDetailed
-        Implements Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Utilities.IClsDataDefinition
 #Region "Fields"
         ''' <summary>
         ''' Marks this view with the "Switch" action class in its meta properties.
         ''' </summary>
-        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim mdp As New DBSchema.MetaSchemaProperties
             mdp.ActionClass.Add("Switch")
             Return mdp
@@ -167,7 +167,7 @@ Partial Public Class View
         ''' This builds the query text by hand, field by field, using each field's view-name form
         ''' for the given database type.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim fkm As New FeatureKeyMapFeatIndex
                 Dim pd As New SwitchFeaturesDetailed
@@ -199,7 +199,7 @@ Partial Public Class View
         End Property
 
 #End Region
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -248,7 +248,7 @@ Partial Public Class View
             m_DbFields.Add(New DBField("SwitchFeaturesDetailed", View.SwitchFeaturesDetailed.Fields.Delete_Feature_Code.ToString, Fields.Delete_Feature_Code.ToString, GetType(String)))
             Return m_DbFields
         End Function
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -258,9 +258,9 @@ Partial Public Class View
 
     Partial Public Class FkmFeatures
         Implements Utilities.IClsDataDefinition
-        Implements Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
 #Region "Fields"
-        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim mdp As New DBSchema.MetaSchemaProperties
             mdp.ActionClass.Add("Switch")
             Return mdp
@@ -298,7 +298,7 @@ Partial Public Class View
         ''' <summary>
         ''' The columns are selected in the order they were added in GetFields.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim FeatIndex As New FeatureKeyMapFeatIndex
                 Dim FeatureCode As New SwitchFeatureCode
@@ -326,7 +326,7 @@ Partial Public Class View
                 Return sbSql.ToString
             End Get
         End Property
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -354,7 +354,7 @@ Partial Public Class View
 
             Return m_DbFields
         End Function
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -364,9 +364,9 @@ Partial Public Class View
 
     Partial Public Class FkmFeatureManufacturer
         Implements Utilities.IClsDataDefinition
-        Implements Utilities.IClsDatabaseView
+        Implements IClsDatabaseView
 #Region "Fields"
-        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties
+        Public Overloads Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim mdp As New DBSchema.MetaSchemaProperties
             mdp.ActionClass.Add("Switch")
             Return mdp
@@ -396,7 +396,7 @@ Partial Public Class View
         ''' <summary>
         ''' The query joins SwitchFeature to SwitchFeatureCode on the feature GUID.
         ''' </summary>
-        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements Utilities.IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim fc As New SwitchFeatureCode
                 Dim fd As New SwitchFeature

@@ -238,7 +238,7 @@ Partial Public Class View
         End Function
 
         ''' <summary>Primary default field list. (read-only)</summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' GetFields also assigns m_DbFields itself, so the collection is built once per
                 ' instance and then reused.
@@ -259,7 +259,7 @@ Partial Public Class View
             End Get
         End Property 'ViewFieldItem(whichField)
 
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -267,12 +267,29 @@ Partial Public Class View
 
 #End Region 'Field Definitions
 
+        Public Enum Fields
+            Total_Approved
+            Total_No_Approval_Needed
+            Total_Pending
+            Total_Rejected
+            Resource_Manager
+            ResourceManagerGUID
+            GUID
+            Request_Number
+            Open_Date
+            Close_Date
+            SubscriberGUID
+            SiteGUID
+            Site
+            Building_Name
+            Organization_Name
+        End Enum
     End Class 'End Public Class WorkProjectRMApprovalList
     ''' <summary>Provide the Approval Status to each project regarding RM approval.</summary>
     ''' <remarks></remarks>
     Partial Public Class WorkProjectRMApprovalStatus
         Implements IClsDatabaseView, IClsDataDefinition
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim strClasses As New MetaSchemaProperties
             strClasses.ActionClass.Add("WorkOrder")
             Return strClasses
@@ -396,7 +413,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
         ''' <summary>Primary default field list. (read-only)</summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     'Only obtain fields as necessary.
@@ -415,7 +432,7 @@ Partial Public Class View
             End Get
         End Property
         ''' <summary>As in database schema.</summary>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName, IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -424,7 +441,7 @@ Partial Public Class View
     End Class 'End Public Class WorkProjectRMApprovalStatus
     Partial Public Class WorkPackageRMApprovalDetailList
         Implements IClsDatabaseView, IClsDataDefinition
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim strClasses As New MetaSchemaProperties
             strClasses.ActionClass.Add(ActionClass.ConfigurationPackage.ToString)
             strClasses.ActionClass.Add("WorkOrder")
@@ -482,7 +499,7 @@ Partial Public Class View
             Return m_DbFields
         End Function
         ''' <summary>Primary default field list. (read-only)</summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     'Only obtain fields as necessary.
@@ -514,7 +531,7 @@ Partial Public Class View
                 Return whichField.ToString()
             End Get
         End Property
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName, IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -527,7 +544,7 @@ Partial Public Class View
     ''' <remarks></remarks>
     Partial Public Class WorkProjectFullApprovalList
         Implements IClsDatabaseView, IClsDataDefinition, IClsDependentViews
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Meta.DBSchema.IClsDatabaseView.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim strClasses As New MetaSchemaProperties
             strClasses.ActionClass.Add("WorkOrder")
             Return strClasses

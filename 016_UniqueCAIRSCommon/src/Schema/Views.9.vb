@@ -180,12 +180,146 @@ Partial Public Class View
         ''' <summary>
         ''' Every instance returns the same shared name.
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            ChargeType
+            SetDeviceKey
+            Set_Guid
+            Switch_Guid
+            IsMultilineHuntMember
+            IsMultilineHuntPrimary
+            IsSpeedDialGroup
+            FkFldSwitchID
+            HasHuntGroup
+            HasMultipleRecords
+            HasSpdialGroups
+            FkFldSwitchTypeID
+            Address_Guid
+            Ordinal0
+            TelephoneNumber
+            SetMainGuid
+            SwitchGUID
+            SetNumber
+            LocalVariablePhoneNumber
+            SetMainId
+            SwitchId
+            IsAMultilineHuntMember
+            IsAMultilineHuntPrimary
+            ASW_SwitchGUID
+            DeviceType
+            GUID
+            IsMultiLineHunt
+            IsOnRoad
+            IsOnAuxillary
+            SwitchTYpe
+            SetNo
+            SetAccountGUID
+            DirLinePropGUID
+            LineEquip
+            DirectoryNumber
+            BtnPos
+            SetType
+            SwitchName
+            AccountNumberGuid
+            BillingAccount_GUID
+            PhoneNumber
+            Building
+            Location
+            NumberType
+            Number
+            RestrictionName
+            CostCode
+            MapOrganization
+            LocationName
+            DirectoryPublish
+            SetGUID
+            ResaleNumber
+            Set_Misc_1
+            Set_Misc_2
+            Set_Misc_3
+            Set_Misc_4
+            Set_Misc_5
+            Set_Misc_6
+            Set_Misc_7
+            Set_Misc_8
+            Set_Misc_9
+            Set_Misc_10
+            Set_Misc_11
+            Set_Misc_12
+            Set_Misc_13
+            Set_Misc_14
+            Set_Misc_15
+            Set_Misc_16
+            Set_Misc_17
+            Set_Misc_18
+            Set_Misc_19
+            Set_Misc_20
+            Primary_Number
+            Port_Number
+            LineClassCodeGUID
+            SubscriberGUID
+            TCOGuidResolved
+            OrganizationGUID
+            AccountGUID
+            Button_Number
+            Set_Device
+            SiteGUID
+            Site
+            Switch
+            Manufacturer
+            Device_Type
+            Directory_Building_Name
+            BuildingGUID
+            Floor
+            Room
+            Jack
+            Connectivity_Misc_1
+            Connectivity_Misc_2
+            Connectivity_Misc_3
+            Alternate_location
+            Organization
+            Organization_Path
+            Subscriber
+            Job_Description
+            Class_Of_Service
+            Class_Of_Service_Name
+            Class_Of_Restriction
+            Class_Of_Restriction_Name
+            SwitchClassOfServiceGUID
+            SwitchClassOfRestrictionGUID
+            COSNameGUID
+            CORNameGUID
+            Trouble_Restoration_Priority
+            Office_Symbol
+            Install_Date
+            Publishing
+            SubscriberTCOGUID
+            Telephone_Control_Officer_Group
+            Account_Number
+            Billing_Start_Date
+            Account_Type
+            ResourceManagerGUID
+            Personnel
+            Directory_Misc_1
+            Directory_Misc_2
+            Directory_Misc_3
+            Directory_Misc_4
+            Directory_Misc_5
+            Directory_Misc_6
+            Directory_Misc_7
+            Directory_Misc_8
+            Directory_Misc_9
+            Directory_Misc_10
+            Emergency_Location_Extension
+            Emergency_Location_Building
+            Emergency_Location_Floor
+            Emergency_Location_Room
+        End Enum
     End Class
     '====================================================================================================
     ''' <summary>
@@ -207,7 +341,7 @@ Partial Public Class View
         ''' Fills the cache through ViewFields on first use. The lookup key is the enum member's
         ''' name, so it must match the name the field was stored under.
         ''' </summary>
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Unique.Utilities.DBField Implements Unique.Utilities.IClsDataDefinition.ViewFieldItem
+        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As Unique.Utilities.DBField
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = ViewFields
@@ -220,7 +354,7 @@ Partial Public Class View
         ''' Default property. It returns the enum name, e.g. "GUID"; with includeViewName True and a
         ''' view named "V", it returns "V.GUID". No quoting or bracketing is added.
         ''' </summary>
-        Default Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String Implements Unique.Utilities.IClsDataDefinition.Fn
+        Default Public Overloads ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
             Get
                 If includeViewName Then
                     Return String.Concat(Me.ViewName, "."c) + whichField.ToString
@@ -319,7 +453,7 @@ Partial Public Class View
         ''' The field list is built once, on first read, and the same collection is returned
         ''' afterwards.
         ''' </summary>
-        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If IsNothing(m_DbFields) Then
                     m_DbFields = GetFields()

@@ -197,7 +197,7 @@ Namespace Schema
             ''' Builds the full SELECT for the view. databaseType is used only to build the select
             ''' clause, and the FROM, APPLY and WHERE text is the same for every type.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
 
                     Dim sm As New SetMain
@@ -347,7 +347,7 @@ Namespace Schema
             ''' <summary>
             ''' Returns a DBFieldsCollection that contains ONLY the fields that make up this view.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' The collection is built once per instance on first access and reused after
                     ' that.
@@ -372,7 +372,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -390,7 +390,7 @@ Namespace Schema
             ''' <summary>
             ''' Marks this view with the GlobalSearch action class.
             ''' </summary>
-            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim retProps As New DBSchema.MetaSchemaProperties
                 retProps.ActionClass.Add("GlobalSearch")
                 Return retProps

@@ -31,13 +31,13 @@ Partial Public Class Warehouse
         Notes
     End Enum
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim ClassNames = New Meta.DBSchema.MetaSchemaProperties()
         ClassNames.ActionClass.Add("EquipmentServiceMain")
         Return ClassNames
     End Function
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -72,7 +72,7 @@ Partial Public Class Warehouse
         Return m_DbFields
     End Function
 
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once per instance and then reused, so changes made to a returned field object
             ' stay with this instance.
@@ -133,13 +133,13 @@ Partial Public Class Warehouse
     End Function
 
 
-    ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    ReadOnly Property Description As String
         Get
             Return "Keeps track of warehouses where inventory is stored."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

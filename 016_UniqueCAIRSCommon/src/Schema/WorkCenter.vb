@@ -9,7 +9,7 @@ Namespace Schema
         ''' Tags the table with the WorkOrder action class. The other work order tables add the same
         ''' entry.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim o As New MetaSchemaProperties()
             o.ActionClass.Add("WorkOrder")
@@ -17,7 +17,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -36,7 +36,7 @@ Namespace Schema
         ''' <summary>
         ''' Built on first access and cached for the life of this instance.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If (m_DbFields Is Nothing) Then
                     m_DbFields = GetFields()
@@ -111,13 +111,13 @@ Namespace Schema
                           Fields.Work_Center_Name.ToString())
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides identification information regarding the Work Center. Provides the capability to convert the Work Center ID."
             End Get
@@ -131,5 +131,12 @@ Namespace Schema
             list.Add(New Utility.ChangeSchemaItem("ConvertWorkCenterID", New Date(2009, 8, 19)))
             Return list
         End Function
+        Public Enum Fields
+            GUID
+            Work_Center_Name
+            WorkCenterName
+            Description
+            Name
+        End Enum
     End Class
 End Namespace

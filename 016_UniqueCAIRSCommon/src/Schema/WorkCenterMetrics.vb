@@ -17,13 +17,13 @@ Public Class WorkCenterMetrics
         UserGUID
     End Enum
     Private Const TblName As String = "WorkCenterMetrics"
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim retProps As New Unique.Meta.DBSchema.MetaSchemaProperties
         retProps.ActionClass.Add("WorkOrder")
 
         Return retProps
     End Function
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -43,7 +43,7 @@ Public Class WorkCenterMetrics
         End With
         Return m_DbFields
     End Function
-    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
 
@@ -85,13 +85,13 @@ Public Class WorkCenterMetrics
         ' Qualifies the field with "WorkCenterMetrics." and appends Value exactly as passed.
         Return Fn(WhichField, True) & "=" & Value
     End Function
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "."
         End Get

@@ -19,7 +19,7 @@ Namespace Schema
         ''' Marks the table as part of the WorkOrder action class. The other tables here build their
         ''' meta properties the same way.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties()
             metaProperties.ActionClass.Add("WorkOrder")
             Return metaProperties
@@ -39,7 +39,7 @@ Namespace Schema
             Return changes
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -70,7 +70,7 @@ Namespace Schema
         ''' Built on first access and then reused. Lookups go by Fields member name, so any member
         ''' passed to DBFieldItem or Fn must have a column added in GetFields.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -115,13 +115,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides the capability to create custom fields for Work Orders."
             End Get
@@ -155,6 +155,20 @@ Namespace Schema
             Dim customField As New WorkFlowCustomField()
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, customField.TableName, p_TicketFieldGUIDFieldToRelate, customField.Fn(Fields.GUID, False), DeleteRule, "", UpdateRule)
         End Sub
+        Public Enum Fields
+            Group_Name
+            Field_Name
+            Field_Type
+            GUID
+            DataTypeId
+            Name
+            FieldType
+            DataType
+            RecordKEY
+            FieldDataTypeCode
+            Sequence
+            CustomFieldValue
+        End Enum
     End Class
 
     ''' <Doc>This class provides the dropdown list data values for the work flow custom fields.</Doc>
@@ -162,13 +176,13 @@ Namespace Schema
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties()
             metaProperties.ActionClass.Add("WorkOrder")
             Return metaProperties
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -189,7 +203,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -233,17 +247,31 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides the capability to create custom dropdown values for the Work Flow."
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            CustomField_GUID
+            DataValue
+            DataDescription
+            SortOrder
+            CustomFieldId
+            DisplayOrder
+            WorkFlowCustomFieldGUID
+            Value
+            TableOrder
+            SortValue
+            DisplayKey
+        End Enum
     End Class
 
 End Namespace

@@ -23,7 +23,7 @@ Public Class WorkFlowFieldOld
         End Get
     End Property
 
-    Public ReadOnly Property TableName() As String
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -81,7 +81,7 @@ Public Class WorkFlowFieldOld
     End Function
 
     'Needed by DBAdapters
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -158,19 +158,19 @@ Public Class WorkFlowFieldOld
     #End Region
 
     #Region "IClsDataDefinition Interface"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides an Association between Work Flow and Work Center. Relates Work Flow to Time Frame, Field Name, and Table Name. Establishes required Administration for Work Flow Fields and the identity of any Component."
         End Get
     End Property
     #End Region
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim toReturn As New MetaSchemaProperties
         toReturn.ActionClass.Add("WorkOrder")
         Return toReturn

@@ -8,7 +8,7 @@ Namespace Schema
         ''' <summary>
         ''' Tags the table with the WorkOrder action class.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim o As New MetaSchemaProperties()
             o.ActionClass.Add("WorkOrder")
@@ -16,7 +16,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -45,7 +45,7 @@ Namespace Schema
         ''' <summary>
         ''' Built once on first access and cached on this instance.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If (m_DbFields Is Nothing) Then
                     m_DbFields = GetFields()
@@ -121,17 +121,28 @@ Namespace Schema
             Return rel
         End Function
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides Indentifcation information for the Work Flow Main and identifies Action Type and Assignment Type."
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            WorkFlow_Name
+            Disabled
+            IsTroubleWorkFlow
+            DaysToCompletion
+            DaysToComplete
+            EstimatedMinutesToComplete
+            WorkFlowName
+            IsCustomWorkflow
+        End Enum
     End Class
 End Namespace

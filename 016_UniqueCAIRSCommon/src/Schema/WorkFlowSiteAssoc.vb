@@ -8,7 +8,7 @@ Namespace Schema
         ''' <summary>
         ''' Listed under both the WorkOrder and Site action classes because it links the two.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim o As New MetaSchemaProperties()
             o.ActionClass.Add("WorkOrder")
@@ -17,7 +17,7 @@ Namespace Schema
 
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -35,7 +35,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If (m_DbFields Is Nothing) Then
                     m_DbFields = GetFields()
@@ -94,16 +94,21 @@ Namespace Schema
         ''' <summary>
         ''' Hidden from users. Its rows only link a work flow to a site.
         ''' </summary>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Establishes an Association between Work Flow and Site."
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            WorkFlowGUID
+            SiteGUID
+        End Enum
     End Class
 End Namespace

@@ -18,7 +18,7 @@ Namespace Schema
         ''' <summary>
         ''' Marks the table as part of the WorkOrder action class.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties()
             metaProperties.ActionClass.Add("WorkOrder")
             Return metaProperties
@@ -36,7 +36,7 @@ Namespace Schema
             Return changes
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -58,7 +58,7 @@ Namespace Schema
         ''' Built on first access and then reused. Every Fields member used with Fn or DBFieldItem
         ''' needs a column added in GetFields.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -102,13 +102,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of groups of default fields and data components for a work center."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
@@ -127,6 +127,13 @@ Namespace Schema
             Dim center As New WorkCenter()
             Return New DBField.SchemaRelationship(center, Fields.GUID.ToString(), New String() {Fields.Work_Center_Template.ToString()})
         End Function
+        Public Enum Fields
+            Work_Center_Template
+            Work_Center_Template_Description
+            GUID
+            Template
+            Title
+        End Enum
     End Class
 
     ''' <Doc>Keeps track of the fields within a work basket. </Doc>
@@ -135,7 +142,7 @@ Namespace Schema
         Implements IClsDataDefinition
         Implements IClsChangedSchema
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim metaProperties As New MetaSchemaProperties()
             metaProperties.ActionClass.Add("WorkOrder")
             Return metaProperties
@@ -150,7 +157,7 @@ Namespace Schema
             Return changes
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -173,7 +180,7 @@ Namespace Schema
         ''' Built on first access and then reused. Every Fields member used with Fn or DBFieldItem
         ''' needs a column added in GetFields.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -224,16 +231,26 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of the fields within a work basket."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
+        Public Enum Fields
+            WorkFlowTemplateGUID
+            GUID
+            WorkFlowCustomFieldGUID
+            Sort_Order
+            Position
+            WorkFlowTemplateFieldDefGuid
+            WorkFlowCollectionGUID
+            ProcessOrder
+        End Enum
     End Class
 End Namespace

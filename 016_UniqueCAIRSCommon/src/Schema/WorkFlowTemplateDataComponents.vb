@@ -17,7 +17,7 @@ Public Class WorkFlowTemplateDataComponents
         Sort_Order
     End Enum
 
-    Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim m_SchemaProps As New Meta.DBSchema.MetaSchemaProperties
 
         m_SchemaProps.ActionClass.Add("WorkOrder")
@@ -37,7 +37,7 @@ Public Class WorkFlowTemplateDataComponents
     End Function
 
     Const TblName As String = "WorkOrdersWorkFlowTemplateDataComponents"
-    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -62,7 +62,7 @@ Public Class WorkFlowTemplateDataComponents
     End Function
 
     Private m_DbFields As DBFieldCollection = Nothing
-    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built once on first use. Later reads return the same collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -114,13 +114,13 @@ Public Class WorkFlowTemplateDataComponents
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description() As String
         Get
             Return "Enter table description"
         End Get
     End Property
 
-    ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

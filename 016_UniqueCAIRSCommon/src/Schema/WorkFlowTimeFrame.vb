@@ -23,7 +23,7 @@ Public Class WorkFlowTimeFrame
         End Get
     End Property
 
-    Public ReadOnly Property TableName() As String
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -47,7 +47,7 @@ Public Class WorkFlowTimeFrame
     End Function
 
     'Needed by DBAdapters
-    Public ReadOnly Property DBFields() As DBFieldCollection
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -124,19 +124,19 @@ Public Class WorkFlowTimeFrame
     #End Region
 
     #Region "IClsDataDefinition Interface"
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides a connection relating Work Flow to Time Frame"
         End Get
     End Property
     #End Region
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim toReturn As New MetaSchemaProperties
         toReturn.ActionClass.Add("WorkOrder")
         Return toReturn

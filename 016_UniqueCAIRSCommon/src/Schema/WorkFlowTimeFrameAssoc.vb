@@ -6,13 +6,13 @@ Namespace Schema
         ''' <summary>
         ''' Tags the table with the WorkOrder action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim o As New Meta.DBSchema.MetaSchemaProperties()
             o.ActionClass.Add("WorkOrder")
             Return o
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -32,7 +32,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If (m_DbFields Is Nothing) Then
                     m_DbFields = GetFields()
@@ -97,16 +97,21 @@ Namespace Schema
                                                                                         DeleteRule, "", UpdateRule)
         End Sub
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Provides a connection relating Work Flow to Time Frame"
             End Get
         End Property
+        Public Enum Fields
+            GUID
+            WorkFlowGUID
+            Time_Frame
+        End Enum
     End Class
 End Namespace

@@ -18,7 +18,7 @@ Namespace Schema
             ''' Lists WorkOrder as the only action class for this view, in the same metadata form
             ''' the other views fill with several entries.
             ''' </summary>
-            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim returnValue As New Unique.Meta.DBSchema.MetaSchemaProperties
                 returnValue.ActionClass.Add("WorkOrder")
                 Return returnValue

@@ -18,7 +18,7 @@ Namespace Schema
         ''' the row's display text. The UserLookup link exists here only as a custom relationship,
         ''' because CreateForeignKeyConstraints adds no constraint for UserGUID.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim schemaProperties As New Meta.DBSchema.MetaSchemaProperties
             schemaProperties.ActionClass.Add("WorkOrder")
             schemaProperties.PrimaryDisplayFieldList.Add(Fields.Activity_Note.ToString)
@@ -66,7 +66,7 @@ Namespace Schema
         ''' The Table name for the WorkOrderActivity class.  
         ''' </summary>
         ''' <remarks><include file="../VBDocumentation.xml" path="Comments/Auto-Property" /></remarks>
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -138,7 +138,7 @@ Namespace Schema
         '*********************************************************************************************
         ''' <summary> Provides access to the DBField objects in the table. </summary>
         ''' <remarks><include file="../VBDocumentation.xml" path="Comments/Auto-Property" /></remarks>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -235,13 +235,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Identifies the Work Order and the Work Center.  Provides Date and Time of Work Order Activity, the Work Order Status, and the Work Center Status for the Selected Work Order."
             End Get

@@ -12,7 +12,7 @@ Namespace Schema
             Implements IClsDatabaseView
             Implements IClsDataDefinition
 
-            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim props As New Meta.DBSchema.MetaSchemaProperties
                 With props
@@ -28,7 +28,7 @@ Namespace Schema
             ''' center. The inner joins drop any activity whose association or work center is
             ''' missing.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDataDefinition.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
 
                     Dim woAct As New WorkOrderActivity
@@ -66,7 +66,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property Fn(ByVal whichField As Fields) As String Implements IClsDataDefinition.Fn
+            Public ReadOnly Property Fn(ByVal whichField As Fields) As String
                 Get
                     Return whichField.ToString
                 End Get
@@ -77,7 +77,7 @@ Namespace Schema
             ''' </summary>
             Dim m_DbFields As DBFieldCollection
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -107,6 +107,11 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
+            Public Enum Fields
+                Work_Center_Name
+                OrderWorkCenterGUID
+                WorkCenterGUID
+            End Enum
         End Class
 
 

@@ -8,7 +8,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the WorkOrder action class.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim retval As New Unique.Meta.DBSchema.MetaSchemaProperties
             retval.ActionClass.Add("WorkOrder")
             Return retval
@@ -21,7 +21,7 @@ Partial Public Class View
         ''' that latest date both appear.
         ''' </summary>
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String _
-            Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim orderrel As New WorkOrderRelatedRecords
                 Dim lastact As New View.WorkOrderLastComponentActivityDate
@@ -115,7 +115,7 @@ Partial Public Class View
         ''' <summary>
         ''' Built on first use and cached in m_DbFields.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -135,12 +135,39 @@ Partial Public Class View
             End Get
         End Property
        
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            OrderGUID
+            RecordGUID
+            ComponentType
+            Activity_Date
+            Action_Name
+            Action_Key
+            ModelState_Hash
+            ModelState_Size
+            GUID
+            AltGUID
+            CollabID
+            CollabType
+            SetMainLong
+            WOTTableName
+            WorkOrderCompGuid
+            RetrieveModelState
+            LastActionDescription
+            ActionKey
+            Action
+            ActionDate
+            AltComponentGUID
+            Component
+            ActivityGUID
+            ComponentGUID
+            WorkOrderID
+        End Enum
     End Class
 End Class
 End Namespace

@@ -76,7 +76,7 @@ Partial Public Class View
         ''' single row with NULL Custom_Field_Name and Custom_Field_Value when it has none.
         ''' </summary>
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String _
-            Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim qryText As New System.Text.StringBuilder(1024)
                 Dim sch As New ViewSchema
@@ -128,7 +128,7 @@ Partial Public Class View
         ''' <summary>
         ''' Built on first use and cached in m_DbFields.
         ''' </summary>
-        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -147,12 +147,55 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
+        Public Enum Fields
+            GUID
+            Order_Number
+            Alternate_Order_Number
+            Current_Status
+            IsTroubleTicket
+            Open_Date
+            Close_Date
+            Due_Date
+            Description
+            Custom_Field_Name
+            Custom_Field_Value
+            Order_Trouble_Misc_1
+            Order_Trouble_Misc_2
+            Order_Trouble_Misc_3
+            Order_Trouble_Misc_4
+            Order_Trouble_Misc_5
+            Order_Trouble_Misc_6
+            Order_Trouble_Misc_7
+            Order_Trouble_Misc_8
+            Order_Trouble_Misc_9
+            Order_Trouble_Misc_10
+            Order_Trouble_Misc_11
+            Order_Trouble_Misc_12
+            Order_Trouble_Misc_13
+            Order_Trouble_Misc_14
+            Order_Trouble_Misc_15
+            Order_Trouble_Misc_16
+            Order_Trouble_Misc_17
+            Order_Trouble_Misc_18
+            Order_Trouble_Misc_19
+            Order_Trouble_Misc_20
+            Order_Trouble_Misc_21
+            Order_Trouble_Misc_22
+            Order_Trouble_Misc_23
+            Order_Trouble_Misc_24
+            Order_Trouble_Misc_25
+            Order_Trouble_Misc_26
+            Order_Trouble_Misc_27
+            Order_Trouble_Misc_28
+            Order_Trouble_Misc_29
+            Order_Trouble_Misc_30
+        End Enum
     End Class
 End Class
 End Namespace

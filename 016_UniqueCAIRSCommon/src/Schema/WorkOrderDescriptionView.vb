@@ -15,7 +15,7 @@ Namespace Schema
             Public Sub New()
             End Sub
 
-            Public Function GetMetaProperties() As MetaSchemaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim properties As New MetaSchemaProperties
                 properties.ActionClass.Add("WorkOrder")
                 Return properties
@@ -77,7 +77,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built once on first access and reused for the life of the instance.
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -118,7 +118,7 @@ Namespace Schema
             ''' <summary>
             ''' Retreives the name of the View
             ''' </summary>
-            Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

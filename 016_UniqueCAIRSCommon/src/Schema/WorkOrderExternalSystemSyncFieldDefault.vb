@@ -18,7 +18,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldDefault
     ''' <summary>
     ''' Get the default properties that are relevant for the meta design component.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim oProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         ' This registers the table under the WorkOrder action class for the meta design component.
@@ -31,7 +31,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldDefault
     ''' Every DBField, the unique constraint and Fn with IncludeTableInName take the table name from
     ''' here.
     ''' </summary>
-    Public ReadOnly Property TableName As String Implements IClsAccountUserSchema.TableName
+    Public ReadOnly Property TableName As String Implements IClsAccountUserSchema.TableName, Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -310,7 +310,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldDefault
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' The collection is built on first access, and later calls return the same instance.
             If m_DbFields Is Nothing Then

@@ -16,7 +16,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
 
     End Sub
 
-    Public Function GetMetaProperties() As MetaSchemaProperties
+    Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim msp As New MetaSchemaProperties
         ' Links this table to the "WorkOrder" action class in the meta schema.
         msp.ActionClass.Add("WorkOrder")
@@ -26,7 +26,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
 
 #End Region
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName, IClsAccountUserSchema.TableName
+    Public ReadOnly Property TableName As String Implements IClsAccountUserSchema.TableName, IClsDataDefinition.TableOrViewName
         Get
             ' Comes from the shared TblName. Every instance, and both interfaces that declare
             ' TableName, therefore report the same name.
@@ -105,7 +105,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
         Get
             ' Built on first access and cached for the life of this instance. GetFields both
             ' assigns m_DbFields and returns it, so the assignment here stores the same collection
@@ -157,7 +157,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
         End Get
     End Property
 
-    Public ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "This table is used for storing external field to Cairs.net field mapping information for Orders and Troubles external system sync."
         End Get
@@ -165,7 +165,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
     ''' <summary>
     ''' Marks this table as visible to users.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -221,6 +221,59 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
             Return GetDataTableFromSchema(dropdownTableSchema, True, False)
         End Function
     End Class
+    Public Enum Fields
+        GUID
+        WorkOrderExternalSystemSyncMainGUID
+        SiteGUID
+        WorkFlowGUID
+        Description
+        Created_By_User_GUID
+        Open_Date
+        Close_Date
+        Current_Status
+        BuildingGUID
+        SwitchGUID
+        OrganizationGUID
+        SubscriberGUID
+        AccountGUID
+        Alternate_Order_Number
+        Contact_Name
+        Contact_Phone
+        IsTroubleTicket
+        TCOGuid
+        Due_Date
+        WorkOrderCategoryGUID
+        Order_Trouble_Misc_1
+        Order_Trouble_Misc_2
+        Order_Trouble_Misc_3
+        Order_Trouble_Misc_4
+        Order_Trouble_Misc_5
+        Order_Trouble_Misc_6
+        Order_Trouble_Misc_7
+        Order_Trouble_Misc_8
+        Order_Trouble_Misc_9
+        Order_Trouble_Misc_10
+        Order_Trouble_Misc_11
+        Order_Trouble_Misc_12
+        Order_Trouble_Misc_13
+        Order_Trouble_Misc_14
+        Order_Trouble_Misc_15
+        Order_Trouble_Misc_16
+        Order_Trouble_Misc_17
+        Order_Trouble_Misc_18
+        Order_Trouble_Misc_19
+        Order_Trouble_Misc_20
+        Order_Trouble_Misc_21
+        Order_Trouble_Misc_22
+        Order_Trouble_Misc_23
+        Order_Trouble_Misc_24
+        Order_Trouble_Misc_25
+        Order_Trouble_Misc_26
+        Order_Trouble_Misc_27
+        Order_Trouble_Misc_28
+        Order_Trouble_Misc_29
+        Order_Trouble_Misc_30
+    End Enum
 End Class
 
 

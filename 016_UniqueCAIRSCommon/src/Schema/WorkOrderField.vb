@@ -11,7 +11,7 @@ Namespace Schema
 
     Private m_DbFields As DBFieldCollection
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
       Dim ObjMsp As New Meta.DBSchema.MetaSchemaProperties
 
@@ -33,7 +33,7 @@ Namespace Schema
       IsComponent
     End Enum
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -60,7 +60,7 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
 
         ' The collection is built once on first use. GetFields also sets m_DbFields, so calling it
@@ -137,7 +137,7 @@ Namespace Schema
     End Sub
 
     Public ReadOnly Property VisibleToUser As Boolean _
-      Implements IClsDataDefinition.VisibleToUser
+
       Get
         Return True
       End Get
@@ -145,7 +145,7 @@ Namespace Schema
 
 
     Public ReadOnly Property Description As String _
-      Implements IClsDataDefinition.Description
+
 
       Get
         Return "Identifies the Work Order, the Related, and the Dependient Field. Provides the Table Name, Standard Field Name, the Value and Extended Value, the Data Type, Encrypted Data, the Component, and Information Required by Administration."

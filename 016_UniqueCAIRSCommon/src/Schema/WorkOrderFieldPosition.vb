@@ -13,7 +13,7 @@ Namespace Schema
 
     Private m_DbFields As DBFieldCollection
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
       Dim ObjMsp As New Meta.DBSchema.MetaSchemaProperties
 
@@ -32,7 +32,7 @@ Namespace Schema
       FieldPosition
     End Enum
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -56,7 +56,7 @@ Namespace Schema
 
     End Function
 
-    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
 
         ' The collection is built once on first use. GetFields also sets m_DbFields, so calling it
@@ -130,7 +130,7 @@ Namespace Schema
 
 
     Public ReadOnly Property VisibleToUser As Boolean _
-      Implements IClsDataDefinition.VisibleToUser
+
       Get
         Return True
       End Get
@@ -138,7 +138,7 @@ Namespace Schema
 
 
     Public ReadOnly Property Description As String _
-      Implements IClsDataDefinition.Description
+
 
       Get
         Return "Identifies the Work Order, the Work Center, the Field, and the Field Position."

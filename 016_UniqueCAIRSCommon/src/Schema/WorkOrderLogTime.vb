@@ -20,7 +20,7 @@ Namespace Schema
         ''' Only the action class is set; this table declares no display field and no custom
         ''' relationship.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim schemaProperties As New Meta.DBSchema.MetaSchemaProperties
             schemaProperties.ActionClass.Add("WorkOrder")
             Return schemaProperties
@@ -72,7 +72,7 @@ Namespace Schema
         ''' The Table name for the WorkOrderLogTime() class.  
         ''' </summary>
         ''' <remarks><include file="../VBDocumentation.xml" path="Comments/Auto-Property" /></remarks>
-        Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -136,7 +136,7 @@ Namespace Schema
         '*********************************************************************************************
         ''' <summary> Provides access to the DBField objects in the table. </summary>
         ''' <remarks><include file="../VBDocumentation.xml" path="Comments/Auto-Property" /></remarks>
-        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -219,13 +219,13 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Work Order Log Table. Shows the number of hours a user has worked on a particular work center of the work order"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get

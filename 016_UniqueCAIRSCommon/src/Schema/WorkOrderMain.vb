@@ -82,7 +82,7 @@ Namespace Schema
 		''' The creator column gets a custom link to UserLookup. Order_Number and
 		''' Alternate_Order_Number are what identify a row on screen.
 		''' </summary>
-		Public Function GetMetaProperties() As MetaSchemaProperties
+		Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 			Dim m As New MetaSchemaProperties
 
 			m.ActionClass.Add("WorkOrder")
@@ -99,7 +99,7 @@ Namespace Schema
 		''' One table name serves both the data definition and the account-user schema, so the
 		''' dropdowns query against Work_Order_Main's names.
 		''' </summary>
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName, IClsAccountUserSchema.TableName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -189,7 +189,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' The collection is built once per instance, on first use of DBFields, Fn or the
 				' default property.
@@ -312,7 +312,7 @@ Namespace Schema
 
 #Region " VisibleToUser "
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
       Get
         Return True
       End Get
@@ -322,7 +322,7 @@ Namespace Schema
 
 #Region " Description "
 
-    Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
 			Get
 				Return "Main Site for Work Order.  Identifies the Site, the User, and the Work Flow. Provides Work Oreder Number and Description, Date, Time, and Status Information relating to Work Orders.  Also provides Time Frame Location, Action Type, and Assignment Type."
 			End Get
@@ -352,26 +352,26 @@ Namespace Schema
     ''' These Fn* properties let the dropdown classes find the site, organization, account and
     ''' subscriber columns without knowing this schema.
     ''' </summary>
-    Public ReadOnly Property FnBillingAccountGUID() As String Implements IClsAccountUserSchema.FnBillingAccountGUID
+    Public ReadOnly Property FnBillingAccountGUID() As String
       Get
         Return Fn(Fields.AccountGUID)
       End Get
     End Property
 
 
-		Public ReadOnly Property FnOrganizationGUID() As String Implements IClsAccountUserSchema.FnOrganizationGUID
+		Public ReadOnly Property FnOrganizationGUID() As String
 			Get
 				Return Fn(Fields.OrganizationGUID)
 			End Get
 		End Property
 
-		Public ReadOnly Property FnSiteGUID() As String Implements IClsAccountUserSchema.FnSiteGUID
+		Public ReadOnly Property FnSiteGUID() As String
 			Get
 				Return Fn(Fields.SiteGUID)
 			End Get
 		End Property
 
-		Public ReadOnly Property FnSubscriberGUID() As String Implements IClsAccountUserSchema.FnSubscriberGUID
+		Public ReadOnly Property FnSubscriberGUID() As String
 			Get
 				Return Fn(Fields.SubscriberGUID)
 			End Get
@@ -381,7 +381,7 @@ Namespace Schema
 		''' Only the first two misc columns appear in the change list, each paired with its own
 		''' name.
 		''' </summary>
-		Public Function GetChanges() As List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+		Public Function GetChanges() As List(Of Utility.ChangeSchemaItem)
 			Dim retList As New List(Of Utility.ChangeSchemaItem)
 
 			retList.Add(New Utility.ChangeSchemaItem("Priority", Fields.Order_Trouble_Misc_1.ToString, New DateTime(2012, 9, 5)))

@@ -34,7 +34,7 @@ Namespace Schema
 			Return props
 		End Function
 
-		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -49,7 +49,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' Built once per instance and then reused. GetFields also assigns m_DbFields
 				' itself.
@@ -142,13 +142,13 @@ Namespace Schema
 			Return New DBField.SchemaRelationship(wordNew, WorkOrderRelatedRecords.Fields.GUID.ToString, New String() {WorkOrderRelatedRecords.Fields.GUID.ToString})
 		End Function
 
-		ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+		ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return ""
 			End Get
@@ -193,6 +193,31 @@ Namespace Schema
 			End Select
 		End Function
 
+		Public Enum Fields
+		    RecordGUID
+		    GUID
+		    OrderGUID
+		    ActionKeyGUID
+		    ActivityDate
+		    ComponentType
+		    BilledAssignmentGUID
+		    AltGUID
+		    Component_Number_or_Name
+		    ChildRecordTypeFK
+		    WorkOrderID
+		    RelatedRecordID
+		    ActionGUID
+		    ActionDate
+		    RelatedRecordTypeId
+		    BilledPrimaryGuid
+		    DirectoryLineGUID
+		    KeyName
+		    BillingAssignmentsGUID
+		    RelatedRecordGUID
+		    ComponentAddedDate
+		    AltRelatedRecordGuid
+		    ComponentName
+		End Enum
 	End Class
 
 	Partial Public Class WorkOrderRelatedModelStates
@@ -205,7 +230,7 @@ Namespace Schema
 			Return props
 		End Function
 
-		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -218,7 +243,7 @@ Namespace Schema
 			End Get
 		End Property
 
-		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -268,25 +293,33 @@ Namespace Schema
 		Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 		End Sub
 
-		ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+		ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return ""
 			End Get
 		End Property
 
+		Public Enum Fields
+		    RelatedRecordGUID
+		    ModelStateHash
+		    ModelStateSize
+		    GUID
+		    ModelState
+		    StateSize
+		End Enum
 	End Class
 
 	Partial Public Class WorkOrderExternalSystemSyncMain : Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
 #Region " Public Definition"
 
-		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+		ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -320,7 +353,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
@@ -364,13 +397,13 @@ Namespace Schema
 			End Get
 		End Property
 
-		ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+		ReadOnly Property Description() As String
 			Get
 				Return "This table is used for storing configuration information for Work Order and Trouble Ticket external system sync."
 			End Get
 		End Property
 
-		ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+		ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
@@ -389,6 +422,19 @@ Namespace Schema
 			Return rel
 		End Function
 
+		Public Enum Fields
+		    GUID
+		    System_Name
+		    System_Type
+		    URL
+		    User_Name
+		    Password
+		    Description
+		    WorkOrderExternalSystemTypeGUID
+		    AddressLine1
+		    AddressLine2
+		    AddressLine3
+		End Enum
 	End Class
 
 End Namespace

@@ -18,7 +18,7 @@ Partial Public Class WorkPackage
         Return p
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -67,7 +67,7 @@ Partial Public Class WorkPackage
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             ' Fields are built once on first access, and later reads return the same collection.
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -145,13 +145,13 @@ Partial Public Class WorkPackage
         CreateForeignKey(p_dsNew, p_TableToRelate, rel.TableName, p_OrderPackageGUIDFieldToRelate, rel.Fn(WorkPackage.Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Description = "Keeps track of all Configuration Packages related to a project and its related work orders and assignments."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             VisibleToUser = False
         End Get
@@ -175,6 +175,49 @@ Partial Public Class WorkPackage
         GetChanges.Add(New Utility.ChangeSchemaItem("RM_Previous_Rejected_Notes", #4/20/2017#))
     End Function
 
+    Public Enum Fields
+        GUID
+        ProjectGUID
+        OrderGUID
+        PackageGUID
+        SetMainGUID
+        CircuitGUID
+        SubscriberGUID
+        AccountGUID
+        AuthCodeGUID
+        CellPhoneGUID
+        GeneralTaskGUID
+        Cancel_Date
+        Completion_Date
+        SwitchGUID
+        BuildingGUID
+        Request_Notes
+        AS5300PhoneGUID
+        CiscoPhoneGUID
+        WorkProjectGuid
+        WRK_PKG_GUID
+        WRK_PKG_FLD_GUID
+        WorkOrderGUID
+        ConfigurationPackage_GUID
+        Project_Guid
+        AS5300_Guid
+        Cisco_Device_Guid
+        Set_Device_Guid
+        Circuit_Guid
+        Authorization_Code_Guid
+        Cell_Phone_Guid
+        General_Task_GUID
+        PackageCompletedDate
+        WorkPackageDefinitionGUID
+        PackageCancelDate
+        RejectedDate
+        CanceledDate
+        ConfigPackageGUID
+        OrderNumber
+        Name
+        OrderPackageGUID
+        PackageComponentsAssocOrderNumberID
+    End Enum
 End Class ' WorkPackage
 
 Partial Public Class WorkPackageFields
@@ -188,7 +231,7 @@ Partial Public Class WorkPackageFields
         Return p
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -226,7 +269,7 @@ Partial Public Class WorkPackageFields
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then m_DbFields = GetFields()
             Return m_DbFields
@@ -277,18 +320,57 @@ Partial Public Class WorkPackageFields
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Description = "Enter table description"
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             VisibleToUser = True
         End Get
     End Property
 
+    Public Enum Fields
+        GUID
+        WorkOrderPackageGUID
+        Display_Name
+        Field_Name
+        Custom_Field_Name
+        Value
+        ExtendedValue
+        EncryptedData
+        RelatedGUID
+        DataType
+        WorkFlowCustomFieldGUID
+        FLD_NAME
+        LABEL
+        WRK_PKG_FLD_GUID
+        DFLT_VAL
+        FLD_TYPE
+        DFLT_VALUE_GUID_INFO_KEY
+        DFLT_VAL_MEMO
+        Package_Field_Group
+        Package_Guid
+        Package_Field_Name
+        Package_Field_Display
+        Package_Field_DataType
+        Package_Field_Value_Guid
+        Package_Field_Value
+        Package_Field_Value_Long
+        WorkPackageGUID
+        FieldOrder
+        PackageFieldName
+        SourceFieldDisplayKey
+        PortalValue
+        PortalOriginalValue
+        FieldDataTypeCode
+        SourceFieldValue
+        PackageGUID
+        FieldName
+        ObjectDbValue
+    End Enum
 End Class ' WorkPackageFields
 
 End Namespace

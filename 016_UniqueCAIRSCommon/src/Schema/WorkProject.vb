@@ -85,7 +85,7 @@ Namespace Schema
 		'===================================================================================================================
 		'	Schema (Do not change this code)
 		'===================================================================================================================
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName, IClsAccountUserSchema.TableName
+		Public ReadOnly Property TableName() As String Implements IClsAccountUserSchema.TableName, Unique.Utilities.IClsDataDefinition.TableOrViewName
 			Get
 				Return TblName
 			End Get
@@ -158,7 +158,7 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+		Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 			Get
 				' The collection is built once per instance and reused on every later call.
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
@@ -218,13 +218,13 @@ Namespace Schema
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
 
-		Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True
 			End Get
 		End Property
 
-		Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+		Public ReadOnly Property Description() As String
 			Get
 				Return "Defines a work order project.  Projects are used to create multiple work orders and associate orders with configuration packages."
 			End Get

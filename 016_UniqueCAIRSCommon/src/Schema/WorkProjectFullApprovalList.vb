@@ -250,14 +250,14 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
         End Property
 
         Private m_DbFields As Utilities.DBFieldCollection
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built on first access and reused afterwards. GetFields also sets m_DbFields
                 ' itself, so either path leaves the same collection cached.
@@ -276,7 +276,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property TableOrViewName() As String Implements DTO.TableDef.ISchemaName.TableOrViewName
+        Public ReadOnly Property TableOrViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return Me.ViewNameShared
             End Get

@@ -61,7 +61,7 @@ Namespace Schema
             ''' <summary>
             ''' Marks this view as belonging to the WorkOrder action class.
             ''' </summary>
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 
                 Dim meta As New MetaSchemaProperties()
                 meta.ActionClass.Add("WorkOrder")
@@ -205,7 +205,7 @@ Namespace Schema
             End Function
 
             Dim m_DbFields As Utilities.DBFieldCollection
-            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -233,7 +233,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

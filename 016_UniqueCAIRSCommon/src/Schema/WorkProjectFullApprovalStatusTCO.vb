@@ -283,7 +283,7 @@ Partial Public Class View
         ''' <summary>
         ''' Tags this view with the "WorkOrder" action class, as in the non-TCO view.
         ''' </summary>
-        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim props As New Meta.DBSchema.MetaSchemaProperties
             props.ActionClass.Add("WorkOrder")
             Return props
@@ -295,7 +295,7 @@ Partial Public Class View
         ''' or view that this FROM clause joins, or the generated statement will not resolve.
         ''' </summary>
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String _
-                   Implements IClsDatabaseView.CreateViewSelectQueryText
+ Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim buildingschema As New DTO.Table.Building.SchemaName
                 Dim bmSchema As New DTO.View.WorkProjectWithManagerRefTCO.SchemaName

@@ -16,7 +16,7 @@ Partial Public Class View
 
 #Region "Meta Properties"
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("WorkOrder")
             Return props
@@ -137,6 +137,54 @@ Partial Public Class View
 #End Region
 
 
+        Public Enum Fields
+            GUID
+            General_Order_Number
+            Note_Date_and_Time
+            Note_Subject
+            Note_Text
+            Note_Author_Name
+            General_Order_Note_Category
+            SiteGUID
+            Site
+            Description
+            Created_By_User_Name
+            Created_By_First_Name
+            Created_By_Last_Name
+            Created_By_Email_Address
+            Building_Name
+            Switch_Name
+            Organization_Name
+            Subscriber_First_Name
+            Subscriber_Last_Name
+            Account_Number
+            Alternate_Project_Name
+            Contact_Name
+            Contact_Phone
+            Notes
+            Project_Open_Date
+            Project_Close_Date
+            Package_Name
+            Package_Type
+            Package_Action
+            Component_Name
+            General_Order_Miscellaneous_1
+            General_Order_Miscellaneous_2
+            General_Order_Miscellaneous_3
+            General_Order_Miscellaneous_4
+            General_Order_Miscellaneous_5
+            General_Order_Miscellaneous_6
+            General_Order_Miscellaneous_7
+            General_Order_Miscellaneous_8
+            General_Order_Miscellaneous_9
+            General_Order_Miscellaneous_10
+            General_Order_Date_1
+            General_Order_Date_2
+            General_Order_Date_3
+            General_Order_Date_4
+            General_Order_Date_5
+            CloseDate
+        End Enum
     End Class
 
 End Class

@@ -93,7 +93,7 @@ Partial Public Class View
         ''' <summary>
         ''' <para>Returns a reference to the specified field name.</para>
         ''' </summary>
-        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first use and then cached for this instance.
                 If m_DbFields Is Nothing Then
@@ -120,7 +120,7 @@ Partial Public Class View
         ''' <summary>
         ''' <para>Returns the name of this view.</para>
         ''' </summary>
-        Public ReadOnly Property ViewName() As String Implements IClsDatabaseView.ViewName
+        Public ReadOnly Property ViewName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -33,7 +33,7 @@ Namespace Schema
             End Enum
 
 #Region "IClsDatabaseView Implementation"
-            Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseView.GetMetaProperties
+            Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 
                 Dim meta As New MetaSchemaProperties()
                 meta.ActionClass.Add("WorkOrder")

@@ -5,14 +5,14 @@ Partial Public Class WorkTicket
     Inherits BaseWorkTicketBetaSchema
     Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim ReturnValue As New Meta.DBSchema.MetaSchemaProperties
         ' Puts this table under the "WorkOrder" action class in its meta properties.
         ReturnValue.ActionClass.Add("WorkOrder")
         Return ReturnValue
     End Function
 
-    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -150,7 +150,7 @@ Partial Public Class WorkTicket
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' Built on first access and reused after that. Set m_DbFields to Nothing to force a
             ' rebuild.
@@ -292,14 +292,14 @@ Partial Public Class WorkTicket
     Private m_DbFields As DBFieldCollection
 
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' Always True, so this table is always shown to users.
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "A single work order or trouble ticket."
         End Get
@@ -310,5 +310,39 @@ Partial Public Class WorkTicket
         ' A new manager is built on each call, so callers do not share one instance.
         Return New DBField.DropdownManagerClass(GetType(CurrentStatus))
     End Function
+    Public Enum Fields
+        GUID
+        Work_Ticket_Title
+        Order_Number
+        SiteGUID
+        WorkFlowGUID
+        Description
+        CreatedByUserGUID
+        CreatedBySubscriberGUID
+        Open_Date
+        Close_Date
+        System_Open_Date
+        System_Close_Date
+        Current_Status
+        Current_Time_Frame
+        BuildingGUID
+        SwitchGUID
+        OrganizationGUID
+        SubscriberGUID
+        AccountGUID
+        Estimated_Hours
+        Estimated_Minimum_Hours
+        Estimated_Maximum_Hours
+        SeverityGUID
+        CustomStatusGUID
+        CategoryGUID
+        Alternate_Order_Number
+        Contact_Name
+        Contact_Phone
+        Is_Trouble_Ticket
+        TCOGuid
+        Due_Date
+        Portal_Request
+    End Enum
 End Class
 End Namespace

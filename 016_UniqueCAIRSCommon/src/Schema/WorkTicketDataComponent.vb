@@ -16,7 +16,7 @@ Namespace Schema
 
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim mdp As New Unique.Meta.DBSchema.MetaSchemaProperties
       mdp.ActionClass.Add("WorkOrder")
       Return mdp
@@ -26,7 +26,7 @@ Namespace Schema
 
 #Region "Table Properties"
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -59,14 +59,14 @@ Namespace Schema
     End Function
 
     Private m_DbFields As DBFieldCollection
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
       End Get
     End Property
 
-    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateTableConstraints, IClsDatabaseSchema.CreateTableConstraints
+    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
       Unique.Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(WorkTicketDataComponent.Fields.GUID)})
       ' One row per ticket, component and work center. For example, component 3 on a ticket with
       ' two work centers can have one row for each of them.
@@ -74,13 +74,13 @@ Namespace Schema
                                                                                            Fn(WorkTicketDataComponent.Fields.WorkFlowDataComponentID),
                                                                                            Fn(WorkTicketDataComponent.Fields.WorkTicketWorkCenterGUID)})
     End Sub
-    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateForeignKeyConstraints, IClsDatabaseSchema.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
       ' Changes to a work ticket cascade to its component values on both delete and update. The
       ' work center link passes Rule.None instead.
       WorkTicket.RelateToGUID(dsNew, TableName, Fn(WorkTicketDataComponent.Fields.WorkTicketGUID), Rule.Cascade, Rule.Cascade)
       WorkTicketWorkCenterAssoc.RelateToGUID(dsNew, TableName, Fn(WorkTicketDataComponent.Fields.WorkTicketWorkCenterGUID), Rule.None, Rule.None)
     End Sub
-    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDataDefinition.CreateIndexes, IClsDatabaseSchema.CreateIndexes
+    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
       Unique.Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(WorkTicketDataComponent.Fields.Value)})
       Unique.Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(WorkTicketDataComponent.Fields.WorkFlowDataComponentID)})
       Unique.Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(WorkTicketDataComponent.Fields.WorkTicketWorkCenterGUID)})
@@ -119,13 +119,13 @@ Namespace Schema
     End Sub
 
 #Region "Functions"
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
       Get
         Return "Keeps track of the values of all data components in a work ticket."
       End Get

@@ -15,7 +15,7 @@ Namespace Schema
 
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim mdp As New Unique.Meta.DBSchema.MetaSchemaProperties
       mdp.ActionClass.Add("WorkOrder")
       Return mdp
@@ -25,7 +25,7 @@ Namespace Schema
 
 #Region "Table Properties"
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -47,19 +47,19 @@ Namespace Schema
     End Function
 
     Private m_DbFields As DBFieldCollection
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
       End Get
     End Property
 
-    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateTableConstraints, IClsDatabaseSchema.CreateTableConstraints
+    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
       ' A data component can be positioned only once per ticket work center.
       Unique.Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(WorkTicketDataComponentPosition.Fields.TicketWorkCenterGUID), Fn(WorkTicketDataComponentPosition.Fields.TicketDataComponentGUID)})
       Unique.Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(WorkTicketDataComponentPosition.Fields.GUID)})
     End Sub
-    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateForeignKeyConstraints, IClsDatabaseSchema.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
       WorkTicketWorkCenterAssoc.RelateToGUID(dsNew, TableName, Fn(WorkTicketDataComponentPosition.Fields.TicketWorkCenterGUID), Rule.None, Rule.None)
       ' Both links pass Rule.None for delete and update, whereas WorkTicketDataComponent cascades
       ' from its work ticket.
@@ -68,7 +68,7 @@ Namespace Schema
     ''' <summary>
     ''' No indexes beyond the two unique constraints are declared.
     ''' </summary>
-    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDataDefinition.CreateIndexes, IClsDatabaseSchema.CreateIndexes
+    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
     Default ReadOnly Property DBFieldItem(WhichField As WorkTicketDataComponentPosition.Fields) As DBField
@@ -97,13 +97,13 @@ Namespace Schema
 #End Region
 
 #Region "Functions"
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
       Get
         Return "Identifies the Work Ticket, the Work Center, the Data Component, and the Component Position."
       End Get

@@ -18,7 +18,7 @@ Namespace Schema
         End Enum
 
         ' Schema Definition Part One
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim RetVal As New Unique.Meta.DBSchema.MetaSchemaProperties()
             RetVal.ActionClass.Add("WorkOrder")
             Return RetVal
@@ -35,7 +35,7 @@ Namespace Schema
             Return myList
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -55,7 +55,7 @@ Namespace Schema
             Return m_DBFields
         End Function
 
-        Public Overloads ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public Overloads ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Fields are defined lazily so that they can be customized in other applications
                 If m_DbFields Is Nothing Then
@@ -131,13 +131,13 @@ Namespace Schema
         ' These are only called to install/reinstall CAIRS.
         ''''''''''''''''''''''''''''''''''
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of the values of all fields in a work ticket."
             End Get

@@ -15,7 +15,7 @@ Namespace Schema
 
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim mdp As New Unique.Meta.DBSchema.MetaSchemaProperties
       mdp.ActionClass.Add("WorkOrder")
       Return mdp
@@ -25,7 +25,7 @@ Namespace Schema
 
 #Region "Table Properties"
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -47,26 +47,26 @@ Namespace Schema
     End Function
 
     Private m_DbFields As DBFieldCollection
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
       End Get
     End Property
 
-    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateTableConstraints, IClsDatabaseSchema.CreateTableConstraints
+    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
       ' A field can be positioned only once per ticket work center. A second row for the same work
       ' center and field breaks this constraint.
       Unique.Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(WorkTicketFieldPosition.Fields.TicketWorkCenterGUID), Fn(WorkTicketFieldPosition.Fields.TicketFieldGUID)})
       Unique.Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(WorkTicketFieldPosition.Fields.GUID)})
     End Sub
-    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateForeignKeyConstraints, IClsDatabaseSchema.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
       ' Both references pass Rule.None for delete and update, unlike the Cascade rules
       ' WorkTicketDataComponent uses for its work ticket.
       WorkTicketWorkCenterAssoc.RelateToGUID(dsNew, TableName, Fn(WorkTicketFieldPosition.Fields.TicketWorkCenterGUID), Rule.None, Rule.None)
       WorkTicketField.RelateToGUID(dsNew, TableName, Fn(WorkTicketFieldPosition.Fields.TicketFieldGUID), Rule.None, Rule.None)
     End Sub
-    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDataDefinition.CreateIndexes, IClsDatabaseSchema.CreateIndexes
+    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
     End Sub
 
     Default ReadOnly Property DBFieldItem(WhichField As WorkTicketFieldPosition.Fields) As DBField
@@ -95,13 +95,13 @@ Namespace Schema
 #End Region
 
 #Region "Functions"
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get
     End Property
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
       Get
         Return "Identifies the Work Ticket, the Work Center, the Field, and the Field Position."
       End Get

@@ -14,7 +14,7 @@ Namespace Schema
 
     End Sub
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim mdp As New Unique.Meta.DBSchema.MetaSchemaProperties
       mdp.ActionClass.Add("WorkOrder")
       Return mdp
@@ -24,7 +24,7 @@ Namespace Schema
 
 #Region "Table Properties"
 
-    ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+    ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
       Get
         Return TblName
       End Get
@@ -50,25 +50,25 @@ Namespace Schema
       Return m_DbFields
     End Function
     Private m_DbFields As DBFieldCollection
-    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DBFields
+    ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
       End Get
     End Property
 
-    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateTableConstraints, IClsDatabaseSchema.CreateTableConstraints
+    Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
       ' Only GUID is unique, so several entries for the same ticket, work center and user are
       ' allowed.
       Unique.Utilities.ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(WorkTicketLogTime.Fields.GUID)})
     End Sub
-    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDataDefinition.CreateForeignKeyConstraints, IClsDatabaseSchema.CreateForeignKeyConstraints
+    Public Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
       ' Both links cascade on delete and update, so deleting a work ticket or a work center also
       ' deletes the time logged against it.
       WorkTicket.RelateToGUID(dsNew, TableName, Fn(WorkTicketLogTime.Fields.WorkTicketGUID), Data.Rule.Cascade, Data.Rule.Cascade)
       WorkCenter.RelateToWorkCenterGUID(dsNew, TableName, Fn(WorkTicketLogTime.Fields.WorkCenterGUID), Data.Rule.Cascade, Data.Rule.Cascade)
     End Sub
-    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDataDefinition.CreateIndexes, IClsDatabaseSchema.CreateIndexes
+    Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
       Unique.Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(WorkTicketLogTime.Fields.WorkCenterGUID)})
       Unique.Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(WorkTicketLogTime.Fields.WorkTicketGUID)})
       Unique.Utilities.ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), New String() {Fn(WorkTicketLogTime.Fields.UserGUID)})
@@ -98,13 +98,13 @@ Namespace Schema
 
 #Region "Functions"
 
-    ReadOnly Property Description As String Implements IClsDataDefinition.Description
+    ReadOnly Property Description As String
       Get
         Return "Shows the number of hours a user has worked on a particular work center of a work ticket."
       End Get
     End Property
 
-    ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+    ReadOnly Property VisibleToUser As Boolean
       Get
         Return True
       End Get

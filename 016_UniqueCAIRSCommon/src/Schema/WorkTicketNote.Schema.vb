@@ -20,13 +20,13 @@ Namespace Schema
         End Enum
 
         ' Schema Definition Part One
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim RetVal As New Unique.Meta.DBSchema.MetaSchemaProperties()
             RetVal.ActionClass.Add("WorkOrder")
             Return RetVal
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName, IClsHTMLNoteSchema.TableName
+        Public ReadOnly Property TableName() As String Implements IClsHTMLNoteSchema.TableName, Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -45,7 +45,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public Overloads ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public Overloads ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Fields are defined lazily so that they can be customized in other applications
                 If m_DbFields Is Nothing Then
@@ -122,14 +122,14 @@ Namespace Schema
         ' These are only called to install/reinstall CAIRS.
         ''''''''''''''''''''''''''''''''''
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' Unlike the work center association, this table is shown to users.
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Allows Notes to be added to a Work Ticket to describe useful information."
             End Get

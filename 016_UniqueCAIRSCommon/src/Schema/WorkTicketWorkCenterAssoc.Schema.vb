@@ -21,13 +21,13 @@ Namespace Schema
         End Enum
 
         ' Schema Definition Part One
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim RetVal As New Unique.Meta.DBSchema.MetaSchemaProperties()
             RetVal.ActionClass.Add("WorkOrder")
             Return RetVal
         End Function
 
-        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -61,7 +61,7 @@ Namespace Schema
             Return m_DBFields
         End Function
 
-        Public Overloads ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DBFields
+        Public Overloads ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Fields are defined lazily so that they can be customized in other applications
                 If m_DbFields Is Nothing Then
@@ -143,14 +143,14 @@ Namespace Schema
         ' These are only called to install/reinstall CAIRS.
         ''''''''''''''''''''''''''''''''''
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements Unique.Utilities.IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' The table is defined but not shown to users.
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description() As String Implements Unique.Utilities.IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Work Order, the Work Center, the Work Order/Work Center Association, and the Person the Work Order was Sent To. " & _
                     "Provides information on the Current Status, the current Time Frame, and the current Position in the Time Frame. " & _

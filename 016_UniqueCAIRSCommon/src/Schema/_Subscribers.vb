@@ -23,7 +23,7 @@ Partial Public Class CommandingOfficer
     ''' <summary>
     ''' Puts this table under the "Subscribers" action category used by the schema builder.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         'add subscriber action properties to commanding officer
@@ -32,7 +32,7 @@ Partial Public Class CommandingOfficer
         Return msp
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -82,7 +82,7 @@ Partial Public Class CommandingOfficer
     ''' through here, so the first of them to run builds the collection. GetFields also stores the
     ''' collection itself, so the assignment here holds the same object.
     ''' </summary>
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -139,13 +139,13 @@ Partial Public Class CommandingOfficer
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Keeps track of information related to commanding officers."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -199,7 +199,7 @@ Partial Public Class SupervisingManager
         Limit_Billing_Detail_By_Organization
     End Enum
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         'add subscriber action properties to supervising manager
@@ -208,7 +208,7 @@ Partial Public Class SupervisingManager
         Return msp
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -289,7 +289,7 @@ Partial Public Class SupervisingManager
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -343,13 +343,13 @@ Partial Public Class SupervisingManager
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Supervising managers are similar to TCOs or Resource Managers in terms of what they can see in the Subscriber Portal."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get
@@ -399,7 +399,7 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
     ''' The link table is placed under both the Subscribers and Organization action categories,
     ''' since each row involves one of each.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         'add subscriber action properties to SupervisingManagerOrgAssoc
@@ -411,7 +411,7 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
         Return msp
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -446,7 +446,7 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -499,7 +499,7 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Relationship between supervising managers and organizations."
         End Get
@@ -508,7 +508,7 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
     ''' <summary>
     ''' Link tables are hidden from users; the two main tables return True.
     ''' </summary>
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get
@@ -550,7 +550,7 @@ Partial Public Class SupervisingManagerSiteAssoc 'allows a supervising manager t
     ''' Placed under both the Subscribers and Site action categories, since each row joins one of
     ''' each.
     ''' </summary>
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
         Dim msp As New Unique.Meta.DBSchema.MetaSchemaProperties
 
         'add subscriber action properties to SupervisingManagerSiteAssoc
@@ -562,7 +562,7 @@ Partial Public Class SupervisingManagerSiteAssoc 'allows a supervising manager t
         Return msp
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
@@ -597,7 +597,7 @@ Partial Public Class SupervisingManagerSiteAssoc 'allows a supervising manager t
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DBFields
+    Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -645,13 +645,13 @@ Partial Public Class SupervisingManagerSiteAssoc 'allows a supervising manager t
         SQLJoin = Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property Description As String Implements Utilities.IClsDataDefinition.Description
+    Public ReadOnly Property Description As String
         Get
             Return "Relationship between supervising managers and Sites."
         End Get
     End Property
 
-    Public ReadOnly Property VisibleToUser As Boolean Implements Utilities.IClsDataDefinition.VisibleToUser
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get

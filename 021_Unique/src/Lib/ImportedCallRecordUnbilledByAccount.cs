@@ -1,4 +1,3 @@
-using Unique.DB;
 using Unique.Lib;
 namespace Unique.Lib
 {

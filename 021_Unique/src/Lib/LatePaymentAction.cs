@@ -1,5 +1,4 @@
 using System;
-using Unique.DB;
 using Unique.Lib;
 namespace Unique.Lib
 {

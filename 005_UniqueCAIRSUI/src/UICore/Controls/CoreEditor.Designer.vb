@@ -1,7 +1,7 @@
 Namespace UICore.Controls
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class CoreEditor
-    Inherits Unique.CAIRS.UI.UICore.CoreBaseDataControl
+    Inherits Unique.CAIRS.UI.UICore.Controls.CoreBaseDataControl
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -6,7 +6,7 @@ Namespace UICore.Controls
 ''' source and view interfaces.
 ''' </summary>
 Public Class CoreEditor
-    Inherits Unique.CAIRS.UI.UICore.CoreBaseDataControl
+    Inherits Unique.CAIRS.UI.UICore.Controls.CoreBaseDataControl
     Implements Unique.WPFToolKit.Root.Binding.IDataSourceTarget
     Implements Unique.CoreBase.MVPBase.IStandardView
 

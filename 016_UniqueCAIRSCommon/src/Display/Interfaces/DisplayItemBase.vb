@@ -10,7 +10,7 @@ Namespace Display.Interfaces
 #Region " Required Overridables "
         Public MustOverride ReadOnly Property DisplayKey As String
         Public MustOverride Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
-        Public MustOverride ReadOnly Property GetSchema() As Utilities.IClsDataDefinition
+        Public MustOverride ReadOnly Property GetSchema() As Unique.Utilities.IClsDataDefinition
         Public MustOverride ReadOnly Property OrderByFields As String()
         Public ReadOnly Property OrderByClause As String
             Get
@@ -295,7 +295,7 @@ Namespace Display.Interfaces
             Return New Dictionary(Of String, CustomListFieldOptions)
         End Function
         Protected Sub FillHelperAddFieldsByDataTypeToDictionary(dictFieldException As Dictionary(Of String, CustomListFieldOptions),
-                                                                sch As Utilities.IClsDataDefinition,
+                                                                sch As Unique.Utilities.IClsDataDefinition,
                                                                 dataType As Type,
                                                                 options As CustomListFieldOptions)
             For Each fld In sch.DataFields

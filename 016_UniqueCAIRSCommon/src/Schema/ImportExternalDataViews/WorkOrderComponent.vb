@@ -69,7 +69,7 @@ Namespace Schema.ImportExternalDataViews
         ''' <summary>
         ''' Builds a new object on every call and tags this table with the "WorkOrder" action class.
         ''' </summary>
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim retProp As New MetaSchemaProperties
             retProp.ActionClass.Add("WorkOrder")
             Return retProp

@@ -8,8 +8,6 @@ using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table.SystemDataChange;
 using Newtonsoft.Json;
-using Unique.Framework.Logging.Data;
-using Unique.Framework.Security.Model;
 using System.Collections.Generic;
 
 namespace Unique.DTO.Model

@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.Framework;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 /// <summary>

@@ -1,6 +1,5 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.Framework;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 /// <summary>

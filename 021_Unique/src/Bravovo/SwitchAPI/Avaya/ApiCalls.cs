@@ -1,8 +1,8 @@
 using System;
 using System.Collections.Generic;
-using Bravovo.SwitchAPI.Avaya.models;
+using Unique.SwitchAPI.Avaya.models;
 
-namespace Bravovo.SwitchAPI.Avaya
+namespace Unique.SwitchAPI.Avaya
 {
     /// <summary>
     /// API exposed by the Avaya Switch
@@ -137,7 +137,7 @@ namespace Bravovo.SwitchAPI.Avaya
         {
             // The status call returns a list. An empty list gives null, and only the first entry
             // is used when there are several.
-            var c = new Bravovo.SwitchAPI.Avaya.aes.StatusStation(mySwitch, extension);
+            var c = new Unique.SwitchAPI.Avaya.aes.StatusStation(mySwitch, extension);
             var x = c.DoApiCall();
             if (x.Count > 0)
             {
@@ -158,7 +158,7 @@ namespace Bravovo.SwitchAPI.Avaya
         public static StationType DoDisplayStation(AvayaSwitchInstance mySwitch, string extension)
         {
             // An empty result gives null, so callers must check before reading station fields.
-            var c = new Bravovo.SwitchAPI.Avaya.aes.DisplayStation(mySwitch, extension);
+            var c = new Unique.SwitchAPI.Avaya.aes.DisplayStation(mySwitch, extension);
             var x = c.DoApiCall();
             if (x.Count > 0)
             {
@@ -180,7 +180,7 @@ namespace Bravovo.SwitchAPI.Avaya
         {
             // fieldsAndValues is handed over as one preformatted string of field names followed by
             // values.
-            var c = new Bravovo.SwitchAPI.Avaya.aes.ChangeStation(mySwitch, extension, fieldsAndValues);
+            var c = new Unique.SwitchAPI.Avaya.aes.ChangeStation(mySwitch, extension, fieldsAndValues);
             c.DoApiCall();
         }
 
@@ -192,7 +192,7 @@ namespace Bravovo.SwitchAPI.Avaya
         /// <param name="fieldsAndValues">a string of field names followed by values</param>
         public static void DoAddStation(AvayaSwitchInstance mySwitch, string extension, string fieldsAndValues)
         {
-            var c = new Bravovo.SwitchAPI.Avaya.aes.AddStation(mySwitch, extension, fieldsAndValues);
+            var c = new Unique.SwitchAPI.Avaya.aes.AddStation(mySwitch, extension, fieldsAndValues);
             c.DoApiCall();
         }
 
@@ -203,7 +203,7 @@ namespace Bravovo.SwitchAPI.Avaya
         /// <param name="extension">extension to remove</param>
         public static void DoRemoveStation(AvayaSwitchInstance mySwitch, string extension)
         {
-            var c = new Bravovo.SwitchAPI.Avaya.aes.RemoveStation(mySwitch, extension);
+            var c = new Unique.SwitchAPI.Avaya.aes.RemoveStation(mySwitch, extension);
             c.DoApiCall();
         }
 

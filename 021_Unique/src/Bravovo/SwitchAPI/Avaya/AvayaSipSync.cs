@@ -1,15 +1,15 @@
 using System;
 using System.Collections.Generic;
-using Bravovo.DTO.Table.ServiceManagerLogging;
-using Bravovo.Framework.CESService;
-using Bravovo.Framework.StandardSets.Sync.Avaya;
-using Bravovo.Lib.Model.Display;
-using Bravovo.Lib.Model.Display.Color;
-using Bravovo.SwitchAPI.Avaya.models;
-using Bravovo.SwitchAPI.Foundation.Switch;
-using Bravovo.Utilities;
+using Unique.DTO.Table.ServiceManagerLogging;
+using Unique.Framework.CESService;
+using Unique.Framework.StandardSets.Sync.Avaya;
+using Unique.Lib.Model.Display;
+using Unique.Lib.Model.Display.Color;
+using Unique.SwitchAPI.Avaya.models;
+using Unique.SwitchAPI.Foundation.Switch;
+using Unique.Utilities;
 
-namespace Bravovo.SwitchAPI.Avaya
+namespace Unique.SwitchAPI.Avaya
 {
     /// <summary>
     /// A class for database syncing SIP registration data
@@ -68,7 +68,7 @@ namespace Bravovo.SwitchAPI.Avaya
             {
                 throw new NotImplementedException();
             }
-            var switches = Bravovo.SwitchAPI.Foundation.Switch.SwitchDataManager<AvayaSwitchInstance>.DoGetSwitches(DTO.Table.Switch.SwitchType.Avaya, ms);
+            var switches = Unique.SwitchAPI.Foundation.Switch.SwitchDataManager<AvayaSwitchInstance>.DoGetSwitches(DTO.Table.Switch.SwitchType.Avaya, ms);
             foreach (var s in switches)
             {
                 // Only the switch at index 0 gets isFirst true, which sets up the shared log

@@ -1,13 +1,13 @@
 using CyveVik;
 using CyveVik.Avaya;
 using System;
-using Bravovo.AppShared;
-using Bravovo.DTO.Table.SwitchConnection;
-using Bravovo.SwitchAPI.Foundation.Switch;
-using Bravovo.Utilities;
-using Bravovo.Utilities.Progress;
+using Unique.AppShared;
+using Unique.DTO.Table.SwitchConnection;
+using Unique.SwitchAPI.Foundation.Switch;
+using Unique.Utilities;
+using Unique.Utilities.Progress;
 
-namespace Bravovo.SwitchAPI.Avaya
+namespace Unique.SwitchAPI.Avaya
 {
     /// <summary>
     /// Switch Instance for Avaya.  This shows how to store connection information for multiple connections to the same switch.

@@ -1,6 +1,6 @@
 using System.Text;
 
-namespace Bravovo.SwitchAPI.Avaya
+namespace Unique.SwitchAPI.Avaya
 {
     /// <summary>
     /// Provides a buffer for ASI messages

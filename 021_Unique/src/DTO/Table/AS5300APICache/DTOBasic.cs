@@ -13,30 +13,30 @@ namespace Unique.DTO.Table.AS5300APICache
 	[Serializable]
 	[TableOrViewAttribute( "AS5300APICache" )]
 	[TableName( "AS5300APICache" )]
-	[PrimaryKey( "GUID" )]
+	[Unique.Lib.NPoco.PrimaryKey( "GUID" )]
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase,GUIDField
 	{
 
 
-		[PrimaryKeyAttribute()]
-		[ColumnAttribute( "GUID" )]
-		[Column( "GUID" )]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey()]
+		[Unique.Utilities.DTO.Reflection.Column( "GUID" )]
+		[Unique.Lib.NPoco.Column( "GUID" )]
 		public System.Guid GUID
 		{get;set;}
 		//
-		[ColumnAttribute( "Last_Sync_Time" )]
-		[Column( "Last_Sync_Time" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Last_Sync_Time" )]
+		[Unique.Lib.NPoco.Column( "Last_Sync_Time" )]
 		public DateTime LastSyncTime
 		{get;set;}
 		//
-		[ColumnAttribute( "JSONObjectData" )]
-		[Column( "JSONObjectData" )]
+		[Unique.Utilities.DTO.Reflection.Column( "JSONObjectData" )]
+		[Unique.Lib.NPoco.Column( "JSONObjectData" )]
 		public string JSONObjectData
 		{get;set;}
 		//
-		[ColumnAttribute( "Last_Compare_Time" )]
-		[Column( "Last_Compare_Time" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Last_Compare_Time" )]
+		[Unique.Lib.NPoco.Column( "Last_Compare_Time" )]
 		public DateTime LastCompareTime
 		{get;set;}
 		//

@@ -1,6 +1,5 @@
 using System;
 using System.Data.SqlClient;
-using Unique.CoreBase.SQL;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
@@ -56,7 +55,7 @@ namespace Unique.DTO.Table.AccountStatusChangeType
     [Serializable]
 	[TableOrViewAttribute("AccountStatusChangeType")]
 	[TableName("AccountStatusChangeType")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
@@ -64,13 +63,13 @@ namespace Unique.DTO.Table.AccountStatusChangeType
 		/// ExplicitColumns maps only properties marked with Column, so a new property needs both
 		/// column attributes with the same name.
 		/// </summary>
-		[PrimaryKeyAttribute]
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
 		
-		[ColumnAttribute("Status_Change_Type")]
-        [Column("Status_Change_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Status_Change_Type")]
+        [Unique.Lib.NPoco.Column("Status_Change_Type")]
         public String StatusChangeType { get; set; }
 
         /// <summary>

@@ -3,7 +3,6 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.EnumExtensions;
 
 namespace Unique.DTO.Table.AccountStatusManagement
 {

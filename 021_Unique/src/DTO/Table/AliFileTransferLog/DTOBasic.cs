@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
@@ -14,25 +13,25 @@ namespace Unique.DTO.Table.AliFileTransferLog
 	[Serializable()]
 	[TableOrViewAttribute("AliFileTransferLog")]
 	[TableName("AliFileTransferLog")]
-    [PrimaryKey("Guid")]
+    [Unique.Lib.NPoco.PrimaryKey("Guid")]
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase
 	{ 
-		[PrimaryKeyAttribute]
-		[ColumnAttribute("Guid")]
-		[Column("Guid")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("Guid")]
+		[Unique.Lib.NPoco.Column("Guid")]
 		public System.Guid Guid { get; set; }
-		[ColumnAttribute("AliFileTransferGUID")]
-		[Column("AliFileTransferGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("AliFileTransferGUID")]
+		[Unique.Lib.NPoco.Column("AliFileTransferGUID")]
 		public System.Guid AliFileTransferGUID { get; set; }
-		[ColumnAttribute("Date_Time")]
-		[Column("Date_Time")]
+		[Unique.Utilities.DTO.Reflection.Column("Date_Time")]
+		[Unique.Lib.NPoco.Column("Date_Time")]
 		public System.DateTime DateTime { get; set; }
-		[ColumnAttribute("Log_Type")]
-		[Column("Log_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Log_Type")]
+		[Unique.Lib.NPoco.Column("Log_Type")]
 		public string LogType { get; set; }
-		[ColumnAttribute("Messages")]
-		[Column("Messages")]
+		[Unique.Utilities.DTO.Reflection.Column("Messages")]
+		[Unique.Lib.NPoco.Column("Messages")]
 		public string Messages { get; set; }
 		/// <summary>
 		/// Shallow copy, in which Guids, the DateTime and the strings cannot be changed through the

@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
@@ -13,19 +12,19 @@ namespace Unique.DTO.Table.AppearanceByUser
 	[Serializable()]
 	[TableOrViewAttribute("AppearanceByUser")]
 	[TableName("AppearanceByUser")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase, GUIDField
 	{ 
-		[PrimaryKeyAttribute]
-		[ColumnAttribute("GUID")]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public System.Guid GUID { get; set; }
-		[ColumnAttribute("UserGUID")]
-		[Column("UserGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("UserGUID")]
+		[Unique.Lib.NPoco.Column("UserGUID")]
 		public System.Guid UserGUID { get; set; }
-		[ColumnAttribute("Appearance")]
-		[Column("Appearance")]
+		[Unique.Utilities.DTO.Reflection.Column("Appearance")]
+		[Unique.Lib.NPoco.Column("Appearance")]
 		public string Appearance { get; set; }
 		/// <summary>
 		/// Shallow copy, in which the Guids and the string cannot be altered through either

@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 

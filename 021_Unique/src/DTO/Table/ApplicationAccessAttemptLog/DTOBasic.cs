@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
@@ -14,31 +13,31 @@ namespace Unique.DTO.Table.ApplicationAccessAttemptLog
 	[Serializable()]
 	[TableOrViewAttribute("ApplicationAccessAttemptLog")]
 	[TableName("ApplicationAccessAttemptLog")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase, GUIDField
 	{ 
-		[PrimaryKeyAttribute]
-		[ColumnAttribute("GUID")]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public System.Guid GUID { get; set; }
-		[ColumnAttribute("ApplicationKey")]
-		[Column("ApplicationKey")]
+		[Unique.Utilities.DTO.Reflection.Column("ApplicationKey")]
+		[Unique.Lib.NPoco.Column("ApplicationKey")]
 		public string ApplicationKey { get; set; }
-		[ColumnAttribute("Attempt_Date_and_Time")]
-		[Column("Attempt_Date_and_Time")]
+		[Unique.Utilities.DTO.Reflection.Column("Attempt_Date_and_Time")]
+		[Unique.Lib.NPoco.Column("Attempt_Date_and_Time")]
 		public System.DateTime AttemptDateandTime { get; set; }
-		[ColumnAttribute("User_Name")]
-		[Column("User_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("User_Name")]
+		[Unique.Lib.NPoco.Column("User_Name")]
 		public string UserName { get; set; }
-		[ColumnAttribute("Location")]
-		[Column("Location")]
+		[Unique.Utilities.DTO.Reflection.Column("Location")]
+		[Unique.Lib.NPoco.Column("Location")]
 		public string Location { get; set; }
 		/// <summary>
 		/// Declared as a non-nullable bool, so the record cannot hold an unknown outcome.
 		/// </summary>
-		[ColumnAttribute("Was_Attempt_Successful")]
-		[Column("Was_Attempt_Successful")]
+		[Unique.Utilities.DTO.Reflection.Column("Was_Attempt_Successful")]
+		[Unique.Lib.NPoco.Column("Was_Attempt_Successful")]
 		public bool WasAttemptSuccessful { get; set; }
 		/// <summary>
 		/// Shallow copy, in which all properties are value types or immutable strings.

@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
@@ -15,40 +14,40 @@ namespace Unique.DTO.Table.ApplicationEventLog
 	[Serializable()]
 	[TableOrViewAttribute("ApplicationEventLog")]
 	[TableName("ApplicationEventLog")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase, GUIDField
 	{ 
-		[PrimaryKeyAttribute]
-		[ColumnAttribute("GUID")]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public System.Guid GUID { get; set; }
-		[ColumnAttribute("Application_Name")]
-		[Column("Application_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Application_Name")]
+		[Unique.Lib.NPoco.Column("Application_Name")]
 		public string ApplicationName { get; set; }
-		[ColumnAttribute("Log_Date_and_Time")]
-		[Column("Log_Date_and_Time")]
+		[Unique.Utilities.DTO.Reflection.Column("Log_Date_and_Time")]
+		[Unique.Lib.NPoco.Column("Log_Date_and_Time")]
 		public System.DateTime LogDateandTime { get; set; }
-		[ColumnAttribute("Message")]
-		[Column("Message")]
+		[Unique.Utilities.DTO.Reflection.Column("Message")]
+		[Unique.Lib.NPoco.Column("Message")]
 		public string Message { get; set; }
-		[ColumnAttribute("Description")]
-		[Column("Description")]
+		[Unique.Utilities.DTO.Reflection.Column("Description")]
+		[Unique.Lib.NPoco.Column("Description")]
 		public string Description { get; set; }
-		[ColumnAttribute("Location_Identifier")]
-		[Column("Location_Identifier")]
+		[Unique.Utilities.DTO.Reflection.Column("Location_Identifier")]
+		[Unique.Lib.NPoco.Column("Location_Identifier")]
 		public string LocationIdentifier { get; set; }
-		[ColumnAttribute("Additional_Information")]
-		[Column("Additional_Information")]
+		[Unique.Utilities.DTO.Reflection.Column("Additional_Information")]
+		[Unique.Lib.NPoco.Column("Additional_Information")]
 		public string AdditionalInformation { get; set; }
-		[ColumnAttribute("Error_Detail")]
-		[Column("Error_Detail")]
+		[Unique.Utilities.DTO.Reflection.Column("Error_Detail")]
+		[Unique.Lib.NPoco.Column("Error_Detail")]
 		public string ErrorDetail { get; set; }
 		/// <summary>
 		/// A byte, so levels range from 0 to 255.
 		/// </summary>
-		[ColumnAttribute("Log_Level")]
-		[Column("Log_Level")]
+		[Unique.Utilities.DTO.Reflection.Column("Log_Level")]
+		[Unique.Lib.NPoco.Column("Log_Level")]
 		public byte LogLevel { get; set; }
 		/// <summary>
 		/// MemberwiseClone makes a shallow copy. Every property is a value type or an immutable

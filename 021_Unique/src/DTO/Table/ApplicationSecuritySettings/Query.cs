@@ -1,9 +1,7 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
-using Unique.DTO.Reference;
 using Unique.DTO.Table;
 
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;

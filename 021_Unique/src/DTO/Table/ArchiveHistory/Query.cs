@@ -2,8 +2,6 @@ using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.UtilityBase;
-using Unique.UtilityBase.Funcs;
-using Unique.UtilityBase.Sql.SqlQueryStatement;
 using Unique.Utilities;
 
 namespace Unique.DTO.Table.ArchiveHistory

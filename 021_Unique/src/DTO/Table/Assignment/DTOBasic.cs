@@ -14,50 +14,50 @@ namespace Unique.DTO.Table.Assignment
 	[Serializable]
 	[TableOrViewAttribute( "Assignment" )]
 	[TableName( "Assignment" )]
-	[PrimaryKey( "GUID" )]
+	[Unique.Lib.NPoco.PrimaryKey( "GUID" )]
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase,GUIDField
 	{
 
 
-		[PrimaryKeyAttribute()]
-		[ColumnAttribute( "GUID" )]
-		[Column( "GUID" )]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey()]
+		[Unique.Utilities.DTO.Reflection.Column( "GUID" )]
+		[Unique.Lib.NPoco.Column( "GUID" )]
 		public System.Guid GUID
 		{get;set;}
 		//
-		[ColumnAttribute( "SegmentGUID" )]
-		[Column( "SegmentGUID" )]
+		[Unique.Utilities.DTO.Reflection.Column( "SegmentGUID" )]
+		[Unique.Lib.NPoco.Column( "SegmentGUID" )]
 		public Nullable<System.Guid> SegmentGUID
 		{get;set;}
 		//
-		[ColumnAttribute( "SetGUID" )]
-		[Column( "SetGUID" )]
+		[Unique.Utilities.DTO.Reflection.Column( "SetGUID" )]
+		[Unique.Lib.NPoco.Column( "SetGUID" )]
 		public Nullable<System.Guid> SetGUID
 		{get;set;}
 		//
-		[ColumnAttribute( "CiscoSetGUID" )]
-		[Column( "CiscoSetGUID" )]
+		[Unique.Utilities.DTO.Reflection.Column( "CiscoSetGUID" )]
+		[Unique.Lib.NPoco.Column( "CiscoSetGUID" )]
 		public Nullable<System.Guid> CiscoSetGUID
 		{get;set;}
 		//
-		[ColumnAttribute( "AS5300SetGUID" )]
-		[Column( "AS5300SetGUID" )]
+		[Unique.Utilities.DTO.Reflection.Column( "AS5300SetGUID" )]
+		[Unique.Lib.NPoco.Column( "AS5300SetGUID" )]
 		public Nullable<System.Guid> AS5300SetGUID
 		{get;set;}
 		//
-		[ColumnAttribute( "StandardDirectoryGUID" )]
-		[Column( "StandardDirectoryGUID" )]
+		[Unique.Utilities.DTO.Reflection.Column( "StandardDirectoryGUID" )]
+		[Unique.Lib.NPoco.Column( "StandardDirectoryGUID" )]
 		public Nullable<System.Guid> StandardDirectoryGUID
 		{get;set;}
 		//
-		[ColumnAttribute( "StandardSetGUID" )]
-		[Column( "StandardSetGUID" )]
+		[Unique.Utilities.DTO.Reflection.Column( "StandardSetGUID" )]
+		[Unique.Lib.NPoco.Column( "StandardSetGUID" )]
 		public Nullable<System.Guid> StandardSetGUID
 		{get;set;}
 		//
-		[ColumnAttribute( "Connection_Sequence" )]
-		[Column( "Connection_Sequence" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Connection_Sequence" )]
+		[Unique.Lib.NPoco.Column( "Connection_Sequence" )]
 		public int ConnectionSequence
 		{get;set;}
 		//

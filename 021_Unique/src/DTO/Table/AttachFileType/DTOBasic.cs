@@ -13,25 +13,25 @@ namespace Unique.DTO.Table.AttachFileType
 	[Serializable]
 	[TableOrViewAttribute( "AttachFileType" )]
 	[TableName( "AttachFileType" )]
-	[PrimaryKey( "GUID" )]
+	[Unique.Lib.NPoco.PrimaryKey( "GUID" )]
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase,GUIDField
 	{
 
 
-		[PrimaryKeyAttribute()]
-		[ColumnAttribute( "GUID" )]
-		[Column( "GUID" )]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey()]
+		[Unique.Utilities.DTO.Reflection.Column( "GUID" )]
+		[Unique.Lib.NPoco.Column( "GUID" )]
 		public System.Guid GUID
 		{get;set;}
 		//
-		[ColumnAttribute( "Extension" )]
-		[Column( "Extension" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Extension" )]
+		[Unique.Lib.NPoco.Column( "Extension" )]
 		public string Extension
 		{get;set;}
 		//
-		[ColumnAttribute( "Description" )]
-		[Column( "Description" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Description" )]
+		[Unique.Lib.NPoco.Column( "Description" )]
 		public string Description
 		{get;set;}
 		//

@@ -3,21 +3,15 @@ using System;
 
 using System.Data.Common;
 
-using Unique.Utilities.SQLBuilder;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Root.DAOCore.DAONPoco;
-using Unique.CoreBase.Db;
 using Unique.DTO.Table.BilledAssignment;
 
 
-using Unique.CAIRS.Common.Schema.Interfaces;
 
 namespace Unique.DTO.Table.AuthorizationCode
 {      
@@ -28,61 +22,61 @@ namespace Unique.DTO.Table.AuthorizationCode
 [Serializable]		
 [TableOrViewAttribute("AuthorizationCode")]
 [TableName("AuthorizationCode")]
-[PrimaryKey("GUID")]
+[Unique.Lib.NPoco.PrimaryKey("GUID")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase, GUIDField 
 {   
 	/// <summary>
 	/// GUID is the sole key used by NPoco for updates and deletes.
 	/// </summary>
-	[PrimaryKey]
-	[ColumnAttribute("GUID")]
+	[Unique.Utilities.DTO.Reflection.PrimaryKey]
+	[Unique.Utilities.DTO.Reflection.Column("GUID")]
 	[Unique.Lib.NPoco.Column("GUID")]
     public Guid GUID { get; set; }
 
-	[ColumnAttribute("Authorization_Code")]
+	[Unique.Utilities.DTO.Reflection.Column("Authorization_Code")]
 	[Unique.Lib.NPoco.Column("Authorization_Code")]
     public string AuthorizationCode { get; set; }
 
 	/// <summary>
 	/// The nullable Guid columns hold database NULL as null, which is distinct from Guid.Empty.
 	/// </summary>
-	[ColumnAttribute("SwitchGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
 	[Unique.Lib.NPoco.Column("SwitchGUID")]
     public Guid? SwitchGUID { get; set; }
 
-	[ColumnAttribute("BillingAccountGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 	[Unique.Lib.NPoco.Column("BillingAccountGUID")]
     public Guid? BillingAccountGUID { get; set; }
 
-	[ColumnAttribute("OrganizationGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
 	[Unique.Lib.NPoco.Column("OrganizationGUID")]
     public Guid? OrganizationGUID { get; set; }
 
-	[ColumnAttribute("SubscriberGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 	[Unique.Lib.NPoco.Column("SubscriberGUID")]
     public Guid? SubscriberGUID { get; set; }
 
-	[ColumnAttribute("ClassOfServiceGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("ClassOfServiceGUID")]
 	[Unique.Lib.NPoco.Column("ClassOfServiceGUID")]
     public Guid? ClassOfServiceGUID { get; set; }
 
-	[ColumnAttribute("ClassOfRestrictionGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("ClassOfRestrictionGUID")]
 	[Unique.Lib.NPoco.Column("ClassOfRestrictionGUID")]
     public Guid? ClassOfRestrictionGUID { get; set; }
 
-	[ColumnAttribute("SwitchCOSGuid")]
+	[Unique.Utilities.DTO.Reflection.Column("SwitchCOSGuid")]
 	[Unique.Lib.NPoco.Column("SwitchCOSGuid")]
     public Guid? SwitchCOSGuid { get; set; }
 
-	[ColumnAttribute("SwitchCORGuid")]
+	[Unique.Utilities.DTO.Reflection.Column("SwitchCORGuid")]
 	[Unique.Lib.NPoco.Column("SwitchCORGuid")]
     public Guid? SwitchCORGuid { get; set; }
 
 	/// <summary>
 	/// Nullable: null and 0 are different values and compare unequal in IsMatch.
 	/// </summary>
-	[ColumnAttribute("Months_Before_Reuse")]
+	[Unique.Utilities.DTO.Reflection.Column("Months_Before_Reuse")]
 	[Unique.Lib.NPoco.Column("Months_Before_Reuse")]
     public int? MonthsBeforeReuse { get; set; }
 
@@ -90,38 +84,38 @@ public class DTOBasic: IDTOBase, GUIDField
 	/// DateTime? equality compares ticks only, so values that differ only in Kind still match in
 	/// IsMatch.
 	/// </summary>
-	[ColumnAttribute("Expiration_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Expiration_Date")]
 	[Unique.Lib.NPoco.Column("Expiration_Date")]
     public DateTime? ExpirationDate { get; set; }
 
-	[ColumnAttribute("Miscellaneous_1")]
+	[Unique.Utilities.DTO.Reflection.Column("Miscellaneous_1")]
 	[Unique.Lib.NPoco.Column("Miscellaneous_1")]
     public string Miscellaneous1 { get; set; }
 
-	[ColumnAttribute("Miscellaneous_2")]
+	[Unique.Utilities.DTO.Reflection.Column("Miscellaneous_2")]
 	[Unique.Lib.NPoco.Column("Miscellaneous_2")]
     public string Miscellaneous2 { get; set; }
 
-	[ColumnAttribute("Miscellaneous_3")]
+	[Unique.Utilities.DTO.Reflection.Column("Miscellaneous_3")]
 	[Unique.Lib.NPoco.Column("Miscellaneous_3")]
     public string Miscellaneous3 { get; set; }
 
-	[ColumnAttribute("Miscellaneous_4")]
+	[Unique.Utilities.DTO.Reflection.Column("Miscellaneous_4")]
 	[Unique.Lib.NPoco.Column("Miscellaneous_4")]
     public string Miscellaneous4 { get; set; }
 
-	[ColumnAttribute("Miscellaneous_5")]
+	[Unique.Utilities.DTO.Reflection.Column("Miscellaneous_5")]
 	[Unique.Lib.NPoco.Column("Miscellaneous_5")]
     public string Miscellaneous5 { get; set; }
 
 	/// <summary>
 	/// Three-state: null, true and false are all distinct.
 	/// </summary>
-	[ColumnAttribute("Sent_To_Switch")]
+	[Unique.Utilities.DTO.Reflection.Column("Sent_To_Switch")]
 	[Unique.Lib.NPoco.Column("Sent_To_Switch")]
     public bool? SentToSwitch { get; set; }
 
-	[ColumnAttribute("Withdraw_From_Switch")]
+	[Unique.Utilities.DTO.Reflection.Column("Withdraw_From_Switch")]
 	[Unique.Lib.NPoco.Column("Withdraw_From_Switch")]
     public bool? WithdrawFromSwitch { get; set; }
 

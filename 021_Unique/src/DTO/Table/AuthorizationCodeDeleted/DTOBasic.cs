@@ -15,7 +15,7 @@ namespace Unique.DTO.Table.AuthorizationCodeDeleted
 	[Serializable]
 	[TableOrViewAttribute( "AuthorizationCodeDeleted" )]
 	[TableName( "AuthorizationCodeDeleted" )]
-	[PrimaryKey( "GUID" )]
+	[Unique.Lib.NPoco.PrimaryKey( "GUID" )]
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase,GUIDField
 	{
@@ -25,109 +25,109 @@ namespace Unique.DTO.Table.AuthorizationCodeDeleted
 		/// The class-level PrimaryKey and this attribute both mark GUID; keep them on the same
 		/// column.
 		/// </summary>
-		[PrimaryKeyAttribute()]
-		[ColumnAttribute( "GUID" )]
-		[Column( "GUID" )]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey()]
+		[Unique.Utilities.DTO.Reflection.Column( "GUID" )]
+		[Unique.Lib.NPoco.Column( "GUID" )]
 		public System.Guid GUID
 		{get;set;}
 		//
-		[ColumnAttribute( "Authorization_Code" )]
-		[Column( "Authorization_Code" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Authorization_Code" )]
+		[Unique.Lib.NPoco.Column( "Authorization_Code" )]
 		public string AuthorizationCode
 		{get;set;}
 		//
-		[ColumnAttribute( "Switch_Name" )]
-		[Column( "Switch_Name" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Switch_Name" )]
+		[Unique.Lib.NPoco.Column( "Switch_Name" )]
 		public string SwitchName
 		{get;set;}
 		//
-		[ColumnAttribute( "Account_Number" )]
-		[Column( "Account_Number" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Account_Number" )]
+		[Unique.Lib.NPoco.Column( "Account_Number" )]
 		public string AccountNumber
 		{get;set;}
 		//
-		[ColumnAttribute( "Organization" )]
-		[Column( "Organization" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Organization" )]
+		[Unique.Lib.NPoco.Column( "Organization" )]
 		public string Organization
 		{get;set;}
 		//
-		[ColumnAttribute( "Subscriber" )]
-		[Column( "Subscriber" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Subscriber" )]
+		[Unique.Lib.NPoco.Column( "Subscriber" )]
 		public string Subscriber
 		{get;set;}
 		//
-		[ColumnAttribute( "Class_Of_Service_Name" )]
-		[Column( "Class_Of_Service_Name" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Class_Of_Service_Name" )]
+		[Unique.Lib.NPoco.Column( "Class_Of_Service_Name" )]
 		public string ClassOfServiceName
 		{get;set;}
 		//
-		[ColumnAttribute( "Class_Of_Restriction_Name" )]
-		[Column( "Class_Of_Restriction_Name" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Class_Of_Restriction_Name" )]
+		[Unique.Lib.NPoco.Column( "Class_Of_Restriction_Name" )]
 		public string ClassOfRestrictionName
 		{get;set;}
 		//
-		[ColumnAttribute( "Class_Of_Service" )]
-		[Column( "Class_Of_Service" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Class_Of_Service" )]
+		[Unique.Lib.NPoco.Column( "Class_Of_Service" )]
 		public string ClassOfService
 		{get;set;}
 		//
-		[ColumnAttribute( "Class_Of_Restriction" )]
-		[Column( "Class_Of_Restriction" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Class_Of_Restriction" )]
+		[Unique.Lib.NPoco.Column( "Class_Of_Restriction" )]
 		public string ClassOfRestriction
 		{get;set;}
 		//
-		[ColumnAttribute( "Months_Before_Reuse" )]
-		[Column( "Months_Before_Reuse" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Months_Before_Reuse" )]
+		[Unique.Lib.NPoco.Column( "Months_Before_Reuse" )]
 		public Nullable<int> MonthsBeforeReuse
 		{get;set;}
 		//
-		[ColumnAttribute( "Expiration_Date" )]
-		[Column( "Expiration_Date" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Expiration_Date" )]
+		[Unique.Lib.NPoco.Column( "Expiration_Date" )]
 		public DateTime? ExpirationDate
 		{get;set;}
 		//
-		[ColumnAttribute( "Miscellaneous_1" )]
-		[Column( "Miscellaneous_1" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Miscellaneous_1" )]
+		[Unique.Lib.NPoco.Column( "Miscellaneous_1" )]
 		public string Miscellaneous1
 		{get;set;}
 		//
-		[ColumnAttribute( "Miscellaneous_2" )]
-		[Column( "Miscellaneous_2" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Miscellaneous_2" )]
+		[Unique.Lib.NPoco.Column( "Miscellaneous_2" )]
 		public string Miscellaneous2
 		{get;set;}
 		//
-		[ColumnAttribute( "Miscellaneous_3" )]
-		[Column( "Miscellaneous_3" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Miscellaneous_3" )]
+		[Unique.Lib.NPoco.Column( "Miscellaneous_3" )]
 		public string Miscellaneous3
 		{get;set;}
 		//
-		[ColumnAttribute( "Miscellaneous_4" )]
-		[Column( "Miscellaneous_4" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Miscellaneous_4" )]
+		[Unique.Lib.NPoco.Column( "Miscellaneous_4" )]
 		public string Miscellaneous4
 		{get;set;}
 		//
-		[ColumnAttribute( "Miscellaneous_5" )]
-		[Column( "Miscellaneous_5" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Miscellaneous_5" )]
+		[Unique.Lib.NPoco.Column( "Miscellaneous_5" )]
 		public string Miscellaneous5
 		{get;set;}
 		//
-		[ColumnAttribute( "Sent_To_Switch" )]
-		[Column( "Sent_To_Switch" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Sent_To_Switch" )]
+		[Unique.Lib.NPoco.Column( "Sent_To_Switch" )]
 		public Nullable<bool> SentToSwitch
 		{get;set;}
 		//
-		[ColumnAttribute( "Withdraw_From_Switch" )]
-		[Column( "Withdraw_From_Switch" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Withdraw_From_Switch" )]
+		[Unique.Lib.NPoco.Column( "Withdraw_From_Switch" )]
 		public Nullable<bool> WithdrawFromSwitch
 		{get;set;}
 		//
-		[ColumnAttribute( "User_Name" )]
-		[Column( "User_Name" )]
+		[Unique.Utilities.DTO.Reflection.Column( "User_Name" )]
+		[Unique.Lib.NPoco.Column( "User_Name" )]
 		public string UserName
 		{get;set;}
 		//
-		[ColumnAttribute( "Delete_Date" )]
-		[Column( "Delete_Date" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Delete_Date" )]
+		[Unique.Lib.NPoco.Column( "Delete_Date" )]
 		public DateTime DeleteDate
 		{get;set;}
 		//

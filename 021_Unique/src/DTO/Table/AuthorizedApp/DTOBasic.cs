@@ -18,18 +18,18 @@ namespace Unique.DTO.Table.AuthorizedApp
 	{
 
 
-		[ColumnAttribute( "GUID" )]
-		[Column( "GUID" )]
+		[Unique.Utilities.DTO.Reflection.Column( "GUID" )]
+		[Unique.Lib.NPoco.Column( "GUID" )]
 		public System.Guid GUID
 		{get;set;}
 		//
-		[ColumnAttribute( "Name" )]
-		[Column( "Name" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Name" )]
+		[Unique.Lib.NPoco.Column( "Name" )]
 		public string Name
 		{get;set;}
 		//
-		[ColumnAttribute( "Authorized" )]
-		[Column( "Authorized" )]
+		[Unique.Utilities.DTO.Reflection.Column( "Authorized" )]
+		[Unique.Lib.NPoco.Column( "Authorized" )]
 		public bool Authorized
 		{get;set;}
 		//

@@ -2,7 +2,6 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Lib.NPoco.FluentMappings;
 
 namespace Unique.DTO.Table.AvayaButton
 {

@@ -1,10 +1,8 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.ModelCore;
 using System;
 using System.Web.UI;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Exception;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities;
 

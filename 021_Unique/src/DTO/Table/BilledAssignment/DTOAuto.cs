@@ -1,4 +1,3 @@
-using Unique.DTO.BaseDTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 

@@ -18,49 +18,49 @@ namespace Unique.DTO.Table.BilledAssignmentAccounts
     [Serializable()]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdGUID)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdGUID)]
     [ExplicitColumns()]
     public class DTOBasic : IDateRange<DTOBasic>, IBilledAssignmentAccount, IDTOBillAssignAssoc, IDTOBase, GUIDField
     {
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdBilledAssignmentGUID)]
-        [Column(SchemaDef.FdBilledAssignmentGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBilledAssignmentGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBilledAssignmentGUID)]
         public Guid BilledAssignmentGUID { get; set; }
 
         /// <summary>
         /// Stored as a byte. The IBilledAssignmentAccount view casts to and from the ChargeType
         /// enum, and a value outside the enum's defined members is not rejected.
         /// </summary>
-        [ColumnAttribute(SchemaDef.FdChargeType)]
-        [Column(SchemaDef.FdChargeType)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdChargeType)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdChargeType)]
         public byte ChargeType { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdSiteGUID)]
-        [Column(SchemaDef.FdSiteGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSiteGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdSiteGUID)]
         public Guid SiteGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdSubscriberGUID)]
-        [Column(SchemaDef.FdSubscriberGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSubscriberGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdSubscriberGUID)]
         public Guid? SubscriberGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdOrganizationGUID)]
-        [Column(SchemaDef.FdOrganizationGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrganizationGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOrganizationGUID)]
         public Guid? OrganizationGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdBillingAccountGUID)]
-        [Column(SchemaDef.FdBillingAccountGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBillingAccountGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBillingAccountGUID)]
         public Guid BillingAccountGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdBillingStartDate)]
-        [Column(SchemaDef.FdBillingStartDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBillingStartDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBillingStartDate)]
         public DateTime BillingStartDate { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdBillingEndDate)]
-        [Column(SchemaDef.FdBillingEndDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBillingEndDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBillingEndDate)]
         public DateTime? BillingEndDate { get; set; }
 
         /// <summary>

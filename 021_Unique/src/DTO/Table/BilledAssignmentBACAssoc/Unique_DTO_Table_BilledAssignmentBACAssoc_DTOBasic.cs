@@ -3,17 +3,12 @@ using System;
 
 using System.Data.Common;
 
-using Unique.Utilities.SQLBuilder;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Root.DAOCore.DAONPoco;
-using Unique.CoreBase.Db;
 
 namespace Unique.DTO.Table.BilledAssignmentBACAssoc
 {        
@@ -24,11 +19,11 @@ namespace Unique.DTO.Table.BilledAssignmentBACAssoc
 [Serializable]		
 [TableOrViewAttribute("BilledAssignmentBACAssoc")]
 [TableName("BilledAssignmentBACAssoc")]
-[PrimaryKey("BillingAccountGUID")]
+[Unique.Lib.NPoco.PrimaryKey("BillingAccountGUID")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase 
 {   
-	[ColumnAttribute("BilledAssignmentGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 	[Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
     public Guid BilledAssignmentGUID { get; set; }
 
@@ -36,8 +31,8 @@ public class DTOBasic: IDTOBase
 	/// BillingAccountGUID alone is the key, so updates and deletes by key match by billing account,
 	/// not by assignment.
 	/// </summary>
-	[PrimaryKey]
-	[ColumnAttribute("BillingAccountGUID")]
+	[Unique.Utilities.DTO.Reflection.PrimaryKey]
+	[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 	[Unique.Lib.NPoco.Column("BillingAccountGUID")]
     public Guid BillingAccountGUID { get; set; }
 

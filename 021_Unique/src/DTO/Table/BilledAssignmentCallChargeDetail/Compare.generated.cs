@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Misc;
 namespace Unique.DTO.Table.BilledAssignmentCallChargeDetail {
     /// <summary>
     /// Equality over the four mapped charge-detail columns.

@@ -3,8 +3,6 @@ using System.ComponentModel.DataAnnotations;
 using Unique.Meta;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.SelectView;
-using Unique.Utilities.Misc;
 namespace Unique.DTO.Table.BilledAssignmentCallsByExtension {
 /// <summary>
 /// Per-extension row keyed by GUID and linked by BilledHistoryGUID. With ExplicitColumns, only

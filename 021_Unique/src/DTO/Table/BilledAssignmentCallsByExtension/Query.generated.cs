@@ -1,10 +1,5 @@
 using Unique.Lib.NPoco;
 using Unique.Meta;
-using Unique.Utilities.OrderBy;
-using Unique.Utilities.SelectView;
-using Unique.Utilities.Where;
-using Unique.Utilities.Misc;
-using Unique.Utilities.Misc.Logic;
 using System.Data.SqlClient;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.Table.BilledAssignmentCallsByExtension {

@@ -3,8 +3,6 @@ using System.ComponentModel.DataAnnotations;
 using Unique.Meta;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.SelectView;
-using Unique.Utilities.Misc;
 namespace Unique.DTO.Table.BilledAssignmentCallsBySiteAndOrganization {
 /// <summary>
 /// Row keyed by GUID and tied to a billed history entry through BilledHistoryGUID. It has no

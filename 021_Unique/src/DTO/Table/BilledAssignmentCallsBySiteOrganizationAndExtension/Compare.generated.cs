@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Misc;
 namespace Unique.DTO.Table.BilledAssignmentCallsBySiteOrganizationAndExtension {
     /// <summary>
     /// Equality over every mapped column of a site, organization and extension row.

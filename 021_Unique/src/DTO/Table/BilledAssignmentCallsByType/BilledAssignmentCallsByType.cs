@@ -48,24 +48,24 @@ namespace Unique.DTO.Table.BilledAssignmentCallsByType {
 	[Lib.NPoco.PrimaryKey("GUID")]
 	[Lib.NPoco.ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-		[PrimaryKey]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		[Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; } 
 
-		[Column("BilledHistoryGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
 		[Lib.NPoco.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; } 
 
-		[Column("Call_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Type")]
 		[Lib.NPoco.Column("Call_Type")]
 		public String CallType { get; set; } 
 
-		[Column("TypeOfServiceGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
 		[Lib.NPoco.Column("TypeOfServiceGUID")]
 		public Guid? TypeOfServiceGUID { get; set; } 
 
-		[Column("Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Cost")]
 		[Lib.NPoco.Column("Cost")]
 		public decimal Cost { get; set; } 
 
@@ -73,15 +73,15 @@ namespace Unique.DTO.Table.BilledAssignmentCallsByType {
 		/// Nullable, unlike Cost. A missing count stays null rather than becoming 0, and the same
 		/// holds for TotalMinutes.
 		/// </summary>
-		[Column("Call_Count")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Count")]
 		[Lib.NPoco.Column("Call_Count")]
 		public int? CallCount { get; set; } 
 
-		[Column("Total_Minutes")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Minutes")]
 		[Lib.NPoco.Column("Total_Minutes")]
 		public double? TotalMinutes { get; set; } 
 
-		[Column("Mission_Funded_Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Mission_Funded_Cost")]
 		[Lib.NPoco.Column("Mission_Funded_Cost")]
 		public decimal MissionFundedCost { get; set; } 
 

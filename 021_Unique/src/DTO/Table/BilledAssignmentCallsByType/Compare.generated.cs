@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Misc;
 namespace Unique.DTO.Table.BilledAssignmentCallsByType {
     /// <summary>
     /// Field-by-field equality for call-type rows. It compares stored values, not references, so

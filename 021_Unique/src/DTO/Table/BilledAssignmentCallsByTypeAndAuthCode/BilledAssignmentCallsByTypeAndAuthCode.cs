@@ -50,28 +50,28 @@ namespace Unique.DTO.Table.BilledAssignmentCallsByTypeAndAuthCode {
 	[Lib.NPoco.PrimaryKey("GUID")]
 	[Lib.NPoco.ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-		[PrimaryKey]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		[Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; } 
 
-		[Column("BilledHistoryGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
 		[Lib.NPoco.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; } 
 
-		[Column("Call_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Type")]
 		[Lib.NPoco.Column("Call_Type")]
 		public String CallType { get; set; } 
 
-		[Column("TypeOfServiceGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
 		[Lib.NPoco.Column("TypeOfServiceGUID")]
 		public Guid? TypeOfServiceGUID { get; set; } 
 
-		[Column("Authorization_Code")]
+		[Unique.Utilities.DTO.Reflection.Column("Authorization_Code")]
 		[Lib.NPoco.Column("Authorization_Code")]
 		public String AuthorizationCode { get; set; } 
 
-		[Column("Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Cost")]
 		[Lib.NPoco.Column("Cost")]
 		public decimal Cost { get; set; } 
 
@@ -79,15 +79,15 @@ namespace Unique.DTO.Table.BilledAssignmentCallsByTypeAndAuthCode {
 		/// Null is kept distinct from zero here and in TotalMinutes. IsMatch treats null against 0
 		/// as a mismatch.
 		/// </summary>
-		[Column("Call_Count")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Count")]
 		[Lib.NPoco.Column("Call_Count")]
 		public int? CallCount { get; set; } 
 
-		[Column("Total_Minutes")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Minutes")]
 		[Lib.NPoco.Column("Total_Minutes")]
 		public double? TotalMinutes { get; set; } 
 
-		[Column("Mission_Funded_Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Mission_Funded_Cost")]
 		[Lib.NPoco.Column("Mission_Funded_Cost")]
 		public decimal MissionFundedCost { get; set; } 
 

@@ -36,12 +36,12 @@ namespace Unique.DTO.Table.BilledAssignmentCellPhoneAssoc {
 	[Lib.NPoco.PrimaryKey("CellPhoneGUID")]
 	[Lib.NPoco.ExplicitColumns()]
 	public class DTOBasic : IDTOBase {
-		[Column("BilledAssignmentGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 		[Lib.NPoco.Column("BilledAssignmentGUID")]
 		public Guid BilledAssignmentGUID { get; set; } 
 
-		[PrimaryKey]
-		[Column("CellPhoneGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("CellPhoneGUID")]
 		[Lib.NPoco.Column("CellPhoneGUID")]
 		public Guid CellPhoneGUID { get; set; } 
 

@@ -3,17 +3,12 @@ using System;
 
 using System.Data.Common;
 
-using Unique.Utilities.SQLBuilder;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Root.DAOCore.DAONPoco;
-using Unique.CoreBase.Db;
 
 namespace Unique.DTO.Table.BilledAssignmentCircuitAssoc
 {        
@@ -24,11 +19,11 @@ namespace Unique.DTO.Table.BilledAssignmentCircuitAssoc
 [Serializable]		
 [TableOrViewAttribute("BilledAssignmentCircuitAssoc")]
 [TableName("BilledAssignmentCircuitAssoc")]
-[PrimaryKey("CircuitGUID")]
+[Unique.Lib.NPoco.PrimaryKey("CircuitGUID")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase 
 {   
-	[ColumnAttribute("BilledAssignmentGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 	[Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
     public Guid BilledAssignmentGUID { get; set; }
 
@@ -36,8 +31,8 @@ public class DTOBasic: IDTOBase
 	/// CircuitGUID alone is the key, so a key lookup finds the circuit's row regardless of
 	/// assignment.
 	/// </summary>
-	[PrimaryKey]
-	[ColumnAttribute("CircuitGUID")]
+	[Unique.Utilities.DTO.Reflection.PrimaryKey]
+	[Unique.Utilities.DTO.Reflection.Column("CircuitGUID")]
 	[Unique.Lib.NPoco.Column("CircuitGUID")]
     public Guid CircuitGUID { get; set; }
 

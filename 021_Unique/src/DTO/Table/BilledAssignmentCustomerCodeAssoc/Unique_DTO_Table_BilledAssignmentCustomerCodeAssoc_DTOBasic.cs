@@ -3,17 +3,12 @@ using System;
 
 using System.Data.Common;
 
-using Unique.Utilities.SQLBuilder;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Root.DAOCore.DAONPoco;
-using Unique.CoreBase.Db;
 
 namespace Unique.DTO.Table.BilledAssignmentCustomerCodeAssoc
 {        
@@ -24,11 +19,11 @@ namespace Unique.DTO.Table.BilledAssignmentCustomerCodeAssoc
 [Serializable]		
 [TableOrViewAttribute("BilledAssignmentCustomerCodeAssoc")]
 [TableName("BilledAssignmentCustomerCodeAssoc")]
-[PrimaryKey("CustomerCodeGUID")]
+[Unique.Lib.NPoco.PrimaryKey("CustomerCodeGUID")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase 
 {   
-	[ColumnAttribute("BilledAssignmentGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 	[Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
     public Guid BilledAssignmentGUID { get; set; }
 
@@ -36,8 +31,8 @@ public class DTOBasic: IDTOBase
 	/// CustomerCodeGUID alone is the key, so NPoco updates and deletes by key match on the customer
 	/// code whatever its BilledAssignmentGUID.
 	/// </summary>
-	[PrimaryKey]
-	[ColumnAttribute("CustomerCodeGUID")]
+	[Unique.Utilities.DTO.Reflection.PrimaryKey]
+	[Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
 	[Unique.Lib.NPoco.Column("CustomerCodeGUID")]
     public Guid CustomerCodeGUID { get; set; }
 

@@ -3,17 +3,12 @@ using System;
 
 using System.Data.Common;
 
-using Unique.Utilities.SQLBuilder;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Root.DAOCore.DAONPoco;
-using Unique.CoreBase.Db;
 
 namespace Unique.DTO.Table.BilledAssignmentGeneralTaskAssoc
 {                              
@@ -24,11 +19,11 @@ namespace Unique.DTO.Table.BilledAssignmentGeneralTaskAssoc
 [Serializable]		
 [TableOrViewAttribute("BilledAssignmentGeneralTaskAssoc")]
 [TableName("BilledAssignmentGeneralTaskAssoc")]
-[PrimaryKey("GeneralTaskGUID")]
+[Unique.Lib.NPoco.PrimaryKey("GeneralTaskGUID")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase 
 {   
-	[ColumnAttribute("BilledAssignmentGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 	[Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
     public Guid BilledAssignmentGUID { get; set; }
 
@@ -36,8 +31,8 @@ public class DTOBasic: IDTOBase
 	/// GeneralTaskGUID alone is the key, so NPoco updates and deletes by key match on the task
 	/// whatever its BilledAssignmentGUID.
 	/// </summary>
-	[PrimaryKey]
-	[ColumnAttribute("GeneralTaskGUID")]
+	[Unique.Utilities.DTO.Reflection.PrimaryKey]
+	[Unique.Utilities.DTO.Reflection.Column("GeneralTaskGUID")]
 	[Unique.Lib.NPoco.Column("GeneralTaskGUID")]
     public Guid GeneralTaskGUID { get; set; }
 

@@ -3,17 +3,12 @@ using System;
 
 using System.Data.Common;
 
-using Unique.Utilities.SQLBuilder;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Root.DAOCore.DAONPoco;
-using Unique.CoreBase.Db;
 
 namespace Unique.DTO.Table.BilledAssignmentNetworkDeviceAssoc
 {      
@@ -24,7 +19,7 @@ namespace Unique.DTO.Table.BilledAssignmentNetworkDeviceAssoc
 [Serializable]		
 [TableOrViewAttribute("BilledAssignmentNetworkDeviceAssoc")]
 [TableName("BilledAssignmentNetworkDeviceAssoc")]
-[PrimaryKey("BilledAssignmentGUID")]
+[Unique.Lib.NPoco.PrimaryKey("BilledAssignmentGUID")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase 
 {   
@@ -32,12 +27,12 @@ public class DTOBasic: IDTOBase
 	/// Here the key is BilledAssignmentGUID, not the item GUID as in the sibling association
 	/// tables, so a key lookup finds the row by assignment.
 	/// </summary>
-	[PrimaryKey]
-	[ColumnAttribute("BilledAssignmentGUID")]
+	[Unique.Utilities.DTO.Reflection.PrimaryKey]
+	[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 	[Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
     public Guid BilledAssignmentGUID { get; set; }
 
-	[ColumnAttribute("NetworkDeviceGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("NetworkDeviceGUID")]
 	[Unique.Lib.NPoco.Column("NetworkDeviceGUID")]
     public Guid NetworkDeviceGUID { get; set; }
 

@@ -32,12 +32,12 @@ namespace Unique.DTO.Table.BilledAssignmentOrderAssoc {
 	[Lib.NPoco.PrimaryKey("WorkOrderGUID")]
 	[Lib.NPoco.ExplicitColumns()]
 	public class DTOBasic : IDTOBase {
-		[Column("BilledAssignmentGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 		[Lib.NPoco.Column("BilledAssignmentGUID")]
 		public Guid BilledAssignmentGUID { get; set; } 
 
-		[PrimaryKey]
-		[Column("WorkOrderGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("WorkOrderGUID")]
 		[Lib.NPoco.Column("WorkOrderGUID")]
 		public Guid WorkOrderGUID { get; set; } 
 

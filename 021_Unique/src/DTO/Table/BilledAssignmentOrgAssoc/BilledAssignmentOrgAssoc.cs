@@ -33,12 +33,12 @@ namespace Unique.DTO.Table.BilledAssignmentOrgAssoc {
 	[Lib.NPoco.PrimaryKey("OrganizationGUID")]
 	[Lib.NPoco.ExplicitColumns()]
 	public class DTOBasic : IDTOBase {
-		[Column("BilledAssignmentGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 		[Lib.NPoco.Column("BilledAssignmentGUID")]
 		public Guid BilledAssignmentGUID { get; set; } 
 
-		[PrimaryKey]
-		[Column("OrganizationGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
 		[Lib.NPoco.Column("OrganizationGUID")]
 		public Guid OrganizationGUID { get; set; } 
 

@@ -38,12 +38,12 @@ namespace Unique.DTO.Table.BilledAssignmentPublicOrganizationAssoc {
 	[Lib.NPoco.PrimaryKey("PublicOrganizationGUID")]
 	[Lib.NPoco.ExplicitColumns()]
 	public class DTOBasic : IDTOBase {
-		[Column("BilledAssignmentGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
 		[Lib.NPoco.Column("BilledAssignmentGUID")]
 		public Guid BilledAssignmentGUID { get; set; } 
 
-		[PrimaryKey]
-		[Column("PublicOrganizationGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("PublicOrganizationGUID")]
 		[Lib.NPoco.Column("PublicOrganizationGUID")]
 		public Guid PublicOrganizationGUID { get; set; } 
 

@@ -1,7 +1,6 @@
 using Unique.Utilities.DTO.Reflection;
 using System;
 using NPocoLib = Unique.Lib.NPoco;
-using Unique.CoreBase.DataSvcHelper.Default;
 using Unique.CoreBase.DTO;
 
 

@@ -4,7 +4,6 @@ namespace Unique.DTO.Table.BilledHistoryCertifyAssoc
     using Unique.CoreBase.DTO;
     using Unique.Lib.NPoco;
     using Unique.Utilities.DTO.Reflection;
-    using Unique.CoreBase.Root.UtilityCore;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
     #region SchemaDef

@@ -1,9 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.IO.Dependency;
-using Unique.CoreBase.Data.BackupLib;
 using System.Linq.Expressions;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore;
@@ -46,22 +43,22 @@ namespace Unique.DTO.Table.BillingAccountAddressAssoc
     [Serializable]
     [TableOrView("BillingAccountAddressAssoc")]
     [TableName("BillingAccountAddressAssoc")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 
     public class DTOBasic: IDTOBase
    , GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("AddressGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("AddressGUID")]
         [Unique.Lib.NPoco.Column("AddressGUID")]
         public System.Guid AddressGUID { get; set; }
 
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 

@@ -1,9 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.IO.Dependency;
-using Unique.CoreBase.Data.BackupLib;
 using System.Linq.Expressions;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore;
@@ -62,7 +59,7 @@ namespace Unique.DTO.Table.BillingAccountAdjustment
     [Serializable]
     [TableOrView("BillingAccountAdjustment")]
     [TableName("BillingAccountAdjustment")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 
     public class DTOBasic: IDTOBase
@@ -72,20 +69,20 @@ namespace Unique.DTO.Table.BillingAccountAdjustment
         /// Each property's two Column attributes must name the same column. Keep them in step with
         /// SchemaDef and SchemaName.
         /// </summary>
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 
-        [Column("BilledAssignmentGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
         [Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
         public System.Guid? BilledAssignmentGUID { get; set; }
 
-        [Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
         [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
         public System.Guid? BilledHistoryGUID { get; set; }
 
@@ -93,33 +90,33 @@ namespace Unique.DTO.Table.BillingAccountAdjustment
         /// Decimal avoids binary rounding of money. Nothing in this class limits the sign or range
         /// of the amount.
         /// </summary>
-        [Column("Adjustment_Amount")]
+        [Unique.Utilities.DTO.Reflection.Column("Adjustment_Amount")]
         [Unique.Lib.NPoco.Column("Adjustment_Amount")]
         public System.Decimal AdjustmentAmount { get; set; }
 
         /// <summary>
         /// This is non-nullable, so every row carries a date. It is DateTime.MinValue if never set.
         /// </summary>
-        [Column("Adjustment_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Adjustment_Date")]
         [Unique.Lib.NPoco.Column("Adjustment_Date")]
         public System.DateTime AdjustmentDate { get; set; }
 
-        [Column("TypeOfServiceGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
         [Unique.Lib.NPoco.Column("TypeOfServiceGUID")]
         public System.Guid? TypeOfServiceGUID { get; set; }
 
-        [Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         [Unique.Lib.NPoco.Column("SiteGUID")]
         public System.Guid? SiteGUID { get; set; }
 
-        [Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
         [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public System.Guid? OrganizationGUID { get; set; }
 
         /// <summary>
         /// The only free-text column, and it may be null or empty.
         /// </summary>
-        [Column("Note")]
+        [Unique.Utilities.DTO.Reflection.Column("Note")]
         [Unique.Lib.NPoco.Column("Note")]
         public System.String Note { get; set; }
 

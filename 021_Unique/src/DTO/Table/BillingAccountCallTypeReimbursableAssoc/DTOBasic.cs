@@ -1,9 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.IO.Dependency;
-using Unique.CoreBase.Data.BackupLib;
 using System.Linq.Expressions;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore;
@@ -49,29 +46,29 @@ namespace Unique.DTO.Table.BillingAccountCallTypeReimbursableAssoc
     [Serializable]
     [TableOrView("BillingAccountCallTypeReimbursableAssoc")]
     [TableName("BillingAccountCallTypeReimbursableAssoc")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 
     public class DTOBasic: IDTOBase
    , GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 
-        [Column("CallTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CallTypeGUID")]
         [Unique.Lib.NPoco.Column("CallTypeGUID")]
         public System.Guid CallTypeGUID { get; set; }
 
         /// <summary>
         /// This is nullable, so a NULL column reads as null. IsMatch treats two nulls as equal.
         /// </summary>
-        [Column("TypeOfServiceGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
         [Unique.Lib.NPoco.Column("TypeOfServiceGUID")]
         public System.Guid? TypeOfServiceGUID { get; set; }
 

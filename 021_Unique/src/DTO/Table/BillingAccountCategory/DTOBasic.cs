@@ -1,9 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.IO.Dependency;
-using Unique.CoreBase.Data.BackupLib;
 using System.Linq.Expressions;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore;
@@ -36,7 +33,7 @@ namespace Unique.DTO.Table.BillingAccountCategory
     [Serializable]
     [TableOrView("BillingAccountCategory")]
     [TableName("BillingAccountCategory")]
-    [PrimaryKey("Category")]
+    [Unique.Lib.NPoco.PrimaryKey("Category")]
     [ExplicitColumns]
 
     public class DTOBasic: IDTOBase
@@ -45,12 +42,12 @@ namespace Unique.DTO.Table.BillingAccountCategory
         /// <summary>
         /// GUID is still mapped and satisfies GUIDField, but it is not the primary key.
         /// </summary>
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [PrimaryKey]
-        [Column("Category")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("Category")]
         [Unique.Lib.NPoco.Column("Category")]
         public System.String Category { get; set; }
 

@@ -1,9 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.IO.Dependency;
-using Unique.CoreBase.Data.BackupLib;
 using System.Linq.Expressions;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore;
@@ -49,7 +46,7 @@ namespace Unique.DTO.Table.BillingAccountEquipmentServiceReimbursableAssociation
     [Serializable]
     [TableOrView("BillingAccountEquipmentServiceReimbursableAssociation")]
     [TableName("BillingAccountEquipmentServiceReimbursableAssociation")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 
     public class DTOBasic: IDTOBase
@@ -59,20 +56,20 @@ namespace Unique.DTO.Table.BillingAccountEquipmentServiceReimbursableAssociation
         /// Each property has two Column attributes from different namespaces, and both must name
         /// the same column.
         /// </summary>
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 
-        [Column("EquipmentServiceTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceTypeGUID")]
         [Unique.Lib.NPoco.Column("EquipmentServiceTypeGUID")]
         public System.Guid EquipmentServiceTypeGUID { get; set; }
 
-        [Column("TypeOfServiceGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
         [Unique.Lib.NPoco.Column("TypeOfServiceGUID")]
         public System.Guid TypeOfServiceGUID { get; set; }
 

@@ -1,9 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.IO.Dependency;
-using Unique.CoreBase.Data.BackupLib;
 using System.Linq.Expressions;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore;
@@ -48,22 +45,22 @@ namespace Unique.DTO.Table.BillingAccountExcludeCallTypes
     [Serializable]
     [TableOrView("BillingAccountExcludeCallTypes")]
     [TableName("BillingAccountExcludeCallTypes")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 
     public class DTOBasic: IDTOBase
    , GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 
-        [Column("CallTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CallTypeGUID")]
         [Unique.Lib.NPoco.Column("CallTypeGUID")]
         public System.Guid CallTypeGUID { get; set; }
 
@@ -71,7 +68,7 @@ namespace Unique.DTO.Table.BillingAccountExcludeCallTypes
         /// Both attributes must carry the same name as SchemaDef.FdExcludeFromBill. A rename has to
         /// change all three.
         /// </summary>
-        [Column("Exclude_From_Bill")]
+        [Unique.Utilities.DTO.Reflection.Column("Exclude_From_Bill")]
         [Unique.Lib.NPoco.Column("Exclude_From_Bill")]
         public System.Boolean ExcludeFromBill { get; set; }
 

@@ -1,9 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.IO.Dependency;
-using Unique.CoreBase.Data.BackupLib;
 using System.Linq.Expressions;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore;
@@ -21,25 +18,25 @@ namespace Unique.DTO.Table.BillingAccountFolderAssoc
     [Serializable]
     [TableOrView("BillingAccountFolderAssoc")]
     [TableName("BillingAccountFolderAssoc")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 
     public class DTOBasic: IDTOBase
    , GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
         /// <summary>
         /// This is nullable, so a row can exist with no billing account set.
         /// </summary>
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid? BillingAccountGUID { get; set; }
 
-        [Column("Folder_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Folder_Name")]
         [Unique.Lib.NPoco.Column("Folder_Name")]
         public String FolderName { get; set; }
 

@@ -1,12 +1,5 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCore;
-using Unique.DTO.BaseDTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Object;
-using Unique.Utilities.String;
-using Unique.CoreUtil;
-using Unique.Utilities.Cls;
-using Unique.Utilities.Enum;
 using Unique.CoreBase.Root.DAOCore;
 
 namespace Unique.DTO.Table.BillingAccountFunding

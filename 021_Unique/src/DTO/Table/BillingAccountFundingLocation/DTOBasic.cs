@@ -2,16 +2,10 @@ namespace Unique.DTO.Table.BillingAccountFundingLocation
 {
   using System;
   using Unique.Lib.NPoco;
-  using Unique.Utilities.SystemCore;
   using Unique.Utilities.DTO.Reflection;
-  using _DTOTypes = Unique.Utilities.DataTypes;
-  using Unique.Utilities.DTO.Processing;
   using Unique.CoreBase.DTO;
   using Unique.CoreBase.Root.DAOCore.DAODataCommand;
   using Unique.CoreBase.Root.DAOCore;
-  using QUM = Unique.Utilities.DTO.Modification.QueryUtil.QueryUtilModificationCommon;
-  using DQM = Unique.Utilities.DTO.Modification.QueryUtil.DbQueryUtilityModificationCommon;
-  using UOTJSON = Unique.Utilities.OT.JSON;
   
   public class SchemaDef 
   {

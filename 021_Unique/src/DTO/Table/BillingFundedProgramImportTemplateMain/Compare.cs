@@ -1,5 +1,4 @@
 using System.Collections.Generic;
-using Unique.DTO.BaseDTO;
 
 namespace Unique.DTO.Table.BillingFundedProgramImportTemplateMain
 {

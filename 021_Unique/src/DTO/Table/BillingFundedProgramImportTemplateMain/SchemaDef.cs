@@ -1,4 +1,4 @@
-using Unique.Utilities.Extensions;
+using static Unique.Utilities.Extensions;
 
 namespace Unique.DTO.Table.BillingFundedProgramImportTemplateMain {
     #region SchemaDef 

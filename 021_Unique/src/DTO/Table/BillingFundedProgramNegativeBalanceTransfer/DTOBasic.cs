@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Util;
 using Unique.CoreBase.DTO;
 using NPoco = Unique.Lib.NPoco;
 

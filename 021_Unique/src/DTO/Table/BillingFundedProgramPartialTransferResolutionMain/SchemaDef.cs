@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interface;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.BillingFundedProgramPartialTransferResolutionMain

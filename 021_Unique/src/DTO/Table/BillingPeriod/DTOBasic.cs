@@ -16,33 +16,33 @@ namespace Unique.DTO.Table.BillingPeriod
     [Serializable()]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdGUID)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdGUID)]
     [ExplicitColumns()]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdBillingStartDate)]
-        [Column(SchemaDef.FdBillingStartDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBillingStartDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBillingStartDate)]
         public DateTime BillingStartDate { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdBillingEndDate)]
-        [Column(SchemaDef.FdBillingEndDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBillingEndDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBillingEndDate)]
         public DateTime BillingEndDate { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdFiscalYearGUID)]
-        [Column(SchemaDef.FdFiscalYearGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFiscalYearGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdFiscalYearGUID)]
         public Guid? FiscalYearGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdEmailRequestDate)]
-        [Column(SchemaDef.FdEmailRequestDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdEmailRequestDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdEmailRequestDate)]
         public DateTime? EmailRequestDate { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdEmailSentDate)]
-        [Column(SchemaDef.FdEmailSentDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdEmailSentDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdEmailSentDate)]
         public DateTime? EmailSentDate { get; set; }
 
         /// <summary>

@@ -1,10 +1,8 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interface;
 using DTOReflection = Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
-using Unique.BusinessObject.CommonTypes.Shared.ObjectExtension;
 
 namespace Unique.DTO.Table.BillingPeriodAggregateDetails
 {

@@ -1,5 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Data;
 
 namespace Unique.DTO.Table.BillingPeriodAggregateDetails
 {

@@ -2,8 +2,6 @@ using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.DTO.Reflection;
-using Unique.CoreBase.Root.Language;
-using Unique.Toolkit.Core.Utility;
 using System.Linq.Expressions;
 
 namespace Unique.DTO.Table.BillingPeriodImportedCalls

@@ -5,9 +5,6 @@ using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.Data;
-using Unique.Utilities.Data.Exceptions;
-using Unique.CAIRS.Common.Schema.Interfaces;	// schema
 using DTOReflection = Unique.Utilities.DTO.Reflection;
 using NPoco = Unique.Lib.NPoco;
 

@@ -1,9 +1,5 @@
 using System.Data.SqlClient;
-using UV.Data;
-using Unique.DBUtilities.Searching;
-using Unique.DBUtilities.Security;
 using System.Xml.Serialization;
-using Unique.DBUtilities;
 
 namespace Unique.DTO.Table.BillingPeriodImportedCharges
 {

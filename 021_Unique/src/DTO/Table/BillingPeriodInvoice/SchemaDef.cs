@@ -1,11 +1,7 @@
 using System.Data.SqlTypes;
-using Unique.CoreBase.Root.Manager;
-using Unique.CoreBase.DAO.SqlAccess;
-using Unique.CoreBase.DAO.SqlAccess.Command;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using Column = Unique.Utilities.DTO.Reflection.ColumnAttribute;
 using Unique.Utilities.DTO.Reflection;
-using Unique.DTO.Helper.DAOHelper;
 namespace Unique.DTO.Table.BillingPeriodInvoice
 {
 	/// <summary>

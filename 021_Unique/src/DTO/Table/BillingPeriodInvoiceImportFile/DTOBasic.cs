@@ -1,13 +1,8 @@
 using System;
 using System.Data.Common;
-using Unique.DTO.Helper.DAOHelper;
-using Unique.CoreBase.Root.Manager;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
-using Unique.DTO.Interface;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Tools;
-using ITableOrView = Unique.Utilities.DTO.Reflection.ITableOrView;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using System.Security.Cryptography;
 namespace Unique.DTO.Table.BillingPeriodInvoiceImportFile
@@ -19,7 +14,7 @@ namespace Unique.DTO.Table.BillingPeriodInvoiceImportFile
     /// they must be kept equal.
     /// </summary>
     [Serializable]
-    [TableOrView("BillingPeriodInvoiceImportFile")]
+    [Unique.Utilities.DTO.Reflection.TableOrView("BillingPeriodInvoiceImportFile")]
     [TableName("BillingPeriodInvoiceImportFile")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns]

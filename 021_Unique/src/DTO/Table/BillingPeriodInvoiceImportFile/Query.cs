@@ -1,10 +1,6 @@
 using System.Data.Common;
 using System.Security.Cryptography.X509Certificates;
 using System.Xml.Schema;
-using Unique.DTO.Helper.DAOHelper;
-using Unique.Utilities.DTO.Report;
-using Unique.Utilities.DTO.Expression;
-using Unique.Utilities.Tools;
 using Unique.Utilities.DTO.Reflection;
 namespace Unique.DTO.Table.BillingPeriodInvoiceImportFile
 {

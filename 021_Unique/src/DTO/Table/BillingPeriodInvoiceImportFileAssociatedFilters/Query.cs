@@ -1,5 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Protocol.Response;
 
 namespace Unique.DTO.Table.BillingPeriodInvoiceImportFileAssociatedFilters
 {

@@ -1,5 +1,4 @@
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Util;
 using Unique.CoreBase.DTO;
 namespace Unique.DTO.Table.BillingReportConfigurationHeaderRow
 {

@@ -1,5 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.Serializer;
 using Unique.Lib.NPoco;
 
 namespace Unique.DTO.Table.BillingReportConfigurationHeaderRow

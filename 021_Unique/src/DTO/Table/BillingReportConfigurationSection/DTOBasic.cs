@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Validate;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;

@@ -1,8 +1,5 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.BuildIn;
-using Unique.Utilities.DTO.Schema;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Enumeration;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.BillingReportConfigurationSection

@@ -2,15 +2,7 @@ using Newtonsoft.Json;
 using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.DAO;
-using Unique.CoreBase.DAO.XsltCSharp;
-using Unique.CoreBase.Root.CallConventions;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DaoHelper;
-using Unique.CoreBase.Root.DAOUID;
-using Unique.CoreBase.Root.DTODescriptor;
-using Unique.CoreBase.Root.SchemaSpy;
-using Unique.CoreBase.CallConventions;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
@@ -174,47 +166,47 @@ namespace Unique.DTO.Table.BillingReportGenerationPreferenceSystem
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
         /// <summary>
         /// Each format flag is a bool? with three states. A check written as flag == true treats
         /// null as off, while flag != false treats null as on. Callers must choose one reading and
         /// apply it to every flag.
         /// </summary>
-        [Column("Mailed_Report_PDF_To_File")]
-        [ColumnAttribute("Mailed_Report_PDF_To_File")]
+        [Unique.Lib.NPoco.Column("Mailed_Report_PDF_To_File")]
+        [Unique.Utilities.DTO.Reflection.Column("Mailed_Report_PDF_To_File")]
         public System.Nullable<bool> MailedReportPDFToFile { get; set; }
-        [Column("Mailed_Report_PDF_To_Printer")]
-        [ColumnAttribute("Mailed_Report_PDF_To_Printer")]
+        [Unique.Lib.NPoco.Column("Mailed_Report_PDF_To_Printer")]
+        [Unique.Utilities.DTO.Reflection.Column("Mailed_Report_PDF_To_Printer")]
         public System.Nullable<bool> MailedReportPDFToPrinter { get; set; }
-        [Column("Account_Summary_XLS")]
-        [ColumnAttribute("Account_Summary_XLS")]
+        [Unique.Lib.NPoco.Column("Account_Summary_XLS")]
+        [Unique.Utilities.DTO.Reflection.Column("Account_Summary_XLS")]
         public System.Nullable<bool> AccountSummaryXLS { get; set; }
-        [Column("Call_Detail_XLS")]
-        [ColumnAttribute("Call_Detail_XLS")]
+        [Unique.Lib.NPoco.Column("Call_Detail_XLS")]
+        [Unique.Utilities.DTO.Reflection.Column("Call_Detail_XLS")]
         public System.Nullable<bool> CallDetailXLS { get; set; }
-        [Column("Call_Detail_Tab_Delimited")]
-        [ColumnAttribute("Call_Detail_Tab_Delimited")]
+        [Unique.Lib.NPoco.Column("Call_Detail_Tab_Delimited")]
+        [Unique.Utilities.DTO.Reflection.Column("Call_Detail_Tab_Delimited")]
         public System.Nullable<bool> CallDetailTabDelimited { get; set; }
-        [Column("One_Time_Charges_Tab_Delimited")]
-        [ColumnAttribute("One_Time_Charges_Tab_Delimited")]
+        [Unique.Lib.NPoco.Column("One_Time_Charges_Tab_Delimited")]
+        [Unique.Utilities.DTO.Reflection.Column("One_Time_Charges_Tab_Delimited")]
         public System.Nullable<bool> OneTimeChargesTabDelimited { get; set; }
-        [Column("Recurring_Charges_Tab_Delimited")]
-        [ColumnAttribute("Recurring_Charges_Tab_Delimited")]
+        [Unique.Lib.NPoco.Column("Recurring_Charges_Tab_Delimited")]
+        [Unique.Utilities.DTO.Reflection.Column("Recurring_Charges_Tab_Delimited")]
         public System.Nullable<bool> RecurringChargesTabDelimited { get; set; }
-        [Column("Report_To_Xml")]
-        [ColumnAttribute("Report_To_Xml")]
+        [Unique.Lib.NPoco.Column("Report_To_Xml")]
+        [Unique.Utilities.DTO.Reflection.Column("Report_To_Xml")]
         public System.Nullable<bool> ReportToXml { get; set; }
-        [Column("Combined_Detail_XLS")]
-        [ColumnAttribute("Combined_Detail_XLS")]
+        [Unique.Lib.NPoco.Column("Combined_Detail_XLS")]
+        [Unique.Utilities.DTO.Reflection.Column("Combined_Detail_XLS")]
         public System.Nullable<bool> CombinedDetailXLS { get; set; }
         /// <summary>
         /// A byte holds only 0 to 255. It is not nullable, so a new DTO starts at 0.
         /// </summary>
-        [Column("AccountType")]
-        [ColumnAttribute("AccountType")]
+        [Unique.Lib.NPoco.Column("AccountType")]
+        [Unique.Utilities.DTO.Reflection.Column("AccountType")]
         public byte AccountType { get; set; }
 
         /// <summary>

@@ -2,15 +2,7 @@ using Newtonsoft.Json;
 using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.DAO;
-using Unique.CoreBase.DAO.XsltCSharp;
-using Unique.CoreBase.Root.CallConventions;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DaoHelper;
-using Unique.CoreBase.Root.DAOUID;
-using Unique.CoreBase.Root.DTODescriptor;
-using Unique.CoreBase.Root.SchemaSpy;
-using Unique.CoreBase.CallConventions;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
@@ -103,24 +95,24 @@ namespace Unique.DTO.Table.BillingRunEmail
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
-        [Column("BillingRunGUID")]
-        [ColumnAttribute("BillingRunGUID")]
+        [Unique.Lib.NPoco.Column("BillingRunGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingRunGUID")]
         public System.Guid BillingRunGUID { get; set; }
-        [Column("CustomerCodeGUID")]
-        [ColumnAttribute("CustomerCodeGUID")]
+        [Unique.Lib.NPoco.Column("CustomerCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
         public System.Guid CustomerCodeGUID { get; set; }
         /// <summary>
         /// Nullable, so a NULL date reads back as null.
         /// </summary>
-        [Column("Activity_Date")]
-        [ColumnAttribute("Activity_Date")]
+        [Unique.Lib.NPoco.Column("Activity_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Activity_Date")]
         public System.Nullable<System.DateTime> ActivityDate { get; set; }
-        [Column("Log_Message")]
-        [ColumnAttribute("Log_Message")]
+        [Unique.Lib.NPoco.Column("Log_Message")]
+        [Unique.Utilities.DTO.Reflection.Column("Log_Message")]
         public string LogMessage { get; set; }
 
         public DTOBasic Copy()

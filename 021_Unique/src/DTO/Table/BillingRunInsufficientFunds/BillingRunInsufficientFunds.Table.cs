@@ -2,15 +2,7 @@ using Newtonsoft.Json;
 using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.DAO;
-using Unique.CoreBase.DAO.XsltCSharp;
-using Unique.CoreBase.Root.CallConventions;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DaoHelper;
-using Unique.CoreBase.Root.DAOUID;
-using Unique.CoreBase.Root.DTODescriptor;
-using Unique.CoreBase.Root.SchemaSpy;
-using Unique.CoreBase.CallConventions;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
@@ -92,21 +84,21 @@ namespace Unique.DTO.Table.BillingRunInsufficientFunds
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
-        [Column("BillingRunGUID")]
-        [ColumnAttribute("BillingRunGUID")]
+        [Unique.Lib.NPoco.Column("BillingRunGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingRunGUID")]
         public System.Guid BillingRunGUID { get; set; }
-        [Column("CustomerCodeGUID")]
-        [ColumnAttribute("CustomerCodeGUID")]
+        [Unique.Lib.NPoco.Column("CustomerCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
         public System.Guid CustomerCodeGUID { get; set; }
         /// <summary>
         /// This is a decimal and not nullable, so a new DTO starts at 0.
         /// </summary>
-        [Column("Insufficient_Funds")]
-        [ColumnAttribute("Insufficient_Funds")]
+        [Unique.Lib.NPoco.Column("Insufficient_Funds")]
+        [Unique.Utilities.DTO.Reflection.Column("Insufficient_Funds")]
         public decimal InsufficientFunds { get; set; }
 
         public DTOBasic Copy()

@@ -2,15 +2,7 @@ using Newtonsoft.Json;
 using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.DAO;
-using Unique.CoreBase.DAO.XsltCSharp;
-using Unique.CoreBase.Root.CallConventions;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DaoHelper;
-using Unique.CoreBase.Root.DAOUID;
-using Unique.CoreBase.Root.DTODescriptor;
-using Unique.CoreBase.Root.SchemaSpy;
-using Unique.CoreBase.CallConventions;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
@@ -360,110 +352,110 @@ namespace Unique.DTO.Table.Building
         /// GUID is not a key column, so NPoco update and delete calls locate the row by name and
         /// site, not by this value.
         /// </summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
-        [PrimaryKey]
-        [Column("SiteGUID")]
-        [ColumnAttribute("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
         /// <summary>
         /// NPoco builds the WHERE clause of an update from the key values. Because of that,
         /// changing BuildingName on a loaded DTO and saving it addresses a different row instead of
         /// renaming this one.
         /// </summary>
-        [PrimaryKey]
-        [Column("Building_Name")]
-        [ColumnAttribute("Building_Name")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Lib.NPoco.Column("Building_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Name")]
         public string BuildingName { get; set; }
-        [Column("Directory_Building_Name")]
-        [ColumnAttribute("Directory_Building_Name")]
+        [Unique.Lib.NPoco.Column("Directory_Building_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Directory_Building_Name")]
         public string DirectoryBuildingName { get; set; }
-        [Column("Description")]
-        [ColumnAttribute("Description")]
+        [Unique.Lib.NPoco.Column("Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Description")]
         public string Description { get; set; }
         /// <summary>
         /// This column is not nullable, so a new DTO carries Guid.Empty here until it is set.
         /// SwitchGUID below is the only Guid link that can be null.
         /// </summary>
-        [Column("BuildingTypeGUID")]
-        [ColumnAttribute("BuildingTypeGUID")]
+        [Unique.Lib.NPoco.Column("BuildingTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BuildingTypeGUID")]
         public System.Guid BuildingTypeGUID { get; set; }
-        [Column("Address_Line_1")]
-        [ColumnAttribute("Address_Line_1")]
+        [Unique.Lib.NPoco.Column("Address_Line_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_1")]
         public string AddressLine1 { get; set; }
-        [Column("Address_Line_2")]
-        [ColumnAttribute("Address_Line_2")]
+        [Unique.Lib.NPoco.Column("Address_Line_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_2")]
         public string AddressLine2 { get; set; }
-        [Column("Address_Line_3")]
-        [ColumnAttribute("Address_Line_3")]
+        [Unique.Lib.NPoco.Column("Address_Line_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_3")]
         public string AddressLine3 { get; set; }
-        [Column("Address_Line_4")]
-        [ColumnAttribute("Address_Line_4")]
+        [Unique.Lib.NPoco.Column("Address_Line_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_4")]
         public string AddressLine4 { get; set; }
-        [Column("House_Number")]
-        [ColumnAttribute("House_Number")]
+        [Unique.Lib.NPoco.Column("House_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("House_Number")]
         public string HouseNumber { get; set; }
-        [Column("Prefix_Directional")]
-        [ColumnAttribute("Prefix_Directional")]
+        [Unique.Lib.NPoco.Column("Prefix_Directional")]
+        [Unique.Utilities.DTO.Reflection.Column("Prefix_Directional")]
         public string PrefixDirectional { get; set; }
-        [Column("Street_Name")]
-        [ColumnAttribute("Street_Name")]
+        [Unique.Lib.NPoco.Column("Street_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Street_Name")]
         public string StreetName { get; set; }
-        [Column("Street_Suffix")]
-        [ColumnAttribute("Street_Suffix")]
+        [Unique.Lib.NPoco.Column("Street_Suffix")]
+        [Unique.Utilities.DTO.Reflection.Column("Street_Suffix")]
         public string StreetSuffix { get; set; }
-        [Column("Post_Directional")]
-        [ColumnAttribute("Post_Directional")]
+        [Unique.Lib.NPoco.Column("Post_Directional")]
+        [Unique.Utilities.DTO.Reflection.Column("Post_Directional")]
         public string PostDirectional { get; set; }
-        [Column("City")]
-        [ColumnAttribute("City")]
+        [Unique.Lib.NPoco.Column("City")]
+        [Unique.Utilities.DTO.Reflection.Column("City")]
         public string City { get; set; }
-        [Column("State")]
-        [ColumnAttribute("State")]
+        [Unique.Lib.NPoco.Column("State")]
+        [Unique.Utilities.DTO.Reflection.Column("State")]
         public string State { get; set; }
-        [Column("County")]
-        [ColumnAttribute("County")]
+        [Unique.Lib.NPoco.Column("County")]
+        [Unique.Utilities.DTO.Reflection.Column("County")]
         public string County { get; set; }
-        [Column("Country")]
-        [ColumnAttribute("Country")]
+        [Unique.Lib.NPoco.Column("Country")]
+        [Unique.Utilities.DTO.Reflection.Column("Country")]
         public string Country { get; set; }
-        [Column("ZIP")]
-        [ColumnAttribute("ZIP")]
+        [Unique.Lib.NPoco.Column("ZIP")]
+        [Unique.Utilities.DTO.Reflection.Column("ZIP")]
         public string ZIP { get; set; }
-        [Column("Area_or_Zone")]
-        [ColumnAttribute("Area_or_Zone")]
+        [Unique.Lib.NPoco.Column("Area_or_Zone")]
+        [Unique.Utilities.DTO.Reflection.Column("Area_or_Zone")]
         public string AreaorZone { get; set; }
         /// <summary>
         /// Latitude, Longitude and Elevation are nullable, so a NULL column reads back as null
         /// rather than 0.
         /// </summary>
-        [Column("Latitude")]
-        [ColumnAttribute("Latitude")]
+        [Unique.Lib.NPoco.Column("Latitude")]
+        [Unique.Utilities.DTO.Reflection.Column("Latitude")]
         public System.Nullable<double> Latitude { get; set; }
-        [Column("Longitude")]
-        [ColumnAttribute("Longitude")]
+        [Unique.Lib.NPoco.Column("Longitude")]
+        [Unique.Utilities.DTO.Reflection.Column("Longitude")]
         public System.Nullable<double> Longitude { get; set; }
-        [Column("Elevation")]
-        [ColumnAttribute("Elevation")]
+        [Unique.Lib.NPoco.Column("Elevation")]
+        [Unique.Utilities.DTO.Reflection.Column("Elevation")]
         public System.Nullable<double> Elevation { get; set; }
-        [Column("SwitchGUID")]
-        [ColumnAttribute("SwitchGUID")]
+        [Unique.Lib.NPoco.Column("SwitchGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
         public System.Nullable<System.Guid> SwitchGUID { get; set; }
-        [Column("Building_Misc_1")]
-        [ColumnAttribute("Building_Misc_1")]
+        [Unique.Lib.NPoco.Column("Building_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Misc_1")]
         public string BuildingMisc1 { get; set; }
-        [Column("Building_Misc_2")]
-        [ColumnAttribute("Building_Misc_2")]
+        [Unique.Lib.NPoco.Column("Building_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Misc_2")]
         public string BuildingMisc2 { get; set; }
-        [Column("Building_Misc_3")]
-        [ColumnAttribute("Building_Misc_3")]
+        [Unique.Lib.NPoco.Column("Building_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Misc_3")]
         public string BuildingMisc3 { get; set; }
-        [Column("Building_Misc_4")]
-        [ColumnAttribute("Building_Misc_4")]
+        [Unique.Lib.NPoco.Column("Building_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Misc_4")]
         public string BuildingMisc4 { get; set; }
-        [Column("Building_Misc_5")]
-        [ColumnAttribute("Building_Misc_5")]
+        [Unique.Lib.NPoco.Column("Building_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Misc_5")]
         public string BuildingMisc5 { get; set; }
 
         /// <summary>

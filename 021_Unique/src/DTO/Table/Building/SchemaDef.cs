@@ -2,11 +2,9 @@ using System.Linq.Expressions;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Transformations;
 using Unique.Lib.NPoco;
 using Unique.Utilities;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Lib.ErrorReporting;
 
 namespace Unique.DTO.Table.Building
 {

@@ -1,18 +1,8 @@
 using System;
-using Unique.CoreBase.BaseClass;
-using Unique.Utilities.Util;
-using Unique.CoreBase.DTO.VersionedCompare;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAO;
 using Unique.Utilities.BaseClass;
 using Unique.Utilities.DTO;
-using Unique.CoreBase.DAO.DataAccess;
-using Unique.CoreBase.DAO.DataModel.Sequence;
-using Unique.CoreBase.QA;
-using Unique.Utilities.Model;
-using Unique.CoreBase.DAO.QueryServices;
-using Unique.CAIRS.Common.Constants;
 
 namespace Unique.DTO.Table.BulkImportCALTETIX3CPhone
 {

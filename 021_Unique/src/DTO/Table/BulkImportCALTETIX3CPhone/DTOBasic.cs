@@ -1,7 +1,4 @@
 using System;
-using Unique.UtilityBase.ExtensionMethods;
-using Unique.CoreBase.Root.DAOCore.DTOCore;
-using LocationDateRange = Unique.CoreBase.DateRange.DateRange<Unique.DTO.Table.BulkImportCALTETIX3CPhone.DTOBasic, Unique.DTO.Table.SchemaName>;
 
 namespace Unique.DTO.Table.BulkImportCALTETIX3CPhone
 {

@@ -1,20 +1,10 @@
 using System;
-using Unique.CoreBase.BaseClass;
-using Unique.Utilities.Util;
-using Unique.CoreBase.DTO.VersionedCompare;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAO;
 using Unique.Utilities.BaseClass;
 using Unique.Utilities.DTO;
-using Unique.CoreBase.DAO.DataAccess;
-using Unique.CoreBase.DAO.DataModel.Sequence;
-using Unique.CoreBase.QA;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Model;
 using System.Data.Common;
-using Unique.CoreBase.DAO.SystemExceptions;
-using Unique.CoreBase.DAO.QueryServices;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.BulkImportCALTETIX3CPhone

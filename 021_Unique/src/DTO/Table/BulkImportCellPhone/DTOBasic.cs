@@ -2,7 +2,6 @@ using System;
 
 using NPoco = Unique.Lib.NPoco;
 
-using Unique.Utilities.Mapping;
 
 using Unique.Utilities.BaseClass;
 using Unique.Utilities.DTO.Reflection;

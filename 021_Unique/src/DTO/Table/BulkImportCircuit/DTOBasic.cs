@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase.DateRange;
 using Unique.CoreBase.DTO;
-using Unique.Lib.NPoco.RowMappers;
 using Unique.Utilities.BaseClass;
 using Unique.Utilities.DTO.Reflection;
 using PrimaryKeyAttributeNPoco = Unique.Lib.NPoco.PrimaryKeyAttribute;

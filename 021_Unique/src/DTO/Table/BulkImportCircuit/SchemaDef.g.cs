@@ -1,30 +1,7 @@
 using System.Data.SqlClient;
-using Unique.CoreBase.Root.Common;
 using Unique.DTO.Table;
-using Unique.DTO.GeneralTable;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAOBase;
-using Unique.CoreBase.Root.DAOCore.DAODataContext;
-using Unique.CoreBase.Root.DAOCore.DAOReflection;
-using Unique.CoreBase.Root.Services.SqlDataType;
-using Unique.CoreBase.Core.Constant;
-using Unique.Conductor.Table;
-using Unique.Common.General.Table;
 using System.ComponentModel.DataAnnotations;
-using Unique.Common.General.DAO;
-using Unique.CoreBase.Root.CoreBaseObj;
-using Unique.CoreBase.Core.Validation;
-using Unique.Basic.AreaCode.Table;
-using Unique.Basic.Cama.Table;
-using Unique.Broker.Table;
-using Unique.Equipment.TV.Table;
-using Unique.Maintenance.Check.Table;
-using Unique.Mass.Account.Table;
-using Unique.Mass.Import.Table;
-using Unique.Network.Transmission.Table;
-using Unique.Conductor.Maint.Table;
-using Unique.Common.General.Table;
-using Unique.BulkImportCircuit.Schema;
 
 namespace Unique.DTO.Table.BulkImportCircuit
 {

@@ -1,11 +1,9 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Transformations;
 using Unique.Lib.NPoco;
 using Unique.Utilities;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Lib.ErrorReporting;
 using System;
 using System.Linq.Expressions;
 using NPoco = Unique.Lib.NPoco;

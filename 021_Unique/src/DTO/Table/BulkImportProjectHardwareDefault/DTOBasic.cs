@@ -1,5 +1,4 @@
 using System;
-using System.Cairs.DTO;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using NPocoColumn= Unique.Lib.NPoco.ColumnAttribute;

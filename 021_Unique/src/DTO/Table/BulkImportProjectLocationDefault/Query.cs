@@ -1,8 +1,5 @@
-using System.Cairs.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.HELPER;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.DAOCndFld;
 
 namespace Unique.DTO.Table.BulkImportProjectLocationDefault
 {

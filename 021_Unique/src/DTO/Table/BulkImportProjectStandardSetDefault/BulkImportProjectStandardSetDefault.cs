@@ -4,8 +4,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAOSqlLanguages;
-using Unique.CoreBase.Root.DAOCore.DAOSqlLanguages.Generation;
 
 namespace Unique.DTO.Table.BulkImportProjectStandardSetDefault
 {

@@ -1,4 +1,3 @@
-using Unique.CoreBase.Root.DAOCore.SchemaDef; 
 
 namespace Unique.DTO.Table.BulkImportStandardDirectory
 {

@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.DTO.Search;
 
 namespace Unique.DTO.Table.CALTETIXAddress
 {

@@ -3,17 +3,13 @@ namespace Unique.DTO.Table.CALTETIXConfigFileDataEntry
 	using System;
 
     using Unique.Utilities;
-    using Unique.Utilities.Extensions;
-    using Unique.Utilities.Universal;
-    using Unique.Utilities.Json;
+    using static Unique.Utilities.Extensions;
 
     using Unique.Utilities.DTO;
     using Unique.Utilities.DTO.Reflection;
 
     using Unique.Lib.NPoco;
 
-    using Unique.Framework.CommonDTO;
-    using Unique.CoreBase.SystemObjects;
     using Unique.CoreBase.DTO;
 
 	#region SchemaDef

@@ -1,10 +1,4 @@
-using Unique.CoreBase.Root.Domain.Value;
-using Unique.CoreBase.Root.Domain;
-using Unique.CoreBase.Domain;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.DTOHelper;
-using Unique.CoreBase.Root.Domain.Root;
-using Unique.CoreBase.Root.Domain.Service;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;

@@ -4,7 +4,6 @@ using Enum = System.Enum;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Util = Unique.Utilities.Util;
 using Utilities= Unique.Utilities;
 
 namespace Unique.DTO.Table.CALTETIXSetTypeOrUserAgent

@@ -3,7 +3,6 @@ using Unique.CoreBase.DTO;
 using Enum = System.Enum;
 using NPoco = Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Util = Unique.Utilities.Util;
 using Utilities= Unique.Utilities;
 
 namespace Unique.DTO.Table.CALTETIXStationActiveConfigFile

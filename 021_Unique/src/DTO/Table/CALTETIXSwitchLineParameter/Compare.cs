@@ -1,5 +1,3 @@
-using Unique.SharedIntr.DTO;
-using Unique.DTO.Table.NEHSpcInsModel;
 
 namespace Unique.DTO.Table.CALTETIXSwitchLineParameter
 {

@@ -1,9 +1,3 @@
-using Unique.SharedIntr.DTO;
-using Unique.DTO.Table.CALTETIXSwitchParameter;
-using Unique.DTO.General.GenEquipSystem.CALTETIX;
-using Unique.DTO.Table.NEHTpOpt;
-using Unique.DTO.Table.CALTETIXSwitchMnt;
-using Unique.DTO.Enumeration;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.CALTETIXSwitchLineParameter

@@ -4,22 +4,9 @@ using System.Data.SqlTypes;
 using System.Runtime;
 
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Root.Model;
-using Unique.CoreBase.Root.Model.ScriptModel;
-using Unique.CoreBase.Root.Model.SimpleDOM;
-using Unique.CoreBase.Root.Operation;
 
-using Unique.CoreBase.Root.LibraryImp.ADOImp;
-using Unique.CoreBase.Root.LibraryImp.DotNetImp;
-using Unique.CoreBase.Root.LibraryImp.Future;
-using Unique.CoreBase.Root.LibraryImp.OLEImp;
-using Unique.CoreBase.Root.LibraryImp.RemotingImp.Protocols;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
-using Unique.CoreBase.Biller;
-using Unique.CoreBase.DataSource;
-using Unique.CoreBase.Formatter;
-using Unique.CoreBase.Resource;
 
 using Unique.CoreBase.DTO;
 

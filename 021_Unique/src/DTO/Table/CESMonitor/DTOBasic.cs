@@ -11,33 +11,33 @@ namespace Unique.DTO.Table.CESMonitor
     [Serializable]
 	[TableOrView(nameof(CESMonitor))]
 	[TableName(nameof(CESMonitor))]
-	[PrimaryKey(nameof(GUID))]
+	[Unique.Lib.NPoco.PrimaryKey(nameof(GUID))]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[PrimaryKey]
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
 		/// <summary>
 		/// Nullable, so null stays distinct from DateTime.MinValue. The column name differs from
 		/// the property name.
 		/// </summary>
-		[Column("Last_Check_In_Date")]
-		[ColumnAttribute("Last_Check_In_Date")]
+		[Unique.Lib.NPoco.Column("Last_Check_In_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Last_Check_In_Date")]
 		public DateTime? LastCheckInDate { get; set; }
 
-		[Column("Computer_Name")]
-		[ColumnAttribute("Computer_Name")]
+		[Unique.Lib.NPoco.Column("Computer_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Computer_Name")]
 		public string ComputerName { get; set; }
 
-		[Column("CES_Version")]
-		[ColumnAttribute("CES_Version")]
+		[Unique.Lib.NPoco.Column("CES_Version")]
+		[Unique.Utilities.DTO.Reflection.Column("CES_Version")]
 		public string CESVersion { get; set; }
 
-		[Column("Additional_Information")]
-		[ColumnAttribute("Additional_Information")]
+		[Unique.Lib.NPoco.Column("Additional_Information")]
+		[Unique.Utilities.DTO.Reflection.Column("Additional_Information")]
 		public string AdditionalInformation { get; set; }
 
 		/// <summary>

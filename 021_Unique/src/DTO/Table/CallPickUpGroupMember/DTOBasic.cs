@@ -3,7 +3,6 @@ using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DTOCore.RawData.TDTO;
 
 
 namespace Unique.DTO.Table.CallPickUpGroupMember

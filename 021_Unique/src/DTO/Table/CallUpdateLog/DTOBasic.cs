@@ -11,7 +11,7 @@ namespace Unique.DTO.Table.CallUpdateLog
     [Serializable]
 	[TableOrView(nameof(CallUpdateLog))]
 	[TableName(nameof(CallUpdateLog))]
-	[PrimaryKey(nameof(GUID)+","+nameof(TransactionGUID))]
+	[Unique.Lib.NPoco.PrimaryKey(nameof(GUID)+","+nameof(TransactionGUID))]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -19,14 +19,14 @@ namespace Unique.DTO.Table.CallUpdateLog
 		/// With a composite key, the same GUID may recur with different TransactionGUIDs. The class
 		/// attribute lists both keys and must match them.
 		/// </summary>
-		[PrimaryKey]
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
-		[PrimaryKey]
-		[Column(nameof(TransactionGUID))]
-		[ColumnAttribute(nameof(TransactionGUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(TransactionGUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(TransactionGUID))]
 		public Guid TransactionGUID { get; set; }
 
 		/// <summary>

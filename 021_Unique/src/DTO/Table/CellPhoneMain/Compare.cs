@@ -1,13 +1,8 @@
 using System;
 
-using Unique.Utilities.DTO.Extension.StringExtend;
 
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAOData;
 using Unique.CoreBase.DTO;
-using Unique.CAIRS.Base.CAIRSBase.DTO;
-using Unique.CoreBase.Root.BusinessServices.CommonServices.Interfaces;
-using Unique.CAIRS.Common.Service;
 
 namespace Unique.DTO.Table.CellPhoneMain
 {

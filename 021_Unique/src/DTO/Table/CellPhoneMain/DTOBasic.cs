@@ -1,6 +1,5 @@
 using System;
 using System.ComponentModel.DataAnnotations;
-using Unique.Utilities.DTO.Attribute;
 using Unique.CoreBase.DTO;
 using Newtonsoft.Json;
 using Unique.Lib.NPoco;

@@ -1,8 +1,5 @@
-using Unique.Utilities.DTO.Extension.StringExtend;
 
-using Unique.CoreBase.Utilities;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAOData;
 
 namespace Unique.DTO.Table.CellPhoneMain
 {

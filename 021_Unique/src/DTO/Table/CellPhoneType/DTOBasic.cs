@@ -11,23 +11,23 @@ namespace Unique.DTO.Table.CellPhoneType
     [Serializable]
 	[TableOrView(nameof(CellPhoneType))]
 	[TableName(nameof(CellPhoneType))]
-	[PrimaryKey(nameof(GUID))]
+	[Unique.Lib.NPoco.PrimaryKey(nameof(GUID))]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
 		/// <summary>
 		/// Unlike CircuitType, the key here is GUID, not the type name.
 		/// </summary>
-		[PrimaryKey]
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
 		/// <summary>
 		/// This column string must match SchemaDef.FdCellPhoneType and FnCellPhoneType.
 		/// </summary>
-		[Column("Cell_Phone_Type")]
-		[ColumnAttribute("Cell_Phone_Type")]
+		[Unique.Lib.NPoco.Column("Cell_Phone_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Cell_Phone_Type")]
 		public string CellPhoneType { get; set; }
 
 		public DTOBasic Copy() {

@@ -11,7 +11,7 @@ namespace Unique.DTO.Table.ChartDetailByUser
     [Serializable]
 	[TableOrView(nameof(ChartDetailByUser))]
 	[TableName(nameof(ChartDetailByUser))]
-	[PrimaryKey(nameof(GUID))]
+	[Unique.Lib.NPoco.PrimaryKey(nameof(GUID))]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -19,21 +19,21 @@ namespace Unique.DTO.Table.ChartDetailByUser
 		/// GUID is the sole primary key. MetadataKey and SubKey are plain columns despite their
 		/// names.
 		/// </summary>
-		[PrimaryKey]
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
-		[Column(nameof(MetadataKey))]
-		[ColumnAttribute(nameof(MetadataKey))]
+		[Unique.Lib.NPoco.Column(nameof(MetadataKey))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(MetadataKey))]
 		public string MetadataKey { get; set; }
 
-		[Column(nameof(UserGuid))]
-		[ColumnAttribute(nameof(UserGuid))]
+		[Unique.Lib.NPoco.Column(nameof(UserGuid))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(UserGuid))]
 		public Guid UserGuid { get; set; }
 
-		[Column(nameof(SubKey))]
-		[ColumnAttribute(nameof(SubKey))]
+		[Unique.Lib.NPoco.Column(nameof(SubKey))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(SubKey))]
 		public string SubKey { get; set; }
 
 		/// <summary>

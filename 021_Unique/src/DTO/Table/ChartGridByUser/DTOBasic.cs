@@ -11,27 +11,27 @@ namespace Unique.DTO.Table.ChartGridByUser
     [Serializable]
 	[TableOrView(nameof(ChartGridByUser))]
 	[TableName(nameof(ChartGridByUser))]
-	[PrimaryKey(nameof(GUID))]
+	[Unique.Lib.NPoco.PrimaryKey(nameof(GUID))]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
 		/// <summary>
 		/// GUID alone is the primary key. UserGUID is a plain mapped column.
 		/// </summary>
-		[PrimaryKey]
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
 		/// <summary>
 		/// Spelled UserGUID here but UserGuid in ChartDetailByUser. Keep each spelling as written.
 		/// </summary>
-		[Column(nameof(UserGUID))]
-		[ColumnAttribute(nameof(UserGUID))]
+		[Unique.Lib.NPoco.Column(nameof(UserGUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(UserGUID))]
 		public Guid UserGUID { get; set; }
 
-		[Column(nameof(ChartGrid))]
-		[ColumnAttribute(nameof(ChartGrid))]
+		[Unique.Lib.NPoco.Column(nameof(ChartGrid))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(ChartGrid))]
 		public string ChartGrid { get; set; }
 
 		/// <summary>

@@ -1,10 +1,6 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.Datasource;
-using Unique.DTO.Element;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Extension;
-using Unique.Utilities.Literal;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.Circuit

@@ -1,6 +1,5 @@
 using Unique.CoreBase.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.Base.RW;
 
 namespace Unique.DTO.Table.Circuit
 {

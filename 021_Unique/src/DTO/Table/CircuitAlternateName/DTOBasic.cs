@@ -11,33 +11,33 @@ namespace Unique.DTO.Table.CircuitAlternateName
     [Serializable]
 	[TableOrView(nameof(CircuitAlternateName))]
 	[TableName(nameof(CircuitAlternateName))]
-	[PrimaryKey("Alternate_Name"+","+nameof(CircuitGUID))]
+	[Unique.Lib.NPoco.PrimaryKey("Alternate_Name"+","+nameof(CircuitGUID))]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
 		/// <summary>
 		/// GUID is mapped but is not part of the key. The key is CircuitGUID plus Alternate_Name.
 		/// </summary>
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
 		/// <summary>
 		/// Both key properties carry [PrimaryKey]. The class attribute lists them comma-separated
 		/// and must stay in step.
 		/// </summary>
-		[PrimaryKey]
-		[Column(nameof(CircuitGUID))]
-		[ColumnAttribute(nameof(CircuitGUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(CircuitGUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(CircuitGUID))]
 		public Guid CircuitGUID { get; set; }
 
-		[PrimaryKey]
-		[Column("Alternate_Name")]
-		[ColumnAttribute("Alternate_Name")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column("Alternate_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Alternate_Name")]
 		public string AlternateName { get; set; }
 
-		[Column(nameof(Description))]
-		[ColumnAttribute(nameof(Description))]
+		[Unique.Lib.NPoco.Column(nameof(Description))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(Description))]
 		public string Description { get; set; }
 
 		public DTOBasic Copy() {

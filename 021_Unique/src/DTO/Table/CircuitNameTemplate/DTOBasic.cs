@@ -11,46 +11,46 @@ namespace Unique.DTO.Table.CircuitNameTemplate
     [Serializable]
 	[TableOrView(nameof(CircuitNameTemplate))]
 	[TableName(nameof(CircuitNameTemplate))]
-	[PrimaryKey("Circuit_Name")]
+	[Unique.Lib.NPoco.PrimaryKey("Circuit_Name")]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
 		/// <summary>
 		/// GUID is mapped but is not the key. Primary-key lookups go through Circuit_Name.
 		/// </summary>
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
-		[PrimaryKey]
-		[Column("Circuit_Name")]
-		[ColumnAttribute("Circuit_Name")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column("Circuit_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Name")]
 		public string CircuitName { get; set; }
 
-		[Column("Circuit_Name_Prefix")]
-		[ColumnAttribute("Circuit_Name_Prefix")]
+		[Unique.Lib.NPoco.Column("Circuit_Name_Prefix")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Name_Prefix")]
 		public string CircuitNamePrefix { get; set; }
 
 		/// <summary>
 		/// The start and end numbers are non-nullable, so a freshly built object holds 0 in both.
 		/// </summary>
-		[Column("Circuit_Name_Starting_Number")]
-		[ColumnAttribute("Circuit_Name_Starting_Number")]
+		[Unique.Lib.NPoco.Column("Circuit_Name_Starting_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Name_Starting_Number")]
 		public int CircuitNameStartingNumber { get; set; }
 
-		[Column("Circuit_Name_Ending_Number")]
-		[ColumnAttribute("Circuit_Name_Ending_Number")]
+		[Unique.Lib.NPoco.Column("Circuit_Name_Ending_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Name_Ending_Number")]
 		public int CircuitNameEndingNumber { get; set; }
 
-		[Column("Circuit_Name_Suffix")]
-		[ColumnAttribute("Circuit_Name_Suffix")]
+		[Unique.Lib.NPoco.Column("Circuit_Name_Suffix")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Name_Suffix")]
 		public string CircuitNameSuffix { get; set; }
 
 		/// <summary>
 		/// Nullable, unlike the start and end numbers, so null stays distinct from 0.
 		/// </summary>
-		[Column("Circuit_Name_Last_Number_Used")]
-		[ColumnAttribute("Circuit_Name_Last_Number_Used")]
+		[Unique.Lib.NPoco.Column("Circuit_Name_Last_Number_Used")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Name_Last_Number_Used")]
 		public int? CircuitNameLastNumberUsed { get; set; }
 
 		/// <summary>

@@ -11,23 +11,23 @@ namespace Unique.DTO.Table.CircuitType
     [Serializable]
 	[TableOrView(nameof(CircuitType))]
 	[TableName(nameof(CircuitType))]
-	[PrimaryKey("Circuit_Type")]
+	[Unique.Lib.NPoco.PrimaryKey("Circuit_Type")]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
 		/// <summary>
 		/// GUID is mapped but is not the key. Rows are keyed by Circuit_Type.
 		/// </summary>
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
 		/// <summary>
 		/// The key is this string column, matching the class-level PrimaryKey("Circuit_Type").
 		/// </summary>
-		[PrimaryKey]
-		[Column("Circuit_Type")]
-		[ColumnAttribute("Circuit_Type")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column("Circuit_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Type")]
 		public string CircuitType { get; set; }
 
 		public DTOBasic Copy() {

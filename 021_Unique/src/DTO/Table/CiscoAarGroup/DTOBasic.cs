@@ -11,7 +11,7 @@ namespace Unique.DTO.Table.CiscoAarGroup
     [Serializable]
 	[TableOrView(nameof(CiscoAarGroup))]
 	[TableName(nameof(CiscoAarGroup))]
-	[PrimaryKey(nameof(GUID))]
+	[Unique.Lib.NPoco.PrimaryKey(nameof(GUID))]
 	[ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -19,21 +19,21 @@ namespace Unique.DTO.Table.CiscoAarGroup
 		/// nameof(CiscoAarGroup) on the class yields the namespace's last segment, so renaming the
 		/// namespace renames the table. GUID is the sole key.
 		/// </summary>
-		[PrimaryKey]
-		[Column(nameof(GUID))]
-		[ColumnAttribute(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Lib.NPoco.Column(nameof(GUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(GUID))]
 		public Guid GUID { get; set; }
 
-		[Column(nameof(SwitchGUID))]
-		[ColumnAttribute(nameof(SwitchGUID))]
+		[Unique.Lib.NPoco.Column(nameof(SwitchGUID))]
+		[Unique.Utilities.DTO.Reflection.Column(nameof(SwitchGUID))]
 		public Guid SwitchGUID { get; set; }
 
 		/// <summary>
 		/// The property is AARGroup but the column is AAR_Group, so this literal must stay equal to
 		/// FnAARGroup's.
 		/// </summary>
-		[Column("AAR_Group")]
-		[ColumnAttribute("AAR_Group")]
+		[Unique.Lib.NPoco.Column("AAR_Group")]
+		[Unique.Utilities.DTO.Reflection.Column("AAR_Group")]
 		public string AARGroup { get; set; }
 
 		/// <summary>

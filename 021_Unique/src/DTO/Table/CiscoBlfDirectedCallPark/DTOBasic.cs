@@ -1,14 +1,9 @@
 using System;
 using System.ComponentModel.DataAnnotations;
-using Unique.CoreBase.Json;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 using DTOReflection = Unique.Utilities.DTO.Reflection;
-using Unique.Meta.Database;
-using Unique.Utilities.XMLConfigSettings;
-using Unique.Meta.Port.Table;
-using Unique.Utilities.DTO.Values;
 
 /* THIS IS GENERATED code - DO NOT UPDATE IT MANUALLY */
 

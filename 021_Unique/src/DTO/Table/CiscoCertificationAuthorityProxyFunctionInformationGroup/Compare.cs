@@ -1,4 +1,3 @@
-using Unique.Utilities.CollectionHelper;
 
 
 using Unique.Utilities.DTO.Reflection;

@@ -1,5 +1,4 @@
 using Unique.DTO;
-using Unique.DTO.Type;
 
 namespace Unique.DTO.Table.CiscoConfidentialAccessLevel
 {

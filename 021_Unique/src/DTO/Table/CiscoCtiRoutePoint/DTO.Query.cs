@@ -1,19 +1,9 @@
-using Unique.CoreBase.Data;
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Root.DAOCore.ConnBase;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.Datasource;
-using Unique.CoreBase.Root.Integrated;
-using Unique.DTO.Element;
-using Unique.DTO.Scope;
 using Unique.Lib.NPoco;
 using Unique.Utilities;
-using Unique.Utilities.Literal;
-using Unique.Utilities.Func;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Standard.LegacyColumn;
-using Unique.Utilities.Enums;
 using System.Data.SqlClient;
 using Unique.CoreBase.DTO;
 

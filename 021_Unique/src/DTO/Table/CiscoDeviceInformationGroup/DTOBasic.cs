@@ -5,12 +5,7 @@
 using System;
 using System.Data.SqlClient;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Common;
-using Unique.Infra.Enum;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Common;
-using Unique.CoreBase.BLLBase.Common;
-using SystemFx = Unique.Utilities.FrameWork.Common;
 
 namespace Unique.DTO.Table.CiscoDeviceInformationGroup
 {

@@ -1,4 +1,3 @@
-using Unique.Utilities.ExceptionManagement;
 
 // 単一表スキーマ定義ファイルを合成した DTO ソースです
 

@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCore;
 using Unique.Utilities.DTO.Reflection;
 using System;
 

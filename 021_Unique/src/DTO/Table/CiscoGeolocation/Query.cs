@@ -1,7 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Commands;
-using Unique.CoreBase.Root.DAOCore.DAODataCore;
-using Unique.Utilities.ExceptionManagement;
 
 // 自動生成 DTO ソースに クエリメソッドを合成
 

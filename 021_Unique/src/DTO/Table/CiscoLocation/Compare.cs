@@ -1,4 +1,3 @@
-using Unique.Utilities.ExceptionManagement;
 
 // 単一表ユーティリティクラスを合成した DTO ソースです
 

@@ -58,15 +58,15 @@ namespace Unique.DTO.Table.CiscoMlppDomain {
   /// because the fields are Guids and strings.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoMlppDomain")] [TableName("CiscoMlppDomain")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoMlppDomain")] [TableName("CiscoMlppDomain")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("SwitchGUID")] [Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")] [Unique.Lib.NPoco.Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
 
-    [ColumnAttribute("MLPP_Domain")] [Column("MLPP_Domain")] public string MLPPDomain {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("MLPP_Domain")] [Unique.Lib.NPoco.Column("MLPP_Domain")] public string MLPPDomain {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

@@ -58,15 +58,15 @@ namespace Unique.DTO.Table.CiscoMlppIndication {
   /// since every field is a Guid or string.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoMlppIndication")] [TableName("CiscoMlppIndication")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoMlppIndication")] [TableName("CiscoMlppIndication")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("SwitchGUID")] [Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")] [Unique.Lib.NPoco.Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
 
-    [ColumnAttribute("MLPP_Indication")] [Column("MLPP_Indication")] public string MLPPIndication {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("MLPP_Indication")] [Unique.Lib.NPoco.Column("MLPP_Indication")] public string MLPPIndication {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

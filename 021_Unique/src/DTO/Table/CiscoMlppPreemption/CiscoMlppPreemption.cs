@@ -58,15 +58,15 @@ namespace Unique.DTO.Table.CiscoMlppPreemption {
   /// string fields leave nothing shared that can change.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoMlppPreemption")] [TableName("CiscoMlppPreemption")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoMlppPreemption")] [TableName("CiscoMlppPreemption")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("SwitchGUID")] [Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")] [Unique.Lib.NPoco.Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
 
-    [ColumnAttribute("MLPP_Preemption")] [Column("MLPP_Preemption")] public string MLPPPreemption {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("MLPP_Preemption")] [Unique.Lib.NPoco.Column("MLPP_Preemption")] public string MLPPPreemption {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

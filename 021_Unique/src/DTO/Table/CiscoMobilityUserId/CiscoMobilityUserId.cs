@@ -58,15 +58,15 @@ namespace Unique.DTO.Table.CiscoMobilityUserId {
   /// shallow, enough for Guid and string fields.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoMobilityUserId")] [TableName("CiscoMobilityUserId")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoMobilityUserId")] [TableName("CiscoMobilityUserId")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("SwitchGUID")] [Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")] [Unique.Lib.NPoco.Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
 
-    [ColumnAttribute("Mobility_User_Id")] [Column("Mobility_User_Id")] public string MobilityUserId {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("Mobility_User_Id")] [Unique.Lib.NPoco.Column("Mobility_User_Id")] public string MobilityUserId {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

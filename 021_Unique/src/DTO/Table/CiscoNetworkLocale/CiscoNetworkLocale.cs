@@ -58,15 +58,15 @@ namespace Unique.DTO.Table.CiscoNetworkLocale {
   /// since the fields are Guids and strings.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoNetworkLocale")] [TableName("CiscoNetworkLocale")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoNetworkLocale")] [TableName("CiscoNetworkLocale")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("SwitchGUID")] [Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")] [Unique.Lib.NPoco.Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
 
-    [ColumnAttribute("Network_Locale")] [Column("Network_Locale")] public string NetworkLocale {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("Network_Locale")] [Unique.Lib.NPoco.Column("Network_Locale")] public string NetworkLocale {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

@@ -75,25 +75,25 @@ namespace Unique.DTO.Table.CiscoOwnerUserId {
   /// fields are Guids or immutable strings, so the clone shares nothing mutable.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoOwnerUserId")] [TableName("CiscoOwnerUserId")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoOwnerUserId")] [TableName("CiscoOwnerUserId")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("SwitchGUID")] [Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")] [Unique.Lib.NPoco.Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
 
-    [ColumnAttribute("Owner_User_Id")] [Column("Owner_User_Id")] public string OwnerUserId {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("Owner_User_Id")] [Unique.Lib.NPoco.Column("Owner_User_Id")] public string OwnerUserId {get; set;}
 
     /// <summary>
     /// The type is string, not Guid, so two spellings of one identifier, differing in letter case
     /// or braces, count as different values.
     /// </summary>
-    [ColumnAttribute("CucmGuidString")] [Column("CucmGuidString")] public string CucmGuidString {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("CucmGuidString")] [Unique.Lib.NPoco.Column("CucmGuidString")] public string CucmGuidString {get; set;}
 
-    [ColumnAttribute("FirstName")] [Column("FirstName")] public string FirstName {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("FirstName")] [Unique.Lib.NPoco.Column("FirstName")] public string FirstName {get; set;}
 
-    [ColumnAttribute("LastName")] [Column("LastName")] public string LastName {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("LastName")] [Unique.Lib.NPoco.Column("LastName")] public string LastName {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

@@ -59,15 +59,15 @@ namespace Unique.DTO.Table.CiscoPacketCaptureMode {
   /// clone, independent here because the fields are Guids and strings.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoPacketCaptureMode")] [TableName("CiscoPacketCaptureMode")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoPacketCaptureMode")] [TableName("CiscoPacketCaptureMode")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("SwitchGUID")] [Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")] [Unique.Lib.NPoco.Column("SwitchGUID")] public Guid SwitchGUID {get; set;}
 
-    [ColumnAttribute("Packet_Capture_Mode")] [Column("Packet_Capture_Mode")] public string PacketCaptureMode {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("Packet_Capture_Mode")] [Unique.Lib.NPoco.Column("Packet_Capture_Mode")] public string PacketCaptureMode {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

@@ -58,18 +58,18 @@ namespace Unique.DTO.Table.CiscoPhoneModel {
   /// members, and the Guid and string fields leave nothing shared that can change.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoPhoneModel")] [TableName("CiscoPhoneModel")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoPhoneModel")] [TableName("CiscoPhoneModel")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("Phone_Model_Name")] [Column("Phone_Model_Name")] public string PhoneModelName {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("Phone_Model_Name")] [Unique.Lib.NPoco.Column("Phone_Model_Name")] public string PhoneModelName {get; set;}
 
     /// <summary>
     /// Named SwitchGuid, not SwitchGUID as in other tables.
     /// </summary>
-    [ColumnAttribute("SwitchGuid")] [Column("SwitchGuid")] public Guid SwitchGuid {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGuid")] [Unique.Lib.NPoco.Column("SwitchGuid")] public Guid SwitchGuid {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

@@ -58,19 +58,19 @@ namespace Unique.DTO.Table.CiscoPhoneTemplate {
   /// because every field is a Guid or an immutable string.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoPhoneTemplate")] [TableName("CiscoPhoneTemplate")] [PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("CiscoPhoneTemplate")] [TableName("CiscoPhoneTemplate")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
-    [PrimaryKeyAttribute]
-    [ColumnAttribute("GUID")] [Column("GUID")] public Guid GUID {get; set;}
+    [Unique.Utilities.DTO.Reflection.PrimaryKey]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")] public Guid GUID {get; set;}
 
-    [ColumnAttribute("Phone_Template_Name")] [Column("Phone_Template_Name")] public string PhoneTemplateName {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("Phone_Template_Name")] [Unique.Lib.NPoco.Column("Phone_Template_Name")] public string PhoneTemplateName {get; set;}
 
     /// <summary>
     /// This is spelled SwitchGuid here, but several sibling tables use SwitchGUID, so copy each
     /// name exactly.
     /// </summary>
-    [ColumnAttribute("SwitchGuid")] [Column("SwitchGuid")] public Guid SwitchGuid {get; set;}
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGuid")] [Unique.Lib.NPoco.Column("SwitchGuid")] public Guid SwitchGuid {get; set;}
 
     // Copy the values
     public DTOBasic Copy () {return (DTOBasic)MemberwiseClone();} // clone a new object

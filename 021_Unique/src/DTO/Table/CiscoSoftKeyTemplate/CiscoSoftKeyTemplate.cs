@@ -2,22 +2,14 @@ using System;
 using System.Linq.Expressions;
 
 using Unique.Lib.NPoco;
-using Unique.Lib.LocalNPoco;
 
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
-using Unique.CoreBase.DI;
-using Unique.CoreBase.Extension;
 
-using Unique.Utilities.Reflect;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Helper;
 
-using Unique.Utilities._Enums;
-using Unique.Utilities._Const;
 
 namespace Unique.DTO.Table.CiscoSoftKeyTemplate
 {

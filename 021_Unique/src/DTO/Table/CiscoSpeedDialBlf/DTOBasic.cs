@@ -1,10 +1,7 @@
 using System;
 using System.Data.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Entities;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonColumn;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
@@ -17,26 +14,26 @@ namespace Unique.DTO.Table.CiscoSpeedDialBlf {
 	/// </summary>
 	[Serializable]
 	[TableOrView("CiscoSpeedDialBlf")]
-	[TableName("CiscoSpeedDialBlf"), PrimaryKey("GUID"), ExplicitColumns]
+	[TableName("CiscoSpeedDialBlf"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOStandardButtonAssoc, IDTOBase, GUIDField {
-		[Column("GUID"), Lib.NPoco.Column("GUID"), PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), Lib.NPoco.Column("GUID"), Unique.Utilities.DTO.Reflection.PrimaryKey]
 		public Guid GUID {get; set;}
-		[Column("StandardButtonGUID"), Lib.NPoco.Column("StandardButtonGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("StandardButtonGUID"), Lib.NPoco.Column("StandardButtonGUID")]
 		public Guid StandardButtonGUID {get; set;}
-		[Column("Directory_Number"), Lib.NPoco.Column("Directory_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Directory_Number"), Lib.NPoco.Column("Directory_Number")]
 		public string DirectoryNumber {get; set;}
-		[Column("Label"), Lib.NPoco.Column("Label")]
+		[Unique.Utilities.DTO.Reflection.Column("Label"), Lib.NPoco.Column("Label")]
 		public string Label {get; set;}
-		[Column("ASCII_Label"), Lib.NPoco.Column("ASCII_Label")]
+		[Unique.Utilities.DTO.Reflection.Column("ASCII_Label"), Lib.NPoco.Column("ASCII_Label")]
 		public string ASCIILabel {get; set;}
-		[Column("Destination"), Lib.NPoco.Column("Destination")]
+		[Unique.Utilities.DTO.Reflection.Column("Destination"), Lib.NPoco.Column("Destination")]
 		public string Destination {get; set;}
 		/// <summary>
 		/// Nullable byte, so the value is null or a whole number from 0 to 255.
 		/// </summary>
-		[Column("SwitchIndex"), Lib.NPoco.Column("SwitchIndex")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchIndex"), Lib.NPoco.Column("SwitchIndex")]
 		public byte? SwitchIndex {get; set;}
-		[Column("Unassigned"), Lib.NPoco.Column("Unassigned")]
+		[Unique.Utilities.DTO.Reflection.Column("Unassigned"), Lib.NPoco.Column("Unassigned")]
 		public bool Unassigned {get; set;}
 		/// <summary>
 		/// Shallow copy. All fields are value types or immutable strings, so the copy is

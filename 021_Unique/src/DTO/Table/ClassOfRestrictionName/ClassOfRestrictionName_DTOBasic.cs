@@ -1,10 +1,7 @@
 using System;
-using Unique.Utilities.Common;
-using Unique.CoreBase.Filter;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.DTO;
-using Unique.Logger.Provider;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.Table.ClassOfRestrictionName

@@ -2,12 +2,9 @@ using System;
 using System.Data.SqlTypes;
 using System.Resources;
 
-using Unique.Utilities.Base;
-using Unique.Utilities.Logging;
 using Unique.Utilities.DTO;
 using System.Data.SqlClient;
 
-using Iesi.Collections;
 
 using NPoco = Unique.Lib.NPoco;
 
@@ -19,43 +16,15 @@ using Unique.Meta;
 using System.Web;
 
 using Unique;
-using Unique.Cairs.APIBase;
 using Unique.Utilities;
-using Unique.Utilities.Base.Char;
-using Unique.Utilities.Base.Parsing;
-using Unique.Utilities.Base.Switch;
-using Unique.Utilities.Excel;
-using Unique.Utilities.DTO.Caching;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Logging.DataChecksum;
-using Unique.Utilities.Logging.DataChecksum.MetaDataReport;
-using Unique.Utilities.DynamicLinqPart;
-using Unique.Utilities.DynamicLinqPart.Dynamic;
-using ConverterHelper = Unique.Utilities.DynamicLinqPart.Dynamic.ConverterHelper;
-using System.DirectoryServices.AccountManagement;
-using System.ServiceProcess;
-using System.ServiceModel;
 
-using Unique.CyveVik;
-using Unique.CyveVik.Services;
 using Unique.Utilities.Security;
 
-using Unique.Cairs.APIBase.Common;
-using Unique.Utilities.Logging.SFTP;
-using Renci.SshNet;
-using SFTPClient;
 
-using Unique.Cairs.APIBase.DAO;
 
-using Unique.Cairs.APIBase.Enum;
-using Unique.Cairs.APIBase.Enum.EventRecord;
 
-using Unique.Utilities.Logging.ErrorHandling;
-using Unique.Utilities.Threading;
-using Unique.Cairs.APIBase.APIServices;
 
-using Unique.Utilities.Security.RSA;
-using Unique.Cairs.APIBase.DataImportCommon;
 
 
 namespace Unique.DTO.Table.ConfigurationPackageFields

@@ -1,11 +1,8 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.DTO.Interfaces;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.SchemaHelpers;
 using Unique.CoreBase.DTO;
-using static Unique.Utilities.DTO.Reflection.ExtractTableAndColumnName;
 using static Unique.DTO.Table.ConfigurationPackageSetAssoc.SchemaDef;
 
 namespace Unique.DTO.Table.ConfigurationPackageSetAssoc

@@ -1,5 +1,4 @@
 using Unique;
-using Unique.Base;
 using Unique.UtilityBase;
 
 namespace Unique.DTO.Table.ConfiguredSetDataSync

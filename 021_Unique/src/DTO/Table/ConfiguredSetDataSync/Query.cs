@@ -1,10 +1,7 @@
 using Unique.Lib.NPoco;
-using Unique.DTO.Interfaces;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.SchemaHelpers;
 using Unique.CoreBase.DTO;
-using static Unique.Utilities.DTO.Reflection.ExtractTableAndColumnName;
 
 namespace Unique.DTO.Table.ConfiguredSetDataSync
 {

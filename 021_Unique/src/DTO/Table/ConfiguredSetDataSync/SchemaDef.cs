@@ -1,8 +1,6 @@
 using System;
 using NotSupportedException = System.NotSupportedException;
 using DateTime = System.DateTime;
-using Unique.CoreBase.Root.Utility.MiscHelper.DataHelper;
-using Unique.CoreBase.Root.Utility.MiscHelper;
 
 namespace Unique.DTO.Table.ConfiguredSetDataSync
 {

@@ -12,39 +12,39 @@ namespace Unique.DTO.Table.ConnectionGroupRun
     [Serializable]
     [TableOrView("ConnectionGroupRun")]
     [TableName("ConnectionGroupRun")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns()]
     public class DTOBasic : IDTOBase, CoreBase.DTO.GUIDField
     {
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.PrimaryKey()]
 		[Utilities.DTO.Reflection.Column("GUID")]
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("ConnectionGroupGUID")]
-		[Column("ConnectionGroupGUID")]
+		[Unique.Lib.NPoco.Column("ConnectionGroupGUID")]
 		public Guid ConnectionGroupGUID { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("Connection_Group_Run_Number")]
-		[Column("Connection_Group_Run_Number")]
+		[Unique.Lib.NPoco.Column("Connection_Group_Run_Number")]
 		public int ConnectionGroupRunNumber { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("Connection_Group_Run_Identifier")]
-		[Column("Connection_Group_Run_Identifier")]
+		[Unique.Lib.NPoco.Column("Connection_Group_Run_Identifier")]
 		public string ConnectionGroupRunIdentifier { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("Start_Path_Number")]
-		[Column("Start_Path_Number")]
+		[Unique.Lib.NPoco.Column("Start_Path_Number")]
 		public int StartPathNumber { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("End_Path_Number")]
-		[Column("End_Path_Number")]
+		[Unique.Lib.NPoco.Column("End_Path_Number")]
 		public int EndPathNumber { get; set; }
 		
         /// <summary>

@@ -13,54 +13,54 @@ namespace Unique.DTO.Table.ConnectionGroupSequence
     [Serializable]
     [TableOrView("ConnectionGroupSequence")]
     [TableName("ConnectionGroupSequence")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns()]
     public class DTOBasic : IDTOBase, CoreBase.DTO.GUIDField
     {
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.PrimaryKey()]
 		[Utilities.DTO.Reflection.Column("GUID")]
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("ConnectionGroupTerminalRunGUID")]
-		[Column("ConnectionGroupTerminalRunGUID")]
+		[Unique.Lib.NPoco.Column("ConnectionGroupTerminalRunGUID")]
 		public Guid ConnectionGroupTerminalRunGUID { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("Sequence_in_Run")]
-		[Column("Sequence_in_Run")]
+		[Unique.Lib.NPoco.Column("Sequence_in_Run")]
 		public int SequenceinRun { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("SiteGUID")]
-		[Column("SiteGUID")]
+		[Unique.Lib.NPoco.Column("SiteGUID")]
 		public Guid? SiteGUID { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("BuildingGUID")]
-		[Column("BuildingGUID")]
+		[Unique.Lib.NPoco.Column("BuildingGUID")]
 		public Guid? BuildingGUID { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("TerminalGUID")]
-		[Column("TerminalGUID")]
+		[Unique.Lib.NPoco.Column("TerminalGUID")]
 		public Guid? TerminalGUID { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("Latitude")]
-		[Column("Latitude")]
+		[Unique.Lib.NPoco.Column("Latitude")]
 		public double? Latitude { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("Longitude")]
-		[Column("Longitude")]
+		[Unique.Lib.NPoco.Column("Longitude")]
 		public double? Longitude { get; set; }
 
 		/// <summary></summary>
 		[Utilities.DTO.Reflection.Column("Elevation")]
-		[Column("Elevation")]
+		[Unique.Lib.NPoco.Column("Elevation")]
 		public double? Elevation { get; set; }
 		
         /// <summary>

@@ -1,4 +1,3 @@
-using Unique.Utilities.DTO.String;
 using System.ComponentModel;
 
 namespace Unique.DTO.Table.CoreDisplayProfile

@@ -1,10 +1,5 @@
-using Unique.CoreBase.DTO.Core;
-using Unique.CoreBase.DTO.Search;
-using Unique.CoreBase.DTO.SearchCondition;
-using Unique.CoreBase.Root.ClassHelper;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommandBuilder;
 using Unique.DTO.Table.CoreDisplayUser;
 
 namespace Unique.DTO.Table.CoreDisplayUser

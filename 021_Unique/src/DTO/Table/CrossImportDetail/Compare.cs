@@ -1,4 +1,3 @@
-using Unique.Utilities.DTO.String;
 
 namespace Unique.DTO.Table.CrossImportDetail
 {

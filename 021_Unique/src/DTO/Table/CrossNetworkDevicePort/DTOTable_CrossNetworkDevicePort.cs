@@ -1,6 +1,5 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DTO.Cairs;
 using Unique.Lib.NPoco;
 using System;
 using SD = Unique.DTO.Table.CrossNetworkDevicePort.SchemaDef;

@@ -1,6 +1,5 @@
 using Unique.CoreBase;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DTO.Cairs;
 using Unique.Lib.NPoco;
 
 namespace Unique.DTO.Table.CustomDropdownField

@@ -1,12 +1,7 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Convert;
-using Unique.Utilities.DataAccess;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Extensions;
-using Unique.Utilities.Format;
-using Unique.Utilities.SQLServer;
-using Unique.Utilities.Validation;
+using static Unique.Utilities.Extensions;
 using Unique.Lib.NPoco;
 
 namespace Unique.DTO.Table.CustomReportTemplateCell

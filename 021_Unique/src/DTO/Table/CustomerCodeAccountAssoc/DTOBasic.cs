@@ -16,21 +16,21 @@ namespace Unique.DTO.Table.CustomerCodeAccountAssoc {
 	/// </summary>
 	[Serializable]
 	[TableOrView("CustomerCodeAccountAssoc")]
-	[TableName("CustomerCodeAccountAssoc"), PrimaryKey("GUID"), ExplicitColumns]
+	[TableName("CustomerCodeAccountAssoc"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDateRange<DTOBasic>, IDTOBase, GUIDField {
-		[Column("GUID"), Lib.NPoco.Column("GUID"), PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), Lib.NPoco.Column("GUID"), Unique.Utilities.DTO.Reflection.PrimaryKey]
 		public Guid GUID {get; set;}
-		[Column("CustomerCodeGUID"), Lib.NPoco.Column("CustomerCodeGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID"), Lib.NPoco.Column("CustomerCodeGUID")]
 		public Guid CustomerCodeGUID {get; set;}
-		[Column("Customer_Account_Status"), Lib.NPoco.Column("Customer_Account_Status")]
+		[Unique.Utilities.DTO.Reflection.Column("Customer_Account_Status"), Lib.NPoco.Column("Customer_Account_Status")]
 		public byte CustomerAccountStatus {get; set;}
-		[Column("Billing_Sequence"), Lib.NPoco.Column("Billing_Sequence")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_Sequence"), Lib.NPoco.Column("Billing_Sequence")]
 		public int? BillingSequence {get; set;}
-		[Column("BillingAccountGUID"), Lib.NPoco.Column("BillingAccountGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID"), Lib.NPoco.Column("BillingAccountGUID")]
 		public Guid BillingAccountGUID {get; set;}
-		[Column("Billing_Start_Date"), Lib.NPoco.Column("Billing_Start_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_Start_Date"), Lib.NPoco.Column("Billing_Start_Date")]
 		public DateTime? BillingStartDate {get; set;}
-		[Column("Billing_End_Date"), Lib.NPoco.Column("Billing_End_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_End_Date"), Lib.NPoco.Column("Billing_End_Date")]
 		public DateTime? BillingEndDate {get; set;}
 		/// <summary>
 		/// A null start date reads as 1 January 1900, so range code always gets a start. Setting

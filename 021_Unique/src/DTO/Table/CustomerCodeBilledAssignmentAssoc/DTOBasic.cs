@@ -19,43 +19,43 @@ namespace Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc {
 	/// </summary>
 	[Serializable]
 	[TableOrView("CustomerCodeBilledAssignmentAssoc")]
-	[TableName("CustomerCodeBilledAssignmentAssoc"), PrimaryKey("GUID"), ExplicitColumns]
+	[TableName("CustomerCodeBilledAssignmentAssoc"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDateRange<DTOBasic>, IDTOBillAssignAssoc, IDTOBase, GUIDField {
-		[Column("GUID"), Lib.NPoco.Column("GUID"), PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), Lib.NPoco.Column("GUID"), Unique.Utilities.DTO.Reflection.PrimaryKey]
 		public Guid GUID {get; set;}
-		[Column("ChargeType"), Lib.NPoco.Column("ChargeType")]
+		[Unique.Utilities.DTO.Reflection.Column("ChargeType"), Lib.NPoco.Column("ChargeType")]
 		public byte ChargeType {get; set;}
 		/// <summary>
 		/// Site, subscriber and organization links are nullable and may all be absent.
 		/// CustomerCodeGUID and BilledAssignmentGUID are non-nullable Guids and are never null.
 		/// </summary>
-		[Column("SiteGUID"), Lib.NPoco.Column("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SiteGUID"), Lib.NPoco.Column("SiteGUID")]
 		public Guid? SiteGUID {get; set;}
-		[Column("SubscriberGUID"), Lib.NPoco.Column("SubscriberGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID"), Lib.NPoco.Column("SubscriberGUID")]
 		public Guid? SubscriberGUID {get; set;}
-		[Column("OrganizationGUID"), Lib.NPoco.Column("OrganizationGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("OrganizationGUID"), Lib.NPoco.Column("OrganizationGUID")]
 		public Guid? OrganizationGUID {get; set;}
-		[Column("CustomerCodeGUID"), Lib.NPoco.Column("CustomerCodeGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID"), Lib.NPoco.Column("CustomerCodeGUID")]
 		public Guid CustomerCodeGUID {get; set;}
-		[Column("BilledAssignmentGUID"), Lib.NPoco.Column("BilledAssignmentGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID"), Lib.NPoco.Column("BilledAssignmentGUID")]
 		public Guid BilledAssignmentGUID {get; set;}
-		[Column("Billing_Start_Date"), Lib.NPoco.Column("Billing_Start_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_Start_Date"), Lib.NPoco.Column("Billing_Start_Date")]
 		public DateTime? BillingStartDate {get; set;}
-		[Column("Billing_End_Date"), Lib.NPoco.Column("Billing_End_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_End_Date"), Lib.NPoco.Column("Billing_End_Date")]
 		public DateTime? BillingEndDate {get; set;}
 		/// <summary>
 		/// Five free-text columns that differ only by the digit suffix 1 to 5. Check the digit in
 		/// both attributes when editing.
 		/// </summary>
-		[Column("Configured_Customer_Code_Miscellaneous_1"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_1")]
+		[Unique.Utilities.DTO.Reflection.Column("Configured_Customer_Code_Miscellaneous_1"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_1")]
 		public string ConfiguredCustomerCodeMiscellaneous1 {get; set;}
-		[Column("Configured_Customer_Code_Miscellaneous_2"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_2")]
+		[Unique.Utilities.DTO.Reflection.Column("Configured_Customer_Code_Miscellaneous_2"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_2")]
 		public string ConfiguredCustomerCodeMiscellaneous2 {get; set;}
-		[Column("Configured_Customer_Code_Miscellaneous_3"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_3")]
+		[Unique.Utilities.DTO.Reflection.Column("Configured_Customer_Code_Miscellaneous_3"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_3")]
 		public string ConfiguredCustomerCodeMiscellaneous3 {get; set;}
-		[Column("Configured_Customer_Code_Miscellaneous_4"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_4")]
+		[Unique.Utilities.DTO.Reflection.Column("Configured_Customer_Code_Miscellaneous_4"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_4")]
 		public string ConfiguredCustomerCodeMiscellaneous4 {get; set;}
-		[Column("Configured_Customer_Code_Miscellaneous_5"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_5")]
+		[Unique.Utilities.DTO.Reflection.Column("Configured_Customer_Code_Miscellaneous_5"), Lib.NPoco.Column("Configured_Customer_Code_Miscellaneous_5")]
 		public string ConfiguredCustomerCodeMiscellaneous5 {get; set;}
 		/// <summary>
 		/// A null start date reads as 1 January 1900 for range code. Setting through the interface

@@ -1,10 +1,7 @@
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities.BaseClass;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
 using Unique.Utilities.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonColumn;
-using Unique.DTO.Table.Common;
 using Unique.CoreBase.DateRange;
 
 namespace Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc {

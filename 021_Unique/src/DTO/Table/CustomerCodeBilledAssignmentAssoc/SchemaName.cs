@@ -1,9 +1,7 @@
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities.BaseClass;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
 using Unique.Utilities.DTO;
-using Unique.DTO.Table.Common;
 
 namespace Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc {
 /// <summary>

@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Attributes;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -12,14 +11,14 @@ namespace Unique.DTO.Table.DeleteRefDataChangeAssoc {
 	/// </summary>
 	[Serializable]
 	[TableOrView("DeleteRefDataChangeAssoc")]
-	[Unique.Lib.NPoco.TableName("DeleteRefDataChangeAssoc"), PrimaryKey("DeleteRefGUID,SystemDataChangeGUID"), ExplicitColumns]
+	[Unique.Lib.NPoco.TableName("DeleteRefDataChangeAssoc"), Unique.Lib.NPoco.PrimaryKey("DeleteRefGUID,SystemDataChangeGUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase {
 
-		[PrimaryKey, Column("DeleteRefGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("DeleteRefGUID")]
 		[Unique.Lib.NPoco.Column("DeleteRefGUID")]
 		public Guid DeleteRefGUID { get; set; }
 
-		[PrimaryKey, Column("SystemDataChangeGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("SystemDataChangeGUID")]
 		[Unique.Lib.NPoco.Column("SystemDataChangeGUID")]
 		public Guid SystemDataChangeGUID { get; set; }
 

@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Attributes;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -11,25 +10,25 @@ namespace Unique.DTO.Table.DeleteRefLookupItem {
 	/// </summary>
 	[Serializable]
 	[TableOrView("DeleteRefLookupItem")]
-	[Unique.Lib.NPoco.TableName("DeleteRefLookupItem"), PrimaryKey("DeleteRefGUID,RecordGUID"), ExplicitColumns]
+	[Unique.Lib.NPoco.TableName("DeleteRefLookupItem"), Unique.Lib.NPoco.PrimaryKey("DeleteRefGUID,RecordGUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase {
 
-		[PrimaryKey, Column("DeleteRefGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("DeleteRefGUID")]
 		[Unique.Lib.NPoco.Column("DeleteRefGUID")]
 		public Guid DeleteRefGUID { get; set; }
 
-		[PrimaryKey, Column("RecordGUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("RecordGUID")]
 		[Unique.Lib.NPoco.Column("RecordGUID")]
 		public Guid RecordGUID { get; set; }
 
-		[Column("TableName")]
+		[Unique.Utilities.DTO.Reflection.Column("TableName")]
 		[Unique.Lib.NPoco.Column("TableName")]
 		public string TableName { get; set; }
 
 		/// <summary>
 		/// NotUpdateable together with the RowVersion mapping keeps this value out of writes.
 		/// </summary>
-		[Column("VersionStamp"), NotUpdateable]
+		[Unique.Utilities.DTO.Reflection.Column("VersionStamp"), NotUpdateable]
 		[Unique.Lib.NPoco.VersionColumn("VersionStamp", Unique.Lib.NPoco.VersionColumnType.RowVersion)]
 		public long VersionStamp { get; set; }
 

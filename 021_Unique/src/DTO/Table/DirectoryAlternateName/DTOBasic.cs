@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Attributes;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -61,18 +60,18 @@ namespace Unique.DTO.Table.DirectoryAlternateName {
 
 	[Serializable]
 	[TableOrView("DirectoryAlternateName")]
-	[Unique.Lib.NPoco.TableName("DirectoryAlternateName"), PrimaryKey("GUID"), ExplicitColumns]
+	[Unique.Lib.NPoco.TableName("DirectoryAlternateName"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField {
 
-		[PrimaryKey, Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID")]
 		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column("DirectoryMainGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("DirectoryMainGUID")]
 		[Unique.Lib.NPoco.Column("DirectoryMainGUID")]
 		public Guid DirectoryMainGUID { get; set; }
 
-		[Column("Alternate_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Alternate_Name")]
 		[Unique.Lib.NPoco.Column("Alternate_Name")]
 		public string AlternateName { get; set; }
 

@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Attributes;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -86,36 +85,36 @@ namespace Unique.DTO.Table.DirectoryLineListings {
 	/// </summary>
 	[Serializable]
 	[TableOrView("DirectoryLineListings")]
-	[Unique.Lib.NPoco.TableName("DirectoryLineListings"), PrimaryKey("GUID"), ExplicitColumns]
+	[Unique.Lib.NPoco.TableName("DirectoryLineListings"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField {
 
-		[PrimaryKey, Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID")]
 		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column("DirectoryLineGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("DirectoryLineGUID")]
 		[Unique.Lib.NPoco.Column("DirectoryLineGUID")]
 		public Guid DirectoryLineGUID { get; set; }
 
 		/// <summary>
 		/// Nullable, so a listing row may have no subscriber.
 		/// </summary>
-		[Column("SubscriberGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		[Unique.Lib.NPoco.Column("SubscriberGUID")]
 		public Guid? SubscriberGUID { get; set; }
 
-		[Column("Job_Description")]
+		[Unique.Utilities.DTO.Reflection.Column("Job_Description")]
 		[Unique.Lib.NPoco.Column("Job_Description")]
 		public string JobDescription { get; set; }
 
 		/// <summary>
 		/// Stored as a byte, not a bool.
 		/// </summary>
-		[Column("Published")]
+		[Unique.Utilities.DTO.Reflection.Column("Published")]
 		[Unique.Lib.NPoco.Column("Published")]
 		public byte Published { get; set; }
 
-		[Column("Room")]
+		[Unique.Utilities.DTO.Reflection.Column("Room")]
 		[Unique.Lib.NPoco.Column("Room")]
 		public string Room { get; set; }
 

@@ -1,11 +1,8 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.GUID;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Common;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Validation.DataAnnotations;
 using System;
 
 

@@ -1,5 +1,4 @@
 using System;
-using Unique.CoreBase.BDO.DataCommand;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;

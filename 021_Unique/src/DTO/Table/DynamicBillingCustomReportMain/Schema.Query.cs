@@ -1,9 +1,4 @@
-using Unique.CoreBase.Root.BDO.DataCommand;
-using Unique.CoreBase.Root.DAO.DBConnection;
-using Unique.CoreBase.Root.DAO.DBConnection.Filter;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.UtilityCore;
-using Unique.Lib.Dapper;
 using Unique.Lib.NPoco;
 using Unique.Utilities;
 

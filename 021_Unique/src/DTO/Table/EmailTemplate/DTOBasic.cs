@@ -1,9 +1,7 @@
 using System;
 using System.Data.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
 using Unique.Utilities.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonColumn;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 
@@ -14,19 +12,19 @@ namespace Unique.DTO.Table.EmailTemplate {
 	/// </summary>
 	[Serializable]
 	[TableOrView("EmailTemplate")]
-	[TableName("EmailTemplate"), PrimaryKey("GUID"), ExplicitColumns]
+	[TableName("EmailTemplate"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField {
-		[Column("GUID"), Lib.NPoco.Column("GUID"), PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), Lib.NPoco.Column("GUID"), Unique.Utilities.DTO.Reflection.PrimaryKey]
 		public Guid GUID {get; set;}
-		[Column("Event"), Lib.NPoco.Column("Event")]
+		[Unique.Utilities.DTO.Reflection.Column("Event"), Lib.NPoco.Column("Event")]
 		public string Event {get; set;}
-		[Column("Subject"), Lib.NPoco.Column("Subject")]
+		[Unique.Utilities.DTO.Reflection.Column("Subject"), Lib.NPoco.Column("Subject")]
 		public string Subject {get; set;}
-		[Column("Body"), Lib.NPoco.Column("Body")]
+		[Unique.Utilities.DTO.Reflection.Column("Body"), Lib.NPoco.Column("Body")]
 		public string Body {get; set;}
-		[Column("Variables"), Lib.NPoco.Column("Variables")]
+		[Unique.Utilities.DTO.Reflection.Column("Variables"), Lib.NPoco.Column("Variables")]
 		public string Variables {get; set;}
-		[Column("Enabled"), Lib.NPoco.Column("Enabled")]
+		[Unique.Utilities.DTO.Reflection.Column("Enabled"), Lib.NPoco.Column("Enabled")]
 		public bool? Enabled {get; set;}
 		/// <summary>
 		/// Shallow copy. Every field is a value type or an immutable string, so the copy can be

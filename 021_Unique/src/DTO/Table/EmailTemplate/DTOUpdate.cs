@@ -1,10 +1,8 @@
 using System;
 using System.Data.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonColumn;
 
 namespace Unique.DTO.Table.EmailTemplate {
 	/// <summary>

@@ -1,7 +1,6 @@
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities.BaseClass;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
 using Unique.Utilities.DTO;
 
 namespace Unique.DTO.Table.EmailTemplate {

@@ -2,7 +2,6 @@ using Unique.Utilities.DTO.Reflection;
 using System;
 using System.Collections.Generic;
 using NPocoLib = Unique.Lib.NPoco;
-using Unique.CoreBase.DataSvcHelper.Default;
 using Unique.CoreBase.DTO;
 
 

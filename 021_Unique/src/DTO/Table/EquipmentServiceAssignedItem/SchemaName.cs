@@ -1,4 +1,3 @@
-using Unique.CoreBase.DataSvcHelper.Default;
 
 
 

@@ -1,7 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.ExtensionMethods.ObjectGroup;
 
 namespace Unique.DTO.Table.EquipmentServiceMain
 {

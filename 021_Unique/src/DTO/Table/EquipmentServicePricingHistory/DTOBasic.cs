@@ -17,57 +17,57 @@ namespace Unique.DTO.Table.EquipmentServicePricingHistory
     [Serializable()]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdGUID)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdGUID)]
     [ExplicitColumns()]
     public class DTOBasic : IDateRange<DTOBasic>, IDTOBase, GUIDField
     {
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdBillableCostGUID)]
-        [Column(SchemaDef.FdBillableCostGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBillableCostGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBillableCostGUID)]
         public Guid BillableCostGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdOneTimeCost)]
-        [Column(SchemaDef.FdOneTimeCost)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOneTimeCost)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOneTimeCost)]
         public decimal OneTimeCost { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdRecurringCost)]
-        [Column(SchemaDef.FdRecurringCost)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdRecurringCost)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdRecurringCost)]
         public decimal RecurringCost { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdCostStartDate)]
-        [Column(SchemaDef.FdCostStartDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCostStartDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCostStartDate)]
         public DateTime CostStartDate { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdCostEndDate)]
-        [Column(SchemaDef.FdCostEndDate)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCostEndDate)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCostEndDate)]
         public DateTime? CostEndDate { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdEquipmentServiceContractID)]
-        [Column(SchemaDef.FdEquipmentServiceContractID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdEquipmentServiceContractID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdEquipmentServiceContractID)]
         public string EquipmentServiceContractID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdPricingHistoryMisc1)]
-        [Column(SchemaDef.FdPricingHistoryMisc1)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPricingHistoryMisc1)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdPricingHistoryMisc1)]
         public string PricingHistoryMisc1 { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdPricingHistoryMisc2)]
-        [Column(SchemaDef.FdPricingHistoryMisc2)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPricingHistoryMisc2)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdPricingHistoryMisc2)]
         public string PricingHistoryMisc2 { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdPricingHistoryMisc3)]
-        [Column(SchemaDef.FdPricingHistoryMisc3)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPricingHistoryMisc3)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdPricingHistoryMisc3)]
         public string PricingHistoryMisc3 { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdPricingHistoryMisc4)]
-        [Column(SchemaDef.FdPricingHistoryMisc4)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPricingHistoryMisc4)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdPricingHistoryMisc4)]
         public string PricingHistoryMisc4 { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdPricingHistoryMisc5)]
-        [Column(SchemaDef.FdPricingHistoryMisc5)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPricingHistoryMisc5)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdPricingHistoryMisc5)]
         public string PricingHistoryMisc5 { get; set; }
 
         /// <summary>

@@ -3,8 +3,6 @@ using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataClause;
-using ZenleMex.ADO.CairsDatabase;
 
 namespace Unique.DTO.Table.GeneralTaskMain
 {
@@ -17,7 +15,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
     [Serializable]
     [TableOrViewAttribute("GeneralTaskMain")]
     [TableName("GeneralTaskMain")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic :IDTODeleteDTO,IDTOBase,GUIDField
     {
@@ -26,9 +24,9 @@ namespace Unique.DTO.Table.GeneralTaskMain
         /// GUID is the non-nullable primary key, so an object whose GUID is never set holds
         /// Guid.Empty.
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("GUID")] 
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")] 
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
         
         /// <summary>
@@ -36,92 +34,92 @@ namespace Unique.DTO.Table.GeneralTaskMain
         /// Both must stay identical and must match the SchemaDef constant and the SchemaName
         /// method.
         /// </summary>
-        [ColumnAttribute("Task_Name")] 
-        [Column("Task_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Task_Name")] 
+        [Unique.Lib.NPoco.Column("Task_Name")]
         public string TaskName { get; set; }
         
         /// <summary>
         /// Unlike every other GUID reference in this record, SiteGUID is not nullable. It cannot
         /// hold null, and an object that never sets it carries Guid.Empty.
         /// </summary>
-        [ColumnAttribute("SiteGUID")] 
-        [Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")] 
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
         
-        [ColumnAttribute("Task_Subject")] 
-        [Column("Task_Subject")]
+        [Unique.Utilities.DTO.Reflection.Column("Task_Subject")] 
+        [Unique.Lib.NPoco.Column("Task_Subject")]
         public string TaskSubject { get; set; }
         
-        [ColumnAttribute("Priority_Number")] 
-        [Column("Priority_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Priority_Number")] 
+        [Unique.Lib.NPoco.Column("Priority_Number")]
         public int? PriorityNumber { get; set; }
         
-        [ColumnAttribute("Open_Date")] 
-        [Column("Open_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Open_Date")] 
+        [Unique.Lib.NPoco.Column("Open_Date")]
         public System.DateTime? OpenDate { get; set; }
         
-        [ColumnAttribute("Due_Date")] 
-        [Column("Due_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Due_Date")] 
+        [Unique.Lib.NPoco.Column("Due_Date")]
         public System.DateTime? DueDate { get; set; }
         
-        [ColumnAttribute("Close_Date")] 
-        [Column("Close_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Close_Date")] 
+        [Unique.Lib.NPoco.Column("Close_Date")]
         public System.DateTime? CloseDate { get; set; }
         
-        [ColumnAttribute("TaskTypeGUID")] 
-        [Column("TaskTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TaskTypeGUID")] 
+        [Unique.Lib.NPoco.Column("TaskTypeGUID")]
         public System.Guid? TaskTypeGUID { get; set; }
         
-        [ColumnAttribute("TaskStatusGUID")] 
-        [Column("TaskStatusGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TaskStatusGUID")] 
+        [Unique.Lib.NPoco.Column("TaskStatusGUID")]
         public System.Guid? TaskStatusGUID { get; set; }
         
-        [ColumnAttribute("Estimated_Hours_To_Complete")] 
-        [Column("Estimated_Hours_To_Complete")]
+        [Unique.Utilities.DTO.Reflection.Column("Estimated_Hours_To_Complete")] 
+        [Unique.Lib.NPoco.Column("Estimated_Hours_To_Complete")]
         public int? EstimatedHoursToComplete { get; set; }
         
-        [ColumnAttribute("Estimated_Days_To_Complete")] 
-        [Column("Estimated_Days_To_Complete")]
+        [Unique.Utilities.DTO.Reflection.Column("Estimated_Days_To_Complete")] 
+        [Unique.Lib.NPoco.Column("Estimated_Days_To_Complete")]
         public int? EstimatedDaysToComplete { get; set; }
         
-        [ColumnAttribute("OrganizationGUID")] 
-        [Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")] 
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public System.Guid? OrganizationGUID { get; set; }
         
-        [ColumnAttribute("SubscriberGUID")] 
-        [Column("SubscriberGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")] 
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
         public System.Guid? SubscriberGUID { get; set; }
         
-        [ColumnAttribute("General_Task_Misc_1")] 
-        [Column("General_Task_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.Column("General_Task_Misc_1")] 
+        [Unique.Lib.NPoco.Column("General_Task_Misc_1")]
         public string GeneralTaskMisc1 { get; set; }
         
-        [ColumnAttribute("General_Task_Misc_2")] 
-        [Column("General_Task_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.Column("General_Task_Misc_2")] 
+        [Unique.Lib.NPoco.Column("General_Task_Misc_2")]
         public string GeneralTaskMisc2 { get; set; }
         
-        [ColumnAttribute("General_Task_Misc_3")] 
-        [Column("General_Task_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.Column("General_Task_Misc_3")] 
+        [Unique.Lib.NPoco.Column("General_Task_Misc_3")]
         public string GeneralTaskMisc3 { get; set; }
         
-        [ColumnAttribute("General_Task_Misc_4")] 
-        [Column("General_Task_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.Column("General_Task_Misc_4")] 
+        [Unique.Lib.NPoco.Column("General_Task_Misc_4")]
         public string GeneralTaskMisc4 { get; set; }
         
-        [ColumnAttribute("General_Task_Misc_5")] 
-        [Column("General_Task_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.Column("General_Task_Misc_5")] 
+        [Unique.Lib.NPoco.Column("General_Task_Misc_5")]
         public string GeneralTaskMisc5 { get; set; }
         
-        [ColumnAttribute("Task_Description")] 
-        [Column("Task_Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Task_Description")] 
+        [Unique.Lib.NPoco.Column("Task_Description")]
         public string TaskDescription { get; set; }
         
-        [ColumnAttribute("Vendor_Award_Date")] 
-        [Column("Vendor_Award_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Award_Date")] 
+        [Unique.Lib.NPoco.Column("Vendor_Award_Date")]
         public System.DateTime? VendorAwardDate { get; set; }
         
-        [ColumnAttribute("Delivery_Date")] 
-        [Column("Delivery_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Delivery_Date")] 
+        [Unique.Lib.NPoco.Column("Delivery_Date")]
         public System.DateTime? DeliveryDate { get; set; }
         /// <summary>
         /// 复制当前的对象

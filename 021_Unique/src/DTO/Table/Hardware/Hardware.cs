@@ -3,8 +3,6 @@ using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataClause;
-using ZenleMex.ADO.CairsDatabase;
 
 namespace Unique.DTO.Table.Hardware
 {
@@ -19,7 +17,7 @@ namespace Unique.DTO.Table.Hardware
     [Serializable]
     [TableOrViewAttribute("Hardware")]
     [TableName("Hardware")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic :IDTODeleteDTO,IDTOBase,GUIDField
     {
@@ -28,9 +26,9 @@ namespace Unique.DTO.Table.Hardware
         /// GUID is a non-nullable primary key, so an object whose GUID is never set holds
         /// Guid.Empty.
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("GUID")] 
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")] 
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
         
         /// <summary>
@@ -38,88 +36,88 @@ namespace Unique.DTO.Table.Hardware
         /// Both strings must stay identical and must match the SchemaDef constant and the
         /// SchemaName method for the same column.
         /// </summary>
-        [ColumnAttribute("Hardware_Identifier")] 
-        [Column("Hardware_Identifier")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Identifier")] 
+        [Unique.Lib.NPoco.Column("Hardware_Identifier")]
         public string HardwareIdentifier { get; set; }
         
-        [ColumnAttribute("Hardware_Purchase_Date")] 
-        [Column("Hardware_Purchase_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Purchase_Date")] 
+        [Unique.Lib.NPoco.Column("Hardware_Purchase_Date")]
         public System.DateTime? HardwarePurchaseDate { get; set; }
         
-        [ColumnAttribute("HardwareTypeGUID")] 
-        [Column("HardwareTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("HardwareTypeGUID")] 
+        [Unique.Lib.NPoco.Column("HardwareTypeGUID")]
         public System.Guid? HardwareTypeGUID { get; set; }
         
-        [ColumnAttribute("VendorGUID")] 
-        [Column("VendorGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("VendorGUID")] 
+        [Unique.Lib.NPoco.Column("VendorGUID")]
         public System.Guid? VendorGUID { get; set; }
         
-        [ColumnAttribute("OrganizationGUID")] 
-        [Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")] 
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public System.Guid? OrganizationGUID { get; set; }
         
-        [ColumnAttribute("SiteGUID")] 
-        [Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")] 
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         public System.Guid? SiteGUID { get; set; }
         
-        [ColumnAttribute("Hardware_Manufacturer")] 
-        [Column("Hardware_Manufacturer")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Manufacturer")] 
+        [Unique.Lib.NPoco.Column("Hardware_Manufacturer")]
         public string HardwareManufacturer { get; set; }
         
-        [ColumnAttribute("Hardware_Model_Number")] 
-        [Column("Hardware_Model_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Model_Number")] 
+        [Unique.Lib.NPoco.Column("Hardware_Model_Number")]
         public string HardwareModelNumber { get; set; }
         
-        [ColumnAttribute("Hardware_Model_Description")] 
-        [Column("Hardware_Model_Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Model_Description")] 
+        [Unique.Lib.NPoco.Column("Hardware_Model_Description")]
         public string HardwareModelDescription { get; set; }
         
-        [ColumnAttribute("Hardware_User_Name")] 
-        [Column("Hardware_User_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_User_Name")] 
+        [Unique.Lib.NPoco.Column("Hardware_User_Name")]
         public string HardwareUserName { get; set; }
         
-        [ColumnAttribute("Hardware_User_Phone")] 
-        [Column("Hardware_User_Phone")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_User_Phone")] 
+        [Unique.Lib.NPoco.Column("Hardware_User_Phone")]
         public string HardwareUserPhone { get; set; }
         
-        [ColumnAttribute("Hardware_User_Email")] 
-        [Column("Hardware_User_Email")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_User_Email")] 
+        [Unique.Lib.NPoco.Column("Hardware_User_Email")]
         public string HardwareUserEmail { get; set; }
         
-        [ColumnAttribute("Hardware_Memo")] 
-        [Column("Hardware_Memo")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Memo")] 
+        [Unique.Lib.NPoco.Column("Hardware_Memo")]
         public string HardwareMemo { get; set; }
         
-        [ColumnAttribute("Hardware_Date_1")] 
-        [Column("Hardware_Date_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Date_1")] 
+        [Unique.Lib.NPoco.Column("Hardware_Date_1")]
         public System.DateTime? HardwareDate1 { get; set; }
         
-        [ColumnAttribute("Hardware_Date_2")] 
-        [Column("Hardware_Date_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Date_2")] 
+        [Unique.Lib.NPoco.Column("Hardware_Date_2")]
         public System.DateTime? HardwareDate2 { get; set; }
         
-        [ColumnAttribute("Hardware_Date_3")] 
-        [Column("Hardware_Date_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Date_3")] 
+        [Unique.Lib.NPoco.Column("Hardware_Date_3")]
         public System.DateTime? HardwareDate3 { get; set; }
         
-        [ColumnAttribute("Hardware_Misc_1")] 
-        [Column("Hardware_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_1")] 
+        [Unique.Lib.NPoco.Column("Hardware_Misc_1")]
         public string HardwareMisc1 { get; set; }
         
-        [ColumnAttribute("Hardware_Misc_2")] 
-        [Column("Hardware_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_2")] 
+        [Unique.Lib.NPoco.Column("Hardware_Misc_2")]
         public string HardwareMisc2 { get; set; }
         
-        [ColumnAttribute("Hardware_Misc_3")] 
-        [Column("Hardware_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_3")] 
+        [Unique.Lib.NPoco.Column("Hardware_Misc_3")]
         public string HardwareMisc3 { get; set; }
         
-        [ColumnAttribute("Hardware_Misc_4")] 
-        [Column("Hardware_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_4")] 
+        [Unique.Lib.NPoco.Column("Hardware_Misc_4")]
         public string HardwareMisc4 { get; set; }
         
-        [ColumnAttribute("Hardware_Misc_5")] 
-        [Column("Hardware_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_5")] 
+        [Unique.Lib.NPoco.Column("Hardware_Misc_5")]
         public string HardwareMisc5 { get; set; }
         /// <summary>
         /// 复制当前的对象

@@ -1,7 +1,5 @@
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Functions;
-using Unique.Utilities.Struct;
 
 namespace Unique.DTO.Table.HuntGroupMemberDataSync
 {

@@ -1,8 +1,6 @@
 using System;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Functions;
-using Unique.Utilities.Struct;
 
 namespace Unique.DTO.Table.ImportCoreDataSwitchFeatureCodeLookup
 {

@@ -4,7 +4,6 @@ using System.ComponentModel.DataAnnotations.Schema;
 using Unique.CoreBase.DTO;
 using Unique.DTO.Table.IntercomGroup;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.LambdaToSQL;
 
 namespace Unique.DTO.Table.IntercomGroup
 {

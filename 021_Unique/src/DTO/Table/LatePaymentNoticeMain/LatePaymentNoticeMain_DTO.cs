@@ -5,7 +5,6 @@ using System.ComponentModel.DataAnnotations.Schema;
 using Unique.CoreBase.DTO;
 using Unique.DTO.Table.LatePaymentNoticeMain;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.LambdaToSQL;
 
 namespace Unique.DTO.Table.LatePaymentNoticeMain
 {

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.Manufacturer
@@ -72,7 +71,7 @@ namespace Unique.DTO.Table.Manufacturer
 	/// Column, so a property added without Column is neither loaded nor saved.
 	/// </summary>
 	[Serializable]
-	[TableOrViewAttribute("Manufacturer"), TableName("Manufacturer"), PrimaryKeyAttribute("GUID"), ExplicitColumns]
+	[TableOrViewAttribute("Manufacturer"), TableName("Manufacturer"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
 
@@ -80,72 +79,72 @@ namespace Unique.DTO.Table.Manufacturer
 		/// Only the GUID is a value type. Every other column is a string, so any of them can hold
 		/// null.
 		/// </summary>
-		[PrimaryKeyAttribute, ColumnAttribute("GUID"), Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID"), Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-		[ColumnAttribute("Manufacturer_Name"), Column("Manufacturer_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Manufacturer_Name"), Unique.Lib.NPoco.Column("Manufacturer_Name")]
 		public string ManufacturerName { get; set; }
 		
 		/// <summary>
 		/// Shipping and billing addresses are separate column sets. Nothing in this class copies
 		/// one into the other, and each is set and compared on its own.
 		/// </summary>
-		[ColumnAttribute("Shipping_Address_Line_1"), Column("Shipping_Address_Line_1")]
+		[Unique.Utilities.DTO.Reflection.Column("Shipping_Address_Line_1"), Unique.Lib.NPoco.Column("Shipping_Address_Line_1")]
 		public string ShippingAddressLine1 { get; set; }
 		
-		[ColumnAttribute("Shipping_Address_Line_2"), Column("Shipping_Address_Line_2")]
+		[Unique.Utilities.DTO.Reflection.Column("Shipping_Address_Line_2"), Unique.Lib.NPoco.Column("Shipping_Address_Line_2")]
 		public string ShippingAddressLine2 { get; set; }
 		
-		[ColumnAttribute("Shipping_City"), Column("Shipping_City")]
+		[Unique.Utilities.DTO.Reflection.Column("Shipping_City"), Unique.Lib.NPoco.Column("Shipping_City")]
 		public string ShippingCity { get; set; }
 		
-		[ColumnAttribute("Shipping_State"), Column("Shipping_State")]
+		[Unique.Utilities.DTO.Reflection.Column("Shipping_State"), Unique.Lib.NPoco.Column("Shipping_State")]
 		public string ShippingState { get; set; }
 		
-		[ColumnAttribute("Shipping_Country"), Column("Shipping_Country")]
+		[Unique.Utilities.DTO.Reflection.Column("Shipping_Country"), Unique.Lib.NPoco.Column("Shipping_Country")]
 		public string ShippingCountry { get; set; }
 		
-		[ColumnAttribute("Shipping_Postal_Code"), Column("Shipping_Postal_Code")]
+		[Unique.Utilities.DTO.Reflection.Column("Shipping_Postal_Code"), Unique.Lib.NPoco.Column("Shipping_Postal_Code")]
 		public string ShippingPostalCode { get; set; }
 		
-		[ColumnAttribute("Billing_Address_Line_1"), Column("Billing_Address_Line_1")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_Address_Line_1"), Unique.Lib.NPoco.Column("Billing_Address_Line_1")]
 		public string BillingAddressLine1 { get; set; }
 		
-		[ColumnAttribute("Billing_Address_Line_2"), Column("Billing_Address_Line_2")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_Address_Line_2"), Unique.Lib.NPoco.Column("Billing_Address_Line_2")]
 		public string BillingAddressLine2 { get; set; }
 		
-		[ColumnAttribute("Billing_City"), Column("Billing_City")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_City"), Unique.Lib.NPoco.Column("Billing_City")]
 		public string BillingCity { get; set; }
 		
-		[ColumnAttribute("Billing_State"), Column("Billing_State")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_State"), Unique.Lib.NPoco.Column("Billing_State")]
 		public string BillingState { get; set; }
 		
-		[ColumnAttribute("Billing_Country"), Column("Billing_Country")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_Country"), Unique.Lib.NPoco.Column("Billing_Country")]
 		public string BillingCountry { get; set; }
 		
-		[ColumnAttribute("Billing_Postal_Code"), Column("Billing_Postal_Code")]
+		[Unique.Utilities.DTO.Reflection.Column("Billing_Postal_Code"), Unique.Lib.NPoco.Column("Billing_Postal_Code")]
 		public string BillingPostalCode { get; set; }
 		
 		/// <summary>
 		/// Contact, phone, fax, e-mail and URL are free text. This class imposes no format or
 		/// length on them.
 		/// </summary>
-		[ColumnAttribute("Contact"), Column("Contact")]
+		[Unique.Utilities.DTO.Reflection.Column("Contact"), Unique.Lib.NPoco.Column("Contact")]
 		public string Contact { get; set; }
 		
-		[ColumnAttribute("Telephone_Number"), Column("Telephone_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Telephone_Number"), Unique.Lib.NPoco.Column("Telephone_Number")]
 		public string TelephoneNumber { get; set; }
 		
-		[ColumnAttribute("Fax_Number"), Column("Fax_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Fax_Number"), Unique.Lib.NPoco.Column("Fax_Number")]
 		public string FaxNumber { get; set; }
 		
-		[ColumnAttribute("Email_Address"), Column("Email_Address")]
+		[Unique.Utilities.DTO.Reflection.Column("Email_Address"), Unique.Lib.NPoco.Column("Email_Address")]
 		public string EmailAddress { get; set; }
 		
-		[ColumnAttribute("Url"), Column("Url")]
+		[Unique.Utilities.DTO.Reflection.Column("Url"), Unique.Lib.NPoco.Column("Url")]
 		public string Url { get; set; }
 		
-		[ColumnAttribute("Notes"), Column("Notes")]
+		[Unique.Utilities.DTO.Reflection.Column("Notes"), Unique.Lib.NPoco.Column("Notes")]
 		public string Notes { get; set; }
 		
 		/// <summary>

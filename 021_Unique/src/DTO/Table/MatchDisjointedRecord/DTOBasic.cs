@@ -3,7 +3,6 @@ using System.ComponentModel.DataAnnotations;
 using System.Linq;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.MatchDisjointedRecord
@@ -59,69 +58,69 @@ namespace Unique.DTO.Table.MatchDisjointedRecord
 	/// properties marked Column.
 	/// </summary>
 	[Serializable]
-	[TableOrViewAttribute("MatchDisjointedRecord"), TableName("MatchDisjointedRecord"), PrimaryKeyAttribute("GUID"), ExplicitColumns]
+	[TableOrViewAttribute("MatchDisjointedRecord"), TableName("MatchDisjointedRecord"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
 
-		[PrimaryKeyAttribute, ColumnAttribute("GUID"), Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID"), Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-		[ColumnAttribute("MatchSourceGUID"), Column("MatchSourceGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("MatchSourceGUID"), Unique.Lib.NPoco.Column("MatchSourceGUID")]
 		public Guid MatchSourceGUID { get; set; }
 		
 		/// <summary>
 		/// Each side is stored as a pattern GUID and also as table and field names. IsMatch
 		/// compares each of these separately.
 		/// </summary>
-		[ColumnAttribute("ParentMatchPatternGUID"), Column("ParentMatchPatternGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ParentMatchPatternGUID"), Unique.Lib.NPoco.Column("ParentMatchPatternGUID")]
 		public Guid ParentMatchPatternGUID { get; set; }
 		
-		[ColumnAttribute("Parent_Table_Name"), Column("Parent_Table_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Parent_Table_Name"), Unique.Lib.NPoco.Column("Parent_Table_Name")]
 		public string ParentTableName { get; set; }
 		
-		[ColumnAttribute("Parent_Field_Name"), Column("Parent_Field_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Parent_Field_Name"), Unique.Lib.NPoco.Column("Parent_Field_Name")]
 		public string ParentFieldName { get; set; }
 		
-		[ColumnAttribute("ChildMatchPatternGUID"), Column("ChildMatchPatternGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ChildMatchPatternGUID"), Unique.Lib.NPoco.Column("ChildMatchPatternGUID")]
 		public Guid ChildMatchPatternGUID { get; set; }
 		
-		[ColumnAttribute("Child_Table_Name"), Column("Child_Table_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Child_Table_Name"), Unique.Lib.NPoco.Column("Child_Table_Name")]
 		public string ChildTableName { get; set; }
 		
-		[ColumnAttribute("Child_Field_Name"), Column("Child_Field_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Child_Field_Name"), Unique.Lib.NPoco.Column("Child_Field_Name")]
 		public string ChildFieldName { get; set; }
 		
 		/// <summary>
 		/// Only 1 and 2 have a defined meaning. The byte type admits 0 to 255, this class does not
 		/// restrict it, and an unset value is 0.
 		/// </summary>
-		[ColumnAttribute("Field_Link_Type"), Column("Field_Link_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Field_Link_Type"), Unique.Lib.NPoco.Column("Field_Link_Type")]
 		public byte FieldLinkType { get; set; }
 		
 		/// <summary>
 		/// Nullable. It has meaning for link type 2, where parent and child values share a start
 		/// position. IsMatch treats null and 0 as different.
 		/// </summary>
-		[ColumnAttribute("Parent_Start_Position"), Column("Parent_Start_Position")]
+		[Unique.Utilities.DTO.Reflection.Column("Parent_Start_Position"), Unique.Lib.NPoco.Column("Parent_Start_Position")]
 		public int? ParentStartPosition { get; set; }
 		
 		/// <summary>
 		/// Child counterpart of ParentStartPosition, with the same null rules.
 		/// </summary>
-		[ColumnAttribute("Child_Start_Position"), Column("Child_Start_Position")]
+		[Unique.Utilities.DTO.Reflection.Column("Child_Start_Position"), Unique.Lib.NPoco.Column("Child_Start_Position")]
 		public int? ChildStartPosition { get; set; }
 		
 		/// <summary>
 		/// Nullable length of the value matched between parent and child. Null differs from 0 in
 		/// IsMatch.
 		/// </summary>
-		[ColumnAttribute("Data_Length"), Column("Data_Length")]
+		[Unique.Utilities.DTO.Reflection.Column("Data_Length"), Unique.Lib.NPoco.Column("Data_Length")]
 		public int? DataLength { get; set; }
 		
 		/// <summary>
 		/// Not nullable, so a rule never given an order holds 0.
 		/// </summary>
-		[ColumnAttribute("Match_Sort_Order"), Column("Match_Sort_Order")]
+		[Unique.Utilities.DTO.Reflection.Column("Match_Sort_Order"), Unique.Lib.NPoco.Column("Match_Sort_Order")]
 		public int MatchSortOrder { get; set; }
 		
 		/// <summary>

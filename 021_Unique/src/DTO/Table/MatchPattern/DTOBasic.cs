@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.MatchPattern
@@ -48,42 +47,42 @@ namespace Unique.DTO.Table.MatchPattern
 	/// primary key.
 	/// </summary>
 	[Serializable]
-	[TableOrViewAttribute("MatchPattern"), TableName("MatchPattern"), PrimaryKeyAttribute("GUID"), ExplicitColumns]
+	[TableOrViewAttribute("MatchPattern"), TableName("MatchPattern"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
 
-		[PrimaryKeyAttribute, ColumnAttribute("GUID"), Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID"), Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-		[ColumnAttribute("MatchSourceGUID"), Column("MatchSourceGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("MatchSourceGUID"), Unique.Lib.NPoco.Column("MatchSourceGUID")]
 		public Guid MatchSourceGUID { get; set; }
 		
-		[ColumnAttribute("Pattern_Name"), Column("Pattern_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Pattern_Name"), Unique.Lib.NPoco.Column("Pattern_Name")]
 		public string PatternName { get; set; }
 		
 		/// <summary>
 		/// Not nullable, so an instance never given an order carries 0.
 		/// </summary>
-		[ColumnAttribute("Match_Pattern_Order"), Column("Match_Pattern_Order")]
+		[Unique.Utilities.DTO.Reflection.Column("Match_Pattern_Order"), Unique.Lib.NPoco.Column("Match_Pattern_Order")]
 		public int MatchPatternOrder { get; set; }
 		
 		/// <summary>
 		/// Nullable. Null means no line count is stored, and Compare.IsMatch treats null as
 		/// different from 0.
 		/// </summary>
-		[ColumnAttribute("Lines_Per_Record"), Column("Lines_Per_Record")]
+		[Unique.Utilities.DTO.Reflection.Column("Lines_Per_Record"), Unique.Lib.NPoco.Column("Lines_Per_Record")]
 		public short? LinesPerRecord { get; set; }
 		
-		[ColumnAttribute("Destination_Table"), Column("Destination_Table")]
+		[Unique.Utilities.DTO.Reflection.Column("Destination_Table"), Unique.Lib.NPoco.Column("Destination_Table")]
 		public string DestinationTable { get; set; }
 		
 		/// <summary>
 		/// Stored as a byte, so codes range from 0 to 255, and an unset value is 0.
 		/// </summary>
-		[ColumnAttribute("Existing_Record_Action"), Column("Existing_Record_Action")]
+		[Unique.Utilities.DTO.Reflection.Column("Existing_Record_Action"), Unique.Lib.NPoco.Column("Existing_Record_Action")]
 		public byte ExistingRecordAction { get; set; }
 		
-		[ColumnAttribute("Processed_Record_Type"), Column("Processed_Record_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Processed_Record_Type"), Unique.Lib.NPoco.Column("Processed_Record_Type")]
 		public byte ProcessedRecordType { get; set; }
 		
 		/// <summary>

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.MatchPatternField
@@ -12,38 +11,38 @@ namespace Unique.DTO.Table.MatchPatternField
 	/// marked Column, so a new property without one is never read or written.
 	/// </summary>
 	[Serializable]
-	[TableOrViewAttribute("MatchPatternField"), TableName("MatchPatternField"), PrimaryKeyAttribute("GUID"), ExplicitColumns]
+	[TableOrViewAttribute("MatchPatternField"), TableName("MatchPatternField"), Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
 
-		[PrimaryKeyAttribute, ColumnAttribute("GUID"), Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID"), Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-		[ColumnAttribute("MatchPatternLineGUID"), Column("MatchPatternLineGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("MatchPatternLineGUID"), Unique.Lib.NPoco.Column("MatchPatternLineGUID")]
 		public Guid MatchPatternLineGUID { get; set; }
 		
-		[ColumnAttribute("TableName"), Column("TableName")]
+		[Unique.Utilities.DTO.Reflection.Column("TableName"), Unique.Lib.NPoco.Column("TableName")]
 		public string TableName { get; set; }
 		
-		[ColumnAttribute("FieldName"), Column("FieldName")]
+		[Unique.Utilities.DTO.Reflection.Column("FieldName"), Unique.Lib.NPoco.Column("FieldName")]
 		public string FieldName { get; set; }
 		
-		[ColumnAttribute("Field_Start_Position"), Column("Field_Start_Position")]
+		[Unique.Utilities.DTO.Reflection.Column("Field_Start_Position"), Unique.Lib.NPoco.Column("Field_Start_Position")]
 		public int? FieldStartPosition { get; set; }
 		
-		[ColumnAttribute("Data_Length"), Column("Data_Length")]
+		[Unique.Utilities.DTO.Reflection.Column("Data_Length"), Unique.Lib.NPoco.Column("Data_Length")]
 		public int? DataLength { get; set; }
 		
-		[ColumnAttribute("Field_Mask"), Column("Field_Mask")]
+		[Unique.Utilities.DTO.Reflection.Column("Field_Mask"), Unique.Lib.NPoco.Column("Field_Mask")]
 		public string FieldMask { get; set; }
 		
-		[ColumnAttribute("Field_Default_Value"), Column("Field_Default_Value")]
+		[Unique.Utilities.DTO.Reflection.Column("Field_Default_Value"), Unique.Lib.NPoco.Column("Field_Default_Value")]
 		public string FieldDefaultValue { get; set; }
 		
-		[ColumnAttribute("Field_Combine_Option"), Column("Field_Combine_Option")]
+		[Unique.Utilities.DTO.Reflection.Column("Field_Combine_Option"), Unique.Lib.NPoco.Column("Field_Combine_Option")]
 		public string FieldCombineOption { get; set; }
 		
-		[ColumnAttribute("Field_Sort_Order"), Column("Field_Sort_Order")]
+		[Unique.Utilities.DTO.Reflection.Column("Field_Sort_Order"), Unique.Lib.NPoco.Column("Field_Sort_Order")]
 		public int FieldSortOrder { get; set; }
 		
 		/// <summary>

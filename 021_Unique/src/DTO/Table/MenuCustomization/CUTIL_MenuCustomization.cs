@@ -1,11 +1,7 @@
 using System;
 using Unique.Utilities;
-using Unique.Utilities.Logging;
-using Unique.Utilities.XML;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Enumerators;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.DAO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO;

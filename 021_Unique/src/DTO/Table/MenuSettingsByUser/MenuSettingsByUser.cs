@@ -2,7 +2,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities;
-using Util = Unique.Utilities.Util;
 
 namespace Unique.DTO.Table.MenuSettingsByUser
 {

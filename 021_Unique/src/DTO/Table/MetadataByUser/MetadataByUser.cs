@@ -3,7 +3,6 @@ using Unique.CoreBase.DTO;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Util = Unique.Utilities.Util;
 
 namespace Unique.DTO.Table.MetadataByUser
 {

@@ -1,5 +1,4 @@
 using System;
-using Unique.Utilities.Comparer;
 
 namespace Unique.DTO.Table.NumberPlanAlternateRange
 {

@@ -1,17 +1,14 @@
 using System;
 using Unique.DTO;
 using Unique.Utilities;
-using Unique.Utilities.Containers;
 using Unique.CoreBase;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.SqlQuery;
 using Unique.Utilities.DTO.Reflection;
 using System.Linq.Expressions;
 using System.Runtime.CompilerServices;
-using Unique.Cairs.Common;
 
 namespace Unique.DTO.Table.NumberPlanListing
 {

@@ -1,10 +1,6 @@
-using System.Web.Script.Serialization;
 using System.Xml.Serialization;
 using Newtonsoft.Json;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Structure;
-using Unique.CoreBase.DAOUtilitys;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities;

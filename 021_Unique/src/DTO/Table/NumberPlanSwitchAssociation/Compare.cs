@@ -1,8 +1,5 @@
 using Unique.Lib.NPoco;
-using Unique.Utilities.DataUtil;
-using Unique.DTO.DBUtility;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.StringUtil;
 
 namespace Unique.DTO.Table.NumberPlanSwitchAssociation
 {

@@ -1,10 +1,5 @@
 using Unique.Lib.NPoco;
-using Unique.Utilities.DataUtil;
-using Unique.DTO.DBUtility;
-using Unique.Utilities.DateUtil;
-using Unique.Utilities.DebugUtil;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.DAOCore.DAOAccess;
 
 namespace Unique.DTO.Table.OperatorDSN
 {

@@ -1,9 +1,6 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DataUtil;
-using Unique.DTO.DBUtility;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.DAOCore.DAOAccess;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.Table.OperatorRegion

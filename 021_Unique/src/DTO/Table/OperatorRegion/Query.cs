@@ -1,6 +1,4 @@
-using Unique.CoreBase.Root.DAOCore.DAOAccess;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAONonQuery;
 
 namespace Unique.DTO.Table.OperatorRegion
 {

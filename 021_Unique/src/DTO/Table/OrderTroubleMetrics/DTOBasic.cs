@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.ExceptionCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -11,7 +10,7 @@ namespace Unique.DTO.Table.OrderTroubleMetrics
     [Serializable]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdGUID)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdGUID)]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -19,40 +18,40 @@ namespace Unique.DTO.Table.OrderTroubleMetrics
         /// <summary>
         /// GUID is the key, so one OrderTroubleGUID can have many metric rows.
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdOrderTroubleGUID)]
-        [Column(SchemaDef.FdOrderTroubleGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOrderTroubleGUID)]
         public Guid OrderTroubleGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdType)]
-        [Column(SchemaDef.FdType)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdType)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdType)]
         public Byte Type { get; set; }
 
         /// <summary>
         /// The duration is stored as three Int64 parts that nothing here normalizes, so 1 day 0
         /// hours and 0 days 24 hours are different values.
         /// </summary>
-        [ColumnAttribute(SchemaDef.FdDays)]
-        [Column(SchemaDef.FdDays)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDays)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdDays)]
         public Int64 Days { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdHours)]
-        [Column(SchemaDef.FdHours)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdHours)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdHours)]
         public Int64 Hours { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdMinutes)]
-        [Column(SchemaDef.FdMinutes)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdMinutes)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdMinutes)]
         public Int64 Minutes { get; set; }
 
         /// <summary>
         /// Nullable, so a metric row may carry no user.
         /// </summary>
-        [ColumnAttribute(SchemaDef.FdUserGUID)]
-        [Column(SchemaDef.FdUserGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdUserGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdUserGUID)]
         public Nullable<Guid> UserGUID { get; set; }
 
         public DTOBasic Copy()

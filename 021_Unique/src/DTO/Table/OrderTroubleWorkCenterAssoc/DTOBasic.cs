@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.ExceptionCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -11,7 +10,7 @@ namespace Unique.DTO.Table.OrderTroubleWorkCenterAssoc
     [Serializable]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey("OrderGUID,WorkFlowWorkCenterAssocGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("OrderGUID,WorkFlowWorkCenterAssocGUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -20,36 +19,36 @@ namespace Unique.DTO.Table.OrderTroubleWorkCenterAssoc
         /// GUID is mapped but is not part of the key. Rows are identified by OrderGUID plus
         /// WorkFlowWorkCenterAssocGUID, so each order has at most one row for each of those values.
         /// </summary>
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
-        [PrimaryKeyAttribute]
-        [ColumnAttribute(SchemaDef.FdOrderGUID)]
-        [Column(SchemaDef.FdOrderGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOrderGUID)]
         public Guid OrderGUID { get; set; }
 
-        [PrimaryKeyAttribute]
-        [ColumnAttribute(SchemaDef.FdWorkFlowWorkCenterAssocGUID)]
-        [Column(SchemaDef.FdWorkFlowWorkCenterAssocGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdWorkFlowWorkCenterAssocGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdWorkFlowWorkCenterAssocGUID)]
         public Guid WorkFlowWorkCenterAssocGUID { get; set; }
 
         /// <summary>
         /// Byte limits the status to 0–255.
         /// </summary>
-        [ColumnAttribute(SchemaDef.FdCurrentStatus)]
-        [Column(SchemaDef.FdCurrentStatus)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCurrentStatus)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCurrentStatus)]
         public Byte CurrentStatus { get; set; }
 
         /// <summary>
         /// Nullable, so a row may have no assigned user.
         /// </summary>
-        [ColumnAttribute(SchemaDef.FdAssignedUserGUID)]
-        [Column(SchemaDef.FdAssignedUserGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdAssignedUserGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdAssignedUserGUID)]
         public Nullable<Guid> AssignedUserGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdIncludeInWorkFlow)]
-        [Column(SchemaDef.FdIncludeInWorkFlow)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdIncludeInWorkFlow)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdIncludeInWorkFlow)]
         public Nullable<Boolean> IncludeInWorkFlow { get; set; }
 
         public DTOBasic Copy()

@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.ExceptionCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -11,7 +10,7 @@ namespace Unique.DTO.Table.OrgLevel
     [Serializable]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdGUID)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdGUID)]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -19,20 +18,20 @@ namespace Unique.DTO.Table.OrgLevel
         /// <summary>
         /// GUID is the key, so nothing in this mapping keeps LevelNumber unique.
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
         /// <summary>
         /// Byte limits the level to 0–255.
         /// </summary>
-        [ColumnAttribute(SchemaDef.FdLevelNumber)]
-        [Column(SchemaDef.FdLevelNumber)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdLevelNumber)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdLevelNumber)]
         public Byte LevelNumber { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdLevelName)]
-        [Column(SchemaDef.FdLevelName)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdLevelName)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdLevelName)]
         public String LevelName { get; set; }
 
         public DTOBasic Copy()

@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.ExceptionCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -11,7 +10,7 @@ namespace Unique.DTO.Table.OrgTCOAssoc
     [Serializable]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdGUID)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdGUID)]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -20,17 +19,17 @@ namespace Unique.DTO.Table.OrgTCOAssoc
         /// Only GUID is the key, so this mapping allows the same OrgGUID and TCOGUID pair to appear
         /// in more than one row.
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdOrgGUID)]
-        [Column(SchemaDef.FdOrgGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrgGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOrgGUID)]
         public Guid OrgGUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdTCOGUID)]
-        [Column(SchemaDef.FdTCOGUID)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdTCOGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdTCOGUID)]
         public Guid TCOGUID { get; set; }
 
         /// <summary>

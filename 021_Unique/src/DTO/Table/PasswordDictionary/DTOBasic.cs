@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.ExceptionCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -11,7 +10,7 @@ namespace Unique.DTO.Table.PasswordDictionary
     [Serializable]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdForbiddenWord)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdForbiddenWord)]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
@@ -20,9 +19,9 @@ namespace Unique.DTO.Table.PasswordDictionary
         /// The word itself is the primary key, so each word is stored once. There is no GUID
         /// column, so the class does not implement GUIDField.
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute(SchemaDef.FdForbiddenWord)]
-        [Column(SchemaDef.FdForbiddenWord)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdForbiddenWord)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdForbiddenWord)]
         public String ForbiddenWord { get; set; }
 
         public DTOBasic Copy()

@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.ExceptionCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 
@@ -11,7 +10,7 @@ namespace Unique.DTO.Table.PathUsage
     [Serializable]
     [TableOrViewAttribute(SchemaDef.TableOrViewName)]
     [TableName(SchemaDef.TableOrViewName)]
-    [PrimaryKey(SchemaDef.FdGUID)]
+    [Unique.Lib.NPoco.PrimaryKey(SchemaDef.FdGUID)]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -20,13 +19,13 @@ namespace Unique.DTO.Table.PathUsage
         /// GUID is the only key. ExplicitColumns means NPoco reads and writes only properties that
         /// carry Column.
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
-        [ColumnAttribute(SchemaDef.FdPathUsage)]
-        [Column(SchemaDef.FdPathUsage)]
+        [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPathUsage)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdPathUsage)]
         public String PathUsage { get; set; }
 
         /// <summary>

@@ -1,11 +1,6 @@
-using Unique.CoreBase.Root.BusinessRuleCore;
-using Unique.CoreBase.Root.ExceptionCore;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.DAOData;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.Client.ErrorMessageHandler;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Search;
 using Unique.Lib.NPoco;
 
 namespace Unique.DTO.Table.PathUsage

@@ -1,11 +1,7 @@
-using Unique.Utilities.Reflection;
 using System;
 using System.Collections.Generic;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Exception;
-using Unique.CoreBase.Interface;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Utility;
 using Unique.Utilities.DTO.Reflection;
 
 using Unique.Lib.NPoco;

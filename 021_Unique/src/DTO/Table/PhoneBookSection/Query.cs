@@ -1,9 +1,5 @@
-using Unique.Utilities.Reflection;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Exception;
-using Unique.CoreBase.Interface;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Utility;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.PhoneBookSection

@@ -1,11 +1,9 @@
 using System;
 using Unique.Utilities;
-using Unique.CoreBase.Base;
 using System.Xml.Serialization;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Util.MiscUtil;
 using Newtonsoft.Json;
 using Unique.Lib.NPoco;
 

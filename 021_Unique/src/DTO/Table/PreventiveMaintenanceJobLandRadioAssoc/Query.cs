@@ -1,9 +1,5 @@
 using System;
 using Unique.Utilities;
-using Unique.CoreBase.Root.DAOCore.DAOBase;
-using Unique.Utilities.Util.MiscUtil;
-using Unique.CoreBase.Base;
-using Unique.CoreBase.Client;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.PreventiveMaintenanceJobLandRadioAssoc

@@ -2,12 +2,8 @@ using System;
 using System.ComponentModel.DataAnnotations;
 using System.ComponentModel.DataAnnotations.Schema;
 using System.Data.SqlTypes;
-using Unique.CoreBase.Root.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Basic;
-using Unique.CoreBase.Root.BLL.Prevenet;
-using Unique.CoreBase.Root.BLL.Prevenet.Impl;
 namespace Unique.DTO.Table.PreventiveMaintenanceJobProcessMain
 {
 

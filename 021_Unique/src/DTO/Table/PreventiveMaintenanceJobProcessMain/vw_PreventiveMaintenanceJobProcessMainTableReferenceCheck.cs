@@ -1,16 +1,8 @@
 using System.ComponentModel.DataAnnotations;
 using System.ComponentModel.DataAnnotations.Schema;
 using System.Data.SqlTypes;
-using Unique.CoreBase.Root.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Basic;
-using Unique.Utilities.DTO.FWUtil;
-using Unique.Utilities.DTO.StringUtil;
-using Unique.Utilities.Convertion;
-using Unique.CoreBase.Root.DTO.View;
-using Unique.CoreBase.Root.BLL.Prevenet;
-using Unique.CoreBase.Root.BLL.Prevenet.Impl;
 namespace Unique.DTO.Table.PreventiveMaintenanceJobProcessMain
 {
    public class Compare{

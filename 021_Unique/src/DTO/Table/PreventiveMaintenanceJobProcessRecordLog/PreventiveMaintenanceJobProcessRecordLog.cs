@@ -1,11 +1,7 @@
 using System;
-using System.Web.Script.Serialization;
 using System.Xml.Serialization;
 using Newtonsoft.Json;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Structure;
-using Unique.CoreBase.DAOUtilitys;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities;

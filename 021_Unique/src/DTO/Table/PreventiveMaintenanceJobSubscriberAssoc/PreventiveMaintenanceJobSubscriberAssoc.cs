@@ -2,7 +2,6 @@ using System;
 using NPoco = Unique.Lib.NPoco;
 
 using Unique.DTO;
-using Unique.Utilities.DTO.Tools;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;

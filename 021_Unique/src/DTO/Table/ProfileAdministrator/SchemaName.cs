@@ -1,6 +1,5 @@
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.Application;
 
 
 namespace Unique.DTO.Table.ProfileAdministrator

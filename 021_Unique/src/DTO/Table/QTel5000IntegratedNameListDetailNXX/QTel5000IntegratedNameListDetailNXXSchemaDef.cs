@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTOBase;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
 

@@ -1,11 +1,6 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTOBase;
-using Unique.CoreBase.DTO.Basic;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interfaces;
-using Unique.CoreBase.Root.DAOCore.Interfaces;
 using Unique.Utilities.DTO;
-using Unique.Utilities.Plugin;
 using Unique.Utilities.DTO.Reflection;
 
 

@@ -1,6 +1,5 @@
 namespace Unique.DTO.Table.QueryBuilderSearch
 {
-    using Unique.Utilities.Debug;
     
     /// <summary>
     /// Table : QueryBuilderSearch

@@ -1,7 +1,6 @@
 namespace Unique.DTO.Table.QueryBuilderSearch
 {
 	using System;
-	using Unique.Utilities.Debug;
 	using Unique.CoreBase.DTO;
 	using Unique.CoreBase.Root.DAOCore;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
@@ -15,7 +14,7 @@ namespace Unique.DTO.Table.QueryBuilderSearch
     [Serializable]
     [TableOrViewAttribute("QueryBuilderSearch")]
     [TableName("QueryBuilderSearch")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -23,36 +22,36 @@ namespace Unique.DTO.Table.QueryBuilderSearch
         /// ExplicitColumns makes NPoco map only properties with Column. Keep ColumnAttribute and
         /// Column naming the same column.
         /// </summary>
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [ColumnAttribute("ActionKey")]
-        [Column("ActionKey")]
+        [Unique.Utilities.DTO.Reflection.Column("ActionKey")]
+        [Unique.Lib.NPoco.Column("ActionKey")]
         public string ActionKey { get; set; }
 
-        [ColumnAttribute("UserGUID")]
-        [Column("UserGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("UserGUID")]
+        [Unique.Lib.NPoco.Column("UserGUID")]
         public System.Guid UserGUID { get; set; }
 
-        [ColumnAttribute("Search_Name")]
-        [Column("Search_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Search_Name")]
+        [Unique.Lib.NPoco.Column("Search_Name")]
         public string SearchName { get; set; }
 
-        [ColumnAttribute("SearchText")]
-        [Column("SearchText")]
+        [Unique.Utilities.DTO.Reflection.Column("SearchText")]
+        [Unique.Lib.NPoco.Column("SearchText")]
         public string SearchText { get; set; }
 
         /// <summary>
         /// Non-nullable, so a new record holds DateTime.MinValue until set.
         /// </summary>
-        [ColumnAttribute("Last_Used_Date")]
-        [Column("Last_Used_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Used_Date")]
+        [Unique.Lib.NPoco.Column("Last_Used_Date")]
         public System.DateTime LastUsedDate { get; set; }
 
-        [ColumnAttribute("Is_Saved")]
-        [Column("Is_Saved")]
+        [Unique.Utilities.DTO.Reflection.Column("Is_Saved")]
+        [Unique.Lib.NPoco.Column("Is_Saved")]
         public bool IsSaved { get; set; }
 
         /// <summary>

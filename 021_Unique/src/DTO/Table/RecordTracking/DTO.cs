@@ -2,10 +2,8 @@ using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.SchemaInfo;
 using Unique.Utilities.DTO;
 using SchemaName = Unique.DTO.Table.RecordTracking.SchemaName;
-using Unique.CoreBase.Root.DaoCore.SchemaInfo;
 using NPoco = Unique.Lib.NPoco;
 
 namespace Unique.DTO.Table.RecordTracking

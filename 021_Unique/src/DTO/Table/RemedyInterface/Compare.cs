@@ -1,6 +1,5 @@
 namespace Unique.DTO.Table.RemedyInterface
 {
-    using Unique.Utilities.Debug;
     
     /// <summary>
     /// Table : RemedyInterface

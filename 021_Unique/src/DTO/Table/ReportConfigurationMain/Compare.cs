@@ -1,6 +1,5 @@
 namespace Unique.DTO.Table.ReportConfigurationMain
 {
-    using Unique.Utilities.Debug;
     
     /// <summary>
     /// Table : ReportConfigurationMain

@@ -1,7 +1,6 @@
 namespace Unique.DTO.Table.ReportConfigurationMain
 {
 	using System;
-	using Unique.Utilities.Debug;
 	using Unique.CoreBase.DTO;
 	using Unique.CoreBase.Root.DAOCore;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
@@ -15,7 +14,7 @@ namespace Unique.DTO.Table.ReportConfigurationMain
     [Serializable]
     [TableOrViewAttribute("ReportConfigurationMain")]
     [TableName("ReportConfigurationMain")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -23,28 +22,28 @@ namespace Unique.DTO.Table.ReportConfigurationMain
         /// With ExplicitColumns, NPoco maps only properties that carry Column. ColumnAttribute and
         /// Column must name the same column.
         /// </summary>
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [ColumnAttribute("Report_Name")]
-        [Column("Report_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Report_Name")]
+        [Unique.Lib.NPoco.Column("Report_Name")]
         public string ReportName { get; set; }
 
         /// <summary>
         /// Stored as a byte, so the range is 0 to 255.
         /// </summary>
-        [ColumnAttribute("System_Category")]
-        [Column("System_Category")]
+        [Unique.Utilities.DTO.Reflection.Column("System_Category")]
+        [Unique.Lib.NPoco.Column("System_Category")]
         public byte SystemCategory { get; set; }
 
-        [ColumnAttribute("Report_Separation_Option")]
-        [Column("Report_Separation_Option")]
+        [Unique.Utilities.DTO.Reflection.Column("Report_Separation_Option")]
+        [Unique.Lib.NPoco.Column("Report_Separation_Option")]
         public byte ReportSeparationOption { get; set; }
 
-        [ColumnAttribute("Generate_For_Portal")]
-        [Column("Generate_For_Portal")]
+        [Unique.Utilities.DTO.Reflection.Column("Generate_For_Portal")]
+        [Unique.Lib.NPoco.Column("Generate_For_Portal")]
         public bool GenerateForPortal { get; set; }
 
         /// <summary>

@@ -1,5 +1,3 @@
-using Unique.CoreBase.Root.DAOCore.DALSearch;
-using Unique.CoreBase.Root.DAOCore.DALSearch.FieldSearch;
 
 
 namespace Unique.DTO.Table.ReportDetail

@@ -1,6 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DAOBase.CoreBase;
-using Unique.CoreBase.Root.DAOCore.DALSearch;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.Table.ReportTemplateBandField

@@ -2,19 +2,9 @@ using System;
 using System.Data.SqlClient;
 using Unique.Utilities;
 using Unique.Meta;
-using Unique.Base;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DTOCore.DTOInstance;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DTOCore.DTODef;
-using Unique.CoreBase.SQLBase;
-using Unique.CoreBase.DataBase;
-using Unique.CoreBase.DecoratorPattern;
-using Unique.CoreBase.Lib;
-using Unique.CoreBase.Remote;
-using Unique.CoreBase.Remote.Client;
-using Unique.CoreBase.Remote.Server;
 using Unique.Lib.NPoco;
 
 namespace Unique.DTO.Table.SPFilesToDownload

@@ -2,14 +2,8 @@ using System;
 using System.ComponentModel.DataAnnotations;
 using System.ComponentModel.DataAnnotations.Schema;
 using System.Data.SqlTypes;
-using Unique.CoreBase.Root.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Basic;
-using Unique.Utilities.DTO.FWUtil;
-using Unique.Utilities.DTO.StringUtil;
-using Unique.Utilities.Convertion;
-using Unique.CoreBase.Root.DTO.View;
 namespace Unique.DTO.Table.Segment
 {
    public class Compare{

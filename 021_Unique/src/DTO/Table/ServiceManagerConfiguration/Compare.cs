@@ -1,6 +1,5 @@
 namespace Unique.DTO.Table.ServiceManagerConfiguration
 {
-    using Unique.Utilities.Debug;
     
     /// <summary>
     /// Table : ServiceManagerConfiguration

@@ -1,13 +1,8 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Exception;
-using Unique.Utilities.Utility;
 using NPoco = Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Table;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.DTO.Reflection.BaseClass;
-using Unique.CoreBase.Root.DAOCore.DAOList;
 
 namespace Unique.DTO.Table.ServiceManagerConfiguration
 {

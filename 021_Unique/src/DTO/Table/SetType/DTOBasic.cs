@@ -3,10 +3,8 @@ using System.ComponentModel.DataAnnotations;
 using System.ComponentModel.DataAnnotations.Schema;
 using System.Data.SqlTypes;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Basic;
 
 namespace Unique.DTO.Table.SetType
 {

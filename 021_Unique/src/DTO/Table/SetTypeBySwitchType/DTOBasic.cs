@@ -3,13 +3,8 @@ namespace Unique.DTO.Table.SetTypeBySwitchType {
     using Unique.Utilities.DTO;
     using Unique.Utilities.DTO.Reflection;
     using Unique.Utilities;
-    using Unique.CoreBase.Root.DAOBase;
-    using Unique.CoreBase.DAOBase;
-    using Unique.Utilities.Common;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-    using Unique.CoreBase.DTO.Root.QueryPackages;
     using Unique.CoreBase.Root.DAOCore;
-    using Unique.CoreBase.DTO.Root;
     using Unique.CoreBase.DTO;
     
     

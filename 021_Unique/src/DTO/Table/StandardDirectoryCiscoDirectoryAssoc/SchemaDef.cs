@@ -1,9 +1,7 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root;
-using Unique.Lib.Utilities;
 using Unique.Utilities;
-using Unique.DTO.Filter.StandardDirectoryCiscoDirectoryAssoc;
 
 namespace Unique.DTO.Table.StandardDirectoryCiscoDirectoryAssoc
 {

@@ -4,7 +4,6 @@ using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.SqlCommandBuilder;
 
 namespace Unique.DTO.Table.StandardDirectoryCiscoDirectoryAssoc
 {

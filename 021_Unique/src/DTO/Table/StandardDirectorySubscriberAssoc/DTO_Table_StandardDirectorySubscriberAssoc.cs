@@ -2,9 +2,7 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root;
-using Unique.Lib.Utilities;
 using Unique.Utilities;
-using Unique.DTO.Filter.StandardDirectorySubscriberAssoc;
 using Constants = Unique.DTO.Table.StandardDirectorySubscriberAssoc;
 using NPoco = Unique.Lib.NPoco;
 

@@ -2,9 +2,7 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root;
-using Unique.Lib.Utilities;
 using Unique.Utilities;
-using Unique.DTO.Filter.StandardFeatureParameter;
 using Constants = Unique.DTO.Table.StandardFeatureParameter;
 using NPoco = Unique.Lib.NPoco;
 

@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.StandardSetDevice
     [Serializable]
     [TableOrView("StandardSetDevice")]
     [Unique.Lib.NPoco.TableName("StandardSetDevice")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : ISwitchGUIDField
     {
@@ -33,8 +33,8 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// GUID is a Primary Key Column  
         ///  
         /// </summary>
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
 
@@ -42,7 +42,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// SwitchGUID is Not a Nullable Column  
         ///  
         /// </summary>
-        [Column("SwitchGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
         [Unique.Lib.NPoco.Column("SwitchGUID")]
         public Guid SwitchGUID { get; set; }
 
@@ -50,7 +50,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// StandardSetTemplateGUID is null if empty  
         ///  
         /// </summary>
-        [Column("StandardSetTemplateGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("StandardSetTemplateGUID")]
         [Unique.Lib.NPoco.Column("StandardSetTemplateGUID")]
         public Nullable<Guid> StandardSetTemplateGUID { get; set; }
 
@@ -58,7 +58,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// SetTypeGUID is Not a Nullable Column  
         ///  
         /// </summary>
-        [Column("SetTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SetTypeGUID")]
         [Unique.Lib.NPoco.Column("SetTypeGUID")]
         public Guid SetTypeGUID { get; set; }
 
@@ -66,7 +66,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// SetDeviceIdentifier is null if empty  
         ///  256 Chars  
         /// </summary>
-        [Column("Set_Device_Identifier")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Device_Identifier")]
         [Unique.Lib.NPoco.Column("Set_Device_Identifier")]
         public string SetDeviceIdentifier { get; set; }
 
@@ -76,7 +76,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// 'Banner_Para_a':string Banner_Para_a
         ///  
         /// </summary>
-        [Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         [Unique.Lib.NPoco.Column("SiteGUID")]
         public Nullable<Guid> SiteGUID { get; set; }
 
@@ -86,7 +86,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// 'Organization Name':Text (Max Length=75)
         ///  
         /// </summary>
-        [Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
         [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public Nullable<Guid> OrganizationGUID { get; set; }
 
@@ -94,7 +94,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// StandardSetMiscellaneous1 is null if empty  
         ///  
         /// </summary>
-        [Column("Standard_Set_Miscellaneous_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Set_Miscellaneous_1")]
         [Unique.Lib.NPoco.Column("Standard_Set_Miscellaneous_1")]
         public string StandardSetMiscellaneous1 { get; set; }
 
@@ -102,7 +102,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// StandardSetMiscellaneous2 is null if empty  
         ///  
         /// </summary>
-        [Column("Standard_Set_Miscellaneous_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Set_Miscellaneous_2")]
         [Unique.Lib.NPoco.Column("Standard_Set_Miscellaneous_2")]
         public string StandardSetMiscellaneous2 { get; set; }
 
@@ -110,7 +110,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// StandardSetMiscellaneous3 is null if empty  
         ///  
         /// </summary>
-        [Column("Standard_Set_Miscellaneous_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Set_Miscellaneous_3")]
         [Unique.Lib.NPoco.Column("Standard_Set_Miscellaneous_3")]
         public string StandardSetMiscellaneous3 { get; set; }
 
@@ -118,7 +118,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// StandardSetMiscellaneous4 is null if empty  
         ///  
         /// </summary>
-        [Column("Standard_Set_Miscellaneous_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Set_Miscellaneous_4")]
         [Unique.Lib.NPoco.Column("Standard_Set_Miscellaneous_4")]
         public string StandardSetMiscellaneous4 { get; set; }
 
@@ -126,7 +126,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// StandardSetMiscellaneous5 is null if empty  
         ///  
         /// </summary>
-        [Column("Standard_Set_Miscellaneous_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Set_Miscellaneous_5")]
         [Unique.Lib.NPoco.Column("Standard_Set_Miscellaneous_5")]
         public string StandardSetMiscellaneous5 { get; set; }
 
@@ -134,7 +134,7 @@ namespace Unique.DTO.Table.StandardSetDevice
         /// The VersionStamp field is used for optimistic locking.  
         ///   
         /// </summary>
-        [Column("VersionStamp")]
+        [Unique.Utilities.DTO.Reflection.Column("VersionStamp")]
         [NotUpdateable]
         [Unique.Lib.NPoco.VersionColumn("VersionStamp", Unique.Lib.NPoco.VersionColumnType.RowVersion)]
         public Int64 VersionStamp

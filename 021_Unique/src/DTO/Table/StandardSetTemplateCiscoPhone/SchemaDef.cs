@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.General;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.StandardSetTemplateCiscoPhone {

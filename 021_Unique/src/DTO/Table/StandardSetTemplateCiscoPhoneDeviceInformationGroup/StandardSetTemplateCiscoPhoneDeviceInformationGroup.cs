@@ -1,17 +1,9 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOSQLServer.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.DTO.Table.StandardSetTemplateCiscoPhoneDeviceInformationGroup;
-using Unique.Utilities.Utility;
-using Unique.Utilities.LINQExtensions;
-using Unique.Utilities.LINQExtensions.LINQ2DataTable;
-using Unique.Utilities.LINQExtensions.LINQ2Generic;
-using Unique.Utilities.Service.Log;
 using System.Linq.Expressions;
-using Unique.Utilities.Service.Grid;
-using Unique.Utilities.Exceptions;
 
 
 namespace Unique.DTO.Table.StandardSetTemplateCiscoPhoneDeviceInformationGroup

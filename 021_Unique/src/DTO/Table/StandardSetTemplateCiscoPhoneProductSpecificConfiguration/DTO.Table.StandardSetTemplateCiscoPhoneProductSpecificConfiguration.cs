@@ -3,8 +3,6 @@ namespace Unique.DTO.Table.StandardSetTemplateCiscoPhoneProductSpecificConfigura
 	using System;
 	using System.ComponentModel.DataAnnotations;
 	using Unique.Utilities.DTO.Reflection;
-	using Unique.Utilities.Abstract.DTO;
-	using Unique.Utilities.Common;
 	using Unique.CoreBase.DTO;
 
 	/// <summary>

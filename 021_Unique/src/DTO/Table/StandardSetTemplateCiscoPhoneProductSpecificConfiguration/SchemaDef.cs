@@ -6,8 +6,6 @@ using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.Utilities.DAO.DAOBase.Filter;
-using Unique.Utilities.DAO.DAOBase;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 #endregion

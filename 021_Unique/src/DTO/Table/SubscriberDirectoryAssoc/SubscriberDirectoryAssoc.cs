@@ -3,10 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
-using Unique.NPoco;
-using Unique.NPoco.Transaction;
-using Unique.NPoco.TransactionMgr;
-using Unique.CoreBase.DefaultValueBL.Helper;
 
 namespace Unique.DTO.Table.SubscriberDirectoryAssoc
 {

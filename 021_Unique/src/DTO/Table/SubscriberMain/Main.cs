@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.FluentMappings;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;

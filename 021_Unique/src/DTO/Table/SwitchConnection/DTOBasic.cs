@@ -2,7 +2,6 @@ using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using System;
-using System.Web.Script.Serialization;
 using Column = Unique.Utilities.DTO.Reflection.ColumnAttribute;
 
 namespace Unique.DTO.Table.SwitchConnection {

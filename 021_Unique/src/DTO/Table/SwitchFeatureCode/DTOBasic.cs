@@ -1,5 +1,4 @@
 using System;
-using System.Web.Script.Serialization;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;

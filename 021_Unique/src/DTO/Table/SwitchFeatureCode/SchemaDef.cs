@@ -1,10 +1,7 @@
 using Unique.Utilities.DTO;
 
-using Unique.Utilities.DataStructures;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.DBPhysical;
-using Unique.CoreBase.Root.UQLSignature;
 //
 //   DTO for table SwitchFeatureCode
 //

@@ -1,6 +1,5 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.FluentMappings;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
@@ -13,7 +12,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
     [Serializable]
     [TableOrView("SwitchFeatureCodeCustomFldList")]
     [Unique.Lib.NPoco.TableName("SwitchFeatureCodeCustomFldList")]
-    [PrimaryKey("CodeFieldGUID,Value")]
+    [Unique.Lib.NPoco.PrimaryKey("CodeFieldGUID,Value")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
@@ -51,8 +50,8 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
         /// CodeFieldGUID is a Primary Key Column  
         ///  
         /// </summary>
-        [PrimaryKey]
-        [Column("CodeFieldGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("CodeFieldGUID")]
         [Unique.Lib.NPoco.Column("CodeFieldGUID")]
         public Guid CodeFieldGUID { get; set; }
 
@@ -60,8 +59,8 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
         /// Value is a Primary Key Column  
         ///  256 Chars  
         /// </summary>
-        [PrimaryKey]
-        [Column("Value")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("Value")]
         [Unique.Lib.NPoco.Column("Value")]
         public string Value { get; set; }
 
@@ -69,7 +68,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
         /// DisplayValue is Not a Nullable Column  
         ///  256 Chars  
         /// </summary>
-        [Column("Display_Value")]
+        [Unique.Utilities.DTO.Reflection.Column("Display_Value")]
         [Unique.Lib.NPoco.Column("Display_Value")]
         public string DisplayValue { get; set; }
 
@@ -78,7 +77,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
         ///   int Ordinal 'Security Level':1
         ///  
         /// </summary>
-        [Column("Preferred_Sort_Order")]
+        [Unique.Utilities.DTO.Reflection.Column("Preferred_Sort_Order")]
         [Unique.Lib.NPoco.Column("Preferred_Sort_Order")]
         public Nullable<int> PreferredSortOrder { get; set; }
 
@@ -87,7 +86,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
         ///  '20 characters per line': Text (Max Length=0)
         ///  
         /// </summary>
-        [Column("Help")]
+        [Unique.Utilities.DTO.Reflection.Column("Help")]
         [Unique.Lib.NPoco.Column("Help")]
         public string Help { get; set; }
 

@@ -1,11 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.DTOValueRule;
-using Unique.CoreBase.DTO.JSON;
 using Unique.CoreBase.DTO.Reflection;
-using Unique.CoreBase.DTO.SpreadSheetSetting;
-using Unique.CoreBase.DTO.CustomAttribute;
-using Unique.CoreBase.Resource;
 using Unique.Lib.NPoco;
 using DataColumn = Unique.Utilities.DTO.Reflection.ColumnAttribute;
 using DataPrimaryKey = Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute;

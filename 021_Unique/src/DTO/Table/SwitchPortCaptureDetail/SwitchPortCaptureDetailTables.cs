@@ -1,6 +1,5 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Validation;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.Table.SwitchPortCaptureDetail

@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Validation;
 using Unique.CoreBase.DTO;
 
 using Unique.Lib.NPoco;								  

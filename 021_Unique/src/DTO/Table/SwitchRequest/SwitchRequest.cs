@@ -1,11 +1,8 @@
 using System;
 using Unique.Utilities.DTO;
 
-using Unique.Utilities.DataStructures;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.DBPhysical;
-using Unique.CoreBase.Root.UQLSignature;
 //
 //   DTO for table SwitchRequest
 //

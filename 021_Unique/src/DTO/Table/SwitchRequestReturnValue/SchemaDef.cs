@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Validator;
  
 
 namespace Unique.DTO.Table.SwitchRequestReturnValue

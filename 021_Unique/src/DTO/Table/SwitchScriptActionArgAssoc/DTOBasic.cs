@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Validator;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase;
 

@@ -1,7 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAOQueryVisitors;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root.DAOCore;
 

@@ -1,5 +1,4 @@
 using System;
-using Unique.CAIRS.Common.Attributes.CodeGen;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;

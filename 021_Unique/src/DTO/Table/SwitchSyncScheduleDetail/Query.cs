@@ -1,4 +1,3 @@
-using Unique.CAIRS.Common.Attributes.CodeGen;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.SwitchSyncScheduleDetail

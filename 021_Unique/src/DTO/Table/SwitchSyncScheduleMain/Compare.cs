@@ -1,7 +1,6 @@
 namespace Unique.DTO.Table.SwitchSyncScheduleMain
 {
     using Unique.CoreBase.DTO;
-    using Unique.Utilities.MiscTools;
 
     public class Compare
     {

@@ -1,7 +1,6 @@
 using System.Data.Common;
 
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.DAORepo;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.SwitchSyncYearly

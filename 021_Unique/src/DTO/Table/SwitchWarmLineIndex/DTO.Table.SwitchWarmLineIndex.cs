@@ -2,7 +2,6 @@ using System;
 using System.Data.Common;
 
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.DAORepo;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.SwitchWarmLineIndex

@@ -2,7 +2,7 @@ using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using System;
-using static Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.SystemDataChangeDetail
 {

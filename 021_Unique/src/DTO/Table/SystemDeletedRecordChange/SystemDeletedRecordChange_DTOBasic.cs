@@ -1,14 +1,7 @@
 using System;
 using NPoco = Unique.Lib.NPoco;
-using Unique.CoreBase.ExecutionContext.Logic;
-using Unique.CoreBase.Compose.Data;
-using Unique.CoreBase.Compose.Security;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAORootImplement;
-using Unique.CoreBase.Root.DAOCore.DAORootInterface;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.Utilities.Movable;
-using Unique.CoreBase.Utilities;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 

@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.SystemMetadataLastRunDate
     [Serializable]
     [TableOrView("SystemMetadataLastRunDate")]
     [Unique.Lib.NPoco.TableName("SystemMetadataLastRunDate")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IProcessMain
     {
@@ -53,8 +53,8 @@ namespace Unique.DTO.Table.SystemMetadataLastRunDate
         /// GUID is a Primary Key Column  
         ///  
         /// </summary>
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
 
@@ -64,7 +64,7 @@ namespace Unique.DTO.Table.SystemMetadataLastRunDate
         /// 20: System
         ///  
         /// </summary>
-        [Column("MetadataCategory")]
+        [Unique.Utilities.DTO.Reflection.Column("MetadataCategory")]
         [Unique.Lib.NPoco.Column("MetadataCategory")]
         public byte MetadataCategory { get; set; }
 
@@ -72,7 +72,7 @@ namespace Unique.DTO.Table.SystemMetadataLastRunDate
         /// MetadataKey is Not a Nullable Column  
         ///  50 Chars  
         /// </summary>
-        [Column("MetadataKey")]
+        [Unique.Utilities.DTO.Reflection.Column("MetadataKey")]
         [Unique.Lib.NPoco.Column("MetadataKey")]
         public string MetadataKey { get; set; }
 
@@ -81,7 +81,7 @@ namespace Unique.DTO.Table.SystemMetadataLastRunDate
         ///  'CAIRS Date':10/21/2003 12:00:00 AM
         ///  
         /// </summary>
-        [Column("Last_Run_Date_and_Time")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Run_Date_and_Time")]
         [Unique.Lib.NPoco.Column("Last_Run_Date_and_Time")]
         public DateTime LastRunDateandTime { get; set; }
 

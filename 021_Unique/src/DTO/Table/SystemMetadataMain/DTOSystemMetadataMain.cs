@@ -1,9 +1,9 @@
 using Unique.Lib.NPoco;
-using Unique.Meta.Def;
 using Unique.Utilities.DTO.Reflection;
 using System;
 using Unique.CoreBase.DTO;
-using static Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Meta.Def;
 
 namespace Unique.DTO.Table.SystemMetadataMain
 {

@@ -3,7 +3,6 @@ namespace Unique.DTO.Table.SystemMetadataProfileAssoc
     using System;
     using Unique.Utilities.DTO;
     using Unique.Utilities.DTO.Reflection;
-    using Unique.Utilities.DTO.Schema;
     using Unique.CoreBase.DTO;
  
     using Unique.Lib.NPoco;

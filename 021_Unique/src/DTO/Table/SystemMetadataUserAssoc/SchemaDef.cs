@@ -1,4 +1,3 @@
-using Unique.Utilities.DTO.Schema;
 
 namespace Unique.DTO.Table.SystemMetadataUserAssoc
 {

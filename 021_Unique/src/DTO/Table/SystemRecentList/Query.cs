@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Schema;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore;

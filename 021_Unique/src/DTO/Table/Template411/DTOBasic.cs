@@ -3,8 +3,6 @@ using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using System.ComponentModel.DataAnnotations;
-using Unique.Utilities.Utilities;
-using System.Web.Script.Serialization;
 
 namespace Unique.DTO.Table.Template411 {
 	/// <summary>

@@ -1,7 +1,6 @@
 namespace Unique.DTO.Table.Template911
 {
     using Unique.CoreBase.DTO;
-    using Unique.Utilities.MiscTools;
 
     /// <summary>
     /// Field-by-field equality for Template911 rows. DTOBasic does not override Equals, so Equals

@@ -108,16 +108,16 @@ namespace Unique.DTO.Table.TerminalConnection
     public class DTOBasic
         : IDTOBase, GUIDField
     {
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute()]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [ColumnAttribute("TerminalGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("TerminalGUID")]
         [Unique.Lib.NPoco.Column("TerminalGUID")]
         public System.Guid TerminalGUID { get; set; }
 
-        [ColumnAttribute("ConnectionGroupGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ConnectionGroupGUID")]
         [Unique.Lib.NPoco.Column("ConnectionGroupGUID")]
         public System.Guid ConnectionGroupGUID { get; set; }
 
@@ -125,7 +125,7 @@ namespace Unique.DTO.Table.TerminalConnection
         /// Nullable, so a connection can lack a sort position. Comparisons treat null as equal only
         /// to null.
         /// </summary>
-        [ColumnAttribute("Sort")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Sort")]
         [Unique.Lib.NPoco.Column("Sort")]
         public System.Int32? Sort { get; set; }
 
@@ -133,22 +133,22 @@ namespace Unique.DTO.Table.TerminalConnection
         /// Held as text, not a number. So "100" and "100.0" are different values to IsMatch, and
         /// ordering on this column is textual, e.g. "9" sorts after "10".
         /// </summary>
-        [ColumnAttribute("Distance_In_Feet")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Distance_In_Feet")]
         [Unique.Lib.NPoco.Column("Distance_In_Feet")]
         public string DistanceInFeet { get; set; }
 
         /// <summary>
         /// Also text, so gauge labels are kept exactly as entered.
         /// </summary>
-        [ColumnAttribute("Wire_Gauge")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Wire_Gauge")]
         [Unique.Lib.NPoco.Column("Wire_Gauge")]
         public string WireGauge { get; set; }
 
-        [ColumnAttribute("Home_Termination")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Home_Termination")]
         [Unique.Lib.NPoco.Column("Home_Termination")]
         public string HomeTermination { get; set; }
 
-        [ColumnAttribute("Terminal_Connection_Description")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Terminal_Connection_Description")]
         [Unique.Lib.NPoco.Column("Terminal_Connection_Description")]
         public string TerminalConnectionDescription { get; set; }
 

@@ -60,7 +60,7 @@ namespace Unique.DTO.Table.TerminalFrame
     public class DTOBasic
         : IDTOBase, GUIDField
     {
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
@@ -68,13 +68,13 @@ namespace Unique.DTO.Table.TerminalFrame
         /// Both key properties carry PrimaryKeyAttribute. Keep them in step with the
         /// comma-separated list in the class-level PrimaryKey.
         /// </summary>
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("TerminalGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute()]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("TerminalGUID")]
         [Unique.Lib.NPoco.Column("TerminalGUID")]
         public System.Guid TerminalGUID { get; set; }
 
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("Frame_Name")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute()]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Frame_Name")]
         [Unique.Lib.NPoco.Column("Frame_Name")]
         public string FrameName { get; set; }
 

@@ -108,12 +108,12 @@ namespace Unique.DTO.Table.TerminalRowBlockPin
         /// Each column appears in both attribute forms under the same name. When renaming, keep
         /// both identical, together with SchemaDef and SchemaName.
         /// </summary>
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute()]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [ColumnAttribute("FrameGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("FrameGUID")]
         [Unique.Lib.NPoco.Column("FrameGUID")]
         public System.Guid FrameGUID { get; set; }
 
@@ -121,30 +121,30 @@ namespace Unique.DTO.Table.TerminalRowBlockPin
         /// Row, block and pin numbers are Int16, so each ranges from -32768 to 32767, and the
         /// stored columns must fit that range.
         /// </summary>
-        [ColumnAttribute("Row_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Row_Number")]
         [Unique.Lib.NPoco.Column("Row_Number")]
         public System.Int16 RowNumber { get; set; }
 
-        [ColumnAttribute("Block_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Block_Number")]
         [Unique.Lib.NPoco.Column("Block_Number")]
         public System.Int16 BlockNumber { get; set; }
 
-        [ColumnAttribute("Start_Pin_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Start_Pin_Number")]
         [Unique.Lib.NPoco.Column("Start_Pin_Number")]
         public System.Int16 StartPinNumber { get; set; }
 
-        [ColumnAttribute("End_Pin_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("End_Pin_Number")]
         [Unique.Lib.NPoco.Column("End_Pin_Number")]
         public System.Int16 EndPinNumber { get; set; }
 
         /// <summary>
         /// This is a non-nullable bool, so a new instance holds false until it is set.
         /// </summary>
-        [ColumnAttribute("Reserved")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Reserved")]
         [Unique.Lib.NPoco.Column("Reserved")]
         public bool Reserved { get; set; }
 
-        [ColumnAttribute("Notes")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Notes")]
         [Unique.Lib.NPoco.Column("Notes")]
         public string Notes { get; set; }
 

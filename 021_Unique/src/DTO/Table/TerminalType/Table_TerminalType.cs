@@ -52,12 +52,12 @@ namespace Unique.DTO.Table.TerminalType
     public class DTOBasic
         : IDTOBase, GUIDField
     {
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("Terminal_Type")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute()]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Terminal_Type")]
         [Unique.Lib.NPoco.Column("Terminal_Type")]
         public string TerminalType { get; set; }
 

@@ -126,32 +126,32 @@ namespace Unique.DTO.Table.TollTicketDetail
     public class DTOBasic
         : IDTOBase, GUIDField
     {
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute()]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [ColumnAttribute("TTMainGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("TTMainGUID")]
         [Unique.Lib.NPoco.Column("TTMainGUID")]
         public System.Guid TTMainGUID { get; set; }
 
-        [ColumnAttribute("From_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("From_Number")]
         [Unique.Lib.NPoco.Column("From_Number")]
         public string FromNumber { get; set; }
 
-        [ColumnAttribute("Called_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Called_Number")]
         [Unique.Lib.NPoco.Column("Called_Number")]
         public string CalledNumber { get; set; }
 
-        [ColumnAttribute("Calling_Party")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Calling_Party")]
         [Unique.Lib.NPoco.Column("Calling_Party")]
         public string CallingParty { get; set; }
 
-        [ColumnAttribute("Called_Party")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Called_Party")]
         [Unique.Lib.NPoco.Column("Called_Party")]
         public string CalledParty { get; set; }
 
-        [ColumnAttribute("Called_Party_Location")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Called_Party_Location")]
         [Unique.Lib.NPoco.Column("Called_Party_Location")]
         public string CalledPartyLocation { get; set; }
 
@@ -159,15 +159,15 @@ namespace Unique.DTO.Table.TollTicketDetail
         /// Both timestamps are nullable and stored as separate columns. Nothing here derives one
         /// from the other.
         /// </summary>
-        [ColumnAttribute("Connection_Made_TimeStamp")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Connection_Made_TimeStamp")]
         [Unique.Lib.NPoco.Column("Connection_Made_TimeStamp")]
         public DateTime? ConnectionMadeTimeStamp { get; set; }
 
-        [ColumnAttribute("UTC_Connection_Made_TimeStamp")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("UTC_Connection_Made_TimeStamp")]
         [Unique.Lib.NPoco.Column("UTC_Connection_Made_TimeStamp")]
         public DateTime? UTCConnectionMadeTimeStamp { get; set; }
 
-        [ColumnAttribute("CallRecordGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CallRecordGUID")]
         [Unique.Lib.NPoco.Column("CallRecordGUID")]
         public System.Guid? CallRecordGUID { get; set; }
 

@@ -20,20 +20,20 @@ namespace Unique.DTO.Table.TollTicketOpStationPhnNum
     public class DTOBasic
         : IDTOBase, GUIDField
     {
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute()]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [ColumnAttribute("Phone_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Phone_Number")]
         [Unique.Lib.NPoco.Column("Phone_Number")]
         public string PhoneNumber { get; set; }
 
-        [ColumnAttribute("Station")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Station")]
         [Unique.Lib.NPoco.Column("Station")]
         public string Station { get; set; }
 
-        [ColumnAttribute("CallRecordGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CallRecordGUID")]
         [Unique.Lib.NPoco.Column("CallRecordGUID")]
         public System.Guid? CallRecordGUID { get; set; }
 

@@ -36,15 +36,15 @@ namespace Unique.DTO.Table.UCECallDialRateZoneAssoc {
 	/// </summary>
 	[Serializable, TableOrView("UCE_CallDialRateZoneAssoc")]
 	[TableName("UCE_CallDialRateZoneAssoc")]
-	[PrimaryKey("GUID")]
+	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-			[PrimaryKey]
-			[Column("GUID")]
+			[Unique.Utilities.DTO.Reflection.PrimaryKey]
+			[Unique.Utilities.DTO.Reflection.Column("GUID")]
 			[Unique.Lib.NPoco.Column("GUID")]
 			public Guid GUID {get;set;}
 			
-			[Column("CallPricingGroupGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("CallPricingGroupGUID")]
 			[Unique.Lib.NPoco.Column("CallPricingGroupGUID")]
 			public Guid CallPricingGroupGUID {get;set;}
 			
@@ -52,11 +52,11 @@ namespace Unique.DTO.Table.UCECallDialRateZoneAssoc {
 			/// This is stored alongside DialCodeGUID, and nothing in this class checks that the
 			/// dial code belongs to the stated group.
 			/// </summary>
-			[Column("DialCodesGroupGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("DialCodesGroupGUID")]
 			[Unique.Lib.NPoco.Column("DialCodesGroupGUID")]
 			public Guid DialCodesGroupGUID {get;set;}
 			
-			[Column("DialCodeGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("DialCodeGUID")]
 			[Unique.Lib.NPoco.Column("DialCodeGUID")]
 			public Guid DialCodeGUID {get;set;}
 			
@@ -64,11 +64,11 @@ namespace Unique.DTO.Table.UCECallDialRateZoneAssoc {
 			/// Nullable, as is ZoneGroupsGUID, so a row may set a rate group, a zone group, both or
 			/// neither. Null matches only null in IsMatch.
 			/// </summary>
-			[Column("RateGroupsGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("RateGroupsGUID")]
 			[Unique.Lib.NPoco.Column("RateGroupsGUID")]
 			public Guid? RateGroupsGUID {get;set;}
 			
-			[Column("ZoneGroupsGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("ZoneGroupsGUID")]
 			[Unique.Lib.NPoco.Column("ZoneGroupsGUID")]
 			public Guid? ZoneGroupsGUID {get;set;}
 			

@@ -24,11 +24,11 @@ namespace Unique.DTO.Table.UCECallPricingGroup {
 	/// </summary>
 	[Serializable, TableOrView("UCE_CallPricingGroup")]
 	[TableName("UCE_CallPricingGroup")]
-	[PrimaryKey("GUID")]
+	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-			[PrimaryKey]
-			[Column("GUID")]
+			[Unique.Utilities.DTO.Reflection.PrimaryKey]
+			[Unique.Utilities.DTO.Reflection.Column("GUID")]
 			[Unique.Lib.NPoco.Column("GUID")]
 			public Guid GUID {get;set;}
 			
@@ -36,7 +36,7 @@ namespace Unique.DTO.Table.UCECallPricingGroup {
 			/// The column is Call_Pricing_Group, and the mapping depends on these attributes rather
 			/// than on the property name.
 			/// </summary>
-			[Column("Call_Pricing_Group")]
+			[Unique.Utilities.DTO.Reflection.Column("Call_Pricing_Group")]
 			[Unique.Lib.NPoco.Column("Call_Pricing_Group")]
 			public string CallPricingGroup {get;set;}
 			

@@ -24,15 +24,15 @@ namespace Unique.DTO.Table.UCECallPricingSwitchAssoc {
 	/// </summary>
 	[Serializable, TableOrView("UCE_CallPricingSwitchAssoc")]
 	[TableName("UCE_CallPricingSwitchAssoc")]
-	[PrimaryKey("SwitchGUID")]
+	[Unique.Lib.NPoco.PrimaryKey("SwitchGUID")]
 	[ExplicitColumns()]
 	public class DTOBasic : IDTOBase {
-			[Column("CallPricingGroupGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("CallPricingGroupGUID")]
 			[Unique.Lib.NPoco.Column("CallPricingGroupGUID")]
 			public Guid CallPricingGroupGUID {get;set;}
 			
-			[PrimaryKey]
-			[Column("SwitchGUID")]
+			[Unique.Utilities.DTO.Reflection.PrimaryKey]
+			[Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
 			[Unique.Lib.NPoco.Column("SwitchGUID")]
 			public Guid SwitchGUID {get;set;}
 			

@@ -47,23 +47,23 @@ namespace Unique.DTO.Table.UCECallTypePricing {
 	/// </summary>
 	[Serializable, TableOrView("UCE_CallTypePricing")]
 	[TableName("UCE_CallTypePricing")]
-	[PrimaryKey("GUID")]
+	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-			[PrimaryKey]
-			[Column("GUID")]
+			[Unique.Utilities.DTO.Reflection.PrimaryKey]
+			[Unique.Utilities.DTO.Reflection.Column("GUID")]
 			[Unique.Lib.NPoco.Column("GUID")]
 			public Guid GUID {get;set;}
 			
-			[Column("CallTypeGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("CallTypeGUID")]
 			[Unique.Lib.NPoco.Column("CallTypeGUID")]
 			public Guid CallTypeGUID {get;set;}
 			
-			[Column("CallPricingGroupGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("CallPricingGroupGUID")]
 			[Unique.Lib.NPoco.Column("CallPricingGroupGUID")]
 			public Guid CallPricingGroupGUID {get;set;}
 			
-			[Column("First_Period")]
+			[Unique.Utilities.DTO.Reflection.Column("First_Period")]
 			[Unique.Lib.NPoco.Column("First_Period")]
 			public int FirstPeriod {get;set;}
 			
@@ -71,29 +71,29 @@ namespace Unique.DTO.Table.UCECallTypePricing {
 			/// A float holds about seven significant digits, so a cost such as 0.123456789 is kept
 			/// only approximately. IsMatch then compares the stored values exactly.
 			/// </summary>
-			[Column("First_Cost")]
+			[Unique.Utilities.DTO.Reflection.Column("First_Cost")]
 			[Unique.Lib.NPoco.Column("First_Cost")]
 			public float FirstCost {get;set;}
 			
-			[Column("Other_Period")]
+			[Unique.Utilities.DTO.Reflection.Column("Other_Period")]
 			[Unique.Lib.NPoco.Column("Other_Period")]
 			public int OtherPeriod {get;set;}
 			
-			[Column("Other_Cost")]
+			[Unique.Utilities.DTO.Reflection.Column("Other_Cost")]
 			[Unique.Lib.NPoco.Column("Other_Cost")]
 			public float OtherCost {get;set;}
 			
 			/// <summary>
 			/// A byte holds only 0 to 255, so no grace time above 255 can be represented.
 			/// </summary>
-			[Column("Grace_Time")]
+			[Unique.Utilities.DTO.Reflection.Column("Grace_Time")]
 			[Unique.Lib.NPoco.Column("Grace_Time")]
 			public byte GraceTime {get;set;}
 			
 			/// <summary>
 			/// Also a byte, so the value is never negative and never above 255.
 			/// </summary>
-			[Column("Adjustment")]
+			[Unique.Utilities.DTO.Reflection.Column("Adjustment")]
 			[Unique.Lib.NPoco.Column("Adjustment")]
 			public byte Adjustment {get;set;}
 			
@@ -101,7 +101,7 @@ namespace Unique.DTO.Table.UCECallTypePricing {
 			/// Nullable, unlike CallTypeGUID and CallPricingGroupGUID. Null matches only null in
 			/// IsMatch.
 			/// </summary>
-			[Column("DialCodesGroupGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("DialCodesGroupGUID")]
 			[Unique.Lib.NPoco.Column("DialCodesGroupGUID")]
 			public Guid? DialCodesGroupGUID {get;set;}
 			
@@ -109,7 +109,7 @@ namespace Unique.DTO.Table.UCECallTypePricing {
 			/// Not nullable, so a missing value reads as false. This differs from the nullable
 			/// DoNotBill flag on call types.
 			/// </summary>
-			[Column("Use_Zone_Billing")]
+			[Unique.Utilities.DTO.Reflection.Column("Use_Zone_Billing")]
 			[Unique.Lib.NPoco.Column("Use_Zone_Billing")]
 			public bool UseZoneBilling {get;set;}
 			

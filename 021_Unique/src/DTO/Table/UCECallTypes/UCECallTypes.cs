@@ -24,11 +24,11 @@ namespace Unique.DTO.Table.UCECallTypes {
 	}
 	[Serializable, TableOrView("UCE_CallTypes")]
 	[TableName("UCE_CallTypes")]
-	[PrimaryKey("GUID")]
+	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-			[PrimaryKey]
-			[Column("GUID")]
+			[Unique.Utilities.DTO.Reflection.PrimaryKey]
+			[Unique.Utilities.DTO.Reflection.Column("GUID")]
 			[Unique.Lib.NPoco.Column("GUID")]
 			public Guid GUID {get;set;}
 			
@@ -36,14 +36,14 @@ namespace Unique.DTO.Table.UCECallTypes {
 			/// The database column is Call_Type and the property is CallType. Renaming either side
 			/// means updating SchemaDef, SchemaName and both Column attributes together.
 			/// </summary>
-			[Column("Call_Type")]
+			[Unique.Utilities.DTO.Reflection.Column("Call_Type")]
 			[Unique.Lib.NPoco.Column("Call_Type")]
 			public string CallType {get;set;}
 			
 			/// <summary>
 			/// Nullable. In IsMatch a null value matches only another null.
 			/// </summary>
-			[Column("TypeOfServiceGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
 			[Unique.Lib.NPoco.Column("TypeOfServiceGUID")]
 			public Guid? TypeOfServiceGUID {get;set;}
 			
@@ -51,7 +51,7 @@ namespace Unique.DTO.Table.UCECallTypes {
 			/// Nullable. IsMatch treats null as distinct from false, so a row with no flag does not
 			/// match one explicitly set to false.
 			/// </summary>
-			[Column("Do_Not_Bill")]
+			[Unique.Utilities.DTO.Reflection.Column("Do_Not_Bill")]
 			[Unique.Lib.NPoco.Column("Do_Not_Bill")]
 			public bool? DoNotBill {get;set;}
 			

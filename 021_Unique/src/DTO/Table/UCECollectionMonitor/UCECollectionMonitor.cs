@@ -68,9 +68,7 @@ namespace Unique.DTO.Table.UCECollectionMonitor{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	[Serializable]
 	[TableOrView("UCECollectionMonitor")]
 	[TableName("UCECollectionMonitor")]
@@ -137,9 +135,7 @@ namespace Unique.DTO.Table.UCECollectionMonitor{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	public class Query : CommonTableQuery<DTOBasic>
 	{
 		public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper(){

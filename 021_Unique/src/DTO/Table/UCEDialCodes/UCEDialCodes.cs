@@ -39,11 +39,11 @@ namespace Unique.DTO.Table.UCEDialCodes {
 	}
 	[Serializable, TableOrView("UCE_DialCodes")]
 	[TableName("UCE_DialCodes")]
-	[PrimaryKey("GUID")]
+	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-			[PrimaryKey]
-			[Column("GUID")]
+			[Unique.Utilities.DTO.Reflection.PrimaryKey]
+			[Unique.Utilities.DTO.Reflection.Column("GUID")]
 			[Unique.Lib.NPoco.Column("GUID")]
 			public Guid GUID {get;set;}
 			
@@ -51,27 +51,27 @@ namespace Unique.DTO.Table.UCEDialCodes {
 			/// Not nullable, so every code row carries a group link. The nullable
 			/// DialCodesGroupGUID in UCECallTypePricing behaves differently.
 			/// </summary>
-			[Column("DialCodesGroupGUID")]
+			[Unique.Utilities.DTO.Reflection.Column("DialCodesGroupGUID")]
 			[Unique.Lib.NPoco.Column("DialCodesGroupGUID")]
 			public Guid DialCodesGroupGUID {get;set;}
 			
-			[Column("Code")]
+			[Unique.Utilities.DTO.Reflection.Column("Code")]
 			[Unique.Lib.NPoco.Column("Code")]
 			public string Code {get;set;}
 			
-			[Column("Country")]
+			[Unique.Utilities.DTO.Reflection.Column("Country")]
 			[Unique.Lib.NPoco.Column("Country")]
 			public string Country {get;set;}
 			
-			[Column("State")]
+			[Unique.Utilities.DTO.Reflection.Column("State")]
 			[Unique.Lib.NPoco.Column("State")]
 			public string State {get;set;}
 			
-			[Column("Abbv")]
+			[Unique.Utilities.DTO.Reflection.Column("Abbv")]
 			[Unique.Lib.NPoco.Column("Abbv")]
 			public string Abbv {get;set;}
 			
-			[Column("City")]
+			[Unique.Utilities.DTO.Reflection.Column("City")]
 			[Unique.Lib.NPoco.Column("City")]
 			public string City {get;set;}
 			

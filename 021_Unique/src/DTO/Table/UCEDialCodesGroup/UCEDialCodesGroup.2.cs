@@ -14,15 +14,15 @@ namespace Unique.DTO.Table.UCEDialCodesGroup {
 	/// </summary>
 	[Serializable, TableOrView("UCE_DialCodesGroup")]
 	[TableName("UCE_DialCodesGroup")]
-	[PrimaryKey("GUID")]
+	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns()]
 	public class DTOBasic : IDTOBase, GUIDField {
-			[PrimaryKey]
-			[Column("GUID")]
+			[Unique.Utilities.DTO.Reflection.PrimaryKey]
+			[Unique.Utilities.DTO.Reflection.Column("GUID")]
 			[Unique.Lib.NPoco.Column("GUID")]
 			public Guid GUID {get;set;}
 			
-			[Column("Dial_Codes_Group")]
+			[Unique.Utilities.DTO.Reflection.Column("Dial_Codes_Group")]
 			[Unique.Lib.NPoco.Column("Dial_Codes_Group")]
 			public string DialCodesGroup {get;set;}
 			

@@ -2,8 +2,6 @@ using System;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.Tables;
-using Unique.Utilities.Data;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.UCERepriceCallsRequest

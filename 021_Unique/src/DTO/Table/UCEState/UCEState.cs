@@ -2,17 +2,14 @@
 using System;
 using System.Linq.Expressions;
 using System.Data.Common;
-using System.Web.Script.Serialization;
 using System.Windows;
 using System.Xml.XPath;
 
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DBQuery;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Ionic.Zip;
 using Unique.Utilities;
 
 namespace Unique.DTO.Table.UCEState {

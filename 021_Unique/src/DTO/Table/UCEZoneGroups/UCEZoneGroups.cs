@@ -40,9 +40,7 @@ namespace Unique.DTO.Table.UCEZoneGroups{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	[Serializable]
 	[TableOrView("UCE_ZoneGroups")]
 	[TableName("UCE_ZoneGroups")]
@@ -91,9 +89,7 @@ namespace Unique.DTO.Table.UCEZoneGroups{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	public class Query : CommonTableQuery<DTOBasic>
 	{
 		public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper(){

@@ -134,9 +134,7 @@ namespace Unique.DTO.Table.UCEZoneTimes{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	[Serializable]
 	[TableOrView("UCE_ZoneTimes")]
 	[TableName("UCE_ZoneTimes")]
@@ -242,9 +240,7 @@ namespace Unique.DTO.Table.UCEZoneTimes{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	public class Query : CommonTableQuery<DTOBasic>
 	{
 		public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper(){

@@ -78,9 +78,7 @@ namespace Unique.DTO.Table.UFSummaryProject{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	/// <summary>
 	/// The key is GUID. Only the six properties with NPoco Column attributes are read or written.
 	/// </summary>
@@ -156,9 +154,7 @@ namespace Unique.DTO.Table.UFSummaryProject{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	public class Query : CommonTableQuery<DTOBasic>
 	{
 		public static InstanceTableQuery<DTOBasic, SchemaName> GetHelper(){

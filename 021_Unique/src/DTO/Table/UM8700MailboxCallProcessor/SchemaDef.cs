@@ -1,7 +1,6 @@
 namespace Unique.DTO.Table.UM8700MailboxCallProcessor
 {
     using Unique.Utilities.DTO;
-    using Unique.Utilities.DTO.Attribute;
     using Unique.Utilities.DTO.Reflection;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

@@ -128,9 +128,7 @@ namespace Unique.DTO.Table.UM8700MailboxCallProcessor{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	/// <summary>
 	/// With ExplicitColumns, NPoco maps only properties that carry its own Column attribute. A new
 	/// property needs both the Reflection and the NPoco Column attribute, or one of the two layers
@@ -255,9 +253,7 @@ namespace Unique.DTO.Table.UM8700MailboxCallProcessor{
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
 	using System;
-	using UniqueSchema = Unique.CoreBase.DTO.UniqueSchema;
 	using Root = Unique.CoreBase.Root;
-	using static Unique.CoreBase.DTO.UniqueSchema;
 	/// <summary>
 	/// GetHelper builds a new helper on every call. The helper pairs this DTO with SchemaName so
 	/// queries use the same column names the mapper expects.

@@ -1,33 +1,22 @@
 using System.Data.SqlClient;
 
 using Unique.CoreBase;
-using Unique.CoreBase.ApplicationDataAccess;
-using Unique.CoreBase.ApplicationRoot;
-using Unique.CoreBase.ApplicationBase;
 using Unique.Utilities;
 using NPoco = Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.ApplicationRoot.Library.DataRetrival;
-using Unique.CoreBase.Backgrounder.Modal.Model;
-using Unique.CoreBase.Root.DataNeutralityApp.QueueApp.QueueManagement.Model;
 
 
-using Unique.CoreBase.Localization.Modal.Model;
 
-using Unique.CoreBase.PropertyBag.Modal.Model;
 
 using Unique.Utilities.DTO.Reflection;
 
-using Unique.Utilities.Conversion;
 
 using Unique.Utilities.DTO;
 using Unique.Utilities;
 
-using Unique.Lib.Fast.Reflection.Fast;
 
-using DBTR = Unique.Base_Core.Data;
 
 
 namespace Unique.DTO.Table.UM8700MailboxDistributionList

@@ -3,12 +3,10 @@ namespace Unique.DTO.Table.UserActivityLog
     using System;
 
     using Unique.Utilities.DTO;
-    using Unique.Utilities.DTO.Attribute;
     using Unique.Utilities.DTO.Reflection;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Unique.CoreBase.DTO;
     using Unique.Lib.NPoco;
-    using Unique.Lib.NPoco.RowMappers;
 
 	// <summary>
 	// Definition Of Schema
@@ -108,31 +106,31 @@ namespace Unique.DTO.Table.UserActivityLog
     [Serializable]
     [TableOrViewAttribute("UserActivityLog")]
     [TableName("UserActivityLog")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[PrimaryKeyAttribute]
-		[ColumnAttribute("GUID")]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
-		[ColumnAttribute("UserGUID")]
-		[Column("UserGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("UserGUID")]
+		[Unique.Lib.NPoco.Column("UserGUID")]
 		public Guid UserGUID { get; set; }
-		[ColumnAttribute("ActionGUID")]
-		[Column("ActionGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ActionGUID")]
+		[Unique.Lib.NPoco.Column("ActionGUID")]
 		public Guid ActionGUID { get; set; }
 		/// <summary>
 		/// Not nullable: a new DTO holds DateTime.MinValue here until it is set.
 		/// </summary>
-		[ColumnAttribute("Activity_Date")]
-		[Column("Activity_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Activity_Date")]
+		[Unique.Lib.NPoco.Column("Activity_Date")]
 		public DateTime ActivityDate { get; set; }
-		[ColumnAttribute("Source")]
-		[Column("Source")]
+		[Unique.Utilities.DTO.Reflection.Column("Source")]
+		[Unique.Lib.NPoco.Column("Source")]
 		public string Source { get; set; }
-		[ColumnAttribute("WorkOrderNumber")]
-		[Column("WorkOrderNumber")]
+		[Unique.Utilities.DTO.Reflection.Column("WorkOrderNumber")]
+		[Unique.Lib.NPoco.Column("WorkOrderNumber")]
 		public string WorkOrderNumber { get; set; }
 
 		/// <summary>

@@ -3,12 +3,10 @@ namespace Unique.DTO.Table.UserActivityLogFieldDetail
     using System;
 
     using Unique.Utilities.DTO;
-    using Unique.Utilities.DTO.Attribute;
     using Unique.Utilities.DTO.Reflection;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Unique.CoreBase.DTO;
     using Unique.Lib.NPoco;
-    using Unique.Lib.NPoco.RowMappers;
 
     /// <summary>
     /// Each column carries two attribute sets, one per mapping layer, and both must name the same
@@ -17,34 +15,34 @@ namespace Unique.DTO.Table.UserActivityLogFieldDetail
     [Serializable]
     [TableOrViewAttribute("UserActivityLogFieldDetail")]
     [TableName("UserActivityLogFieldDetail")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[PrimaryKeyAttribute]
-		[ColumnAttribute("GUID")]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
-		[ColumnAttribute("UserActivityLogGUID")]
-		[Column("UserActivityLogGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("UserActivityLogGUID")]
+		[Unique.Lib.NPoco.Column("UserActivityLogGUID")]
 		public Guid UserActivityLogGUID { get; set; }
-		[ColumnAttribute("UserActivityLogPrimaryRecordGUID")]
-		[Column("UserActivityLogPrimaryRecordGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("UserActivityLogPrimaryRecordGUID")]
+		[Unique.Lib.NPoco.Column("UserActivityLogPrimaryRecordGUID")]
 		public Guid? UserActivityLogPrimaryRecordGUID { get; set; }
-		[ColumnAttribute("RecordGUID")]
-		[Column("RecordGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("RecordGUID")]
+		[Unique.Lib.NPoco.Column("RecordGUID")]
 		public Guid? RecordGUID { get; set; }
-		[ColumnAttribute("FieldCustomizationGUID")]
-		[Column("FieldCustomizationGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("FieldCustomizationGUID")]
+		[Unique.Lib.NPoco.Column("FieldCustomizationGUID")]
 		public Guid FieldCustomizationGUID { get; set; }
-		[ColumnAttribute("Old_Value")]
-		[Column("Old_Value")]
+		[Unique.Utilities.DTO.Reflection.Column("Old_Value")]
+		[Unique.Lib.NPoco.Column("Old_Value")]
 		public string OldValue { get; set; }
-		[ColumnAttribute("New_Value")]
-		[Column("New_Value")]
+		[Unique.Utilities.DTO.Reflection.Column("New_Value")]
+		[Unique.Lib.NPoco.Column("New_Value")]
 		public string NewValue { get; set; }
-		[ColumnAttribute("Old_Object")]
-		[Column("Old_Object")]
+		[Unique.Utilities.DTO.Reflection.Column("Old_Object")]
+		[Unique.Lib.NPoco.Column("Old_Object")]
 		public Byte[] OldObject { get; set; }
 
 		/// <summary>

@@ -5,9 +5,6 @@ using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using System.Data.Common;
-using Unique.CoreBase.Var;
-using Unique.CoreBase.Root.CMS;
-using Unique.CoreBase.Root.WebService.MainEngineService;
 
 namespace Unique.DTO.Table.UserActivityLogModelState 
 {

@@ -1,8 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.ExtensionMethods.ObjectGroup;
-using Unique.Framework.Security.Data;
 
 namespace Unique.DTO.Table.UserLookup
 {

@@ -3,12 +3,10 @@ namespace Unique.DTO.Table.UserMain
     using System;
 
     using Unique.Utilities.DTO;
-    using Unique.Utilities.DTO.Attribute;
     using Unique.Utilities.DTO.Reflection;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Unique.CoreBase.DTO;
     using Unique.Lib.NPoco;
-    using Unique.Lib.NPoco.RowMappers;
 
 	// <summary>
 	// Definition Of Schema
@@ -332,117 +330,117 @@ namespace Unique.DTO.Table.UserMain
     [Serializable]
     [TableOrViewAttribute("User_Main")]
     [TableName("User_Main")]
-    [PrimaryKey("User_Name")]
+    [Unique.Lib.NPoco.PrimaryKey("User_Name")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
 		/// <summary>
 		/// Still mapped and compared, but it is not the key for this table.
 		/// </summary>
-		[ColumnAttribute("GUID")]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 		/// <summary>
 		/// Nullable, so a NULL column reads back as null rather than Guid.Empty.
 		/// </summary>
-		[ColumnAttribute("ParentUserGUID")]
-		[Column("ParentUserGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ParentUserGUID")]
+		[Unique.Lib.NPoco.Column("ParentUserGUID")]
 		public Guid? ParentUserGUID { get; set; }
 		/// <summary>
 		/// This key attribute and the class-level PrimaryKey("User_Name") must name the same
 		/// column.
 		/// </summary>
-		[PrimaryKeyAttribute]
-		[ColumnAttribute("User_Name")]
-		[Column("User_Name")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+		[Unique.Utilities.DTO.Reflection.Column("User_Name")]
+		[Unique.Lib.NPoco.Column("User_Name")]
 		public string UserName { get; set; }
-		[ColumnAttribute("First_Name")]
-		[Column("First_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("First_Name")]
+		[Unique.Lib.NPoco.Column("First_Name")]
 		public string FirstName { get; set; }
-		[ColumnAttribute("Last_Name")]
-		[Column("Last_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Last_Name")]
+		[Unique.Lib.NPoco.Column("Last_Name")]
 		public string LastName { get; set; }
-		[ColumnAttribute("Email_Address")]
-		[Column("Email_Address")]
+		[Unique.Utilities.DTO.Reflection.Column("Email_Address")]
+		[Unique.Lib.NPoco.Column("Email_Address")]
 		public string EmailAddress { get; set; }
-		[ColumnAttribute("Phone_Number")]
-		[Column("Phone_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Phone_Number")]
+		[Unique.Lib.NPoco.Column("Phone_Number")]
 		public string PhoneNumber { get; set; }
-		[ColumnAttribute("Alt_Phone_Number")]
-		[Column("Alt_Phone_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Alt_Phone_Number")]
+		[Unique.Lib.NPoco.Column("Alt_Phone_Number")]
 		public string AltPhoneNumber { get; set; }
-		[ColumnAttribute("Fax_Phone_Number")]
-		[Column("Fax_Phone_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Fax_Phone_Number")]
+		[Unique.Lib.NPoco.Column("Fax_Phone_Number")]
 		public string FaxPhoneNumber { get; set; }
-		[ColumnAttribute("SubscriberManagerGUID")]
-		[Column("SubscriberManagerGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberManagerGUID")]
+		[Unique.Lib.NPoco.Column("SubscriberManagerGUID")]
 		public Guid? SubscriberManagerGUID { get; set; }
-		[ColumnAttribute("ResourceManagerGUID")]
-		[Column("ResourceManagerGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ResourceManagerGUID")]
+		[Unique.Lib.NPoco.Column("ResourceManagerGUID")]
 		public Guid? ResourceManagerGUID { get; set; }
-		[ColumnAttribute("Last_Login_Date")]
-		[Column("Last_Login_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Last_Login_Date")]
+		[Unique.Lib.NPoco.Column("Last_Login_Date")]
 		public DateTime? LastLoginDate { get; set; }
-		[ColumnAttribute("Last_Login_Location")]
-		[Column("Last_Login_Location")]
+		[Unique.Utilities.DTO.Reflection.Column("Last_Login_Location")]
+		[Unique.Lib.NPoco.Column("Last_Login_Location")]
 		public string LastLoginLocation { get; set; }
-		[ColumnAttribute("Last_Password_Change_Date")]
-		[Column("Last_Password_Change_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Last_Password_Change_Date")]
+		[Unique.Lib.NPoco.Column("Last_Password_Change_Date")]
 		public DateTime? LastPasswordChangeDate { get; set; }
 		/// <summary>
 		/// Non-nullable flags default to false on a new DTO. The nullable flags further down keep
 		/// null apart from false.
 		/// </summary>
-		[ColumnAttribute("Disabled")]
-		[Column("Disabled")]
+		[Unique.Utilities.DTO.Reflection.Column("Disabled")]
+		[Unique.Lib.NPoco.Column("Disabled")]
 		public bool Disabled { get; set; }
-		[ColumnAttribute("New_Unauthorized_User")]
-		[Column("New_Unauthorized_User")]
+		[Unique.Utilities.DTO.Reflection.Column("New_Unauthorized_User")]
+		[Unique.Lib.NPoco.Column("New_Unauthorized_User")]
 		public bool NewUnauthorizedUser { get; set; }
-		[ColumnAttribute("Operator_Number")]
-		[Column("Operator_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Operator_Number")]
+		[Unique.Lib.NPoco.Column("Operator_Number")]
 		public string OperatorNumber { get; set; }
-		[ColumnAttribute("User_Job_Title")]
-		[Column("User_Job_Title")]
+		[Unique.Utilities.DTO.Reflection.Column("User_Job_Title")]
+		[Unique.Lib.NPoco.Column("User_Job_Title")]
 		public string UserJobTitle { get; set; }
-		[ColumnAttribute("Is_System_Administrator")]
-		[Column("Is_System_Administrator")]
+		[Unique.Utilities.DTO.Reflection.Column("Is_System_Administrator")]
+		[Unique.Lib.NPoco.Column("Is_System_Administrator")]
 		public bool IsSystemAdministrator { get; set; }
-		[ColumnAttribute("Limit_By_Site")]
-		[Column("Limit_By_Site")]
+		[Unique.Utilities.DTO.Reflection.Column("Limit_By_Site")]
+		[Unique.Lib.NPoco.Column("Limit_By_Site")]
 		public bool LimitBySite { get; set; }
-		[ColumnAttribute("Window_Service_Account")]
-		[Column("Window_Service_Account")]
+		[Unique.Utilities.DTO.Reflection.Column("Window_Service_Account")]
+		[Unique.Lib.NPoco.Column("Window_Service_Account")]
 		public bool WindowServiceAccount { get; set; }
 		/// <summary>
 		/// A byte holds only 0 to 255.
 		/// </summary>
-		[ColumnAttribute("UCE_Notifications")]
-		[Column("UCE_Notifications")]
+		[Unique.Utilities.DTO.Reflection.Column("UCE_Notifications")]
+		[Unique.Lib.NPoco.Column("UCE_Notifications")]
 		public byte UCENotifications { get; set; }
 		/// <summary>
 		/// Nullable, so there are three states. IsMatch treats null as different from false.
 		/// </summary>
-		[ColumnAttribute("Exclude_From_Work_Order_Assignments")]
-		[Column("Exclude_From_Work_Order_Assignments")]
+		[Unique.Utilities.DTO.Reflection.Column("Exclude_From_Work_Order_Assignments")]
+		[Unique.Lib.NPoco.Column("Exclude_From_Work_Order_Assignments")]
 		public bool? ExcludeFromWorkOrderAssignments { get; set; }
-		[ColumnAttribute("Manage_Global_Reports")]
-		[Column("Manage_Global_Reports")]
+		[Unique.Utilities.DTO.Reflection.Column("Manage_Global_Reports")]
+		[Unique.Lib.NPoco.Column("Manage_Global_Reports")]
 		public bool? ManageGlobalReports { get; set; }
-		[ColumnAttribute("Manage_Record_Layouts")]
-		[Column("Manage_Record_Layouts")]
+		[Unique.Utilities.DTO.Reflection.Column("Manage_Record_Layouts")]
+		[Unique.Lib.NPoco.Column("Manage_Record_Layouts")]
 		public bool? ManageRecordLayouts { get; set; }
 		/// <summary>
 		/// These permission columns are nullable bytes, so null stays separate from 0.
 		/// </summary>
-		[ColumnAttribute("File_Attachment_Permission")]
-		[Column("File_Attachment_Permission")]
+		[Unique.Utilities.DTO.Reflection.Column("File_Attachment_Permission")]
+		[Unique.Lib.NPoco.Column("File_Attachment_Permission")]
 		public byte? FileAttachmentPermission { get; set; }
-		[ColumnAttribute("Note_Permission")]
-		[Column("Note_Permission")]
+		[Unique.Utilities.DTO.Reflection.Column("Note_Permission")]
+		[Unique.Lib.NPoco.Column("Note_Permission")]
 		public byte? NotePermission { get; set; }
-		[ColumnAttribute("Note_Category_Permission")]
-		[Column("Note_Category_Permission")]
+		[Unique.Utilities.DTO.Reflection.Column("Note_Category_Permission")]
+		[Unique.Lib.NPoco.Column("Note_Category_Permission")]
 		public byte? NoteCategoryPermission { get; set; }
 
 		/// <summary>

@@ -1,9 +1,7 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Reflection.Db.Schema;
 
 namespace Unique.DTO.Table.UserMaintenanceRequest
 {
@@ -107,19 +105,19 @@ namespace Unique.DTO.Table.UserMaintenanceRequest
   [System.SerializableAttribute()]
   [TableOrViewAttribute("UserMaintenanceRequest")]
   [TableName("UserMaintenanceRequest")]
-  [PrimaryKey("GUID")]
+  [Unique.Lib.NPoco.PrimaryKey("GUID")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField
   {
 
-    [PrimaryKeyAttribute()]
-    [ColumnAttribute("GUID")]
-    [Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
     public System.Guid GUID { get; set; }
 
 
-    [ColumnAttribute("UserLoginGUID")]
-    [Column("UserLoginGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("UserLoginGUID")]
+    [Unique.Lib.NPoco.Column("UserLoginGUID")]
     public System.Guid UserLoginGUID { get; set; }
 
 
@@ -127,26 +125,26 @@ namespace Unique.DTO.Table.UserMaintenanceRequest
     /// RequestDateTime is required; EmailSentDateTime and CompletedDateTime are nullable, so NULL
     /// in those columns reads back as null.
     /// </summary>
-    [ColumnAttribute("RequestDateTime")]
-    [Column("RequestDateTime")]
+    [Unique.Utilities.DTO.Reflection.Column("RequestDateTime")]
+    [Unique.Lib.NPoco.Column("RequestDateTime")]
     public DateTime RequestDateTime { get; set; }
 
 
-    [ColumnAttribute("EmailSentDateTime")]
-    [Column("EmailSentDateTime")]
+    [Unique.Utilities.DTO.Reflection.Column("EmailSentDateTime")]
+    [Unique.Lib.NPoco.Column("EmailSentDateTime")]
     public System.Nullable<DateTime> EmailSentDateTime { get; set; }
 
 
-    [ColumnAttribute("CompletedDateTime")]
-    [Column("CompletedDateTime")]
+    [Unique.Utilities.DTO.Reflection.Column("CompletedDateTime")]
+    [Unique.Lib.NPoco.Column("CompletedDateTime")]
     public System.Nullable<DateTime> CompletedDateTime { get; set; }
 
 
     /// <summary>
     /// Non-nullable int; a new record holds 0 until assigned.
     /// </summary>
-    [ColumnAttribute("MaintenanceOperationID")]
-    [Column("MaintenanceOperationID")]
+    [Unique.Utilities.DTO.Reflection.Column("MaintenanceOperationID")]
+    [Unique.Lib.NPoco.Column("MaintenanceOperationID")]
     public int MaintenanceOperationID { get; set; }
     
 	/// <summary>

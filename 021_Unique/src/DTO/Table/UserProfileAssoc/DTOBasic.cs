@@ -1,9 +1,7 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Reflection.Db.Schema;
 
 namespace Unique.DTO.Table.UserProfileAssoc
 {
@@ -86,32 +84,32 @@ namespace Unique.DTO.Table.UserProfileAssoc
   [System.SerializableAttribute()]
   [TableOrViewAttribute("UserProfileAssoc")]
   [TableName("UserProfileAssoc")]
-  [PrimaryKey("GUID")]
+  [Unique.Lib.NPoco.PrimaryKey("GUID")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField
   {
 
-    [PrimaryKeyAttribute()]
-    [ColumnAttribute("GUID")]
-    [Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
     public System.Guid GUID { get; set; }
 
 
-    [ColumnAttribute("ProfileGUID")]
-    [Column("ProfileGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("ProfileGUID")]
+    [Unique.Lib.NPoco.Column("ProfileGUID")]
     public System.Guid ProfileGUID { get; set; }
 
 
-    [ColumnAttribute("UserGUID")]
-    [Column("UserGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("UserGUID")]
+    [Unique.Lib.NPoco.Column("UserGUID")]
     public System.Guid UserGUID { get; set; }
 
 
     /// <summary>
     /// Non-nullable int; a new record holds 0 until set.
     /// </summary>
-    [ColumnAttribute("PrecedenceLevel")]
-    [Column("PrecedenceLevel")]
+    [Unique.Utilities.DTO.Reflection.Column("PrecedenceLevel")]
+    [Unique.Lib.NPoco.Column("PrecedenceLevel")]
     public int PrecedenceLevel { get; set; }
     
 	/// <summary>

@@ -1,9 +1,7 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Reflection.Db.Schema;
 
 namespace Unique.DTO.Table.UserReference
 {
@@ -279,14 +277,14 @@ namespace Unique.DTO.Table.UserReference
   [System.SerializableAttribute()]
   [TableOrViewAttribute("UserReference")]
   [TableName("UserReference")]
-  [PrimaryKey("GUID")]
+  [Unique.Lib.NPoco.PrimaryKey("GUID")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField
   {
 
-    [PrimaryKeyAttribute()]
-    [ColumnAttribute("GUID")]
-    [Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
     public System.Guid GUID { get; set; }
 
 
@@ -294,26 +292,26 @@ namespace Unique.DTO.Table.UserReference
     /// The database column is Email_Address; because the property name differs, hand-written SQL
     /// must use the column name.
     /// </summary>
-    [ColumnAttribute("Email_Address")]
-    [Column("Email_Address")]
+    [Unique.Utilities.DTO.Reflection.Column("Email_Address")]
+    [Unique.Lib.NPoco.Column("Email_Address")]
     public string EmailAddress { get; set; }
 
 
-    [ColumnAttribute("Password")]
-    [Column("Password")]
+    [Unique.Utilities.DTO.Reflection.Column("Password")]
+    [Unique.Lib.NPoco.Column("Password")]
     public string Password { get; set; }
 
 
-    [ColumnAttribute("RandomSaltValue")]
-    [Column("RandomSaltValue")]
+    [Unique.Utilities.DTO.Reflection.Column("RandomSaltValue")]
+    [Unique.Lib.NPoco.Column("RandomSaltValue")]
     public string RandomSaltValue { get; set; }
 
 
     /// <summary>
     /// Non-nullable bool; a new record holds false until set.
     /// </summary>
-    [ColumnAttribute("Is_Email_Address_Validated")]
-    [Column("Is_Email_Address_Validated")]
+    [Unique.Utilities.DTO.Reflection.Column("Is_Email_Address_Validated")]
+    [Unique.Lib.NPoco.Column("Is_Email_Address_Validated")]
     public bool IsEmailAddressValidated { get; set; }
 
 
@@ -321,31 +319,31 @@ namespace Unique.DTO.Table.UserReference
     /// The nullable dates read a NULL column back as null, whereas a non-nullable DateTime cannot
     /// carry one.
     /// </summary>
-    [ColumnAttribute("Last_Activity_Date")]
-    [Column("Last_Activity_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Activity_Date")]
+    [Unique.Lib.NPoco.Column("Last_Activity_Date")]
     public System.Nullable<DateTime> LastActivityDate { get; set; }
 
 
-    [ColumnAttribute("Last_Login_Date")]
-    [Column("Last_Login_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Login_Date")]
+    [Unique.Lib.NPoco.Column("Last_Login_Date")]
     public System.Nullable<DateTime> LastLoginDate { get; set; }
 
 
-    [ColumnAttribute("Last_Password_Change_Date")]
-    [Column("Last_Password_Change_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Password_Change_Date")]
+    [Unique.Lib.NPoco.Column("Last_Password_Change_Date")]
     public System.Nullable<DateTime> LastPasswordChangeDate { get; set; }
 
 
-    [ColumnAttribute("Last_Login_Location")]
-    [Column("Last_Login_Location")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Login_Location")]
+    [Unique.Lib.NPoco.Column("Last_Login_Location")]
     public string LastLoginLocation { get; set; }
 
 
     /// <summary>
     /// Not nullable: a new record left unset holds DateTime.MinValue until assigned.
     /// </summary>
-    [ColumnAttribute("Creation_Date")]
-    [Column("Creation_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Creation_Date")]
+    [Unique.Lib.NPoco.Column("Creation_Date")]
     public DateTime CreationDate { get; set; }
 
 
@@ -353,29 +351,29 @@ namespace Unique.DTO.Table.UserReference
     /// IsLockedOut and LastLockedOutDate are independent columns; setting one here does not change
     /// the other.
     /// </summary>
-    [ColumnAttribute("Is_Locked_Out")]
-    [Column("Is_Locked_Out")]
+    [Unique.Utilities.DTO.Reflection.Column("Is_Locked_Out")]
+    [Unique.Lib.NPoco.Column("Is_Locked_Out")]
     public bool IsLockedOut { get; set; }
 
 
-    [ColumnAttribute("Last_Locked_Out_Date")]
-    [Column("Last_Locked_Out_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Locked_Out_Date")]
+    [Unique.Lib.NPoco.Column("Last_Locked_Out_Date")]
     public System.Nullable<DateTime> LastLockedOutDate { get; set; }
 
 
     /// <summary>
     /// Non-nullable count; a new record holds 0 until set.
     /// </summary>
-    [ColumnAttribute("Failed_Password_Attempt_Count")]
-    [Column("Failed_Password_Attempt_Count")]
+    [Unique.Utilities.DTO.Reflection.Column("Failed_Password_Attempt_Count")]
+    [Unique.Lib.NPoco.Column("Failed_Password_Attempt_Count")]
     public int FailedPasswordAttemptCount { get; set; }
 
 
     /// <summary>
     /// Nullable, unlike the attempt count, so a NULL column reads back as null.
     /// </summary>
-    [ColumnAttribute("Failed_Password_Attempt_Window_Start")]
-    [Column("Failed_Password_Attempt_Window_Start")]
+    [Unique.Utilities.DTO.Reflection.Column("Failed_Password_Attempt_Window_Start")]
+    [Unique.Lib.NPoco.Column("Failed_Password_Attempt_Window_Start")]
     public System.Nullable<DateTime> FailedPasswordAttemptWindowStart { get; set; }
 
 
@@ -383,38 +381,38 @@ namespace Unique.DTO.Table.UserReference
     /// Nullable Guid: a NULL column reads back as null, so a user row need not reference an
     /// organization.
     /// </summary>
-    [ColumnAttribute("PublicOrganizationGUID")]
-    [Column("PublicOrganizationGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("PublicOrganizationGUID")]
+    [Unique.Lib.NPoco.Column("PublicOrganizationGUID")]
     public Nullable<System.Guid> PublicOrganizationGUID { get; set; }
 
 
-    [ColumnAttribute("First_Name")]
-    [Column("First_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("First_Name")]
+    [Unique.Lib.NPoco.Column("First_Name")]
     public string FirstName { get; set; }
 
 
-    [ColumnAttribute("Last_Name")]
-    [Column("Last_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Name")]
+    [Unique.Lib.NPoco.Column("Last_Name")]
     public string LastName { get; set; }
 
 
-    [ColumnAttribute("Phone_Number")]
-    [Column("Phone_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Phone_Number")]
+    [Unique.Lib.NPoco.Column("Phone_Number")]
     public string PhoneNumber { get; set; }
 
 
-    [ColumnAttribute("Alt_Phone_Number")]
-    [Column("Alt_Phone_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Alt_Phone_Number")]
+    [Unique.Lib.NPoco.Column("Alt_Phone_Number")]
     public string AltPhoneNumber { get; set; }
 
 
-    [ColumnAttribute("Fax_Phone_Number")]
-    [Column("Fax_Phone_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Fax_Phone_Number")]
+    [Unique.Lib.NPoco.Column("Fax_Phone_Number")]
     public string FaxPhoneNumber { get; set; }
 
 
-    [ColumnAttribute("Comment")]
-    [Column("Comment")]
+    [Unique.Utilities.DTO.Reflection.Column("Comment")]
+    [Unique.Lib.NPoco.Column("Comment")]
     public string Comment { get; set; }
     
 	/// <summary>

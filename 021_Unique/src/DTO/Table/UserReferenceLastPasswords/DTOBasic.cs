@@ -1,9 +1,7 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Reflection.Db.Schema;
 
 namespace Unique.DTO.Table.UserReferenceLastPasswords
 {
@@ -86,31 +84,31 @@ namespace Unique.DTO.Table.UserReferenceLastPasswords
   [System.SerializableAttribute()]
   [TableOrViewAttribute("UserReferenceLastPasswords")]
   [TableName("UserReferenceLastPasswords")]
-  [PrimaryKey("ChangeDate,UserReferenceGUID")]
+  [Unique.Lib.NPoco.PrimaryKey("ChangeDate,UserReferenceGUID")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase
   {
 
 
-    [PrimaryKeyAttribute()]
-    [ColumnAttribute("UserReferenceGUID")]
-    [Column("UserReferenceGUID")]
+    [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+    [Unique.Utilities.DTO.Reflection.Column("UserReferenceGUID")]
+    [Unique.Lib.NPoco.Column("UserReferenceGUID")]
     public System.Guid UserReferenceGUID {get; set;}
 
 
-    [PrimaryKeyAttribute()]
-    [ColumnAttribute("ChangeDate")]
-    [Column("ChangeDate")]
+    [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+    [Unique.Utilities.DTO.Reflection.Column("ChangeDate")]
+    [Unique.Lib.NPoco.Column("ChangeDate")]
     public DateTime ChangeDate {get; set;}
 
 
-    [ColumnAttribute("Password")]
-    [Column("Password")]
+    [Unique.Utilities.DTO.Reflection.Column("Password")]
+    [Unique.Lib.NPoco.Column("Password")]
     public string Password {get; set;}
 
 
-    [ColumnAttribute("RandomSaltValue")]
-    [Column("RandomSaltValue")]
+    [Unique.Utilities.DTO.Reflection.Column("RandomSaltValue")]
+    [Unique.Lib.NPoco.Column("RandomSaltValue")]
     public string RandomSaltValue {get; set;}
     
 	/// <summary>

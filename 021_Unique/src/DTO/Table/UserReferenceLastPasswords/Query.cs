@@ -1,10 +1,5 @@
-using Unique.CoreBase.DTO.Pojo;
 using Unique.CoreBase.Root;
-using Unique.Utilities.DTO.Helper;
-using Unique.Utilities.DTO.Reflection.Db.Schema;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Base.Utilities;
-using Unique.UtilityBase.Root;
 
 
 namespace Unique.DTO.Table.UserReferenceLastPasswords {

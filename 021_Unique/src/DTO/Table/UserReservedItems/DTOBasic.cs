@@ -1,9 +1,7 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Helper;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Reflection.Db.Schema;
 
 namespace Unique.DTO.Table.UserReservedItems
 {
@@ -107,47 +105,47 @@ namespace Unique.DTO.Table.UserReservedItems
   [System.SerializableAttribute()]
   [TableOrViewAttribute("UserReservedItems")]
   [TableName("UserReservedItems")]
-  [PrimaryKey("GUID")]
+  [Unique.Lib.NPoco.PrimaryKey("GUID")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField
   {
 
-    [PrimaryKeyAttribute()]
-    [ColumnAttribute("GUID")]
-    [Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
     public System.Guid GUID { get; set; }
 
 
-    [ColumnAttribute("AssignmentGUID")]
-    [Column("AssignmentGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("AssignmentGUID")]
+    [Unique.Lib.NPoco.Column("AssignmentGUID")]
     public System.Guid AssignmentGUID { get; set; }
 
 
-    [ColumnAttribute("TableName")]
-    [Column("TableName")]
+    [Unique.Utilities.DTO.Reflection.Column("TableName")]
+    [Unique.Lib.NPoco.Column("TableName")]
     public string TableName { get; set; }
 
 
     /// <summary>
     /// Nullable, so a NULL column reads back as null rather than 0.
     /// </summary>
-    [ColumnAttribute("ButtonNumber")]
-    [Column("ButtonNumber")]
+    [Unique.Utilities.DTO.Reflection.Column("ButtonNumber")]
+    [Unique.Lib.NPoco.Column("ButtonNumber")]
     public System.Nullable<int> ButtonNumber { get; set; }
 
 
-    [ColumnAttribute("ItemGUID")]
-    [Column("ItemGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("ItemGUID")]
+    [Unique.Lib.NPoco.Column("ItemGUID")]
     public System.Guid ItemGUID { get; set; }
 
 
-    [ColumnAttribute("UserGUID")]
-    [Column("UserGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("UserGUID")]
+    [Unique.Lib.NPoco.Column("UserGUID")]
     public System.Guid UserGUID { get; set; }
 
 
-    [ColumnAttribute("DateTime")]
-    [Column("DateTime")]
+    [Unique.Utilities.DTO.Reflection.Column("DateTime")]
+    [Unique.Lib.NPoco.Column("DateTime")]
     public DateTime DateTime { get; set; }
 
     /// <summary>

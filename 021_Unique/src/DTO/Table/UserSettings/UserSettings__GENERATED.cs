@@ -125,7 +125,7 @@ namespace Unique.DTO.Table.UserSettings
     [Serializable()]
     [TableOrView("UserSettings")]
     [TableName("UserSettings")]
-    [PrimaryKey("Setting_Name,UserGUID"), ExplicitColumns]
+    [Unique.Lib.NPoco.PrimaryKey("Setting_Name,UserGUID"), ExplicitColumns]
     public partial class DTOBasic : IDTOBase, GUIDField
     {
         /// <summary>
@@ -134,7 +134,7 @@ namespace Unique.DTO.Table.UserSettings
         /// whatever its GUID. The key list in the attribute and the [PrimaryKey] marks on the
         /// properties must be changed together.
         /// </summary>
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Lib.NPoco.Column("GUID")]
         public Guid GUID
         {
@@ -145,8 +145,8 @@ namespace Unique.DTO.Table.UserSettings
         /// Unlike in the favourites tables, UserGUID is not nullable here, because it is part of
         /// the key. A row cannot carry a NULL user.
         /// </summary>
-        [PrimaryKey]
-        [Column("UserGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("UserGUID")]
         [Lib.NPoco.Column("UserGUID")]
         public Guid UserGUID
         {
@@ -157,8 +157,8 @@ namespace Unique.DTO.Table.UserSettings
         /// Second part of the composite key. IsMatch compares it ordinally, so names that differ
         /// only in letter case are different values there.
         /// </summary>
-        [PrimaryKey]
-        [Column("Setting_Name")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("Setting_Name")]
         [Lib.NPoco.Column("Setting_Name")]
         public String SettingName
         {
@@ -169,21 +169,21 @@ namespace Unique.DTO.Table.UserSettings
         /// Every value is stored as text, whatever DataType says. Nothing in this class parses it
         /// or checks it against MinNumberValue and MaxNumberValue.
         /// </summary>
-        [Column("Setting_Value")]
+        [Unique.Utilities.DTO.Reflection.Column("Setting_Value")]
         [Lib.NPoco.Column("Setting_Value")]
         public String SettingValue
         {
             get;
             set;
         }
-        [Column("Category")]
+        [Unique.Utilities.DTO.Reflection.Column("Category")]
         [Lib.NPoco.Column("Category")]
         public String Category
         {
             get;
             set;
         }
-        [Column("Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Description")]
         [Lib.NPoco.Column("Description")]
         public String Description
         {
@@ -194,21 +194,21 @@ namespace Unique.DTO.Table.UserSettings
         /// DataType, MinNumberValue and MaxNumberValue are plain Int32 columns. Nothing here checks
         /// that the minimum is not above the maximum.
         /// </summary>
-        [Column("Data_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Data_Type")]
         [Lib.NPoco.Column("Data_Type")]
         public Int32 DataType
         {
             get;
             set;
         }
-        [Column("Min_Number_Value")]
+        [Unique.Utilities.DTO.Reflection.Column("Min_Number_Value")]
         [Lib.NPoco.Column("Min_Number_Value")]
         public Int32 MinNumberValue
         {
             get;
             set;
         }
-        [Column("Max_Number_Value")]
+        [Unique.Utilities.DTO.Reflection.Column("Max_Number_Value")]
         [Lib.NPoco.Column("Max_Number_Value")]
         public Int32 MaxNumberValue
         {

@@ -72,11 +72,11 @@ namespace Unique.DTO.Table.UserSettingsFavorites
     [Serializable()]
     [TableOrView("UserSettingsFavorites")]
     [TableName("UserSettingsFavorites")]
-    [PrimaryKey("GUID"), ExplicitColumns]
+    [Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
     public partial class DTOBasic : IDTOBase, GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Lib.NPoco.Column("GUID")]
         public Guid GUID
         {
@@ -86,7 +86,7 @@ namespace Unique.DTO.Table.UserSettingsFavorites
         /// <summary>
         /// Nullable, so a row may be stored without a user. IsMatch counts two nulls as equal.
         /// </summary>
-        [Column("UserGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("UserGUID")]
         [Lib.NPoco.Column("UserGUID")]
         public Guid? UserGUID
         {
@@ -97,14 +97,14 @@ namespace Unique.DTO.Table.UserSettingsFavorites
         /// ViewStyle and ArrangementMethod are bytes, limited to 0 to 255. Their meaning is not
         /// defined in this class.
         /// </summary>
-        [Column("View_Style")]
+        [Unique.Utilities.DTO.Reflection.Column("View_Style")]
         [Lib.NPoco.Column("View_Style")]
         public byte ViewStyle
         {
             get;
             set;
         }
-        [Column("Arrangement_Method")]
+        [Unique.Utilities.DTO.Reflection.Column("Arrangement_Method")]
         [Lib.NPoco.Column("Arrangement_Method")]
         public byte ArrangementMethod
         {

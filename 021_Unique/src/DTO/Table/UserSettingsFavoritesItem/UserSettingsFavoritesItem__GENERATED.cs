@@ -118,11 +118,11 @@ namespace Unique.DTO.Table.UserSettingsFavoritesItem
     [Serializable()]
     [TableOrView("UserSettingsFavoritesItem")]
     [TableName("UserSettingsFavoritesItem")]
-    [PrimaryKey("GUID"), ExplicitColumns]
+    [Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
     public partial class DTOBasic : IDTOBase, GUIDField
     {
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Lib.NPoco.Column("GUID")]
         public Guid GUID
         {
@@ -133,7 +133,7 @@ namespace Unique.DTO.Table.UserSettingsFavoritesItem
         /// Nullable, so a row may have no user. Guid? comparison in IsMatch treats two nulls as
         /// equal and null against any value as unequal.
         /// </summary>
-        [Column("UserGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("UserGUID")]
         [Lib.NPoco.Column("UserGUID")]
         public Guid? UserGUID
         {
@@ -144,14 +144,14 @@ namespace Unique.DTO.Table.UserSettingsFavoritesItem
         /// A byte holds 0 to 255. A stored value outside that range cannot be loaded into this
         /// field.
         /// </summary>
-        [Column("Shortcut_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Shortcut_Type")]
         [Lib.NPoco.Column("Shortcut_Type")]
         public byte ShortcutType
         {
             get;
             set;
         }
-        [Column("Caption")]
+        [Unique.Utilities.DTO.Reflection.Column("Caption")]
         [Lib.NPoco.Column("Caption")]
         public String Caption
         {
@@ -162,28 +162,28 @@ namespace Unique.DTO.Table.UserSettingsFavoritesItem
         /// Left and top positions are plain Int32 values with no range check here, so negative
         /// numbers are accepted.
         /// </summary>
-        [Column("Left_Position")]
+        [Unique.Utilities.DTO.Reflection.Column("Left_Position")]
         [Lib.NPoco.Column("Left_Position")]
         public Int32 LeftPosition
         {
             get;
             set;
         }
-        [Column("Top_Position")]
+        [Unique.Utilities.DTO.Reflection.Column("Top_Position")]
         [Lib.NPoco.Column("Top_Position")]
         public Int32 TopPosition
         {
             get;
             set;
         }
-        [Column("Target")]
+        [Unique.Utilities.DTO.Reflection.Column("Target")]
         [Lib.NPoco.Column("Target")]
         public String Target
         {
             get;
             set;
         }
-        [Column("Notes")]
+        [Unique.Utilities.DTO.Reflection.Column("Notes")]
         [Lib.NPoco.Column("Notes")]
         public String Notes
         {

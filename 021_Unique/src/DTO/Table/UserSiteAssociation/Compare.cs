@@ -1,4 +1,3 @@
-using Unique.Utilities.DTO.Attributes;
 
 
 namespace Unique.DTO.Table.UserSiteAssociation

@@ -9,7 +9,7 @@ namespace Unique.DTO.Table.Vendor
     [Serializable()]
     [TableOrView("Vendor")]
     [TableName("Vendor")]
-    [PrimaryKey("GUID"), ExplicitColumns]
+    [Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
     public partial class DTOBasic : IDTOBase, GUIDField
     {
         /// <summary>
@@ -17,8 +17,8 @@ namespace Unique.DTO.Table.Vendor
         /// attribute are read or written. Each property has two column attributes, one from each
         /// mapping library, and both must name the same column. GUID is the single primary key.
         /// </summary>
-        [PrimaryKey]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Lib.NPoco.Column("GUID")]
         public Guid GUID
         {
@@ -30,133 +30,133 @@ namespace Unique.DTO.Table.Vendor
         /// the string in the attribute. Renaming a property is safe, but changing that string
         /// remaps the column.
         /// </summary>
-        [Column("Vendor_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Name")]
         [Lib.NPoco.Column("Vendor_Name")]
         public String VendorName
         {
             get;
             set;
         }
-        [Column("Shipping_Address_Line_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Shipping_Address_Line_1")]
         [Lib.NPoco.Column("Shipping_Address_Line_1")]
         public String ShippingAddressLine1
         {
             get;
             set;
         }
-        [Column("Shipping_Address_Line_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Shipping_Address_Line_2")]
         [Lib.NPoco.Column("Shipping_Address_Line_2")]
         public String ShippingAddressLine2
         {
             get;
             set;
         }
-        [Column("Shipping_City")]
+        [Unique.Utilities.DTO.Reflection.Column("Shipping_City")]
         [Lib.NPoco.Column("Shipping_City")]
         public String ShippingCity
         {
             get;
             set;
         }
-        [Column("Shipping_State")]
+        [Unique.Utilities.DTO.Reflection.Column("Shipping_State")]
         [Lib.NPoco.Column("Shipping_State")]
         public String ShippingState
         {
             get;
             set;
         }
-        [Column("Shipping_Country")]
+        [Unique.Utilities.DTO.Reflection.Column("Shipping_Country")]
         [Lib.NPoco.Column("Shipping_Country")]
         public String ShippingCountry
         {
             get;
             set;
         }
-        [Column("Shipping_Postal_Code")]
+        [Unique.Utilities.DTO.Reflection.Column("Shipping_Postal_Code")]
         [Lib.NPoco.Column("Shipping_Postal_Code")]
         public String ShippingPostalCode
         {
             get;
             set;
         }
-        [Column("Billing_Address_Line_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Billing_Address_Line_1")]
         [Lib.NPoco.Column("Billing_Address_Line_1")]
         public String BillingAddressLine1
         {
             get;
             set;
         }
-        [Column("Billing_Address_Line_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Billing_Address_Line_2")]
         [Lib.NPoco.Column("Billing_Address_Line_2")]
         public String BillingAddressLine2
         {
             get;
             set;
         }
-        [Column("Billing_City")]
+        [Unique.Utilities.DTO.Reflection.Column("Billing_City")]
         [Lib.NPoco.Column("Billing_City")]
         public String BillingCity
         {
             get;
             set;
         }
-        [Column("Billing_State")]
+        [Unique.Utilities.DTO.Reflection.Column("Billing_State")]
         [Lib.NPoco.Column("Billing_State")]
         public String BillingState
         {
             get;
             set;
         }
-        [Column("Billing_Country")]
+        [Unique.Utilities.DTO.Reflection.Column("Billing_Country")]
         [Lib.NPoco.Column("Billing_Country")]
         public String BillingCountry
         {
             get;
             set;
         }
-        [Column("Billing_Postal_Code")]
+        [Unique.Utilities.DTO.Reflection.Column("Billing_Postal_Code")]
         [Lib.NPoco.Column("Billing_Postal_Code")]
         public String BillingPostalCode
         {
             get;
             set;
         }
-        [Column("Contact")]
+        [Unique.Utilities.DTO.Reflection.Column("Contact")]
         [Lib.NPoco.Column("Contact")]
         public String Contact
         {
             get;
             set;
         }
-        [Column("Telephone_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Telephone_Number")]
         [Lib.NPoco.Column("Telephone_Number")]
         public String TelephoneNumber
         {
             get;
             set;
         }
-        [Column("Fax_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Fax_Number")]
         [Lib.NPoco.Column("Fax_Number")]
         public String FaxNumber
         {
             get;
             set;
         }
-        [Column("Email_Address")]
+        [Unique.Utilities.DTO.Reflection.Column("Email_Address")]
         [Lib.NPoco.Column("Email_Address")]
         public String EmailAddress
         {
             get;
             set;
         }
-        [Column("Url")]
+        [Unique.Utilities.DTO.Reflection.Column("Url")]
         [Lib.NPoco.Column("Url")]
         public String Url
         {
             get;
             set;
         }
-        [Column("Notes")]
+        [Unique.Utilities.DTO.Reflection.Column("Notes")]
         [Lib.NPoco.Column("Notes")]
         public String Notes
         {
@@ -168,175 +168,175 @@ namespace Unique.DTO.Table.Vendor
         /// needs the property, both attributes and its own line in IsMatch, or it will not be
         /// mapped or compared.
         /// </summary>
-        [Column("Vendor_Miscellaneous_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_1")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_1")]
         public String VendorMiscellaneous1
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_2")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_2")]
         public String VendorMiscellaneous2
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_3")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_3")]
         public String VendorMiscellaneous3
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_4")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_4")]
         public String VendorMiscellaneous4
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_5")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_5")]
         public String VendorMiscellaneous5
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_6")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_6")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_6")]
         public String VendorMiscellaneous6
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_7")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_7")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_7")]
         public String VendorMiscellaneous7
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_8")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_8")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_8")]
         public String VendorMiscellaneous8
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_9")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_9")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_9")]
         public String VendorMiscellaneous9
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_10")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_10")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_10")]
         public String VendorMiscellaneous10
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_11")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_11")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_11")]
         public String VendorMiscellaneous11
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_12")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_12")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_12")]
         public String VendorMiscellaneous12
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_13")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_13")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_13")]
         public String VendorMiscellaneous13
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_14")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_14")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_14")]
         public String VendorMiscellaneous14
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_15")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_15")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_15")]
         public String VendorMiscellaneous15
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_16")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_16")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_16")]
         public String VendorMiscellaneous16
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_17")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_17")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_17")]
         public String VendorMiscellaneous17
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_18")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_18")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_18")]
         public String VendorMiscellaneous18
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_19")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_19")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_19")]
         public String VendorMiscellaneous19
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_20")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_20")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_20")]
         public String VendorMiscellaneous20
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_21")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_21")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_21")]
         public String VendorMiscellaneous21
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_22")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_22")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_22")]
         public String VendorMiscellaneous22
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_23")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_23")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_23")]
         public String VendorMiscellaneous23
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_24")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_24")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_24")]
         public String VendorMiscellaneous24
         {
             get;
             set;
         }
-        [Column("Vendor_Miscellaneous_25")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Miscellaneous_25")]
         [Lib.NPoco.Column("Vendor_Miscellaneous_25")]
         public String VendorMiscellaneous25
         {

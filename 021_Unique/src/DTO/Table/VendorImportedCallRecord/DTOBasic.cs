@@ -1,8 +1,6 @@
 using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Type;
-using Unique.Utilities.DTO.Attributes;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 

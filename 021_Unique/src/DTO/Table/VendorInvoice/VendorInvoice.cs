@@ -1,16 +1,9 @@
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Reflection;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.CoreInterface;
 using Unique.CoreBase;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.WhereClause;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.ReadFilter;
-using Unique.UtilityBase.AccessControl;
-using Unique.Utilities.ExceptionManagement;
-using Unique.Lib.NPoco.DataAccess;
 
 
 namespace Unique.DTO.Table.VendorInvoice

@@ -3,16 +3,9 @@ using System;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Reflection;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.CoreInterface;
 using Unique.CoreBase;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.WhereClause;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.ReadFilter;
-using Unique.UtilityBase.AccessControl;
-using Unique.Utilities.ExceptionManagement;
-using Unique.Lib.NPoco.DataAccess;
 
 
 namespace Unique.DTO.Table.VendorInvoiceExchangeRate

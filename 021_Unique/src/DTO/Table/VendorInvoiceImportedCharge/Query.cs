@@ -1,4 +1,3 @@
-using Unique.CoreBase.SQL;
 using System.Data.SqlClient;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

@@ -1,9 +1,7 @@
 using System;
 using System.Data.SqlClient;
-using Unique.CoreBase.SQL;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
-using Unique.CAIRS.Common.Schema.Interfaces;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.Table.VendorInvoiceImportedCharge
@@ -68,168 +66,168 @@ namespace Unique.DTO.Table.VendorInvoiceImportedCharge
     [Serializable]
 	[TableOrViewAttribute("VendorInvoiceImportedCharge")]
 	[TableName("VendorInvoiceImportedCharge")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
 		/// <summary>
 		/// GUID cannot be null. A new instance holds Guid.Empty until the GUID is set.
 		/// </summary>
-		[PrimaryKeyAttribute]
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
 		
 		/// <summary>
 		/// VendorImportFileGUID cannot be null, so every row carries a file reference. An unset
 		/// value is Guid.Empty, not null.
 		/// </summary>
-		[ColumnAttribute("VendorImportFileGUID")]
-        [Column("VendorImportFileGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("VendorImportFileGUID")]
+        [Unique.Lib.NPoco.Column("VendorImportFileGUID")]
         public Guid VendorImportFileGUID { get; set; }
 		
 		/// <summary>
 		/// BillingRunGUID is nullable, so a row may have no billing run.
 		/// </summary>
-		[ColumnAttribute("BillingRunGUID")]
-        [Column("BillingRunGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingRunGUID")]
+        [Unique.Lib.NPoco.Column("BillingRunGUID")]
         public Guid? BillingRunGUID { get; set; }
 		
-		[ColumnAttribute("Item_Number_or_Name")]
-        [Column("Item_Number_or_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
+        [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
         public String ItemNumberorName { get; set; }
 		
 		/// <summary>
 		/// ItemType fits a byte, 0 to 255, or null.
 		/// </summary>
-		[ColumnAttribute("Item_Type")]
-        [Column("Item_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Item_Type")]
+        [Unique.Lib.NPoco.Column("Item_Type")]
         public Byte? ItemType { get; set; }
 		
-		[ColumnAttribute("Commercial_Number")]
-        [Column("Commercial_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Commercial_Number")]
+        [Unique.Lib.NPoco.Column("Commercial_Number")]
         public String CommercialNumber { get; set; }
 		
-		[ColumnAttribute("Call_Type")]
-        [Column("Call_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Type")]
+        [Unique.Lib.NPoco.Column("Call_Type")]
         public String CallType { get; set; }
 		
 		/// <summary>
 		/// Cost cannot be null and defaults to 0. ForeignCurrencyCost, below, is nullable.
 		/// </summary>
-		[ColumnAttribute("Cost")]
-        [Column("Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Cost")]
+        [Unique.Lib.NPoco.Column("Cost")]
         public Decimal Cost { get; set; }
 		
-		[ColumnAttribute("Foreign_Currency_Cost")]
-        [Column("Foreign_Currency_Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Foreign_Currency_Cost")]
+        [Unique.Lib.NPoco.Column("Foreign_Currency_Cost")]
         public Decimal? ForeignCurrencyCost { get; set; }
 		
-		[ColumnAttribute("Tariff")]
-        [Column("Tariff")]
+		[Unique.Utilities.DTO.Reflection.Column("Tariff")]
+        [Unique.Lib.NPoco.Column("Tariff")]
         public String Tariff { get; set; }
 		
-		[ColumnAttribute("Charge_Date_and_Time")]
-        [Column("Charge_Date_and_Time")]
+		[Unique.Utilities.DTO.Reflection.Column("Charge_Date_and_Time")]
+        [Unique.Lib.NPoco.Column("Charge_Date_and_Time")]
         public DateTime? ChargeDateandTime { get; set; }
 		
 		/// <summary>
 		/// ChargeType cannot be null and defaults to 0, so an unset value cannot be told apart from
 		/// an explicit 0.
 		/// </summary>
-		[ColumnAttribute("ChargeType")]
-        [Column("ChargeType")]
+		[Unique.Utilities.DTO.Reflection.Column("ChargeType")]
+        [Unique.Lib.NPoco.Column("ChargeType")]
         public Byte ChargeType { get; set; }
 		
-		[ColumnAttribute("Order_Number")]
-        [Column("Order_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Order_Number")]
+        [Unique.Lib.NPoco.Column("Order_Number")]
         public String OrderNumber { get; set; }
 		
-		[ColumnAttribute("Equipment_Name")]
-        [Column("Equipment_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Equipment_Name")]
+        [Unique.Lib.NPoco.Column("Equipment_Name")]
         public String EquipmentName { get; set; }
 		
-		[ColumnAttribute("Vendor_Equipment_Name")]
-        [Column("Vendor_Equipment_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Equipment_Name")]
+        [Unique.Lib.NPoco.Column("Vendor_Equipment_Name")]
         public String VendorEquipmentName { get; set; }
 		
 		/// <summary>
 		/// Quantity is a nullable decimal, so it can hold fractional amounts.
 		/// </summary>
-		[ColumnAttribute("Quantity")]
-        [Column("Quantity")]
+		[Unique.Utilities.DTO.Reflection.Column("Quantity")]
+        [Unique.Lib.NPoco.Column("Quantity")]
         public Decimal? Quantity { get; set; }
 		
-		[ColumnAttribute("SiteGUID")]
-        [Column("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         public Guid? SiteGUID { get; set; }
 		
-		[ColumnAttribute("SubscriberGUID")]
-        [Column("SubscriberGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
         public Guid? SubscriberGUID { get; set; }
 		
-		[ColumnAttribute("OrganizationGUID")]
-        [Column("OrganizationGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public Guid? OrganizationGUID { get; set; }
 		
-		[ColumnAttribute("CustomerCodeGUID")]
-        [Column("CustomerCodeGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
+        [Unique.Lib.NPoco.Column("CustomerCodeGUID")]
         public Guid? CustomerCodeGUID { get; set; }
 		
-		[ColumnAttribute("BillingAccountGUID")]
-        [Column("BillingAccountGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
+        [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public Guid? BillingAccountGUID { get; set; }
 		
-		[ColumnAttribute("BillingFundedProgramGUID")]
-        [Column("BillingFundedProgramGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingFundedProgramGUID")]
+        [Unique.Lib.NPoco.Column("BillingFundedProgramGUID")]
         public Guid? BillingFundedProgramGUID { get; set; }
 		
-		[ColumnAttribute("FundedAccountAssocGUID")]
-        [Column("FundedAccountAssocGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("FundedAccountAssocGUID")]
+        [Unique.Lib.NPoco.Column("FundedAccountAssocGUID")]
         public Guid? FundedAccountAssocGUID { get; set; }
 		
-		[ColumnAttribute("CurrencyExchangeRateDetailGUID")]
-        [Column("CurrencyExchangeRateDetailGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("CurrencyExchangeRateDetailGUID")]
+        [Unique.Lib.NPoco.Column("CurrencyExchangeRateDetailGUID")]
         public Guid? CurrencyExchangeRateDetailGUID { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_1")]
-        [Column("Vendor_Charge_Miscellaneous_1")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_1")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_1")]
         public String VendorChargeMiscellaneous1 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_2")]
-        [Column("Vendor_Charge_Miscellaneous_2")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_2")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_2")]
         public String VendorChargeMiscellaneous2 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_3")]
-        [Column("Vendor_Charge_Miscellaneous_3")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_3")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_3")]
         public String VendorChargeMiscellaneous3 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_4")]
-        [Column("Vendor_Charge_Miscellaneous_4")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_4")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_4")]
         public String VendorChargeMiscellaneous4 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_5")]
-        [Column("Vendor_Charge_Miscellaneous_5")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_5")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_5")]
         public String VendorChargeMiscellaneous5 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_6")]
-        [Column("Vendor_Charge_Miscellaneous_6")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_6")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_6")]
         public String VendorChargeMiscellaneous6 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_7")]
-        [Column("Vendor_Charge_Miscellaneous_7")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_7")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_7")]
         public String VendorChargeMiscellaneous7 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_8")]
-        [Column("Vendor_Charge_Miscellaneous_8")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_8")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_8")]
         public String VendorChargeMiscellaneous8 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_9")]
-        [Column("Vendor_Charge_Miscellaneous_9")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_9")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_9")]
         public String VendorChargeMiscellaneous9 { get; set; }
 		
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_10")]
-        [Column("Vendor_Charge_Miscellaneous_10")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_10")]
+        [Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_10")]
         public String VendorChargeMiscellaneous10 { get; set; }
 
         /// <summary>

@@ -1,15 +1,10 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.BLL;
-using Unique.CoreBase.Root.DTOCore;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.OwnDataCommand;
 using System.Data.SqlClient;
 using System.Security.Cryptography;
-using Unique.CoreBase.Repository;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAOReferenceCommand;
 using Unique.Lib.NPoco;
 using DTOReflection = Unique.Utilities.DTO.Reflection;
 using NPocoMap = Unique.Lib.NPoco;

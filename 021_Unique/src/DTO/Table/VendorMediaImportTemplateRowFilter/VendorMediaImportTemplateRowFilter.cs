@@ -2,13 +2,9 @@ using System;
 
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.ID;
-using WelbeNex.Type;
 using Unique.Utilities.DTO.Reflection;
-using Unique.UtilityBase.Text;
 using Unique.UtilityBase;
 using Unique.Lib.NPoco;
-using Unique.Lib.Automapper;
 
 namespace Unique.DTO.Table.VendorMediaImportTemplateRowFilter
 {
@@ -94,7 +90,7 @@ namespace Unique.DTO.Table.VendorMediaImportTemplateRowFilter
 
     [TableOrView("VendorMediaImportTemplateRowFilter")]
     [TableName("VendorMediaImportTemplateRowFilter")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -138,27 +134,27 @@ namespace Unique.DTO.Table.VendorMediaImportTemplateRowFilter
 		#endregion
 		#region Properties
         // Normally DB readable/writable fields
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get { return this.fnGUID; } set {this.fnGUID = value; }}
-        [ColumnAttribute("VendorMediaImportTemplateColumnGUID")]
-        [Column("VendorMediaImportTemplateColumnGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportTemplateColumnGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportTemplateColumnGUID")]
         public Guid VendorMediaImportTemplateColumnGUID { get { return this.fnVendorMediaImportTemplateColumnGUID; } set {this.fnVendorMediaImportTemplateColumnGUID = value; }}
-        [ColumnAttribute("Search_Type")]
-        [Column("Search_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Search_Type")]
+        [Unique.Lib.NPoco.Column("Search_Type")]
         public byte SearchType { get { return this.fnSearchType; } set {this.fnSearchType = value; }}
-        [ColumnAttribute("Value")]
-        [Column("Value")]
+        [Unique.Utilities.DTO.Reflection.Column("Value")]
+        [Unique.Lib.NPoco.Column("Value")]
         public string Value { get { return this.fnValue; } set {this.fnValue = value; }}
-        [ColumnAttribute("End_Value")]
-        [Column("End_Value")]
+        [Unique.Utilities.DTO.Reflection.Column("End_Value")]
+        [Unique.Lib.NPoco.Column("End_Value")]
         public string EndValue { get { return this.fnEndValue; } set {this.fnEndValue = value; }}
-        [ColumnAttribute("Exclude_Matches")]
-        [Column("Exclude_Matches")]
+        [Unique.Utilities.DTO.Reflection.Column("Exclude_Matches")]
+        [Unique.Lib.NPoco.Column("Exclude_Matches")]
         public bool ExcludeMatches { get { return this.fnExcludeMatches; } set {this.fnExcludeMatches = value; }}
-        [ColumnAttribute("Order_Of_Execution")]
-        [Column("Order_Of_Execution")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Of_Execution")]
+        [Unique.Lib.NPoco.Column("Order_Of_Execution")]
         public short? OrderOfExecution { get { return this.fnOrderOfExecution; } set {this.fnOrderOfExecution = value; }}
         #endregion
 

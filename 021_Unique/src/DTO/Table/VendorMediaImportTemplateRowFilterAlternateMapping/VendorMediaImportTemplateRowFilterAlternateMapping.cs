@@ -2,13 +2,9 @@ using System;
 
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.ID;
-using WelbeNex.Type;
 using Unique.Utilities.DTO.Reflection;
-using Unique.UtilityBase.Text;
 using Unique.UtilityBase;
 using Unique.Lib.NPoco;
-using Unique.Lib.Automapper;
 
 namespace Unique.DTO.Table.VendorMediaImportTemplateRowFilterAlternateMapping
 {
@@ -103,7 +99,7 @@ namespace Unique.DTO.Table.VendorMediaImportTemplateRowFilterAlternateMapping
 
     [TableOrView("VendorMediaImportTemplateRowFilterAlternateMapping")]
     [TableName("VendorMediaImportTemplateRowFilterAlternateMapping")]
-    [PrimaryKey("VendorMediaImportTemplateColumnGUID,VendorMediaImportTemplateRowFilterGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("VendorMediaImportTemplateColumnGUID,VendorMediaImportTemplateRowFilterGUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -137,40 +133,40 @@ namespace Unique.DTO.Table.VendorMediaImportTemplateRowFilterAlternateMapping
 		#endregion
 		#region Properties
         // Normally DB readable/writable fields
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get { return this.fnGUID; } set {this.fnGUID = value; }}
         /// <summary>
         /// The key is the pair of template column GUID and row filter GUID, as listed in the class
         /// PrimaryKey. GUID is mapped and compared, but NPoco does not use it to find the row to
         /// update or delete.
         /// </summary>
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("VendorMediaImportTemplateRowFilterGUID")]
-        [Column("VendorMediaImportTemplateRowFilterGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportTemplateRowFilterGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportTemplateRowFilterGUID")]
         public Guid VendorMediaImportTemplateRowFilterGUID { get { return this.fnVendorMediaImportTemplateRowFilterGUID; } set {this.fnVendorMediaImportTemplateRowFilterGUID = value; }}
         /// <summary>
         /// The class-level key string names this column first. Any change to the key has to update
         /// both that string and these property markers.
         /// </summary>
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("VendorMediaImportTemplateColumnGUID")]
-        [Column("VendorMediaImportTemplateColumnGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportTemplateColumnGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportTemplateColumnGUID")]
         public Guid VendorMediaImportTemplateColumnGUID { get { return this.fnVendorMediaImportTemplateColumnGUID; } set {this.fnVendorMediaImportTemplateColumnGUID = value; }}
-        [ColumnAttribute("Related_Column_Name")]
-        [Column("Related_Column_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Related_Column_Name")]
+        [Unique.Lib.NPoco.Column("Related_Column_Name")]
         public string RelatedColumnName { get { return this.fnRelatedColumnName; } set {this.fnRelatedColumnName = value; }}
-        [ColumnAttribute("Mask")]
-        [Column("Mask")]
+        [Unique.Utilities.DTO.Reflection.Column("Mask")]
+        [Unique.Lib.NPoco.Column("Mask")]
         public string Mask { get { return this.fnMask; } set {this.fnMask = value; }}
-        [ColumnAttribute("EquipmentServiceTypeGUID")]
-        [Column("EquipmentServiceTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceTypeGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceTypeGUID")]
         public Guid? EquipmentServiceTypeGUID { get { return this.fnEquipmentServiceTypeGUID; } set {this.fnEquipmentServiceTypeGUID = value; }}
-        [ColumnAttribute("EquipmentServiceMainGUID")]
-        [Column("EquipmentServiceMainGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceMainGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceMainGUID")]
         public Guid? EquipmentServiceMainGUID { get { return this.fnEquipmentServiceMainGUID; } set {this.fnEquipmentServiceMainGUID = value; }}
-        [ColumnAttribute("EquipmentServiceItemGUID")]
-        [Column("EquipmentServiceItemGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceItemGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceItemGUID")]
         public Guid? EquipmentServiceItemGUID { get { return this.fnEquipmentServiceItemGUID; } set {this.fnEquipmentServiceItemGUID = value; }}
         #endregion
 

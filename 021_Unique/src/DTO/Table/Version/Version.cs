@@ -2,13 +2,9 @@ using System;
 
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.ID;
-using WelbeNex.Type;
 using Unique.Utilities.DTO.Reflection;
-using Unique.UtilityBase.Text;
 using Unique.UtilityBase;
 using Unique.Lib.NPoco;
-using Unique.Lib.Automapper;
 
 namespace Unique.DTO.Table.Version
 {
@@ -62,7 +58,7 @@ namespace Unique.DTO.Table.Version
 
     [TableOrView("Version")]
     [TableName("Version")]
-    [PrimaryKey("Version_Number")]
+    [Unique.Lib.NPoco.PrimaryKey("Version_Number")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
@@ -89,15 +85,15 @@ namespace Unique.DTO.Table.Version
 		#endregion
 		#region Properties
         // Normally DB readable/writable fields
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("Version_Number")]
-        [Column("Version_Number")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("Version_Number")]
+        [Unique.Lib.NPoco.Column("Version_Number")]
         public string VersionNumber { get { return this.fnVersionNumber; } set {this.fnVersionNumber = value; }}
-        [ColumnAttribute("Conversion_Date")]
-        [Column("Conversion_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Conversion_Date")]
+        [Unique.Lib.NPoco.Column("Conversion_Date")]
         public DateTime ConversionDate { get { return this.fnConversionDate; } set {this.fnConversionDate = value; }}
-        [ColumnAttribute("Require_System_Init")]
-        [Column("Require_System_Init")]
+        [Unique.Utilities.DTO.Reflection.Column("Require_System_Init")]
+        [Unique.Lib.NPoco.Column("Require_System_Init")]
         public bool? RequireSystemInit { get { return this.fnRequireSystemInit; } set {this.fnRequireSystemInit = value; }}
         #endregion
 

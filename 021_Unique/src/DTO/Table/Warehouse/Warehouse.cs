@@ -2,13 +2,9 @@ using System;
 
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.ID;
-using WelbeNex.Type;
 using Unique.Utilities.DTO.Reflection;
-using Unique.UtilityBase.Text;
 using Unique.UtilityBase;
 using Unique.Lib.NPoco;
-using Unique.Lib.Automapper;
 
 namespace Unique.DTO.Table.Warehouse
 {
@@ -191,7 +187,7 @@ namespace Unique.DTO.Table.Warehouse
 
     [TableOrView("Warehouse")]
     [TableName("Warehouse")]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -233,75 +229,75 @@ namespace Unique.DTO.Table.Warehouse
 		#endregion
 		#region Properties
         // Normally DB readable/writable fields
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get { return this.fnGUID; } set {this.fnGUID = value; }}
         /// <summary>
         /// GUID is the key, so NPoco updates and deletes by it, and this class does not key on
         /// Warehouse_Name. Under ExplicitColumns, NPoco maps only properties marked with Column, so
         /// a new property without that attribute is neither read nor written.
         /// </summary>
-        [ColumnAttribute("Warehouse_Name")]
-        [Column("Warehouse_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Warehouse_Name")]
+        [Unique.Lib.NPoco.Column("Warehouse_Name")]
         public string WarehouseName { get { return this.fnWarehouseName; } set {this.fnWarehouseName = value; }}
-        [ColumnAttribute("Contact_Name")]
-        [Column("Contact_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Contact_Name")]
+        [Unique.Lib.NPoco.Column("Contact_Name")]
         public string ContactName { get { return this.fnContactName; } set {this.fnContactName = value; }}
-        [ColumnAttribute("Contact_Number")]
-        [Column("Contact_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Contact_Number")]
+        [Unique.Lib.NPoco.Column("Contact_Number")]
         public string ContactNumber { get { return this.fnContactNumber; } set {this.fnContactNumber = value; }}
-        [ColumnAttribute("Email_Address")]
-        [Column("Email_Address")]
+        [Unique.Utilities.DTO.Reflection.Column("Email_Address")]
+        [Unique.Lib.NPoco.Column("Email_Address")]
         public string EmailAddress { get { return this.fnEmailAddress; } set {this.fnEmailAddress = value; }}
-        [ColumnAttribute("Web_Site_Address")]
-        [Column("Web_Site_Address")]
+        [Unique.Utilities.DTO.Reflection.Column("Web_Site_Address")]
+        [Unique.Lib.NPoco.Column("Web_Site_Address")]
         public string WebSiteAddress { get { return this.fnWebSiteAddress; } set {this.fnWebSiteAddress = value; }}
-        [ColumnAttribute("Address_Line_1")]
-        [Column("Address_Line_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_1")]
+        [Unique.Lib.NPoco.Column("Address_Line_1")]
         public string AddressLine1 { get { return this.fnAddressLine1; } set {this.fnAddressLine1 = value; }}
-        [ColumnAttribute("Address_Line_2")]
-        [Column("Address_Line_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_2")]
+        [Unique.Lib.NPoco.Column("Address_Line_2")]
         public string AddressLine2 { get { return this.fnAddressLine2; } set {this.fnAddressLine2 = value; }}
-        [ColumnAttribute("Address_Line_3")]
-        [Column("Address_Line_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_3")]
+        [Unique.Lib.NPoco.Column("Address_Line_3")]
         public string AddressLine3 { get { return this.fnAddressLine3; } set {this.fnAddressLine3 = value; }}
-        [ColumnAttribute("Address_Line_4")]
-        [Column("Address_Line_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Address_Line_4")]
+        [Unique.Lib.NPoco.Column("Address_Line_4")]
         public string AddressLine4 { get { return this.fnAddressLine4; } set {this.fnAddressLine4 = value; }}
-        [ColumnAttribute("City")]
-        [Column("City")]
+        [Unique.Utilities.DTO.Reflection.Column("City")]
+        [Unique.Lib.NPoco.Column("City")]
         public string City { get { return this.fnCity; } set {this.fnCity = value; }}
-        [ColumnAttribute("State")]
-        [Column("State")]
+        [Unique.Utilities.DTO.Reflection.Column("State")]
+        [Unique.Lib.NPoco.Column("State")]
         public string State { get { return this.fnState; } set {this.fnState = value; }}
-        [ColumnAttribute("Zip_Code")]
-        [Column("Zip_Code")]
+        [Unique.Utilities.DTO.Reflection.Column("Zip_Code")]
+        [Unique.Lib.NPoco.Column("Zip_Code")]
         public string ZipCode { get { return this.fnZipCode; } set {this.fnZipCode = value; }}
-        [ColumnAttribute("Country")]
-        [Column("Country")]
+        [Unique.Utilities.DTO.Reflection.Column("Country")]
+        [Unique.Lib.NPoco.Column("Country")]
         public string Country { get { return this.fnCountry; } set {this.fnCountry = value; }}
         /// <summary>
         /// The five misc columns hold free-form text. The digit is part of each column name, so the
         /// property, the SchemaDef constant and the SchemaName method for each one must agree.
         /// </summary>
-        [ColumnAttribute("Warehouse_Misc_1")]
-        [Column("Warehouse_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Warehouse_Misc_1")]
+        [Unique.Lib.NPoco.Column("Warehouse_Misc_1")]
         public string WarehouseMisc1 { get { return this.fnWarehouseMisc1; } set {this.fnWarehouseMisc1 = value; }}
-        [ColumnAttribute("Warehouse_Misc_2")]
-        [Column("Warehouse_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Warehouse_Misc_2")]
+        [Unique.Lib.NPoco.Column("Warehouse_Misc_2")]
         public string WarehouseMisc2 { get { return this.fnWarehouseMisc2; } set {this.fnWarehouseMisc2 = value; }}
-        [ColumnAttribute("Warehouse_Misc_3")]
-        [Column("Warehouse_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Warehouse_Misc_3")]
+        [Unique.Lib.NPoco.Column("Warehouse_Misc_3")]
         public string WarehouseMisc3 { get { return this.fnWarehouseMisc3; } set {this.fnWarehouseMisc3 = value; }}
-        [ColumnAttribute("Warehouse_Misc_4")]
-        [Column("Warehouse_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Warehouse_Misc_4")]
+        [Unique.Lib.NPoco.Column("Warehouse_Misc_4")]
         public string WarehouseMisc4 { get { return this.fnWarehouseMisc4; } set {this.fnWarehouseMisc4 = value; }}
-        [ColumnAttribute("Warehouse_Misc_5")]
-        [Column("Warehouse_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Warehouse_Misc_5")]
+        [Unique.Lib.NPoco.Column("Warehouse_Misc_5")]
         public string WarehouseMisc5 { get { return this.fnWarehouseMisc5; } set {this.fnWarehouseMisc5 = value; }}
-        [ColumnAttribute("Notes")]
-        [Column("Notes")]
+        [Unique.Utilities.DTO.Reflection.Column("Notes")]
+        [Unique.Lib.NPoco.Column("Notes")]
         public string Notes { get { return this.fnNotes; } set {this.fnNotes = value; }}
         #endregion
 

@@ -2,13 +2,9 @@ using System;
 
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.ID;
-using WelbeNex.Type;
 using Unique.Utilities.DTO.Reflection;
-using Unique.UtilityBase.Text;
 using Unique.UtilityBase;
 using Unique.Lib.NPoco;
-using Unique.Lib.Automapper;
 
 namespace Unique.DTO.Table.WorkCenter
 {
@@ -50,7 +46,7 @@ namespace Unique.DTO.Table.WorkCenter
 
     [TableOrView("WorkCenter")]
     [TableName("WorkCenter")]
-    [PrimaryKey("Work_Center_Name")]
+    [Unique.Lib.NPoco.PrimaryKey("Work_Center_Name")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
@@ -70,16 +66,16 @@ namespace Unique.DTO.Table.WorkCenter
 		#endregion
 		#region Properties
         // Normally DB readable/writable fields
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get { return this.fnGUID; } set {this.fnGUID = value; }}
         /// <summary>
         /// Work_Center_Name is the key here, not GUID, which matches the class-level PrimaryKey.
         /// NPoco finds, updates and deletes rows by the name.
         /// </summary>
-        [PrimaryKeyAttribute()]
-        [ColumnAttribute("Work_Center_Name")]
-        [Column("Work_Center_Name")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey()]
+        [Unique.Utilities.DTO.Reflection.Column("Work_Center_Name")]
+        [Unique.Lib.NPoco.Column("Work_Center_Name")]
         public string WorkCenterName { get { return this.fnWorkCenterName; } set {this.fnWorkCenterName = value; }}
         #endregion
 

@@ -1,13 +1,6 @@
 using System;
-using Unique.Base.MI;
-using Unique.Base.Misc;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.DataAccessBase.Root.DAO;
-using Unique.DataAccessBase.Root.DAO.Database;
-using Unique.DataAccessBase.Root.DTO;
-using Unique.CoreBase.Root.Implement;
-using Unique.CoreBase.Root.Implement.VO;
 using Unique.Utilities.DTO;
 
 using Unique.Lib.NPoco;
@@ -27,52 +20,52 @@ namespace Unique.DTO.Table.WorkFlowWorkCenterAssoc
         /// <summary>
         /// 欄位名稱:GUID, 說明:GUID
         /// </summary>
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:WorkFlowGUID, 說明:士點 GUID
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("WorkFlowGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("WorkFlowGUID")]
         [Unique.Lib.NPoco.Column("WorkFlowGUID")]
         public Guid WorkFlowGUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:WorkCenterGUID, 說明:工作中心 GUID
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("WorkCenterGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("WorkCenterGUID")]
         [Unique.Lib.NPoco.Column("WorkCenterGUID")]
         public Guid WorkCenterGUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:MetadataKey, 說明:作站點Key
         /// </summary>
-        [ColumnAttribute("MetadataKey")]
+        [Unique.Utilities.DTO.Reflection.Column("MetadataKey")]
         [Unique.Lib.NPoco.Column("MetadataKey")]
         public string MetadataKey { get; set; }
 
         /// <summary>
         /// 欄位名稱:TimeFrame, 說明:執行順序
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("TimeFrame")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("TimeFrame")]
         [Unique.Lib.NPoco.Column("TimeFrame")]
         public byte TimeFrame { get; set; }
 
         /// <summary>
         /// 欄位名稱:OptionalStop, 說明:選用站點
         /// </summary>
-        [ColumnAttribute("OptionalStop")]
+        [Unique.Utilities.DTO.Reflection.Column("OptionalStop")]
         [Unique.Lib.NPoco.Column("OptionalStop")]
         public bool? OptionalStop { get; set; }
 
         /// <summary>
         /// 欄位名稱:PositionInTimeFrame, 說明:同一 Time Frame 中 Order By 順序
         /// </summary>
-        [ColumnAttribute("PositionInTimeFrame")]
+        [Unique.Utilities.DTO.Reflection.Column("PositionInTimeFrame")]
         [Unique.Lib.NPoco.Column("PositionInTimeFrame")]
         public byte PositionInTimeFrame { get; set; }
 

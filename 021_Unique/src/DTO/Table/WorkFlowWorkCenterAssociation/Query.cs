@@ -1,7 +1,6 @@
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DataAccessBase.Root.DTO; 
 
 namespace Unique.DTO.Table.WorkFlowWorkCenterAssociation
 {

@@ -1,13 +1,6 @@
 using System;
-using Unique.Base.MI;
-using Unique.Base.Misc;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.DataAccessBase.Root.DAO;
-using Unique.DataAccessBase.Root.DAO.Database;
-using Unique.DataAccessBase.Root.DTO;
-using Unique.CoreBase.Root.Implement;
-using Unique.CoreBase.Root.Implement.VO;
 using Unique.Utilities.DTO;
 
 using Unique.Lib.NPoco;
@@ -27,45 +20,45 @@ namespace Unique.DTO.Table.WorkFlowWorkCenterAttachmentDef
         /// <summary>
         /// 欄位名稱:GUID, 說明:GUID
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:WorkFlowWorkCenterAssocGUID, 說明:工作中心站點 GUID
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("WorkFlowWorkCenterAssocGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("WorkFlowWorkCenterAssocGUID")]
         [Unique.Lib.NPoco.Column("WorkFlowWorkCenterAssocGUID")]
         public Guid WorkFlowWorkCenterAssocGUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:SchemaKey, 說明:如 ExternalSystemCustomData.Id, ExternalSystemCustomData.value, ExternalSystemCustomData.guid 依此類推
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("SchemaKey")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("SchemaKey")]
         [Unique.Lib.NPoco.Column("SchemaKey")]
         public string SchemaKey { get; set; }
 
         /// <summary>
         /// 欄位名稱:Caption, 說明:外掛表單的標題
         /// </summary>
-        [ColumnAttribute("Caption")]
+        [Unique.Utilities.DTO.Reflection.Column("Caption")]
         [Unique.Lib.NPoco.Column("Caption")]
         public string Caption { get; set; }
 
         /// <summary>
         /// 欄位名稱:Require, 說明:是否必填
         /// </summary>
-        [ColumnAttribute("Require")]
+        [Unique.Utilities.DTO.Reflection.Column("Require")]
         [Unique.Lib.NPoco.Column("Require")]
         public bool? Require { get; set; }
 
         /// <summary>
         /// 欄位名稱:Available, 說明:此欄位是否要設定在客戶端, (Voice APP, Work APP)。
         /// </summary>
-        [ColumnAttribute("Available")]
+        [Unique.Utilities.DTO.Reflection.Column("Available")]
         [Unique.Lib.NPoco.Column("Available")]
         public bool? Available { get; set; }
 

@@ -1,4 +1,3 @@
-using Unique.Base.Misc;
 
 namespace Unique.DTO.Table.WorkOrderAssetReservation
 {

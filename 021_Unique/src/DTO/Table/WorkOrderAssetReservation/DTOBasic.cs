@@ -1,13 +1,6 @@
 using System;
-using Unique.Base.MI;
-using Unique.Base.Misc;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.DataAccessBase.Root.DAO;
-using Unique.DataAccessBase.Root.DAO.Database;
-using Unique.DataAccessBase.Root.DTO;
-using Unique.CoreBase.Root.Implement;
-using Unique.CoreBase.Root.Implement.VO;
 using Unique.Utilities.DTO;
 
 using Unique.Lib.NPoco;
@@ -27,37 +20,37 @@ namespace Unique.DTO.Table.WorkOrderAssetReservation
         /// <summary>
         /// 欄位名稱:WorkOrderGUID, 說明:工單GUID
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("WorkOrderGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("WorkOrderGUID")]
         [Unique.Lib.NPoco.Column("WorkOrderGUID")]
         public Guid WorkOrderGUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:AssetGUID, 說明:資產GUID
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("AssetGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("AssetGUID")]
         [Unique.Lib.NPoco.Column("AssetGUID")]
         public Guid AssetGUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:AssetType, 說明:Ex: Vehicle、Equipment
         /// </summary>
-        [ColumnAttribute("AssetType")]
+        [Unique.Utilities.DTO.Reflection.Column("AssetType")]
         [Unique.Lib.NPoco.Column("AssetType")]
         public string AssetType { get; set; }
 
         /// <summary>
         /// 欄位名稱:TempReservation, 說明:是否為暫存, 設定此欄位後系統會刪除目前工單所有暫存註記
         /// </summary>
-        [ColumnAttribute("TempReservation")]
+        [Unique.Utilities.DTO.Reflection.Column("TempReservation")]
         [Unique.Lib.NPoco.Column("TempReservation")]
         public bool TempReservation { get; set; }
 
         /// <summary>
         /// 欄位名稱:ReservedTime, 說明:預約時間
         /// </summary>
-        [ColumnAttribute("ReservedTime")]
+        [Unique.Utilities.DTO.Reflection.Column("ReservedTime")]
         [Unique.Lib.NPoco.Column("ReservedTime")]
         public DateTime ReservedTime { get; set; }
 

@@ -1,13 +1,6 @@
 using System;
-using Unique.Base.MI;
-using Unique.Base.Misc;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.DataAccessBase.Root.DAO;
-using Unique.DataAccessBase.Root.DAO.Database;
-using Unique.DataAccessBase.Root.DTO;
-using Unique.CoreBase.Root.Implement;
-using Unique.CoreBase.Root.Implement.VO;
 using Unique.Utilities.DTO;
 
 using Unique.Lib.NPoco;
@@ -27,15 +20,15 @@ namespace Unique.DTO.Table.WorkOrderCategory
         /// <summary>
         /// 欄位名稱:GUID, 說明:GUID
         /// </summary>
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
 
         /// <summary>
         /// 欄位名稱:Work_Order_Category, 說明:工單類型
         /// </summary>
-        [PrimaryKeyAttribute]
-        [ColumnAttribute("Work_Order_Category")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("Work_Order_Category")]
         [Unique.Lib.NPoco.Column("Work_Order_Category")]
         public string WorkOrderCategory { get; set; }
 

@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Helpers;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.Table.WorkOrderExternalSystemSyncFieldDefault

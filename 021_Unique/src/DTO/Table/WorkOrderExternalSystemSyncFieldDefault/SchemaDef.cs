@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Helpers;
 using Unique.Lib.NPoco;
 using Unique.Utilities;
 using Unique.Utilities.DTO.Reflection;

@@ -1,14 +1,7 @@
 using System;
-using Unique.CoreBase.DTO.Data;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Data.Condition;
-using Unique.CoreBase.DTO.Data.Column;
-using Unique.Utilities.DTO.Query.Helper.Filter;
-using Unique.Utilities.DTO.Query.Enum;
-using Unique.Utilities.DTO.Query;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.DTO;
-using Unique.Utilities.DTO.Query.Template;
 using Unique.DTO.Table.WorkOrderExternalSystemSyncFieldMap;
 using Unique;
 using NPoco = Unique.Lib.NPoco;

@@ -1,19 +1,13 @@
 namespace Unique.DTO.Table.WorkOrderLogTime
 {
     using System.ComponentModel;
-    using Unique.DataAccess;
-    using Unique.Utilities.DTO.Data.Result;
-    using DirectCast = Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities.Conversion.Direct;
-    using Unique.DataAccess.Database.BasicServices;
 
     using Lib.NPoco;
-    using Core;
 
     using Unique.Lib.NPoco;
 
     using Unique.Utilities.DTO.Reflection;
 
-    using Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities;
 
     #region SchemaDefintion - Implements Schema Name/Values that can be used to drive other systems. i.e. Asynchronous Connectivity
 

@@ -1,7 +1,6 @@
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.DTO.Field;
 
 namespace Unique.DTO.Table.WorkOrderMain
 {

@@ -1,19 +1,13 @@
 namespace Unique.DTO.Table.WorkOrderOrgAssoc
 {
     using System;
-    using Unique.DataAccess;
-    using Unique.Utilities.DTO.Data.Result;
-    using DirectCast = Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities.Conversion.Direct;
-    using Unique.DataAccess.Database.BasicServices;
 
     using Lib.NPoco;
-    using Core;
 
     using Unique.Lib.NPoco;
 
     using Unique.Utilities.DTO.Reflection;
 
-    using Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities;
 
     #region SchemaDefintion - Implements Schema Name/Values that can be used to drive other systems. i.e. Asynchronous Connectivity
 
@@ -84,19 +78,19 @@ namespace Unique.DTO.Table.WorkOrderOrgAssoc
     /// There is no GUID column, so no GUIDField.
     /// </summary>
     [System.Serializable]
-    [TableOrView(name: "WorkOrderOrgAssoc")]
+    [TableOrView("WorkOrderOrgAssoc")]
     [TableName("WorkOrderOrgAssoc")]
-    [@PrimaryKey("OrgGUID,WorkOrderGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("OrgGUID,WorkOrderGUID")]
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase
     {
-        [PrimaryKeyAttribute, @Column("WorkOrderGUID")]
-        [ColumnAttribute(name: "WorkOrderGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("WorkOrderGUID")]
+        [Unique.Lib.NPoco.Column(name: "WorkOrderGUID")]
         
         public System.Guid WorkOrderGUID { get; set; }
 
-        [PrimaryKeyAttribute, @Column("OrgGUID")]
-        [ColumnAttribute(name: "OrgGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
+        [Unique.Lib.NPoco.Column(name: "OrgGUID")]
         
         public System.Guid OrgGUID { get; set; }
 

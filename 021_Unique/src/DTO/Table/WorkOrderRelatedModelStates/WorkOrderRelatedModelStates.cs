@@ -1,19 +1,13 @@
 namespace Unique.DTO.Table.WorkOrderRelatedModelStates
 {
     using System;
-    using Unique.DataAccess;
-    using Unique.Utilities.DTO.Data.Result;
-    using DirectCast = Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities.Conversion.Direct;
-    using Unique.DataAccess.Database.BasicServices;
 
     using Lib.NPoco;
-    using Core;
 
     using Unique.Lib.NPoco;
 
     using Unique.Utilities.DTO.Reflection;
 
-    using Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities;
 
     #region SchemaDefintion - Implements Schema Name/Values that can be used to drive other systems. i.e. Asynchronous Connectivity
 
@@ -100,27 +94,27 @@ namespace Unique.DTO.Table.WorkOrderRelatedModelStates
     /// this type does not take GUIDField.
     /// </summary>
     [System.Serializable]
-    [TableOrView(name: "WorkOrderRelatedModelStates")]
+    [TableOrView("WorkOrderRelatedModelStates")]
     [TableName("WorkOrderRelatedModelStates")]
-    [@PrimaryKey("RelatedRecordGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("RelatedRecordGUID")]
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase
     {
-        [PrimaryKeyAttribute, @Column("RelatedRecordGUID")]
-        [ColumnAttribute(name: "RelatedRecordGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("RelatedRecordGUID")]
+        [Unique.Lib.NPoco.Column(name: "RelatedRecordGUID")]
         
         public System.Guid RelatedRecordGUID { get; set; }
 
         /// <summary>
         /// Stored as raw bytes; the array may be null if never set.
         /// </summary>
-        [@Column("ModelStateHash")]
-        [ColumnAttribute(name: "ModelStateHash")]
+        [Unique.Utilities.DTO.Reflection.Column("ModelStateHash")]
+        [Unique.Lib.NPoco.Column(name: "ModelStateHash")]
         
         public byte[] ModelStateHash { get; set; }
 
-        [@Column("ModelStateSize")]
-        [ColumnAttribute(name: "ModelStateSize")]
+        [Unique.Utilities.DTO.Reflection.Column("ModelStateSize")]
+        [Unique.Lib.NPoco.Column(name: "ModelStateSize")]
         
         public int ModelStateSize { get; set; }
 

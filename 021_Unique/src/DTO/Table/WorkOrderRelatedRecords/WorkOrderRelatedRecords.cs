@@ -1,19 +1,13 @@
 namespace Unique.DTO.Table.WorkOrderRelatedRecords
 {
     using System;
-    using Unique.DataAccess;
-    using Unique.Utilities.DTO.Data.Result;
-    using DirectCast = Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities.Conversion.Direct;
-    using Unique.DataAccess.Database.BasicServices;
 
     using Lib.NPoco;
-    using Core;
 
     using Unique.Lib.NPoco;
 
     using Unique.Utilities.DTO.Reflection;
 
-    using Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities;
 
     #region SchemaDefintion - Implements Schema Name/Values that can be used to drive other systems. i.e. Asynchronous Connectivity
 
@@ -201,63 +195,63 @@ namespace Unique.DTO.Table.WorkOrderRelatedRecords
     /// mapping prevents repeated (OrderGUID, RecordGUID) pairs.
     /// </summary>
     [System.Serializable]
-    [TableOrView(name: "WorkOrderRelatedRecords")]
+    [TableOrView("WorkOrderRelatedRecords")]
     [TableName("WorkOrderRelatedRecords")]
-    [@PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField
     {
-        [PrimaryKeyAttribute, @Column("GUID")]
-        [ColumnAttribute(name: "GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column(name: "GUID")]
         
         public System.Guid GUID { get; set; }
 
-        [@Column("OrderGUID")]
-        [ColumnAttribute(name: "OrderGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrderGUID")]
+        [Unique.Lib.NPoco.Column(name: "OrderGUID")]
         
         public System.Guid OrderGUID { get; set; }
 
-        [@Column("RecordGUID")]
-        [ColumnAttribute(name: "RecordGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("RecordGUID")]
+        [Unique.Lib.NPoco.Column(name: "RecordGUID")]
         
         public System.Guid RecordGUID { get; set; }
 
-        [@Column("ActionKeyGUID")]
-        [ColumnAttribute(name: "ActionKeyGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("ActionKeyGUID")]
+        [Unique.Lib.NPoco.Column(name: "ActionKeyGUID")]
         
         public System.Guid ActionKeyGUID { get; set; }
 
         /// <summary>
         /// Not nullable: a record created without setting it holds DateTime.MinValue.
         /// </summary>
-        [@Column("ActivityDate")]
-        [ColumnAttribute(name: "ActivityDate")]
+        [Unique.Utilities.DTO.Reflection.Column("ActivityDate")]
+        [Unique.Lib.NPoco.Column(name: "ActivityDate")]
         
         public System.DateTime ActivityDate { get; set; }
 
         /// <summary>
         /// A byte, so component types range 0–255.
         /// </summary>
-        [@Column("ComponentType")]
-        [ColumnAttribute(name: "ComponentType")]
+        [Unique.Utilities.DTO.Reflection.Column("ComponentType")]
+        [Unique.Lib.NPoco.Column(name: "ComponentType")]
         
         public byte ComponentType { get; set; }
 
         /// <summary>
         /// Optional links. Null means none and matches only null in IsMatch.
         /// </summary>
-        [@Column("BilledAssignmentGUID")]
-        [ColumnAttribute(name: "BilledAssignmentGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
+        [Unique.Lib.NPoco.Column(name: "BilledAssignmentGUID")]
         
         public System.Guid? BilledAssignmentGUID { get; set; }
 
-        [@Column("AltGUID")]
-        [ColumnAttribute(name: "AltGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("AltGUID")]
+        [Unique.Lib.NPoco.Column(name: "AltGUID")]
         
         public System.Guid? AltGUID { get; set; }
 
-        [@Column("Component_Number_or_Name")]
-        [ColumnAttribute(name: "Component_Number_or_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Component_Number_or_Name")]
+        [Unique.Lib.NPoco.Column(name: "Component_Number_or_Name")]
         
         public string ComponentNumberorName { get; set; }
 

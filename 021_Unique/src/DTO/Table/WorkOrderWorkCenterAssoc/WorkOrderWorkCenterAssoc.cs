@@ -1,19 +1,13 @@
 namespace Unique.DTO.Table.WorkOrderWorkCenterAssoc
 {
     using System;
-    using Unique.DataAccess;
-    using Unique.Utilities.DTO.Data.Result;
-    using DirectCast = Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities.Conversion.Direct;
-    using Unique.DataAccess.Database.BasicServices;
 
     using Lib.NPoco;
-    using Core;
 
     using Unique.Lib.NPoco;
 
     using Unique.Utilities.DTO.Reflection;
 
-    using Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities;
 
     #region SchemaDefintion - Implements Schema Name/Values that can be used to drive other systems. i.e. Asynchronous Connectivity
 
@@ -235,9 +229,9 @@ namespace Unique.DTO.Table.WorkOrderWorkCenterAssoc
     /// center can appear again under another time frame.
     /// </summary>
     [System.Serializable]
-    [TableOrView(name: "WorkOrderWorkCenterAssoc")]
+    [TableOrView("WorkOrderWorkCenterAssoc")]
     [TableName("WorkOrderWorkCenterAssoc")]
-    [@PrimaryKey("OrderGUID,Time_Frame,WorkCenterGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("OrderGUID,Time_Frame,WorkCenterGUID")]
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField
     {
@@ -245,67 +239,67 @@ namespace Unique.DTO.Table.WorkOrderWorkCenterAssoc
         /// GUID is mapped but is not part of the key, so updates and deletes through this mapping
         /// find the row by the key triple, not by GUID.
         /// </summary>
-        [@Column("GUID")]
-        [ColumnAttribute(name: "GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column(name: "GUID")]
         
         public System.Guid GUID { get; set; }
 
-        [PrimaryKeyAttribute, @Column("OrderGUID")]
-        [ColumnAttribute(name: "OrderGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("OrderGUID")]
+        [Unique.Lib.NPoco.Column(name: "OrderGUID")]
         
         public System.Guid OrderGUID { get; set; }
 
         /// <summary>
         /// A byte, so time frames run 0–255; larger values cannot be held in this property.
         /// </summary>
-        [PrimaryKeyAttribute, @Column("Time_Frame")]
-        [ColumnAttribute(name: "Time_Frame")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("Time_Frame")]
+        [Unique.Lib.NPoco.Column(name: "Time_Frame")]
         
         public byte TimeFrame { get; set; }
 
-        [PrimaryKeyAttribute, @Column("WorkCenterGUID")]
-        [ColumnAttribute(name: "WorkCenterGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("WorkCenterGUID")]
+        [Unique.Lib.NPoco.Column(name: "WorkCenterGUID")]
         
         public System.Guid WorkCenterGUID { get; set; }
 
-        [@Column("Current_Status")]
-        [ColumnAttribute(name: "Current_Status")]
+        [Unique.Utilities.DTO.Reflection.Column("Current_Status")]
+        [Unique.Lib.NPoco.Column(name: "Current_Status")]
         
         public byte CurrentStatus { get; set; }
 
-        [@Column("Notes")]
-        [ColumnAttribute(name: "Notes")]
+        [Unique.Utilities.DTO.Reflection.Column("Notes")]
+        [Unique.Lib.NPoco.Column(name: "Notes")]
         
         public string Notes { get; set; }
 
         /// <summary>
         /// Also a byte, so positions within one time frame run 0–255.
         /// </summary>
-        [@Column("PositionInTimeFrame")]
-        [ColumnAttribute(name: "PositionInTimeFrame")]
+        [Unique.Utilities.DTO.Reflection.Column("PositionInTimeFrame")]
+        [Unique.Lib.NPoco.Column(name: "PositionInTimeFrame")]
         
         public byte PositionInTimeFrame { get; set; }
 
-        [@Column("SentToUserGUID")]
-        [ColumnAttribute(name: "SentToUserGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SentToUserGUID")]
+        [Unique.Lib.NPoco.Column(name: "SentToUserGUID")]
         
         public System.Guid? SentToUserGUID { get; set; }
 
         /// <summary>
         /// Nullable: unset is distinct from false, and IsMatch treats null and false as different.
         /// </summary>
-        [@Column("Optional_Stop")]
-        [ColumnAttribute(name: "Optional_Stop")]
+        [Unique.Utilities.DTO.Reflection.Column("Optional_Stop")]
+        [Unique.Lib.NPoco.Column(name: "Optional_Stop")]
         
         public bool? OptionalStop { get; set; }
 
-        [@Column("AttnMsg")]
-        [ColumnAttribute(name: "AttnMsg")]
+        [Unique.Utilities.DTO.Reflection.Column("AttnMsg")]
+        [Unique.Lib.NPoco.Column(name: "AttnMsg")]
         
         public string AttnMsg { get; set; }
 
-        [@Column("IsRequiredInWorkFlow")]
-        [ColumnAttribute(name: "IsRequiredInWorkFlow")]
+        [Unique.Utilities.DTO.Reflection.Column("IsRequiredInWorkFlow")]
+        [Unique.Lib.NPoco.Column(name: "IsRequiredInWorkFlow")]
         
         public bool IsRequiredInWorkFlow { get; set; }
 

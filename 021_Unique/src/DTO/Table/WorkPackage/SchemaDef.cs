@@ -1,5 +1,4 @@
 // MetaGenerated
-using Unique.Meta.Schema;
 namespace Unique.DTO.Table.WorkPackage
 {
     /// <summary>

@@ -1,19 +1,13 @@
 namespace Unique.DTO.Table.WorkPackage
 {
     using System;
-    using Unique.DataAccess;
-    using Unique.Utilities.DTO.Data.Result;
-    using DirectCast = Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities.Conversion.Direct;
-    using Unique.DataAccess.Database.BasicServices;
 
     using Lib.NPoco;
-    using Core;
 
     using Unique.Lib.NPoco;
 
     using Unique.Utilities.DTO.Reflection;
 
-    using Unique.Utilities.ToolsAndUtilities.GenericToolsAndUtilities;
 
     #region MainDTO - Implements standard types per field. Excludes Primary/Foriegn Key Constraints.
 
@@ -23,14 +17,14 @@ namespace Unique.DTO.Table.WorkPackage
     /// reach the database.
     /// </summary>
     [System.Serializable]
-    [TableOrView(name: "WorkPackage")]
+    [TableOrView("WorkPackage")]
     [TableName("WorkPackage")]
-    [@PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField
     {
-        [PrimaryKeyAttribute, @Column("GUID")]
-        [ColumnAttribute(name: "GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey, Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column(name: "GUID")]
         
         public System.Guid GUID { get; set; }
 
@@ -38,53 +32,53 @@ namespace Unique.DTO.Table.WorkPackage
         /// ProjectGUID is the only non-nullable reference besides the key; every other link may be
         /// null.
         /// </summary>
-        [@Column("ProjectGUID")]
-        [ColumnAttribute(name: "ProjectGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("ProjectGUID")]
+        [Unique.Lib.NPoco.Column(name: "ProjectGUID")]
         
         public System.Guid ProjectGUID { get; set; }
 
-        [@Column("OrderGUID")]
-        [ColumnAttribute(name: "OrderGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrderGUID")]
+        [Unique.Lib.NPoco.Column(name: "OrderGUID")]
         
         public System.Guid? OrderGUID { get; set; }
 
-        [@Column("PackageGUID")]
-        [ColumnAttribute(name: "PackageGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("PackageGUID")]
+        [Unique.Lib.NPoco.Column(name: "PackageGUID")]
         
         public System.Guid? PackageGUID { get; set; }
 
-        [@Column("SetMainGUID")]
-        [ColumnAttribute(name: "SetMainGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SetMainGUID")]
+        [Unique.Lib.NPoco.Column(name: "SetMainGUID")]
         
         public System.Guid? SetMainGUID { get; set; }
 
-        [@Column("CircuitGUID")]
-        [ColumnAttribute(name: "CircuitGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CircuitGUID")]
+        [Unique.Lib.NPoco.Column(name: "CircuitGUID")]
         
         public System.Guid? CircuitGUID { get; set; }
 
-        [@Column("SubscriberGUID")]
-        [ColumnAttribute(name: "SubscriberGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column(name: "SubscriberGUID")]
         
         public System.Guid? SubscriberGUID { get; set; }
 
-        [@Column("AccountGUID")]
-        [ColumnAttribute(name: "AccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("AccountGUID")]
+        [Unique.Lib.NPoco.Column(name: "AccountGUID")]
         
         public System.Guid? AccountGUID { get; set; }
 
-        [@Column("AuthCodeGUID")]
-        [ColumnAttribute(name: "AuthCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("AuthCodeGUID")]
+        [Unique.Lib.NPoco.Column(name: "AuthCodeGUID")]
         
         public System.Guid? AuthCodeGUID { get; set; }
 
-        [@Column("CellPhoneGUID")]
-        [ColumnAttribute(name: "CellPhoneGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CellPhoneGUID")]
+        [Unique.Lib.NPoco.Column(name: "CellPhoneGUID")]
         
         public System.Guid? CellPhoneGUID { get; set; }
 
-        [@Column("GeneralTaskGUID")]
-        [ColumnAttribute(name: "GeneralTaskGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GeneralTaskGUID")]
+        [Unique.Lib.NPoco.Column(name: "GeneralTaskGUID")]
         
         public System.Guid? GeneralTaskGUID { get; set; }
 
@@ -92,38 +86,38 @@ namespace Unique.DTO.Table.WorkPackage
         /// The column name differs from the property name. Mapping rests on the attribute string,
         /// so the property can be renamed but the string must match the table.
         /// </summary>
-        [@Column("Cancel_Date")]
-        [ColumnAttribute(name: "Cancel_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Cancel_Date")]
+        [Unique.Lib.NPoco.Column(name: "Cancel_Date")]
         
         public System.DateTime? CancelDate { get; set; }
 
-        [@Column("Completion_Date")]
-        [ColumnAttribute(name: "Completion_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Completion_Date")]
+        [Unique.Lib.NPoco.Column(name: "Completion_Date")]
         
         public System.DateTime? CompletionDate { get; set; }
 
-        [@Column("SwitchGUID")]
-        [ColumnAttribute(name: "SwitchGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
+        [Unique.Lib.NPoco.Column(name: "SwitchGUID")]
         
         public System.Guid? SwitchGUID { get; set; }
 
-        [@Column("BuildingGUID")]
-        [ColumnAttribute(name: "BuildingGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BuildingGUID")]
+        [Unique.Lib.NPoco.Column(name: "BuildingGUID")]
         
         public System.Guid? BuildingGUID { get; set; }
 
-        [@Column("Request_Notes")]
-        [ColumnAttribute(name: "Request_Notes")]
+        [Unique.Utilities.DTO.Reflection.Column("Request_Notes")]
+        [Unique.Lib.NPoco.Column(name: "Request_Notes")]
         
         public string RequestNotes { get; set; }
 
-        [@Column("AS5300PhoneGUID")]
-        [ColumnAttribute(name: "AS5300PhoneGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("AS5300PhoneGUID")]
+        [Unique.Lib.NPoco.Column(name: "AS5300PhoneGUID")]
         
         public System.Guid? AS5300PhoneGUID { get; set; }
 
-        [@Column("CiscoPhoneGUID")]
-        [ColumnAttribute(name: "CiscoPhoneGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CiscoPhoneGUID")]
+        [Unique.Lib.NPoco.Column(name: "CiscoPhoneGUID")]
         
         public System.Guid? CiscoPhoneGUID { get; set; }
 

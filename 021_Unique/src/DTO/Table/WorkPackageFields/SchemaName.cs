@@ -1,6 +1,5 @@
 // MetaGenerated
 using Unique.Meta;
-using Unique.Meta.Schema;
 using Unique.DTO.NonTable;
 namespace Unique.DTO.Table.WorkPackageFields
 {

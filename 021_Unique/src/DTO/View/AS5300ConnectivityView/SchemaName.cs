@@ -1,9 +1,6 @@
 using System;
-using Unique.DAO.Core;
-using Unique.Utilities.Stringify;
 using Unique.DTO.View.AS5300ConnectivityView;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Base;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

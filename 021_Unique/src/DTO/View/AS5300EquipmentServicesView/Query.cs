@@ -1,6 +1,4 @@
-using Unique.Base;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DAO.Core.DAODataCommand;
 using Unique.Lib.NPoco;
 using Unique.DTO;
 

@@ -1,8 +1,5 @@
-using Unique.DAO.Core;
-using Unique.Utilities.Stringify;
 using Unique.DTO.View.AS5300EquipmentServicesView;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Base;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

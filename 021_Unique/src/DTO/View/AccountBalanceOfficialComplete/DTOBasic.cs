@@ -4,11 +4,6 @@ using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.DTO;
-using Unique.DTO.Interfaces;
-using Unique.Utilities.DTO.Compare;
-using Unique.Utilities.DTO.Comparison;
-using Unique.Utilities.DTO.NPoco;
-using Unique.CoreBase.Root.DAOCore.DAOController;
 
 namespace Unique.DTO.View.AccountBalanceOfficialComplete
 {
@@ -27,15 +22,15 @@ namespace Unique.DTO.View.AccountBalanceOfficialComplete
         /// GUID is nullable here. This class also does not implement GUIDField, unlike the other
         /// view records.
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid? GUID { get; set; }
 
-        [Column("Account_Number")]
+        [Unique.Lib.NPoco.Column("Account_Number")]
         [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
         public string AccountNumber { get; set; }
 
-        [Column("Due_Date")]
+        [Unique.Lib.NPoco.Column("Due_Date")]
         [Unique.Utilities.DTO.Reflection.Column("Due_Date")]
         public DateTime? DueDate { get; set; }
 
@@ -43,35 +38,35 @@ namespace Unique.DTO.View.AccountBalanceOfficialComplete
         /// DaysPastDue is long while DaysInPaycheckage is int. Each property type has to accept the
         /// type the view returns for that column.
         /// </summary>
-        [Column("Days_Past_Due")]
+        [Unique.Lib.NPoco.Column("Days_Past_Due")]
         [Unique.Utilities.DTO.Reflection.Column("Days_Past_Due")]
         public long? DaysPastDue { get; set; }
 
-        [Column("Account_Type")]
+        [Unique.Lib.NPoco.Column("Account_Type")]
         [Unique.Utilities.DTO.Reflection.Column("Account_Type")]
         public byte? AccountType { get; set; }
 
-        [Column("Status")]
+        [Unique.Lib.NPoco.Column("Status")]
         [Unique.Utilities.DTO.Reflection.Column("Status")]
         public byte? Status { get; set; }
 
-        [Column("Statement_Balance")]
+        [Unique.Lib.NPoco.Column("Statement_Balance")]
         [Unique.Utilities.DTO.Reflection.Column("Statement_Balance")]
         public decimal? StatementBalance { get; set; }
 
-        [Column("Total_Pending_Payment_Amount")]
+        [Unique.Lib.NPoco.Column("Total_Pending_Payment_Amount")]
         [Unique.Utilities.DTO.Reflection.Column("Total_Pending_Payment_Amount")]
         public decimal? TotalPendingPaymentAmount { get; set; }
 
-        [Column("Amount_Past_Due")]
+        [Unique.Lib.NPoco.Column("Amount_Past_Due")]
         [Unique.Utilities.DTO.Reflection.Column("Amount_Past_Due")]
         public decimal? AmountPastDue { get; set; }
 
-        [Column("Balance_After_Pending_Payments")]
+        [Unique.Lib.NPoco.Column("Balance_After_Pending_Payments")]
         [Unique.Utilities.DTO.Reflection.Column("Balance_After_Pending_Payments")]
         public decimal? BalanceAfterPendingPayments { get; set; }
 
-        [Column("BilledHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
         [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
         public Guid? BilledHistoryGUID { get; set; }
 
@@ -79,43 +74,43 @@ namespace Unique.DTO.View.AccountBalanceOfficialComplete
         /// This is the only non-nullable property in this record. CurrentAccountStanding, further
         /// down, is a separate string column.
         /// </summary>
-        [Column("Account_Standing")]
+        [Unique.Lib.NPoco.Column("Account_Standing")]
         [Unique.Utilities.DTO.Reflection.Column("Account_Standing")]
         public Int32 AccountStanding { get; set; }
 
-        [Column("Days_In_Paycheckage")]
+        [Unique.Lib.NPoco.Column("Days_In_Paycheckage")]
         [Unique.Utilities.DTO.Reflection.Column("Days_In_Paycheckage")]
         public int? DaysInPaycheckage { get; set; }
 
-        [Column("Created_Date")]
+        [Unique.Lib.NPoco.Column("Created_Date")]
         [Unique.Utilities.DTO.Reflection.Column("Created_Date")]
         public DateTime? CreatedDate { get; set; }
 
-        [Column("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
         [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
         public Guid? SubscriberGUID { get; set; }
 
-        [Column("Subscriber_First_Name")]
+        [Unique.Lib.NPoco.Column("Subscriber_First_Name")]
         [Unique.Utilities.DTO.Reflection.Column("Subscriber_First_Name")]
         public string SubscriberFirstName { get; set; }
 
-        [Column("Subscriber_Last_Name")]
+        [Unique.Lib.NPoco.Column("Subscriber_Last_Name")]
         [Unique.Utilities.DTO.Reflection.Column("Subscriber_Last_Name")]
         public string SubscriberLastName { get; set; }
 
-        [Column("Item_Number_or_Name")]
+        [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
         [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
         public string ItemNumberorName { get; set; }
 
-        [Column("Item_Type")]
+        [Unique.Lib.NPoco.Column("Item_Type")]
         [Unique.Utilities.DTO.Reflection.Column("Item_Type")]
         public byte? ItemType { get; set; }
 
-        [Column("Current_Account_Standing")]
+        [Unique.Lib.NPoco.Column("Current_Account_Standing")]
         [Unique.Utilities.DTO.Reflection.Column("Current_Account_Standing")]
         public string CurrentAccountStanding { get; set; }
 
-        [Column("Current_Status")]
+        [Unique.Lib.NPoco.Column("Current_Status")]
         [Unique.Utilities.DTO.Reflection.Column("Current_Status")]
         public string CurrentStatus { get; set; }
 

@@ -110,53 +110,53 @@ namespace Unique.DTO.View.AccountByTCOAndSubscriber{
     /// <summary>
     /// Both Column attributes must carry the same name as the SchemaDef constant for this column.
     /// </summary>
-    [Column("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
     [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public Guid GUID{get;set;}
-    [Column("Account_Number")]
+    [Unique.Lib.NPoco.Column("Account_Number")]
     [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
     public String AccountNumber{get;set;}
     /// <summary>
     /// Non-nullable only in this view. The other account views declare SubscriberGUID as Guid?, so
     /// moving values between those row types needs a conversion.
     /// </summary>
-    [Column("SubscriberGUID")]
+    [Unique.Lib.NPoco.Column("SubscriberGUID")]
     [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
     public Guid SubscriberGUID{get;set;}
-    [Column("Organization_Level")]
+    [Unique.Lib.NPoco.Column("Organization_Level")]
     [Unique.Utilities.DTO.Reflection.Column("Organization_Level")]
     public Byte? OrganizationLevel{get;set;}
-    [Column("Organization_Name")]
+    [Unique.Lib.NPoco.Column("Organization_Name")]
     [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
     public String OrganizationName{get;set;}
-    [Column("Site")]
+    [Unique.Lib.NPoco.Column("Site")]
     [Unique.Utilities.DTO.Reflection.Column("Site")]
     public String Site{get;set;}
-    [Column("OrgGUID")]
+    [Unique.Lib.NPoco.Column("OrgGUID")]
     [Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
     public Guid? OrgGUID{get;set;}
     /// <summary>
     /// Non-nullable here, while the other account views declare SiteGUID as Guid?.
     /// </summary>
-    [Column("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
     [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
     public Guid SiteGUID{get;set;}
-    [Column("Account_Type")]
+    [Unique.Lib.NPoco.Column("Account_Type")]
     [Unique.Utilities.DTO.Reflection.Column("Account_Type")]
     public Byte AccountType{get;set;}
-    [Column("Mission_Funded")]
+    [Unique.Lib.NPoco.Column("Mission_Funded")]
     [Unique.Utilities.DTO.Reflection.Column("Mission_Funded")]
     public Boolean MissionFunded{get;set;}
-    [Column("CategoryGUID")]
+    [Unique.Lib.NPoco.Column("CategoryGUID")]
     [Unique.Utilities.DTO.Reflection.Column("CategoryGUID")]
     public Guid? CategoryGUID{get;set;}
-    [Column("Subscriber")]
+    [Unique.Lib.NPoco.Column("Subscriber")]
     [Unique.Utilities.DTO.Reflection.Column("Subscriber")]
     public String Subscriber{get;set;}
-    [Column("TCOGuid")]
+    [Unique.Lib.NPoco.Column("TCOGuid")]
     [Unique.Utilities.DTO.Reflection.Column("TCOGuid")]
     public Guid? TCOGuid{get;set;}
-    [Column("Precedence")]
+    [Unique.Lib.NPoco.Column("Precedence")]
     [Unique.Utilities.DTO.Reflection.Column("Precedence")]
     public Int32 Precedence{get;set;}
       /// <summary>

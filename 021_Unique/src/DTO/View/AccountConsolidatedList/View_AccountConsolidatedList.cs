@@ -144,62 +144,62 @@ namespace Unique.DTO.View.AccountConsolidatedList
         /// Both Column attributes on a property must give the same name, matching the string in the
         /// SchemaName method for that column.
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
 		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get; set; }
 
-        [Column("Account_Number")]
+        [Unique.Lib.NPoco.Column("Account_Number")]
 		[Unique.Utilities.DTO.Reflection.Column("Account_Number")]
 		public String AccountNumber { get; set; }
 
-        [Column("Subscriber")]
+        [Unique.Lib.NPoco.Column("Subscriber")]
 		[Unique.Utilities.DTO.Reflection.Column("Subscriber")]
 		public String Subscriber { get; set; }
 
-        [Column("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
 		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		public Guid? SubscriberGUID { get; set; }
 
-        [Column("TCOGuid")]
+        [Unique.Lib.NPoco.Column("TCOGuid")]
 		[Unique.Utilities.DTO.Reflection.Column("TCOGuid")]
 		public Guid? TCOGuid { get; set; }
 
         /// <summary>
         /// Nullable here, while AccountByTCOOrgAssoc reads the same column as a plain Byte.
         /// </summary>
-        [Column("Organization_Level")]
+        [Unique.Lib.NPoco.Column("Organization_Level")]
 		[Unique.Utilities.DTO.Reflection.Column("Organization_Level")]
 		public Byte? OrganizationLevel { get; set; }
 
-        [Column("Organization_Name")]
+        [Unique.Lib.NPoco.Column("Organization_Name")]
 		[Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
 		public String OrganizationName { get; set; }
 
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
 		[Unique.Utilities.DTO.Reflection.Column("Site")]
 		public String Site { get; set; }
 
-        [Column("OrgGUID")]
+        [Unique.Lib.NPoco.Column("OrgGUID")]
 		[Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
 		public Guid? OrgGUID { get; set; }
 
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
 		[Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
 		public Guid? SiteGUID { get; set; }
 
-        [Column("Account_Type")]
+        [Unique.Lib.NPoco.Column("Account_Type")]
 		[Unique.Utilities.DTO.Reflection.Column("Account_Type")]
 		public Byte AccountType { get; set; }
 
-        [Column("Mission_Funded")]
+        [Unique.Lib.NPoco.Column("Mission_Funded")]
 		[Unique.Utilities.DTO.Reflection.Column("Mission_Funded")]
 		public Boolean MissionFunded { get; set; }
 
-        [Column("CategoryGUID")]
+        [Unique.Lib.NPoco.Column("CategoryGUID")]
 		[Unique.Utilities.DTO.Reflection.Column("CategoryGUID")]
 		public Guid? CategoryGUID { get; set; }
 
-        [Column("Precedence")]
+        [Unique.Lib.NPoco.Column("Precedence")]
 		[Unique.Utilities.DTO.Reflection.Column("Precedence")]
 		public Int32 Precedence { get; set; }
 

@@ -2,8 +2,6 @@ using System;
 using System.Data.SqlTypes;
 
 using Unique.Lib.NPoco;
-using Unique.CoreBase.DataType;
-using Unique.CoreBase.DataType.Root.DataBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities;
 

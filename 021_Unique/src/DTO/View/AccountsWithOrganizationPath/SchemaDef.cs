@@ -1,8 +1,6 @@
 using System.Data.SqlTypes;
 
 using Unique.Lib.NPoco;
-using Unique.CoreBase.DataType;
-using Unique.CoreBase.DataType.Root.DataBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities;
 

@@ -1,7 +1,4 @@
-using Unique.DAO.Core;
-using Unique.Utilities.Stringify;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Base;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

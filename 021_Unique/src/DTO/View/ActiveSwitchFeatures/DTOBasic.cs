@@ -1,10 +1,7 @@
 using System;
-using Unique.DAO.Core;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Stringify;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Collections;
 
 namespace Unique.DTO.View.ActiveSwitchFeatures
 {

@@ -1,7 +1,4 @@
 using System;
-using Unique.CoreBase.DAO;
-using Unique.CoreBase.DAO.DAOBase;
-using Unique.CoreBase.Def;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;

@@ -2,12 +2,8 @@ using System;
 using Unique.CoreBase;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataPrimitives.DAOParameter;
-using Unique.CoreBase.Root.DAOCore.DAODataQuery;
 using Unique.Lib.NPoco;
-using Unique.MetaDB.Databases.UniqueDB;
 using Unique.Utilities;
-using Unique.Utilities.Collections;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
 

@@ -5,10 +5,8 @@ namespace Unique.DTO.View.BillReportRecurringByVendor
     using Unique.Lib.NPoco;
     using Unique.CoreBase.DTO;
     using Unique.Lib;
-    using Unique.Lib.Linq;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Reflection = Unique.Utilities.DTO.Reflection;
-    using Unique.Utilities.BusinessObject;
 
     /// <summary>
     /// Each view below lives in its own namespace, so SchemaDef, SchemaName, DTOBasic and Query
@@ -119,10 +117,8 @@ namespace Unique.DTO.View.BillReportRecurringByOrganization
     using Unique.Lib.NPoco;
     using Unique.CoreBase.DTO;
     using Unique.Lib;
-    using Unique.Lib.Linq;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Reflection = Unique.Utilities.DTO.Reflection;
-    using Unique.Utilities.BusinessObject;
 
     /// <summary>
     /// Column names of BillReportRecurringByOrganization. It shares the BilledHistoryGUID and
@@ -247,10 +243,8 @@ namespace Unique.DTO.View.BillReportRecurringByOrgAndAssignment
     using Unique.Lib.NPoco;
     using Unique.CoreBase.DTO;
     using Unique.Lib;
-    using Unique.Lib.Linq;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Reflection = Unique.Utilities.DTO.Reflection;
-    using Unique.Utilities.BusinessObject;
 
     /// <summary>
     /// Column names of BillReportRecurringByOrgAndAssignment. Item_Number_or_Name is the column it
@@ -382,10 +376,8 @@ namespace Unique.DTO.View.BillReportRecurringByAssignment
     using Unique.Lib.NPoco;
     using Unique.CoreBase.DTO;
     using Unique.Lib;
-    using Unique.Lib.Linq;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Reflection = Unique.Utilities.DTO.Reflection;
-    using Unique.Utilities.BusinessObject;
 
     /// <summary>
     /// Column names of BillReportRecurringByAssignment: the organization-and-assignment columns

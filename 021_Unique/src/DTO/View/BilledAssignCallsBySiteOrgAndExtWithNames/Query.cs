@@ -1,6 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.Constant;
-using Unique.CoreBase.Root.UTL;
 
 namespace Unique.DTO.View.BilledAssignCallsBySiteOrgAndExtWithNames
 {

@@ -9,40 +9,40 @@ namespace Unique.DTO.View.BilledAssignmentGetAccountForCallSync {
   [TableName("BilledAssignmentGetAccountForCallSync")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField {
-    [Column("GUID")]
-    [ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public System.Guid GUID { get; set; }
-    [Column("Number")]
-    [ColumnAttribute("Number")]
+    [Unique.Lib.NPoco.Column("Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Number")]
     public string Number { get; set; }
     /// <summary>
     /// This date is never null here. EndBillingDate may be, so any date-range test must handle a
     /// missing end.
     /// </summary>
-    [Column("Start_Billing_Date")]
-    [ColumnAttribute("Start_Billing_Date")]
+    [Unique.Lib.NPoco.Column("Start_Billing_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Start_Billing_Date")]
     public System.DateTime StartBillingDate { get; set; }
-    [Column("End_Billing_Date")]
-    [ColumnAttribute("End_Billing_Date")]
+    [Unique.Lib.NPoco.Column("End_Billing_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("End_Billing_Date")]
     public System.DateTime? EndBillingDate { get; set; }
     /// <summary>
     /// Billing account is required. Organisation, site, subscriber and customer code are all
     /// optional.
     /// </summary>
-    [Column("BillingAccountGUID")]
-    [ColumnAttribute("BillingAccountGUID")]
+    [Unique.Lib.NPoco.Column("BillingAccountGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
     public System.Guid BillingAccountGUID { get; set; }
-    [Column("OrganizationGUID")]
-    [ColumnAttribute("OrganizationGUID")]
+    [Unique.Lib.NPoco.Column("OrganizationGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
     public System.Guid? OrganizationGUID { get; set; }
-    [Column("SiteGUID")]
-    [ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
     public System.Guid? SiteGUID { get; set; }
-    [Column("SubscriberGUID")]
-    [ColumnAttribute("SubscriberGUID")]
+    [Unique.Lib.NPoco.Column("SubscriberGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
     public System.Guid? SubscriberGUID { get; set; }
-    [Column("CustomerCodeGUID")]
-    [ColumnAttribute("CustomerCodeGUID")]
+    [Unique.Lib.NPoco.Column("CustomerCodeGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
     public System.Guid? CustomerCodeGUID { get; set; }
     /// <summary>
     /// This is a shallow copy of value types and strings, so the copy is independent.

@@ -9,35 +9,35 @@ namespace Unique.DTO.View.BilledAssignmentImportLookup {
   [TableName("BilledAssignmentImportLookup")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField {
-    [Column("GUID")]
-    [ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public System.Guid GUID { get; set; }
-    [Column("Item_Number_or_Name")]
-    [ColumnAttribute("Item_Number_or_Name")]
+    [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
     public string ItemNumberorName { get; set; }
     /// <summary>
     /// This is a nullable byte. A row may have no type, so don't treat null as 0.
     /// </summary>
-    [Column("Item_Type")]
-    [ColumnAttribute("Item_Type")]
+    [Unique.Lib.NPoco.Column("Item_Type")]
+    [Unique.Utilities.DTO.Reflection.Column("Item_Type")]
     public byte? ItemType { get; set; }
-    [Column("Building_Name")]
-    [ColumnAttribute("Building_Name")]
+    [Unique.Lib.NPoco.Column("Building_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Building_Name")]
     public string BuildingName { get; set; }
-    [Column("Site")]
-    [ColumnAttribute("Site")]
+    [Unique.Lib.NPoco.Column("Site")]
+    [Unique.Utilities.DTO.Reflection.Column("Site")]
     public string Site { get; set; }
-    [Column("Port_Name")]
-    [ColumnAttribute("Port_Name")]
+    [Unique.Lib.NPoco.Column("Port_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Port_Name")]
     public string PortName { get; set; }
-    [Column("PortDescription")]
-    [ColumnAttribute("PortDescription")]
+    [Unique.Lib.NPoco.Column("PortDescription")]
+    [Unique.Utilities.DTO.Reflection.Column("PortDescription")]
     public string PortDescription { get; set; }
     /// <summary>
     /// Three states: true, false or null. The test IsParent == true treats null as false.
     /// </summary>
-    [Column("IsParent")]
-    [ColumnAttribute("IsParent")]
+    [Unique.Lib.NPoco.Column("IsParent")]
+    [Unique.Utilities.DTO.Reflection.Column("IsParent")]
     public bool? IsParent { get; set; }
     /// <summary>
     /// This is a shallow copy of immutable members, so the copy is independent.

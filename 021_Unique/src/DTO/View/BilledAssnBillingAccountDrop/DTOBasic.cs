@@ -13,14 +13,14 @@ namespace Unique.DTO.View.BilledAssnBillingAccountDrop {
     /// Column and ColumnAttribute must carry the same name as the SchemaDef constant, so rename all
     /// three together.
     /// </summary>
-    [Column("GUID")]
-    [ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public System.Guid GUID { get; set; }
-    [Column("Account_Number")]
-    [ColumnAttribute("Account_Number")]
+    [Unique.Lib.NPoco.Column("Account_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
     public string AccountNumber { get; set; }
-    [Column("BilledAssignmentGUID")]
-    [ColumnAttribute("BilledAssignmentGUID")]
+    [Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
     public System.Guid BilledAssignmentGUID { get; set; }
     /// <summary>
     /// This is a shallow copy of immutable members, so the copy is independent.

@@ -14,76 +14,76 @@ namespace Unique.DTO.View.BilledAssnGeneralDrop {
   [TableName("BilledAssnGeneralDrop")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase {
-    [Column("BillingAccountGUID")]
-    [ColumnAttribute("BillingAccountGUID")]
+    [Unique.Lib.NPoco.Column("BillingAccountGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
     public System.Guid BillingAccountGUID { get; set; }
     /// <summary>
     /// Site, organisation and subscriber keys may all be null, so check HasValue before using them
     /// as keys.
     /// </summary>
-    [Column("SiteGUID")]
-    [ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
     public System.Guid? SiteGUID { get; set; }
-    [Column("OrganizationGUID")]
-    [ColumnAttribute("OrganizationGUID")]
+    [Unique.Lib.NPoco.Column("OrganizationGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
     public System.Guid? OrganizationGUID { get; set; }
-    [Column("SubscriberGUID")]
-    [ColumnAttribute("SubscriberGUID")]
+    [Unique.Lib.NPoco.Column("SubscriberGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
     public System.Guid? SubscriberGUID { get; set; }
-    [Column("Account_Number")]
-    [ColumnAttribute("Account_Number")]
+    [Unique.Lib.NPoco.Column("Account_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
     public string AccountNumber { get; set; }
-    [Column("Subscriber_Name")]
-    [ColumnAttribute("Subscriber_Name")]
+    [Unique.Lib.NPoco.Column("Subscriber_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Subscriber_Name")]
     public string SubscriberName { get; set; }
-    [Column("Organization")]
-    [ColumnAttribute("Organization")]
+    [Unique.Lib.NPoco.Column("Organization")]
+    [Unique.Utilities.DTO.Reflection.Column("Organization")]
     public string Organization { get; set; }
-    [Column("Allow_Call_Charges")]
-    [ColumnAttribute("Allow_Call_Charges")]
+    [Unique.Lib.NPoco.Column("Allow_Call_Charges")]
+    [Unique.Utilities.DTO.Reflection.Column("Allow_Call_Charges")]
     public bool AllowCallCharges { get; set; }
-    [Column("Allow_One_Time_Charges")]
-    [ColumnAttribute("Allow_One_Time_Charges")]
+    [Unique.Lib.NPoco.Column("Allow_One_Time_Charges")]
+    [Unique.Utilities.DTO.Reflection.Column("Allow_One_Time_Charges")]
     public bool AllowOneTimeCharges { get; set; }
-    [Column("Allow_Recurring_Charges")]
-    [ColumnAttribute("Allow_Recurring_Charges")]
+    [Unique.Lib.NPoco.Column("Allow_Recurring_Charges")]
+    [Unique.Utilities.DTO.Reflection.Column("Allow_Recurring_Charges")]
     public bool AllowRecurringCharges { get; set; }
     /// <summary>
     /// This is stored as a byte, not a bool like the Allow flags, so values other than 0 and 1 can
     /// arrive.
     /// </summary>
-    [Column("Official")]
-    [ColumnAttribute("Official")]
+    [Unique.Lib.NPoco.Column("Official")]
+    [Unique.Utilities.DTO.Reflection.Column("Official")]
     public byte Official { get; set; }
-    [Column("Acct_Misc_01")]
-    [ColumnAttribute("Acct_Misc_01")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_01")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_01")]
     public string AcctMisc01 { get; set; }
-    [Column("Acct_Misc_02")]
-    [ColumnAttribute("Acct_Misc_02")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_02")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_02")]
     public string AcctMisc02 { get; set; }
-    [Column("Acct_Misc_03")]
-    [ColumnAttribute("Acct_Misc_03")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_03")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_03")]
     public string AcctMisc03 { get; set; }
-    [Column("Acct_Misc_04")]
-    [ColumnAttribute("Acct_Misc_04")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_04")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_04")]
     public string AcctMisc04 { get; set; }
-    [Column("Acct_Misc_05")]
-    [ColumnAttribute("Acct_Misc_05")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_05")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_05")]
     public string AcctMisc05 { get; set; }
-    [Column("Acct_Misc_06")]
-    [ColumnAttribute("Acct_Misc_06")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_06")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_06")]
     public string AcctMisc06 { get; set; }
-    [Column("Acct_Misc_07")]
-    [ColumnAttribute("Acct_Misc_07")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_07")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_07")]
     public string AcctMisc07 { get; set; }
-    [Column("Acct_Misc_08")]
-    [ColumnAttribute("Acct_Misc_08")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_08")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_08")]
     public string AcctMisc08 { get; set; }
-    [Column("Acct_Misc_09")]
-    [ColumnAttribute("Acct_Misc_09")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_09")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_09")]
     public string AcctMisc09 { get; set; }
-    [Column("Acct_Misc_10")]
-    [ColumnAttribute("Acct_Misc_10")]
+    [Unique.Lib.NPoco.Column("Acct_Misc_10")]
+    [Unique.Utilities.DTO.Reflection.Column("Acct_Misc_10")]
     public string AcctMisc10 { get; set; }
     /// <summary>
     /// This is a shallow copy. Every member is a value type or an immutable string, so changing the

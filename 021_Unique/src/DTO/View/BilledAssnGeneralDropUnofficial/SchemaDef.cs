@@ -3,7 +3,7 @@ namespace Unique.DTO.View.BilledAssnGeneralDropUnofficial {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 	
 	/// <summary>
 	/// Column-name constants only, usable in attribute arguments and switch cases. Other assemblies

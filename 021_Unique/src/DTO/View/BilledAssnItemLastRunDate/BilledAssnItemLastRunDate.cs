@@ -4,7 +4,7 @@ namespace Unique.DTO.View.BilledAssnItemLastRunDate {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 	
 	/// <summary>
 	/// Column names for the last-run-date view as compile-time constants, taken in at build by
@@ -32,14 +32,14 @@ namespace Unique.DTO.View.BilledAssnItemLastRunDate {
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField {
 
         // Primary columns as defined in ViewMeta
-		[ColumnAttribute("GUID")] [Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
         /// <summary>
         /// Nullable, so a row may carry no date. Lifted comparisons with null are false both ways,
         /// e.g. LastRunDate &lt; DateTime.Now is false when it is null, so check HasValue first.
         /// </summary>
-        [ColumnAttribute("Last_Run_Date")] [Column("Last_Run_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Run_Date")] [Unique.Lib.NPoco.Column("Last_Run_Date")]
 		public DateTime? LastRunDate { get; set; }
 
 

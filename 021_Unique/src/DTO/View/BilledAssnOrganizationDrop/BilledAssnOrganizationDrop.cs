@@ -4,7 +4,7 @@ namespace Unique.DTO.View.BilledAssnOrganizationDrop {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 	
 	/// <summary>
 	/// Column names for the organization drop-down view, as compile-time constants. Other
@@ -35,16 +35,16 @@ namespace Unique.DTO.View.BilledAssnOrganizationDrop {
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField {
 
         // Primary columns as defined in ViewMeta
-		[ColumnAttribute("GUID")] [Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-        [ColumnAttribute("Organization")] [Column("Organization")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization")] [Unique.Lib.NPoco.Column("Organization")]
 		public string Organization { get; set; }
 
         /// <summary>
         /// GUID and BilledAssignmentGUID are both non-nullable Guids.
         /// </summary>
-        [ColumnAttribute("BilledAssignmentGUID")] [Column("BilledAssignmentGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")] [Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
 		public Guid BilledAssignmentGUID { get; set; }
 
 

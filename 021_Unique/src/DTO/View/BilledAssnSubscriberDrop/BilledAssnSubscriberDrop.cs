@@ -4,7 +4,7 @@ namespace Unique.DTO.View.BilledAssnSubscriberDrop {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 	
 	/// <summary>
 	/// Column names for the subscriber drop-down view, as compile-time constants that other
@@ -35,16 +35,16 @@ namespace Unique.DTO.View.BilledAssnSubscriberDrop {
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField {
 
         // Primary columns as defined in ViewMeta
-		[ColumnAttribute("GUID")] [Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-        [ColumnAttribute("Full_Name")] [Column("Full_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Full_Name")] [Unique.Lib.NPoco.Column("Full_Name")]
 		public string FullName { get; set; }
 
         /// <summary>
         /// Both keys are non-nullable Guids, unlike the optional values in other views of this set.
         /// </summary>
-        [ColumnAttribute("BilledAssignmentGUID")] [Column("BilledAssignmentGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")] [Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
 		public Guid BilledAssignmentGUID { get; set; }
 
 

@@ -4,7 +4,7 @@ namespace Unique.DTO.View.BilledHistoryCombinedCostByExtensionDetail {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 	
 	/// <summary>
 	/// Column names for the per-extension detail view as compile-time constants. Other assemblies
@@ -51,16 +51,16 @@ namespace Unique.DTO.View.BilledHistoryCombinedCostByExtensionDetail {
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase {
 
         // Primary columns as defined in ViewMeta
-        [ColumnAttribute("BilledHistoryGUID")] [Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")] [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; }
 
         /// <summary>
         /// The view has no GUID column, so this DTO implements IDTOBase without GUIDField.
         /// </summary>
-        [ColumnAttribute("Item_Number_or_Name")] [Column("Item_Number_or_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")] [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
 		public string ItemNumberorName { get; set; }
 
-        [ColumnAttribute("Organization")] [Column("Organization")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization")] [Unique.Lib.NPoco.Column("Organization")]
 		public string Organization { get; set; }
 
         /// <summary>
@@ -68,22 +68,22 @@ namespace Unique.DTO.View.BilledHistoryCombinedCostByExtensionDetail {
         /// another. Lifted arithmetic makes any sum with a null come out null, e.g. 3.00m + null is
         /// null, so use ?? 0m when totalling.
         /// </summary>
-        [ColumnAttribute("One_Time_Charge")] [Column("One_Time_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("One_Time_Charge")] [Unique.Lib.NPoco.Column("One_Time_Charge")]
 		public decimal? OneTimeCharge { get; set; }
 
-        [ColumnAttribute("Recurring_Charge")] [Column("Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Recurring_Charge")] [Unique.Lib.NPoco.Column("Recurring_Charge")]
 		public decimal? RecurringCharge { get; set; }
 
-        [ColumnAttribute("Call_Charge")] [Column("Call_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Call_Charge")] [Unique.Lib.NPoco.Column("Call_Charge")]
 		public decimal? CallCharge { get; set; }
 
-        [ColumnAttribute("Mission_Funded_One_Time_Charge")] [Column("Mission_Funded_One_Time_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_One_Time_Charge")] [Unique.Lib.NPoco.Column("Mission_Funded_One_Time_Charge")]
 		public decimal? MissionFundedOneTimeCharge { get; set; }
 
-        [ColumnAttribute("Mission_Funded_Recurring_Charge")] [Column("Mission_Funded_Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_Recurring_Charge")] [Unique.Lib.NPoco.Column("Mission_Funded_Recurring_Charge")]
 		public decimal? MissionFundedRecurringCharge { get; set; }
 
-        [ColumnAttribute("Mission_Funded_Call_Charge")] [Column("Mission_Funded_Call_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_Call_Charge")] [Unique.Lib.NPoco.Column("Mission_Funded_Call_Charge")]
 		public decimal? MissionFundedCallCharge { get; set; }
 
 

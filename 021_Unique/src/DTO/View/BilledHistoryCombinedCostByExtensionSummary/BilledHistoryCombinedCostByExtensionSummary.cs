@@ -4,7 +4,7 @@ namespace Unique.DTO.View.BilledHistoryCombinedCostByExtensionSummary {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 	
 	/// <summary>
 	/// Column names for the per-extension summary view as compile-time constants. Callers in other
@@ -52,38 +52,38 @@ namespace Unique.DTO.View.BilledHistoryCombinedCostByExtensionSummary {
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase {
 
         // Primary columns as defined in ViewMeta
-        [ColumnAttribute("BilledHistoryGUID")] [Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")] [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; }
 
         /// <summary>
         /// The view has no GUID column, so this DTO implements IDTOBase without GUIDField.
         /// </summary>
-        [ColumnAttribute("Item_Number_or_Name")] [Column("Item_Number_or_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")] [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
 		public string ItemNumberorName { get; set; }
 
-        [ColumnAttribute("Organization")] [Column("Organization")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization")] [Unique.Lib.NPoco.Column("Organization")]
 		public string Organization { get; set; }
 
         /// <summary>
         /// All totals are nullable. C# lifted arithmetic turns any sum with a null into null, e.g.
         /// 12.50m + null is null, so apply ?? 0m before adding totals together.
         /// </summary>
-        [ColumnAttribute("Total_One_Time_Charges")] [Column("Total_One_Time_Charges")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_One_Time_Charges")] [Unique.Lib.NPoco.Column("Total_One_Time_Charges")]
 		public decimal? TotalOneTimeCharges { get; set; }
 
-        [ColumnAttribute("Total_Recurring_Charges")] [Column("Total_Recurring_Charges")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_Recurring_Charges")] [Unique.Lib.NPoco.Column("Total_Recurring_Charges")]
 		public decimal? TotalRecurringCharges { get; set; }
 
-        [ColumnAttribute("Total_Call_Charges")] [Column("Total_Call_Charges")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_Call_Charges")] [Unique.Lib.NPoco.Column("Total_Call_Charges")]
 		public decimal? TotalCallCharges { get; set; }
 
-        [ColumnAttribute("Total_Mission_Funded_One_Time_Charges")] [Column("Total_Mission_Funded_One_Time_Charges")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_Mission_Funded_One_Time_Charges")] [Unique.Lib.NPoco.Column("Total_Mission_Funded_One_Time_Charges")]
 		public decimal? TotalMissionFundedOneTimeCharges { get; set; }
 
-        [ColumnAttribute("Total_Mission_Funded_Recurring_Charges")] [Column("Total_Mission_Funded_Recurring_Charges")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_Mission_Funded_Recurring_Charges")] [Unique.Lib.NPoco.Column("Total_Mission_Funded_Recurring_Charges")]
 		public decimal? TotalMissionFundedRecurringCharges { get; set; }
 
-        [ColumnAttribute("Total_Mission_Funded_Call_Charges")] [Column("Total_Mission_Funded_Call_Charges")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_Mission_Funded_Call_Charges")] [Unique.Lib.NPoco.Column("Total_Mission_Funded_Call_Charges")]
 		public decimal? TotalMissionFundedCallCharges { get; set; }
 
 

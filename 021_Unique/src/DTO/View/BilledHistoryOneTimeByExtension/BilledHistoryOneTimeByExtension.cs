@@ -4,7 +4,7 @@ namespace Unique.DTO.View.BilledHistoryOneTimeByExtension {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 	
 	/// <summary>
 	/// Column names as compile-time constants, usable in attribute arguments and switch cases.
@@ -46,26 +46,26 @@ namespace Unique.DTO.View.BilledHistoryOneTimeByExtension {
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField {
 
         // Primary columns as defined in ViewMeta
-		[ColumnAttribute("GUID")] [Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")] [Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
-        [ColumnAttribute("BilledHistoryGUID")] [Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")] [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; }
 
-        [ColumnAttribute("Item_Number_or_Name")] [Column("Item_Number_or_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")] [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
 		public string ItemNumberorName { get; set; }
 
-        [ColumnAttribute("Organization_Name")] [Column("Organization_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Name")] [Unique.Lib.NPoco.Column("Organization_Name")]
 		public string OrganizationName { get; set; }
 
         /// <summary>
         /// Both charges here are non-nullable decimals, unlike the nullable charges in the
         /// combined-cost views.
         /// </summary>
-        [ColumnAttribute("One_Time_Charge")] [Column("One_Time_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("One_Time_Charge")] [Unique.Lib.NPoco.Column("One_Time_Charge")]
 		public decimal OneTimeCharge { get; set; }
 
-        [ColumnAttribute("Mission_Funded_One_Time_Charge")] [Column("Mission_Funded_One_Time_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_One_Time_Charge")] [Unique.Lib.NPoco.Column("Mission_Funded_One_Time_Charge")]
 		public decimal MissionFundedOneTimeCharge { get; set; }
 
 

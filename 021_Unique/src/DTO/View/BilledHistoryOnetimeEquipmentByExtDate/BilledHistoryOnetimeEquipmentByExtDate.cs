@@ -4,7 +4,7 @@ namespace Unique.DTO.View.BilledHistoryOnetimeEquipmentByExtDate {
 	using Lib.NPoco;
 	using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 	using Unique.CoreBase.DTO;
-	using Utilities.Serialize;
+	using static Utilities.Serialize;
 
 	/// <summary>DTO file for table 'BilledHistoryOnetimeEquipmentByExtDate' - Represents a row in database.</summary>
 	[Serializable]
@@ -17,38 +17,38 @@ namespace Unique.DTO.View.BilledHistoryOnetimeEquipmentByExtDate {
 		/// ExplicitColumns makes NPoco map only members marked [Column]. Keep both attributes on
 		/// each property naming the same view column, spelled exactly as in the view.
 		/// </summary>
-		[ColumnAttribute("GUID")]
-		[Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
-		[ColumnAttribute("Extension")]
-		[Column("Extension")]
+		[Unique.Utilities.DTO.Reflection.Column("Extension")]
+		[Unique.Lib.NPoco.Column("Extension")]
 		public string Extension { get; set; }
-		[ColumnAttribute("Bill_From_Date")]
-		[Column("Bill_From_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
+		[Unique.Lib.NPoco.Column("Bill_From_Date")]
 		public DateTime BillFromDate { get; set; }
-		[ColumnAttribute("Bill_To_Date")]
-		[Column("Bill_To_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
+		[Unique.Lib.NPoco.Column("Bill_To_Date")]
 		public DateTime BillToDate { get; set; }
-		[ColumnAttribute("Equipment_Name")]
-		[Column("Equipment_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Equipment_Name")]
+		[Unique.Lib.NPoco.Column("Equipment_Name")]
 		public string EquipmentName { get; set; }
 		/// <summary>
 		/// Quantity and OrganizationGUID are nullable, so a NULL in the view can be held as null.
 		/// </summary>
-		[ColumnAttribute("Quantity")]
-		[Column("Quantity")]
+		[Unique.Utilities.DTO.Reflection.Column("Quantity")]
+		[Unique.Lib.NPoco.Column("Quantity")]
 		public decimal? Quantity { get; set; }
-		[ColumnAttribute("BilledHistoryGUID")]
-		[Column("BilledHistoryGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
+		[Unique.Lib.NPoco.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; }
-		[ColumnAttribute("One_Time_Charge")]
-		[Column("One_Time_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("One_Time_Charge")]
+		[Unique.Lib.NPoco.Column("One_Time_Charge")]
 		public decimal OneTimeCharge { get; set; }
-		[ColumnAttribute("BillingAccountGUID")]
-		[Column("BillingAccountGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
 		public Guid BillingAccountGUID { get; set; }
-		[ColumnAttribute("OrganizationGUID")]
-		[Column("OrganizationGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
+		[Unique.Lib.NPoco.Column("OrganizationGUID")]
 		public Guid? OrganizationGUID { get; set; }
 
 		/// <summary>

@@ -1,10 +1,7 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.DAOCore.Helper;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.Root.DTOCore.Reflection;
-using Unique.Utilities.DTO.Field;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.View.BilledHistoryRecurEquipmentByExtDate
@@ -22,48 +19,48 @@ namespace Unique.DTO.View.BilledHistoryRecurEquipmentByExtDate
 	
 		#region View Field
 		
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 		
-        [ColumnAttribute("Extension")]
-        [Column("Extension")]
+        [Unique.Utilities.DTO.Reflection.Column("Extension")]
+        [Unique.Lib.NPoco.Column("Extension")]
         public string Extension { get; set; }
 		
         /// <summary>
         /// Both bill dates are non-nullable DateTime, so the mapping expects them in every row.
         /// Quantity and OrganizationGUID are the only nullable value types here.
         /// </summary>
-        [ColumnAttribute("Bill_From_Date")]
-        [Column("Bill_From_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
+        [Unique.Lib.NPoco.Column("Bill_From_Date")]
         public DateTime BillFromDate { get; set; }
 		
-        [ColumnAttribute("Bill_To_Date")]
-        [Column("Bill_To_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
+        [Unique.Lib.NPoco.Column("Bill_To_Date")]
         public DateTime BillToDate { get; set; }
 		
-        [ColumnAttribute("Equipment_Name")]
-        [Column("Equipment_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Equipment_Name")]
+        [Unique.Lib.NPoco.Column("Equipment_Name")]
         public string EquipmentName { get; set; }
 		
-        [ColumnAttribute("Quantity")]
-        [Column("Quantity")]
+        [Unique.Utilities.DTO.Reflection.Column("Quantity")]
+        [Unique.Lib.NPoco.Column("Quantity")]
         public decimal? Quantity { get; set; }
 		
-        [ColumnAttribute("BilledHistoryGUID")]
-        [Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
         public System.Guid BilledHistoryGUID { get; set; }
 		
-        [ColumnAttribute("Recurring_Charge")]
-        [Column("Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Recurring_Charge")]
+        [Unique.Lib.NPoco.Column("Recurring_Charge")]
         public decimal RecurringCharge { get; set; }
 		
-        [ColumnAttribute("BillingAccountGUID")]
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
+        [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 		
-        [ColumnAttribute("OrganizationGUID")]
-        [Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public System.Guid? OrganizationGUID { get; set; }
 		
 		#endregion

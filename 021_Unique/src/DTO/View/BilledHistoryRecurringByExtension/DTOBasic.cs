@@ -1,10 +1,7 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.DAOCore.Helper;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.Root.DTOCore.Reflection;
-using Unique.Utilities.DTO.Field;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.View.BilledHistoryRecurringByExtension
@@ -22,32 +19,32 @@ namespace Unique.DTO.View.BilledHistoryRecurringByExtension
 	
 		#region View Field
 		
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 		
-        [ColumnAttribute("BilledHistoryGUID")]
-        [Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
         public System.Guid BilledHistoryGUID { get; set; }
 		
-        [ColumnAttribute("Item_Number_or_Name")]
-        [Column("Item_Number_or_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
+        [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
         public string ItemNumberorName { get; set; }
 		
-        [ColumnAttribute("Organization_Name")]
-        [Column("Organization_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
+        [Unique.Lib.NPoco.Column("Organization_Name")]
         public string OrganizationName { get; set; }
 		
         /// <summary>
         /// Unlike in the detail view, both charges here map to plain decimal, so the mapping
         /// expects a value in every row.
         /// </summary>
-        [ColumnAttribute("Recurring_Charge")]
-        [Column("Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Recurring_Charge")]
+        [Unique.Lib.NPoco.Column("Recurring_Charge")]
         public decimal RecurringCharge { get; set; }
 		
-        [ColumnAttribute("Mission_Funded_Recurring_Charge")]
-        [Column("Mission_Funded_Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_Recurring_Charge")]
+        [Unique.Lib.NPoco.Column("Mission_Funded_Recurring_Charge")]
         public decimal MissionFundedRecurringCharge { get; set; }
 		
 		#endregion

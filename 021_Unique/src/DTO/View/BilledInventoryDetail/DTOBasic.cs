@@ -1,10 +1,7 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Root.DAOCore.Helper;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.Root.DTOCore.Reflection;
-using Unique.Utilities.DTO.Field;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.View.BilledInventoryDetail
@@ -24,40 +21,40 @@ namespace Unique.DTO.View.BilledInventoryDetail
 	
 		#region View Field
 		
-        [ColumnAttribute("GUID")]
-        [Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
 		
-        [ColumnAttribute("Account_Number")]
-        [Column("Account_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
+        [Unique.Lib.NPoco.Column("Account_Number")]
         public string AccountNumber { get; set; }
 		
-        [ColumnAttribute("BillingAccountGUID")]
-        [Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
+        [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 		
         /// <summary>
         /// Fiscal_Month maps to a non-nullable byte and Fiscal_Year to a string, so every row is
         /// expected to carry a month.
         /// </summary>
-        [ColumnAttribute("Fiscal_Month")]
-        [Column("Fiscal_Month")]
+        [Unique.Utilities.DTO.Reflection.Column("Fiscal_Month")]
+        [Unique.Lib.NPoco.Column("Fiscal_Month")]
         public Byte FiscalMonth { get; set; }
 		
-        [ColumnAttribute("Fiscal_Year")]
-        [Column("Fiscal_Year")]
+        [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year")]
+        [Unique.Lib.NPoco.Column("Fiscal_Year")]
         public string FiscalYear { get; set; }
 		
-        [ColumnAttribute("OrganizationGUID")]
-        [Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public System.Guid? OrganizationGUID { get; set; }
 		
-        [ColumnAttribute("EquipmentServiceAssignedItemGUID")]
-        [Column("EquipmentServiceAssignedItemGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceAssignedItemGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceAssignedItemGUID")]
         public System.Guid EquipmentServiceAssignedItemGUID { get; set; }
 		
-        [ColumnAttribute("BilledHistoryGUID")]
-        [Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
         public System.Guid BilledHistoryGUID { get; set; }
 		
         /// <summary>
@@ -65,123 +62,123 @@ namespace Unique.DTO.View.BilledInventoryDetail
         /// for example, 12.50m + null gives null, not 12.50. Sums over these properties therefore
         /// have to handle null explicitly.
         /// </summary>
-        [ColumnAttribute("One_Time_Charge")]
-        [Column("One_Time_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("One_Time_Charge")]
+        [Unique.Lib.NPoco.Column("One_Time_Charge")]
         public decimal? OneTimeCharge { get; set; }
 		
-        [ColumnAttribute("Mission_Funded_One_Time_Charge")]
-        [Column("Mission_Funded_One_Time_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_One_Time_Charge")]
+        [Unique.Lib.NPoco.Column("Mission_Funded_One_Time_Charge")]
         public decimal? MissionFundedOneTimeCharge { get; set; }
 		
-        [ColumnAttribute("Recurring_Charge")]
-        [Column("Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Recurring_Charge")]
+        [Unique.Lib.NPoco.Column("Recurring_Charge")]
         public decimal? RecurringCharge { get; set; }
 		
-        [ColumnAttribute("Mission_Funded_Recurring_Charge")]
-        [Column("Mission_Funded_Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_Recurring_Charge")]
+        [Unique.Lib.NPoco.Column("Mission_Funded_Recurring_Charge")]
         public decimal? MissionFundedRecurringCharge { get; set; }
 		
-        [ColumnAttribute("Bill_From_Date_For_Recurring_Charge")]
-        [Column("Bill_From_Date_For_Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Bill_From_Date_For_Recurring_Charge")]
+        [Unique.Lib.NPoco.Column("Bill_From_Date_For_Recurring_Charge")]
         public DateTime? BillFromDateForRecurringCharge { get; set; }
 		
-        [ColumnAttribute("Bill_To_Date_For_Recurring_Charge")]
-        [Column("Bill_To_Date_For_Recurring_Charge")]
+        [Unique.Utilities.DTO.Reflection.Column("Bill_To_Date_For_Recurring_Charge")]
+        [Unique.Lib.NPoco.Column("Bill_To_Date_For_Recurring_Charge")]
         public DateTime? BillToDateForRecurringCharge { get; set; }
 		
-        [ColumnAttribute("Equipment_or_Service_Name")]
-        [Column("Equipment_or_Service_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Equipment_or_Service_Name")]
+        [Unique.Lib.NPoco.Column("Equipment_or_Service_Name")]
         public string EquipmentorServiceName { get; set; }
 		
-        [ColumnAttribute("Equipment_or_Service_Description")]
-        [Column("Equipment_or_Service_Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Equipment_or_Service_Description")]
+        [Unique.Lib.NPoco.Column("Equipment_or_Service_Description")]
         public string EquipmentorServiceDescription { get; set; }
 		
-        [ColumnAttribute("Part_Name")]
-        [Column("Part_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Part_Name")]
+        [Unique.Lib.NPoco.Column("Part_Name")]
         public string PartName { get; set; }
 		
-        [ColumnAttribute("Equipment_or_Service_Type")]
-        [Column("Equipment_or_Service_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Equipment_or_Service_Type")]
+        [Unique.Lib.NPoco.Column("Equipment_or_Service_Type")]
         public string EquipmentorServiceType { get; set; }
 		
-        [ColumnAttribute("Is_Service_Type")]
-        [Column("Is_Service_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Is_Service_Type")]
+        [Unique.Lib.NPoco.Column("Is_Service_Type")]
         public bool? IsServiceType { get; set; }
 		
-        [ColumnAttribute("Install_Date")]
-        [Column("Install_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Install_Date")]
+        [Unique.Lib.NPoco.Column("Install_Date")]
         public DateTime? InstallDate { get; set; }
 		
-        [ColumnAttribute("Site_Name")]
-        [Column("Site_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Site_Name")]
+        [Unique.Lib.NPoco.Column("Site_Name")]
         public string SiteName { get; set; }
 		
-        [ColumnAttribute("Site_Code")]
-        [Column("Site_Code")]
+        [Unique.Utilities.DTO.Reflection.Column("Site_Code")]
+        [Unique.Lib.NPoco.Column("Site_Code")]
         public string SiteCode { get; set; }
 		
-        [ColumnAttribute("SiteGUID")]
-        [Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         public System.Guid? SiteGUID { get; set; }
 		
-        [ColumnAttribute("Serial_Number")]
-        [Column("Serial_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Serial_Number")]
+        [Unique.Lib.NPoco.Column("Serial_Number")]
         public string SerialNumber { get; set; }
 		
-        [ColumnAttribute("Quantity")]
-        [Column("Quantity")]
+        [Unique.Utilities.DTO.Reflection.Column("Quantity")]
+        [Unique.Lib.NPoco.Column("Quantity")]
         public decimal? Quantity { get; set; }
 		
-        [ColumnAttribute("Order_or_Trouble_Number")]
-        [Column("Order_or_Trouble_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_or_Trouble_Number")]
+        [Unique.Lib.NPoco.Column("Order_or_Trouble_Number")]
         public string OrderorTroubleNumber { get; set; }
 		
-        [ColumnAttribute("Alternate_Order_Number")]
-        [Column("Alternate_Order_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Alternate_Order_Number")]
+        [Unique.Lib.NPoco.Column("Alternate_Order_Number")]
         public string AlternateOrderNumber { get; set; }
 		
-        [ColumnAttribute("Building_Name")]
-        [Column("Building_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Name")]
+        [Unique.Lib.NPoco.Column("Building_Name")]
         public string BuildingName { get; set; }
 		
-        [ColumnAttribute("Organization_Name")]
-        [Column("Organization_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
+        [Unique.Lib.NPoco.Column("Organization_Name")]
         public string OrganizationName { get; set; }
 		
-        [ColumnAttribute("Organization_Path")]
-        [Column("Organization_Path")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Path")]
+        [Unique.Lib.NPoco.Column("Organization_Path")]
         public string OrganizationPath { get; set; }
 		
-        [ColumnAttribute("Organization_Abbreviation")]
-        [Column("Organization_Abbreviation")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Abbreviation")]
+        [Unique.Lib.NPoco.Column("Organization_Abbreviation")]
         public string OrganizationAbbreviation { get; set; }
 		
-        [ColumnAttribute("Item_Number_or_Name")]
-        [Column("Item_Number_or_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
+        [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
         public string ItemNumberorName { get; set; }
 		
         /// <summary>
         /// Item_Type is a nullable byte, unlike Fiscal_Month, which is declared non-nullable.
         /// </summary>
-        [ColumnAttribute("Item_Type")]
-        [Column("Item_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Type")]
+        [Unique.Lib.NPoco.Column("Item_Type")]
         public Byte? ItemType { get; set; }
 		
-        [ColumnAttribute("TypeOfServiceGUID")]
-        [Column("TypeOfServiceGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
+        [Unique.Lib.NPoco.Column("TypeOfServiceGUID")]
         public System.Guid? TypeOfServiceGUID { get; set; }
 		
-        [ColumnAttribute("Type_of_Service_ID")]
-        [Column("Type_of_Service_ID")]
+        [Unique.Utilities.DTO.Reflection.Column("Type_of_Service_ID")]
+        [Unique.Lib.NPoco.Column("Type_of_Service_ID")]
         public string TypeofServiceID { get; set; }
 		
-        [ColumnAttribute("Vendor_Name")]
-        [Column("Vendor_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Name")]
+        [Unique.Lib.NPoco.Column("Vendor_Name")]
         public string VendorName { get; set; }
 		
-        [ColumnAttribute("Location")]
-        [Column("Location")]
+        [Unique.Utilities.DTO.Reflection.Column("Location")]
+        [Unique.Lib.NPoco.Column("Location")]
         public string Location { get; set; }
 		
         /// <summary>
@@ -189,12 +186,12 @@ namespace Unique.DTO.View.BilledInventoryDetail
         /// Is_Charge_Reimbursable are bool?. Tests on the nullable ones need == true or
         /// GetValueOrDefault().
         /// </summary>
-        [ColumnAttribute("Is_Automatic_Adjustment")]
-        [Column("Is_Automatic_Adjustment")]
+        [Unique.Utilities.DTO.Reflection.Column("Is_Automatic_Adjustment")]
+        [Unique.Lib.NPoco.Column("Is_Automatic_Adjustment")]
         public bool IsAutomaticAdjustment { get; set; }
 		
-        [ColumnAttribute("Is_Charge_Reimbursable")]
-        [Column("Is_Charge_Reimbursable")]
+        [Unique.Utilities.DTO.Reflection.Column("Is_Charge_Reimbursable")]
+        [Unique.Lib.NPoco.Column("Is_Charge_Reimbursable")]
         public bool? IsChargeReimbursable { get; set; }
 		
 		#endregion

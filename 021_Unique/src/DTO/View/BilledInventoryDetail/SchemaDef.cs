@@ -1,10 +1,8 @@
-using Unique.Utilities.Meta.Reflection;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.DAO;
 using Unique.Utilities;
-using Unique.Utilities.Extensions;
+using static Unique.Utilities.Extensions;
 using Unique.Lib.NPoco; 
 
 namespace Unique.DTO.View.BilledInventoryDetail

@@ -1,14 +1,11 @@
 using System;
 using System.Data.SqlTypes;
 using Unique.Lib.NPoco;
-using Unique.Product.API.Utilities;
 using Unique.Utilities.DTO.Reflection;
 using System.ComponentModel;
 using System.ComponentModel.DataAnnotations;
-using Unique.Product.API.Utilities.DataValidation;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Product.UPay.API.Utilities;
 using Unique.Utilities.DTO;
 using Unique.CoreBase.DTO;
 using DtoReflection = Unique.Utilities.DTO.Reflection;

@@ -1,18 +1,10 @@
 using System;
 using System.Xml.Serialization;
 using Unique.Utilities;
-using Unique.Utilities.Encription;
-using Unique.Utilities.DTO.Validation;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Privilege;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.DTO;
-using Unique.Utilities.Lib.AES;
-using Unique.Utilities.Lib.Base64;
-using Unique.Utilities.Lib.SHA;
-using Unique.CoreBase.DTO.Root.SecurityRight;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Lib.GUID;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 /// <summary>

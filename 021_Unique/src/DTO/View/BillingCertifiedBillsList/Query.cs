@@ -1,7 +1,5 @@
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.EnumCore;
-using static Unique.CoreBase.Root.DAOCore.DAODataCommand.DAODataCommand;
 
 namespace Unique.DTO.View.BillingCertifiedBillsList
 {

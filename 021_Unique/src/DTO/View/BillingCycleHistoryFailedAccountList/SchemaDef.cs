@@ -1,9 +1,6 @@
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Methods;
-using Unique.Utilities.Const;
-using Unique.Utilities.ErrorHandling;
 using System.Xml.Serialization;
 #if !NET35
 using System.ComponentModel.DataAnnotations;

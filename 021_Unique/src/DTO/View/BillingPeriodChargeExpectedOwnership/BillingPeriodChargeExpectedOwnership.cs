@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase;
 using Unique.Meta;
-using Unique.Meta.Descriptors;
 
 using Unique.Utilities.DTO.Reflection;
 

@@ -5,10 +5,8 @@ namespace Unique.DTO.View.BillsByDeliveryMethod
     using Unique.Lib.NPoco;
     using Unique.CoreBase.DTO;
     using Unique.Lib;
-    using Unique.Lib.Linq;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Reflection = Unique.Utilities.DTO.Reflection;
-    using Unique.Utilities.BusinessObject;
 
     /// <summary>
     /// Column names of the BillsByDeliveryMethod view. The GUID columns have no underscores and the

@@ -5,10 +5,8 @@ namespace Unique.DTO.View.BillsByFolder
     using Unique.Lib.NPoco;
     using Unique.CoreBase.DTO;
     using Unique.Lib;
-    using Unique.Lib.Linq;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Reflection = Unique.Utilities.DTO.Reflection;
-    using Unique.Utilities.BusinessObject;
 
     /// <summary>
     /// Column names of the BillsByFolder view. The attributes and SchemaName below read them, so

@@ -362,15 +362,15 @@ namespace Unique.DTO.View.BuildingDisplayList
         /// GUID and SiteGUID are non-nullable Guids, so this type cannot represent a building
         /// without a site key.
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Utilities.DTO.Reflection.Column("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
 
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Utilities.DTO.Reflection.Column("Site")]
         public string Site { get; set; }
 
@@ -378,82 +378,82 @@ namespace Unique.DTO.View.BuildingDisplayList
         /// Property names drop the underscores of the column names, so search by the column name
         /// when tracing a field to the view.
         /// </summary>
-        [Column("Building_Name")]
+        [Unique.Lib.NPoco.Column("Building_Name")]
         [Utilities.DTO.Reflection.Column("Building_Name")]
         public string BuildingName { get; set; }
 
-        [Column("Building_Type")]
+        [Unique.Lib.NPoco.Column("Building_Type")]
         [Utilities.DTO.Reflection.Column("Building_Type")]
         public string BuildingType { get; set; }
 
-        [Column("Description")]
+        [Unique.Lib.NPoco.Column("Description")]
         [Utilities.DTO.Reflection.Column("Description")]
         public string Description { get; set; }
 
-        [Column("Directory_Building_Name")]
+        [Unique.Lib.NPoco.Column("Directory_Building_Name")]
         [Utilities.DTO.Reflection.Column("Directory_Building_Name")]
         public string DirectoryBuildingName { get; set; }
 
-        [Column("Building_Misc_1")]
+        [Unique.Lib.NPoco.Column("Building_Misc_1")]
         [Utilities.DTO.Reflection.Column("Building_Misc_1")]
         public string BuildingMisc1 { get; set; }
 
-        [Column("Building_Misc_2")]
+        [Unique.Lib.NPoco.Column("Building_Misc_2")]
         [Utilities.DTO.Reflection.Column("Building_Misc_2")]
         public string BuildingMisc2 { get; set; }
 
-        [Column("Building_Misc_3")]
+        [Unique.Lib.NPoco.Column("Building_Misc_3")]
         [Utilities.DTO.Reflection.Column("Building_Misc_3")]
         public string BuildingMisc3 { get; set; }
 
-        [Column("Building_Misc_4")]
+        [Unique.Lib.NPoco.Column("Building_Misc_4")]
         [Utilities.DTO.Reflection.Column("Building_Misc_4")]
         public string BuildingMisc4 { get; set; }
 
-        [Column("Building_Misc_5")]
+        [Unique.Lib.NPoco.Column("Building_Misc_5")]
         [Utilities.DTO.Reflection.Column("Building_Misc_5")]
         public string BuildingMisc5 { get; set; }
 
-        [Column("Address_Line_1")]
+        [Unique.Lib.NPoco.Column("Address_Line_1")]
         [Utilities.DTO.Reflection.Column("Address_Line_1")]
         public string AddressLine1 { get; set; }
 
-        [Column("Address_Line_2")]
+        [Unique.Lib.NPoco.Column("Address_Line_2")]
         [Utilities.DTO.Reflection.Column("Address_Line_2")]
         public string AddressLine2 { get; set; }
 
-        [Column("Address_Line_3")]
+        [Unique.Lib.NPoco.Column("Address_Line_3")]
         [Utilities.DTO.Reflection.Column("Address_Line_3")]
         public string AddressLine3 { get; set; }
 
-        [Column("Address_Line_4")]
+        [Unique.Lib.NPoco.Column("Address_Line_4")]
         [Utilities.DTO.Reflection.Column("Address_Line_4")]
         public string AddressLine4 { get; set; }
 
-        [Column("City")]
+        [Unique.Lib.NPoco.Column("City")]
         [Utilities.DTO.Reflection.Column("City")]
         public string City { get; set; }
 
-        [Column("State")]
+        [Unique.Lib.NPoco.Column("State")]
         [Utilities.DTO.Reflection.Column("State")]
         public string State { get; set; }
 
-        [Column("County")]
+        [Unique.Lib.NPoco.Column("County")]
         [Utilities.DTO.Reflection.Column("County")]
         public string County { get; set; }
 
-        [Column("Country")]
+        [Unique.Lib.NPoco.Column("Country")]
         [Utilities.DTO.Reflection.Column("Country")]
         public string Country { get; set; }
 
         /// <summary>
         /// ZIP is a string, so leading zeros are kept; for example, "01234" stays as written.
         /// </summary>
-        [Column("ZIP")]
+        [Unique.Lib.NPoco.Column("ZIP")]
         [Utilities.DTO.Reflection.Column("ZIP")]
         public string ZIP { get; set; }
 
-        [Column("Area_or_Zone")]
+        [Unique.Lib.NPoco.Column("Area_or_Zone")]
         [Utilities.DTO.Reflection.Column("Area_or_Zone")]
         public string AreaorZone { get; set; }
 
@@ -461,19 +461,19 @@ namespace Unique.DTO.View.BuildingDisplayList
         /// Nullable, so a building with no coordinates reads as null rather than 0.0, which would
         /// be a real point on the map.
         /// </summary>
-        [Column("Latitude")]
+        [Unique.Lib.NPoco.Column("Latitude")]
         [Utilities.DTO.Reflection.Column("Latitude")]
         public double? Latitude { get; set; }
 
-        [Column("Longitude")]
+        [Unique.Lib.NPoco.Column("Longitude")]
         [Utilities.DTO.Reflection.Column("Longitude")]
         public double? Longitude { get; set; }
 
-        [Column("Elevation")]
+        [Unique.Lib.NPoco.Column("Elevation")]
         [Utilities.DTO.Reflection.Column("Elevation")]
         public double? Elevation { get; set; }
 
-        [Column("Switch_Name")]
+        [Unique.Lib.NPoco.Column("Switch_Name")]
         [Utilities.DTO.Reflection.Column("Switch_Name")]
         public string SwitchName { get; set; }
 

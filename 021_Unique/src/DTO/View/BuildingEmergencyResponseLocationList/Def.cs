@@ -121,27 +121,27 @@ namespace Unique.DTO.View.BuildingEmergencyResponseLocationList
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Utilities.DTO.Reflection.Column("Site")]
         public string Site { get; set; }
 
-        [Column("Building_Name")]
+        [Unique.Lib.NPoco.Column("Building_Name")]
         [Utilities.DTO.Reflection.Column("Building_Name")]
         public string BuildingName { get; set; }
 
-        [Column("Emergency_Location_Extension")]
+        [Unique.Lib.NPoco.Column("Emergency_Location_Extension")]
         [Utilities.DTO.Reflection.Column("Emergency_Location_Extension")]
         public string EmergencyLocationExtension { get; set; }
 
-        [Column("Floor")]
+        [Unique.Lib.NPoco.Column("Floor")]
         [Utilities.DTO.Reflection.Column("Floor")]
         public string Floor { get; set; }
 
-        [Column("Room")]
+        [Unique.Lib.NPoco.Column("Room")]
         [Utilities.DTO.Reflection.Column("Room")]
         public string Room { get; set; }
 
@@ -149,7 +149,7 @@ namespace Unique.DTO.View.BuildingEmergencyResponseLocationList
         /// Typed as a non-nullable Guid, so this type cannot represent a row without a site key.
         /// This differs from the nullable keys in the fill views.
         /// </summary>
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Utilities.DTO.Reflection.Column("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
 

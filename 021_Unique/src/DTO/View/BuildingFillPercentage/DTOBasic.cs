@@ -114,23 +114,23 @@ namespace Unique.DTO.View.BuildingFillPercentage
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
-        [Column("ConnectionGUID")]
+        [Unique.Lib.NPoco.Column("ConnectionGUID")]
         [Utilities.DTO.Reflection.Column("ConnectionGUID")]
         public System.Guid ConnectionGUID { get; set; }
 
-        [Column("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
         [Utilities.DTO.Reflection.Column("BuildingGUID")]
         public System.Guid? BuildingGUID { get; set; }
 
-        [Column("TerminalGUID")]
+        [Unique.Lib.NPoco.Column("TerminalGUID")]
         [Utilities.DTO.Reflection.Column("TerminalGUID")]
         public System.Guid? TerminalGUID { get; set; }
 
-        [Column("Status")]
+        [Unique.Lib.NPoco.Column("Status")]
         [Utilities.DTO.Reflection.Column("Status")]
         public string Status { get; set; }
 
-        [Column("Total_Paths_In_Group")]
+        [Unique.Lib.NPoco.Column("Total_Paths_In_Group")]
         [Utilities.DTO.Reflection.Column("Total_Paths_In_Group")]
         public int? TotalPathsInGroup { get; set; }
 
@@ -138,7 +138,7 @@ namespace Unique.DTO.View.BuildingFillPercentage
         /// Nullable like the other counts. Null means the view gave no value, which is not the same
         /// as 0.
         /// </summary>
-        [Column("Combined_Total")]
+        [Unique.Lib.NPoco.Column("Combined_Total")]
         [Utilities.DTO.Reflection.Column("Combined_Total")]
         public int? CombinedTotal { get; set; }
 
@@ -146,7 +146,7 @@ namespace Unique.DTO.View.BuildingFillPercentage
         /// Read as a string, not a number. Ordering in code is therefore textual, so "9" sorts
         /// after "10", and any arithmetic needs parsing first.
         /// </summary>
-        [Column("Percentage_In_Group")]
+        [Unique.Lib.NPoco.Column("Percentage_In_Group")]
         [Utilities.DTO.Reflection.Column("Percentage_In_Group")]
         public string PercentageInGroup { get; set; }
 

@@ -90,7 +90,7 @@ namespace Unique.DTO.View.BuildingFillPercentageGroup
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
-        [Column("ConnectionGUID")]
+        [Unique.Lib.NPoco.Column("ConnectionGUID")]
         [Utilities.DTO.Reflection.Column("ConnectionGUID")]
         public System.Guid ConnectionGUID { get; set; }
 
@@ -98,11 +98,11 @@ namespace Unique.DTO.View.BuildingFillPercentageGroup
         /// BuildingGUID and TerminalGUID are nullable while ConnectionGUID is not. A row can
         /// therefore have a connection with no building or terminal key.
         /// </summary>
-        [Column("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
         [Utilities.DTO.Reflection.Column("BuildingGUID")]
         public System.Guid? BuildingGUID { get; set; }
 
-        [Column("TerminalGUID")]
+        [Unique.Lib.NPoco.Column("TerminalGUID")]
         [Utilities.DTO.Reflection.Column("TerminalGUID")]
         public System.Guid? TerminalGUID { get; set; }
 
@@ -110,11 +110,11 @@ namespace Unique.DTO.View.BuildingFillPercentageGroup
         /// Status is a plain string. Comparisons against it in code are text comparisons, and no
         /// fixed set of values is enforced here.
         /// </summary>
-        [Column("Status")]
+        [Unique.Lib.NPoco.Column("Status")]
         [Utilities.DTO.Reflection.Column("Status")]
         public string Status { get; set; }
 
-        [Column("Total_Paths_In_Group")]
+        [Unique.Lib.NPoco.Column("Total_Paths_In_Group")]
         [Utilities.DTO.Reflection.Column("Total_Paths_In_Group")]
         public int? TotalPathsInGroup { get; set; }
 

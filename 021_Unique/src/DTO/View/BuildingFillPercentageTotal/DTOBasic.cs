@@ -83,22 +83,22 @@ namespace Unique.DTO.View.BuildingFillPercentageTotal
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
-        [Column("ConnectionGUID")]
+        [Unique.Lib.NPoco.Column("ConnectionGUID")]
         [Utilities.DTO.Reflection.Column("ConnectionGUID")]
         public System.Guid ConnectionGUID { get; set; }
 
-        [Column("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
         [Utilities.DTO.Reflection.Column("BuildingGUID")]
         public System.Guid? BuildingGUID { get; set; }
 
-        [Column("TerminalGUID")]
+        [Unique.Lib.NPoco.Column("TerminalGUID")]
         [Utilities.DTO.Reflection.Column("TerminalGUID")]
         public System.Guid? TerminalGUID { get; set; }
 
         /// <summary>
         /// Nullable, so a missing total reads as null, which is distinct from 0.
         /// </summary>
-        [Column("Combined_Total")]
+        [Unique.Lib.NPoco.Column("Combined_Total")]
         [Utilities.DTO.Reflection.Column("Combined_Total")]
         public int? CombinedTotal { get; set; }
 

@@ -17,19 +17,19 @@ namespace Unique.DTO.View.BuildingSiteView
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("Building_Name")]
+        [Unique.Lib.NPoco.Column("Building_Name")]
         [Utilities.DTO.Reflection.Column("Building_Name")]
         public string BuildingName { get; set; }
 
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Utilities.DTO.Reflection.Column("Site")]
         public string Site { get; set; }
 
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Utilities.DTO.Reflection.Column("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
 

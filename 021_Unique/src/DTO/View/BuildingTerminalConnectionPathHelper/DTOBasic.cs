@@ -2,10 +2,7 @@ using System;
 using CoreBase = Unique.CoreBase;
 using UtilBase = Unique.UtilityBase;
 using Ut = Unique.Utilities;
-using Unique.Utilities.DTO.Util;
 using U = Unique.Utilities;
-using resource = Unique.Utilities.Resource.Core;
-using Unique.CoreBase.DAO.DDL.Reader;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using NPoco = Unique.Lib.NPoco;
 

@@ -2,7 +2,6 @@ using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.View.CALTETIXAddressStations
 {

@@ -1,7 +1,6 @@
 using System;
 using System.Data.SqlTypes;
 
-using StorageOS = Unique.DTO.Function;
 
 namespace Unique.DTO.View.CallAggregateList
 {

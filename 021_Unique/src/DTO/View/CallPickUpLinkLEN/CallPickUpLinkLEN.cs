@@ -3,8 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.Expressions;
-using Unique.Lib.NPoco.DataAnnotations;
 using System.ComponentModel.DataAnnotations;
 
 namespace Unique.DTO.View.CallPickUpLinkLEN

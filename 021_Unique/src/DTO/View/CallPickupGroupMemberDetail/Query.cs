@@ -1,5 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.ExpressionVisitors;
 
 
 

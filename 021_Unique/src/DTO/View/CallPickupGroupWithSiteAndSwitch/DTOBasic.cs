@@ -3,11 +3,7 @@ using System.Data.SqlTypes;
 using System.ComponentModel.DataAnnotations;
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Core;
-using Unique.CoreBase.Utils;
 
-using Unique.Utilities.Types;
-using Unique.Utilities.DTO.DAO;
 using Unique.Utilities.DTO.Reflection;
 using Lib = Unique.Lib;
 

@@ -3,8 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.Expressions;
-using Unique.Lib.NPoco.DataAnnotations;
 using System.ComponentModel.DataAnnotations;
 
 namespace Unique.DTO.View.CallRecordArchiveList
@@ -437,138 +435,138 @@ namespace Unique.DTO.View.CallRecordArchiveList
     /// columns, Year_Month, IsBilled, Type_of_Service, BilledHistoryGUID, Organization_Path or
     /// Is_Priced. Queries that use those columns cannot target this view.
     /// </summary>
-    [Column("GUID")]
-    [ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public System.Guid GUID { get; set; } //GUID
 
-    [Column("BACGUID")]
-    [ColumnAttribute("BACGUID")]
+    [Unique.Lib.NPoco.Column("BACGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("BACGUID")]
     public System.Guid? BACGUID { get; set; } //BACGUID
 
-    [Column("Account_Number")]
-    [ColumnAttribute("Account_Number")]
+    [Unique.Lib.NPoco.Column("Account_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
     public string AccountNumber { get; set; } //Account_Number
 
-    [Column("Subscriber")]
-    [ColumnAttribute("Subscriber")]
+    [Unique.Lib.NPoco.Column("Subscriber")]
+    [Unique.Utilities.DTO.Reflection.Column("Subscriber")]
     public string Subscriber { get; set; } //Subscriber
 
-    [Column("SubscriberGUID")]
-    [ColumnAttribute("SubscriberGUID")]
+    [Unique.Lib.NPoco.Column("SubscriberGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
     public System.Guid? SubscriberGUID { get; set; } //SubscriberGUID
 
-    [Column("OrgGUID")]
-    [ColumnAttribute("OrgGUID")]
+    [Unique.Lib.NPoco.Column("OrgGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
     public System.Guid? OrgGUID { get; set; } //OrgGUID
 
-    [Column("Organization")]
-    [ColumnAttribute("Organization")]
+    [Unique.Lib.NPoco.Column("Organization")]
+    [Unique.Utilities.DTO.Reflection.Column("Organization")]
     public string Organization { get; set; } //Organization
 
-    [Column("SiteGUID")]
-    [ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
     public System.Guid? SiteGUID { get; set; } //SiteGUID
 
-    [Column("Site")]
-    [ColumnAttribute("Site")]
+    [Unique.Lib.NPoco.Column("Site")]
+    [Unique.Utilities.DTO.Reflection.Column("Site")]
     public string Site { get; set; } //Site
 
-    [Column("Site_Code")]
-    [ColumnAttribute("Site_Code")]
+    [Unique.Lib.NPoco.Column("Site_Code")]
+    [Unique.Utilities.DTO.Reflection.Column("Site_Code")]
     public string SiteCode { get; set; } //Site_Code
 
-    [Column("SwitchGUID")]
-    [ColumnAttribute("SwitchGUID")]
+    [Unique.Lib.NPoco.Column("SwitchGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
     public System.Guid? SwitchGUID { get; set; } //SwitchGUID
 
     /// <summary>
     /// This property is named Number; there is no Extension property here.
     /// </summary>
-    [Column("Number")]
-    [ColumnAttribute("Number")]
+    [Unique.Lib.NPoco.Column("Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Number")]
     public string Number { get; set; } //Number
 
-    [Column("Call_Type")]
-    [ColumnAttribute("Call_Type")]
+    [Unique.Lib.NPoco.Column("Call_Type")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Type")]
     public string CallType { get; set; } //Call_Type
 
-    [Column("Auth_Code")]
-    [ColumnAttribute("Auth_Code")]
+    [Unique.Lib.NPoco.Column("Auth_Code")]
+    [Unique.Utilities.DTO.Reflection.Column("Auth_Code")]
     public string AuthCode { get; set; } //Auth_Code
 
-    [Column("Country")]
-    [ColumnAttribute("Country")]
+    [Unique.Lib.NPoco.Column("Country")]
+    [Unique.Utilities.DTO.Reflection.Column("Country")]
     public string Country { get; set; } //Country
 
-    [Column("State")]
-    [ColumnAttribute("State")]
+    [Unique.Lib.NPoco.Column("State")]
+    [Unique.Utilities.DTO.Reflection.Column("State")]
     public string State { get; set; } //State
 
-    [Column("City")]
-    [ColumnAttribute("City")]
+    [Unique.Lib.NPoco.Column("City")]
+    [Unique.Utilities.DTO.Reflection.Column("City")]
     public string City { get; set; } //City
 
-    [Column("Called_Number")]
-    [ColumnAttribute("Called_Number")]
+    [Unique.Lib.NPoco.Column("Called_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Called_Number")]
     public string CalledNumber { get; set; } //Called_Number
 
-    [Column("Switch")]
-    [ColumnAttribute("Switch")]
+    [Unique.Lib.NPoco.Column("Switch")]
+    [Unique.Utilities.DTO.Reflection.Column("Switch")]
     public string Switch { get; set; } //Switch
 
-    [Column("Trunk")]
-    [ColumnAttribute("Trunk")]
+    [Unique.Lib.NPoco.Column("Trunk")]
+    [Unique.Utilities.DTO.Reflection.Column("Trunk")]
     public string Trunk { get; set; } //Trunk
 
     /// <summary>
     /// Cost is a non-nullable decimal, so an unset object reads 0m, and a NULL in the column cannot
     /// be held.
     /// </summary>
-    [Column("Cost")]
-    [ColumnAttribute("Cost")]
+    [Unique.Lib.NPoco.Column("Cost")]
+    [Unique.Utilities.DTO.Reflection.Column("Cost")]
     public decimal Cost { get; set; } //Cost
 
-    [Column("Foreign_Currency")]
-    [ColumnAttribute("Foreign_Currency")]
+    [Unique.Lib.NPoco.Column("Foreign_Currency")]
+    [Unique.Utilities.DTO.Reflection.Column("Foreign_Currency")]
     public decimal? ForeignCurrency { get; set; } //Foreign_Currency
 
     /// <summary>
     /// Duration is a plain double, as in CallRecordList, while Call_Duration is an int?. The two
     /// are mapped separately.
     /// </summary>
-    [Column("Duration")]
-    [ColumnAttribute("Duration")]
+    [Unique.Lib.NPoco.Column("Duration")]
+    [Unique.Utilities.DTO.Reflection.Column("Duration")]
     public double Duration { get; set; } //Duration
 
-    [Column("Call_Duration")]
-    [ColumnAttribute("Call_Duration")]
+    [Unique.Lib.NPoco.Column("Call_Duration")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Duration")]
     public int? CallDuration { get; set; } //Call_Duration
 
-    [Column("Minutes")]
-    [ColumnAttribute("Minutes")]
+    [Unique.Lib.NPoco.Column("Minutes")]
+    [Unique.Utilities.DTO.Reflection.Column("Minutes")]
     public string Minutes { get; set; } //Minutes
 
     /// <summary>
     /// This holds a Guid, not a flag; null is the only state without a value.
     /// </summary>
-    [Column("Billed")]
-    [ColumnAttribute("Billed")]
+    [Unique.Lib.NPoco.Column("Billed")]
+    [Unique.Utilities.DTO.Reflection.Column("Billed")]
     public System.Guid? Billed { get; set; } //Billed
 
-    [Column("Date_Called")]
-    [ColumnAttribute("Date_Called")]
+    [Unique.Lib.NPoco.Column("Date_Called")]
+    [Unique.Utilities.DTO.Reflection.Column("Date_Called")]
     public System.DateTime? DateCalled { get; set; } //Date_Called
 
-    [Column("Bill_To_Date")]
-    [ColumnAttribute("Bill_To_Date")]
+    [Unique.Lib.NPoco.Column("Bill_To_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
     public System.DateTime? BillToDate { get; set; } //Bill_To_Date
 
-    [Column("Call_Date")]
-    [ColumnAttribute("Call_Date")]
+    [Unique.Lib.NPoco.Column("Call_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Date")]
     public System.DateTime? CallDate { get; set; } //Call_Date
 
-    [Column("Call_Time")]
-    [ColumnAttribute("Call_Time")]
+    [Unique.Lib.NPoco.Column("Call_Time")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Time")]
     public System.DateTime? CallTime { get; set; } //Call_Time
 
     public DTOBasic Copy()

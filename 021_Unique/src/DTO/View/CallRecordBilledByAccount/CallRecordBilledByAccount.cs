@@ -3,8 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.Expressions;
-using Unique.Lib.NPoco.DataAnnotations;
 using System.ComponentModel.DataAnnotations;
 
 namespace Unique.DTO.View.CallRecordBilledByAccount
@@ -162,39 +160,39 @@ namespace Unique.DTO.View.CallRecordBilledByAccount
     /// This view has no GUID column, so this type does not implement GUIDField. BACGUID itself is
     /// nullable.
     /// </summary>
-    [Column("BACGUID")]
-    [ColumnAttribute("BACGUID")]
+    [Unique.Lib.NPoco.Column("BACGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("BACGUID")]
     public System.Guid? BACGUID { get; set; } //BACGUID
 
-    [Column("Extension")]
-    [ColumnAttribute("Extension")]
+    [Unique.Lib.NPoco.Column("Extension")]
+    [Unique.Utilities.DTO.Reflection.Column("Extension")]
     public string Extension { get; set; } //Extension
 
-    [Column("SiteGUID")]
-    [ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
     public System.Guid? SiteGUID { get; set; } //SiteGUID
 
-    [Column("Site")]
-    [ColumnAttribute("Site")]
+    [Unique.Lib.NPoco.Column("Site")]
+    [Unique.Utilities.DTO.Reflection.Column("Site")]
     public string Site { get; set; } //Site
 
     /// <summary>
     /// A nullable int caps the count at int.MaxValue. A NULL from the view stays null here.
     /// </summary>
-    [Column("Total_Calls")]
-    [ColumnAttribute("Total_Calls")]
+    [Unique.Lib.NPoco.Column("Total_Calls")]
+    [Unique.Utilities.DTO.Reflection.Column("Total_Calls")]
     public int? TotalCalls { get; set; } //Total_Calls
 
-    [Column("Total_Cost")]
-    [ColumnAttribute("Total_Cost")]
+    [Unique.Lib.NPoco.Column("Total_Cost")]
+    [Unique.Utilities.DTO.Reflection.Column("Total_Cost")]
     public decimal? TotalCost { get; set; } //Total_Cost
 
-    [Column("Year_Month")]
-    [ColumnAttribute("Year_Month")]
+    [Unique.Lib.NPoco.Column("Year_Month")]
+    [Unique.Utilities.DTO.Reflection.Column("Year_Month")]
     public string YearMonth { get; set; } //Year_Month
 
-    [Column("Billed_Fiscal_Year")]
-    [ColumnAttribute("Billed_Fiscal_Year")]
+    [Unique.Lib.NPoco.Column("Billed_Fiscal_Year")]
+    [Unique.Utilities.DTO.Reflection.Column("Billed_Fiscal_Year")]
     public string BilledFiscalYear { get; set; } //Billed_Fiscal_Year
 
     public DTOBasic Copy()

@@ -3,8 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.Expressions;
-using Unique.Lib.NPoco.DataAnnotations;
 using System.ComponentModel.DataAnnotations;
 
 namespace Unique.DTO.View.CallRecordLastCall
@@ -81,12 +79,12 @@ namespace Unique.DTO.View.CallRecordLastCall
     /// This view has no GUID column, so this type does not implement GUIDField. The directory
     /// number is text and may be null.
     /// </summary>
-    [Column("Directory_Number")]
-    [ColumnAttribute("Directory_Number")]
+    [Unique.Lib.NPoco.Column("Directory_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Directory_Number")]
     public string DirectoryNumber { get; set; } //Directory_Number
 
-    [Column("Last_Call")]
-    [ColumnAttribute("Last_Call")]
+    [Unique.Lib.NPoco.Column("Last_Call")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Call")]
     public System.DateTime? LastCall { get; set; } //Last_Call
 
     public DTOBasic Copy()

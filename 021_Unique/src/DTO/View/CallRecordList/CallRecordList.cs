@@ -3,8 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Lib.NPoco.Expressions;
-using Unique.Lib.NPoco.DataAnnotations;
 using System.ComponentModel.DataAnnotations;
 
 namespace Unique.DTO.View.CallRecordList
@@ -22,190 +20,190 @@ namespace Unique.DTO.View.CallRecordList
     /// Unlike the other Guid columns, GUID is not nullable, so a new object holds Guid.Empty until
     /// a row or a caller sets it. GUIDField is implemented through this property.
     /// </summary>
-    [Column("GUID")]
-    [ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public System.Guid GUID { get; set; } //GUID
 
     /// <summary>
     /// The Column and ColumnAttribute names must be identical. Under ExplicitColumns, NPoco maps
     /// only properties that carry Column, so a property added without it is never read or written.
     /// </summary>
-    [Column("BACGUID")]
-    [ColumnAttribute("BACGUID")]
+    [Unique.Lib.NPoco.Column("BACGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("BACGUID")]
     public System.Guid? BACGUID { get; set; } //BACGUID
 
-    [Column("Account_Number")]
-    [ColumnAttribute("Account_Number")]
+    [Unique.Lib.NPoco.Column("Account_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
     public string AccountNumber { get; set; } //Account_Number
 
-    [Column("Subscriber")]
-    [ColumnAttribute("Subscriber")]
+    [Unique.Lib.NPoco.Column("Subscriber")]
+    [Unique.Utilities.DTO.Reflection.Column("Subscriber")]
     public string Subscriber { get; set; } //Subscriber
 
-    [Column("SubscriberGUID")]
-    [ColumnAttribute("SubscriberGUID")]
+    [Unique.Lib.NPoco.Column("SubscriberGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
     public System.Guid? SubscriberGUID { get; set; } //SubscriberGUID
 
-    [Column("OrgGUID")]
-    [ColumnAttribute("OrgGUID")]
+    [Unique.Lib.NPoco.Column("OrgGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
     public System.Guid? OrgGUID { get; set; } //OrgGUID
 
-    [Column("Organization")]
-    [ColumnAttribute("Organization")]
+    [Unique.Lib.NPoco.Column("Organization")]
+    [Unique.Utilities.DTO.Reflection.Column("Organization")]
     public string Organization { get; set; } //Organization
 
-    [Column("Org_Code")]
-    [ColumnAttribute("Org_Code")]
+    [Unique.Lib.NPoco.Column("Org_Code")]
+    [Unique.Utilities.DTO.Reflection.Column("Org_Code")]
     public string OrgCode { get; set; } //Org_Code
 
-    [Column("SiteGUID")]
-    [ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
     public System.Guid? SiteGUID { get; set; } //SiteGUID
 
-    [Column("Site")]
-    [ColumnAttribute("Site")]
+    [Unique.Lib.NPoco.Column("Site")]
+    [Unique.Utilities.DTO.Reflection.Column("Site")]
     public string Site { get; set; } //Site
 
-    [Column("Site_Code")]
-    [ColumnAttribute("Site_Code")]
+    [Unique.Lib.NPoco.Column("Site_Code")]
+    [Unique.Utilities.DTO.Reflection.Column("Site_Code")]
     public string SiteCode { get; set; } //Site_Code
 
-    [Column("SwitchGUID")]
-    [ColumnAttribute("SwitchGUID")]
+    [Unique.Lib.NPoco.Column("SwitchGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
     public System.Guid? SwitchGUID { get; set; } //SwitchGUID
 
     /// <summary>
     /// The date and the time come from separate nullable columns, and either one can be null
     /// without the other.
     /// </summary>
-    [Column("Call_Date")]
-    [ColumnAttribute("Call_Date")]
+    [Unique.Lib.NPoco.Column("Call_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Date")]
     public System.DateTime? CallDate { get; set; } //Call_Date
 
-    [Column("Call_Time")]
-    [ColumnAttribute("Call_Time")]
+    [Unique.Lib.NPoco.Column("Call_Time")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Time")]
     public System.DateTime? CallTime { get; set; } //Call_Time
 
-    [Column("Extension")]
-    [ColumnAttribute("Extension")]
+    [Unique.Lib.NPoco.Column("Extension")]
+    [Unique.Utilities.DTO.Reflection.Column("Extension")]
     public string Extension { get; set; } //Extension
 
-    [Column("Commercial_Number")]
-    [ColumnAttribute("Commercial_Number")]
+    [Unique.Lib.NPoco.Column("Commercial_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Commercial_Number")]
     public string CommercialNumber { get; set; } //Commercial_Number
 
-    [Column("Call_Type")]
-    [ColumnAttribute("Call_Type")]
+    [Unique.Lib.NPoco.Column("Call_Type")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Type")]
     public string CallType { get; set; } //Call_Type
 
-    [Column("Auth_Code")]
-    [ColumnAttribute("Auth_Code")]
+    [Unique.Lib.NPoco.Column("Auth_Code")]
+    [Unique.Utilities.DTO.Reflection.Column("Auth_Code")]
     public string AuthCode { get; set; } //Auth_Code
 
-    [Column("Country")]
-    [ColumnAttribute("Country")]
+    [Unique.Lib.NPoco.Column("Country")]
+    [Unique.Utilities.DTO.Reflection.Column("Country")]
     public string Country { get; set; } //Country
 
-    [Column("State")]
-    [ColumnAttribute("State")]
+    [Unique.Lib.NPoco.Column("State")]
+    [Unique.Utilities.DTO.Reflection.Column("State")]
     public string State { get; set; } //State
 
-    [Column("City")]
-    [ColumnAttribute("City")]
+    [Unique.Lib.NPoco.Column("City")]
+    [Unique.Utilities.DTO.Reflection.Column("City")]
     public string City { get; set; } //City
 
-    [Column("Called_Number")]
-    [ColumnAttribute("Called_Number")]
+    [Unique.Lib.NPoco.Column("Called_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Called_Number")]
     public string CalledNumber { get; set; } //Called_Number
 
-    [Column("Switch")]
-    [ColumnAttribute("Switch")]
+    [Unique.Lib.NPoco.Column("Switch")]
+    [Unique.Utilities.DTO.Reflection.Column("Switch")]
     public string Switch { get; set; } //Switch
 
-    [Column("Trunk")]
-    [ColumnAttribute("Trunk")]
+    [Unique.Lib.NPoco.Column("Trunk")]
+    [Unique.Utilities.DTO.Reflection.Column("Trunk")]
     public string Trunk { get; set; } //Trunk
 
-    [Column("Cost")]
-    [ColumnAttribute("Cost")]
+    [Unique.Lib.NPoco.Column("Cost")]
+    [Unique.Utilities.DTO.Reflection.Column("Cost")]
     public decimal? Cost { get; set; } //Cost
 
-    [Column("Mission_Funded_Cost")]
-    [ColumnAttribute("Mission_Funded_Cost")]
+    [Unique.Lib.NPoco.Column("Mission_Funded_Cost")]
+    [Unique.Utilities.DTO.Reflection.Column("Mission_Funded_Cost")]
     public decimal? MissionFundedCost { get; set; } //Mission_Funded_Cost
 
-    [Column("Foreign_Currency")]
-    [ColumnAttribute("Foreign_Currency")]
+    [Unique.Lib.NPoco.Column("Foreign_Currency")]
+    [Unique.Utilities.DTO.Reflection.Column("Foreign_Currency")]
     public decimal? ForeignCurrency { get; set; } //Foreign_Currency
 
     /// <summary>
     /// Duration is a plain double, unlike the nullable Call_Duration below, so an unset object
     /// reads 0 rather than null.
     /// </summary>
-    [Column("Duration")]
-    [ColumnAttribute("Duration")]
+    [Unique.Lib.NPoco.Column("Duration")]
+    [Unique.Utilities.DTO.Reflection.Column("Duration")]
     public double Duration { get; set; } //Duration
 
-    [Column("Call_Duration")]
-    [ColumnAttribute("Call_Duration")]
+    [Unique.Lib.NPoco.Column("Call_Duration")]
+    [Unique.Utilities.DTO.Reflection.Column("Call_Duration")]
     public int? CallDuration { get; set; } //Call_Duration
 
-    [Column("Minutes")]
-    [ColumnAttribute("Minutes")]
+    [Unique.Lib.NPoco.Column("Minutes")]
+    [Unique.Utilities.DTO.Reflection.Column("Minutes")]
     public string Minutes { get; set; } //Minutes
 
     /// <summary>
     /// Billed holds a Guid, not a flag. The yes/no state is kept separately in IsBilled.
     /// </summary>
-    [Column("Billed")]
-    [ColumnAttribute("Billed")]
+    [Unique.Lib.NPoco.Column("Billed")]
+    [Unique.Utilities.DTO.Reflection.Column("Billed")]
     public System.Guid? Billed { get; set; } //Billed
 
-    [Column("VendorMediaImportProjectGUID")]
-    [ColumnAttribute("VendorMediaImportProjectGUID")]
+    [Unique.Lib.NPoco.Column("VendorMediaImportProjectGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportProjectGUID")]
     public System.Guid? VendorMediaImportProjectGUID { get; set; } //VendorMediaImportProjectGUID
 
-    [Column("VendorMediaImportPrjFileGUID")]
-    [ColumnAttribute("VendorMediaImportPrjFileGUID")]
+    [Unique.Lib.NPoco.Column("VendorMediaImportPrjFileGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportPrjFileGUID")]
     public System.Guid? VendorMediaImportPrjFileGUID { get; set; } //VendorMediaImportPrjFileGUID
 
-    [Column("VendorMediaImportPrjGroupGUID")]
-    [ColumnAttribute("VendorMediaImportPrjGroupGUID")]
+    [Unique.Lib.NPoco.Column("VendorMediaImportPrjGroupGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportPrjGroupGUID")]
     public System.Guid? VendorMediaImportPrjGroupGUID { get; set; } //VendorMediaImportPrjGroupGUID
 
     /// <summary>
     /// Year_Month is mapped as text, so ordering and comparison on it are by string, not by date.
     /// </summary>
-    [Column("Year_Month")]
-    [ColumnAttribute("Year_Month")]
+    [Unique.Lib.NPoco.Column("Year_Month")]
+    [Unique.Utilities.DTO.Reflection.Column("Year_Month")]
     public string YearMonth { get; set; } //Year_Month
 
-    [Column("IsBilled")]
-    [ColumnAttribute("IsBilled")]
+    [Unique.Lib.NPoco.Column("IsBilled")]
+    [Unique.Utilities.DTO.Reflection.Column("IsBilled")]
     public bool? IsBilled { get; set; } //IsBilled
 
-    [Column("Date_Called")]
-    [ColumnAttribute("Date_Called")]
+    [Unique.Lib.NPoco.Column("Date_Called")]
+    [Unique.Utilities.DTO.Reflection.Column("Date_Called")]
     public System.DateTime? DateCalled { get; set; } //Date_Called
 
-    [Column("Bill_To_Date")]
-    [ColumnAttribute("Bill_To_Date")]
+    [Unique.Lib.NPoco.Column("Bill_To_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
     public System.DateTime? BillToDate { get; set; } //Bill_To_Date
 
-    [Column("Type_of_Service")]
-    [ColumnAttribute("Type_of_Service")]
+    [Unique.Lib.NPoco.Column("Type_of_Service")]
+    [Unique.Utilities.DTO.Reflection.Column("Type_of_Service")]
     public string TypeofService { get; set; } //Type_of_Service
 
-    [Column("BilledHistoryGUID")]
-    [ColumnAttribute("BilledHistoryGUID")]
+    [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
     public System.Guid? BilledHistoryGUID { get; set; } //BilledHistoryGUID
 
-    [Column("Organization_Path")]
-    [ColumnAttribute("Organization_Path")]
+    [Unique.Lib.NPoco.Column("Organization_Path")]
+    [Unique.Utilities.DTO.Reflection.Column("Organization_Path")]
     public string OrganizationPath { get; set; } //Organization_Path
 
-    [Column("Is_Priced")]
-    [ColumnAttribute("Is_Priced")]
+    [Unique.Lib.NPoco.Column("Is_Priced")]
+    [Unique.Utilities.DTO.Reflection.Column("Is_Priced")]
     public bool? IsPriced { get; set; } //Is_Priced
 
     /// <summary>

@@ -1,7 +1,6 @@
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
 using GUNL=Unique.DTO.View.CircuitAlternateNameList;
-using AppUtil=Unique.Utilities.Application;
 
 namespace Unique.DTO.View.CircuitAlternateNameList{
    /// <summary>

@@ -2,8 +2,6 @@ using System.Data.SqlClient;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
-using Unique.CoreBase.Interface.Criteria;
 using Unique.DTO.View.CircuitConnectivity;
 
 namespace Unique.DTO.View.CircuitConnectivity

@@ -1,8 +1,6 @@
 using System;
-using Unique.Utilities.DTO.Validation;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Custom;
 
 namespace Unique.DTO.View.CircuitList
 {

@@ -1,8 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util.DBUtil.Statement;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Util;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
@@ -446,31 +444,31 @@ namespace Unique.DTO.View.CircuitOnlyDetailList
         /// default Guid until one is assigned.
         /// </summary>
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
-        [Column(SchemaDef.FdGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
         public System.Guid GUID { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitName)]
-        [Column(SchemaDef.FdCircuitName)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitName)]
         public string CircuitName { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitType)]
-        [Column(SchemaDef.FdCircuitType)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitType)]
         public string CircuitType { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSite)]
-        [Column(SchemaDef.FdSite)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdSite)]
         public string Site { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrganizationName)]
-        [Column(SchemaDef.FdOrganizationName)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOrganizationName)]
         public string OrganizationName { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrganizationPath)]
-        [Column(SchemaDef.FdOrganizationPath)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOrganizationPath)]
         public string OrganizationPath { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitDescription)]
-        [Column(SchemaDef.FdCircuitDescription)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitDescription)]
         public string CircuitDescription { set; get; }
 
         /// <summary>
@@ -478,15 +476,15 @@ namespace Unique.DTO.View.CircuitOnlyDetailList
         /// short, so values are limited to -32768..32767, and a new instance starts at 0.
         /// </summary>
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDefaultNeededPaths)]
-        [Column(SchemaDef.FdDefaultNeededPaths)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdDefaultNeededPaths)]
         public short DefaultNeededPaths { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdTroubleRestorationPriority)]
-        [Column(SchemaDef.FdTroubleRestorationPriority)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdTroubleRestorationPriority)]
         public string TroubleRestorationPriority { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBandwidth)]
-        [Column(SchemaDef.FdBandwidth)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdBandwidth)]
         public string Bandwidth { set; get; }
 
         /// <summary>
@@ -496,167 +494,167 @@ namespace Unique.DTO.View.CircuitOnlyDetailList
         /// SchemaName and both Column attributes here.
         /// </summary>
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc1)]
-        [Column(SchemaDef.FdCircuitMisc1)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc1)]
         public string CircuitMisc1 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc2)]
-        [Column(SchemaDef.FdCircuitMisc2)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc2)]
         public string CircuitMisc2 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc3)]
-        [Column(SchemaDef.FdCircuitMisc3)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc3)]
         public string CircuitMisc3 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc4)]
-        [Column(SchemaDef.FdCircuitMisc4)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc4)]
         public string CircuitMisc4 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc5)]
-        [Column(SchemaDef.FdCircuitMisc5)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc5)]
         public string CircuitMisc5 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc6)]
-        [Column(SchemaDef.FdCircuitMisc6)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc6)]
         public string CircuitMisc6 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc7)]
-        [Column(SchemaDef.FdCircuitMisc7)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc7)]
         public string CircuitMisc7 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc8)]
-        [Column(SchemaDef.FdCircuitMisc8)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc8)]
         public string CircuitMisc8 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc9)]
-        [Column(SchemaDef.FdCircuitMisc9)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc9)]
         public string CircuitMisc9 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc10)]
-        [Column(SchemaDef.FdCircuitMisc10)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc10)]
         public string CircuitMisc10 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc11)]
-        [Column(SchemaDef.FdCircuitMisc11)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc11)]
         public string CircuitMisc11 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc12)]
-        [Column(SchemaDef.FdCircuitMisc12)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc12)]
         public string CircuitMisc12 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc13)]
-        [Column(SchemaDef.FdCircuitMisc13)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc13)]
         public string CircuitMisc13 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc14)]
-        [Column(SchemaDef.FdCircuitMisc14)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc14)]
         public string CircuitMisc14 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc15)]
-        [Column(SchemaDef.FdCircuitMisc15)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc15)]
         public string CircuitMisc15 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc16)]
-        [Column(SchemaDef.FdCircuitMisc16)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc16)]
         public string CircuitMisc16 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc17)]
-        [Column(SchemaDef.FdCircuitMisc17)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc17)]
         public string CircuitMisc17 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc18)]
-        [Column(SchemaDef.FdCircuitMisc18)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc18)]
         public string CircuitMisc18 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc19)]
-        [Column(SchemaDef.FdCircuitMisc19)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc19)]
         public string CircuitMisc19 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc20)]
-        [Column(SchemaDef.FdCircuitMisc20)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc20)]
         public string CircuitMisc20 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc21)]
-        [Column(SchemaDef.FdCircuitMisc21)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc21)]
         public string CircuitMisc21 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc22)]
-        [Column(SchemaDef.FdCircuitMisc22)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc22)]
         public string CircuitMisc22 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc23)]
-        [Column(SchemaDef.FdCircuitMisc23)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc23)]
         public string CircuitMisc23 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc24)]
-        [Column(SchemaDef.FdCircuitMisc24)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc24)]
         public string CircuitMisc24 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc25)]
-        [Column(SchemaDef.FdCircuitMisc25)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc25)]
         public string CircuitMisc25 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc26)]
-        [Column(SchemaDef.FdCircuitMisc26)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc26)]
         public string CircuitMisc26 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc27)]
-        [Column(SchemaDef.FdCircuitMisc27)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc27)]
         public string CircuitMisc27 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc28)]
-        [Column(SchemaDef.FdCircuitMisc28)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc28)]
         public string CircuitMisc28 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc29)]
-        [Column(SchemaDef.FdCircuitMisc29)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc29)]
         public string CircuitMisc29 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc30)]
-        [Column(SchemaDef.FdCircuitMisc30)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc30)]
         public string CircuitMisc30 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc31)]
-        [Column(SchemaDef.FdCircuitMisc31)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc31)]
         public string CircuitMisc31 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc32)]
-        [Column(SchemaDef.FdCircuitMisc32)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc32)]
         public string CircuitMisc32 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc33)]
-        [Column(SchemaDef.FdCircuitMisc33)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc33)]
         public string CircuitMisc33 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc34)]
-        [Column(SchemaDef.FdCircuitMisc34)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc34)]
         public string CircuitMisc34 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc35)]
-        [Column(SchemaDef.FdCircuitMisc35)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc35)]
         public string CircuitMisc35 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc36)]
-        [Column(SchemaDef.FdCircuitMisc36)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc36)]
         public string CircuitMisc36 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc37)]
-        [Column(SchemaDef.FdCircuitMisc37)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc37)]
         public string CircuitMisc37 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc38)]
-        [Column(SchemaDef.FdCircuitMisc38)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc38)]
         public string CircuitMisc38 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc39)]
-        [Column(SchemaDef.FdCircuitMisc39)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc39)]
         public string CircuitMisc39 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCircuitMisc40)]
-        [Column(SchemaDef.FdCircuitMisc40)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdCircuitMisc40)]
         public string CircuitMisc40 { set; get; }
 
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdNotes)]
-        [Column(SchemaDef.FdNotes)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdNotes)]
         public string Notes { set; get; }
 
         /// <summary>
@@ -664,7 +662,7 @@ namespace Unique.DTO.View.CircuitOnlyDetailList
         /// expressed as null. A new DTOBasic holds the default Guid here until one is assigned.
         /// </summary>
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSiteGUID)]
-        [Column(SchemaDef.FdSiteGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdSiteGUID)]
         public System.Guid SiteGUID { set; get; }
 
         /// <summary>
@@ -673,7 +671,7 @@ namespace Unique.DTO.View.CircuitOnlyDetailList
         /// the property is null.
         /// </summary>
         [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrganizationGUID)]
-        [Column(SchemaDef.FdOrganizationGUID)]
+        [Unique.Lib.NPoco.Column(SchemaDef.FdOrganizationGUID)]
         public System.Nullable<System.Guid> OrganizationGUID { set; get; }
 
 

@@ -1,16 +1,10 @@
 using System;
 
-using Unique.CoreBase.Common;
-using Unique.CoreBase.Core;
-using Unique.CoreBase.DB;
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Structures;
 using Unique.Lib.NPoco;
 using Unique.Meta;
-using Unique.Utilities.Collections;
 using Unique.Utilities.DTO.Reflection;
 
-using QEW = Unique.CoreBase.Root.DAOCore.DAODataCommand.QueryExprWhere;
 using EN = Unique.DTO.View.CiscoAccountingView;
 
 

@@ -1,7 +1,5 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util.DBUtil.Statement;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Util;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 

@@ -4,7 +4,6 @@ using System.Data.SqlTypes;
 using System.Xml.Serialization;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.AttrProp;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
 

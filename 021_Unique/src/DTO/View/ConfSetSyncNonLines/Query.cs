@@ -1,7 +1,6 @@
 using System.ComponentModel.DataAnnotations;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 

@@ -1,7 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.ClauseGroup;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.ClauseItem;
-using Unique.DTO.View.ConfSetSyncPrimaryApps;
 
 namespace Unique.DTO.View.ConfSetSyncOtherPrimaryApp
 {

@@ -1,5 +1,3 @@
-using Unique.Base.Meta;
-using Unique.CoreBase.Root.Utility;
 
 namespace Unique.DTO.View.ConfSetSyncOtherPrimaryApp
 {

@@ -1,12 +1,5 @@
 using System.ComponentModel.DataAnnotations;
-using Unique.Meta.DBMeta.DDBMapping;
-using Unique.CAIRS.DTO;
-using Unique.DataAccess.DAO;
-using Unique.Utilities.Helper;
-using Unique.Meta.DBMeta.Annotation;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using BasicQuery = Unique.DataAccess.DAO.BasicDTO.BasicQuery;
-using CommonDTO = Unique.DataAccess.DAO.CommonDTO;
 
 namespace Unique.DTO.View.ConfSetSyncPrimaryAppExisting
 {

@@ -1,5 +1,3 @@
-using Unique.CoreBase.DTO.SQLMaker.NamedCustomFunction;
-using Unique.CoreBase.Utilities.DTOUtilities;
 
 namespace Unique.DTO.View.ConfSetSyncPrimaryKeyApp
 {

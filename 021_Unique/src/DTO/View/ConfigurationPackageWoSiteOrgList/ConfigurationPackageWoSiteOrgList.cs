@@ -231,15 +231,15 @@ namespace Unique.DTO.View.ConfigurationPackageWoSiteOrgList
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("Configuration_Package_Category")]
+		[Unique.Lib.NPoco.Column("Configuration_Package_Category")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Configuration_Package_Category")]
 		public String ConfigurationPackageCategory { get; set; }
 
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column("Package_Name")]
+		[Unique.Lib.NPoco.Column("Package_Name")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Package_Name")]
 		public String PackageName { get; set; }
 
@@ -247,61 +247,61 @@ namespace Unique.DTO.View.ConfigurationPackageWoSiteOrgList
 		/// Package_Type, Package_Action, WorkFlowGUID and the Boolean flags are non-nullable. A
 		/// NULL in any of those columns has no representation here.
 		/// </summary>
-		[Column("Package_Type")]
+		[Unique.Lib.NPoco.Column("Package_Type")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Package_Type")]
 		public Byte PackageType { get; set; }
 
-		[Column("Package_Action")]
+		[Unique.Lib.NPoco.Column("Package_Action")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Package_Action")]
 		public Byte PackageAction { get; set; }
 
 		/// <summary>
 		/// Nullable, unlike WorkFlowGUID below, so a row with no category reads as null.
 		/// </summary>
-		[Column("PackageCategoryGUID")]
+		[Unique.Lib.NPoco.Column("PackageCategoryGUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("PackageCategoryGUID")]
 		public Guid? PackageCategoryGUID { get; set; }
 
-		[Column("WorkFlowGUID")]
+		[Unique.Lib.NPoco.Column("WorkFlowGUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("WorkFlowGUID")]
 		public Guid WorkFlowGUID { get; set; }
 
-		[Column("Is_Private")]
+		[Unique.Lib.NPoco.Column("Is_Private")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Is_Private")]
 		public Boolean IsPrivate { get; set; }
 
-		[Column("Limit_By_Site")]
+		[Unique.Lib.NPoco.Column("Limit_By_Site")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Limit_By_Site")]
 		public Boolean LimitBySite { get; set; }
 
-		[Column("Limit_By_Organization")]
+		[Unique.Lib.NPoco.Column("Limit_By_Organization")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Limit_By_Organization")]
 		public Boolean LimitByOrganization { get; set; }
 
-		[Column("Limit_By_Subscriber_Type")]
+		[Unique.Lib.NPoco.Column("Limit_By_Subscriber_Type")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Limit_By_Subscriber_Type")]
 		public Byte LimitBySubscriberType { get; set; }
 
-		[Column("Requires_Resource_Approval")]
+		[Unique.Lib.NPoco.Column("Requires_Resource_Approval")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Requires_Resource_Approval")]
 		public Boolean RequiresResourceApproval { get; set; }
 
-		[Column("Require_File_Attachment")]
+		[Unique.Lib.NPoco.Column("Require_File_Attachment")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Require_File_Attachment")]
 		public Boolean RequireFileAttachment { get; set; }
 
-		[Column("File_Attachment_Note")]
+		[Unique.Lib.NPoco.Column("File_Attachment_Note")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("File_Attachment_Note")]
 		public String FileAttachmentNote { get; set; }
 
-		[Column("Description")]
+		[Unique.Lib.NPoco.Column("Description")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Description")]
 		public String Description { get; set; }
 
 		/// <summary>
 		/// Nullable, so a row with no sort value reads as null, not 0.
 		/// </summary>
-		[Column("SortOrder")]
+		[Unique.Lib.NPoco.Column("SortOrder")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("SortOrder")]
 		public Int32? SortOrder { get; set; }
 

@@ -132,7 +132,7 @@ namespace Unique.DTO.View.ConfigurationPackagesWithCategories
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
 		public Guid GUID { get; set; }
 
@@ -140,31 +140,31 @@ namespace Unique.DTO.View.ConfigurationPackagesWithCategories
 		/// PackageCategoryGUID and SiteGUID are nullable Guids. GUID, Package_Action, Package_Type
 		/// and Is_Private are not nullable and cannot hold a NULL.
 		/// </summary>
-		[Column("PackageCategoryGUID")]
+		[Unique.Lib.NPoco.Column("PackageCategoryGUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("PackageCategoryGUID")]
 		public Guid? PackageCategoryGUID { get; set; }
 
-		[Column("Package_Action")]
+		[Unique.Lib.NPoco.Column("Package_Action")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Package_Action")]
 		public Byte PackageAction { get; set; }
 
-		[Column("Package_Name")]
+		[Unique.Lib.NPoco.Column("Package_Name")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Package_Name")]
 		public String PackageName { get; set; }
 
-		[Column("Package_Type")]
+		[Unique.Lib.NPoco.Column("Package_Type")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Package_Type")]
 		public Byte PackageType { get; set; }
 
-		[Column("Is_Private")]
+		[Unique.Lib.NPoco.Column("Is_Private")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Is_Private")]
 		public Boolean IsPrivate { get; set; }
 
-		[Column("SiteGUID")]
+		[Unique.Lib.NPoco.Column("SiteGUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
 		public Guid? SiteGUID { get; set; }
 
-		[Column("Configuration_Package_Category")]
+		[Unique.Lib.NPoco.Column("Configuration_Package_Category")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Configuration_Package_Category")]
 		public String ConfigurationPackageCategory { get; set; }
 

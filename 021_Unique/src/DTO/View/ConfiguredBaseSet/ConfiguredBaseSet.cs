@@ -182,51 +182,51 @@ namespace Unique.DTO.View.ConfiguredBaseSet
 		/// <summary>
 		/// Required by GUIDField. As a non-nullable Guid it cannot hold a NULL from the view.
 		/// </summary>
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column("SwitchGUID")]
+		[Unique.Lib.NPoco.Column("SwitchGUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("SwitchGUID")]
 		public Guid? SwitchGUID { get; set; }
 
-		[Column("Site")]
+		[Unique.Lib.NPoco.Column("Site")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Site")]
 		public String Site { get; set; }
 
-		[Column("Port_Name")]
+		[Unique.Lib.NPoco.Column("Port_Name")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Port_Name")]
 		public String PortName { get; set; }
 
-		[Column("Directory_Number")]
+		[Unique.Lib.NPoco.Column("Directory_Number")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Number")]
 		public String DirectoryNumber { get; set; }
 
-		[Column("Primary_Number")]
+		[Unique.Lib.NPoco.Column("Primary_Number")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Primary_Number")]
 		public String PrimaryNumber { get; set; }
 
-		[Column("Floor")]
+		[Unique.Lib.NPoco.Column("Floor")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Floor")]
 		public String Floor { get; set; }
 
-		[Column("Room")]
+		[Unique.Lib.NPoco.Column("Room")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Room")]
 		public String Room { get; set; }
 
-		[Column("Jack")]
+		[Unique.Lib.NPoco.Column("Jack")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Jack")]
 		public String Jack { get; set; }
 
-		[Column("Connectivity_Misc_1")]
+		[Unique.Lib.NPoco.Column("Connectivity_Misc_1")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_1")]
 		public String ConnectivityMisc1 { get; set; }
 
-		[Column("Connectivity_Misc_2")]
+		[Unique.Lib.NPoco.Column("Connectivity_Misc_2")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_2")]
 		public String ConnectivityMisc2 { get; set; }
 
-		[Column("Connectivity_Misc_3")]
+		[Unique.Lib.NPoco.Column("Connectivity_Misc_3")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_3")]
 		public String ConnectivityMisc3 { get; set; }
 

@@ -1,10 +1,6 @@
 using Unique.DTO.View.ConfiguredBaseSet;
 using Unique.CoreBase;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Message;
-using Unique.CoreBase.SecurityCore;
-using Unique.CoreBase.Security.DAOPermission;
 
 namespace Unique.DTO.View.ConfiguredBaseSet
 {

@@ -15,74 +15,74 @@ namespace Unique.DTO.View.ConfiguredItemByAccount
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column("Item_Number_or_Name")]
+		[Unique.Lib.NPoco.Column("Item_Number_or_Name")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Number_or_Name")]
 		public String ItemNumberorName { get; set; }
 
-		[Column("Item_Type")]
+		[Unique.Lib.NPoco.Column("Item_Type")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Type")]
 		public String ItemType { get; set; }
 
-		[Column("Item_Delete_Date")]
+		[Unique.Lib.NPoco.Column("Item_Delete_Date")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Delete_Date")]
 		public DateTime? ItemDeleteDate { get; set; }
 
-		[Column("Account_Number")]
+		[Unique.Lib.NPoco.Column("Account_Number")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Account_Number")]
 		public String AccountNumber { get; set; }
 
 		/// <summary>
 		/// Nullable byte, so a NULL account type stays null instead of reading as 0.
 		/// </summary>
-		[Column("Account_Type")]
+		[Unique.Lib.NPoco.Column("Account_Type")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Account_Type")]
 		public Byte? AccountType { get; set; }
 
-		[Column("Site")]
+		[Unique.Lib.NPoco.Column("Site")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Site")]
 		public String Site { get; set; }
 
-		[Column("Organization_Name")]
+		[Unique.Lib.NPoco.Column("Organization_Name")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Organization_Name")]
 		public String OrganizationName { get; set; }
 
-		[Column("Organization_Path")]
+		[Unique.Lib.NPoco.Column("Organization_Path")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Organization_Path")]
 		public String OrganizationPath { get; set; }
 
-		[Column("Billing_Start_Date")]
+		[Unique.Lib.NPoco.Column("Billing_Start_Date")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Billing_Start_Date")]
 		public DateTime? BillingStartDate { get; set; }
 
-		[Column("Billing_End_Date")]
+		[Unique.Lib.NPoco.Column("Billing_End_Date")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Billing_End_Date")]
 		public DateTime? BillingEndDate { get; set; }
 
-		[Column("Charge_Type")]
+		[Unique.Lib.NPoco.Column("Charge_Type")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Charge_Type")]
 		public String ChargeType { get; set; }
 
-		[Column("BillingAccountGuid")]
+		[Unique.Lib.NPoco.Column("BillingAccountGuid")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("BillingAccountGuid")]
 		public Guid? BillingAccountGuid { get; set; }
 
-		[Column("SiteGUID")]
+		[Unique.Lib.NPoco.Column("SiteGUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
 		public Guid? SiteGUID { get; set; }
 
-		[Column("OrganizationGUID")]
+		[Unique.Lib.NPoco.Column("OrganizationGUID")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("OrganizationGUID")]
 		public Guid? OrganizationGUID { get; set; }
 
-		[Column("ItemTypeValue")]
+		[Unique.Lib.NPoco.Column("ItemTypeValue")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("ItemTypeValue")]
 		public Byte? ItemTypeValue { get; set; }
 
-		[Column("Customer_Code")]
+		[Unique.Lib.NPoco.Column("Customer_Code")]
 		[Unique.Utilities.DTO.Reflection.ColumnAttribute("Customer_Code")]
 		public String CustomerCode { get; set; }
 

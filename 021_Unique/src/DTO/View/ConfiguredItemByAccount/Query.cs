@@ -1,5 +1,4 @@
 using Unique.CoreBase;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.ConfiguredItemByAccount

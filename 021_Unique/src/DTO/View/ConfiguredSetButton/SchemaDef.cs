@@ -1,4 +1,3 @@
-using Unique.Utility;
 
 namespace Unique.DTO.View.ConfiguredSetButton
 {

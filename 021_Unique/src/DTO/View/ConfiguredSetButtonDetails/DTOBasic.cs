@@ -2,16 +2,7 @@ using Unique.Lib.NPoco;
 using System;
 using Unique.Meta;
 using Unique.Utilities.DTO;
-using Unique.Utilities.String;
-using Unique.Utilities.Log;
-using Unique.Utilities.Validation;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Interfaces.Validation;
-using Unique.CoreBase.Validation.Attributes;
-using Unique.CoreBase.Validation.Interfaces;
-using Unique.CoreBase.Interfaces.Base;
-using Unique.CoreBase.Base;
-using Unique.CoreBase.Validation.Helper;
 using DtoColumn = Unique.Utilities.DTO.Reflection.ColumnAttribute;
 
 namespace Unique.DTO.View.ConfiguredSetButtonDetails

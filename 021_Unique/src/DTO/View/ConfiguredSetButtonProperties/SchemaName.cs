@@ -1,5 +1,4 @@
 using Unique.DTO;
-using Unique.DTO.Management;
 
 namespace Unique.DTO.View.ConfiguredSetButtonProperties
 {

@@ -4,10 +4,6 @@ using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.ColTypes;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.ColTypes.Common;
-using Unique.CoreBase.Root.DAOCore.Val;
-using Unique.Base.DTO;
 using Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.ConfiguredSetButtons

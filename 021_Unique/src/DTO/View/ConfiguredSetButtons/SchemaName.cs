@@ -1,8 +1,3 @@
-using ZenleMex;
-using Unique.MetaManager;
-using Unique.DTO.Collections;
-using Unique.Validaton;
-using Unique.Exceptions;
 using Unique.DTO;
 
 namespace Unique.DTO.View.ConfiguredSetButtons

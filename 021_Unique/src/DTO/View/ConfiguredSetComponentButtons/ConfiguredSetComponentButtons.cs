@@ -2,9 +2,7 @@ using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.FluentMappings;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.DAOCore;
 
 namespace Unique.DTO.View.ConfiguredSetComponentButtons
 {

@@ -108,28 +108,28 @@ namespace Unique.DTO.View.ConfiguredSetFeatures
 		/// SwitchFeatureGUID, GUID and SiteGUID are non-nullable; only SwitchGUID here loads a NULL
 		/// as null.
 		/// </summary>
-		[Column("SwitchFeatureGUID")]
-		[ColumnAttribute("SwitchFeatureGUID")]
+		[Unique.Lib.NPoco.Column("SwitchFeatureGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchFeatureGUID")]
 		public System.Guid SwitchFeatureGUID { get; set; }
 
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public System.Guid GUID { get; set; }
 
-		[Column("SiteGUID")]
-		[ColumnAttribute("SiteGUID")]
+		[Unique.Lib.NPoco.Column("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
 		public System.Guid SiteGUID { get; set; }
 
-		[Column("SwitchGUID")]
-		[ColumnAttribute("SwitchGUID")]
+		[Unique.Lib.NPoco.Column("SwitchGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
 		public System.Nullable<System.Guid> SwitchGUID { get; set; }
 
-		[Column("Directory_Number")]
-		[ColumnAttribute("Directory_Number")]
+		[Unique.Lib.NPoco.Column("Directory_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Directory_Number")]
 		public string DirectoryNumber { get; set; }
 
-		[Column("Port_Name")]
-		[ColumnAttribute("Port_Name")]
+		[Unique.Lib.NPoco.Column("Port_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Name")]
 		public string PortName { get; set; }
 
 		#pragma warning disable HAA0101 // Array allocation for params parameter

@@ -1,11 +1,7 @@
-using Unique.Utilities.Exceptions;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.Utilities.DTOUtilities;
-using Unique.CoreBase.DTO.SQLQueryModifier;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.GenericQuery;
 
 namespace Unique.DTO.View.ConnectionFillPercentage
 {

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using VDoc = Unique.Utilities.DTO.Attribute.Validation;
 using Co = Unique.CoreBase;
 using Dao = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.View.ConnectivityBuildingPickList

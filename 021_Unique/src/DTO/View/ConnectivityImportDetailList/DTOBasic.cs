@@ -3,7 +3,6 @@ namespace Unique.DTO.View.ConnectivityImportDetailList
 	using Unique.CoreBase.DTO;
 	using System;
 	using System.Collections.Generic;
-	using Unique.Utilities.DTO.Core;
 	using Unique.Utilities.DTO.Reflection;
 	using Unique.Lib.NPoco;
 
@@ -21,95 +20,95 @@ namespace Unique.DTO.View.ConnectivityImportDetailList
 
 		#region Column Field List : GUID, CrossConnectGUID, Circuit_Name, Segment_Number, Directory_Number, Port_Name, Assigned_Site, Assigned_Building, Floor, Room, Jack, Cross_Site, Building_Name, Terminal_Name, Terminal_Position, Connection_Name, Path_Number, Path_Position, Path_Usage, Import_Status, Import_Notes
 
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public System.Guid GUID { get; set; }
 		
-		[Column("CrossConnectGUID")]
-		[ColumnAttribute("CrossConnectGUID")]
+		[Unique.Lib.NPoco.Column("CrossConnectGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("CrossConnectGUID")]
 		public System.Guid CrossConnectGUID { get; set; }
 		
-		[Column("Circuit_Name")]
-		[ColumnAttribute("Circuit_Name")]
+		[Unique.Lib.NPoco.Column("Circuit_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Circuit_Name")]
 		public string CircuitName { get; set; }
 		
-		[Column("Segment_Number")]
-		[ColumnAttribute("Segment_Number")]
+		[Unique.Lib.NPoco.Column("Segment_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Segment_Number")]
 		public short? SegmentNumber { get; set; }
 		
-		[Column("Directory_Number")]
-		[ColumnAttribute("Directory_Number")]
+		[Unique.Lib.NPoco.Column("Directory_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Directory_Number")]
 		public string DirectoryNumber { get; set; }
 		
-		[Column("Port_Name")]
-		[ColumnAttribute("Port_Name")]
+		[Unique.Lib.NPoco.Column("Port_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Name")]
 		public string PortName { get; set; }
 		
-		[Column("Assigned_Site")]
-		[ColumnAttribute("Assigned_Site")]
+		[Unique.Lib.NPoco.Column("Assigned_Site")]
+		[Unique.Utilities.DTO.Reflection.Column("Assigned_Site")]
 		public string AssignedSite { get; set; }
 		
-		[Column("Assigned_Building")]
-		[ColumnAttribute("Assigned_Building")]
+		[Unique.Lib.NPoco.Column("Assigned_Building")]
+		[Unique.Utilities.DTO.Reflection.Column("Assigned_Building")]
 		public string AssignedBuilding { get; set; }
 		
-		[Column("Floor")]
-		[ColumnAttribute("Floor")]
+		[Unique.Lib.NPoco.Column("Floor")]
+		[Unique.Utilities.DTO.Reflection.Column("Floor")]
 		public string Floor { get; set; }
 		
-		[Column("Room")]
-		[ColumnAttribute("Room")]
+		[Unique.Lib.NPoco.Column("Room")]
+		[Unique.Utilities.DTO.Reflection.Column("Room")]
 		public string Room { get; set; }
 		
-		[Column("Jack")]
-		[ColumnAttribute("Jack")]
+		[Unique.Lib.NPoco.Column("Jack")]
+		[Unique.Utilities.DTO.Reflection.Column("Jack")]
 		public string Jack { get; set; }
 		
-		[Column("Cross_Site")]
-		[ColumnAttribute("Cross_Site")]
+		[Unique.Lib.NPoco.Column("Cross_Site")]
+		[Unique.Utilities.DTO.Reflection.Column("Cross_Site")]
 		public string CrossSite { get; set; }
 		
-		[Column("Building_Name")]
-		[ColumnAttribute("Building_Name")]
+		[Unique.Lib.NPoco.Column("Building_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Building_Name")]
 		public string BuildingName { get; set; }
 		
-		[Column("Terminal_Name")]
-		[ColumnAttribute("Terminal_Name")]
+		[Unique.Lib.NPoco.Column("Terminal_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Terminal_Name")]
 		public string TerminalName { get; set; }
 		
 		/// <summary>
 		/// This is int? like the raw detail view, unlike the short in ConnectivityListView. For
 		/// example, a value of 40000 fits here but overflows a short.
 		/// </summary>
-		[Column("Terminal_Position")]
-		[ColumnAttribute("Terminal_Position")]
+		[Unique.Lib.NPoco.Column("Terminal_Position")]
+		[Unique.Utilities.DTO.Reflection.Column("Terminal_Position")]
 		public int? TerminalPosition { get; set; }
 		
-		[Column("Connection_Name")]
-		[ColumnAttribute("Connection_Name")]
+		[Unique.Lib.NPoco.Column("Connection_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Connection_Name")]
 		public string ConnectionName { get; set; }
 		
-		[Column("Path_Number")]
-		[ColumnAttribute("Path_Number")]
+		[Unique.Lib.NPoco.Column("Path_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Path_Number")]
 		public int? PathNumber { get; set; }
 		
-		[Column("Path_Position")]
-		[ColumnAttribute("Path_Position")]
+		[Unique.Lib.NPoco.Column("Path_Position")]
+		[Unique.Utilities.DTO.Reflection.Column("Path_Position")]
 		public int? PathPosition { get; set; }
 		
-		[Column("Path_Usage")]
-		[ColumnAttribute("Path_Usage")]
+		[Unique.Lib.NPoco.Column("Path_Usage")]
+		[Unique.Utilities.DTO.Reflection.Column("Path_Usage")]
 		public string PathUsage { get; set; }
 		
 		/// <summary>
 		/// Holds 0 to 255 or null. The meaning of each value is not defined here.
 		/// </summary>
-		[Column("Import_Status")]
-		[ColumnAttribute("Import_Status")]
+		[Unique.Lib.NPoco.Column("Import_Status")]
+		[Unique.Utilities.DTO.Reflection.Column("Import_Status")]
 		public byte? ImportStatus { get; set; }
 		
-		[Column("Import_Notes")]
-		[ColumnAttribute("Import_Notes")]
+		[Unique.Lib.NPoco.Column("Import_Notes")]
+		[Unique.Utilities.DTO.Reflection.Column("Import_Notes")]
 		public string ImportNotes { get; set; }
 		#endregion
 

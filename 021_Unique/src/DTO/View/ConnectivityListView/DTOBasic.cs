@@ -4,7 +4,6 @@ namespace Unique.DTO.View.ConnectivityListView
     using System.Collections.Generic;
     using Unique.CoreBase.DTO;
     using Unique.Lib.NPoco;
-    using Unique.Utilities.DTO.Core;
     using Unique.Utilities.DTO.Reflection;
 
     /// <summary>
@@ -28,127 +27,127 @@ namespace Unique.DTO.View.ConnectivityListView
 		/// TerminalPosition, BuildingGUID and DedicatedPlant are non-nullable while their
 		/// neighbours are nullable.
 		/// </summary>
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public System.Guid GUID { get; set; }
 		
-		[Column("AssignmentGUID")]
-		[ColumnAttribute("AssignmentGUID")]
+		[Unique.Lib.NPoco.Column("AssignmentGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("AssignmentGUID")]
 		public System.Guid? AssignmentGUID { get; set; }
 		
-		[Column("Cross_Site")]
-		[ColumnAttribute("Cross_Site")]
+		[Unique.Lib.NPoco.Column("Cross_Site")]
+		[Unique.Utilities.DTO.Reflection.Column("Cross_Site")]
 		public string CrossSite { get; set; }
 		
-		[Column("Building")]
-		[ColumnAttribute("Building")]
+		[Unique.Lib.NPoco.Column("Building")]
+		[Unique.Utilities.DTO.Reflection.Column("Building")]
 		public string Building { get; set; }
 		
-		[Column("Terminal")]
-		[ColumnAttribute("Terminal")]
+		[Unique.Lib.NPoco.Column("Terminal")]
+		[Unique.Utilities.DTO.Reflection.Column("Terminal")]
 		public string Terminal { get; set; }
 		
-		[Column("Connection")]
-		[ColumnAttribute("Connection")]
+		[Unique.Lib.NPoco.Column("Connection")]
+		[Unique.Utilities.DTO.Reflection.Column("Connection")]
 		public string Connection { get; set; }
 		
-		[Column("Path")]
-		[ColumnAttribute("Path")]
+		[Unique.Lib.NPoco.Column("Path")]
+		[Unique.Utilities.DTO.Reflection.Column("Path")]
 		public int? Path { get; set; }
 		
-		[Column("PathUsageGUID")]
-		[ColumnAttribute("PathUsageGUID")]
+		[Unique.Lib.NPoco.Column("PathUsageGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("PathUsageGUID")]
 		public System.Guid? PathUsageGUID { get; set; }
 		
-		[Column("Terminal_Position")]
-		[ColumnAttribute("Terminal_Position")]
+		[Unique.Lib.NPoco.Column("Terminal_Position")]
+		[Unique.Utilities.DTO.Reflection.Column("Terminal_Position")]
 		public short TerminalPosition { get; set; }
 		
-		[Column("Path_Position")]
-		[ColumnAttribute("Path_Position")]
+		[Unique.Lib.NPoco.Column("Path_Position")]
+		[Unique.Utilities.DTO.Reflection.Column("Path_Position")]
 		public short? PathPosition { get; set; }
 		
-		[Column("Binding_Post")]
-		[ColumnAttribute("Binding_Post")]
+		[Unique.Lib.NPoco.Column("Binding_Post")]
+		[Unique.Utilities.DTO.Reflection.Column("Binding_Post")]
 		public int? BindingPost { get; set; }
 		
-		[Column("Frame")]
-		[ColumnAttribute("Frame")]
+		[Unique.Lib.NPoco.Column("Frame")]
+		[Unique.Utilities.DTO.Reflection.Column("Frame")]
 		public string Frame { get; set; }
 		
-		[Column("Row")]
-		[ColumnAttribute("Row")]
+		[Unique.Lib.NPoco.Column("Row")]
+		[Unique.Utilities.DTO.Reflection.Column("Row")]
 		public short? Row { get; set; }
 		
-		[Column("Block")]
-		[ColumnAttribute("Block")]
+		[Unique.Lib.NPoco.Column("Block")]
+		[Unique.Utilities.DTO.Reflection.Column("Block")]
 		public short? Block { get; set; }
 		
-		[Column("Pin")]
-		[ColumnAttribute("Pin")]
+		[Unique.Lib.NPoco.Column("Pin")]
+		[Unique.Utilities.DTO.Reflection.Column("Pin")]
 		public short? Pin { get; set; }
 		
 		/// <summary>
 		/// The In_ columns repeat the Binding_Post, Frame, Row, Block and Pin set under an In_
 		/// prefix, with the same types.
 		/// </summary>
-		[Column("In_Binding_Post")]
-		[ColumnAttribute("In_Binding_Post")]
+		[Unique.Lib.NPoco.Column("In_Binding_Post")]
+		[Unique.Utilities.DTO.Reflection.Column("In_Binding_Post")]
 		public int? InBindingPost { get; set; }
 		
-		[Column("In_Frame")]
-		[ColumnAttribute("In_Frame")]
+		[Unique.Lib.NPoco.Column("In_Frame")]
+		[Unique.Utilities.DTO.Reflection.Column("In_Frame")]
 		public string InFrame { get; set; }
 		
-		[Column("In_Row")]
-		[ColumnAttribute("In_Row")]
+		[Unique.Lib.NPoco.Column("In_Row")]
+		[Unique.Utilities.DTO.Reflection.Column("In_Row")]
 		public short? InRow { get; set; }
 		
-		[Column("In_Block")]
-		[ColumnAttribute("In_Block")]
+		[Unique.Lib.NPoco.Column("In_Block")]
+		[Unique.Utilities.DTO.Reflection.Column("In_Block")]
 		public short? InBlock { get; set; }
 		
-		[Column("In_Pin")]
-		[ColumnAttribute("In_Pin")]
+		[Unique.Lib.NPoco.Column("In_Pin")]
+		[Unique.Utilities.DTO.Reflection.Column("In_Pin")]
 		public short? InPin { get; set; }
 		
-		[Column("BuildingGUID")]
-		[ColumnAttribute("BuildingGUID")]
+		[Unique.Lib.NPoco.Column("BuildingGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BuildingGUID")]
 		public System.Guid BuildingGUID { get; set; }
 		
-		[Column("ConnectionGUID")]
-		[ColumnAttribute("ConnectionGUID")]
+		[Unique.Lib.NPoco.Column("ConnectionGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ConnectionGUID")]
 		public System.Guid? ConnectionGUID { get; set; }
 		
 		/// <summary>
 		/// This is a byte, not a bool, so it can hold any value from 0 to 255.
 		/// </summary>
-		[Column("DedicatedPlant")]
-		[ColumnAttribute("DedicatedPlant")]
+		[Unique.Lib.NPoco.Column("DedicatedPlant")]
+		[Unique.Utilities.DTO.Reflection.Column("DedicatedPlant")]
 		public byte DedicatedPlant { get; set; }
 		
-		[Column("Floor")]
-		[ColumnAttribute("Floor")]
+		[Unique.Lib.NPoco.Column("Floor")]
+		[Unique.Utilities.DTO.Reflection.Column("Floor")]
 		public string Floor { get; set; }
 		
-		[Column("Room")]
-		[ColumnAttribute("Room")]
+		[Unique.Lib.NPoco.Column("Room")]
+		[Unique.Utilities.DTO.Reflection.Column("Room")]
 		public string Room { get; set; }
 		
-		[Column("Jack")]
-		[ColumnAttribute("Jack")]
+		[Unique.Lib.NPoco.Column("Jack")]
+		[Unique.Utilities.DTO.Reflection.Column("Jack")]
 		public string Jack { get; set; }
 		
-		[Column("Connectivity_Misc_1")]
-		[ColumnAttribute("Connectivity_Misc_1")]
+		[Unique.Lib.NPoco.Column("Connectivity_Misc_1")]
+		[Unique.Utilities.DTO.Reflection.Column("Connectivity_Misc_1")]
 		public string ConnectivityMisc1 { get; set; }
 		
-		[Column("Connectivity_Misc_2")]
-		[ColumnAttribute("Connectivity_Misc_2")]
+		[Unique.Lib.NPoco.Column("Connectivity_Misc_2")]
+		[Unique.Utilities.DTO.Reflection.Column("Connectivity_Misc_2")]
 		public string ConnectivityMisc2 { get; set; }
 		
-		[Column("Connectivity_Misc_3")]
-		[ColumnAttribute("Connectivity_Misc_3")]
+		[Unique.Lib.NPoco.Column("Connectivity_Misc_3")]
+		[Unique.Utilities.DTO.Reflection.Column("Connectivity_Misc_3")]
 		public string ConnectivityMisc3 { get; set; }
 		#endregion
 

@@ -1,13 +1,8 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.QueryParam;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.DTOAttribute;
-using Unique.CoreBase.Root.DTO.RelationShipTree;
-using Unique.UtilityBase.Data.Query.QueryCommand;
-using Unique.Base.Library.Expressions;
 
 namespace Unique.DTO.View.ConnectivityMinimumPosition
 {

@@ -1,11 +1,8 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Report.Excel;
-using Unique.Criteria;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Facade;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.View.ConnectivityPathList

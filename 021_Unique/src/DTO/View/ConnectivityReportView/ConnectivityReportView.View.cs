@@ -1,11 +1,8 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Report.Excel;
-using Unique.Criteria;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Facade;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.View.ConnectivityReportView
@@ -404,132 +401,132 @@ namespace Unique.DTO.View.ConnectivityReportView
         /// <summary>
         /// GUID and BuildingGUID are plain Guid; in a new instance they hold Guid.Empty until read.
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
-        [Column("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
         [Unique.Utilities.DTO.Reflection.Column("BuildingGUID")]
         public Guid BuildingGUID { get; set; }
         /// <summary>
         /// ConnectionGUID, SetGUID and CircuitGUID are Guid?, so a NULL in these columns reads as
         /// null rather than Guid.Empty.
         /// </summary>
-        [Column("ConnectionGUID")]
+        [Unique.Lib.NPoco.Column("ConnectionGUID")]
         [Unique.Utilities.DTO.Reflection.Column("ConnectionGUID")]
         public Guid? ConnectionGUID { get; set; }
-        [Column("Circuit_Name")]
+        [Unique.Lib.NPoco.Column("Circuit_Name")]
         [Unique.Utilities.DTO.Reflection.Column("Circuit_Name")]
         public String CircuitName { get; set; }
         /// <summary>
         /// Segment_Number is a nullable Int16 while Terminal_Position is a non-nullable Int16; both
         /// hold only −32768 to 32767.
         /// </summary>
-        [Column("Segment_Number")]
+        [Unique.Lib.NPoco.Column("Segment_Number")]
         [Unique.Utilities.DTO.Reflection.Column("Segment_Number")]
         public Int16? SegmentNumber { get; set; }
-        [Column("Directory_Number")]
+        [Unique.Lib.NPoco.Column("Directory_Number")]
         [Unique.Utilities.DTO.Reflection.Column("Directory_Number")]
         public String DirectoryNumber { get; set; }
-        [Column("Port_Name")]
+        [Unique.Lib.NPoco.Column("Port_Name")]
         [Unique.Utilities.DTO.Reflection.Column("Port_Name")]
         public String PortName { get; set; }
-        [Column("SetGUID")]
+        [Unique.Lib.NPoco.Column("SetGUID")]
         [Unique.Utilities.DTO.Reflection.Column("SetGUID")]
         public Guid? SetGUID { get; set; }
-        [Column("CircuitGUID")]
+        [Unique.Lib.NPoco.Column("CircuitGUID")]
         [Unique.Utilities.DTO.Reflection.Column("CircuitGUID")]
         public Guid? CircuitGUID { get; set; }
-        [Column("Terminal_Position")]
+        [Unique.Lib.NPoco.Column("Terminal_Position")]
         [Unique.Utilities.DTO.Reflection.Column("Terminal_Position")]
         public Int16 TerminalPosition { get; set; }
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Unique.Utilities.DTO.Reflection.Column("Site")]
         public String Site { get; set; }
-        [Column("Building")]
+        [Unique.Lib.NPoco.Column("Building")]
         [Unique.Utilities.DTO.Reflection.Column("Building")]
         public String Building { get; set; }
-        [Column("Terminal")]
+        [Unique.Lib.NPoco.Column("Terminal")]
         [Unique.Utilities.DTO.Reflection.Column("Terminal")]
         public String Terminal { get; set; }
-        [Column("Connection")]
+        [Unique.Lib.NPoco.Column("Connection")]
         [Unique.Utilities.DTO.Reflection.Column("Connection")]
         public String Connection { get; set; }
         /// <summary>
         /// Byte, not Boolean: the property holds 0 to 255, and callers must compare it as a number.
         /// </summary>
-        [Column("DedicatedPlant")]
+        [Unique.Lib.NPoco.Column("DedicatedPlant")]
         [Unique.Utilities.DTO.Reflection.Column("DedicatedPlant")]
         public Byte DedicatedPlant { get; set; }
         /// <summary>
         /// Path, Previous_Path and Next_Path are Int32?, while the other location columns are
         /// strings.
         /// </summary>
-        [Column("Path")]
+        [Unique.Lib.NPoco.Column("Path")]
         [Unique.Utilities.DTO.Reflection.Column("Path")]
         public Int32? Path { get; set; }
         /// <summary>
         /// Nullable, unlike TerminalPosition, so a NULL path position reads as null.
         /// </summary>
-        [Column("Path_Position")]
+        [Unique.Lib.NPoco.Column("Path_Position")]
         [Unique.Utilities.DTO.Reflection.Column("Path_Position")]
         public Int16? PathPosition { get; set; }
-        [Column("Floor")]
+        [Unique.Lib.NPoco.Column("Floor")]
         [Unique.Utilities.DTO.Reflection.Column("Floor")]
         public String Floor { get; set; }
-        [Column("Room")]
+        [Unique.Lib.NPoco.Column("Room")]
         [Unique.Utilities.DTO.Reflection.Column("Room")]
         public String Room { get; set; }
-        [Column("Jack")]
+        [Unique.Lib.NPoco.Column("Jack")]
         [Unique.Utilities.DTO.Reflection.Column("Jack")]
         public String Jack { get; set; }
         /// <summary>
         /// The misc columns are nullable strings like the other string properties; a NULL reads as
         /// null, which callers must allow for.
         /// </summary>
-        [Column("Connectivity_Misc_1")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_1")]
         [Unique.Utilities.DTO.Reflection.Column("Connectivity_Misc_1")]
         public String ConnectivityMisc1 { get; set; }
-        [Column("Connectivity_Misc_2")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_2")]
         [Unique.Utilities.DTO.Reflection.Column("Connectivity_Misc_2")]
         public String ConnectivityMisc2 { get; set; }
-        [Column("Connectivity_Misc_3")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_3")]
         [Unique.Utilities.DTO.Reflection.Column("Connectivity_Misc_3")]
         public String ConnectivityMisc3 { get; set; }
         /// <summary>
         /// The Previous_ properties use the same types as Site, Building, Terminal, Connection and
         /// Path above.
         /// </summary>
-        [Column("Previous_Site")]
+        [Unique.Lib.NPoco.Column("Previous_Site")]
         [Unique.Utilities.DTO.Reflection.Column("Previous_Site")]
         public String PreviousSite { get; set; }
-        [Column("Previous_Building")]
+        [Unique.Lib.NPoco.Column("Previous_Building")]
         [Unique.Utilities.DTO.Reflection.Column("Previous_Building")]
         public String PreviousBuilding { get; set; }
-        [Column("Previous_Terminal")]
+        [Unique.Lib.NPoco.Column("Previous_Terminal")]
         [Unique.Utilities.DTO.Reflection.Column("Previous_Terminal")]
         public String PreviousTerminal { get; set; }
-        [Column("Previous_Connection")]
+        [Unique.Lib.NPoco.Column("Previous_Connection")]
         [Unique.Utilities.DTO.Reflection.Column("Previous_Connection")]
         public String PreviousConnection { get; set; }
-        [Column("Previous_Path")]
+        [Unique.Lib.NPoco.Column("Previous_Path")]
         [Unique.Utilities.DTO.Reflection.Column("Previous_Path")]
         public Int32? PreviousPath { get; set; }
         /// <summary>
         /// The Next_ group has the same five columns and types as the Previous_ group.
         /// </summary>
-        [Column("Next_Site")]
+        [Unique.Lib.NPoco.Column("Next_Site")]
         [Unique.Utilities.DTO.Reflection.Column("Next_Site")]
         public String NextSite { get; set; }
-        [Column("Next_Building")]
+        [Unique.Lib.NPoco.Column("Next_Building")]
         [Unique.Utilities.DTO.Reflection.Column("Next_Building")]
         public String NextBuilding { get; set; }
-        [Column("Next_Terminal")]
+        [Unique.Lib.NPoco.Column("Next_Terminal")]
         [Unique.Utilities.DTO.Reflection.Column("Next_Terminal")]
         public String NextTerminal { get; set; }
-        [Column("Next_Connection")]
+        [Unique.Lib.NPoco.Column("Next_Connection")]
         [Unique.Utilities.DTO.Reflection.Column("Next_Connection")]
         public String NextConnection { get; set; }
-        [Column("Next_Path")]
+        [Unique.Lib.NPoco.Column("Next_Path")]
         [Unique.Utilities.DTO.Reflection.Column("Next_Path")]
         public Int32? NextPath { get; set; }
         #endregion Model

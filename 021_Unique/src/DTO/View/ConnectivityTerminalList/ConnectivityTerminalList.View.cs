@@ -1,11 +1,8 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Report.Excel;
-using Unique.Criteria;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Facade;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.View.ConnectivityTerminalList
@@ -102,30 +99,30 @@ namespace Unique.DTO.View.ConnectivityTerminalList
     public class DTOBasic : IDTOBase, GUIDField
     {
         #region Model
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
-        [Column("CrossConnectGUID")]
+        [Unique.Lib.NPoco.Column("CrossConnectGUID")]
         [Unique.Utilities.DTO.Reflection.Column("CrossConnectGUID")]
         public Guid CrossConnectGUID { get; set; }
         /// <summary>
         /// Int16, so the value must fit in −32768 to 32767; a wider column type in the view would
         /// need a wider property.
         /// </summary>
-        [Column("Position")]
+        [Unique.Lib.NPoco.Column("Position")]
         [Unique.Utilities.DTO.Reflection.Column("Position")]
         public Int16 Position { get; set; }
         /// <summary>
         /// Every id here is a non-nullable Guid, so none of these columns can come back as null; a
         /// column that allows NULL would need Guid?.
         /// </summary>
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         public Guid SiteGUID { get; set; }
-        [Column("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
         [Unique.Utilities.DTO.Reflection.Column("BuildingGUID")]
         public Guid BuildingGUID { get; set; }
-        [Column("TerminalGUID")]
+        [Unique.Lib.NPoco.Column("TerminalGUID")]
         [Unique.Utilities.DTO.Reflection.Column("TerminalGUID")]
         public Guid TerminalGUID { get; set; }
         #endregion Model

@@ -1,11 +1,8 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Report.Excel;
-using Unique.Criteria;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Facade;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.View.CrossConnectSetView
@@ -92,23 +89,23 @@ namespace Unique.DTO.View.CrossConnectSetView
     public class DTOBasic : IDTOBase, GUIDField
     {
         #region Model
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
         /// <summary>
         /// PortGUID and SetMainPortGUID are nullable, and AssignmentGUID and SetMainGUID are not;
         /// these types must follow the view's nullability.
         /// </summary>
-        [Column("PortGUID")]
+        [Unique.Lib.NPoco.Column("PortGUID")]
         [Unique.Utilities.DTO.Reflection.Column("PortGUID")]
         public Guid? PortGUID { get; set; }
-        [Column("AssignmentGUID")]
+        [Unique.Lib.NPoco.Column("AssignmentGUID")]
         [Unique.Utilities.DTO.Reflection.Column("AssignmentGUID")]
         public Guid AssignmentGUID { get; set; }
-        [Column("SetMainGUID")]
+        [Unique.Lib.NPoco.Column("SetMainGUID")]
         [Unique.Utilities.DTO.Reflection.Column("SetMainGUID")]
         public Guid SetMainGUID { get; set; }
-        [Column("SetMainPortGUID")]
+        [Unique.Lib.NPoco.Column("SetMainPortGUID")]
         [Unique.Utilities.DTO.Reflection.Column("SetMainPortGUID")]
         public Guid? SetMainPortGUID { get; set; }
         #endregion Model

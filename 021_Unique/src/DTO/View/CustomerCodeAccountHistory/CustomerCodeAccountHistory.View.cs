@@ -1,11 +1,8 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Report.Excel;
-using Unique.Criteria;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root;
-using Unique.CoreBase.Facade;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 namespace Unique.DTO.View.CustomerCodeAccountHistory
@@ -160,48 +157,48 @@ namespace Unique.DTO.View.CustomerCodeAccountHistory
         /// Each property carries two Column attributes, NPoco's and the project's reflection one;
         /// both must hold the same view column name.
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
-        [Column("Customer_Code")]
+        [Unique.Lib.NPoco.Column("Customer_Code")]
         [Unique.Utilities.DTO.Reflection.Column("Customer_Code")]
         public String CustomerCode { get; set; }
-        [Column("Customer_Name")]
+        [Unique.Lib.NPoco.Column("Customer_Name")]
         [Unique.Utilities.DTO.Reflection.Column("Customer_Name")]
         public String CustomerName { get; set; }
-        [Column("Primary_Contact_Number")]
+        [Unique.Lib.NPoco.Column("Primary_Contact_Number")]
         [Unique.Utilities.DTO.Reflection.Column("Primary_Contact_Number")]
         public String PrimaryContactNumber { get; set; }
-        [Column("Email_Address")]
+        [Unique.Lib.NPoco.Column("Email_Address")]
         [Unique.Utilities.DTO.Reflection.Column("Email_Address")]
         public String EmailAddress { get; set; }
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Unique.Utilities.DTO.Reflection.Column("Site")]
         public String Site { get; set; }
         /// <summary>
         /// Nullable, so a NULL in this column reads as null; GUID above is a plain Guid and holds
         /// Guid.Empty in a new instance.
         /// </summary>
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         public Guid? SiteGUID { get; set; }
-        [Column("Account_Number")]
+        [Unique.Lib.NPoco.Column("Account_Number")]
         [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
         public String AccountNumber { get; set; }
-        [Column("Organization_Name")]
+        [Unique.Lib.NPoco.Column("Organization_Name")]
         [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
         public String OrganizationName { get; set; }
-        [Column("Organization_Path")]
+        [Unique.Lib.NPoco.Column("Organization_Path")]
         [Unique.Utilities.DTO.Reflection.Column("Organization_Path")]
         public String OrganizationPath { get; set; }
         /// <summary>
         /// Both billing dates are nullable, so a NULL in either column comes back as null rather
         /// than a default date.
         /// </summary>
-        [Column("Billing_Start_Date")]
+        [Unique.Lib.NPoco.Column("Billing_Start_Date")]
         [Unique.Utilities.DTO.Reflection.Column("Billing_Start_Date")]
         public DateTime? BillingStartDate { get; set; }
-        [Column("Billing_End_Date")]
+        [Unique.Lib.NPoco.Column("Billing_End_Date")]
         [Unique.Utilities.DTO.Reflection.Column("Billing_End_Date")]
         public DateTime? BillingEndDate { get; set; }
         #endregion Model

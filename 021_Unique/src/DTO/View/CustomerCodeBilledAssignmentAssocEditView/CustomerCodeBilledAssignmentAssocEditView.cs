@@ -1,12 +1,8 @@
 using System;
 using System.ComponentModel.DataAnnotations;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAO.Data;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Meta;
 using Unique.Utilities;
 using Unique.Lib.NPoco;
 

@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.Lib.Extension;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 

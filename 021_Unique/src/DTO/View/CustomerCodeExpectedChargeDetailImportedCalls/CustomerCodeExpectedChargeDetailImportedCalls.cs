@@ -1,8 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.TypeHandler;
-using Unique.Lib.Extension;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 

@@ -3,15 +3,10 @@ namespace Unique.DTO.View.CustomerCodeExpectedChargeSummary
 using System;
 
 using Unique.Utilities;
-using Unique.Utilities.DataConv;
-using Unique.Utilities.DTO.Validation;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.ClassDef;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Utilities;
-using Unique.CoreBase.Utilities.Validation;
 
 using Unique.Lib.NPoco;
 

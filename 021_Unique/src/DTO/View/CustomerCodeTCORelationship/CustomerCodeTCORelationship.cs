@@ -3,13 +3,8 @@ using System.ComponentModel.DataAnnotations;
 using System.ComponentModel.DataAnnotations.Schema;
 using Unique.Lib.NPoco;
 
-using Unique.CoreBase.DAO;
-using Unique.CoreBase.DAO.SQLBuilder;
-using Unique.Utilities.Convertor;
-using Unique.Lib.NPoco.DataAnnotations;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DTOCore;
 using Unique.CoreBase.Root;
 
 

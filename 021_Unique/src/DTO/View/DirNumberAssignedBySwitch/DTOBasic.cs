@@ -12,37 +12,37 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 	[ExplicitColumns()]	
     public class DTOBasic : IDTOBase,  Unique.CoreBase.DTO.GUIDField
 	{
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		[Utilities.DTO.Reflection.Column("GUID")]
 		public System.Guid  GUID  {get;set;}  
 
-		[Column("NumberPlanGUID")]
+		[Unique.Lib.NPoco.Column("NumberPlanGUID")]
 		[Utilities.DTO.Reflection.Column("NumberPlanGUID")]
 		public System.Guid  NumberPlanGUID  {get;set;}  
 
-		[Column("Directory_Number")]
+		[Unique.Lib.NPoco.Column("Directory_Number")]
 		[Utilities.DTO.Reflection.Column("Directory_Number")]
 		public string  DirectoryNumber  {get;set;}  
 
 		/// <summary>
 		/// Typed as byte, so every Number_Type value must fit 0 to 255.
 		/// </summary>
-		[Column("Number_Type")]
+		[Unique.Lib.NPoco.Column("Number_Type")]
 		[Utilities.DTO.Reflection.Column("Number_Type")]
         public byte NumberType { get; set; }
 
-        [Column("Port_Number")]
+        [Unique.Lib.NPoco.Column("Port_Number")]
 		[Utilities.DTO.Reflection.Column("Port_Number")]
         public string PortNumber { get; set; }
 
 		/// <summary>
 		/// Nullable, so rows may arrive without a switch.
 		/// </summary>
-		[Column("SwitchGUID")]
+		[Unique.Lib.NPoco.Column("SwitchGUID")]
 		[Utilities.DTO.Reflection.Column("SwitchGUID")]
 		public System.Guid? SwitchGUID { get; set; }  
 
-		[Column("DirectoryLineGUID")]
+		[Unique.Lib.NPoco.Column("DirectoryLineGUID")]
 		[Utilities.DTO.Reflection.Column("DirectoryLineGUID")]
 		public System.Guid? DirectoryLineGUID { get; set; }  
 

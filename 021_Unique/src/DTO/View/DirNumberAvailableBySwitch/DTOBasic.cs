@@ -12,33 +12,33 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 	[ExplicitColumns()]	
     public class DTOBasic : IDTOBase,  Unique.CoreBase.DTO.GUIDField
 	{
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		[Utilities.DTO.Reflection.Column("GUID")]
 		public System.Guid  GUID  {get;set;}  
 
-		[Column("NumberPlanGUID")]
+		[Unique.Lib.NPoco.Column("NumberPlanGUID")]
 		[Utilities.DTO.Reflection.Column("NumberPlanGUID")]
 		public System.Guid  NumberPlanGUID  {get;set;}  
 
-		[Column("Directory_Number")]
+		[Unique.Lib.NPoco.Column("Directory_Number")]
 		[Utilities.DTO.Reflection.Column("Directory_Number")]
 		public string  DirectoryNumber  {get;set;}  
 
 		/// <summary>
 		/// Typed as byte, so every Number_Type value in the view must fit 0 to 255.
 		/// </summary>
-		[Column("Number_Type")]
+		[Unique.Lib.NPoco.Column("Number_Type")]
 		[Utilities.DTO.Reflection.Column("Number_Type")]
 		public byte  NumberType  {get;set;}  
 
 		/// <summary>
 		/// Nullable, unlike NumberPlanGUID, so code reading it must handle a missing date.
 		/// </summary>
-		[Column("Date_Last_Deleted")]
+		[Unique.Lib.NPoco.Column("Date_Last_Deleted")]
 		[Utilities.DTO.Reflection.Column("Date_Last_Deleted")]
 		public System.DateTime? DateLastDeleted { get; set; }  
 
-		[Column("SwitchGUID")]
+		[Unique.Lib.NPoco.Column("SwitchGUID")]
 		[Utilities.DTO.Reflection.Column("SwitchGUID")]
 		public System.Guid? SwitchGUID { get; set; }  
 

@@ -1,7 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
 
-using NiceReflection = FastMember.TypeAccessor;
 
 namespace Unique.DTO.View.DirectoryNumberBySwitch {
 /// <summary>	Schema definition of the view DirectoryNumberBySwitch.

@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Option;
 using Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.DirectoryUnofficial

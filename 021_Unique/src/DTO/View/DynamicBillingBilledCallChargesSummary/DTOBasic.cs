@@ -19,43 +19,43 @@ namespace Unique.DTO.View.DynamicBillingBilledCallChargesSummary
         /// Both Column attributes must carry the same name as the view column, or one of the two
         /// mappings misses it.
         /// </summary>
-        [Column("Billing_Period_Start_Date")]
+        [Unique.Lib.NPoco.Column("Billing_Period_Start_Date")]
         [Utilities.DTO.Reflection.Column("Billing_Period_Start_Date")]
         public System.DateTime BillingPeriodStartDate { get; set; }
 
-        [Column("Billing_Period_End_Date")]
+        [Unique.Lib.NPoco.Column("Billing_Period_End_Date")]
         [Utilities.DTO.Reflection.Column("Billing_Period_End_Date")]
         public System.DateTime BillingPeriodEndDate { get; set; }
 
-        [Column("Directory_Number")]
+        [Unique.Lib.NPoco.Column("Directory_Number")]
         [Utilities.DTO.Reflection.Column("Directory_Number")]
         public string DirectoryNumber { get; set; }
 
-        [Column("Commercial_Number")]
+        [Unique.Lib.NPoco.Column("Commercial_Number")]
         [Utilities.DTO.Reflection.Column("Commercial_Number")]
         public string CommercialNumber { get; set; }
 
-        [Column("Total_Cost")]
+        [Unique.Lib.NPoco.Column("Total_Cost")]
         [Utilities.DTO.Reflection.Column("Total_Cost")]
         public decimal? TotalCost { get; set; }
 
-        [Column("Foreign_Currency_Total_Cost")]
+        [Unique.Lib.NPoco.Column("Foreign_Currency_Total_Cost")]
         [Utilities.DTO.Reflection.Column("Foreign_Currency_Total_Cost")]
         public decimal? ForeignCurrencyTotalCost { get; set; }
 
-        [Column("Total_Records")]
+        [Unique.Lib.NPoco.Column("Total_Records")]
         [Utilities.DTO.Reflection.Column("Total_Records")]
         public int? TotalRecords { get; set; }
 
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Utilities.DTO.Reflection.Column("Site")]
         public string Site { get; set; }
 
-        [Column("BillingAccountGUID")]
+        [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         [Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         public Guid? BillingAccountGUID { get; set; }
 
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Utilities.DTO.Reflection.Column("SiteGUID")]
         public Guid? SiteGUID { get; set; }
 
@@ -63,11 +63,11 @@ namespace Unique.DTO.View.DynamicBillingBilledCallChargesSummary
         /// Non-nullable, unlike RebilledBillingPeriodGUID, so every row must carry a billing
         /// period.
         /// </summary>
-        [Column("BillingPeriodGUID")]
+        [Unique.Lib.NPoco.Column("BillingPeriodGUID")]
         [Utilities.DTO.Reflection.Column("BillingPeriodGUID")]
         public Guid BillingPeriodGUID { get; set; }
 
-        [Column("RebilledBillingPeriodGUID")]
+        [Unique.Lib.NPoco.Column("RebilledBillingPeriodGUID")]
         [Utilities.DTO.Reflection.Column("RebilledBillingPeriodGUID")]
         public Guid? RebilledBillingPeriodGUID { get; set; }
 

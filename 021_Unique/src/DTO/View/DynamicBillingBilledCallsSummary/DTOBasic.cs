@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using System.Web.Mvc;
 using Poco = Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

@@ -1,6 +1,5 @@
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using System.Web.Mvc;
 using System.ComponentModel.DataAnnotations;
 using Unique.Lib.NPoco;
 

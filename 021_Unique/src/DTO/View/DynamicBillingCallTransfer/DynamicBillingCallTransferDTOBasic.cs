@@ -2,7 +2,6 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using System.Web.Mvc;
 using Poco = Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.DynamicBillingCallTransfer

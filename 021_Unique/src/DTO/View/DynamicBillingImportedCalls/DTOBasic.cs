@@ -1,7 +1,6 @@
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Data;
 
 namespace Unique.DTO.View.DynamicBillingImportedCalls
 {

@@ -2,7 +2,6 @@ using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Data;
 
 namespace Unique.DTO.View.DynamicBillingInvoiceDiscrepancies
 {
@@ -190,32 +189,32 @@ namespace Unique.DTO.View.DynamicBillingInvoiceDiscrepancies
 
 		#region Schema column to property map
 
-		[Column("GUID")]
-      [ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+      [Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public System.Guid GUID { get; set; }
 
-		[Column("Vendor_Name")]
-      [ColumnAttribute("Vendor_Name")]
+		[Unique.Lib.NPoco.Column("Vendor_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Vendor_Name")]
 		public string VendorName { get; set; }
 
-		[Column("Invoice_Number")]
-      [ColumnAttribute("Invoice_Number")]
+		[Unique.Lib.NPoco.Column("Invoice_Number")]
+      [Unique.Utilities.DTO.Reflection.Column("Invoice_Number")]
 		public string InvoiceNumber { get; set; }
 
 		/// <summary>
 		/// Both dates are non-nullable, so every instance holds a DateTime; an unset one holds
 		/// default(DateTime).
 		/// </summary>
-		[Column("Invoice_Date")]
-      [ColumnAttribute("Invoice_Date")]
+		[Unique.Lib.NPoco.Column("Invoice_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Invoice_Date")]
 		public System.DateTime InvoiceDate { get; set; }
 
-		[Column("Payment_Due_Date")]
-      [ColumnAttribute("Payment_Due_Date")]
+		[Unique.Lib.NPoco.Column("Payment_Due_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Payment_Due_Date")]
 		public System.DateTime PaymentDueDate { get; set; }
 
-		[Column("Customer_Number")]
-      [ColumnAttribute("Customer_Number")]
+		[Unique.Lib.NPoco.Column("Customer_Number")]
+      [Unique.Utilities.DTO.Reflection.Column("Customer_Number")]
 		public string CustomerNumber { get; set; }
 
 		/// <summary>
@@ -223,32 +222,32 @@ namespace Unique.DTO.View.DynamicBillingInvoiceDiscrepancies
 		/// below are decimal?. Mixing them in arithmetic yields decimal?, and a null foreign amount
 		/// makes the result null.
 		/// </summary>
-		[Column("Total_Invoice_Amount")]
-      [ColumnAttribute("Total_Invoice_Amount")]
+		[Unique.Lib.NPoco.Column("Total_Invoice_Amount")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Invoice_Amount")]
 		public decimal TotalInvoiceAmount { get; set; }
 
-		[Column("Discrepancy_Transfer_Amount")]
-      [ColumnAttribute("Discrepancy_Transfer_Amount")]
+		[Unique.Lib.NPoco.Column("Discrepancy_Transfer_Amount")]
+      [Unique.Utilities.DTO.Reflection.Column("Discrepancy_Transfer_Amount")]
 		public decimal DiscrepancyTransferAmount { get; set; }
 
-		[Column("Foreign_Currency_Total_Invoice_Amount")]
-      [ColumnAttribute("Foreign_Currency_Total_Invoice_Amount")]
+		[Unique.Lib.NPoco.Column("Foreign_Currency_Total_Invoice_Amount")]
+      [Unique.Utilities.DTO.Reflection.Column("Foreign_Currency_Total_Invoice_Amount")]
 		public decimal? ForeignCurrencyTotalInvoiceAmount { get; set; }
 
-		[Column("Foreign_Currency_Discrepancy_Transfer_Amount")]
-      [ColumnAttribute("Foreign_Currency_Discrepancy_Transfer_Amount")]
+		[Unique.Lib.NPoco.Column("Foreign_Currency_Discrepancy_Transfer_Amount")]
+      [Unique.Utilities.DTO.Reflection.Column("Foreign_Currency_Discrepancy_Transfer_Amount")]
 		public decimal? ForeignCurrencyDiscrepancyTransferAmount { get; set; }
 
 		/// <summary>
 		/// Both references are non-nullable Guid, so an unset instance holds Guid.Empty rather than
 		/// null.
 		/// </summary>
-		[Column("BillingRunGUID")]
-      [ColumnAttribute("BillingRunGUID")]
+		[Unique.Lib.NPoco.Column("BillingRunGUID")]
+      [Unique.Utilities.DTO.Reflection.Column("BillingRunGUID")]
 		public System.Guid BillingRunGUID { get; set; }
 
-		[Column("VendorGUID")]
-      [ColumnAttribute("VendorGUID")]
+		[Unique.Lib.NPoco.Column("VendorGUID")]
+      [Unique.Utilities.DTO.Reflection.Column("VendorGUID")]
 		public System.Guid VendorGUID { get; set; }
 		#endregion Schema column to property map
 

@@ -2,7 +2,6 @@ using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Data;
 
 namespace Unique.DTO.View.DynamicBillingSubtotal
 {
@@ -304,107 +303,107 @@ namespace Unique.DTO.View.DynamicBillingSubtotal
 		/// Non-nullable, so the DTO always carries a Guid value. Guid.Empty is what an unset
 		/// instance holds.
 		/// </summary>
-		[Column("GUID")]
-      [ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+      [Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public System.Guid GUID { get; set; }
 
-		[Column("Billing_Start_Date")]
-      [ColumnAttribute("Billing_Start_Date")]
+		[Unique.Lib.NPoco.Column("Billing_Start_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_Start_Date")]
 		public System.DateTime BillingStartDate { get; set; }
 
-		[Column("Billing_End_Date")]
-      [ColumnAttribute("Billing_End_Date")]
+		[Unique.Lib.NPoco.Column("Billing_End_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_End_Date")]
 		public System.DateTime BillingEndDate { get; set; }
 
-		[Column("Fiscal_Year_Name")]
-      [ColumnAttribute("Fiscal_Year_Name")]
+		[Unique.Lib.NPoco.Column("Fiscal_Year_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year_Name")]
 		public string FiscalYearName { get; set; }
 
 		/// <summary>
 		/// Stored as byte, so only values from 0 to 255 fit. Keep the view column within that
 		/// range.
 		/// </summary>
-		[Column("Billing_Run_Type")]
-      [ColumnAttribute("Billing_Run_Type")]
+		[Unique.Lib.NPoco.Column("Billing_Run_Type")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_Run_Type")]
 		public byte BillingRunType { get; set; }
 
 		/// <summary>
 		/// Creation_Date is non-nullable here, while the Completion, Commit, Release and Available
 		/// dates below are nullable. Code reading those four must handle null.
 		/// </summary>
-		[Column("Creation_Date")]
-      [ColumnAttribute("Creation_Date")]
+		[Unique.Lib.NPoco.Column("Creation_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Creation_Date")]
 		public System.DateTime CreationDate { get; set; }
 
-		[Column("Completion_Date")]
-      [ColumnAttribute("Completion_Date")]
+		[Unique.Lib.NPoco.Column("Completion_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Completion_Date")]
 		public System.DateTime? CompletionDate { get; set; }
 
-		[Column("Commit_Date")]
-      [ColumnAttribute("Commit_Date")]
+		[Unique.Lib.NPoco.Column("Commit_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Commit_Date")]
 		public System.DateTime? CommitDate { get; set; }
 
-		[Column("Release_Date")]
-      [ColumnAttribute("Release_Date")]
+		[Unique.Lib.NPoco.Column("Release_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Release_Date")]
 		public System.DateTime? ReleaseDate { get; set; }
 
-		[Column("Available_Date")]
-      [ColumnAttribute("Available_Date")]
+		[Unique.Lib.NPoco.Column("Available_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Available_Date")]
 		public System.DateTime? AvailableDate { get; set; }
 
-		[Column("Site")]
-      [ColumnAttribute("Site")]
+		[Unique.Lib.NPoco.Column("Site")]
+      [Unique.Utilities.DTO.Reflection.Column("Site")]
 		public string Site { get; set; }
 
-		[Column("Funded_Program")]
-      [ColumnAttribute("Funded_Program")]
+		[Unique.Lib.NPoco.Column("Funded_Program")]
+      [Unique.Utilities.DTO.Reflection.Column("Funded_Program")]
 		public string FundedProgram { get; set; }
 
-		[Column("Account_Number")]
-      [ColumnAttribute("Account_Number")]
+		[Unique.Lib.NPoco.Column("Account_Number")]
+      [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
 		public string AccountNumber { get; set; }
 
-		[Column("Vendor_Name")]
-      [ColumnAttribute("Vendor_Name")]
+		[Unique.Lib.NPoco.Column("Vendor_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Vendor_Name")]
 		public string VendorName { get; set; }
 
-		[Column("Organization_Name")]
-      [ColumnAttribute("Organization_Name")]
+		[Unique.Lib.NPoco.Column("Organization_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
 		public string OrganizationName { get; set; }
 
 		/// <summary>
 		/// Held as string despite the ID suffix, so compare it as text, not as a number.
 		/// </summary>
-		[Column("Type_of_Service_ID")]
-      [ColumnAttribute("Type_of_Service_ID")]
+		[Unique.Lib.NPoco.Column("Type_of_Service_ID")]
+      [Unique.Utilities.DTO.Reflection.Column("Type_of_Service_ID")]
 		public string TypeofServiceID { get; set; }
 
-		[Column("Billing_Action_Type")]
-      [ColumnAttribute("Billing_Action_Type")]
+		[Unique.Lib.NPoco.Column("Billing_Action_Type")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_Action_Type")]
 		public string BillingActionType { get; set; }
 
-		[Column("Cost_Type")]
-      [ColumnAttribute("Cost_Type")]
+		[Unique.Lib.NPoco.Column("Cost_Type")]
+      [Unique.Utilities.DTO.Reflection.Column("Cost_Type")]
 		public string CostType { get; set; }
 
 		/// <summary>
 		/// Nullable bool, so it has three states. Test for true or false explicitly, because null
 		/// is neither.
 		/// </summary>
-		[Column("Is_Mission_Funded")]
-      [ColumnAttribute("Is_Mission_Funded")]
+		[Unique.Lib.NPoco.Column("Is_Mission_Funded")]
+      [Unique.Utilities.DTO.Reflection.Column("Is_Mission_Funded")]
 		public bool? IsMissionFunded { get; set; }
 
 		/// <summary>
 		/// Both totals are decimal?, so null is distinct from 0m. In C#, adding a null total to
 		/// another yields null: 10m + null is null, not 10m.
 		/// </summary>
-		[Column("Total_Amount")]
-      [ColumnAttribute("Total_Amount")]
+		[Unique.Lib.NPoco.Column("Total_Amount")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Amount")]
 		public decimal? TotalAmount { get; set; }
 
-		[Column("Foreign_Currency_Total_Amount")]
-      [ColumnAttribute("Foreign_Currency_Total_Amount")]
+		[Unique.Lib.NPoco.Column("Foreign_Currency_Total_Amount")]
+      [Unique.Utilities.DTO.Reflection.Column("Foreign_Currency_Total_Amount")]
 		public decimal? ForeignCurrencyTotalAmount { get; set; }
 		#endregion Schema column to property map
 

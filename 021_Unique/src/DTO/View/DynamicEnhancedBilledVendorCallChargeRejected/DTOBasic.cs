@@ -2,7 +2,6 @@ using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Data;
 
 namespace Unique.DTO.View.DynamicEnhancedBilledVendorCallChargeRejected
 {
@@ -132,36 +131,36 @@ namespace Unique.DTO.View.DynamicEnhancedBilledVendorCallChargeRejected
 
 		#region Schema column to property map
 
-		[Column("BillingAccountGUID")]
-      [ColumnAttribute("BillingAccountGUID")]
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+      [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 		public System.Guid? BillingAccountGUID { get; set; }
 
-		[Column("Directory_Number")]
-      [ColumnAttribute("Directory_Number")]
+		[Unique.Lib.NPoco.Column("Directory_Number")]
+      [Unique.Utilities.DTO.Reflection.Column("Directory_Number")]
 		public string DirectoryNumber { get; set; }
 
-		[Column("Fiscal_Year_Name")]
-      [ColumnAttribute("Fiscal_Year_Name")]
+		[Unique.Lib.NPoco.Column("Fiscal_Year_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year_Name")]
 		public string FiscalYearName { get; set; }
 
-		[Column("Billing_Start_Date")]
-      [ColumnAttribute("Billing_Start_Date")]
+		[Unique.Lib.NPoco.Column("Billing_Start_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_Start_Date")]
 		public System.DateTime BillingStartDate { get; set; }
 
-		[Column("Billing_End_Date")]
-      [ColumnAttribute("Billing_End_Date")]
+		[Unique.Lib.NPoco.Column("Billing_End_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_End_Date")]
 		public System.DateTime BillingEndDate { get; set; }
 
 		/// <summary>
 		/// Held as int?, while Total_Cost is decimal?. The two are different types and are not
 		/// interchangeable in arithmetic without a conversion.
 		/// </summary>
-		[Column("Total_Call_Charges")]
-      [ColumnAttribute("Total_Call_Charges")]
+		[Unique.Lib.NPoco.Column("Total_Call_Charges")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Call_Charges")]
 		public int? TotalCallCharges { get; set; }
 
-		[Column("Total_Cost")]
-      [ColumnAttribute("Total_Cost")]
+		[Unique.Lib.NPoco.Column("Total_Cost")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Cost")]
 		public decimal? TotalCost { get; set; }
 		#endregion Schema column to property map
 

@@ -2,7 +2,6 @@ using System;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Data;
 
 namespace Unique.DTO.View.DynamicEnhancedBilledVendorCallRejected {
 	/// <summary>
@@ -19,32 +18,32 @@ namespace Unique.DTO.View.DynamicEnhancedBilledVendorCallRejected {
 
 		#region Schema column to property map
 
-		[Column("BillingAccountGUID")]
-      [ColumnAttribute("BillingAccountGUID")]
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+      [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 		public System.Guid? BillingAccountGUID { get; set; }
 
-		[Column("Item_Number_or_Name")]
-      [ColumnAttribute("Item_Number_or_Name")]
+		[Unique.Lib.NPoco.Column("Item_Number_or_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
 		public string ItemNumberorName { get; set; }
 
-		[Column("Fiscal_Year_Name")]
-      [ColumnAttribute("Fiscal_Year_Name")]
+		[Unique.Lib.NPoco.Column("Fiscal_Year_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year_Name")]
 		public string FiscalYearName { get; set; }
 
-		[Column("Billing_Start_Date")]
-      [ColumnAttribute("Billing_Start_Date")]
+		[Unique.Lib.NPoco.Column("Billing_Start_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_Start_Date")]
 		public System.DateTime BillingStartDate { get; set; }
 
-		[Column("Billing_End_Date")]
-      [ColumnAttribute("Billing_End_Date")]
+		[Unique.Lib.NPoco.Column("Billing_End_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_End_Date")]
 		public System.DateTime BillingEndDate { get; set; }
 
-		[Column("Total_Calls")]
-      [ColumnAttribute("Total_Calls")]
+		[Unique.Lib.NPoco.Column("Total_Calls")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Calls")]
 		public int? TotalCalls { get; set; }
 
-		[Column("Total_Cost")]
-      [ColumnAttribute("Total_Cost")]
+		[Unique.Lib.NPoco.Column("Total_Cost")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Cost")]
 		public decimal? TotalCost { get; set; }
 		#endregion Schema column to property map
 

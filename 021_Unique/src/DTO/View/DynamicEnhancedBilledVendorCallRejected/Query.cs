@@ -2,9 +2,7 @@ using System;
 
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAOCommand;
 using Unique.DTO.View.DynamicEnhancedBilledVendorCallRejected;
-using Unique.CoreBase.Root.DAOCore.EMC;
 using Unique.Utilities;
 
 namespace Unique.DTO.View.DynamicEnhancedBilledVendorCallRejected {

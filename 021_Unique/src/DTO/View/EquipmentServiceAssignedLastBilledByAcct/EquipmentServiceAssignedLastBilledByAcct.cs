@@ -1,19 +1,11 @@
 using System;
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.PostProcess;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataQuery;
-using Unique.CoreBase.Root.DAOCore.DAODataQuery.LambdaPart;
-using Unique.CoreBase.Sql;
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.FluentMappings;
-using Unique.Meta.DAOBase.DAOCore;
-using Unique.Meta.DTO.Misc;
 using Unique.Utilities;
 using Unique.Utilities.DTO;
-using Unique.Utilities.EncryptDecrypt;
 
 
 

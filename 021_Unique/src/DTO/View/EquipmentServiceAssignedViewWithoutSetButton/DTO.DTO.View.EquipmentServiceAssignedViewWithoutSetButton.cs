@@ -5,12 +5,8 @@ using u = Unique.Utilities;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.DTO;
-using Unique.Utilities.DTO.Interface;
 using Unique.Lib.NPoco;
 using System.Linq.Expressions;
-using Unique.CoreBase.Root.DTOHelper.Interface;
-using Unique.Cfg;
-using Unique.Utilities.DTO.Member;
 
 
 namespace Unique.DTO.View.EquipmentServiceAssignedViewWithoutSetButton

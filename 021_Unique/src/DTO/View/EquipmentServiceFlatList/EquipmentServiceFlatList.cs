@@ -304,7 +304,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	GUID
         /// are you sure to print	your Comment --->Generate_Object_has_GUID
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         public Guid GUID	{ get ; set ; }
 
@@ -312,7 +312,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Billable_Cost_Type_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Billable_Cost_Type_Name")]
+        [Unique.Lib.NPoco.Column("Billable_Cost_Type_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Billable_Cost_Type_Name")]
         public string BillableCostTypeName	{ get ; set ; }
 
@@ -320,7 +320,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Equipment_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Equipment_Name")]
+        [Unique.Lib.NPoco.Column("Equipment_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Equipment_Name")]
         public string EquipmentName	{ get ; set ; }
 
@@ -328,7 +328,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	One_Time_Cost
         /// are you sure to print	your Comment --->Generate_Object_Decimal_Nullable
         /// </summary>
-        [Column("One_Time_Cost")]
+        [Unique.Lib.NPoco.Column("One_Time_Cost")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("One_Time_Cost")]
         public decimal? OneTimeCost	{ get ; set ; }
 
@@ -336,7 +336,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Recurring_Cost
         /// are you sure to print	your Comment --->Generate_Object_Decimal_Nullable
         /// </summary>
-        [Column("Recurring_Cost")]
+        [Unique.Lib.NPoco.Column("Recurring_Cost")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Recurring_Cost")]
         public decimal? RecurringCost	{ get ; set ; }
 
@@ -344,7 +344,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Part_Number
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Part_Number")]
+        [Unique.Lib.NPoco.Column("Part_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Part_Number")]
         public string PartNumber	{ get ; set ; }
 
@@ -352,7 +352,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Part_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Part_Name")]
+        [Unique.Lib.NPoco.Column("Part_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Part_Name")]
         public string PartName	{ get ; set ; }
 
@@ -360,7 +360,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Serial_Number
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Serial_Number")]
+        [Unique.Lib.NPoco.Column("Serial_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Serial_Number")]
         public string SerialNumber	{ get ; set ; }
 
@@ -368,7 +368,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Site
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Site")]
         public string Site	{ get ; set ; }
 
@@ -376,7 +376,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	SiteGUID
         /// are you sure to print	your Comment --->Generate_Object_Guid_Nullable
         /// </summary>
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
         public Guid?	SiteGUID { get ; set ; }
 
@@ -384,7 +384,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Warehouse
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Warehouse")]
+        [Unique.Lib.NPoco.Column("Warehouse")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Warehouse")]
         public string Warehouse	{ get ; set ; }
 
@@ -392,7 +392,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Is_Service_Type
         /// are you sure to print	your Comment --->Generate_Object_Boolean
         /// </summary>
-        [Column("Is_Service_Type")]
+        [Unique.Lib.NPoco.Column("Is_Service_Type")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Is_Service_Type")]
         public bool IsServiceType	{ get ; set ; }
 
@@ -400,7 +400,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Item_Status
         /// are you sure to print	your Comment --->Generate_Object_TinyInt
         /// </summary>
-        [Column("Item_Status")]
+        [Unique.Lib.NPoco.Column("Item_Status")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Status")]
         public byte ItemStatus	{ get ; set ; }
 
@@ -408,7 +408,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	Vendor_Import_Charge_Billing_Policy
         /// are you sure to print	your Comment --->Generate_Object_TinyInt_Nullable
         /// </summary>
-        [Column("Vendor_Import_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("Vendor_Import_Charge_Billing_Policy")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Vendor_Import_Charge_Billing_Policy")]
         public byte?	VendorImportChargeBillingPolicy { get ; set ; }
 
@@ -416,7 +416,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatList {
         /// tblfd	System_Charge_Billing_Policy
         /// are you sure to print	your Comment --->Generate_Object_TinyInt_Nullable
         /// </summary>
-        [Column("System_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("System_Charge_Billing_Policy")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("System_Charge_Billing_Policy")]
         public byte?	SystemChargeBillingPolicy { get ; set ; }
 

@@ -305,7 +305,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	GUID
         /// are you sure to print	your Comment --->Generate_Object_has_GUID
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         public Guid GUID	{ get ; set ; }
 
@@ -313,7 +313,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Billable_Cost_Type_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Billable_Cost_Type_Name")]
+        [Unique.Lib.NPoco.Column("Billable_Cost_Type_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Billable_Cost_Type_Name")]
         public string BillableCostTypeName	{ get ; set ; }
 
@@ -321,7 +321,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Equipment_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Equipment_Name")]
+        [Unique.Lib.NPoco.Column("Equipment_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Equipment_Name")]
         public string EquipmentName	{ get ; set ; }
 
@@ -329,7 +329,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	One_Time_Cost
         /// are you sure to print	your Comment --->Generate_Object_Decimal_Nullable
         /// </summary>
-        [Column("One_Time_Cost")]
+        [Unique.Lib.NPoco.Column("One_Time_Cost")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("One_Time_Cost")]
         public decimal? OneTimeCost	{ get ; set ; }
 
@@ -337,7 +337,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Recurring_Cost
         /// are you sure to print	your Comment --->Generate_Object_Decimal_Nullable
         /// </summary>
-        [Column("Recurring_Cost")]
+        [Unique.Lib.NPoco.Column("Recurring_Cost")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Recurring_Cost")]
         public decimal? RecurringCost	{ get ; set ; }
 
@@ -345,7 +345,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Part_Number
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Part_Number")]
+        [Unique.Lib.NPoco.Column("Part_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Part_Number")]
         public string PartNumber	{ get ; set ; }
 
@@ -353,7 +353,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Part_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Part_Name")]
+        [Unique.Lib.NPoco.Column("Part_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Part_Name")]
         public string PartName	{ get ; set ; }
 
@@ -361,7 +361,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Serial_Number
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Serial_Number")]
+        [Unique.Lib.NPoco.Column("Serial_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Serial_Number")]
         public string SerialNumber	{ get ; set ; }
 
@@ -369,7 +369,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Site
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Site")]
         public string Site	{ get ; set ; }
 
@@ -377,7 +377,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	SiteGUID
         /// are you sure to print	your Comment --->Generate_Object_Guid_Nullable
         /// </summary>
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
         public Guid?	SiteGUID { get ; set ; }
 
@@ -385,7 +385,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Warehouse
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Warehouse")]
+        [Unique.Lib.NPoco.Column("Warehouse")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Warehouse")]
         public string Warehouse	{ get ; set ; }
 
@@ -393,7 +393,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Is_Service_Type
         /// are you sure to print	your Comment --->Generate_Object_Boolean
         /// </summary>
-        [Column("Is_Service_Type")]
+        [Unique.Lib.NPoco.Column("Is_Service_Type")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Is_Service_Type")]
         public bool IsServiceType	{ get ; set ; }
 
@@ -401,7 +401,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Item_Status
         /// are you sure to print	your Comment --->Generate_Object_TinyInt
         /// </summary>
-        [Column("Item_Status")]
+        [Unique.Lib.NPoco.Column("Item_Status")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Status")]
         public byte ItemStatus	{ get ; set ; }
 
@@ -409,7 +409,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	Vendor_Import_Charge_Billing_Policy
         /// are you sure to print	your Comment --->Generate_Object_TinyInt_Nullable
         /// </summary>
-        [Column("Vendor_Import_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("Vendor_Import_Charge_Billing_Policy")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Vendor_Import_Charge_Billing_Policy")]
         public byte?	VendorImportChargeBillingPolicy { get ; set ; }
 
@@ -417,7 +417,7 @@ namespace Unique.DTO.View.EquipmentServiceFlatListDynamic {
         /// tblfd	System_Charge_Billing_Policy
         /// are you sure to print	your Comment --->Generate_Object_TinyInt_Nullable
         /// </summary>
-        [Column("System_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("System_Charge_Billing_Policy")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("System_Charge_Billing_Policy")]
         public byte?	SystemChargeBillingPolicy { get ; set ; }
 

@@ -1,15 +1,6 @@
 using Unique.CoreBase.DTO;
-using Unique.DataSource.NPocoLib.Annotations;
-using Unique.DataSource.NPocoLib.Attributes;
 using System;
-using Unique.CoreBase.DTO.Attribute;
-using Unique.Domain.DxDefine;
-using Unique.DataSource.NPocoLib.Interfaces;
-using Annotations = Unique.DataSource.NPocoLib.Annotations;
 using Binders = Unique.DTO.View.EquipmentServiceItemAssignedList;
-using Operators = Unique.DataSource.Interface.OperatorGroup;
-using Reader = Unique.DataSource.Dx.SchemaLess.NPocoLib.Implements.SQLDataReader;
-using Unique.Inspector.POCOAttribute;
 
 namespace Unique.DTO.View.EquipmentServiceItemAssignedList
 {

@@ -25,8 +25,8 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// item keys. The site, technician, work order, work package and import keys are Guid? and
         /// may arrive null.
         /// </summary>
-        [Column("EquipmentServiceTypeGUID")]
-        [ColumnAttribute("EquipmentServiceTypeGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceTypeGUID")]
         public Guid EquipmentServiceTypeGUID { get; set; }
 
         #endregion
@@ -36,8 +36,8 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// holds. Renaming the column means editing both places, while the property name
         /// InventoryPolicy may differ.
         /// </summary>
-        [Column("Inventory_Policy")]
-        [ColumnAttribute("Inventory_Policy")]
+        [Unique.Lib.NPoco.Column("Inventory_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("Inventory_Policy")]
         public byte InventoryPolicy { get; set; }
 
         #endregion
@@ -46,20 +46,20 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// Both of these policies are plain bytes that can never be null, unlike the billing
         /// policies below. This type gives the numbers no meaning, so callers must interpret them.
         /// </summary>
-        [Column("Return_Policy")]
-        [ColumnAttribute("Return_Policy")]
+        [Unique.Lib.NPoco.Column("Return_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("Return_Policy")]
         public byte ReturnPolicy { get; set; }
 
         #endregion
         #region -- IsServiceType --
-        [Column("Is_Service_Type")]
-        [ColumnAttribute("Is_Service_Type")]
+        [Unique.Lib.NPoco.Column("Is_Service_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Is_Service_Type")]
         public Boolean IsServiceType { get; set; }
 
         #endregion
         #region -- AllowCostAdjustment --
-        [Column("Allow_Cost_Adjustment")]
-        [ColumnAttribute("Allow_Cost_Adjustment")]
+        [Unique.Lib.NPoco.Column("Allow_Cost_Adjustment")]
+        [Unique.Utilities.DTO.Reflection.Column("Allow_Cost_Adjustment")]
         public Boolean AllowCostAdjustment { get; set; }
 
         #endregion
@@ -69,68 +69,68 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// the view supplies it and derives none from another, so setting one does not update the
         /// others.
         /// </summary>
-        [Column("One_Time_Cost")]
-        [ColumnAttribute("One_Time_Cost")]
+        [Unique.Lib.NPoco.Column("One_Time_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("One_Time_Cost")]
         public Decimal? OneTimeCost { get; set; }
 
         #endregion
         #region -- RecurringCost --
-        [Column("Recurring_Cost")]
-        [ColumnAttribute("Recurring_Cost")]
+        [Unique.Lib.NPoco.Column("Recurring_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("Recurring_Cost")]
         public Decimal? RecurringCost { get; set; }
 
         #endregion
         #region -- TotalOneTimeCost --
-        [Column("Total_One_Time_Cost")]
-        [ColumnAttribute("Total_One_Time_Cost")]
+        [Unique.Lib.NPoco.Column("Total_One_Time_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_One_Time_Cost")]
         public Decimal? TotalOneTimeCost { get; set; }
 
         #endregion
         #region -- TotalRecurringCost --
-        [Column("Total_Recurring_Cost")]
-        [ColumnAttribute("Total_Recurring_Cost")]
+        [Unique.Lib.NPoco.Column("Total_Recurring_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_Recurring_Cost")]
         public Decimal? TotalRecurringCost { get; set; }
 
         #endregion
         #region -- EquipmentServiceMainGUID --
-        [Column("EquipmentServiceMainGUID")]
-        [ColumnAttribute("EquipmentServiceMainGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceMainGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceMainGUID")]
         public Guid EquipmentServiceMainGUID { get; set; }
 
         #endregion
         #region -- PartNameGUID --
-        [Column("PartNameGUID")]
-        [ColumnAttribute("PartNameGUID")]
+        [Unique.Lib.NPoco.Column("PartNameGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("PartNameGUID")]
         public Guid PartNameGUID { get; set; }
 
         #endregion
         #region -- SiteGUID --
-        [Column("SiteGUID")]
-        [ColumnAttribute("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         public Guid? SiteGUID { get; set; }
 
         #endregion
         #region -- BilledHistoryGUID --
-        [Column("BilledHistoryGUID")]
-        [ColumnAttribute("BilledHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
         public Guid? BilledHistoryGUID { get; set; }
 
         #endregion
         #region -- LastRecurringBillDate --
-        [Column("Last_Recurring_Bill_Date")]
-        [ColumnAttribute("Last_Recurring_Bill_Date")]
+        [Unique.Lib.NPoco.Column("Last_Recurring_Bill_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Recurring_Bill_Date")]
         public DateTime? LastRecurringBillDate { get; set; }
 
         #endregion
         #region -- TypeOfServiceGUID --
-        [Column("TypeOfServiceGUID")]
-        [ColumnAttribute("TypeOfServiceGUID")]
+        [Unique.Lib.NPoco.Column("TypeOfServiceGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TypeOfServiceGUID")]
         public Guid? TypeOfServiceGUID { get; set; }
 
         #endregion
         #region -- DefaultTypeOfServiceGUID --
-        [Column("DefaultTypeOfServiceGUID")]
-        [ColumnAttribute("DefaultTypeOfServiceGUID")]
+        [Unique.Lib.NPoco.Column("DefaultTypeOfServiceGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("DefaultTypeOfServiceGUID")]
         public Guid? DefaultTypeOfServiceGUID { get; set; }
 
         #endregion
@@ -139,98 +139,98 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// Each billing policy is nullable and has a Default_ counterpart. This type does no
         /// fallback from one to the other, so any such choice rests with the caller.
         /// </summary>
-        [Column("Zero_Cost_Billing_Policy")]
-        [ColumnAttribute("Zero_Cost_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("Zero_Cost_Billing_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("Zero_Cost_Billing_Policy")]
         public Byte? ZeroCostBillingPolicy { get; set; }
 
         #endregion
         #region -- DefaultZeroCostBillingPolicy --
-        [Column("Default_Zero_Cost_Billing_Policy")]
-        [ColumnAttribute("Default_Zero_Cost_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("Default_Zero_Cost_Billing_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("Default_Zero_Cost_Billing_Policy")]
         public Byte? DefaultZeroCostBillingPolicy { get; set; }
 
         #endregion
         #region -- VendorImportChargeBillingPolicy --
-        [Column("Vendor_Import_Charge_Billing_Policy")]
-        [ColumnAttribute("Vendor_Import_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("Vendor_Import_Charge_Billing_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Import_Charge_Billing_Policy")]
         public Byte? VendorImportChargeBillingPolicy { get; set; }
 
         #endregion
         #region -- SystemChargeBillingPolicy --
-        [Column("System_Charge_Billing_Policy")]
-        [ColumnAttribute("System_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("System_Charge_Billing_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("System_Charge_Billing_Policy")]
         public Byte? SystemChargeBillingPolicy { get; set; }
 
         #endregion
         #region -- DefaultVendorImportChargeBillingPolicy --
-        [Column("Default_Vendor_Import_Charge_Billing_Policy")]
-        [ColumnAttribute("Default_Vendor_Import_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("Default_Vendor_Import_Charge_Billing_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("Default_Vendor_Import_Charge_Billing_Policy")]
         public Byte? DefaultVendorImportChargeBillingPolicy { get; set; }
 
         #endregion
         #region -- DefaultSystemChargeBillingPolicy --
-        [Column("Default_System_Charge_Billing_Policy")]
-        [ColumnAttribute("Default_System_Charge_Billing_Policy")]
+        [Unique.Lib.NPoco.Column("Default_System_Charge_Billing_Policy")]
+        [Unique.Utilities.DTO.Reflection.Column("Default_System_Charge_Billing_Policy")]
         public Byte? DefaultSystemChargeBillingPolicy { get; set; }
 
         #endregion
         #region -- SerialNumber --
-        [Column("Serial_Number")]
-        [ColumnAttribute("Serial_Number")]
+        [Unique.Lib.NPoco.Column("Serial_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Serial_Number")]
         public String SerialNumber { get; set; }
 
         #endregion
         #region -- PropertyIdentifier --
-        [Column("Property_Identifier")]
-        [ColumnAttribute("Property_Identifier")]
+        [Unique.Lib.NPoco.Column("Property_Identifier")]
+        [Unique.Utilities.DTO.Reflection.Column("Property_Identifier")]
         public String PropertyIdentifier { get; set; }
 
         #endregion
         #region -- GUID --
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
         #endregion
         #region -- BilledAssignmentGUID --
-        [Column("BilledAssignmentGUID")]
-        [ColumnAttribute("BilledAssignmentGUID")]
+        [Unique.Lib.NPoco.Column("BilledAssignmentGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BilledAssignmentGUID")]
         public Guid BilledAssignmentGUID { get; set; }
 
         #endregion
         #region -- EquipmentServiceItemGUID --
-        [Column("EquipmentServiceItemGUID")]
-        [ColumnAttribute("EquipmentServiceItemGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceItemGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("EquipmentServiceItemGUID")]
         public Guid EquipmentServiceItemGUID { get; set; }
 
         #endregion
         #region -- ItemMiscellaneous1 --
-        [Column("Item_Miscellaneous_1")]
-        [ColumnAttribute("Item_Miscellaneous_1")]
+        [Unique.Lib.NPoco.Column("Item_Miscellaneous_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Miscellaneous_1")]
         public String ItemMiscellaneous1 { get; set; }
 
         #endregion
         #region -- ItemMiscellaneous2 --
-        [Column("Item_Miscellaneous_2")]
-        [ColumnAttribute("Item_Miscellaneous_2")]
+        [Unique.Lib.NPoco.Column("Item_Miscellaneous_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Miscellaneous_2")]
         public String ItemMiscellaneous2 { get; set; }
 
         #endregion
         #region -- ItemMiscellaneous3 --
-        [Column("Item_Miscellaneous_3")]
-        [ColumnAttribute("Item_Miscellaneous_3")]
+        [Unique.Lib.NPoco.Column("Item_Miscellaneous_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Miscellaneous_3")]
         public String ItemMiscellaneous3 { get; set; }
 
         #endregion
         #region -- ItemMiscellaneous4 --
-        [Column("Item_Miscellaneous_4")]
-        [ColumnAttribute("Item_Miscellaneous_4")]
+        [Unique.Lib.NPoco.Column("Item_Miscellaneous_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Miscellaneous_4")]
         public String ItemMiscellaneous4 { get; set; }
 
         #endregion
         #region -- ItemMiscellaneous5 --
-        [Column("Item_Miscellaneous_5")]
-        [ColumnAttribute("Item_Miscellaneous_5")]
+        [Unique.Lib.NPoco.Column("Item_Miscellaneous_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Miscellaneous_5")]
         public String ItemMiscellaneous5 { get; set; }
 
         #endregion
@@ -239,26 +239,26 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// InstallDate is non-nullable while DeleteDate is nullable, so an item with no delete date
         /// reads as null rather than DateTime.MinValue.
         /// </summary>
-        [Column("Install_Date")]
-        [ColumnAttribute("Install_Date")]
+        [Unique.Lib.NPoco.Column("Install_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Install_Date")]
         public DateTime InstallDate { get; set; }
 
         #endregion
         #region -- DeleteDate --
-        [Column("Delete_Date")]
-        [ColumnAttribute("Delete_Date")]
+        [Unique.Lib.NPoco.Column("Delete_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Delete_Date")]
         public DateTime? DeleteDate { get; set; }
 
         #endregion
         #region -- AdjustedOneTimeCost --
-        [Column("Adjusted_One_Time_Cost")]
-        [ColumnAttribute("Adjusted_One_Time_Cost")]
+        [Unique.Lib.NPoco.Column("Adjusted_One_Time_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("Adjusted_One_Time_Cost")]
         public Decimal? AdjustedOneTimeCost { get; set; }
 
         #endregion
         #region -- AdjustedRecurringCost --
-        [Column("Adjusted_Recurring_Cost")]
-        [ColumnAttribute("Adjusted_Recurring_Cost")]
+        [Unique.Lib.NPoco.Column("Adjusted_Recurring_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("Adjusted_Recurring_Cost")]
         public Decimal? AdjustedRecurringCost { get; set; }
 
         #endregion
@@ -267,56 +267,56 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// Quantity is a nullable decimal, so fractional and missing quantities both pass through
         /// unchanged.
         /// </summary>
-        [Column("Quantity")]
-        [ColumnAttribute("Quantity")]
+        [Unique.Lib.NPoco.Column("Quantity")]
+        [Unique.Utilities.DTO.Reflection.Column("Quantity")]
         public Decimal? Quantity { get; set; }
 
         #endregion
         #region -- TechnicianGUID --
-        [Column("TechnicianGUID")]
-        [ColumnAttribute("TechnicianGUID")]
+        [Unique.Lib.NPoco.Column("TechnicianGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TechnicianGUID")]
         public Guid? TechnicianGUID { get; set; }
 
         #endregion
         #region -- Location --
-        [Column("Location")]
-        [ColumnAttribute("Location")]
+        [Unique.Lib.NPoco.Column("Location")]
+        [Unique.Utilities.DTO.Reflection.Column("Location")]
         public String Location { get; set; }
 
         #endregion
         #region -- WorkOrderGUID --
-        [Column("WorkOrderGUID")]
-        [ColumnAttribute("WorkOrderGUID")]
+        [Unique.Lib.NPoco.Column("WorkOrderGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("WorkOrderGUID")]
         public Guid? WorkOrderGUID { get; set; }
 
         #endregion
         #region -- WorkPackageGUID --
-        [Column("WorkPackageGUID")]
-        [ColumnAttribute("WorkPackageGUID")]
+        [Unique.Lib.NPoco.Column("WorkPackageGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("WorkPackageGUID")]
         public Guid? WorkPackageGUID { get; set; }
 
         #endregion
         #region -- VendorMediaImportProjectGUID --
-        [Column("VendorMediaImportProjectGUID")]
-        [ColumnAttribute("VendorMediaImportProjectGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportProjectGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportProjectGUID")]
         public Guid? VendorMediaImportProjectGUID { get; set; }
 
         #endregion
         #region -- VendorMediaImportPrjFileGUID --
-        [Column("VendorMediaImportPrjFileGUID")]
-        [ColumnAttribute("VendorMediaImportPrjFileGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportPrjFileGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportPrjFileGUID")]
         public Guid? VendorMediaImportPrjFileGUID { get; set; }
 
         #endregion
         #region -- VendorMediaImportPrjGroupGUID --
-        [Column("VendorMediaImportPrjGroupGUID")]
-        [ColumnAttribute("VendorMediaImportPrjGroupGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportPrjGroupGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportPrjGroupGUID")]
         public Guid? VendorMediaImportPrjGroupGUID { get; set; }
 
         #endregion
         #region -- Notes --
-        [Column("Notes")]
-        [ColumnAttribute("Notes")]
+        [Unique.Lib.NPoco.Column("Notes")]
+        [Unique.Utilities.DTO.Reflection.Column("Notes")]
         public String Notes { get; set; }
 
         #endregion
@@ -325,14 +325,14 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedListDynamic {
         /// Imported foreign-currency costs are kept apart from the local cost columns, and nothing
         /// here converts between them.
         /// </summary>
-        [Column("Imported_Foreign_Currency_One_Time_Cost")]
-        [ColumnAttribute("Imported_Foreign_Currency_One_Time_Cost")]
+        [Unique.Lib.NPoco.Column("Imported_Foreign_Currency_One_Time_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("Imported_Foreign_Currency_One_Time_Cost")]
         public Decimal? ImportedForeignCurrencyOneTimeCost { get; set; }
 
         #endregion
         #region -- ImportedForeignCurrencyRecurringCost --
-        [Column("Imported_Foreign_Currency_Recurring_Cost")]
-        [ColumnAttribute("Imported_Foreign_Currency_Recurring_Cost")]
+        [Unique.Lib.NPoco.Column("Imported_Foreign_Currency_Recurring_Cost")]
+        [Unique.Utilities.DTO.Reflection.Column("Imported_Foreign_Currency_Recurring_Cost")]
         public Decimal? ImportedForeignCurrencyRecurringCost { get; set; }
         #endregion
         #endregion

@@ -288,7 +288,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	GUID
         /// are you sure to print	your Comment --->Generate_Object_has_GUID
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         public Guid GUID	{ get ; set ; }
 
@@ -296,7 +296,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Directory_Number
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Directory_Number")]
+        [Unique.Lib.NPoco.Column("Directory_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Number")]
         public string DirectoryNumber	{ get ; set ; }
 
@@ -304,7 +304,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Equipment_Or_Service_Type
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Equipment_Or_Service_Type")]
+        [Unique.Lib.NPoco.Column("Equipment_Or_Service_Type")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Equipment_Or_Service_Type")]
         public string EquipmentOrServiceType	{ get ; set ; }
 
@@ -312,7 +312,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Equipment_Or_Service_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Equipment_Or_Service_Name")]
+        [Unique.Lib.NPoco.Column("Equipment_Or_Service_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Equipment_Or_Service_Name")]
         public string EquipmentOrServiceName	{ get ; set ; }
 
@@ -320,7 +320,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Vendor_Equipment_Name
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Vendor_Equipment_Name")]
+        [Unique.Lib.NPoco.Column("Vendor_Equipment_Name")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Vendor_Equipment_Name")]
         public string VendorEquipmentName	{ get ; set ; }
 
@@ -328,7 +328,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Install_Date
         /// are you sure to print	your Comment --->Generate_Object_DateTime
         /// </summary>
-        [Column("Install_Date")]
+        [Unique.Lib.NPoco.Column("Install_Date")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Install_Date")]
         public DateTime InstallDate	{ get ; set ; }
 
@@ -336,7 +336,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Delete_Date
         /// are you sure to print	your Comment --->Generate_Object_DateTime_Nullable
         /// </summary>
-        [Column("Delete_Date")]
+        [Unique.Lib.NPoco.Column("Delete_Date")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Delete_Date")]
         public DateTime?	DeleteDate { get ; set ; }
 
@@ -344,7 +344,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Quantity
         /// are you sure to print	your Comment --->Generate_Object_Decimal_Nullable
         /// </summary>
-        [Column("Quantity")]
+        [Unique.Lib.NPoco.Column("Quantity")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Quantity")]
         public decimal? Quantity	{ get ; set ; }
 
@@ -352,7 +352,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Serial_Number
         /// are you sure to print	your Comment ---> Generate_BasicDTO_Prop
         /// </summary>
-        [Column("Serial_Number")]
+        [Unique.Lib.NPoco.Column("Serial_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Serial_Number")]
         public string SerialNumber	{ get ; set ; }
 
@@ -360,7 +360,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	Amount_Billed
         /// are you sure to print	your Comment --->Generate_Object_Currency
         /// </summary>
-        [Column("Amount_Billed")]
+        [Unique.Lib.NPoco.Column("Amount_Billed")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Amount_Billed")]
         public decimal? AmountBilled	{ get ; set ; }
 
@@ -368,7 +368,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	VendorMediaImportProjectGUID
         /// are you sure to print	your Comment --->Generate_Object_Guid_Nullable
         /// </summary>
-        [Column("VendorMediaImportProjectGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportProjectGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("VendorMediaImportProjectGUID")]
         public Guid?	VendorMediaImportProjectGUID { get ; set ; }
 
@@ -376,7 +376,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	VendorMediaImportProjectFileGUID
         /// are you sure to print	your Comment --->Generate_Object_Guid_Nullable
         /// </summary>
-        [Column("VendorMediaImportProjectFileGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportProjectFileGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("VendorMediaImportProjectFileGUID")]
         public Guid?	VendorMediaImportProjectFileGUID { get ; set ; }
 
@@ -384,7 +384,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	VendorMediaImportProjectGroupGUID
         /// are you sure to print	your Comment --->Generate_Object_Guid_Nullable
         /// </summary>
-        [Column("VendorMediaImportProjectGroupGUID")]
+        [Unique.Lib.NPoco.Column("VendorMediaImportProjectGroupGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("VendorMediaImportProjectGroupGUID")]
         public Guid?	VendorMediaImportProjectGroupGUID { get ; set ; }
 
@@ -392,7 +392,7 @@ namespace Unique.DTO.View.EquipmentServiceItemAssignedView {
         /// tblfd	One_Time_Cost
         /// are you sure to print	your Comment --->Generate_Object_Decimal_Nullable
         /// </summary>
-        [Column("One_Time_Cost")]
+        [Unique.Lib.NPoco.Column("One_Time_Cost")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("One_Time_Cost")]
         public decimal? OneTimeCost	{ get ; set ; }
 

@@ -18,35 +18,35 @@ using Unique.Utilities.DTO.Reflection;
         /// <summary>
         /// FdEquipmentServiceItemGUID = EquipmentServiceItemGUID
         /// </summary>
-        [Column("EquipmentServiceItemGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceItemGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("EquipmentServiceItemGUID")]
         public Guid? EquipmentServiceItemGUID { get; set; }
             
         /// <summary>
         /// FdGUID = GUID
         /// </summary>
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
         public Guid GUID { get; set; }
             
         /// <summary>
         /// FdEquipmentServiceMainGUID = EquipmentServiceMainGUID
         /// </summary>
-        [Column("EquipmentServiceMainGUID")]
+        [Unique.Lib.NPoco.Column("EquipmentServiceMainGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("EquipmentServiceMainGUID")]
         public Guid EquipmentServiceMainGUID { get; set; }
 
         /// <summary>
         /// FdEquipmentorServiceID = Equipment_or_Service_ID
         /// </summary>
-        [Column("Equipment_or_Service_ID")]
+        [Unique.Lib.NPoco.Column("Equipment_or_Service_ID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Equipment_or_Service_ID")]
         public string EquipmentorServiceID { get; set; }
             
         /// <summary>
         /// FdPropertyIdentifier = Property_Identifier
         /// </summary>
-        [Column("Property_Identifier")]
+        [Unique.Lib.NPoco.Column("Property_Identifier")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Property_Identifier")]
         public string PropertyIdentifier { get; set; }
 
@@ -54,98 +54,98 @@ using Unique.Utilities.DTO.Reflection;
         /// <summary>
         /// FdWarehouseGUID = WarehouseGUID
         /// </summary>
-        [Column("WarehouseGUID")]
+        [Unique.Lib.NPoco.Column("WarehouseGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("WarehouseGUID")]
         public Guid? WarehouseGUID { get; set; }
 
         /// <summary>
         /// FdVendorGUID = VendorGUID
         /// </summary>
-        [Column("VendorGUID")]
+        [Unique.Lib.NPoco.Column("VendorGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("VendorGUID")]
         public Guid? VendorGUID { get; set; }
 
         /// <summary>
         /// FdSerialNumber = Serial_Number
         /// </summary>
-        [Column("Serial_Number")]
+        [Unique.Lib.NPoco.Column("Serial_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Serial_Number")]
         public string SerialNumber { get; set; }
 
         /// <summary>
         /// FdPurchaseOrderNumber = Purchase_Order_Number
         /// </summary>
-        [Column("Purchase_Order_Number")]
+        [Unique.Lib.NPoco.Column("Purchase_Order_Number")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Purchase_Order_Number")]
         public string PurchaseOrderNumber { get; set; }
 
         /// <summary>
         /// FdSiteGUID = SiteGUID
         /// </summary>
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
         public Guid? SiteGUID { get; set; }
 
         /// <summary>
         /// FdItemStatus = Item_Status
         /// </summary>
-        [Column("Item_Status")]
+        [Unique.Lib.NPoco.Column("Item_Status")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Status")]
         public byte ItemStatus { get; set; }
 
         /// <summary>
         /// FdTotalQuantityAvailable = Total_Quantity_Available
         /// </summary>
-        [Column("Total_Quantity_Available")]
+        [Unique.Lib.NPoco.Column("Total_Quantity_Available")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Total_Quantity_Available")]
         public decimal? TotalQuantityAvailable { get; set; }
             
         /// <summary>
         /// FdRack = Rack
         /// </summary>
-        [Column("Rack")]
+        [Unique.Lib.NPoco.Column("Rack")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Rack")]
         public string Rack { get; set; }
 
         /// <summary>
         /// FdShelf = Shelf
         /// </summary>
-        [Column("Shelf")]
+        [Unique.Lib.NPoco.Column("Shelf")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Shelf")]
         public string Shelf { get; set; }
 
         /// <summary>
         /// FdBin = Bin
         /// </summary>
-        [Column("Bin")]
+        [Unique.Lib.NPoco.Column("Bin")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Bin")]
         public string Bin { get; set; }
 
         /// <summary>
         /// FdItemInformation1 = Item_Information_1
         /// </summary>
-        [Column("Item_Information_1")]
+        [Unique.Lib.NPoco.Column("Item_Information_1")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Information_1")]
         public string ItemInformation1 { get; set; }
 
         /// <summary>
         /// FdItemInformation2 = Item_Information_2
         /// </summary>
-        [Column("Item_Information_2")]
+        [Unique.Lib.NPoco.Column("Item_Information_2")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Information_2")]
         public string ItemInformation2 { get; set; }
 
         /// <summary>
         /// FdItemInformation3 = Item_Information_3
         /// </summary>
-        [Column("Item_Information_3")]
+        [Unique.Lib.NPoco.Column("Item_Information_3")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Information_3")]
         public string ItemInformation3 { get; set; }
 
         /// <summary>
         /// FdItemInformation4 = Item_Information_4
         /// </summary>
-        [Column("Item_Information_4")]
+        [Unique.Lib.NPoco.Column("Item_Information_4")]
         [Unique.Utilities.DTO.Reflection.ColumnAttribute("Item_Information_4")]
         public string ItemInformation4 { get; set; }
 

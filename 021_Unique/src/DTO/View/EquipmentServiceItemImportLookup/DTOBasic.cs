@@ -2,7 +2,6 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Reflection = Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.JsonConvert;
 
 
 namespace Unique.DTO.View.EquipmentServiceItemImportLookup

@@ -1,13 +1,8 @@
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Status;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Validator;
-using Unique.Utilities.Method;
-using Unique.Cairs.ApiClient;
 using Unique.Utilities;
-using Unique.Cairs.APIBase.BL;
 
 namespace Unique.DTO.View.EquipmentServiceMainDynamic
 {

@@ -3,13 +3,8 @@ using System;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Status;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Validator;
-using Unique.Utilities.Method;
-using Unique.Cairs.ApiClient;
 using Unique.Utilities;
-using Unique.Cairs.APIBase.BL;
 
 namespace Unique.DTO.View.EquipmentServiceSummaryList
 {
@@ -185,32 +180,32 @@ namespace Unique.DTO.View.EquipmentServiceSummaryList
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID"), Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID"), Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get; set; }
 		/// <summary>
 		/// EquipmentServiceItemGUID is nullable, so a row may carry no item reference while GUID is
 		/// always set.
 		/// </summary>
-		[Column("EquipmentServiceItemGUID"), Unique.Utilities.DTO.Reflection.Column("EquipmentServiceItemGUID")]
+		[Unique.Lib.NPoco.Column("EquipmentServiceItemGUID"), Unique.Utilities.DTO.Reflection.Column("EquipmentServiceItemGUID")]
 		public Guid? EquipmentServiceItemGUID { get; set; }
-		[Column("Equipment_Name"), Unique.Utilities.DTO.Reflection.Column("Equipment_Name")]
+		[Unique.Lib.NPoco.Column("Equipment_Name"), Unique.Utilities.DTO.Reflection.Column("Equipment_Name")]
 		public string EquipmentName { get; set; }
-		[Column("Site"), Unique.Utilities.DTO.Reflection.Column("Site")]
+		[Unique.Lib.NPoco.Column("Site"), Unique.Utilities.DTO.Reflection.Column("Site")]
 		public string Site { get; set; }
-		[Column("Is_Service_Type"), Unique.Utilities.DTO.Reflection.Column("Is_Service_Type")]
+		[Unique.Lib.NPoco.Column("Is_Service_Type"), Unique.Utilities.DTO.Reflection.Column("Is_Service_Type")]
 		public bool IsServiceType { get; set; }
 		/// <summary>
 		/// A tinyint column fits byte exactly, 0 to 255.
 		/// </summary>
-		[Column("Inventory_Policy"), Unique.Utilities.DTO.Reflection.Column("Inventory_Policy")]
+		[Unique.Lib.NPoco.Column("Inventory_Policy"), Unique.Utilities.DTO.Reflection.Column("Inventory_Policy")]
 		public byte InventoryPolicy { get; set; }
-		[Column("Total_Quantity_Available"), Unique.Utilities.DTO.Reflection.Column("Total_Quantity_Available")]
+		[Unique.Lib.NPoco.Column("Total_Quantity_Available"), Unique.Utilities.DTO.Reflection.Column("Total_Quantity_Available")]
 		public decimal? TotalQuantityAvailable { get; set; }
-		[Column("Total_Used"), Unique.Utilities.DTO.Reflection.Column("Total_Used")]
+		[Unique.Lib.NPoco.Column("Total_Used"), Unique.Utilities.DTO.Reflection.Column("Total_Used")]
 		public decimal? TotalUsed { get; set; }
-		[Column("Total_One_Time_Cost"), Unique.Utilities.DTO.Reflection.Column("Total_One_Time_Cost")]
+		[Unique.Lib.NPoco.Column("Total_One_Time_Cost"), Unique.Utilities.DTO.Reflection.Column("Total_One_Time_Cost")]
 		public decimal? TotalOneTimeCost { get; set; }
-		[Column("Total_Recurring_Cost"), Unique.Utilities.DTO.Reflection.Column("Total_Recurring_Cost")]
+		[Unique.Lib.NPoco.Column("Total_Recurring_Cost"), Unique.Utilities.DTO.Reflection.Column("Total_Recurring_Cost")]
 		public decimal? TotalRecurringCost { get; set; }
 
 		/// <summary>

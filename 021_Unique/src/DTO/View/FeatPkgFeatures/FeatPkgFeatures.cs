@@ -3,13 +3,8 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Status;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Validator;
-using Unique.Utilities.Method;
-using Unique.Cairs.ApiClient;
 using Unique.Utilities;
-using Unique.Cairs.APIBase.BL;
 
 namespace Unique.DTO.View.FeatPkgFeatures
 {
@@ -118,15 +113,15 @@ namespace Unique.DTO.View.FeatPkgFeatures
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID"), Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID"), Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get; set; }
-		[Column("FeaturePkgGuid"), Unique.Utilities.DTO.Reflection.Column("FeaturePkgGuid")]
+		[Unique.Lib.NPoco.Column("FeaturePkgGuid"), Unique.Utilities.DTO.Reflection.Column("FeaturePkgGuid")]
 		public Guid FeaturePkgGuid { get; set; }
-		[Column("FeatureCodeGuid"), Unique.Utilities.DTO.Reflection.Column("FeatureCodeGuid")]
+		[Unique.Lib.NPoco.Column("FeatureCodeGuid"), Unique.Utilities.DTO.Reflection.Column("FeatureCodeGuid")]
 		public Guid FeatureCodeGuid { get; set; }
-		[Column("Category"), Unique.Utilities.DTO.Reflection.Column("Category")]
+		[Unique.Lib.NPoco.Column("Category"), Unique.Utilities.DTO.Reflection.Column("Category")]
 		public byte Category { get; set; }
-		[Column("SwitchType"), Unique.Utilities.DTO.Reflection.Column("SwitchType")]
+		[Unique.Lib.NPoco.Column("SwitchType"), Unique.Utilities.DTO.Reflection.Column("SwitchType")]
 		public byte SwitchType { get; set; }
 
 		/// <summary>

@@ -3,13 +3,8 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Status;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Validator;
-using Unique.Utilities.Method;
-using Unique.Cairs.ApiClient;
 using Unique.Utilities;
-using Unique.Cairs.APIBase.BL;
 
 namespace Unique.DTO.View.FeatureKeyMapBySwitch
 {
@@ -95,17 +90,17 @@ namespace Unique.DTO.View.FeatureKeyMapBySwitch
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID"), Unique.Utilities.DTO.Reflection.Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID"), Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get; set; }
-		[Column("Feature_Key_Map"), Unique.Utilities.DTO.Reflection.Column("Feature_Key_Map")]
+		[Unique.Lib.NPoco.Column("Feature_Key_Map"), Unique.Utilities.DTO.Reflection.Column("Feature_Key_Map")]
 		public string FeatureKeyMap { get; set; }
 		/// <summary>
 		/// Switch_Type is nullable byte in this view, unlike the non-nullable byte in
 		/// FeatureKeyMapFeaturesDetailed. Code moving values between the two has to handle null.
 		/// </summary>
-		[Column("Switch_Type"), Unique.Utilities.DTO.Reflection.Column("Switch_Type")]
+		[Unique.Lib.NPoco.Column("Switch_Type"), Unique.Utilities.DTO.Reflection.Column("Switch_Type")]
 		public byte? SwitchType { get; set; }
-		[Column("RelatedSwitchGUID"), Unique.Utilities.DTO.Reflection.Column("RelatedSwitchGUID")]
+		[Unique.Lib.NPoco.Column("RelatedSwitchGUID"), Unique.Utilities.DTO.Reflection.Column("RelatedSwitchGUID")]
 		public Guid? RelatedSwitchGUID { get; set; }
 
 		/// <summary>

@@ -4,13 +4,8 @@ using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 
 using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.Status;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Validator;
-using Unique.Utilities.Method;
-using Unique.Cairs.ApiClient;
 using Unique.Utilities;
-using Unique.Cairs.APIBase.BL;
 
 namespace Unique.DTO.View.FeatureKeyMapFeaturesDetailed
 {
@@ -277,12 +272,12 @@ namespace Unique.DTO.View.FeatureKeyMapFeaturesDetailed
 	{
 
 		[Unique.Utilities.DTO.Reflection.Column("GUID")]
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		public Guid GUID { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("FkmGUID")]
-		[Column("FkmGUID")]
+		[Unique.Lib.NPoco.Column("FkmGUID")]
 		public Guid FkmGUID { get; set; }
 
 
@@ -291,17 +286,17 @@ namespace Unique.DTO.View.FeatureKeyMapFeaturesDetailed
 		/// property.
 		/// </summary>
 		[Unique.Utilities.DTO.Reflection.Column("Button_Number")]
-		[Column("Button_Number")]
+		[Unique.Lib.NPoco.Column("Button_Number")]
 		public Int16 ButtonNumber { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Button_Type")]
-		[Column("Button_Type")]
+		[Unique.Lib.NPoco.Column("Button_Type")]
 		public Byte ButtonType { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("FeatureGUID")]
-		[Column("FeatureGUID")]
+		[Unique.Lib.NPoco.Column("FeatureGUID")]
 		public Guid FeatureGUID { get; set; }
 
 
@@ -310,62 +305,62 @@ namespace Unique.DTO.View.FeatureKeyMapFeaturesDetailed
 		/// has somewhere to land. The other value-typed properties here have no null state.
 		/// </summary>
 		[Unique.Utilities.DTO.Reflection.Column("Activator")]
-		[Column("Activator")]
+		[Unique.Lib.NPoco.Column("Activator")]
 		public bool? Activator { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Indicator")]
-		[Column("Indicator")]
+		[Unique.Lib.NPoco.Column("Indicator")]
 		public bool? Indicator { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Group_Number")]
-		[Column("Group_Number")]
+		[Unique.Lib.NPoco.Column("Group_Number")]
 		public byte? GroupNumber { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Ignore_On_Install")]
-		[Column("Ignore_On_Install")]
+		[Unique.Lib.NPoco.Column("Ignore_On_Install")]
 		public bool IgnoreOnInstall { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Addon_Number")]
-		[Column("Addon_Number")]
+		[Unique.Lib.NPoco.Column("Addon_Number")]
 		public byte? AddonNumber { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("FeaureCodeGUID")]
-		[Column("FeaureCodeGUID")]
+		[Unique.Lib.NPoco.Column("FeaureCodeGUID")]
 		public Guid FeaureCodeGUID { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Feature_Name")]
-		[Column("Feature_Name")]
+		[Unique.Lib.NPoco.Column("Feature_Name")]
 		public string FeatureName { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Manufacturer_Feature_Name")]
-		[Column("Manufacturer_Feature_Name")]
+		[Unique.Lib.NPoco.Column("Manufacturer_Feature_Name")]
 		public string ManufacturerFeatureName { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Switch_Type")]
-		[Column("Switch_Type")]
+		[Unique.Lib.NPoco.Column("Switch_Type")]
 		public byte SwitchType { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Category")]
-		[Column("Category")]
+		[Unique.Lib.NPoco.Column("Category")]
 		public byte Category { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Add_Feature_Code")]
-		[Column("Add_Feature_Code")]
+		[Unique.Lib.NPoco.Column("Add_Feature_Code")]
 		public string AddFeatureCode { get; set; }
 
 
 		[Unique.Utilities.DTO.Reflection.Column("Delete_Feature_Code")]
-		[Column("Delete_Feature_Code")]
+		[Unique.Lib.NPoco.Column("Delete_Feature_Code")]
 		public string DeleteFeatureCode { get; set; }
 
 

@@ -20,14 +20,14 @@ namespace Unique.DTO.View.FundedProgramDynamicBillingFB60 {
   		#region Fields
 
 	   	  #region -- GUID -- 
-		  [Column("GUID")]
-		  [ColumnAttribute("GUID")]
+		  [Unique.Lib.NPoco.Column("GUID")]
+		  [Unique.Utilities.DTO.Reflection.Column("GUID")]
 		  public Guid GUID { get; set; }
 
    		  #endregion
 	   	  #region -- BillingRunGUID -- 
-		  [Column("BillingRunGUID")]
-		  [ColumnAttribute("BillingRunGUID")]
+		  [Unique.Lib.NPoco.Column("BillingRunGUID")]
+		  [Unique.Utilities.DTO.Reflection.Column("BillingRunGUID")]
 		  public Guid BillingRunGUID { get; set; }
 
    		  #endregion
@@ -36,26 +36,26 @@ namespace Unique.DTO.View.FundedProgramDynamicBillingFB60 {
 		  /// Column names here use underscores and property names do not. The string in each pair
 		  /// of attributes must match the view column, not the property name.
 		  /// </summary>
-		  [Column("Vendor_Name")]
-		  [ColumnAttribute("Vendor_Name")]
+		  [Unique.Lib.NPoco.Column("Vendor_Name")]
+		  [Unique.Utilities.DTO.Reflection.Column("Vendor_Name")]
 		  public String VendorName { get; set; }
 
    		  #endregion
 	   	  #region -- InvoiceNumber -- 
-		  [Column("Invoice_Number")]
-		  [ColumnAttribute("Invoice_Number")]
+		  [Unique.Lib.NPoco.Column("Invoice_Number")]
+		  [Unique.Utilities.DTO.Reflection.Column("Invoice_Number")]
 		  public String InvoiceNumber { get; set; }
 
    		  #endregion
 	   	  #region -- ExchangeRateType -- 
-		  [Column("Exchange_Rate_Type")]
-		  [ColumnAttribute("Exchange_Rate_Type")]
+		  [Unique.Lib.NPoco.Column("Exchange_Rate_Type")]
+		  [Unique.Utilities.DTO.Reflection.Column("Exchange_Rate_Type")]
 		  public String ExchangeRateType { get; set; }
 
    		  #endregion
 	   	  #region -- BillingCurrency -- 
-		  [Column("Billing_Currency")]
-		  [ColumnAttribute("Billing_Currency")]
+		  [Unique.Lib.NPoco.Column("Billing_Currency")]
+		  [Unique.Utilities.DTO.Reflection.Column("Billing_Currency")]
 		  public String BillingCurrency { get; set; }
 
    		  #endregion
@@ -64,68 +64,68 @@ namespace Unique.DTO.View.FundedProgramDynamicBillingFB60 {
 		  /// ExchangeRate and most amounts are nullable, so a NULL in the view reaches callers as
 		  /// null rather than zero.
 		  /// </summary>
-		  [Column("Exchange_Rate")]
-		  [ColumnAttribute("Exchange_Rate")]
+		  [Unique.Lib.NPoco.Column("Exchange_Rate")]
+		  [Unique.Utilities.DTO.Reflection.Column("Exchange_Rate")]
 		  public Decimal? ExchangeRate { get; set; }
 
    		  #endregion
 	   	  #region -- AccountNumber -- 
-		  [Column("Account_Number")]
-		  [ColumnAttribute("Account_Number")]
+		  [Unique.Lib.NPoco.Column("Account_Number")]
+		  [Unique.Utilities.DTO.Reflection.Column("Account_Number")]
 		  public String AccountNumber { get; set; }
 
    		  #endregion
 	   	  #region -- BillingAccountGUID -- 
-		  [Column("BillingAccountGUID")]
-		  [ColumnAttribute("BillingAccountGUID")]
+		  [Unique.Lib.NPoco.Column("BillingAccountGUID")]
+		  [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 		  public Guid? BillingAccountGUID { get; set; }
 
    		  #endregion
 	   	  #region -- FundedAccountAssocGUID -- 
-		  [Column("FundedAccountAssocGUID")]
-		  [ColumnAttribute("FundedAccountAssocGUID")]
+		  [Unique.Lib.NPoco.Column("FundedAccountAssocGUID")]
+		  [Unique.Utilities.DTO.Reflection.Column("FundedAccountAssocGUID")]
 		  public Guid? FundedAccountAssocGUID { get; set; }
 
    		  #endregion
 	   	  #region -- PendingAccountCharges -- 
-		  [Column("Pending_Account_Charges")]
-		  [ColumnAttribute("Pending_Account_Charges")]
+		  [Unique.Lib.NPoco.Column("Pending_Account_Charges")]
+		  [Unique.Utilities.DTO.Reflection.Column("Pending_Account_Charges")]
 		  public Decimal? PendingAccountCharges { get; set; }
 
    		  #endregion
 	   	  #region -- PendingAccountForeignCurrencyCharges -- 
-		  [Column("Pending_Account_Foreign_Currency_Charges")]
-		  [ColumnAttribute("Pending_Account_Foreign_Currency_Charges")]
+		  [Unique.Lib.NPoco.Column("Pending_Account_Foreign_Currency_Charges")]
+		  [Unique.Utilities.DTO.Reflection.Column("Pending_Account_Foreign_Currency_Charges")]
 		  public Decimal? PendingAccountForeignCurrencyCharges { get; set; }
 
    		  #endregion
 	   	  #region -- FundsCenter -- 
-		  [Column("Funds_Center")]
-		  [ColumnAttribute("Funds_Center")]
+		  [Unique.Lib.NPoco.Column("Funds_Center")]
+		  [Unique.Utilities.DTO.Reflection.Column("Funds_Center")]
 		  public String FundsCenter { get; set; }
 
    		  #endregion
 	   	  #region -- Fund -- 
-		  [Column("Fund")]
-		  [ColumnAttribute("Fund")]
+		  [Unique.Lib.NPoco.Column("Fund")]
+		  [Unique.Utilities.DTO.Reflection.Column("Fund")]
 		  public String Fund { get; set; }
 
    		  #endregion
 	   	  #region -- FunctionalArea -- 
-		  [Column("Functional_Area")]
-		  [ColumnAttribute("Functional_Area")]
+		  [Unique.Lib.NPoco.Column("Functional_Area")]
+		  [Unique.Utilities.DTO.Reflection.Column("Functional_Area")]
 		  public String FunctionalArea { get; set; }
 
    		  #endregion
 	   	  #region -- FundedProgram -- 
-		  [Column("Funded_Program")]
-		  [ColumnAttribute("Funded_Program")]
+		  [Unique.Lib.NPoco.Column("Funded_Program")]
+		  [Unique.Utilities.DTO.Reflection.Column("Funded_Program")]
 		  public String FundedProgram { get; set; }
 
    		  #endregion
 	   	  #region -- AdditionalFundInformation -- 
-		  [Column("Additional_Fund_Information")]
-		  [ColumnAttribute("Additional_Fund_Information")]
+		  [Unique.Lib.NPoco.Column("Additional_Fund_Information")]
+		  [Unique.Utilities.DTO.Reflection.Column("Additional_Fund_Information")]
 		  public String AdditionalFundInformation { get; set; }
 
    		  #endregion
@@ -134,20 +134,20 @@ namespace Unique.DTO.View.FundedProgramDynamicBillingFB60 {
 		  /// AvailableAllotment is the only non-nullable amount in this type. If either this column
 		  /// in the view or this type changes, they have to stay in agreement.
 		  /// </summary>
-		  [Column("Available_Allotment")]
-		  [ColumnAttribute("Available_Allotment")]
+		  [Unique.Lib.NPoco.Column("Available_Allotment")]
+		  [Unique.Utilities.DTO.Reflection.Column("Available_Allotment")]
 		  public Decimal AvailableAllotment { get; set; }
 
    		  #endregion
 	   	  #region -- PendingFundedProgramCharges -- 
-		  [Column("Pending_Funded_Program_Charges")]
-		  [ColumnAttribute("Pending_Funded_Program_Charges")]
+		  [Unique.Lib.NPoco.Column("Pending_Funded_Program_Charges")]
+		  [Unique.Utilities.DTO.Reflection.Column("Pending_Funded_Program_Charges")]
 		  public Decimal? PendingFundedProgramCharges { get; set; }
 
    		  #endregion
 	   	  #region -- RemainingBalance -- 
-		  [Column("Remaining_Balance")]
-		  [ColumnAttribute("Remaining_Balance")]
+		  [Unique.Lib.NPoco.Column("Remaining_Balance")]
+		  [Unique.Utilities.DTO.Reflection.Column("Remaining_Balance")]
 		  public Decimal? RemainingBalance { get; set; }
 
    		  #endregion

@@ -1,6 +1,4 @@
 using System;
-using Unique.CoreBase.DTO;               using Unique.Cairs.CairsDTO;               using Unique.CoreBase.Root.DAOCore.DAODataCommand;using Unique.Lib.NPoco;
-using Unique.Utilities.DTO.DataType.Complex;using Unique.Utilities.DTO.DataType.Complex.Linq;using Unique.Utilities.DTO.Reflection;                                                                                                                                                using static Unique.CoreBase.DTO.DTOConst;
 
 namespace Unique.DTO.View.GeneralTaskAccountHistory
 {

@@ -1,5 +1,4 @@
 using System;
-using Unique.CoreBase.DTO.DAOModel.SimpleType;
 
 namespace Unique.DTO.View.GeneralTaskOrderList
 {

@@ -1,19 +1,12 @@
 using System;
 using Unique.Utilities;
-using cm = Unique.CoreBase.Common;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.TypeReflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.QueryBuilder;
 
-using StatementKind = Unique.Utilities.DTO.Reflection.statementKind;
-using Unique.DAO;
-using static Unique.CoreBase.Common.ReferenceData;
 using System.ComponentModel.DataAnnotations;
-using Unique.Utilities.Validate;
 using NPoco = Unique.Lib.NPoco;
 namespace Unique.DTO.View.GeneralTaskOrderList
 {

@@ -2,8 +2,6 @@ using System;
 using Unique.Lib.NPoco;
 using DTOReflection = Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Esri;
-using Unique.CoreBase.DTO.DAOModel.SimpleType;
 
 namespace Unique.DTO.View.GeneralTaskSimpleList
 {

@@ -1,16 +1,9 @@
 using System;
-using Unique.Utilities.Validation;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DBRelated.BatchCommand;
-using Unique.Utilities.DTODataContainer;
-using Unique.Utilities.DTO.SearchDTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Attribute;
-using Unique.Utilities.GeneralCollection;
 using Unique.Lib.NPoco;
-using Unique.UtilityBase.String;
 
 // C#
 /*

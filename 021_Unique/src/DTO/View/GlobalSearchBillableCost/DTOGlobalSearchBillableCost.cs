@@ -1,14 +1,9 @@
 using System;
-using Unique.Utilities.SystemCore;
-using Unique.Utilities.Managers;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.InternalIF;
-using Unique.CoreBase.Root.DAOCore.DAODataController;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.Root.DTOCore.Schema;
 
 namespace Unique.DTO.View.GlobalSearchBillableCost
 {

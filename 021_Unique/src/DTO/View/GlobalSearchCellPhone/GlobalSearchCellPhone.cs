@@ -1,8 +1,4 @@
-using Unique.Utilities.DTO.Enum.KeyValue;
-using Unique.Utilities.Common.Enum;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Support.DAO.BusinessRule.PermissionRule;
-using Unique.Common;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.View.GlobalSearchCellPhone

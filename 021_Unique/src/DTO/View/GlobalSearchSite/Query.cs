@@ -1,4 +1,3 @@
-using Unique.CoreBase.DTO.Filter;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.GlobalSearchSite

@@ -1,12 +1,10 @@
 using System;
 
-using Unique.Utilities.Types;
 using Unique.Utilities.DTO.Reflection;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.BaseClasses;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.GlobalSearchUser

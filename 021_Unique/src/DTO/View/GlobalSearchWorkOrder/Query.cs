@@ -1,11 +1,9 @@
-using Unique.Utilities.Types;
 
 using Unique.Lib.NPoco;
 
 using Unique.CoreBase.DTO;
 
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.BaseClasses;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.GlobalSearchWorkOrder

@@ -1,4 +1,3 @@
-using Unique.CoreBase.DAO.Schema.FN;
 
 namespace Unique.DTO.View.GlobalSearchWorkOrder {
     /// <summary>

@@ -2,7 +2,6 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Helper;
 
 namespace Unique.DTO.View.HardwareSimpleList {
     /// <summary>
@@ -22,35 +21,35 @@ namespace Unique.DTO.View.HardwareSimpleList {
         /// properties that have its Column attribute. Renaming a column means editing both strings,
         /// or one side loses the field.
         /// </summary>
-        [ColumnAttribute("Hardware_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Type")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Type")]
         public string HardwareType {
             get;
             set;
         }
 
-        [ColumnAttribute("Vendor_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Vendor_Name")]
         [global::Unique.Lib.NPoco.Column(@"Vendor_Name")]
         public string VendorName {
             get;
             set;
         }
 
-        [ColumnAttribute("Organization_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
         [global::Unique.Lib.NPoco.Column(@"Organization_Name")]
         public string OrganizationName {
             get;
             set;
         }
 
-        [ColumnAttribute("Organization_Path")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Path")]
         [global::Unique.Lib.NPoco.Column(@"Organization_Path")]
         public string OrganizationPath {
             get;
             set;
         }
 
-        [ColumnAttribute("Site")]
+        [Unique.Utilities.DTO.Reflection.Column("Site")]
         [global::Unique.Lib.NPoco.Column(@"Site")]
         public string Site {
             get;
@@ -61,98 +60,98 @@ namespace Unique.DTO.View.HardwareSimpleList {
         /// The row key is the only non-nullable Guid. The reference GUIDs below are Guid?, so a row
         /// with no hardware type, vendor, organization or site still has somewhere to hold null.
         /// </summary>
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         [global::Unique.Lib.NPoco.Column(@"GUID")]
         public Guid GUID {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Identifier")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Identifier")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Identifier")]
         public string HardwareIdentifier {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Purchase_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Purchase_Date")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Purchase_Date")]
         public DateTime? HardwarePurchaseDate {
             get;
             set;
         }
 
-        [ColumnAttribute("HardwareTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("HardwareTypeGUID")]
         [global::Unique.Lib.NPoco.Column(@"HardwareTypeGUID")]
         public Guid? HardwareTypeGUID {
             get;
             set;
         }
 
-        [ColumnAttribute("VendorGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("VendorGUID")]
         [global::Unique.Lib.NPoco.Column(@"VendorGUID")]
         public Guid? VendorGUID {
             get;
             set;
         }
 
-        [ColumnAttribute("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
         [global::Unique.Lib.NPoco.Column(@"OrganizationGUID")]
         public Guid? OrganizationGUID {
             get;
             set;
         }
 
-        [ColumnAttribute("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         [global::Unique.Lib.NPoco.Column(@"SiteGUID")]
         public Guid? SiteGUID {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Manufacturer")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Manufacturer")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Manufacturer")]
         public string HardwareManufacturer {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Model_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Model_Number")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Model_Number")]
         public string HardwareModelNumber {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Model_Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Model_Description")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Model_Description")]
         public string HardwareModelDescription {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_User_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_User_Name")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_User_Name")]
         public string HardwareUserName {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_User_Phone")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_User_Phone")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_User_Phone")]
         public string HardwareUserPhone {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_User_Email")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_User_Email")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_User_Email")]
         public string HardwareUserEmail {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Memo")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Memo")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Memo")]
         public string HardwareMemo {
             get;
@@ -164,56 +163,56 @@ namespace Unique.DTO.View.HardwareSimpleList {
         /// the property name drops it. For example, Hardware_Date_1 maps to HardwareDate1 and
         /// Hardware_Misc_5 maps to HardwareMisc5.
         /// </summary>
-        [ColumnAttribute("Hardware_Date_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Date_1")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Date_1")]
         public DateTime? HardwareDate1 {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Date_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Date_2")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Date_2")]
         public DateTime? HardwareDate2 {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Date_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Date_3")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Date_3")]
         public DateTime? HardwareDate3 {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_1")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Misc_1")]
         public string HardwareMisc1 {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_2")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Misc_2")]
         public string HardwareMisc2 {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_3")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Misc_3")]
         public string HardwareMisc3 {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_4")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Misc_4")]
         public string HardwareMisc4 {
             get;
             set;
         }
 
-        [ColumnAttribute("Hardware_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Hardware_Misc_5")]
         [global::Unique.Lib.NPoco.Column(@"Hardware_Misc_5")]
         public string HardwareMisc5 {
             get;

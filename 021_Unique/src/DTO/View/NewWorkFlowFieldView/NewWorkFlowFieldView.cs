@@ -4,11 +4,9 @@ using System.Data.Common;
 using Unique.Lib.NPoco;
 
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Global;
 
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.BaseSchema;
 
 namespace Unique.DTO.View.NewWorkFlowFieldView
 {

@@ -1,5 +1,4 @@
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAOCore;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

@@ -1,7 +1,6 @@
 using System;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAOCore;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

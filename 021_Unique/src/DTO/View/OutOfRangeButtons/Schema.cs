@@ -3,10 +3,6 @@ using System.Data.SqlTypes;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Scalar;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Dynamic;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interface;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Subquery;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.OutOfRangeButtons
@@ -40,7 +36,7 @@ namespace Unique.DTO.View.OutOfRangeButtons
     /// GUIDField cannot take this type.
     /// </summary>
     [Serializable]
-	[TableOrView(tableOrViewName: "OutOfRangeButtons")]
+	[TableOrView("OutOfRangeButtons")]
 	[TableName("OutOfRangeButtons")]
     [ExplicitColumns]
     public class DTOBasic: IDTOBase

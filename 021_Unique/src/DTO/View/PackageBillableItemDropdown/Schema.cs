@@ -3,10 +3,6 @@ using System.Data.SqlTypes;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Scalar;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Dynamic;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interface;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Subquery;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.PackageBillableItemDropdown
@@ -62,7 +58,7 @@ namespace Unique.DTO.View.PackageBillableItemDropdown
 	}
 
     [Serializable]
-	[TableOrView(tableOrViewName: "PackageBillableItemDropdown")]
+	[TableOrView("PackageBillableItemDropdown")]
 	[TableName("PackageBillableItemDropdown")]
     [ExplicitColumns]
     public class DTOBasic: IDTOBase, GUIDField

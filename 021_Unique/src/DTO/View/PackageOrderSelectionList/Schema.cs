@@ -3,10 +3,6 @@ using System.Data.SqlTypes;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Scalar;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Dynamic;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interface;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Subquery;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.PackageOrderSelectionList
@@ -202,7 +198,7 @@ namespace Unique.DTO.View.PackageOrderSelectionList
     /// new property without one is never filled from the view.
     /// </summary>
     [Serializable]
-	[TableOrView(tableOrViewName: "PackageOrderSelectionList")]
+	[TableOrView("PackageOrderSelectionList")]
 	[TableName("PackageOrderSelectionList")]
     [ExplicitColumns]
     public class DTOBasic: IDTOBase, GUIDField

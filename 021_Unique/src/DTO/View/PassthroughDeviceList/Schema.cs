@@ -3,10 +3,6 @@ using System.Data.SqlTypes;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Scalar;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Dynamic;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interface;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Subquery;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.PassthroughDeviceList
@@ -98,7 +94,7 @@ namespace Unique.DTO.View.PassthroughDeviceList
 	}
 
     [Serializable]
-	[TableOrView(tableOrViewName: "PassthroughDeviceList")]
+	[TableOrView("PassthroughDeviceList")]
 	[TableName("PassthroughDeviceList")]
     [ExplicitColumns]
     public class DTOBasic: IDTOBase, GUIDField

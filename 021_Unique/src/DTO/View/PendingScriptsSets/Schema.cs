@@ -3,10 +3,6 @@ using System.Data.SqlTypes;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Scalar;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Dynamic;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Interface;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Subquery;
 using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.PendingScriptsSets
@@ -17,7 +13,7 @@ namespace Unique.DTO.View.PendingScriptsSets
     /// reflection helper, and both must name the same view column.
     /// </summary>
     [Serializable]
-	[TableOrView(tableOrViewName: "PendingScriptsSets")]
+	[TableOrView("PendingScriptsSets")]
 	[TableName("PendingScriptsSets")]
     [ExplicitColumns]
     public class DTOBasic: IDTOBase, GUIDField

@@ -4,11 +4,6 @@ using System.Xml.Serialization;
 using System.Linq.Expressions;
 
 using Unique.Utilities;
-using Unique.Utilities.App;
-using Unique.Utilities.Config;
-using Unique.Utilities.Exception;
-using Unique.Utilities.Collection;
-using Unique.Utilities.Logging;
 using Unique.Utilities.DTO;
 
 namespace Unique.DTO.View.PendingScriptsSets

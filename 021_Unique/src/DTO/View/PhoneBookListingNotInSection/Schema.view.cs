@@ -2,7 +2,6 @@ using System;
 using Unique.Utilities;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Bind;
 using Unique.Lib.NPoco;
 using DtoColumn = Unique.Utilities.DTO.Reflection.ColumnAttribute;
 using PocoColumn = Unique.Lib.NPoco.ColumnAttribute;

@@ -1,6 +1,5 @@
 using System.Web;
 using System.Data.SqlClient;
-using Unique.SQLDataAccess;
 
 namespace Unique.DTO.View.PhoneBookListingView
 {

@@ -1,12 +1,8 @@
-using Unique.Utilities.Misc;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Misc;
 using Unique.CoreBase.DTO;
 using System.Data.SqlTypes;
-using Unique.CoreBase.Authorization;
 
 namespace Unique.DTO.View.PhoneBookListingView
 {

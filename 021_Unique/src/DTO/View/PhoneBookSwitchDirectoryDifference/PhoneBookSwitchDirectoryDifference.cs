@@ -1,14 +1,10 @@
 using System;
-using Unique.Utilities.Misc;
 using Unique.Lib.NPoco;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using DTOColumn = Unique.Utilities.DTO.Reflection.ColumnAttribute;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Misc;
 using Unique.CoreBase.DTO;
 using System.Data.SqlTypes;
-using Unique.CoreBase.Authorization;
 
 namespace Unique.DTO.View.PhoneBookSwitchDirectoryDifference
 {

@@ -1,12 +1,9 @@
 using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using equals = Unique.Utilities.DTO.Reflection.equals;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAOCore;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using Column = Unique.Utilities.DTO.Reflection.ColumnAttribute;
-using NDataReader = Unique.Lib.NPoco.IDataReader;
 using NPoco = Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.PortAvailBySwitchAndSiteUnrsrv
@@ -149,41 +146,41 @@ namespace Unique.DTO.View.PortAvailBySwitchAndSiteUnrsrv
 	/// NPoco reads only properties with NPoco.Column (ExplicitColumns). Each property also carries
 	/// the framework Column attribute, and both names must equal the view column.
 	/// </summary>
-	[Serializable, TableOrView("PortAvailBySwitchAndSite_Unrsrv"), NPoco.TableName("PortAvailBySwitchAndSite_Unrsrv"), NPoco.ExplicitColumns]
+	[Serializable, Unique.Utilities.DTO.Reflection.TableOrView("PortAvailBySwitchAndSite_Unrsrv"), NPoco.TableName("PortAvailBySwitchAndSite_Unrsrv"), NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID"), NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), NPoco.Column("GUID")]
 		public System.Guid GUID { get; set; }
-		[Column("PortGroupGUID"), NPoco.Column("PortGroupGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("PortGroupGUID"), NPoco.Column("PortGroupGUID")]
 		public System.Guid PortGroupGUID { get; set; }
-		[Column("Port_Name"), NPoco.Column("Port_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Name"), NPoco.Column("Port_Name")]
 		public string PortName { get; set; }
 		/// <summary>
 		/// A byte holds only 0 to 255. StartOption and MultiModeServiceType have the same limit.
 		/// </summary>
-		[Column("Card_Type"), NPoco.Column("Card_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Card_Type"), NPoco.Column("Card_Type")]
 		public byte CardType { get; set; }
-		[Column("Card_Name"), NPoco.Column("Card_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Card_Name"), NPoco.Column("Card_Name")]
 		public string CardName { get; set; }
-		[Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
 		public System.Guid SwitchGUID { get; set; }
-		[Column("Start_Option"), NPoco.Column("Start_Option")]
+		[Unique.Utilities.DTO.Reflection.Column("Start_Option"), NPoco.Column("Start_Option")]
 		public byte StartOption { get; set; }
-		[Column("Bad"), NPoco.Column("Bad")]
+		[Unique.Utilities.DTO.Reflection.Column("Bad"), NPoco.Column("Bad")]
 		public bool Bad { get; set; }
 		/// <summary>
 		/// Nullable, so a port with no site reads as null. SwitchGUID and PortGroupGUID are not
 		/// nullable.
 		/// </summary>
-		[Column("SiteGUID"), NPoco.Column("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SiteGUID"), NPoco.Column("SiteGUID")]
 		public System.Guid? SiteGUID { get; set; }
-		[Column("Multi_Mode_Service_Type"), NPoco.Column("Multi_Mode_Service_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Multi_Mode_Service_Type"), NPoco.Column("Multi_Mode_Service_Type")]
 		public byte MultiModeServiceType { get; set; }
-		[Column("Reusable"), NPoco.Column("Reusable")]
+		[Unique.Utilities.DTO.Reflection.Column("Reusable"), NPoco.Column("Reusable")]
 		public bool Reusable { get; set; }
-		[Column("Channel"), NPoco.Column("Channel")]
+		[Unique.Utilities.DTO.Reflection.Column("Channel"), NPoco.Column("Channel")]
 		public string Channel { get; set; }
-		[Column("Notes"), NPoco.Column("Notes")]
+		[Unique.Utilities.DTO.Reflection.Column("Notes"), NPoco.Column("Notes")]
 		public string Notes { get; set; }
 
         /// <summary>

@@ -1,12 +1,9 @@
 using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using equals = Unique.Utilities.DTO.Reflection.equals;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAOCore;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using Column = Unique.Utilities.DTO.Reflection.ColumnAttribute;
-using NDataReader = Unique.Lib.NPoco.IDataReader;
 using NPoco = Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.PortAvailable
@@ -137,35 +134,35 @@ namespace Unique.DTO.View.PortAvailable
 	/// ExplicitColumns means a property without NPoco.Column is ignored when rows are read. Keep
 	/// both Column attributes equal to the view column.
 	/// </summary>
-	[Serializable, TableOrView("PortAvailable"), NPoco.TableName("PortAvailable"), NPoco.ExplicitColumns]
+	[Serializable, Unique.Utilities.DTO.Reflection.TableOrView("PortAvailable"), NPoco.TableName("PortAvailable"), NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID"), NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), NPoco.Column("GUID")]
 		public System.Guid GUID { get; set; }
-		[Column("PortGroupGUID"), NPoco.Column("PortGroupGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("PortGroupGUID"), NPoco.Column("PortGroupGUID")]
 		public System.Guid PortGroupGUID { get; set; }
-		[Column("Port_Name"), NPoco.Column("Port_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Name"), NPoco.Column("Port_Name")]
 		public string PortName { get; set; }
 		/// <summary>
 		/// byte, 0 to 255. StartOption and MultiModeServiceType have the same limit.
 		/// </summary>
-		[Column("Card_Type"), NPoco.Column("Card_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Card_Type"), NPoco.Column("Card_Type")]
 		public byte CardType { get; set; }
-		[Column("Card_Name"), NPoco.Column("Card_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Card_Name"), NPoco.Column("Card_Name")]
 		public string CardName { get; set; }
-		[Column("Start_Option"), NPoco.Column("Start_Option")]
+		[Unique.Utilities.DTO.Reflection.Column("Start_Option"), NPoco.Column("Start_Option")]
 		public byte StartOption { get; set; }
-		[Column("Bad"), NPoco.Column("Bad")]
+		[Unique.Utilities.DTO.Reflection.Column("Bad"), NPoco.Column("Bad")]
 		public bool Bad { get; set; }
-		[Column("Multi_Mode_Service_Type"), NPoco.Column("Multi_Mode_Service_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Multi_Mode_Service_Type"), NPoco.Column("Multi_Mode_Service_Type")]
 		public byte MultiModeServiceType { get; set; }
-		[Column("Reusable"), NPoco.Column("Reusable")]
+		[Unique.Utilities.DTO.Reflection.Column("Reusable"), NPoco.Column("Reusable")]
 		public bool Reusable { get; set; }
-		[Column("Do_Not_Sync"), NPoco.Column("Do_Not_Sync")]
+		[Unique.Utilities.DTO.Reflection.Column("Do_Not_Sync"), NPoco.Column("Do_Not_Sync")]
 		public bool DoNotSync { get; set; }
-		[Column("Channel"), NPoco.Column("Channel")]
+		[Unique.Utilities.DTO.Reflection.Column("Channel"), NPoco.Column("Channel")]
 		public string Channel { get; set; }
-		[Column("Notes"), NPoco.Column("Notes")]
+		[Unique.Utilities.DTO.Reflection.Column("Notes"), NPoco.Column("Notes")]
 		public string Notes { get; set; }
 
         /// <summary>

@@ -1,12 +1,9 @@
 using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using equals = Unique.Utilities.DTO.Reflection.equals;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAOCore;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using Column = Unique.Utilities.DTO.Reflection.ColumnAttribute;
-using NDataReader = Unique.Lib.NPoco.IDataReader;
 using NPoco = Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.PortBySiteAndSwitch
@@ -68,19 +65,19 @@ namespace Unique.DTO.View.PortBySiteAndSwitch
 	/// Only properties with NPoco.Column are mapped (ExplicitColumns). The view name here, in
 	/// SchemaDef and in TableOrViewName() must agree.
 	/// </summary>
-	[Serializable, TableOrView("PortBySiteAndSwitch"), NPoco.TableName("PortBySiteAndSwitch"), NPoco.ExplicitColumns]
+	[Serializable, Unique.Utilities.DTO.Reflection.TableOrView("PortBySiteAndSwitch"), NPoco.TableName("PortBySiteAndSwitch"), NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID"), NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), NPoco.Column("GUID")]
 		public System.Guid GUID { get; set; }
-		[Column("Port_Name"), NPoco.Column("Port_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Name"), NPoco.Column("Port_Name")]
 		public string PortName { get; set; }
-		[Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
 		public System.Guid SwitchGUID { get; set; }
 		/// <summary>
 		/// The only key that may be null; a row without a site reads as null.
 		/// </summary>
-		[Column("SiteGUID"), NPoco.Column("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SiteGUID"), NPoco.Column("SiteGUID")]
 		public System.Guid? SiteGUID { get; set; }
 
         /// <summary>

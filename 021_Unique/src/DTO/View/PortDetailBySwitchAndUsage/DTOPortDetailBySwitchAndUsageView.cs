@@ -1,12 +1,9 @@
 using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using equals = Unique.Utilities.DTO.Reflection.equals;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAOCore;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using Column = Unique.Utilities.DTO.Reflection.ColumnAttribute;
-using NDataReader = Unique.Lib.NPoco.IDataReader;
 using NPoco = Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.PortDetailBySwitchAndUsage
@@ -105,27 +102,27 @@ namespace Unique.DTO.View.PortDetailBySwitchAndUsage
 	/// Rows of this view have no GUID column, so this class does not implement GUIDField like the
 	/// other port rows.
 	/// </summary>
-	[Serializable, TableOrView("PortDetailBySwitchAndUsage"), NPoco.TableName("PortDetailBySwitchAndUsage"), NPoco.ExplicitColumns]
+	[Serializable, Unique.Utilities.DTO.Reflection.TableOrView("PortDetailBySwitchAndUsage"), NPoco.TableName("PortDetailBySwitchAndUsage"), NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBase
 	{
-		[Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
 		public System.Guid SwitchGUID { get; set; }
-		[Column("Port_Group_Name"), NPoco.Column("Port_Group_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Group_Name"), NPoco.Column("Port_Group_Name")]
 		public string PortGroupName { get; set; }
-		[Column("Port_Name"), NPoco.Column("Port_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Name"), NPoco.Column("Port_Name")]
 		public string PortName { get; set; }
-		[Column("Card_Type"), NPoco.Column("Card_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Card_Type"), NPoco.Column("Card_Type")]
 		public byte CardType { get; set; }
-		[Column("Card_Name"), NPoco.Column("Card_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Card_Name"), NPoco.Column("Card_Name")]
 		public string CardName { get; set; }
-		[Column("Bad"), NPoco.Column("Bad")]
+		[Unique.Utilities.DTO.Reflection.Column("Bad"), NPoco.Column("Bad")]
 		public bool Bad { get; set; }
 		/// <summary>
 		/// Nullable. A row without a SetMainGUID value reads as null.
 		/// </summary>
-		[Column("SetMainGUID"), NPoco.Column("SetMainGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SetMainGUID"), NPoco.Column("SetMainGUID")]
 		public System.Guid? SetMainGUID { get; set; }
-		[Column("Available"), NPoco.Column("Available")]
+		[Unique.Utilities.DTO.Reflection.Column("Available"), NPoco.Column("Available")]
 		public Int32 Available { get; set; }
 
         /// <summary>

@@ -82,25 +82,25 @@ namespace Unique.DTO.View.PortGroupBySiteAndSwitch
 	/// ExplicitColumns makes NPoco map only properties that carry NPoco.Column. A new property
 	/// needs both Column attributes, each naming the view column.
 	/// </summary>
-	[Serializable, TableOrView("PortGroupBySiteAndSwitch"), NPoco.TableName("PortGroupBySiteAndSwitch"), NPoco.ExplicitColumns]
+	[Serializable, Unique.Utilities.DTO.Reflection.TableOrView("PortGroupBySiteAndSwitch"), NPoco.TableName("PortGroupBySiteAndSwitch"), NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column("GUID"), NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID"), NPoco.Column("GUID")]
 		public System.Guid GUID { get; set; }
-		[Column("Port_Group_Name"), NPoco.Column("Port_Group_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Port_Group_Name"), NPoco.Column("Port_Group_Name")]
 		public string PortGroupName { get; set; }
-		[Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchGUID"), NPoco.Column("SwitchGUID")]
 		public System.Guid SwitchGUID { get; set; }
-		[Column("Description"), NPoco.Column("Description")]
+		[Unique.Utilities.DTO.Reflection.Column("Description"), NPoco.Column("Description")]
 		public string Description { get; set; }
-		[Column("Card_Type"), NPoco.Column("Card_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Card_Type"), NPoco.Column("Card_Type")]
 		public byte CardType { get; set; }
-		[Column("Multi_Mode_Service_Type"), NPoco.Column("Multi_Mode_Service_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Multi_Mode_Service_Type"), NPoco.Column("Multi_Mode_Service_Type")]
 		public byte MultiModeServiceType { get; set; }
 		/// <summary>
 		/// Nullable, so a row without a site reads as null.
 		/// </summary>
-		[Column("SiteGUID"), NPoco.Column("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SiteGUID"), NPoco.Column("SiteGUID")]
 		public System.Guid? SiteGUID { get; set; }
 
         /// <summary>

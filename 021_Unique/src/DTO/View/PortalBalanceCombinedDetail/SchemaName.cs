@@ -1,7 +1,4 @@
-using Unique.CoreBase.DTO.SchemaService;
-using Unique.Utilities.Extension;
 
-using Unique.CoreBase.DTO.PropertyResolver;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.PortalBalanceCombinedDetail

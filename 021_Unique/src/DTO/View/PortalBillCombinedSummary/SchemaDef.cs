@@ -1,9 +1,5 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.QueryForFilter;
-using Unique.CoreBase.DTO.PropertyResolver;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.Collection;
-using Unique.Utilities.Extension;
 
 namespace Unique.DTO.View.PortalBillCombinedSummary
 {

@@ -1,8 +1,6 @@
 using System;
 
 
-using Unique.CoreBase.DataCommand; 
-using Unique.CoreBase.Common; 
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root;

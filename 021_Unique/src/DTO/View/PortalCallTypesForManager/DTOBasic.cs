@@ -16,47 +16,47 @@ namespace Unique.DTO.View.PortalCallTypesForManager
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase
 	{
-		[Column("BillingAccountGUID")]
-		[ColumnAttribute("BillingAccountGUID")]
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 		public Guid BillingAccountGUID { get; set; }
 
 		/// <summary>
 		/// SubscriberGUID is non-nullable here, unlike in PortalConsolidatedCharges and
 		/// PortalConsolidatedBillDate, and an unset value reads as Guid.Empty.
 		/// </summary>
-		[Column("SubscriberGUID")]
-		[ColumnAttribute("SubscriberGUID")]
+		[Unique.Lib.NPoco.Column("SubscriberGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		public Guid SubscriberGUID { get; set; }
 
-		[Column("Bill_From_Date")]
-		[ColumnAttribute("Bill_From_Date")]
+		[Unique.Lib.NPoco.Column("Bill_From_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
 		public DateTime BillFromDate { get; set; }
 
-		[Column("Bill_To_Date")]
-		[ColumnAttribute("Bill_To_Date")]
+		[Unique.Lib.NPoco.Column("Bill_To_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
 		public DateTime BillToDate { get; set; }
 
 		/// <summary>
 		/// BilledHistoryGUID is nullable here but non-nullable in the other views that carry it.
 		/// </summary>
-		[Column("BilledHistoryGUID")]
-		[ColumnAttribute("BilledHistoryGUID")]
+		[Unique.Lib.NPoco.Column("BilledHistoryGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
 		public Guid? BilledHistoryGUID { get; set; }
 
-		[Column("Call_Type")]
-		[ColumnAttribute("Call_Type")]
+		[Unique.Lib.NPoco.Column("Call_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Type")]
 		public string CallType { get; set; }
 
-		[Column("Total_Duration")]
-		[ColumnAttribute("Total_Duration")]
+		[Unique.Lib.NPoco.Column("Total_Duration")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Duration")]
 		public double? TotalDuration { get; set; }
 
-		[Column("Total_Cost")]
-		[ColumnAttribute("Total_Cost")]
+		[Unique.Lib.NPoco.Column("Total_Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Cost")]
 		public decimal? TotalCost { get; set; }
 
-		[Column("Total_Calls")]
-		[ColumnAttribute("Total_Calls")]
+		[Unique.Lib.NPoco.Column("Total_Calls")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Calls")]
 		public int? TotalCalls { get; set; }
 
 		/// <summary>

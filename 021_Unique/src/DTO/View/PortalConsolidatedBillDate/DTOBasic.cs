@@ -17,35 +17,35 @@ namespace Unique.DTO.View.PortalConsolidatedBillDate
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase
 	{
-		[Column("SubscriberGUID")]
-		[ColumnAttribute("SubscriberGUID")]
+		[Unique.Lib.NPoco.Column("SubscriberGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		public Guid? SubscriberGUID { get; set; }
 
-		[Column("TCOGuid")]
-		[ColumnAttribute("TCOGuid")]
+		[Unique.Lib.NPoco.Column("TCOGuid")]
+		[Unique.Utilities.DTO.Reflection.Column("TCOGuid")]
 		public Guid? TCOGuid { get; set; }
 
-		[Column("BilledHistoryGUID")]
-		[ColumnAttribute("BilledHistoryGUID")]
+		[Unique.Lib.NPoco.Column("BilledHistoryGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; }
 
-		[Column("BillingAccountGUID")]
-		[ColumnAttribute("BillingAccountGUID")]
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 		public Guid BillingAccountGUID { get; set; }
 
-		[Column("Bill_From_Date")]
-		[ColumnAttribute("Bill_From_Date")]
+		[Unique.Lib.NPoco.Column("Bill_From_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
 		public DateTime BillFromDate { get; set; }
 
-		[Column("Bill_To_Date")]
-		[ColumnAttribute("Bill_To_Date")]
+		[Unique.Lib.NPoco.Column("Bill_To_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
 		public DateTime BillToDate { get; set; }
 
 		/// <summary>
 		/// A string, not a date. Any date logic should use BillFromDate and BillToDate.
 		/// </summary>
-		[Column("BillingPeriod")]
-		[ColumnAttribute("BillingPeriod")]
+		[Unique.Lib.NPoco.Column("BillingPeriod")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingPeriod")]
 		public string BillingPeriod { get; set; }
 
 		/// <summary>

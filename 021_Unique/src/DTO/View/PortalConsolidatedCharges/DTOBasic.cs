@@ -20,80 +20,80 @@ namespace Unique.DTO.View.PortalConsolidatedCharges
 		/// <summary>
 		/// GUID is non-nullable, so an unset record reads as Guid.Empty.
 		/// </summary>
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column("SubscriberGUID")]
-		[ColumnAttribute("SubscriberGUID")]
+		[Unique.Lib.NPoco.Column("SubscriberGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		public Guid? SubscriberGUID { get; set; }
 
-		[Column("TCOGuid")]
-		[ColumnAttribute("TCOGuid")]
+		[Unique.Lib.NPoco.Column("TCOGuid")]
+		[Unique.Utilities.DTO.Reflection.Column("TCOGuid")]
 		public Guid? TCOGuid { get; set; }
 
-		[Column("Account_Number")]
-		[ColumnAttribute("Account_Number")]
+		[Unique.Lib.NPoco.Column("Account_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Account_Number")]
 		public string AccountNumber { get; set; }
 
-		[Column("Is_Certified")]
-		[ColumnAttribute("Is_Certified")]
+		[Unique.Lib.NPoco.Column("Is_Certified")]
+		[Unique.Utilities.DTO.Reflection.Column("Is_Certified")]
 		public bool? IsCertified { get; set; }
 
-		[Column("BillingAccountGUID")]
-		[ColumnAttribute("BillingAccountGUID")]
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 		public Guid BillingAccountGUID { get; set; }
 
 		/// <summary>
 		/// The bill dates and due date are non-nullable DateTime, defaulting to DateTime.MinValue
 		/// when unset. The SubscriberGUID and TCOGuid values above may be null.
 		/// </summary>
-		[Column("Bill_From_Date")]
-		[ColumnAttribute("Bill_From_Date")]
+		[Unique.Lib.NPoco.Column("Bill_From_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
 		public DateTime BillFromDate { get; set; }
 
-		[Column("Bill_To_Date")]
-		[ColumnAttribute("Bill_To_Date")]
+		[Unique.Lib.NPoco.Column("Bill_To_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
 		public DateTime BillToDate { get; set; }
 
-		[Column("Due_Date")]
-		[ColumnAttribute("Due_Date")]
+		[Unique.Lib.NPoco.Column("Due_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Due_Date")]
 		public DateTime DueDate { get; set; }
 
 		/// <summary>
 		/// All money totals are nullable decimal here, so a null total must be handled before
 		/// arithmetic. Adding a null decimal? gives null, not zero.
 		/// </summary>
-		[Column("Total_Charges")]
-		[ColumnAttribute("Total_Charges")]
+		[Unique.Lib.NPoco.Column("Total_Charges")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Charges")]
 		public decimal? TotalCharges { get; set; }
 
-		[Column("Statement_Balance")]
-		[ColumnAttribute("Statement_Balance")]
+		[Unique.Lib.NPoco.Column("Statement_Balance")]
+		[Unique.Utilities.DTO.Reflection.Column("Statement_Balance")]
 		public decimal? StatementBalance { get; set; }
 
-		[Column("Total_Payment")]
-		[ColumnAttribute("Total_Payment")]
+		[Unique.Lib.NPoco.Column("Total_Payment")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Payment")]
 		public decimal? TotalPayment { get; set; }
 
-		[Column("Previous_Balance")]
-		[ColumnAttribute("Previous_Balance")]
+		[Unique.Lib.NPoco.Column("Previous_Balance")]
+		[Unique.Utilities.DTO.Reflection.Column("Previous_Balance")]
 		public decimal? PreviousBalance { get; set; }
 
-		[Column("Total_OneTime_Charge")]
-		[ColumnAttribute("Total_OneTime_Charge")]
+		[Unique.Lib.NPoco.Column("Total_OneTime_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_OneTime_Charge")]
 		public decimal? TotalOneTimeCharge { get; set; }
 
-		[Column("Total_Recurring_Charge")]
-		[ColumnAttribute("Total_Recurring_Charge")]
+		[Unique.Lib.NPoco.Column("Total_Recurring_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Recurring_Charge")]
 		public decimal? TotalRecurringCharge { get; set; }
 
-		[Column("Total_Call_Charge")]
-		[ColumnAttribute("Total_Call_Charge")]
+		[Unique.Lib.NPoco.Column("Total_Call_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Call_Charge")]
 		public decimal? TotalCallCharge { get; set; }
 
-		[Column("Total_Adjustment_Charge")]
-		[ColumnAttribute("Total_Adjustment_Charge")]
+		[Unique.Lib.NPoco.Column("Total_Adjustment_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Adjustment_Charge")]
 		public decimal? TotalAdjustmentCharge { get; set; }
 
 		/// <summary>

@@ -13,24 +13,24 @@ namespace Unique.DTO.View.PortalCurrentCharges
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase
 	{
-		[Column("BilledHistoryGUID")]
-		[ColumnAttribute("BilledHistoryGUID")]
+		[Unique.Lib.NPoco.Column("BilledHistoryGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; }
 
 		/// <summary>
 		/// These totals are non-nullable decimal, unlike the nullable totals in
 		/// PortalConsolidatedCharges. An unset value reads as 0, the same as a real zero charge.
 		/// </summary>
-		[Column("Total_OneTime_Charge")]
-		[ColumnAttribute("Total_OneTime_Charge")]
+		[Unique.Lib.NPoco.Column("Total_OneTime_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_OneTime_Charge")]
 		public decimal TotalOneTimeCharge { get; set; }
 
-		[Column("Total_Recurring_Charge")]
-		[ColumnAttribute("Total_Recurring_Charge")]
+		[Unique.Lib.NPoco.Column("Total_Recurring_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Recurring_Charge")]
 		public decimal TotalRecurringCharge { get; set; }
 
-		[Column("Total_Call_Charge")]
-		[ColumnAttribute("Total_Call_Charge")]
+		[Unique.Lib.NPoco.Column("Total_Call_Charge")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Call_Charge")]
 		public decimal TotalCallCharge { get; set; }
 		/// <summary>
 		/// Shallow copy. All fields are value types, so the copy is fully independent.

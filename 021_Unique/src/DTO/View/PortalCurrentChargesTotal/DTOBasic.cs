@@ -16,12 +16,12 @@ namespace Unique.DTO.View.PortalCurrentChargesTotal
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase
 	{
-		[Column("BilledHistoryGUID")]
-		[ColumnAttribute("BilledHistoryGUID")]
+		[Unique.Lib.NPoco.Column("BilledHistoryGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
 		public Guid BilledHistoryGUID { get; set; }
 
-		[Column("Total_Charges")]
-		[ColumnAttribute("Total_Charges")]
+		[Unique.Lib.NPoco.Column("Total_Charges")]
+		[Unique.Utilities.DTO.Reflection.Column("Total_Charges")]
 		public decimal? TotalCharges { get; set; }
 
 		/// <summary>

@@ -21,8 +21,8 @@ namespace Unique.DTO.View.PortalDynamicCallReport
     			/// GUID fulfils the GUIDField interface and is the single key the class summary
     			/// refers to.
     			/// </summary>
-    			[Column("GUID")]
-    		[ColumnAttribute("GUID")]
+    			[Unique.Lib.NPoco.Column("GUID")]
+    		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get; set; }
 
 		#endregion
@@ -31,75 +31,75 @@ namespace Unique.DTO.View.PortalDynamicCallReport
 		/// CustomerCodeGUID and CallDate are non-nullable, so an unloaded instance holds Guid.Empty
 		/// and DateTime.MinValue.
 		/// </summary>
-		[Column("CustomerCodeGUID")]
-		[ColumnAttribute("CustomerCodeGUID")]
+		[Unique.Lib.NPoco.Column("CustomerCodeGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
 		public Guid CustomerCodeGUID { get; set; }
 		
-		[Column("Customer_Code")]
-		[ColumnAttribute("Customer_Code")]
+		[Unique.Lib.NPoco.Column("Customer_Code")]
+		[Unique.Utilities.DTO.Reflection.Column("Customer_Code")]
 		public string CustomerCode { get; set; }
 		
-		[Column("Subscriber")]
-		[ColumnAttribute("Subscriber")]
+		[Unique.Lib.NPoco.Column("Subscriber")]
+		[Unique.Utilities.DTO.Reflection.Column("Subscriber")]
 		public string Subscriber { get; set; }
 		
-		[Column("SubscriberGUID")]
-		[ColumnAttribute("SubscriberGUID")]
+		[Unique.Lib.NPoco.Column("SubscriberGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		public Guid? SubscriberGUID { get; set; }
 		
-		[Column("OrgGUID")]
-		[ColumnAttribute("OrgGUID")]
+		[Unique.Lib.NPoco.Column("OrgGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
 		public Guid? OrgGUID { get; set; }
 		
-		[Column("Organization_Name")]
-		[ColumnAttribute("Organization_Name")]
+		[Unique.Lib.NPoco.Column("Organization_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
 		public string OrganizationName { get; set; }
 		
-		[Column("SiteGUID")]
-		[ColumnAttribute("SiteGUID")]
+		[Unique.Lib.NPoco.Column("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
 		public Guid? SiteGUID { get; set; }
 		
-		[Column("Site")]
-		[ColumnAttribute("Site")]
+		[Unique.Lib.NPoco.Column("Site")]
+		[Unique.Utilities.DTO.Reflection.Column("Site")]
 		public string Site { get; set; }
 		
-		[Column("Call_Date")]
-		[ColumnAttribute("Call_Date")]
+		[Unique.Lib.NPoco.Column("Call_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Date")]
 		public DateTime CallDate { get; set; }
 		
-		[Column("Extension")]
-		[ColumnAttribute("Extension")]
+		[Unique.Lib.NPoco.Column("Extension")]
+		[Unique.Utilities.DTO.Reflection.Column("Extension")]
 		public string Extension { get; set; }
 		
-		[Column("Call_Type")]
-		[ColumnAttribute("Call_Type")]
+		[Unique.Lib.NPoco.Column("Call_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Type")]
 		public string CallType { get; set; }
 		
-		[Column("Country")]
-		[ColumnAttribute("Country")]
+		[Unique.Lib.NPoco.Column("Country")]
+		[Unique.Utilities.DTO.Reflection.Column("Country")]
 		public string Country { get; set; }
 		
-		[Column("State")]
-		[ColumnAttribute("State")]
+		[Unique.Lib.NPoco.Column("State")]
+		[Unique.Utilities.DTO.Reflection.Column("State")]
 		public string State { get; set; }
 		
-		[Column("City")]
-		[ColumnAttribute("City")]
+		[Unique.Lib.NPoco.Column("City")]
+		[Unique.Utilities.DTO.Reflection.Column("City")]
 		public string City { get; set; }
 		
-		[Column("Called_Number")]
-		[ColumnAttribute("Called_Number")]
+		[Unique.Lib.NPoco.Column("Called_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Called_Number")]
 		public string CalledNumber { get; set; }
 		
-		[Column("Cost")]
-		[ColumnAttribute("Cost")]
+		[Unique.Lib.NPoco.Column("Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Cost")]
 		public decimal Cost { get; set; }
 		
 		/// <summary>
 		/// Duration is a double here, while the charge-detail view keeps seconds in a long?.
 		/// </summary>
-		[Column("Duration")]
-		[ColumnAttribute("Duration")]
+		[Unique.Lib.NPoco.Column("Duration")]
+		[Unique.Utilities.DTO.Reflection.Column("Duration")]
 		public double Duration { get; set; }
 
 		/// <summary>

@@ -294,123 +294,123 @@ namespace Unique.DTO.View.PortalDynamicChargeDetail
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase
 	{
-		[Column("Item_Number_or_Name")]
-		[ColumnAttribute("Item_Number_or_Name")]
+		[Unique.Lib.NPoco.Column("Item_Number_or_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
 		public string ItemNumberorName { get; set; }
 		
-		[Column("Call_Type")]
-		[ColumnAttribute("Call_Type")]
+		[Unique.Lib.NPoco.Column("Call_Type")]
+		[Unique.Utilities.DTO.Reflection.Column("Call_Type")]
 		public string CallType { get; set; }
 		
 		/// <summary>
 		/// Cost, BillingPeriodGUID, VendorInvoiceGUID and InvoiceDate are non-nullable. A fresh
 		/// instance holds 0, Guid.Empty and DateTime.MinValue rather than null until it is loaded.
 		/// </summary>
-		[Column("Cost")]
-		[ColumnAttribute("Cost")]
+		[Unique.Lib.NPoco.Column("Cost")]
+		[Unique.Utilities.DTO.Reflection.Column("Cost")]
 		public decimal Cost { get; set; }
 		
-		[Column("Charge_Date_and_Time")]
-		[ColumnAttribute("Charge_Date_and_Time")]
+		[Unique.Lib.NPoco.Column("Charge_Date_and_Time")]
+		[Unique.Utilities.DTO.Reflection.Column("Charge_Date_and_Time")]
 		public DateTime? ChargeDateandTime { get; set; }
 		
-		[Column("Called_Number")]
-		[ColumnAttribute("Called_Number")]
+		[Unique.Lib.NPoco.Column("Called_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Called_Number")]
 		public string CalledNumber { get; set; }
 		
-		[Column("Country")]
-		[ColumnAttribute("Country")]
+		[Unique.Lib.NPoco.Column("Country")]
+		[Unique.Utilities.DTO.Reflection.Column("Country")]
 		public string Country { get; set; }
 		
-		[Column("State")]
-		[ColumnAttribute("State")]
+		[Unique.Lib.NPoco.Column("State")]
+		[Unique.Utilities.DTO.Reflection.Column("State")]
 		public string State { get; set; }
 		
-		[Column("City")]
-		[ColumnAttribute("City")]
+		[Unique.Lib.NPoco.Column("City")]
+		[Unique.Utilities.DTO.Reflection.Column("City")]
 		public string City { get; set; }
 		
 		/// <summary>
 		/// Duration is whole seconds as long?, and data usage is KB as double?. Either is null when
 		/// the row has no value for it.
 		/// </summary>
-		[Column("Duration_In_Seconds")]
-		[ColumnAttribute("Duration_In_Seconds")]
+		[Unique.Lib.NPoco.Column("Duration_In_Seconds")]
+		[Unique.Utilities.DTO.Reflection.Column("Duration_In_Seconds")]
 		public long? DurationInSeconds { get; set; }
 		
-		[Column("Data_Usage_In_KB")]
-		[ColumnAttribute("Data_Usage_In_KB")]
+		[Unique.Lib.NPoco.Column("Data_Usage_In_KB")]
+		[Unique.Utilities.DTO.Reflection.Column("Data_Usage_In_KB")]
 		public double? DataUsageInKB { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_1")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_1")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_1")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_1")]
 		public string VendorChargeMiscellaneous1 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_2")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_2")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_2")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_2")]
 		public string VendorChargeMiscellaneous2 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_3")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_3")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_3")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_3")]
 		public string VendorChargeMiscellaneous3 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_4")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_4")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_4")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_4")]
 		public string VendorChargeMiscellaneous4 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_5")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_5")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_5")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_5")]
 		public string VendorChargeMiscellaneous5 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_6")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_6")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_6")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_6")]
 		public string VendorChargeMiscellaneous6 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_7")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_7")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_7")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_7")]
 		public string VendorChargeMiscellaneous7 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_8")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_8")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_8")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_8")]
 		public string VendorChargeMiscellaneous8 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_9")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_9")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_9")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_9")]
 		public string VendorChargeMiscellaneous9 { get; set; }
 		
-		[Column("Vendor_Charge_Miscellaneous_10")]
-		[ColumnAttribute("Vendor_Charge_Miscellaneous_10")]
+		[Unique.Lib.NPoco.Column("Vendor_Charge_Miscellaneous_10")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Charge_Miscellaneous_10")]
 		public string VendorChargeMiscellaneous10 { get; set; }
 		
-		[Column("BillingPeriodGUID")]
-		[ColumnAttribute("BillingPeriodGUID")]
+		[Unique.Lib.NPoco.Column("BillingPeriodGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("BillingPeriodGUID")]
 		public Guid BillingPeriodGUID { get; set; }
 		
 		/// <summary>
 		/// CustomerCodeGUID is nullable here but non-nullable in the call-report view.
 		/// </summary>
-		[Column("CustomerCodeGUID")]
-		[ColumnAttribute("CustomerCodeGUID")]
+		[Unique.Lib.NPoco.Column("CustomerCodeGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
 		public Guid? CustomerCodeGUID { get; set; }
 		
-		[Column("Customer_Code")]
-		[ColumnAttribute("Customer_Code")]
+		[Unique.Lib.NPoco.Column("Customer_Code")]
+		[Unique.Utilities.DTO.Reflection.Column("Customer_Code")]
 		public string CustomerCode { get; set; }
 		
-		[Column("Vendor_Name")]
-		[ColumnAttribute("Vendor_Name")]
+		[Unique.Lib.NPoco.Column("Vendor_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Vendor_Name")]
 		public string VendorName { get; set; }
 		
-		[Column("VendorInvoiceGUID")]
-		[ColumnAttribute("VendorInvoiceGUID")]
+		[Unique.Lib.NPoco.Column("VendorInvoiceGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("VendorInvoiceGUID")]
 		public Guid VendorInvoiceGUID { get; set; }
 		
-		[Column("Invoice_Date")]
-		[ColumnAttribute("Invoice_Date")]
+		[Unique.Lib.NPoco.Column("Invoice_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Invoice_Date")]
 		public DateTime InvoiceDate { get; set; }
 
-		[Column("Release_Date")]
-		[ColumnAttribute("Release_Date")]
+		[Unique.Lib.NPoco.Column("Release_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Release_Date")]
 		public DateTime? ReleaseDate { get; set; }
 
 		/// <summary>

@@ -17,11 +17,11 @@ namespace Unique.DTO.View.PortalFiscalYearForBillHistory
 	public class DTOBasic: IDTOBase
 	{
 		#region ========== Fields ==========
-		[Column("Fiscal_Year")]
+		[Unique.Lib.NPoco.Column("Fiscal_Year")]
 		[Utilities.DTO.Reflection.Column("Fiscal_Year")]
 		public string FiscalYear { get; set; }
 		
-		[Column("SubscriberGUID")]
+		[Unique.Lib.NPoco.Column("SubscriberGUID")]
 		[Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		public Guid SubscriberGUID { get; set; }
 		

@@ -21,7 +21,7 @@ namespace Unique.DTO.View.PortalInventoryCellPhone
 		/// <summary>
 		/// Non-nullable, so a new instance holds Guid.Empty here until a value is assigned.
 		/// </summary>
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
 		[Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get; set; }
 		
@@ -29,23 +29,23 @@ namespace Unique.DTO.View.PortalInventoryCellPhone
 		/// Telephone, SIM and PIN numbers are kept as strings, so leading zeros and formatting
 		/// survive.
 		/// </summary>
-		[Column("Telephone_Number")]
+		[Unique.Lib.NPoco.Column("Telephone_Number")]
 		[Utilities.DTO.Reflection.Column("Telephone_Number")]
 		public string TelephoneNumber { get; set; }
 		
-		[Column("SiteGUID")]
+		[Unique.Lib.NPoco.Column("SiteGUID")]
 		[Utilities.DTO.Reflection.Column("SiteGUID")]
 		public Guid SiteGUID { get; set; }
 		
-		[Column("CellPhoneTypeGUID")]
+		[Unique.Lib.NPoco.Column("CellPhoneTypeGUID")]
 		[Utilities.DTO.Reflection.Column("CellPhoneTypeGUID")]
 		public Guid CellPhoneTypeGUID { get; set; }
 		
-		[Column("Sim_Number")]
+		[Unique.Lib.NPoco.Column("Sim_Number")]
 		[Utilities.DTO.Reflection.Column("Sim_Number")]
 		public string SimNumber { get; set; }
 		
-		[Column("PIN_Number")]
+		[Unique.Lib.NPoco.Column("PIN_Number")]
 		[Utilities.DTO.Reflection.Column("PIN_Number")]
 		public string PINNumber { get; set; }
 		
@@ -53,11 +53,11 @@ namespace Unique.DTO.View.PortalInventoryCellPhone
 		/// Vendor and ServiceProvider are nullable, unlike SiteGUID and CellPhoneTypeGUID. A
 		/// missing reference reads as null, not Guid.Empty.
 		/// </summary>
-		[Column("Vendor")]
+		[Unique.Lib.NPoco.Column("Vendor")]
 		[Utilities.DTO.Reflection.Column("Vendor")]
 		public Guid? Vendor { get; set; }
 		
-		[Column("Service_Provider")]
+		[Unique.Lib.NPoco.Column("Service_Provider")]
 		[Utilities.DTO.Reflection.Column("Service_Provider")]
 		public Guid? ServiceProvider { get; set; }
 		
@@ -65,43 +65,43 @@ namespace Unique.DTO.View.PortalInventoryCellPhone
 		/// A byte holds only 0 to 255, so a larger value in the view cannot be stored in this
 		/// property.
 		/// </summary>
-		[Column("Publishing_Option")]
+		[Unique.Lib.NPoco.Column("Publishing_Option")]
 		[Utilities.DTO.Reflection.Column("Publishing_Option")]
 		public byte PublishingOption { get; set; }
 		
-		[Column("OrganizationGUID")]
+		[Unique.Lib.NPoco.Column("OrganizationGUID")]
 		[Utilities.DTO.Reflection.Column("OrganizationGUID")]
 		public Guid? OrganizationGUID { get; set; }
 		
-		[Column("SubscriberGUID")]
+		[Unique.Lib.NPoco.Column("SubscriberGUID")]
 		[Utilities.DTO.Reflection.Column("SubscriberGUID")]
 		public Guid? SubscriberGUID { get; set; }
 		
-		[Column("End_User")]
+		[Unique.Lib.NPoco.Column("End_User")]
 		[Utilities.DTO.Reflection.Column("End_User")]
 		public string EndUser { get; set; }
 		
-		[Column("Job_Title")]
+		[Unique.Lib.NPoco.Column("Job_Title")]
 		[Utilities.DTO.Reflection.Column("Job_Title")]
 		public string JobTitle { get; set; }
 		
-		[Column("Order_Number")]
+		[Unique.Lib.NPoco.Column("Order_Number")]
 		[Utilities.DTO.Reflection.Column("Order_Number")]
 		public string OrderNumber { get; set; }
 		
-		[Column("Purchase_Order_Number")]
+		[Unique.Lib.NPoco.Column("Purchase_Order_Number")]
 		[Utilities.DTO.Reflection.Column("Purchase_Order_Number")]
 		public string PurchaseOrderNumber { get; set; }
 		
-		[Column("Cell_Phone_Install_Date")]
+		[Unique.Lib.NPoco.Column("Cell_Phone_Install_Date")]
 		[Utilities.DTO.Reflection.Column("Cell_Phone_Install_Date")]
 		public DateTime? CellPhoneInstallDate { get; set; }
 		
-		[Column("Purchase_Tracking_Number")]
+		[Unique.Lib.NPoco.Column("Purchase_Tracking_Number")]
 		[Utilities.DTO.Reflection.Column("Purchase_Tracking_Number")]
 		public string PurchaseTrackingNumber { get; set; }
 		
-		[Column("Tariff")]
+		[Unique.Lib.NPoco.Column("Tariff")]
 		[Utilities.DTO.Reflection.Column("Tariff")]
 		public string Tariff { get; set; }
 		
@@ -109,86 +109,86 @@ namespace Unique.DTO.View.PortalInventoryCellPhone
 		/// Cell_Misc_1 to Cell_Misc_15 are generic text slots. The number in each property name
 		/// matches the column suffix.
 		/// </summary>
-		[Column("Cell_Misc_1")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_1")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_1")]
 		public string CellMisc1 { get; set; }
 		
-		[Column("Cell_Misc_2")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_2")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_2")]
 		public string CellMisc2 { get; set; }
 		
-		[Column("Cell_Misc_3")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_3")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_3")]
 		public string CellMisc3 { get; set; }
 		
-		[Column("Cell_Misc_4")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_4")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_4")]
 		public string CellMisc4 { get; set; }
 		
-		[Column("Cell_Misc_5")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_5")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_5")]
 		public string CellMisc5 { get; set; }
 		
-		[Column("Cell_Misc_6")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_6")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_6")]
 		public string CellMisc6 { get; set; }
 		
-		[Column("Cell_Misc_7")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_7")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_7")]
 		public string CellMisc7 { get; set; }
 		
-		[Column("Cell_Misc_8")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_8")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_8")]
 		public string CellMisc8 { get; set; }
 		
-		[Column("Cell_Misc_9")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_9")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_9")]
 		public string CellMisc9 { get; set; }
 		
-		[Column("Cell_Misc_10")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_10")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_10")]
 		public string CellMisc10 { get; set; }
 		
-		[Column("Cell_Misc_11")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_11")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_11")]
 		public string CellMisc11 { get; set; }
 		
-		[Column("Cell_Misc_12")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_12")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_12")]
 		public string CellMisc12 { get; set; }
 		
-		[Column("Cell_Misc_13")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_13")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_13")]
 		public string CellMisc13 { get; set; }
 		
-		[Column("Cell_Misc_14")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_14")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_14")]
 		public string CellMisc14 { get; set; }
 		
-		[Column("Cell_Misc_15")]
+		[Unique.Lib.NPoco.Column("Cell_Misc_15")]
 		[Utilities.DTO.Reflection.Column("Cell_Misc_15")]
 		public string CellMisc15 { get; set; }
 		
 		/// <summary>
 		/// Cell_Date_1 to Cell_Date_5 are generic nullable dates, numbered like the text slots.
 		/// </summary>
-		[Column("Cell_Date_1")]
+		[Unique.Lib.NPoco.Column("Cell_Date_1")]
 		[Utilities.DTO.Reflection.Column("Cell_Date_1")]
 		public DateTime? CellDate1 { get; set; }
 		
-		[Column("Cell_Date_2")]
+		[Unique.Lib.NPoco.Column("Cell_Date_2")]
 		[Utilities.DTO.Reflection.Column("Cell_Date_2")]
 		public DateTime? CellDate2 { get; set; }
 		
-		[Column("Cell_Date_3")]
+		[Unique.Lib.NPoco.Column("Cell_Date_3")]
 		[Utilities.DTO.Reflection.Column("Cell_Date_3")]
 		public DateTime? CellDate3 { get; set; }
 		
-		[Column("Cell_Date_4")]
+		[Unique.Lib.NPoco.Column("Cell_Date_4")]
 		[Utilities.DTO.Reflection.Column("Cell_Date_4")]
 		public DateTime? CellDate4 { get; set; }
 		
-		[Column("Cell_Date_5")]
+		[Unique.Lib.NPoco.Column("Cell_Date_5")]
 		[Utilities.DTO.Reflection.Column("Cell_Date_5")]
 		public DateTime? CellDate5 { get; set; }
 		
@@ -196,26 +196,26 @@ namespace Unique.DTO.View.PortalInventoryCellPhone
 		/// Both billing dates are nullable, and nothing here requires the start to come before the
 		/// end.
 		/// </summary>
-		[Column("Billing_Start_Date")]
+		[Unique.Lib.NPoco.Column("Billing_Start_Date")]
 		[Utilities.DTO.Reflection.Column("Billing_Start_Date")]
 		public DateTime? BillingStartDate { get; set; }
 		
-		[Column("Billing_End_Date")]
+		[Unique.Lib.NPoco.Column("Billing_End_Date")]
 		[Utilities.DTO.Reflection.Column("Billing_End_Date")]
 		public DateTime? BillingEndDate { get; set; }
 		
-		[Column("CustomerCodeGUID")]
+		[Unique.Lib.NPoco.Column("CustomerCodeGUID")]
 		[Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
 		public Guid? CustomerCodeGUID { get; set; }
 		
-		[Column("BillingAccountGUID")]
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
 		[Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 		public Guid? BillingAccountGUID { get; set; }
 		
 		/// <summary>
 		/// The code text is kept beside CustomerCodeGUID. This class does not keep the two in step.
 		/// </summary>
-		[Column("Customer_Code")]
+		[Unique.Lib.NPoco.Column("Customer_Code")]
 		[Utilities.DTO.Reflection.Column("Customer_Code")]
 		public string CustomerCode { get; set; }
 		

@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Utilities.Conversion;
 
 namespace Unique.DTO.View.PortalInventoryCircuitList
 {

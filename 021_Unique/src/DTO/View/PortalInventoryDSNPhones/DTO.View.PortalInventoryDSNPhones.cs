@@ -1,6 +1,5 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.Utilities.Conversion;
 
 namespace Unique.DTO.View.PortalInventoryDSNPhones
 {

@@ -1,11 +1,7 @@
 using System;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.SchemaHelper;
-using Unique.CoreBase.DAOCore;
-using Unique.CoreBase.DAOCore.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Common;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
@@ -108,33 +104,33 @@ public class DTOBasic: IDTOBase {
 	/// <summary>
 	/// Nothing here marks BilledHistoryGUID as a key, and the class does not implement GUIDField.
 	/// </summary>
-	[Column("BilledHistoryGUID")]
-	[ColumnAttribute("BilledHistoryGUID")]
+	[Unique.Lib.NPoco.Column("BilledHistoryGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
 	public Guid BilledHistoryGUID {get;set;}
-	[Column("Item")]
-	[ColumnAttribute("Item")]
+	[Unique.Lib.NPoco.Column("Item")]
+	[Unique.Utilities.DTO.Reflection.Column("Item")]
 	public string Item {get;set;}
-	[Column("ItemCost")]
-	[ColumnAttribute("ItemCost")]
+	[Unique.Lib.NPoco.Column("ItemCost")]
+	[Unique.Utilities.DTO.Reflection.Column("ItemCost")]
 	public decimal ItemCost {get;set;}
 	/// <summary>
 	/// TotalQuantity may be null though ItemCost may not. Under C# lifted operators, 40m * a null
 	/// quantity gives null, not 0, so callers must handle that case.
 	/// </summary>
-	[Column("TotalQuantity")]
-	[ColumnAttribute("TotalQuantity")]
+	[Unique.Lib.NPoco.Column("TotalQuantity")]
+	[Unique.Utilities.DTO.Reflection.Column("TotalQuantity")]
 	public decimal? TotalQuantity {get;set;}
-	[Column("BillingAccountGUID")]
-	[ColumnAttribute("BillingAccountGUID")]
+	[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 	public Guid BillingAccountGUID {get;set;}
-	[Column("SubscriberGUID")]
-	[ColumnAttribute("SubscriberGUID")]
+	[Unique.Lib.NPoco.Column("SubscriberGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 	public Guid SubscriberGUID {get;set;}
-	[Column("Bill_From_Date")]
-	[ColumnAttribute("Bill_From_Date")]
+	[Unique.Lib.NPoco.Column("Bill_From_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
 	public DateTime BillFromDate {get;set;}
-	[Column("Bill_To_Date")]
-	[ColumnAttribute("Bill_To_Date")]
+	[Unique.Lib.NPoco.Column("Bill_To_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
 	public DateTime BillToDate {get;set;}
 	/// <summary>
 	/// Shallow copy. The properties are value types and strings, so the clone shares nothing that

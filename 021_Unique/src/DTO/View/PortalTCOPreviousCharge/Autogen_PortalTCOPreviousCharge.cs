@@ -1,11 +1,7 @@
 using System;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.SchemaHelper;
-using Unique.CoreBase.DAOCore;
-using Unique.CoreBase.DAOCore.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Common;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
@@ -64,14 +60,14 @@ public class SchemaName {
 [TableName("PortalTCOPreviousCharge")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase {
-	[Column("SubscriberGUID")]
-	[ColumnAttribute("SubscriberGUID")]
+	[Unique.Lib.NPoco.Column("SubscriberGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 	public Guid SubscriberGUID {get;set;}
-	[Column("Bill_From_Date")]
-	[ColumnAttribute("Bill_From_Date")]
+	[Unique.Lib.NPoco.Column("Bill_From_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
 	public DateTime BillFromDate {get;set;}
-	[Column("TotalCharges")]
-	[ColumnAttribute("TotalCharges")]
+	[Unique.Lib.NPoco.Column("TotalCharges")]
+	[Unique.Utilities.DTO.Reflection.Column("TotalCharges")]
 	public decimal TotalCharges {get;set;}
 	/// <summary>
 	/// Shallow copy. All three properties are value types, so the copy is fully independent.

@@ -1,11 +1,7 @@
 using System;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.SchemaHelper;
-using Unique.CoreBase.DAOCore;
-using Unique.CoreBase.DAOCore.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Common;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
@@ -125,39 +121,39 @@ public class DTOBasic: IDTOBase {
 	/// There is no GUID column here, so unlike PortalTCOTotalChargeDetail this class does not
 	/// implement GUIDField. Nothing marks any property as a key.
 	/// </summary>
-	[Column("Item")]
-	[ColumnAttribute("Item")]
+	[Unique.Lib.NPoco.Column("Item")]
+	[Unique.Utilities.DTO.Reflection.Column("Item")]
 	public string Item {get;set;}
-	[Column("Description")]
-	[ColumnAttribute("Description")]
+	[Unique.Lib.NPoco.Column("Description")]
+	[Unique.Utilities.DTO.Reflection.Column("Description")]
 	public string Description {get;set;}
-	[Column("NumberCircuit")]
-	[ColumnAttribute("NumberCircuit")]
+	[Unique.Lib.NPoco.Column("NumberCircuit")]
+	[Unique.Utilities.DTO.Reflection.Column("NumberCircuit")]
 	public string NumberCircuit {get;set;}
-	[Column("Building")]
-	[ColumnAttribute("Building")]
+	[Unique.Lib.NPoco.Column("Building")]
+	[Unique.Utilities.DTO.Reflection.Column("Building")]
 	public string Building {get;set;}
 	/// <summary>
 	/// ItemCost, both GUIDs and both bill dates are non-nullable, so they cannot hold null as the
 	/// string columns can.
 	/// </summary>
-	[Column("ItemCost")]
-	[ColumnAttribute("ItemCost")]
+	[Unique.Lib.NPoco.Column("ItemCost")]
+	[Unique.Utilities.DTO.Reflection.Column("ItemCost")]
 	public decimal ItemCost {get;set;}
-	[Column("OrderNumber")]
-	[ColumnAttribute("OrderNumber")]
+	[Unique.Lib.NPoco.Column("OrderNumber")]
+	[Unique.Utilities.DTO.Reflection.Column("OrderNumber")]
 	public string OrderNumber {get;set;}
-	[Column("BillingAccountGUID")]
-	[ColumnAttribute("BillingAccountGUID")]
+	[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 	public Guid BillingAccountGUID {get;set;}
-	[Column("SubscriberGUID")]
-	[ColumnAttribute("SubscriberGUID")]
+	[Unique.Lib.NPoco.Column("SubscriberGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 	public Guid SubscriberGUID {get;set;}
-	[Column("Bill_From_Date")]
-	[ColumnAttribute("Bill_From_Date")]
+	[Unique.Lib.NPoco.Column("Bill_From_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
 	public DateTime BillFromDate {get;set;}
-	[Column("Bill_To_Date")]
-	[ColumnAttribute("Bill_To_Date")]
+	[Unique.Lib.NPoco.Column("Bill_To_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
 	public DateTime BillToDate {get;set;}
 	/// <summary>
 	/// Shallow copy. The properties are strings, Guids, DateTimes and a decimal, so nothing mutable

@@ -1,11 +1,7 @@
 using System;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.SchemaHelper;
-using Unique.CoreBase.DAOCore;
-using Unique.CoreBase.DAOCore.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Common;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
@@ -108,33 +104,33 @@ public class DTOBasic: IDTOBase,GUIDField {
 	/// <summary>
 	/// Among the charge views, only this one has a GUID column and implements GUIDField.
 	/// </summary>
-	[Column("GUID")]
-	[ColumnAttribute("GUID")]
+	[Unique.Lib.NPoco.Column("GUID")]
+	[Unique.Utilities.DTO.Reflection.Column("GUID")]
 	public Guid GUID {get;set;}
-	[Column("Account_Number")]
-	[ColumnAttribute("Account_Number")]
+	[Unique.Lib.NPoco.Column("Account_Number")]
+	[Unique.Utilities.DTO.Reflection.Column("Account_Number")]
 	public string AccountNumber {get;set;}
 	/// <summary>
 	/// The three charge totals are non-nullable decimals, each read from its own column. No overall
 	/// total is formed in this class.
 	/// </summary>
-	[Column("Total_OneTime_Charge")]
-	[ColumnAttribute("Total_OneTime_Charge")]
+	[Unique.Lib.NPoco.Column("Total_OneTime_Charge")]
+	[Unique.Utilities.DTO.Reflection.Column("Total_OneTime_Charge")]
 	public decimal TotalOneTimeCharge {get;set;}
-	[Column("Total_Recurring_Charge")]
-	[ColumnAttribute("Total_Recurring_Charge")]
+	[Unique.Lib.NPoco.Column("Total_Recurring_Charge")]
+	[Unique.Utilities.DTO.Reflection.Column("Total_Recurring_Charge")]
 	public decimal TotalRecurringCharge {get;set;}
-	[Column("Total_Call_Charge")]
-	[ColumnAttribute("Total_Call_Charge")]
+	[Unique.Lib.NPoco.Column("Total_Call_Charge")]
+	[Unique.Utilities.DTO.Reflection.Column("Total_Call_Charge")]
 	public decimal TotalCallCharge {get;set;}
-	[Column("SubscriberGUID")]
-	[ColumnAttribute("SubscriberGUID")]
+	[Unique.Lib.NPoco.Column("SubscriberGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 	public Guid SubscriberGUID {get;set;}
-	[Column("Bill_From_Date")]
-	[ColumnAttribute("Bill_From_Date")]
+	[Unique.Lib.NPoco.Column("Bill_From_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Bill_From_Date")]
 	public DateTime BillFromDate {get;set;}
-	[Column("Bill_To_Date")]
-	[ColumnAttribute("Bill_To_Date")]
+	[Unique.Lib.NPoco.Column("Bill_To_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Bill_To_Date")]
 	public DateTime BillToDate {get;set;}
 	/// <summary>
 	/// Shallow MemberwiseClone. All properties are value types or string, so the copy shares

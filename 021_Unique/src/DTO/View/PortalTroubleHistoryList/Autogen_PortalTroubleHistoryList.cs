@@ -1,11 +1,7 @@
 using System;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.SchemaHelper;
-using Unique.CoreBase.DAOCore;
-using Unique.CoreBase.DAOCore.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Common;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
@@ -179,68 +175,68 @@ public class SchemaName {
 [TableName("PortalTroubleHistoryList")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase,GUIDField {
-	[Column("GUID")]
-	[ColumnAttribute("GUID")]
+	[Unique.Lib.NPoco.Column("GUID")]
+	[Unique.Utilities.DTO.Reflection.Column("GUID")]
 	public Guid GUID {get;set;}
-	[Column("Order_Number")]
-	[ColumnAttribute("Order_Number")]
+	[Unique.Lib.NPoco.Column("Order_Number")]
+	[Unique.Utilities.DTO.Reflection.Column("Order_Number")]
 	public string OrderNumber {get;set;}
-	[Column("Close_date")]
-	[ColumnAttribute("Close_date")]
+	[Unique.Lib.NPoco.Column("Close_date")]
+	[Unique.Utilities.DTO.Reflection.Column("Close_date")]
 	public DateTime? Closedate {get;set;}
-	[Column("Organization")]
-	[ColumnAttribute("Organization")]
+	[Unique.Lib.NPoco.Column("Organization")]
+	[Unique.Utilities.DTO.Reflection.Column("Organization")]
 	public string Organization {get;set;}
-	[Column("Site")]
-	[ColumnAttribute("Site")]
+	[Unique.Lib.NPoco.Column("Site")]
+	[Unique.Utilities.DTO.Reflection.Column("Site")]
 	public string Site {get;set;}
-	[Column("Reported_By")]
-	[ColumnAttribute("Reported_By")]
+	[Unique.Lib.NPoco.Column("Reported_By")]
+	[Unique.Utilities.DTO.Reflection.Column("Reported_By")]
 	public string ReportedBy {get;set;}
-	[Column("Open_Date")]
-	[ColumnAttribute("Open_Date")]
+	[Unique.Lib.NPoco.Column("Open_Date")]
+	[Unique.Utilities.DTO.Reflection.Column("Open_Date")]
 	public DateTime? OpenDate {get;set;}
-	[Column("Building")]
-	[ColumnAttribute("Building")]
+	[Unique.Lib.NPoco.Column("Building")]
+	[Unique.Utilities.DTO.Reflection.Column("Building")]
 	public string Building {get;set;}
-	[Column("WorkFlow_Name")]
-	[ColumnAttribute("WorkFlow_Name")]
+	[Unique.Lib.NPoco.Column("WorkFlow_Name")]
+	[Unique.Utilities.DTO.Reflection.Column("WorkFlow_Name")]
 	public string WorkFlowName {get;set;}
-	[Column("Trouble_Description")]
-	[ColumnAttribute("Trouble_Description")]
+	[Unique.Lib.NPoco.Column("Trouble_Description")]
+	[Unique.Utilities.DTO.Reflection.Column("Trouble_Description")]
 	public string TroubleDescription {get;set;}
-	[Column("SubscriberGUID")]
-	[ColumnAttribute("SubscriberGUID")]
+	[Unique.Lib.NPoco.Column("SubscriberGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 	public Guid? SubscriberGUID {get;set;}
-	[Column("Contact_Name")]
-	[ColumnAttribute("Contact_Name")]
+	[Unique.Lib.NPoco.Column("Contact_Name")]
+	[Unique.Utilities.DTO.Reflection.Column("Contact_Name")]
 	public string ContactName {get;set;}
-	[Column("Contact_Phone")]
-	[ColumnAttribute("Contact_Phone")]
+	[Unique.Lib.NPoco.Column("Contact_Phone")]
+	[Unique.Utilities.DTO.Reflection.Column("Contact_Phone")]
 	public string ContactPhone {get;set;}
-	[Column("Portal_Request")]
-	[ColumnAttribute("Portal_Request")]
+	[Unique.Lib.NPoco.Column("Portal_Request")]
+	[Unique.Utilities.DTO.Reflection.Column("Portal_Request")]
 	public string PortalRequest {get;set;}
 	/// <summary>
 	/// SiteGUID is a plain Guid, unlike OrgGUID and the other GUID columns, so it cannot hold null.
 	/// </summary>
-	[Column("SiteGUID")]
-	[ColumnAttribute("SiteGUID")]
+	[Unique.Lib.NPoco.Column("SiteGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
 	public Guid SiteGUID {get;set;}
-	[Column("OrgGUID")]
-	[ColumnAttribute("OrgGUID")]
+	[Unique.Lib.NPoco.Column("OrgGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("OrgGUID")]
 	public Guid? OrgGUID {get;set;}
-	[Column("BillingAccountGUID")]
-	[ColumnAttribute("BillingAccountGUID")]
+	[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
 	public Guid? BillingAccountGUID {get;set;}
-	[Column("PortalCreatedByUserGUID")]
-	[ColumnAttribute("PortalCreatedByUserGUID")]
+	[Unique.Lib.NPoco.Column("PortalCreatedByUserGUID")]
+	[Unique.Utilities.DTO.Reflection.Column("PortalCreatedByUserGUID")]
 	public Guid? PortalCreatedByUserGUID {get;set;}
-	[Column("TCOGuid")]
-	[ColumnAttribute("TCOGuid")]
+	[Unique.Lib.NPoco.Column("TCOGuid")]
+	[Unique.Utilities.DTO.Reflection.Column("TCOGuid")]
 	public Guid? TCOGuid {get;set;}
-	[Column("Status")]
-	[ColumnAttribute("Status")]
+	[Unique.Lib.NPoco.Column("Status")]
+	[Unique.Utilities.DTO.Reflection.Column("Status")]
 	public string Status {get;set;}
 	/// <summary>
 	/// Shallow copy by MemberwiseClone. Every property is a string, Guid, Guid? or DateTime?, so

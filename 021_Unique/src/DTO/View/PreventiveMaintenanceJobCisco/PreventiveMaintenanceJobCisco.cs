@@ -1,8 +1,6 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Logging;
-using Unique.Utilities.Constraints;
 
 namespace Unique.DTO.View.PreventiveMaintenanceJobCisco
 {

@@ -1,19 +1,10 @@
 #region using...
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection.DAODTOReflectionExtension;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Utilities;
-using Unique.DTO.Main.CustomerOrganization;
-using Unique.DTO.Main.PreventiveMaintenanceJobList;
 using NPoco = Unique.Lib.NPoco;
-using Unique.Utilities.Common;
-using Unique.Utilities.CommonExtension;
-using Unique.Utilities.DataUtil;
-using Unique.Utilities.Debug;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Primitive;
 using System;
 
 #endregion

@@ -1,9 +1,6 @@
 using Unique.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.DTO.Validation;
-using Unique.Lib.DTO;
 using Unique.Lib.NPoco;
-using Validation = Unique.DTO.Validation;
 
 namespace Unique.DTO.View.PreventiveMaintenanceJobStandardSetDevice
 {

@@ -1,10 +1,7 @@
 using System;
 using Unique.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.DTO.Validation;
-using Unique.Lib.DTO;
 using Unique.Lib.NPoco;
-using Validation = Unique.DTO.Validation;
 
 namespace Unique.DTO.View.PreventiveMaintenanceJobSubscribers
 {

@@ -1,6 +1,5 @@
 namespace Unique.DTO.View.PreventiveMaintenanceJobSubscribers {
     using System;
-    using HR.Core;
 
     /// <summary>
     /// 屬性資料行名稱

@@ -1,17 +1,10 @@
 namespace Unique.DTO.View.PrimaryBtnNumberOnConfSet {
-    using Unique.CoreBase.CriteriaCore;
-    using Unique.CoreBase.CriteriaCore.Operator;
     using Unique.CoreBase.Root;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Unique.CoreBase.Root.DAOCore;
-    using Unique.Utilities.DBUtility;
-    using Unique.Utilities.DTO.Utility;
     using Unique.CoreBase.DTO;
-    using Unique.DTO.Finder;
     using Unique.Utilities.DTO.Reflection;
-    using HR.Core;
     using Unique.Lib.NPoco;
-    using Unique.CoreBase.Root.XMLMetaUtility;
 
     /// <summary>
     /// All behaviour is inherited from CommonQuery; the type argument binds it to the

@@ -1,7 +1,6 @@
 namespace Unique.DTO.View.PrimaryDirectoryLineListing {
     using Unique.CoreBase.DTO;
     using Unique.Utilities.DTO.Reflection;
-    using HR.Core;
     using Unique.Lib.NPoco;
 
     /// <summary>

@@ -4,11 +4,6 @@ using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.DTO;
-using Unique.DTO.Interfaces;
-using Unique.Utilities.DTO.Compare;
-using Unique.Utilities.DTO.Comparison;
-using Unique.Utilities.DTO.NPoco;
-using Unique.CoreBase.Root.DAOCore.DAOController;
 
 namespace Unique.DTO.View.PrimaryNumberOnSet
 {
@@ -22,29 +17,29 @@ namespace Unique.DTO.View.PrimaryNumberOnSet
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column(SchemaDef.FdGUID)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
 		public Guid GUID { get; set; }
 
-		[Column(SchemaDef.FdDirectoryNumber)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdDirectoryNumber)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDirectoryNumber)]
 		public string DirectoryNumber { get; set; }
 
 		/// <summary>
 		/// byte limits ButtonNumber to 0 through 255.
 		/// </summary>
-		[Column(SchemaDef.FdButtonNumber)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdButtonNumber)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdButtonNumber)]
 		public byte ButtonNumber { get; set; }
 
-		[Column(SchemaDef.FdPortName)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdPortName)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPortName)]
 		public string PortName { get; set; }
 
 		/// <summary>
 		/// Nullable here, unlike the non-nullable SwitchGuid in PrimaryNumberOnSetCisco.
 		/// </summary>
-		[Column(SchemaDef.FdSwitchGuid)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdSwitchGuid)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGuid)]
 		public Guid? SwitchGuid { get; set; }
 

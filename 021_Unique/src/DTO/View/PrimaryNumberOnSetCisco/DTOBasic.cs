@@ -4,11 +4,6 @@ using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.DTO;
-using Unique.DTO.Interfaces;
-using Unique.Utilities.DTO.Compare;
-using Unique.Utilities.DTO.Comparison;
-using Unique.Utilities.DTO.NPoco;
-using Unique.CoreBase.Root.DAOCore.DAOController;
 
 namespace Unique.DTO.View.PrimaryNumberOnSetCisco
 {
@@ -22,29 +17,29 @@ namespace Unique.DTO.View.PrimaryNumberOnSetCisco
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{
-		[Column(SchemaDef.FdGUID)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
 		public Guid GUID { get; set; }
 
-		[Column(SchemaDef.FdDirectoryNumber)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdDirectoryNumber)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDirectoryNumber)]
 		public string DirectoryNumber { get; set; }
 
 		/// <summary>
 		/// ButtonNumber is Int32 here but byte in the PrimaryNumberOnSet record.
 		/// </summary>
-		[Column(SchemaDef.FdButtonNumber)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdButtonNumber)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdButtonNumber)]
 		public Int32 ButtonNumber { get; set; }
 
-		[Column(SchemaDef.FdMACAddress)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdMACAddress)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdMACAddress)]
 		public string MACAddress { get; set; }
 
 		/// <summary>
 		/// SwitchGuid is non-nullable here but nullable in PrimaryNumberOnSet.
 		/// </summary>
-		[Column(SchemaDef.FdSwitchGuid)]
+		[Unique.Lib.NPoco.Column(SchemaDef.FdSwitchGuid)]
 		[Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGuid)]
 		public Guid SwitchGuid { get; set; }
 

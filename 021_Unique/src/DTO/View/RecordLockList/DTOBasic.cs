@@ -2,7 +2,6 @@ namespace Unique.DTO.View.RecordLockList {
     using System;
     using Unique.CoreBase.DTO;
     using Unique.Utilities.DTO.Reflection;
-    using HR.Core;
     using Unique.Lib.NPoco;
 
 

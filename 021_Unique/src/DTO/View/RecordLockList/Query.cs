@@ -1,17 +1,10 @@
 namespace Unique.DTO.View.RecordLockList {
-    using Unique.CoreBase.CriteriaCore;
-    using Unique.CoreBase.CriteriaCore.Operator;
     using Unique.CoreBase.Root;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Unique.CoreBase.Root.DAOCore;
-    using Unique.Utilities.DBUtility;
-    using Unique.Utilities.DTO.Utility;
     using Unique.CoreBase.DTO;
-    using Unique.DTO.Finder;
     using Unique.Utilities.DTO.Reflection;
-    using HR.Core;
     using Unique.Lib.NPoco;
-    using Unique.CoreBase.Root.XMLMetaUtility;
 
     /// <summary>
     /// Adds nothing to CommonQuery; the type argument is what ties these queries to the

@@ -1,5 +1,4 @@
 namespace Unique.DTO.View.RecordLockList {
-    using HR.Core;
 
     /// <summary>
     /// 屬性資料行名稱

@@ -1,15 +1,9 @@
 namespace Unique.DTO.View.RelatedOrdersAndTroubles {
-    using Unique.CoreBase.CriteriaCore;
-    using Unique.CoreBase.CriteriaCore.Operator;
     using Unique.CoreBase.Root;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using Unique.CoreBase.Root.DAOCore;
-    using Unique.Utilities.DBUtility;
-    using Unique.Utilities.DTO.Utility;
     using Unique.CoreBase.DTO;
-    using Unique.DTO.Finder;
     using Unique.Utilities.DTO.Reflection;
-    using HR.Core;
     using Unique.Lib.NPoco;
 
     /// <summary>

@@ -1,11 +1,7 @@
 using System;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DTO._Common;
 using Unique.Lib.NPoco;
-using Unique.UtilityBase.Sql;
-using Unique.UtilityBase.SqlCommand;
-using Unique.UtilityBase.SqlTable;
 using TableColumnAttribute = Unique.Utilities.DTO.Reflection.ColumnAttribute;
 using TableOrViewAttribute = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 

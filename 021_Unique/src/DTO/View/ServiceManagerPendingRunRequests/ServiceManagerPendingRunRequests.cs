@@ -1,11 +1,8 @@
 using System;
-using Unique.Lib.DB;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib;
-using Unique.Cairs.Meta;
-using Unique.Cairs.APIBase;
 namespace Unique.DTO.View.ServiceManagerPendingRunRequests
 {
     #region DTOs
@@ -83,19 +80,19 @@ namespace Unique.DTO.View.ServiceManagerPendingRunRequests
         //********************************
         #region Properties
 
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
-        [Column("Service_Action_Name")]
-        [ColumnAttribute("Service_Action_Name")]
+        [Unique.Lib.NPoco.Column("Service_Action_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Service_Action_Name")]
         public string ServiceActionName { get; set; }
 
         /// <summary>
         /// A request with no run time in the view reads as null here.
         /// </summary>
-        [Column("Desired_Run_Date_and_Time")]
-        [ColumnAttribute("Desired_Run_Date_and_Time")]
+        [Unique.Lib.NPoco.Column("Desired_Run_Date_and_Time")]
+        [Unique.Utilities.DTO.Reflection.Column("Desired_Run_Date_and_Time")]
         public DateTime? DesiredRunDateandTime { get; set; }
 
         #endregion

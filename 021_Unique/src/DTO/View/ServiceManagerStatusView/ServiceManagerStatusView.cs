@@ -1,11 +1,8 @@
 using System;
-using Unique.Lib.DB;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib;
-using Unique.Cairs.Meta;
-using Unique.Cairs.APIBase;
 namespace Unique.DTO.View.ServiceManagerStatusView
 {
     #region DTOs
@@ -158,64 +155,64 @@ namespace Unique.DTO.View.ServiceManagerStatusView
         //********************************
         #region Properties
 
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
-        [Column("Service_Action_Name")]
-        [ColumnAttribute("Service_Action_Name")]
+        [Unique.Lib.NPoco.Column("Service_Action_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Service_Action_Name")]
         public string ServiceActionName { get; set; }
 
         /// <summary>
         /// Both periods are nullable ints that read as null when the view has no value. A null here
         /// is distinct from zero.
         /// </summary>
-        [Column("Start_Wait_Time_Sec")]
-        [ColumnAttribute("Start_Wait_Time_Sec")]
+        [Unique.Lib.NPoco.Column("Start_Wait_Time_Sec")]
+        [Unique.Utilities.DTO.Reflection.Column("Start_Wait_Time_Sec")]
         public int? StartWaitTimeSec { get; set; }
 
-        [Column("Cycle_Period_Sec")]
-        [ColumnAttribute("Cycle_Period_Sec")]
+        [Unique.Lib.NPoco.Column("Cycle_Period_Sec")]
+        [Unique.Utilities.DTO.Reflection.Column("Cycle_Period_Sec")]
         public int? CyclePeriodSec { get; set; }
 
         /// <summary>
         /// StartupType and NotificationLevel are non-nullable bytes, so a NULL in either column has
         /// no null to map to. LastReportedStatus below is nullable.
         /// </summary>
-        [Column("Startup_Type")]
-        [ColumnAttribute("Startup_Type")]
+        [Unique.Lib.NPoco.Column("Startup_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Startup_Type")]
         public byte StartupType { get; set; }
 
-        [Column("Notification_Level")]
-        [ColumnAttribute("Notification_Level")]
+        [Unique.Lib.NPoco.Column("Notification_Level")]
+        [Unique.Utilities.DTO.Reflection.Column("Notification_Level")]
         public byte NotificationLevel { get; set; }
 
         /// <summary>
         /// Disabled has three states: true, false, or null when the view has no value. Null and
         /// false are not the same here.
         /// </summary>
-        [Column("Disabled")]
-        [ColumnAttribute("Disabled")]
+        [Unique.Lib.NPoco.Column("Disabled")]
+        [Unique.Utilities.DTO.Reflection.Column("Disabled")]
         public bool? Disabled { get; set; }
 
         /// <summary>
         /// Nothing here orders DateLastStarted against DateLastCompleted, and either one may be
         /// null on its own.
         /// </summary>
-        [Column("Date_Last_Started")]
-        [ColumnAttribute("Date_Last_Started")]
+        [Unique.Lib.NPoco.Column("Date_Last_Started")]
+        [Unique.Utilities.DTO.Reflection.Column("Date_Last_Started")]
         public DateTime? DateLastStarted { get; set; }
 
-        [Column("Date_Last_Completed")]
-        [ColumnAttribute("Date_Last_Completed")]
+        [Unique.Lib.NPoco.Column("Date_Last_Completed")]
+        [Unique.Utilities.DTO.Reflection.Column("Date_Last_Completed")]
         public DateTime? DateLastCompleted { get; set; }
 
-        [Column("Last_Reported_Status")]
-        [ColumnAttribute("Last_Reported_Status")]
+        [Unique.Lib.NPoco.Column("Last_Reported_Status")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Reported_Status")]
         public byte? LastReportedStatus { get; set; }
 
-        [Column("Status_Last_Updated_Date")]
-        [ColumnAttribute("Status_Last_Updated_Date")]
+        [Unique.Lib.NPoco.Column("Status_Last_Updated_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Status_Last_Updated_Date")]
         public DateTime? StatusLastUpdatedDate { get; set; }
 
         /// <summary>
@@ -223,20 +220,20 @@ namespace Unique.DTO.View.ServiceManagerStatusView
         /// handle null and a zero total. For example, 250 * 100 / 1000 gives 25, while a total of 0
         /// divides by zero.
         /// </summary>
-        [Column("Process_Current_Record")]
-        [ColumnAttribute("Process_Current_Record")]
+        [Unique.Lib.NPoco.Column("Process_Current_Record")]
+        [Unique.Utilities.DTO.Reflection.Column("Process_Current_Record")]
         public int? ProcessCurrentRecord { get; set; }
 
-        [Column("Total_Records_To_Process")]
-        [ColumnAttribute("Total_Records_To_Process")]
+        [Unique.Lib.NPoco.Column("Total_Records_To_Process")]
+        [Unique.Utilities.DTO.Reflection.Column("Total_Records_To_Process")]
         public int? TotalRecordsToProcess { get; set; }
 
-        [Column("Additional_Process_Information")]
-        [ColumnAttribute("Additional_Process_Information")]
+        [Unique.Lib.NPoco.Column("Additional_Process_Information")]
+        [Unique.Utilities.DTO.Reflection.Column("Additional_Process_Information")]
         public string AdditionalProcessInformation { get; set; }
 
-        [Column("Next_Expected_Process_Run_Time")]
-        [ColumnAttribute("Next_Expected_Process_Run_Time")]
+        [Unique.Lib.NPoco.Column("Next_Expected_Process_Run_Time")]
+        [Unique.Utilities.DTO.Reflection.Column("Next_Expected_Process_Run_Time")]
         public DateTime? NextExpectedProcessRunTime { get; set; }
 
         #endregion

@@ -1,12 +1,9 @@
 using System;
 using System.ComponentModel;
-using Unique.Lib.DB;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib;
-using Unique.Cairs.Meta;
-using Unique.Cairs.APIBase;
 namespace Unique.DTO.View.SetButtonFeaturesDetailed
 {
     #region DTOs
@@ -143,8 +140,8 @@ namespace Unique.DTO.View.SetButtonFeaturesDetailed
         //********************************
         #region Properties
 
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
         /// <summary>
@@ -152,54 +149,54 @@ namespace Unique.DTO.View.SetButtonFeaturesDetailed
         /// nullable. A row therefore always names its button and feature but may have no feature
         /// code.
         /// </summary>
-        [Column("SetButtonFeaturesGUID")]
-        [ColumnAttribute("SetButtonFeaturesGUID")]
+        [Unique.Lib.NPoco.Column("SetButtonFeaturesGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SetButtonFeaturesGUID")]
         public Guid SetButtonFeaturesGUID { get; set; }
 
-        [Column("SwitchFeatureGUID")]
-        [ColumnAttribute("SwitchFeatureGUID")]
+        [Unique.Lib.NPoco.Column("SwitchFeatureGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchFeatureGUID")]
         public Guid SwitchFeatureGUID { get; set; }
 
-        [Column("SetButtonGUID")]
-        [ColumnAttribute("SetButtonGUID")]
+        [Unique.Lib.NPoco.Column("SetButtonGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SetButtonGUID")]
         public Guid SetButtonGUID { get; set; }
 
-        [Column("Feature_Name")]
-        [ColumnAttribute("Feature_Name")]
+        [Unique.Lib.NPoco.Column("Feature_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Feature_Name")]
         public string FeatureName { get; set; }
 
-        [Column("Manufacturer_Feature_Name")]
-        [ColumnAttribute("Manufacturer_Feature_Name")]
+        [Unique.Lib.NPoco.Column("Manufacturer_Feature_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Manufacturer_Feature_Name")]
         public string ManufacturerFeatureName { get; set; }
 
-        [Column("Switch_Feature_Text")]
-        [ColumnAttribute("Switch_Feature_Text")]
+        [Unique.Lib.NPoco.Column("Switch_Feature_Text")]
+        [Unique.Utilities.DTO.Reflection.Column("Switch_Feature_Text")]
         public string SwitchFeatureText { get; set; }
 
         /// <summary>
         /// Switch_Type and Category are bytes, so the view's values must fit 0–255.
         /// </summary>
-        [Column("Switch_Type")]
-        [ColumnAttribute("Switch_Type")]
+        [Unique.Lib.NPoco.Column("Switch_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Switch_Type")]
         public byte SwitchType { get; set; }
 
-        [Column("Category")]
-        [ColumnAttribute("Category")]
+        [Unique.Lib.NPoco.Column("Category")]
+        [Unique.Utilities.DTO.Reflection.Column("Category")]
         public byte Category { get; set; }
 
         /// <summary>
         /// The add and delete codes are independent strings, and either may be null on its own.
         /// </summary>
-        [Column("Add_Feature_Code")]
-        [ColumnAttribute("Add_Feature_Code")]
+        [Unique.Lib.NPoco.Column("Add_Feature_Code")]
+        [Unique.Utilities.DTO.Reflection.Column("Add_Feature_Code")]
         public string AddFeatureCode { get; set; }
 
-        [Column("Delete_Feature_Code")]
-        [ColumnAttribute("Delete_Feature_Code")]
+        [Unique.Lib.NPoco.Column("Delete_Feature_Code")]
+        [Unique.Utilities.DTO.Reflection.Column("Delete_Feature_Code")]
         public string DeleteFeatureCode { get; set; }
 
-        [Column("SwitchFeatureCodeGUID")]
-        [ColumnAttribute("SwitchFeatureCodeGUID")]
+        [Unique.Lib.NPoco.Column("SwitchFeatureCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchFeatureCodeGUID")]
         public Guid? SwitchFeatureCodeGUID { get; set; }
 
         #endregion

@@ -1,11 +1,8 @@
 using System;
-using Unique.Lib.DB;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib;
-using Unique.Cairs.Meta;
-using Unique.Cairs.APIBase;
 using Newtonsoft.Json;
 namespace Unique.DTO.View.SetDevice
 {
@@ -160,80 +157,80 @@ namespace Unique.DTO.View.SetDevice
         //********************************
         #region Properties
 
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
-        [Column("Set_Type_Name")]
-        [ColumnAttribute("Set_Type_Name")]
+        [Unique.Lib.NPoco.Column("Set_Type_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Type_Name")]
         public string SetTypeName { get; set; }
 
         /// <summary>
         /// SetManufacturer is the only nullable byte. SwitchType below is not nullable, so a NULL
         /// in that column has no null to map to.
         /// </summary>
-        [Column("SetManufacturer")]
-        [ColumnAttribute("SetManufacturer")]
+        [Unique.Lib.NPoco.Column("SetManufacturer")]
+        [Unique.Utilities.DTO.Reflection.Column("SetManufacturer")]
         public byte? SetManufacturer { get; set; }
 
-        [Column("SwitchType")]
-        [ColumnAttribute("SwitchType")]
+        [Unique.Lib.NPoco.Column("SwitchType")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchType")]
         public byte SwitchType { get; set; }
 
-        [Column("SetProtocol")]
-        [ColumnAttribute("SetProtocol")]
+        [Unique.Lib.NPoco.Column("SetProtocol")]
+        [Unique.Utilities.DTO.Reflection.Column("SetProtocol")]
         public string SetProtocol { get; set; }
 
-        [Column("SetVersion")]
-        [ColumnAttribute("SetVersion")]
+        [Unique.Lib.NPoco.Column("SetVersion")]
+        [Unique.Utilities.DTO.Reflection.Column("SetVersion")]
         public string SetVersion { get; set; }
 
         /// <summary>
         /// The group totals are bytes, so each column must stay within 0–255. Widening a column in
         /// the view requires widening the matching property.
         /// </summary>
-        [Column("TotalStandardGroups")]
-        [ColumnAttribute("TotalStandardGroups")]
+        [Unique.Lib.NPoco.Column("TotalStandardGroups")]
+        [Unique.Utilities.DTO.Reflection.Column("TotalStandardGroups")]
         public byte TotalStandardGroups { get; set; }
 
-        [Column("TotalSoftGroups")]
-        [ColumnAttribute("TotalSoftGroups")]
+        [Unique.Lib.NPoco.Column("TotalSoftGroups")]
+        [Unique.Utilities.DTO.Reflection.Column("TotalSoftGroups")]
         public byte TotalSoftGroups { get; set; }
 
-        [Column("Set_Category")]
-        [ColumnAttribute("Set_Category")]
+        [Unique.Lib.NPoco.Column("Set_Category")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Category")]
         public byte SetCategory { get; set; }
 
         /// <summary>
         /// ExpansionModuleGUID and ExpansionModuleCount are separate columns. Nothing here keeps a
         /// null module GUID paired with a zero count. Unlike the group totals, the count is an int.
         /// </summary>
-        [Column("ExpansionModuleGUID")]
-        [ColumnAttribute("ExpansionModuleGUID")]
+        [Unique.Lib.NPoco.Column("ExpansionModuleGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("ExpansionModuleGUID")]
         public Guid? ExpansionModuleGUID { get; set; }
 
-        [Column("Expansion_Module_Count")]
-        [ColumnAttribute("Expansion_Module_Count")]
+        [Unique.Lib.NPoco.Column("Expansion_Module_Count")]
+        [Unique.Utilities.DTO.Reflection.Column("Expansion_Module_Count")]
         public int ExpansionModuleCount { get; set; }
 
         /// <summary>
         /// BaseSetType holds a nullable Guid, not a name or a number, and is null when the view
         /// gives none.
         /// </summary>
-        [Column("Base_Set_Type")]
-        [ColumnAttribute("Base_Set_Type")]
+        [Unique.Lib.NPoco.Column("Base_Set_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Base_Set_Type")]
         public Guid? BaseSetType { get; set; }
 
-        [Column("TotalFeatureGroups")]
-        [ColumnAttribute("TotalFeatureGroups")]
+        [Unique.Lib.NPoco.Column("TotalFeatureGroups")]
+        [Unique.Utilities.DTO.Reflection.Column("TotalFeatureGroups")]
         public byte TotalFeatureGroups { get; set; }
 
-        [Column("TotalExpansionGroups")]
-        [ColumnAttribute("TotalExpansionGroups")]
+        [Unique.Lib.NPoco.Column("TotalExpansionGroups")]
+        [Unique.Utilities.DTO.Reflection.Column("TotalExpansionGroups")]
         public byte TotalExpansionGroups { get; set; }
 
-        [Column("Name_In_Switch")]
-        [ColumnAttribute("Name_In_Switch")]
+        [Unique.Lib.NPoco.Column("Name_In_Switch")]
+        [Unique.Utilities.DTO.Reflection.Column("Name_In_Switch")]
         public string NameInSwitch { get; set; }
 
         #endregion

@@ -1,11 +1,8 @@
 using System;
-using Unique.Lib.DB;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib;
-using Unique.Cairs.Meta;
-using Unique.Cairs.APIBase;
 namespace Unique.DTO.View.SetDeviceByOwner
 {
     #region DTOs
@@ -129,24 +126,24 @@ namespace Unique.DTO.View.SetDeviceByOwner
         //********************************
         #region Properties
 
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
-        [Column("Directory_Number")]
-        [ColumnAttribute("Directory_Number")]
+        [Unique.Lib.NPoco.Column("Directory_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Directory_Number")]
         public string DirectoryNumber { get; set; }
 
-        [Column("Port_Name")]
-        [ColumnAttribute("Port_Name")]
+        [Unique.Lib.NPoco.Column("Port_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Port_Name")]
         public string PortName { get; set; }
 
-        [Column("Set_Type_Name")]
-        [ColumnAttribute("Set_Type_Name")]
+        [Unique.Lib.NPoco.Column("Set_Type_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Type_Name")]
         public string SetTypeName { get; set; }
 
-        [Column("Set_Template")]
-        [ColumnAttribute("Set_Template")]
+        [Unique.Lib.NPoco.Column("Set_Template")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Template")]
         public string SetTemplate { get; set; }
 
         /// <summary>
@@ -154,24 +151,24 @@ namespace Unique.DTO.View.SetDeviceByOwner
         /// null to map to. The four keys below are nullable and read as null when the view leaves
         /// them empty.
         /// </summary>
-        [Column("SiteGUID")]
-        [ColumnAttribute("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         public Guid SiteGUID { get; set; }
 
-        [Column("SubscriberGUID")]
-        [ColumnAttribute("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
         public Guid? SubscriberGUID { get; set; }
 
-        [Column("OrganizationGUID")]
-        [ColumnAttribute("OrganizationGUID")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
         public Guid? OrganizationGUID { get; set; }
 
-        [Column("TCOGuid")]
-        [ColumnAttribute("TCOGuid")]
+        [Unique.Lib.NPoco.Column("TCOGuid")]
+        [Unique.Utilities.DTO.Reflection.Column("TCOGuid")]
         public Guid? TCOGuid { get; set; }
 
-        [Column("SwitchGUID")]
-        [ColumnAttribute("SwitchGUID")]
+        [Unique.Lib.NPoco.Column("SwitchGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
         public Guid? SwitchGUID { get; set; }
 
         #endregion

@@ -1,7 +1,4 @@
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.AppManager;
-using Unique.Utilities.Logger;
-using Unique.Utilities.Language;
 //===================================================================
 namespace Unique.DTO.View.SetManagementList
 {

@@ -122,62 +122,62 @@ namespace Unique.DTO.View.SpAccessRequest
     [TableOrView("SpAccessRequest")]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
         [ColumnName("GUID")]
         public System.Guid GUID { get; set; }
 		/// <summary>
 		/// Non-nullable, while OrganizationGUID may be null.
 		/// </summary>
-		[Column("SiteGUID")]
+		[Unique.Lib.NPoco.Column("SiteGUID")]
         [ColumnName("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
-		[Column("OrganizationGUID")]
+		[Unique.Lib.NPoco.Column("OrganizationGUID")]
         [ColumnName("OrganizationGUID")]
         public System.Guid? OrganizationGUID { get; set; }
-		[Column("User_Name")]
+		[Unique.Lib.NPoco.Column("User_Name")]
         [ColumnName("User_Name")]
         public string UserName { get; set; }
-		[Column("First_Name")]
+		[Unique.Lib.NPoco.Column("First_Name")]
         [ColumnName("First_Name")]
         public string FirstName { get; set; }
-		[Column("Last_Name")]
+		[Unique.Lib.NPoco.Column("Last_Name")]
         [ColumnName("Last_Name")]
         public string LastName { get; set; }
-		[Column("Email_Address")]
+		[Unique.Lib.NPoco.Column("Email_Address")]
         [ColumnName("Email_Address")]
         public string EmailAddress { get; set; }
 		/// <summary>
 		/// This has three states: true, false or null. A plain bool test therefore needs
 		/// GetValueOrDefault or an explicit null check.
 		/// </summary>
-		[Column("Authorized")]
+		[Unique.Lib.NPoco.Column("Authorized")]
         [ColumnName("Authorized")]
         public bool? Authorized { get; set; }
 		/// <summary>
 		/// Stored as a byte code, not as text.
 		/// </summary>
-		[Column("Account_Type")]
+		[Unique.Lib.NPoco.Column("Account_Type")]
         [ColumnName("Account_Type")]
         public byte AccountType { get; set; }
 		/// <summary>
 		/// Non-nullable. On a DTOBasic created in code and left unset, it holds DateTime.MinValue.
 		/// </summary>
-		[Column("Date_Added")]
+		[Unique.Lib.NPoco.Column("Date_Added")]
         [ColumnName("Date_Added")]
         public System.DateTime DateAdded { get; set; }
 		/// <summary>
 		/// Non-nullable, so it is false on a newly constructed object.
 		/// </summary>
-		[Column("Is_Portal_Administrator")]
+		[Unique.Lib.NPoco.Column("Is_Portal_Administrator")]
         [ColumnName("Is_Portal_Administrator")]
         public bool IsPortalAdministrator { get; set; }
-		[Column("Certificate_User_Name")]
+		[Unique.Lib.NPoco.Column("Certificate_User_Name")]
         [ColumnName("Certificate_User_Name")]
         public string CertificateUserName { get; set; }
-		[Column("Certificate_EDIPI")]
+		[Unique.Lib.NPoco.Column("Certificate_EDIPI")]
         [ColumnName("Certificate_EDIPI")]
         public string CertificateEDIPI { get; set; }
-		[Column("Customer_Code")]
+		[Unique.Lib.NPoco.Column("Customer_Code")]
         [ColumnName("Customer_Code")]
         public string CustomerCode { get; set; }
 

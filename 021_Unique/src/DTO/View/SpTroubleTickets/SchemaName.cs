@@ -151,71 +151,71 @@ namespace Unique.DTO.View.SpTroubleTickets
     [TableOrView("SpTroubleTickets")]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
         [ColumnName("GUID")]
         public System.Guid GUID { get; set; }
 		/// <summary>
 		/// Nullable, so code reading it must handle rows without a value.
 		/// </summary>
-		[Column("TCOGuid")]
+		[Unique.Lib.NPoco.Column("TCOGuid")]
         [ColumnName("TCOGuid")]
         public System.Guid? TCOGuid { get; set; }
-		[Column("Order_Number")]
+		[Unique.Lib.NPoco.Column("Order_Number")]
         [ColumnName("Order_Number")]
         public string OrderNumber { get; set; }
-		[Column("RecordGUID")]
+		[Unique.Lib.NPoco.Column("RecordGUID")]
         [ColumnName("RecordGUID")]
         public System.Guid? RecordGUID { get; set; }
 		/// <summary>
 		/// Raw byte code, while ComponentTypeName carries the matching text from the view. Either
 		/// can be null.
 		/// </summary>
-		[Column("ComponentType")]
+		[Unique.Lib.NPoco.Column("ComponentType")]
         [ColumnName("ComponentType")]
         public byte? ComponentType { get; set; }
-		[Column("Current_Status")]
+		[Unique.Lib.NPoco.Column("Current_Status")]
         [ColumnName("Current_Status")]
         public string CurrentStatus { get; set; }
-		[Column("ComponentTypeName")]
+		[Unique.Lib.NPoco.Column("ComponentTypeName")]
         [ColumnName("ComponentTypeName")]
         public string ComponentTypeName { get; set; }
-		[Column("Component_Number_or_Name")]
+		[Unique.Lib.NPoco.Column("Component_Number_or_Name")]
         [ColumnName("Component_Number_or_Name")]
         public string ComponentNumberorName { get; set; }
 		/// <summary>
 		/// Text as delivered by the view. Use OpenDate for any date arithmetic or comparison.
 		/// </summary>
-		[Column("FormattedOpenDate")]
+		[Unique.Lib.NPoco.Column("FormattedOpenDate")]
         [ColumnName("FormattedOpenDate")]
         public string FormattedOpenDate { get; set; }
-		[Column("Open_Date")]
+		[Unique.Lib.NPoco.Column("Open_Date")]
         [ColumnName("Open_Date")]
         public System.DateTime? OpenDate { get; set; }
-		[Column("FormattedCloseDate")]
+		[Unique.Lib.NPoco.Column("FormattedCloseDate")]
         [ColumnName("FormattedCloseDate")]
         public string FormattedCloseDate { get; set; }
 		/// <summary>
 		/// Null when the row has no close date. FormattedCloseDate is the text counterpart.
 		/// </summary>
-		[Column("Close_Date")]
+		[Unique.Lib.NPoco.Column("Close_Date")]
         [ColumnName("Close_Date")]
         public System.DateTime? CloseDate { get; set; }
-		[Column("Portal_Request")]
+		[Unique.Lib.NPoco.Column("Portal_Request")]
         [ColumnName("Portal_Request")]
         public string PortalRequest { get; set; }
-		[Column("WorkFlow_Name")]
+		[Unique.Lib.NPoco.Column("WorkFlow_Name")]
         [ColumnName("WorkFlow_Name")]
         public string WorkFlowName { get; set; }
-		[Column("Contact_Name")]
+		[Unique.Lib.NPoco.Column("Contact_Name")]
         [ColumnName("Contact_Name")]
         public string ContactName { get; set; }
-		[Column("Contact_Phone")]
+		[Unique.Lib.NPoco.Column("Contact_Phone")]
         [ColumnName("Contact_Phone")]
         public string ContactPhone { get; set; }
-		[Column("AccountGUID")]
+		[Unique.Lib.NPoco.Column("AccountGUID")]
         [ColumnName("AccountGUID")]
         public System.Guid? AccountGUID { get; set; }
-		[Column("Portal_Created_By_Subscriber_GUID")]
+		[Unique.Lib.NPoco.Column("Portal_Created_By_Subscriber_GUID")]
         [ColumnName("Portal_Created_By_Subscriber_GUID")]
         public System.Guid? PortalCreatedBySubscriberGUID { get; set; }
 

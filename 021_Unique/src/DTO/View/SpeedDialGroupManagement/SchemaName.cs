@@ -67,25 +67,25 @@ namespace Unique.DTO.View.SpeedDialGroupManagement
     [TableOrView("SpeedDialGroupManagement")]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
         [ColumnName("GUID")]
         public System.Guid GUID { get; set; }
-		[Column("Speed_Dial_Name")]
+		[Unique.Lib.NPoco.Column("Speed_Dial_Name")]
         [ColumnName("Speed_Dial_Name")]
         public string SpeedDialName { get; set; }
 		/// <summary>
 		/// Port_Number is mapped as text, not as a number, so it must be compared as a string.
 		/// </summary>
-		[Column("Port_Number")]
+		[Unique.Lib.NPoco.Column("Port_Number")]
         [ColumnName("Port_Number")]
         public string PortNumber { get; set; }
-		[Column("SwitchGUID")]
+		[Unique.Lib.NPoco.Column("SwitchGUID")]
         [ColumnName("SwitchGUID")]
         public System.Guid? SwitchGUID { get; set; }
 		/// <summary>
 		/// Nullable int, so a row may have no switch type.
 		/// </summary>
-		[Column("SwitchType")]
+		[Unique.Lib.NPoco.Column("SwitchType")]
         [ColumnName("SwitchType")]
         public int? SwitchType { get; set; }
 

@@ -68,64 +68,64 @@ namespace Unique.DTO.View.StandardDirectoryCALTETIXSetList
         /// <summary>
         /// A unique 128-bit number that the application uses to identify each record in the database..  Default Value: newid().
         /// </summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
         /// <summary>
         /// Identifies the button associated with this directory number on the user interface
         /// </summary>
-        [Column("Button_Number")]
-        [ColumnAttribute("Button_Number")]
+        [Unique.Lib.NPoco.Column("Button_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Button_Number")]
         public short? ButtonNumber { get; set; }
 
         /// <summary>
         /// The dotted hex MAC Address (format “4C.4E.35.8F.57.CA) or dotted hex IP address (format “172.16.25.139”).
         /// </summary>
-        [Column("MAC_Address")]
-        [ColumnAttribute("MAC_Address")]
+        [Unique.Lib.NPoco.Column("MAC_Address")]
+        [Unique.Utilities.DTO.Reflection.Column("MAC_Address")]
         public string MACAddress { get; set; }
 
         /// <summary>
         /// The name of the computer network device.
         /// </summary>
-        [Column("CALTETIX_Device_Name")]
-        [ColumnAttribute("CALTETIX_Device_Name")]
+        [Unique.Lib.NPoco.Column("CALTETIX_Device_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("CALTETIX_Device_Name")]
         public string CALTETIXDeviceName { get; set; }
 
         /// <summary>
         /// The computer network device station name to use to display the directory number. For example, a ring down line may have a computer network device station name equal to the building containing the security guard’s office. 
         /// </summary>
-        [Column("CALTETIX_Station_Name")]
-        [ColumnAttribute("CALTETIX_Station_Name")]
+        [Unique.Lib.NPoco.Column("CALTETIX_Station_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("CALTETIX_Station_Name")]
         public string CALTETIXStationName { get; set; }
 
         /// <summary>
         /// The name of the voice set.
         /// </summary>
-        [Column("Set_Device_Identifier")]
-        [ColumnAttribute("Set_Device_Identifier")]
+        [Unique.Lib.NPoco.Column("Set_Device_Identifier")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Device_Identifier")]
         public string SetDeviceIdentifier { get; set; }
 
         /// <summary>
         /// A unique name that defines the set type within the system.
         /// </summary>
-        [Column("Set_Type_Name")]
-        [ColumnAttribute("Set_Type_Name")]
+        [Unique.Lib.NPoco.Column("Set_Type_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Type_Name")]
         public string SetTypeName { get; set; }
 
         /// <summary>
         /// A unique name that defines a switch within the system.
         /// </summary>
-        [Column("Switch_Name")]
-        [ColumnAttribute("Switch_Name")]
+        [Unique.Lib.NPoco.Column("Switch_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Switch_Name")]
         public string SwitchName { get; set; }
 
         /// <summary>
         /// A unique 32-digit number that identifies a standard directory record within the system..
         /// </summary>
-        [Column("StandardDirectoryGUID")]
-        [ColumnAttribute("StandardDirectoryGUID")]
+        [Unique.Lib.NPoco.Column("StandardDirectoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("StandardDirectoryGUID")]
         public Guid? StandardDirectoryGUID { get; set; }
 
         public DTOBasic Copy()

@@ -98,41 +98,41 @@ namespace Unique.DTO.View.StandardDirectoryCiscoSetClassic
     [TableOrView("StandardDirectoryCiscoSetClassic")]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
         [ColumnName("GUID")]
         public System.Guid GUID { get; set; }
 		/// <summary>
 		/// A non-nullable int, unlike the short? ButtonNumber of the List view, so a value copied
 		/// across needs a null check and a conversion.
 		/// </summary>
-		[Column("Button_Number")]
+		[Unique.Lib.NPoco.Column("Button_Number")]
         [ColumnName("Button_Number")]
         public int ButtonNumber { get; set; }
-		[Column("IP_Address")]
+		[Unique.Lib.NPoco.Column("IP_Address")]
         [ColumnName("IP_Address")]
         public string IPAddress { get; set; }
-		[Column("MAC_Address")]
+		[Unique.Lib.NPoco.Column("MAC_Address")]
         [ColumnName("MAC_Address")]
         public string MACAddress { get; set; }
-		[Column("Device_Name")]
+		[Unique.Lib.NPoco.Column("Device_Name")]
         [ColumnName("Device_Name")]
         public string DeviceName { get; set; }
-		[Column("Sync_Status")]
+		[Unique.Lib.NPoco.Column("Sync_Status")]
         [ColumnName("Sync_Status")]
         public string SyncStatus { get; set; }
-		[Column("Line_Registration_Status")]
+		[Unique.Lib.NPoco.Column("Line_Registration_Status")]
         [ColumnName("Line_Registration_Status")]
         public string LineRegistrationStatus { get; set; }
-		[Column("Phone_Model_Name")]
+		[Unique.Lib.NPoco.Column("Phone_Model_Name")]
         [ColumnName("Phone_Model_Name")]
         public string PhoneModelName { get; set; }
-		[Column("Switch_Name")]
+		[Unique.Lib.NPoco.Column("Switch_Name")]
         [ColumnName("Switch_Name")]
         public string SwitchName { get; set; }
 		/// <summary>
 		/// Non-nullable here, but Guid? in the List view.
 		/// </summary>
-		[Column("StandardDirectoryGUID")]
+		[Unique.Lib.NPoco.Column("StandardDirectoryGUID")]
         [ColumnName("StandardDirectoryGUID")]
         public System.Guid StandardDirectoryGUID { get; set; }
 

@@ -111,41 +111,41 @@ namespace Unique.DTO.View.StandardDirectoryCiscoSetList
     [TableOrView("StandardDirectoryCiscoSetList")]
     public class DTOBasic : IDTOBase, GUIDField
     {
-		[Column("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
         [ColumnName("GUID")]
         public System.Guid GUID { get; set; }
 		/// <summary>
 		/// Nullable short here, while the Classic view maps the same column name as a non-nullable
 		/// int.
 		/// </summary>
-		[Column("Button_Number")]
+		[Unique.Lib.NPoco.Column("Button_Number")]
         [ColumnName("Button_Number")]
         public System.Int16? ButtonNumber { get; set; }
-		[Column("IP_Address")]
+		[Unique.Lib.NPoco.Column("IP_Address")]
         [ColumnName("IP_Address")]
         public string IPAddress { get; set; }
-		[Column("MAC_Address")]
+		[Unique.Lib.NPoco.Column("MAC_Address")]
         [ColumnName("MAC_Address")]
         public string MACAddress { get; set; }
-		[Column("Device_Name")]
+		[Unique.Lib.NPoco.Column("Device_Name")]
         [ColumnName("Device_Name")]
         public string DeviceName { get; set; }
-		[Column("Set_Device_Identifier")]
+		[Unique.Lib.NPoco.Column("Set_Device_Identifier")]
         [ColumnName("Set_Device_Identifier")]
         public string SetDeviceIdentifier { get; set; }
-		[Column("Sync_Status")]
+		[Unique.Lib.NPoco.Column("Sync_Status")]
         [ColumnName("Sync_Status")]
         public string SyncStatus { get; set; }
-		[Column("Status_Date")]
+		[Unique.Lib.NPoco.Column("Status_Date")]
         [ColumnName("Status_Date")]
         public System.DateTime? StatusDate { get; set; }
-		[Column("Set_Type_Name")]
+		[Unique.Lib.NPoco.Column("Set_Type_Name")]
         [ColumnName("Set_Type_Name")]
         public string SetTypeName { get; set; }
-		[Column("Switch_Name")]
+		[Unique.Lib.NPoco.Column("Switch_Name")]
         [ColumnName("Switch_Name")]
         public string SwitchName { get; set; }
-		[Column("StandardDirectoryGUID")]
+		[Unique.Lib.NPoco.Column("StandardDirectoryGUID")]
         [ColumnName("StandardDirectoryGUID")]
         public System.Guid? StandardDirectoryGUID { get; set; }
 

@@ -58,36 +58,36 @@ namespace Unique.DTO.View.StandardDirectoryList
         ///<summary>
         ///A unique 128-bit number that the application uses to identify each record in the database.
         ///</summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
         ///<summary>
         ///A unique 32-digit number that identifies a standard directory record within the system.
         ///</summary>
-        [Column("Standard_Directory_Number")]
-        [ColumnAttribute("Standard_Directory_Number")]
+        [Unique.Lib.NPoco.Column("Standard_Directory_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Directory_Number")]
         public string StandardDirectoryNumber { get; set; }
 
         ///<summary>
         ///The name of the number plan.  Example:  xx01 – Sales Numbers.
         ///</summary>
-        [Column("Number_Plan_Name")]
-        [ColumnAttribute("Number_Plan_Name")]
+        [Unique.Lib.NPoco.Column("Number_Plan_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Number_Plan_Name")]
         public string NumberPlanName { get; set; }
 
         ///<summary>
         ///The telephone number listing entry for the Standard Directory Number Assignment Plan ID and Listing ID.
         ///</summary>
-        [Column("Number_Plan_Listing")]
-        [ColumnAttribute("Number_Plan_Listing")]
+        [Unique.Lib.NPoco.Column("Number_Plan_Listing")]
+        [Unique.Utilities.DTO.Reflection.Column("Number_Plan_Listing")]
         public string NumberPlanListing { get; set; }
 
         ///<summary>
         ///The FK to the Standard Directory Number Assignment Plan Listing ID directory number format for a telephone directory listed in a sequentail, or odd or even format.
         ///</summary>
-        [Column("NumberPlanListingGUID")]
-        [ColumnAttribute("NumberPlanListingGUID")]
+        [Unique.Lib.NPoco.Column("NumberPlanListingGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("NumberPlanListingGUID")]
         public Guid? NumberPlanListingGUID { get; set; }
 
         public DTOBasic Copy()

@@ -57,43 +57,43 @@ namespace Unique.DTO.View.StandardDirectoryRelatedSetList
         ///<summary>
         ///A unique 128-bit number that the application uses to identify each record in the database.
         ///</summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
         ///<summary>
         ///The name of the voice set.
         ///</summary>
-        [Column("Set_Device_Identifier")]
-        [ColumnAttribute("Set_Device_Identifier")]
+        [Unique.Lib.NPoco.Column("Set_Device_Identifier")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Device_Identifier")]
         public string SetDeviceIdentifier { get; set; }
 
         ///<summary>
         ///Identifies the button associated with this directory number on the user interface
         ///</summary>
-        [Column("Button_Number")]
-        [ColumnAttribute("Button_Number")]
+        [Unique.Lib.NPoco.Column("Button_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Button_Number")]
         public short? ButtonNumber { get; set; }
 
         ///<summary>
         ///A unique name that defines the set type within the system.
         ///</summary>
-        [Column("Set_Type_Name")]
-        [ColumnAttribute("Set_Type_Name")]
+        [Unique.Lib.NPoco.Column("Set_Type_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Set_Type_Name")]
         public string SetTypeName { get; set; }
 
         ///<summary>
         ///A unique name that defines a switch within the system.
         ///</summary>
-        [Column("Switch_Name")]
-        [ColumnAttribute("Switch_Name")]
+        [Unique.Lib.NPoco.Column("Switch_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Switch_Name")]
         public string SwitchName { get; set; }
 
         ///<summary>
         ///The FK to the Standard Directory ID unique 32-digit number that identifies a standard directory record within the system.
         ///</summary>
-        [Column("StandardDirectoryGUID")]
-        [ColumnAttribute("StandardDirectoryGUID")]
+        [Unique.Lib.NPoco.Column("StandardDirectoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("StandardDirectoryGUID")]
         public Guid? StandardDirectoryGUID { get; set; }
 
         public DTOBasic Copy()

@@ -84,85 +84,85 @@ namespace Unique.DTO.View.StandardDirectorySingleRecord
         ///<summary>
         ///A unique 128-bit number that the application uses to identify each record in the database..
         ///</summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
         /// <summary>
         /// A unique 32-digit number that identifies a standard directory record within the system.
         /// </summary>
-        [Column("Standard_Directory_Number")]
-        [ColumnAttribute("Standard_Directory_Number")]
+        [Unique.Lib.NPoco.Column("Standard_Directory_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Directory_Number")]
         public string StandardDirectoryNumber { get; set; }
 
         /// <summary>
         /// The FK to the Standard Directory Number Assignment Plan ID group of four-digit numbers that are assigned to telephone numbers logically, to better manage and designate the numbers.
         /// </summary>
-        [Column("NumberPlanGUID")]
-        [ColumnAttribute("NumberPlanGUID")]
+        [Unique.Lib.NPoco.Column("NumberPlanGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("NumberPlanGUID")]
         public Guid? NumberPlanGUID { get; set; }
 
         /// <summary>
         /// The FK to the Standard Directory Number Assignment Plan Listing ID directory number format for a telephone directory listed in a sequentail, or odd or even format.
         /// </summary>
-        [Column("NumberPlanListingGUID")]
-        [ColumnAttribute("NumberPlanListingGUID")]
+        [Unique.Lib.NPoco.Column("NumberPlanListingGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("NumberPlanListingGUID")]
         public Guid? NumberPlanListingGUID { get; set; }
 
         /// <summary>
         /// The telephone number listing entry for the Standard Directory Number Assignment Plan ID and Listing ID.
         /// </summary>
-        [Column("Number_Plan_Listing")]
-        [ColumnAttribute("Number_Plan_Listing")]
+        [Unique.Lib.NPoco.Column("Number_Plan_Listing")]
+        [Unique.Utilities.DTO.Reflection.Column("Number_Plan_Listing")]
         public string NumberPlanListing { get; set; }
 
         /// <summary>
         /// The FK to the organization site value to use to display the directory number. For example, A ring down line may have an organization site value equal to the location of the security guard’s office.Example: Main Campus, South Drive.
         /// </summary>
-        [Column("SiteGUID")]
-        [ColumnAttribute("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
         public Guid? SiteGUID { get; set; }
 
         /// <summary>
         /// The FK to the organization building value to use to display the directory number. For example, a ring down line may have an organization building value equal to the building containing the security guard’s office.
         /// </summary>
-        [Column("OrganizationGUID")]
-        [ColumnAttribute("OrganizationGUID")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
         public Guid? OrganizationGUID { get; set; }
 
         /// <summary>
         /// This is an extended field that is populated by the user to add federal telephone number attributes to the Standard Directory Number. For example, FTN and Category Code.
         /// </summary>
-        [Column("Standard_Directory_Miscellaneous_1")]
-        [ColumnAttribute("Standard_Directory_Miscellaneous_1")]
+        [Unique.Lib.NPoco.Column("Standard_Directory_Miscellaneous_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Directory_Miscellaneous_1")]
         public string StandardDirectoryMiscellaneous1 { get; set; }
 
         /// <summary>
         /// This is an extended field that is populated by the user to add federal telephone number attributes to the Standard Directory Number. For example, FTN and Category Code.
         /// </summary>
-        [Column("Standard_Directory_Miscellaneous_2")]
-        [ColumnAttribute("Standard_Directory_Miscellaneous_2")]
+        [Unique.Lib.NPoco.Column("Standard_Directory_Miscellaneous_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Directory_Miscellaneous_2")]
         public string StandardDirectoryMiscellaneous2 { get; set; }
 
         /// <summary>
         /// This is an extended field that is populated by the user to add federal telephone number attributes to the Standard Directory Number. For example, FTN and Category Code.
         /// </summary>
-        [Column("Standard_Directory_Miscellaneous_3")]
-        [ColumnAttribute("Standard_Directory_Miscellaneous_3")]
+        [Unique.Lib.NPoco.Column("Standard_Directory_Miscellaneous_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Directory_Miscellaneous_3")]
         public string StandardDirectoryMiscellaneous3 { get; set; }
 
         /// <summary>
         /// This is an extended field that is populated by the user to add federal telephone number attributes to the Standard Directory Number. For example, FTN and Category Code.
         /// </summary>
-        [Column("Standard_Directory_Miscellaneous_4")]
-        [ColumnAttribute("Standard_Directory_Miscellaneous_4")]
+        [Unique.Lib.NPoco.Column("Standard_Directory_Miscellaneous_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Directory_Miscellaneous_4")]
         public string StandardDirectoryMiscellaneous4 { get; set; }
 
         /// <summary>
         /// This is an extended field that is populated by the user to add federal telephone number attributes to the Standard Directory Number. For example, FTN and Category Code.
         /// </summary>
-        [Column("Standard_Directory_Miscellaneous_5")]
-        [ColumnAttribute("Standard_Directory_Miscellaneous_5")]
+        [Unique.Lib.NPoco.Column("Standard_Directory_Miscellaneous_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Directory_Miscellaneous_5")]
         public string StandardDirectoryMiscellaneous5 { get; set; }
 
         public DTOBasic Copy()

@@ -73,64 +73,64 @@ namespace Unique.DTO.View.StandardReportList
         ///<summary>
         ///A unique 128-bit number that the application uses to identify each record in the database.
         ///</summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public Guid GUID { get; set; }
 
         ///<summary>
         ///The name of each report that displays for the user
         ///</summary>
-        [Column("Standard_Report_Name")]
-        [ColumnAttribute("Standard_Report_Name")]
+        [Unique.Lib.NPoco.Column("Standard_Report_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Report_Name")]
         public string StandardReportName { get; set; }
 
         ///<summary>
         ///A code that identifies the type of standard report.
         ///</summary>
-        [Column("Standard_Report_Type")]
-        [ColumnAttribute("Standard_Report_Type")]
+        [Unique.Lib.NPoco.Column("Standard_Report_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Report_Type")]
         public string StandardReportType { get; set; }
 
         ///<summary>
         ///The description of the standard report
         ///</summary>
-        [Column("Standard_Report_Description")]
-        [ColumnAttribute("Standard_Report_Description")]
+        [Unique.Lib.NPoco.Column("Standard_Report_Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Standard_Report_Description")]
         public string StandardReportDescription { get; set; }
 
         ///<summary>
         ///The file name of the report 
         ///</summary>
-        [Column("File_Name")]
-        [ColumnAttribute("File_Name")]
+        [Unique.Lib.NPoco.Column("File_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("File_Name")]
         public string FileName { get; set; }
 
         ///<summary>
         ///The file type of the report.  For example:  PDF or CSV
         ///</summary>
-        [Column("File_Type")]
-        [ColumnAttribute("File_Type")]
+        [Unique.Lib.NPoco.Column("File_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("File_Type")]
         public string FileType { get; set; }
 
         ///<summary>
         ///The month of the year that the report is scheduled to execute.
         ///</summary>
-        [Column("Scheduled_Month")]
-        [ColumnAttribute("Scheduled_Month")]
+        [Unique.Lib.NPoco.Column("Scheduled_Month")]
+        [Unique.Utilities.DTO.Reflection.Column("Scheduled_Month")]
         public byte? ScheduledMonth { get; set; }
 
         ///<summary>
         ///The day of the week that the report is scheduled to execute.
         ///</summary>
-        [Column("Scheduled_Day_of_Week")]
-        [ColumnAttribute("Scheduled_Day_of_Week")]
+        [Unique.Lib.NPoco.Column("Scheduled_Day_of_Week")]
+        [Unique.Utilities.DTO.Reflection.Column("Scheduled_Day_of_Week")]
         public byte? ScheduledDayofWeek { get; set; }
 
         ///<summary>
         ///The time of the day that the report is scheduled to execute.
         ///</summary>
-        [Column("Scheduled_Start_Time")]
-        [ColumnAttribute("Scheduled_Start_Time")]
+        [Unique.Lib.NPoco.Column("Scheduled_Start_Time")]
+        [Unique.Utilities.DTO.Reflection.Column("Scheduled_Start_Time")]
         public string ScheduledStartTime { get; set; }
 
         public DTOBasic Copy()

@@ -1,5 +1,4 @@
 namespace Unique.DTO.View.StandardSetPrimaryNumber {
-    using System.ServiceModel;
 
     /// <summary>
     /// Compile-time constants holding the same column names that SchemaName below returns from

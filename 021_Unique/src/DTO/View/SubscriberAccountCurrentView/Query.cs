@@ -1,6 +1,4 @@
-using Unique.Base.Exception;
 
-using Unique.Utilities.Exception;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.SubscriberAccountCurrentView

@@ -1,14 +1,8 @@
 using System;
 
-using Unique.Base;
-using Unique.Base.Helper;
-using Unique.Base.Reflection;
-using Unique.Base.Exception;
 
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 
-using Unique.Utilities.UtilityFn;
 
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;

@@ -1,16 +1,6 @@
-using Unique.CoreBase.Helpers;
-using Unique.CoreBase.Root.DTO.Helpers;
 
-using Unique.Base;
-using Unique.Base.Helper;
-using Unique.Base.Reflection;
-using Unique.Base.Exception;
-using Unique.Base.DTOInfo;
 
 using Unique.Meta;
-using Unique.Meta.DAL;
-using Unique.Meta.Query;
-using Unique.Meta.Utility;
 
 namespace Unique.DTO.View.SubscriberBillingAccountView
 {

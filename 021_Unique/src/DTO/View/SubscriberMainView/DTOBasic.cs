@@ -1,7 +1,4 @@
 using Unique.CoreBase;
-using Unique.CoreBase.Languages;
-using Unique.CoreBase.Restriction;
-using Unique.CoreBase.VirtualEntity;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
 namespace Unique.DTO.View.SubscriberMainView

@@ -1,8 +1,6 @@
 using System;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.LOG;
-using Unique.Utilities.NPoco;
 using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.View.SubscriberNotesView

@@ -2,7 +2,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Attributes;
 
 namespace Unique.DTO.View.SubscriberUnofficialDetail
 {

@@ -1,7 +1,6 @@
 using System;
 using Unique.CoreBase;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;

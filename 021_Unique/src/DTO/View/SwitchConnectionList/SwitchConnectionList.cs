@@ -3,7 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Attributes;
 
 namespace Unique.DTO.View.SwitchConnectionList
 {
@@ -112,32 +111,32 @@ namespace Unique.DTO.View.SwitchConnectionList
    public class DTOBasic : IDTOBase
    {
       #region Field properties
-      [ColumnAttribute(SchemaDef.FdSwitchGUID)]
-      [Column(SchemaDef.FdSwitchGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchGUID)]
       public System.Guid SwitchGUID { get; set; }	
-      [ColumnAttribute(SchemaDef.FdConnectionKeyGUID)]
-      [Column(SchemaDef.FdConnectionKeyGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdConnectionKeyGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdConnectionKeyGUID)]
       public System.Guid ConnectionKeyGUID { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSwitchComputerName)]
-      [Column(SchemaDef.FdSwitchComputerName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchComputerName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchComputerName)]
       public string SwitchComputerName { get; set; }	
       /// <summary>
       /// Byte, so connection types range from 0 to 255.
       /// </summary>
-      [ColumnAttribute(SchemaDef.FdConnectionType)]
-      [Column(SchemaDef.FdConnectionType)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdConnectionType)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdConnectionType)]
       public byte ConnectionType { get; set; }	
-      [ColumnAttribute(SchemaDef.FdUserName)]
-      [Column(SchemaDef.FdUserName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdUserName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdUserName)]
       public string UserName { get; set; }	
-      [ColumnAttribute(SchemaDef.FdIPAddress)]
-      [Column(SchemaDef.FdIPAddress)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdIPAddress)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdIPAddress)]
       public string IPAddress { get; set; }	
       /// <summary>
       /// The port is held as text and must be parsed before any numeric use.
       /// </summary>
-      [ColumnAttribute(SchemaDef.FdIPPort)]
-      [Column(SchemaDef.FdIPPort)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdIPPort)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdIPPort)]
       public string IPPort { get; set; }	
       #endregion Field properties
       

@@ -3,7 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Attributes;
 
 namespace Unique.DTO.View.SwitchFeatureByPackageDetailed
 {
@@ -146,39 +145,39 @@ namespace Unique.DTO.View.SwitchFeatureByPackageDetailed
    public class DTOBasic : IDTOBase, GUIDField
    {
       #region Field properties
-      [ColumnAttribute(SchemaDef.FdGUID)]
-      [Column(SchemaDef.FdGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
       public System.Guid GUID { get; set; }	
       /// <summary>
       /// Every Guid and byte in this class is non-nullable, unlike in SwitchFeatureByType, so these
       /// columns have no null state here. SwitchType and Category hold only 0 to 255.
       /// </summary>
-      [ColumnAttribute(SchemaDef.FdFeaturePkgGUID)]
-      [Column(SchemaDef.FdFeaturePkgGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeaturePkgGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeaturePkgGUID)]
       public System.Guid FeaturePkgGUID { get; set; }	
-      [ColumnAttribute(SchemaDef.FdFeatureName)]
-      [Column(SchemaDef.FdFeatureName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeatureName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeatureName)]
       public string FeatureName { get; set; }	
-      [ColumnAttribute(SchemaDef.FdFeatureGuid)]
-      [Column(SchemaDef.FdFeatureGuid)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeatureGuid)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeatureGuid)]
       public System.Guid FeatureGuid { get; set; }	
-      [ColumnAttribute(SchemaDef.FdManufacturerFeatureName)]
-      [Column(SchemaDef.FdManufacturerFeatureName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdManufacturerFeatureName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdManufacturerFeatureName)]
       public string ManufacturerFeatureName { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSwitchType)]
-      [Column(SchemaDef.FdSwitchType)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchType)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchType)]
       public byte SwitchType { get; set; }	
-      [ColumnAttribute(SchemaDef.FdCategory)]
-      [Column(SchemaDef.FdCategory)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCategory)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdCategory)]
       public byte Category { get; set; }	
-      [ColumnAttribute(SchemaDef.FdAddFeatureCode)]
-      [Column(SchemaDef.FdAddFeatureCode)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdAddFeatureCode)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdAddFeatureCode)]
       public string AddFeatureCode { get; set; }	
-      [ColumnAttribute(SchemaDef.FdDeleteFeatureCode)]
-      [Column(SchemaDef.FdDeleteFeatureCode)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDeleteFeatureCode)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdDeleteFeatureCode)]
       public string DeleteFeatureCode { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSwitchGuid)]
-      [Column(SchemaDef.FdSwitchGuid)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGuid)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchGuid)]
       public System.Guid SwitchGuid { get; set; }	
       #endregion Field properties
       

@@ -3,7 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Attributes;
 
 namespace Unique.DTO.View.SwitchFeatureByType
 {
@@ -99,30 +98,30 @@ namespace Unique.DTO.View.SwitchFeatureByType
    public class DTOBasic : IDTOBase, GUIDField
    {
       #region Field properties
-      [ColumnAttribute(SchemaDef.FdGUID)]
-      [Column(SchemaDef.FdGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
       public System.Guid GUID { get; set; }	
-      [ColumnAttribute(SchemaDef.FdFeatureName)]
-      [Column(SchemaDef.FdFeatureName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeatureName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeatureName)]
       public string FeatureName { get; set; }	
       /// <summary>
       /// FeatureCodeGUID, SwitchType and FeatureCategory are nullable, so rows where the view
       /// leaves them NULL still load. Check HasValue before reading them.
       /// </summary>
-      [ColumnAttribute(SchemaDef.FdFeatureCodeGUID)]
-      [Column(SchemaDef.FdFeatureCodeGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeatureCodeGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeatureCodeGUID)]
       public System.Guid? FeatureCodeGUID { get; set; }	
       /// <summary>
       /// Either null or a value from 0 to 255.
       /// </summary>
-      [ColumnAttribute(SchemaDef.FdSwitchType)]
-      [Column(SchemaDef.FdSwitchType)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchType)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchType)]
       public byte? SwitchType { get; set; }	
-      [ColumnAttribute(SchemaDef.FdManufacturerFeatureName)]
-      [Column(SchemaDef.FdManufacturerFeatureName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdManufacturerFeatureName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdManufacturerFeatureName)]
       public string ManufacturerFeatureName { get; set; }	
-      [ColumnAttribute(SchemaDef.FdFeatureCategory)]
-      [Column(SchemaDef.FdFeatureCategory)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeatureCategory)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeatureCategory)]
       public byte? FeatureCategory { get; set; }	
       #endregion Field properties
       

@@ -3,7 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Attributes;
 
 namespace Unique.DTO.View.SwitchFeaturesDetailed
 {
@@ -167,48 +166,48 @@ namespace Unique.DTO.View.SwitchFeaturesDetailed
    public class DTOBasic : IDTOBase, GUIDField
    {
       #region Field properties
-      [ColumnAttribute(SchemaDef.FdGUID)]
-      [Column(SchemaDef.FdGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdGUID)]
       public System.Guid GUID { get; set; }	
-      [ColumnAttribute(SchemaDef.FdFeatureName)]
-      [Column(SchemaDef.FdFeatureName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeatureName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeatureName)]
       public string FeatureName { get; set; }	
-      [ColumnAttribute(SchemaDef.FdFeatureGuid)]
-      [Column(SchemaDef.FdFeatureGuid)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdFeatureGuid)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdFeatureGuid)]
       public System.Guid FeatureGuid { get; set; }	
-      [ColumnAttribute(SchemaDef.FdManufacturerFeatureName)]
-      [Column(SchemaDef.FdManufacturerFeatureName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdManufacturerFeatureName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdManufacturerFeatureName)]
       public string ManufacturerFeatureName { get; set; }	
       /// <summary>
       /// Held as byte, so only values 0 to 255 can be represented. The same applies to Category.
       /// </summary>
-      [ColumnAttribute(SchemaDef.FdSwitchType)]
-      [Column(SchemaDef.FdSwitchType)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchType)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchType)]
       public byte SwitchType { get; set; }	
-      [ColumnAttribute(SchemaDef.FdCategory)]
-      [Column(SchemaDef.FdCategory)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCategory)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdCategory)]
       public byte Category { get; set; }	
-      [ColumnAttribute(SchemaDef.FdAddFeatureCode)]
-      [Column(SchemaDef.FdAddFeatureCode)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdAddFeatureCode)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdAddFeatureCode)]
       public string AddFeatureCode { get; set; }	
-      [ColumnAttribute(SchemaDef.FdDeleteFeatureCode)]
-      [Column(SchemaDef.FdDeleteFeatureCode)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDeleteFeatureCode)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdDeleteFeatureCode)]
       public string DeleteFeatureCode { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSwitchGuid)]
-      [Column(SchemaDef.FdSwitchGuid)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGuid)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchGuid)]
       public System.Guid SwitchGuid { get; set; }	
-      [ColumnAttribute(SchemaDef.FdHybridDigital)]
-      [Column(SchemaDef.FdHybridDigital)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdHybridDigital)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdHybridDigital)]
       public bool HybridDigital { get; set; }	
       /// <summary>
       /// Both sort orders are nullable, so a NULL in the view arrives as null rather than 0.
       /// Anything ordering by them has to place null values itself.
       /// </summary>
-      [ColumnAttribute(SchemaDef.FdAddSortOrder)]
-      [Column(SchemaDef.FdAddSortOrder)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdAddSortOrder)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdAddSortOrder)]
       public int? AddSortOrder { get; set; }	
-      [ColumnAttribute(SchemaDef.FdDeleteSortOrder)]
-      [Column(SchemaDef.FdDeleteSortOrder)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDeleteSortOrder)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdDeleteSortOrder)]
       public int? DeleteSortOrder { get; set; }	
       #endregion Field properties
       

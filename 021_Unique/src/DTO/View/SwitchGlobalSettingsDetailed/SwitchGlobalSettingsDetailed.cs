@@ -3,7 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.DTO.Attributes;
 
 namespace Unique.DTO.View.SwitchGlobalSettingsDetailed
 {
@@ -136,32 +135,32 @@ namespace Unique.DTO.View.SwitchGlobalSettingsDetailed
    public class DTOBasic : IDTOBase
    {
       #region Field properties
-      [ColumnAttribute(SchemaDef.FdSettingCategory)]
-      [Column(SchemaDef.FdSettingCategory)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSettingCategory)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSettingCategory)]
       public string SettingCategory { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSettingName)]
-      [Column(SchemaDef.FdSettingName)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSettingName)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSettingName)]
       public string SettingName { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSettingGUID)]
-      [Column(SchemaDef.FdSettingGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSettingGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSettingGUID)]
       public System.Guid SettingGUID { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSettingType)]
-      [Column(SchemaDef.FdSettingType)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSettingType)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSettingType)]
       public int SettingType { get; set; }	
-      [ColumnAttribute(SchemaDef.FdSwitchGUID)]
-      [Column(SchemaDef.FdSwitchGUID)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGUID)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdSwitchGUID)]
       public System.Guid SwitchGUID { get; set; }	
-      [ColumnAttribute(SchemaDef.FdInitialValue)]
-      [Column(SchemaDef.FdInitialValue)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdInitialValue)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdInitialValue)]
       public string InitialValue { get; set; }	
-      [ColumnAttribute(SchemaDef.FdDescription)]
-      [Column(SchemaDef.FdDescription)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDescription)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdDescription)]
       public string Description { get; set; }	
-      [ColumnAttribute(SchemaDef.FdHelp)]
-      [Column(SchemaDef.FdHelp)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdHelp)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdHelp)]
       public string Help { get; set; }	
-      [ColumnAttribute(SchemaDef.FdDataType)]
-      [Column(SchemaDef.FdDataType)]
+      [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDataType)]
+      [Unique.Lib.NPoco.Column(SchemaDef.FdDataType)]
       public string DataType { get; set; }	
       #endregion Field properties
       

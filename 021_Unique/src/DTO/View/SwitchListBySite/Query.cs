@@ -4,7 +4,6 @@ using Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.SwitchListBySite
 {
-  using Sql = Unique.Lib.NPoco.Sql;
 
 	/// <summary>
 	/// Adds nothing of its own; every query operation is inherited from CommonQuery for this view's

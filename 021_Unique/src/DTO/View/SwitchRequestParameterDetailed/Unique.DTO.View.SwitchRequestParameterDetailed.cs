@@ -1,10 +1,5 @@
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.File.ADO.NET;
-using Unique.Utilities.File.ADO.NET.Command;
-using Unique.Utilities.Reflection;
-using Unique.Utilities.SQL.Filter;
-using Unique.Utilities.SQL.Filter.Operand;
 
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;

@@ -3,11 +3,6 @@ using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.File.ADO.NET;
-using Unique.Utilities.File.ADO.NET.Command;
-using Unique.Utilities.Reflection;
-using Unique.Utilities.SQL.Filter;
-using Unique.Utilities.SQL.Filter.Operand;
 using System;
 namespace Unique.DTO.View.SwitchScriptActionAssociation
 {
@@ -110,20 +105,20 @@ namespace Unique.DTO.View.SwitchScriptActionAssociation
 		/// <summary>
 		/// Gets or sets GUID.
 		/// </summary>
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get;set; }
 		/// <summary>
 		/// Gets or sets ScriptName.
 		/// </summary>
-		[Column("Script_Name")]
-		[ColumnAttribute("Script_Name")]
+		[Unique.Lib.NPoco.Column("Script_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Script_Name")]
 		public string ScriptName { get;set; }
 		/// <summary>
 		/// Gets or sets SwitchActionGUID.
 		/// </summary>
-		[Column("SwitchActionGUID")]
-		[ColumnAttribute("SwitchActionGUID")]
+		[Unique.Lib.NPoco.Column("SwitchActionGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchActionGUID")]
 		public Guid SwitchActionGUID { get;set; }
 		#endregion
 		

@@ -3,11 +3,6 @@ using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.File.ADO.NET;
-using Unique.Utilities.File.ADO.NET.Command;
-using Unique.Utilities.Reflection;
-using Unique.Utilities.SQL.Filter;
-using Unique.Utilities.SQL.Filter.Operand;
 using System;
 namespace Unique.DTO.View.SwitchScriptArgsToParameters
 {
@@ -167,38 +162,38 @@ namespace Unique.DTO.View.SwitchScriptArgsToParameters
 		/// <summary>
 		/// Gets or sets GUID.
 		/// </summary>
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get;set; }
 		/// <summary>
 		/// Gets or sets SwitchScriptActnAssocGUID.
 		/// </summary>
-		[Column("SwitchScriptActnAssocGUID")]
-		[ColumnAttribute("SwitchScriptActnAssocGUID")]
+		[Unique.Lib.NPoco.Column("SwitchScriptActnAssocGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchScriptActnAssocGUID")]
 		public Guid SwitchScriptActnAssocGUID { get;set; }
 		/// <summary>
 		/// Gets or sets ScriptGUID.
 		/// </summary>
-		[Column("ScriptGUID")]
-		[ColumnAttribute("ScriptGUID")]
+		[Unique.Lib.NPoco.Column("ScriptGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ScriptGUID")]
 		public Guid ScriptGUID { get;set; }
 		/// <summary>
 		/// Gets or sets ParameterName.
 		/// </summary>
-		[Column("Parameter_Name")]
-		[ColumnAttribute("Parameter_Name")]
+		[Unique.Lib.NPoco.Column("Parameter_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Parameter_Name")]
 		public string ParameterName { get;set; }
 		/// <summary>
 		/// Gets or sets RelatedField.
 		/// </summary>
-		[Column("Related_Field")]
-		[ColumnAttribute("Related_Field")]
+		[Unique.Lib.NPoco.Column("Related_Field")]
+		[Unique.Utilities.DTO.Reflection.Column("Related_Field")]
 		public string RelatedField { get;set; }
 		/// <summary>
 		/// Gets or sets SortPosition.
 		/// </summary>
-		[Column("SortPosition")]
-		[ColumnAttribute("SortPosition")]
+		[Unique.Lib.NPoco.Column("SortPosition")]
+		[Unique.Utilities.DTO.Reflection.Column("SortPosition")]
 		public int SortPosition { get;set; }
 		#endregion
 		

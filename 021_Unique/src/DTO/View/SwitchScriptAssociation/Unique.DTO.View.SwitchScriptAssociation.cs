@@ -3,11 +3,6 @@ using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.File.ADO.NET;
-using Unique.Utilities.File.ADO.NET.Command;
-using Unique.Utilities.Reflection;
-using Unique.Utilities.SQL.Filter;
-using Unique.Utilities.SQL.Filter.Operand;
 using System;
 namespace Unique.DTO.View.SwitchScriptAssociation
 {
@@ -203,50 +198,50 @@ namespace Unique.DTO.View.SwitchScriptAssociation
 		/// <summary>
 		/// Gets or sets GUID.
 		/// </summary>
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get;set; }
 		/// <summary>
 		/// Gets or sets ScriptAssocGUID.
 		/// </summary>
-		[Column("ScriptAssocGUID")]
-		[ColumnAttribute("ScriptAssocGUID")]
+		[Unique.Lib.NPoco.Column("ScriptAssocGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("ScriptAssocGUID")]
 		public Guid? ScriptAssocGUID { get;set; }
 		/// <summary>
 		/// Gets or sets SwitchType.
 		/// </summary>
-		[Column("SwitchType")]
-		[ColumnAttribute("SwitchType")]
+		[Unique.Lib.NPoco.Column("SwitchType")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchType")]
 		public byte? SwitchType { get;set; }
 		/// <summary>
 		/// Gets or sets ScriptCategory.
 		/// </summary>
-		[Column("Script_Category")]
-		[ColumnAttribute("Script_Category")]
+		[Unique.Lib.NPoco.Column("Script_Category")]
+		[Unique.Utilities.DTO.Reflection.Column("Script_Category")]
 		public string ScriptCategory { get;set; }
 		/// <summary>
 		/// Gets or sets ScriptName.
 		/// </summary>
-		[Column("Script_Name")]
-		[ColumnAttribute("Script_Name")]
+		[Unique.Lib.NPoco.Column("Script_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Script_Name")]
 		public string ScriptName { get;set; }
 		/// <summary>
 		/// Gets or sets WorkOrderRunTime.
 		/// </summary>
-		[Column("WorkOrderRunTime")]
-		[ColumnAttribute("WorkOrderRunTime")]
+		[Unique.Lib.NPoco.Column("WorkOrderRunTime")]
+		[Unique.Utilities.DTO.Reflection.Column("WorkOrderRunTime")]
 		public byte? WorkOrderRunTime { get;set; }
 		/// <summary>
 		/// Gets or sets RunFromWorkCenterGUID.
 		/// </summary>
-		[Column("RunFromWorkCenterGUID")]
-		[ColumnAttribute("RunFromWorkCenterGUID")]
+		[Unique.Lib.NPoco.Column("RunFromWorkCenterGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("RunFromWorkCenterGUID")]
 		public Guid? RunFromWorkCenterGUID { get;set; }
 		/// <summary>
 		/// Gets or sets IsAssigned.
 		/// </summary>
-		[Column("IsAssigned")]
-		[ColumnAttribute("IsAssigned")]
+		[Unique.Lib.NPoco.Column("IsAssigned")]
+		[Unique.Utilities.DTO.Reflection.Column("IsAssigned")]
 		public int? IsAssigned { get;set; }
 		#endregion
 		

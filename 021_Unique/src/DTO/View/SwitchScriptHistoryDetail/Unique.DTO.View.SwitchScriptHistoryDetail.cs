@@ -3,11 +3,6 @@ using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.File.ADO.NET;
-using Unique.Utilities.File.ADO.NET.Command;
-using Unique.Utilities.Reflection;
-using Unique.Utilities.SQL.Filter;
-using Unique.Utilities.SQL.Filter.Operand;
 using System;
 namespace Unique.DTO.View.SwitchScriptHistoryDetail
 {
@@ -308,86 +303,86 @@ namespace Unique.DTO.View.SwitchScriptHistoryDetail
 		/// <summary>
 		/// Gets or sets GUID.
 		/// </summary>
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get;set; }
 		/// <summary>
 		/// Gets or sets SwitchGUID.
 		/// </summary>
-		[Column("SwitchGUID")]
-		[ColumnAttribute("SwitchGUID")]
+		[Unique.Lib.NPoco.Column("SwitchGUID")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
 		public Guid SwitchGUID { get;set; }
 		/// <summary>
 		/// Gets or sets OrderNumber.
 		/// </summary>
-		[Column("Order_Number")]
-		[ColumnAttribute("Order_Number")]
+		[Unique.Lib.NPoco.Column("Order_Number")]
+		[Unique.Utilities.DTO.Reflection.Column("Order_Number")]
 		public string OrderNumber { get;set; }
 		/// <summary>
 		/// Gets or sets UserName.
 		/// </summary>
-		[Column("User_Name")]
-		[ColumnAttribute("User_Name")]
+		[Unique.Lib.NPoco.Column("User_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("User_Name")]
 		public string UserName { get;set; }
 		/// <summary>
 		/// Gets or sets ScriptName.
 		/// </summary>
-		[Column("Script_Name")]
-		[ColumnAttribute("Script_Name")]
+		[Unique.Lib.NPoco.Column("Script_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Script_Name")]
 		public string ScriptName { get;set; }
 		/// <summary>
 		/// Gets or sets RequestDate.
 		/// </summary>
-		[Column("Request_Date")]
-		[ColumnAttribute("Request_Date")]
+		[Unique.Lib.NPoco.Column("Request_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Request_Date")]
 		public DateTime RequestDate { get;set; }
 		/// <summary>
 		/// Gets or sets Status.
 		/// </summary>
-		[Column("Status")]
-		[ColumnAttribute("Status")]
+		[Unique.Lib.NPoco.Column("Status")]
+		[Unique.Utilities.DTO.Reflection.Column("Status")]
 		public byte Status { get;set; }
 		/// <summary>
 		/// Gets or sets StartDate.
 		/// </summary>
-		[Column("Start_Date")]
-		[ColumnAttribute("Start_Date")]
+		[Unique.Lib.NPoco.Column("Start_Date")]
+		[Unique.Utilities.DTO.Reflection.Column("Start_Date")]
 		public DateTime? StartDate { get;set; }
 		/// <summary>
 		/// Gets or sets ReturnValue.
 		/// </summary>
-		[Column("Return_Value")]
-		[ColumnAttribute("Return_Value")]
+		[Unique.Lib.NPoco.Column("Return_Value")]
+		[Unique.Utilities.DTO.Reflection.Column("Return_Value")]
 		public string ReturnValue { get;set; }
 		/// <summary>
 		/// Gets or sets NotificationMessage.
 		/// </summary>
-		[Column("Notification_Message")]
-		[ColumnAttribute("Notification_Message")]
+		[Unique.Lib.NPoco.Column("Notification_Message")]
+		[Unique.Utilities.DTO.Reflection.Column("Notification_Message")]
 		public string NotificationMessage { get;set; }
 		/// <summary>
 		/// Gets or sets WarningMessage.
 		/// </summary>
-		[Column("Warning_Message")]
-		[ColumnAttribute("Warning_Message")]
+		[Unique.Lib.NPoco.Column("Warning_Message")]
+		[Unique.Utilities.DTO.Reflection.Column("Warning_Message")]
 		public string WarningMessage { get;set; }
 		/// <summary>
 		/// Gets or sets ErrorMessage.
 		/// </summary>
-		[Column("Error_Message")]
-		[ColumnAttribute("Error_Message")]
+		[Unique.Lib.NPoco.Column("Error_Message")]
+		[Unique.Utilities.DTO.Reflection.Column("Error_Message")]
 		public string ErrorMessage { get;set; }
 		/// <summary>
 		/// Gets or sets ParameterName.
 		/// </summary>
-		[Column("Parameter_Name")]
-		[ColumnAttribute("Parameter_Name")]
+		[Unique.Lib.NPoco.Column("Parameter_Name")]
+		[Unique.Utilities.DTO.Reflection.Column("Parameter_Name")]
 		public string ParameterName { get;set; }
 		/// <summary>
 		/// Gets or sets ParameterValue.
 		/// </summary>
-		[Column("Parameter_Value")]
-		[ColumnAttribute("Parameter_Value")]
+		[Unique.Lib.NPoco.Column("Parameter_Value")]
+		[Unique.Utilities.DTO.Reflection.Column("Parameter_Value")]
 		public string ParameterValue { get;set; }
 		#endregion
 		

@@ -3,11 +3,6 @@ using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.File.ADO.NET;
-using Unique.Utilities.File.ADO.NET.Command;
-using Unique.Utilities.Reflection;
-using Unique.Utilities.SQL.Filter;
-using Unique.Utilities.SQL.Filter.Operand;
 using System;
 namespace Unique.DTO.View.SwitchScriptLookup
 {
@@ -169,56 +164,56 @@ namespace Unique.DTO.View.SwitchScriptLookup
 		/// <summary>
 		/// Gets or sets GUID.
 		/// </summary>
-		[Column("GUID")]
-		[ColumnAttribute("GUID")]
+		[Unique.Lib.NPoco.Column("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column("GUID")]
 		public Guid GUID { get;set; }
 		/// <summary>
 		/// Gets or sets SetCategory.
 		/// </summary>
-		[Column("SetCategory")]
-		[ColumnAttribute("SetCategory")]
+		[Unique.Lib.NPoco.Column("SetCategory")]
+		[Unique.Utilities.DTO.Reflection.Column("SetCategory")]
 		public byte? SetCategory { get;set; }
 		/// <summary>
 		/// Gets or sets SwitchType.
 		/// </summary>
-		[Column("SwitchType")]
-		[ColumnAttribute("SwitchType")]
+		[Unique.Lib.NPoco.Column("SwitchType")]
+		[Unique.Utilities.DTO.Reflection.Column("SwitchType")]
 		public byte? SwitchType { get;set; }
 		/// <summary>
 		/// Gets or sets ScriptTable.
 		/// </summary>
-		[Column("ScriptTable")]
-		[ColumnAttribute("ScriptTable")]
+		[Unique.Lib.NPoco.Column("ScriptTable")]
+		[Unique.Utilities.DTO.Reflection.Column("ScriptTable")]
 		public string ScriptTable { get;set; }
 		/// <summary>
 		/// Gets or sets RelatedCAIRSTable.
 		/// </summary>
-		[Column("RelatedCAIRSTable")]
-		[ColumnAttribute("RelatedCAIRSTable")]
+		[Unique.Lib.NPoco.Column("RelatedCAIRSTable")]
+		[Unique.Utilities.DTO.Reflection.Column("RelatedCAIRSTable")]
 		public string RelatedCAIRSTable { get;set; }
 		/// <summary>
 		/// Gets or sets RelatedCAIRSField.
 		/// </summary>
-		[Column("RelatedCAIRSField")]
-		[ColumnAttribute("RelatedCAIRSField")]
+		[Unique.Lib.NPoco.Column("RelatedCAIRSField")]
+		[Unique.Utilities.DTO.Reflection.Column("RelatedCAIRSField")]
 		public string RelatedCAIRSField { get;set; }
 		/// <summary>
 		/// Gets or sets IgnoreOnChanges.
 		/// </summary>
-		[Column("Ignore_On_Changes")]
-		[ColumnAttribute("Ignore_On_Changes")]
+		[Unique.Lib.NPoco.Column("Ignore_On_Changes")]
+		[Unique.Utilities.DTO.Reflection.Column("Ignore_On_Changes")]
 		public bool? IgnoreOnChanges { get;set; }
 		/// <summary>
 		/// Gets or sets RowState.
 		/// </summary>
-		[Column("RowState")]
-		[ColumnAttribute("RowState")]
+		[Unique.Lib.NPoco.Column("RowState")]
+		[Unique.Utilities.DTO.Reflection.Column("RowState")]
 		public byte? RowState { get;set; }
 		/// <summary>
 		/// Gets or sets NeedsOriginalValue.
 		/// </summary>
-		[Column("Needs_Original_Value")]
-		[ColumnAttribute("Needs_Original_Value")]
+		[Unique.Lib.NPoco.Column("Needs_Original_Value")]
+		[Unique.Utilities.DTO.Reflection.Column("Needs_Original_Value")]
 		public bool? NeedsOriginalValue { get;set; }
 		#endregion
 		

@@ -1,10 +1,6 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.Base.Utilities;
-using Unique.DTO.NumberPlanSerrviceInterface;
-using Unique.Utilities.DataObjectFilter;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.Error;
 
 namespace Unique.DTO.View.SwitchSyncNSetMain
 {

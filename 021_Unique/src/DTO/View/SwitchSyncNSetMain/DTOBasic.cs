@@ -1,6 +1,5 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.Utilities.DbTypeConverters;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 

@@ -23,39 +23,39 @@ namespace Unique.DTO.View.TCOSubMain
         /// new property without one is neither read nor written. Each Column and ColumnAttribute
         /// pair names the same column.
         /// </summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("Telephone_Control_Officer_Grp")]
-        [ColumnAttribute("Telephone_Control_Officer_Grp")]
+        [Unique.Lib.NPoco.Column("Telephone_Control_Officer_Grp")]
+        [Unique.Utilities.DTO.Reflection.Column("Telephone_Control_Officer_Grp")]
         public string TelephoneControlOfficerGrp { get; set; }
 
         /// <summary>
         /// A NULL in the view comes back as null, so check HasValue before using the value.
         /// </summary>
-        [Column("SubscriberGUID")]
-        [ColumnAttribute("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
         public System.Nullable <System.Guid> SubscriberGUID { get; set; }
 
-        [Column("Last_Name")]
-        [ColumnAttribute("Last_Name")]
+        [Unique.Lib.NPoco.Column("Last_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Name")]
         public string LastName { get; set; }
 
-        [Column("First_Name")]
-        [ColumnAttribute("First_Name")]
+        [Unique.Lib.NPoco.Column("First_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("First_Name")]
         public string FirstName { get; set; }
 
-        [Column("Email_Address")]
-        [ColumnAttribute("Email_Address")]
+        [Unique.Lib.NPoco.Column("Email_Address")]
+        [Unique.Utilities.DTO.Reflection.Column("Email_Address")]
         public string EmailAddress { get; set; }
 
-        [Column("Contact_Phone_Number")]
-        [ColumnAttribute("Contact_Phone_Number")]
+        [Unique.Lib.NPoco.Column("Contact_Phone_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Contact_Phone_Number")]
         public string ContactPhoneNumber { get; set; }
 
-        [Column("Rank")]
-        [ColumnAttribute("Rank")]
+        [Unique.Lib.NPoco.Column("Rank")]
+        [Unique.Utilities.DTO.Reflection.Column("Rank")]
         public string Rank { get; set; }
 
         /// <summary>

@@ -18,44 +18,44 @@ namespace Unique.DTO.View.TCOSubscriberByAccount
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [Column("BillingAccountGUID")]
-        [ColumnAttribute("BillingAccountGUID")]
+        [Unique.Lib.NPoco.Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
         public System.Guid BillingAccountGUID { get; set; }
 
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
         /// <summary>
         /// This view names the column "Telephone_Control_Officer", without the "_Grp" suffix used
         /// by TCOSubMain and TCOOrgAccountView, so constants from those views do not apply here.
         /// </summary>
-        [Column("Telephone_Control_Officer")]
-        [ColumnAttribute("Telephone_Control_Officer")]
+        [Unique.Lib.NPoco.Column("Telephone_Control_Officer")]
+        [Unique.Utilities.DTO.Reflection.Column("Telephone_Control_Officer")]
         public string TelephoneControlOfficer { get; set; }
 
-        [Column("First_Name")]
-        [ColumnAttribute("First_Name")]
+        [Unique.Lib.NPoco.Column("First_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("First_Name")]
         public string FirstName { get; set; }
 
-        [Column("Last_Name")]
-        [ColumnAttribute("Last_Name")]
+        [Unique.Lib.NPoco.Column("Last_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Name")]
         public string LastName { get; set; }
 
-        [Column("Email_Address")]
-        [ColumnAttribute("Email_Address")]
+        [Unique.Lib.NPoco.Column("Email_Address")]
+        [Unique.Utilities.DTO.Reflection.Column("Email_Address")]
         public string EmailAddress { get; set; }
 
-        [Column("Contact_Phone_Number")]
-        [ColumnAttribute("Contact_Phone_Number")]
+        [Unique.Lib.NPoco.Column("Contact_Phone_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Contact_Phone_Number")]
         public string ContactPhoneNumber { get; set; }
 
         /// <summary>
         /// Non-nullable bool, so it is false on a new instance that has not been read from the
         /// view.
         /// </summary>
-        [Column("Is_Portal_Administrator")]
-        [ColumnAttribute("Is_Portal_Administrator")]
+        [Unique.Lib.NPoco.Column("Is_Portal_Administrator")]
+        [Unique.Utilities.DTO.Reflection.Column("Is_Portal_Administrator")]
         public bool IsPortalAdministrator { get; set; }
 
         /// <summary>

@@ -23,80 +23,80 @@ namespace Unique.DTO.View.TdmToVoipProjectItemsAllData
         /// property added without one is skipped on reads and writes. Column and ColumnAttribute
         /// must name the same column.
         /// </summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
         /// <summary>
         /// ProjectGuid and SetMainGuid are non-nullable Guids, so a new, unread instance holds
         /// Guid.Empty in both.
         /// </summary>
-        [Column("ProjectGuid")]
-        [ColumnAttribute("ProjectGuid")]
+        [Unique.Lib.NPoco.Column("ProjectGuid")]
+        [Unique.Utilities.DTO.Reflection.Column("ProjectGuid")]
         public System.Guid ProjectGuid { get; set; }
 
-        [Column("SetMainGuid")]
-        [ColumnAttribute("SetMainGuid")]
+        [Unique.Lib.NPoco.Column("SetMainGuid")]
+        [Unique.Utilities.DTO.Reflection.Column("SetMainGuid")]
         public System.Guid SetMainGuid { get; set; }
 
         /// <summary>
         /// Selected, Convert_To_Existing_VoIP_Number, Copy_Facilities, Copy_Accounting and
         /// Move_Equipment are plain bools, so each is false on a new instance.
         /// </summary>
-        [Column("Selected")]
-        [ColumnAttribute("Selected")]
+        [Unique.Lib.NPoco.Column("Selected")]
+        [Unique.Utilities.DTO.Reflection.Column("Selected")]
         public bool Selected { get; set; }
 
         /// <summary>
         /// Old_Number and New_Number are strings, so leading zeros and any formatting are kept
         /// exactly as the view returns them.
         /// </summary>
-        [Column("Old_Number")]
-        [ColumnAttribute("Old_Number")]
+        [Unique.Lib.NPoco.Column("Old_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Old_Number")]
         public string OldNumber { get; set; }
 
-        [Column("New_Number")]
-        [ColumnAttribute("New_Number")]
+        [Unique.Lib.NPoco.Column("New_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("New_Number")]
         public string NewNumber { get; set; }
 
-        [Column("Conversion_Status")]
-        [ColumnAttribute("Conversion_Status")]
+        [Unique.Lib.NPoco.Column("Conversion_Status")]
+        [Unique.Utilities.DTO.Reflection.Column("Conversion_Status")]
         public string ConversionStatus { get; set; }
 
-        [Column("Old_Port")]
-        [ColumnAttribute("Old_Port")]
+        [Unique.Lib.NPoco.Column("Old_Port")]
+        [Unique.Utilities.DTO.Reflection.Column("Old_Port")]
         public string OldPort { get; set; }
 
-        [Column("Old_Set_Type")]
-        [ColumnAttribute("Old_Set_Type")]
+        [Unique.Lib.NPoco.Column("Old_Set_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Old_Set_Type")]
         public string OldSetType { get; set; }
 
-        [Column("Building_Name")]
-        [ColumnAttribute("Building_Name")]
+        [Unique.Lib.NPoco.Column("Building_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Name")]
         public string BuildingName { get; set; }
 
-        [Column("Organization_Name")]
-        [ColumnAttribute("Organization_Name")]
+        [Unique.Lib.NPoco.Column("Organization_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
         public string OrganizationName { get; set; }
 
         /// <summary>
         /// The column is spelled "VoIP" while the view name uses "Voip"; copy names from SchemaDef
         /// rather than retyping them.
         /// </summary>
-        [Column("Convert_To_Existing_VoIP_Number")]
-        [ColumnAttribute("Convert_To_Existing_VoIP_Number")]
+        [Unique.Lib.NPoco.Column("Convert_To_Existing_VoIP_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Convert_To_Existing_VoIP_Number")]
         public bool ConvertToExistingVoIPNumber { get; set; }
 
-        [Column("Copy_Facilities")]
-        [ColumnAttribute("Copy_Facilities")]
+        [Unique.Lib.NPoco.Column("Copy_Facilities")]
+        [Unique.Utilities.DTO.Reflection.Column("Copy_Facilities")]
         public bool CopyFacilities { get; set; }
 
-        [Column("Copy_Accounting")]
-        [ColumnAttribute("Copy_Accounting")]
+        [Unique.Lib.NPoco.Column("Copy_Accounting")]
+        [Unique.Utilities.DTO.Reflection.Column("Copy_Accounting")]
         public bool CopyAccounting { get; set; }
 
-        [Column("Move_Equipment")]
-        [ColumnAttribute("Move_Equipment")]
+        [Unique.Lib.NPoco.Column("Move_Equipment")]
+        [Unique.Utilities.DTO.Reflection.Column("Move_Equipment")]
         public bool MoveEquipment { get; set; }
 
         /// <summary>

@@ -18,32 +18,32 @@ namespace Unique.DTO.View.TdmToVoipProjectToSwitch
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("Project_Name")]
-        [ColumnAttribute("Project_Name")]
+        [Unique.Lib.NPoco.Column("Project_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Project_Name")]
         public string ProjectName { get; set; }
 
         /// <summary>
         /// From_SwitchGuid, To_SwitchGuid and the two association-set columns are non-nullable
         /// Guids, so a new, unread instance holds Guid.Empty in each.
         /// </summary>
-        [Column("From_SwitchGuid")]
-        [ColumnAttribute("From_SwitchGuid")]
+        [Unique.Lib.NPoco.Column("From_SwitchGuid")]
+        [Unique.Utilities.DTO.Reflection.Column("From_SwitchGuid")]
         public System.Guid FromSwitchGuid { get; set; }
 
-        [Column("To_SwitchGuid")]
-        [ColumnAttribute("To_SwitchGuid")]
+        [Unique.Lib.NPoco.Column("To_SwitchGuid")]
+        [Unique.Utilities.DTO.Reflection.Column("To_SwitchGuid")]
         public System.Guid ToSwitchGuid { get; set; }
 
-        [Column("Association_Set_For_New")]
-        [ColumnAttribute("Association_Set_For_New")]
+        [Unique.Lib.NPoco.Column("Association_Set_For_New")]
+        [Unique.Utilities.DTO.Reflection.Column("Association_Set_For_New")]
         public System.Guid AssociationSetForNew { get; set; }
 
-        [Column("Association_Set_For_Existing")]
-        [ColumnAttribute("Association_Set_For_Existing")]
+        [Unique.Lib.NPoco.Column("Association_Set_For_Existing")]
+        [Unique.Utilities.DTO.Reflection.Column("Association_Set_For_Existing")]
         public System.Guid AssociationSetForExisting { get; set; }
 
         /// <summary>

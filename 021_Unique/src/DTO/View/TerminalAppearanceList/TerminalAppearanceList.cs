@@ -23,94 +23,94 @@ namespace Unique.DTO.View.TerminalAppearanceList
         /// ExplicitColumns means only properties with NPoco's Column attribute are mapped. Column
         /// and ColumnAttribute on each property name the same column and must be changed together.
         /// </summary>
-        [Column("GUID")]
-        [ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
         public System.Guid GUID { get; set; }
 
-        [Column("ConnectionGUID")]
-        [ColumnAttribute("ConnectionGUID")]
+        [Unique.Lib.NPoco.Column("ConnectionGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("ConnectionGUID")]
         public System.Guid ConnectionGUID { get; set; }
 
-        [Column("ConnectionPathGUID")]
-        [ColumnAttribute("ConnectionPathGUID")]
+        [Unique.Lib.NPoco.Column("ConnectionPathGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("ConnectionPathGUID")]
         public System.Guid ConnectionPathGUID { get; set; }
 
-        [Column("BuildingGUID")]
-        [ColumnAttribute("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BuildingGUID")]
         public System.Guid BuildingGUID { get; set; }
 
-        [Column("Building_Name")]
-        [ColumnAttribute("Building_Name")]
+        [Unique.Lib.NPoco.Column("Building_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Building_Name")]
         public string BuildingName { get; set; }
 
-        [Column("TerminalGUID")]
-        [ColumnAttribute("TerminalGUID")]
+        [Unique.Lib.NPoco.Column("TerminalGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("TerminalGUID")]
         public System.Guid TerminalGUID { get; set; }
 
-        [Column("Connection_Name")]
-        [ColumnAttribute("Connection_Name")]
+        [Unique.Lib.NPoco.Column("Connection_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Connection_Name")]
         public string ConnectionName { get; set; }
 
         /// <summary>
         /// Path_Number is a non-nullable int, unlike Binding_Post below, so a new, unread instance
         /// holds 0.
         /// </summary>
-        [Column("Path_Number")]
-        [ColumnAttribute("Path_Number")]
+        [Unique.Lib.NPoco.Column("Path_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Path_Number")]
         public int PathNumber { get; set; }
 
         /// <summary>
         /// SQL must use "Item_Number_or_Name", not the underscore-free property name.
         /// </summary>
-        [Column("Item_Number_or_Name")]
-        [ColumnAttribute("Item_Number_or_Name")]
+        [Unique.Lib.NPoco.Column("Item_Number_or_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
         public string ItemNumberorName { get; set; }
 
-        [Column("Port")]
-        [ColumnAttribute("Port")]
+        [Unique.Lib.NPoco.Column("Port")]
+        [Unique.Utilities.DTO.Reflection.Column("Port")]
         public string Port { get; set; }
 
         /// <summary>
         /// Connected is a string, not a bool like Working and Reserved, so compare it as text.
         /// </summary>
-        [Column("Connected")]
-        [ColumnAttribute("Connected")]
+        [Unique.Lib.NPoco.Column("Connected")]
+        [Unique.Utilities.DTO.Reflection.Column("Connected")]
         public string Connected { get; set; }
 
         /// <summary>
         /// Binding_Post and FrameGUID come back as null when the view returns NULL; check HasValue
         /// before use.
         /// </summary>
-        [Column("Binding_Post")]
-        [ColumnAttribute("Binding_Post")]
+        [Unique.Lib.NPoco.Column("Binding_Post")]
+        [Unique.Utilities.DTO.Reflection.Column("Binding_Post")]
         public System.Nullable <int> BindingPost { get; set; }
 
-        [Column("FrameGUID")]
-        [ColumnAttribute("FrameGUID")]
+        [Unique.Lib.NPoco.Column("FrameGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("FrameGUID")]
         public System.Nullable <System.Guid> FrameGUID { get; set; }
 
         /// <summary>
         /// Row, block and pin numbers are nullable shorts, so only values from -32768 to 32767 fit,
         /// and null stands for a NULL in the view.
         /// </summary>
-        [Column("Row_Number")]
-        [ColumnAttribute("Row_Number")]
+        [Unique.Lib.NPoco.Column("Row_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Row_Number")]
         public System.Nullable <short> RowNumber { get; set; }
 
-        [Column("Block_Number")]
-        [ColumnAttribute("Block_Number")]
+        [Unique.Lib.NPoco.Column("Block_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Block_Number")]
         public System.Nullable <short> BlockNumber { get; set; }
 
-        [Column("Pin_Number")]
-        [ColumnAttribute("Pin_Number")]
+        [Unique.Lib.NPoco.Column("Pin_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Pin_Number")]
         public System.Nullable <short> PinNumber { get; set; }
 
-        [Column("Working")]
-        [ColumnAttribute("Working")]
+        [Unique.Lib.NPoco.Column("Working")]
+        [Unique.Utilities.DTO.Reflection.Column("Working")]
         public bool Working { get; set; }
 
-        [Column("Reserved")]
-        [ColumnAttribute("Reserved")]
+        [Unique.Lib.NPoco.Column("Reserved")]
+        [Unique.Utilities.DTO.Reflection.Column("Reserved")]
         public bool Reserved { get; set; }
 
         /// <summary>

@@ -2,12 +2,10 @@ namespace Unique.DTO.View.TerminalFrameList
 {
 	using Unique.CoreBase.Root.DAOCore;
 	using Unique.CoreBase.DTO;
-	using Unique.DTO.Common;
-	using Unique.Utilities.Extensions;
+	using static Unique.Utilities.Extensions;
 	using Unique.Lib.NPoco;
 	using System;
 	using Unique.Utilities;
-	using Unique.Utilities.Serialization;
 	using Unique.Utilities.DTO;
 	using Unique.Utilities.DTO.Reflection;
 	using System.ComponentModel.DataAnnotations;

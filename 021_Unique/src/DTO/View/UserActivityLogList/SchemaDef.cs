@@ -4,7 +4,6 @@ using Unique.CoreBase;
 using Unique.CoreBase.Root.DAOCore;
 using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using System.Data.Common;
-using Unique.Utilities.DAO.DataCommon.DAOParams;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;

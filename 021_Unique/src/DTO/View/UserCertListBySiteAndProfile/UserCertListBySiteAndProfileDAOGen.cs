@@ -205,41 +205,41 @@ namespace Unique.DTO.View.UserCertListBySiteAndProfile {
   [TableName("UserCertListBySiteAndProfile")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField {
-    [Column("Profile_Name")]
-    [ColumnAttribute("Profile_Name")]
+    [Unique.Lib.NPoco.Column("Profile_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Profile_Name")]
     public string ProfileName { get; set; }
 
 
     /// <summary>
     /// Nullable, so a row whose SiteGUID is NULL reads as null rather than Guid.Empty.
     /// </summary>
-    [Column("SiteGUID")]
-    [ColumnAttribute("SiteGUID")]
+    [Unique.Lib.NPoco.Column("SiteGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
     public Guid? SiteGUID { get; set; }
 
 
-    [Column("GUID")]
-    [ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public Guid GUID { get; set; }
 
 
-    [Column("UserName")]
-    [ColumnAttribute("UserName")]
+    [Unique.Lib.NPoco.Column("UserName")]
+    [Unique.Utilities.DTO.Reflection.Column("UserName")]
     public string UserName { get; set; }
 
 
-    [Column("EmailAddress")]
-    [ColumnAttribute("EmailAddress")]
+    [Unique.Lib.NPoco.Column("EmailAddress")]
+    [Unique.Utilities.DTO.Reflection.Column("EmailAddress")]
     public string EmailAddress { get; set; }
 
 
-    [Column("SerialNumber")]
-    [ColumnAttribute("SerialNumber")]
+    [Unique.Lib.NPoco.Column("SerialNumber")]
+    [Unique.Utilities.DTO.Reflection.Column("SerialNumber")]
     public string SerialNumber { get; set; }
 
 
-    [Column("EDIPI")]
-    [ColumnAttribute("EDIPI")]
+    [Unique.Lib.NPoco.Column("EDIPI")]
+    [Unique.Utilities.DTO.Reflection.Column("EDIPI")]
     public string EDIPI { get; set; }
 
 
@@ -247,8 +247,8 @@ namespace Unique.DTO.View.UserCertListBySiteAndProfile {
     /// A reference type that can be null, so check it before use. Copy shares this array with the
     /// original, so writing into its elements changes both records.
     /// </summary>
-    [Column("CertificateBytes")]
-    [ColumnAttribute("CertificateBytes")]
+    [Unique.Lib.NPoco.Column("CertificateBytes")]
+    [Unique.Utilities.DTO.Reflection.Column("CertificateBytes")]
     public byte[] CertificateBytes { get; set; }
 
 
@@ -256,48 +256,48 @@ namespace Unique.DTO.View.UserCertListBySiteAndProfile {
     /// Non-nullable byte in 0 to 255. This view carries User_Status instead of the Disabled and
     /// New_Unauthorized_User flags of UserListByProfile.
     /// </summary>
-    [Column("User_Status")]
-    [ColumnAttribute("User_Status")]
+    [Unique.Lib.NPoco.Column("User_Status")]
+    [Unique.Utilities.DTO.Reflection.Column("User_Status")]
     public byte UserStatus { get; set; }
 
 
-    [Column("SubscriberManagerGUID")]
-    [ColumnAttribute("SubscriberManagerGUID")]
+    [Unique.Lib.NPoco.Column("SubscriberManagerGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SubscriberManagerGUID")]
     public Guid? SubscriberManagerGUID { get; set; }
 
 
-    [Column("ResourceManagerGUID")]
-    [ColumnAttribute("ResourceManagerGUID")]
+    [Unique.Lib.NPoco.Column("ResourceManagerGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("ResourceManagerGUID")]
     public Guid? ResourceManagerGUID { get; set; }
 
 
-    [Column("Last_Login_Date")]
-    [ColumnAttribute("Last_Login_Date")]
+    [Unique.Lib.NPoco.Column("Last_Login_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Login_Date")]
     public DateTime? LastLoginDate { get; set; }
 
 
-    [Column("Last_Login_Location")]
-    [ColumnAttribute("Last_Login_Location")]
+    [Unique.Lib.NPoco.Column("Last_Login_Location")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Login_Location")]
     public string LastLoginLocation { get; set; }
 
 
-    [Column("Is_System_Administrator")]
-    [ColumnAttribute("Is_System_Administrator")]
+    [Unique.Lib.NPoco.Column("Is_System_Administrator")]
+    [Unique.Utilities.DTO.Reflection.Column("Is_System_Administrator")]
     public bool IsSystemAdministrator { get; set; }
 
 
-    [Column("Limit_By_Site")]
-    [ColumnAttribute("Limit_By_Site")]
+    [Unique.Lib.NPoco.Column("Limit_By_Site")]
+    [Unique.Utilities.DTO.Reflection.Column("Limit_By_Site")]
     public bool LimitBySite { get; set; }
 
 
-    [Column("Window_Service_Account")]
-    [ColumnAttribute("Window_Service_Account")]
+    [Unique.Lib.NPoco.Column("Window_Service_Account")]
+    [Unique.Utilities.DTO.Reflection.Column("Window_Service_Account")]
     public bool WindowServiceAccount { get; set; }
 
 
-    [Column("UCE_Notifications")]
-    [ColumnAttribute("UCE_Notifications")]
+    [Unique.Lib.NPoco.Column("UCE_Notifications")]
+    [Unique.Utilities.DTO.Reflection.Column("UCE_Notifications")]
     public byte UCENotifications { get; set; }
 
 
@@ -305,33 +305,33 @@ namespace Unique.DTO.View.UserCertListBySiteAndProfile {
     /// The settings from here down are nullable. Null is distinct from false or 0 and needs its own
     /// handling.
     /// </summary>
-    [Column("Exclude_From_Work_Order_Assignments")]
-    [ColumnAttribute("Exclude_From_Work_Order_Assignments")]
+    [Unique.Lib.NPoco.Column("Exclude_From_Work_Order_Assignments")]
+    [Unique.Utilities.DTO.Reflection.Column("Exclude_From_Work_Order_Assignments")]
     public bool? ExcludeFromWorkOrderAssignments { get; set; }
 
 
-    [Column("Manage_Global_Reports")]
-    [ColumnAttribute("Manage_Global_Reports")]
+    [Unique.Lib.NPoco.Column("Manage_Global_Reports")]
+    [Unique.Utilities.DTO.Reflection.Column("Manage_Global_Reports")]
     public bool? ManageGlobalReports { get; set; }
 
 
-    [Column("Manage_Record_Layouts")]
-    [ColumnAttribute("Manage_Record_Layouts")]
+    [Unique.Lib.NPoco.Column("Manage_Record_Layouts")]
+    [Unique.Utilities.DTO.Reflection.Column("Manage_Record_Layouts")]
     public bool? ManageRecordLayouts { get; set; }
 
 
-    [Column("File_Attachment_Permission")]
-    [ColumnAttribute("File_Attachment_Permission")]
+    [Unique.Lib.NPoco.Column("File_Attachment_Permission")]
+    [Unique.Utilities.DTO.Reflection.Column("File_Attachment_Permission")]
     public byte? FileAttachmentPermission { get; set; }
 
 
-    [Column("Note_Permission")]
-    [ColumnAttribute("Note_Permission")]
+    [Unique.Lib.NPoco.Column("Note_Permission")]
+    [Unique.Utilities.DTO.Reflection.Column("Note_Permission")]
     public byte? NotePermission { get; set; }
 
 
-    [Column("Note_Category_Permission")]
-    [ColumnAttribute("Note_Category_Permission")]
+    [Unique.Lib.NPoco.Column("Note_Category_Permission")]
+    [Unique.Utilities.DTO.Reflection.Column("Note_Category_Permission")]
     public byte? NoteCategoryPermission { get; set; }
 
     /// <summary>

@@ -2,7 +2,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.Utilities;
 using Unique.CoreBase.Root;
-using Unique.Utilities.DAO.Db;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 

@@ -215,8 +215,8 @@ namespace Unique.DTO.View.UserListByProfile {
   [TableName("UserListByProfile")]
   [ExplicitColumns()]
   public class DTOBasic : IDTOBase, GUIDField {
-    [Column("Profile_Name")]
-    [ColumnAttribute("Profile_Name")]
+    [Unique.Lib.NPoco.Column("Profile_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Profile_Name")]
     public string ProfileName { get; set; }
 
 
@@ -224,76 +224,76 @@ namespace Unique.DTO.View.UserListByProfile {
     /// Non-nullable, unlike the parent and manager GUIDs. A record that was constructed rather than
     /// read holds Guid.Empty here.
     /// </summary>
-    [Column("GUID")]
-    [ColumnAttribute("GUID")]
+    [Unique.Lib.NPoco.Column("GUID")]
+    [Unique.Utilities.DTO.Reflection.Column("GUID")]
     public Guid GUID { get; set; }
 
 
     /// <summary>
     /// Nullable, so a user with no parent user reads as null rather than Guid.Empty.
     /// </summary>
-    [Column("ParentUserGUID")]
-    [ColumnAttribute("ParentUserGUID")]
+    [Unique.Lib.NPoco.Column("ParentUserGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("ParentUserGUID")]
     public Guid? ParentUserGUID { get; set; }
 
 
-    [Column("User_Name")]
-    [ColumnAttribute("User_Name")]
+    [Unique.Lib.NPoco.Column("User_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("User_Name")]
     public string UserName { get; set; }
 
 
-    [Column("First_Name")]
-    [ColumnAttribute("First_Name")]
+    [Unique.Lib.NPoco.Column("First_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("First_Name")]
     public string FirstName { get; set; }
 
 
-    [Column("Last_Name")]
-    [ColumnAttribute("Last_Name")]
+    [Unique.Lib.NPoco.Column("Last_Name")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Name")]
     public string LastName { get; set; }
 
 
-    [Column("Email_Address")]
-    [ColumnAttribute("Email_Address")]
+    [Unique.Lib.NPoco.Column("Email_Address")]
+    [Unique.Utilities.DTO.Reflection.Column("Email_Address")]
     public string EmailAddress { get; set; }
 
 
-    [Column("Phone_Number")]
-    [ColumnAttribute("Phone_Number")]
+    [Unique.Lib.NPoco.Column("Phone_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Phone_Number")]
     public string PhoneNumber { get; set; }
 
 
-    [Column("Alt_Phone_Number")]
-    [ColumnAttribute("Alt_Phone_Number")]
+    [Unique.Lib.NPoco.Column("Alt_Phone_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Alt_Phone_Number")]
     public string AltPhoneNumber { get; set; }
 
 
-    [Column("Fax_Phone_Number")]
-    [ColumnAttribute("Fax_Phone_Number")]
+    [Unique.Lib.NPoco.Column("Fax_Phone_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Fax_Phone_Number")]
     public string FaxPhoneNumber { get; set; }
 
 
-    [Column("SubscriberManagerGUID")]
-    [ColumnAttribute("SubscriberManagerGUID")]
+    [Unique.Lib.NPoco.Column("SubscriberManagerGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("SubscriberManagerGUID")]
     public Guid? SubscriberManagerGUID { get; set; }
 
 
-    [Column("ResourceManagerGUID")]
-    [ColumnAttribute("ResourceManagerGUID")]
+    [Unique.Lib.NPoco.Column("ResourceManagerGUID")]
+    [Unique.Utilities.DTO.Reflection.Column("ResourceManagerGUID")]
     public Guid? ResourceManagerGUID { get; set; }
 
 
-    [Column("Last_Login_Date")]
-    [ColumnAttribute("Last_Login_Date")]
+    [Unique.Lib.NPoco.Column("Last_Login_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Login_Date")]
     public DateTime? LastLoginDate { get; set; }
 
 
-    [Column("Last_Login_Location")]
-    [ColumnAttribute("Last_Login_Location")]
+    [Unique.Lib.NPoco.Column("Last_Login_Location")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Login_Location")]
     public string LastLoginLocation { get; set; }
 
 
-    [Column("Last_Password_Change_Date")]
-    [ColumnAttribute("Last_Password_Change_Date")]
+    [Unique.Lib.NPoco.Column("Last_Password_Change_Date")]
+    [Unique.Utilities.DTO.Reflection.Column("Last_Password_Change_Date")]
     public DateTime? LastPasswordChangeDate { get; set; }
 
 
@@ -301,46 +301,46 @@ namespace Unique.DTO.View.UserListByProfile {
     /// The flags from Disabled to Window_Service_Account are plain bool and default to false. The
     /// later permission settings are nullable and can be null.
     /// </summary>
-    [Column("Disabled")]
-    [ColumnAttribute("Disabled")]
+    [Unique.Lib.NPoco.Column("Disabled")]
+    [Unique.Utilities.DTO.Reflection.Column("Disabled")]
     public bool Disabled { get; set; }
 
 
-    [Column("New_Unauthorized_User")]
-    [ColumnAttribute("New_Unauthorized_User")]
+    [Unique.Lib.NPoco.Column("New_Unauthorized_User")]
+    [Unique.Utilities.DTO.Reflection.Column("New_Unauthorized_User")]
     public bool NewUnauthorizedUser { get; set; }
 
 
-    [Column("Operator_Number")]
-    [ColumnAttribute("Operator_Number")]
+    [Unique.Lib.NPoco.Column("Operator_Number")]
+    [Unique.Utilities.DTO.Reflection.Column("Operator_Number")]
     public string OperatorNumber { get; set; }
 
 
-    [Column("User_Job_Title")]
-    [ColumnAttribute("User_Job_Title")]
+    [Unique.Lib.NPoco.Column("User_Job_Title")]
+    [Unique.Utilities.DTO.Reflection.Column("User_Job_Title")]
     public string UserJobTitle { get; set; }
 
 
-    [Column("Is_System_Administrator")]
-    [ColumnAttribute("Is_System_Administrator")]
+    [Unique.Lib.NPoco.Column("Is_System_Administrator")]
+    [Unique.Utilities.DTO.Reflection.Column("Is_System_Administrator")]
     public bool IsSystemAdministrator { get; set; }
 
 
-    [Column("Limit_By_Site")]
-    [ColumnAttribute("Limit_By_Site")]
+    [Unique.Lib.NPoco.Column("Limit_By_Site")]
+    [Unique.Utilities.DTO.Reflection.Column("Limit_By_Site")]
     public bool LimitBySite { get; set; }
 
 
-    [Column("Window_Service_Account")]
-    [ColumnAttribute("Window_Service_Account")]
+    [Unique.Lib.NPoco.Column("Window_Service_Account")]
+    [Unique.Utilities.DTO.Reflection.Column("Window_Service_Account")]
     public bool WindowServiceAccount { get; set; }
 
 
     /// <summary>
     /// Non-nullable byte, so the value lies in 0 to 255 and an unset record holds 0.
     /// </summary>
-    [Column("UCE_Notifications")]
-    [ColumnAttribute("UCE_Notifications")]
+    [Unique.Lib.NPoco.Column("UCE_Notifications")]
+    [Unique.Utilities.DTO.Reflection.Column("UCE_Notifications")]
     public byte UCENotifications { get; set; }
 
 
@@ -348,36 +348,36 @@ namespace Unique.DTO.View.UserListByProfile {
     /// Nullable. Callers must handle null apart from false, for example with a null check or
     /// GetValueOrDefault.
     /// </summary>
-    [Column("Exclude_From_Work_Order_Assignments")]
-    [ColumnAttribute("Exclude_From_Work_Order_Assignments")]
+    [Unique.Lib.NPoco.Column("Exclude_From_Work_Order_Assignments")]
+    [Unique.Utilities.DTO.Reflection.Column("Exclude_From_Work_Order_Assignments")]
     public bool? ExcludeFromWorkOrderAssignments { get; set; }
 
 
-    [Column("Manage_Global_Reports")]
-    [ColumnAttribute("Manage_Global_Reports")]
+    [Unique.Lib.NPoco.Column("Manage_Global_Reports")]
+    [Unique.Utilities.DTO.Reflection.Column("Manage_Global_Reports")]
     public bool? ManageGlobalReports { get; set; }
 
 
-    [Column("Manage_Record_Layouts")]
-    [ColumnAttribute("Manage_Record_Layouts")]
+    [Unique.Lib.NPoco.Column("Manage_Record_Layouts")]
+    [Unique.Utilities.DTO.Reflection.Column("Manage_Record_Layouts")]
     public bool? ManageRecordLayouts { get; set; }
 
 
     /// <summary>
     /// Nullable byte; null and 0 are distinct values and should not be merged when filtering.
     /// </summary>
-    [Column("File_Attachment_Permission")]
-    [ColumnAttribute("File_Attachment_Permission")]
+    [Unique.Lib.NPoco.Column("File_Attachment_Permission")]
+    [Unique.Utilities.DTO.Reflection.Column("File_Attachment_Permission")]
     public byte? FileAttachmentPermission { get; set; }
 
 
-    [Column("Note_Permission")]
-    [ColumnAttribute("Note_Permission")]
+    [Unique.Lib.NPoco.Column("Note_Permission")]
+    [Unique.Utilities.DTO.Reflection.Column("Note_Permission")]
     public byte? NotePermission { get; set; }
 
 
-    [Column("Note_Category_Permission")]
-    [ColumnAttribute("Note_Category_Permission")]
+    [Unique.Lib.NPoco.Column("Note_Category_Permission")]
+    [Unique.Utilities.DTO.Reflection.Column("Note_Category_Permission")]
     public byte? NoteCategoryPermission { get; set; }
 
     /// <summary>

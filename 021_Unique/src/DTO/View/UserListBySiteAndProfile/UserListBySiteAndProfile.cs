@@ -3,7 +3,6 @@ using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.Utilities;
 using Unique.CoreBase.Root;
-using Unique.Utilities.DAO.Db;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using NPoco = Unique.Lib.NPoco;
 

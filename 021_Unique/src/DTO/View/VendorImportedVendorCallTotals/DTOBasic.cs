@@ -1,9 +1,7 @@
 using System;
 using System.Data.Common;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.TypeConvertor;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.Global;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using NPoco = Unique.Lib.NPoco;
 

@@ -1,5 +1,4 @@
 using Unique.CoreBase;
-using Unique.MyMeta;
 using Unique.Utilities;
 
 

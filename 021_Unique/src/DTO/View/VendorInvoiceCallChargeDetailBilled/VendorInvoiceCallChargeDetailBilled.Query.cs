@@ -1,12 +1,8 @@
 #region
 
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DTO.NameDTO.MySqlPaging;
-using Unique.Utilities.Paging;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Helpers;
 using Unique.Utilities;
-using Unique.DTO.NameDTO.Standard;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase;
 

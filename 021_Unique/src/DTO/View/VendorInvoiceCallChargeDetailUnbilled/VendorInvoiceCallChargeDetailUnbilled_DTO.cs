@@ -1,15 +1,9 @@
 using System;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using DENormalizedSchemaName = Unique.CoreBase.Schema.Extra.DENormalizedSchemaName;
-using CommonSchemaName = Unique.CoreBase.Schema.CommonSchemaName;
-using Unique.CoreBase.Root.DAOCore.Setting;
-using Unique.CoreBase.DomainValueObject.SqlDataType;
-using Unique.DTO.SchemaName;
 using Unique.CoreBase;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.Sql;
 
 namespace Unique.DTO.View.VendorInvoiceCallChargeDetailUnbilled {
 	/// <summary>

@@ -1,7 +1,5 @@
-using Unique.Utilities.DAO;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DAO;
 
 using Unique.DTO.View.VendorInvoiceCallDetailSingle;
 

@@ -1,6 +1,5 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.Misc;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using COF_DTOBase = Unique.CoreBase.DTO.IDTOBase;
 using Unique.Lib.NPoco;

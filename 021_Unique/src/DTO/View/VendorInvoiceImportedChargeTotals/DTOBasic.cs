@@ -4,8 +4,6 @@ namespace Unique.DTO.View.VendorInvoiceImportedChargeTotals
 	using Unique.Lib.NPoco;
 	using Unique.Utilities.DTO.Reflection;
     using Unique.Utilities.DTO;
-    using Unique.Utilities.DTO.Root;
-    using Unique.Utilities.Validation;
     using Unique.CoreBase.DTO;
 
 

@@ -1,13 +1,8 @@
 namespace Unique.DTO.View.VendorInvoiceImportedChargeTotals
 {
 	using System;
-	using Unique.Database;
 	using Unique.Utilities.DTO.Reflection;
-	using Unique.Utilities.DTO.Root;
-	using Unique.Utilities.Validation;
 	using Unique.CoreBase.DTO;
-	using Unique.CoreBase.Base.Root.DAOCore.DAODataCommand;
-	using Unique.CoreBase.Base;
 
 	/// <summary>
 	/// Query functions for the Data Transfer Object class DTOBasic

@@ -1,14 +1,9 @@
 using System;
-using Unique.CoreBase.Base;
-using Unique.CoreBase.Base.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Database;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Root;
-using Unique.Utilities.Validation;
 
 namespace Unique.DTO.View.VendorInvoiceList
 {

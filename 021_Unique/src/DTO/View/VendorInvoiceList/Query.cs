@@ -1,13 +1,8 @@
 #pragma warning disable 1591
 
 	using System;
-	using Unique.CoreBase.Base;
-	using Unique.CoreBase.Base.Root.DAOCore.DAODataCommand;
-	using Unique.Database;
 	using Unique.Utilities.DTO;
 	using Unique.Utilities.DTO.Reflection;
-	using Unique.Utilities.DTO.Root;
-	using Unique.Utilities.Validation;
 	using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.View.VendorInvoiceList

@@ -1,13 +1,9 @@
 using System;
 using Unique.Utilities;
 using Unique.Utilities.DTO;
-using Unique.Utilities.Collections;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DAOCore.ConnFactory.Execution;
-using Unique.Utilities.Expressions;
-using Unique.CoreBase.DTO.Meta;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib;

@@ -3,10 +3,7 @@ using System.ComponentModel;
 
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.CoreBase.Core;
-using Unique.CoreBase.DAO.Interface;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.Util;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 

@@ -1,10 +1,7 @@
-using Unique.Utilities.Converter;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util; 
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using System.ComponentModel; 
-using Unique.CoreBase.DTO.View;
 
 using Unique.Lib.NPoco;
 

@@ -1,12 +1,9 @@
 using System;
 
-using Unique.Utilities.Converter;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util; 
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using System.ComponentModel; 
-using Unique.CoreBase.DTO.View;
 
 using Unique.Lib.NPoco;
 
@@ -148,86 +145,86 @@ namespace Unique.DTO.View.WorkOrderDataField
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase, GUIDField {
 
-		[Column ("GUID")]
-		[ColumnAttribute ("GUID")]
+		[Unique.Lib.NPoco.Column ("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column ("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column ("OrderGUID")]
-		[ColumnAttribute ("OrderGUID")]
+		[Unique.Lib.NPoco.Column ("OrderGUID")]
+		[Unique.Utilities.DTO.Reflection.Column ("OrderGUID")]
 		public Guid OrderGUID { get; set; }
 
-		[Column ("OrderWorkCenterGUID")]
-		[ColumnAttribute ("OrderWorkCenterGUID")]
+		[Unique.Lib.NPoco.Column ("OrderWorkCenterGUID")]
+		[Unique.Utilities.DTO.Reflection.Column ("OrderWorkCenterGUID")]
 		public Guid OrderWorkCenterGUID { get; set; }
 
-		[Column ("FieldGUID")]
-		[ColumnAttribute ("FieldGUID")]
+		[Unique.Lib.NPoco.Column ("FieldGUID")]
+		[Unique.Utilities.DTO.Reflection.Column ("FieldGUID")]
 		public Guid FieldGUID { get; set; }
 
 		/// <summary>
 		/// Int16 holds -32768 to 32767.
 		/// </summary>
-		[Column ("FieldPosition")]
-		[ColumnAttribute ("FieldPosition")]
+		[Unique.Lib.NPoco.Column ("FieldPosition")]
+		[Unique.Utilities.DTO.Reflection.Column ("FieldPosition")]
 		public Int16 FieldPosition { get; set; }
 
-		[Column ("DisplayName")]
-		[ColumnAttribute ("DisplayName")]
+		[Unique.Lib.NPoco.Column ("DisplayName")]
+		[Unique.Utilities.DTO.Reflection.Column ("DisplayName")]
 		public string DisplayName { get; set; }
 
-		[Column ("db_Table_Name")]
-		[ColumnAttribute ("db_Table_Name")]
+		[Unique.Lib.NPoco.Column ("db_Table_Name")]
+		[Unique.Utilities.DTO.Reflection.Column ("db_Table_Name")]
 		public string dbTableName { get; set; }
 
-		[Column ("Standard_Field_Name")]
-		[ColumnAttribute ("Standard_Field_Name")]
+		[Unique.Lib.NPoco.Column ("Standard_Field_Name")]
+		[Unique.Utilities.DTO.Reflection.Column ("Standard_Field_Name")]
 		public string StandardFieldName { get; set; }
 
-		[Column ("Value")]
-		[ColumnAttribute ("Value")]
+		[Unique.Lib.NPoco.Column ("Value")]
+		[Unique.Utilities.DTO.Reflection.Column ("Value")]
 		public string Value { get; set; }
 
-		[Column ("ExtendedValue")]
-		[ColumnAttribute ("ExtendedValue")]
+		[Unique.Lib.NPoco.Column ("ExtendedValue")]
+		[Unique.Utilities.DTO.Reflection.Column ("ExtendedValue")]
 		public string ExtendedValue { get; set; }
 
 		/// <summary>
 		/// IsOptional is a plain bool and cannot hold null. The nullable flags below can be null
 		/// when no value is stored.
 		/// </summary>
-		[Column ("IsOptional")]
-		[ColumnAttribute ("IsOptional")]
+		[Unique.Lib.NPoco.Column ("IsOptional")]
+		[Unique.Utilities.DTO.Reflection.Column ("IsOptional")]
 		public bool IsOptional { get; set; }
 
-		[Column ("IsComponent")]
-		[ColumnAttribute ("IsComponent")]
+		[Unique.Lib.NPoco.Column ("IsComponent")]
+		[Unique.Utilities.DTO.Reflection.Column ("IsComponent")]
 		public bool? IsComponent { get; set; }
 
-		[Column ("Mask")]
-		[ColumnAttribute ("Mask")]
+		[Unique.Lib.NPoco.Column ("Mask")]
+		[Unique.Utilities.DTO.Reflection.Column ("Mask")]
 		public string Mask { get; set; }
 
 		/// <summary>
 		/// Null when no length is stored; otherwise the value is in the range 0 to 255.
 		/// </summary>
-		[Column ("Minimum_Length")]
-		[ColumnAttribute ("Minimum_Length")]
+		[Unique.Lib.NPoco.Column ("Minimum_Length")]
+		[Unique.Utilities.DTO.Reflection.Column ("Minimum_Length")]
 		public byte? MinimumLength { get; set; }
 
-		[Column ("Maximum_Length")]
-		[ColumnAttribute ("Maximum_Length")]
+		[Unique.Lib.NPoco.Column ("Maximum_Length")]
+		[Unique.Utilities.DTO.Reflection.Column ("Maximum_Length")]
 		public byte? MaximumLength { get; set; }
 
-		[Column ("Is_Drop_Down")]
-		[ColumnAttribute ("Is_Drop_Down")]
+		[Unique.Lib.NPoco.Column ("Is_Drop_Down")]
+		[Unique.Utilities.DTO.Reflection.Column ("Is_Drop_Down")]
 		public bool? IsDropDown { get; set; }
 
-		[Column ("Is_Currency")]
-		[ColumnAttribute ("Is_Currency")]
+		[Unique.Lib.NPoco.Column ("Is_Currency")]
+		[Unique.Utilities.DTO.Reflection.Column ("Is_Currency")]
 		public bool? IsCurrency { get; set; }
 
-		[Column ("Custom_Field_Help")]
-		[ColumnAttribute ("Custom_Field_Help")]
+		[Unique.Lib.NPoco.Column ("Custom_Field_Help")]
+		[Unique.Utilities.DTO.Reflection.Column ("Custom_Field_Help")]
 		public string CustomFieldHelp { get; set; }
 
 

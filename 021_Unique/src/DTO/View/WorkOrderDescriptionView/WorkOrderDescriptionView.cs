@@ -1,12 +1,9 @@
 using System;
 
-using Unique.Utilities.Converter;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util; 
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using System.ComponentModel; 
-using Unique.CoreBase.DTO.View;
 
 using Unique.Lib.NPoco;
 
@@ -74,39 +71,39 @@ namespace Unique.DTO.View.WorkOrderDescriptionView
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase, GUIDField {
 
-		[Column ("GUID")]
-		[ColumnAttribute ("GUID")]
+		[Unique.Lib.NPoco.Column ("GUID")]
+		[Unique.Utilities.DTO.Reflection.Column ("GUID")]
 		public Guid GUID { get; set; }
 
-		[Column ("SiteGUID")]
-		[ColumnAttribute ("SiteGUID")]
+		[Unique.Lib.NPoco.Column ("SiteGUID")]
+		[Unique.Utilities.DTO.Reflection.Column ("SiteGUID")]
 		public Guid SiteGUID { get; set; }
 
-		[Column ("Order_Number")]
-		[ColumnAttribute ("Order_Number")]
+		[Unique.Lib.NPoco.Column ("Order_Number")]
+		[Unique.Utilities.DTO.Reflection.Column ("Order_Number")]
 		public string OrderNumber { get; set; }
 
-		[Column ("Site_Name")]
-		[ColumnAttribute ("Site_Name")]
+		[Unique.Lib.NPoco.Column ("Site_Name")]
+		[Unique.Utilities.DTO.Reflection.Column ("Site_Name")]
 		public string SiteName { get; set; }
 
-		[Column ("Building_Name")]
-		[ColumnAttribute ("Building_Name")]
+		[Unique.Lib.NPoco.Column ("Building_Name")]
+		[Unique.Utilities.DTO.Reflection.Column ("Building_Name")]
 		public string BuildingName { get; set; }
 
-		[Column ("Description")]
-		[ColumnAttribute ("Description")]
+		[Unique.Lib.NPoco.Column ("Description")]
+		[Unique.Utilities.DTO.Reflection.Column ("Description")]
 		public string Description { get; set; }
 
 		/// <summary>
 		/// Status and CurrentTimeFrame are single bytes, so only values from 0 to 255 fit.
 		/// </summary>
-		[Column ("Status")]
-		[ColumnAttribute ("Status")]
+		[Unique.Lib.NPoco.Column ("Status")]
+		[Unique.Utilities.DTO.Reflection.Column ("Status")]
 		public byte Status { get; set; }
 
-		[Column ("Current_Time_Frame")]
-		[ColumnAttribute ("Current_Time_Frame")]
+		[Unique.Lib.NPoco.Column ("Current_Time_Frame")]
+		[Unique.Utilities.DTO.Reflection.Column ("Current_Time_Frame")]
 		public byte CurrentTimeFrame { get; set; }
 
 

@@ -1048,9 +1048,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
 
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
 
         public Guid GUID { get; set; }
 
@@ -1060,9 +1060,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("WorkFlowGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("WorkFlowGUID")]
 
-        [Column("WorkFlowGUID")]
+        [Unique.Lib.NPoco.Column("WorkFlowGUID")]
 
         public Guid? WorkFlowGUID { get; set; }
 
@@ -1072,9 +1072,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Number")]
 
-        [Column("Order_Number")]
+        [Unique.Lib.NPoco.Column("Order_Number")]
 
         public String OrderNumber { get; set; }
 
@@ -1084,9 +1084,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Alternate_Order_Number")]
+        [Unique.Utilities.DTO.Reflection.Column("Alternate_Order_Number")]
 
-        [Column("Alternate_Order_Number")]
+        [Unique.Lib.NPoco.Column("Alternate_Order_Number")]
 
         public String AlternateOrderNumber { get; set; }
 
@@ -1096,9 +1096,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Due_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Due_Date")]
 
-        [Column("Due_Date")]
+        [Unique.Lib.NPoco.Column("Due_Date")]
 
         public DateTime? DueDate { get; set; }
 
@@ -1108,9 +1108,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Description")]
 
-        [Column("Description")]
+        [Unique.Lib.NPoco.Column("Description")]
 
         public string Description { get; set; }
 
@@ -1120,9 +1120,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Portal_Request")]
+        [Unique.Utilities.DTO.Reflection.Column("Portal_Request")]
 
-        [Column("Portal_Request")]
+        [Unique.Lib.NPoco.Column("Portal_Request")]
 
         public string PortalRequest { get; set; }
 
@@ -1132,9 +1132,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("accountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("accountGUID")]
 
-        [Column("accountGUID")]
+        [Unique.Lib.NPoco.Column("accountGUID")]
 
         public Guid? accountGUID { get; set; }
 
@@ -1144,9 +1144,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("organizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("organizationGUID")]
 
-        [Column("organizationGUID")]
+        [Unique.Lib.NPoco.Column("organizationGUID")]
 
         public Guid? organizationGUID { get; set; }
 
@@ -1156,9 +1156,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
 
-        [Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
 
         public Guid SiteGUID { get; set; }
 
@@ -1168,9 +1168,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("SubscriberGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
 
-        [Column("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
 
         public Guid? SubscriberGUID { get; set; }
 
@@ -1180,9 +1180,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("IsTroubleTicket")]
+        [Unique.Utilities.DTO.Reflection.Column("IsTroubleTicket")]
 
-        [Column("IsTroubleTicket")]
+        [Unique.Lib.NPoco.Column("IsTroubleTicket")]
 
         public Boolean? IsTroubleTicket { get; set; }
 
@@ -1192,9 +1192,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_1")]
 
-        [Column("Order_Trouble_Misc_1")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_1")]
 
         public string OrderTroubleMisc1 { get; set; }
 
@@ -1204,9 +1204,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_2")]
 
-        [Column("Order_Trouble_Misc_2")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_2")]
 
         public string OrderTroubleMisc2 { get; set; }
 
@@ -1216,9 +1216,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_3")]
 
-        [Column("Order_Trouble_Misc_3")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_3")]
 
         public string OrderTroubleMisc3 { get; set; }
 
@@ -1228,9 +1228,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_4")]
 
-        [Column("Order_Trouble_Misc_4")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_4")]
 
         public string OrderTroubleMisc4 { get; set; }
 
@@ -1240,9 +1240,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_5")]
 
-        [Column("Order_Trouble_Misc_5")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_5")]
 
         public string OrderTroubleMisc5 { get; set; }
 
@@ -1252,9 +1252,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_6")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_6")]
 
-        [Column("Order_Trouble_Misc_6")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_6")]
 
         public string OrderTroubleMisc6 { get; set; }
 
@@ -1264,9 +1264,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_7")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_7")]
 
-        [Column("Order_Trouble_Misc_7")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_7")]
 
         public string OrderTroubleMisc7 { get; set; }
 
@@ -1276,9 +1276,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_8")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_8")]
 
-        [Column("Order_Trouble_Misc_8")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_8")]
 
         public string OrderTroubleMisc8 { get; set; }
 
@@ -1288,9 +1288,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_9")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_9")]
 
-        [Column("Order_Trouble_Misc_9")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_9")]
 
         public string OrderTroubleMisc9 { get; set; }
 
@@ -1300,9 +1300,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_10")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_10")]
 
-        [Column("Order_Trouble_Misc_10")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_10")]
 
         public string OrderTroubleMisc10 { get; set; }
 
@@ -1313,9 +1313,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_11")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_11")]
 
-        [Column("Order_Trouble_Misc_11")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_11")]
 
         public string OrderTroubleMisc11 { get; set; }
 
@@ -1325,9 +1325,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_12")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_12")]
 
-        [Column("Order_Trouble_Misc_12")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_12")]
 
         public string OrderTroubleMisc12 { get; set; }
 
@@ -1337,9 +1337,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_13")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_13")]
 
-        [Column("Order_Trouble_Misc_13")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_13")]
 
         public string OrderTroubleMisc13 { get; set; }
 
@@ -1349,9 +1349,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_14")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_14")]
 
-        [Column("Order_Trouble_Misc_14")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_14")]
 
         public string OrderTroubleMisc14 { get; set; }
 
@@ -1361,9 +1361,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_15")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_15")]
 
-        [Column("Order_Trouble_Misc_15")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_15")]
 
         public string OrderTroubleMisc15 { get; set; }
 
@@ -1373,9 +1373,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_16")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_16")]
 
-        [Column("Order_Trouble_Misc_16")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_16")]
 
         public string OrderTroubleMisc16 { get; set; }
 
@@ -1385,9 +1385,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_17")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_17")]
 
-        [Column("Order_Trouble_Misc_17")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_17")]
 
         public string OrderTroubleMisc17 { get; set; }
 
@@ -1397,9 +1397,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_18")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_18")]
 
-        [Column("Order_Trouble_Misc_18")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_18")]
 
         public string OrderTroubleMisc18 { get; set; }
 
@@ -1409,9 +1409,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_19")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_19")]
 
-        [Column("Order_Trouble_Misc_19")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_19")]
 
         public string OrderTroubleMisc19 { get; set; }
 
@@ -1421,9 +1421,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_20")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_20")]
 
-        [Column("Order_Trouble_Misc_20")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_20")]
 
         public string OrderTroubleMisc20 { get; set; }
 
@@ -1435,9 +1435,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_21")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_21")]
 
-        [Column("Order_Trouble_Misc_21")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_21")]
 
         public string OrderTroubleMisc21 { get; set; }
 
@@ -1447,9 +1447,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_22")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_22")]
 
-        [Column("Order_Trouble_Misc_22")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_22")]
 
         public string OrderTroubleMisc22 { get; set; }
 
@@ -1459,9 +1459,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_23")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_23")]
 
-        [Column("Order_Trouble_Misc_23")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_23")]
 
         public string OrderTroubleMisc23 { get; set; }
 
@@ -1471,9 +1471,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_24")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_24")]
 
-        [Column("Order_Trouble_Misc_24")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_24")]
 
         public string OrderTroubleMisc24 { get; set; }
 
@@ -1483,9 +1483,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_25")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_25")]
 
-        [Column("Order_Trouble_Misc_25")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_25")]
 
         public string OrderTroubleMisc25 { get; set; }
 
@@ -1495,9 +1495,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_26")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_26")]
 
-        [Column("Order_Trouble_Misc_26")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_26")]
 
         public string OrderTroubleMisc26 { get; set; }
 
@@ -1507,9 +1507,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_27")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_27")]
 
-        [Column("Order_Trouble_Misc_27")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_27")]
 
         public string OrderTroubleMisc27 { get; set; }
 
@@ -1519,9 +1519,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_28")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_28")]
 
-        [Column("Order_Trouble_Misc_28")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_28")]
 
         public string OrderTroubleMisc28 { get; set; }
 
@@ -1531,9 +1531,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_29")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_29")]
 
-        [Column("Order_Trouble_Misc_29")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_29")]
 
         public string OrderTroubleMisc29 { get; set; }
 
@@ -1543,9 +1543,9 @@ namespace Unique.DTO.View.WorkOrderHeader
 
         /// </summary>
 
-        [ColumnAttribute("Order_Trouble_Misc_30")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_30")]
 
-        [Column("Order_Trouble_Misc_30")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_30")]
 
         public string OrderTroubleMisc30 { get; set; }
 

@@ -128,9 +128,9 @@ namespace Unique.DTO.View.WorkOrderLastActivity
 
         /// </summary>
 
-        [ColumnAttribute("orderGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("orderGUID")]
 
-        [Column("orderGUID")]
+        [Unique.Lib.NPoco.Column("orderGUID")]
 
         public Guid orderGUID { get; set; }
 
@@ -140,9 +140,9 @@ namespace Unique.DTO.View.WorkOrderLastActivity
 
         /// </summary>
 
-        [ColumnAttribute("Last_Activity_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Activity_Date")]
 
-        [Column("Last_Activity_Date")]
+        [Unique.Lib.NPoco.Column("Last_Activity_Date")]
 
         public DateTime? LastActivityDate { get; set; }
 

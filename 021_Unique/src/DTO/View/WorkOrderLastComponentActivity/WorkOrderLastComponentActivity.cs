@@ -154,9 +154,9 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
         /// </summary>
 
-        [ColumnAttribute("OrderGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrderGUID")]
 
-        [Column("OrderGUID")]
+        [Unique.Lib.NPoco.Column("OrderGUID")]
 
         public Guid OrderGUID { get; set; }
 
@@ -166,9 +166,9 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
         /// </summary>
 
-        [ColumnAttribute("RecordGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("RecordGUID")]
 
-        [Column("RecordGUID")]
+        [Unique.Lib.NPoco.Column("RecordGUID")]
 
         public Guid RecordGUID { get; set; }
 
@@ -178,9 +178,9 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
         /// </summary>
 
-        [ColumnAttribute("Last_Activity")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Activity")]
 
-        [Column("Last_Activity")]
+        [Unique.Lib.NPoco.Column("Last_Activity")]
 
         public DateTime? LastActivity { get; set; }
 

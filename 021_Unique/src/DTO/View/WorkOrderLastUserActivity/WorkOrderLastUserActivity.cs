@@ -157,9 +157,9 @@ namespace Unique.DTO.View.WorkOrderLastUserActivity
 
         /// </summary>
 
-        [ColumnAttribute("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
 
-        [Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
 
         public Guid GUID { get; set; }
 
@@ -169,9 +169,9 @@ namespace Unique.DTO.View.WorkOrderLastUserActivity
 
         /// </summary>
 
-        [ColumnAttribute("OrderGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrderGUID")]
 
-        [Column("OrderGUID")]
+        [Unique.Lib.NPoco.Column("OrderGUID")]
 
         public Guid OrderGUID { get; set; }
 
@@ -181,9 +181,9 @@ namespace Unique.DTO.View.WorkOrderLastUserActivity
 
         /// </summary>
 
-        [ColumnAttribute("UserGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("UserGUID")]
 
-        [Column("UserGUID")]
+        [Unique.Lib.NPoco.Column("UserGUID")]
 
         public Guid? UserGUID { get; set; }
 
@@ -193,9 +193,9 @@ namespace Unique.DTO.View.WorkOrderLastUserActivity
 
         /// </summary>
 
-        [ColumnAttribute("Last_Activity_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Last_Activity_Date")]
 
-        [Column("Last_Activity_Date")]
+        [Unique.Lib.NPoco.Column("Last_Activity_Date")]
 
         public DateTime? LastActivityDate { get; set; }
 

@@ -2,7 +2,6 @@ using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.Mvc.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.WorkOrderListViewExpanded

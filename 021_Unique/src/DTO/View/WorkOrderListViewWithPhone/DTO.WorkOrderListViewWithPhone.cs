@@ -112,228 +112,228 @@ namespace Unique.DTO.View.WorkOrderListViewWithPhone
  		/// Non-nullable and required by the GUIDField interface that DTOBasic implements. Each row
  		/// of the view is expected to carry a value here.
  		/// </summary>
- 		[ColumnAttribute("GUID")]
-        [Column("GUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
- 		[ColumnAttribute("Order_Number")]
-        [Column("Order_Number")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Number")]
+        [Unique.Lib.NPoco.Column("Order_Number")]
         public string OrderNumber { get; set; }
- 		[ColumnAttribute("Alternate_Order_Number")]
-        [Column("Alternate_Order_Number")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Alternate_Order_Number")]
+        [Unique.Lib.NPoco.Column("Alternate_Order_Number")]
         public string AlternateOrderNumber { get; set; }
  		/// <summary>
  		/// Open, due, close and last activity dates are all nullable, so any of them may be
  		/// missing. Code that subtracts one date from another, for example to get hours open or
  		/// hours past due, has to check for null first.
  		/// </summary>
- 		[ColumnAttribute("Open_Date")]
-        [Column("Open_Date")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Open_Date")]
+        [Unique.Lib.NPoco.Column("Open_Date")]
         public System.Nullable<System.DateTime> OpenDate { get; set; }
- 		[ColumnAttribute("Due_Date")]
-        [Column("Due_Date")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Due_Date")]
+        [Unique.Lib.NPoco.Column("Due_Date")]
         public System.Nullable<System.DateTime> DueDate { get; set; }
- 		[ColumnAttribute("Phone_Number")]
-        [Column("Phone_Number")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Phone_Number")]
+        [Unique.Lib.NPoco.Column("Phone_Number")]
         public string PhoneNumber { get; set; }
- 		[ColumnAttribute("Work_Order_Category")]
-        [Column("Work_Order_Category")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Work_Order_Category")]
+        [Unique.Lib.NPoco.Column("Work_Order_Category")]
         public string WorkOrderCategory { get; set; }
- 		[ColumnAttribute("Close_Date")]
-        [Column("Close_Date")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Close_Date")]
+        [Unique.Lib.NPoco.Column("Close_Date")]
         public System.Nullable<System.DateTime> CloseDate { get; set; }
  		/// <summary>
  		/// Nullable decimal, so a missing value stays null instead of turning into 0.
  		/// TotalHoursPastDue below follows the same rule, and a sum or comparison over either must
  		/// deal with null on its own.
  		/// </summary>
- 		[ColumnAttribute("Total_Hours_Open")]
-        [Column("Total_Hours_Open")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Total_Hours_Open")]
+        [Unique.Lib.NPoco.Column("Total_Hours_Open")]
         public System.Nullable<decimal> TotalHoursOpen { get; set; }
- 		[ColumnAttribute("Total_Hours_Past_Due")]
-        [Column("Total_Hours_Past_Due")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Total_Hours_Past_Due")]
+        [Unique.Lib.NPoco.Column("Total_Hours_Past_Due")]
         public System.Nullable<decimal> TotalHoursPastDue { get; set; }
- 		[ColumnAttribute("WorkFlowGUID")]
-        [Column("WorkFlowGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("WorkFlowGUID")]
+        [Unique.Lib.NPoco.Column("WorkFlowGUID")]
         public System.Nullable<System.Guid> WorkFlowGUID { get; set; }
- 		[ColumnAttribute("Work_Center_Name")]
-        [Column("Work_Center_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Work_Center_Name")]
+        [Unique.Lib.NPoco.Column("Work_Center_Name")]
         public string WorkCenterName { get; set; }
- 		[ColumnAttribute("Created_by_User_GUID")]
-        [Column("Created_by_User_GUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Created_by_User_GUID")]
+        [Unique.Lib.NPoco.Column("Created_by_User_GUID")]
         public System.Nullable<System.Guid> CreatedbyUserGUID { get; set; }
  		/// <summary>
  		/// Declared as a non-nullable byte, so the record can only hold 0 to 255, and a row cannot
  		/// show a missing status as anything other than a number in that range.
  		/// </summary>
- 		[ColumnAttribute("Current_Status")]
-        [Column("Current_Status")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Current_Status")]
+        [Unique.Lib.NPoco.Column("Current_Status")]
         public byte CurrentStatus { get; set; }
  		/// <summary>
  		/// Unlike SwitchGUID, BuildingGUID and the other foreign GUIDs, this one is not nullable.
  		/// The record has no way to represent a work order without a site, so the view is expected
  		/// to supply one on every row.
  		/// </summary>
- 		[ColumnAttribute("SiteGUID")]
-        [Column("SiteGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
- 		[ColumnAttribute("SwitchGUID")]
-        [Column("SwitchGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("SwitchGUID")]
+        [Unique.Lib.NPoco.Column("SwitchGUID")]
         public System.Nullable<System.Guid> SwitchGUID { get; set; }
- 		[ColumnAttribute("BuildingGUID")]
-        [Column("BuildingGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
         public System.Nullable<System.Guid> BuildingGUID { get; set; }
- 		[ColumnAttribute("OrganizationGUID")]
-        [Column("OrganizationGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("OrganizationGUID")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public System.Nullable<System.Guid> OrganizationGUID { get; set; }
- 		[ColumnAttribute("SubscriberGUID")]
-        [Column("SubscriberGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
         public System.Nullable<System.Guid> SubscriberGUID { get; set; }
- 		[ColumnAttribute("AccountGUID")]
-        [Column("AccountGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("AccountGUID")]
+        [Unique.Lib.NPoco.Column("AccountGUID")]
         public System.Nullable<System.Guid> AccountGUID { get; set; }
- 		[ColumnAttribute("Contact_Name")]
-        [Column("Contact_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Contact_Name")]
+        [Unique.Lib.NPoco.Column("Contact_Name")]
         public string ContactName { get; set; }
- 		[ColumnAttribute("Contact_Phone")]
-        [Column("Contact_Phone")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Contact_Phone")]
+        [Unique.Lib.NPoco.Column("Contact_Phone")]
         public string ContactPhone { get; set; }
- 		[ColumnAttribute("SentToUserGUID")]
-        [Column("SentToUserGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("SentToUserGUID")]
+        [Unique.Lib.NPoco.Column("SentToUserGUID")]
         public System.Nullable<System.Guid> SentToUserGUID { get; set; }
- 		[ColumnAttribute("WorkCenterGUID")]
-        [Column("WorkCenterGUID")]
+ 		[Unique.Utilities.DTO.Reflection.Column("WorkCenterGUID")]
+        [Unique.Lib.NPoco.Column("WorkCenterGUID")]
         public System.Nullable<System.Guid> WorkCenterGUID { get; set; }
  		/// <summary>
  		/// Nullable bool, so it has three states. Null is kept apart from false, and code that
  		/// tests it has to choose how to treat null.
  		/// </summary>
- 		[ColumnAttribute("IsTroubleTicket")]
-        [Column("IsTroubleTicket")]
+ 		[Unique.Utilities.DTO.Reflection.Column("IsTroubleTicket")]
+        [Unique.Lib.NPoco.Column("IsTroubleTicket")]
         public System.Nullable<bool> IsTroubleTicket { get; set; }
- 		[ColumnAttribute("LastActivityDate")]
-        [Column("LastActivityDate")]
+ 		[Unique.Utilities.DTO.Reflection.Column("LastActivityDate")]
+        [Unique.Lib.NPoco.Column("LastActivityDate")]
         public System.Nullable<System.DateTime> LastActivityDate { get; set; }
- 		[ColumnAttribute("Work_Flow_Name")]
-        [Column("Work_Flow_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Work_Flow_Name")]
+        [Unique.Lib.NPoco.Column("Work_Flow_Name")]
         public string WorkFlowName { get; set; }
- 		[ColumnAttribute("User_Name")]
-        [Column("User_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("User_Name")]
+        [Unique.Lib.NPoco.Column("User_Name")]
         public string UserName { get; set; }
- 		[ColumnAttribute("Site")]
-        [Column("Site")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Site")]
+        [Unique.Lib.NPoco.Column("Site")]
         public string Site { get; set; }
- 		[ColumnAttribute("Switch_Name")]
-        [Column("Switch_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Switch_Name")]
+        [Unique.Lib.NPoco.Column("Switch_Name")]
         public string SwitchName { get; set; }
- 		[ColumnAttribute("Building_Name")]
-        [Column("Building_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Building_Name")]
+        [Unique.Lib.NPoco.Column("Building_Name")]
         public string BuildingName { get; set; }
- 		[ColumnAttribute("Organization_Name")]
-        [Column("Organization_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Organization_Name")]
+        [Unique.Lib.NPoco.Column("Organization_Name")]
         public string OrganizationName { get; set; }
- 		[ColumnAttribute("Subscriber_Last_Name")]
-        [Column("Subscriber_Last_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Subscriber_Last_Name")]
+        [Unique.Lib.NPoco.Column("Subscriber_Last_Name")]
         public string SubscriberLastName { get; set; }
- 		[ColumnAttribute("Subscriber_First_Name")]
-        [Column("Subscriber_First_Name")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Subscriber_First_Name")]
+        [Unique.Lib.NPoco.Column("Subscriber_First_Name")]
         public string SubscriberFirstName { get; set; }
- 		[ColumnAttribute("Account_Number")]
-        [Column("Account_Number")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Account_Number")]
+        [Unique.Lib.NPoco.Column("Account_Number")]
         public string AccountNumber { get; set; }
  		/// <summary>
  		/// Thirty free-form text columns, Order_Trouble_Misc_1 to Order_Trouble_Misc_30, numbered
  		/// without gaps. Each has a matching Fn method in SchemaName, and any added column needs
  		/// the same pair of attributes.
  		/// </summary>
- 		[ColumnAttribute("Order_Trouble_Misc_1")]
-        [Column("Order_Trouble_Misc_1")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_1")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_1")]
         public string OrderTroubleMisc1 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_2")]
-        [Column("Order_Trouble_Misc_2")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_2")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_2")]
         public string OrderTroubleMisc2 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_3")]
-        [Column("Order_Trouble_Misc_3")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_3")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_3")]
         public string OrderTroubleMisc3 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_4")]
-        [Column("Order_Trouble_Misc_4")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_4")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_4")]
         public string OrderTroubleMisc4 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_5")]
-        [Column("Order_Trouble_Misc_5")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_5")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_5")]
         public string OrderTroubleMisc5 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_6")]
-        [Column("Order_Trouble_Misc_6")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_6")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_6")]
         public string OrderTroubleMisc6 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_7")]
-        [Column("Order_Trouble_Misc_7")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_7")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_7")]
         public string OrderTroubleMisc7 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_8")]
-        [Column("Order_Trouble_Misc_8")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_8")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_8")]
         public string OrderTroubleMisc8 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_9")]
-        [Column("Order_Trouble_Misc_9")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_9")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_9")]
         public string OrderTroubleMisc9 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_10")]
-        [Column("Order_Trouble_Misc_10")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_10")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_10")]
         public string OrderTroubleMisc10 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_11")]
-        [Column("Order_Trouble_Misc_11")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_11")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_11")]
         public string OrderTroubleMisc11 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_12")]
-        [Column("Order_Trouble_Misc_12")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_12")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_12")]
         public string OrderTroubleMisc12 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_13")]
-        [Column("Order_Trouble_Misc_13")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_13")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_13")]
         public string OrderTroubleMisc13 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_14")]
-        [Column("Order_Trouble_Misc_14")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_14")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_14")]
         public string OrderTroubleMisc14 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_15")]
-        [Column("Order_Trouble_Misc_15")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_15")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_15")]
         public string OrderTroubleMisc15 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_16")]
-        [Column("Order_Trouble_Misc_16")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_16")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_16")]
         public string OrderTroubleMisc16 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_17")]
-        [Column("Order_Trouble_Misc_17")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_17")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_17")]
         public string OrderTroubleMisc17 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_18")]
-        [Column("Order_Trouble_Misc_18")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_18")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_18")]
         public string OrderTroubleMisc18 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_19")]
-        [Column("Order_Trouble_Misc_19")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_19")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_19")]
         public string OrderTroubleMisc19 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_20")]
-        [Column("Order_Trouble_Misc_20")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_20")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_20")]
         public string OrderTroubleMisc20 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_21")]
-        [Column("Order_Trouble_Misc_21")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_21")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_21")]
         public string OrderTroubleMisc21 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_22")]
-        [Column("Order_Trouble_Misc_22")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_22")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_22")]
         public string OrderTroubleMisc22 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_23")]
-        [Column("Order_Trouble_Misc_23")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_23")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_23")]
         public string OrderTroubleMisc23 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_24")]
-        [Column("Order_Trouble_Misc_24")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_24")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_24")]
         public string OrderTroubleMisc24 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_25")]
-        [Column("Order_Trouble_Misc_25")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_25")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_25")]
         public string OrderTroubleMisc25 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_26")]
-        [Column("Order_Trouble_Misc_26")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_26")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_26")]
         public string OrderTroubleMisc26 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_27")]
-        [Column("Order_Trouble_Misc_27")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_27")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_27")]
         public string OrderTroubleMisc27 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_28")]
-        [Column("Order_Trouble_Misc_28")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_28")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_28")]
         public string OrderTroubleMisc28 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_29")]
-        [Column("Order_Trouble_Misc_29")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_29")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_29")]
         public string OrderTroubleMisc29 { get; set; }
- 		[ColumnAttribute("Order_Trouble_Misc_30")]
-        [Column("Order_Trouble_Misc_30")]
+ 		[Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_30")]
+        [Unique.Lib.NPoco.Column("Order_Trouble_Misc_30")]
         public string OrderTroubleMisc30 { get; set; }
 		
 		

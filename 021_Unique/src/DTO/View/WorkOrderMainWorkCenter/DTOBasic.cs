@@ -28,7 +28,7 @@ public class DTOBasic : IDTOBase , Unique.CoreBase.DTO.GUIDField
   /// NPoco one repeats the same name as a literal. Renaming a view column means updating the
   /// constant and the literal together, or the two mappings point at different columns.
   /// </summary>
-  [Column(SchemaDef.FdSentToWorkCenterUserGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSentToWorkCenterUserGUID)]
   [Lib.NPoco.Column("SentToWorkCenterUserGUID")]
   public Guid? SentToWorkCenterUserGUID { get; set; }
 
@@ -36,57 +36,57 @@ public class DTOBasic : IDTOBase , Unique.CoreBase.DTO.GUIDField
   /// This is a non-nullable byte, so its range is 0 to 255, and a new instance holds 0 until a row
   /// fills it.
   /// </summary>
-  [Column(SchemaDef.FdWorkCenterStatus)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdWorkCenterStatus)]
   [Lib.NPoco.Column("Work_Center_Status")]
   public byte WorkCenterStatus { get; set; }
 
   /// <summary>
   /// This is non-nullable, as is SiteGUID; every other GUID column on this row is nullable.
   /// </summary>
-  [Column(SchemaDef.FdGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdGUID)]
   [Lib.NPoco.Column("GUID")]
   public Guid GUID { get; set; }
 
-  [Column(SchemaDef.FdOrderNumber)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderNumber)]
   [Lib.NPoco.Column("Order_Number")]
   public string OrderNumber { get; set; }
 
-  [Column(SchemaDef.FdAlternateOrderNumber)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdAlternateOrderNumber)]
   [Lib.NPoco.Column("Alternate_Order_Number")]
   public string AlternateOrderNumber { get; set; }
 
-  [Column(SchemaDef.FdOpenDate)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOpenDate)]
   [Lib.NPoco.Column("Open_Date")]
   public DateTime? OpenDate { get; set; }
 
-  [Column(SchemaDef.FdDueDate)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDueDate)]
   [Lib.NPoco.Column("Due_Date")]
   public DateTime? DueDate { get; set; }
 
-  [Column(SchemaDef.FdCloseDate)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCloseDate)]
   [Lib.NPoco.Column("Close_Date")]
   public DateTime? CloseDate { get; set; }
 
   /// <summary>
   /// The decimal is nullable, so a row without hours stays null rather than reading as zero.
   /// </summary>
-  [Column(SchemaDef.FdTotalHoursOpen)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdTotalHoursOpen)]
   [Lib.NPoco.Column("Total_Hours_Open")]
   public decimal? TotalHoursOpen { get; set; }
 
-  [Column(SchemaDef.FdTotalHoursPastDue)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdTotalHoursPastDue)]
   [Lib.NPoco.Column("Total_Hours_Past_Due")]
   public decimal? TotalHoursPastDue { get; set; }
 
-  [Column(SchemaDef.FdWorkFlowGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdWorkFlowGUID)]
   [Lib.NPoco.Column("WorkFlowGUID")]
   public Guid? WorkFlowGUID { get; set; }
 
-  [Column(SchemaDef.FdWorkOrderCategory)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdWorkOrderCategory)]
   [Lib.NPoco.Column("Work_Order_Category")]
   public string WorkOrderCategory { get; set; }
 
-  [Column(SchemaDef.FdWorkCenterName)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdWorkCenterName)]
   [Lib.NPoco.Column("Work_Center_Name")]
   public string WorkCenterName { get; set; }
 
@@ -94,77 +94,77 @@ public class DTOBasic : IDTOBase , Unique.CoreBase.DTO.GUIDField
   /// The lower-case "by" matches FdCreatedbyUserGUID and the view column, so the spelling is part
   /// of the mapping.
   /// </summary>
-  [Column(SchemaDef.FdCreatedbyUserGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCreatedbyUserGUID)]
   [Lib.NPoco.Column("Created_by_User_GUID")]
   public Guid? CreatedbyUserGUID { get; set; }
 
   /// <summary>
   /// This is non-nullable like WorkCenterStatus, and the two statuses are separate columns.
   /// </summary>
-  [Column(SchemaDef.FdCurrentStatus)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdCurrentStatus)]
   [Lib.NPoco.Column("Current_Status")]
   public byte CurrentStatus { get; set; }
 
-  [Column(SchemaDef.FdSiteGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSiteGUID)]
   [Lib.NPoco.Column("SiteGUID")]
   public Guid SiteGUID { get; set; }
 
-  [Column(SchemaDef.FdSwitchGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSwitchGUID)]
   [Lib.NPoco.Column("SwitchGUID")]
   public Guid? SwitchGUID { get; set; }
 
-  [Column(SchemaDef.FdBuildingGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdBuildingGUID)]
   [Lib.NPoco.Column("BuildingGUID")]
   public Guid? BuildingGUID { get; set; }
 
-  [Column(SchemaDef.FdOrganizationGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrganizationGUID)]
   [Lib.NPoco.Column("OrganizationGUID")]
   public Guid? OrganizationGUID { get; set; }
 
-  [Column(SchemaDef.FdSubscriberGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSubscriberGUID)]
   [Lib.NPoco.Column("SubscriberGUID")]
   public Guid? SubscriberGUID { get; set; }
 
-  [Column(SchemaDef.FdAccountGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdAccountGUID)]
   [Lib.NPoco.Column("AccountGUID")]
   public Guid? AccountGUID { get; set; }
 
-  [Column(SchemaDef.FdContactName)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdContactName)]
   [Lib.NPoco.Column("Contact_Name")]
   public string ContactName { get; set; }
 
-  [Column(SchemaDef.FdContactPhone)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdContactPhone)]
   [Lib.NPoco.Column("Contact_Phone")]
   public string ContactPhone { get; set; }
 
-  [Column(SchemaDef.FdSentToUserGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdSentToUserGUID)]
   [Lib.NPoco.Column("SentToUserGUID")]
   public Guid? SentToUserGUID { get; set; }
 
-  [Column(SchemaDef.FdWorkCenterGUID)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdWorkCenterGUID)]
   [Lib.NPoco.Column("WorkCenterGUID")]
   public Guid? WorkCenterGUID { get; set; }
 
   /// <summary>
   /// The bool is nullable, so a row may carry no value, which is distinct from false.
   /// </summary>
-  [Column(SchemaDef.FdIsTroubleTicket)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdIsTroubleTicket)]
   [Lib.NPoco.Column("IsTroubleTicket")]
   public bool? IsTroubleTicket { get; set; }
 
-  [Column(SchemaDef.FdResourceMgr)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdResourceMgr)]
   [Lib.NPoco.Column("Resource_Mgr")]
   public string ResourceMgr { get; set; }
 
-  [Column(SchemaDef.FdAssignedUser)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdAssignedUser)]
   [Lib.NPoco.Column("Assigned_User")]
   public string AssignedUser { get; set; }
 
-  [Column(SchemaDef.FdDescription)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdDescription)]
   [Lib.NPoco.Column("Description")]
   public string Description { get; set; }
 
-  [Column(SchemaDef.FdPortalRequest)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdPortalRequest)]
   [Lib.NPoco.Column("Portal_Request")]
   public string PortalRequest { get; set; }
 
@@ -173,123 +173,123 @@ public class DTOBasic : IDTOBase , Unique.CoreBase.DTO.GUIDField
   /// FdOrderTroubleMiscN and the column is Order_Trouble_Misc_N. The list view's SchemaDef uses the
   /// same thirty column names.
   /// </summary>
-  [Column(SchemaDef.FdOrderTroubleMisc1)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc1)]
   [Lib.NPoco.Column("Order_Trouble_Misc_1")]
   public string OrderTroubleMisc1 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc2)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc2)]
   [Lib.NPoco.Column("Order_Trouble_Misc_2")]
   public string OrderTroubleMisc2 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc3)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc3)]
   [Lib.NPoco.Column("Order_Trouble_Misc_3")]
   public string OrderTroubleMisc3 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc4)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc4)]
   [Lib.NPoco.Column("Order_Trouble_Misc_4")]
   public string OrderTroubleMisc4 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc5)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc5)]
   [Lib.NPoco.Column("Order_Trouble_Misc_5")]
   public string OrderTroubleMisc5 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc6)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc6)]
   [Lib.NPoco.Column("Order_Trouble_Misc_6")]
   public string OrderTroubleMisc6 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc7)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc7)]
   [Lib.NPoco.Column("Order_Trouble_Misc_7")]
   public string OrderTroubleMisc7 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc8)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc8)]
   [Lib.NPoco.Column("Order_Trouble_Misc_8")]
   public string OrderTroubleMisc8 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc9)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc9)]
   [Lib.NPoco.Column("Order_Trouble_Misc_9")]
   public string OrderTroubleMisc9 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc10)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc10)]
   [Lib.NPoco.Column("Order_Trouble_Misc_10")]
   public string OrderTroubleMisc10 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc11)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc11)]
   [Lib.NPoco.Column("Order_Trouble_Misc_11")]
   public string OrderTroubleMisc11 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc12)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc12)]
   [Lib.NPoco.Column("Order_Trouble_Misc_12")]
   public string OrderTroubleMisc12 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc13)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc13)]
   [Lib.NPoco.Column("Order_Trouble_Misc_13")]
   public string OrderTroubleMisc13 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc14)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc14)]
   [Lib.NPoco.Column("Order_Trouble_Misc_14")]
   public string OrderTroubleMisc14 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc15)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc15)]
   [Lib.NPoco.Column("Order_Trouble_Misc_15")]
   public string OrderTroubleMisc15 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc16)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc16)]
   [Lib.NPoco.Column("Order_Trouble_Misc_16")]
   public string OrderTroubleMisc16 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc17)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc17)]
   [Lib.NPoco.Column("Order_Trouble_Misc_17")]
   public string OrderTroubleMisc17 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc18)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc18)]
   [Lib.NPoco.Column("Order_Trouble_Misc_18")]
   public string OrderTroubleMisc18 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc19)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc19)]
   [Lib.NPoco.Column("Order_Trouble_Misc_19")]
   public string OrderTroubleMisc19 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc20)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc20)]
   [Lib.NPoco.Column("Order_Trouble_Misc_20")]
   public string OrderTroubleMisc20 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc21)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc21)]
   [Lib.NPoco.Column("Order_Trouble_Misc_21")]
   public string OrderTroubleMisc21 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc22)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc22)]
   [Lib.NPoco.Column("Order_Trouble_Misc_22")]
   public string OrderTroubleMisc22 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc23)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc23)]
   [Lib.NPoco.Column("Order_Trouble_Misc_23")]
   public string OrderTroubleMisc23 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc24)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc24)]
   [Lib.NPoco.Column("Order_Trouble_Misc_24")]
   public string OrderTroubleMisc24 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc25)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc25)]
   [Lib.NPoco.Column("Order_Trouble_Misc_25")]
   public string OrderTroubleMisc25 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc26)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc26)]
   [Lib.NPoco.Column("Order_Trouble_Misc_26")]
   public string OrderTroubleMisc26 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc27)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc27)]
   [Lib.NPoco.Column("Order_Trouble_Misc_27")]
   public string OrderTroubleMisc27 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc28)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc28)]
   [Lib.NPoco.Column("Order_Trouble_Misc_28")]
   public string OrderTroubleMisc28 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc29)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc29)]
   [Lib.NPoco.Column("Order_Trouble_Misc_29")]
   public string OrderTroubleMisc29 { get; set; }
 
-  [Column(SchemaDef.FdOrderTroubleMisc30)]
+  [Unique.Utilities.DTO.Reflection.Column(SchemaDef.FdOrderTroubleMisc30)]
   [Lib.NPoco.Column("Order_Trouble_Misc_30")]
   public string OrderTroubleMisc30 { get; set; }
 

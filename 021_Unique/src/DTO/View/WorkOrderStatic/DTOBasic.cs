@@ -1,4 +1,3 @@
-using Unique.Base.Main;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;

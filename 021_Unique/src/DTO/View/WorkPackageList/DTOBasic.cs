@@ -1,5 +1,4 @@
 using System;
-using Unique.Base.Main;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;

@@ -1,4 +1,3 @@
-using ZenleMex;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 //@[betsAddUsingView]

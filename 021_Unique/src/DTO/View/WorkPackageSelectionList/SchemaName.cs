@@ -1,6 +1,4 @@
-using ZenleMex;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.ValidationAssistant;
 using Unique.Utilities.DTO.Reflection;
 //@[betsAddView]
 

@@ -1,5 +1,4 @@
 using System;
-using ZenleMex;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 //@[betsAddUsingView]

@@ -2,8 +2,6 @@ using System.Data.SqlTypes;
 using Unique.Utilities;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase;
-using Unique.CoreBase.FieldSchema;
-using Unique.CoreBase.Root.DataSchema;
 
 namespace Unique.DTO.View.WorkProjectFullApprovalStatusTCO
 {

@@ -7,7 +7,6 @@ using Unique.CoreBase;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.FieldSchema;
 
 namespace Unique.DTO.View.WorkProjectNoteList
 {

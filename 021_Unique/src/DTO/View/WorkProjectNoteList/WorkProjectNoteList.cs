@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.CoreBase.ClassExtension;
 using Unique.Utilities.DTO;
 
 namespace Unique.DTO.View.WorkProjectNoteList

@@ -1,10 +1,8 @@
 using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.Root.DAOCore.DAOInterface;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
-using Unique.Base;
 
 namespace Unique.DTO.View.WorkProjectRMApprovalStatus
 {

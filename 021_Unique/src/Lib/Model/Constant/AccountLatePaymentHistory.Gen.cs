@@ -1,5 +1,4 @@
 using System;
-using Unique.Lib.Model.Meta;
 using System.Diagnostics.CodeAnalysis;
 namespace Unique.Lib.Model.Constant {
     /// <summary>

@@ -1,4 +1,3 @@
-using Unique.Lib.Model.Meta;
 using System.Diagnostics.CodeAnalysis;
 namespace Unique.Lib.Model.Constant {
     /// <summary>

@@ -1,5 +1,4 @@
 using Unique;
-using Unique.Base.Utility;
 
 namespace Unique.Lib.Model.Constant
 {

@@ -1,5 +1,4 @@
 #pragma warning disable 1591
-using Unique.Lib.Helper;
 
 namespace Unique.Lib.Model.Constant
 {

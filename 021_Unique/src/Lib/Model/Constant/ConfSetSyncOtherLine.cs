@@ -1,17 +1,9 @@
 using System.Web;
 
 using Unique;
-using Unique.Cairs.IntegrationAPI;
 using Unique.Meta;
 using Unique.Lib.Model;
 using Unique.Lib.Model.Constant;
-using Unique.Cairs.MetaData;
-using NSSupport;
-using Unique.Cairs.ResultsProducer;
-using Classes.Results;
-using Unique.Cairs.APIBase;
-using Classes.Results.DAL;
-using Classes.Results.Cairs;
 
 namespace Unique.Lib.Model.Constant {
     /// <summary>

@@ -1,8 +1,4 @@
 using System.Web;
-using Unique.Lib.Extensions;
-using Unique.Lib.Interface;
-using Unique.Lib.Library;
-using Unique.Lib.Library.Search;
 using Unique.Lib.Model;
 
 namespace Unique.Lib.Model.Constant

@@ -1,6 +1,5 @@
 using System;
 using Unique.Meta;
-using Unique.Meta.Utility;
 
 namespace Unique.Lib.Model.Constant
 {

@@ -8,7 +8,6 @@ namespace Unique.Lib.Model.Display
 	using NPoco;
 
 	using Unique.Lib;
-	using Unique.Lib.Attributes;
 
     #region MatchPattern Classes
     #region Data classes

@@ -1,4 +1,3 @@
-using Unique.Lib.Model.BaseTypes;
 using Unique.Lib.NPoco;
 
 namespace Unique.Lib.Model.Display

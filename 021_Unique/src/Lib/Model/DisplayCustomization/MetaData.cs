@@ -1,7 +1,6 @@
 using System.Collections.Generic;
 using System.ComponentModel;
 using MD = System.ComponentModel.DataAnnotations;
-using DH = Unique.DataHelper;
 
 
 namespace Unique.Lib.Model.DisplayCustomization

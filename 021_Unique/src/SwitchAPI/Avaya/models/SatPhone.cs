@@ -2,8 +2,6 @@ using System.Web.Caching;
 using Renci.SshNet;
 using Unique.DTO.Table;
 using Unique.NetworkTools.SSHConsole;
-using Unique.ServiceManagerLogging;
-using Unique.SwitchSyncAPI.Foundation;
 using System;
 using Unique.SwitchAPI.Foundation.Switch;
 

@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
 #pragma warning disable 0169
 
-namespace Bravovo.DTO.Table.BillingCustomerCode
+namespace Unique.DTO.Table.BillingCustomerCode
 {
     /// <summary>
     /// Column names of BillingCustomerCode as compile-time constants. Every SchemaName method

@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
 #pragma warning disable 0169
 
-namespace Bravovo.DTO.Table.BillingCustomerCodeSyncRequest
+namespace Unique.DTO.Table.BillingCustomerCodeSyncRequest
 {
     public class SchemaDef
     {
@@ -48,20 +48,20 @@ namespace Bravovo.DTO.Table.BillingCustomerCodeSyncRequest
     [Serializable ()]
     [TableOrViewAttribute ("BillingCustomerCodeSyncRequest")]
     [TableName("BillingCustomerCodeSyncRequest")]
-    [Bravovo.Lib.NPoco.PrimaryKey("CustomerCodeGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("CustomerCodeGUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
-        [Bravovo.Lib.NPoco.Column("CustomerCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID")]
+        [Unique.Lib.NPoco.Column("CustomerCodeGUID")]
         public Guid CustomerCodeGUID { get; set; }
         /// <summary>
         /// Non-nullable, so an unset value is DateTime.MinValue. IsMatch compares ticks, so a
         /// change of Kind alone is not detected.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.Column("Request_Date")]
-        [Bravovo.Lib.NPoco.Column("Request_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Request_Date")]
+        [Unique.Lib.NPoco.Column("Request_Date")]
         public DateTime RequestDate { get; set; }
 #region helper method
 

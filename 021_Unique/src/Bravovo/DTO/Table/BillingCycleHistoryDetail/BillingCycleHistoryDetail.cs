@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
 #pragma warning disable 0169
 
-namespace Bravovo.DTO.Table.BillingCycleHistoryDetail
+namespace Unique.DTO.Table.BillingCycleHistoryDetail
 {
     public class SchemaDef
     {
@@ -50,17 +50,17 @@ namespace Bravovo.DTO.Table.BillingCycleHistoryDetail
     [Serializable ()]
     [TableOrViewAttribute ("BillingCycleHistoryDetail")]
     [TableName("BillingCycleHistoryDetail")]
-    [Bravovo.Lib.NPoco.PrimaryKey("BilledHistoryGUID,BillingCycleHistoryGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("BilledHistoryGUID,BillingCycleHistoryGUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("BillingCycleHistoryGUID")]
-        [Bravovo.Lib.NPoco.Column("BillingCycleHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("BillingCycleHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BillingCycleHistoryGUID")]
         public Guid BillingCycleHistoryGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
-        [Bravovo.Lib.NPoco.Column("BilledHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("BilledHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BilledHistoryGUID")]
         public Guid BilledHistoryGUID { get; set; }
 #region helper method
 

@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
 #pragma warning disable 0169
 
-namespace Bravovo.DTO.Table.BillingCycleHistoryFailedAccount
+namespace Unique.DTO.Table.BillingCycleHistoryFailedAccount
 {
     public class SchemaDef
     {
@@ -73,29 +73,29 @@ namespace Bravovo.DTO.Table.BillingCycleHistoryFailedAccount
     [Serializable ()]
     [TableOrViewAttribute ("BillingCycleHistoryFailedAccount")]
     [TableName("BillingCycleHistoryFailedAccount")]
-    [Bravovo.Lib.NPoco.PrimaryKey("BillingAccountGUID,BillingCycleHistoryGUID")]
+    [Unique.Lib.NPoco.PrimaryKey("BillingAccountGUID,BillingCycleHistoryGUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("BillingCycleHistoryGUID")]
-        [Bravovo.Lib.NPoco.Column("BillingCycleHistoryGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("BillingCycleHistoryGUID")]
+        [Unique.Lib.NPoco.Column("BillingCycleHistoryGUID")]
         public Guid BillingCycleHistoryGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
-        [Bravovo.Lib.NPoco.Column("BillingAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
+        [Unique.Lib.NPoco.Column("BillingAccountGUID")]
         public Guid BillingAccountGUID { get; set; }
         /// <summary>
         /// Status, ErrorMessage and TechnicalDetails are plain strings and may be null.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.Column("Status")]
-        [Bravovo.Lib.NPoco.Column("Status")]
+        [Unique.Utilities.DTO.Reflection.Column("Status")]
+        [Unique.Lib.NPoco.Column("Status")]
         public String Status { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Error_Message")]
-        [Bravovo.Lib.NPoco.Column("Error_Message")]
+        [Unique.Utilities.DTO.Reflection.Column("Error_Message")]
+        [Unique.Lib.NPoco.Column("Error_Message")]
         public String ErrorMessage { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Technical_Details")]
-        [Bravovo.Lib.NPoco.Column("Technical_Details")]
+        [Unique.Utilities.DTO.Reflection.Column("Technical_Details")]
+        [Unique.Lib.NPoco.Column("Technical_Details")]
         public String TechnicalDetails { get; set; }
 #region helper method
 

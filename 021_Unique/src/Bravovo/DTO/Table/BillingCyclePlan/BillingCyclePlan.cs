@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
 #pragma warning disable 0169
 
-namespace Bravovo.DTO.Table.BillingCyclePlan
+namespace Unique.DTO.Table.BillingCyclePlan
 {
     /// <summary>
     /// Column names as constants. They must stay equal to the literals in the DTOBasic attributes
@@ -89,41 +89,41 @@ namespace Bravovo.DTO.Table.BillingCyclePlan
     [Serializable ()]
     [TableOrViewAttribute ("BillingCyclePlan")]
     [TableName("BillingCyclePlan")]
-    [Bravovo.Lib.NPoco.PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("GUID")]
-        [Bravovo.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
         /// <summary>
         /// Byte limits Sequence to 0–255.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.Column("Sequence")]
-        [Bravovo.Lib.NPoco.Column("Sequence")]
+        [Unique.Utilities.DTO.Reflection.Column("Sequence")]
+        [Unique.Lib.NPoco.Column("Sequence")]
         public Byte Sequence { get; set; }
         /// <summary>
         /// All four date properties are non-nullable, so an unset one holds DateTime.MinValue
         /// rather than no value.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.Column("From_Date")]
-        [Bravovo.Lib.NPoco.Column("From_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("From_Date")]
+        [Unique.Lib.NPoco.Column("From_Date")]
         public DateTime FromDate { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("To_Date")]
-        [Bravovo.Lib.NPoco.Column("To_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("To_Date")]
+        [Unique.Lib.NPoco.Column("To_Date")]
         public DateTime ToDate { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Billing_Date")]
-        [Bravovo.Lib.NPoco.Column("Billing_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Billing_Date")]
+        [Unique.Lib.NPoco.Column("Billing_Date")]
         public DateTime BillingDate { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Due_Date")]
-        [Bravovo.Lib.NPoco.Column("Due_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Due_Date")]
+        [Unique.Lib.NPoco.Column("Due_Date")]
         public DateTime DueDate { get; set; }
         /// <summary>
         /// Stored as a raw number, 0–255, with no meaning attached in this class.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.Column("Account_Type")]
-        [Bravovo.Lib.NPoco.Column("Account_Type")]
+        [Unique.Utilities.DTO.Reflection.Column("Account_Type")]
+        [Unique.Lib.NPoco.Column("Account_Type")]
         public Byte AccountType { get; set; }
 #region helper method
 

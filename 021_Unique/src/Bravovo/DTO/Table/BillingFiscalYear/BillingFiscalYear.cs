@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
 #pragma warning disable 0169
 
-namespace Bravovo.DTO.Table.BillingFiscalYear
+namespace Unique.DTO.Table.BillingFiscalYear
 {
     /// <summary>
     /// Column names as compile-time constants. They repeat the literals in the DTOBasic attributes
@@ -74,29 +74,29 @@ namespace Bravovo.DTO.Table.BillingFiscalYear
     [Serializable ()]
     [TableOrViewAttribute ("BillingFiscalYear")]
     [TableName("BillingFiscalYear")]
-    [Bravovo.Lib.NPoco.PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("GUID")]
-        [Bravovo.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Fiscal_Year_Name")]
-        [Bravovo.Lib.NPoco.Column("Fiscal_Year_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year_Name")]
+        [Unique.Lib.NPoco.Column("Fiscal_Year_Name")]
         public String FiscalYearName { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Fiscal_Year_Start_Date")]
-        [Bravovo.Lib.NPoco.Column("Fiscal_Year_Start_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year_Start_Date")]
+        [Unique.Lib.NPoco.Column("Fiscal_Year_Start_Date")]
         public DateTime FiscalYearStartDate { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Fiscal_Year_End_Date")]
-        [Bravovo.Lib.NPoco.Column("Fiscal_Year_End_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year_End_Date")]
+        [Unique.Lib.NPoco.Column("Fiscal_Year_End_Date")]
         public DateTime FiscalYearEndDate { get; set; }
         /// <summary>
         /// This is the only nullable column here, so a row can have no default account. IsMatch
         /// treats two nulls as equal and a null against a value as different.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.Column("DefaultAccountGUID")]
-        [Bravovo.Lib.NPoco.Column("DefaultAccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("DefaultAccountGUID")]
+        [Unique.Lib.NPoco.Column("DefaultAccountGUID")]
         public Guid?  DefaultAccountGUID { get; set; }
 #region helper method
 

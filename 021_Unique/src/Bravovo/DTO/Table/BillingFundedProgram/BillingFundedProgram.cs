@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
 #pragma warning disable 0169
 
-namespace Bravovo.DTO.Table.BillingFundedProgram
+namespace Unique.DTO.Table.BillingFundedProgram
 {
 #region DTO Class
 
@@ -16,19 +16,19 @@ namespace Bravovo.DTO.Table.BillingFundedProgram
     [Serializable ()]
     [TableOrViewAttribute ("BillingFundedProgram")]
     [TableName("BillingFundedProgram")]
-    [Bravovo.Lib.NPoco.PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
-        [Bravovo.Utilities.DTO.Reflection.PrimaryKey]
-        [Bravovo.Utilities.DTO.Reflection.Column("GUID")]
-        [Bravovo.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.PrimaryKey]
+        [Unique.Utilities.DTO.Reflection.Column("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Funded_Program")]
-        [Bravovo.Lib.NPoco.Column("Funded_Program")]
+        [Unique.Utilities.DTO.Reflection.Column("Funded_Program")]
+        [Unique.Lib.NPoco.Column("Funded_Program")]
         public String FundedProgram { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Mission_Funded")]
-        [Bravovo.Lib.NPoco.Column("Mission_Funded")]
+        [Unique.Utilities.DTO.Reflection.Column("Mission_Funded")]
+        [Unique.Lib.NPoco.Column("Mission_Funded")]
         public Boolean MissionFunded { get; set; }
 #region helper method
 

@@ -1,13 +1,13 @@
 using System;
 using System.Collections.Generic;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.DTO.DAOCore;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
-using Bravovo.CAIRS.Common.Schema.Interfaces;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.DTO.DAOCore;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
+using Unique.CAIRS.Common.Schema.Interfaces;
 
 
-namespace Bravovo.DTO.Table.BulkImportCiscoPhone
+namespace Unique.DTO.Table.BulkImportCiscoPhone
 {
     // Global DTO Schema Definition -- Expose Schema
     [System.Serializable]
@@ -64,7 +64,7 @@ namespace Bravovo.DTO.Table.BulkImportCiscoPhone
         /// interface. A null billing start reads as DateTime.MinValue, and the setter always stores
         /// a value, so assigning StartDate back to itself turns a null start into MinValue.
         /// </summary>
-        System.DateTime Bravovo.CoreBase.DateRange.IDateRange.StartDate
+        System.DateTime Unique.CoreBase.DateRange.IDateRange.StartDate
         {
             get { return this.BillingStartDate.GetValueOrDefault(DateTime.MinValue); }
             set { this.BillingStartDate = value; }
@@ -73,7 +73,7 @@ namespace Bravovo.DTO.Table.BulkImportCiscoPhone
         /// <summary>
         /// Unlike the start, a null end date is passed through as null in both directions.
         /// </summary>
-        System.Nullable<System.DateTime> Bravovo.CoreBase.DateRange.IDateRange.EndDate
+        System.Nullable<System.DateTime> Unique.CoreBase.DateRange.IDateRange.EndDate
         {
             get { return this.BillingEndDate; }
             set { this.BillingEndDate = value; }
@@ -220,14 +220,14 @@ namespace Bravovo.DTO.Table.BulkImportCiscoPhone
         }
     }
 
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
     {
         /// <summary>
         /// Builds a new helper on every call; nothing is cached or shared between callers.
         /// </summary>
-        public static Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        public static Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
         {
-            return new Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
+            return new Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
         }
     }
 }

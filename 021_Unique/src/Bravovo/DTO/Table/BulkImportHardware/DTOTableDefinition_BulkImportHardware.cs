@@ -1,10 +1,10 @@
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.DTO.DAOCore;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.DTO.DAOCore;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
-namespace Bravovo.DTO.Table.BulkImportHardware
+namespace Unique.DTO.Table.BulkImportHardware
 {
 	// Database Table/Views Name -- Expose Schema
 	public class SchemaDef
@@ -100,7 +100,7 @@ namespace Bravovo.DTO.Table.BulkImportHardware
         }
     }
 
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
     {
         /// <summary>
         /// Builds a new helper on every call; nothing is cached or shared between callers.

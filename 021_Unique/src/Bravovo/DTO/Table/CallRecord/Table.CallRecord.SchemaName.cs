@@ -1,29 +1,29 @@
 using System;
 using System.Linq.Expressions;
 
-using Bravovo.Lib.NPoco;
+using Unique.Lib.NPoco;
 
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO.Reflection;
 
-using Bravovo.DTO.Table.CallRecord;
-using Bravovo.Code;
-using Bravovo.CairsApi;
-using Bravovo.CallAccounting;
-using Bravovo.CallLog;
-using Bravovo.CallManager;
-using Bravovo.CloudMigration;
-using Bravovo.CoreBase;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CUtil;
-using Bravovo.DataConversion;
-using Bravovo.Email;
-using Bravovo.Encryption;
-using Bravovo.HL7;
-using Bravovo.Multilingual;
-using Bravovo.VendorCarrier;
-using Bravovo.Wirefile.Parser;
+using Unique.DTO.Table.CallRecord;
+using Unique.Code;
+using Unique.CairsApi;
+using Unique.CallAccounting;
+using Unique.CallLog;
+using Unique.CallManager;
+using Unique.CloudMigration;
+using Unique.CoreBase;
+using Unique.CoreBase.DTO;
+using Unique.CUtil;
+using Unique.DataConversion;
+using Unique.Email;
+using Unique.Encryption;
+using Unique.HL7;
+using Unique.Multilingual;
+using Unique.VendorCarrier;
+using Unique.Wirefile.Parser;
 
-namespace Bravovo.DTO.Table.CallRecord
+namespace Unique.DTO.Table.CallRecord
 {
     /// <summary>
     /// Column names for the CallRecord table. Apart from TableOrViewName, every value here matches
@@ -74,7 +74,7 @@ namespace Bravovo.DTO.Table.CallRecord
     }
 }
 
-namespace Bravovo.DTO.Table.CallRecord
+namespace Unique.DTO.Table.CallRecord
 {
     /// <summary>
     /// Same shape as the archive SchemaName; only the table prefix differs. Both tables share

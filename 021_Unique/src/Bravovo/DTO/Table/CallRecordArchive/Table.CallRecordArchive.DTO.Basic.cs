@@ -1,30 +1,30 @@
 using System;
 using System.Linq.Expressions;
 
-using NPoco = Bravovo.Lib.NPoco;
+using NPoco = Unique.Lib.NPoco;
 
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO.Reflection;
 
-using Bravovo.DTO.Table.CallRecordArchive;
-using Bravovo.Code;
-using Bravovo.CairsApi;
-using Bravovo.CallAccounting;
-using Bravovo.CallLog;
-using Bravovo.CallManager;
-using Bravovo.CloudMigration;
-using Bravovo.CoreBase;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using Bravovo.CUtil;
-using Bravovo.DataConversion;
-using Bravovo.Email;
-using Bravovo.Encryption;
-using Bravovo.HL7;
-using Bravovo.Multilingual;
-using Bravovo.VendorCarrier;
-using Bravovo.Wirefile.Parser;
+using Unique.DTO.Table.CallRecordArchive;
+using Unique.Code;
+using Unique.CairsApi;
+using Unique.CallAccounting;
+using Unique.CallLog;
+using Unique.CallManager;
+using Unique.CloudMigration;
+using Unique.CoreBase;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.CUtil;
+using Unique.DataConversion;
+using Unique.Email;
+using Unique.Encryption;
+using Unique.HL7;
+using Unique.Multilingual;
+using Unique.VendorCarrier;
+using Unique.Wirefile.Parser;
 
-namespace Bravovo.DTO.Table.CallRecordArchive
+namespace Unique.DTO.Table.CallRecordArchive
 {
     public class SchemaDef
     {
@@ -80,7 +80,7 @@ namespace Bravovo.DTO.Table.CallRecordArchive
     }
 }
 
-namespace Bravovo.DTO.Table.CallRecordArchive
+namespace Unique.DTO.Table.CallRecordArchive
 {
     /// <summary>
     /// Instance counterpart of SchemaDef, with one method per column that can also return the
@@ -455,7 +455,7 @@ namespace Bravovo.DTO.Table.CallRecordArchive
     }
 }
 
-namespace Bravovo.DTO.Table.CallRecordArchive
+namespace Unique.DTO.Table.CallRecordArchive
 {
     /// <summary>
     /// CallRecordArchive
@@ -463,7 +463,7 @@ namespace Bravovo.DTO.Table.CallRecordArchive
     [Serializable]
     [TableOrView(SchemaDef.TableOrViewName)]
     [NPoco.TableName(SchemaDef.TableOrViewName)]
-    [NPoco.PrimaryKey(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdGUID)]
+    [NPoco.PrimaryKey(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdGUID)]
     [NPoco.ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField {
         /// <summary>
@@ -471,272 +471,272 @@ namespace Bravovo.DTO.Table.CallRecordArchive
         /// GUID
         /// </summary>
         [PrimaryKey]
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdGUID)]
         public Guid GUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// BACGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBACGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBACGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBACGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBACGUID)]
         public Guid? BACGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// BASGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBASGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBASGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBASGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBASGUID)]
         public Guid? BASGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// OrgGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdOrgGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdOrgGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdOrgGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdOrgGUID)]
         public Guid? OrgGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// SiteGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdSiteGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdSiteGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdSiteGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdSiteGUID)]
         public Guid? SiteGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// SwitchGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdSwitchGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdSwitchGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdSwitchGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdSwitchGUID)]
         public Guid? SwitchGUID { get; set; }
 
         /// <summary>
         /// NOT NULLABLE, 
         /// Call_Date
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCallDate)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCallDate)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCallDate)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCallDate)]
         public DateTime CallDate { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Extension
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdExtension)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdExtension)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdExtension)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdExtension)]
         public String Extension { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Commercial_Number
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCommercialNumber)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCommercialNumber)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCommercialNumber)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCommercialNumber)]
         public String CommercialNumber { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Call_Type
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCallType)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCallType)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCallType)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCallType)]
         public String CallType { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Auth_Code
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdAuthCode)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdAuthCode)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdAuthCode)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdAuthCode)]
         public String AuthCode { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Country
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCountry)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCountry)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCountry)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCountry)]
         public String Country { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// State
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdState)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdState)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdState)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdState)]
         public String State { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// City
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCity)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCity)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCity)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCity)]
         public String City { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Called_Number
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCalledNumber)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCalledNumber)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCalledNumber)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCalledNumber)]
         public String CalledNumber { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Trunk
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdTrunk)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdTrunk)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdTrunk)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdTrunk)]
         public String Trunk { get; set; }
 
         /// <summary>
         /// NOT NULLABLE, 
         /// Cost
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCost)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCost)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCost)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCost)]
         public Decimal Cost { get; set; }
 
         /// <summary>
         /// NOT NULLABLE, 
         /// Duration
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdDuration)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdDuration)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdDuration)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdDuration)]
         public Double Duration { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// BilledHistoryGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBilledHistoryGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBilledHistoryGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBilledHistoryGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBilledHistoryGUID)]
         public Guid? BilledHistoryGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Extension_Updated
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdExtensionUpdated)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdExtensionUpdated)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdExtensionUpdated)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdExtensionUpdated)]
         public Boolean? ExtensionUpdated { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Foreign_Currency
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdForeignCurrency)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdForeignCurrency)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdForeignCurrency)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdForeignCurrency)]
         public Decimal? ForeignCurrency { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Cell_Phone_Imported
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCellPhoneImported)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCellPhoneImported)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCellPhoneImported)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCellPhoneImported)]
         public Boolean? CellPhoneImported { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// VendorMediaImportProjectGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportProjectGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportProjectGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportProjectGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportProjectGUID)]
         public Guid? VendorMediaImportProjectGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// VendorMediaImportPrjFileGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjFileGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjFileGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjFileGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjFileGUID)]
         public Guid? VendorMediaImportPrjFileGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// VendorMediaImportPrjGroupGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjGroupGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjGroupGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjGroupGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdVendorMediaImportPrjGroupGUID)]
         public Guid? VendorMediaImportPrjGroupGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Call_Duration
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCallDuration)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCallDuration)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCallDuration)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCallDuration)]
         public Int32? CallDuration { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Minutes
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdMinutes)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdMinutes)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdMinutes)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdMinutes)]
         public String Minutes { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Year_Month
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdYearMonth)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdYearMonth)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdYearMonth)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdYearMonth)]
         public String YearMonth { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// IsBilled
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdIsBilled)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdIsBilled)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdIsBilled)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdIsBilled)]
         public Boolean? IsBilled { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Date_Called
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdDateCalled)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdDateCalled)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdDateCalled)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdDateCalled)]
         public DateTime? DateCalled { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// Is_Priced
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdIsPriced)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdIsPriced)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdIsPriced)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdIsPriced)]
         public Boolean? IsPriced { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// SubscriberGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdSubscriberGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdSubscriberGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdSubscriberGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdSubscriberGUID)]
         public Guid? SubscriberGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// BillingRunGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBillingRunGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdBillingRunGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBillingRunGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdBillingRunGUID)]
         public Guid? BillingRunGUID { get; set; }
 
         /// <summary>
         /// NULLABLE, 
         /// CustomerCodeGUID
         /// </summary>
-        [Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCustomerCodeGUID)]
-        [NPoco.Column(Bravovo.DTO.Table.CallRecordArchive.SchemaDef.FdCustomerCodeGUID)]
+        [Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCustomerCodeGUID)]
+        [NPoco.Column(Unique.DTO.Table.CallRecordArchive.SchemaDef.FdCustomerCodeGUID)]
         public Guid? CustomerCodeGUID { get; set; }
 
         /// <summary>
@@ -749,7 +749,7 @@ namespace Bravovo.DTO.Table.CallRecordArchive
     }
 }
 
-namespace Bravovo.DTO.Table.CallRecordArchive
+namespace Unique.DTO.Table.CallRecordArchive
 {
 	/// <summary>
 	/// Field-by-field equality for DTOBasic rows, since DTOBasic does not override Equals and two
@@ -827,7 +827,7 @@ namespace Bravovo.DTO.Table.CallRecordArchive
 	}
 }
 
-namespace Bravovo.DTO.Table.CallRecordArchive
+namespace Unique.DTO.Table.CallRecordArchive
 {
     /// <summary>
     /// Binds the shared table-query base class to the DTOBasic row type of this table.

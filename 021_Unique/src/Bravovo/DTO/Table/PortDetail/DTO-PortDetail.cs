@@ -1,11 +1,11 @@
 using System;
-using Bravovo.Utilities.DTO;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
-using DtoReflection = Bravovo.Utilities.DTO.Reflection;
-using NPocoAttr = Bravovo.Lib.NPoco;
+using Unique.Utilities.DTO;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
+using DtoReflection = Unique.Utilities.DTO.Reflection;
+using NPocoAttr = Unique.Lib.NPoco;
 
-namespace Bravovo.DTO.Table.PortDetail
+namespace Unique.DTO.Table.PortDetail
 {
     /// <summary>
     /// Column names as constants, usable where a compile-time value is needed, such as attribute
@@ -75,7 +75,7 @@ namespace Bravovo.DTO.Table.PortDetail
 
     [NPocoAttr.PrimaryKey( "GUID" )]
     [ExplicitColumns]
-    public class DTOBasic : Bravovo.CoreBase.DTO.IDTOBase, Bravovo.CoreBase.DTO.GUIDField
+    public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField
     {
         [DtoReflection.PrimaryKey]
         [DtoReflection.Column( "GUID" )]

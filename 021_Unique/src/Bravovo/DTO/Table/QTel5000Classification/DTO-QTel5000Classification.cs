@@ -1,13 +1,13 @@
 using System;
-using Bravovo.Utilities.DTO;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Lib.NPoco;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.Root.DAOCore.DAODataCommand;
-using DtoReflection = Bravovo.Utilities.DTO.Reflection;
-using NPocoAttr = Bravovo.Lib.NPoco;
+using Unique.Utilities.DTO;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using DtoReflection = Unique.Utilities.DTO.Reflection;
+using NPocoAttr = Unique.Lib.NPoco;
 
-namespace Bravovo.DTO.Table.QTel5000Classification
+namespace Unique.DTO.Table.QTel5000Classification
 {
     /// <summary>
     /// Column-name helpers for the QTel5000Classification table. Each string here must match the

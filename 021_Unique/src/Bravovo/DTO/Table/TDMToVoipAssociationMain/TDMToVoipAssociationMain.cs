@@ -1,10 +1,10 @@
-using Bravovo.CoreBase.Common;
-using Bravovo.CoreBase.DTO;
-using NPoco = Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.Common;
+using Unique.CoreBase.DTO;
+using NPoco = Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 ////////////////////////////////////////////////////////////////////////////////
 //** Table DTO Class definition for TDMToVoipAssociationMain
-namespace Bravovo.DTO.Table.TDMToVoipAssociationMain
+namespace Unique.DTO.Table.TDMToVoipAssociationMain
 {
     /// <summary>
     /// Column names for TDMToVoipAssociationMain. Association_Set and the two switch columns are

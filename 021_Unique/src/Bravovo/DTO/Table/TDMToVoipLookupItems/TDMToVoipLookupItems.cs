@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.Common;
-using Bravovo.CoreBase.DTO;
-using NPoco = Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.Common;
+using Unique.CoreBase.DTO;
+using NPoco = Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 ////////////////////////////////////////////////////////////////////////////////
 //** Table DTO Class definition for TDMToVoipLookupItems
-namespace Bravovo.DTO.Table.TDMToVoipLookupItems
+namespace Unique.DTO.Table.TDMToVoipLookupItems
 {
     /// <summary>
     /// Every column name here equals its property name, so the Fd constant, the literal in the
@@ -130,12 +130,12 @@ namespace Bravovo.DTO.Table.TDMToVoipLookupItems
         }
     }
     //// Implements DAODataCommand
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
     {
         //// Get query helper
-        public static Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        public static Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
         {
-            return new Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
+            return new Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
         }
     }
 }

@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.Common;
-using Bravovo.CoreBase.DTO;
-using NPoco = Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.Common;
+using Unique.CoreBase.DTO;
+using NPoco = Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 ////////////////////////////////////////////////////////////////////////////////
 //** Table DTO Class definition for TDMToVoipLookupMain
-namespace Bravovo.DTO.Table.TDMToVoipLookupMain
+namespace Unique.DTO.Table.TDMToVoipLookupMain
 {
     /// <summary>
     /// Lookup_Table_Name carries an underscore, but SpreadsheetFieldAssociations is stored under
@@ -66,12 +66,12 @@ namespace Bravovo.DTO.Table.TDMToVoipLookupMain
         }
     }
     //// Implements DAODataCommand
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
     {
         //// Get query helper
-        public static Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        public static Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
         {
-            return new Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
+            return new Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
         }
     }
 }

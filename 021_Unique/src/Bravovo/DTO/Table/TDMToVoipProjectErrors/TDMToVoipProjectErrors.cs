@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.Common;
-using Bravovo.CoreBase.DTO;
-using NPoco = Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.Common;
+using Unique.CoreBase.DTO;
+using NPoco = Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 ////////////////////////////////////////////////////////////////////////////////
 //** Table DTO Class definition for TDMToVoipProjectErrors
-namespace Bravovo.DTO.Table.TDMToVoipProjectErrors
+namespace Unique.DTO.Table.TDMToVoipProjectErrors
 {
     /// <summary>
     /// Column names for TDMToVoipProjectErrors. Error_Message, Advanced_Call_Stack and Warning_Only
@@ -86,12 +86,12 @@ namespace Bravovo.DTO.Table.TDMToVoipProjectErrors
         }
     }
     //// Implements DAODataCommand
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
     {
         //// Get query helper
-        public static Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        public static Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
         {
-            return new Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
+            return new Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
         }
     }
 }

@@ -1,11 +1,11 @@
 using System;
-using Bravovo.CoreBase.Common;
-using Bravovo.CoreBase.DTO;
-using NPoco = Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.Common;
+using Unique.CoreBase.DTO;
+using NPoco = Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 ////////////////////////////////////////////////////////////////////////////////
 //** Table DTO Class definition for TDMToVoipProjectLogItems
-namespace Bravovo.DTO.Table.TDMToVoipProjectLogItems
+namespace Unique.DTO.Table.TDMToVoipProjectLogItems
 {
     /// <summary>
     /// Maps one row of TDMToVoipProjectLogItems. Under ExplicitColumns, NPoco maps only properties
@@ -77,12 +77,12 @@ namespace Bravovo.DTO.Table.TDMToVoipProjectLogItems
         }
     }
     //// Implements DAODataCommand
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery<DTOBasic>
     {
         //// Get query helper
-        public static Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
+        public static Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName> GetHelper()
         {
-            return new Bravovo.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
+            return new Unique.CoreBase.Root.DAOCore.DAODataCommand.InstanceTableQuery<DTOBasic, SchemaName>();
         }
     }
 }

@@ -1,12 +1,12 @@
 using System;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.Utilities.DTO;
-using NPoco = Bravovo.Lib.NPoco;
-using Bravovo.CoreBase;
-using Bravovo.CoreBase.DTO;
-using Bravovo.CoreBase.AccessControl;
+using Unique.Utilities.DTO.Reflection;
+using Unique.Utilities.DTO;
+using NPoco = Unique.Lib.NPoco;
+using Unique.CoreBase;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.AccessControl;
 
-namespace Bravovo.DTO.View.ConfSetSyncNonLines
+namespace Unique.DTO.View.ConfSetSyncNonLines
 {
     /// <summary>
     /// This is the basic DTO class, which has all fields with all attributes and database bindings

@@ -1,12 +1,12 @@
-namespace Bravovo.DTO.View.ConfSetSyncOtherLines
+namespace Unique.DTO.View.ConfSetSyncOtherLines
 {
     using System;
-    using Bravovo.Utilities.Extensions;
-    using Bravovo.CoreBase.DTO;
-    using Bravovo.Database;
-    using Bravovo.Cairs.APIBase.DTO.Interfaces;
-    using Bravovo.Cairs.APIBase.DTO.Base;
-    using Bravovo.Cairs.Common;
+    using Unique.Utilities.Extensions;
+    using Unique.CoreBase.DTO;
+    using Unique.Database;
+    using Unique.Cairs.APIBase.DTO.Interfaces;
+    using Unique.Cairs.APIBase.DTO.Base;
+    using Unique.Cairs.Common;
 
     #region DTO_ConfSetSyncOtherLines
 
@@ -24,15 +24,15 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
     /// that is not serializable would make it throw at run time.
     /// </summary>
     [System.SerializableAttribute()]
-    [Bravovo.Utilities.DTO.Reflection.TableOrViewAttribute("ConfSetSyncOtherLines")]
-    [Bravovo.Lib.NPoco.TableName("ConfSetSyncOtherLines")]
-    [Bravovo.Lib.NPoco.ExplicitColumns()]
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("ConfSetSyncOtherLines")]
+    [Unique.Lib.NPoco.TableName("ConfSetSyncOtherLines")]
+    [Unique.Lib.NPoco.ExplicitColumns()]
     public class DTOBasic : IDTOBase, GUIDField
     {
         // Fields
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
-        [Bravovo.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("GUID")]
+        [Unique.Lib.NPoco.Column("GUID")]
         public Guid GUID
         {
             // GUID is the only Guid in the class that is not nullable, so a new instance holds the
@@ -46,8 +46,8 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// SyncProjectGUID is non-nullable and unpaired like GUID: it places the row in a sync
         /// project rather than describing the set, and there is no central value to hold beside it.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SyncProjectGUID")]
-        [Bravovo.Lib.NPoco.Column("SyncProjectGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SyncProjectGUID")]
+        [Unique.Lib.NPoco.Column("SyncProjectGUID")]
         public Guid SyncProjectGUID
         {
             get;
@@ -58,16 +58,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// ProcessingState and RecordState are plain bytes, so each lies in 0–255 and starts at 0
         /// on a new instance; unlike the nullable pairs below, they cannot express "no value".
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Processing_State")]
-        [Bravovo.Lib.NPoco.Column("Processing_State")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Processing_State")]
+        [Unique.Lib.NPoco.Column("Processing_State")]
         public byte ProcessingState
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Record_State")]
-        [Bravovo.Lib.NPoco.Column("Record_State")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Record_State")]
+        [Unique.Lib.NPoco.Column("Record_State")]
         public byte RecordState
         {
             get;
@@ -77,8 +77,8 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// <summary>
         /// Status has no CAIRS pair and is held once per row, like the two state bytes above.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Status")]
-        [Bravovo.Lib.NPoco.Column("Status")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Status")]
+        [Unique.Lib.NPoco.Column("Status")]
         public string Status
         {
             get;
@@ -92,16 +92,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// HasValue check throws InvalidOperationException in every case where that side is null.
         /// Nullable == handles all four cases without throwing and treats two nulls as equal.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetMainGUID")]
-        [Bravovo.Lib.NPoco.Column("SetMainGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetMainGUID")]
+        [Unique.Lib.NPoco.Column("SetMainGUID")]
         public Guid? SetMainGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetMainGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SetMainGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetMainGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SetMainGUID_CAIRS")]
         public Guid? SetMainGUIDCAIRS
         {
             get;
@@ -112,16 +112,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// SiteGUID and SiteGUIDCAIRS are independent columns; setting one never updates the other,
         /// and the same holds for every pair in the class.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
-        [Bravovo.Lib.NPoco.Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID")]
+        [Unique.Lib.NPoco.Column("SiteGUID")]
         public Guid? SiteGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SiteGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SiteGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SiteGUID_CAIRS")]
         public Guid? SiteGUIDCAIRS
         {
             get;
@@ -134,16 +134,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// string are also different values to ==, so one side stored as NULL and the other as ""
         /// shows up as a difference.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Device_Identifier")]
-        [Bravovo.Lib.NPoco.Column("Set_Device_Identifier")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Device_Identifier")]
+        [Unique.Lib.NPoco.Column("Set_Device_Identifier")]
         public string SetDeviceIdentifier
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Device_Identifier_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Device_Identifier_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Device_Identifier_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Device_Identifier_CAIRS")]
         public string SetDeviceIdentifierCAIRS
         {
             get;
@@ -154,112 +154,112 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// SwitchGUID and the GUID pairs that follow are nullable references: null means no link at
         /// all. A Guid comparison is exact over all 16 bytes, with no case or formatting involved.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SwitchGUID")]
-        [Bravovo.Lib.NPoco.Column("SwitchGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SwitchGUID")]
+        [Unique.Lib.NPoco.Column("SwitchGUID")]
         public Guid? SwitchGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SwitchGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SwitchGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SwitchGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SwitchGUID_CAIRS")]
         public Guid? SwitchGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("OrganizationGUID")]
-        [Bravovo.Lib.NPoco.Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("OrganizationGUID")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID")]
         public Guid? OrganizationGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("OrganizationGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("OrganizationGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("OrganizationGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("OrganizationGUID_CAIRS")]
         public Guid? OrganizationGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SubscriberGUID")]
-        [Bravovo.Lib.NPoco.Column("SubscriberGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SubscriberGUID")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID")]
         public Guid? SubscriberGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SubscriberGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SubscriberGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SubscriberGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SubscriberGUID_CAIRS")]
         public Guid? SubscriberGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("TCOGuid")]
-        [Bravovo.Lib.NPoco.Column("TCOGuid")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("TCOGuid")]
+        [Unique.Lib.NPoco.Column("TCOGuid")]
         public Guid? TCOGuid
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("TCOGuid_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("TCOGuid_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("TCOGuid_CAIRS")]
+        [Unique.Lib.NPoco.Column("TCOGuid_CAIRS")]
         public Guid? TCOGuidCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetTemplateGUID")]
-        [Bravovo.Lib.NPoco.Column("SetTemplateGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetTemplateGUID")]
+        [Unique.Lib.NPoco.Column("SetTemplateGUID")]
         public Guid? SetTemplateGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetTemplateGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SetTemplateGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetTemplateGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SetTemplateGUID_CAIRS")]
         public Guid? SetTemplateGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetTypeGUID")]
-        [Bravovo.Lib.NPoco.Column("SetTypeGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetTypeGUID")]
+        [Unique.Lib.NPoco.Column("SetTypeGUID")]
         public Guid? SetTypeGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetTypeGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SetTypeGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetTypeGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SetTypeGUID_CAIRS")]
         public Guid? SetTypeGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PortGUID")]
-        [Bravovo.Lib.NPoco.Column("PortGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PortGUID")]
+        [Unique.Lib.NPoco.Column("PortGUID")]
         public Guid? PortGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PortGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("PortGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PortGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("PortGUID_CAIRS")]
         public Guid? PortGUIDCAIRS
         {
             get;
@@ -270,32 +270,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// PortDescription is free text beside PortGUID; nothing in this class keeps the text in
         /// step with the Guid, so they can disagree within one side.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PortDescription")]
-        [Bravovo.Lib.NPoco.Column("PortDescription")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PortDescription")]
+        [Unique.Lib.NPoco.Column("PortDescription")]
         public string PortDescription
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PortDescription_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("PortDescription_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PortDescription_CAIRS")]
+        [Unique.Lib.NPoco.Column("PortDescription_CAIRS")]
         public string PortDescriptionCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("FeatureKeyMapGUID")]
-        [Bravovo.Lib.NPoco.Column("FeatureKeyMapGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("FeatureKeyMapGUID")]
+        [Unique.Lib.NPoco.Column("FeatureKeyMapGUID")]
         public Guid? FeatureKeyMapGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("FeatureKeyMapGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("FeatureKeyMapGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("FeatureKeyMapGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("FeatureKeyMapGUID_CAIRS")]
         public Guid? FeatureKeyMapGUIDCAIRS
         {
             get;
@@ -306,16 +306,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// TroubleRestorationPriority is a string pair; TroublePriority further down is a separate
         /// column pair with its own values.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Restoration_Priority")]
-        [Bravovo.Lib.NPoco.Column("Trouble_Restoration_Priority")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Restoration_Priority")]
+        [Unique.Lib.NPoco.Column("Trouble_Restoration_Priority")]
         public string TroubleRestorationPriority
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Restoration_Priority_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Trouble_Restoration_Priority_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Restoration_Priority_CAIRS")]
+        [Unique.Lib.NPoco.Column("Trouble_Restoration_Priority_CAIRS")]
         public string TroubleRestorationPriorityCAIRS
         {
             get;
@@ -326,32 +326,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// IPAddress and MACAddress are held as plain strings, so the same address written in a
         /// different case or notation compares unequal under ordinal string comparison.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IP_Address")]
-        [Bravovo.Lib.NPoco.Column("IP_Address")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IP_Address")]
+        [Unique.Lib.NPoco.Column("IP_Address")]
         public string IPAddress
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IP_Address_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("IP_Address_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IP_Address_CAIRS")]
+        [Unique.Lib.NPoco.Column("IP_Address_CAIRS")]
         public string IPAddressCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("MAC_Address")]
-        [Bravovo.Lib.NPoco.Column("MAC_Address")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("MAC_Address")]
+        [Unique.Lib.NPoco.Column("MAC_Address")]
         public string MACAddress
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("MAC_Address_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("MAC_Address_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("MAC_Address_CAIRS")]
+        [Unique.Lib.NPoco.Column("MAC_Address_CAIRS")]
         public string MACAddressCAIRS
         {
             get;
@@ -363,336 +363,336 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// of each column name, so adding another slot takes a new pair of columns and two new
         /// properties, with both attributes naming the new column.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_1")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_1")]
+        [Unique.Lib.NPoco.Column("Set_Misc_1")]
         public string SetMisc1
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_1_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_1_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_1_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_1_CAIRS")]
         public string SetMisc1CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_2")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_2")]
+        [Unique.Lib.NPoco.Column("Set_Misc_2")]
         public string SetMisc2
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_2_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_2_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_2_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_2_CAIRS")]
         public string SetMisc2CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_3")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_3")]
+        [Unique.Lib.NPoco.Column("Set_Misc_3")]
         public string SetMisc3
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_3_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_3_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_3_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_3_CAIRS")]
         public string SetMisc3CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_4")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_4")]
+        [Unique.Lib.NPoco.Column("Set_Misc_4")]
         public string SetMisc4
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_4_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_4_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_4_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_4_CAIRS")]
         public string SetMisc4CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_5")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_5")]
+        [Unique.Lib.NPoco.Column("Set_Misc_5")]
         public string SetMisc5
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_5_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_5_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_5_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_5_CAIRS")]
         public string SetMisc5CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_6")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_6")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_6")]
+        [Unique.Lib.NPoco.Column("Set_Misc_6")]
         public string SetMisc6
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_6_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_6_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_6_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_6_CAIRS")]
         public string SetMisc6CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_7")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_7")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_7")]
+        [Unique.Lib.NPoco.Column("Set_Misc_7")]
         public string SetMisc7
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_7_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_7_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_7_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_7_CAIRS")]
         public string SetMisc7CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_8")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_8")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_8")]
+        [Unique.Lib.NPoco.Column("Set_Misc_8")]
         public string SetMisc8
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_8_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_8_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_8_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_8_CAIRS")]
         public string SetMisc8CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_9")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_9")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_9")]
+        [Unique.Lib.NPoco.Column("Set_Misc_9")]
         public string SetMisc9
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_9_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_9_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_9_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_9_CAIRS")]
         public string SetMisc9CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_10")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_10")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_10")]
+        [Unique.Lib.NPoco.Column("Set_Misc_10")]
         public string SetMisc10
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_10_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_10_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_10_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_10_CAIRS")]
         public string SetMisc10CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_11")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_11")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_11")]
+        [Unique.Lib.NPoco.Column("Set_Misc_11")]
         public string SetMisc11
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_11_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_11_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_11_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_11_CAIRS")]
         public string SetMisc11CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_12")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_12")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_12")]
+        [Unique.Lib.NPoco.Column("Set_Misc_12")]
         public string SetMisc12
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_12_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_12_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_12_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_12_CAIRS")]
         public string SetMisc12CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_13")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_13")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_13")]
+        [Unique.Lib.NPoco.Column("Set_Misc_13")]
         public string SetMisc13
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_13_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_13_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_13_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_13_CAIRS")]
         public string SetMisc13CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_14")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_14")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_14")]
+        [Unique.Lib.NPoco.Column("Set_Misc_14")]
         public string SetMisc14
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_14_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_14_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_14_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_14_CAIRS")]
         public string SetMisc14CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_15")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_15")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_15")]
+        [Unique.Lib.NPoco.Column("Set_Misc_15")]
         public string SetMisc15
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_15_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_15_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_15_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_15_CAIRS")]
         public string SetMisc15CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_16")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_16")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_16")]
+        [Unique.Lib.NPoco.Column("Set_Misc_16")]
         public string SetMisc16
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_16_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_16_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_16_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_16_CAIRS")]
         public string SetMisc16CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_17")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_17")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_17")]
+        [Unique.Lib.NPoco.Column("Set_Misc_17")]
         public string SetMisc17
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_17_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_17_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_17_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_17_CAIRS")]
         public string SetMisc17CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_18")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_18")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_18")]
+        [Unique.Lib.NPoco.Column("Set_Misc_18")]
         public string SetMisc18
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_18_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_18_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_18_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_18_CAIRS")]
         public string SetMisc18CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_19")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_19")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_19")]
+        [Unique.Lib.NPoco.Column("Set_Misc_19")]
         public string SetMisc19
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_19_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_19_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_19_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_19_CAIRS")]
         public string SetMisc19CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_20")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_20")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_20")]
+        [Unique.Lib.NPoco.Column("Set_Misc_20")]
         public string SetMisc20
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_20_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Misc_20_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Misc_20_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Misc_20_CAIRS")]
         public string SetMisc20CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Name_In_Switch")]
-        [Bravovo.Lib.NPoco.Column("Set_Name_In_Switch")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Name_In_Switch")]
+        [Unique.Lib.NPoco.Column("Set_Name_In_Switch")]
         public string SetNameInSwitch
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Set_Name_In_Switch_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Set_Name_In_Switch_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Set_Name_In_Switch_CAIRS")]
+        [Unique.Lib.NPoco.Column("Set_Name_In_Switch_CAIRS")]
         public string SetNameInSwitchCAIRS
         {
             get;
@@ -704,16 +704,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// such as `if (HybridDigital == true)` treats null like false, while `!= false` treats
         /// null like true; the two tests differ only on null.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Hybrid_Digital")]
-        [Bravovo.Lib.NPoco.Column("Hybrid_Digital")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Hybrid_Digital")]
+        [Unique.Lib.NPoco.Column("Hybrid_Digital")]
         public bool? HybridDigital
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Hybrid_Digital_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Hybrid_Digital_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Hybrid_Digital_CAIRS")]
+        [Unique.Lib.NPoco.Column("Hybrid_Digital_CAIRS")]
         public bool? HybridDigitalCAIRS
         {
             get;
@@ -724,16 +724,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// PrimaryNumberButton is an int? pair, while ButtonNumber below is a byte? pair; the two
         /// cover different ranges, and a value above 255 fits here but not in ButtonNumber.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Primary_Number_Button")]
-        [Bravovo.Lib.NPoco.Column("Primary_Number_Button")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Primary_Number_Button")]
+        [Unique.Lib.NPoco.Column("Primary_Number_Button")]
         public int? PrimaryNumberButton
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Primary_Number_Button_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Primary_Number_Button_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Primary_Number_Button_CAIRS")]
+        [Unique.Lib.NPoco.Column("Primary_Number_Button_CAIRS")]
         public int? PrimaryNumberButtonCAIRS
         {
             get;
@@ -744,48 +744,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// CoveragePath1 and CoveragePath2 are separate string pairs, so swapping the two paths on
         /// one side shows up as two differences, not one.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_1")]
-        [Bravovo.Lib.NPoco.Column("Coverage_Path_1")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_1")]
+        [Unique.Lib.NPoco.Column("Coverage_Path_1")]
         public string CoveragePath1
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_1_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Coverage_Path_1_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_1_CAIRS")]
+        [Unique.Lib.NPoco.Column("Coverage_Path_1_CAIRS")]
         public string CoveragePath1CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_2")]
-        [Bravovo.Lib.NPoco.Column("Coverage_Path_2")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_2")]
+        [Unique.Lib.NPoco.Column("Coverage_Path_2")]
         public string CoveragePath2
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_2_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Coverage_Path_2_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Coverage_Path_2_CAIRS")]
+        [Unique.Lib.NPoco.Column("Coverage_Path_2_CAIRS")]
         public string CoveragePath2CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("EmergencyResponseLocationGUID")]
-        [Bravovo.Lib.NPoco.Column("EmergencyResponseLocationGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("EmergencyResponseLocationGUID")]
+        [Unique.Lib.NPoco.Column("EmergencyResponseLocationGUID")]
         public Guid? EmergencyResponseLocationGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("EmergencyResponseLocationGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("EmergencyResponseLocationGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("EmergencyResponseLocationGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("EmergencyResponseLocationGUID_CAIRS")]
         public Guid? EmergencyResponseLocationGUIDCAIRS
         {
             get;
@@ -796,32 +796,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// SetButtonGUID and SetGUID are separate reference pairs from SetMainGUID above; each one
         /// can be null on its own.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetButtonGUID")]
-        [Bravovo.Lib.NPoco.Column("SetButtonGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetButtonGUID")]
+        [Unique.Lib.NPoco.Column("SetButtonGUID")]
         public Guid? SetButtonGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetButtonGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SetButtonGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetButtonGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SetButtonGUID_CAIRS")]
         public Guid? SetButtonGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetGUID")]
-        [Bravovo.Lib.NPoco.Column("SetGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetGUID")]
+        [Unique.Lib.NPoco.Column("SetGUID")]
         public Guid? SetGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SetGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SetGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SetGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SetGUID_CAIRS")]
         public Guid? SetGUIDCAIRS
         {
             get;
@@ -832,48 +832,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// ButtonNumber, ButtonType and ButtonChannel are byte? pairs: each side is null or a value
         /// from 0 to 255, and a value outside that range cannot be stored in these properties.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Button_Number")]
-        [Bravovo.Lib.NPoco.Column("Button_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Button_Number")]
+        [Unique.Lib.NPoco.Column("Button_Number")]
         public byte? ButtonNumber
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Button_Number_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Button_Number_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Button_Number_CAIRS")]
+        [Unique.Lib.NPoco.Column("Button_Number_CAIRS")]
         public byte? ButtonNumberCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Button_Type")]
-        [Bravovo.Lib.NPoco.Column("Button_Type")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Button_Type")]
+        [Unique.Lib.NPoco.Column("Button_Type")]
         public byte? ButtonType
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Button_Type_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Button_Type_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Button_Type_CAIRS")]
+        [Unique.Lib.NPoco.Column("Button_Type_CAIRS")]
         public byte? ButtonTypeCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Button_Channel")]
-        [Bravovo.Lib.NPoco.Column("Button_Channel")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Button_Channel")]
+        [Unique.Lib.NPoco.Column("Button_Channel")]
         public byte? ButtonChannel
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Button_Channel_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Button_Channel_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Button_Channel_CAIRS")]
+        [Unique.Lib.NPoco.Column("Button_Channel_CAIRS")]
         public byte? ButtonChannelCAIRS
         {
             get;
@@ -884,48 +884,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// DirectoryLineGUID, NumberPlanListingGUID and PrimaryDirectoryLineListingGUID are three
         /// independent reference pairs; a row can carry any of them without the others.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLineGUID")]
-        [Bravovo.Lib.NPoco.Column("DirectoryLineGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLineGUID")]
+        [Unique.Lib.NPoco.Column("DirectoryLineGUID")]
         public Guid? DirectoryLineGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLineGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("DirectoryLineGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLineGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("DirectoryLineGUID_CAIRS")]
         public Guid? DirectoryLineGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("NumberPlanListingGUID")]
-        [Bravovo.Lib.NPoco.Column("NumberPlanListingGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("NumberPlanListingGUID")]
+        [Unique.Lib.NPoco.Column("NumberPlanListingGUID")]
         public Guid? NumberPlanListingGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("NumberPlanListingGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("NumberPlanListingGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("NumberPlanListingGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("NumberPlanListingGUID_CAIRS")]
         public Guid? NumberPlanListingGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PrimaryDirectoryLineListingGUID")]
-        [Bravovo.Lib.NPoco.Column("PrimaryDirectoryLineListingGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PrimaryDirectoryLineListingGUID")]
+        [Unique.Lib.NPoco.Column("PrimaryDirectoryLineListingGUID")]
         public Guid? PrimaryDirectoryLineListingGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PrimaryDirectoryLineListingGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("PrimaryDirectoryLineListingGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PrimaryDirectoryLineListingGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("PrimaryDirectoryLineListingGUID_CAIRS")]
         public Guid? PrimaryDirectoryLineListingGUIDCAIRS
         {
             get;
@@ -936,32 +936,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// DirLinePropsGUID maps to its own column pair, separate from DirectoryLinePropertiesGUID
         /// further down; nothing in this class keeps the two equal.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DirLinePropsGUID")]
-        [Bravovo.Lib.NPoco.Column("DirLinePropsGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DirLinePropsGUID")]
+        [Unique.Lib.NPoco.Column("DirLinePropsGUID")]
         public Guid? DirLinePropsGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DirLinePropsGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("DirLinePropsGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DirLinePropsGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("DirLinePropsGUID_CAIRS")]
         public Guid? DirLinePropsGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Priority")]
-        [Bravovo.Lib.NPoco.Column("Trouble_Priority")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Priority")]
+        [Unique.Lib.NPoco.Column("Trouble_Priority")]
         public string TroublePriority
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Priority_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Trouble_Priority_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Trouble_Priority_CAIRS")]
+        [Unique.Lib.NPoco.Column("Trouble_Priority_CAIRS")]
         public string TroublePriorityCAIRS
         {
             get;
@@ -973,32 +973,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// only and ignores Kind, so two values with the same ticks but different Kind compare
         /// equal. A time-of-day part also counts, so 2 Jan 00:00 and 2 Jan 00:01 compare unequal.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Yearly_Audit_Date")]
-        [Bravovo.Lib.NPoco.Column("Yearly_Audit_Date")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Yearly_Audit_Date")]
+        [Unique.Lib.NPoco.Column("Yearly_Audit_Date")]
         public DateTime? YearlyAuditDate
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Yearly_Audit_Date_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Yearly_Audit_Date_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Yearly_Audit_Date_CAIRS")]
+        [Unique.Lib.NPoco.Column("Yearly_Audit_Date_CAIRS")]
         public DateTime? YearlyAuditDateCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Install_Date")]
-        [Bravovo.Lib.NPoco.Column("Install_Date")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Install_Date")]
+        [Unique.Lib.NPoco.Column("Install_Date")]
         public DateTime? InstallDate
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Install_Date_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Install_Date_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Install_Date_CAIRS")]
+        [Unique.Lib.NPoco.Column("Install_Date_CAIRS")]
         public DateTime? InstallDateCAIRS
         {
             get;
@@ -1010,80 +1010,80 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// string here they are compared ordinally, so formatting differences such as spaces or
         /// dashes in a phone number show up as differences.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Personnel")]
-        [Bravovo.Lib.NPoco.Column("Personnel")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Personnel")]
+        [Unique.Lib.NPoco.Column("Personnel")]
         public string Personnel
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Personnel_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Personnel_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Personnel_CAIRS")]
+        [Unique.Lib.NPoco.Column("Personnel_CAIRS")]
         public string PersonnelCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Job_Description")]
-        [Bravovo.Lib.NPoco.Column("Job_Description")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Job_Description")]
+        [Unique.Lib.NPoco.Column("Job_Description")]
         public string JobDescription
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Job_Description_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Job_Description_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Job_Description_CAIRS")]
+        [Unique.Lib.NPoco.Column("Job_Description_CAIRS")]
         public string JobDescriptionCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Office_Symbol")]
-        [Bravovo.Lib.NPoco.Column("Office_Symbol")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Office_Symbol")]
+        [Unique.Lib.NPoco.Column("Office_Symbol")]
         public string OfficeSymbol
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Office_Symbol_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Office_Symbol_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Office_Symbol_CAIRS")]
+        [Unique.Lib.NPoco.Column("Office_Symbol_CAIRS")]
         public string OfficeSymbolCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Contact_Phone_Number")]
-        [Bravovo.Lib.NPoco.Column("Contact_Phone_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Contact_Phone_Number")]
+        [Unique.Lib.NPoco.Column("Contact_Phone_Number")]
         public string ContactPhoneNumber
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Contact_Phone_Number_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Contact_Phone_Number_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Contact_Phone_Number_CAIRS")]
+        [Unique.Lib.NPoco.Column("Contact_Phone_Number_CAIRS")]
         public string ContactPhoneNumberCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Key_Word")]
-        [Bravovo.Lib.NPoco.Column("Key_Word")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Key_Word")]
+        [Unique.Lib.NPoco.Column("Key_Word")]
         public string KeyWord
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Key_Word_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Key_Word_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Key_Word_CAIRS")]
+        [Unique.Lib.NPoco.Column("Key_Word_CAIRS")]
         public string KeyWordCAIRS
         {
             get;
@@ -1094,48 +1094,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// PublicDisplayName, PrivateDisplayName and LongDisplayName are three independent string
         /// pairs; setting one never fills the others.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Public_Display_Name")]
-        [Bravovo.Lib.NPoco.Column("Public_Display_Name")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Public_Display_Name")]
+        [Unique.Lib.NPoco.Column("Public_Display_Name")]
         public string PublicDisplayName
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Public_Display_Name_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Public_Display_Name_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Public_Display_Name_CAIRS")]
+        [Unique.Lib.NPoco.Column("Public_Display_Name_CAIRS")]
         public string PublicDisplayNameCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Private_Display_Name")]
-        [Bravovo.Lib.NPoco.Column("Private_Display_Name")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Private_Display_Name")]
+        [Unique.Lib.NPoco.Column("Private_Display_Name")]
         public string PrivateDisplayName
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Private_Display_Name_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Private_Display_Name_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Private_Display_Name_CAIRS")]
+        [Unique.Lib.NPoco.Column("Private_Display_Name_CAIRS")]
         public string PrivateDisplayNameCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Long_Display_Name")]
-        [Bravovo.Lib.NPoco.Column("Long_Display_Name")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Long_Display_Name")]
+        [Unique.Lib.NPoco.Column("Long_Display_Name")]
         public string LongDisplayName
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Long_Display_Name_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Long_Display_Name_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Long_Display_Name_CAIRS")]
+        [Unique.Lib.NPoco.Column("Long_Display_Name_CAIRS")]
         public string LongDisplayNameCAIRS
         {
             get;
@@ -1145,32 +1145,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// <summary>
         /// Publishing is a byte? pair, so each side is null or 0–255.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Publishing")]
-        [Bravovo.Lib.NPoco.Column("Publishing")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Publishing")]
+        [Unique.Lib.NPoco.Column("Publishing")]
         public byte? Publishing
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Publishing_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Publishing_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Publishing_CAIRS")]
+        [Unique.Lib.NPoco.Column("Publishing_CAIRS")]
         public byte? PublishingCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Alt_Number")]
-        [Bravovo.Lib.NPoco.Column("Alt_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Alt_Number")]
+        [Unique.Lib.NPoco.Column("Alt_Number")]
         public string AltNumber
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Alt_Number_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Alt_Number_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Alt_Number_CAIRS")]
+        [Unique.Lib.NPoco.Column("Alt_Number_CAIRS")]
         public string AltNumberCAIRS
         {
             get;
@@ -1181,160 +1181,160 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// Directory_Misc_1 through Directory_Misc_10 are ten independent string pairs, numbered in
         /// the column names the same way as the Set_Misc columns.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_1")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_1")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_1")]
         public string DirectoryMisc1
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_1_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_1_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_1_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_1_CAIRS")]
         public string DirectoryMisc1CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_2")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_2")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_2")]
         public string DirectoryMisc2
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_2_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_2_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_2_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_2_CAIRS")]
         public string DirectoryMisc2CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_3")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_3")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_3")]
         public string DirectoryMisc3
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_3_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_3_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_3_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_3_CAIRS")]
         public string DirectoryMisc3CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_4")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_4")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_4")]
         public string DirectoryMisc4
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_4_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_4_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_4_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_4_CAIRS")]
         public string DirectoryMisc4CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_5")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_5")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_5")]
         public string DirectoryMisc5
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_5_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_5_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_5_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_5_CAIRS")]
         public string DirectoryMisc5CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_6")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_6")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_6")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_6")]
         public string DirectoryMisc6
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_6_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_6_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_6_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_6_CAIRS")]
         public string DirectoryMisc6CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_7")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_7")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_7")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_7")]
         public string DirectoryMisc7
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_7_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_7_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_7_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_7_CAIRS")]
         public string DirectoryMisc7CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_8")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_8")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_8")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_8")]
         public string DirectoryMisc8
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_8_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_8_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_8_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_8_CAIRS")]
         public string DirectoryMisc8CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_9")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_9")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_9")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_9")]
         public string DirectoryMisc9
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_9_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_9_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_9_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_9_CAIRS")]
         public string DirectoryMisc9CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_10")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_10")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_10")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_10")]
         public string DirectoryMisc10
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_10_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Directory_Misc_10_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Directory_Misc_10_CAIRS")]
+        [Unique.Lib.NPoco.Column("Directory_Misc_10_CAIRS")]
         public string DirectoryMisc10CAIRS
         {
             get;
@@ -1345,32 +1345,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// CallAppearanceNumber and ActiveOrSuspended are byte? pairs: each side holds null or
         /// 0–255.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Call_Appearance_Number")]
-        [Bravovo.Lib.NPoco.Column("Call_Appearance_Number")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Call_Appearance_Number")]
+        [Unique.Lib.NPoco.Column("Call_Appearance_Number")]
         public byte? CallAppearanceNumber
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Call_Appearance_Number_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Call_Appearance_Number_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Call_Appearance_Number_CAIRS")]
+        [Unique.Lib.NPoco.Column("Call_Appearance_Number_CAIRS")]
         public byte? CallAppearanceNumberCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Active_Or_Suspended")]
-        [Bravovo.Lib.NPoco.Column("Active_Or_Suspended")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Active_Or_Suspended")]
+        [Unique.Lib.NPoco.Column("Active_Or_Suspended")]
         public byte? ActiveOrSuspended
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Active_Or_Suspended_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Active_Or_Suspended_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Active_Or_Suspended_CAIRS")]
+        [Unique.Lib.NPoco.Column("Active_Or_Suspended_CAIRS")]
         public byte? ActiveOrSuspendedCAIRS
         {
             get;
@@ -1381,16 +1381,16 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// DirectoryLinePropertiesGUID is a column pair of its own, separate from DirLinePropsGUID
         /// above; nothing here keeps the two equal.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLinePropertiesGUID")]
-        [Bravovo.Lib.NPoco.Column("DirectoryLinePropertiesGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLinePropertiesGUID")]
+        [Unique.Lib.NPoco.Column("DirectoryLinePropertiesGUID")]
         public Guid? DirectoryLinePropertiesGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLinePropertiesGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("DirectoryLinePropertiesGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DirectoryLinePropertiesGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("DirectoryLinePropertiesGUID_CAIRS")]
         public Guid? DirectoryLinePropertiesGUIDCAIRS
         {
             get;
@@ -1402,96 +1402,96 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// plus Data and Voice variants. All six are independent columns, so any of them can be
         /// null while the others are set.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceGUID")]
-        [Bravovo.Lib.NPoco.Column("ClassOfServiceGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceGUID")]
+        [Unique.Lib.NPoco.Column("ClassOfServiceGUID")]
         public Guid? ClassOfServiceGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("ClassOfServiceGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("ClassOfServiceGUID_CAIRS")]
         public Guid? ClassOfServiceGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceDataGUID")]
-        [Bravovo.Lib.NPoco.Column("ClassOfServiceDataGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceDataGUID")]
+        [Unique.Lib.NPoco.Column("ClassOfServiceDataGUID")]
         public Guid? ClassOfServiceDataGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceDataGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("ClassOfServiceDataGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceDataGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("ClassOfServiceDataGUID_CAIRS")]
         public Guid? ClassOfServiceDataGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceVoiceGUID")]
-        [Bravovo.Lib.NPoco.Column("ClassOfServiceVoiceGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceVoiceGUID")]
+        [Unique.Lib.NPoco.Column("ClassOfServiceVoiceGUID")]
         public Guid? ClassOfServiceVoiceGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceVoiceGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("ClassOfServiceVoiceGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfServiceVoiceGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("ClassOfServiceVoiceGUID_CAIRS")]
         public Guid? ClassOfServiceVoiceGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionGUID")]
-        [Bravovo.Lib.NPoco.Column("ClassOfRestrictionGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionGUID")]
+        [Unique.Lib.NPoco.Column("ClassOfRestrictionGUID")]
         public Guid? ClassOfRestrictionGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("ClassOfRestrictionGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("ClassOfRestrictionGUID_CAIRS")]
         public Guid? ClassOfRestrictionGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionDataGUID")]
-        [Bravovo.Lib.NPoco.Column("ClassOfRestrictionDataGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionDataGUID")]
+        [Unique.Lib.NPoco.Column("ClassOfRestrictionDataGUID")]
         public Guid? ClassOfRestrictionDataGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionDataGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("ClassOfRestrictionDataGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionDataGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("ClassOfRestrictionDataGUID_CAIRS")]
         public Guid? ClassOfRestrictionDataGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionVoiceGUID")]
-        [Bravovo.Lib.NPoco.Column("ClassOfRestrictionVoiceGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionVoiceGUID")]
+        [Unique.Lib.NPoco.Column("ClassOfRestrictionVoiceGUID")]
         public Guid? ClassOfRestrictionVoiceGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionVoiceGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("ClassOfRestrictionVoiceGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ClassOfRestrictionVoiceGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("ClassOfRestrictionVoiceGUID_CAIRS")]
         public Guid? ClassOfRestrictionVoiceGUIDCAIRS
         {
             get;
@@ -1502,32 +1502,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// SwitchSpeedDialGroup1GUID and SwitchSpeedDialGroup2GUID are separate pairs; swapping the
         /// two groups on one side shows up as two differences.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup1GUID")]
-        [Bravovo.Lib.NPoco.Column("SwitchSpeedDialGroup1GUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup1GUID")]
+        [Unique.Lib.NPoco.Column("SwitchSpeedDialGroup1GUID")]
         public Guid? SwitchSpeedDialGroup1GUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup1GUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SwitchSpeedDialGroup1GUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup1GUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SwitchSpeedDialGroup1GUID_CAIRS")]
         public Guid? SwitchSpeedDialGroup1GUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup2GUID")]
-        [Bravovo.Lib.NPoco.Column("SwitchSpeedDialGroup2GUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup2GUID")]
+        [Unique.Lib.NPoco.Column("SwitchSpeedDialGroup2GUID")]
         public Guid? SwitchSpeedDialGroup2GUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup2GUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SwitchSpeedDialGroup2GUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SwitchSpeedDialGroup2GUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("SwitchSpeedDialGroup2GUID_CAIRS")]
         public Guid? SwitchSpeedDialGroup2GUIDCAIRS
         {
             get;
@@ -1538,48 +1538,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// CustomerGroup and CustomerSubGroup are independent string pairs; a sub-group value can
         /// be present while the group is null.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Customer_Group")]
-        [Bravovo.Lib.NPoco.Column("Customer_Group")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Customer_Group")]
+        [Unique.Lib.NPoco.Column("Customer_Group")]
         public string CustomerGroup
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Customer_Group_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Customer_Group_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Customer_Group_CAIRS")]
+        [Unique.Lib.NPoco.Column("Customer_Group_CAIRS")]
         public string CustomerGroupCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Customer_SubGroup")]
-        [Bravovo.Lib.NPoco.Column("Customer_SubGroup")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Customer_SubGroup")]
+        [Unique.Lib.NPoco.Column("Customer_SubGroup")]
         public string CustomerSubGroup
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Customer_SubGroup_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Customer_SubGroup_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Customer_SubGroup_CAIRS")]
+        [Unique.Lib.NPoco.Column("Customer_SubGroup_CAIRS")]
         public string CustomerSubGroupCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CXGRP")]
-        [Bravovo.Lib.NPoco.Column("CXGRP")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CXGRP")]
+        [Unique.Lib.NPoco.Column("CXGRP")]
         public string CXGRP
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CXGRP_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("CXGRP_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CXGRP_CAIRS")]
+        [Unique.Lib.NPoco.Column("CXGRP_CAIRS")]
         public string CXGRPCAIRS
         {
             get;
@@ -1590,32 +1590,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// RAX is an int? pair, unlike its string neighbours, so a comparison with it is numeric
         /// and leading zeros in a source value are not kept.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("RAX")]
-        [Bravovo.Lib.NPoco.Column("RAX")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("RAX")]
+        [Unique.Lib.NPoco.Column("RAX")]
         public int? RAX
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("RAX_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("RAX_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("RAX_CAIRS")]
+        [Unique.Lib.NPoco.Column("RAX_CAIRS")]
         public int? RAXCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Ring_Type")]
-        [Bravovo.Lib.NPoco.Column("Ring_Type")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Ring_Type")]
+        [Unique.Lib.NPoco.Column("Ring_Type")]
         public string RingType
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Ring_Type_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Ring_Type_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Ring_Type_CAIRS")]
+        [Unique.Lib.NPoco.Column("Ring_Type_CAIRS")]
         public string RingTypeCAIRS
         {
             get;
@@ -1626,32 +1626,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// Password is an ordinary string pair. Copy duplicates it along with everything else, and
         /// Serializable writes it out with the other fields.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Password")]
-        [Bravovo.Lib.NPoco.Column("Password")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Password")]
+        [Unique.Lib.NPoco.Column("Password")]
         public string Password
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Password_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Password_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Password_CAIRS")]
+        [Unique.Lib.NPoco.Column("Password_CAIRS")]
         public string PasswordCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Profile")]
-        [Bravovo.Lib.NPoco.Column("Profile")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Profile")]
+        [Unique.Lib.NPoco.Column("Profile")]
         public string Profile
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Profile_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Profile_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Profile_CAIRS")]
+        [Unique.Lib.NPoco.Column("Profile_CAIRS")]
         public string ProfileCAIRS
         {
             get;
@@ -1661,64 +1661,64 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// <summary>
         /// FeaturePackageGUID is a nullable reference pair like the other GUID properties.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("FeaturePackageGUID")]
-        [Bravovo.Lib.NPoco.Column("FeaturePackageGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("FeaturePackageGUID")]
+        [Unique.Lib.NPoco.Column("FeaturePackageGUID")]
         public Guid? FeaturePackageGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("FeaturePackageGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("FeaturePackageGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("FeaturePackageGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("FeaturePackageGUID_CAIRS")]
         public Guid? FeaturePackageGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ILNATT")]
-        [Bravovo.Lib.NPoco.Column("ILNATT")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ILNATT")]
+        [Unique.Lib.NPoco.Column("ILNATT")]
         public string ILNATT
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("ILNATT_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("ILNATT_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("ILNATT_CAIRS")]
+        [Unique.Lib.NPoco.Column("ILNATT_CAIRS")]
         public string ILNATTCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Zone")]
-        [Bravovo.Lib.NPoco.Column("Zone")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Zone")]
+        [Unique.Lib.NPoco.Column("Zone")]
         public string Zone
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Zone_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Zone_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Zone_CAIRS")]
+        [Unique.Lib.NPoco.Column("Zone_CAIRS")]
         public string ZoneCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Key_Dial_Tone_Feature")]
-        [Bravovo.Lib.NPoco.Column("Key_Dial_Tone_Feature")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Key_Dial_Tone_Feature")]
+        [Unique.Lib.NPoco.Column("Key_Dial_Tone_Feature")]
         public string KeyDialToneFeature
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Key_Dial_Tone_Feature_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Key_Dial_Tone_Feature_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Key_Dial_Tone_Feature_CAIRS")]
+        [Unique.Lib.NPoco.Column("Key_Dial_Tone_Feature_CAIRS")]
         public string KeyDialToneFeatureCAIRS
         {
             get;
@@ -1729,48 +1729,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// COSNameGUID and CORNameGUID are reference pairs separate from the ClassOfService and
         /// ClassOfRestriction pairs above.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("COSNameGUID")]
-        [Bravovo.Lib.NPoco.Column("COSNameGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("COSNameGUID")]
+        [Unique.Lib.NPoco.Column("COSNameGUID")]
         public Guid? COSNameGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("COSNameGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("COSNameGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("COSNameGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("COSNameGUID_CAIRS")]
         public Guid? COSNameGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CORNameGUID")]
-        [Bravovo.Lib.NPoco.Column("CORNameGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CORNameGUID")]
+        [Unique.Lib.NPoco.Column("CORNameGUID")]
         public Guid? CORNameGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CORNameGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("CORNameGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CORNameGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("CORNameGUID_CAIRS")]
         public Guid? CORNameGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Hunt")]
-        [Bravovo.Lib.NPoco.Column("Hunt")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Hunt")]
+        [Unique.Lib.NPoco.Column("Hunt")]
         public string Hunt
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Hunt_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Hunt_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Hunt_CAIRS")]
+        [Unique.Lib.NPoco.Column("Hunt_CAIRS")]
         public string HuntCAIRS
         {
             get;
@@ -1782,208 +1782,208 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// and SIPSubDomain are compared ordinally, so a difference in case alone counts as a
         /// difference.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Client_Type")]
-        [Bravovo.Lib.NPoco.Column("SIP_Client_Type")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Client_Type")]
+        [Unique.Lib.NPoco.Column("SIP_Client_Type")]
         public string SIPClientType
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Client_Type_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_Client_Type_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Client_Type_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_Client_Type_CAIRS")]
         public string SIPClientTypeCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_EP_Name")]
-        [Bravovo.Lib.NPoco.Column("SIP_EP_Name")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_EP_Name")]
+        [Unique.Lib.NPoco.Column("SIP_EP_Name")]
         public string SIPEPName
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_EP_Name_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_EP_Name_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_EP_Name_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_EP_Name_CAIRS")]
         public string SIPEPNameCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_VMG_Name")]
-        [Bravovo.Lib.NPoco.Column("SIP_VMG_Name")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_VMG_Name")]
+        [Unique.Lib.NPoco.Column("SIP_VMG_Name")]
         public string SIPVMGName
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_VMG_Name_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_VMG_Name_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_VMG_Name_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_VMG_Name_CAIRS")]
         public string SIPVMGNameCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_DN")]
-        [Bravovo.Lib.NPoco.Column("SIP_DN")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_DN")]
+        [Unique.Lib.NPoco.Column("SIP_DN")]
         public string SIPDN
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_DN_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_DN_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_DN_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_DN_CAIRS")]
         public string SIPDNCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Time_Zone")]
-        [Bravovo.Lib.NPoco.Column("SIP_Time_Zone")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Time_Zone")]
+        [Unique.Lib.NPoco.Column("SIP_Time_Zone")]
         public string SIPTimeZone
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Time_Zone_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_Time_Zone_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Time_Zone_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_Time_Zone_CAIRS")]
         public string SIPTimeZoneCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Location")]
-        [Bravovo.Lib.NPoco.Column("SIP_Location")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Location")]
+        [Unique.Lib.NPoco.Column("SIP_Location")]
         public string SIPLocation
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Location_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_Location_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Location_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_Location_CAIRS")]
         public string SIPLocationCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Package")]
-        [Bravovo.Lib.NPoco.Column("SIP_Package")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Package")]
+        [Unique.Lib.NPoco.Column("SIP_Package")]
         public string SIPPackage
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Package_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_Package_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Package_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_Package_CAIRS")]
         public string SIPPackageCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_URI")]
-        [Bravovo.Lib.NPoco.Column("SIP_URI")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_URI")]
+        [Unique.Lib.NPoco.Column("SIP_URI")]
         public string SIPURI
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_URI_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_URI_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_URI_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_URI_CAIRS")]
         public string SIPURICAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Sub_Domain")]
-        [Bravovo.Lib.NPoco.Column("SIP_Sub_Domain")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Sub_Domain")]
+        [Unique.Lib.NPoco.Column("SIP_Sub_Domain")]
         public string SIPSubDomain
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Sub_Domain_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_Sub_Domain_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Sub_Domain_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_Sub_Domain_CAIRS")]
         public string SIPSubDomainCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_DN")]
-        [Bravovo.Lib.NPoco.Column("SIP_Group_DN")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_DN")]
+        [Unique.Lib.NPoco.Column("SIP_Group_DN")]
         public string SIPGroupDN
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_DN_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_Group_DN_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_DN_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_Group_DN_CAIRS")]
         public string SIPGroupDNCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_Type")]
-        [Bravovo.Lib.NPoco.Column("SIP_Group_Type")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_Type")]
+        [Unique.Lib.NPoco.Column("SIP_Group_Type")]
         public string SIPGroupType
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_Type_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("SIP_Group_Type_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("SIP_Group_Type_CAIRS")]
+        [Unique.Lib.NPoco.Column("SIP_Group_Type_CAIRS")]
         public string SIPGroupTypeCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CICM_User")]
-        [Bravovo.Lib.NPoco.Column("CICM_User")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CICM_User")]
+        [Unique.Lib.NPoco.Column("CICM_User")]
         public string CICMUser
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CICM_User_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("CICM_User_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CICM_User_CAIRS")]
+        [Unique.Lib.NPoco.Column("CICM_User_CAIRS")]
         public string CICMUserCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Enterprise")]
-        [Bravovo.Lib.NPoco.Column("Enterprise")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Enterprise")]
+        [Unique.Lib.NPoco.Column("Enterprise")]
         public string Enterprise
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Enterprise_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Enterprise_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Enterprise_CAIRS")]
+        [Unique.Lib.NPoco.Column("Enterprise_CAIRS")]
         public string EnterpriseCAIRS
         {
             get;
@@ -1994,32 +1994,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// LineClassCodeGUID and DataLineClassCodeGUID are separate reference pairs; the LCC string
         /// pair further down is yet another column pair.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LineClassCodeGUID")]
-        [Bravovo.Lib.NPoco.Column("LineClassCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LineClassCodeGUID")]
+        [Unique.Lib.NPoco.Column("LineClassCodeGUID")]
         public Guid? LineClassCodeGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LineClassCodeGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("LineClassCodeGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LineClassCodeGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("LineClassCodeGUID_CAIRS")]
         public Guid? LineClassCodeGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DataLineClassCodeGUID")]
-        [Bravovo.Lib.NPoco.Column("DataLineClassCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DataLineClassCodeGUID")]
+        [Unique.Lib.NPoco.Column("DataLineClassCodeGUID")]
         public Guid? DataLineClassCodeGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DataLineClassCodeGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("DataLineClassCodeGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DataLineClassCodeGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("DataLineClassCodeGUID_CAIRS")]
         public Guid? DataLineClassCodeGUIDCAIRS
         {
             get;
@@ -2029,96 +2029,96 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// <summary>
         /// SwitchHuntGroup is a string pair separate from Hunt above.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Switch_Hunt_Group")]
-        [Bravovo.Lib.NPoco.Column("Switch_Hunt_Group")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Switch_Hunt_Group")]
+        [Unique.Lib.NPoco.Column("Switch_Hunt_Group")]
         public string SwitchHuntGroup
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Switch_Hunt_Group_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Switch_Hunt_Group_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Switch_Hunt_Group_CAIRS")]
+        [Unique.Lib.NPoco.Column("Switch_Hunt_Group_CAIRS")]
         public string SwitchHuntGroupCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LHK")]
-        [Bravovo.Lib.NPoco.Column("LHK")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LHK")]
+        [Unique.Lib.NPoco.Column("LHK")]
         public string LHK
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LHK_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("LHK_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LHK_CAIRS")]
+        [Unique.Lib.NPoco.Column("LHK_CAIRS")]
         public string LHKCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("FDN")]
-        [Bravovo.Lib.NPoco.Column("FDN")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("FDN")]
+        [Unique.Lib.NPoco.Column("FDN")]
         public string FDN
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("FDN_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("FDN_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("FDN_CAIRS")]
+        [Unique.Lib.NPoco.Column("FDN_CAIRS")]
         public string FDNCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DES")]
-        [Bravovo.Lib.NPoco.Column("DES")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DES")]
+        [Unique.Lib.NPoco.Column("DES")]
         public string DES
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("DES_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("DES_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("DES_CAIRS")]
+        [Unique.Lib.NPoco.Column("DES_CAIRS")]
         public string DESCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LNRS")]
-        [Bravovo.Lib.NPoco.Column("LNRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LNRS")]
+        [Unique.Lib.NPoco.Column("LNRS")]
         public string LNRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LNRS_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("LNRS_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LNRS_CAIRS")]
+        [Unique.Lib.NPoco.Column("LNRS_CAIRS")]
         public string LNRSCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LPK")]
-        [Bravovo.Lib.NPoco.Column("LPK")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LPK")]
+        [Unique.Lib.NPoco.Column("LPK")]
         public string LPK
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LPK_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("LPK_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LPK_CAIRS")]
+        [Unique.Lib.NPoco.Column("LPK_CAIRS")]
         public string LPKCAIRS
         {
             get;
@@ -2128,64 +2128,64 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// <summary>
         /// RCO and IAPG are byte? pairs among string neighbours: each side is null or 0–255.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("RCO")]
-        [Bravovo.Lib.NPoco.Column("RCO")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("RCO")]
+        [Unique.Lib.NPoco.Column("RCO")]
         public byte? RCO
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("RCO_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("RCO_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("RCO_CAIRS")]
+        [Unique.Lib.NPoco.Column("RCO_CAIRS")]
         public byte? RCOCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("AST")]
-        [Bravovo.Lib.NPoco.Column("AST")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("AST")]
+        [Unique.Lib.NPoco.Column("AST")]
         public string AST
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("AST_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("AST_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("AST_CAIRS")]
+        [Unique.Lib.NPoco.Column("AST_CAIRS")]
         public string ASTCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IAPG")]
-        [Bravovo.Lib.NPoco.Column("IAPG")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IAPG")]
+        [Unique.Lib.NPoco.Column("IAPG")]
         public byte? IAPG
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IAPG_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("IAPG_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IAPG_CAIRS")]
+        [Unique.Lib.NPoco.Column("IAPG_CAIRS")]
         public byte? IAPGCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("VoiceMail")]
-        [Bravovo.Lib.NPoco.Column("VoiceMail")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("VoiceMail")]
+        [Unique.Lib.NPoco.Column("VoiceMail")]
         public string VoiceMail
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("VoiceMail_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("VoiceMail_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("VoiceMail_CAIRS")]
+        [Unique.Lib.NPoco.Column("VoiceMail_CAIRS")]
         public string VoiceMailCAIRS
         {
             get;
@@ -2196,48 +2196,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// CallPickUpGroupMemberGUID and CallPickUpGroupGUID are independent pairs; a member
         /// reference can be set while the group reference is null, and the other way round.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupMemberGUID")]
-        [Bravovo.Lib.NPoco.Column("CallPickUpGroupMemberGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupMemberGUID")]
+        [Unique.Lib.NPoco.Column("CallPickUpGroupMemberGUID")]
         public Guid? CallPickUpGroupMemberGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupMemberGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("CallPickUpGroupMemberGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupMemberGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("CallPickUpGroupMemberGUID_CAIRS")]
         public Guid? CallPickUpGroupMemberGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupGUID")]
-        [Bravovo.Lib.NPoco.Column("CallPickUpGroupGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupGUID")]
+        [Unique.Lib.NPoco.Column("CallPickUpGroupGUID")]
         public Guid? CallPickUpGroupGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("CallPickUpGroupGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CallPickUpGroupGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("CallPickUpGroupGUID_CAIRS")]
         public Guid? CallPickUpGroupGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CPU_Options")]
-        [Bravovo.Lib.NPoco.Column("CPU_Options")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CPU_Options")]
+        [Unique.Lib.NPoco.Column("CPU_Options")]
         public string CPUOptions
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("CPU_Options_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("CPU_Options_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("CPU_Options_CAIRS")]
+        [Unique.Lib.NPoco.Column("CPU_Options_CAIRS")]
         public string CPUOptionsCAIRS
         {
             get;
@@ -2248,48 +2248,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// IntercomGroupMemberGUID, IntercomGroupGUID and IntercomAddress are three independent
         /// pairs, with the same rule as the call pick-up pair above.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupMemberGUID")]
-        [Bravovo.Lib.NPoco.Column("IntercomGroupMemberGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupMemberGUID")]
+        [Unique.Lib.NPoco.Column("IntercomGroupMemberGUID")]
         public Guid? IntercomGroupMemberGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupMemberGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("IntercomGroupMemberGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupMemberGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("IntercomGroupMemberGUID_CAIRS")]
         public Guid? IntercomGroupMemberGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupGUID")]
-        [Bravovo.Lib.NPoco.Column("IntercomGroupGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupGUID")]
+        [Unique.Lib.NPoco.Column("IntercomGroupGUID")]
         public Guid? IntercomGroupGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("IntercomGroupGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("IntercomGroupGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("IntercomGroupGUID_CAIRS")]
         public Guid? IntercomGroupGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Intercom_Address")]
-        [Bravovo.Lib.NPoco.Column("Intercom_Address")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Intercom_Address")]
+        [Unique.Lib.NPoco.Column("Intercom_Address")]
         public string IntercomAddress
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Intercom_Address_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Intercom_Address_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Intercom_Address_CAIRS")]
+        [Unique.Lib.NPoco.Column("Intercom_Address_CAIRS")]
         public string IntercomAddressCAIRS
         {
             get;
@@ -2300,48 +2300,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// AcdGroupGUID is a nullable reference pair; Options below is a separate string pair, not
         /// tied to it in this class.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("AcdGroupGUID")]
-        [Bravovo.Lib.NPoco.Column("AcdGroupGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("AcdGroupGUID")]
+        [Unique.Lib.NPoco.Column("AcdGroupGUID")]
         public Guid? AcdGroupGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("AcdGroupGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("AcdGroupGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("AcdGroupGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("AcdGroupGUID_CAIRS")]
         public Guid? AcdGroupGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Options")]
-        [Bravovo.Lib.NPoco.Column("Options")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Options")]
+        [Unique.Lib.NPoco.Column("Options")]
         public string Options
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Options_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Options_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Options_CAIRS")]
+        [Unique.Lib.NPoco.Column("Options_CAIRS")]
         public string OptionsCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LCC")]
-        [Bravovo.Lib.NPoco.Column("LCC")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LCC")]
+        [Unique.Lib.NPoco.Column("LCC")]
         public string LCC
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("LCC_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("LCC_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("LCC_CAIRS")]
+        [Unique.Lib.NPoco.Column("LCC_CAIRS")]
         public string LCCCAIRS
         {
             get;
@@ -2352,32 +2352,32 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// ExpansionModule is a Guid? even though its name lacks the GUID suffix, so it is compared
         /// as a reference and not as text. ExpansionModuleCount is a separate int? pair.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module")]
-        [Bravovo.Lib.NPoco.Column("Expansion_Module")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module")]
+        [Unique.Lib.NPoco.Column("Expansion_Module")]
         public Guid? ExpansionModule
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Expansion_Module_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module_CAIRS")]
+        [Unique.Lib.NPoco.Column("Expansion_Module_CAIRS")]
         public Guid? ExpansionModuleCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module_Count")]
-        [Bravovo.Lib.NPoco.Column("Expansion_Module_Count")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module_Count")]
+        [Unique.Lib.NPoco.Column("Expansion_Module_Count")]
         public int? ExpansionModuleCount
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module_Count_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Expansion_Module_Count_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Expansion_Module_Count_CAIRS")]
+        [Unique.Lib.NPoco.Column("Expansion_Module_Count_CAIRS")]
         public int? ExpansionModuleCountCAIRS
         {
             get;
@@ -2388,64 +2388,64 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// BuildingGUID is a reference pair, while Floor, Room and Jack are free-text pairs. A
         /// location therefore differs whenever any one of the four differs on either side.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("BuildingGUID")]
-        [Bravovo.Lib.NPoco.Column("BuildingGUID")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("BuildingGUID")]
+        [Unique.Lib.NPoco.Column("BuildingGUID")]
         public Guid? BuildingGUID
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("BuildingGUID_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("BuildingGUID_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("BuildingGUID_CAIRS")]
+        [Unique.Lib.NPoco.Column("BuildingGUID_CAIRS")]
         public Guid? BuildingGUIDCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Floor")]
-        [Bravovo.Lib.NPoco.Column("Floor")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Floor")]
+        [Unique.Lib.NPoco.Column("Floor")]
         public string Floor
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Floor_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Floor_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Floor_CAIRS")]
+        [Unique.Lib.NPoco.Column("Floor_CAIRS")]
         public string FloorCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Room")]
-        [Bravovo.Lib.NPoco.Column("Room")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Room")]
+        [Unique.Lib.NPoco.Column("Room")]
         public string Room
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Room_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Room_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Room_CAIRS")]
+        [Unique.Lib.NPoco.Column("Room_CAIRS")]
         public string RoomCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Jack")]
-        [Bravovo.Lib.NPoco.Column("Jack")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Jack")]
+        [Unique.Lib.NPoco.Column("Jack")]
         public string Jack
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Jack_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Jack_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Jack_CAIRS")]
+        [Unique.Lib.NPoco.Column("Jack_CAIRS")]
         public string JackCAIRS
         {
             get;
@@ -2456,48 +2456,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// Connectivity_Misc_1 through Connectivity_Misc_3 are independent string pairs, numbered
         /// in the column names.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_1")]
-        [Bravovo.Lib.NPoco.Column("Connectivity_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_1")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_1")]
         public string ConnectivityMisc1
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_1_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Connectivity_Misc_1_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_1_CAIRS")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_1_CAIRS")]
         public string ConnectivityMisc1CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_2")]
-        [Bravovo.Lib.NPoco.Column("Connectivity_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_2")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_2")]
         public string ConnectivityMisc2
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_2_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Connectivity_Misc_2_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_2_CAIRS")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_2_CAIRS")]
         public string ConnectivityMisc2CAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_3")]
-        [Bravovo.Lib.NPoco.Column("Connectivity_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_3")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_3")]
         public string ConnectivityMisc3
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_3_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Connectivity_Misc_3_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Connectivity_Misc_3_CAIRS")]
+        [Unique.Lib.NPoco.Column("Connectivity_Misc_3_CAIRS")]
         public string ConnectivityMisc3CAIRS
         {
             get;
@@ -2508,48 +2508,48 @@ namespace Bravovo.DTO.View.ConfSetSyncOtherLines
         /// BFTN, Channel and PrimaryExtension are string pairs. Channel here is text, unlike the
         /// byte? ButtonChannel above.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("BFTN")]
-        [Bravovo.Lib.NPoco.Column("BFTN")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("BFTN")]
+        [Unique.Lib.NPoco.Column("BFTN")]
         public string BFTN
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("BFTN_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("BFTN_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("BFTN_CAIRS")]
+        [Unique.Lib.NPoco.Column("BFTN_CAIRS")]
         public string BFTNCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Channel")]
-        [Bravovo.Lib.NPoco.Column("Channel")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Channel")]
+        [Unique.Lib.NPoco.Column("Channel")]
         public string Channel
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("Channel_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("Channel_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("Channel_CAIRS")]
+        [Unique.Lib.NPoco.Column("Channel_CAIRS")]
         public string ChannelCAIRS
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PrimaryExtension")]
-        [Bravovo.Lib.NPoco.Column("PrimaryExtension")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PrimaryExtension")]
+        [Unique.Lib.NPoco.Column("PrimaryExtension")]
         public string PrimaryExtension
         {
             get;
             set;
         }
 
-        [Bravovo.Utilities.DTO.Reflection.ColumnAttribute("PrimaryExtension_CAIRS")]
-        [Bravovo.Lib.NPoco.Column("PrimaryExtension_CAIRS")]
+        [Unique.Utilities.DTO.Reflection.ColumnAttribute("PrimaryExtension_CAIRS")]
+        [Unique.Lib.NPoco.Column("PrimaryExtension_CAIRS")]
         public string PrimaryExtensionCAIRS
         {
             get;

@@ -1,9 +1,9 @@
 using System;
-using Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
-using Bravovo.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
 
-namespace Bravovo.DTO.View.ConnectionFillPercentage
+namespace Unique.DTO.View.ConnectionFillPercentage
 {
     /// <summary>
     /// Names for ConnectionFillPercentage. Status and Total_Paths_In_Group also appear in

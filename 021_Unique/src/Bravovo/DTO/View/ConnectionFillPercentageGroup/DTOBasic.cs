@@ -1,9 +1,9 @@
 using System;
-using Bravovo.Lib.NPoco;
-using Reflection = Bravovo.Utilities.DTO.Reflection;
-using Bravovo.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Reflection = Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
 
-namespace Bravovo.DTO.View.ConnectionFillPercentageGroup
+namespace Unique.DTO.View.ConnectionFillPercentageGroup
 {
     /// <summary>
     /// The view name contains an underscore, "ConnectionFillPercentage_Group", although the
@@ -86,7 +86,7 @@ namespace Bravovo.DTO.View.ConnectionFillPercentageGroup
         }
     }
 
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
     {
         public Query()
         {

@@ -1,10 +1,10 @@
 using System;
 using System.Linq;
-using Bravovo.Lib.NPoco;
-using Reflection = Bravovo.Utilities.DTO.Reflection;
-using Bravovo.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Reflection = Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
 
-namespace Bravovo.DTO.View.ConnectionGroupCrossImportDetailList
+namespace Unique.DTO.View.ConnectionGroupCrossImportDetailList
 {
     /// <summary>
     /// Raw names for ConnectionGroupCrossImportDetailList. They are repeated as literals in
@@ -89,7 +89,7 @@ namespace Bravovo.DTO.View.ConnectionGroupCrossImportDetailList
     {
         /// <summary>
         /// GUID of the connection group.
-        /// [Bravovo.Connection_Group.GUID]
+        /// [Unique.Connection_Group.GUID]
         /// </summary>
         [Column("GroupGUID")]
         [Reflection.Column("GroupGUID")]
@@ -97,7 +97,7 @@ namespace Bravovo.DTO.View.ConnectionGroupCrossImportDetailList
 
         /// <summary>
         /// GUID of the path.
-        /// [Bravovo.Path.GUID]
+        /// [Unique.Path.GUID]
         /// </summary>
         [Column("PathGUID")]
         [Reflection.Column("PathGUID")]
@@ -105,7 +105,7 @@ namespace Bravovo.DTO.View.ConnectionGroupCrossImportDetailList
 
         /// <summary>
         /// GUID of detail.
-        /// [Bravovo.Detail.GUID]
+        /// [Unique.Detail.GUID]
         /// </summary>
         [Column("DetailGUID")]
         [Reflection.Column("DetailGUID")]
@@ -113,7 +113,7 @@ namespace Bravovo.DTO.View.ConnectionGroupCrossImportDetailList
 
         /// <summary>
         /// GUID of terminal.
-        /// [Bravovo.Terminal.GUID]
+        /// [Unique.Terminal.GUID]
         /// </summary>
         [Column("TerminalGUID")]
         [Reflection.Column("TerminalGUID")]
@@ -136,7 +136,7 @@ namespace Bravovo.DTO.View.ConnectionGroupCrossImportDetailList
         }
     }
 
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
     {
         public Query()
         {

@@ -1,9 +1,9 @@
 using System;
-using Bravovo.Lib.NPoco;
-using Reflection = Bravovo.Utilities.DTO.Reflection;
-using Bravovo.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Reflection = Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
 
-namespace Bravovo.DTO.View.ConnectionGroupFillPercentageList
+namespace Unique.DTO.View.ConnectionGroupFillPercentageList
 {
     /// <summary>
     /// Raw names for ConnectionGroupFillPercentageList. SchemaName and the DTOBasic attributes
@@ -201,7 +201,7 @@ namespace Bravovo.DTO.View.ConnectionGroupFillPercentageList
         }
     }
 
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
     {
         public Query()
         {

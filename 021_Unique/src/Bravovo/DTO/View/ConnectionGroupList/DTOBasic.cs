@@ -1,9 +1,9 @@
 using System;
-using Bravovo.Lib.NPoco;
-using Reflection = Bravovo.Utilities.DTO.Reflection;
-using Bravovo.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Reflection = Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
 
-namespace Bravovo.DTO.View.ConnectionGroupList
+namespace Unique.DTO.View.ConnectionGroupList
 {
     /// <summary>
     /// Raw view and column names for ConnectionGroupList. SchemaName and the attributes on DTOBasic
@@ -386,7 +386,7 @@ namespace Bravovo.DTO.View.ConnectionGroupList
 
         /// <summary>
         /// Site connection should be at.
-        /// [Bravovo.Site.GUID]
+        /// [Unique.Site.GUID]
         /// </summary>
         [Column("SiteGUID")]
         [Reflection.Column("SiteGUID")]
@@ -400,7 +400,7 @@ namespace Bravovo.DTO.View.ConnectionGroupList
         public String ConnectionName { get; set; }
 
         /// <summary>
-        /// [Bravovo.ConnectionType.GUID]
+        /// [Unique.ConnectionType.GUID]
         /// </summary>
         [Column("ConnectionTypeGUID")]
         [Reflection.Column("ConnectionTypeGUID")]
@@ -590,7 +590,7 @@ namespace Bravovo.DTO.View.ConnectionGroupList
     /// Query over this view. It adds nothing of its own: the behaviour comes from CommonQuery, and
     /// the DTOBasic type argument ties it to the column mapping above.
     /// </summary>
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery<DTOBasic>
     {
         public Query()
         {

@@ -1,9 +1,9 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 
-namespace Bravovo.DTO.View.WorkOrderAdjustable
+namespace Unique.DTO.View.WorkOrderAdjustable
 {
     /// <summary>
     /// These are compile-time constants, so each calling assembly keeps its own copy of the value
@@ -542,97 +542,97 @@ namespace Bravovo.DTO.View.WorkOrderAdjustable
     public class DTOBasic : IDTOBase
         , GUIDField
     {
-        [Bravovo.Utilities.DTO.Reflection.Column("GUID"), Bravovo.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID"), Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
         /// <summary>
         /// GUID and SiteGUID are plain Guid, while every other GUID column here is nullable and may
         /// be null.
         /// </summary>
-        [Bravovo.Utilities.DTO.Reflection.Column("SiteGUID"), Bravovo.Lib.NPoco.Column("SiteGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SiteGUID"), Unique.Lib.NPoco.Column("SiteGUID")]
         public System.Guid SiteGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("BuildingGUID"), Bravovo.Lib.NPoco.Column("BuildingGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("BuildingGUID"), Unique.Lib.NPoco.Column("BuildingGUID")]
         public System.Guid? BuildingGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("SwitchGUID"), Bravovo.Lib.NPoco.Column("SwitchGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SwitchGUID"), Unique.Lib.NPoco.Column("SwitchGUID")]
         public System.Guid? SwitchGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("OrganizationGUID"), Bravovo.Lib.NPoco.Column("OrganizationGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrganizationGUID"), Unique.Lib.NPoco.Column("OrganizationGUID")]
         public System.Guid? OrganizationGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("SubscriberGUID"), Bravovo.Lib.NPoco.Column("SubscriberGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("SubscriberGUID"), Unique.Lib.NPoco.Column("SubscriberGUID")]
         public System.Guid? SubscriberGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("TCOGuid"), Bravovo.Lib.NPoco.Column("TCOGuid")]
+        [Unique.Utilities.DTO.Reflection.Column("TCOGuid"), Unique.Lib.NPoco.Column("TCOGuid")]
         public System.Guid? TCOGuid { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("CustomerCodeGUID"), Bravovo.Lib.NPoco.Column("CustomerCodeGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("CustomerCodeGUID"), Unique.Lib.NPoco.Column("CustomerCodeGUID")]
         public System.Guid? CustomerCodeGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("AccountGUID"), Bravovo.Lib.NPoco.Column("AccountGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("AccountGUID"), Unique.Lib.NPoco.Column("AccountGUID")]
         public System.Guid? AccountGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Contact_Name"), Bravovo.Lib.NPoco.Column("Contact_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Contact_Name"), Unique.Lib.NPoco.Column("Contact_Name")]
         public string ContactName { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Contact_Phone"), Bravovo.Lib.NPoco.Column("Contact_Phone")]
+        [Unique.Utilities.DTO.Reflection.Column("Contact_Phone"), Unique.Lib.NPoco.Column("Contact_Phone")]
         public string ContactPhone { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("WorkOrderCategoryGUID"), Bravovo.Lib.NPoco.Column("WorkOrderCategoryGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("WorkOrderCategoryGUID"), Unique.Lib.NPoco.Column("WorkOrderCategoryGUID")]
         public System.Guid? WorkOrderCategoryGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_1"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_1")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_1"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_1")]
         public string OrderTroubleMisc1 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_2"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_2")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_2"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_2")]
         public string OrderTroubleMisc2 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_3"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_3")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_3"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_3")]
         public string OrderTroubleMisc3 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_4"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_4")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_4"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_4")]
         public string OrderTroubleMisc4 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_5"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_5")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_5"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_5")]
         public string OrderTroubleMisc5 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_6"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_6")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_6"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_6")]
         public string OrderTroubleMisc6 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_7"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_7")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_7"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_7")]
         public string OrderTroubleMisc7 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_8"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_8")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_8"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_8")]
         public string OrderTroubleMisc8 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_9"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_9")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_9"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_9")]
         public string OrderTroubleMisc9 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_10"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_10")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_10"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_10")]
         public string OrderTroubleMisc10 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_11"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_11")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_11"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_11")]
         public string OrderTroubleMisc11 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_12"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_12")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_12"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_12")]
         public string OrderTroubleMisc12 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_13"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_13")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_13"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_13")]
         public string OrderTroubleMisc13 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_14"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_14")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_14"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_14")]
         public string OrderTroubleMisc14 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_15"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_15")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_15"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_15")]
         public string OrderTroubleMisc15 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_16"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_16")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_16"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_16")]
         public string OrderTroubleMisc16 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_17"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_17")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_17"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_17")]
         public string OrderTroubleMisc17 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_18"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_18")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_18"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_18")]
         public string OrderTroubleMisc18 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_19"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_19")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_19"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_19")]
         public string OrderTroubleMisc19 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_20"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_20")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_20"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_20")]
         public string OrderTroubleMisc20 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_21"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_21")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_21"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_21")]
         public string OrderTroubleMisc21 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_22"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_22")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_22"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_22")]
         public string OrderTroubleMisc22 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_23"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_23")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_23"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_23")]
         public string OrderTroubleMisc23 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_24"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_24")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_24"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_24")]
         public string OrderTroubleMisc24 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_25"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_25")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_25"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_25")]
         public string OrderTroubleMisc25 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_26"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_26")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_26"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_26")]
         public string OrderTroubleMisc26 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_27"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_27")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_27"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_27")]
         public string OrderTroubleMisc27 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_28"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_28")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_28"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_28")]
         public string OrderTroubleMisc28 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_29"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_29")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_29"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_29")]
         public string OrderTroubleMisc29 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_30"), Bravovo.Lib.NPoco.Column("Order_Trouble_Misc_30")]
+        [Unique.Utilities.DTO.Reflection.Column("Order_Trouble_Misc_30"), Unique.Lib.NPoco.Column("Order_Trouble_Misc_30")]
         public string OrderTroubleMisc30 { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Description"), Bravovo.Lib.NPoco.Column("Description")]
+        [Unique.Utilities.DTO.Reflection.Column("Description"), Unique.Lib.NPoco.Column("Description")]
         public string Description { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Portal_Request"), Bravovo.Lib.NPoco.Column("Portal_Request")]
+        [Unique.Utilities.DTO.Reflection.Column("Portal_Request"), Unique.Lib.NPoco.Column("Portal_Request")]
         public string PortalRequest { get; set; }
 
         /// <summary>
@@ -648,7 +648,7 @@ namespace Bravovo.DTO.View.WorkOrderAdjustable
     /// <summary>
     /// This binds CommonQuery to this DTO and adds no members of its own.
     /// </summary>
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery <DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery <DTOBasic>
     {
     }
 

@@ -1,9 +1,9 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 
-namespace Bravovo.DTO.View.WorkOrderCenterName
+namespace Unique.DTO.View.WorkOrderCenterName
 {
     /// <summary>
     /// These are compile-time constants, so every assembly that uses them keeps its own copy of the
@@ -49,9 +49,9 @@ namespace Bravovo.DTO.View.WorkOrderCenterName
     [TableOrView("WorkOrderCenterName"), TableName("WorkOrderCenterName"), ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
-        [Bravovo.Utilities.DTO.Reflection.Column("OrderWorkCenterGUID"), Bravovo.Lib.NPoco.Column("OrderWorkCenterGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrderWorkCenterGUID"), Unique.Lib.NPoco.Column("OrderWorkCenterGUID")]
         public System.Guid? OrderWorkCenterGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Work_Center_Name"), Bravovo.Lib.NPoco.Column("Work_Center_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Work_Center_Name"), Unique.Lib.NPoco.Column("Work_Center_Name")]
         public string WorkCenterName { get; set; }
 
         public DTOBasic Copy()
@@ -60,7 +60,7 @@ namespace Bravovo.DTO.View.WorkOrderCenterName
         }
     }
 
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery <DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery <DTOBasic>
     {
     }
 

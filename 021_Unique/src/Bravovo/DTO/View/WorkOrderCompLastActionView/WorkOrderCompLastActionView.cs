@@ -1,9 +1,9 @@
 using System;
-using Bravovo.CoreBase.DTO;
-using Bravovo.Lib.NPoco;
-using Bravovo.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 
-namespace Bravovo.DTO.View.WorkOrderCompLastActionView
+namespace Unique.DTO.View.WorkOrderCompLastActionView
 {
     /// <summary>
     /// Column-name helpers for the view. Each returns the bare column name or, when
@@ -135,25 +135,25 @@ namespace Bravovo.DTO.View.WorkOrderCompLastActionView
     public class DTOBasic : IDTOBase
         , GUIDField
     {
-        [Bravovo.Utilities.DTO.Reflection.Column("OrderGUID"), Bravovo.Lib.NPoco.Column("OrderGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("OrderGUID"), Unique.Lib.NPoco.Column("OrderGUID")]
         public System.Guid OrderGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("RecordGUID"), Bravovo.Lib.NPoco.Column("RecordGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("RecordGUID"), Unique.Lib.NPoco.Column("RecordGUID")]
         public System.Guid RecordGUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("ComponentType"), Bravovo.Lib.NPoco.Column("ComponentType")]
+        [Unique.Utilities.DTO.Reflection.Column("ComponentType"), Unique.Lib.NPoco.Column("ComponentType")]
         public byte ComponentType { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Activity_Date"), Bravovo.Lib.NPoco.Column("Activity_Date")]
+        [Unique.Utilities.DTO.Reflection.Column("Activity_Date"), Unique.Lib.NPoco.Column("Activity_Date")]
         public DateTime? ActivityDate { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Action_Name"), Bravovo.Lib.NPoco.Column("Action_Name")]
+        [Unique.Utilities.DTO.Reflection.Column("Action_Name"), Unique.Lib.NPoco.Column("Action_Name")]
         public string ActionName { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("Action_Key"), Bravovo.Lib.NPoco.Column("Action_Key")]
+        [Unique.Utilities.DTO.Reflection.Column("Action_Key"), Unique.Lib.NPoco.Column("Action_Key")]
         public string ActionKey { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("ModelState_Hash"), Bravovo.Lib.NPoco.Column("ModelState_Hash")]
+        [Unique.Utilities.DTO.Reflection.Column("ModelState_Hash"), Unique.Lib.NPoco.Column("ModelState_Hash")]
         public byte[] ModelStateHash { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("ModelState_Size"), Bravovo.Lib.NPoco.Column("ModelState_Size")]
+        [Unique.Utilities.DTO.Reflection.Column("ModelState_Size"), Unique.Lib.NPoco.Column("ModelState_Size")]
         public int? ModelStateSize { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("GUID"), Bravovo.Lib.NPoco.Column("GUID")]
+        [Unique.Utilities.DTO.Reflection.Column("GUID"), Unique.Lib.NPoco.Column("GUID")]
         public System.Guid GUID { get; set; }
-        [Bravovo.Utilities.DTO.Reflection.Column("AltGUID"), Bravovo.Lib.NPoco.Column("AltGUID")]
+        [Unique.Utilities.DTO.Reflection.Column("AltGUID"), Unique.Lib.NPoco.Column("AltGUID")]
         public System.Guid? AltGUID { get; set; }
 
         /// <summary>
@@ -166,7 +166,7 @@ namespace Bravovo.DTO.View.WorkOrderCompLastActionView
         }
     }
 
-    public class Query : Bravovo.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery <DTOBasic>
+    public class Query : Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonQuery <DTOBasic>
     {
     }
 

@@ -1,0 +1,19 @@
+Namespace Root.Export
+    Partial Public MustInherit Class Element
+
+        ''' <summary>
+        ''' Adds report elements to a band.
+        ''' </summary>
+        Public Interface IManageBand
+            Inherits IAddText, IAddHorizontalRule, IAddGrid, IAddTable, IAddGap
+        End Interface
+
+        ''' <summary>
+        ''' Adds report elements to a band header.
+        ''' </summary>
+        Public Interface IManageBandHeader
+            Inherits IAddText, IAddHorizontalRule, IAddGrid, IAddTable, IAddGap
+        End Interface
+
+    End Class
+End Namespace

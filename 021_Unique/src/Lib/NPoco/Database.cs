@@ -1,0 +1,16 @@
+// Unique.Lib.NPoco.Database: NPoco's Database, opened from a connection string and the name of an
+// ADO.NET provider as the callers give them.
+extern alias NPocoPackage;
+using System.Data.Common;
+
+namespace Unique.Lib.NPoco
+{
+    public class Database : NPocoPackage::NPoco.Database
+    {
+        public Database(string connectionString, string providerName)
+            : this(connectionString, providerName, DbProviderFactories.GetFactory(providerName)) { }
+
+        private Database(string connectionString, string providerName, DbProviderFactory provider)
+            : base(connectionString, NPocoPackage::NPoco.DatabaseType.Resolve(provider.GetType().Name, providerName), provider) { }
+    }
+}

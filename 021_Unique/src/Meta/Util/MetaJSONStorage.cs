@@ -1,0 +1,88 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using Newtonsoft.Json;
+using MainDTOBasic = Unique.DTO.Table.SystemMetadataMain.DTOBasic;
+using AssociationDTOBasic = Unique.DTO.Table.SystemMetadataAssociation.DTOBasic;
+
+namespace Unique.Meta.Util
+{
+    /// <summary>
+    /// Metadata as it travels in JSON: the SystemMetadataMain rows in PrimaryList and the
+    /// SystemMetadataAssociation rows in AssociationList, as in
+    /// {"PrimaryList":[...],"AssociationList":[...]}.
+    /// </summary>
+    [Serializable]
+    public class MetaJSONStorage
+    {
+        public List<MainDTOBasic> PrimaryList { get; set; }
+
+        public List<AssociationDTOBasic> AssociationList { get; set; }
+
+        /// <summary>
+        /// A storage with both lists created and empty.
+        /// </summary>
+        public static MetaJSONStorage NewInit()
+        {
+            return new MetaJSONStorage
+            {
+                PrimaryList = new List<MainDTOBasic>(),
+                AssociationList = new List<AssociationDTOBasic>()
+            };
+        }
+
+        public static MetaJSONStorage DeserializeJSON(string json)
+        {
+            return JsonConvert.DeserializeObject<MetaJSONStorage>(json);
+        }
+
+        /// <summary>
+        /// Reads every storage in the text: one object, an array of them, or several written one
+        /// after the other.
+        /// </summary>
+        public static List<MetaJSONStorage> DeserializeToListOfJSON(string json)
+        {
+            var result = new List<MetaJSONStorage>();
+            var serializer = new JsonSerializer();
+            using (var reader = new JsonTextReader(new StringReader(json)) { SupportMultipleContent = true })
+            {
+                while (reader.Read())
+                {
+                    if (reader.TokenType == JsonToken.StartArray)
+                    {
+                        result.AddRange(serializer.Deserialize<List<MetaJSONStorage>>(reader));
+                    }
+                    else if (reader.TokenType == JsonToken.StartObject)
+                    {
+                        result.Add(serializer.Deserialize<MetaJSONStorage>(reader));
+                    }
+                }
+            }
+            return result;
+        }
+
+        /// <summary>
+        /// The PrimaryList row with the given MetadataKey (any case), or null.
+        /// </summary>
+        public MainDTOBasic GetItemInPrimaryList(string metadataKey)
+        {
+            if (PrimaryList == null) return null;
+            return PrimaryList.FirstOrDefault(item => string.Equals(item.MetadataKey, metadataKey, StringComparison.OrdinalIgnoreCase));
+        }
+
+        /// <summary>
+        /// A new association row, added to AssociationList when addToList is true.
+        /// </summary>
+        public AssociationDTOBasic NewAssocDTO(bool addToList)
+        {
+            var result = new AssociationDTOBasic();
+            if (addToList)
+            {
+                if (AssociationList == null) AssociationList = new List<AssociationDTOBasic>();
+                AssociationList.Add(result);
+            }
+            return result;
+        }
+    }
+}

@@ -1,0 +1,159 @@
+-- Part of the SQL Server stand-in: run by the TDS server on every PostgreSQL database it uses.
+-- Gives PostgreSQL the SQL Server built-ins, casts and catalog views that the product's T-SQL calls.
+CREATE EXTENSION IF NOT EXISTS citext;
+CREATE SCHEMA IF NOT EXISTS sys;
+-- names as the product declared them (PostgreSQL keeps them lower case)
+CREATE TABLE IF NOT EXISTS sys.tds_names (lname text PRIMARY KEY, name text NOT NULL);
+-- bit columns take 0/1 as on SQL Server
+UPDATE pg_cast SET castcontext = 'i' WHERE castsource = 'int4'::regtype AND casttarget = 'bool'::regtype AND castcontext <> 'i';
+-- string concatenation with +
+CREATE OR REPLACE FUNCTION sys.tds_concat(citext, citext) RETURNS citext LANGUAGE sql IMMUTABLE STRICT AS 'SELECT ($1::text || $2::text)::citext';
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '+' AND oprleft = 'text'::regtype AND oprright = 'text'::regtype) THEN
+    CREATE OPERATOR + (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat);
+  END IF;
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '+' AND oprleft = 'citext'::regtype AND oprright = 'citext'::regtype) THEN
+    CREATE OPERATOR + (LEFTARG = citext, RIGHTARG = citext, FUNCTION = sys.tds_concat);
+  END IF;
+END $$;
+CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT localtimestamp(3)';
+CREATE OR REPLACE FUNCTION getutcdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT (now() AT TIME ZONE ''utc'')::timestamp(3)';
+CREATE OR REPLACE FUNCTION sysdatetime() RETURNS timestamp LANGUAGE sql AS 'SELECT localtimestamp';
+CREATE OR REPLACE FUNCTION newid() RETURNS uuid LANGUAGE sql AS 'SELECT gen_random_uuid()';
+CREATE OR REPLACE FUNCTION len(text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT length(rtrim($1))';
+CREATE OR REPLACE FUNCTION datalength(text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT octet_length(convert_to($1, ''UTF16LE''))';
+CREATE OR REPLACE FUNCTION datalength(bytea) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT length($1)';
+CREATE OR REPLACE FUNCTION charindex(text, text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT strpos(lower($2), lower($1))';
+CREATE OR REPLACE FUNCTION charindex(text, text, integer) RETURNS integer LANGUAGE sql IMMUTABLE
+  AS 'SELECT CASE WHEN strpos(lower(substr($2, greatest($3, 1))), lower($1)) = 0 THEN 0 ELSE strpos(lower(substr($2, greatest($3, 1))), lower($1)) + greatest($3, 1) - 1 END';
+CREATE OR REPLACE FUNCTION space(integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT repeat('' '', $1)';
+CREATE OR REPLACE FUNCTION db_name() RETURNS citext LANGUAGE sql AS 'SELECT current_database()::citext';
+CREATE OR REPLACE FUNCTION scope_identity() RETURNS numeric LANGUAGE plpgsql AS
+  'BEGIN RETURN lastval(); EXCEPTION WHEN object_not_in_prerequisite_state THEN RETURN NULL; END';
+CREATE OR REPLACE FUNCTION object_id(text) RETURNS integer LANGUAGE sql STABLE AS
+  'SELECT c.oid::integer FROM pg_class c WHERE c.relnamespace = ''public''::regnamespace AND c.relname = lower(regexp_replace(regexp_replace($1, ''^.*\.'', ''''), ''[\[\]"]'', '''', ''g''))';
+CREATE OR REPLACE FUNCTION object_id(text, text) RETURNS integer LANGUAGE sql STABLE AS 'SELECT object_id($1)';
+CREATE OR REPLACE FUNCTION dateadd(text, numeric, timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$
+  SELECT CASE lower($1)
+    WHEN 'year' THEN $3 + make_interval(years => $2::int) WHEN 'yy' THEN $3 + make_interval(years => $2::int) WHEN 'yyyy' THEN $3 + make_interval(years => $2::int)
+    WHEN 'quarter' THEN $3 + make_interval(months => 3 * $2::int) WHEN 'qq' THEN $3 + make_interval(months => 3 * $2::int)
+    WHEN 'month' THEN $3 + make_interval(months => $2::int) WHEN 'mm' THEN $3 + make_interval(months => $2::int) WHEN 'm' THEN $3 + make_interval(months => $2::int)
+    WHEN 'week' THEN $3 + make_interval(weeks => $2::int) WHEN 'wk' THEN $3 + make_interval(weeks => $2::int) WHEN 'ww' THEN $3 + make_interval(weeks => $2::int)
+    WHEN 'hour' THEN $3 + make_interval(hours => $2::int) WHEN 'hh' THEN $3 + make_interval(hours => $2::int)
+    WHEN 'minute' THEN $3 + make_interval(mins => $2::int) WHEN 'mi' THEN $3 + make_interval(mins => $2::int) WHEN 'n' THEN $3 + make_interval(mins => $2::int)
+    WHEN 'second' THEN $3 + make_interval(secs => $2::int) WHEN 'ss' THEN $3 + make_interval(secs => $2::int) WHEN 's' THEN $3 + make_interval(secs => $2::int)
+    WHEN 'millisecond' THEN $3 + make_interval(secs => $2::int / 1000.0) WHEN 'ms' THEN $3 + make_interval(secs => $2::int / 1000.0)
+    ELSE $3 + make_interval(days => $2::int) END $$;
+CREATE OR REPLACE FUNCTION datepart(text, timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS $$
+  SELECT CASE lower($1)
+    WHEN 'yy' THEN extract(year FROM $2) WHEN 'yyyy' THEN extract(year FROM $2) WHEN 'qq' THEN extract(quarter FROM $2)
+    WHEN 'mm' THEN extract(month FROM $2) WHEN 'm' THEN extract(month FROM $2) WHEN 'dd' THEN extract(day FROM $2) WHEN 'd' THEN extract(day FROM $2)
+    WHEN 'dw' THEN extract(dow FROM $2) + 1 WHEN 'weekday' THEN extract(dow FROM $2) + 1 WHEN 'dy' THEN extract(doy FROM $2) WHEN 'dayofyear' THEN extract(doy FROM $2)
+    WHEN 'wk' THEN extract(week FROM $2) WHEN 'hh' THEN extract(hour FROM $2) WHEN 'mi' THEN extract(minute FROM $2) WHEN 'n' THEN extract(minute FROM $2)
+    WHEN 'ss' THEN floor(extract(second FROM $2)) WHEN 's' THEN floor(extract(second FROM $2)) WHEN 'second' THEN floor(extract(second FROM $2))
+    WHEN 'ms' THEN floor(extract(milliseconds FROM $2))::int % 1000 WHEN 'millisecond' THEN floor(extract(milliseconds FROM $2))::int % 1000
+    ELSE extract(lower($1) FROM $2) END::integer $$;
+CREATE OR REPLACE FUNCTION datediff(text, timestamp, timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS $$
+  SELECT CASE lower($1)
+    WHEN 'year' THEN extract(year FROM $3) - extract(year FROM $2) WHEN 'yy' THEN extract(year FROM $3) - extract(year FROM $2) WHEN 'yyyy' THEN extract(year FROM $3) - extract(year FROM $2)
+    WHEN 'month' THEN (extract(year FROM $3) - extract(year FROM $2)) * 12 + extract(month FROM $3) - extract(month FROM $2)
+    WHEN 'mm' THEN (extract(year FROM $3) - extract(year FROM $2)) * 12 + extract(month FROM $3) - extract(month FROM $2)
+    WHEN 'm' THEN (extract(year FROM $3) - extract(year FROM $2)) * 12 + extract(month FROM $3) - extract(month FROM $2)
+    WHEN 'week' THEN (date_trunc('week', $3 + interval '1 day')::date - date_trunc('week', $2 + interval '1 day')::date) / 7
+    WHEN 'wk' THEN (date_trunc('week', $3 + interval '1 day')::date - date_trunc('week', $2 + interval '1 day')::date) / 7
+    WHEN 'hour' THEN floor(extract(epoch FROM date_trunc('hour', $3) - date_trunc('hour', $2)) / 3600) WHEN 'hh' THEN floor(extract(epoch FROM date_trunc('hour', $3) - date_trunc('hour', $2)) / 3600)
+    WHEN 'minute' THEN floor(extract(epoch FROM date_trunc('minute', $3) - date_trunc('minute', $2)) / 60) WHEN 'mi' THEN floor(extract(epoch FROM date_trunc('minute', $3) - date_trunc('minute', $2)) / 60)
+    WHEN 'n' THEN floor(extract(epoch FROM date_trunc('minute', $3) - date_trunc('minute', $2)) / 60)
+    WHEN 'second' THEN extract(epoch FROM date_trunc('second', $3) - date_trunc('second', $2)) WHEN 'ss' THEN extract(epoch FROM date_trunc('second', $3) - date_trunc('second', $2))
+    WHEN 's' THEN extract(epoch FROM date_trunc('second', $3) - date_trunc('second', $2))
+    WHEN 'millisecond' THEN floor(extract(epoch FROM $3 - $2) * 1000) WHEN 'ms' THEN floor(extract(epoch FROM $3 - $2) * 1000)
+    ELSE $3::date - $2::date END::integer $$;
+-- catalog views that the product's DDL code reads (names in the case they were declared)
+CREATE OR REPLACE FUNCTION sys.tds_name(text) RETURNS citext LANGUAGE sql STABLE AS
+  'SELECT coalesce((SELECT name FROM sys.tds_names WHERE lname = $1), $1)::citext';
+CREATE OR REPLACE VIEW sys.tds_tables AS
+  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(c.relname) AS table_name,
+         (CASE c.relkind WHEN 'v' THEN 'VIEW' ELSE 'BASE TABLE' END)::citext AS table_type
+  FROM pg_class c WHERE c.relnamespace = 'public'::regnamespace AND c.relkind IN ('r', 'v', 'p');
+CREATE OR REPLACE VIEW sys.tds_views AS
+  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(v.table_name) AS table_name,
+         v.view_definition::citext AS view_definition, 'NONE'::citext AS check_option, 'NO'::citext AS is_updatable
+  FROM information_schema.views v WHERE v.table_schema = 'public';
+CREATE OR REPLACE VIEW sys.tds_columns AS
+  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(c.table_name) AS table_name,
+         sys.tds_name(c.column_name) AS column_name, c.ordinal_position::integer AS ordinal_position, c.column_default::citext AS column_default,
+         c.is_nullable::citext AS is_nullable,
+         (CASE c.data_type WHEN 'citext' THEN 'nvarchar' WHEN 'USER-DEFINED' THEN 'nvarchar' WHEN 'integer' THEN 'int' WHEN 'boolean' THEN 'bit' WHEN 'uuid' THEN 'uniqueidentifier'
+           WHEN 'timestamp without time zone' THEN 'datetime' WHEN 'bytea' THEN 'varbinary' WHEN 'double precision' THEN 'float' WHEN 'numeric' THEN 'decimal'
+           WHEN 'character varying' THEN 'nvarchar' WHEN 'text' THEN 'nvarchar' ELSE c.data_type END)::citext AS data_type,
+         (CASE WHEN c.data_type IN ('citext', 'USER-DEFINED', 'text') THEN -1 ELSE c.character_maximum_length END)::integer AS character_maximum_length,
+         c.numeric_precision::smallint AS numeric_precision, c.numeric_scale::integer AS numeric_scale
+  FROM information_schema.columns c WHERE c.table_schema = 'public';
+CREATE OR REPLACE VIEW sys.tds_table_constraints AS
+  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, sys.tds_name(t.constraint_name) AS constraint_name,
+         current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(t.table_name) AS table_name, t.constraint_type::citext AS constraint_type
+  FROM information_schema.table_constraints t WHERE t.table_schema = 'public' AND t.constraint_type <> 'CHECK';
+CREATE OR REPLACE VIEW sys.tds_key_column_usage AS
+  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, sys.tds_name(k.constraint_name) AS constraint_name,
+         current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(k.table_name) AS table_name,
+         sys.tds_name(k.column_name) AS column_name, k.ordinal_position::integer AS ordinal_position
+  FROM information_schema.key_column_usage k WHERE k.table_schema = 'public';
+CREATE OR REPLACE VIEW sys.tds_referential_constraints AS
+  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, sys.tds_name(r.constraint_name) AS constraint_name,
+         current_database()::citext AS unique_constraint_catalog, 'dbo'::citext AS unique_constraint_schema, sys.tds_name(r.unique_constraint_name) AS unique_constraint_name,
+         r.match_option::citext AS match_option, r.update_rule::citext AS update_rule, r.delete_rule::citext AS delete_rule
+  FROM information_schema.referential_constraints r WHERE r.constraint_schema = 'public';
+CREATE OR REPLACE VIEW sys.objects AS
+  SELECT c.oid::integer AS object_id, sys.tds_name(c.relname) AS name, 1 AS schema_id,
+         (CASE c.relkind WHEN 'v' THEN 'V' WHEN 'i' THEN 'IX' ELSE 'U' END)::citext AS type,
+         (CASE c.relkind WHEN 'v' THEN 'VIEW' ELSE 'USER_TABLE' END)::citext AS type_desc
+  FROM pg_class c WHERE c.relnamespace = 'public'::regnamespace AND c.relkind IN ('r', 'v', 'p')
+  UNION ALL
+  SELECT p.oid::integer, sys.tds_name(p.proname), 1, 'P'::citext, 'SQL_STORED_PROCEDURE'::citext FROM pg_proc p WHERE p.pronamespace = 'public'::regnamespace;
+CREATE OR REPLACE VIEW sys.tables AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'U';
+CREATE OR REPLACE VIEW sys.views AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'V';
+CREATE OR REPLACE VIEW sys.procedures AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'P';
+CREATE OR REPLACE VIEW sys.schemas AS SELECT 1 AS schema_id, 'dbo'::citext AS name;
+CREATE OR REPLACE VIEW sys.columns AS
+  SELECT a.attrelid::integer AS object_id, sys.tds_name(a.attname) AS name, a.attnum::integer AS column_id, a.atttypid::integer AS system_type_id,
+         (NOT a.attnotnull) AS is_nullable, (a.attidentity <> '') AS is_identity, (a.attgenerated <> '') AS is_computed
+  FROM pg_attribute a JOIN pg_class c ON c.oid = a.attrelid
+  WHERE c.relnamespace = 'public'::regnamespace AND a.attnum > 0 AND NOT a.attisdropped;
+CREATE OR REPLACE VIEW sys.indexes AS
+  SELECT i.indrelid::integer AS object_id, sys.tds_name(c.relname) AS name, i.indexrelid::integer AS index_id,
+         i.indisunique AS is_unique, i.indisprimary AS is_primary_key, 2 AS type, 'NONCLUSTERED'::citext AS type_desc, 1 AS data_space_id
+  FROM pg_index i JOIN pg_class c ON c.oid = i.indexrelid WHERE c.relnamespace = 'public'::regnamespace;
+CREATE OR REPLACE VIEW sys.index_columns AS
+  SELECT i.indrelid::integer AS object_id, i.indexrelid::integer AS index_id, k.n::integer AS index_column_id, i.indkey[k.n - 1]::integer AS column_id,
+         k.n::integer AS key_ordinal, false AS is_included_column
+  FROM pg_index i CROSS JOIN LATERAL generate_series(1, i.indnkeyatts) AS k(n) JOIN pg_class c ON c.oid = i.indexrelid WHERE c.relnamespace = 'public'::regnamespace;
+CREATE OR REPLACE VIEW sys.default_constraints AS
+  SELECT d.oid::integer AS object_id, sys.tds_name('df_' || c.relname || '_' || a.attname) AS name, d.adrelid::integer AS parent_object_id,
+         d.adnum::integer AS parent_column_id, pg_get_expr(d.adbin, d.adrelid)::citext AS definition
+  FROM pg_attrdef d JOIN pg_class c ON c.oid = d.adrelid JOIN pg_attribute a ON a.attrelid = d.adrelid AND a.attnum = d.adnum
+  WHERE c.relnamespace = 'public'::regnamespace;
+CREATE OR REPLACE VIEW sys.databases AS SELECT d.oid::integer AS database_id, d.datname::citext AS name FROM pg_database d WHERE NOT d.datistemplate;
+CREATE OR REPLACE FUNCTION year(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(year FROM $1)::integer';
+CREATE OR REPLACE FUNCTION month(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(month FROM $1)::integer';
+CREATE OR REPLACE FUNCTION day(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(day FROM $1)::integer';
+CREATE OR REPLACE FUNCTION replicate(text, integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT repeat($1, $2)';
+CREATE OR REPLACE FUNCTION char(integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT chr($1)';
+CREATE OR REPLACE FUNCTION isnumeric(text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN $1 ~ ''^\s*[-+]?(\d+\.?\d*|\.\d+)([eE][-+]?\d+)?\s*$'' THEN 1 ELSE 0 END';
+-- CONVERT(<string type>, <datetime>, style)
+CREATE OR REPLACE FUNCTION sys.tds_style(timestamp, integer) RETURNS citext LANGUAGE sql IMMUTABLE AS $$
+  SELECT (CASE $2 WHEN 101 THEN to_char($1, 'MM/DD/YYYY') WHEN 1 THEN to_char($1, 'MM/DD/YY') WHEN 103 THEN to_char($1, 'DD/MM/YYYY') WHEN 3 THEN to_char($1, 'DD/MM/YY')
+    WHEN 104 THEN to_char($1, 'DD.MM.YYYY') WHEN 110 THEN to_char($1, 'MM-DD-YYYY') WHEN 111 THEN to_char($1, 'YYYY/MM/DD') WHEN 112 THEN to_char($1, 'YYYYMMDD')
+    WHEN 23 THEN to_char($1, 'YYYY-MM-DD') WHEN 108 THEN to_char($1, 'HH24:MI:SS') WHEN 8 THEN to_char($1, 'HH24:MI:SS')
+    WHEN 120 THEN to_char($1, 'YYYY-MM-DD HH24:MI:SS') WHEN 20 THEN to_char($1, 'YYYY-MM-DD HH24:MI:SS')
+    WHEN 121 THEN to_char($1, 'YYYY-MM-DD HH24:MI:SS.MS') WHEN 21 THEN to_char($1, 'YYYY-MM-DD HH24:MI:SS.MS') WHEN 126 THEN to_char($1, 'YYYY-MM-DD"T"HH24:MI:SS.MS')
+    WHEN 106 THEN to_char($1, 'DD Mon YYYY') WHEN 107 THEN to_char($1, 'Mon DD, YYYY')
+    ELSE to_char($1, 'Mon FMDD YYYY FMHH12:MIAM') END)::citext $$;
+-- after SET IDENTITY_INSERT ... OFF the identity goes on from the highest value, as on SQL Server
+CREATE OR REPLACE FUNCTION sys.tds_reseed(text) RETURNS void LANGUAGE plpgsql AS $$
+DECLARE col text; m bigint;
+BEGIN
+  SELECT a.attname INTO col FROM pg_attribute a WHERE a.attrelid = $1::regclass AND a.attidentity <> '';
+  IF col IS NULL THEN RETURN; END IF;
+  EXECUTE format('SELECT max(%I) FROM %s', col, $1) INTO m;
+  IF m IS NOT NULL THEN PERFORM setval(pg_get_serial_sequence($1, col), m); END IF;
+END $$;

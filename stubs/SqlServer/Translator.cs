@@ -1,0 +1,598 @@
+// Part of the SQL Server stand-in: turns the T-SQL that SQL Server would run into steps for PostgreSQL.
+// The batch is parsed by Microsoft.SqlServer.TransactSql.ScriptDom; each statement's tokens are written out
+// again in PostgreSQL's dialect, with the parse tree marking what must change (names, types, TOP, hints ...).
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Text;
+using Microsoft.SqlServer.TransactSql.ScriptDom;
+
+namespace SqlServerStandIn
+{
+    abstract class Step { }
+
+    /// <summary>A statement PostgreSQL runs; the @names are batch variables or command parameters.</summary>
+    sealed class SqlStep : Step
+    {
+        public string Sql;
+        public List<string> ColNames;            // SQL Server's names of the result columns, where known
+        public List<KeyValuePair<string, string>> Names = new List<KeyValuePair<string, string>>(); // declared names (lower -> as written)
+        public Dictionary<string, string> Spelling = new Dictionary<string, string>(); // identifiers as the statement writes them
+        public bool Silent;                       // run for its effect only (no reply tokens)
+        public bool IsQuery;                      // a SELECT (its DONE counts rows even when empty)
+    }
+    sealed class IgnoreStep : Step { }
+    sealed class CreateDbStep : Step { public string Name; }
+    sealed class DropDbStep : Step { public List<string> Names; }
+    sealed class UseStep : Step { public string Name; }
+    sealed class TranStep : Step { public string Kind; public string Savepoint; }
+    sealed class SetStep : Step { public SetOptions Option; public bool On; }
+    sealed class IfStep : Step { public SqlStep Cond; public Step Then, Else; }
+    sealed class WhileStep : Step { public SqlStep Cond; public Step Body; }
+    sealed class BlockStep : Step { public List<Step> Steps = new List<Step>(); }
+    sealed class VarStep : Step { public List<string> Vars; public SqlStep Query; }
+    sealed class ErrorStep : Step { public int Number; public SqlStep Message; public byte Class = 16; }
+    sealed class InsertBulkStep : Step { public string Table; public List<string> Columns; }
+    sealed class CollationsStep : Step { public string Table; }
+
+    sealed class Translator : TSqlFragmentVisitor
+    {
+        IList<TSqlParserToken> _t;
+        readonly Dictionary<int, List<(int End, Func<string> Gen)>> _rep = new Dictionary<int, List<(int, Func<string>)>>();
+        readonly HashSet<int> _identTokens = new HashSet<int>(), _funcTokens = new HashSet<int>();
+        readonly HashSet<(int, int)> _active = new HashSet<(int, int)>();
+
+        public static List<Step> Translate(string sql)
+        {
+            var parser = new TSql160Parser(true);
+            var frag = parser.Parse(new StringReader(sql), out IList<ParseError> errors);
+            if (errors.Count > 0)
+            {
+                var e = errors[0];
+                throw new TdsException(e.Number == 46010 ? 102 : e.Number, e.Message + $" (line {e.Line})", 15);
+            }
+            var steps = new List<Step>();
+            foreach (var batch in ((TSqlScript)frag).Batches)
+                foreach (var st in batch.Statements)
+                    steps.Add(new Translator { _t = frag.ScriptTokenStream }.Statement(st));
+            return steps;
+        }
+
+        // ---- statements -------------------------------------------------------------------------------
+
+        Step Statement(TSqlStatement st)
+        {
+            switch (st)
+            {
+                case BeginEndBlockStatement b:
+                    var block = new BlockStep();
+                    foreach (var s in b.StatementList.Statements) block.Steps.Add(Sub(s));
+                    return block;
+                case IfStatement i:
+                    return new IfStep { Cond = Condition(i.Predicate), Then = Sub(i.ThenStatement), Else = i.ElseStatement == null ? null : Sub(i.ElseStatement) };
+                case WhileStatement w:
+                    return new WhileStep { Cond = Condition(w.Predicate), Body = Sub(w.Statement) };
+                case CreateDatabaseStatement c: return new CreateDbStep { Name = c.DatabaseName.Value };
+                case DropDatabaseStatement d: return new DropDbStep { Names = d.Databases.Select(x => x.Value).ToList() };
+                case UseStatement u: return new UseStep { Name = u.DatabaseName.Value };
+                case BeginTransactionStatement _: return new TranStep { Kind = "BEGIN" };
+                case CommitTransactionStatement _: return new TranStep { Kind = "COMMIT" };
+                case RollbackTransactionStatement r:
+                    return new TranStep { Kind = "ROLLBACK", Savepoint = r.Name?.Identifier?.Value };
+                case SaveTransactionStatement s: return new TranStep { Kind = "SAVE", Savepoint = s.Name?.Identifier?.Value };
+                case PredicateSetStatement p:
+                    if ((p.Options & (SetOptions.NoCount | SetOptions.FmtOnly)) != 0) return new SetStep { Option = p.Options, On = p.IsOn };
+                    return new IgnoreStep();
+                case SetIdentityInsertStatement si:
+                    if (si.IsOn) return new IgnoreStep();
+                    Visit(si);
+                    return new SqlStep { Sql = "SELECT sys.tds_reseed('" + Emit(si.Table).Replace("'", "''") + "')", Silent = true };
+                case SetOnOffStatement _: case SetCommandStatement _: case SetTransactionIsolationLevelStatement _:
+                case PrintStatement _: case AlterDatabaseStatement _: case SetRowCountStatement _: case SetTextSizeStatement _:
+                case AlterTableConstraintModificationStatement _: case CheckpointStatement _:
+                    return new IgnoreStep();
+                case DeclareVariableStatement dv:
+                    {
+                        var block2 = new BlockStep();
+                        foreach (var e in dv.Declarations)
+                        {
+                            if (e.DataType is SqlDataTypeReference || e.DataType is UserDataTypeReference)
+                            {
+                                Walk(e);
+                                var type = PgType(e.DataType);
+                                block2.Steps.Add(new VarStep
+                                {
+                                    Vars = new List<string> { e.VariableName.Value.ToLowerInvariant() },
+                                    Query = Query("SELECT CAST(" + (e.Value == null ? "NULL" : Emit(e.Value)) + " AS " + type + ")")
+                                });
+                            }
+                            else throw new TdsException(50000, "Table variables are not supported by the SQL Server stand-in.");
+                        }
+                        return block2;
+                    }
+                case SetVariableStatement sv:
+                    {
+                        Walk(sv);
+                        string v = sv.Variable.Name.ToLowerInvariant(), e = Emit(sv.Expression);
+                        string op = AssignOp(sv.AssignmentKind);
+                        return new VarStep { Vars = new List<string> { v }, Query = Query("SELECT " + (op == null ? e : v + " " + op + " (" + e + ")")) };
+                    }
+                case SelectStatement sel when sel.QueryExpression is QuerySpecification qs && qs.SelectElements.Any(x => x is SelectSetVariable):
+                    {
+                        Walk(sel);
+                        var vars = new List<string>();
+                        foreach (SelectSetVariable ssv in qs.SelectElements.OfType<SelectSetVariable>())
+                        {
+                            var v = ssv.Variable.Name.ToLowerInvariant();
+                            var op = AssignOp(ssv.AssignmentKind);
+                            vars.Add(v);
+                            Replace(ssv, () => op == null ? Emit(ssv.Expression) : v + " " + op + " (" + Emit(ssv.Expression) + ")");
+                        }
+                        return new VarStep { Vars = vars, Query = Query(Emit(sel)) };
+                    }
+                case RaiseErrorStatement re:
+                    Walk(re);
+                    return new ErrorStep { Number = 50000, Message = Query("SELECT CAST(" + Emit(re.FirstParameter) + " AS text)"), Class = ClassOf(re.SecondParameter) };
+                case ThrowStatement th:
+                    Walk(th);
+                    return new ErrorStep
+                    {
+                        Number = th.ErrorNumber is IntegerLiteral n ? int.Parse(n.Value) : 50000,
+                        Message = Query(th.Message == null ? "SELECT NULL::text" : "SELECT CAST(" + Emit(th.Message) + " AS text)")
+                    };
+                case InsertBulkStatement ib:
+                    return new InsertBulkStep { Table = ib.To.BaseIdentifier.Value, Columns = ib.ColumnDefinitions.Select(c => c.Column.ColumnIdentifier.Value).ToList() };
+                case ExecuteStatement ex:
+                    return Execute(ex);
+                case AlterTableAlterColumnStatement ac:
+                    {
+                        Walk(ac);
+                        string table = Emit(ac.SchemaObjectName), col = Ident(ac.ColumnIdentifier.Value);
+                        var parts = new List<string>();
+                        if (ac.DataType != null) parts.Add("ALTER COLUMN " + col + " TYPE " + PgType(ac.DataType) + " USING " + col + "::" + PgType(ac.DataType));
+                        if (ac.AlterTableAlterColumnOption == AlterTableAlterColumnOption.NotNull) parts.Add("ALTER COLUMN " + col + " SET NOT NULL");
+                        else if (ac.AlterTableAlterColumnOption == AlterTableAlterColumnOption.Null || ac.DataType != null) parts.Add("ALTER COLUMN " + col + " DROP NOT NULL");
+                        if (parts.Count == 0) return new IgnoreStep();
+                        return new SqlStep { Sql = "ALTER TABLE " + table + " " + string.Join(", ", parts) };
+                    }
+                case AlterTableAddTableElementStatement aa when aa.Definition.TableConstraints.OfType<DefaultConstraintDefinition>().Any(d => d.Column != null):
+                    {
+                        Walk(aa);
+                        var block3 = new BlockStep();
+                        foreach (var d in aa.Definition.TableConstraints.OfType<DefaultConstraintDefinition>())
+                            block3.Steps.Add(new SqlStep { Sql = "ALTER TABLE " + Emit(aa.SchemaObjectName) + " ALTER COLUMN " + Ident(d.Column.Value) + " SET DEFAULT " + Emit(d.Expression) });
+                        return block3;
+                    }
+                case DropIndexStatement di:
+                    Walk(di);
+                    return new SqlStep { Sql = "DROP INDEX " + (di.IsIfExists ? "IF EXISTS " : "") + string.Join(", ", di.DropIndexClauses.OfType<DropIndexClause>().Select(c => Ident(c.Index.Value))) };
+                case CreateProcedureStatement _: case CreateFunctionStatement _: case CreateTriggerStatement _: case AlterProcedureStatement _:
+                case CreateOrAlterProcedureStatement _: case AlterFunctionStatement _: case AlterTriggerStatement _:
+                    throw new TdsException(50000, "Stored procedures, functions and triggers in T-SQL are not supported by the SQL Server stand-in.");
+            }
+            Walk(st);
+            var step = Query(Emit(st));
+            step.IsQuery = st is SelectStatement;
+            if (st is SelectStatement ss) step.ColNames = ColumnNames(ss.QueryExpression);
+            Declared(st, step);
+            return step;
+        }
+
+        Step Sub(TSqlStatement st) => new Translator { _t = _t }.Statement(st);
+
+        SqlStep Condition(BooleanExpression pred)
+        {
+            Walk(pred);
+            return Query("SELECT CASE WHEN " + Emit(pred) + " THEN 1 ELSE 0 END");
+        }
+
+        SqlStep Query(string sql)
+        {
+            var s = new SqlStep { Sql = sql };
+            foreach (var tk in _t)
+                if (tk.TokenType == TSqlTokenType.Identifier || tk.TokenType == TSqlTokenType.QuotedIdentifier)
+                {
+                    var name = Unquote(tk);
+                    s.Spelling[name.ToLowerInvariant()] = name;
+                }
+            return s;
+        }
+
+        static string AssignOp(AssignmentKind k) => k switch
+        {
+            AssignmentKind.AddEquals => "+", AssignmentKind.SubtractEquals => "-", AssignmentKind.MultiplyEquals => "*", AssignmentKind.DivideEquals => "/", _ => null
+        };
+
+        static byte ClassOf(ScalarExpression e) => e is IntegerLiteral i ? (byte)Math.Min(int.Parse(i.Value), 16) : (byte)16;
+
+        Step Execute(ExecuteStatement ex)
+        {
+            if (ex.ExecuteSpecification.ExecutableEntity is ExecutableProcedureReference pr && pr.ProcedureReference?.ProcedureReference != null)
+            {
+                string name = pr.ProcedureReference.ProcedureReference.Name.BaseIdentifier.Value;
+                var args = pr.Parameters.Select(p => p.ParameterValue as StringLiteral).ToList();
+                if (name.StartsWith("sp_tablecollations", StringComparison.OrdinalIgnoreCase) && args.Count > 0 && args[0] != null)
+                    return new CollationsStep { Table = LastPart(args[0].Value) };
+                if (name.Equals("sp_rename", StringComparison.OrdinalIgnoreCase) && args.Count >= 2 && args.Take(2).All(a => a != null))
+                {
+                    var parts = args[0].Value.Split('.').Select(p => p.Trim('[', ']')).ToArray();
+                    string kind = args.Count > 2 ? args[2]?.Value ?? "" : "", newName = args[1].Value;
+                    var step = new SqlStep();
+                    if (kind.Equals("COLUMN", StringComparison.OrdinalIgnoreCase))
+                        step.Sql = "ALTER TABLE " + Ident(parts[parts.Length - 2]) + " RENAME COLUMN " + Ident(parts[parts.Length - 1]) + " TO " + Ident(newName);
+                    else if (kind.Equals("INDEX", StringComparison.OrdinalIgnoreCase))
+                        step.Sql = "ALTER INDEX " + Ident(parts[parts.Length - 1]) + " RENAME TO " + Ident(newName);
+                    else
+                        step.Sql = "ALTER TABLE " + Ident(parts[parts.Length - 1]) + " RENAME TO " + Ident(newName);
+                    step.Names.Add(new KeyValuePair<string, string>(newName.ToLowerInvariant(), newName));
+                    return step;
+                }
+                throw new TdsException(2812, $"Could not find stored procedure '{name}'.");
+            }
+            throw new TdsException(50000, "EXECUTE of a string is not supported by the SQL Server stand-in.");
+        }
+
+        static string LastPart(string name)
+        {
+            var parts = name.Split('.');
+            return parts[parts.Length - 1].Trim('[', ']', '"');
+        }
+
+        /// <summary>Names that CREATE/ALTER statements declare, kept so results show them as declared.</summary>
+        static void Declared(TSqlStatement st, SqlStep step)
+        {
+            void Add(string n) { if (n != null) step.Names.Add(new KeyValuePair<string, string>(n.ToLowerInvariant(), n)); }
+            switch (st)
+            {
+                case CreateTableStatement ct:
+                    Add(ct.SchemaObjectName.BaseIdentifier.Value);
+                    foreach (var c in ct.Definition?.ColumnDefinitions ?? new List<ColumnDefinition>()) Add(c.ColumnIdentifier.Value);
+                    foreach (var c in ct.Definition?.TableConstraints ?? new List<ConstraintDefinition>()) Add(c.ConstraintIdentifier?.Value);
+                    break;
+                case ViewStatementBody v:
+                    Add(v.SchemaObjectName.BaseIdentifier.Value);
+                    foreach (var c in v.Columns) Add(c.Value);
+                    if (v.SelectStatement.QueryExpression is QuerySpecification q)
+                        foreach (var e in q.SelectElements.OfType<SelectScalarExpression>()) Add(e.ColumnName?.Value);
+                    break;
+                case AlterTableAddTableElementStatement a:
+                    foreach (var c in a.Definition.ColumnDefinitions) Add(c.ColumnIdentifier.Value);
+                    foreach (var c in a.Definition.TableConstraints) Add(c.ConstraintIdentifier?.Value);
+                    break;
+                case CreateIndexStatement ci: Add(ci.Name.Value); break;
+            }
+        }
+
+        /// <summary>SQL Server's names for the columns of a query, or null where they come from '*'.</summary>
+        static List<string> ColumnNames(QueryExpression q)
+        {
+            while (q is BinaryQueryExpression b) q = b.FirstQueryExpression;
+            while (q is QueryParenthesisExpression p) q = p.QueryExpression;
+            if (!(q is QuerySpecification qs)) return null;
+            var names = new List<string>();
+            foreach (var e in qs.SelectElements)
+            {
+                if (!(e is SelectScalarExpression s)) return null;
+                if (s.ColumnName != null) names.Add(s.ColumnName.Value);
+                else if (s.Expression is ColumnReferenceExpression c && c.MultiPartIdentifier != null) names.Add(c.MultiPartIdentifier.Identifiers.Last().Value);
+                else names.Add("");
+            }
+            return names;
+        }
+
+        // ---- the tree walk: marks what the token writer must change ------------------------------------
+
+        void Walk(TSqlFragment f) => f.Accept(this);
+
+        void Replace(TSqlFragment f, Func<string> gen) => Replace(f.FirstTokenIndex, f.LastTokenIndex, gen);
+
+        void Replace(int first, int last, Func<string> gen)
+        {
+            if (!_rep.TryGetValue(first, out var list)) _rep[first] = list = new List<(int, Func<string>)>();
+            list.Add((last, gen));
+        }
+
+        int Prev(int i) { do i--; while (i >= 0 && IsSpace(_t[i])); return i; }
+        int Next(int i) { do i++; while (i < _t.Count && IsSpace(_t[i])); return i; }
+        static bool IsSpace(TSqlParserToken t) => t.TokenType == TSqlTokenType.WhiteSpace || t.TokenType == TSqlTokenType.SingleLineComment || t.TokenType == TSqlTokenType.MultilineComment;
+        bool Is(int i, string text) => i >= 0 && i < _t.Count && string.Equals(_t[i].Text, text, StringComparison.OrdinalIgnoreCase);
+
+        /// <summary>Drops "WITH (options)" around a list of options.</summary>
+        void DropOptionList<T>(IList<T> options) where T : TSqlFragment
+        {
+            if (options == null || options.Count == 0) return;
+            int first = Prev(options[0].FirstTokenIndex), last = Next(options[options.Count - 1].LastTokenIndex);
+            if (Is(first, "(") && Is(Prev(first), "WITH")) first = Prev(first);
+            if (!Is(last, ")")) last = options[options.Count - 1].LastTokenIndex;
+            Replace(first, last, () => "");
+        }
+
+        void DropWithKeyword(TSqlFragment f, params string[] keywords)
+        {
+            if (f == null) return;
+            int first = Prev(f.FirstTokenIndex);
+            if (!keywords.Any(k => Is(first, k))) first = f.FirstTokenIndex;
+            Replace(first, f.LastTokenIndex, () => "");
+        }
+
+        public override void Visit(Identifier node) => _identTokens.Add(node.FirstTokenIndex);
+
+        public override void Visit(SchemaObjectName node)
+        {
+            string schema = node.SchemaIdentifier?.Value, name = node.BaseIdentifier?.Value;
+            if (name == null) return;
+            if (schema != null && schema.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase))
+                Replace(node, () => "sys.\"tds_" + name.ToLowerInvariant() + "\"");
+            else if (schema != null && schema.Equals("sys", StringComparison.OrdinalIgnoreCase))
+                Replace(node, () => "sys." + Ident(name));
+            else if (node.DatabaseIdentifier != null || schema != null)
+                Replace(node, () => Ident(name));
+        }
+
+        public override void Visit(SqlDataTypeReference node) => Replace(node, () => PgType(node));
+        public override void Visit(UserDataTypeReference node) => Replace(node, () => PgType(node));
+        public override void Visit(XmlDataTypeReference node) => Replace(node, () => "xml");
+
+        public override void Visit(QuerySpecification node)
+        {
+            var top = node.TopRowFilter;
+            if (top == null) return;
+            if (top.Percent) throw new TdsException(50000, "TOP ... PERCENT is not supported by the SQL Server stand-in.");
+            Replace(node, () => Emit(node.FirstTokenIndex, top.FirstTokenIndex - 1) + " " + Emit(top.LastTokenIndex + 1, node.LastTokenIndex) + " LIMIT " + Emit(top.Expression));
+        }
+
+        public override void Visit(NamedTableReference node) => DropOptionList(node.TableHints);
+
+        public override void Visit(FunctionCall node)
+        {
+            _funcTokens.Add(node.FunctionName.FirstTokenIndex);
+            var name = node.FunctionName.Value.ToLowerInvariant();
+            if ((name == "dateadd" || name == "datediff" || name == "datepart" || name == "datename") && node.Parameters.Count > 0)
+            {
+                var p = node.Parameters[0];
+                Replace(p, () => "'" + _t[p.FirstTokenIndex].Text.Trim('[', ']').ToLowerInvariant() + "'");
+            }
+            if (name == "count" && node.OverClause == null)
+                Replace(node, () => "CAST(" + Emit(node) + " AS integer)");
+        }
+
+        public override void Visit(ConvertCall node)
+        {
+            Replace(node, () =>
+            {
+                var type = PgType(node.DataType);
+                if (node.Style != null && type == "citext")
+                    return "sys.tds_style(CAST(" + Emit(node.Parameter) + " AS timestamp), " + Emit(node.Style) + ")";
+                return "CAST(" + Emit(node.Parameter) + " AS " + type + ")";
+            });
+        }
+
+        public override void Visit(TryConvertCall node) => Replace(node, () => "CAST(" + Emit(node.Parameter) + " AS " + PgType(node.DataType) + ")");
+
+        public override void Visit(IIfCall node) =>
+            Replace(node, () => "CASE WHEN " + Emit(node.Predicate) + " THEN " + Emit(node.ThenExpression) + " ELSE " + Emit(node.ElseExpression) + " END");
+
+        public override void Visit(SelectScalarExpression node)
+        {
+            if (node.ColumnName == null) return;
+            Replace(node, () => Emit(node.Expression) + " AS " + Ident(node.ColumnName.Value));
+        }
+
+        public override void Visit(AssignmentSetClause node)
+        {
+            if (node.Column?.MultiPartIdentifier != null && node.Column.MultiPartIdentifier.Count > 1)
+                Replace(node.Column, () => Ident(node.Column.MultiPartIdentifier.Identifiers.Last().Value));
+        }
+
+        public override void Visit(IdentityOptions node)
+        {
+            Replace(node, () => "GENERATED BY DEFAULT AS IDENTITY" + (node.IdentitySeed != null
+                ? " (START WITH " + Emit(node.IdentitySeed) + " INCREMENT BY " + Emit(node.IdentityIncrement) + ")" : ""));
+        }
+
+        public override void Visit(UniqueConstraintDefinition node)
+        {
+            DropOptionList(node.IndexOptions);
+            if (node.Columns.Count == 0) return;
+            Replace(node, () => (node.ConstraintIdentifier != null ? "CONSTRAINT " + Ident(node.ConstraintIdentifier.Value) + " " : "")
+                + (node.IsPrimaryKey ? "PRIMARY KEY" : "UNIQUE") + " (" + string.Join(", ", node.Columns.Select(c => Emit(c.Column))) + ")");
+        }
+
+        public override void Visit(FileGroupOrPartitionScheme node) => DropWithKeyword(node, "ON");
+
+        public override void Visit(CreateTableStatement node)
+        {
+            DropWithKeyword(node.TextImageOn, "TEXTIMAGE_ON");
+            DropOptionList(node.Options);
+            if (node.SchemaObjectName.BaseIdentifier.Value.StartsWith("#"))
+            {
+                int table = Prev(node.SchemaObjectName.FirstTokenIndex);
+                Replace(table, table, () => "TEMP TABLE");
+            }
+        }
+
+        public override void Visit(CreateIndexStatement node) => DropOptionList(node.IndexOptions);
+
+        public override void Visit(SelectStatement node)
+        {
+            if (node.Into != null && node.Into.BaseIdentifier.Value.StartsWith("#"))
+            {
+                int into = Prev(node.Into.FirstTokenIndex);
+                Replace(into, into, () => "INTO TEMP");
+            }
+        }
+
+        public override void Visit(CreateViewStatement node) => DropOptionList(node.ViewOptions);
+
+        public override void Visit(AlterViewStatement node)
+        {
+            DropOptionList(node.ViewOptions);
+            Replace(node.FirstTokenIndex, node.FirstTokenIndex, () => "DROP VIEW IF EXISTS " + Ident(node.SchemaObjectName.BaseIdentifier.Value) + "; CREATE");
+        }
+
+        public override void Visit(CreateOrAlterViewStatement node)
+        {
+            DropOptionList(node.ViewOptions);
+            int alter = Next(Next(node.FirstTokenIndex));
+            Replace(node.FirstTokenIndex, alter, () => "DROP VIEW IF EXISTS " + Ident(node.SchemaObjectName.BaseIdentifier.Value) + "; CREATE");
+        }
+
+        public override void Visit(AlterTableAddTableElementStatement node)
+        {
+            var elements = node.Definition.ColumnDefinitions.Cast<TSqlFragment>().Concat(node.Definition.TableConstraints)
+                .OrderBy(e => e.FirstTokenIndex).Skip(1);
+            foreach (var e in elements) Replace(e, () => "ADD " + Emit(e));
+            if (node.ExistingRowsCheckEnforcement != ConstraintEnforcement.NotSpecified)
+            {
+                int with = Next(node.SchemaObjectName.LastTokenIndex);
+                if (Is(with, "WITH")) Replace(with, Next(with), () => "");
+            }
+        }
+
+        public override void Visit(InsertSpecification node)
+        {
+            var output = node.OutputClause;
+            if (output == null) return;
+            Replace(node, () => Emit(node.FirstTokenIndex, output.FirstTokenIndex - 1) + " " + Emit(output.LastTokenIndex + 1, node.LastTokenIndex)
+                + " RETURNING " + string.Join(", ", output.SelectColumns.Select(OutputColumn)));
+        }
+
+        string OutputColumn(SelectElement e)
+        {
+            if (e is SelectScalarExpression s && s.Expression is ColumnReferenceExpression c && c.MultiPartIdentifier?.Count == 2
+                && c.MultiPartIdentifier.Identifiers[0].Value.Equals("inserted", StringComparison.OrdinalIgnoreCase))
+            {
+                var col = Ident(c.MultiPartIdentifier.Identifiers[1].Value);
+                return s.ColumnName == null ? col : col + " AS " + Ident(s.ColumnName.Value);
+            }
+            if (e is SelectStarExpression) return "*";
+            return Emit(e);
+        }
+
+        // ---- the token writer ---------------------------------------------------------------------------
+
+        string Emit(TSqlFragment f) => Emit(f.FirstTokenIndex, f.LastTokenIndex);
+
+        string Emit(int from, int to)
+        {
+            var sb = new StringBuilder();
+            for (int i = from; i <= to; i++)
+            {
+                if (_rep.TryGetValue(i, out var list))
+                {
+                    var r = list.Where(x => x.End <= to && !_active.Contains((i, x.End))).OrderByDescending(x => x.End).FirstOrDefault();
+                    if (r.Gen != null)
+                    {
+                        _active.Add((i, r.End));
+                        sb.Append(' ').Append(r.Gen()).Append(' ');
+                        _active.Remove((i, r.End));
+                        i = r.End;
+                        continue;
+                    }
+                }
+                i = Token(sb, i, to);
+            }
+            return sb.ToString().Trim();
+        }
+
+        static readonly Dictionary<string, string> Functions = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase)
+        {
+            ["isnull"] = "coalesce", ["count_big"] = "count", ["getdate"] = "getdate", ["ceiling"] = "ceiling", ["square"] = "sqrt"
+        };
+
+        /// <summary>Writes token i (or a few that belong together) and returns the last index used.</summary>
+        int Token(StringBuilder sb, int i, int to)
+        {
+            var tk = _t[i];
+            switch (tk.TokenType)
+            {
+                case TSqlTokenType.WhiteSpace: case TSqlTokenType.SingleLineComment: case TSqlTokenType.MultilineComment:
+                    sb.Append(' '); return i;
+                case TSqlTokenType.Semicolon: case TSqlTokenType.EndOfFile:
+                    return i;
+                case TSqlTokenType.Clustered: case TSqlTokenType.NonClustered:
+                    return i;
+                case TSqlTokenType.Collate:
+                    return Next(i) <= to ? Next(i) : i;
+                case TSqlTokenType.Not:
+                    if (Is(Next(i), "FOR") && Is(Next(Next(i)), "REPLICATION")) return Next(Next(i));
+                    break;
+                case TSqlTokenType.UnicodeStringLiteral:
+                    sb.Append(tk.Text.Substring(1)); return i;
+                case TSqlTokenType.HexLiteral:
+                    sb.Append("'\\x").Append(tk.Text.Substring(2)).Append("'::bytea"); return i;
+                case TSqlTokenType.Variable:
+                    {
+                        var v = tk.Text.ToLowerInvariant();
+                        switch (v)
+                        {
+                            case "@@identity": sb.Append("scope_identity()"); break;
+                            case "@@spid": sb.Append("pg_backend_pid()"); break;
+                            case "@@servername": sb.Append("'localhost'"); break;
+                            case "@@version": sb.Append("'SQL Server stand-in on PostgreSQL'"); break;
+                            default: sb.Append(v.StartsWith("@@") ? "@tds_" + v.Substring(2) : v); break; // @@rowcount, @@trancount, @@error: the session passes them as parameters
+                        }
+                        return i;
+                    }
+                case TSqlTokenType.Identifier: case TSqlTokenType.QuotedIdentifier:
+                    {
+                        var name = Unquote(tk);
+                        if (name.Equals("dbo", StringComparison.OrdinalIgnoreCase) && Is(Next(i), ".")) return Next(i);
+                        if (tk.TokenType == TSqlTokenType.Identifier && name.Equals("ROWGUIDCOL", StringComparison.OrdinalIgnoreCase)) return i;
+                        if (_funcTokens.Contains(i)) { sb.Append(Functions.TryGetValue(name, out var f) ? f : name.ToLowerInvariant()); return i; }
+                        if (_identTokens.Contains(i) || tk.TokenType == TSqlTokenType.QuotedIdentifier) { sb.Append(Ident(name)); return i; }
+                        sb.Append(tk.Text); return i;
+                    }
+            }
+            sb.Append(tk.Text);
+            return i;
+        }
+
+        static string Unquote(TSqlParserToken tk)
+        {
+            var s = tk.Text;
+            if (tk.TokenType == TSqlTokenType.QuotedIdentifier && s.Length >= 2)
+                return s[0] == '[' ? s.Substring(1, s.Length - 2).Replace("]]", "]") : s.Substring(1, s.Length - 2).Replace("\"\"", "\"");
+            return s;
+        }
+
+        public static string Ident(string name) => "\"" + name.ToLowerInvariant().Replace("\"", "\"\"") + "\"";
+
+        // ---- data types ---------------------------------------------------------------------------------
+
+        string PgType(DataTypeReference t)
+        {
+            if (t is SqlDataTypeReference s)
+            {
+                var p = s.Parameters.Select(x => x.Value).ToList();
+                switch (s.SqlDataTypeOption)
+                {
+                    case SqlDataTypeOption.BigInt: return "bigint";
+                    case SqlDataTypeOption.Int: return "integer";
+                    case SqlDataTypeOption.SmallInt: case SqlDataTypeOption.TinyInt: return "smallint";
+                    case SqlDataTypeOption.Bit: return "boolean";
+                    case SqlDataTypeOption.Decimal: case SqlDataTypeOption.Numeric:
+                        return "numeric(" + (p.Count > 0 ? p[0] : "18") + "," + (p.Count > 1 ? p[1] : "0") + ")";
+                    case SqlDataTypeOption.Money: return "numeric(19,4)";
+                    case SqlDataTypeOption.SmallMoney: return "numeric(10,4)";
+                    case SqlDataTypeOption.Float: return p.Count > 0 && int.TryParse(p[0], out var n) && n <= 24 ? "real" : "double precision";
+                    case SqlDataTypeOption.Real: return "real";
+                    case SqlDataTypeOption.DateTime: return "timestamp(3)";
+                    case SqlDataTypeOption.SmallDateTime: return "timestamp(0)";
+                    case SqlDataTypeOption.DateTime2: return "timestamp";
+                    case SqlDataTypeOption.Date: return "date";
+                    case SqlDataTypeOption.Time: return "time";
+                    case SqlDataTypeOption.DateTimeOffset: return "timestamptz";
+                    case SqlDataTypeOption.UniqueIdentifier: return "uuid";
+                    case SqlDataTypeOption.Binary: case SqlDataTypeOption.VarBinary: case SqlDataTypeOption.Image:
+                    case SqlDataTypeOption.Timestamp: case SqlDataTypeOption.Rowversion:
+                        return "bytea";
+                    default: return "citext";
+                }
+            }
+            var name = ((t as UserDataTypeReference)?.Name.BaseIdentifier.Value ?? "citext").ToLowerInvariant();
+            return name == "sysname" ? "citext" : name;
+        }
+    }
+}

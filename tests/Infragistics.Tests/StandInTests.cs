@@ -1,0 +1,46 @@
+using System;
+using System.Data;
+using System.Windows.Forms;
+using Microsoft.SqlServer.MessageBox;
+using Xunit;
+
+namespace Infragistics.Tests
+{
+    [Collection("WinForms")]
+    public class StandInTests
+    {
+        [Fact]
+        public void ExceptionMessageBox_ShowsInnerMessages_AndDetailsOnlyWithTheToolbar()
+        {
+            Exception ex = new InvalidOperationException("Outer", new ArgumentException("Inner"));
+            ExceptionMessageBox box = new ExceptionMessageBox(ex, ExceptionMessageBoxButtons.OK, ExceptionMessageBoxSymbol.Error) { ShowToolBar = false };
+
+            Assert.Equal("Outer" + Environment.NewLine + Environment.NewLine + "Additional information: Inner", box.GetMessageText());
+            box.ShowToolBar = true;
+            Assert.Contains("System.ArgumentException: Inner", box.GetMessageText());
+        }
+
+        [Fact]
+        public void FlexGrid_ShowsTheBoundTableBelowItsFixedRowAndColumn()
+        {
+            using (Form form = new Form())
+            {
+                DataSet ds = new DataSet();
+                DataTable table = ds.Tables.Add("T");
+                table.Columns.Add("A");
+                table.Rows.Add("x");
+                table.Rows.Add("y");
+                C1.Win.C1FlexGrid.C1FlexGrid fg = new C1.Win.C1FlexGrid.C1FlexGrid();
+                form.Controls.Add(fg);
+
+                fg.DataSource = ds;
+                fg.DataMember = "T";
+
+                Assert.Equal(3, fg.Rows.Count);
+                Assert.Equal(2, fg.Cols.Count);
+                Assert.Equal("y", fg[2, 1]);
+                Assert.True(fg.Cols.Contains("A"));
+            }
+        }
+    }
+}

@@ -1,0 +1,53 @@
+using System.Windows.Forms;
+using Infragistics.Win.UltraWinToolbars;
+using Xunit;
+
+namespace Infragistics.Tests
+{
+    [Collection("WinForms")]
+    public class ToolbarTests
+    {
+        [Fact]
+        public void ClickingAToolOnAToolbar_RaisesToolClickWithItsKey()
+        {
+            using (Form form = new Form())
+            {
+                UltraToolbarsManager manager = new UltraToolbarsManager();
+                manager.BeginInit();
+                manager.DockWithinContainer = form;
+                ButtonTool save = new ButtonTool("Save");
+                save.SharedProps.Caption = "Save";
+                manager.Tools.Add(save);
+                UltraToolbar bar = new UltraToolbar("Main");
+                manager.Toolbars.Add(bar);
+                bar.Tools.AddTool("Save");
+                manager.EndInit();
+                string clicked = null;
+                manager.ToolClick += (s, e) => clicked = e.Tool.Key;
+
+                ToolStripItem item = manager.GetToolItem("Save");
+                item.PerformClick();
+
+                Assert.Equal("Save", clicked);
+                Assert.Equal("Save", item.Text);
+            }
+        }
+
+        [Fact]
+        public void SharedProps_ChangeEveryInstanceOfTheTool()
+        {
+            using (Form form = new Form())
+            {
+                UltraToolbarsManager manager = new UltraToolbarsManager { DockWithinContainer = form };
+                manager.Tools.Add(new ButtonTool("Print"));
+                UltraToolbar bar = new UltraToolbar("Main");
+                manager.Toolbars.Add(bar);
+                bar.Tools.AddTool("Print");
+
+                manager.Tools["Print"].SharedProps.Enabled = false;
+
+                Assert.False(manager.GetToolItem("Print").Enabled);
+            }
+        }
+    }
+}
