@@ -129,6 +129,27 @@ namespace Infragistics.Win.UltraWinGrid
         public bool Cancel { get; set; }
     }
 
+    public class DoubleClickHeaderEventArgs : EventArgs
+    {
+        public DoubleClickHeaderEventArgs(ColumnHeader header) { Header = header; }
+        public ColumnHeader Header { get; }
+    }
+
+    public class BeforeSortChangeEventArgs : CancelEventArgs
+    {
+        public BeforeSortChangeEventArgs(UltraGridBand band, UltraGridColumn column) { Band = band; Column = column; }
+        public UltraGridBand Band { get; }
+        /// <summary>The column whose header was clicked.</summary>
+        public UltraGridColumn Column { get; }
+    }
+
+    public class BeforeExitEditModeEventArgs : CancelEventArgs
+    {
+        public BeforeExitEditModeEventArgs(bool forceExit, bool cancellingEditOperation) { ForceExit = forceExit; CancellingEditOperation = cancellingEditOperation; }
+        public bool ForceExit { get; }
+        public bool CancellingEditOperation { get; }
+    }
+
     public delegate void InitializeLayoutEventHandler(object sender, InitializeLayoutEventArgs e);
     public delegate void InitializeRowEventHandler(object sender, InitializeRowEventArgs e);
     public delegate void CellEventHandler(object sender, CellEventArgs e);
@@ -144,4 +165,7 @@ namespace Infragistics.Win.UltraWinGrid
     public delegate void BeforeRowsDeletedEventHandler(object sender, BeforeRowsDeletedEventArgs e);
     public delegate void BandEventHandler(object sender, BandEventArgs e);
     public delegate void ErrorEventHandler(object sender, ErrorEventArgs e);
+    public delegate void DoubleClickHeaderEventHandler(object sender, DoubleClickHeaderEventArgs e);
+    public delegate void BeforeSortChangeEventHandler(object sender, BeforeSortChangeEventArgs e);
+    public delegate void BeforeExitEditModeEventHandler(object sender, BeforeExitEditModeEventArgs e);
 }

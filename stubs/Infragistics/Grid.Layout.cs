@@ -224,7 +224,6 @@ namespace Infragistics.Win.UltraWinGrid
         private string nullText;
 
         public UltraGridColumn(string key) : base(key) { }
-        public UltraGridColumn(string key, int index, object valueList, int sortIndicator, bool hidden) : base(key) { this.hidden = hidden; }
 
         public UltraGridBand Band { get; internal set; }
         public DataGridViewColumn GridColumn { get; private set; }
@@ -382,11 +381,6 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         public void Remove(string key) { if (Exists(key)) Remove(this[key]); }
-
-        public void ClearUnbound()
-        {
-            foreach (UltraGridColumn column in All) if (!column.IsBound) Remove(column);
-        }
 
         internal UltraGridColumn Find(string key, bool create)
         {

@@ -60,6 +60,19 @@ namespace Infragistics.Win.UltraWinGrid
             grid.UserDeletingRow += Grid_UserDeletingRow;
             grid.CellBeginEdit += (s, e) => { CancelEventArgs c = new CancelEventArgs(); BeforeEnterEditMode?.Invoke(this, c); e.Cancel = c.Cancel; };
             grid.CellEndEdit += (s, e) => AfterExitEditMode?.Invoke(this, EventArgs.Empty);
+            grid.CellValidating += (s, e) =>
+            {
+                if (!grid.IsCurrentCellInEditMode || BeforeExitEditMode == null) return;
+                BeforeExitEditModeEventArgs args = new BeforeExitEditModeEventArgs(false, false);
+                BeforeExitEditMode(this, args);
+                if (args.Cancel) e.Cancel = true;
+            };
+            grid.ColumnHeaderMouseDoubleClick += (s, e) =>
+            {
+                if (e.ColumnIndex >= 0 && grid.Columns[e.ColumnIndex].Tag is UltraGridColumn column) DoubleClickHeader?.Invoke(this, new DoubleClickHeaderEventArgs(column.Header));
+            };
+            grid.CellMouseEnter += (s, e) => { if (MouseEnterElement != null) { UIElement element = ElementAt(e.RowIndex, e.ColumnIndex); if (element != null) MouseEnterElement(this, new UIElementEventArgs(element)); } };
+            grid.CellMouseLeave += (s, e) => { if (MouseLeaveElement != null) { UIElement element = ElementAt(e.RowIndex, e.ColumnIndex); if (element != null) MouseLeaveElement(this, new UIElementEventArgs(element)); } };
             grid.RowValidated += (s, e) => { if (e.RowIndex >= 0 && e.RowIndex < grid.Rows.Count) AfterRowUpdate?.Invoke(this, new RowEventArgs(WrapRow(grid.Rows[e.RowIndex]))); };
             grid.UserAddedRow += (s, e) => AfterRowInsert?.Invoke(this, new RowEventArgs(WrapRow(e.Row)));
             grid.ColumnHeaderMouseClick += Grid_ColumnHeaderMouseClick;
@@ -109,6 +122,11 @@ namespace Infragistics.Win.UltraWinGrid
         public event CancelEventHandler BeforeEnterEditMode;
         public event EventHandler AfterExitEditMode;
         public event ErrorEventHandler Error;
+        public event DoubleClickHeaderEventHandler DoubleClickHeader;
+        public event BeforeSortChangeEventHandler BeforeSortChange;
+        public event BeforeExitEditModeEventHandler BeforeExitEditMode;
+        public event UIElementEventHandler MouseEnterElement;
+        public event UIElementEventHandler MouseLeaveElement;
 
         [DefaultValue(null), AttributeProvider(typeof(IListSource))]
         public object DataSource
@@ -457,6 +475,14 @@ namespace Infragistics.Win.UltraWinGrid
             ApplyLayout();
         }
 
+        /// <summary>The element of a cell (or header, for row -1) under the mouse.</summary>
+        private UIElement ElementAt(int rowIndex, int columnIndex)
+        {
+            if (columnIndex < 0 || rowIndex >= grid.Rows.Count) return null;
+            Rectangle r = grid.GetCellDisplayRectangle(columnIndex, rowIndex, false);
+            return displayLayout.UIElement.ElementFromPoint(new Point(r.X + grid.Left + r.Width / 2, r.Y + grid.Top + r.Height / 2));
+        }
+
         private void Grid_DataBindingComplete(object sender, DataGridViewBindingCompleteEventArgs e)
         {
             if (binding) return;
@@ -579,6 +605,9 @@ namespace Infragistics.Win.UltraWinGrid
             if (column == null || grid.Columns[e.ColumnIndex].SortMode == DataGridViewColumnSortMode.NotSortable) return;
             UltraGridOverride o = displayLayout.Override;
             bool multi = o.HeaderClickAction == HeaderClickAction.SortMulti && (ModifierKeys & Keys.Control) == Keys.Control;
+            BeforeSortChangeEventArgs before = new BeforeSortChangeEventArgs(column.Band, column);
+            BeforeSortChange?.Invoke(this, before);
+            if (before.Cancel) return;
             bool descending = column.SortIndicator == SortIndicator.Ascending;
             if (!multi)
                 foreach (UltraGridColumn other in column.Band.SortedColumns.ToArray())
@@ -612,7 +641,6 @@ namespace Infragistics.Win.UltraWinGrid
         public int Count { get { return grid.DataRows.Count(); } }
         public UltraGridRow this[int index] { get { return grid.WrapRow(grid.DataRows.ElementAt(index)); } }
         public UltraGridBand Band { get { return grid.DisplayLayout.Bands.EnsureBand0(); } }
-        public UltraGridRow ParentRow { get { return null; } }
         public int VisibleRowCount { get { return grid.DataRows.Count(r => r.Visible); } }
         public UltraGridRow[] All { get { return this.ToArray(); } }
 
@@ -647,14 +675,22 @@ namespace Infragistics.Win.UltraWinGrid
 
         public void Refresh(RefreshRow action, bool recursive) { Refresh(action); }
 
-        public void ExpandAll(bool recursive) { }
-        public void CollapseAll(bool recursive) { }
-
-        public IEnumerator<UltraGridRow> GetEnumerator()
-        {
-            foreach (DataGridViewRow r in grid.DataRows.ToArray()) yield return grid.WrapRow(r);
-        }
+        public RowEnumerator GetEnumerator() { return new RowEnumerator(grid.DataRows.Select(r => grid.WrapRow(r)).ToList()); }
+        IEnumerator<UltraGridRow> IEnumerable<UltraGridRow>.GetEnumerator() { return GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
+    }
+
+    /// <summary>Walks a fixed list of rows (taken when the enumerator was made).</summary>
+    public class RowEnumerator : IEnumerator<UltraGridRow>
+    {
+        private readonly List<UltraGridRow> rows;
+        private int position = -1;
+        internal RowEnumerator(List<UltraGridRow> rows) { this.rows = rows; }
+        public UltraGridRow Current { get { return rows[position]; } }
+        object IEnumerator.Current { get { return Current; } }
+        public bool MoveNext() { return ++position < rows.Count; }
+        public void Reset() { position = -1; }
+        public void Dispose() { }
     }
 
     /// <summary>A row of the grid: its cells, the list object it shows, its state and appearance.</summary>
@@ -671,7 +707,6 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGrid Grid { get { return grid; } }
         public UltraGridBand Band { get { return grid.DisplayLayout.Bands.EnsureBand0(); } }
         public RowsCollection ParentCollection { get { return grid.Rows; } }
-        public UltraGridRow ParentRow { get { return null; } }
         public CellsCollection Cells { get { return cells ?? (cells = new CellsCollection(this)); } }
         public object ListObject { get { return GridRow.DataBoundItem; } }
         public int Index { get { return grid.DataRows.TakeWhile(r => r != GridRow).Count(); } }
@@ -683,8 +718,6 @@ namespace Infragistics.Win.UltraWinGrid
         public bool IsActiveRow { get { return grid.GridView.CurrentRow == GridRow; } }
         public bool IsFilteredOut { get; internal set; }
         public int Height { get { return GridRow.Height; } set { GridRow.Height = value; } }
-        public string Description { get; set; }
-        public bool Expanded { get; set; }
 
         public bool Selected
         {
@@ -770,9 +803,10 @@ namespace Infragistics.Win.UltraWinGrid
 
         public void CancelUpdate() { if (IsActiveRow) grid.GridView.CancelEdit(); }
 
-        /// <summary>Deletes the row from the grid and its data source.</summary>
+        /// <summary>Deletes the row from the grid and its data source, after asking when displayPrompt is set.</summary>
         public bool Delete(bool displayPrompt)
         {
+            if (displayPrompt && MessageBox.Show(grid, "Delete the selected row?", "Delete Row", MessageBoxButtons.YesNo, MessageBoxIcon.Question) != DialogResult.Yes) return false;
             RemoveFromGrid();
             return true;
         }
@@ -795,12 +829,6 @@ namespace Infragistics.Win.UltraWinGrid
 
         public bool HasNextSibling() { return grid.DataRows.SkipWhile(r => r != GridRow).Skip(1).Any(); }
         public bool HasPrevSibling() { return grid.DataRows.TakeWhile(r => r != GridRow).Any(); }
-        public bool HasChild() { return false; }
-        public bool HasParent() { return false; }
-
-        public UltraGridCell GetCellValueCell(string key) { return Cells[key]; }
-        public object GetCellValue(UltraGridColumn column) { return Cells[column].Value; }
-        public string GetCellText(UltraGridColumn column) { return Cells[column].Text; }
     }
 
     public class CellsCollection : IEnumerable<UltraGridCell>, IEnumerable
@@ -879,8 +907,6 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
-        public object OriginalValue { get { return Value; } }
-
         /// <summary>The text shown in the cell (after format and value list).</summary>
         public string Text
         {
@@ -951,7 +977,8 @@ namespace Infragistics.Win.UltraWinGrid
         public void AddRange(UltraGridRow[] rows) { foreach (UltraGridRow row in rows) row.Selected = true; }
         public void Remove(UltraGridRow row) { row.Selected = false; }
         public bool Contains(UltraGridRow row) { return row != null && row.Selected; }
-        public IEnumerator<UltraGridRow> GetEnumerator() { return Items.GetEnumerator(); }
+        public RowEnumerator GetEnumerator() { return new RowEnumerator(Items); }
+        IEnumerator<UltraGridRow> IEnumerable<UltraGridRow>.GetEnumerator() { return GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
 

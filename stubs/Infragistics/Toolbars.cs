@@ -72,6 +72,12 @@ namespace Infragistics.Win.UltraWinToolbars
         public ToolBase Tool { get; }
     }
 
+    public class AfterToolEnterEditModeEventArgs : EventArgs
+    {
+        public AfterToolEnterEditModeEventArgs(ToolBase tool) { Tool = tool; }
+        public ToolBase Tool { get; }
+    }
+
     public class CancelableToolEventArgs : CancelEventArgs
     {
         public CancelableToolEventArgs(ToolBase tool) { Tool = tool; }
@@ -92,6 +98,7 @@ namespace Infragistics.Win.UltraWinToolbars
 
     public delegate void ToolClickEventHandler(object sender, ToolClickEventArgs e);
     public delegate void ToolEventHandler(object sender, ToolEventArgs e);
+    public delegate void AfterToolEnterEditModeEventHandler(object sender, AfterToolEnterEditModeEventArgs e);
     public delegate void CancelableToolEventHandler(object sender, CancelableToolEventArgs e);
     public delegate void BeforeRibbonTabSelectedEventHandler(object sender, BeforeRibbonTabSelectedEventArgs e);
     public delegate void RibbonTabEventHandler(object sender, RibbonTabEventArgs e);
@@ -216,6 +223,10 @@ namespace Infragistics.Win.UltraWinToolbars
                 if (Root is StateButtonTool root && root != this) { root.Checked = value; return; }
                 if (isChecked == value) return;
                 isChecked = value;
+                // Checking a button of an option set unchecks the set's other buttons.
+                if (value && !string.IsNullOrEmpty(OptionSetKey) && ToolbarsManager != null)
+                    foreach (StateButtonTool other in ToolbarsManager.Tools.OfType<StateButtonTool>())
+                        if (other != this && other.OptionSetKey == OptionSetKey) other.Checked = false;
                 ToolbarsManager?.RefreshItems(this);
                 ToolbarsManager?.OnToolValueChanged(this);
             }
@@ -336,6 +347,7 @@ namespace Infragistics.Win.UltraWinToolbars
             ToolStripComboBox item = new ToolStripComboBox { DropDownStyle = ComboBoxStyle.DropDownList };
             Bind(item);
             item.SelectedIndexChanged += (s, e) => { if (item.SelectedIndex != SelectedIndex) SelectedIndex = item.SelectedIndex; };
+            item.Enter += (s, e) => ToolbarsManager?.OnToolEnterEditMode(this);
             return item;
         }
 
@@ -684,7 +696,7 @@ namespace Infragistics.Win.UltraWinToolbars
 
         public event ToolClickEventHandler ToolClick;
         public event ToolEventHandler ToolValueChanged;
-        public event ToolEventHandler AfterToolEnterEditMode;
+        public event AfterToolEnterEditModeEventHandler AfterToolEnterEditMode;
         public event CancelableToolEventHandler BeforeToolDropdown;
         public event BeforeRibbonTabSelectedEventHandler BeforeRibbonTabSelected;
         public event RibbonTabEventHandler AfterRibbonTabSelected;
@@ -714,6 +726,7 @@ namespace Infragistics.Win.UltraWinToolbars
 
         internal void OnToolClick(ToolBase tool) { ToolClick?.Invoke(this, new ToolClickEventArgs(tool, null)); }
         internal void OnToolValueChanged(ToolBase tool) { ToolValueChanged?.Invoke(this, new ToolEventArgs(tool)); }
+        internal void OnToolEnterEditMode(ToolBase tool) { AfterToolEnterEditMode?.Invoke(this, new AfterToolEnterEditModeEventArgs(tool)); }
         internal void OnGalleryToolItemClick(PopupGalleryTool tool, GalleryToolItem item) { GalleryToolItemClick?.Invoke(this, new GalleryToolItemEventArgs(tool, item)); }
 
         /// <summary>Re-applies the shared settings of a tool to every item that shows it.</summary>

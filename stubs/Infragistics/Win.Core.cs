@@ -447,6 +447,14 @@ namespace Infragistics.Win
         public IEnumerator GetEnumerator() { return elements.GetEnumerator(); }
     }
 
+    public class UIElementEventArgs : EventArgs
+    {
+        public UIElementEventArgs(UIElement element) { Element = element; }
+        public UIElement Element { get; }
+    }
+
+    public delegate void UIElementEventHandler(object sender, UIElementEventArgs e);
+
     /// <summary>An element that shows text.</summary>
     public class TextUIElement : UIElement
     {

@@ -52,7 +52,7 @@ CREATE OR REPLACE FUNCTION datepart(text, timestamp) RETURNS integer LANGUAGE sq
     WHEN 'wk' THEN extract(week FROM $2) WHEN 'hh' THEN extract(hour FROM $2) WHEN 'mi' THEN extract(minute FROM $2) WHEN 'n' THEN extract(minute FROM $2)
     WHEN 'ss' THEN floor(extract(second FROM $2)) WHEN 's' THEN floor(extract(second FROM $2)) WHEN 'second' THEN floor(extract(second FROM $2))
     WHEN 'ms' THEN floor(extract(milliseconds FROM $2))::int % 1000 WHEN 'millisecond' THEN floor(extract(milliseconds FROM $2))::int % 1000
-    ELSE extract(lower($1) FROM $2) END::integer $$;
+    ELSE date_part(lower($1), $2) END::integer $$;
 CREATE OR REPLACE FUNCTION datediff(text, timestamp, timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS $$
   SELECT CASE lower($1)
     WHEN 'year' THEN extract(year FROM $3) - extract(year FROM $2) WHEN 'yy' THEN extract(year FROM $3) - extract(year FROM $2) WHEN 'yyyy' THEN extract(year FROM $3) - extract(year FROM $2)
@@ -137,7 +137,6 @@ CREATE OR REPLACE FUNCTION year(timestamp) RETURNS integer LANGUAGE sql IMMUTABL
 CREATE OR REPLACE FUNCTION month(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(month FROM $1)::integer';
 CREATE OR REPLACE FUNCTION day(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(day FROM $1)::integer';
 CREATE OR REPLACE FUNCTION replicate(text, integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT repeat($1, $2)';
-CREATE OR REPLACE FUNCTION char(integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT chr($1)';
 CREATE OR REPLACE FUNCTION isnumeric(text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN $1 ~ ''^\s*[-+]?(\d+\.?\d*|\.\d+)([eE][-+]?\d+)?\s*$'' THEN 1 ELSE 0 END';
 -- CONVERT(<string type>, <datetime>, style)
 CREATE OR REPLACE FUNCTION sys.tds_style(timestamp, integer) RETURNS citext LANGUAGE sql IMMUTABLE AS $$

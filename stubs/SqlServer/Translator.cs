@@ -348,6 +348,7 @@ namespace SqlServerStandIn
         {
             _funcTokens.Add(node.FunctionName.FirstTokenIndex);
             var name = node.FunctionName.Value.ToLowerInvariant();
+            if (Functions.TryGetValue(name, out var pgName)) Replace(node.FunctionName, () => pgName);
             if ((name == "dateadd" || name == "datediff" || name == "datepart" || name == "datename") && node.Parameters.Count > 0)
             {
                 var p = node.Parameters[0];
@@ -498,7 +499,7 @@ namespace SqlServerStandIn
 
         static readonly Dictionary<string, string> Functions = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase)
         {
-            ["isnull"] = "coalesce", ["count_big"] = "count", ["getdate"] = "getdate", ["ceiling"] = "ceiling", ["square"] = "sqrt"
+            ["isnull"] = "coalesce", ["count_big"] = "count", ["char"] = "chr", ["nchar"] = "chr", ["unicode"] = "ascii"
         };
 
         /// <summary>Writes token i (or a few that belong together) and returns the last index used.</summary>
@@ -540,7 +541,7 @@ namespace SqlServerStandIn
                         var name = Unquote(tk);
                         if (name.Equals("dbo", StringComparison.OrdinalIgnoreCase) && Is(Next(i), ".")) return Next(i);
                         if (tk.TokenType == TSqlTokenType.Identifier && name.Equals("ROWGUIDCOL", StringComparison.OrdinalIgnoreCase)) return i;
-                        if (_funcTokens.Contains(i)) { sb.Append(Functions.TryGetValue(name, out var f) ? f : name.ToLowerInvariant()); return i; }
+                        if (_funcTokens.Contains(i)) { sb.Append(name.ToLowerInvariant()); return i; }
                         if (_identTokens.Contains(i) || tk.TokenType == TSqlTokenType.QuotedIdentifier) { sb.Append(Ident(name)); return i; }
                         sb.Append(tk.Text); return i;
                     }

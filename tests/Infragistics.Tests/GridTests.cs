@@ -180,5 +180,24 @@ namespace Infragistics.Tests
                 Assert.Null(headerElement.GetContext(typeof(UltraGridRow), true));
             }
         }
+
+        [Fact]
+        public void Combo_SettingValue_PicksTheRowAndShowsItsDisplayText()
+        {
+            using (Form form = new Form())
+            {
+                UltraCombo combo = new UltraCombo { DisplayMember = "Name", ValueMember = "Id" };
+                form.Controls.Add(combo);
+                combo.DataSource = People();
+                UltraGridRow picked = null;
+                combo.RowSelected += (s, e) => picked = e.Row;
+
+                combo.Value = 3;
+
+                Assert.Equal("Bob", combo.Text);
+                Assert.Equal(3, combo.Value);
+                Assert.Same(combo.SelectedRow, picked);
+            }
+        }
     }
 }

@@ -70,7 +70,7 @@ Partial Public Class AssignedInventoryReportFuture
         End Get
     End Property
 
-    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName, IActionBasic.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
         Get
             ' Derived from the runtime type name, so a subclass reports its own name.
             Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
@@ -80,7 +80,7 @@ Partial Public Class AssignedInventoryReportFuture
     ''' <summary>
     ''' Basic actions are added first. The summary list follows only if includeSubActions is True.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim tHash As New System.Collections.Hashtable
 
         AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

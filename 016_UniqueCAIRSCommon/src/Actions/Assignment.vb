@@ -21,37 +21,37 @@ Namespace Actions
 
 #Region "IAction interface properties and methods"
 
-        Public ReadOnly Property DeleteKey As String Implements Unique.CoreBase.ActionBase.IActionClass.DeleteKey
+        Public ReadOnly Property DeleteKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property InsertBeginKey As String Implements Unique.CoreBase.ActionBase.IActionClass.InsertBeginKey
+        Public ReadOnly Property InsertBeginKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property InsertKey As String Implements Unique.CoreBase.ActionBase.IActionClass.InsertKey
+        Public ReadOnly Property InsertKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property ListKey As String Implements Unique.CoreBase.ActionBase.IActionClass.ListKey
+        Public ReadOnly Property ListKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property SelectKey As String Implements Unique.CoreBase.ActionBase.IActionClass.SelectKey
+        Public ReadOnly Property SelectKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property UpdateKey As String Implements Unique.CoreBase.ActionBase.IActionClass.UpdateKey
+        Public ReadOnly Property UpdateKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get

@@ -72,7 +72,7 @@ Partial Public Class BilledAssignment
         End Get
     End Property
 
-    Public ReadOnly Property ActionGroupName() As String Implements IActionBasic.ActionGroupName, IActionClass.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
         Get
             ' Derived from the runtime type name, not from ClassName.
             Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
@@ -83,7 +83,7 @@ Partial Public Class BilledAssignment
     ''' Returns a new table on each call. The five special actions are added only when
     ''' includeSubActions is True.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim tHash As New System.Collections.Hashtable
 
         AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

@@ -56,7 +56,7 @@ Namespace Actions
             End Get
         End Property
 
-        Public ReadOnly Property ActionGroupName() As String Implements IActionBasic.ActionGroupName, IActionClass.ActionGroupName
+        Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
             Get
                 ' Derived from the runtime type name, not from ClassName.
                 Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
@@ -66,7 +66,7 @@ Namespace Actions
         ''' <summary>
         ''' Registers only the basic actions; this group adds no special actions.
         ''' </summary>
-        Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+        Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             Dim tHash As New System.Collections.Hashtable
 
             AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

@@ -55,37 +55,37 @@ Public Class Building
     ''' These IActionClass getters map each generic operation to this class's own constant and
     ''' return it unchanged.
     ''' </summary>
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -109,7 +109,7 @@ Public Class Building
     ''' The display name comes from the runtime type, not from ClassName, so a subclass would report
     ''' its own name.
     ''' </summary>
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -121,7 +121,7 @@ Public Class Building
     ''' calls. The basic keys are always added; the seven list variants below only when
     ''' includeSubActions is True.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)
@@ -159,37 +159,37 @@ Public Class BuildingType
     Public Const [Select] As String = ClassName & ActionDelim & ActionSelect
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -197,7 +197,7 @@ Public Class BuildingType
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -207,7 +207,7 @@ Public Class BuildingType
     ''' <summary>
     ''' includeSubActions only reaches the basic helper; this class adds no keys of its own.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)
@@ -233,37 +233,37 @@ Public Class AttachFileType
     Public Const [Select] As String = ClassName & ActionDelim & ActionSelect
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -271,7 +271,7 @@ Public Class AttachFileType
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -281,7 +281,7 @@ Public Class AttachFileType
     ''' <summary>
     ''' includeSubActions only reaches the basic helper; this class adds no keys of its own.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)
@@ -308,37 +308,37 @@ Public Class TerminalType
     Public Const [Select] As String = ClassName & ActionDelim & ActionSelect
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -346,7 +346,7 @@ Public Class TerminalType
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -356,7 +356,7 @@ Public Class TerminalType
     ''' <summary>
     ''' includeSubActions only reaches the basic helper; this class adds no keys of its own.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)

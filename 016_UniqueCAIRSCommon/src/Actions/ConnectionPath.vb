@@ -47,37 +47,37 @@ Public Class ConnectionPath
     Public Const SelectRange As String = ClassName & ActionDelim & ActionSelect & ".Range"
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -85,7 +85,7 @@ Public Class ConnectionPath
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -96,7 +96,7 @@ Public Class ConnectionPath
     ''' Builds a new table on each call. Five sub-actions are added only when includeSubActions is
     ''' True.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)

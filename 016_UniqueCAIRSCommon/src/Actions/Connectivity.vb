@@ -125,7 +125,7 @@ Public Class Connectivity
     End Sub
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -136,7 +136,7 @@ Public Class Connectivity
     ''' Builds a new table on each call. The basic keys are added first, then the 21 sub-actions
     ''' when includeSubActions is True.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)
@@ -149,37 +149,37 @@ Public Class Connectivity
     End Function
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -205,37 +205,37 @@ Public Class ConnectivityMain
     Public Const [Select] As String = ClassName & ActionDelim & ActionSelect
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -243,14 +243,14 @@ Public Class ConnectivityMain
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
     End Property
 #End Region
 
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)
@@ -274,37 +274,37 @@ Public Class ConnectivityReport
     Public Const List As String = ClassName & ActionDelim & ActionList
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Nothing
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return Nothing
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Nothing
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return Nothing
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Nothing
         End Get
@@ -312,14 +312,14 @@ Public Class ConnectivityReport
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
     End Property
 #End Region
 
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)
@@ -367,37 +367,37 @@ Public Class ConnectivityImportDetail
     Public Const ListByConnectivity As String = ClassName & ActionDelim & ActionList & ".ByConnectivity"
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -405,7 +405,7 @@ Public Class ConnectivityImportDetail
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -415,7 +415,7 @@ Public Class ConnectivityImportDetail
     ''' <summary>
     ''' Adds two sub-actions when includeSubActions is True; otherwise only the basic keys.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)
@@ -463,37 +463,37 @@ Public Class ConnectivityImportRawDetail
     Public Const ListByConnectivity As String = ClassName & ActionDelim & ActionList & ".ByConnectivity"
 
 #Region " IActionClass "
-    Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+    Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+    Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+    Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
         Get
             Return Update
         End Get
@@ -501,7 +501,7 @@ Public Class ConnectivityImportRawDetail
 #End Region
 
 #Region " IActionWithAlternateKeys "
-    Public ReadOnly Property ActionGroupName() As String Implements ActionBase.IActionGroup.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
         Get
             Return StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
         End Get
@@ -511,7 +511,7 @@ Public Class ConnectivityImportRawDetail
     ''' <summary>
     ''' Adds three sub-actions when includeSubActions is True; otherwise only the basic keys.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements ActionBase.IActionGroup.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim dctActions As New Hashtable
 
         AddBasic.AddBasicActionsToHashTable(dctActions, Me, includeSubActions)

@@ -18,7 +18,7 @@ Public Class EmailAttachment
     Public Const List As String = ClassName & ".LIST"
     Public Const [Select] As String = ClassName & ".SELECT"
 
-    Public ReadOnly Property DeleteKey As String Implements IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey As String
         Get
             ' With no Delete or Insert constants, this property and the two insert properties
             ' return String.Empty.
@@ -26,31 +26,31 @@ Public Class EmailAttachment
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey As String Implements IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey As String
         Get
             Return String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey As String Implements IActionClass.InsertKey
+    Public ReadOnly Property InsertKey As String
         Get
             Return String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property ListKey As String Implements IActionClass.ListKey
+    Public ReadOnly Property ListKey As String
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey As String Implements IActionClass.SelectKey
+    Public ReadOnly Property SelectKey As String
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey As String Implements IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey As String
         Get
             Return Update
         End Get

@@ -65,7 +65,7 @@ Public Class EquipmentServiceMain
         End Get
     End Property
 
-    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName, IActionBasic.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
         Get
             ' Derived from the runtime type name, not from ClassName.
             Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
@@ -76,7 +76,7 @@ Public Class EquipmentServiceMain
     ''' Only basic actions are registered, and includeSubActions is just passed through to
     ''' AddBasicActionsToHashTable.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim tHash As New System.Collections.Hashtable
 
         AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

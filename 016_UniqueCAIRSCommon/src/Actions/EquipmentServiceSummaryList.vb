@@ -56,7 +56,7 @@ Public Class EquipmentServiceSummaryList
         End Get
     End Property
 
-    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName, IActionBasic.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
         Get
             ' Derived from the runtime type name, not from ClassName.
             Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
@@ -66,7 +66,7 @@ Public Class EquipmentServiceSummaryList
     ''' <summary>
     ''' Registers only the basic actions, which here means just the list action.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim tHash As New System.Collections.Hashtable
 
         AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

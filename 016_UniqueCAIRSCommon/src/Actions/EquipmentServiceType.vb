@@ -74,7 +74,7 @@ Public Class EquipmentServiceType
         End Get
     End Property
 
-    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName, IActionBasic.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
         Get
             ' Derived from the runtime type name, not from ClassName.
             Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
@@ -85,7 +85,7 @@ Public Class EquipmentServiceType
     ''' Basic actions are added first. The three special actions follow only if includeSubActions is
     ''' True.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim tHash As New System.Collections.Hashtable
 
         AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

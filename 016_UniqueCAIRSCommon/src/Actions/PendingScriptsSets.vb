@@ -30,7 +30,7 @@ Namespace Actions
         End Property
 
         ' Receives action and builds a hashtable with it and all actionls it needs to execute (not any others) if IncludeSubActions... Not meant for recursion in call
-        Function GetAllActions(ByVal includeSubActions As Boolean) As Hashtable Implements IActionBasic.GetAllActions
+        Function GetAllActions(ByVal includeSubActions As Boolean) As Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             Dim allActions As New Hashtable
             ' This object is passed in, so anything read through IActionClass sees Nothing for
             ' every key but ListKey.
@@ -41,41 +41,41 @@ Namespace Actions
             Return allActions
         End Function
 
-        Public ReadOnly Property DeleteKey As String Implements IActionClass.DeleteKey
+        Public ReadOnly Property DeleteKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 'no actions will be executed with this name
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property InsertBeginKey As String Implements IActionClass.InsertBeginKey
+        Public ReadOnly Property InsertBeginKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 'no actions will be executed with this name
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property InsertKey As String Implements IActionClass.InsertKey
+        Public ReadOnly Property InsertKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 'no actions will be executed with this name
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property ListKey As String Implements IActionClass.ListKey
+        Public ReadOnly Property ListKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return [List]
             End Get
         End Property
 
-        Public ReadOnly Property SelectKey As String Implements IActionClass.SelectKey
+        Public ReadOnly Property SelectKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 'no actions will be executed with this name
                 Return Nothing
             End Get
         End Property
 
-        Public ReadOnly Property UpdateKey As String Implements IActionClass.UpdateKey
+        Public ReadOnly Property UpdateKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 'no actions will be executed with this name
                 Return Nothing

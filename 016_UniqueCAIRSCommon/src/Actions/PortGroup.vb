@@ -34,37 +34,37 @@ Namespace Actions
         Public Const ListDetailSummary As String = List & CommonConstants.PERIOD & "DetailSummary"
 
 #Region "IActionClass Implementation"
-        Public ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        Public ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        Public ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        Public ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        Public ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        Public ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get

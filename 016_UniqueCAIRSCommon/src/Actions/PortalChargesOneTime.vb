@@ -36,7 +36,7 @@ Namespace Actions
 		''' <summary>
 		''' The key used to delete data, this should be defined in the public interface of that action class
 		''' </summary>
-		Public ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+		Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
 			Get
 				' ListKey is the only key property in this class that returns a value. The delete,
 				' insert-begin, insert, select and update keys all return empty strings.
@@ -47,7 +47,7 @@ Namespace Actions
 		''' <summary>
 		''' The key used to get the begin object for insert 
 		''' </summary>
-		Public ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+		Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
 			Get
 				Return String.Empty
 			End Get
@@ -56,7 +56,7 @@ Namespace Actions
 		''' <summary>
 		''' The key used to insert data, this should be defined in the public interface of that action class
 		''' </summary>
-		Public ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+		Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
 			Get
 				Return String.Empty
 			End Get
@@ -65,7 +65,7 @@ Namespace Actions
 		''' <summary>
 		''' The key used to list out the data, this should be defined in the public interface of that action class
 		''' </summary>
-		Public ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+		Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
 			Get
 				Return List
 			End Get
@@ -74,7 +74,7 @@ Namespace Actions
 		''' <summary>
 		''' The key used to select the data, this should be defined in the public interface of that action class
 		''' </summary>
-		Public ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+		Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
 			Get
 				Return String.Empty
 			End Get
@@ -83,7 +83,7 @@ Namespace Actions
 		''' <summary>
 		''' Update has 3 steps: 1. Selecting 2. Set the value of the object 3. Update
 		''' </summary>
-		Public ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+		Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
 			Get
 				Return String.Empty
 			End Get

@@ -23,7 +23,7 @@ Namespace Actions
         ''' <summary>
         ''' The key used to delete data, this should be defined in the public interface of that action class
         ''' </summary>
-        Public ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 ' ListKey is the only non-empty key property. Delete, insert-begin, insert, select
                 ' and update return empty strings.
@@ -34,7 +34,7 @@ Namespace Actions
         ''' <summary>
         ''' The key used to get the begin object for insert 
         ''' </summary>
-        Public ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return String.Empty
             End Get
@@ -43,7 +43,7 @@ Namespace Actions
         ''' <summary>
         ''' The key used to insert data, this should be defined in the public interface of that action class
         ''' </summary>
-        Public ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return String.Empty
             End Get
@@ -52,7 +52,7 @@ Namespace Actions
         ''' <summary>
         ''' The key used to list out the data, this should be defined in the public interface of that action class
         ''' </summary>
-        Public ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
@@ -61,7 +61,7 @@ Namespace Actions
         ''' <summary>
         ''' The key used to select the data, this should be defined in the public interface of that action class
         ''' </summary>
-        Public ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return String.Empty
             End Get
@@ -70,7 +70,7 @@ Namespace Actions
         ''' <summary>
         ''' Update has 3 steps: 1. Selecting 2. Set the value of the object 3. Update
         ''' </summary>
-        Public ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return String.Empty
             End Get

@@ -29,37 +29,37 @@ Namespace Actions
         Public Const ExportData = List & ".ExportData"
 #End Region
 
-        Public ReadOnly Property DeleteKey As String Implements IActionClass.DeleteKey
+        Public ReadOnly Property DeleteKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return [Delete]
             End Get
         End Property
 
-        Public ReadOnly Property InsertBeginKey As String Implements IActionClass.InsertBeginKey
+        Public ReadOnly Property InsertBeginKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        Public ReadOnly Property InsertKey As String Implements IActionClass.InsertKey
+        Public ReadOnly Property InsertKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        Public ReadOnly Property ListKey As String Implements IActionClass.ListKey
+        Public ReadOnly Property ListKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return [List]
             End Get
         End Property
 
-        Public ReadOnly Property SelectKey As String Implements IActionClass.SelectKey
+        Public ReadOnly Property SelectKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        Public ReadOnly Property UpdateKey As String Implements IActionClass.UpdateKey
+        Public ReadOnly Property UpdateKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return [Update]
             End Get
@@ -74,7 +74,7 @@ Namespace Actions
         End Property
 
         ' Receives action and builds a hashtable with it and all actionls it needs to execute (not any others) if IncludeSubActions... Not meant for recursion in call
-        Function GetAllActions(ByVal includeSubActions As Boolean) As Hashtable Implements IActionBasic.GetAllActions
+        Function GetAllActions(ByVal includeSubActions As Boolean) As Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             ' AllActions and allActions are one variable, because VB names are case-insensitive.
             Dim AllActions As New Hashtable
             Unique.CoreBase.ActionBase.AddBasic.AddBasicActionsToHashTable(allActions, Me, includeSubActions)

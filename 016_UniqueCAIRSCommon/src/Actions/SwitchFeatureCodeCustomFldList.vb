@@ -50,37 +50,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -145,37 +145,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -230,37 +230,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -319,37 +319,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -413,37 +413,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -509,37 +509,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -597,37 +597,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -707,37 +707,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -832,7 +832,7 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
@@ -841,19 +841,19 @@ Namespace Actions
         ''' <summary>
         ''' Returns String.Empty because this class defines no InsertBegin constant.
         ''' </summary>
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
@@ -862,13 +862,13 @@ Namespace Actions
         ''' <summary>
         ''' Returns String.Empty because this class defines no Select constant.
         ''' </summary>
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -944,37 +944,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return String.Empty
             End Get
@@ -1055,37 +1055,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return String.Empty
             End Get
@@ -1166,37 +1166,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return String.Empty
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return String.Empty
             End Get
@@ -1298,37 +1298,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -1400,37 +1400,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
@@ -1494,37 +1494,37 @@ Namespace Actions
 
 #Region " Interface Sub-Routines (Do not modify.) "
 
-        ReadOnly Property DeleteKey() As String Implements IActionClass.DeleteKey
+        ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        ReadOnly Property InsertBeginKey() As String Implements IActionClass.InsertBeginKey
+        ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        ReadOnly Property InsertKey() As String Implements IActionClass.InsertKey
+        ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        ReadOnly Property ListKey() As String Implements IActionClass.ListKey
+        ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        ReadOnly Property SelectKey() As String Implements IActionClass.SelectKey
+        ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        ReadOnly Property UpdateKey() As String Implements IActionClass.UpdateKey
+        ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get

@@ -107,7 +107,7 @@ Partial Public Class UFSummaryProject
     ''' <summary>
     ''' Taken from the runtime type, not from ClassName, so a subclass reports its own name.
     ''' </summary>
-    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName, IActionBasic.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
         Get
             Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
         End Get
@@ -117,7 +117,7 @@ Partial Public Class UFSummaryProject
     ''' Returns a new table on every call. Basic actions go in first, then site-association actions,
     ''' then the special actions.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim tHash As New System.Collections.Hashtable
 
         AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

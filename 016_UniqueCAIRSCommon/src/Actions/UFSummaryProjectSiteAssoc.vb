@@ -63,7 +63,7 @@ Public Class UFSummaryProjectSiteAssoc
         End Get
     End Property
 
-    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName, IActionBasic.ActionGroupName
+    Public ReadOnly Property ActionGroupName() As String Implements IActionClass.ActionGroupName
         Get
             Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType().Name)
         End Get
@@ -72,7 +72,7 @@ Public Class UFSummaryProjectSiteAssoc
     ''' <summary>
     ''' Only the basic actions are registered here; this group adds no special actions.
     ''' </summary>
-    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionBasic.GetAllActions
+    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
         Dim tHash As New System.Collections.Hashtable
 
         AddBasic.AddBasicActionsToHashTable(tHash, Me, includeSubActions)

@@ -37,13 +37,13 @@ Public Class VendorInvoiceImportFile
 
 #Region "IActionClass Routine"
 
-	Public ReadOnly Property DeleteKey() As String Implements ActionBase.IActionClass.DeleteKey
+	Public ReadOnly Property DeleteKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
 		Get
 			Return Delete
 		End Get
 	End Property
 
-	Public ReadOnly Property InsertBeginKey() As String Implements ActionBase.IActionClass.InsertBeginKey
+	Public ReadOnly Property InsertBeginKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
 		Get
 			' No insert-begin constant exists for this class, so the interface gets an empty
 			' string.
@@ -51,19 +51,19 @@ Public Class VendorInvoiceImportFile
 		End Get
 	End Property
 
-	Public ReadOnly Property InsertKey() As String Implements ActionBase.IActionClass.InsertKey
+	Public ReadOnly Property InsertKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
 		Get
 			Return Insert
 		End Get
 	End Property
 
-	Public ReadOnly Property ListKey() As String Implements ActionBase.IActionClass.ListKey
+	Public ReadOnly Property ListKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
 		Get
 			Return List
 		End Get
 	End Property
 
-	Public ReadOnly Property SelectKey() As String Implements ActionBase.IActionClass.SelectKey
+	Public ReadOnly Property SelectKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
 		Get
 			' Returns an empty string even though a [Select] constant is declared. That constant
 			' is reachable only by direct reference, never through SelectKey.
@@ -71,7 +71,7 @@ Public Class VendorInvoiceImportFile
 		End Get
 	End Property
 
-	Public ReadOnly Property UpdateKey() As String Implements ActionBase.IActionClass.UpdateKey
+	Public ReadOnly Property UpdateKey() As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
 		Get
 			Return Update
 		End Get

@@ -23,43 +23,43 @@ Namespace Actions
         Public Const [Select] As String = "WorkFlowTemplateFields.SELECT"
 
 #Region "IActionBasic"
-        Public ReadOnly Property DeleteKey As String Implements IActionBase.DeleteKey
+        Public ReadOnly Property DeleteKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.DeleteKey
             Get
                 Return Delete
             End Get
         End Property
 
-        Public ReadOnly Property InsertBeginKey As String Implements IActionBase.InsertBeginKey
+        Public ReadOnly Property InsertBeginKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertBeginKey
             Get
                 Return InsertBegin
             End Get
         End Property
 
-        Public ReadOnly Property InsertKey As String Implements IActionBase.InsertKey
+        Public ReadOnly Property InsertKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.InsertKey
             Get
                 Return Insert
             End Get
         End Property
 
-        Public ReadOnly Property ListKey As String Implements IActionBase.ListKey
+        Public ReadOnly Property ListKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.ListKey
             Get
                 Return List
             End Get
         End Property
 
-        Public ReadOnly Property SelectKey As String Implements IActionBase.SelectKey
+        Public ReadOnly Property SelectKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.SelectKey
             Get
                 Return [Select]
             End Get
         End Property
 
-        Public ReadOnly Property UpdateKey As String Implements IActionBase.UpdateKey
+        Public ReadOnly Property UpdateKey As String Implements Unique.CoreBase.ActionBase.IActionBasic.UpdateKey
             Get
                 Return Update
             End Get
         End Property
 
-        Public ReadOnly Property ActionGroupName As String Implements IActionBase.ActionGroupName
+        Public ReadOnly Property ActionGroupName As String Implements Unique.CoreBase.ActionBase.IActionClass.ActionGroupName
             Get
                 Return Utilities.StringManip.FormatVariableNameForDisplay(Me.GetType.Name)
             End Get

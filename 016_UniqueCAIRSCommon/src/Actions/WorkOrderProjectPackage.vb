@@ -35,37 +35,37 @@ Public Class WorkOrderProjectPackage
     ''' text changes it.
     ''' </summary>
     Public Const UpdateWOPortalRequestWithCancelDate As String = Update & "." & "WOPortalRequestCancelDate"
-    Public ReadOnly Property DeleteKey As String Implements IActionClass.DeleteKey
+    Public ReadOnly Property DeleteKey As String
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey As String Implements IActionClass.InsertBeginKey
+    Public ReadOnly Property InsertBeginKey As String
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey As String Implements IActionClass.InsertKey
+    Public ReadOnly Property InsertKey As String
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey As String Implements IActionClass.ListKey
+    Public ReadOnly Property ListKey As String
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey As String Implements IActionClass.SelectKey
+    Public ReadOnly Property SelectKey As String
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey As String Implements IActionClass.UpdateKey
+    Public ReadOnly Property UpdateKey As String
         Get
             Return Update
         End Get

@@ -60,6 +60,9 @@ Namespace Schema
                 Return TblName
             End Get
         End Property
+        Public Enum AdditionalFields
+            AccountType
+        End Enum
     End Class
 
     Partial Public Class BillingReportGenerationPreferenceAccount
@@ -101,6 +104,9 @@ Namespace Schema
                 Return TblName
             End Get
         End Property
+        Public Enum AdditionalFields
+            AccountGUID
+        End Enum
     End Class
 
 End Namespace

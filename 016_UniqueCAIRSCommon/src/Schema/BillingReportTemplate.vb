@@ -188,5 +188,25 @@ Partial Public Class BillingReportTemplate
 
 	End Function
 
+    Public Enum AdditionalFields
+        Report_Selection
+        Fiscal_Year
+        Start_Billing_End_Date
+        End_Billing_End_Date
+        Report_Detail
+        Exclude_Zero_Cost
+        Exclude_Official
+        Exclude_Unofficial
+        Show_Separate_Call_Types
+        Show_Separate_Vendor_Charges
+        BillingAccountGUID
+        TCOGuid
+        OrganizationGUID
+        Organization_Limit_Scope
+        AccountCategoryGUID
+        Mission_Funded
+        BilledHistoryGUID
+        Portal_Generation_Option
+    End Enum
 End Class
 End Namespace

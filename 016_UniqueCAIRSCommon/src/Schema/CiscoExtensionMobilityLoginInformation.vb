@@ -7,7 +7,7 @@ Namespace Schema
         ''' Associates the physical set with the cisco phone
         ''' </summary>
         Partial Public Class CiscoExtensionMobilityLoginInformation
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
             ''' <summary>

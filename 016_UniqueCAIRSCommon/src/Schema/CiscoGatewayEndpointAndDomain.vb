@@ -9,7 +9,7 @@ Namespace Schema
         ''' Shows the Endpoint with Domain and Ports
         ''' </summary>
         Partial Public Class CiscoGatewayEndpointAndDomain
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
             ''' <summary>

@@ -7,7 +7,7 @@ Namespace Schema
     Partial Public Class View
 
         Partial Public Class ConfiguredSets
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
 
@@ -179,7 +179,7 @@ Namespace Schema
         '------------------------------------------------------------------------------------------------------------------------------------
         ' used in restoring a configured set or part of a set
         Partial Public Class ConfiguredSetsLocation
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
             ''' <summary>

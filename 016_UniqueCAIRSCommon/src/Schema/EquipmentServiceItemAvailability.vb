@@ -126,6 +126,11 @@ Namespace Schema
           Return ViewNameShared
         End Get
       End Property
+        Public Enum AdditionalFields
+            EquipmentServiceItemGUID
+            Configuration_Package_Items_Guid
+            EquipmentGUID
+        End Enum
     End Class
   End Class
 End Namespace

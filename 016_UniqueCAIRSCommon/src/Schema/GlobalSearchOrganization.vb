@@ -6,7 +6,7 @@ Namespace Schema
     Partial Public Class View
 
         Partial Public Class GlobalSearchOrganization
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
 

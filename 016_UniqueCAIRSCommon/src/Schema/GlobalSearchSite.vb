@@ -7,7 +7,7 @@ Namespace Schema
     Partial Public Class View
 
         Partial Public Class GlobalSearchSite
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
 

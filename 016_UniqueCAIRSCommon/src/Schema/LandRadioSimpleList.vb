@@ -11,7 +11,7 @@ Namespace Schema
         ''' Representation of Land Radio.
         ''' </summary>
         Partial Public Class LandRadioSimpleList
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
             ''' <summary>
@@ -135,6 +135,14 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum AdditionalFields
+                SiteGUID
+                Site
+                Building_Name
+                Radio_Type
+                Organization_Name
+                Organization_Path
+            End Enum
         End Class
 
     End Class

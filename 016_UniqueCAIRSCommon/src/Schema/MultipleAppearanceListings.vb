@@ -5,7 +5,7 @@ Namespace Schema
     Partial Public Class View
 
         Partial Public Class MultipleAppearanceListings
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements IClsDataDefinition
 
             ''' <summary>

@@ -153,6 +153,15 @@ Partial Public Class View
 
 #End Region
 
+		Public Enum AdditionalFields
+		    Organization_Name
+		    Organization_Abbreviation
+		    Site
+		    Site_Code
+		    Building_Name
+		    First_Name
+		    Last_Name
+		End Enum
 	End Class
 
 

@@ -629,6 +629,11 @@ Partial Public Class View
                 Return m_DbFields
             End Get
         End Property
+        Public Enum AdditionalFields
+            CommandingOfficerGuidResolved
+            Subscriber_COModified
+            CommandingOfficer
+        End Enum
     End Class
 #End Region
 End Class

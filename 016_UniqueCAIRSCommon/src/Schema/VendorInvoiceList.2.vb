@@ -1,7 +1,7 @@
 Namespace Schema
 Partial Public Class View
     Partial Public Class VendorInvoiceList
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Utilities.IClsDataDefinition
 
         ''' <summary>

@@ -1,7 +1,7 @@
 Namespace Schema
 Partial Public Class View
     Partial Public Class VendorMediaImportEquipmentServiceDetailSingle
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Utilities.IClsDataDefinition
 
         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties

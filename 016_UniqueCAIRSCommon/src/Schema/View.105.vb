@@ -7,7 +7,7 @@ Namespace Schema
 Partial Public Class View
 
     Partial Public Class WorkOrderCenterName
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
 
         Private Function GetFields() As DBFieldCollection
@@ -50,7 +50,7 @@ Partial Public Class View
     End Class
 
     Partial Public Class WorkOrderComplete
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
 
         Public Sub New()
@@ -262,7 +262,7 @@ Partial Public Class View
     End Class
 
     Partial Public Class WorkOrderCustomFieldView
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
 
         Public Sub New()

@@ -7,7 +7,7 @@ Namespace Schema
     Partial Public Class View
 
         Partial Public Class WorkOrderLastComponentActivityDate
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
             ''' <summary>
@@ -41,7 +41,7 @@ Namespace Schema
 
 
         Partial Public Class WorkOrderNoteList
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
             ''' <summary>
             ''' Each member name is the view column name, because GetFields registers every field
@@ -155,7 +155,7 @@ Namespace Schema
         ''' </summary>
         ''' <remarks>All information obtainable directly by a work order record is not aggregated.</remarks>
         Partial Public Class WorkOrderStatic
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
             Public Enum Fields
                 GUID
@@ -301,7 +301,7 @@ Namespace Schema
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class WorkOrderLastActivity
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
@@ -395,7 +395,7 @@ Namespace Schema
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class WorkOrderLastUserActivity
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
@@ -482,7 +482,7 @@ Namespace Schema
         End Class
 
         Partial Public Class TollTicketControlNumbersStatus
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
@@ -609,7 +609,7 @@ Namespace Schema
 
 
         Partial Public Class SwitchSyncLogFull
-            Inherits IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties

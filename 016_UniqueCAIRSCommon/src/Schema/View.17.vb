@@ -23,7 +23,7 @@ Partial Public Class View
 #Region "class PortalInventoryDSNPhones"
 
   Partial Public Class PortalInventoryDSNPhones
-    Inherits IClsDatabaseView
+    Implements IClsDatabaseView
     Implements IClsDataDefinition
 
     Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
@@ -37,7 +37,7 @@ Partial Public Class View
 #Region "class CallPickupGroupWithSiteAndSwitch"
 
   Partial Public Class CallPickupGroupWithSiteAndSwitch
-    Inherits IClsDatabaseView
+    Implements IClsDatabaseView
     Implements IClsDataDefinition
 
 
@@ -185,7 +185,7 @@ Partial Public Class View
   ''' </summary>
   ''' <remarks></remarks>
   Partial Public Class ConfiguredSetByCallPickupGroup
-    Inherits IClsDatabaseView
+    Implements IClsDatabaseView
     Implements IClsDataDefinition
 
     Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -302,7 +302,7 @@ Partial Public Class View
 #Region "CallPickupGroupMemberDetail"
 
   Partial Public Class CallPickupGroupMemberDetail
-    Inherits IClsDatabaseView
+    Implements IClsDatabaseView
     Implements IClsDataDefinition
 
     Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -419,7 +419,7 @@ Partial Public Class View
 #Region "TdmToVoipProjectToSwitch"
 
   Partial Public Class TdmToVoipProjectToSwitch
-    Inherits IClsDatabaseView
+    Implements IClsDatabaseView
     Implements IClsDataDefinition
 
     Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -532,7 +532,7 @@ Partial Public Class View
   ''' </summary>
   ''' <remarks></remarks>
   Partial Public Class TdmToVoipProjectItemsAllData
-    Inherits IClsDatabaseView
+    Implements IClsDatabaseView
     Implements IClsDataDefinition
 
     Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties

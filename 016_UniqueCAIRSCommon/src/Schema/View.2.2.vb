@@ -610,6 +610,16 @@ Partial Public Class View
 
 #End Region
 
+		Public Enum AdditionalFields
+		    General_Task_Type
+		    General_Task_Status
+		    Organization_Name
+		    Organization_Path
+		    Site
+		    Subscriber_First_Name
+		    Subscriber_Last_Name
+		    Subscriber_Email_Address
+		End Enum
 	End Class
 
 	Partial Public Class HardwareSimpleList : Implements IClsDatabaseView, Utilities.IClsDataDefinition
@@ -754,6 +764,13 @@ Partial Public Class View
 
 #End Region
 
+		Public Enum AdditionalFields
+		    Hardware_Type
+		    Vendor_Name
+		    Organization_Name
+		    Organization_Path
+		    Site
+		End Enum
 	End Class
 
 End Class

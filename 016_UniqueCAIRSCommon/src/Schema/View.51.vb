@@ -11,7 +11,7 @@ Imports Unique.Utilities.DBField
 Namespace Schema
 Partial Public Class View
     Partial Public Class BilledAssnBillingAccountDrop
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
 
         ''' <summary>
@@ -42,7 +42,7 @@ Partial Public Class View
     End Class
 
     Partial Public Class BilledAssnOrganizationDrop
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
 
         Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -163,7 +163,7 @@ Partial Public Class View
     End Class
 
     Partial Public Class BilledAssnSubscriberDrop
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
 
         Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -284,7 +284,7 @@ Partial Public Class View
     End Class
 
     Partial Public Class BilledAssnGeneralDropOfficial
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
         Implements IClsDependentViews
 
@@ -402,7 +402,7 @@ Partial Public Class View
     End Class
 
     Partial Public Class BilledAssnGeneralDropUnofficial
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements IClsDataDefinition
 
         Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties

@@ -345,6 +345,17 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum AdditionalFields
+                Site
+                Account_Number_for_One_Time_Charges
+                Organization_for_One_Time_Charges
+                Billing_Start_Date_for_One_Time_Charges
+                Billing_End_Date_for_One_Time_Charges
+                Account_Number_for_Recurring_Charges
+                Organization_for_Recurring_Charges
+                Billing_Start_Date_for_Recurring_Charges
+                Billing_End_Date_for_Recurring_Charges
+            End Enum
         End Class
 
         Partial Public Class CircuitByLocation

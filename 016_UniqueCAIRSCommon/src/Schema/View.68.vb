@@ -326,6 +326,14 @@ Namespace Schema
 
 #End Region
 
+            Public Enum AdditionalFields
+                PreventiveMaintenanceJobGUID
+                Hardware_Type
+                Vendor_Name
+                Organization_Name
+                Organization_Path
+                Site
+            End Enum
         End Class
 
         Partial Public Class PreventiveMaintenanceJobStandardSetDevice
@@ -435,6 +443,11 @@ Namespace Schema
 
 #End Region
 
+            Public Enum AdditionalFields
+                PreventiveMaintenanceJobGUID
+                Set_Type_Name
+                Switch_Name
+            End Enum
         End Class
 
         Partial Public Class PreventiveMaintenanceJobStandardSetImportProject
@@ -549,6 +562,10 @@ Namespace Schema
 
 #End Region
 
+            Public Enum AdditionalFields
+                PreventiveMaintenanceJobGUID
+                Switch_Name
+            End Enum
         End Class
 
         Partial Public Class PreventiveMaintenanceJobAuthCodes

@@ -347,6 +347,24 @@ Partial Public Class View
         End Property
 
 
+        Public Enum AdditionalFields
+            Order_Number
+            SiteGUID
+            Work_Ticket_Title
+            Site
+            Work_Flow
+            Work_Ticket_Category
+            Work_Ticket_Custom_Status
+            Work_Ticket_Severity
+            Severity_Priority
+            Created_By_User
+            Created_By_Subscriber
+            Building_Name
+            Organization_Name
+            Subscriber_Name
+            Account_Number
+            TCO_Group_Name
+        End Enum
     End Class '(WorkTicketGroupAssocList)
 
     Partial Public Class WorkTicketListEditByGroup

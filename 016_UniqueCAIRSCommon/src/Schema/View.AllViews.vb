@@ -431,6 +431,10 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum AdditionalFields
+                Profile_Name
+                SiteGUID
+            End Enum
         End Class
 
 
@@ -554,6 +558,9 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum AdditionalFields
+                SiteGUID
+            End Enum
         End Class
 
         Partial Public Class UserCertListByProfile
@@ -676,6 +683,9 @@ Namespace Schema
                 End Get
             End Property
 
+            Public Enum AdditionalFields
+                Profile_Name
+            End Enum
         End Class
 
         Partial Public Class ActiveCairsUsers

@@ -8,7 +8,7 @@ Imports Unique.Utilities
 Namespace Schema
 Partial Public Class View
     Partial Public Class ConfiguredSetsLocationMisc
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
 #Region "Methods"

@@ -12,7 +12,7 @@ Namespace Schema
 Partial Public Class View
 
     Partial Public Class ConfiguredSetsSwitch
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
         Public Sub New()

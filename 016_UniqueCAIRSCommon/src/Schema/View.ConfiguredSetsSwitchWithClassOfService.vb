@@ -8,7 +8,7 @@ Imports Unique.Meta
 Namespace Schema
 Partial Public Class View
     Partial Public Class ConfiguredSetDeviceProperties
-        Inherits IClsDatabaseView
+        Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
         Public Sub New()

@@ -568,6 +568,16 @@ Namespace Schema
 				End Get
 			End Property
 
+			Public Enum AdditionalFields
+			    Statement_Balance
+			    Total_Pending_Payment_Amount
+			    Amount_Past_Due
+			    Balance_After_Pending_Payments
+			    BilledHistoryGUID
+			    OverdueBalance
+			    PendingPayment
+			    Account_Balance
+			End Enum
 		End Class
 
 

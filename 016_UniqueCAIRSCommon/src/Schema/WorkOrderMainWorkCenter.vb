@@ -133,6 +133,10 @@ Namespace Schema
                 lst.Add(New View.WorkOrderListView)
                 Return lst
             End Function
+            Public Enum AdditionalFields
+                SentToWorkCenterUserGUID
+                Work_Center_Status
+            End Enum
         End Class
 
     End Class

@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common
-Namespace Global.Bravovo.CAIRS.Common.Actions
+Namespace Global.Unique.CAIRS.Common.Actions
 ''' <summary>
 ''' Permission keys for configured set button details. Every key is ClassName plus a dot and an
 ''' operation, for example "ConfiguredSetButtonDetails.INSERT", so changing ClassName changes every

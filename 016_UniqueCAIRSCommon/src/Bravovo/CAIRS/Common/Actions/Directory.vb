@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common
-Namespace Global.Bravovo.CAIRS.Common.Actions
+Namespace Global.Unique.CAIRS.Common.Actions
 ''' <summary>
 ''' Permission keys for the directory list group. It has only the six basic keys, for example Insert
 ''' is "DirectoryList.INSERT".

@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common
-Namespace Global.Bravovo.CAIRS.Common.Actions
+Namespace Global.Unique.CAIRS.Common.Actions
 ''' <summary>
 ''' Permission keys for the feature key maps themselves. FeatureKeyMapFeatureIndex,
 ''' FeatureKeyMapFeaturesDetailed and FeatureKeyMapManagement are separate groups, each with its own

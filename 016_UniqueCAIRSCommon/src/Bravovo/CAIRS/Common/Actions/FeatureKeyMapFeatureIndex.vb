@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common
-Namespace Global.Bravovo.CAIRS.Common.Actions
+Namespace Global.Unique.CAIRS.Common.Actions
 ''' <summary>
 ''' Permission keys for the feature key map feature index. Basic keys follow
 ''' "FeatureKeyMapFeatureIndex.OPERATION", and extra keys extend one of them, for example

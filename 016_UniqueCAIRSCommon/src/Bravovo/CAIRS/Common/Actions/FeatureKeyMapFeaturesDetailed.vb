@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common
-Namespace Global.Bravovo.CAIRS.Common.Actions
+Namespace Global.Unique.CAIRS.Common.Actions
 ''' <summary>
 ''' Permission keys for the detailed feature key map features. There are six basic keys plus one
 ''' extra list key.

@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common
-Namespace Global.Bravovo.CAIRS.Common.Actions
+Namespace Global.Unique.CAIRS.Common.Actions
 ''' <summary>
 ''' Permission keys for phone set management. Besides the basic interfaces, it implements
 ''' IActionSummaryList, whose ListSummaryKey points at ListSummary.

@@ -2,13 +2,13 @@ Option Explicit On
 Option Strict On
 
 Imports Unique.CAIRS.Common
-Imports Bravovo.CoreBase
-Imports Bravovo.Utilities
-Imports Bravovo.CoreBase.Root
-Imports Bravovo.Meta.DBSchema
-Imports Bravovo.Utilities.ADOMod
+Imports Unique.CoreBase
+Imports Unique.Utilities
+Imports Unique.CoreBase.Root
+Imports Unique.Meta.DBSchema
+Imports Unique.Utilities.ADOMod
 
-Namespace Global.Bravovo.CAIRS.Common.Schema
+Namespace Global.Unique.CAIRS.Common.Schema
 
     Partial Public Class CrossConnect
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema, IClsPrimaryRecordInExternalTable, IClsPrimaryRecordInExternalTable_ComplexDefinition
@@ -42,7 +42,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
 #Region "CrossConnect Schema"
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -72,7 +72,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
             Dim dedPlant_Fld = New Utilities.DBField(TableName, Fields.Dedicated_Plant.ToString, True, GetType(System.Byte),
                                                      dbDefault:=DbFieldDefault.NoDefault,
                                                      dbDescription:="Declares cross connect as removable, permanent with port, or permanent.")
-            dedPlant_Fld.DropdownManager = New Utilities.DBField.EnumDropdownManagerClass(Of Bravovo.DTO.Table.CrossConnect.DedicatedPlant)
+            dedPlant_Fld.DropdownManager = New Utilities.DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CrossConnect.DedicatedPlant)
             m_DbFields.Add(dedPlant_Fld)
 
             ' This column has its own index in CreateIndexes and a SetNull link to PortDetail, so
@@ -116,7 +116,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
                                       GetType(System.Byte),
                                       dbDefault:=DbFieldDefault.NoDefault,
                                       dbDescription:="Allows user to define which connection information to use in case multiple cross connects are conneted to number.")
-            inc_911_Fld.DropdownManager = New Utilities.DBField.EnumDropdownManagerClass(Of Bravovo.DTO.Table.CrossConnect.IncludeIn911Options)
+            inc_911_Fld.DropdownManager = New Utilities.DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CrossConnect.IncludeIn911Options)
             m_DbFields.Add(inc_911_Fld)
 
             Return m_DbFields
@@ -127,7 +127,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
         ''' The fields are built on first access and reused by this instance. Each New CrossConnect
         ''' builds its own copy, and the shared helpers below create one on every call.
         ''' </summary>
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -140,7 +140,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
         ''' </summary>
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
-            Bravovo.CAIRS.Common.Schema.Assignment.RelateToAssignmentGUID(dsNew, TableName, Fn(Fields.AssignmentGUID, False), Rule.Cascade, Rule.None)
+            Unique.CAIRS.Common.Schema.Assignment.RelateToAssignmentGUID(dsNew, TableName, Fn(Fields.AssignmentGUID, False), Rule.Cascade, Rule.None)
             Building.RelateToBuildingGUID(dsNew, TableName, Fn(Fields.BuildingGUID, False), Rule.None, Rule.None)
 
             PortDetail.RelateToPortDetailGuid(dsNew, TableName, Fn(Fields.DedicatedPortGUID), Rule.SetNull, Rule.SetNull)
@@ -153,7 +153,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
         ''' </summary>
         Public Sub CreateIndexes(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 
-            CreateIndexNonBravovo(dsNew.Tables(TableName), Fn(Fields.DedicatedPortGUID, False))
+            CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.DedicatedPortGUID, False))
 
         End Sub
 
@@ -212,9 +212,9 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
                                         ByVal DeleteRule As Rule,
                                         ByVal UpdateRule As Rule
                                         )
-            Dim DBWithFields As New Bravovo.CAIRS.Common.Schema.CrossConnect
+            Dim DBWithFields As New Unique.CAIRS.Common.Schema.CrossConnect
 
-            Bravovo.Utilities.ADOMod.CreateForeignKey(p_dsNew,
+            Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew,
                                                      p_TableToRelate,
                                                      DBWithFields.TableName,
                                                      p_FieldToRelate,
@@ -252,7 +252,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
             Dim tbl As New CrossConnect
 
-            Bravovo.Utilities.ADOMod.CreateForeignKeyMultipleKeys(p_dsNew,
+            Unique.Utilities.ADOMod.CreateForeignKeyMultipleKeys(p_dsNew,
                                                      p_TableToRelate,
                                                      tbl.TableName,
                                                      New String() {p_CrossGUIDFieldToRelate,
@@ -273,12 +273,12 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
 #Region "Description (None)"
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Identifies the Assignment and Terminal Near Assignment. Provides information about Location - Floor and Room."
             End Get
@@ -312,8 +312,8 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
                 ' Returns the Assignment GUID and the Assignment Number (Table.Number)
                 ' for later lookup in the sub-query (Related query)
-                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Bravovo.CAIRS.Common.View.AssignmentList.Fields.GUID), Nothing, Tbl))
-                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Bravovo.CAIRS.Common.View.AssignmentList.Fields.Item_Number_or_Name), Nothing, Tbl))
+                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Unique.CAIRS.Common.View.AssignmentList.Fields.GUID), Nothing, Tbl))
+                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Unique.CAIRS.Common.View.AssignmentList.Fields.Item_Number_or_Name), Nothing, Tbl))
 
 
                 Dim Qry As New QueryConstructor(FldList,
@@ -330,7 +330,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
         ReadOnly Property FnGUIDField As String Implements IClsPrimaryRecordInExternalTable.FnGUIDField
             Get
                 Dim Assign As New View.AssignmentList
-                Return Assign.Fn(Bravovo.CAIRS.Common.View.AssignmentList.Fields.GUID)
+                Return Assign.Fn(Unique.CAIRS.Common.View.AssignmentList.Fields.GUID)
             End Get
         End Property
         ReadOnly Property GUIDTableName As String Implements IClsPrimaryRecordInExternalTable_ComplexDefinition.GUIDTableName
@@ -351,5 +351,48 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
 #End Region
 
+        Public Enum Fields
+            Dedicated_Plant
+            DedicatedPortGUID
+            GUID
+            AssignmentGUID
+            BuildingGUID
+            Alternate_Location
+            Floor
+            Room
+            Latitude
+            Longitude
+            Elevation
+            Connectivity_Misc_1
+            Connectivity_Misc_2
+            Connectivity_Misc_3
+            Include_In_911
+            SourceBuildingGuid
+            DestinationBuildingGuid
+            A_EndLatitude
+            A_EndLongitude
+            DA_Zxk2Abn2
+            FL_Zxkw1Abn7
+            Rm_ZPkt1Abn2
+            AssignmentStatus
+            Neutral
+            DedicatedPlant
+            PortGUID
+            PortGroupGUID
+            BlockCableCo
+            CrossConnectIdentifier
+            CrossConnectGUID
+            FromCkt
+            AssBuildingGuid
+            SetMainGUID
+            SetDevice
+            SetBldgGUIDS
+            Building
+            AvayaFloor
+            AvayaRoom
+            Assignment
+            IsDedicated
+            MasterPtr
+        End Enum
     End Class
 End Namespace

@@ -2,12 +2,12 @@ Option Explicit On
 Option Strict On
 
 Imports Unique.CAIRS.Common
-Imports Bravovo.Utilities
-Imports Bravovo.CoreBase.Root
-Imports Bravovo.Utilities.ADOMod
-Imports Bravovo.Meta.DBSchema
+Imports Unique.Utilities
+Imports Unique.CoreBase.Root
+Imports Unique.Utilities.ADOMod
+Imports Unique.Meta.DBSchema
 
-Namespace Global.Bravovo.CAIRS.Common.Schema
+Namespace Global.Unique.CAIRS.Common.Schema
 
     Partial Public Class CrossJack
         Implements IClsDatabaseSchema, IClsDataDefinition
@@ -23,7 +23,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
 #Region "CrossJack Schema"
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -48,7 +48,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
         End Function
 
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -73,7 +73,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
         ''' </summary>
         Public Sub CreateIndexes(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 
-            CreateIndexNonBravovo(dsNew.Tables(TableName), Fn(Fields.BuildingGUID, False))
+            CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.BuildingGUID, False))
 
         End Sub
 
@@ -114,17 +114,36 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 #Region "Description (None)"
 
 
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Identifies the Terminal near Assignment. Provides information about location - Floor, Room, and Jack."
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            CrossConnectGUID
+            BuildingGUID
+            Floor
+            Room
+            Jack
+            LinkToCrossConnect
+            JN
+            Rm_
+            LocationCode
+            JackType
+            JackName
+            TrunkType
+            TrunkName
+            CrossJack
+            Building
+            XconnGUID
+            GUID
+        End Enum
     End Class
 End Namespace

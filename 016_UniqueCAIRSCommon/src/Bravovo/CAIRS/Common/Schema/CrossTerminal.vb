@@ -2,12 +2,12 @@ Option Explicit On
 Option Strict On
 
 Imports Unique.CAIRS.Common
-Imports Bravovo.Utilities
-Imports Bravovo.Utilities.ADOMod
-Imports Bravovo.CoreBase.Root
-Imports Bravovo.Meta.DBSchema
+Imports Unique.Utilities
+Imports Unique.Utilities.ADOMod
+Imports Unique.CoreBase.Root
+Imports Unique.Meta.DBSchema
 
-Namespace Global.Bravovo.CAIRS.Common.Schema
+Namespace Global.Unique.CAIRS.Common.Schema
 
     Partial Public Class CrossTerminal
         Implements IClsDatabaseSchema, IClsDataDefinition
@@ -20,7 +20,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
 #Region "CrossTerminal Schema"
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -47,7 +47,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
         End Function
 
 
-        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -67,8 +67,8 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 
             ' The index on CrossConnectGUID with Position matches reading one cross connect's
             ' terminals in entry order. TerminalGUID gets its own index.
-            CreateIndexNonBravovo(dsNew.Tables(TableName), Fn(Fields.CrossConnectGUID, False), Fn(Fields.Position, False))
-            CreateIndexNonBravovo(dsNew.Tables(TableName), Fn(Fields.TerminalGUID, False))
+            CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.CrossConnectGUID, False), Fn(Fields.Position, False))
+            CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.TerminalGUID, False))
 
         End Sub
 
@@ -120,7 +120,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
                                         )
 
             Dim tbl As New CrossTerminal
-            Bravovo.Utilities.ADOMod.CreateForeignKey(p_dsNew,
+            Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew,
                                                      p_TableToRelate,
                                                      tbl.TableName,
                                                      p_FieldToRelate,
@@ -143,17 +143,27 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
 #End Region
 
 #Region "Description (None)"
-        ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinition.VisibleToUser
+        ReadOnly Property VisibleToUser As Boolean
             Get
                 Return True
             End Get
         End Property
-        ReadOnly Property Description As String Implements IClsDataDefinition.Description
+        ReadOnly Property Description As String
             Get
                 Return "Identifies the Cross Connect and the Terminal. Provides information about Position."
             End Get
         End Property
 #End Region
 
+        Public Enum Fields
+            GUID
+            CrossConnectGUID
+            TerminalGUID
+            Position
+            InTerminalGuid
+            PositionNumber
+            Frame
+            Sequence
+        End Enum
     End Class
 End Namespace

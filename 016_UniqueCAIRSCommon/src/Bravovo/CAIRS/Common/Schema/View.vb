@@ -1,13 +1,13 @@
 Imports Unique.CAIRS.Common
 Imports System.Text
-Imports Bravovo.CoreBase.Root.DAOCore
-Imports Bravovo.Utilities
-Imports Bravovo.Cairs.Common.Business
-Imports Bravovo.Utilities.ADOMod
-Imports Bravovo.Remedy.Schema
-Imports Bravovo.CUtil
+Imports Unique.CoreBase.Root.DAOCore
+Imports Unique.Utilities
+Imports Unique.Cairs.Common.Business
+Imports Unique.Utilities.ADOMod
+Imports Unique.Remedy.Schema
+Imports Unique.CUtil
 
-Namespace Global.Bravovo.CAIRS.Common.Schema
+Namespace Global.Unique.CAIRS.Common.Schema
 
     Partial Public Class View
 
@@ -17,7 +17,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
             Partial Private Class OuterApplySubQuery
                 Implements IClsDataDefinition
 
-                Private Function GetFields() As DBFieldCollection Implements IClsDataDefinition.GetFields
+                Private Function GetFields() As DBFieldCollection
 
                     Dim fields As New DBFieldCollection
                     Dim sch As New CircuitViewSchemaHelper
@@ -89,7 +89,7 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
                     ' is converted to Byte so it compares as a byte value.
                     str.Append(SQLExpr(chargeTypeField, "=", CByte(GetSpecificChargeType()), GetType(Byte)))
                     str.Append([OR])
-                    str.Append(SQLExpr(chargeTypeField, "=", CByte(Bravovo.DTO.Table.BilledAssignmentAccounts.ChargeType.Both), GetType(Byte)))
+                    str.Append(SQLExpr(chargeTypeField, "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Both), GetType(Byte)))
                     str.Append(")")
 
                     str.Append([AND])
@@ -119,12 +119,12 @@ Namespace Global.Bravovo.CAIRS.Common.Schema
                 ''' Only the recurring view uses Recurring. Every other view gets NonRecurring, and
                 ''' Both is added separately in the WHERE clause.
                 ''' </summary>
-                Private Function GetSpecificChargeType() As Bravovo.DTO.Table.BilledAssignmentAccounts.ChargeType
+                Private Function GetSpecificChargeType() As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType
                     If IsViewForRecurring Then
-                        Return Bravovo.DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring
+                        Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring
                     End If
 
-                    Return Bravovo.DTO.Table.BilledAssignmentAccounts.ChargeType.NonRecurring
+                    Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.NonRecurring
                 End Function
 
             End Class
