@@ -149,12 +149,12 @@ Public Class FrmBillingAccountMain
         End Get
     End Property
 
-    Private Shared Function GetSettings(ByVal displayOption As Long) As UltraToolbar.ToolHelper
+    Private Shared Function GetSettings(ByVal displayOption As Long) As ControlUtilities.UltraToolbar.ToolHelper
 
         ' The tool keys below are string literals, and ManageCustomActions matches them against
         ' CustomKeys values. Each literal must equal its constant, e.g. the Sites menu key
         ' "ShowSite" is the value of CustomKeys.ShowSites.
-        Dim settings As New UltraToolbar.ToolHelper("Accounts", displayOption) : Dim accountType As Schema.BillingAccount.Account_Type = displayOption
+        Dim settings As New ControlUtilities.UltraToolbar.ToolHelper("Accounts", displayOption) : Dim accountType As Schema.BillingAccount.Account_Type = displayOption
 
         settings.BeginNewGroup()
         settings.AddStateButtonTool("ShowGeneral", "Billing Account", My.Resources.Images.Accounts_32, 3, Nothing, "StaySelected", False)
@@ -836,7 +836,7 @@ Public Class FrmBillingAccountMain
 
         ' Lookup list windows are created fresh on every click and not cached. They use display
         ' option 0.
-        Dim ts As New UltraToolbar.ToolHelper("Payment and Funding Types", 0)
+        Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Payment and Funding Types", 0)
         Dim actions As New UniqueActionSet(New BillingAccountFundingType, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
@@ -845,7 +845,7 @@ Public Class FrmBillingAccountMain
 
     Private Sub ShowPaymentMethod()
 
-        Dim ts As New UltraToolbar.ToolHelper("Payment and Funding Methods", 0)
+        Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Payment and Funding Methods", 0)
         Dim actions As New UniqueActionSet(New BillingAccountFundingMethod, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
@@ -854,7 +854,7 @@ Public Class FrmBillingAccountMain
 
     Private Sub ShowPaymentLocation()
 
-        Dim ts As New UltraToolbar.ToolHelper("Payment and Funding Locations", 0)
+        Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Payment and Funding Locations", 0)
         Dim actions As New UniqueActionSet(New BillingAccountFundingLocation, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
@@ -867,7 +867,7 @@ Public Class FrmBillingAccountMain
 
     Private Sub ShowManageStatusType()
 
-        Dim ts As New UltraToolbar.ToolHelper("Account Status Change Types", 0)
+        Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Account Status Change Types", 0)
         Dim actions As New UniqueActionSet(New AccountStatusChangeType, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
@@ -916,7 +916,7 @@ Public Class FrmBillingAccountMain
 
         If Not MyBase.RecordExistsVerification() Then Exit Sub
 
-        Dim detailHelp As New UltraToolbar.ToolHelper("New Account Status Change", 0)
+        Dim detailHelp As New ControlUtilities.UltraToolbar.ToolHelper("New Account Status Change", 0)
         detailHelp.HideDefaultSaveAndNewAction = True
         detailHelp.HideRefreshAction = True
         ' The status list is opened first so its CloseCallBack exists to be bound to the new

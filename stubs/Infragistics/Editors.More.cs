@@ -323,6 +323,7 @@ namespace Infragistics.Win.UltraWinEditors
         public Type DataType { get; set; }
         public string MaskInput { get; set; }
         public string Format { get; set; }
+        public int MaxLength { get; set; }
     }
 
     /// <summary>The owner of an editor that a grid column uses; carries its settings.</summary>

@@ -181,7 +181,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow AddNew() { return Grid?.AddNewRow(); }
     }
 
-    public class ColumnHeader : SubObjectBase
+    public class ColumnHeader : SubObjectBase, Layout.ILayoutItem
     {
         private readonly UltraGridColumn column;
         private string caption;
@@ -211,7 +211,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>A column of a band; its settings are held here and shown by the DataGridViewColumn bound to it.</summary>
-    public class UltraGridColumn : KeyedSubObjectBase
+    public class UltraGridColumn : KeyedSubObjectBase, Layout.ILayoutItem
     {
         private ColumnHeader header;
         private Appearance cellAppearance;
@@ -222,6 +222,7 @@ namespace Infragistics.Win.UltraWinGrid
         private SortIndicator sortIndicator;
         private IValueList valueList;
         private string nullText;
+        private EmbeddableEditorBase editor;
 
         public UltraGridColumn(string key) : base(key) { }
 
@@ -293,6 +294,13 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get { return valueList; }
             set { valueList = value; GridColumn?.DataGridView?.InvalidateColumn(GridColumn.Index); }
+        }
+
+        /// <summary>The editor that shows and edits the column's cells (its data filter converts their values).</summary>
+        public EmbeddableEditorBase Editor
+        {
+            get { return editor; }
+            set { editor = value; GridColumn?.DataGridView?.InvalidateColumn(GridColumn.Index); }
         }
 
         public ColumnStyle Style { get; set; }

@@ -55,6 +55,15 @@ namespace Infragistics.Win.UltraWinGrid
             grid.CellContentClick += Grid_CellContentClick;
             grid.CellDoubleClick += Grid_CellDoubleClick;
             grid.CellFormatting += Grid_CellFormatting;
+            grid.CellParsing += Grid_CellParsing;
+            grid.EditingControlShowing += (s, e) =>
+            {
+                DataGridViewCell current = grid.CurrentCell;
+                if (current == null || !(grid.Columns[current.ColumnIndex].Tag is UltraGridColumn column) || !(e.Control is TextBox box)) return;
+                EmbeddableEditorBase editor = WrapRow(current.OwningRow).Cells[column].Editor ?? column.Editor;
+                int maxLength = editor?.DefaultOwner?.Settings.MaxLength ?? 0;
+                if (maxLength > 0) box.MaxLength = maxLength;
+            };
             grid.CurrentCellChanged += Grid_CurrentCellChanged;
             grid.SelectionChanged += (s, e) => { if (!binding) AfterSelectChange?.Invoke(this, new AfterSelectChangeEventArgs(grid.SelectionMode == DataGridViewSelectionMode.FullRowSelect ? typeof(UltraGridRow) : typeof(UltraGridCell))); };
             grid.UserDeletingRow += Grid_UserDeletingRow;
@@ -567,15 +576,35 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (e.ColumnIndex < 0 || e.RowIndex < 0) return;
             UltraGridColumn column = grid.Columns[e.ColumnIndex].Tag as UltraGridColumn;
-            if (column?.ValueList != null && e.Value != null && !(e.Value is DBNull))
-            {
-                int index = -1;
-                string text = column.ValueList.GetText(e.Value, ref index);
-                if (index >= 0) { e.Value = text; e.FormattingApplied = true; }
-            }
             UltraGridRow row;
             DataGridViewRow r = grid.Rows[e.RowIndex];
+            EmbeddableEditorBase editor = null;
+            if (column != null && rowWrappers.TryGetValue(r, out row)) editor = row.Cells[column].Editor;
+            editor = editor ?? column?.Editor;
+            if (editor?.DataFilter != null && !r.IsNewRow)
+            {
+                e.Value = editor.ToDisplay(e.Value, WrapRow(r).Cells[column]);
+                e.FormattingApplied = true;
+            }
+            IValueList valueList = column?.ValueList ?? editor?.ValueList;
+            if (valueList != null && e.Value != null && !(e.Value is DBNull))
+            {
+                int index = -1;
+                string text = valueList.GetText(e.Value, ref index);
+                if (index >= 0) { e.Value = text; e.FormattingApplied = true; }
+            }
             if (rowWrappers.TryGetValue(r, out row)) row.ApplyAppearances(e.CellStyle, e.ColumnIndex);
+        }
+
+        /// <summary>Typed text goes back through the editor's data filter to the cell value.</summary>
+        private void Grid_CellParsing(object sender, DataGridViewCellParsingEventArgs e)
+        {
+            if (e.ColumnIndex < 0 || e.RowIndex < 0 || !(grid.Columns[e.ColumnIndex].Tag is UltraGridColumn column)) return;
+            UltraGridCell cell = WrapRow(grid.Rows[e.RowIndex]).Cells[column];
+            EmbeddableEditorBase editor = cell.Editor ?? column.Editor;
+            if (editor?.DataFilter == null) return;
+            e.Value = editor.FromDisplay(e.Value, cell);
+            e.ParsingApplied = true;
         }
 
         private void Grid_CurrentCellChanged(object sender, EventArgs e)
@@ -878,6 +907,8 @@ namespace Infragistics.Win.UltraWinGrid
     {
         private Appearance appearance;
         private Activation? activation;
+        private EmbeddableEditorBase editor;
+        private EmbeddableEditorBase defaultEditor;
 
         internal UltraGridCell(UltraGridRow row, UltraGridColumn column) { Row = row; Column = column; }
 
@@ -919,6 +950,24 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         public IValueList ValueList { get { return Column.ValueList; } }
+
+        /// <summary>The cell's own editor; when unset the column's is used.</summary>
+        public EmbeddableEditorBase Editor
+        {
+            get { return editor; }
+            set { editor = value; Row.Grid.GridView.InvalidateCell(GridCell); }
+        }
+
+        /// <summary>The editor that shows and edits the cell: its own, the column's, or a text editor.</summary>
+        public EmbeddableEditorBase EditorResolved
+        {
+            get
+            {
+                EmbeddableEditorBase resolved = editor ?? Column.Editor ?? (defaultEditor ?? (defaultEditor = new EditorWithText()));
+                resolved.Cell = this;
+                return resolved;
+            }
+        }
 
         public Activation Activation
         {
@@ -1049,7 +1098,8 @@ namespace Infragistics.Win.UltraWinGrid
                     if (hit.Type == DataGridViewHitTestType.RowHeader)
                         return new RowSelectorUIElement(rowElement, view.GetCellDisplayRectangle(-1, hit.RowIndex, false), row);
                     UltraGridCell cell = row.Cells[hit.ColumnIndex];
-                    return new CellUIElement(rowElement, view.GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, false), cell);
+                    CellUIElement cellElement = new CellUIElement(rowElement, view.GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, false), cell);
+                    return cellElement.ElementFromPoint(p) ?? cellElement;
                 }
                 default:
                     return this;
@@ -1082,7 +1132,11 @@ namespace Infragistics.Win.UltraWinGrid
     /// <summary>A cell; its context is the cell and its column, its parent is the row.</summary>
     public class CellUIElement : UIElement
     {
-        public CellUIElement(UIElement parent, Rectangle rect, UltraGridCell cell) : base(parent, rect, cell, cell.Column) { }
+        public CellUIElement(UIElement parent, Rectangle rect, UltraGridCell cell) : base(parent, rect, cell, cell.Column)
+        {
+            Image image = (cell.PeekAppearance?.Image ?? cell.Column.CellAppearance.Image) as Image;
+            if (image != null) new ImageUIElement(this, image) { Rect = rect };
+        }
         public UltraGridCell Cell { get { return GetContext(typeof(UltraGridCell)) as UltraGridCell; } }
     }
 

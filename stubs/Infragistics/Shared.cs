@@ -5,6 +5,9 @@ using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
 
+// The tests reach the stand-in's own entry points (such as the toolbar list a right click opens).
+[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Infragistics.Tests")]
+
 namespace Infragistics.Shared
 {
     public delegate void SubObjectPropChangeEventHandler(PropChangeInfo propChange);

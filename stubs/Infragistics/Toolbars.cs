@@ -23,6 +23,34 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         private Appearance appearance;
         public Appearance Appearance { get { return appearance ?? (appearance = new Appearance()); } set { appearance = value; } }
+        public Size ImageAreaSize { get; set; }
+        public TextPlacement TextPlacement { get; set; }
+    }
+
+    public enum TextPlacement { Default, Top, Bottom, Left, Right, Center }
+
+    /// <summary>A captioned group of a gallery's items, shown under its caption in the gallery's drop-down.</summary>
+    public class GalleryToolItemGroup : KeyedSubObjectBase
+    {
+        internal GalleryToolItemGroup(string key, PopupGalleryTool gallery) : base(key) { Items = new GalleryToolItemGroupItemsCollection(gallery); }
+        public string Text { get; set; }
+        public GalleryToolItemGroupItemsCollection Items { get; }
+    }
+
+    public class GalleryToolItemGroupsCollection : KeyedSubObjectsCollectionBase<GalleryToolItemGroup>
+    {
+        private readonly PopupGalleryTool gallery;
+        internal GalleryToolItemGroupsCollection(PopupGalleryTool gallery) { this.gallery = gallery; }
+        public GalleryToolItemGroup Add(string key) { GalleryToolItemGroup group = new GalleryToolItemGroup(key, gallery) { Text = key }; InternalAdd(group); return group; }
+    }
+
+    /// <summary>The gallery items in a group, added by the key they have in the gallery's Items.</summary>
+    public class GalleryToolItemGroupItemsCollection : KeyedSubObjectsCollectionBase<GalleryToolItem>
+    {
+        private readonly PopupGalleryTool gallery;
+        internal GalleryToolItemGroupItemsCollection(PopupGalleryTool gallery) { this.gallery = gallery; }
+        public GalleryToolItem Add(string key) { GalleryToolItem item = gallery.Items[key]; items.Add(item); return item; }
+        public void AddRange(string[] keys) { foreach (string key in keys) Add(key); }
     }
 
     /// <summary>Settings shared by every instance of a tool (by key).</summary>
@@ -102,6 +130,10 @@ namespace Infragistics.Win.UltraWinToolbars
     public delegate void CancelableToolEventHandler(object sender, CancelableToolEventArgs e);
     public delegate void BeforeRibbonTabSelectedEventHandler(object sender, BeforeRibbonTabSelectedEventArgs e);
     public delegate void RibbonTabEventHandler(object sender, RibbonTabEventArgs e);
+    public delegate void BeforeToolbarListDropdownEventHandler(object sender, BeforeToolbarListDropdownEventArgs e);
+
+    /// <summary>Raised before the list of toolbars (a right click on a toolbar) opens; Cancel keeps it shut.</summary>
+    public class BeforeToolbarListDropdownEventArgs : CancelEventArgs { }
 
     /// <summary>
     /// A tool. The manager's Tools hold the root tools; toolbars, menus and ribbon groups hold
@@ -397,6 +429,7 @@ namespace Infragistics.Win.UltraWinToolbars
     public class GalleryToolItem : KeyedSubObjectBase
     {
         public GalleryToolItem(string key) : base(key) { }
+        public GalleryToolItem(string key, string title) : base(key) { Title = title; }
         public string Title { get; set; }
         public string Description { get; set; }
         public Settings Settings { get; } = new Settings();
@@ -426,9 +459,11 @@ namespace Infragistics.Win.UltraWinToolbars
     public class PopupGalleryTool : ToolBase
     {
         private GalleryToolItemsCollection items;
+        private GalleryToolItemGroupsCollection groups;
         public PopupGalleryTool(string key) : base(key) { }
         public GalleryToolItemsCollection Items { get { return items ?? (items = new GalleryToolItemsCollection()); } }
-        protected override void OnCloned(ToolBase source) { items = ((PopupGalleryTool)source).Items; }
+        public GalleryToolItemGroupsCollection Groups { get { return groups ?? (groups = new GalleryToolItemGroupsCollection(this)); } }
+        protected override void OnCloned(ToolBase source) { items = ((PopupGalleryTool)source).Items; groups = ((PopupGalleryTool)source).Groups; }
 
         internal override ToolStripItem CreateItem()
         {
@@ -437,16 +472,27 @@ namespace Infragistics.Win.UltraWinToolbars
             item.DropDownOpening += (s, e) =>
             {
                 item.DropDownItems.Clear();
-                foreach (GalleryToolItem g in Items)
-                {
-                    GalleryToolItem captured = g;
-                    ToolStripMenuItem mi = new ToolStripMenuItem(g.Title ?? g.Key, g.Settings.Appearance.Image as Image) { ToolTipText = g.Description };
-                    mi.Click += (s2, e2) => ToolbarsManager?.OnGalleryToolItemClick(this, captured);
-                    item.DropDownItems.Add(mi);
-                }
+                if (groups == null || groups.Count == 0) AddGalleryItems(item, Items);
+                else
+                    foreach (GalleryToolItemGroup group in groups)
+                    {
+                        item.DropDownItems.Add(new ToolStripMenuItem(group.Text ?? group.Key) { Enabled = false });
+                        AddGalleryItems(item, group.Items);
+                    }
             };
             item.DropDownItems.Add(new ToolStripMenuItem(string.Empty) { Visible = false });
             return item;
+        }
+
+        private void AddGalleryItems(ToolStripDropDownButton item, IEnumerable<GalleryToolItem> galleryItems)
+        {
+            foreach (GalleryToolItem g in galleryItems)
+            {
+                GalleryToolItem captured = g;
+                ToolStripMenuItem mi = new ToolStripMenuItem(g.Title ?? g.Key, g.Settings.Appearance.Image as Image) { ToolTipText = g.Description };
+                mi.Click += (s2, e2) => ToolbarsManager?.OnGalleryToolItemClick(this, captured);
+                item.DropDownItems.Add(mi);
+            }
         }
     }
 
@@ -701,6 +747,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public event BeforeRibbonTabSelectedEventHandler BeforeRibbonTabSelected;
         public event RibbonTabEventHandler AfterRibbonTabSelected;
         public event EventHandler<GalleryToolItemEventArgs> GalleryToolItemClick;
+        public event BeforeToolbarListDropdownEventHandler BeforeToolbarListDropdown;
 
         public ToolsCollection Tools { get { return tools ?? (tools = new ToolsCollection(this, null)); } }
         public UltraToolbarsCollection Toolbars { get { return toolbars ?? (toolbars = new UltraToolbarsCollection(this)); } }
@@ -735,6 +782,27 @@ namespace Infragistics.Win.UltraWinToolbars
             ToolBase root = tool.Root;
             foreach (ToolStripItem item in items.ToArray())
                 if (item.Tag is ToolBase shown && shown.Root == root) shown.Apply(item);
+        }
+
+        /// <summary>
+        /// The list of toolbars, each checked while shown; clicking one shows or hides it. Returns
+        /// False when BeforeToolbarListDropdown cancels it.
+        /// </summary>
+        internal bool ShowToolbarList(Control control, Point location)
+        {
+            BeforeToolbarListDropdownEventArgs e = new BeforeToolbarListDropdownEventArgs();
+            BeforeToolbarListDropdown?.Invoke(this, e);
+            if (e.Cancel || toolbars == null) return false;
+            ContextMenuStrip menu = new ContextMenuStrip();
+            foreach (UltraToolbar bar in toolbars)
+            {
+                UltraToolbar captured = bar;
+                ToolStripMenuItem item = new ToolStripMenuItem(bar.Text ?? bar.Key) { Checked = bar.Visible };
+                item.Click += (s, a) => captured.Visible = !captured.Visible;
+                menu.Items.Add(item);
+            }
+            menu.Show(control, location);
+            return true;
         }
 
         internal RibbonTab SelectedRibbonTab { get { return selectedRibbonTab; } }
@@ -807,6 +875,7 @@ namespace Infragistics.Win.UltraWinToolbars
                     strip.GripStyle = ToolStripGripStyle.Hidden;
                     if (bar.DockedPosition == DockedPosition.Left || bar.DockedPosition == DockedPosition.Right) strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow;
                     AddTools(strip.Items, bar.Tools, bar);
+                    strip.MouseUp += (s, e) => { if (e.Button == MouseButtons.Right) ShowToolbarList((Control)s, e.Location); };
                     bar.Strip = strip;
                     Area(bar.DockedPosition)?.AddStrip(strip);
                 }

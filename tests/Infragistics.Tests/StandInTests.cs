@@ -42,5 +42,16 @@ namespace Infragistics.Tests
                 Assert.True(fg.Cols.Contains("A"));
             }
         }
+
+        [Fact]
+        public void Calculator_WorksOutWhatIsPendingOnEquals_AndRefusesDivisionByZero()
+        {
+            Infragistics.Win.UltraWinEditors.UltraWinCalc.UltraCalculator calc = new Infragistics.Win.UltraWinEditors.UltraWinCalc.UltraCalculator();
+            foreach (char key in "12+3*2=") calc.Press(key);
+            Assert.Equal("30", calc.Text);
+
+            foreach (char key in "C8/0=") calc.Press(key);
+            Assert.Equal("Cannot divide by zero", calc.Text);
+        }
     }
 }

@@ -1,3 +1,5 @@
+using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 using Infragistics.Win.UltraWinToolbars;
 using Xunit;
@@ -47,6 +49,44 @@ namespace Infragistics.Tests
                 manager.Tools["Print"].SharedProps.Enabled = false;
 
                 Assert.False(manager.GetToolItem("Print").Enabled);
+            }
+        }
+
+        [Fact]
+        public void GalleryWithGroups_ShowsEachGroupsCaptionThenItsItems()
+        {
+            using (Form form = new Form())
+            {
+                UltraToolbarsManager manager = new UltraToolbarsManager { DockWithinContainer = form };
+                PopupGalleryTool gallery = new PopupGalleryTool("Gallery");
+                manager.Tools.Add(gallery);
+                gallery.Items.Add(new GalleryToolItem("a", "A"));
+                gallery.Items.Add(new GalleryToolItem("b", "B"));
+                GalleryToolItemGroup group = gallery.Groups.Add("g");
+                group.Text = "Recent";
+                group.Items.AddRange(new[] { "b" });
+                UltraToolbar bar = new UltraToolbar("Main");
+                manager.Toolbars.Add(bar);
+                bar.Tools.AddTool("Gallery");
+
+                ToolStripDropDownButton item = (ToolStripDropDownButton)manager.GetToolItem("Gallery");
+                item.ShowDropDown();
+
+                Assert.Equal(new[] { "Recent", "B" }, item.DropDownItems.Cast<ToolStripItem>().Select(i => i.Text).ToArray());
+                item.HideDropDown();
+            }
+        }
+
+        [Fact]
+        public void CancelledBeforeToolbarListDropdown_KeepsTheListShut()
+        {
+            using (Form form = new Form())
+            {
+                UltraToolbarsManager manager = new UltraToolbarsManager { DockWithinContainer = form };
+                manager.Toolbars.Add(new UltraToolbar("Main"));
+                manager.BeforeToolbarListDropdown += (s, e) => e.Cancel = true;
+
+                Assert.False(manager.ShowToolbarList(form, Point.Empty));
             }
         }
     }

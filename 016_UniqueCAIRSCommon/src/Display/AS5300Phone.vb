@@ -17,7 +17,7 @@ Partial Public Class Keys
             ''' </summary>
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 

@@ -17,7 +17,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -51,7 +51,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 

@@ -16,7 +16,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 

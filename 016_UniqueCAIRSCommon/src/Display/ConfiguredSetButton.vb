@@ -13,7 +13,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -41,7 +41,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

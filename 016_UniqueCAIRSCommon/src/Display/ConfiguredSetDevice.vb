@@ -13,7 +13,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -64,7 +64,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -2,7 +2,7 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.CAIRS.Common.Interfaces
 Imports Unique.CAIRS.Common.Display.Interfaces
-Imports Unique.CAIRS.Common.Defaults
+Imports Unique.CAIRS.Common.Display.Defaults
 Imports System.Collections.Generic
 Imports System
 

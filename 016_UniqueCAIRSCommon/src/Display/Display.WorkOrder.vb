@@ -1,5 +1,5 @@
 Imports System.Collections.Generic
-Imports Unique.CAIRS.Common.Defaults
+Imports Unique.CAIRS.Common.Display.Defaults
 Imports Unique.CAIRS.Common.Schema.BaseDisplayCustomization
 
 Namespace Display

@@ -1,5 +1,5 @@
 Imports System.Collections.Generic
-Imports Unique.CAIRS.Common.Defaults
+Imports Unique.CAIRS.Common.Display.Defaults
 
 Namespace Display
 #Region "Keys Class"

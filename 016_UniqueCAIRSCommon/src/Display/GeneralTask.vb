@@ -18,7 +18,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -49,7 +49,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -204,7 +204,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -235,7 +235,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -278,7 +278,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -309,7 +309,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -402,7 +402,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 

@@ -20,7 +20,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -63,7 +63,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -106,7 +106,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -146,7 +146,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -194,7 +194,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -225,7 +225,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -274,7 +274,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -324,7 +324,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -357,7 +357,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 

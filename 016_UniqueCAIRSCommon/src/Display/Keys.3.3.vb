@@ -14,7 +14,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -66,7 +66,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

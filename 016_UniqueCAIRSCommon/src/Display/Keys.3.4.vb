@@ -19,7 +19,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -49,7 +49,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Unique.Cairs.APIBase
 Imports Unique.CAIRS.Common.Data.DisplayItems
-Imports Unique.CAIRS.Common.Defaults
+Imports Unique.CAIRS.Common.Display.Defaults
 Imports Unique.CAIRS.Common.Display.Interfaces
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.View

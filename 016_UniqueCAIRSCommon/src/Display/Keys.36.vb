@@ -1,6 +1,6 @@
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.View
-Imports Unique.CAIRS.Common.Defaults
+Imports Unique.CAIRS.Common.Display.Defaults
 
 Namespace Display
 

@@ -13,7 +13,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -56,7 +56,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 
@@ -96,7 +96,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 
@@ -147,7 +147,7 @@ Partial Public Class Keys
             Inherits Interfaces.DisplayItemBase(Of Schema.BillingReportConfigurationSection)
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 
@@ -194,7 +194,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -243,7 +243,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -1,4 +1,4 @@
-Imports Unique.CAIRS.Common.Defaults
+Imports Unique.CAIRS.Common.Display.Defaults
 Imports Unique.CAIRS.Common.Definitions.DBTypes
 Imports Unique.CAIRS.Common.Display.Interfaces
 Imports Unique.CAIRS.Common.Schema

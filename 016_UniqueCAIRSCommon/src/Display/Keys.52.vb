@@ -14,7 +14,7 @@ Imports Unique.Utilities.DBUtils
 Imports Unique.Utilities.StringUtils
 Imports Unique.Utilities.ValidationUtils
 Imports Unique.CAIRS.Common.Constants
-Imports Unique.CAIRS.Common.Defaults
+Imports Unique.CAIRS.Common.Display.Defaults
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Utils
 Imports Unique.CAIRS.Common.Schema.Constants

@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 Imports NET = Unique.CAIRS.Common.Display.Keys.NetworkEngineering
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 Imports Unique.CoreBase
 Imports Unique.CUtil
 Imports UM = Unique.Meta

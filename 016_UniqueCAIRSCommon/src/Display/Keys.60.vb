@@ -27,7 +27,7 @@ Partial Public Class Keys
         Get
           ' Its key differs from the DisplayList below, which returns Keys.List, so the two
           ' displays for the same schema type have distinct keys.
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 
@@ -66,7 +66,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -121,7 +121,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -171,7 +171,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -219,7 +219,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -288,7 +288,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -333,7 +333,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -393,7 +393,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 
@@ -426,7 +426,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -473,7 +473,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -514,7 +514,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 
@@ -546,7 +546,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -593,7 +593,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -634,7 +634,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 
@@ -666,7 +666,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -713,7 +713,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -754,7 +754,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 
@@ -786,7 +786,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -833,7 +833,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -874,7 +874,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 
@@ -906,7 +906,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -949,7 +949,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 
@@ -981,7 +981,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -1037,7 +1037,7 @@ Partial Public Class Keys
 
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.List
+          Return List
         End Get
       End Property
 
@@ -1119,7 +1119,7 @@ Partial Public Class Keys
       ''' </summary>
       Public Overrides ReadOnly Property DisplayKey As String
         Get
-          Return Display.Keys.InsertUpdate
+          Return InsertUpdate
         End Get
       End Property
 

@@ -113,7 +113,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -143,7 +143,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -188,7 +188,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -213,7 +213,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -355,7 +355,7 @@ Namespace Display
             Public Class DisplayInsertUpdate : Inherits Keys.BulkChangeProject.DisplayList
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 ''' <summary>
@@ -384,7 +384,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -426,7 +426,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -476,7 +476,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -556,7 +556,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -584,7 +584,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -625,7 +625,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -653,7 +653,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -694,7 +694,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -724,7 +724,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -765,7 +765,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -794,7 +794,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -834,7 +834,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -864,7 +864,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -904,7 +904,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -933,7 +933,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 

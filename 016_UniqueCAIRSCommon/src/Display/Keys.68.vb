@@ -12,7 +12,7 @@ Partial Public Class Keys
             Inherits Interfaces.DisplayItemBase(Of Schema.BilledAssignment)
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -57,7 +57,7 @@ Partial Public Class Keys
             Inherits Interfaces.DisplayItemBase(Of Schema.BilledAssignment)
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

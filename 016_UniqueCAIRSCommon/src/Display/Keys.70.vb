@@ -84,7 +84,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -167,7 +167,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -208,7 +208,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -244,7 +244,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -284,7 +284,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -330,7 +330,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -369,7 +369,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -414,7 +414,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -460,7 +460,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -505,7 +505,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -536,7 +536,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -617,7 +617,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -661,7 +661,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -689,7 +689,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -731,7 +731,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -775,7 +775,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -891,7 +891,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -996,7 +996,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
             End Class

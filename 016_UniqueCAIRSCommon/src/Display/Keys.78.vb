@@ -68,7 +68,7 @@ Namespace Display
                 ''' </summary>
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -135,7 +135,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -212,7 +212,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -243,7 +243,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -291,7 +291,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -335,7 +335,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -414,7 +414,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -446,7 +446,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -498,7 +498,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -536,7 +536,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -607,7 +607,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -638,7 +638,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -686,7 +686,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -716,7 +716,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -771,7 +771,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -835,7 +835,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -869,7 +869,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -917,7 +917,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -967,7 +967,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -998,7 +998,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 
@@ -1054,7 +1054,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 

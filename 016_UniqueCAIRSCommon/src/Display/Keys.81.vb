@@ -160,7 +160,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -189,7 +189,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -229,7 +229,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -258,7 +258,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -343,7 +343,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -383,7 +383,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -418,7 +418,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -562,7 +562,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -603,7 +603,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -631,7 +631,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -670,7 +670,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -706,7 +706,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 
@@ -746,7 +746,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdate
+            Return InsertUpdate
           End Get
         End Property
 
@@ -786,7 +786,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.List
+            Return List
           End Get
         End Property
 

@@ -17,7 +17,7 @@ Namespace Display
 
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get
-						Return Keys.InsertUpdate
+						Return InsertUpdate
 					End Get
 				End Property
 
@@ -47,7 +47,7 @@ Namespace Display
 
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get
-						Return Keys.List
+						Return List
 					End Get
 				End Property
 

@@ -14,7 +14,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
 				Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -94,7 +94,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -50,7 +50,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.List
+                        Return List
                     End Get
                 End Property
 

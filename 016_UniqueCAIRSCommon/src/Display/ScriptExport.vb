@@ -15,7 +15,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' Edit form key for switch scripts.
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -54,7 +54,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' List key for the same script record.
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -48,7 +48,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -156,7 +156,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -18,7 +18,7 @@ Partial Public Class Keys
             ''' </summary>
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -55,7 +55,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -17,7 +17,7 @@ Partial Public Class Keys
             ''' </summary>
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -56,7 +56,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' List key for the same record type as the edit form above.
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -17,7 +17,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' Edit form key for control numbers.
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -71,7 +71,7 @@ Partial Public Class Keys
             ' Assign Display Key
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

@@ -17,7 +17,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' Edit form key for the TCO control number view.
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -55,7 +55,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' List key for the same TCO view.
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

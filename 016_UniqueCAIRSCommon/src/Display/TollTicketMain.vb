@@ -15,7 +15,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' Edit form key for main toll tickets.
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -79,7 +79,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' List key for main toll tickets.
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

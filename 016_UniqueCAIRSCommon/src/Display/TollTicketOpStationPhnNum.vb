@@ -13,7 +13,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' Edit form key for operator station phone numbers.
-                    Return Keys.InsertUpdate
+                    Return InsertUpdate
                 End Get
             End Property
 
@@ -48,7 +48,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' List key for the same phone number record.
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

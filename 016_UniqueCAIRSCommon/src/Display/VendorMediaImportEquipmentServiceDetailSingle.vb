@@ -15,7 +15,7 @@ Partial Public Class Keys
             ''' </summary>
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.List
+                    Return List
                 End Get
             End Property
 

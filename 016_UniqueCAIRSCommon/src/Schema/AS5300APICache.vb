@@ -1,4 +1,4 @@
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 Imports System.Data.SqlDbType
 Imports Unique.Utilities
 

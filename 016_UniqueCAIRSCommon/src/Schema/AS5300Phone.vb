@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common.Switch
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 Imports System.Data.SqlDbType
 Imports Unique.CAIRS.Common.Display
 Imports Unique.SwitchAPI

@@ -2,24 +2,24 @@ Namespace Schema
     ''' <summary>
     ''' These classes declare no members, so their instances carry no state.
     ''' </summary>
-    Public Class SchemaStoredData
+    Partial Public Class SchemaStoredData
 
     End Class
-    Public Class AppearanceByUser
+    Partial Public Class AppearanceByUser
 
     End Class
-    Public Class ClassicMenusByUser
-
-    End Class
-
-    Public Class FavoriteMenusByUser
+    Partial Public Class ClassicMenusByUser
 
     End Class
 
-    Public Class ShortcutsByUser
+    Partial Public Class FavoriteMenusByUser
 
     End Class
-    Public Class RecentRecordsByUser
+
+    Partial Public Class ShortcutsByUser
+
+    End Class
+    Partial Public Class RecentRecordsByUser
 
     End Class
     Public Class DisplayChartsByUser

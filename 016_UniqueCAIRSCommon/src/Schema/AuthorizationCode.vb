@@ -13,7 +13,7 @@ Namespace Schema
         ''' ActionClass gets two entries. The second is NameOf(AuthorizationCode) &amp; "s", which
         ''' is "AuthorizationCodes".
         ''' </summary>
-        Public Overridable Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Overridable Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim table As New MetaSchemaProperties
             table.ActionClass.Add(NameOf(BillingAccount))
             table.ActionClass.Add(NameOf(AuthorizationCode) & "s")
@@ -21,7 +21,7 @@ Namespace Schema
             Return table
         End Function
 
-        Public Overridable ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public Overridable ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -85,7 +85,7 @@ Namespace Schema
         ''' <summary>
         ''' Collection of db fields (columns in this case) for this table.
         ''' </summary>
-        Public Overridable ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DbFields
+        Public Overridable ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 ' Built on first access and then reused. Fn and the IUpdateCalls properties all go
                 ' through here.
@@ -182,7 +182,7 @@ Namespace Schema
         End Property
 
 
-        Public Overridable ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public Overridable ReadOnly Property Description() As String
             Get
                 Return "Provides the Authorization Codes associated to the Billing Account and Subscribers."
             End Get

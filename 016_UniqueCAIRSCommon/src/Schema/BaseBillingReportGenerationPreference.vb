@@ -129,6 +129,11 @@ Namespace Schema
             Report_To_Xml
             Combined_Detail_XLS
         End Enum
+        Public MustOverride Sub CreateForeignKeyConstraints(dsNew As DataSet)
+        Public MustOverride Sub CreateIndexes(dsNew As DataSet)
+        Protected MustOverride Sub CreateTableConstraints_Add(dsNew As DataSet)
+        Protected MustOverride Sub GetFields_AddAdditionalFields(allFields As DBFieldCollection)
+        Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
     End Class
 
 End Namespace

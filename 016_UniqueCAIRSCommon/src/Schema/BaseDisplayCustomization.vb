@@ -125,5 +125,7 @@ Public MustInherit Class BaseDisplayCustomization
         ' Produces "T.Field=Value". Value is inserted as given, so callers supply any quoting.
         Return Me.Fn(WhichField, True) & "=" & Value
     End Function
+    Public MustOverride ReadOnly Property TableName() As String
+    Public MustOverride ReadOnly Property DBFields() As DBFieldCollection
 End Class
 End Namespace

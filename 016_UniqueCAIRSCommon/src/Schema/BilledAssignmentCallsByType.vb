@@ -230,7 +230,7 @@ Namespace Schema
 	''' <summary>
 	''' Returns the table name of this object
 	''' </summary>
-	Public Overrides ReadOnly Property TableName() As String
+	Public Overrides ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
 		Get
 			Return BilledAssignmentCallsByType.TblName
 		End Get

@@ -5,9 +5,9 @@ Imports Unique.CAIRS.Common.Schema.Interfaces
 
 Namespace Schema
 Partial Public Class BillingAccountOrgAssoc
-    Implements IClsDatabaseSchema, IClsDataDefinition, IClsOrganizationAssociationSchema, IClsAccountAssociationSchema
+    Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema, Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.TableName, Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.TableName
         Get
             ' Link table with one row per pairing of a billing account and an organization.
             Return TblName
@@ -126,7 +126,7 @@ Partial Public Class BillingAccountOrgAssoc
     ''' <summary>
     ''' Lets association code find the organization and account columns by their PermName.
     ''' </summary>
-    Public ReadOnly Property OrganizationGuidFieldName As String Implements IClsOrganizationAssociationSchema.OrganizationGuidFieldName
+    Public ReadOnly Property OrganizationGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
         Get
             Return Fn(Fields.OrganizationGUID)
         End Get
@@ -138,7 +138,7 @@ Partial Public Class BillingAccountOrgAssoc
         End Get
     End Property
 
-    Public ReadOnly Property AccountGuidFieldName As String Implements IClsAccountAssociationSchema.AccountGuidFieldName
+    Public ReadOnly Property AccountGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.AccountGuidFieldName
         Get
             Return Fn(Fields.BillingAccountGUID)
         End Get

@@ -5,9 +5,9 @@ Imports Unique.CAIRS.Common.Schema.Interfaces
 
 Namespace Schema
 Partial Public Class BillingAccountSiteAssoc
-    Implements IClsDatabaseSchema, IClsDataDefinition, IClsSiteAssociationSchema
+    Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
         Get
             ' Link table with one row per pairing of a billing account and a site.
             Return TblName
@@ -112,13 +112,13 @@ Partial Public Class BillingAccountSiteAssoc
     ''' Returns the enum names. These are the names given to DBField, unlike Fn, which reads
     ''' PermName.
     ''' </summary>
-    Public ReadOnly Property RecordGuidFieldName As String Implements IClsSiteAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
         Get
             Return BillingAccountSiteAssoc.Fields.BillingAccountGUID.ToString
         End Get
     End Property
 
-    Public ReadOnly Property SiteGuidFieldName As String Implements IClsSiteAssociationSchema.SiteGuidFieldName
+    Public ReadOnly Property SiteGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
         Get
             Return BillingAccountSiteAssoc.Fields.SiteGUID.ToString
         End Get

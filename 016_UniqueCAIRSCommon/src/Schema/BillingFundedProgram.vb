@@ -15,7 +15,7 @@ Partial Public Class BillingFundedProgram
     ''' Tags this table with the "BillingAccount" action class, the same one the other billing
     ''' tables here use.
     ''' </summary>
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
         oMetaProperties.ActionClass.Add("BillingAccount")
         Return oMetaProperties

@@ -1,4 +1,4 @@
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 Imports Unique.Utilities
 Imports Unique.Meta
 

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports Unique.Utilities
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 Imports Unique.Meta.DBSchema
 
 Namespace Schema

@@ -8,7 +8,7 @@ Partial Public Class BillingRunEmail
     Implements IClsDataDefinition
 #Region "Schema Definition"
 #Region "IClsDatabaseSchema"
-    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim oMetaProperties As New Meta.DBSchema.MetaSchemaProperties
         oMetaProperties.ActionClass.Add("BillingAccount")
         Return oMetaProperties

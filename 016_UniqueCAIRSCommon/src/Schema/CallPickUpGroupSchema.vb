@@ -12,7 +12,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             ' Each schema class in these files registers only the switch action class as its
             ' action class.
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -181,7 +181,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' This table is listed for ad-hoc reports. CallPickUpGroupMember and
                 ' CallPickUpGroupDataSync return False.
@@ -194,7 +194,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Switch and provides the Group Name and Description."
             End Get
@@ -224,7 +224,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
             properties.ActionClass.Add(Unique.CAIRS.Common.Schema.EN_Switch.ActionClassSwitch)
             Return properties
@@ -426,7 +426,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' Members are hidden from ad-hoc reports, while the group table is shown.
                 Return False
@@ -438,7 +438,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Call Pickup Group and provides the Telephone Number for the Group. Also provides a Description."
             End Get
@@ -454,7 +454,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
             properties.ActionClass.Add(Unique.CAIRS.Common.Schema.EN_Switch.ActionClassSwitch)
             Return properties
@@ -554,13 +554,13 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Data for Call Pick Up Group Data Sync Project comparison"
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return False
             End Get

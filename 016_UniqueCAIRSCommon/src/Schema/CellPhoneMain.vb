@@ -10,7 +10,7 @@ Namespace Schema
         Implements View.IUpdateCalls
 
 #Region "Meta schema properties"
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim MSP As New Unique.Meta.DBSchema.MetaSchemaProperties
             MSP.ActionClass.Add("CellPhone")
             ' These links join on the telephone number text, not on a GUID. Imported call record
@@ -77,7 +77,7 @@ Namespace Schema
 
 #Region "Properties and methods required to meet the requirements of IClsDatabaseSchema"
         Private Const TblName As String = "CellPhoneMain"
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return CellPhoneMain.TblName
             End Get
@@ -177,7 +177,7 @@ Namespace Schema
         ''' The collection is built on first access, and the same instance is returned on every
         ''' later access.
         ''' </summary>
-        Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then
                     m_DbFields = GetFields()
@@ -273,13 +273,13 @@ Namespace Schema
 
 #End Region
 
-        Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Keeps track of cell phones.  Cell phone records provide an alternative to using set management to manage cell phones."
             End Get
         End Property
 
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 Return True
             End Get

@@ -34,7 +34,7 @@ Namespace Schema
                 Return result
             End Function
 
-            Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+            Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built once on first access and then reused.
                     If m_DbFields Is Nothing Then
@@ -77,14 +77,14 @@ Namespace Schema
                 Return m_DbFields
             End Function
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return "CiscoGatewayEndpointAndDomain"
                 End Get
             End Property
 
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-
+ Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim sqlCiscoPhone As New DTO.Table.CiscoPhone.SchemaName
                     Dim sqlGatewayMember As New DTO.Table.CiscoGatewayMember.SchemaName

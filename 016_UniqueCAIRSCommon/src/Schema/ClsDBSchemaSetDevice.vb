@@ -197,6 +197,11 @@ Namespace Schema
          ExtraFieldGroupGUID
          Switch_Install_Status
      End Enum
+     Public MustOverride ReadOnly Property SchemaFeatureGroup As SetFeatureGroupBase
+     Public MustOverride ReadOnly Property SchemaExtraFieldGroup As SetManagementCustomFieldGroupProposed
+     Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+     Public MustOverride ReadOnly Property Description() As String
+     Protected MustOverride Function CreateVersionStampField() As DBField
  End Class
 
  Partial Public Class SetMainProposed
@@ -366,6 +371,8 @@ Namespace Schema
      Public Enum Fields
          GUID
      End Enum
+     Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+     Public MustOverride ReadOnly Property Description() As String
  End Class
 
  Partial Public Class SetFeatureGroupProposed

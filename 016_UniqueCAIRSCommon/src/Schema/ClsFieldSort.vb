@@ -63,6 +63,22 @@ Partial Public Class SwitchSyncKeyFeatureList
 		''' </summary>
 		''' <remarks></remarks>
 		Button_Type
+		FKMGUID
+		FkmType
+		FkmNote
+		BlfExtensionGuid
+		BlfExtensionNumber
+		BlfExtensionFeature
+		BlfExtensionText
+		BlfExtensionCallAppNum
+		FeatureSpecificGUID
+		FeatureCode
+		FeatureCodeString
+		FeatureCat
+		FeatureName
+		FeatureText
+		AltFeatureName
+		AltFeatureText
 	End Enum
 
 	''' <summary>

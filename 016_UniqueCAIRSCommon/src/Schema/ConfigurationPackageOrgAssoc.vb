@@ -6,7 +6,7 @@ Namespace Schema
 Partial Public Class ConfigurationPackageOrgAssoc
     Implements IClsDatabaseSchema
     Implements Utilities.IClsDataDefinition
-    Implements IClsOrganizationAssociationSchema
+    Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema
 
     ''' <summary>
     ''' Registers both linked tables as action classes.
@@ -20,7 +20,7 @@ Partial Public Class ConfigurationPackageOrgAssoc
         Return props
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.TableName
         Get
             Return TblName
         End Get
@@ -105,13 +105,13 @@ Partial Public Class ConfigurationPackageOrgAssoc
     ''' Maps the interface's organization column to OrganizationGUID and its record column to
     ''' PackageGUID. Renaming either field changes what these return.
     ''' </summary>
-    Public ReadOnly Property OrganizationGuidFieldName As String Implements IClsOrganizationAssociationSchema.OrganizationGuidFieldName
+    Public ReadOnly Property OrganizationGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
         Get
             Return Fn(Fields.OrganizationGUID)
         End Get
     End Property
 
-    Public ReadOnly Property RecordGuidFieldName As String Implements IClsOrganizationAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.RecordGuidFieldName
         Get
             Return Fn(Fields.PackageGUID)
         End Get

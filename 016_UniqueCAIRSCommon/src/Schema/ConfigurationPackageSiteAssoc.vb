@@ -6,7 +6,7 @@ Namespace Schema
 Partial Public Class ConfigurationPackageSiteAssoc
     Implements IClsDatabaseSchema
     Implements Utilities.IClsDataDefinition
-    Implements IClsSiteAssociationSchema
+    Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
     ''' <summary>
     ''' Registers both linked tables as action classes.
@@ -20,7 +20,7 @@ Partial Public Class ConfigurationPackageSiteAssoc
         Return props
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
         Get
             Return TblName
         End Get
@@ -104,13 +104,13 @@ Partial Public Class ConfigurationPackageSiteAssoc
     ''' Maps the interface's record column to PackageGUID and its site column to SiteGUID. Renaming
     ''' either field changes what these return.
     ''' </summary>
-    Public ReadOnly Property RecordGuidFieldName As String Implements IClsSiteAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
         Get
             Return Fn(Fields.PackageGUID)
         End Get
     End Property
 
-    Public ReadOnly Property SiteGuidFieldName As String Implements IClsSiteAssociationSchema.SiteGuidFieldName
+    Public ReadOnly Property SiteGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
         Get
             Return Fn(Fields.SiteGUID)
         End Get

@@ -47,7 +47,7 @@ Namespace Schema
             ''' Every field in ViewFields must come from SetMain, PrimaryNumberOnSet, OrgData or
             ''' PortDetail. A field taken from any other table needs a matching join added below.
             ''' </summary>
-            Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+            Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim ThisTable As SetMain = New SetMain
                     Dim PrimaryNumber As PrimaryNumberOnSet = New PrimaryNumberOnSet
@@ -159,14 +159,14 @@ Namespace Schema
             ''' <summary>
             ''' Built on first access and cached. Later calls return the same collection.
             ''' </summary>
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

@@ -10,7 +10,7 @@ Namespace Schema
 	Public Class ConnectionGroupSiteAssoc
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
-		Implements IClsSiteAssociationSchema
+		Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
 #Region " Member Variables "
 		Private m_DbFields As DBFieldCollection
@@ -41,7 +41,7 @@ Namespace Schema
 #End Region
 
 #Region " Accessor Properties "
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
 			Get
 				Return TblName
 			End Get
@@ -119,13 +119,13 @@ Namespace Schema
         ''' Returns the enum member name, not the PermName that fn returns. The two agree only while
         ''' the PermName equals that name.
         ''' </summary>
-        Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+        Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
             Get
                 Return Fields.ConnectionGroupGUID.ToString
             End Get
         End Property
 
-        Public ReadOnly Property SiteGuidFieldName As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+        Public ReadOnly Property SiteGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
             Get
                 Return Fields.SiteGUID.ToString
             End Get

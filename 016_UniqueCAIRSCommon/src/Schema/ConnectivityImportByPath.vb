@@ -28,6 +28,13 @@ Namespace Schema
         Connectivity_Misc_2
         Connectivity_Misc_3
         ConnectionPathGUID
+          Assigned_Site
+          Assigned_Building
+          Cross_Site
+          Building_Name
+          Terminal_Name
+          Connection_Name
+          Path_Number
       End Enum
 
       ' this collection holds the DBField objects, created in the GetFields() method below

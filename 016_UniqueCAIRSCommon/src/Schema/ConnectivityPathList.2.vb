@@ -131,6 +131,9 @@ Partial Public Class View
       In_Block
       In_Pin
 
+        Connecting_Service
+        Status_Name
+        Multiple_Status_Name
     End Enum
 
     Protected m_DbFields As Unique.Utilities.DBFieldCollection

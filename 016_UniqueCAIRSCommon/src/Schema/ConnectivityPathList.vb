@@ -10,16 +10,6 @@ Partial Public Class View
 
 #Region " Enumerations "
 
-		Public Enum Fields
-			GUID
-
-			Connecting_Service
-
-			Status_Name
-
-			Multiple_Status_Name
-
-		End Enum
 
 #End Region
 

@@ -31,11 +31,11 @@ Namespace Schema
       Dim returnValue As New System.Collections.Generic.List(Of Utility.ChangeSchemaItem)
 
       ' Keep_With_Next_Row now lives under Keep_With_Previous_Row.
-      returnValue.Add(New Unique.CAIRS.Common.Utility.ChangeSchemaItem("Keep_With_Next_Row", Fields.Keep_With_Previous_Row.ToString, New DateTime(635488128000000000)))
+      returnValue.Add(New Unique.CAIRS.Common.Schema.Utility.ChangeSchemaItem("Keep_With_Next_Row", Fields.Keep_With_Previous_Row.ToString, New DateTime(635488128000000000)))
       ' SubTotal_Previous_Row maps to Include_On_First_Page_Only, and Total_Previous_Row maps to
       ' Include_On_Last_Page_Only.
-      returnValue.Add(New Unique.CAIRS.Common.Utility.ChangeSchemaItem("SubTotal_Previous_Row", Fields.Include_On_First_Page_Only.ToString, New DateTime(635493408000000000)))
-      returnValue.Add(New Unique.CAIRS.Common.Utility.ChangeSchemaItem("Total_Previous_Row", Fields.Include_On_Last_Page_Only.ToString, New DateTime(635493408000000000)))
+      returnValue.Add(New Unique.CAIRS.Common.Schema.Utility.ChangeSchemaItem("SubTotal_Previous_Row", Fields.Include_On_First_Page_Only.ToString, New DateTime(635493408000000000)))
+      returnValue.Add(New Unique.CAIRS.Common.Schema.Utility.ChangeSchemaItem("Total_Previous_Row", Fields.Include_On_Last_Page_Only.ToString, New DateTime(635493408000000000)))
 
       Return returnValue
 

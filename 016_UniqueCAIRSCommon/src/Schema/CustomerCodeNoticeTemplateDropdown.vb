@@ -22,7 +22,7 @@ Namespace Schema
         ''' Attaches both the BillingAccount and BillingCustomerCode action classes to this schema's
         ''' permissions.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             'Set Action Classes so that this schema has the proper permissions

@@ -4,7 +4,7 @@ Namespace Schema
 	Partial Public Class CustomerCodeSiteAssoc
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
-		Implements Interfaces.IClsSiteAssociationSchema
+		Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
 		''' <summary>
 		''' These members have no reserved-range markers, but their names still become column names
@@ -22,7 +22,7 @@ Namespace Schema
 			GetMetaProperties.ActionClass.Add("BillingAccount")
 		End Function
 
-		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+		Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
 			Get
 				Return TblName
 			End Get
@@ -32,13 +32,13 @@ Namespace Schema
 		''' Tells the site association code that the owning record is the customer code, not this
 		''' row's own GUID.
 		''' </summary>
-		Public ReadOnly Property RecordGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+		Public ReadOnly Property RecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
 			Get
 				Return CustomerCodeSiteAssoc.Fields.CustomerCodeGUID.ToString
 			End Get
 		End Property
 
-		Public ReadOnly Property SiteGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+		Public ReadOnly Property SiteGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
 			Get
 				Return CustomerCodeSiteAssoc.Fields.SiteGUID.ToString
 			End Get

@@ -706,6 +706,8 @@ Namespace Schema
                 Number_Type
                 SwitchGUID
                 SiteGUID
+                Site
+                Comments
             End Enum
             #End Region
         End Class

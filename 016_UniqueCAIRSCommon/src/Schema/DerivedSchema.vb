@@ -237,13 +237,13 @@ Namespace Schema
 
 #Region "Interface"
 
-        Public Function GetMetaProperties() As MetaSchemaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProp As New MetaSchemaProperties
             metaProp.ActionClass.Add(WorkOrder.TblName)
             Return metaProp
         End Function
 
-        Public ReadOnly Property TableName() As String
+        Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
             Get
                 Return TblName
             End Get
@@ -267,7 +267,7 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Public ReadOnly Property DBFields() As DBFieldCollection
+        Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
             Get
                 If m_DbFields Is Nothing Then m_DbFields = GetFields()
                 Return m_DbFields
@@ -331,13 +331,13 @@ Namespace Schema
             CreateForeignKey(p_dsNew, p_TableToRelate, clsWorkFlowWorkCenterAssociation.TableName, p_FieldToRelate, clsWorkFlowWorkCenterAssociation.Fn(WorkFlowWorkCenterAssociation.Fields.GUID), DeleteRule, , UpdateRule)
         End Sub
 
-        Public ReadOnly Property VisibleToUser As Boolean Implements IClsDataDefinitionChild.VisibleToUser
+        Public ReadOnly Property VisibleToUser As Boolean
             Get
                 Return False
             End Get
         End Property
 
-        Public ReadOnly Property Description As String Implements IClsDataDefinitionChild.Description
+        Public ReadOnly Property Description As String
             Get
                 Return "Establishes an Association between Work Flow and Work Center.  Also relates these to Time Frame, Time Frame Position, and establishes whether Work Center is required or optional."
             End Get

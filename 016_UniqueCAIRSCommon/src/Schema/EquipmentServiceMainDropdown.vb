@@ -23,6 +23,12 @@ Namespace Schema
         BilledAssignmentGUID
         One_Time_Cost
         Recurring_Cost
+          Managment_Level_3_Name
+          Equipment_Type
+          Equipment_Or_Service_Name
+          Adjusted_One_Time_Cost
+          Further_Account_Detail
+          Managment_Level_1_Name
       End Enum
 
 

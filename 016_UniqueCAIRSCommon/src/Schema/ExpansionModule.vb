@@ -30,7 +30,7 @@ Namespace Schema
 
         End Enum
 
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             'Set Action Classes so that this schema has the proper permissions

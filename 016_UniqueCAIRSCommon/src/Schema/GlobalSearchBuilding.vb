@@ -58,7 +58,7 @@ Namespace Schema
             End Function
 
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-
+ Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim tabSch As New Building
                     Dim tabSch_Site As New Site
@@ -93,7 +93,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -114,7 +114,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return View.GlobalSearchBuilding.ViewNameShared
                 End Get

@@ -48,7 +48,7 @@ Namespace Schema
             ''' Reads the site table alone with no joins, so every site row is returned.
             ''' </summary>
             Public Overloads ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String _
-
+ Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim tabSch As New Site
 
@@ -76,7 +76,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -97,7 +97,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return View.GlobalSearchSite.ViewNameShared
                 End Get

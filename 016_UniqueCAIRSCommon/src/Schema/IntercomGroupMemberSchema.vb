@@ -17,7 +17,7 @@ Namespace Schema
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, Unique.Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
             properties.ActionClass.Add(Unique.CAIRS.Common.Schema.EN_Switch.ActionClassSwitch)
             Return properties
@@ -141,7 +141,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDatabaseSchema.VisibleToUser
+        Public ReadOnly Property VisibleToUser() As Boolean
             Get
                 ' Unlike CallPickUpGroupMember, intercom members are listed for ad-hoc reports.
                 Return True
@@ -153,7 +153,7 @@ Namespace Schema
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property Description() As String Implements IClsDatabaseSchema.Description
+        Public ReadOnly Property Description() As String
             Get
                 Return "Identifies the Itercom Group Member and provides the Telephon Number for that Member."
             End Get

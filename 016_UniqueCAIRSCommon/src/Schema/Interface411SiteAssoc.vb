@@ -7,7 +7,7 @@ Imports Unique.Meta.DBSchema
 
 Namespace Schema
     Partial Public Class Interface411SiteAssoc
-        Implements IClsDatabaseSchema, IClsDataDefinition, Interfaces.IClsSiteAssociationSchema
+        Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
         Sub New()
 
         End Sub
@@ -23,7 +23,7 @@ Namespace Schema
 
 	    End Function
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
             Get
                 Return TblName
             End Get
@@ -87,7 +87,7 @@ Namespace Schema
         ''' Interface property giving the column that holds the template GUID. It returns the enum
         ''' member name, not the result of Fn.
         ''' </summary>
-        Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+        Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
             Get
                 Return Interface411SiteAssoc.Fields.Interface411GUID.ToString
             End Get
@@ -97,7 +97,7 @@ Namespace Schema
         ''' Interface property giving the column that holds the site GUID. It also returns the enum
         ''' member name.
         ''' </summary>
-        Public ReadOnly Property SiteGuidFieldName As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+        Public ReadOnly Property SiteGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
             Get
                 Return Interface411SiteAssoc.Fields.SiteGUID.ToString
             End Get

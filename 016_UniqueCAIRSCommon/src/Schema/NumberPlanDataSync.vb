@@ -21,7 +21,7 @@ Namespace Schema
         End Function
 
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("Switch")
             Return props

@@ -6,7 +6,7 @@ Namespace Schema
     Partial Public Class NumberPlanMain
         Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
 
-        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim props As New MetaSchemaProperties
             props.ActionClass.Add("Switch")
 

@@ -9,7 +9,7 @@ Imports Unique.Utilities.ADOMod
 
 Namespace Schema
     Partial Public Class NumberPlanSiteAssociation
-        Implements IClsDatabaseSchema, IClsDataDefinition, IClsSiteAssociationSchema
+        Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
 #Region " Interface Implementation "
 #Region "Meta Class"
@@ -34,7 +34,7 @@ Namespace Schema
             NumberPlanGUID
             SiteGUID
         End Enum
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
             Get
                 Return TblName
             End Get
@@ -104,13 +104,13 @@ Namespace Schema
         ''' Generic site-association code reads these two names to find the record column and the
         ''' site column. They must match the column names in Fields.
         ''' </summary>
-        Public ReadOnly Property RecordGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+        Public ReadOnly Property RecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
             Get
                 Return NumberPlanSiteAssociation.Fields.NumberPlanGUID.ToString()
             End Get
         End Property
 
-        Public ReadOnly Property SiteGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+        Public ReadOnly Property SiteGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
             Get
                 Return NumberPlanSiteAssociation.Fields.SiteGUID.ToString()
             End Get

@@ -11,7 +11,7 @@ Namespace Schema
     Partial Public Class NumberPlanSwitchAssociation
         Implements IClsDatabaseSchema
         Implements IClsDataDefinition
-        Implements IClsSwitchAssociationSchema
+        Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema
 
 #Region " Table Definition - Begin "
 
@@ -23,7 +23,7 @@ Namespace Schema
             Return returnProperties
         End Function
 
-        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema.TableName
             Get
                 Return TblName
             End Get
@@ -111,14 +111,14 @@ Namespace Schema
         End Sub
 
 
-        Public ReadOnly Property RecordGuidFieldName() As String Implements IClsSwitchAssociationSchema.RecordGuidFieldName
+        Public ReadOnly Property RecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema.RecordGuidFieldName
             Get
                 ' Both names come from the enum's ToString rather than Fn, so they match the names
                 ' given in GetFields and never include the table name.
                 Return Fields.NumberPlanGUID.ToString
             End Get
         End Property
-        Public ReadOnly Property SwitchGuidFieldName() As String Implements IClsSwitchAssociationSchema.SwitchGuidFieldName
+        Public ReadOnly Property SwitchGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema.SwitchGuidFieldName
             Get
                 Return Fields.SwitchGUID.ToString
             End Get

@@ -35,7 +35,7 @@ Namespace Schema
 		End Function
 
 
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.TableName, Unique.CAIRS.Common.Schema.Interfaces.IClsTCOAssociationSchema.TableName
 			Get
 				Return TblName
 			End Get
@@ -102,7 +102,7 @@ Namespace Schema
 		''' Lets code that works through IClsOrganizationAssociationSchema find the organization
 		''' column without knowing this class.
 		''' </summary>
-		Public ReadOnly Property OrganizationGuidFieldName() As String Implements Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
+		Public ReadOnly Property OrganizationGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
 			Get
 				Return Fn(Fields.OrgGUID)
 			End Get
@@ -112,7 +112,7 @@ Namespace Schema
 		''' Lets code that works through IClsTCOAssociationSchema find the TCO group column without
 		''' knowing this class.
 		''' </summary>
-		Public ReadOnly Property TCOGuidFieldName() As String Implements Interfaces.IClsTCOAssociationSchema.TCOGuidFieldName
+		Public ReadOnly Property TCOGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsTCOAssociationSchema.TCOGuidFieldName
 			Get
 				Return Fn(Fields.TCOGUID)
 			End Get

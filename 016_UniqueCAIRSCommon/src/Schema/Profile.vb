@@ -459,8 +459,8 @@ Namespace Schema
 	Partial Public Class ProfileSiteAssociation
 		Implements IClsDatabaseSchema
 		Implements IClsDataDefinition
-		Implements Interfaces.IClsProfileAssociationSchema
-		Implements Interfaces.IClsSiteAssociationSchema
+		Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema
+		Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
 #Region " Fields "
 
@@ -478,7 +478,7 @@ Namespace Schema
 		''' <summary>
 		''' The table name also serves as AssociationTableName for IClsProfileAssociationSchema.
 		''' </summary>
-		Public Overloads ReadOnly Property TableName() As String Implements Interfaces.IClsProfileAssociationSchema.AssociationTableName, IClsDataDefinition.TableOrViewName
+		Public Overloads ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName, Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.TableName
 			Get
 				Return Me.TblName
 			End Get
@@ -550,7 +550,7 @@ Namespace Schema
 		''' <summary>
 		''' This returns the enum name "ProfileGUID", not the PermName that Fn returns.
 		''' </summary>
-		Public ReadOnly Property ProfileGuidFieldName() As String Implements Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
+		Public ReadOnly Property ProfileGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
 			Get
 				Return Fields.ProfileGUID.ToString
 			End Get
@@ -559,7 +559,7 @@ Namespace Schema
 		''' <summary>
 		''' This returns the enum name "SiteGUID", not the PermName that Fn returns.
 		''' </summary>
-		Public ReadOnly Property SiteGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+		Public ReadOnly Property SiteGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
 			Get
 				Return Fields.SiteGUID.ToString
 			End Get

@@ -14,7 +14,7 @@ Namespace Schema
 Partial Public Class ProfileNumberPlanAssoc
 	Implements IClsDatabaseSchema
 	Implements IClsDataDefinition
-	Implements Interfaces.IClsProfileAssociationSchema
+	Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema
 	
     ''' <summary>
     ''' Links a profile to a dial plan. The "Users" action class is the only one this table is
@@ -29,7 +29,7 @@ Partial Public Class ProfileNumberPlanAssoc
 
 #Region "Standard Schema Object Properties"
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.TableName
 		Get
 			Return TblName
 		End Get
@@ -114,13 +114,13 @@ Partial Public Class ProfileNumberPlanAssoc
 	''' <summary>
 	''' Returns the enum name, which is the lookup key for DBFields, not the PermName.
 	''' </summary>
-	Public ReadOnly Property ProfileGuidFieldName As String Implements Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
+	Public ReadOnly Property ProfileGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
 		Get
 			Return ProfileNumberPlanAssoc.Fields.ProfileGUID.ToString
 		End Get
 	End Property
 	
-    Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsProfileAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.RecordGuidFieldName
         Get
             Return ProfileNumberPlanAssoc.Fields.NumberPlanGUID.ToString
         End Get

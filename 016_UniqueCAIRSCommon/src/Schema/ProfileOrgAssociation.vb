@@ -14,7 +14,7 @@ Namespace Schema
 Partial Public Class ProfileOrgAssociation
 	Implements IClsDatabaseSchema
 	Implements IClsDataDefinition
-	Implements Interfaces.IClsProfileAssociationSchema
+	Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema
 
 	''' <summary>
 	''' Links a profile to an organization. The table is registered under both the "Users" and
@@ -30,7 +30,7 @@ Partial Public Class ProfileOrgAssociation
 
 #Region "Standard Schema Object Properties"
 
-	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+	Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.TableName
 		Get
 			Return TblName
 		End Get
@@ -105,7 +105,7 @@ Partial Public Class ProfileOrgAssociation
 	Public Sub CreateIndexes(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
 	End Sub
 
-	Public ReadOnly Property ProfileGuidFieldName As String Implements Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
+	Public ReadOnly Property ProfileGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
 		Get
 			Return ProfileOrgAssociation.Fields.ProfileGUID.ToString
 		End Get
@@ -114,7 +114,7 @@ Partial Public Class ProfileOrgAssociation
 	''' <summary>
 	''' Returns the enum name, which is the lookup key for DBFields, not the PermName.
 	''' </summary>
-	Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsProfileAssociationSchema.RecordGuidFieldName
+	Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.RecordGuidFieldName
 		Get
 			Return ProfileOrgAssociation.Fields.OrganizationGUID.ToString
 		End Get

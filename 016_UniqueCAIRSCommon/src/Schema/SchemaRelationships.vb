@@ -9,7 +9,7 @@ Namespace Schema
 ''' Cascade, so removing a row here removes that profile's script rows on the switch.
 ''' </summary>
 Public Class ProfileSwitchAssociation
-    Implements IClsDatabaseSchema, IClsDataDefinition, IClsProfileAssociationSchema, IClsSwitchAssociationSchema
+    Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema, Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema
     ''' <summary>
     ''' Every constraint call looks up dsNew.Tables by this name, so the table must already be in
     ''' the DataSet under exactly this name.
@@ -43,7 +43,7 @@ Public Class ProfileSwitchAssociation
     End Function
 
     '// Properties Unique to IClsDataBaseSchema
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.TableName, Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema.TableName
         Get
             Return TblName
         End Get
@@ -159,14 +159,14 @@ Public Class ProfileSwitchAssociation
     End Function
 
 #Region "Schema Interface Implementation"
-    Public ReadOnly Property ProfileGuidFieldName As String Implements IClsProfileAssociationSchema.ProfileGuidFieldName
+    Public ReadOnly Property ProfileGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
         Get
             '// Provides Profile Field Name (Not Relationship Field Name)
             Return Fields.ProfileGUID.ToString
         End Get
     End Property
 
-    Public ReadOnly Property RecordGuidFieldName As String Implements IClsProfileAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.RecordGuidFieldName, Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema.RecordGuidFieldName
         Get
             '// Provides Switch Field Name (Not Relationship Field Name)
             Return Fields.SwitchGUID.ToString
@@ -179,14 +179,14 @@ Public Class ProfileSwitchAssociation
     ''' IClsSwitchAssociationSchema. Each interface's record field is the other side of the link:
     ''' the switch for the profile view, the profile for the switch view.
     ''' </summary>
-    Private ReadOnly Property SwitchRecordGuidFieldName As String Implements IClsSwitchAssociationSchema.RecordGuidFieldName
+    Private ReadOnly Property SwitchRecordGuidFieldName As String
         Get
             '// Provides Profile Field Name (Not Relationship Field Name)
             Return Fields.ProfileGUID.ToString
         End Get
     End Property
 
-    Public ReadOnly Property SwitchGuidFieldName As String Implements IClsSwitchAssociationSchema.SwitchGuidFieldName
+    Public ReadOnly Property SwitchGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSwitchAssociationSchema.SwitchGuidFieldName
         Get
             '// Provides Switch Field Name
             Return Fields.SwitchGUID.ToString
@@ -343,7 +343,7 @@ End Class
 ''' Schema for the table that links a profile to each work center, with one row per pair.
 ''' </summary>
 Public Class ProfileWorkCenterAssociation
-    Implements IClsDatabaseSchema, IClsDataDefinition, IClsProfileAssociationSchema, IClsWorkCenterAssociationSchema
+    Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema, Unique.CAIRS.Common.Schema.Interfaces.IClsWorkCenterAssociationSchema
     Private Const TblName As String = "Profile_Work_Center_Association"
 
     Private m_DbFields As DBFieldCollection     '// This Private Variable maintains the collection of Field RO objects.
@@ -366,7 +366,7 @@ Public Class ProfileWorkCenterAssociation
     End Function
 
     '// Properties Unique to IClsDataBaseSchema
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.TableName, Unique.CAIRS.Common.Schema.Interfaces.IClsWorkCenterAssociationSchema.TableName
         Get
             Return TblName
         End Get
@@ -436,14 +436,14 @@ Public Class ProfileWorkCenterAssociation
 #End Region
 
 #Region "Schema Interface Implementation"
-    Public ReadOnly Property ProfileGuidFieldName As String Implements IClsProfileAssociationSchema.ProfileGuidFieldName
+    Public ReadOnly Property ProfileGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.ProfileGuidFieldName
         Get
             '// Provides Profile Field Name (Not Relationship Field Name)
             Return Fields.ProfileGUID.ToString
         End Get
     End Property
 
-    Public ReadOnly Property RecordGuidFieldName As String Implements IClsProfileAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.RecordGuidFieldName, Unique.CAIRS.Common.Schema.Interfaces.IClsWorkCenterAssociationSchema.RecordGuidFieldName
         Get
             '// Provides Work Center Field Name (Not Relationship Field Name)
             Return Fields.WorkCenterGUID.ToString
@@ -454,7 +454,7 @@ Public Class ProfileWorkCenterAssociation
     ''' Private for the same reason as in ProfileSwitchAssociation: both interfaces declare
     ''' RecordGuidFieldName. Through the work center interface, the record field is the profile.
     ''' </summary>
-    Private ReadOnly Property WorkCenterRecordGuidFieldName As String Implements IClsWorkCenterAssociationSchema.RecordGuidFieldName
+    Private ReadOnly Property WorkCenterRecordGuidFieldName As String
         Get
             '// Provides Profile Field Name (Not Relationship Field Name)
             Return Fields.ProfileGUID.ToString
@@ -462,7 +462,7 @@ Public Class ProfileWorkCenterAssociation
     End Property
 
 
-    Public ReadOnly Property WorkCenterGuidFieldName As String Implements IClsWorkCenterAssociationSchema.WorkCenterGuidFieldName
+    Public ReadOnly Property WorkCenterGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsWorkCenterAssociationSchema.WorkCenterGuidFieldName
         Get
             '// Provides Work Center Field Name
             Return Fields.WorkCenterGUID.ToString

@@ -157,6 +157,16 @@ Namespace Schema
             Button_Number
             Button_Type
         End Enum
+        Public MustOverride ReadOnly Property SchemaDeviceBase() As SetDeviceBase
+        Public MustOverride ReadOnly Property SchemaMainBase() As SetMainBase
+        Public MustOverride ReadOnly Property SchemaDirectoryLine() As SetDirectoryLineBase
+        Public MustOverride ReadOnly Property SchemaFeatureGroup() As SetFeatureGroupBase
+        Public MustOverride ReadOnly Property SchemaClassOfService() As SetClassCodeBase
+        Public MustOverride ReadOnly Property SchemaOwnership() As SetOwnershipBase
+        Public MustOverride ReadOnly Property SchemaInstallation() As SetInstallationBase
+        Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Partial Public Class SetButtonProposed
@@ -344,6 +354,9 @@ Namespace Schema
             SubscriberGUID
             TCOGUID
         End Enum
+        Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Partial Public Class SetOwnershipProposed
@@ -463,6 +476,9 @@ Namespace Schema
             Delete_Date
             Change_Date
         End Enum
+        Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Partial Public Class SetInstallationProposed

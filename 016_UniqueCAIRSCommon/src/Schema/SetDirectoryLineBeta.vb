@@ -163,6 +163,10 @@ Namespace Schema
             ExtraFieldGroupGUID
             Switch_Install_Status
         End Enum
+        Public MustOverride ReadOnly Property SchemaExtraFieldGroup() As SetManagementCustomFieldGroupProposed
+        Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description() As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Partial Public Class SetDirectoryLineProposed
@@ -337,6 +341,10 @@ Namespace Schema
             Alternate_Name
             Related_Vendor
         End Enum
+        Public MustOverride ReadOnly Property SchemaDirectoryLine() As SetDirectoryLineBase
+        Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description() As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Partial Public Class SetDirectoryLineAlternateNameProposed
@@ -604,6 +612,9 @@ Namespace Schema
             LineClassCodeGUID
             DataLineClassCodeGUID
         End Enum
+        Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description() As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Partial Public Class SetClassCodeProposed

@@ -52,17 +52,6 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Enum Fields
-            SetMainGUID
-            SetNumber
-            GUID  '---- directory line guid
-            JunctionLabel
-            Jack
-            Set_Category 'from setType table
-            SetGUID
-            SiteGUID
-            Button_Number
-        End Enum
 
         ''' <summary>
         ''' Returns the enum name, or with includeViewName the view-qualified form for referring to

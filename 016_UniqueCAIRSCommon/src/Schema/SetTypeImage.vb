@@ -25,7 +25,7 @@ Namespace Schema
         ''' <summary>
         ''' Attaches the SetManagement action class to this schema's permissions.
         ''' </summary>
-        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDatabaseSchema.GetMetaProperties, IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim MetaProps As New Unique.Meta.DBSchema.MetaSchemaProperties
 
             'Set Action Classes so that this schema has the proper permissions

@@ -6,7 +6,7 @@ Namespace Schema
 Partial Public Class SupervisingManagerDirectAccountAssoc
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
-    Implements Common.Schema.Interfaces.IClsAccountAssociationSchema
+    Implements Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema
 
     ''' <summary>
     ''' Tags this table with the Subscribers and SupervisingManager action classes in its schema
@@ -23,19 +23,19 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
     ''' These two names let code written against IClsAccountAssociationSchema find the account
     ''' column and the owning-record column without knowing this table.
     ''' </summary>
-    Public ReadOnly Property AccountGuidFieldName As String Implements Interfaces.IClsAccountAssociationSchema.AccountGuidFieldName
+    Public ReadOnly Property AccountGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.AccountGuidFieldName
         Get
             Return Fn(Fields.AccountGUID)
         End Get
     End Property
 
-    Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsAccountAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.RecordGuidFieldName
         Get
             Return Fn(Fields.SupervisingManagerGUID)
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.TableName
         Get
             Return TblName
         End Get

@@ -140,6 +140,10 @@ Namespace Schema
             Automatic_Call_Distribution_Group_Name
             Description
         End Enum
+        Public MustOverride ReadOnly Property SchemaDirectoryLine() As SetDirectoryLineBase
+        Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description() As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Public Class SwitchAutomaticCallDistributionGroupProposed

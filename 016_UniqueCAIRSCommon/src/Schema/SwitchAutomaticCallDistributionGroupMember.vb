@@ -137,6 +137,10 @@ Namespace Schema
             DirectoryLineGUID
             Position
         End Enum
+        Public MustOverride ReadOnly Property SchemaHuntGroup() As SwitchAutomaticCallDistributionGroupBase
+        Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description() As String
+        Protected MustOverride Function CreateVersionStampField() As Utilities.DBField
     End Class
 
     Public Class SwitchAutomaticCallDistributionGroupMemberProposed

@@ -126,6 +126,10 @@ Partial Public MustInherit Class SwitchCallPickupGroupBase
     Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
   End Sub
 
+    Public MustOverride ReadOnly Property SchemaFeatureGroup As SetFeatureGroupBase
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public MustOverride ReadOnly Property Description As String
+    Protected MustOverride Function CreateVersionStampField() As DBField
 End Class
 
 

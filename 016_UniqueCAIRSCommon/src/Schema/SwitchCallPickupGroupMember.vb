@@ -124,6 +124,10 @@ Partial Public MustInherit Class SwitchCallPickupGroupMemberBase
     Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
   End Sub
 
+    Public MustOverride ReadOnly Property SchemaCallPickupGroup As SwitchCallPickupGroupBase
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public MustOverride ReadOnly Property Description As String
+    Protected MustOverride Function CreateVersionStampField() As DBField
 End Class
 
 

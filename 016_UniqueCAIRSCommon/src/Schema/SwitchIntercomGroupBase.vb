@@ -161,5 +161,9 @@ Partial Public MustInherit Class SwitchIntercomGroupBase
         Description
         Centrex_Group
     End Enum
+    Public MustOverride ReadOnly Property SchemaDirectoryLine As SetDirectoryLineBase
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public MustOverride ReadOnly Property Description As String
+    Protected MustOverride Function CreateVersionStampField() As DBField
 End Class
 End Namespace

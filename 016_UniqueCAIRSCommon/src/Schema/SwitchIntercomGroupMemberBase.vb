@@ -151,5 +151,9 @@ Partial Public MustInherit Class SwitchIntercomGroupMemberBase
         DirectoryLineGUID
         Position
     End Enum
+    Public MustOverride ReadOnly Property SchemaIntercomGroup As SwitchIntercomGroupBase
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public MustOverride ReadOnly Property Description As String
+    Protected MustOverride Function CreateVersionStampField() As DBField
 End Class
 End Namespace

@@ -160,5 +160,9 @@ Partial Public MustInherit Class SwitchOfficeHuntGroupMemberBase
         ForwardDirectoryLineGUID
         Position
     End Enum
+    Public MustOverride ReadOnly Property SchemaHuntGroup As SwitchOfficeHuntGroupBase
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public MustOverride ReadOnly Property Description As String
+    Protected MustOverride Function CreateVersionStampField() As DBField
 End Class
 End Namespace

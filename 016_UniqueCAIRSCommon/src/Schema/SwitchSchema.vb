@@ -13,7 +13,7 @@ Namespace Schema
 
 
     Partial Public Class SwitchSiteAssociation
-        Implements IClsDatabaseSchema, IClsDataDefinition, Interfaces.IClsSiteAssociationSchema
+        Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
 
         ''' <summary>
@@ -27,7 +27,7 @@ Namespace Schema
         End Function
 
 
-        Public ReadOnly Property TableName() As String Implements Interfaces.IClsSiteAssociationSchema.TableName, IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
             Get
                 Return TblName
             End Get
@@ -112,7 +112,7 @@ Namespace Schema
         End Sub
 
 
-        Public ReadOnly Property RecordGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+        Public ReadOnly Property RecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
             Get
                 ' Returns the enum member name rather than PermName. The switch column is the
                 ' record side of this association, and the site column is given by
@@ -121,7 +121,7 @@ Namespace Schema
             End Get
         End Property
 
-        Public ReadOnly Property SiteGuidFieldName() As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+        Public ReadOnly Property SiteGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
             Get
                 Return Fields.SiteGUID.ToString()
             End Get

@@ -138,6 +138,10 @@ Partial Public MustInherit Class SwitchSpeedDialGroupBase
     Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, TableName, p_GUIDFieldToRelate, Fn(Fields.GUID), DeleteRule, "", UpdateRule)
   End Sub
 
+    Public MustOverride ReadOnly Property SchemaDirectoryLine As SetDirectoryLineBase
+    Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public MustOverride ReadOnly Property Description As String
+    Protected MustOverride Function CreateVersionStampField() As DBField
 End Class
 
 

@@ -142,6 +142,10 @@ Namespace Schema
             Member_Name
             Position
         End Enum
+        Public MustOverride ReadOnly Property SchemaSpeedDialGroup() As SwitchSpeedDialGroupBase
+        Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description() As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Public Class SwitchSpeedDialGroupMemberProposed

@@ -139,6 +139,10 @@ Namespace Schema
             DirectoryLineGUID
             Position
         End Enum
+        Public MustOverride ReadOnly Property SchemaSpeedDialGroup() As SwitchSpeedDialGroupBase
+        Public MustOverride ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+        Public MustOverride ReadOnly Property Description() As String
+        Protected MustOverride Function CreateVersionStampField() As DBField
     End Class
 
     Public Class SwitchSpeedDialGroupUserProposed

@@ -1,6 +1,6 @@
 Imports Unique.Utilities
 Imports Unique.Meta.DBSchema
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 
 Namespace Schema
   Partial Public Class SystemNewRecordReference

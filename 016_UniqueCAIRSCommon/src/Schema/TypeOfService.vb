@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports Unique.Utilities
 Imports Unique.Utilities.Search
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 
 Namespace Schema
 ''' <summary>

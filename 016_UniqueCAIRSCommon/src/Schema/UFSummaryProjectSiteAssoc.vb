@@ -7,7 +7,7 @@ Namespace Schema
 Partial Public Class UFSummaryProjectSiteAssoc
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
-    Implements IClsSiteAssociationSchema
+    Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
 #Region "Meta Properties"
     ''' <summary>
@@ -25,7 +25,7 @@ Partial Public Class UFSummaryProjectSiteAssoc
 
 
 #Region "Table Definition"
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
         Get
             Return TblName
         End Get
@@ -115,12 +115,12 @@ Partial Public Class UFSummaryProjectSiteAssoc
     ''' <summary>
     ''' Returns the enum name rather than PermName, unlike Fn.
     ''' </summary>
-    Public ReadOnly Property RecordGuidFieldName() As String Implements IClsSiteAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
         Get
             Return Fields.UFSummaryProjectGUID.ToString
         End Get
     End Property
-    Public ReadOnly Property SiteGuidFieldName() As String Implements IClsSiteAssociationSchema.SiteGuidFieldName
+    Public ReadOnly Property SiteGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
         Get
             Return Fields.SiteGUID.ToString
         End Get
@@ -133,12 +133,12 @@ Partial Public Class UFSummaryProjectSiteAssoc
     ''' <summary>
     ''' One property serves both interfaces, so the text appears in both places.
     ''' </summary>
-    Public ReadOnly Property Description() As String Implements Interfaces.IClsSiteAssociationSchema.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "GUID relationship table used for associating multiple Site to UF Summary Project"
         End Get
     End Property
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Interfaces.IClsSiteAssociationSchema.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return True
         End Get

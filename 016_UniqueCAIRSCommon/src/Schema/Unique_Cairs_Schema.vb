@@ -12,7 +12,7 @@ Namespace Schema
 #Region "Assoc Tables"
 
     Partial Public Class TCODirectAccountAssoc
-        Implements IClsDatabaseSchema, IClsDataDefinition, Interfaces.IClsAccountAssociationSchema
+        Implements IClsDatabaseSchema, IClsDataDefinition, Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema
 
         Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim ret As New MetaSchemaProperties
@@ -33,7 +33,7 @@ Namespace Schema
         ''' Lets shared account-permission code find the account column without knowing this table's
         ''' layout.
         ''' </summary>
-        Public ReadOnly Property AccountGuidFieldName As String Implements Interfaces.IClsAccountAssociationSchema.AccountGuidFieldName
+        Public ReadOnly Property AccountGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.AccountGuidFieldName
             Get
                 Return Fn(Fields.AccountGUID)
             End Get
@@ -43,13 +43,13 @@ Namespace Schema
         ''' The record side of the association is the supervising manager, so TCOGUID is reported
         ''' here.
         ''' </summary>
-        Public ReadOnly Property RecordGuidFieldName As String
+        Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.RecordGuidFieldName
             Get
                 Return Fn(Fields.TCOGUID)
             End Get
         End Property
 
-        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.TableName
             Get
                 Return TblName
             End Get

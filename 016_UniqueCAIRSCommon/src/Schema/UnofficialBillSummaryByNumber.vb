@@ -71,31 +71,6 @@ Partial Public Class View
         End Sub
         
 
-        Public Enum Fields
-            Account_Number
-            Fiscal_Year
-            Bill_Sequence
-            Cycle_Start_Month
-            Cycle_Start_Day
-            Cycle_End_Month
-            Cycle_End_Day
-            Phone_Number
-            Device_Type
-            Category
-            Plan
-            Total_OneTime_Charge
-            Total_Recurring_Charge
-            Total_Call_Charge
-            Total_International_Roaming_Charge
-            Total_Payment
-            Total_Adjustment_Charge
-            Previous_Balance
-            Balance_Forward
-            Other_Charge
-            Statement_Balance
-            Call_Count
-            Total_Minutes
-        End Enum
 
         ''' <summary>
         ''' The enum member name is the column name in the view. Renaming a member renames the

@@ -210,7 +210,7 @@ Namespace Schema
     Inherits BaseSecurityTable
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
-    Implements Interfaces.IClsSiteAssociationSchema
+    Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema
 
     Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = New MetaSchemaProperties
@@ -221,7 +221,7 @@ Namespace Schema
       End With
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
       Get
         TableName = TblName
       End Get
@@ -280,7 +280,7 @@ Namespace Schema
     ''' <summary>
     ''' For the association interfaces, the user is the record side of the link.
     ''' </summary>
-    Public ReadOnly Property RecordGuidFieldName As String
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
       Get
         Return Fields.UserGUID.ToString
       End Get
@@ -289,7 +289,7 @@ Namespace Schema
     ''' <summary>
     ''' Shared site-association code reads the site column name from here.
     ''' </summary>
-    Public ReadOnly Property SiteGuidFieldName As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+    Public ReadOnly Property SiteGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
       Get
         Return Fields.SiteGUID.ToString
       End Get
@@ -314,7 +314,7 @@ Namespace Schema
     Inherits BaseSecurityTable
     Implements IClsDatabaseSchema
     Implements IClsDataDefinition
-    Implements Interfaces.IClsOrganizationAssociationSchema
+    Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema
 
     Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       GetMetaProperties = New MetaSchemaProperties
@@ -325,7 +325,7 @@ Namespace Schema
       End With
     End Function
 
-    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.TableName
       Get
         TableName = TblName
       End Get
@@ -381,12 +381,12 @@ Namespace Schema
     ''' <summary>
     ''' Shared organization-association code reads the organization column name from here.
     ''' </summary>
-    Public ReadOnly Property OrganizationGuidFieldName As String Implements Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
+    Public ReadOnly Property OrganizationGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
       Get
         Return Fields.OrgGUID.ToString
       End Get
     End Property
-    Public ReadOnly Property RecordGuidFieldName As String
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.RecordGuidFieldName
       Get
         Return Fields.UserGUID.ToString
       End Get

@@ -324,35 +324,6 @@ Partial Public Class View
 		Implements IClsDatabaseView
 		Implements IClsDataDefinition
 
-		Public Enum Fields
-			GUID
-			Frame_Name
-			Row_Number
-			TerminalGUID
-			ConnectionGUID
-			Sort
-			Distance_In_Feet
-			Wire_Gauge
-			Home_Termination
-			Terminal_Connection_Description
-			Min_Pin
-			Max_Pin
-			Min_Block
-			Min_Row
-			Max_Block
-			Max_Row
-			Connection_Path_GUID
-			Path_Number
-			Binding_Post
-			Frame_GUID
-			CrossConnectGUID
-			Reserved
-			Working
-			Connection_Group_GUID
-			ConnectionPathGroupGUID
-			Connection_Multiple_GUID
-			Connection_Names
-		End Enum
 
 		Private m_DbFields As DBFieldCollection
 

@@ -74,7 +74,7 @@ Partial Public Class View
         ''' <summary>
         ''' The text is rebuilt on each read. Only the field part depends on databaseType.
         ''' </summary>
-        Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+        Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 ' Two definitions for the table are defined and initialized here to keep the field definitions in sync
                 ' with the main field definitions table -shared.
@@ -148,7 +148,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Fields are built once on first use and cached. GetFields also assigns m_DbFields
                 ' itself.
@@ -166,7 +166,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 ' Returns the shared view name, so every instance reports the same name.
                 Return ViewNameShared

@@ -161,6 +161,12 @@ Namespace Schema
                 RecordGUID
                 Last_Activity
 
+                Tailnumber
+                SerialNumber
+                LastActivityDate
+                WorkOrderFailureReportMainGUID
+                WorkOrderOpenDate
+                WorkOrderSiteGUID
             End Enum
 
 #End Region

@@ -14,14 +14,6 @@ Namespace Schema
             ''' Member names double as the view's column names, because ViewFieldItem looks fields
             ''' up by the enum name.
             ''' </summary>
-            Public Enum Fields
-                Tailnumber
-                SerialNumber
-                LastActivityDate
-                WorkOrderFailureReportMainGUID
-                WorkOrderOpenDate
-                WorkOrderSiteGUID
-            End Enum
             Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
                 Get
                     ' Fills the per-instance field cache on first use, so later lookups reuse the
@@ -314,7 +306,7 @@ Namespace Schema
             ''' Builds "SELECT &lt;fields&gt; FROM &lt;work order inner join activity&gt; GROUP BY
             ''' &lt;group fields&gt;". Work orders with no activity rows get no row here.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim oWorkOrder As New WorkOrderMain
                     Dim oWorkOrderActivity As New WorkOrderActivity
@@ -353,7 +345,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -378,7 +370,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -409,7 +401,7 @@ Namespace Schema
             ''' date. Only rows dated at their order's latest activity are returned. That view must
             ''' exist in the database under its ViewName.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim oWorkOrderActivity As New WorkOrderActivity
                     Dim ov As New View.WorkOrderLastActivity
@@ -443,7 +435,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields
@@ -468,7 +460,7 @@ Namespace Schema
                     Return m_DbFields(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -513,7 +505,7 @@ Namespace Schema
             ''' <param name="databaseType">Type of the database.</param>
             ''' <returns>String.</returns>
             ''' <remarks></remarks>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     ' The Status column becomes a CASE over the stored value, and the other fields
                     ' are copied as they are.
@@ -578,13 +570,13 @@ Namespace Schema
                     End If
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
             End Property
 
-            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then m_DbFields = GetFields()
                     Return m_DbFields

@@ -1,6 +1,6 @@
 Imports System.Text
 Imports Unique.Acl.BaseviewExtensible
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 Imports Unique.Meta.DBSchema
 Imports Unique.UtilityBase
 Imports Unique.Utilities
@@ -204,9 +204,6 @@ Namespace Schema
             ''' <summary>
             ''' SwitchSyncNSetDeviceListFields
             ''' </summary>
-            Public Enum Fields
-
-            End Enum
 
             ''' <summary>
             '''  String Format: $PropertyName

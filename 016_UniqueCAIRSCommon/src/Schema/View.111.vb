@@ -214,26 +214,6 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Enum Fields
-            FKMGUID
-            FkmName
-            FkmType
-            FkmNote
-            ButtonNumber
-            BlfExtensionGuid
-            BlfExtensionNumber
-            BlfExtensionFeature
-            BlfExtensionText
-            BlfExtensionCallAppNum
-            FeatureSpecificGUID
-            FeatureCode
-            FeatureCodeString
-            FeatureCat
-            FeatureName
-            FeatureText
-            AltFeatureName
-            AltFeatureText
-        End Enum
 
 
         ''' <summary>

@@ -56,7 +56,7 @@ Partial Public Class View
     ''' its switch is linked to. A switch linked to two sites yields two rows per group, and groups
     ''' on a switch with no site link do not appear at all.
     ''' </summary>
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim callPickupGroup As New CallPickUpGroup
         Dim switchSiteAssoc As New SwitchSiteAssociation
@@ -113,7 +113,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields
+    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         ' The field list is built once and cached in m_DbFields. Later calls return the same
         ' collection.
@@ -161,7 +161,7 @@ Partial Public Class View
         Return m_DbFields(whichField.ToString)
       End Get
     End Property
-    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get
@@ -445,7 +445,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String
+    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim schemaPrincipal As New TDMToVoipProjectMain
         Dim schemaSecondary As New TDMToVoipAssociationMain
@@ -472,7 +472,7 @@ Partial Public Class View
     End Property
 
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields
+    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -516,7 +516,7 @@ Partial Public Class View
       Return m_DbFields
     End Function
 
-    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
       Get
         Return ViewNameShared
       End Get

@@ -1,5 +1,5 @@
 Imports Unique.Acl.BaseviewExtensible
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 Imports Unique.CAIRS.Common.Schema.View
 
 Imports Unique.UtilityBase

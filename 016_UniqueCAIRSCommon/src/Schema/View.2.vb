@@ -9,19 +9,6 @@ Partial Public Class View
         Implements IClsDatabaseView
         Implements IClsDataDefinition
 
-        Public Enum Fields
-            GUID
-            Account_Number
-            Account_Type
-            Organization_Name
-            Created_Date
-            Statement_Balance
-            Previous_Balance
-            Current_Status
-            Future_Status
-            Future_Date_Requested
-            BillingHistoryGUID
-        End Enum
 
 
         ''' <summary>
@@ -569,6 +556,7 @@ Partial Public Class View
         Public MustOverride ReadOnly Property FnSite As String
 
         Public MustOverride ReadOnly Property FnOrganizationName As String
+        Public MustOverride ReadOnly Property CountFieldExpr As String
     End Class
 
     Partial Public Class BillingFieldHelper

@@ -376,6 +376,7 @@ Partial Public Class View
             CompanyName
             WirelessNumber
         End Enum
+        Public MustOverride ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
     End Class
 
     Partial Public Class DynamicEnhancedUnbilledVendorRejectedCalls

@@ -233,6 +233,11 @@ Partial Public Class View
             Balance_Forward
             Call_Count
             Total_Minutes
+            Phone_Number
+            Device_Type
+            Plan
+            Total_International_Roaming_Charge
+            Other_Charge
         End Enum
 
 #Region " GetMetaProperties "

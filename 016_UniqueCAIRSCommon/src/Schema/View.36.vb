@@ -84,6 +84,9 @@ Partial Public Class View
             Return props
         End Function
 
+        Public MustOverride ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+        Public MustOverride ReadOnly Property DescriptionText() As String
+        Public MustOverride ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
     End Class
 
     ''' <summary>

@@ -278,6 +278,9 @@ Partial Public Class View
         End Property
 
 
+        Protected MustOverride ReadOnly Property SafetyStockField As Fields
+        Public MustOverride ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
+        Public MustOverride ReadOnly Property RelatedDisplayKey As String
     End Class
 
 

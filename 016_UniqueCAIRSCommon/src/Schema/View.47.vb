@@ -504,14 +504,6 @@ Partial Public Class View
         Implements IClsDatabaseView, Utilities.IClsDataDefinition
         Public Sub New()
         End Sub
-        Public Enum Fields
-            Managment_Level_3_Name
-            Equipment_Type
-            Equipment_Or_Service_Name
-            Adjusted_One_Time_Cost
-            Further_Account_Detail
-            Managment_Level_1_Name
-        End Enum
 
 
         Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties

@@ -55,7 +55,7 @@ Partial Public Class View
             Return props
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim orgObj As New OrgData
                 Dim bilAssnatObj As New BilledAssignmentAccounts
@@ -105,7 +105,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built once on first use and then reused for this instance.
                 ' GetFields also stores into m_DbFields itself.
@@ -136,7 +136,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -176,7 +176,7 @@ Partial Public Class View
             Return props
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim subsObj As New ComponentSubscriberView
                 Dim bilAssnatObj As New BilledAssignmentAccounts
@@ -226,7 +226,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built once on first use and then reused for this instance.
                 ' GetFields also stores into m_DbFields itself.
@@ -257,7 +257,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get
@@ -296,7 +296,7 @@ Partial Public Class View
             Return props
         End Function
 
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 Dim billSiteObj As New BillingAccountSiteAssoc
                 Dim fullObj As New BillingAccountFullOrgAssoc
@@ -368,7 +368,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields
+        Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' The field list is built once on first use and then reused for this instance.
                 ' GetFields also stores into m_DbFields itself.
@@ -383,7 +383,7 @@ Partial Public Class View
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

@@ -682,24 +682,6 @@ Namespace Schema
             ''' <summary>
             ''' Member names are the view's column names, returned unchanged by Fn.
             ''' </summary>
-            Public Enum Fields
-                GUID
-                Circuit_Name
-                Segment_Number
-                Directory_Number
-                Assigned_Site
-                Assigned_Building
-                Floor
-                Jack
-                Connectivity_Misc_1
-                Connectivity_Misc_2
-                Connectivity_Misc_3
-                Cross_Site
-                Building_Name
-                Terminal_Name
-                Connection_Name
-                Path_Number
-            End Enum
             Public ReadOnly Property Fn(whichField As ConnectivityImportByPath.Fields) As String
                 Get
                     Return whichField.ToString

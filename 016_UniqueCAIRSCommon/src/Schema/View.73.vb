@@ -15,6 +15,8 @@ Partial Public Class View
             Category
             Feature_Name
             GUID
+            ManufacturerName
+            Feature_Category
         End Enum
 
         Private Function GetFields() As DBFieldCollection

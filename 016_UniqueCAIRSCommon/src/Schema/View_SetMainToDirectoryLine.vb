@@ -25,6 +25,13 @@ Namespace Schema
                 SetMainGUID
                 DirectoryLineGUID
                 Set_Category
+                SetNumber
+                GUID
+                JunctionLabel
+                Jack
+                SetGUID
+                SiteGUID
+                Button_Number
             End Enum
 
             ''' <summary>

@@ -376,15 +376,6 @@ Partial Public Class View
                 Return whichField.ToString
             End Get
         End Property
-        Public Enum Fields
-            Feature_GUID
-            GUID
-            ManufacturerName
-            Feature_Name
-            Feature_Category
-            Switch_Type
-
-        End Enum
 #End Region
 #Region "IDatabaseView implementation"
         Public ReadOnly Property ViewFieldItem(ByVal whichField As FkmFeatureManufacturer.Fields) As DBField

@@ -21,7 +21,7 @@ Public Class WorkFlowComponentAssociation
         Position        'Order the data is sorted in.
     End Enum
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim MetaProp As New Unique.Meta.DBSchema.MetaSchemaProperties
         MetaProp.ActionClass.Add("WorkOrder")
         Return MetaProp
@@ -47,14 +47,14 @@ Public Class WorkFlowComponentAssociation
 
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinitionChild.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
     End Property
 
     'Implement fields collection property
-    ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+    ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 
         Get
             If m_DbFields Is Nothing Then
@@ -135,13 +135,13 @@ Public Class WorkFlowComponentAssociation
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinitionChild.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             ' Shown to users, while the other two tables here are hidden.
             Return True
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinitionChild.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Provides an Association between Work Flow and Work Center. Relates Work Flow to Time Frame, Field Name, and Table Name. Establishes required Administration for Work Flow Fields and the identity of any Component."
         End Get

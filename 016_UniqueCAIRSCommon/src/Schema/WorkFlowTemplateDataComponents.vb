@@ -1,6 +1,6 @@
 Imports Unique.Utilities
 Imports Unique.CAIRS.Common.WorkOrders
-Imports Unique.CAIRS.Common.Utility
+Imports Unique.CAIRS.Common.Schema.Utility
 
 Namespace Schema
 Public Class WorkFlowTemplateDataComponents

@@ -20,20 +20,20 @@ Public Class WorkFlowWorkCenterAttachmentDef
         Available 'Determines if the attachment is Available
     End Enum
 
-    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties
+    Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
         Dim MetaProp As New Unique.Meta.DBSchema.MetaSchemaProperties
         MetaProp.ActionClass.Add("WorkOrder")
         Return MetaProp
     End Function
 
-    Public ReadOnly Property TableName() As String Implements IClsDataDefinitionChild.TableName
+    Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
         Get
             Return TblName
         End Get
     End Property
 
     'Implement fields collection property
-    ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection
+    ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
 
         Get
             If m_DbFields Is Nothing Then
@@ -112,12 +112,12 @@ Public Class WorkFlowWorkCenterAttachmentDef
         Return Fn(WhichField, True) & "=" & Value
     End Function
 
-    Public ReadOnly Property VisibleToUser() As Boolean Implements Utilities.IClsDataDefinitionChild.VisibleToUser
+    Public ReadOnly Property VisibleToUser() As Boolean
         Get
             Return False
         End Get
     End Property
-    Public ReadOnly Property Description() As String Implements Utilities.IClsDataDefinitionChild.Description
+    Public ReadOnly Property Description() As String
         Get
             Return "Establishes an Association between Work Flow and Work Center.  Also relates these to Time Frame, Time Frame Position, and establishes whether Work Center is required or optional."
         End Get

@@ -411,7 +411,7 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
         Return msp
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.TableName
         Get
             Return TblName
         End Get
@@ -518,13 +518,13 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
     ''' These two properties tell shared organization-association code which column holds the
     ''' organization and which holds the owning record, here the supervising manager.
     ''' </summary>
-    Public ReadOnly Property OrganizationGuidFieldName As String Implements Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
+    Public ReadOnly Property OrganizationGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.OrganizationGuidFieldName
         Get
             Return Fn(SupervisingManagerOrgAssoc.Fields.OrgGUID)
         End Get
     End Property
 
-    Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsOrganizationAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.RecordGuidFieldName
         Get
             Return Fn(SupervisingManagerOrgAssoc.Fields.SupervisingManagerGUID)
         End Get
@@ -562,7 +562,7 @@ Partial Public Class SupervisingManagerSiteAssoc 'allows a supervising manager t
         Return msp
     End Function
 
-    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+    Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
         Get
             Return TblName
         End Get
@@ -661,13 +661,13 @@ Partial Public Class SupervisingManagerSiteAssoc 'allows a supervising manager t
     ''' These tell shared site-association code which column is the owning manager and which is the
     ''' site.
     ''' </summary>
-    Public ReadOnly Property RecordGuidFieldName As String Implements Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
         Get
             Return Fn(SupervisingManagerSiteAssoc.Fields.SupervisingManagerGUID)
         End Get
     End Property
 
-    Public ReadOnly Property SiteGuidFieldName As String Implements Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
+    Public ReadOnly Property SiteGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
         Get
             Return Fn(SupervisingManagerSiteAssoc.Fields.SiteGUID)
         End Get

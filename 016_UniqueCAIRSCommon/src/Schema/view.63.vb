@@ -12,13 +12,6 @@ Partial Public Class View
   Partial Public Class DirectoryNumberBySwitchAndSiteCondensed
     Implements IClsDatabaseView, IClsDataDefinition
 
-    Enum Fields
-      GUID
-      Directory_Number
-      Site
-      SwitchGUID
-      Comments
-    End Enum
 
     Public Shared Function GUIDRelationship() As DBField.SchemaRelationship
       Dim obj As New DirectoryNumberBySwitchAndSiteCondensed()

@@ -1,6 +1,5 @@
 using Unique.NetworkTools.IcmpPing;
 using Unique.Utilities;
-using Unique.Utilities.Logging;
 
 namespace Unique.NetworkTools
 {

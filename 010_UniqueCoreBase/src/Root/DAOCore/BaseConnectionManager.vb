@@ -42,7 +42,7 @@ Namespace Root.DAOCore
         ''' </summary>
         Protected Property UseExternalConnection As Boolean
 
-        Friend ReadOnly Property DB As Microsoft.Practices.EnterpriseLibrary.Data.Database
+        Friend ReadOnly Property DB As Microsoft.Practices.EnterpriseLibrary.Data.Database Implements IDBProvider.DB
             Get
                 Return m_parent.DB
 

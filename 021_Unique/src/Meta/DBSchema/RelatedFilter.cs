@@ -1,6 +1,6 @@
 using System;
 using System.Collections.Generic;
-using Unique.Utilities.DBField;
+using static Unique.Utilities.DBField;
 
 namespace Unique.Meta.DBSchema
 {

@@ -1,6 +1,6 @@
 using Unique.Framework.SystemSetting;
 using Unique.Utilities;
-using Unique.Utilities.Extensions;
+using static Unique.Utilities.Extensions;
 
 namespace Unique.Meta.Process
 {

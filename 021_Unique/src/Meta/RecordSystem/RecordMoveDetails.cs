@@ -12,7 +12,7 @@ using Unique.Utilities;
 using Unique.Lib.NPoco;
 using Unique.Meta.Report;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.Utilities.Extensions;
+using static Unique.Utilities.Extensions;
 
 namespace Unique.Meta.RecordSystem
 {

@@ -72,6 +72,32 @@ namespace Unique.Meta.Util
         }
 
         /// <summary>
+        /// Adds a SystemMetadataMain row for the item, with json (or, when empty, the item
+        /// serialized) as JSONStandard. The row key is category plus key, so an item whose key is
+        /// already listed in its category is not added and null is returned.
+        /// </summary>
+        public MainDTOBasic AddItem(BaseMetaData item, string json = "")
+        {
+            if (PrimaryList == null) PrimaryList = new List<MainDTOBasic>();
+            byte category = (byte)item.Category;
+            if (PrimaryList.Any(row => row.MetadataCategory == category && string.Equals(row.MetadataKey, item.Key, StringComparison.OrdinalIgnoreCase)))
+            {
+                return null;
+            }
+
+            var result = new MainDTOBasic
+            {
+                MetadataCategory = category,
+                MetadataKey = item.Key,
+                Caption = item.Caption,
+                JSONStandard = string.IsNullOrEmpty(json) ? Builder.SerializeObject(item) : json,
+                JSONCustom = string.Empty
+            };
+            PrimaryList.Add(result);
+            return result;
+        }
+
+        /// <summary>
         /// A new association row, added to AssociationList when addToList is true.
         /// </summary>
         public AssociationDTOBasic NewAssocDTO(bool addToList)

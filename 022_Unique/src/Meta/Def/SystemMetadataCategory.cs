@@ -127,6 +127,13 @@ namespace Unique.Meta.Def
         SwitchSpecificControl = 24,
         Cairs7RecordLayout = 25,
 
+        /// <summary>
+        /// Other names of the categories above.
+        /// </summary>
+        Datadictionary = DbSchema,
+        FieldTranslation = Translation,
+        SchemaMeta = SchemaDeleteRenameList,
+
         Unknown = 255
     }
 }

@@ -11,8 +11,6 @@ using Unique.Lib.NPoco.TableInfos;
 using Unique.Lib.NPoco.DataBaseConstructors;
 using Unique.Lib.NPoco.Caching;
 using Unique.Lib.NPoco.Providers;
-using Unique.Configuration;
-using System.Web.Mvc;
 using System.Data.SqlClient;
 using System.Data.Common;
 

@@ -1,7 +1,5 @@
 using Unique.Framework.StandardSets.Sync;
 using Unique.DTO.Simple;
-using Unique.ServiceManagerLogging;
-using Unique.SwitchSyncAPI.Foundation;
 
 
 namespace Unique.SwitchAPI.Avaya.Sync

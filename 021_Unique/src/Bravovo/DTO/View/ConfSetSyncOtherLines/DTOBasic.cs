@@ -1,7 +1,7 @@
 namespace Unique.DTO.View.ConfSetSyncOtherLines
 {
     using System;
-    using Unique.Utilities.Extensions;
+    using static Unique.Utilities.Extensions;
     using Unique.CoreBase.DTO;
     using Unique.Database;
     using Unique.Cairs.APIBase.DTO.Interfaces;

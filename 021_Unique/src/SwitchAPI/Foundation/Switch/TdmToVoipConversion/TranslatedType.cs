@@ -1,8 +1,4 @@
 using System;
-using Unique.Cairs;
-using Unique.Math;
-using Unique.SwitchAPI.Foundation.Sync;
-using Unique.SwitchAPI.Foundation.Translators;
 
 namespace Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion
 {
