@@ -19,7 +19,7 @@ Imports Unique.DTO.Command
 Imports Unique.Meta.Svc
 
 Partial Public Class RemoteInstanceMonitor
-    Inherits UserControl
+    Inherits System.Windows.Controls.UserControl
 
 
 #Region "Constructors"

@@ -14,7 +14,7 @@ Imports System.Windows.Markup
 Imports System.Windows.Input
 
 Partial Public Class WPFNoteManager
-    Inherits UserControl
+    Inherits System.Windows.Controls.UserControl
 
 #Region "Properties"
 

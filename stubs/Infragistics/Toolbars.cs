@@ -146,6 +146,10 @@ namespace Infragistics.Win.UltraWinToolbars
 
         protected ToolBase(string key) : base(key) { }
 
+        /// <summary>Raised (with the manager's ToolValueChanged) when the tool's value changes.</summary>
+        public event ToolEventHandler ToolValueChanged;
+        internal void RaiseToolValueChanged() { ToolValueChanged?.Invoke(this, new ToolEventArgs(this)); }
+
         public UltraToolbarsManager ToolbarsManager { get; internal set; }
         /// <summary>The root tool this instance was made from (itself for a root tool).</summary>
         public ToolBase RootTool { get; internal set; }
@@ -374,6 +378,12 @@ namespace Infragistics.Win.UltraWinToolbars
         }
         public string Text { get { return selectedIndex >= 0 && selectedIndex < ValueList.ValueListItems.Count ? ValueList.ValueListItems[selectedIndex].DisplayText : string.Empty; } }
 
+        public ValueListItem SelectedItem
+        {
+            get { return selectedIndex >= 0 && selectedIndex < ValueList.ValueListItems.Count ? ValueList.ValueListItems[selectedIndex] : null; }
+            set { SelectedIndex = value == null ? -1 : ValueList.ValueListItems.IndexOf(value); }
+        }
+
         internal override ToolStripItem CreateItem()
         {
             ToolStripComboBox item = new ToolStripComboBox { DropDownStyle = ComboBoxStyle.DropDownList };
@@ -392,6 +402,77 @@ namespace Infragistics.Win.UltraWinToolbars
                 foreach (ValueListItem v in ValueList.ValueListItems) combo.Items.Add(v.DisplayText ?? string.Empty);
                 if (selectedIndex < combo.Items.Count) combo.SelectedIndex = selectedIndex;
             }
+        }
+    }
+
+    /// <summary>A text box on a toolbar; typing raises ToolValueChanged, entering it AfterToolEnterEditMode.</summary>
+    public class TextBoxTool : ToolBase
+    {
+        private string text = string.Empty;
+        private int selectionStart;
+        private int selectionLength;
+
+        public TextBoxTool(string key) : base(key) { }
+
+        private TextBoxTool Shared { get { return Root as TextBoxTool ?? this; } }
+
+        public string Text
+        {
+            get { return Shared.text; }
+            set
+            {
+                value = value ?? string.Empty;
+                if (Shared.text == value) return;
+                Shared.text = value;
+                if (ToolbarsManager == null) return;
+                foreach (ToolStripTextBox box in ToolbarsManager.ItemsOf(this).OfType<ToolStripTextBox>()) if (box.Text != value) box.Text = value;
+                ToolbarsManager.OnToolValueChanged(this);
+            }
+        }
+
+        /// <summary>Whether the text box has the focus; setting it True puts the caret in it.</summary>
+        public bool IsInEditMode
+        {
+            get { return Boxes().Any(b => b.Focused); }
+            set
+            {
+                ToolStripTextBox box = Boxes().FirstOrDefault();
+                if (box == null) return;
+                if (value) box.Focus();
+                else if (box.Focused) box.Owner?.Parent?.Focus();
+            }
+        }
+
+        public int SelectionStart
+        {
+            get { return Boxes().FirstOrDefault()?.SelectionStart ?? selectionStart; }
+            set { selectionStart = value; foreach (ToolStripTextBox b in Boxes()) b.SelectionStart = value; }
+        }
+
+        public int SelectionLength
+        {
+            get { return Boxes().FirstOrDefault()?.SelectionLength ?? selectionLength; }
+            set { selectionLength = value; foreach (ToolStripTextBox b in Boxes()) b.SelectionLength = value; }
+        }
+
+        private IEnumerable<ToolStripTextBox> Boxes()
+        {
+            return ToolbarsManager == null ? Enumerable.Empty<ToolStripTextBox>() : ToolbarsManager.ItemsOf(this).OfType<ToolStripTextBox>();
+        }
+
+        internal override ToolStripItem CreateItem()
+        {
+            ToolStripTextBox item = new ToolStripTextBox { Text = Text };
+            Bind(item);
+            item.TextChanged += (s, e) => Text = item.Text;
+            item.Enter += (s, e) => ToolbarsManager?.OnToolEnterEditMode(this);
+            return item;
+        }
+
+        internal override void Apply(ToolStripItem item)
+        {
+            base.Apply(item);
+            if (item is ToolStripTextBox) item.Text = Text;
         }
     }
 
@@ -772,7 +853,19 @@ namespace Infragistics.Win.UltraWinToolbars
         internal void Register(UltraToolbarsDockArea area) { if (!dockAreas.Contains(area)) dockAreas.Add(area); Rebuild(); }
 
         internal void OnToolClick(ToolBase tool) { ToolClick?.Invoke(this, new ToolClickEventArgs(tool, null)); }
-        internal void OnToolValueChanged(ToolBase tool) { ToolValueChanged?.Invoke(this, new ToolEventArgs(tool)); }
+        internal void OnToolValueChanged(ToolBase tool)
+        {
+            ToolValueChanged?.Invoke(this, new ToolEventArgs(tool));
+            tool.RaiseToolValueChanged();
+            if (tool.Root != tool) tool.Root.RaiseToolValueChanged();
+        }
+
+        /// <summary>The ToolStrip items that show instances of the tool.</summary>
+        internal IEnumerable<ToolStripItem> ItemsOf(ToolBase tool)
+        {
+            ToolBase root = tool.Root;
+            return items.Where(i => i.Tag is ToolBase shown && shown.Root == root).ToArray();
+        }
         internal void OnToolEnterEditMode(ToolBase tool) { AfterToolEnterEditMode?.Invoke(this, new AfterToolEnterEditModeEventArgs(tool)); }
         internal void OnGalleryToolItemClick(PopupGalleryTool tool, GalleryToolItem item) { GalleryToolItemClick?.Invoke(this, new GalleryToolItemEventArgs(tool, item)); }
 

@@ -89,5 +89,26 @@ namespace Infragistics.Tests
                 Assert.False(manager.ShowToolbarList(form, Point.Empty));
             }
         }
+
+        [Fact]
+        public void TypingInATextBoxTool_SetsItsTextAndRaisesToolValueChanged()
+        {
+            using (Form form = new Form())
+            {
+                UltraToolbarsManager manager = new UltraToolbarsManager { DockWithinContainer = form };
+                TextBoxTool search = new TextBoxTool("Search");
+                manager.Tools.Add(search);
+                UltraToolbar bar = new UltraToolbar("Main");
+                manager.Toolbars.Add(bar);
+                bar.Tools.AddTool("Search");
+                string changed = null;
+                search.ToolValueChanged += (s, e) => changed = ((TextBoxTool)e.Tool).Text;
+
+                manager.GetToolItem("Search").Text = "abc";
+
+                Assert.Equal("abc", changed);
+                Assert.Equal("abc", search.Text);
+            }
+        }
     }
 }

@@ -129,8 +129,8 @@ Namespace Schema
             Report_To_Xml
             Combined_Detail_XLS
         End Enum
-        Public MustOverride Sub CreateForeignKeyConstraints(dsNew As DataSet)
-        Public MustOverride Sub CreateIndexes(dsNew As DataSet)
+        Public MustOverride Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+        Public MustOverride Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
         Protected MustOverride Sub CreateTableConstraints_Add(dsNew As DataSet)
         Protected MustOverride Sub GetFields_AddAdditionalFields(allFields As DBFieldCollection)
         Public MustOverride ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName

@@ -125,8 +125,6 @@ Namespace ControlUtilities.GridTreeController
 
 #Region " Class Properties "
 
-        Private Property m_UltraData() As UltraWinDataSource.UltraDataSource
-
         Public Property SortSubKey As String
 
 #End Region

@@ -145,7 +145,7 @@ Namespace Helpers.Billing
 #End Region
 
 #Region "PROPERTIES/FIELDS"
-        Public Property Guid As Guid
+        Public Property Guid As Guid Implements BaseCallHistory.Guid
             Get
                 ' There is no null check here or in BilledHistoryGUID, Cost and MissionCost.
                 ' DirectCast needs the stored value to be exactly that type, so DBNull throws.
@@ -156,7 +156,7 @@ Namespace Helpers.Billing
             End Set
         End Property
 
-        Public Property BilledHistoryGUID As Guid
+        Public Property BilledHistoryGUID As Guid Implements BaseCallHistory.BilledHistoryGUID
             Get
                 Return DirectCast(m_drCurrent(m_posBilledHistoryGUID), Guid)
             End Get
@@ -165,7 +165,7 @@ Namespace Helpers.Billing
             End Set
         End Property
 
-        Public Property Cost As Decimal
+        Public Property Cost As Decimal Implements BaseCallHistory.Cost
             Get
                 ' DirectCast does not convert. A column typed Double or Integer throws here
                 ' instead of being read as Decimal.
@@ -176,7 +176,7 @@ Namespace Helpers.Billing
             End Set
         End Property
 
-        Public Property MissionCost As Decimal
+        Public Property MissionCost As Decimal Implements BaseCallHistory.MissionCost
             Get
                 Return DirectCast(m_drCurrent(m_posMissionCost), Decimal)
             End Get
@@ -185,7 +185,7 @@ Namespace Helpers.Billing
             End Set
         End Property
 
-        Public Property CallCount As Integer
+        Public Property CallCount As Integer Implements BaseCallHistory.CallCount
             Get
                 ' A null count reads as 0, so callers can add counts without checking for nulls.
                 If m_drCurrent.IsNull(m_posCallCount) Then Return 0
@@ -195,7 +195,7 @@ Namespace Helpers.Billing
                 m_drCurrent(m_posCallCount) = Value
             End Set
         End Property
-        Public Property TotalMinutes As Double
+        Public Property TotalMinutes As Double Implements BaseCallHistory.TotalMinutes
             Get
                 If m_drCurrent.IsNull(m_posTotalMinutes) Then Return 0
                 ' A null total reads as 0. The column must hold Double values, because DirectCast
@@ -206,7 +206,7 @@ Namespace Helpers.Billing
                 m_drCurrent(m_posTotalMinutes) = Value
             End Set
         End Property
-        Public Property CallType As String
+        Public Property CallType As String Implements BaseCallHistory.CallType
             Get
 
                 ' DBNull cannot be cast to String, so a null CallType throws. Check HasCallType
@@ -221,7 +221,7 @@ Namespace Helpers.Billing
             End Set
         End Property
 
-        Public Property DirectoryNumber As String
+        Public Property DirectoryNumber As String Implements BaseCallHistory.DirectoryNumber
             Get
 
                 Return DirectCast(m_drCurrent(m_posDirectoryNumber), String)
@@ -233,7 +233,7 @@ Namespace Helpers.Billing
 
             End Set
         End Property
-        Public Property OrgGUID As Guid
+        Public Property OrgGUID As Guid Implements BaseCallHistory.OrgGUID
 
             Get
 
@@ -246,7 +246,7 @@ Namespace Helpers.Billing
                 m_drCurrent(m_posOrgGUID) = Value
             End Set
         End Property
-        Public Property TypeOfServiceGUID As Guid
+        Public Property TypeOfServiceGUID As Guid Implements BaseCallHistory.TypeOfServiceGUID
             Get
 
                 If Me.m_drCurrent.IsNull(Me.m_posTypeOfServiceGUID) Then Return Guid.Empty
@@ -259,7 +259,7 @@ Namespace Helpers.Billing
             End Set
         End Property
 
-        Public ReadOnly Property HasCallType As Boolean
+        Public ReadOnly Property HasCallType As Boolean Implements BaseCallHistory.HasCallType
             Get
                 ' Only -1 counts as the column being absent.
                 Return Not (m_posCallType = -1)
@@ -267,20 +267,20 @@ Namespace Helpers.Billing
 
         End Property
 
-        Public ReadOnly Property HasDirectoryNumber As Boolean
+        Public ReadOnly Property HasDirectoryNumber As Boolean Implements BaseCallHistory.HasDirectoryNumber
             Get
                 Return Not (m_posDirectoryNumber = -1)
             End Get
 
         End Property
-        Public ReadOnly Property HasTypeOfService As Boolean
+        Public ReadOnly Property HasTypeOfService As Boolean Implements BaseCallHistory.HasTypeOfService
             Get
                 Return Not (m_posTypeOfServiceGUID = -1)
             End Get
 
         End Property
 
-        Public ReadOnly Property HasOrgGuid As Boolean
+        Public ReadOnly Property HasOrgGuid As Boolean Implements BaseCallHistory.HasOrgGuid
             Get
                 Return Not (m_posOrgGUID = -1)
             End Get
@@ -300,12 +300,12 @@ Namespace Helpers.Billing
         ''' <summary>
         ''' Derived classes name their own columns for these fields.
         ''' </summary>
-        Public MustOverride ReadOnly Property FnBilledHistoryGuid() As String
-        Public MustOverride ReadOnly Property FnCost() As String
-        Public MustOverride ReadOnly Property FnTotalMinutes() As String
-        Public MustOverride ReadOnly Property FnTotalCalls() As String
-        Public MustOverride ReadOnly Property FnOrgGUID() As String
-        Public MustOverride ReadOnly Property FnMissionCost() As String
+        Public MustOverride ReadOnly Property FnBilledHistoryGuid() As String Implements BaseCallHistory.FnBilledHistoryGuid
+        Public MustOverride ReadOnly Property FnCost() As String Implements BaseCallHistory.FnCost
+        Public MustOverride ReadOnly Property FnTotalMinutes() As String Implements BaseCallHistory.FnTotalMinutes
+        Public MustOverride ReadOnly Property FnTotalCalls() As String Implements BaseCallHistory.FnTotalCalls
+        Public MustOverride ReadOnly Property FnOrgGUID() As String Implements BaseCallHistory.FnOrgGUID
+        Public MustOverride ReadOnly Property FnMissionCost() As String Implements BaseCallHistory.FnMissionCost
 
 #End Region
 

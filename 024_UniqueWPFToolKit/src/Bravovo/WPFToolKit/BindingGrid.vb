@@ -1,7 +1,7 @@
 Imports Unique.WPFToolKit
 Imports System.Windows
 
-Namespace Global.Bravovo.WPFToolKit
+Namespace Global.Unique.WPFToolKit
 Public Class BindingGrid
     Inherits System.Windows.Controls.ListView
     Shared Sub New()

@@ -3,9 +3,9 @@ Imports System.Windows
 Imports System.Windows.Controls
 Imports System.Windows.Media
 Imports System.Collections.ObjectModel
-Imports Bravovo.Utilities.GlobalSearch
+Imports Unique.Utilities.GlobalSearch
 
-Namespace Global.Bravovo.WPFToolKit
+Namespace Global.Unique.WPFToolKit
 
     Partial Public Class GlobalSearchResults
         Inherits UserControl

@@ -2,7 +2,7 @@ Imports Unique.WPFToolKit
 Imports System.Windows
 Imports System.Windows.Controls
 
-Namespace Global.Bravovo.WPFToolKit
+Namespace Global.Unique.WPFToolKit
 Public Class SearchBox
     Inherits Control
 

@@ -4,7 +4,7 @@ Imports System.Windows.Controls
 Imports System.Windows.Data
 Imports System.Reflection
 
-Namespace Global.Bravovo.WPFToolKit
+Namespace Global.Unique.WPFToolKit
 Public Class SingleRecordEditControl
 
     Private m_dataSource As Object

@@ -1,9 +1,9 @@
 Imports Unique.WPFToolKit
 Imports System.Windows.Controls
 Imports System.Collections.ObjectModel
-Imports Bravovo.Utilities
+Imports Unique.Utilities
 
-Namespace Global.Bravovo.WPFToolKit
+Namespace Global.Unique.WPFToolKit
 Public Class WPFChecklist
 
     Public Property ItemsSource() As ObservableCollection(Of ChecklistViewModel)

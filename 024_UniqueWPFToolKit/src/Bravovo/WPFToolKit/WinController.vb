@@ -1,13 +1,13 @@
 Imports Unique.WPFToolKit
 Imports System.Windows
-Imports Bravovo.Framework.UI
-Imports Bravovo.CoreBase.Root
-Imports Bravovo.CoreBase.Root.Interfaces
+Imports Unique.Framework.UI
+Imports Unique.CoreBase.Root
+Imports Unique.CoreBase.Root.Interfaces
 Imports System.Windows.Controls
 Imports System.Windows.Markup
-Imports Bravovo.Utilities
+Imports Unique.Utilities
 
-Namespace Global.Bravovo.WPFToolKit
+Namespace Global.Unique.WPFToolKit
 Public Class WinController
 
     ''' <summary>

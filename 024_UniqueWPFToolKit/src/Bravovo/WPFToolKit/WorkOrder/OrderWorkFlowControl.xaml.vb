@@ -1,23 +1,23 @@
 Imports Unique.WPFToolKit
 Imports System.Windows
 Imports System.Windows.Controls.Primitives
-Imports Bravovo.Framework.Orders
-Imports Bravovo.Framework.Orders.CustomBO.WorkFlow
-Imports Bravovo.Framework.Orders.CustomBO.WorkFlow.MVP
-Imports Bravovo.Framework.Orders.CustomBO.WorkFlow.Model
-Imports Bravovo.Framework.Orders.CustomBO.WorkFlow.OLD_DATA
-Imports Bravovo.Framework.UI
-Imports Bravovo.Utilities
-Imports Bravovo.WPFToolKit.UserControl
+Imports Unique.Framework.Orders
+Imports Unique.Framework.Orders.CustomBO.WorkFlow
+Imports Unique.Framework.Orders.CustomBO.WorkFlow.MVP
+Imports Unique.Framework.Orders.CustomBO.WorkFlow.Model
+Imports Unique.Framework.Orders.CustomBO.WorkFlow.OLD_DATA
+Imports Unique.Framework.UI
+Imports Unique.Utilities
+Imports Unique.WPFToolKit.UserControl
 
-Namespace Global.Bravovo.WPFToolKit.WorkOrder
+Namespace Global.Unique.WPFToolKit.WorkOrder
 
     ''' <summary>
     ''' View half of the work-flow MVP pair. Every option handler ignores events until BindModel has
     ''' supplied the model.
     ''' </summary>
     Public Class OrderWorkFlowControl
-        Implements Bravovo.Framework.Orders.CustomBO.WorkFlow.MVP.IWorkFlowView
+        Implements Unique.Framework.Orders.CustomBO.WorkFlow.MVP.IWorkFlowView
 
         Private m_exceptionPresenter As New ExceptionPresenter
 
@@ -27,8 +27,8 @@ Namespace Global.Bravovo.WPFToolKit.WorkOrder
         Private m_workflow As Model.WorkFlowMain
 
         Public Class ZoomLevelChangedEventArgs
-            Implements Bravovo.Framework.Orders.CustomBO.WorkFlow.MVP.IZoomLevelChangedEventArgs
-            Public Property WPFArgs As System.Windows.DependencyPropertyChangedEventArgs Implements Bravovo.Framework.Orders.CustomBO.WorkFlow.MVP.IZoomLevelChangedEventArgs.WPFArgs
+            Implements Unique.Framework.Orders.CustomBO.WorkFlow.MVP.IZoomLevelChangedEventArgs
+            Public Property WPFArgs As System.Windows.DependencyPropertyChangedEventArgs Implements Unique.Framework.Orders.CustomBO.WorkFlow.MVP.IZoomLevelChangedEventArgs.WPFArgs
         End Class
 
         ''' <summary>
@@ -65,7 +65,7 @@ Namespace Global.Bravovo.WPFToolKit.WorkOrder
 
 #Region " Main and Init "
 
-        Public Sub BindModel(ByVal p_workFlowModel As Bravovo.Framework.Orders.CustomBO.WorkFlow.Model.WorkFlowMain) Implements MVP.IWorkFlowView.BindModel
+        Public Sub BindModel(ByVal p_workFlowModel As Unique.Framework.Orders.CustomBO.WorkFlow.Model.WorkFlowMain) Implements MVP.IWorkFlowView.BindModel
             m_workflow = p_workFlowModel
 
             ' If loading failed, the exception is shown in cntRoot and the rest is skipped. The
