@@ -9,6 +9,8 @@ Public Module Main
     Public Property TurnOffSystemNotifications As Boolean
     Public Property ShowLineClassCodeFixCommand As Boolean
     Public Property ShowSetDestroyerCommand As Boolean
+    ''' <summary>True once the main window runs.</summary>
+    Public Property IsRunning As Boolean
 
     Public Sub Main()
         ' HELP is printed for a console as well, since the help box needs a screen to be read.
@@ -23,8 +25,10 @@ Public Module Main
         ShowSetDestroyerCommand = Code.LocalSettings.ShowMassSetDelete
 
         Application.EnableVisualStyles()
+        UICore.CoreSettingsManager.Initialize()
         Dim frmMain As FrmMenu = New StartupManager().Launch()
         If frmMain Is Nothing Then Exit Sub
+        IsRunning = True
         Application.Run(frmMain)
     End Sub
 

@@ -42,6 +42,9 @@ Public Class ADOMod
     ''' </summary>
     Public Enum ColumnDefaultConstraintProperties
         [Default]
+        ' Other names the code uses for the same key.
+        DefaultEnum = [Default]
+        DefaultValueCode = [Default]
     End Enum
 
     Public Enum EnumIndexExtendedProperties

@@ -85,6 +85,7 @@ Public Module Extensions
     ''' Both names are lowered before comparing, so the match ignores case. It scans every column in
     ''' order, and a null columnName throws.
     ''' </summary>
+    <Runtime.CompilerServices.Extension()>
     Public Function HasColumn(dr As IDataRecord, columnName As [String]) As Boolean
         For i As Integer = 0 To dr.FieldCount - 1
             If dr.GetName(i).ToLower() = columnName.ToLower() Then

@@ -9,4 +9,8 @@ Public Enum SQLAggregateFunction
     COUNT
     NONE
     AVG
+    ' DISTINCT list, and a bit column selected as it is: both are written without a function name.
+    Distinct
+    ReturnBitAsSelectField
+    NoAggregate = NONE
 End Enum

@@ -59,7 +59,7 @@ Partial Public Class BOEditGrid
   ''' </summary>
   Private m_dataSource As Object = String.Empty
   <System.ComponentModel.DefaultValue("")>
-    Public Property DataSource() As Object
+    Public Property DataSource() As Object Implements IDataSourceTarget.DataSource
         Get
             Return m_dataSource
         End Get

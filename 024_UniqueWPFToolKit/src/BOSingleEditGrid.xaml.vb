@@ -58,7 +58,7 @@ Public Class BOSingleEditGrid
     End Property
 
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
-  Public Property ParentView() As IStandardView Implements IDataSourceTarget.ParentView
+  Public Property ParentView() As IStandardView
 
     Private Sub ClearDataSource()
         Me.LstItems.Items.Clear()

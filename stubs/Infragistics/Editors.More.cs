@@ -334,6 +334,8 @@ namespace Infragistics.Win.UltraWinEditors
         public DefaultEditorOwnerSettings Settings { get; }
     }
 
+    public delegate void BeforeEditorButtonDropDownEventHandler(object sender, BeforeEditorButtonDropDownEventArgs e);
+
     public class BeforeEditorButtonDropDownEventArgs : CancelEventArgs
     {
         public BeforeEditorButtonDropDownEventArgs(DropDownEditorButton button, object context) { Button = button; Context = context; }

@@ -95,6 +95,8 @@ namespace Infragistics.Win.UltraWinEditors
         public event EditorButtonEventHandler EditorButtonClick;
         public event EventHandler AfterEnterEditMode;
         public event EventHandler AfterExitEditMode;
+        /// <summary>Raised before a drop-down button opens its control; Cancel keeps it shut.</summary>
+        public event BeforeEditorButtonDropDownEventHandler BeforeEditorButtonDropDown;
 
         protected virtual void OnValueChanged(EventArgs e) { ValueChanged?.Invoke(this, e); }
 
@@ -171,12 +173,37 @@ namespace Infragistics.Win.UltraWinEditors
         protected virtual void OnEditorButtonClick(EditorButton button)
         {
             DropDownEditorButton dropDown = button as DropDownEditorButton;
-            if (dropDown?.Control != null)
-            {
-                Rectangle screen = RectangleToScreen(ClientRectangle);
-                DropDownManager.DropDown(dropDown, dropDown.Control, this, null, screen, dropDown.Control.Size, new Point(screen.Left, screen.Bottom), true);
-            }
+            if (dropDown?.Control != null) DropDownButton(dropDown, this, RectangleToScreen(ClientRectangle));
             EditorButtonClick?.Invoke(this, new EditorButtonEventArgs(button, this));
+        }
+
+        /// <summary>
+        /// Opens the button's control below the screen rectangle, for this editor or a grid cell it
+        /// edits (the context); False when BeforeEditorButtonDropDown cancels it.
+        /// </summary>
+        internal bool DropDownButton(DropDownEditorButton dropDown, object context, Rectangle screen)
+        {
+            BeforeEditorButtonDropDownEventArgs e = new BeforeEditorButtonDropDownEventArgs(dropDown, context);
+            BeforeEditorButtonDropDown?.Invoke(this, e);
+            if (e.Cancel) return false;
+            return DropDownManager.DropDown(dropDown, dropDown.Control, this, null, screen, dropDown.Control.Size, new Point(screen.Left, screen.Bottom), true);
+        }
+
+        /// <summary>The first drop-down button (right, then left) that has a control.</summary>
+        internal DropDownEditorButton FirstDropDownButton
+        {
+            get
+            {
+                IEnumerable<EditorButton> all = (buttonsRight ?? Enumerable.Empty<EditorButton>()).Concat(buttonsLeft ?? Enumerable.Empty<EditorButton>());
+                return all.OfType<DropDownEditorButton>().FirstOrDefault(b => b.Control != null);
+            }
+        }
+
+        /// <summary>Closes the drop-downs of the editor's buttons.</summary>
+        public void CloseEditorButtonDropDowns()
+        {
+            foreach (EditorButton b in (buttonsRight ?? Enumerable.Empty<EditorButton>()).Concat(buttonsLeft ?? Enumerable.Empty<EditorButton>()))
+                if (b is DropDownEditorButton) DropDownManager.CloseDropDown(b);
         }
 
         public virtual void BeginInit() { }
@@ -193,6 +220,9 @@ namespace Infragistics.Win.UltraWinEditors
             textBox.TextChanged += (s, e) => OnValueChanged(e);
         }
         public TextBox TextBox { get { return textBox; } }
+        public int TextLength { get { return textBox.TextLength; } }
+        /// <summary>The look of the text box while it is empty.</summary>
+        public Appearance NullTextAppearance { get; set; }
         public bool Multiline { get { return textBox.Multiline; } set { textBox.Multiline = value; } }
         public bool ReadOnly { get { return textBox.ReadOnly; } set { textBox.ReadOnly = value; } }
         public int MaxLength { get { return textBox.MaxLength; } set { textBox.MaxLength = value; } }

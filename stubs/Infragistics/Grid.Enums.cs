@@ -121,7 +121,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridBand Band { get; }
     }
 
-    public class ErrorEventArgs : EventArgs
+    public partial class ErrorEventArgs : EventArgs
     {
         public ErrorEventArgs(Exception exception, string errorText) { Exception = exception; ErrorText = errorText; }
         public Exception Exception { get; }

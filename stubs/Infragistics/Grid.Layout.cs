@@ -23,7 +23,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>Behaviour and appearance settings of a layout or band; the grid applies them to its DataGridView.</summary>
-    public class UltraGridOverride : SubObjectBase
+    public partial class UltraGridOverride : SubObjectBase
     {
         internal event EventHandler Changed;
         private void Set<T>(ref T field, T value) { field = value; Changed?.Invoke(this, EventArgs.Empty); }
@@ -133,7 +133,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>One level of the data shown by the grid; band 0 is the rows of the data source.</summary>
-    public class UltraGridBand : KeyedSubObjectBase
+    public partial class UltraGridBand : KeyedSubObjectBase
     {
         private ColumnsCollection columns;
         private UltraGridOverride overrideSettings;
@@ -181,7 +181,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow AddNew() { return Grid?.AddNewRow(); }
     }
 
-    public class ColumnHeader : SubObjectBase, Layout.ILayoutItem
+    public partial class ColumnHeader : SubObjectBase, Layout.ILayoutItem
     {
         private readonly UltraGridColumn column;
         private string caption;
@@ -211,7 +211,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>A column of a band; its settings are held here and shown by the DataGridViewColumn bound to it.</summary>
-    public class UltraGridColumn : KeyedSubObjectBase, Layout.ILayoutItem
+    public partial class UltraGridColumn : KeyedSubObjectBase, Layout.ILayoutItem
     {
         private ColumnHeader header;
         private Appearance cellAppearance;
@@ -321,6 +321,7 @@ namespace Infragistics.Win.UltraWinGrid
             GridColumn = gridColumn;
             gridColumn.Tag = this;
             if (header != null && header.Caption != null) gridColumn.HeaderText = header.Caption;
+            header?.ShowCaption();
             gridColumn.Visible = !hidden;
             if (width > 0) gridColumn.Width = width;
             if (format != null) gridColumn.DefaultCellStyle.Format = format;

@@ -14,7 +14,7 @@ namespace Infragistics.Win.UltraWinGrid
 {
     /// <summary>The data grid: a UserControl hosting a DataGridView that shows band 0 of the data source.</summary>
     [ToolboxItem(true)]
-    public class UltraGrid : UserControl, ISupportInitialize
+    public partial class UltraGrid : UserControl, ISupportInitialize
     {
         private readonly DataGridView grid;
         private readonly UltraGridLayout displayLayout;
@@ -98,6 +98,7 @@ namespace Infragistics.Win.UltraWinGrid
             grid.KeyDown += (s, e) => OnKeyDown(e);
             grid.KeyUp += (s, e) => OnKeyUp(e);
             grid.KeyPress += (s, e) => OnKeyPress(e);
+            HookMoreEvents();
         }
 
         private MouseEventArgs Translate(MouseEventArgs e)
@@ -648,6 +649,13 @@ namespace Infragistics.Win.UltraWinGrid
         private void Grid_DataError(object sender, DataGridViewDataErrorEventArgs e)
         {
             ErrorEventArgs args = new ErrorEventArgs(e.Exception, e.Exception?.Message);
+            if (e.RowIndex >= 0 && e.RowIndex < grid.Rows.Count && !grid.Rows[e.RowIndex].IsNewRow)
+            {
+                UltraGridRow row = WrapRow(grid.Rows[e.RowIndex]);
+                UltraGridCell cell = e.ColumnIndex >= 0 && grid.Columns[e.ColumnIndex].Tag is UltraGridColumn column ? row.Cells[column] : null;
+                object invalid = grid.IsCurrentCellInEditMode && grid.CurrentCell != null && grid.CurrentCell.RowIndex == e.RowIndex ? grid.EditingControl?.Text : null;
+                args.DataErrorInfo = new DataErrorInfo(cell, row, e.Exception, invalid);
+            }
             Error?.Invoke(this, args);
             e.ThrowException = false;
             if (Error == null && e.Exception != null && !args.Cancel)
@@ -662,7 +670,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>The rows of band 0, in display order.</summary>
-    public class RowsCollection : IEnumerable<UltraGridRow>, IEnumerable
+    public partial class RowsCollection : IEnumerable<UltraGridRow>, IEnumerable
     {
         private readonly UltraGrid grid;
         internal RowsCollection(UltraGrid grid) { this.grid = grid; }
@@ -723,7 +731,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>A row of the grid: its cells, the list object it shows, its state and appearance.</summary>
-    public class UltraGridRow : SubObjectBase
+    public partial class UltraGridRow : SubObjectBase
     {
         private readonly UltraGrid grid;
         private CellsCollection cells;
@@ -903,7 +911,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>A cell: the value of one column in one row.</summary>
-    public class UltraGridCell : SubObjectBase
+    public partial class UltraGridCell : SubObjectBase
     {
         private Appearance appearance;
         private Activation? activation;

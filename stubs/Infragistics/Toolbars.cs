@@ -57,13 +57,15 @@ namespace Infragistics.Win.UltraWinToolbars
     public class SharedProps : SubObjectBase
     {
         internal event EventHandler Changed;
-        private string caption, toolTipText;
+        private string caption, toolTipText, descriptionOnMenu;
         private bool enabled = true, visible = true;
         private Shortcut shortcut;
         private ToolAppearances small, large;
         private void Raise() { Changed?.Invoke(this, EventArgs.Empty); }
         public string Caption { get { return caption; } set { caption = value; Raise(); } }
         public string ToolTipText { get { return toolTipText; } set { toolTipText = value; Raise(); } }
+        /// <summary>A description shown for the tool; the tool tip when it has none of its own.</summary>
+        public string DescriptionOnMenu { get { return descriptionOnMenu; } set { descriptionOnMenu = value; Raise(); } }
         public bool Enabled { get { return enabled; } set { enabled = value; Raise(); } }
         public bool Visible { get { return visible; } set { visible = value; Raise(); } }
         public Shortcut Shortcut { get { return shortcut; } set { shortcut = value; Raise(); } }
@@ -133,13 +135,19 @@ namespace Infragistics.Win.UltraWinToolbars
     public delegate void BeforeToolbarListDropdownEventHandler(object sender, BeforeToolbarListDropdownEventArgs e);
 
     /// <summary>Raised before the list of toolbars (a right click on a toolbar) opens; Cancel keeps it shut.</summary>
-    public class BeforeToolbarListDropdownEventArgs : CancelEventArgs { }
+    public partial class BeforeToolbarListDropdownEventArgs : CancelEventArgs
+    {
+        public BeforeToolbarListDropdownEventArgs(ToolBase tool, Point screenPoint) { Tool = tool; ScreenPoint = screenPoint; }
+        /// <summary>The tool under the mouse, or null.</summary>
+        public ToolBase Tool { get; }
+        public Point ScreenPoint { get; }
+    }
 
     /// <summary>
     /// A tool. The manager's Tools hold the root tools; toolbars, menus and ribbon groups hold
     /// instances of them (same key) that share SharedProps.
     /// </summary>
-    public abstract class ToolBase : KeyedSubObjectBase
+    public abstract partial class ToolBase : KeyedSubObjectBase
     {
         private SharedProps sharedProps;
         private InstanceProps instanceProps;
@@ -218,7 +226,7 @@ namespace Infragistics.Win.UltraWinToolbars
         internal virtual void Apply(ToolStripItem item)
         {
             item.Text = Caption;
-            item.ToolTipText = SharedProps.ToolTipText;
+            item.ToolTipText = SharedProps.ToolTipText ?? SharedProps.DescriptionOnMenu;
             item.Enabled = SharedProps.Enabled;
             item.Visible = VisibleResolved;
             item.Image = SharedProps.SmallImage;
@@ -247,7 +255,7 @@ namespace Infragistics.Win.UltraWinToolbars
     }
 
     /// <summary>A button that stays checked or unchecked.</summary>
-    public class StateButtonTool : ToolBase
+    public partial class StateButtonTool : ToolBase
     {
         private bool isChecked;
         public StateButtonTool(string key) : base(key) { }
@@ -294,7 +302,7 @@ namespace Infragistics.Win.UltraWinToolbars
     }
 
     /// <summary>A tool that drops down a menu of tools.</summary>
-    public class PopupMenuTool : ToolBase
+    public partial class PopupMenuTool : ToolBase
     {
         private ToolsCollection tools;
         public PopupMenuTool(string key) : base(key) { }
@@ -405,6 +413,47 @@ namespace Infragistics.Win.UltraWinToolbars
         }
     }
 
+    /// <summary>A combo box listing the installed font families; Value is the chosen family name.</summary>
+    public class FontListTool : ComboBoxTool
+    {
+        public FontListTool(string key) : base(key)
+        {
+            foreach (FontFamily family in FontFamily.Families) ValueList.ValueListItems.Add(family.Name, family.Name);
+        }
+    }
+
+    /// <summary>A button whose drop-down picks a colour (SelectedColor); picking one raises ToolValueChanged.</summary>
+    public class PopupColorPickerTool : ToolBase
+    {
+        private Color selectedColor = Color.Black;
+
+        public PopupColorPickerTool(string key) : base(key) { }
+
+        public Color SelectedColor
+        {
+            get { return Root is PopupColorPickerTool root && root != this ? root.SelectedColor : selectedColor; }
+            set
+            {
+                if (Root is PopupColorPickerTool root && root != this) { root.SelectedColor = value; return; }
+                if (selectedColor == value) return;
+                selectedColor = value;
+                ToolbarsManager?.OnToolValueChanged(this);
+            }
+        }
+
+        internal override ToolStripItem CreateItem()
+        {
+            ToolStripButton item = new ToolStripButton();
+            Bind(item);
+            item.Click += (s, e) =>
+            {
+                using (ColorDialog dialog = new ColorDialog { Color = SelectedColor })
+                    if (dialog.ShowDialog(item.Owner?.FindForm()) == DialogResult.OK) SelectedColor = dialog.Color;
+            };
+            return item;
+        }
+    }
+
     /// <summary>A text box on a toolbar; typing raises ToolValueChanged, entering it AfterToolEnterEditMode.</summary>
     public class TextBoxTool : ToolBase
     {
@@ -507,7 +556,7 @@ namespace Infragistics.Win.UltraWinToolbars
     }
 
     /// <summary>An item of a gallery tool.</summary>
-    public class GalleryToolItem : KeyedSubObjectBase
+    public partial class GalleryToolItem : KeyedSubObjectBase
     {
         public GalleryToolItem(string key) : base(key) { }
         public GalleryToolItem(string key, string title) : base(key) { Title = title; }
@@ -522,7 +571,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public Appearance Appearance { get { return appearance ?? (appearance = new Appearance()); } set { appearance = value; } }
     }
 
-    public class GalleryToolItemEventArgs : EventArgs
+    public partial class GalleryToolItemEventArgs : EventArgs
     {
         public GalleryToolItemEventArgs(PopupGalleryTool tool, GalleryToolItem item) { Tool = tool; Item = item; }
         public PopupGalleryTool Tool { get; }
@@ -537,7 +586,7 @@ namespace Infragistics.Win.UltraWinToolbars
     }
 
     /// <summary>A gallery of items shown as a drop-down menu; clicking an item raises GalleryToolItemClick.</summary>
-    public class PopupGalleryTool : ToolBase
+    public partial class PopupGalleryTool : ToolBase
     {
         private GalleryToolItemsCollection items;
         private GalleryToolItemGroupsCollection groups;
@@ -553,6 +602,7 @@ namespace Infragistics.Win.UltraWinToolbars
             item.DropDownOpening += (s, e) =>
             {
                 item.DropDownItems.Clear();
+                shownItems.Clear();
                 if (groups == null || groups.Count == 0) AddGalleryItems(item, Items);
                 else
                     foreach (GalleryToolItemGroup group in groups)
@@ -565,20 +615,26 @@ namespace Infragistics.Win.UltraWinToolbars
             return item;
         }
 
+        /// <summary>The menu items that show the gallery's items in its open drop-down.</summary>
+        internal readonly Dictionary<GalleryToolItem, ToolStripMenuItem> shownItems = new Dictionary<GalleryToolItem, ToolStripMenuItem>();
+
         private void AddGalleryItems(ToolStripDropDownButton item, IEnumerable<GalleryToolItem> galleryItems)
         {
             foreach (GalleryToolItem g in galleryItems)
             {
                 GalleryToolItem captured = g;
-                ToolStripMenuItem mi = new ToolStripMenuItem(g.Title ?? g.Key, g.Settings.Appearance.Image as Image) { ToolTipText = g.Description };
+                ToolStripMenuItem mi = new ToolStripMenuItem(g.Title ?? g.Key, g.Settings.Appearance.Image as Image) { ToolTipText = g.Description, Tag = captured };
                 mi.Click += (s2, e2) => ToolbarsManager?.OnGalleryToolItemClick(this, captured);
+                mi.MouseEnter += (s2, e2) => ToolbarsManager?.OnGalleryToolActiveItemChange(this, captured);
+                mi.MouseUp += (s2, e2) => { if (e2.Button == MouseButtons.Right) ToolbarsManager?.ShowToolbarList(item.DropDown, item.DropDown.PointToClient(Control.MousePosition), this); };
+                shownItems[captured] = mi;
                 item.DropDownItems.Add(mi);
             }
         }
     }
 
     /// <summary>Tools of the manager (root tools) or of a toolbar, menu or ribbon group (instances).</summary>
-    public class ToolsCollection : KeyedSubObjectsCollectionBase<ToolBase>
+    public partial class ToolsCollection : KeyedSubObjectsCollectionBase<ToolBase>
     {
         private readonly UltraToolbarsManager manager;
         private readonly object owner;
@@ -639,7 +695,7 @@ namespace Infragistics.Win.UltraWinToolbars
     }
 
     /// <summary>A toolbar docked in one of the host's dock areas.</summary>
-    public class UltraToolbar : KeyedSubObjectBase
+    public partial class UltraToolbar : KeyedSubObjectBase
     {
         private ToolsCollection tools;
         private bool visible = true;
@@ -692,7 +748,7 @@ namespace Infragistics.Win.UltraWinToolbars
     }
 
     /// <summary>A tab of the ribbon.</summary>
-    public class RibbonTab : KeyedSubObjectBase
+    public partial class RibbonTab : KeyedSubObjectBase
     {
         private RibbonGroupCollection groups;
         private UltraToolbarsManager manager;
@@ -750,7 +806,7 @@ namespace Infragistics.Win.UltraWinToolbars
     }
 
     /// <summary>The ribbon: tabs of groups of tools, the application menu and the quick access toolbar.</summary>
-    public class Ribbon : SubObjectBase
+    public partial class Ribbon : SubObjectBase
     {
         private readonly UltraToolbarsManager manager;
         private readonly RibbonHolder holder = new RibbonHolder();
@@ -804,7 +860,7 @@ namespace Infragistics.Win.UltraWinToolbars
     /// The toolbars manager: holds the tools, toolbars and ribbon and shows them in the dock
     /// areas of DockWithinContainer (made when the designer placed none).
     /// </summary>
-    public class UltraToolbarsManager : Component, ISupportInitialize
+    public partial class UltraToolbarsManager : Component, ISupportInitialize
     {
         private ToolsCollection tools;
         private UltraToolbarsCollection toolbars;
@@ -881,9 +937,9 @@ namespace Infragistics.Win.UltraWinToolbars
         /// The list of toolbars, each checked while shown; clicking one shows or hides it. Returns
         /// False when BeforeToolbarListDropdown cancels it.
         /// </summary>
-        internal bool ShowToolbarList(Control control, Point location)
+        internal bool ShowToolbarList(Control control, Point location, ToolBase tool)
         {
-            BeforeToolbarListDropdownEventArgs e = new BeforeToolbarListDropdownEventArgs();
+            BeforeToolbarListDropdownEventArgs e = new BeforeToolbarListDropdownEventArgs(tool, control.PointToScreen(location));
             BeforeToolbarListDropdown?.Invoke(this, e);
             if (e.Cancel || toolbars == null) return false;
             ContextMenuStrip menu = new ContextMenuStrip();
@@ -935,7 +991,7 @@ namespace Infragistics.Win.UltraWinToolbars
             {
                 UltraToolbarsDockArea top = Area(DockedPosition.Top);
                 TabControl tabControl = new TabControl { Dock = DockStyle.Top, Height = 86 };
-                foreach (RibbonTab tab in ribbon.Tabs.Where(t => t.Visible))
+                foreach (RibbonTab tab in ribbon.Tabs.Where(t => t.Visible && (t.ContextualTabGroup == null || t.ContextualTabGroup.Visible)))
                 {
                     TabPage page = new TabPage(tab.Caption ?? tab.Key) { Tag = tab };
                     ToolStrip strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, ImageScalingSize = new Size(24, 24) };
@@ -944,6 +1000,7 @@ namespace Infragistics.Win.UltraWinToolbars
                         if (strip.Items.Count > 0) strip.Items.Add(new ToolStripSeparator());
                         AddTools(strip.Items, group.Tools, group);
                     }
+                    HookToolbarList(strip);
                     page.Controls.Add(strip);
                     tabControl.TabPages.Add(page);
                 }
@@ -968,7 +1025,7 @@ namespace Infragistics.Win.UltraWinToolbars
                     strip.GripStyle = ToolStripGripStyle.Hidden;
                     if (bar.DockedPosition == DockedPosition.Left || bar.DockedPosition == DockedPosition.Right) strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow;
                     AddTools(strip.Items, bar.Tools, bar);
-                    strip.MouseUp += (s, e) => { if (e.Button == MouseButtons.Right) ShowToolbarList((Control)s, e.Location); };
+                    HookToolbarList(strip);
                     bar.Strip = strip;
                     Area(bar.DockedPosition)?.AddStrip(strip);
                 }
@@ -998,7 +1055,7 @@ namespace Infragistics.Win.UltraWinToolbars
 
     /// <summary>An edge of the host (designer-placed) where toolbars dock.</summary>
     [ToolboxItem(false)]
-    public class UltraToolbarsDockArea : Panel
+    public partial class UltraToolbarsDockArea : Panel
     {
         private UltraToolbarsManager manager;
         private DockedPosition dockedPosition;

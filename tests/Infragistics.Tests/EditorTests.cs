@@ -76,5 +76,19 @@ namespace Infragistics.Tests
                 Assert.Equal("tip", cell.ToolTipText);
             }
         }
+
+        [Fact]
+        public void FormattedTextEditor_BoldWrapsTheSelectionInTheMarkup()
+        {
+            Infragistics.Win.FormattedLinkLabel.UltraFormattedTextEditor editor = new Infragistics.Win.FormattedLinkLabel.UltraFormattedTextEditor { Value = "say hi" };
+            TextBox box = (TextBox)editor.Controls[0];
+            box.Select(4, 2);
+
+            Assert.True(editor.PerformAction(Infragistics.Win.FormattedLinkLabel.FormattedLinkEditorAction.Bold, false, false));
+
+            Assert.Equal("say <b>hi</b>", editor.Value);
+            box.Select(0, editor.Value.ToString().Length);
+            Assert.Equal("say hi", editor.EditInfo.GetSelectedValueAsString(true));
+        }
     }
 }

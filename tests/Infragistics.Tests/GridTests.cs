@@ -199,5 +199,46 @@ namespace Infragistics.Tests
                 Assert.Same(combo.SelectedRow, picked);
             }
         }
+
+        [Fact]
+        public void Summaries_AddUpTheColumnOverTheRows()
+        {
+            using (Form form = new Form())
+            {
+                UltraGrid grid = BoundGrid(People(), form);
+                UltraGridBand band = grid.DisplayLayout.Bands[0];
+
+                SummarySettings sum = band.Summaries.Add("S", SummaryType.Sum, band.Columns["Id"], SummaryPosition.Right);
+                band.Summaries.Add("C", SummaryType.Count, band.Columns["Name"], SummaryPosition.Right);
+
+                Assert.Equal(6m, grid.Rows.SummaryValues["S"].Value);
+                Assert.Equal(3, grid.Rows.SummaryValues["C"].Value);
+                Assert.Same(sum, grid.Rows.SummaryValues[0].SummarySettings);
+            }
+        }
+
+        [Fact]
+        public void HeaderCheckBox_CancelledChange_KeepsTheCells()
+        {
+            using (Form form = new Form())
+            {
+                DataTable table = new DataTable();
+                table.Columns.Add("On", typeof(bool));
+                table.Rows.Add(false);
+                UltraGrid grid = BoundGrid(table, form);
+                UltraGridColumn column = grid.DisplayLayout.Bands[0].Columns["On"];
+                column.Header.CheckBoxVisibility = HeaderCheckBoxVisibility.Always;
+                bool cancel = true;
+                grid.BeforeHeaderCheckStateChanged += (s, e) => e.Cancel = cancel;
+
+                column.Header.ToggleCheckBox(grid);
+                Assert.Equal(false, table.Rows[0]["On"]);
+
+                cancel = false;
+                column.Header.ToggleCheckBox(grid);
+                Assert.Equal(true, table.Rows[0]["On"]);
+                Assert.Equal(System.Windows.Forms.CheckState.Checked, column.Header.CheckState);
+            }
+        }
     }
 }

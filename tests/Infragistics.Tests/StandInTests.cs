@@ -53,5 +53,27 @@ namespace Infragistics.Tests
             foreach (char key in "C8/0=") calc.Press(key);
             Assert.Equal("Cannot divide by zero", calc.Text);
         }
+
+        [Fact]
+        public void Chart_DrawsABoundTablesBars_AndAsksForTheTextWhenThereIsNoData()
+        {
+            Infragistics.Win.UltraWinChart.UltraChart chart = new Infragistics.Win.UltraWinChart.UltraChart { Size = new System.Drawing.Size(200, 100), BackColor = System.Drawing.Color.White };
+            DataTable table = new DataTable();
+            table.Columns.Add("Region", typeof(string));
+            table.Columns.Add("Used", typeof(int));
+            string asked = null;
+            chart.InvalidDataReceived += (s, e) => { asked = e.Text; e.Text = "No data available"; };
+            chart.DataSource = table;
+
+            chart.DataBind();
+            Assert.NotNull(asked);
+
+            table.Rows.Add("North", 5);
+            asked = null;
+            chart.DataBind();
+            Assert.Null(asked);
+            using (System.Drawing.Bitmap image = (System.Drawing.Bitmap)chart.Image)
+                Assert.NotEqual(System.Drawing.Color.White.ToArgb(), image.GetPixel(150, 40).ToArgb());
+        }
     }
 }

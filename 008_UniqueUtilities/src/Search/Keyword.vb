@@ -8,5 +8,15 @@ Public Enum Keyword
     AndKeyword
     OrKeyword
     HavingKeyword
+    ' Other names the code uses for the same keywords.
+    SpaceOnly = None
+    Where = WhereKeyword
+    KwWhere = WhereKeyword
+    [And] = AndKeyword
+    And_ = AndKeyword
+    KwAnd = AndKeyword
+    [Or] = OrKeyword
+    Or_ = OrKeyword
+    Having = HavingKeyword
 End Enum
 End Namespace

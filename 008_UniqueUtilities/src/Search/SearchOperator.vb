@@ -6,6 +6,7 @@ Public Enum SearchOperator
    ''' </summary>
    [AND]
    [OR]
+   AndOperator = [AND]
 End Enum
 
 End Namespace

@@ -74,8 +74,8 @@ Namespace Binding.ADONet
       Private Class ColumnProperties
 
          Public Sub New(ByVal dCol As DataColumn)
-            IsSystemRequired = Unique.Meta.Properties.ColumnIsRequiredBySystem(dCol)
-            IsAdminRequired = Unique.Meta.Properties.ColumnIsRequiredByAdmin(dCol)
+            IsSystemRequired = Properties.ColumnIsRequiredBySystem(dCol)
+            IsAdminRequired = Properties.ColumnIsRequiredByAdmin(dCol)
             ' Required when either the administrator or the system requires it.
             IsRequired = IsAdminRequired OrElse IsSystemRequired
 

@@ -35,8 +35,8 @@ Namespace Root.DAOCore
         ''' The result is Integer?. With renameParameterIfDuplicate left True, a clashing
         ''' parameterName is meant to get a numbered name, as GetUnusedParameterName describes.
         ''' </summary>
-        Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object, ByVal parameterDataType As System.Data.DbType, ByVal parameterName As String, ByVal SqlSimpleFunction As SimpleSqlFunctionType, Optional ByVal renameParameterIfDuplicate As Boolean = True) As Integer?
-        Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object, ByVal parameterDataType As System.Data.DbType, ByVal parameterName As String, Optional ByVal renameParameterIfDuplicate As Boolean = True) As Integer?
+        Overloads Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object, ByVal parameterDataType As System.Data.DbType, ByVal parameterName As String, ByVal SqlSimpleFunction As SimpleSqlFunctionType, Optional ByVal renameParameterIfDuplicate As Boolean = True) As Integer?
+        Overloads Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object, ByVal parameterDataType As System.Data.DbType, ByVal parameterName As String, Optional ByVal renameParameterIfDuplicate As Boolean = True) As Integer?
         ''' <summary>
         ''' Append and AppendRaw return the builder, so calls can be chained.
         ''' </summary>

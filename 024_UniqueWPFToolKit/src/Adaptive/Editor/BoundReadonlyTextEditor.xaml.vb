@@ -42,7 +42,7 @@ Namespace Adaptive.Editor
                 MyBase.SetValue(BoundReadonlyTextEditor.DataValueProperty, value)
             End Set
         End Property
-        Public Property LabelVisibility As System.Windows.Visibility
+        Public Property LabelVisibility As System.Windows.Visibility Implements IBoundEditor.LabelVisibility
             Get
                 Return DirectCast(MyBase.GetValue(BoundReadonlyTextEditor.LabelVisibilityProperty), System.Windows.Visibility)
             End Get

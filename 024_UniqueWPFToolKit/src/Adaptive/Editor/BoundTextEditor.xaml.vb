@@ -41,7 +41,7 @@ Namespace Adaptive.Editor
                 MyBase.SetValue(BoundTextEditor.DataValueProperty, value)
             End Set
         End Property
-        Public Property LabelVisibility As System.Windows.Visibility
+        Public Property LabelVisibility As System.Windows.Visibility Implements IBoundEditor.LabelVisibility
             Get
                 Return DirectCast(MyBase.GetValue(BoundTextEditor.LabelVisibilityProperty), System.Windows.Visibility)
             End Get

@@ -8,7 +8,7 @@ Imports Unique.Utilities.GlobalSearch
 Namespace Global.Unique.WPFToolKit
 
     Partial Public Class GlobalSearchResults
-        Inherits UserControl
+        Inherits System.Windows.Controls.UserControl
 
         Protected Friend WithEvents txtblkTitle As TextBlock
         Protected Friend WithEvents lblShortcutHint As Label

@@ -165,7 +165,7 @@ Namespace DTO.Reflection.Utility
                     oCurrent.ColumnName = attCol.ColumnName
                     oCurrent.PropertyInfo = info
 
-                    oCurrent.NotUpdateable = attNoUpdate.TryGetAttributeFromProperty(info)
+                    oCurrent.NotUpdateable = attNoUpdate.TryGetAttributeFromProperty(info, attNoUpdate.GetNullAttributeForOptionInfer)
 
                     lsReturn.Add(oCurrent)
                 End If
