@@ -410,15 +410,15 @@ Public Class DBField
         Oracle = 1
         MSAccess = 2
         ODBC = 3
-        Undefined = -1
-        ' Other names the code uses for the same engines.
+        dbSQLite = 4
+        ' Other names the code uses for the same engines; an unset engine is the default, SQL Server.
+        Undefined = SQLServer
+        DbNone = SQLServer
         Sql = SQLServer
         dbSQL = SQLServer
         OleDb = MSAccess
         dbOleDB = MSAccess
         dbODBC = ODBC
-        dbSQLite = 4
-        DbNone = Undefined
     End Enum
     ''' <summary>
     ''' Only Count, Max, Min and Sum wrap the column in SQL. None and GroupBy leave the column

@@ -34,6 +34,11 @@ Public Class ADOMod
         Clustered_NonPrimary
         NonClustered
         Primary_NonClustered
+        ' Other names the code uses for the same options.
+        Clustered = Clustered_NonPrimary
+        ClusteredIfPKAllowsIt = Primary_Key_Is_Clustered
+        NONCLUSTERED_RELOAD = NonClustered
+        NONCLUSTERED_LINK = Primary_NonClustered
     End Enum
 
     ''' <summary>
@@ -54,6 +59,13 @@ Public Class ADOMod
         ClusteringOption
         FileGroup
         CustomIndexFieldList
+        AllowIndex
+        AllowPrimaryKey
+        ' Other names the code uses for the same keys.
+        ClusterType = ClusteringOption
+        FileGroupName = FileGroup
+        INCLUDECOLUMNS = IncludeFields
+        INDEX_COLUMNS = CustomIndexFieldList
     End Enum
 
     Public Interface ISQLBuilder

@@ -70,6 +70,7 @@ Public Module Extensions
         Return True
     End Function
 
+    <Runtime.CompilerServices.Extension()>
     Public Function IsEmpty( _
             ByVal value As Guid _
         ) As Boolean

@@ -147,7 +147,7 @@ Public MustInherit Class BusinessObjectCustomData(Of BO As BusinessObjectCustomD
                                                    displayProperty As Expression(Of Func(Of LookupBO, Object))) _
     As TranslatedPropertyDetail(Of DataType, LookupBO, LookupBL)
     ' Shortcut with no search criteria and no dependencies.
-    Return RegisterProperty(Of DataType, LookupBO, LookupBL)(boExpression, dtoExpression, keyProperty, displayProperty, Nothing)
+    Return RegisterProperty(Of DataType, LookupBO, LookupBL)(boExpression, dtoExpression, keyProperty, displayProperty, Nothing, CType(Nothing, String()))
   End Function
 
   ''' <summary>

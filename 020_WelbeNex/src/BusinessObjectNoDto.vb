@@ -124,7 +124,7 @@ Public Class BusinessObjectNoDto(Of BO As BusinessObjectNoDto(Of BO))
                                                      displayProperty As Expression(Of Func(Of LookupBO, Object))) _
     As TranslatedPropertyDetail(Of DataType, LookupBO, LookupBL)
     ' Shortcut with no search criteria and no dependencies.
-    Return RegisterProperty(Of DataType, LookupBO, LookupBL)(boExpression, keyProperty, displayProperty, Nothing)
+    Return RegisterProperty(Of DataType, LookupBO, LookupBL)(boExpression, keyProperty, displayProperty, Nothing, CType(Nothing, String()))
   End Function
 
   ''' <summary>

@@ -19,8 +19,8 @@ Partial Public Class BOEditGrid
     Implements IDisplayLoadParamsBase
 
     Public Property BindingLoader As IDisplayCustomization Implements IDisplayLoadParamsBase.BindingLoader
-    Public Property HeaderInfo As List(Of IDisplayFieldBindingInfo)
-    Public Property BusinessObject As IBusinessBase
+    Public Property HeaderInfo As List(Of IDisplayFieldBindingInfo) Implements IDisplayLoadParamsBase.HeaderInfo
+    Public Property BusinessObject As IBusinessBase Implements IDisplayLoadParamsBase.BusinessObject
 
   End Class
 

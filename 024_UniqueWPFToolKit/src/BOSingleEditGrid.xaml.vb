@@ -15,9 +15,9 @@ Public Class BOSingleEditGrid
     Private Class DisplayLoadParams
         Implements IDisplayLoadParamsBase
 
-        Public Property BindingLoader() As Core.BO.Customization.IDisplayCustomization Implements IDisplayLoadParamsBase.BindingLoader
-        Public Property HeaderInfo() As List(Of Core.BO.Customization.IDisplayFieldBindingInfo) Implements IDisplayLoadParamsBase.HeaderInfo
-        Public Property BusinessObject As Base.IBusinessBase
+        Public Property BindingLoader() As WelbeNex.BO.Customization.IDisplayCustomization Implements IDisplayLoadParamsBase.BindingLoader
+        Public Property HeaderInfo() As List(Of WelbeNex.BO.Customization.IDisplayFieldBindingInfo) Implements IDisplayLoadParamsBase.HeaderInfo
+        Public Property BusinessObject As Base.IBusinessBase Implements IDisplayLoadParamsBase.BusinessObject
         Public Property SingleRecord As Object
     End Class
 

@@ -25,7 +25,7 @@ namespace Infragistics.Win.UltraWinGrid
         public string CheckStateMember { get; set; }
     }
 
-    public class UltraCombo : EditorControlBase
+    public partial class UltraCombo : EditorControlBase
     {
         private readonly TextBox text = new TextBox { BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle };
         private readonly Button dropButton = new Button { Dock = DockStyle.Right, Width = 18, Text = "▾", FlatStyle = FlatStyle.Flat, TabStop = false };

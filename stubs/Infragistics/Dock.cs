@@ -189,7 +189,7 @@ namespace Infragistics.Win.UltraWinDock
     public delegate void PaneHiddenEventHandler(object sender, PaneHiddenEventArgs e);
 
     /// <summary>Keeps the dock areas and panes of a host form.</summary>
-    public class UltraDockManager : Component, ISupportInitialize
+    public partial class UltraDockManager : Component, ISupportInitialize
     {
         // Every registered pane, by its id.
         private readonly HybridDictionary panesCollection = new HybridDictionary();

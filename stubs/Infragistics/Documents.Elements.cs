@@ -35,7 +35,20 @@ namespace Infragistics.Documents.Report
         public ICanvas AddCanvas() { return Add(new CanvasElement()); }
         public IBand AddBand() { return Add(new BandElement()); }
         public TOC.ITOC AddTOC() { return Add(new TocElement()); }
+
+        /// <summary>An image at its own size (pixels at 96 dpi, in points), as a canvas that draws it.</summary>
+        public IImage AddImage(Image image)
+        {
+            ImageElement element = new ImageElement { Height = new FixedHeight(image.Height * 0.75f) };
+            element.DrawImage(image, 0, 0);
+            return Add(element);
+        }
     }
+
+    /// <summary>An image placed in the content.</summary>
+    public interface IImage { }
+
+    internal class ImageElement : CanvasElement, IImage { }
 
     internal class GapElement : ReportElement, IGap
     {
@@ -434,6 +447,7 @@ namespace Infragistics.Documents.Report.Section
         ISectionHeader AddHeader();
         ISectionFooter AddFooter();
         IDecoration AddDecoration();
+        IImage AddImage(Image image);
     }
 
     internal class ReportSection : ContainerElement, ISection

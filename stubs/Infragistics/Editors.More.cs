@@ -132,7 +132,7 @@ namespace Infragistics.Win.UltraWinEditors
     }
 
     /// <summary>A check box editor over CheckBox.</summary>
-    public class UltraCheckEditor : CheckBox, ISupportInitialize
+    public partial class UltraCheckEditor : CheckBox, ISupportInitialize
     {
         private Appearance appearance;
         public UltraCheckEditor() { CheckedChanged += (s, e) => CheckedValueChanged?.Invoke(this, e); }
@@ -307,7 +307,7 @@ namespace Infragistics.Win.UltraWinEditors
     }
 
     /// <summary>A picture box with an appearance, over PictureBox.</summary>
-    public class UltraPictureBox : PictureBox, ISupportInitialize
+    public partial class UltraPictureBox : PictureBox, ISupportInitialize
     {
         public UIElementBorderStyle BorderShadowColor { get; set; }
         public new UIElementBorderStyle BorderStyle { get; set; }

@@ -135,7 +135,7 @@ namespace Infragistics.Win.UltraWinGrid
         public ColumnHeader Header { get; }
     }
 
-    public class BeforeSortChangeEventArgs : CancelEventArgs
+    public partial class BeforeSortChangeEventArgs : CancelEventArgs
     {
         public BeforeSortChangeEventArgs(UltraGridBand band, UltraGridColumn column) { Band = band; Column = column; }
         public UltraGridBand Band { get; }

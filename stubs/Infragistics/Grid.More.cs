@@ -131,8 +131,10 @@ namespace Infragistics.Win.UltraWinGrid
     /// <summary>A child band of a row; the grid shows band 0 only, so rows have none.</summary>
     public class UltraGridChildBand
     {
-        internal UltraGridChildBand(UltraGridBand band, UltraGridRow parentRow) { Band = band; ParentRow = parentRow; }
+        internal UltraGridChildBand(UltraGridBand band, UltraGridRow parentRow, RowsCollection rows) { Band = band; ParentRow = parentRow; Rows = rows; }
         public UltraGridBand Band { get; }
+        public RowsCollection Rows { get; }
+        public string Key { get { return Band.Key; } }
         public UltraGridRow ParentRow { get; }
     }
 
@@ -142,6 +144,9 @@ namespace Infragistics.Win.UltraWinGrid
         public int Count { get { return bands.Count; } }
         public UltraGridChildBand this[int index] { get { return bands[index]; } }
         public UltraGridChildBand this[UltraGridBand band] { get { return bands.First(b => b.Band == band); } }
+        public UltraGridChildBand this[string key] { get { return bands.First(b => string.Equals(b.Band.Key, key, StringComparison.OrdinalIgnoreCase)); } }
+        /// <summary>The first row of the first child band that has rows, or null.</summary>
+        public UltraGridRow FirstRow { get { return bands.Select(b => b.Rows.FirstOrDefault()).FirstOrDefault(r => r != null); } }
         public IEnumerator<UltraGridChildBand> GetEnumerator() { return bands.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }

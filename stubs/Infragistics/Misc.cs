@@ -85,7 +85,7 @@ namespace Infragistics.Win.Misc
     }
 
     /// <summary>A label with an appearance, over Label.</summary>
-    public class UltraLabel : Label, ISupportInitialize
+    public partial class UltraLabel : Label, ISupportInitialize
     {
         private Appearance appearance;
         public Appearance Appearance
@@ -110,7 +110,7 @@ namespace Infragistics.Win.Misc
     }
 
     /// <summary>A push button with an appearance, over Button.</summary>
-    public class UltraButton : Button, ISupportInitialize
+    public partial class UltraButton : Button, ISupportInitialize
     {
         private Appearance appearance;
         public Appearance Appearance
@@ -178,7 +178,7 @@ namespace Infragistics.Win.UltraWinToolTip
     }
 
     /// <summary>Shows the tooltips set for controls, over ToolTip.</summary>
-    public class UltraToolTipManager : Component
+    public partial class UltraToolTipManager : Component
     {
         private readonly ToolTip toolTip = new ToolTip();
         private readonly System.Collections.Generic.Dictionary<Control, UltraToolTipInfo> infos = new System.Collections.Generic.Dictionary<Control, UltraToolTipInfo>();
@@ -232,6 +232,9 @@ namespace Infragistics.Win.UltraWinStatusBar
         public int Width { get { return Label.Width; } set { Label.AutoSize = false; Label.Width = value; } }
         public bool Visible { get { return Label.Visible; } set { Label.Visible = value; } }
         public PanelStyle Style { get; set; }
+        public DefaultableBoolean WrapText { get; set; }
+        /// <summary>The width the panel needs to show its text on one line.</summary>
+        public int AutoSizeWidth { get { return TextRenderer.MeasureText(Label.Text ?? string.Empty, Label.Font).Width + Label.Padding.Horizontal + 4; } }
         public PanelSizingMode SizingMode
         {
             get { return sizingMode; }
@@ -253,7 +256,7 @@ namespace Infragistics.Win.UltraWinStatusBar
     }
 
     /// <summary>A status bar over StatusStrip; its Text shows when it has no panels.</summary>
-    public class UltraStatusBar : StatusStrip, ISupportInitialize
+    public partial class UltraStatusBar : StatusStrip, ISupportInitialize
     {
         private readonly ToolStripStatusLabel textLabel = new ToolStripStatusLabel { Spring = true, TextAlign = ContentAlignment.MiddleLeft };
         private StatusPanelsCollection panels;
@@ -278,7 +281,7 @@ namespace Infragistics.Win.UltraWinStatusBar
         internal void Sync()
         {
             Items.Clear();
-            if (panels == null || panels.Count == 0) { Items.Add(textLabel); return; }
+            if (panels == null || panels.Count == 0 || !panelsVisible) { Items.Add(textLabel); return; }
             foreach (UltraStatusPanel panel in panels) Items.Add(panel.Label);
         }
 

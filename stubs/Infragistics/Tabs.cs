@@ -141,7 +141,7 @@ namespace Infragistics.Win.UltraWinTabControl
     public delegate void ActiveTabChangingEventHandler(object sender, ActiveTabChangingEventArgs e);
 
     /// <summary>The tab control over TabControl; the designer adds its pages, tabs and shared page.</summary>
-    public class UltraTabControl : TabControl, ISupportInitialize
+    public partial class UltraTabControl : TabControl, ISupportInitialize
     {
         private UltraTabsCollection tabs;
         private UltraTab lastSelected;

@@ -72,7 +72,7 @@ namespace Infragistics.Win
     /// standard control can show (colours, font, alignment, image).
     /// </summary>
     [Serializable]
-    public class Appearance : KeyedSubObjectBase
+    public partial class Appearance : KeyedSubObjectBase
     {
         private Color backColor = Color.Empty, foreColor = Color.Empty;
         private FontData fontData;
@@ -228,7 +228,7 @@ namespace Infragistics.Win
 
     /// <summary>A list of values with display texts; grid columns and combo editors show and pick from it.</summary>
     [Serializable]
-    public class ValueList : KeyedSubObjectBase, IValueList
+    public partial class ValueList : KeyedSubObjectBase, IValueList
     {
         private ValueListItemsCollection valueListItems;
         private Appearance appearance;
@@ -373,7 +373,7 @@ namespace Infragistics.Win
     /// One element of a control's element tree: a rectangle with a context (the row, column,
     /// cell... it shows), its parent and its children. Hit tests return the innermost element.
     /// </summary>
-    public class UIElement : IDisposable
+    public partial class UIElement : IDisposable
     {
         private UIElementsCollection childElementsCollection;
         private readonly List<object> contexts = new List<object>();
@@ -472,7 +472,7 @@ namespace Infragistics.Win
     }
 
     /// <summary>Colours of the Office 2007 look; raises ColorSchemeChanged when the scheme changes.</summary>
-    public static class Office2007ColorTable
+    public sealed partial class Office2007ColorTable
     {
         private static EventHandler colorSchemeChanged;
         private static Office2007ColorScheme colorScheme = Office2007ColorScheme.Blue;

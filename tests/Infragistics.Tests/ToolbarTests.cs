@@ -86,7 +86,7 @@ namespace Infragistics.Tests
                 manager.Toolbars.Add(new UltraToolbar("Main"));
                 manager.BeforeToolbarListDropdown += (s, e) => e.Cancel = true;
 
-                Assert.False(manager.ShowToolbarList(form, Point.Empty));
+                Assert.False(manager.ShowToolbarList(form, Point.Empty, null));
             }
         }
 
@@ -109,6 +109,30 @@ namespace Infragistics.Tests
                 Assert.Equal("abc", changed);
                 Assert.Equal("abc", search.Text);
             }
+        }
+
+        [Fact]
+        public void HiddenContextualTabGroup_HidesItsRibbonTab()
+        {
+            using (Form form = new Form())
+            {
+                UltraToolbarsManager manager = new UltraToolbarsManager { DockWithinContainer = form };
+                manager.Ribbon.Visible = true;
+                ContextualTabGroup group = new ContextualTabGroup("ctx", "Context") { Visible = false };
+                RibbonTab tab = new RibbonTab("t", "Extra") { ContextualTabGroup = group };
+                manager.Ribbon.ContextualTabGroups.Add(group);
+                manager.Ribbon.Tabs.Add(new RibbonTab("home", "Home"));
+                manager.Ribbon.Tabs.Add(tab);
+
+                Assert.Equal(new[] { "Home" }, Captions(form));
+                group.Visible = true;
+                Assert.Equal(new[] { "Home", "Extra" }, Captions(form));
+            }
+        }
+
+        private static string[] Captions(Form form)
+        {
+            return form.Controls.OfType<UltraToolbarsDockArea>().SelectMany(a => a.Controls.OfType<TabControl>()).SelectMany(t => t.TabPages.Cast<TabPage>()).Select(p => p.Text).ToArray();
         }
     }
 }

@@ -482,9 +482,9 @@ Public Class TabListManager
         End With
     End Function
 
-    Protected Overridable Function CreateNewEditForm_CreateToolHelper() As Unique.Utilities.UltraToolbar.ToolHelper
-        Dim th As Unique.Utilities.UltraToolbar.ToolHelper
-        th = New Unique.Utilities.UltraToolbar.ToolHelper(m_settings.Caption, m_settings.FormDisplayOptions)
+    Protected Overridable Function CreateNewEditForm_CreateToolHelper() As CAIRS.ControlUtilities.UltraToolbar.ToolHelper
+        Dim th As CAIRS.ControlUtilities.UltraToolbar.ToolHelper
+        th = New CAIRS.ControlUtilities.UltraToolbar.ToolHelper(m_settings.Caption, m_settings.FormDisplayOptions)
         Return th
     End Function
 

@@ -28,7 +28,7 @@ Public Interface ISessionCache
     Sub RemoveSession(sessionKey As String)
 
     '"Private" value is not used for certificate users
-    Sub AddToCache(key As String, value As Object, isCertificateUser As Boolean?)
+    Overloads Sub AddToCache(key As String, value As Object, isCertificateUser As Boolean?)
 
     Property ItemByUser(key As String, userNameOverride As String) As Object
     Default Overloads Property Item(key As String, isCertificateUser As Boolean?) As Object

@@ -41,18 +41,6 @@ Public Class SearchTypes
         Ends_With
         Match_With_Prev_Field
         MatchesPattern
-        ' Other names the code uses for the same search types.
-        Equal = Equal_To
-        NotEqual = Not_Equal
-        GreaterThan = Greater_Than
-        GreatherThanEqual = Greater_Than_Or_Equal
-        LessThan = Less_Than
-        LessThanEqual = Less_Than_Or_Equal
-        StartsWith = Begins_With
-        EndsWith = Ends_With
-        NotContains = Not_Contains
-        IsNone = Is_Empty
-        IsSome = Has_Data
     End Enum
 
     ''' <summary>

@@ -7,6 +7,7 @@ Public Enum SearchOperator
    [AND]
    [OR]
    AndOperator = [AND]
+   OR_Operator = [OR]
 End Enum
 
 End Namespace

@@ -67,7 +67,7 @@ Namespace GlobalSearch
             ' accept the leading dollar sign in the alias. A clean run skips this query because
             ' cleaning already empties the index. A non-clean run only removes records logged as
             ' deleted since the last index time.
-            Add(New SolrConfigEntity(SolrConstants.Entity.SolrDeleteByGuid) With
+            Add(New SolrConfigEntity(SolrConstants.Entity.DeleteEntity) With
                 {
                     .Comment = "This will take care of deletes throughout the system. It will not be executed during full import.",
                     .Query = <Query>
@@ -118,7 +118,7 @@ Namespace GlobalSearch
                     )
                 </Query>)
 
-            Add(SolrConstants.Entity.Organization, <Query>
+            Add(SolrConstants.Entity.OrgData, <Query>
                     SELECT * FROM GlobalSearchOrganization
                     WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                     OR Exists (
@@ -134,7 +134,7 @@ Namespace GlobalSearch
                     )
                 </Query>)
 
-            Add(SolrConstants.Entity.Connection, <Query>
+            Add(SolrConstants.Entity.ConnectionGroup, <Query>
                     SELECT * FROM GlobalSearchConnection
                         WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                         OR Exists (
@@ -176,7 +176,7 @@ Namespace GlobalSearch
                 </DeltaGuidQuery>, "reindex after sync")
             ' Vendor and Service_Provider are compared to RecordGUID directly, so they must hold
             ' GUID values for the match to work.
-            Add(SolrConstants.Entity.CellPhone, <Query>
+            Add(SolrConstants.Entity.CellPhoneMain, <Query>
                         SELECT * FROM GlobalSearchCellPhone
                         WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                         OR Exists (
@@ -215,7 +215,7 @@ Namespace GlobalSearch
             ' This entity uses the dataimporter prefix where the others use dih. The
             ' DataImportHandler resolves both prefixes from the same request values, so the filter
             ' behaves the same way.
-            Add(SolrConstants.Entity.Subscriber, <Query>
+            Add(SolrConstants.Entity.SubscriberMain, <Query>
                         SELECT * FROM GlobalSearchSubscriber
                           WHERE '<%= Constants.DATAIMPORTER_REQUEST_CLEAN %>' != 'false'
                           OR Exists (
@@ -232,7 +232,7 @@ Namespace GlobalSearch
                 </Query>)
             ' Trouble tickets share this view, so the reference list covers the fields of both
             ' kinds of record.
-            Dim e = Add(SolrConstants.Entity.WorkOrder, <Query>
+            Dim e = Add(SolrConstants.Entity.WorkOrderMain, <Query>
                                         SELECT * FROM GlobalSearchWorkOrder
                                             WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                                             OR Exists (
@@ -254,7 +254,7 @@ Namespace GlobalSearch
                                                     )
                                             ) 
                                 </Query>, Nothing, Nothing, "This entity handles both work orders and trouble tickets.")
-            Add(SolrConstants.Entity.BillableCosts, <Query>
+            Add(SolrConstants.Entity.BillableCost, <Query>
                     SELECT * FROM GlobalSearchBillableCost
                         WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                         OR Exists (
@@ -358,7 +358,7 @@ Namespace GlobalSearch
             ' The group's GUID is qualified with the outer view name so that it binds to the group
             ' row and not to a column of the membership table. A logged change to any member
             ' subscriber then refreshes the whole group.
-            Add(SolrConstants.Entity.TcoGroup, <Query>
+            Add(SolrConstants.Entity.Telephone_Control_Officer_Group, <Query>
                         SELECT * FROM GlobalSearchTCOGroup
                             WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                             OR Exists (
@@ -375,7 +375,7 @@ Namespace GlobalSearch
 
             ' As with TCO groups, membership goes through RMSubscribers. A change to a member
             ' subscriber refreshes the group row.
-            Add(SolrConstants.Entity.RMGroup, <Query>
+            Add(SolrConstants.Entity.Resource_Manager_Group, <Query>
                         SELECT * FROM GlobalSearchRMGroup
                             WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                             OR Exists (
@@ -391,7 +391,7 @@ Namespace GlobalSearch
                 </Query>)
 
 
-            Add(SolrConstants.Entity.SupervisingManager, <Query>
+            Add(SolrConstants.Entity.Supervising_Manager, <Query>
                         SELECT * FROM GlobalSearchSupervisingManager
                             WHERE '<%= Constants.DIH_REQUEST_CLEAN %>' != 'false'
                             OR Exists (
@@ -474,7 +474,7 @@ Namespace GlobalSearch
             ' ${Switch.GUID} is filled from the current parent Switch row, so this query runs once
             ' per switch. It depends on the parent entity keeping that name and returning a column
             ' called GUID.
-            s.Add(SolrConstants.Entity.SwitchSiteAssoc, <Query>
+            s.Add(SolrConstants.Entity.SwitchSite, <Query>
                                 SELECT SwitchSiteAssoc.SiteGUID, Site.Site as SecondarySearchField_Site
                                 FROM SwitchSiteAssoc INNER JOIN
                                 Site ON SwitchSiteAssoc.SiteGUID = Site.GUID
@@ -483,7 +483,7 @@ Namespace GlobalSearch
             ' The state join also requires the state's country to match the listing's country. A
             ' listing whose state belongs to another country gets a null state rather than a wrong
             ' one.
-            Dim de = Add(SolrConstants.Entity.DSNDirectory, <Query>
+            Dim de = Add(SolrConstants.Entity.DSN_Directory, <Query>
                    SELECT OperatorDSN.GUID, 'DSN_Directory' AS SolrCategory, OperatorDSN.DSN_Listing AS PrimarySearchField_DSN_Listing,
 	                    OperatorDSN.Keyword AS SecondarySearchField_Keyword, OperatorDSN.City AS SecondarySearchField_City, OperatorDSN.Commercial_Exchange AS SecondarySearchField_Commercial_Exchange,
 	                    OperatorDSN.DSN_Telephone AS SecondarySearchField_DSN_Telephone, OperatorDSN.DSN_Operator_Number AS SecondarySearchField_DSN_Operator_Number, 

@@ -191,7 +191,7 @@ Namespace GlobalSearch
 
 			If affectedEntities IsNot Nothing Then
 				If isPerformDelete Then
-					result &= String.Concat("entity=", SolrConstants.FnEntity(Solr.SolrConstants.Entity.ALL))
+					result &= String.Concat("entity=", SolrConstants.FnEntity(Solr.SolrConstants.Entity.DeleteEntity))
 				End If
 				For Each entity As Solr.SolrConstants.Entity In affectedEntities
 					If result <> String.Empty Then

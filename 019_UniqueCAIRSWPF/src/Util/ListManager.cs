@@ -5,12 +5,12 @@ using System.Linq;
 
 namespace Unique.CAIRS.WPF.Util
 {
-    public class ListManager
+    public static class ListManager
     {
         /// <summary>
         /// Moves fld one place toward the front; an item already first stays at index 0.
         /// </summary>
-        public static void MoveItemUp<FIELDTYPE>(ObservableCollection<FIELDTYPE> lstData, FIELDTYPE fld)
+        public static void MoveItemUp<FIELDTYPE>(this ObservableCollection<FIELDTYPE> lstData, FIELDTYPE fld)
         {
             if (fld == null)
                 return;
@@ -22,7 +22,7 @@ namespace Unique.CAIRS.WPF.Util
             lstData.Insert(indx, fld);
         }
 
-        public static void MoveItemDown<FIELDTYPE>(ObservableCollection<FIELDTYPE> lstData, FIELDTYPE fld)
+        public static void MoveItemDown<FIELDTYPE>(this ObservableCollection<FIELDTYPE> lstData, FIELDTYPE fld)
         {
             if (fld == null)
                 return;

@@ -23,8 +23,6 @@ Partial Public Class UniqueGridTreeController
     Implements CAIRS.Common.UIComponent.DataEntity.IStandardDataForm
 
 #Region " Variables "
-    <EditorBrowsable(EditorBrowsableState.Never)> _
-    Public m_primaryBand As ZenleMexBand
     Private ev As Boolean
 
 #End Region

@@ -16,10 +16,6 @@ Namespace ControlUtilities.GridTreeController
 
 #Region " Class Variables "
 
-        ''' <summary>
-        ''' Hidden from IntelliSense but still public, so other code can assign it directly.
-        ''' </summary>
-        <EditorBrowsable(ComponentModel.EditorBrowsableState.Never)> Public m_primaryBand As ZenleMexBand
 
 #End Region
 

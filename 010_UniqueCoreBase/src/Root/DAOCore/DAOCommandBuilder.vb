@@ -601,6 +601,7 @@ Friend Class DAOCommandBuilder
             ' in the text.
             m_dbProvider.DB.AddInParameter(dbCommand, parameter.ParameterName, parameter.ParameterDataType, parameter.ParameterValue)
         Next
+        If resetAfterBuild Then Reset()
         Return dbCommand
     End Function
     Public Overrides Function ToString() As String

@@ -5,7 +5,7 @@ using System.Linq;
 using System.Windows;
 using System.Windows.Controls;
 using Unique.CAIRS.WPF.Areas.Metadata;
-using Unique.CAIRS.WPF.Element.OrderedItemOptionControl;
+using static Unique.CAIRS.WPF.Element.OrderedItemOptionControl;
 using Unique.CAIRS.WPF.Util;
 using Unique.CAIRS.Common.Display;
 using Unique.Framework.BulkImport;

@@ -6,7 +6,7 @@ using System.IO;
 using System.Linq;
 using System.Windows;
 
-using Microsoft.ExceptionMessageBox;
+using Microsoft.SqlServer.MessageBox;
 using System.Threading.Tasks;
 using Unique.DataFile.XLSX.Reader;
 using Unique.Framework.BulkImport;

@@ -4,7 +4,7 @@ using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Input;
 using System.Windows.Threading;
-using Unique.CAIRS.WPF.Element.OrderedItemOptionControl;
+using static Unique.CAIRS.WPF.Element.OrderedItemOptionControl;
 using Unique.CAIRS.WPF.Util;
 using Unique.Framework.Collect;
 

@@ -2,7 +2,7 @@ using System;
 using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Input;
-using Unique.CAIRS.WPF.Element.OrderedItemOptionControl;
+using static Unique.CAIRS.WPF.Element.OrderedItemOptionControl;
 using Unique.CAIRS.WPF.Util;
 using Unique.Framework.Collect;
 

@@ -1,5 +1,5 @@
 using Unique.CAIRS.WPF.Util;
-using Microsoft.ExceptionMessageBox;
+using Microsoft.SqlServer.MessageBox;
 using System.Windows;
 using System.Windows.Controls;
 using Unique.Framework.PendingImport;

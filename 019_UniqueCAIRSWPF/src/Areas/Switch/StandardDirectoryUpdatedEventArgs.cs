@@ -1,6 +1,6 @@
 using System;
 using System.Data;
-using Microsoft.ExceptionMessageBox;
+using Microsoft.SqlServer.MessageBox;
 using Unique.Framework.StandardDirectory.Model;
 using Unique.Utilities;
 

@@ -1,11 +1,9 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.CoreBase.DAO;
 using Unique.CoreBase.DTO;
 using Unique.UtilityBase;
 using Unique.Utilities;
 using Unique.Utilities.DTO;
-using Unique.Utilities.Serialization;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CAIRS.Common.Schema;

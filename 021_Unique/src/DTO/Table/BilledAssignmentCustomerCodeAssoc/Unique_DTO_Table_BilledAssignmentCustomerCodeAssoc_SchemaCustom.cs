@@ -1,16 +1,11 @@
 using System.Data.Common;
 
-using Unique.Utilities.SQLBuilder;
 using Unique.CoreBase;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Util;
 
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CoreBase.DB;
-using Unique.CoreBase.Root.DAOCore.DAONPoco;
-using Unique.CoreBase.Db;
 using Unique.DTO.Table.BilledAssignment;
 
 

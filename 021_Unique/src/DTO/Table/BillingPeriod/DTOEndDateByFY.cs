@@ -16,11 +16,11 @@ namespace Unique.DTO.Table.BillingPeriod
     public class DTOEndDateByFY : IDTOBase
     {
         [ColumnAttribute(SchemaDef.FdBillingEndDate)]
-        [AggregateAttribute(SQLAggregateFunction.None)]
+        [AggregateAttribute(SQLAggregateFunction.NONE)]
         public DateTime BillingEndDate { get; set; }
 
         [ColumnAttribute(SchemaDef.FdFiscalYearGUID)]
-        [AggregateAttribute(SQLAggregateFunction.None)]
+        [AggregateAttribute(SQLAggregateFunction.NONE)]
         public Guid? FiscalYearGUID { get; set; }
     }
 }

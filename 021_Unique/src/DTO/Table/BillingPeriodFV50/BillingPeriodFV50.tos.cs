@@ -4,8 +4,6 @@ using Unique.Lib.NPoco;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.Utilities.Data;
-using Unique.Utilities.Data.Exceptions;
 
 using Unique.CAIRS.Common.Schema.Interfaces;	// schema
 

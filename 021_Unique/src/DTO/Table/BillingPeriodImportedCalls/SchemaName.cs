@@ -1,9 +1,7 @@
 using System.ComponentModel.DataAnnotations;
 using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
-using Unique.Utilities.DTO.Attribute;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Utilities;
 using Newtonsoft.Json;
 
 namespace Unique.DTO.Table.BillingPeriodImportedCalls

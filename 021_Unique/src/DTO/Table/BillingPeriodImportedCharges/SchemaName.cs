@@ -1,13 +1,8 @@
 using System.Data.SqlClient;
-using UV.Data;
-using Unique.DBUtilities;
 using System.Xml.Serialization;
 using System.Xml.XPath;
 using System.Web.UI;
 using System.Web.UI.WebControls;
-using System.Web.UI.DataVisualization.Charting;
-using Unique.DBUtilities.Security;
-using Unique.DBUtilities.Searching;
 using Unique.CAIRS.Common.Schema.Interfaces;
 
 namespace Unique.DTO.Table.BillingPeriodImportedCharges

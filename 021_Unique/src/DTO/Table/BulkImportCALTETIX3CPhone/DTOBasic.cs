@@ -11,7 +11,7 @@ namespace Unique.DTO.Table.BulkImportCALTETIX3CPhone
 	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[Unique.Lib.NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBulkImportPhone, IDTOBulkImportLocation, IDTOBulkImportBillable,
-        Unique.CoreBase.DateRange.IDateRange<DTOBasic>, Unique.Utilities.BaseClass.IDeepCopy<DTOBasic>
+        Unique.CoreBase.DateRange.IDateRange<DTOBasic>, Unique.Utilities.BaseClass.IDeepCopy<DTOBasic>, Unique.CoreBase.DTO.IDTOBase
     {
         /// <summary>
         /// Shallow clone. Every property is a value type, a nullable value type or an immutable

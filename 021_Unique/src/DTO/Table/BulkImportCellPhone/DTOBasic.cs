@@ -25,7 +25,7 @@ namespace Unique.DTO.Table.BulkImportCellPhone
     [NPoco.TableName("BulkImportCellPhone")]
     [NPoco.PrimaryKey("GUID")]
     [NPoco.ExplicitColumns]
-    public class DTOBasic : IDTOBulkImportBillable, IDTOBulkImportSite, IDateRange<DTOBasic>, IDeepCopy<DTOBasic>
+    public class DTOBasic : IDTOBulkImportBillable, IDTOBulkImportSite, IDateRange<DTOBasic>, IDeepCopy<DTOBasic>, IDTOBase
     {
         #region IDTOBulkImportBase
 

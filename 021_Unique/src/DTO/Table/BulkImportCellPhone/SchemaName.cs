@@ -1,6 +1,5 @@
 using System;
 
-using Unique.CAIRS.Common.Enums.DB;
 
 using Unique.CAIRS.Common.Schema.Interfaces;
 

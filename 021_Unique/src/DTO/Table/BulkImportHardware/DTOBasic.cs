@@ -1,15 +1,9 @@
 using System;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.QA;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Utilities.BaseClass;
 using Unique.DTO.Table.BulkImportProject;
-using Unique.DTO.Table.CustomerCode;
 using Unique.DTO.Table.BulkImportFile;
-using Unique.DTO.Table.ConfiguredSet;
-using Unique.DTO.Table.Subscriber;
-using Unique.CAIRS.Common.Constants;
-using Unique.DTO.Table.Account;
 using Unique.CoreBase.DateRange;
 using NPoco = Unique.Lib.NPoco;
 

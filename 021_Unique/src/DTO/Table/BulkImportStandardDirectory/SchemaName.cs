@@ -1,10 +1,7 @@
 using System;
-using Unique.DataAccess;
-using Unique.DTO.Abstractions;
 using Unique.DTO.Table;
 using Unique.DTO.View;
 using Unique.CAIRS.Common.Schema.Interfaces;
-using Unique.CAIRS.Common.Schema.Attributes;
 
 namespace Unique.DTO.Table.BulkImportStandardDirectory
 {

@@ -16,7 +16,7 @@ namespace Unique.DTO.Table.BulkImportWorkOrder
 	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[Unique.Lib.NPoco.TableName("BulkImportWorkOrder")]
 	[Unique.Lib.NPoco.ExplicitColumns()]
-	public class DTOBasic : IDTOBulkImportSite
+	public class DTOBasic : IDTOBulkImportSite, IDTOBase
 	{
 		/// <summary>
 		/// The key is a non-nullable Guid and is named GUID in both the PrimaryKey attribute and

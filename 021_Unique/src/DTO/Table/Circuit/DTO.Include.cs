@@ -22,7 +22,7 @@ namespace Unique.DTO.Table.Circuit
     [TableName(SchemaDef.TableOrViewName)]
     [PrimaryKey(SchemaDef.FdCircuitName + ","+SchemaDef.FdSiteGUID)]
     [ExplicitColumns]
-    public class DTOBasic : IDTODeleteDTO
+    public class DTOBasic : IDTODeleteDTO, IDTOBase
 	{
 		/// <summary>
 		/// Getting A default Key

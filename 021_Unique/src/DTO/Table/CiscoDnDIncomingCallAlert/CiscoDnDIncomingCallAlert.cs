@@ -6,6 +6,7 @@ using Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 using DtoReflection = Unique.Utilities.DTO.Reflection;
 using NPocoMap = Unique.Lib.NPoco;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.Table.CiscoDnDIncomingCallAlert
 {

@@ -1,9 +1,7 @@
 using System;
 using System.Data.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
 using Unique.Utilities.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonColumn;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DateRange;

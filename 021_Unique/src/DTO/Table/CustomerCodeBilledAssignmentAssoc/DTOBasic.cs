@@ -1,12 +1,8 @@
 using System;
 using System.Data.Common;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.Entities;
 using Unique.CoreBase.Root.DAOCore;
-using Unique.CoreBase.Root.DAOCore.DAODataDef;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand.CommonColumn;
 using Unique.Utilities.DTO;
-using Unique.DTO.Table.Common;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.DateRange;

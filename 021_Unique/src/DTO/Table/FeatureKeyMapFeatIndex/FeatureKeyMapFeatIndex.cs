@@ -5,7 +5,6 @@ namespace Unique.DTO.Table.FeatureKeyMapFeatIndex
         using Unique.CoreBase.Root.DAOCore.DAODataCommand;
         using Unique.CoreBase.DTO;
 		using DTOReflection = Unique.Utilities.DTO.Reflection;
-		using Unique.Utilities.Extensions.RsltExt;
         using Unique.Lib.NPoco;
     #endregion
     #region SQL statements

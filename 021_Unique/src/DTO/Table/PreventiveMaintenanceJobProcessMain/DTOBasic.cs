@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobProcessMain
     [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("PreventiveMaintenanceJobProcessMain")]
     [ Unique.Lib.NPoco.ExplicitColumns ]
     [Serializable]
-    public class DTOBasic:IProcessMain 
+    public class DTOBasic:IProcessMain, Unique.CoreBase.DTO.IDTOBase 
     {
 
         /// <summary>

@@ -14,7 +14,7 @@ namespace Unique.DTO.Table.Segment
     [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("Segment")]
     [ Unique.Lib.NPoco.ExplicitColumns ]
     [Serializable]
-    public class DTOBasic:IDTODeleteDTO 
+    public class DTOBasic:IDTODeleteDTO, Unique.CoreBase.DTO.IDTOBase 
     {
         /// <summary>
         /// Primary key, matching the class-level PrimaryKey attribute. With ExplicitColumns, only

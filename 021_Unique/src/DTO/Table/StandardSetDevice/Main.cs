@@ -1,6 +1,5 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.FluentMappings;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
@@ -15,7 +14,7 @@ namespace Unique.DTO.Table.StandardSetDevice
     [Unique.Lib.NPoco.TableName("StandardSetDevice")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
-    public class DTOBasic : ISwitchGUIDField
+    public class DTOBasic : ISwitchGUIDField, IDTOBase
     {
         /// <summary>
         /// Returns a shallow copy of this DTO

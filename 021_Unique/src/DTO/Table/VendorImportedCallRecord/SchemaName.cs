@@ -1,4 +1,3 @@
-using Unique.CAIRS.Bridge.Schema;
 using Unique.CAIRS.Common.Schema.Interfaces;
 
 

@@ -1,5 +1,4 @@
 using System.Data.SqlClient;
-using Unique.CoreBase.SQL;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CAIRS.Common.Schema.Interfaces;

@@ -2,6 +2,7 @@ using System;
 using Unique.CoreBase.DTO;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.Root.DAOCore;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.DirectoryList
 {

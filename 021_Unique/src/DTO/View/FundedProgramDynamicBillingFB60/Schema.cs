@@ -1,9 +1,6 @@
 using Unique.CAIRS.Common.Schema.Interfaces;
-using Unique.CoreBase.Base;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DTO.Interfaces;
 using Unique.DTO.Table.BilledAssignment;
-using Unique.Utilities.DTO.ValidationResult;
 
 namespace Unique.DTO.View.FundedProgramDynamicBillingFB60
 {

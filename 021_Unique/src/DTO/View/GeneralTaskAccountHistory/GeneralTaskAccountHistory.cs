@@ -1,4 +1,8 @@
 using System;
+using Unique.CoreBase.DTO;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Unique.Lib.NPoco;
+using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.GeneralTaskAccountHistory
 {

@@ -5,6 +5,7 @@ using DTOColumn = Unique.Utilities.DTO.Reflection.ColumnAttribute;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.DTO;
 using System.Data.SqlTypes;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.DTO.View.PhoneBookSwitchDirectoryDifference
 {

@@ -1,12 +1,9 @@
 using System;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities.DTO.Reflection;
-using equals = Unique.Utilities.DTO.Reflection.equals;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DAOCore;
 using TableOrView = Unique.Utilities.DTO.Reflection.TableOrViewAttribute;
 using Column = Unique.Utilities.DTO.Reflection.ColumnAttribute;
-using NDataReader = Unique.Lib.NPoco.IDataReader;
 using NPoco = Unique.Lib.NPoco;
 
 namespace Unique.DTO.View.PortGroupBySiteAndSwitch

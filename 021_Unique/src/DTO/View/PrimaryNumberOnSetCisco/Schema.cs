@@ -1,10 +1,7 @@
 using Unique.CAIRS.Common.Schema;
 using Unique.CAIRS.Common.Schema.Interfaces;
-using Unique.CoreBase.Base;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.DTO.Interfaces;
 using Unique.DTO.Table.BilledAssignment;
-using Unique.Utilities.DTO.ValidationResult;
 
 namespace Unique.DTO.View.PrimaryNumberOnSetCisco
 {

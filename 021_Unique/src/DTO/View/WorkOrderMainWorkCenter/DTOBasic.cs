@@ -1,13 +1,11 @@
 using System;
 using Unique.Utilities.DTO.Reflection;
 using Unique.CoreBase.DTO;
-using Unique.Utilities.Misc;
 // ReSharper disable InconsistentNaming
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Lib.NPoco;
 // ReSharper disable RedundantUsingDirective
 using System.ComponentModel.DataAnnotations;
-using Unique.Base.Misc;
 
 namespace Unique.DTO.View.WorkOrderMainWorkCenter
 {

@@ -1,5 +1,6 @@
 using System;
 using Unique.Utilities.DTO;
+using Reflection = Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.WorkProjectRMApprovalList
 {
@@ -142,7 +143,7 @@ namespace Unique.DTO.View.WorkProjectRMApprovalList
 	/// Basic DTO with all columns in the Table or View
 	/// </summary>
 	[Serializable]
-	[Reflection.TableOrView(name: SchemaDef.TableOrViewName)]
+	[Reflection.TableOrView(SchemaDef.TableOrViewName)]
 	[Lib.NPoco.TableName(SchemaDef.TableOrViewName)]
 	[Lib.NPoco.ExplicitColumns]
 	public class DTOBasic : CoreBase.DTO.IDTOBase, CoreBase.DTO.GUIDField
@@ -151,14 +152,14 @@ namespace Unique.DTO.View.WorkProjectRMApprovalList
 		/// With ExplicitColumns, only properties carrying a Column attribute are mapped, so a new
 		/// property needs the NPoco Column attribute or NPoco will not fill it.
 		/// </summary>
-		[Reflection.Column(name: SchemaDef.FdGUID)]
+		[Reflection.Column(SchemaDef.FdGUID)]
 		[Lib.NPoco.Column(SchemaDef.FdGUID)]
 		public Guid GUID { get; set; }
 
 		/// <summary>
 		/// Held as a string, so comparisons in C# are textual: "10" sorts before "9".
 		/// </summary>
-		[Reflection.Column(name: SchemaDef.FdRequestNumber)]
+		[Reflection.Column(SchemaDef.FdRequestNumber)]
 		[Lib.NPoco.Column(SchemaDef.FdRequestNumber)]
 		public string RequestNumber { get; set; }
 
@@ -166,15 +167,15 @@ namespace Unique.DTO.View.WorkProjectRMApprovalList
 		/// OpenDate is non-nullable while CloseDate is nullable, so a NULL open date from the view
 		/// has no null value to map to.
 		/// </summary>
-		[Reflection.Column(name: SchemaDef.FdOpenDate)]
+		[Reflection.Column(SchemaDef.FdOpenDate)]
 		[Lib.NPoco.Column(SchemaDef.FdOpenDate)]
 		public DateTime OpenDate { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdCloseDate)]
+		[Reflection.Column(SchemaDef.FdCloseDate)]
 		[Lib.NPoco.Column(SchemaDef.FdCloseDate)]
 		public DateTime? CloseDate { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdSubscriberGUID)]
+		[Reflection.Column(SchemaDef.FdSubscriberGUID)]
 		[Lib.NPoco.Column(SchemaDef.FdSubscriberGUID)]
 		public Guid? SubscriberGUID { get; set; }
 
@@ -182,27 +183,27 @@ namespace Unique.DTO.View.WorkProjectRMApprovalList
 		/// SiteGUID is non-nullable, unlike SubscriberGUID and ResourceManagerGUID, so every row is
 		/// expected to carry a site.
 		/// </summary>
-		[Reflection.Column(name: SchemaDef.FdSiteGUID)]
+		[Reflection.Column(SchemaDef.FdSiteGUID)]
 		[Lib.NPoco.Column(SchemaDef.FdSiteGUID)]
 		public Guid SiteGUID { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdSite)]
+		[Reflection.Column(SchemaDef.FdSite)]
 		[Lib.NPoco.Column(SchemaDef.FdSite)]
 		public string Site { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdBuildingName)]
+		[Reflection.Column(SchemaDef.FdBuildingName)]
 		[Lib.NPoco.Column(SchemaDef.FdBuildingName)]
 		public string BuildingName { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdOrganizationName)]
+		[Reflection.Column(SchemaDef.FdOrganizationName)]
 		[Lib.NPoco.Column(SchemaDef.FdOrganizationName)]
 		public string OrganizationName { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdResourceManager)]
+		[Reflection.Column(SchemaDef.FdResourceManager)]
 		[Lib.NPoco.Column(SchemaDef.FdResourceManager)]
 		public string ResourceManager { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdResourceManagerGUID)]
+		[Reflection.Column(SchemaDef.FdResourceManagerGUID)]
 		[Lib.NPoco.Column(SchemaDef.FdResourceManagerGUID)]
 		public Guid? ResourceManagerGUID { get; set; }
 
@@ -211,19 +212,19 @@ namespace Unique.DTO.View.WorkProjectRMApprovalList
 		/// null operand makes an int? sum null, e.g. 2 + null is null, so handle nulls before
 		/// summing.
 		/// </summary>
-		[Reflection.Column(name: SchemaDef.FdTotalApproved)]
+		[Reflection.Column(SchemaDef.FdTotalApproved)]
 		[Lib.NPoco.Column(SchemaDef.FdTotalApproved)]
 		public int? TotalApproved { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdTotalNoApprovalNeeded)]
+		[Reflection.Column(SchemaDef.FdTotalNoApprovalNeeded)]
 		[Lib.NPoco.Column(SchemaDef.FdTotalNoApprovalNeeded)]
 		public int? TotalNoApprovalNeeded { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdTotalPending)]
+		[Reflection.Column(SchemaDef.FdTotalPending)]
 		[Lib.NPoco.Column(SchemaDef.FdTotalPending)]
 		public int? TotalPending { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdTotalRejected)]
+		[Reflection.Column(SchemaDef.FdTotalRejected)]
 		[Lib.NPoco.Column(SchemaDef.FdTotalRejected)]
 		public int? TotalRejected { get; set; }
 

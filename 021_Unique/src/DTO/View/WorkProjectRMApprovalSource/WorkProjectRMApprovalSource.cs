@@ -1,5 +1,6 @@
 using System;
 using Unique.Utilities.DTO;
+using Reflection = Unique.Utilities.DTO.Reflection;
 
 namespace Unique.DTO.View.WorkProjectRMApprovalSource
 {
@@ -65,16 +66,16 @@ namespace Unique.DTO.View.WorkProjectRMApprovalSource
 	/// Basic DTO with all columns in the Table or View
 	/// </summary>
 	[Serializable]
-	[Reflection.TableOrView(name: SchemaDef.TableOrViewName)]
+	[Reflection.TableOrView(SchemaDef.TableOrViewName)]
 	[Lib.NPoco.TableName(SchemaDef.TableOrViewName)]
 	[Lib.NPoco.ExplicitColumns]
 	public class DTOBasic : CoreBase.DTO.IDTOBase
 	{
-		[Reflection.Column(name: SchemaDef.FdProjectGUID)]
+		[Reflection.Column(SchemaDef.FdProjectGUID)]
 		[Lib.NPoco.Column(SchemaDef.FdProjectGUID)]
 		public Guid ProjectGUID { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdRequiresRMApproval)]
+		[Reflection.Column(SchemaDef.FdRequiresRMApproval)]
 		[Lib.NPoco.Column(SchemaDef.FdRequiresRMApproval)]
 		public bool RequiresRMApproval { get; set; }
 
@@ -82,11 +83,11 @@ namespace Unique.DTO.View.WorkProjectRMApprovalSource
 		/// Nullable, so a NULL from the view arrives as null rather than 0, and callers must handle
 		/// both.
 		/// </summary>
-		[Reflection.Column(name: SchemaDef.FdTotalPackages)]
+		[Reflection.Column(SchemaDef.FdTotalPackages)]
 		[Lib.NPoco.Column(SchemaDef.FdTotalPackages)]
 		public int? TotalPackages { get; set; }
 
-		[Reflection.Column(name: SchemaDef.FdRMApprovalStatus)]
+		[Reflection.Column(SchemaDef.FdRMApprovalStatus)]
 		[Lib.NPoco.Column(SchemaDef.FdRMApprovalStatus)]
 		public int? RMApprovalStatus { get; set; }
 

@@ -147,8 +147,8 @@ Namespace Root.DAOCore.DDL.Command
 					' This is the search text that we will use to build the WHERE condition text for the SQL statement.
 					' Iterate Through the search types to determine which one was selected and build the where condition from that
 					If searchType_part.Length > 0 Then
-						' A "{type}" prefix wins over operators. "({StartsWith}abc)" gives value
-						' "(abc)" and type "StartsWith".
+						' A "{type}" prefix wins over operators. "({Begins With}abc)" gives value
+						' "(abc)" and type "Begins With".
 						val_part = val_part.Replace(searchType_part, "")
 						searchType_part = searchType_part.Replace("{", "").Replace("}", "")
 					Else
@@ -157,19 +157,19 @@ Namespace Root.DAOCore.DDL.Command
 						' not only the leading one.
 						If val_part.Contains(">=") Then
 							val_part = val_part.Replace(">=", "")
-							searchType_part = Utilities.Search.SearchTypes.SearchType.GreatherThanEqual.ToString
+							searchType_part = Utilities.Search.SearchTypes.SearchType.Greater_Than_Or_Equal.ToString
 						ElseIf val_part.Contains("<=") Then
 							val_part = val_part.Replace("<=", "")
-							searchType_part = Utilities.Search.SearchTypes.SearchType.LessThanEqual.ToString
+							searchType_part = Utilities.Search.SearchTypes.SearchType.Less_Than_Or_Equal.ToString
 						ElseIf val_part.Contains(">") Then
 							val_part = val_part.Replace(">", "")
-							searchType_part = Utilities.Search.SearchTypes.SearchType.GreaterThan.ToString
+							searchType_part = Utilities.Search.SearchTypes.SearchType.Greater_Than.ToString
 						ElseIf val_part.Contains("<") Then
 							val_part = val_part.Replace("<", "")
-							searchType_part = Utilities.Search.SearchTypes.SearchType.LessThan.ToString
+							searchType_part = Utilities.Search.SearchTypes.SearchType.Less_Than.ToString
 						ElseIf val_part.Contains("=") Then
 							val_part = val_part.Replace("=", "")
-							searchType_part = Utilities.Search.SearchTypes.SearchType.Equal.ToString
+							searchType_part = Utilities.Search.SearchTypes.SearchType.Equal_To.ToString
 						End If
 					End If
 
@@ -321,7 +321,7 @@ Namespace Root.DAOCore.DDL.Command
 					sqlCond.AddRawSQLText(" LIKE ")
 					sqlCond.AddRawSQLText("'%" + val + "%'")
 
-				Case Utilities.Search.SearchTypes.SearchType.Equal.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Equal_To.ToString
 					sqlCond.AddRawSQLText(col)
 					' LIKE for text lets wildcards in the value take effect; '=' compares exactly.
 					If isNumber Then
@@ -331,46 +331,46 @@ Namespace Root.DAOCore.DDL.Command
 					End If
 
 					sqlCond.AddRawSQLText("'" + val + "'")
-				Case Utilities.Search.SearchTypes.SearchType.GreatherThanEqual.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Greater_Than_Or_Equal.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" >= ")
 					sqlCond.AddRawSQLText("'" + val + "'")
-				Case Utilities.Search.SearchTypes.SearchType.LessThanEqual.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Less_Than_Or_Equal.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" <= ")
 					sqlCond.AddRawSQLText("'" + val + "'")
-				Case Utilities.Search.SearchTypes.SearchType.GreaterThan.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Greater_Than.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" >")
 					sqlCond.AddRawSQLText("'" + val + "'")
-				Case Utilities.Search.SearchTypes.SearchType.LessThan.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Less_Than.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" <")
 					sqlCond.AddRawSQLText("'" + val + "'")
-				Case Utilities.Search.SearchTypes.SearchType.StartsWith.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Begins_With.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" LIKE ")
 					sqlCond.AddRawSQLText("'" + val + "%'")
-				Case Utilities.Search.SearchTypes.SearchType.EndsWith.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Ends_With.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" LIKE ")
 					sqlCond.AddRawSQLText("'%" + val + "'")
 
 				' IsNone and IsSome ignore the value.
-				Case Utilities.Search.SearchTypes.SearchType.IsNone.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Is_Empty.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" is null ")
 
-				Case Utilities.Search.SearchTypes.SearchType.IsSome.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Has_Data.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" is not null ")
 
-				Case Utilities.Search.SearchTypes.SearchType.NotContains.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Not_Contains.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" not LIKE ")
 					sqlCond.AddRawSQLText("'%" + val + "%'")
 
-				Case Utilities.Search.SearchTypes.SearchType.NotEqual.ToString
+				Case Utilities.Search.SearchTypes.SearchType.Not_Equal.ToString
 					sqlCond.AddRawSQLText(col)
 					sqlCond.AddRawSQLText(" not LIKE ")
 					sqlCond.AddRawSQLText("'" + val + "'")

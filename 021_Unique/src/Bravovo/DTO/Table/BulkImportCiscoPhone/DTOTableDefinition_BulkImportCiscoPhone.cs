@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.DAOCore;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CAIRS.Common.Schema.Interfaces;
@@ -13,9 +12,9 @@ namespace Unique.DTO.Table.BulkImportCiscoPhone
     [System.Serializable]
     [TableOrView("BulkImportCiscoPhone")]
     [TableName(Name)]
-    [PrimaryKey("GUID")]
+    [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
-    public class DTOBasic : IDTOBulkImportPhone
+    public class DTOBasic : IDTOBulkImportPhone, IDTOBase, Unique.CoreBase.DateRange.IDateRange<DTOBasic>
 	{
 		/// <summary>
 		/// With ExplicitColumns, NPoco maps only properties carrying a Column attribute, so a new
@@ -26,37 +25,37 @@ namespace Unique.DTO.Table.BulkImportCiscoPhone
 		const string Name = "BulkImportCiscoPhone"; 
 
 		// -------------- Data Table/View Field(s) Definition -------------
-		[Column(SchemaDef.FdGUID), PrimaryKeyAttribute(), ColumnAttribute(SchemaDef.FdGUID)] public System.Guid GUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdGUID), Unique.Utilities.DTO.Reflection.PrimaryKeyAttribute(), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdGUID)] public System.Guid GUID { get; set; }
 		/// <summary>
 		/// Stored as a byte, so a status can only take values 0 to 255.
 		/// </summary>
-		[Column(SchemaDef.FdImportStatus), ColumnAttribute(SchemaDef.FdImportStatus)] public byte ImportStatus { get; set; }
-		[Column(SchemaDef.FdImportProcessNotes), ColumnAttribute(SchemaDef.FdImportProcessNotes)] public string ImportProcessNotes { get; set; }
-		[Column(SchemaDef.FdStandardSetTemplateGUID), ColumnAttribute(SchemaDef.FdStandardSetTemplateGUID)] public System.Nullable<System.Guid> StandardSetTemplateGUID { get; set; }
-        [Column(SchemaDef.FdStandardDirectoryNumber), ColumnAttribute(SchemaDef.FdStandardDirectoryNumber)] public string StandardDirectoryNumber { get; set; }
-		[Column(SchemaDef.FdMACAddress), ColumnAttribute(SchemaDef.FdMACAddress)] public string MACAddress { get; set; }
-		[Column(SchemaDef.FdCiscoDeviceName), ColumnAttribute(SchemaDef.FdCiscoDeviceName)] public string CiscoDeviceName { get; set; }
-		[Column(SchemaDef.FdButtonNumber), ColumnAttribute(SchemaDef.FdButtonNumber)] public System.Nullable<short> ButtonNumber { get; set; }
-		[Column(SchemaDef.FdSiteGUID), ColumnAttribute(SchemaDef.FdSiteGUID)] public System.Nullable<System.Guid> SiteGUID { get; set; }
-		[Column(SchemaDef.FdOrganizationGUID), ColumnAttribute(SchemaDef.FdOrganizationGUID)] public System.Nullable<System.Guid> OrganizationGUID { get; set; }
-		[Column(SchemaDef.FdSubscriberGUID), ColumnAttribute(SchemaDef.FdSubscriberGUID)] public System.Nullable<System.Guid> SubscriberGUID { get; set; }
-		[Column(SchemaDef.FdCustomerCodeGUID), ColumnAttribute(SchemaDef.FdCustomerCodeGUID)] public System.Nullable<System.Guid> CustomerCodeGUID { get; set; }
-		[Column(SchemaDef.FdAccountGUID), ColumnAttribute(SchemaDef.FdAccountGUID)] public System.Nullable<System.Guid> AccountGUID { get; set; }
-		[Column(SchemaDef.FdBillingStartDate), ColumnAttribute(SchemaDef.FdBillingStartDate)] public System.Nullable<System.DateTime> BillingStartDate { get; set; }
-		[Column(SchemaDef.FdBillingEndDate), ColumnAttribute(SchemaDef.FdBillingEndDate)] public System.Nullable<System.DateTime> BillingEndDate { get; set; }
-		[Column(SchemaDef.FdBuildingGUID), ColumnAttribute(SchemaDef.FdBuildingGUID)] public System.Nullable<System.Guid> BuildingGUID { get; set; }
-		[Column(SchemaDef.FdFloor), ColumnAttribute(SchemaDef.FdFloor)] public string Floor { get; set; }
-		[Column(SchemaDef.FdRoom), ColumnAttribute(SchemaDef.FdRoom)] public string Room { get; set; }
-		[Column(SchemaDef.FdJack), ColumnAttribute(SchemaDef.FdJack)] public string Jack { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdImportStatus), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdImportStatus)] public byte ImportStatus { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdImportProcessNotes), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdImportProcessNotes)] public string ImportProcessNotes { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdStandardSetTemplateGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdStandardSetTemplateGUID)] public System.Nullable<System.Guid> StandardSetTemplateGUID { get; set; }
+        [Unique.Lib.NPoco.Column(SchemaDef.FdStandardDirectoryNumber), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdStandardDirectoryNumber)] public string StandardDirectoryNumber { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdMACAddress), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdMACAddress)] public string MACAddress { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdCiscoDeviceName), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdCiscoDeviceName)] public string CiscoDeviceName { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdButtonNumber), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdButtonNumber)] public System.Nullable<short> ButtonNumber { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdSiteGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdSiteGUID)] public System.Nullable<System.Guid> SiteGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdOrganizationGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdOrganizationGUID)] public System.Nullable<System.Guid> OrganizationGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdSubscriberGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdSubscriberGUID)] public System.Nullable<System.Guid> SubscriberGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdCustomerCodeGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdCustomerCodeGUID)] public System.Nullable<System.Guid> CustomerCodeGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdAccountGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdAccountGUID)] public System.Nullable<System.Guid> AccountGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdBillingStartDate), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdBillingStartDate)] public System.Nullable<System.DateTime> BillingStartDate { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdBillingEndDate), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdBillingEndDate)] public System.Nullable<System.DateTime> BillingEndDate { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdBuildingGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdBuildingGUID)] public System.Nullable<System.Guid> BuildingGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdFloor), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdFloor)] public string Floor { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdRoom), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdRoom)] public string Room { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdJack), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdJack)] public string Jack { get; set; }
 		/// <summary>
 		/// Apart from the primary key, this is the only GUID column that is not nullable, so every
 		/// row always carries a project value.
 		/// </summary>
-		[Column(SchemaDef.FdBulkImportProjectGUID), ColumnAttribute(SchemaDef.FdBulkImportProjectGUID)] public System.Guid BulkImportProjectGUID { get; set; }
-		[Column(SchemaDef.FdBulkImportFileGUID), ColumnAttribute(SchemaDef.FdBulkImportFileGUID)] public System.Nullable<System.Guid> BulkImportFileGUID { get; set; }
-		[Column(SchemaDef.FdImportedRecordGUID), ColumnAttribute(SchemaDef.FdImportedRecordGUID)] public System.Nullable<System.Guid> ImportedRecordGUID { get; set; }
-        [Column(SchemaDef.FdConfiguredSetGUID), ColumnAttribute(SchemaDef.FdConfiguredSetGUID)] public System.Nullable<System.Guid> ConfiguredSetGUID { get; set; }
-        [Column(SchemaDef.FdSystemDataChangeGUID), ColumnAttribute(SchemaDef.FdSystemDataChangeGUID)] public System.Nullable<System.Guid> SystemDataChangeGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdBulkImportProjectGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdBulkImportProjectGUID)] public System.Guid BulkImportProjectGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdBulkImportFileGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdBulkImportFileGUID)] public System.Nullable<System.Guid> BulkImportFileGUID { get; set; }
+		[Unique.Lib.NPoco.Column(SchemaDef.FdImportedRecordGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdImportedRecordGUID)] public System.Nullable<System.Guid> ImportedRecordGUID { get; set; }
+        [Unique.Lib.NPoco.Column(SchemaDef.FdConfiguredSetGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdConfiguredSetGUID)] public System.Nullable<System.Guid> ConfiguredSetGUID { get; set; }
+        [Unique.Lib.NPoco.Column(SchemaDef.FdSystemDataChangeGUID), Unique.Utilities.DTO.Reflection.ColumnAttribute(SchemaDef.FdSystemDataChangeGUID)] public System.Nullable<System.Guid> SystemDataChangeGUID { get; set; }
 
 
         /// <summary>

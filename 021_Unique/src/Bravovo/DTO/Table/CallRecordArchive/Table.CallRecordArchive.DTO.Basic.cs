@@ -6,23 +6,9 @@ using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
 
 using Unique.DTO.Table.CallRecordArchive;
-using Unique.Code;
-using Unique.CairsApi;
-using Unique.CallAccounting;
-using Unique.CallLog;
-using Unique.CallManager;
-using Unique.CloudMigration;
 using Unique.CoreBase;
 using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
-using Unique.CUtil;
-using Unique.DataConversion;
-using Unique.Email;
-using Unique.Encryption;
-using Unique.HL7;
-using Unique.Multilingual;
-using Unique.VendorCarrier;
-using Unique.Wirefile.Parser;
 
 namespace Unique.DTO.Table.CallRecordArchive
 {

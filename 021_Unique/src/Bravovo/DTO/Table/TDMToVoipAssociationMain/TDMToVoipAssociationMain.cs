@@ -1,4 +1,3 @@
-using Unique.CoreBase.Common;
 using Unique.CoreBase.DTO;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;

@@ -1,5 +1,4 @@
 using System;
-using Unique.CoreBase.Common;
 using Unique.CoreBase.DTO;
 using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;

@@ -4,7 +4,6 @@ using Unique.Utilities.DTO;
 using NPoco = Unique.Lib.NPoco;
 using Unique.CoreBase;
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.AccessControl;
 
 namespace Unique.DTO.View.ConfSetSyncNonLines
 {

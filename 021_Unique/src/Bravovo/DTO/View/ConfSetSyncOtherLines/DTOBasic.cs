@@ -3,10 +3,6 @@ namespace Unique.DTO.View.ConfSetSyncOtherLines
     using System;
     using static Unique.Utilities.Extensions;
     using Unique.CoreBase.DTO;
-    using Unique.Database;
-    using Unique.Cairs.APIBase.DTO.Interfaces;
-    using Unique.Cairs.APIBase.DTO.Base;
-    using Unique.Cairs.Common;
 
     #region DTO_ConfSetSyncOtherLines
 
