@@ -411,14 +411,6 @@ Public Class DBField
         MSAccess = 2
         ODBC = 3
         dbSQLite = 4
-        ' Other names the code uses for the same engines; an unset engine is the default, SQL Server.
-        Undefined = SQLServer
-        DbNone = SQLServer
-        Sql = SQLServer
-        dbSQL = SQLServer
-        OleDb = MSAccess
-        dbOleDB = MSAccess
-        dbODBC = ODBC
     End Enum
     ''' <summary>
     ''' Only Count, Max, Min and Sum wrap the column in SQL. None and GroupBy leave the column

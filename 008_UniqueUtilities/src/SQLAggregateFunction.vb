@@ -12,5 +12,4 @@ Public Enum SQLAggregateFunction
     ' DISTINCT list, and a bit column selected as it is: both are written without a function name.
     Distinct
     ReturnBitAsSelectField
-    NoAggregate = NONE
 End Enum

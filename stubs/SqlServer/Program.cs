@@ -27,7 +27,8 @@ namespace SqlServerStandIn
             var settings = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
             var file = Path.Combine(AppContext.BaseDirectory, "appsettings.json");
             if (File.Exists(file))
-                foreach (var p in JsonDocument.Parse(File.ReadAllText(file)).RootElement.EnumerateObject()) settings[p.Name] = p.Value.ToString();
+                foreach (var p in JsonDocument.Parse(File.ReadAllText(file), new JsonDocumentOptions { CommentHandling = JsonCommentHandling.Skip }).RootElement.EnumerateObject())
+                    settings[p.Name] = p.Value.ToString();
             int port = int.Parse(Environment.GetEnvironmentVariable("SQLSERVER_PORT") ?? (settings.TryGetValue("Port", out var v) ? v : "1433"));
             string pg = Environment.GetEnvironmentVariable("SQLSERVER_PG") ?? (settings.TryGetValue("Postgres", out var c) ? c : "Host=127.0.0.1;Port=5433;Username=postgres");
             var server = new Server(pg);
@@ -48,7 +49,7 @@ namespace SqlServerStandIn
             }
         }
 
-        string ConnectionString(string pgDb) => new NpgsqlConnectionStringBuilder(_pg) { Database = pgDb, Enlist = false }.ToString();
+        string ConnectionString(string pgDb) => new NpgsqlConnectionStringBuilder(_pg) { Database = pgDb, Enlist = false, IncludeErrorDetail = true, SearchPath = "public,sys" }.ToString();
 
         static string PgName(string db) => db.ToLowerInvariant();
 
@@ -66,14 +67,20 @@ namespace SqlServerStandIn
             }
             lock (_ready)
             {
-                if (_ready.Add(name))
+                if (!_ready.Contains(name))
                 {
-                    using (var cmd = new NpgsqlCommand(Setup, conn)) cmd.ExecuteNonQuery();
-                    var map = new Dictionary<string, string>();
-                    using (var cmd = new NpgsqlCommand("SELECT lname, name FROM sys.tds_names", conn))
-                    using (var rd = cmd.ExecuteReader())
-                        while (rd.Read()) map[rd.GetString(0)] = rd.GetString(1);
-                    _names[name] = map;
+                    try
+                    {
+                        using (var cmd = new NpgsqlCommand(Setup, conn)) cmd.ExecuteNonQuery();
+                        conn.ReloadTypes();
+                        var map = new Dictionary<string, string>();
+                        using (var cmd = new NpgsqlCommand("SELECT lname, name FROM sys.tds_names", conn))
+                        using (var rd = cmd.ExecuteReader())
+                            while (rd.Read()) map[rd.GetString(0)] = rd.GetString(1);
+                        _names[name] = map;
+                        _ready.Add(name);
+                    }
+                    catch { conn.Dispose(); throw; }
                 }
             }
             return conn;
@@ -130,7 +137,7 @@ namespace SqlServerStandIn
     /// <summary>The SQL Server type of a result column, from PostgreSQL's type of it.</summary>
     static class Columns
     {
-        public static TypeInfo Of(string name, string pgType, List<object[]> rows, int i)
+        public static TypeInfo Of(string name, string pgType, List<object[]> rows, int i, Npgsql.Schema.NpgsqlDbColumn column)
         {
             var t = pgType.ToLowerInvariant();
             var ti = new TypeInfo { Name = name };
@@ -152,8 +159,7 @@ namespace SqlServerStandIn
             if (t.StartsWith("numeric"))
             {
                 ti.Type = TdsType.DecimalN;
-                var m = System.Text.RegularExpressions.Regex.Match(t, @"\((\d+),(\d+)\)");
-                if (m.Success) { ti.Prec = byte.Parse(m.Groups[1].Value); ti.Scale = byte.Parse(m.Groups[2].Value); }
+                if (column.NumericPrecision > 0) { ti.Prec = (byte)Math.Min(column.NumericPrecision.Value, 38); ti.Scale = (byte)(column.NumericScale ?? 0); }
                 else { ti.Prec = 38; ti.Scale = (byte)Math.Min(rows.Select(r => r[i] is decimal d ? (int)d.Scale : 0).DefaultIfEmpty(0).Max(), 20); }
                 if (ti.Prec > 38) ti.Prec = 38;
                 return ti;

@@ -9,6 +9,7 @@ using System.Text;
 using System.Text.RegularExpressions;
 using Npgsql;
 using NpgsqlTypes;
+using Microsoft.SqlServer.TransactSql.ScriptDom;
 
 namespace SqlServerStandIn
 {
@@ -18,8 +19,8 @@ namespace SqlServerStandIn
         readonly TdsChannel _ch;
         NpgsqlConnection _pg;
         NpgsqlTransaction _tx;
-        string _db = "master";
-        bool _noCount, _fmtOnly, _inProc;
+        string _db = "master", _loginDb = "master";
+        bool _noCount, _fmtOnly, _keyInfo, _inProc, _typedStrings;
         long _rowCount;
         int _error;
         byte[] _txDescriptor = new byte[8];
@@ -63,8 +64,10 @@ namespace SqlServerStandIn
         void Reset()
         {
             if (_tx != null) { _tx.Rollback(); _tx = null; }
-            _noCount = _fmtOnly = false;
+            _noCount = _fmtOnly = _keyInfo = false;
+            _cursors.Clear();
             if (_pg != null) Exec("DISCARD TEMP");
+            if (!string.Equals(_db, _loginDb, StringComparison.OrdinalIgnoreCase)) Open(_loginDb);
         }
 
         // ---- login ----------------------------------------------------------------------------------------
@@ -98,6 +101,7 @@ namespace SqlServerStandIn
             try
             {
                 Open(string.IsNullOrEmpty(db) ? "master" : db);
+                _loginDb = _db;
             }
             catch (TdsException e)
             {
@@ -137,6 +141,7 @@ namespace SqlServerStandIn
             catch (Exception e)
             {
                 var te = Map(e);
+                Console.Error.WriteLine($"error {te.Number}: {te.Message}");
                 _out.Error(te.Number, te.Message, te.Class);
                 _out.Done(_inProc ? (byte)0xFE : (byte)0xFD, TokenWriter.DoneError, 0);
                 _error = te.Number;
@@ -158,6 +163,10 @@ namespace SqlServerStandIn
                     case "23505": return new TdsException(2627, "Violation of UNIQUE KEY constraint '" + pe.ConstraintName + "'. Cannot insert duplicate key. " + pe.Detail, 14);
                     case "23503": return new TdsException(547, "The statement conflicted with the FOREIGN KEY constraint \"" + pe.ConstraintName + "\". " + pe.Detail);
                     case "23502": return new TdsException(515, "Cannot insert the value NULL into column '" + pe.ColumnName + "', table '" + pe.TableName + "'; column does not allow nulls.");
+                    case "TD701": return new TdsException(3701, m, 11);
+                    case "TD726": return new TdsException(3726, m);
+                    case "42701": return new TdsException(2705, "Column names in each table must be unique. " + m);
+                    case "42710": return new TdsException(2714, "There is already an object named '" + Quoted(m) + "' in the database.");
                     case "42P07": return new TdsException(2714, "There is already an object named '" + Quoted(m) + "' in the database.");
                     case "22001": return new TdsException(8152, "String or binary data would be truncated.");
                     case "22012": return new TdsException(8134, "Divide by zero error encountered.");
@@ -186,7 +195,8 @@ namespace SqlServerStandIn
             int at = SkipHeaders(p);
             var sql = Encoding.Unicode.GetString(p, at, p.Length - at);
             _vars = new Dictionary<string, object>();
-            RunSteps(Translator.Translate(sql));
+            try { RunSteps(Translator.Translate(sql)); }
+            catch (ReturnSignal) { }
             FinishDone();
         }
 
@@ -200,10 +210,23 @@ namespace SqlServerStandIn
             _out.W.Seek(0, SeekOrigin.End);
         }
 
-        void Done(ushort status, long count)
+        void Done(ushort status, long count, ushort curCmd = 0xC1)
         {
             _lastDone = (int)_out.Length + 1;
-            _out.Done(_inProc ? (byte)0xFF : (byte)0xFD, (ushort)(status | TokenWriter.DoneMore), count);
+            _out.Done(_inProc ? (byte)0xFF : (byte)0xFD, (ushort)(status | TokenWriter.DoneMore), count, curCmd);
+        }
+
+        /// <summary>The command code SqlClient reads from DONE: counts of SELECT do not go to RecordsAffected.</summary>
+        static ushort CurCmd(string sql)
+        {
+            switch (sql.TrimStart().Split(' ', 2)[0].ToUpperInvariant())
+            {
+                case "INSERT": return 0xC3;
+                case "DELETE": return 0xC4;
+                case "UPDATE": return 0xC5;
+                case "MERGE": return 0x117;
+                default: return 0xC3;
+            }
         }
 
         void Rpc(byte[] p)
@@ -221,19 +244,29 @@ namespace SqlServerStandIn
                     byte b = p[r.BaseStream.Position];
                     if (b == 0x80 || b == 0xFF || b == 0xFE) { r.ReadByte(); break; }
                     string name = Encoding.Unicode.GetString(r.ReadBytes(r.ReadByte() * 2));
-                    byte status = r.ReadByte();
+                    byte flags = r.ReadByte();
                     var ti = TypeInfo.Read(r);
-                    pars.Add((name, status, ti, ti.ReadValue(r)));
+                    pars.Add((name, flags, ti, ti.ReadValue(r)));
                 }
-                if (proc != "#10" && !proc.EndsWith("sp_executesql", StringComparison.OrdinalIgnoreCase))
-                    throw new TdsException(2812, $"Could not find stored procedure '{proc}'.");
+                int status = 0;
                 _vars = new Dictionary<string, object>();
-                foreach (var x in pars.Skip(2)) _vars[x.Name.ToLowerInvariant()] = Typed(x.Value, x.Type);
                 _inProc = true;
-                RunSteps(Translator.Translate(pars[0].Value as string ?? ""));
+                if (proc == "#10" || proc.EndsWith("sp_executesql", StringComparison.OrdinalIgnoreCase))
+                {
+                    foreach (var x in pars.Skip(2)) _vars[x.Name.ToLowerInvariant()] = Typed(x.Value, x.Type);
+                    try { RunSteps(Translator.Translate(pars[0].Value as string ?? "")); }
+                    catch (ReturnSignal) { }
+                }
+                else if (proc.StartsWith("#")) throw new TdsException(2812, $"Could not find stored procedure '{proc}'.");
+                else
+                {
+                    var (st, outputs) = RunProcedure(proc.Split('.').Last().Trim('[', ']'), pars.Select(x => (string.IsNullOrEmpty(x.Name) ? null : x.Name.ToLowerInvariant(), Typed(x.Value, x.Type))).ToList());
+                    status = st;
+                    foreach (var o in outputs) _vars[o.Key] = o.Value;
+                }
                 _inProc = false;
                 FinishDone();
-                _out.ReturnStatus(0);
+                _out.ReturnStatus(status);
                 ushort ordinal = 0;
                 foreach (var x in pars)
                 {
@@ -372,6 +405,7 @@ namespace SqlServerStandIn
                 case SetStep s:
                     if ((s.Option & Microsoft.SqlServer.TransactSql.ScriptDom.SetOptions.NoCount) != 0) _noCount = s.On;
                     if ((s.Option & Microsoft.SqlServer.TransactSql.ScriptDom.SetOptions.FmtOnly) != 0) _fmtOnly = s.On;
+                    if ((s.Option & Microsoft.SqlServer.TransactSql.ScriptDom.SetOptions.NoBrowsetable) != 0) _keyInfo = s.On;
                     return;
                 case UseStep u:
                     Open(u.Name);
@@ -402,11 +436,14 @@ namespace SqlServerStandIn
                     return;
                 case VarStep v:
                     {
-                        var rows = Query(v.Query, out _);
+                        var rows = Query(v.Query);
+                        if (v.DeclaredType != null) _varTypes[v.Vars[0]] = PgDbType(v.DeclaredType);
                         if (rows.Count > 0)
-                            for (int k = 0; k < v.Vars.Count; k++) _vars[v.Vars[k]] = rows[rows.Count - 1][k];
-                        else if (v.Query.Sql.StartsWith("SELECT CAST(", StringComparison.Ordinal))
-                            _vars[v.Vars[0]] = DBNull.Value;
+                            for (int k = 0; k < v.Vars.Count; k++)
+                            {
+                                var value = rows[rows.Count - 1][k];
+                                _vars[v.Vars[k]] = value is DBNull && _varTypes.TryGetValue(v.Vars[k], out var t) ? new TypedNull { Type = t } : value;
+                            }
                         return;
                     }
                 case ErrorStep e:
@@ -416,21 +453,176 @@ namespace SqlServerStandIn
                         return;
                     }
                 case CollationsStep c: Collations(c.Table); return;
+                case CreateProcStep cp:
+                    Protected(() =>
+                    {
+                        using var cmd = new NpgsqlCommand("INSERT INTO sys.tds_procedures (lname, definition) VALUES (@l, @d)"
+                            + (cp.Replace ? " ON CONFLICT (lname) DO UPDATE SET definition = excluded.definition" : ""), _pg);
+                        cmd.Parameters.AddWithValue("l", cp.Name.ToLowerInvariant());
+                        cmd.Parameters.AddWithValue("d", cp.Definition);
+                        cmd.ExecuteNonQuery();
+                        _server.Declare(_pg, _db, new List<KeyValuePair<string, string>> { new KeyValuePair<string, string>(cp.Name.ToLowerInvariant(), cp.Name) });
+                    });
+                    Done(0, 0);
+                    return;
+                case DropProcStep dp:
+                    foreach (var n in dp.Names)
+                    {
+                        int gone = 0;
+                        Protected(() =>
+                        {
+                            using var cmd = new NpgsqlCommand("DELETE FROM sys.tds_procedures WHERE lname = @l", _pg);
+                            cmd.Parameters.AddWithValue("l", n.ToLowerInvariant());
+                            gone = cmd.ExecuteNonQuery();
+                        });
+                        if (gone == 0 && !dp.IfExists) throw new TdsException(3701, $"Cannot drop the procedure '{n}', because it does not exist or you do not have permission.", 11);
+                    }
+                    Done(0, 0);
+                    return;
+                case ExecProcStep ep:
+                    {
+                        var args = ep.Args.Select(a => (a.Param, Scalar(a.Value))).ToList();
+                        var (status, outputs) = ep.Name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) ? ExecuteSql(args) : RunProcedure(ep.Name, args);
+                        foreach (var a in ep.Args)
+                            if (a.OutVar != null && a.Param != null && outputs.TryGetValue(a.Param, out var v)) _vars[a.OutVar] = v;
+                        if (ep.ReturnVar != null) _vars[ep.ReturnVar] = status;
+                        return;
+                    }
+                case DynamicStep ds:
+                    {
+                        var text = Convert.ToString(Scalar(ds.Text));
+                        var saved = _vars;
+                        _vars = new Dictionary<string, object>();
+                        try { RunSteps(Translator.Translate(text ?? "")); }
+                        catch (ReturnSignal) { }
+                        finally { _vars = saved; }
+                        return;
+                    }
+                case CursorStep cs: Cursor(cs); return;
+                case ReturnStep rs:
+                    throw new ReturnSignal { Status = rs.Value == null ? 0 : Convert.ToInt32(Scalar(rs.Value)) };
                 case InsertBulkStep ib: _bulk = ib; Done(0, 0); return;
                 case SqlStep s: Sql(s); return;
             }
             throw new TdsException(50000, "Unsupported statement " + step.GetType().Name);
         }
 
+        /// <summary>A T-SQL cursor: its query, and once opened its rows (read when opened) and the position in them.</summary>
+        sealed class OpenCursor { public SqlStep Query; public List<object[]> Rows; public int Pos = -1; }
+
+        readonly Dictionary<string, OpenCursor> _cursors = new Dictionary<string, OpenCursor>();
+        readonly Dictionary<string, NpgsqlDbType> _varTypes = new Dictionary<string, NpgsqlDbType>();
+        int _fetchStatus = -1;
+
+        void Cursor(CursorStep s)
+        {
+            if (s.Kind == "DECLARE")
+            {
+                if (_cursors.ContainsKey(s.Name)) throw new TdsException(16915, $"A cursor with the name '{s.Name}' already exists.");
+                _cursors[s.Name] = new OpenCursor { Query = s.Query };
+                return;
+            }
+            if (!_cursors.TryGetValue(s.Name, out var c)) throw new TdsException(16916, $"A cursor with the name '{s.Name}' does not exist.");
+            switch (s.Kind)
+            {
+                case "OPEN":
+                    if (c.Rows != null) throw new TdsException(16905, "The cursor is already open.");
+                    c.Rows = Query(c.Query);
+                    c.Pos = -1;
+                    break;
+                case "FETCH":
+                    if (c.Rows == null) throw new TdsException(16917, "Cursor is not open.");
+                    c.Pos = s.Fetch == FetchOrientation.First ? 0 : s.Fetch == FetchOrientation.Last ? c.Rows.Count - 1 : s.Fetch == FetchOrientation.Prior ? c.Pos - 1 : c.Pos + 1;
+                    if (c.Pos < 0 || c.Pos >= c.Rows.Count) { _fetchStatus = -1; c.Pos = Math.Max(-1, Math.Min(c.Pos, c.Rows.Count)); break; }
+                    _fetchStatus = 0;
+                    for (int i = 0; i < s.Into.Count; i++) _vars[s.Into[i]] = c.Rows[c.Pos][i];
+                    break;
+                case "CLOSE": c.Rows = null; break;
+                case "DEALLOCATE": _cursors.Remove(s.Name); break;
+            }
+        }
+
+        /// <summary>RETURN: leaves the procedure (or batch) with a status.</summary>
+        sealed class ReturnSignal : Exception { public int Status; }
+
+        static readonly Dictionary<string, Procedure> Procedures = new Dictionary<string, Procedure>();
+
+        /// <summary>Runs a stored procedure kept by CREATE PROCEDURE: binds its parameters, runs its body in its own scope.</summary>
+        (int Status, Dictionary<string, object> Outputs) RunProcedure(string name, List<(string Param, object Value)> args)
+        {
+            string definition = null;
+            Protected(() =>
+            {
+                using var cmd = new NpgsqlCommand("SELECT definition FROM sys.tds_procedures WHERE lname = @l", _pg);
+                cmd.Parameters.AddWithValue("l", name.ToLowerInvariant());
+                definition = cmd.ExecuteScalar() as string;
+            });
+            if (definition == null) throw new TdsException(2812, $"Could not find stored procedure '{name}'.");
+            Procedure proc;
+            lock (Procedures)
+                if (!Procedures.TryGetValue(definition, out proc)) Procedures[definition] = proc = Translator.ParseProcedure(definition);
+            var scope = new Dictionary<string, object>();
+            var saved = _vars;
+            bool noCount = _noCount;
+            try
+            {
+                for (int i = 0; i < proc.Params.Count; i++)
+                {
+                    var p = proc.Params[i];
+                    int k = args.FindIndex(a => a.Param == p.Name);
+                    if (k < 0 && i < args.Count && args[i].Param == null) k = i;
+                    if (k >= 0 && !(args[k].Value is DBNull && p.Default != null && args[k].Param == null)) scope[p.Name] = args[k].Value is DBNull ? new TypedNull { Type = PgDbType(p.Type) } : args[k].Value;
+                    else if (p.Default != null) { _vars = scope; scope[p.Name] = Scalar(p.Default); }
+                    else if (p.Output) scope[p.Name] = new TypedNull { Type = PgDbType(p.Type) };
+                    else throw new TdsException(201, $"Procedure or function '{name}' expects parameter '{p.Name}', which was not supplied.");
+                }
+                _vars = scope;
+                int status = 0;
+                try { RunStep(proc.Body); }
+                catch (ReturnSignal r) { status = r.Status; }
+                return (status, proc.Params.Where(p => p.Output).ToDictionary(p => p.Name, p => scope[p.Name]));
+            }
+            finally { _vars = saved; _noCount = noCount; }
+        }
+
+        /// <summary>EXEC sp_executesql @stmt, @params, @p = ...: the statement runs in its own scope with the named parameters.</summary>
+        (int Status, Dictionary<string, object> Outputs) ExecuteSql(List<(string Param, object Value)> args)
+        {
+            var scope = args.Skip(2).Where(a => a.Param != null).ToDictionary(a => a.Param, a => a.Value);
+            var saved = _vars;
+            _vars = scope;
+            try { RunSteps(Translator.Translate(Convert.ToString(args.Count > 0 ? args[0].Value : ""))); }
+            catch (ReturnSignal) { }
+            finally { _vars = saved; }
+            return (0, scope);
+        }
+
+        static NpgsqlDbType PgDbType(string pgType)
+        {
+            switch (pgType)
+            {
+                case "integer": return NpgsqlDbType.Integer;
+                case "smallint": return NpgsqlDbType.Smallint;
+                case "bigint": return NpgsqlDbType.Bigint;
+                case "boolean": return NpgsqlDbType.Boolean;
+                case "uuid": return NpgsqlDbType.Uuid;
+                case "date": return NpgsqlDbType.Date;
+                case "bytea": return NpgsqlDbType.Bytea;
+                case "double precision": return NpgsqlDbType.Double;
+            }
+            if (pgType.StartsWith("timestamp")) return NpgsqlDbType.Timestamp;
+            if (pgType.StartsWith("numeric")) return NpgsqlDbType.Numeric;
+            return NpgsqlDbType.Unknown;
+        }
+
         object Scalar(SqlStep s)
         {
-            var rows = Query(s, out _);
+            var rows = Query(s);
             return rows.Count > 0 ? rows[0][0] : DBNull.Value;
         }
 
-        List<object[]> Query(SqlStep s, out NpgsqlDataReader _)
+        List<object[]> Query(SqlStep s)
         {
-            _ = null;
             var rows = new List<object[]>();
             Protected(() =>
             {
@@ -443,6 +635,17 @@ namespace SqlServerStandIn
 
         /// <summary>Runs work on PostgreSQL; inside a transaction a failed statement is undone alone, as on SQL Server.</summary>
         void Protected(Action a)
+        {
+            try { Savepointed(a); }
+            catch (PostgresException e) when (e.SqlState == "42P18" && !_typedStrings)
+            {
+                // a string parameter whose type PostgreSQL cannot infer from its place (@p IS NULL ...): send strings typed
+                _typedStrings = true;
+                try { Savepointed(a); } finally { _typedStrings = false; }
+            }
+        }
+
+        void Savepointed(Action a)
         {
             if (_tx == null) { a(); return; }
             _tx.Save("tds_stmt");
@@ -464,20 +667,22 @@ namespace SqlServerStandIn
                 if (name == "@tds_rowcount") v = (int)_rowCount;
                 else if (name == "@tds_trancount") v = _tx == null ? 0 : 1;
                 else if (name == "@tds_error") v = _error;
+                else if (name == "@tds_fetch_status") v = _fetchStatus;
                 else if (!_vars.TryGetValue(name, out v)) continue;
-                cmd.Parameters.Add(Parameter(name.Substring(1), v));
+                cmd.Parameters.Add(Parameter(name.Substring(1), v, _typedStrings));
             }
             return cmd;
         }
 
-        static NpgsqlParameter Parameter(string name, object v)
+        static NpgsqlParameter Parameter(string name, object v, bool typedStrings = false)
         {
             var p = new NpgsqlParameter { ParameterName = name };
+            var text = typedStrings ? NpgsqlDbType.Citext : NpgsqlDbType.Unknown;
             switch (v)
             {
-                case TypedNull n: p.NpgsqlDbType = n.Type; p.Value = DBNull.Value; break;
-                case DBNull _: case null: p.NpgsqlDbType = NpgsqlDbType.Unknown; p.Value = DBNull.Value; break;
-                case string s: p.NpgsqlDbType = NpgsqlDbType.Unknown; p.Value = s; break;
+                case TypedNull n: p.NpgsqlDbType = n.Type == NpgsqlDbType.Unknown ? text : n.Type; p.Value = DBNull.Value; break;
+                case DBNull _: case null: p.NpgsqlDbType = text; p.Value = DBNull.Value; break;
+                case string s: p.NpgsqlDbType = text; p.Value = s; break;
                 case byte b: p.NpgsqlDbType = NpgsqlDbType.Smallint; p.Value = (short)b; break;
                 case DateTime d: p.NpgsqlDbType = NpgsqlDbType.Timestamp; p.Value = DateTime.SpecifyKind(d, DateTimeKind.Unspecified); break;
                 case float f: p.NpgsqlDbType = NpgsqlDbType.Real; p.Value = f; break;
@@ -493,36 +698,97 @@ namespace SqlServerStandIn
             var names = _server.Names(_db);
             Protected(() =>
             {
-                using var cmd = Command(sql);
-                using var rd = cmd.ExecuteReader();
-                do
+                var sets = new List<(List<TypeInfo> Cols, List<object[]> Rows, System.Collections.ObjectModel.ReadOnlyCollection<Npgsql.Schema.NpgsqlDbColumn> Schema)>();
+                int affected;
+                using (var cmd = Command(sql))
+                using (var rd = cmd.ExecuteReader(_keyInfo ? System.Data.CommandBehavior.KeyInfo : System.Data.CommandBehavior.Default))
                 {
-                    if (rd.FieldCount > 0 && !s.Silent)
+                    do
                     {
+                        if (rd.FieldCount == 0) continue;
                         var rows = new List<object[]>();
                         while (rd.Read()) { var v = new object[rd.FieldCount]; rd.GetValues(v); rows.Add(v); }
                         var cols = new List<TypeInfo>();
+                        var schema = rd.GetColumnSchema();
                         for (int i = 0; i < rd.FieldCount; i++)
                         {
                             string name = s.ColNames != null && s.ColNames.Count == rd.FieldCount ? s.ColNames[i] : ColumnName(rd.GetName(i), s, names);
-                            cols.Add(Columns.Of(name, rd.GetDataTypeName(i), rows, i));
+                            cols.Add(Columns.Of(name, rd.GetDataTypeName(i), rows, i, schema[i]));
                         }
-                        if (cols.Any(c => c.Type == TdsType.Null)) throw new TdsException(50000, "Unsupported result column type.");
-                        _out.ColMetadata(cols);
-                        if (!_fmtOnly) foreach (var row in rows) _out.Row(cols, row);
-                        _rowCount = rows.Count;
-                        Done(_noCount || _fmtOnly ? (ushort)0 : TokenWriter.DoneCount, rows.Count);
-                    }
-                    else if (!s.Silent)
-                    {
-                        while (rd.Read()) { }
-                        _rowCount = Math.Max(rd.RecordsAffected, 0);
-                        Done(rd.RecordsAffected >= 0 && !_noCount && !IsDdl(s.Sql) ? TokenWriter.DoneCount : (ushort)0, _rowCount);
-                    }
-                } while (rd.NextResult());
+                        sets.Add((cols, rows, schema));
+                    } while (rd.NextResult());
+                    rd.Close();
+                    affected = rd.RecordsAffected;
+                }
                 if (s.Names.Count > 0) _server.Declare(_pg, _db, s.Names);
+                if (s.Silent) return;
+                foreach (var (cols, rows, schema) in sets) TinyInts(cols, schema);
+                foreach (var (cols, rows, schema) in sets)
+                {
+                    var tables = _keyInfo ? BaseTables(cols, schema, names) : null;
+                    _out.ColMetadata(cols);
+                    if (tables != null) _out.BrowseInfo(tables, cols);
+                    if (!_fmtOnly) foreach (var row in rows) _out.Row(cols, row);
+                    _rowCount = rows.Count;
+                    Done(_noCount || _fmtOnly ? (ushort)0 : TokenWriter.DoneCount, rows.Count);
+                }
+                if (sets.Count == 0)
+                {
+                    _rowCount = Math.Max(affected, 0);
+                    Done(affected >= 0 && !_noCount && !IsDdl(s.Sql) ? TokenWriter.DoneCount : (ushort)0, _rowCount, CurCmd(s.Sql));
+                }
             });
             _error = 0;
+        }
+
+        /// <summary>Browse mode (CommandBehavior.KeyInfo, as SqlCommandBuilder asks): base table, key and identity of each column.</summary>
+        List<string> BaseTables(List<TypeInfo> cols, System.Collections.ObjectModel.ReadOnlyCollection<Npgsql.Schema.NpgsqlDbColumn> schema, Dictionary<string, string> names)
+        {
+            var tables = new List<string>();
+            var generated = new HashSet<(uint, int)>();
+            using (var cmd = new NpgsqlCommand("SELECT attrelid::bigint, attnum::int FROM pg_attribute WHERE attgenerated <> '' AND attrelid::bigint = ANY(@t)", _pg))
+            {
+                cmd.Parameters.AddWithValue("t", schema.Where(c => c.TableOID != 0).Select(c => (long)c.TableOID).Distinct().ToArray());
+                using var rd = cmd.ExecuteReader();
+                while (rd.Read()) generated.Add(((uint)rd.GetInt64(0), rd.GetInt32(1)));
+            }
+            for (int i = 0; i < cols.Count; i++)
+            {
+                var c = schema[i];
+                if (string.IsNullOrEmpty(c.BaseTableName) || string.IsNullOrEmpty(c.BaseColumnName)) { cols[i].Flags = 0x0001; continue; }
+                string table, column;
+                lock (names)
+                {
+                    table = names.TryGetValue(c.BaseTableName, out var t) ? t : c.BaseTableName;
+                    column = names.TryGetValue(c.BaseColumnName, out var n) ? n : c.BaseColumnName;
+                }
+                int k = tables.IndexOf(table);
+                if (k < 0) { tables.Add(table); k = tables.Count - 1; }
+                cols[i].TableNum = (byte)(k + 1);
+                cols[i].IsKey = c.IsKey == true;
+                cols[i].BaseColumn = column;
+                bool identity = c.IsAutoIncrement == true || c.IsIdentity == true;
+                bool computed = generated.Contains((c.TableOID, c.ColumnAttributeNumber ?? 0));
+                cols[i].Flags = (ushort)((c.AllowDBNull == false ? 0 : 1) | (identity ? 0x10 : computed ? 0x20 : 0x08));
+            }
+            return tables;
+        }
+
+        /// <summary>Table and view columns declared tinyint (a domain over smallint, which results report as smallint).</summary>
+        void TinyInts(List<TypeInfo> cols, System.Collections.ObjectModel.ReadOnlyCollection<Npgsql.Schema.NpgsqlDbColumn> schema)
+        {
+            var oids = Enumerable.Range(0, cols.Count).Where(i => cols[i].Type == TdsType.IntN && cols[i].MaxLen == 2 && schema[i].TableOID != 0)
+                .Select(i => (long)schema[i].TableOID).Distinct().ToArray();
+            if (oids.Length == 0) return;
+            var tiny = new HashSet<(long, int)>();
+            using (var cmd = new NpgsqlCommand("SELECT attrelid::bigint, attnum::int FROM pg_attribute WHERE atttypid = 'tinyint'::regtype AND attrelid::bigint = ANY(@t)", _pg))
+            {
+                cmd.Parameters.AddWithValue("t", oids);
+                using var rd = cmd.ExecuteReader();
+                while (rd.Read()) tiny.Add((rd.GetInt64(0), rd.GetInt32(1)));
+            }
+            for (int i = 0; i < cols.Count; i++)
+                if (tiny.Contains(((long)schema[i].TableOID, schema[i].ColumnAttributeNumber ?? 0))) cols[i].MaxLen = 1;
         }
 
         static bool IsDdl(string sql)
@@ -595,7 +861,7 @@ namespace SqlServerStandIn
                 }
             });
             _rowCount = count;
-            _out.Done(0xFD, TokenWriter.DoneCount, count);
+            _out.Done(0xFD, TokenWriter.DoneCount, count, 0xC3);
         }
 
         void Exec(string sql)

@@ -4,8 +4,26 @@ CREATE EXTENSION IF NOT EXISTS citext;
 CREATE SCHEMA IF NOT EXISTS sys;
 -- names as the product declared them (PostgreSQL keeps them lower case)
 CREATE TABLE IF NOT EXISTS sys.tds_names (lname text PRIMARY KEY, name text NOT NULL);
--- bit columns take 0/1 as on SQL Server
-UPDATE pg_cast SET castcontext = 'i' WHERE castsource = 'int4'::regtype AND casttarget = 'bool'::regtype AND castcontext <> 'i';
+-- stored procedures: kept as their T-SQL, run by the stand-in
+CREATE TABLE IF NOT EXISTS sys.tds_procedures (lname text PRIMARY KEY, definition text NOT NULL);
+-- bit columns take 0/1 as on SQL Server: stored (assignment), compared (= and <>)
+UPDATE pg_cast SET castcontext = 'a' WHERE castsource = 'int4'::regtype AND casttarget = 'bool'::regtype AND castcontext <> 'a';
+CREATE OR REPLACE FUNCTION sys.tds_bit_eq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 = ($2 <> 0)';
+CREATE OR REPLACE FUNCTION sys.tds_bit_ne(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 <> ($2 <> 0)';
+CREATE OR REPLACE FUNCTION sys.tds_bit_eq(integer, boolean) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $2 = ($1 <> 0)';
+CREATE OR REPLACE FUNCTION sys.tds_bit_ne(integer, boolean) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $2 <> ($1 <> 0)';
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '=' AND oprleft = 'boolean'::regtype AND oprright = 'integer'::regtype) THEN
+    CREATE OPERATOR = (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = sys.tds_bit_eq);
+    CREATE OPERATOR <> (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = sys.tds_bit_ne);
+    CREATE OPERATOR = (LEFTARG = integer, RIGHTARG = boolean, FUNCTION = sys.tds_bit_eq);
+    CREATE OPERATOR <> (LEFTARG = integer, RIGHTARG = boolean, FUNCTION = sys.tds_bit_ne);
+  END IF;
+END $$;
+-- tinyint: a smallint from 0 to 255 that results give back as tinyint
+DO $$ BEGIN
+  IF to_regtype('tinyint') IS NULL THEN CREATE DOMAIN tinyint AS smallint CHECK (VALUE BETWEEN 0 AND 255); END IF;
+END $$;
 -- string concatenation with +
 CREATE OR REPLACE FUNCTION sys.tds_concat(citext, citext) RETURNS citext LANGUAGE sql IMMUTABLE STRICT AS 'SELECT ($1::text || $2::text)::citext';
 DO $$ BEGIN
@@ -16,10 +34,11 @@ DO $$ BEGIN
     CREATE OPERATOR + (LEFTARG = citext, RIGHTARG = citext, FUNCTION = sys.tds_concat);
   END IF;
 END $$;
-CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT localtimestamp(3)';
-CREATE OR REPLACE FUNCTION getutcdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT (now() AT TIME ZONE ''utc'')::timestamp(3)';
-CREATE OR REPLACE FUNCTION sysdatetime() RETURNS timestamp LANGUAGE sql AS 'SELECT localtimestamp';
+CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT clock_timestamp()::timestamp(3)';
+CREATE OR REPLACE FUNCTION getutcdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT (clock_timestamp() AT TIME ZONE ''utc'')::timestamp(3)';
+CREATE OR REPLACE FUNCTION sysdatetime() RETURNS timestamp LANGUAGE sql AS 'SELECT clock_timestamp()::timestamp';
 CREATE OR REPLACE FUNCTION newid() RETURNS uuid LANGUAGE sql AS 'SELECT gen_random_uuid()';
+CREATE OR REPLACE FUNCTION newsequentialid() RETURNS uuid LANGUAGE sql AS 'SELECT gen_random_uuid()';
 CREATE OR REPLACE FUNCTION len(text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT length(rtrim($1))';
 CREATE OR REPLACE FUNCTION datalength(text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT octet_length(convert_to($1, ''UTF16LE''))';
 CREATE OR REPLACE FUNCTION datalength(bytea) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT length($1)';
@@ -30,9 +49,7 @@ CREATE OR REPLACE FUNCTION space(integer) RETURNS text LANGUAGE sql IMMUTABLE AS
 CREATE OR REPLACE FUNCTION db_name() RETURNS citext LANGUAGE sql AS 'SELECT current_database()::citext';
 CREATE OR REPLACE FUNCTION scope_identity() RETURNS numeric LANGUAGE plpgsql AS
   'BEGIN RETURN lastval(); EXCEPTION WHEN object_not_in_prerequisite_state THEN RETURN NULL; END';
-CREATE OR REPLACE FUNCTION object_id(text) RETURNS integer LANGUAGE sql STABLE AS
-  'SELECT c.oid::integer FROM pg_class c WHERE c.relnamespace = ''public''::regnamespace AND c.relname = lower(regexp_replace(regexp_replace($1, ''^.*\.'', ''''), ''[\[\]"]'', '''', ''g''))';
-CREATE OR REPLACE FUNCTION object_id(text, text) RETURNS integer LANGUAGE sql STABLE AS 'SELECT object_id($1)';
+CREATE OR REPLACE FUNCTION quotename(text) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT ''['' || replace($1, '']'', '']]'') || '']''';
 CREATE OR REPLACE FUNCTION dateadd(text, numeric, timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$
   SELECT CASE lower($1)
     WHEN 'year' THEN $3 + make_interval(years => $2::int) WHEN 'yy' THEN $3 + make_interval(years => $2::int) WHEN 'yyyy' THEN $3 + make_interval(years => $2::int)
@@ -109,7 +126,11 @@ CREATE OR REPLACE VIEW sys.objects AS
          (CASE c.relkind WHEN 'v' THEN 'VIEW' ELSE 'USER_TABLE' END)::citext AS type_desc
   FROM pg_class c WHERE c.relnamespace = 'public'::regnamespace AND c.relkind IN ('r', 'v', 'p')
   UNION ALL
-  SELECT p.oid::integer, sys.tds_name(p.proname), 1, 'P'::citext, 'SQL_STORED_PROCEDURE'::citext FROM pg_proc p WHERE p.pronamespace = 'public'::regnamespace;
+  SELECT hashtext(p.lname), sys.tds_name(p.lname), 1, 'P'::citext, 'SQL_STORED_PROCEDURE'::citext FROM sys.tds_procedures p;
+CREATE OR REPLACE VIEW sys.sysobjects AS SELECT name, object_id AS id, type AS xtype, type, 1 AS uid FROM sys.objects;
+CREATE OR REPLACE FUNCTION object_id(text) RETURNS integer LANGUAGE sql STABLE AS
+  'SELECT object_id FROM sys.objects WHERE name = regexp_replace(regexp_replace($1, ''^.*\.'', ''''), ''[\[\]"]'', '''', ''g'')::citext LIMIT 1';
+CREATE OR REPLACE FUNCTION object_id(text, text) RETURNS integer LANGUAGE sql STABLE AS 'SELECT object_id($1)';
 CREATE OR REPLACE VIEW sys.tables AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'U';
 CREATE OR REPLACE VIEW sys.views AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'V';
 CREATE OR REPLACE VIEW sys.procedures AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'P';
@@ -155,4 +176,53 @@ BEGIN
   IF col IS NULL THEN RETURN; END IF;
   EXECUTE format('SELECT max(%I) FROM %s', col, $1) INTO m;
   IF m IS NOT NULL THEN PERFORM setval(pg_get_serial_sequence($1, col), m); END IF;
+END $$;
+CREATE OR REPLACE VIEW sys.data_spaces AS
+  SELECT 1 AS data_space_id, 'PRIMARY'::citext AS name, 'FG'::citext AS type, 'ROWS_FILEGROUP'::citext AS type_desc, true AS is_default;
+CREATE OR REPLACE VIEW sys.filegroups AS SELECT * FROM sys.data_spaces;
+CREATE OR REPLACE VIEW sys.database_files AS
+  SELECT 1 AS file_id, 1 AS data_space_id, current_database()::citext AS name, (current_setting('data_directory') || '/base')::citext AS physical_name,
+         (pg_database_size(current_database()) / 8192)::integer AS size, 0 AS type, 'ROWS'::citext AS type_desc, 128 AS growth, false AS is_percent_growth, -1 AS max_size;
+CREATE OR REPLACE VIEW sys.computed_columns AS
+  SELECT a.attrelid::integer AS object_id, sys.tds_name(a.attname) AS name, a.attnum::integer AS column_id,
+         pg_get_expr(d.adbin, d.adrelid)::citext AS definition, true AS is_persisted
+  FROM pg_attribute a JOIN pg_class c ON c.oid = a.attrelid JOIN pg_attrdef d ON d.adrelid = a.attrelid AND d.adnum = a.attnum
+  WHERE c.relnamespace = 'public'::regnamespace AND a.attgenerated <> '';
+CREATE OR REPLACE FUNCTION stuff(text, integer, integer, text) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT overlay($1 placing $4 from $2 for $3)';
+-- ISNULL: COALESCE, and bit columns take 0/1 here too
+CREATE OR REPLACE FUNCTION isnull(anycompatible, anycompatible) RETURNS anycompatible LANGUAGE sql IMMUTABLE AS 'SELECT coalesce($1, $2)';
+CREATE OR REPLACE FUNCTION isnull(text, text) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT coalesce($1, $2)';
+CREATE OR REPLACE FUNCTION isnull(citext, citext) RETURNS citext LANGUAGE sql IMMUTABLE AS 'SELECT coalesce($1, $2)';
+CREATE OR REPLACE FUNCTION isnull(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS 'SELECT coalesce($1, $2::boolean)';
+-- computed columns: a generated column of the type that the expression gives
+CREATE OR REPLACE FUNCTION sys.tds_add_computed(tbl text, col text, expr text) RETURNS void LANGUAGE plpgsql AS $$
+DECLARE t text;
+BEGIN
+  EXECUTE format('CREATE TEMP VIEW tds_computed AS SELECT (%s) AS c FROM %s', expr, tbl);
+  SELECT format_type(a.atttypid, a.atttypmod) INTO t FROM pg_attribute a WHERE a.attrelid = 'pg_temp.tds_computed'::regclass AND a.attname = 'c';
+  DROP VIEW pg_temp.tds_computed;
+  EXECUTE format('ALTER TABLE %s ADD COLUMN %s %s GENERATED ALWAYS AS (%s) STORED', tbl, col, CASE WHEN t = 'unknown' THEN 'text' ELSE t END, expr);
+END $$;
+-- DROP TABLE as SQL Server does it: views that read the table go, a table that foreign keys reference stays
+CREATE OR REPLACE FUNCTION sys.tds_drop_table(tbl text, if_exists boolean) RETURNS void LANGUAGE plpgsql AS $$
+DECLARE r regclass := to_regclass(tbl);
+BEGIN
+  IF r IS NULL THEN
+    IF if_exists THEN RETURN; END IF;
+    RAISE EXCEPTION 'Cannot drop the table ''%'', because it does not exist or you do not have permission.', trim(both '"' from tbl) USING ERRCODE = 'TD701';
+  END IF;
+  IF EXISTS (SELECT 1 FROM pg_constraint WHERE contype = 'f' AND confrelid = r AND conrelid <> r) THEN
+    RAISE EXCEPTION 'Could not drop object ''%'' because it is referenced by a FOREIGN KEY constraint.', trim(both '"' from tbl) USING ERRCODE = 'TD726';
+  END IF;
+  EXECUTE format('DROP TABLE %s CASCADE', r);
+END $$;
+-- ALTER VIEW: replaced in place, or made again where its columns changed (views that read it go, as they would fail)
+CREATE OR REPLACE FUNCTION sys.tds_alter_view(name text, create_sql text) RETURNS void LANGUAGE plpgsql AS $$
+BEGIN
+  BEGIN
+    EXECUTE 'CREATE OR REPLACE ' || substr(ltrim(create_sql), 7);
+  EXCEPTION WHEN invalid_table_definition OR feature_not_supported OR datatype_mismatch OR wrong_object_type THEN
+    EXECUTE format('DROP VIEW IF EXISTS %s CASCADE', name);
+    EXECUTE create_sql;
+  END;
 END $$;

@@ -37,17 +37,19 @@ namespace SqlServerStandIn
         {
             var ms = new MemoryStream();
             var head = new byte[8];
-            byte type;
+            byte type, last;
+            status = 0;
             do
             {
                 ReadExact(head, 8);
                 type = head[0];
-                status = head[1];
+                last = head[1];
+                status |= last;           // the reset flags come with the first packet, end-of-message with the last
                 int len = (head[2] << 8) | head[3];
                 var body = new byte[len - 8];
                 ReadExact(body, body.Length);
                 ms.Write(body, 0, body.Length);
-            } while ((status & 1) == 0);
+            } while ((last & 1) == 0);
             payload = ms.ToArray();
             return type;
         }
@@ -90,6 +92,10 @@ namespace SqlServerStandIn
         public int MaxLen;
         public byte Prec, Scale;
         public byte[] Collation;
+        public ushort Flags = 0x0009;                 // nullable, updateable unknown
+        public byte TableNum;                         // browse mode (KeyInfo): 1-based table of the column
+        public bool IsKey;
+        public string BaseColumn;
         public bool Plp => MaxLen == 0xFFFF && (Type == TdsType.NVarChar || Type == TdsType.BigVarChar || Type == TdsType.BigVarBinary);
 
         public static readonly byte[] DefaultCollation = { 0x09, 0x04, 0xD0, 0x00, 0x34 };
@@ -389,10 +395,28 @@ namespace SqlServerStandIn
             W.Write((byte)0x81); W.Write((ushort)cols.Count);
             foreach (var c in cols)
             {
-                W.Write(0); W.Write((ushort)0x0009);
+                W.Write(0); W.Write(c.Flags);
                 c.Write(W);
                 BVarChar(c.Name.Length > 128 ? c.Name.Substring(0, 128) : c.Name);
             }
+        }
+
+        /// <summary>TABNAME and COLINFO: the base tables and key columns of a result in browse mode.</summary>
+        public void BrowseInfo(IList<string> tables, IList<TypeInfo> cols)
+        {
+            var body = new TokenWriter();
+            foreach (var t in tables) { body.W.Write((byte)1); body.UsVarChar(t); }
+            Token(0xA4, body);
+            body = new TokenWriter();
+            for (int i = 0; i < cols.Count; i++)
+            {
+                var c = cols[i];
+                bool different = c.BaseColumn != null && c.BaseColumn != c.Name;
+                body.W.Write((byte)(i + 1)); body.W.Write(c.TableNum);
+                body.W.Write((byte)((c.TableNum == 0 ? 0x04 : 0) | (c.IsKey ? 0x08 : 0) | (different ? 0x20 : 0)));
+                if (different) body.BVarChar(c.BaseColumn);
+            }
+            Token(0xA5, body);
         }
 
         public void Row(IList<TypeInfo> cols, object[] values)

@@ -31,10 +31,23 @@ namespace SqlServerStandIn
     sealed class IfStep : Step { public SqlStep Cond; public Step Then, Else; }
     sealed class WhileStep : Step { public SqlStep Cond; public Step Body; }
     sealed class BlockStep : Step { public List<Step> Steps = new List<Step>(); }
-    sealed class VarStep : Step { public List<string> Vars; public SqlStep Query; }
+    sealed class VarStep : Step { public List<string> Vars; public SqlStep Query; public string DeclaredType; }
     sealed class ErrorStep : Step { public int Number; public SqlStep Message; public byte Class = 16; }
     sealed class InsertBulkStep : Step { public string Table; public List<string> Columns; }
     sealed class CollationsStep : Step { public string Table; }
+    sealed class CreateProcStep : Step { public string Name, Definition; public bool Replace; }
+    sealed class DropProcStep : Step { public List<string> Names; public bool IfExists; }
+    sealed class ExecProcStep : Step { public string Name, ReturnVar; public List<(string Param, SqlStep Value, string OutVar)> Args; }
+    sealed class DynamicStep : Step { public SqlStep Text; }
+    sealed class ReturnStep : Step { public SqlStep Value; }
+    sealed class CursorStep : Step { public string Name, Kind; public SqlStep Query; public List<string> Into; public FetchOrientation Fetch; }
+
+    /// <summary>A stored procedure as CREATE PROCEDURE declared it: its parameters and its body.</summary>
+    sealed class Procedure
+    {
+        public List<(string Name, string Type, SqlStep Default, bool Output)> Params = new List<(string, string, SqlStep, bool)>();
+        public Step Body;
+    }
 
     sealed class Translator : TSqlFragmentVisitor
     {
@@ -70,9 +83,9 @@ namespace SqlServerStandIn
                     foreach (var s in b.StatementList.Statements) block.Steps.Add(Sub(s));
                     return block;
                 case IfStatement i:
-                    return new IfStep { Cond = Condition(i.Predicate), Then = Sub(i.ThenStatement), Else = i.ElseStatement == null ? null : Sub(i.ElseStatement) };
+                    return new IfStep { Cond = Condition(i.Predicate, i.FirstTokenIndex, i.ThenStatement), Then = Sub(i.ThenStatement), Else = i.ElseStatement == null ? null : Sub(i.ElseStatement) };
                 case WhileStatement w:
-                    return new WhileStep { Cond = Condition(w.Predicate), Body = Sub(w.Statement) };
+                    return new WhileStep { Cond = Condition(w.Predicate, w.FirstTokenIndex, w.Statement), Body = Sub(w.Statement) };
                 case CreateDatabaseStatement c: return new CreateDbStep { Name = c.DatabaseName.Value };
                 case DropDatabaseStatement d: return new DropDbStep { Names = d.Databases.Select(x => x.Value).ToList() };
                 case UseStatement u: return new UseStep { Name = u.DatabaseName.Value };
@@ -82,7 +95,7 @@ namespace SqlServerStandIn
                     return new TranStep { Kind = "ROLLBACK", Savepoint = r.Name?.Identifier?.Value };
                 case SaveTransactionStatement s: return new TranStep { Kind = "SAVE", Savepoint = s.Name?.Identifier?.Value };
                 case PredicateSetStatement p:
-                    if ((p.Options & (SetOptions.NoCount | SetOptions.FmtOnly)) != 0) return new SetStep { Option = p.Options, On = p.IsOn };
+                    if ((p.Options & (SetOptions.NoCount | SetOptions.FmtOnly | SetOptions.NoBrowsetable)) != 0) return new SetStep { Option = p.Options, On = p.IsOn };
                     return new IgnoreStep();
                 case SetIdentityInsertStatement si:
                     if (si.IsOn) return new IgnoreStep();
@@ -91,6 +104,11 @@ namespace SqlServerStandIn
                 case SetOnOffStatement _: case SetCommandStatement _: case SetTransactionIsolationLevelStatement _:
                 case PrintStatement _: case AlterDatabaseStatement _: case SetRowCountStatement _: case SetTextSizeStatement _:
                 case AlterTableConstraintModificationStatement _: case CheckpointStatement _:
+                    return new IgnoreStep();
+                // logins, users, roles and permissions: the stand-in lets every login in and keeps none of them
+                case CreateLoginStatement _: case AlterLoginStatement _: case DropLoginStatement _: case CreateUserStatement _: case AlterUserStatement _:
+                case DropUserStatement _: case GrantStatement _: case DenyStatement _: case RevokeStatement _: case CreateRoleStatement _: case AlterRoleStatement _:
+                case AlterAuthorizationStatement _:
                     return new IgnoreStep();
                 case DeclareVariableStatement dv:
                     {
@@ -104,6 +122,7 @@ namespace SqlServerStandIn
                                 block2.Steps.Add(new VarStep
                                 {
                                     Vars = new List<string> { e.VariableName.Value.ToLowerInvariant() },
+                                    DeclaredType = type,
                                     Query = Query("SELECT CAST(" + (e.Value == null ? "NULL" : Emit(e.Value)) + " AS " + type + ")")
                                 });
                             }
@@ -141,6 +160,18 @@ namespace SqlServerStandIn
                         Number = th.ErrorNumber is IntegerLiteral n ? int.Parse(n.Value) : 50000,
                         Message = Query(th.Message == null ? "SELECT NULL::text" : "SELECT CAST(" + Emit(th.Message) + " AS text)")
                     };
+                case DeclareCursorStatement dc:
+                    Walk(dc.CursorDefinition.Select);
+                    return new CursorStep { Name = dc.Name.Value.ToLowerInvariant(), Kind = "DECLARE", Query = Query(Emit(dc.CursorDefinition.Select)) };
+                case FetchCursorStatement fc:
+                    return new CursorStep
+                    {
+                        Name = fc.Cursor.Name.Value.ToLowerInvariant(), Kind = "FETCH", Fetch = fc.FetchType?.Orientation ?? FetchOrientation.Next,
+                        Into = fc.IntoVariables.Select(v => v.Name.ToLowerInvariant()).ToList()
+                    };
+                case OpenCursorStatement oc: return new CursorStep { Name = oc.Cursor.Name.Value.ToLowerInvariant(), Kind = "OPEN" };
+                case CloseCursorStatement cc: return new CursorStep { Name = cc.Cursor.Name.Value.ToLowerInvariant(), Kind = "CLOSE" };
+                case DeallocateCursorStatement dc2: return new CursorStep { Name = dc2.Cursor.Name.Value.ToLowerInvariant(), Kind = "DEALLOCATE" };
                 case InsertBulkStatement ib:
                     return new InsertBulkStep { Table = ib.To.BaseIdentifier.Value, Columns = ib.ColumnDefinitions.Select(c => c.Column.ColumnIdentifier.Value).ToList() };
                 case ExecuteStatement ex:
@@ -164,12 +195,62 @@ namespace SqlServerStandIn
                             block3.Steps.Add(new SqlStep { Sql = "ALTER TABLE " + Emit(aa.SchemaObjectName) + " ALTER COLUMN " + Ident(d.Column.Value) + " SET DEFAULT " + Emit(d.Expression) });
                         return block3;
                     }
+                case CreateTableStatement ct when ct.Definition != null && ct.Definition.ColumnDefinitions.Any(c => c.ComputedColumnExpression != null):
+                    {
+                        Walk(ct);
+                        var computed = ct.Definition.ColumnDefinitions.Where(c => c.ComputedColumnExpression != null).ToList();
+                        foreach (var c in computed) DropListItem(c);
+                        var create = Query(Emit(ct));
+                        Declared(ct, create);
+                        var block4 = new BlockStep { Steps = { create } };
+                        foreach (var c in computed) block4.Steps.Add(Computed(ct.SchemaObjectName, c));
+                        return block4;
+                    }
+                case AlterTableAddTableElementStatement aa when aa.Definition.TableConstraints.Count == 0
+                        && aa.Definition.ColumnDefinitions.All(c => c.ComputedColumnExpression != null):
+                    {
+                        Walk(aa);
+                        var block5 = new BlockStep();
+                        foreach (var c in aa.Definition.ColumnDefinitions) block5.Steps.Add(Computed(aa.SchemaObjectName, c));
+                        return block5;
+                    }
+                case AlterViewStatement _: case CreateOrAlterViewStatement _:
+                    {
+                        // a view that other views read cannot be dropped on PostgreSQL: replace it in place where the columns allow
+                        var v = (ViewStatementBody)st;
+                        Walk(v);
+                        int head = v is AlterViewStatement ? v.FirstTokenIndex : Next(Next(v.FirstTokenIndex));
+                        Replace(v.FirstTokenIndex, head, () => "CREATE");
+                        var alter = new SqlStep { Sql = "SELECT sys.tds_alter_view(" + Lit(Ident(v.SchemaObjectName.BaseIdentifier.Value)) + ", " + Lit(Emit(v)) + ")", Silent = true };
+                        Declared(v, alter);
+                        return alter;
+                    }
+                case DropTableStatement dt:
+                    {
+                        // SQL Server drops a table that views read (they fail until it is back), not one that foreign keys reference
+                        Walk(dt);
+                        var block6 = new BlockStep();
+                        foreach (var o in dt.Objects)
+                            block6.Steps.Add(new SqlStep { Sql = "SELECT sys.tds_drop_table(" + Lit(Emit(o)) + ", " + (dt.IsIfExists ? "true" : "false") + ")", Silent = true });
+                        return block6;
+                    }
                 case DropIndexStatement di:
                     Walk(di);
                     return new SqlStep { Sql = "DROP INDEX " + (di.IsIfExists ? "IF EXISTS " : "") + string.Join(", ", di.DropIndexClauses.OfType<DropIndexClause>().Select(c => Ident(c.Index.Value))) };
-                case CreateProcedureStatement _: case CreateFunctionStatement _: case CreateTriggerStatement _: case AlterProcedureStatement _:
-                case CreateOrAlterProcedureStatement _: case AlterFunctionStatement _: case AlterTriggerStatement _:
-                    throw new TdsException(50000, "Stored procedures, functions and triggers in T-SQL are not supported by the SQL Server stand-in.");
+                case ProcedureStatementBody pb when pb is CreateProcedureStatement || pb is AlterProcedureStatement || pb is CreateOrAlterProcedureStatement:
+                    return new CreateProcStep
+                    {
+                        Name = ((ProcedureStatementBody)st).ProcedureReference.Name.BaseIdentifier.Value,
+                        Definition = string.Concat(Enumerable.Range(st.FirstTokenIndex, st.LastTokenIndex - st.FirstTokenIndex + 1).Select(k => _t[k].Text)),
+                        Replace = !(st is CreateProcedureStatement)
+                    };
+                case DropProcedureStatement dp:
+                    return new DropProcStep { Names = dp.Objects.Select(o => o.BaseIdentifier.Value).ToList(), IfExists = dp.IsIfExists };
+                case ReturnStatement rs:
+                    Walk(rs);
+                    return new ReturnStep { Value = rs.Expression == null ? null : Query("SELECT " + Emit(rs.Expression)) };
+                case CreateFunctionStatement _: case CreateTriggerStatement _: case AlterFunctionStatement _: case AlterTriggerStatement _:
+                    throw new TdsException(50000, "T-SQL functions and triggers are not supported by the SQL Server stand-in.");
             }
             Walk(st);
             var step = Query(Emit(st));
@@ -181,22 +262,73 @@ namespace SqlServerStandIn
 
         Step Sub(TSqlStatement st) => new Translator { _t = _t }.Statement(st);
 
-        SqlStep Condition(BooleanExpression pred)
+        /// <summary>A computed column: PostgreSQL stores it as a generated column of the type its expression gives.</summary>
+        static string Lit(string x) => "'" + x.Replace("'", "''") + "'";
+
+        SqlStep Computed(SchemaObjectName table, ColumnDefinition c)
+        {
+            var step = new SqlStep
+            {
+                Sql = "SELECT sys.tds_add_computed(" + Lit(Emit(table)) + ", " + Lit(Ident(c.ColumnIdentifier.Value)) + ", " + Lit(Emit(c.ComputedColumnExpression)) + ")",
+                Silent = true
+            };
+            step.Names.Add(new KeyValuePair<string, string>(c.ColumnIdentifier.Value.ToLowerInvariant(), c.ColumnIdentifier.Value));
+            return step;
+        }
+
+        /// <summary>Leaves an element out of a comma-separated list.</summary>
+        void DropListItem(TSqlFragment f)
+        {
+            int prev = Prev(f.FirstTokenIndex), next = Next(f.LastTokenIndex);
+            if (Is(prev, ",")) Replace(prev, f.LastTokenIndex, () => "");
+            else if (Is(next, ",")) Replace(f.FirstTokenIndex, next, () => "");
+            else Replace(f, () => "");
+        }
+
+        /// <summary>Reads a stored procedure's definition (CREATE/ALTER PROCEDURE text).</summary>
+        public static Procedure ParseProcedure(string definition)
+        {
+            var frag = new TSql160Parser(true).Parse(new StringReader(definition), out IList<ParseError> errors);
+            if (errors.Count > 0) throw new TdsException(102, errors[0].Message, 15);
+            var body = ((TSqlScript)frag).Batches.SelectMany(b => b.Statements).OfType<ProcedureStatementBody>().First();
+            var proc = new Procedure();
+            foreach (var p in body.Parameters)
+            {
+                var t = new Translator { _t = frag.ScriptTokenStream };
+                if (p.Value != null) t.Walk(p.Value);
+                proc.Params.Add((p.VariableName.Value.ToLowerInvariant(), t.PgType(p.DataType),
+                    p.Value == null ? null : t.Query("SELECT CAST(" + t.Emit(p.Value) + " AS " + t.PgType(p.DataType) + ")"), p.Modifier == ParameterModifier.Output));
+            }
+            var block = new BlockStep();
+            foreach (var st in body.StatementList?.Statements ?? new List<TSqlStatement>()) block.Steps.Add(new Translator { _t = frag.ScriptTokenStream }.Statement(st));
+            proc.Body = block;
+            return proc;
+        }
+
+        /// <summary>The test of IF/WHILE: the tokens between the keyword and the statement it governs.</summary>
+        SqlStep Condition(BooleanExpression pred, int keyword, TSqlStatement body)
         {
             Walk(pred);
-            return Query("SELECT CASE WHEN " + Emit(pred) + " THEN 1 ELSE 0 END");
+            return Query("SELECT CASE WHEN " + Emit(Next(keyword), Prev(body.FirstTokenIndex)) + " THEN 1 ELSE 0 END");
         }
+
+        static readonly System.Runtime.CompilerServices.ConditionalWeakTable<IList<TSqlParserToken>, Dictionary<string, string>> Spellings =
+            new System.Runtime.CompilerServices.ConditionalWeakTable<IList<TSqlParserToken>, Dictionary<string, string>>();
 
         SqlStep Query(string sql)
         {
-            var s = new SqlStep { Sql = sql };
-            foreach (var tk in _t)
-                if (tk.TokenType == TSqlTokenType.Identifier || tk.TokenType == TSqlTokenType.QuotedIdentifier)
-                {
-                    var name = Unquote(tk);
-                    s.Spelling[name.ToLowerInvariant()] = name;
-                }
-            return s;
+            var spelling = Spellings.GetValue(_t, tokens =>
+            {
+                var d = new Dictionary<string, string>();
+                foreach (var tk in tokens)
+                    if (tk.TokenType == TSqlTokenType.Identifier || tk.TokenType == TSqlTokenType.QuotedIdentifier)
+                    {
+                        var name = Unquote(tk);
+                        d[name.ToLowerInvariant()] = name;
+                    }
+                return d;
+            });
+            return new SqlStep { Sql = sql, Spelling = spelling };
         }
 
         static string AssignOp(AssignmentKind k) => k switch
@@ -214,6 +346,7 @@ namespace SqlServerStandIn
                 var args = pr.Parameters.Select(p => p.ParameterValue as StringLiteral).ToList();
                 if (name.StartsWith("sp_tablecollations", StringComparison.OrdinalIgnoreCase) && args.Count > 0 && args[0] != null)
                     return new CollationsStep { Table = LastPart(args[0].Value) };
+                if (SecurityProcedures.Contains(name)) return new IgnoreStep();
                 if (name.Equals("sp_rename", StringComparison.OrdinalIgnoreCase) && args.Count >= 2 && args.Take(2).All(a => a != null))
                 {
                     var parts = args[0].Value.Split('.').Select(p => p.Trim('[', ']')).ToArray();
@@ -228,10 +361,27 @@ namespace SqlServerStandIn
                     step.Names.Add(new KeyValuePair<string, string>(newName.ToLowerInvariant(), newName));
                     return step;
                 }
-                throw new TdsException(2812, $"Could not find stored procedure '{name}'.");
+                Walk(ex);
+                return new ExecProcStep
+                {
+                    Name = name,
+                    ReturnVar = ex.ExecuteSpecification.Variable?.Name.ToLowerInvariant(),
+                    Args = pr.Parameters.Select(p => (p.Variable?.Name.ToLowerInvariant(), Query("SELECT " + Emit(p.ParameterValue)),
+                        p.IsOutput && p.ParameterValue is VariableReference v ? v.Name.ToLowerInvariant() : null)).ToList()
+                };
             }
-            throw new TdsException(50000, "EXECUTE of a string is not supported by the SQL Server stand-in.");
+            if (ex.ExecuteSpecification.ExecutableEntity is ExecutableStringList list)
+            {
+                Walk(ex);
+                return new DynamicStep { Text = Query("SELECT " + string.Join(" || ", list.Strings.Select(x => "CAST(" + Emit(x) + " AS text)"))) };
+            }
+            throw new TdsException(50000, "This form of EXECUTE is not supported by the SQL Server stand-in.");
         }
+
+        static readonly HashSet<string> SecurityProcedures = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+        {
+            "sp_addrolemember", "sp_droprolemember", "sp_addsrvrolemember", "sp_grantdbaccess", "sp_grantlogin", "sp_defaultdb", "sp_change_users_login"
+        };
 
         static string LastPart(string name)
         {
@@ -334,15 +484,54 @@ namespace SqlServerStandIn
         public override void Visit(UserDataTypeReference node) => Replace(node, () => PgType(node));
         public override void Visit(XmlDataTypeReference node) => Replace(node, () => "xml");
 
+        public override void Visit(UnqualifiedJoin node)
+        {
+            if (node.UnqualifiedJoinType == UnqualifiedJoinType.CrossApply)
+                Replace(node, () => Emit(node.FirstTableReference) + " CROSS JOIN LATERAL " + Emit(node.SecondTableReference));
+            else if (node.UnqualifiedJoinType == UnqualifiedJoinType.OuterApply)
+                Replace(node, () => Emit(node.FirstTableReference) + " LEFT JOIN LATERAL " + Emit(node.SecondTableReference) + " ON true");
+        }
+
         public override void Visit(QuerySpecification node)
         {
+            if (node.ForClause is XmlForClause xml && node.SelectElements.Count == 1 && node.SelectElements[0] is SelectScalarExpression e && node.FromClause != null
+                && xml.Options.Any(o => o.OptionKind == XmlForClauseOptions.Path))
+            {
+                // FOR XML PATH('') of one unnamed column joins the rows' values into one string ('data()' puts a space between them)
+                string sep = e.ColumnName?.Value == "data()" ? " " : "";
+                int end = (node.OrderByClause ?? (TSqlFragment)node.ForClause).FirstTokenIndex;
+                while (Is(Prev(end), "FOR") || Is(Prev(end), "XML")) end = Prev(end);
+                Replace(node, () => "SELECT string_agg(CAST(" + Emit(e.Expression) + " AS text), '" + sep + "'"
+                    + (node.OrderByClause != null ? " " + Emit(node.OrderByClause) : "") + ") " + Emit(node.FromClause.FirstTokenIndex, Prev(end)));
+                return;
+            }
             var top = node.TopRowFilter;
             if (top == null) return;
-            if (top.Percent) throw new TdsException(50000, "TOP ... PERCENT is not supported by the SQL Server stand-in.");
+            if (top.Percent)
+            {
+                // TOP (100) PERCENT (as views write it) keeps every row
+                if (!(top.Expression is IntegerLiteral || top.Expression is ParenthesisExpression) || !Emit(top.Expression).Trim('(', ')', ' ').Equals("100"))
+                    throw new TdsException(50000, "TOP ... PERCENT is not supported by the SQL Server stand-in.");
+                Replace(top, () => "");
+                return;
+            }
             Replace(node, () => Emit(node.FirstTokenIndex, top.FirstTokenIndex - 1) + " " + Emit(top.LastTokenIndex + 1, node.LastTokenIndex) + " LIMIT " + Emit(top.Expression));
         }
 
-        public override void Visit(NamedTableReference node) => DropOptionList(node.TableHints);
+        public override void Visit(NamedTableReference node)
+        {
+            DropOptionList(node.TableHints);
+            var name = node.SchemaObject;
+            if (node.Alias == null && name.SchemaIdentifier != null && name.SchemaIdentifier.Value.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase))
+                Replace(name, () => "sys.\"tds_" + name.BaseIdentifier.Value.ToLowerInvariant() + "\" AS " + Ident(name.BaseIdentifier.Value));
+        }
+
+        public override void Visit(ColumnReferenceExpression node)
+        {
+            var ids = node.MultiPartIdentifier?.Identifiers;
+            if (ids != null && ids.Count >= 3 && ids[ids.Count - 3].Value.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase))
+                Replace(node, () => Ident(ids[ids.Count - 2].Value) + "." + Ident(ids[ids.Count - 1].Value));
+        }
 
         public override void Visit(FunctionCall node)
         {
@@ -353,6 +542,9 @@ namespace SqlServerStandIn
             {
                 var p = node.Parameters[0];
                 Replace(p, () => "'" + _t[p.FirstTokenIndex].Text.Trim('[', ']').ToLowerInvariant() + "'");
+                // a date given as a number of days counts from 1900-01-01, as DATEADD(dd, DATEDIFF(dd, 0, d), 0) writes it
+                foreach (var d in node.Parameters.Skip(name == "dateadd" ? 2 : 1).OfType<IntegerLiteral>())
+                    Replace(d, () => "(timestamp '1900-01-01' + interval '1 day' * " + d.Value + ")");
             }
             if (name == "count" && node.OverClause == null)
                 Replace(node, () => "CAST(" + Emit(node) + " AS integer)");
@@ -363,7 +555,7 @@ namespace SqlServerStandIn
             Replace(node, () =>
             {
                 var type = PgType(node.DataType);
-                if (node.Style != null && type == "citext")
+                if (node.Style != null && type == "citext" && Emit(node.Style).Trim('(', ')', ' ') != "0")
                     return "sys.tds_style(CAST(" + Emit(node.Parameter) + " AS timestamp), " + Emit(node.Style) + ")";
                 return "CAST(" + Emit(node.Parameter) + " AS " + type + ")";
             });
@@ -384,6 +576,12 @@ namespace SqlServerStandIn
         {
             if (node.Column?.MultiPartIdentifier != null && node.Column.MultiPartIdentifier.Count > 1)
                 Replace(node.Column, () => Ident(node.Column.MultiPartIdentifier.Identifiers.Last().Value));
+        }
+
+        public override void Visit(ColumnDefinition node)
+        {
+            if (node.Collation != null && node.Collation.Value.IndexOf("_CS", StringComparison.OrdinalIgnoreCase) >= 0 && node.DataType != null && PgType(node.DataType) == "citext")
+                Replace(node.DataType, () => "text");
         }
 
         public override void Visit(IdentityOptions node)
@@ -426,18 +624,9 @@ namespace SqlServerStandIn
 
         public override void Visit(CreateViewStatement node) => DropOptionList(node.ViewOptions);
 
-        public override void Visit(AlterViewStatement node)
-        {
-            DropOptionList(node.ViewOptions);
-            Replace(node.FirstTokenIndex, node.FirstTokenIndex, () => "DROP VIEW IF EXISTS " + Ident(node.SchemaObjectName.BaseIdentifier.Value) + "; CREATE");
-        }
+        public override void Visit(AlterViewStatement node) => DropOptionList(node.ViewOptions);
 
-        public override void Visit(CreateOrAlterViewStatement node)
-        {
-            DropOptionList(node.ViewOptions);
-            int alter = Next(Next(node.FirstTokenIndex));
-            Replace(node.FirstTokenIndex, alter, () => "DROP VIEW IF EXISTS " + Ident(node.SchemaObjectName.BaseIdentifier.Value) + "; CREATE");
-        }
+        public override void Visit(CreateOrAlterViewStatement node) => DropOptionList(node.ViewOptions);
 
         public override void Visit(AlterTableAddTableElementStatement node)
         {
@@ -449,6 +638,48 @@ namespace SqlServerStandIn
                 int with = Next(node.SchemaObjectName.LastTokenIndex);
                 if (Is(with, "WITH")) Replace(with, Next(with), () => "");
             }
+        }
+
+        // UPDATE t SET ... FROM A t JOIN B ON ... and DELETE t FROM A t JOIN B ON ...: PostgreSQL names the target table
+        // once, with the other tables in FROM (UPDATE) or USING (DELETE) and the target's join condition in WHERE.
+        public override void Visit(UpdateSpecification node)
+        {
+            var f = TargetJoin(node.Target, node.FromClause);
+            if (f == null) return;
+            Replace(node, () => "UPDATE " + f.Value.Head() + " " + Emit(Next(node.Target.LastTokenIndex), Prev(node.FromClause.FirstTokenIndex))
+                + f.Value.Tail(" FROM ") + Where(node.WhereClause, f.Value.Join));
+        }
+
+        public override void Visit(DeleteSpecification node)
+        {
+            var f = TargetJoin(node.Target, node.FromClause);
+            if (f == null) return;
+            Replace(node, () => "DELETE FROM " + f.Value.Head() + f.Value.Tail(" USING ") + Where(node.WhereClause, f.Value.Join));
+        }
+
+        string Where(WhereClause where, BooleanExpression join)
+        {
+            var parts = new List<string>();
+            if (join != null) parts.Add("(" + Emit(join) + ")");
+            if (where?.SearchCondition != null) parts.Add("(" + Emit(where.SearchCondition) + ")");
+            return parts.Count == 0 ? "" : " WHERE " + string.Join(" AND ", parts);
+        }
+
+        (Func<string> Head, Func<string, string> Tail, BooleanExpression Join)? TargetJoin(TableReference target, FromClause from)
+        {
+            if (from == null || from.TableReferences.Count != 1 || !(target is NamedTableReference t)) return null;
+            var name = t.SchemaObject.BaseIdentifier.Value;
+            bool Match(TableReference r) => r is NamedTableReference n
+                && (n.Alias != null ? n.Alias.Value.Equals(name, StringComparison.OrdinalIgnoreCase) : n.SchemaObject.BaseIdentifier.Value.Equals(name, StringComparison.OrdinalIgnoreCase));
+            string Head(NamedTableReference n) => Emit(n.SchemaObject) + (n.Alias != null ? " AS " + Ident(n.Alias.Value) : "");
+            var top = from.TableReferences[0];
+            if (Match(top)) return (() => Head((NamedTableReference)top), _ => "", null);
+            var q = top as QualifiedJoin;
+            while (q != null && !Match(q.FirstTableReference)) q = q.FirstTableReference as QualifiedJoin;
+            if (q == null || q.QualifiedJoinType != QualifiedJoinType.Inner) return null;
+            var join = q;
+            Replace(join, () => Emit(join.SecondTableReference));
+            return (() => Head((NamedTableReference)join.FirstTableReference), kw => kw + Emit(top), join.SearchCondition);
         }
 
         public override void Visit(InsertSpecification node)
@@ -499,7 +730,7 @@ namespace SqlServerStandIn
 
         static readonly Dictionary<string, string> Functions = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase)
         {
-            ["isnull"] = "coalesce", ["count_big"] = "count", ["char"] = "chr", ["nchar"] = "chr", ["unicode"] = "ascii"
+            ["count_big"] = "count", ["char"] = "chr", ["nchar"] = "chr", ["unicode"] = "ascii"
         };
 
         /// <summary>Writes token i (or a few that belong together) and returns the last index used.</summary>
@@ -571,7 +802,8 @@ namespace SqlServerStandIn
                 {
                     case SqlDataTypeOption.BigInt: return "bigint";
                     case SqlDataTypeOption.Int: return "integer";
-                    case SqlDataTypeOption.SmallInt: case SqlDataTypeOption.TinyInt: return "smallint";
+                    case SqlDataTypeOption.SmallInt: return "smallint";
+                    case SqlDataTypeOption.TinyInt: return "tinyint";
                     case SqlDataTypeOption.Bit: return "boolean";
                     case SqlDataTypeOption.Decimal: case SqlDataTypeOption.Numeric:
                         return "numeric(" + (p.Count > 0 ? p[0] : "18") + "," + (p.Count > 1 ? p[1] : "0") + ")";

@@ -6,7 +6,6 @@ Public Enum SearchOperator
    ''' </summary>
    [AND]
    [OR]
-   AndOperator = [AND]
    OR_Operator = [OR]
 End Enum
 

@@ -80,7 +80,7 @@ Namespace Root.DAOCore
         ''' </summary>
         Public Overridable Function GetDBType() As DBField.EnumDBType Implements IDAOManager.GetDBType
             Dim setting As String = ConfigurationManager.AppSettings(ConfigurationConstants.DbType)
-            If String.IsNullOrEmpty(setting) Then Return DBField.EnumDBType.dbSQL
+            If String.IsNullOrEmpty(setting) Then Return DBField.EnumDBType.SQLServer
             Return CType([Enum].Parse(GetType(DBField.EnumDBType), setting, True), DBField.EnumDBType)
         End Function
 

@@ -634,13 +634,13 @@ Friend Class DAOCommandBuilder
         dbtype = m_daoManager.GetDBType
 
         Select Case dbtype
-            Case EnumDBType.dbOleDB
+            Case EnumDBType.MSAccess
                 ' OleDb and ODBC use positional "?" placeholders, so the parameter name never
                 ' appears in the SQL for them. SQL Server and SQLite get "@" plus the name.
                 s = "?"
-            Case EnumDBType.dbODBC
+            Case EnumDBType.ODBC
                 s = "?"
-            Case EnumDBType.dbSQL
+            Case EnumDBType.SQLServer
                 s = "@" & parameterName
             Case EnumDBType.dbSQLite
                 s = "@" & parameterName

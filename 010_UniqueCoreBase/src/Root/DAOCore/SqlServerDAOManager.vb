@@ -16,7 +16,7 @@ Namespace Root.DAOCore
         End Sub
 
         Public Overrides Function GetDBType() As DBField.EnumDBType
-            Return DBField.EnumDBType.dbSQL
+            Return DBField.EnumDBType.SQLServer
         End Function
 
         Protected Overrides Function NewConnectionManager() As BaseConnectionManager

@@ -64,7 +64,7 @@ Namespace Root.DAOCore.DAODataCommand
       Dim queryInfo As New ArgsBaseQueryInfo
       queryInfo.OrderByDefaultList = New List(Of SortItem)
       queryInfo.SelectClauseDefaultList = New List(Of ISelectField)
-      queryInfo.SearchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+      queryInfo.SearchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
       Return queryInfo
     End Function
 
@@ -273,9 +273,9 @@ Namespace Root.DAOCore.DAODataCommand
 
     Public Shared Function BuildExpressionAndAggregate(expression As String, aggregate As SQLAggregateFunction) As String
 
-      ' NoAggregate and None both leave the expression unwrapped. Any other value writes its enum
+      ' None leaves the expression unwrapped. Any other value writes its enum
       ' name as the SQL function, so a member X on "Amount" gives "X(Amount)".
-      If aggregate = SQLAggregateFunction.NoAggregate OrElse aggregate = SQLAggregateFunction.None Then
+      If aggregate = SQLAggregateFunction.NONE OrElse aggregate = SQLAggregateFunction.None Then
         Return expression
       Else
         Return String.Format("{0}({1})", aggregate.ToString(), expression)
@@ -353,7 +353,7 @@ Namespace Root.DAOCore.DAODataCommand
       selField.ParameterDefaultValue = p_defaultValue
       selField.ParameterDataType = p_dataType
       selField.NameAs = p_nameAs
-      selField.AggregateType = SQLAggregateFunction.NoAggregate
+      selField.AggregateType = SQLAggregateFunction.NONE
       Return selField
     End Function
 

@@ -2,6 +2,7 @@ using Unique.DTO;
 using Unique.DTO.Table;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using JetBrains.Annotations;
 
 namespace Unique.DTO.Table.SwitchSyncScheduleLastRuntime
 {

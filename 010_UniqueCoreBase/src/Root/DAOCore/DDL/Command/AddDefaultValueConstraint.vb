@@ -64,7 +64,7 @@ Namespace Root.DAOCore.DDL.Command
         sbCommand.AddRawSQLText(" ADD CONSTRAINT ")
         sbCommand.AddRawSQLText(constraintName)
         sbCommand.AddRawSQLText(" DEFAULT ")
-        sbCommand.AddRawSQLText(Unique.Utilities.DBField.DbDefaultText(Unique.Utilities.DBField.EnumDBType.DbNone, eDefault))
+        sbCommand.AddRawSQLText(Unique.Utilities.DBField.DbDefaultText(Unique.Utilities.DBField.EnumDBType.SQLServer, eDefault))
         sbCommand.AddRawSQLText(" FOR ")
         sbCommand.AddRawSQLText(columnName)
 

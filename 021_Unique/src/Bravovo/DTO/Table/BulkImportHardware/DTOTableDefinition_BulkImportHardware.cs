@@ -1,5 +1,4 @@
 using Unique.CoreBase.DTO;
-using Unique.CoreBase.DTO.DAOCore;
 using Unique.Utilities.DTO.Reflection;
 using Unique.Lib.NPoco;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
