@@ -668,7 +668,7 @@ namespace SqlServerStandIn
                 else if (name == "@tds_trancount") v = _tx == null ? 0 : 1;
                 else if (name == "@tds_error") v = _error;
                 else if (name == "@tds_fetch_status") v = _fetchStatus;
-                else if (!_vars.TryGetValue(name, out v)) continue;
+                else if (!_vars.TryGetValue(name.StartsWith("@_") && name.Length > 2 && char.IsDigit(name[2]) ? "@" + name.Substring(2) : name, out v)) continue;
                 cmd.Parameters.Add(Parameter(name.Substring(1), v, _typedStrings));
             }
             return cmd;

@@ -763,7 +763,7 @@ namespace SqlServerStandIn
                             case "@@spid": sb.Append("pg_backend_pid()"); break;
                             case "@@servername": sb.Append("'localhost'"); break;
                             case "@@version": sb.Append("'SQL Server stand-in on PostgreSQL'"); break;
-                            default: sb.Append(v.StartsWith("@@") ? "@tds_" + v.Substring(2) : v); break; // @@rowcount, @@trancount, @@error: the session passes them as parameters
+                            default: sb.Append(v.StartsWith("@@") ? "@tds_" + v.Substring(2) : char.IsDigit(v[1]) ? "@_" + v.Substring(1) : v); break; // @@rowcount, @@trancount, @@error: the session passes them as parameters; @0 becomes @_0, a name PostgreSQL takes
                         }
                         return i;
                     }

@@ -84,5 +84,50 @@ namespace Unique.Tests
             Assert.Equal("Old_Notes", change.OldFieldName);
             Assert.Equal("Notes", change.NewFieldName);
         }
+
+        private const string StoredMetadata =
+            "{\"PrimaryList\":[{\"MetadataCategory\":1,\"MetadataKey\":\"SystemMetadataMainPending\",\"Caption\":\"System Metadata Main Pending\"," +
+            "\"JSONStandard\":\"{\\\"Version\\\":1,\\\"Category\\\":1,\\\"Key\\\":\\\"SystemMetadataMainPending\\\"}\",\"JSONCustom\":\"\",\"VersionStamp\":0}]," +
+            "\"AssociationList\":[{\"ParentCategory\":2,\"ParentKey\":\"SetManagement\",\"ChildCategory\":2,\"ChildKey\":\"Set Management\",\"VersionStamp\":0}]}";
+
+        [Fact]
+        public void MetadataStorageSurvivesJsonRoundTrip()
+        {
+            var storage = MetaJSONStorage.DeserializeJSON(StoredMetadata);
+
+            var again = MetaJSONStorage.DeserializeJSON(Newtonsoft.Json.JsonConvert.SerializeObject(storage));
+
+            var row = Assert.Single(again.PrimaryList);
+            Assert.Equal(1, row.MetadataCategory);
+            Assert.Equal("SystemMetadataMainPending", row.MetadataKey);
+            Assert.Equal(storage.PrimaryList[0].JSONStandard, row.JSONStandard);
+            var assoc = Assert.Single(again.AssociationList);
+            Assert.Equal("SetManagement", assoc.ParentKey);
+            Assert.Equal("Set Management", assoc.ChildKey);
+        }
+
+        [Fact]
+        public void SeveralStoragesInOneFileAreAllRead()
+        {
+            var list = MetaJSONStorage.DeserializeToListOfJSON(StoredMetadata + "\n[" + StoredMetadata + "," + StoredMetadata + "]");
+
+            Assert.Equal(3, list.Count);
+        }
+
+        [Fact]
+        public void MenuItemIsStoredOncePerCategoryAndKey()
+        {
+            var storage = MetaJSONStorage.NewInit();
+            var menu = new StandardMenuItem { Key = "SetManagement", DBKey = "Set Management", Caption = "Set Management" };
+
+            var row = storage.AddItem(menu, "");
+            var repeated = storage.AddItem(new StandardMenuItem { Key = "setmanagement" });
+
+            Assert.NotNull(row);
+            Assert.Null(repeated);
+            Assert.Equal((byte)Unique.Meta.Def.SystemMetadataCategory.Menu, row.MetadataCategory);
+            Assert.Equal("Set Management", Builder.DeserializeObject<StandardMenuItem>(row.JSONStandard).DBKey);
+            Assert.Same(row, storage.GetItemInPrimaryList("SETMANAGEMENT"));
+        }
     }
 }

@@ -35,6 +35,19 @@ namespace Unique.Tests
             Assert.Equal("n", cos.Data_Privacy[1].Value);
             Assert.Null(cos.Auto_Callback);
         }
+
+        [Fact]
+        public void RegisteredStationBecomesPhoneWithAddress()
+        {
+            var station = new RegisteredStation { StationExt = "3001", SetType = "9611", StationIPAddressOrOrigPort = "10.1.2.3" };
+
+            var phone = SatPhone.ConvertRegisteredStationToPhone(station);
+
+            Assert.Equal("3001", phone.DirectoryNumber);
+            Assert.Equal("9611", phone.SetType);
+            Assert.Equal("10.1.2.3", phone.IPAddress);
+            Assert.Null(phone.MACAddress);
+        }
     }
 
     public class ServicesReadValueSetTests

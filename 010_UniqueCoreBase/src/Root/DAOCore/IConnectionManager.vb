@@ -10,6 +10,30 @@ Namespace Root.DAOCore
         InitializeOnly
         OpenConnection
         BeginTransaction
+        ' Other names the code uses for the same behaviors.
+        None = InitializeOnly
+        ManualOpen = InitializeOnly
+        FromConfig = InitializeOnly
+        OpenImmediately = OpenConnection
+        OpenOnCreate = OpenConnection
+        OpenNewConnection = OpenConnection
+        OpenImplicitConnection = OpenConnection
+        OpenWithNoTransaction = OpenConnection
+        TransactionNotNeeded = OpenConnection
+        DoNotRequireTransaction = OpenConnection
+        ConnectionIsOpenNextCommand = OpenConnection
+        InitializeForQueryUsage = OpenConnection
+        InitializeForUpdateUsage = OpenConnection
+        Lazy = OpenConnection
+        ManuallyInitialized = OpenConnection
+        OpenTransaction = BeginTransaction
+        OpenWithTransaction = BeginTransaction
+        OpenAndBeginTransaction = BeginTransaction
+        NewConnectionAndTranscation = BeginTransaction
+        InitConnectionAndTransaction = BeginTransaction
+        BeginAndCommitTransaction = BeginTransaction
+        BeginGlobalTransactionOnOpen = BeginTransaction
+        Explicit = BeginTransaction
     End Enum
 
     'The ConnectionManager should be the hub for creating commands

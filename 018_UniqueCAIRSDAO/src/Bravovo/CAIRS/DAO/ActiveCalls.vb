@@ -1,19 +1,19 @@
 Imports Unique.CAIRS.DAO
 Imports System.Data.Common
-Imports Bravovo.Utilities
-Imports Bravovo.Utilities.Search
-Imports Bravovo.CoreBase.Binding
-Imports Bravovo.CoreBase.Binding.ADONet
-Imports Bravovo.CAIRS.DAO
-Imports Bravovo.CAIRS.Common
-Imports Bravovo.CAIRS.Common.Schema
-Imports Bravovo.CAIRS.Common.Display
-Imports Bravovo.CAIRS.Common.Actions
-Imports Bravovo.CAIRS.Common.Schema.View
-Imports Bravovo.Framework.Data
+Imports Unique.Utilities
+Imports Unique.Utilities.Search
+Imports Unique.CoreBase.Binding
+Imports Unique.CoreBase.Binding.ADONet
+Imports Unique.CAIRS.DAO
+Imports Unique.CAIRS.Common
+Imports Unique.CAIRS.Common.Schema
+Imports Unique.CAIRS.Common.Display
+Imports Unique.CAIRS.Common.Actions
+Imports Unique.CAIRS.Common.Schema.View
+Imports Unique.Framework.Data
 
 
-Namespace Global.Bravovo.CAIRS.DAO
+Namespace Global.Unique.CAIRS.DAO
   Public Class ActiveCalls
     Inherits DAOBase
 
@@ -651,7 +651,7 @@ Namespace Global.Bravovo.CAIRS.DAO
       If numberOfRowsUpdated < 0 Then
         ' The table name is included so the failing request table can be identified from the
         ' message.
-        Throw New BravovoException("Update failed to table: " & dtUCE_RepriceCalls_Request.TableName & ". Do not update any similar records, Contact Bravovo!")
+        Throw New UniqueException("Update failed to table: " & dtUCE_RepriceCalls_Request.TableName & ". Do not update any similar records, Contact Bravovo!")
       Else
         Return True
       End If

@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.DAO
-Namespace Global.Bravovo.CAIRS.DAO
+Namespace Global.Unique.CAIRS.DAO
     Partial Public Class DirectoryNumberLookup
         Inherits DAOBase
         Public Sub New()
@@ -7,7 +7,7 @@ Namespace Global.Bravovo.CAIRS.DAO
         End Sub
 
         Private Shared Function Settings() As DAOBaseHelper
-            Dim _Settings As New DAOBaseHelper(New Bravovo.CAIRS.Common.Actions.DirectoryNumberLookup, "DirectoryNumberLookup")
+            Dim _Settings As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.DirectoryNumberLookup, "DirectoryNumberLookup")
             _Settings.Displays.List = "DirectoryNumberLookup.List"
             _Settings.Displays.InsertUpdate = "DirectoryNumberLookup.List"
             ' Default listings are sorted by site digits.
@@ -19,7 +19,7 @@ Namespace Global.Bravovo.CAIRS.DAO
         ''' <summary>
         ''' Action keys not listed here are passed on to the base class.
         ''' </summary>
-        Protected Overrides Sub ManageCustomActionKey(ByVal p_modelState As Bravovo.Utilities.ModelState)
+        Protected Overrides Sub ManageCustomActionKey(ByVal p_modelState As Unique.Utilities.ModelState)
             Select Case p_modelState.ActionKey
                 Case "DirectoryNumberLookup.LIST.All"
                     Do_ListAllBySiteAndSwitch(p_modelState)
@@ -56,8 +56,8 @@ Namespace Global.Bravovo.CAIRS.DAO
             ' SoftSwitch and Embedded switches count as VoIP. Only for those can Site_GUID be left
             ' out.
             If modState.HashTable.Contains("SwitchType") _
-                            AndAlso (modState.HashTable("SwitchType").Equals(Bravovo.DTO.Table.Switch.SwitchType.SoftSwitch) OrElse
-                                modState.HashTable("SwitchType").Equals(Bravovo.DTO.Table.Switch.SwitchType.Embedded)) Then
+                            AndAlso (modState.HashTable("SwitchType").Equals(Unique.DTO.Table.Switch.SwitchType.SoftSwitch) OrElse
+                                modState.HashTable("SwitchType").Equals(Unique.DTO.Table.Switch.SwitchType.Embedded)) Then
                 IsVoIp = True
             End If
 

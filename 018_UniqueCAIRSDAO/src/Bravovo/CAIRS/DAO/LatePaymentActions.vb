@@ -1,15 +1,15 @@
 Imports Unique.CAIRS.DAO
-Imports Bravovo.Utilities
-Imports Bravovo.CAIRS.Common
-Imports Bravovo.CAIRS.Common.ExportBase
-Imports Bravovo.CAIRS.Common.Schema
-Imports Bravovo.CAIRS.Common.Schema.View
-Imports Bravovo.CAIRS.Common.Document
-Imports Bravovo.CAIRS.Common.Helpers
-Imports Bravovo.Framework.ClassicBilling.LatePayment
-Imports Bravovo.DTO.View
+Imports Unique.Utilities
+Imports Unique.CAIRS.Common
+Imports Unique.CAIRS.Common.ExportBase
+Imports Unique.CAIRS.Common.Schema
+Imports Unique.CAIRS.Common.Schema.View
+Imports Unique.CAIRS.Common.Document
+Imports Unique.CAIRS.Common.Helpers
+Imports Unique.Framework.ClassicBilling.LatePayment
+Imports Unique.DTO.View
 
-Namespace Global.Bravovo.CAIRS.DAO
+Namespace Global.Unique.CAIRS.DAO
 Public Class LatePaymentActions
     Inherits DAOBase
 
@@ -65,14 +65,14 @@ Public Class LatePaymentActions
     ''' Each account is handed to the manager in the order the list returns.
     ''' </summary>
     Private Sub ManageOverdueAccounts(ByVal p_modelState As Utilities.ModelState)
-        Dim helpManager As New Bravovo.Framework.ClassicBilling.LatePayment.Data.ManageOverDueAccounts
+        Dim helpManager As New Unique.Framework.ClassicBilling.LatePayment.Data.ManageOverDueAccounts
 
         Using helpManager
             If Not helpManager.UsingLatePaymentManagement Then
                 Exit Sub
             End If
 
-            Dim listAccounts As IEnumerable(Of Bravovo.DTO.View.AccountOverdueBalance.DTOBasic) = helpManager.LoadAllAccounts
+            Dim listAccounts As IEnumerable(Of Unique.DTO.View.AccountOverdueBalance.DTOBasic) = helpManager.LoadAllAccounts
             If Not listAccounts.Any() Then
                 Exit Sub
             End If
@@ -86,10 +86,10 @@ Public Class LatePaymentActions
 
                 For Each onyAccount In listAccounts
                     log.IncrementRecordNumber()
-                    log.UpdateMessage("Processing account, " & onyAccount.AccountNumber, Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
+                    log.UpdateMessage("Processing account, " & onyAccount.AccountNumber, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
                     helpManager.ProcessAccount(onyAccount)
                 Next
-                log.UpdateMessage("All accounts processed.", Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
+                log.UpdateMessage("All accounts processed.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
             End Using
         End Using
     End Sub
@@ -147,11 +147,11 @@ Public Class LatePaymentActions
 
                 ' At BasicInfo, one line is written per account. At other levels the prefix gains
                 ' ": " so the step messages below read as "Processing account, X: step".
-                If log.NotificationLevel = Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo Then
-                    log.UpdateMessage(logMessage, Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
+                If log.NotificationLevel = Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo Then
+                    log.UpdateMessage(logMessage, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
                 Else
                     logMessage = logMessage & ": "
-                    log.UpdateMessage(logMessage & "Checking days past due.", Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                    log.UpdateMessage(logMessage & "Checking days past due.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
                 End If
 
                 '   See if there is an action to be taken
@@ -165,7 +165,7 @@ Public Class LatePaymentActions
                 '   Set the account into the document
                 docLatePayment.FieldAccount.RelatedDataRow = drAccount
 
-                log.UpdateMessage(logMessage & "Checking account ownership.", Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                log.UpdateMessage(logMessage & "Checking account ownership.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
 
                 '   Load the account's owning individual
                 '
@@ -196,14 +196,14 @@ Public Class LatePaymentActions
                     End If
 
                     '   Load the individual's information
-                    log.UpdateMessage(logMessage & "Loading related subscriber record.", Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                    log.UpdateMessage(logMessage & "Loading related subscriber record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
                     Dim schSubMain As Schema.SubscriberMain = docLatePayment.FieldSubcriber.SchSubcriber
                     Dim dtSub As DataTable = DoSelectWithoutDisplay(schSubMain.TableName, New Search.Item(schSubMain.Fn(Schema.SubscriberMain.Fields.SubscriberGUID), "=", guidSubscriber, DbType.Guid))
                     ' The subscriber row must exist. Rows(0) throws on an empty table and ends the
                     ' whole run.
                     docLatePayment.FieldSubcriber.RelatedDataRow = dtSub.Rows(0)
 
-                    log.UpdateMessage(logMessage & "Loading commanding officer record.", Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                    log.UpdateMessage(logMessage & "Loading commanding officer record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
                     Dim schResolvedOfficer As New Schema.View.SubCommandingOfficerResolved
                     ' When the resolved view gives no officer, the officer row is not reloaded
                     ' here.
@@ -222,7 +222,7 @@ Public Class LatePaymentActions
 
                     If intLastAction > 0 And intDaysPastDue = 0 Then
                         '   The status needs to be set back to current.
-                        log.UpdateMessage(logMessage & "Setting status to current.", Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                        log.UpdateMessage(logMessage & "Setting status to current.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
 
                         '   Resolve this account
                         Dim drLateNotice As DataRow = Nothing
@@ -268,7 +268,7 @@ Public Class LatePaymentActions
                             End If
 
                             If intLateDays > 0 AndAlso intLateDays > intLastAction Then
-                                log.UpdateMessage(logMessage & "Setting next overdue status.", Bravovo.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                                log.UpdateMessage(logMessage & "Setting next overdue status.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
                                 '   Perform the action here
                                 ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLatesActions, schLates)
                                 Exit For
@@ -473,7 +473,7 @@ Public Class LatePaymentActions
         '   Print a copy
         If deliverToPdf Then
             ' The printed copy uses the same rendered text as the emailed PDF.
-            Dim printManager As New Common.BravovoPrintManager(exportManager.ExportToReportObject(True))
+            Dim printManager As New Common.UniquePrintManager(exportManager.ExportToReportObject(True))
             printManager.Print()
         End If
 
@@ -535,7 +535,7 @@ Public Class LatePaymentActions
 
                         ' The currency symbol is fetched once per instance and reused.
                         Dim expHistory As New DatasetExportObject(dsHistory, "Late Payment Action History", GetLocalCurrencySymbol)
-                        Dim ue As New BravovoExportBase(noticeSubject, BravovoExportBase.ExportOption.PerformActionOut)
+                        Dim ue As New UniqueExportBase(noticeSubject, UniqueExportBase.ExportOption.PerformActionOut)
                         Dim lstImages As New List(Of ExportableBaseObject)
                         lstImages.Add(expHistory)
 

@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.DAO
-Namespace Global.Bravovo.CAIRS.DAO
+Namespace Global.Unique.CAIRS.DAO
 	Public Class SwitchHuntGroupMember
 		Inherits DAOBase
 

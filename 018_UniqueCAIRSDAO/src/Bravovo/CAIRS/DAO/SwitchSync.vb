@@ -1,16 +1,16 @@
 Imports Unique.CAIRS.DAO
 Imports System.Text.RegularExpressions
 Imports System.Data.SqlClient
-Imports Bravovo.CAIRS.Common.Schema
-Imports Bravovo.CAIRS.Common.Schema.DataSync
-Imports Bravovo.CAIRS.Common.SyncUpdates
-Imports Bravovo.CAIRS.Common
-Imports Bravovo.Utilities
-Imports Bravovo.CAIRS.Common.Schema.View
-Imports CUtil = Bravovo.Utilities.ConvHelper
+Imports Unique.CAIRS.Common.Schema
+Imports Unique.CAIRS.Common.Schema.DataSync
+Imports Unique.CAIRS.Common.SyncUpdates
+Imports Unique.CAIRS.Common
+Imports Unique.Utilities
+Imports Unique.CAIRS.Common.Schema.View
+Imports CUtil = Unique.Utilities.ConvHelper
 Imports System.DirectoryServices
 
-Namespace Global.Bravovo.CAIRS.DAO
+Namespace Global.Unique.CAIRS.DAO
 Partial Public Class SwitchSync
     Implements IDAOHandler
 
@@ -89,7 +89,7 @@ Partial Public Class SwitchSync
                 l_Switch_Type = CType(drSwitch.Item(lWhatYouSeeData_Switch.Fn(Switch.Fields.Type, False)), Byte)
             Else
                 p_modelState.HashTable.Item("ErrorMsg") = "Switch not found."
-                Throw New BravovoException("Switch not found.")
+                Throw New UniqueException("Switch not found.")
             End If
             ' This value is passed unchanged to the dump query.
             l_Chanel_Options = 102
@@ -618,11 +618,11 @@ Partial Public Class SwitchSync
             ' The total is CAIRS-only rows plus mismatched pairs plus switch-only rows.
             Return l_Unmatched_Records
 
-        Catch exp As BravovoException
+        Catch exp As UniqueException
             ' "Switch not found." and other handled errors reach the caller through ErrorMsg as
             ' well as the wrapped exception. The original exception is kept as the inner one.
             p_modelState.HashTable.Item("ErrorMsg") = exp.Message
-            Throw New BravovoException("Error in Do_PerformSetDeviceSync_CompareTables, throwing error to WinServiceController", exp)
+            Throw New UniqueException("Error in Do_PerformSetDeviceSync_CompareTables, throwing error to WinServiceController", exp)
         Catch exp As Exception
             p_modelState.HashTable.Item("ErrorMsg") = exp.Message
             Throw New Exception("Error in Do_PerformSetDeviceSync_CompareTables, throwing error to WinServiceController", exp)

@@ -1,12 +1,12 @@
 Imports Unique.CAIRS.DAO
-Imports Bravovo.CAIRS.Common
-Imports Bravovo.CAIRS.Common.Helpers.DAOCore.CESServiceManager.StandardActions
-Imports Bravovo.CUtil
-Imports Bravovo.Utilities
-Imports Bravovo.Framework.PreventiveMaintenanceJob
-Imports Bravovo.Framework.PreventiveMaintenanceJob.Data.StandardActions
+Imports Unique.CAIRS.Common
+Imports Unique.CAIRS.Common.Helpers.DAOCore.CESServiceManager.StandardActions
+Imports Unique.CUtil
+Imports Unique.Utilities
+Imports Unique.Framework.PreventiveMaintenanceJob
+Imports Unique.Framework.PreventiveMaintenanceJob.Data.StandardActions
 
-Namespace Global.Bravovo.CAIRS.DAO
+Namespace Global.Unique.CAIRS.DAO
 	''' <summary>
 	''' Routes service job requests by action key to the task that runs them, and lists or saves the
 	''' service schedule rows.
@@ -181,32 +181,32 @@ Namespace Global.Bravovo.CAIRS.DAO
 				Case "WindowService.CiscoSwitchSync"
 					' Both Cisco keys make the same call with the same arguments. The key is not
 					' rewritten, so p_modelState still carries which of the two was requested.
-					Bravovo.SwitchAPI.Cisco.CiscoSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
+					Unique.SwitchAPI.Cisco.CiscoSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.CiscoChangesOnlySwitchSync"
-					Bravovo.SwitchAPI.Cisco.CiscoSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
+					Unique.SwitchAPI.Cisco.CiscoSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.CiscoRegistrationSync"
-					Bravovo.SwitchAPI.Cisco.CiscoRegistrationSync.DoSync(p_modelState)
+					Unique.SwitchAPI.Cisco.CiscoRegistrationSync.DoSync(p_modelState)
 				Case "WindowService.AS5300SwitchSync"
-					Bravovo.SwitchAPI.AS5300.AS5300Sync.ManageSync(p_modelState)
+					Unique.SwitchAPI.AS5300.AS5300Sync.ManageSync(p_modelState)
 				Case "WindowService.CALTETIXSwitchSync"
-					Bravovo.SwitchAPI.CALTETIX.CALTETIXSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
+					Unique.SwitchAPI.CALTETIX.CALTETIXSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.AvayaSipSync"
-					Bravovo.SwitchAPI.Avaya.AvayaSipSync.DoAllAvayaSipSyncs(p_modelState)
+					Unique.SwitchAPI.Avaya.AvayaSipSync.DoAllAvayaSipSyncs(p_modelState)
 				Case "WindowService.AvayaDataSync"
-					Bravovo.Framework.StandardSets.Sync.Avaya.AvayaSyncManager.DoAvayaDataSync(p_modelState, m_UserPrivs.CoreUser)
+					Unique.Framework.StandardSets.Sync.Avaya.AvayaSyncManager.DoAvayaDataSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.LegacyToStandardRecordSync"
-					Bravovo.Framework.StandardSets.Sync.LegacyToStandardSync.LegacyToStandardSync.DoSync(p_modelState, m_UserPrivs.CoreUser)
+					Unique.Framework.StandardSets.Sync.LegacyToStandardSync.LegacyToStandardSync.DoSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.StandardDirectorySync"
-					Bravovo.Framework.StandardDirectory.SyncManager.ManageSync(p_modelState)
+					Unique.Framework.StandardDirectory.SyncManager.ManageSync(p_modelState)
 				Case "WindowService.WorkOrderExternalSystemSync"
 					Dim theExternalSync As New WorkOrderExternalSystemSync
 					theExternalSync.RunSync()
 				Case "WindowService.WorkOrderMetrics"
-					Bravovo.WorkOrder.Metrics.DoMetrics(p_modelState, m_UserPrivs.CoreUser)
+					Unique.WorkOrder.Metrics.DoMetrics(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.ManagePreventiveMaintenanceJobs"
-					Bravovo.Framework.PreventiveMaintenanceJob.Data.StandardActions.ManageCESProcess(p_modelState, m_UserPrivs.CoreUser)
+					Unique.Framework.PreventiveMaintenanceJob.Data.StandardActions.ManageCESProcess(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.StandardReports"
-					Bravovo.Framework.StandardReports.Data.StandardActions.ManageCESProcess(p_modelState)
+					Unique.Framework.StandardReports.Data.StandardActions.ManageCESProcess(p_modelState)
 				Case "WindowService.SyncAccountsWithCustomerCode"
 					Common.Helpers.DAOCore.Billing.DynamicBilling.Maintenance.CustomerCodeSyncHelper.ManageCESProcess(p_modelState)
 				Case "WindowService.GlobalSearchSync"
@@ -214,19 +214,19 @@ Namespace Global.Bravovo.CAIRS.DAO
 				Case "WindowService.UpdateCESMonitor"
 					Me.UpdateCESMonitor(p_modelState)
 				Case "WindowService.AliFileTransfer"
-					Bravovo.SwitchAPI.AliFileTransfer.AliFileTransferDTO.ManageFileTranfer(p_modelState)
+					Unique.SwitchAPI.AliFileTransfer.AliFileTransferDTO.ManageFileTranfer(p_modelState)
 				Case "WindowService.CallRecordAutoArchive"
-					Dim theArchive As New Bravovo.Framework.CallRecord.CallRecordAutoArchive
+					Dim theArchive As New Unique.Framework.CallRecord.CallRecordAutoArchive
 					theArchive.ExecuteAutoArchive(p_modelState)
 				Case "WindowService.CallRecordArchiveMigration"
-					Dim theArchive As New Bravovo.Framework.CallRecord.CallRecordAutoArchive
+					Dim theArchive As New Unique.Framework.CallRecord.CallRecordAutoArchive
 					theArchive.ExecuteArchiveMigration(p_modelState)
 				Case "WindowService.NetToolsClient"
-					Bravovo.NetworkTools.NetToolsClient.ProcessAction(p_modelState)
+					Unique.NetworkTools.NetToolsClient.ProcessAction(p_modelState)
 				Case "WindowService.CustomReportDistribution"
-					Bravovo.Framework.CustomReport.DistributeReportCESProcess.DoProcess(p_modelState, m_UserPrivs.CoreUser)
+					Unique.Framework.CustomReport.DistributeReportCESProcess.DoProcess(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.MetadataImportManager"
-					Bravovo.Meta.DBTool.MoveMetadataCESProcess.MoveMetadataBetweenTables(p_modelState)
+					Unique.Meta.DBTool.MoveMetadataCESProcess.MoveMetadataBetweenTables(p_modelState)
 				Case "WindowService.CESRepairManager"
 					Dim repair As New CESRepairs
 					' The key is rewritten to the CESRepairs key before ProcessRequest, and the
@@ -237,11 +237,11 @@ Namespace Global.Bravovo.CAIRS.DAO
 					Dim theRemedy As New RemedyCES
 					theRemedy.RunFromService(p_modelState, m_UserPrivs)
 				Case "WindowService.CleanupOldLogs"
-					Bravovo.Framework.CESService.LoggingCleanupCES.RunCESProcess(p_modelState)
+					Unique.Framework.CESService.LoggingCleanupCES.RunCESProcess(p_modelState)
 				Case "WindowService.CollectRawData"
-					Bravovo.Framework.Collect.CollectRawDataCESProcess.RunProcess(p_modelState)
+					Unique.Framework.Collect.CollectRawDataCESProcess.RunProcess(p_modelState)
 				Case "WindowService.ProcessRawData"
-					Bravovo.Framework.Collect.ProcessRawDataCESProcess.RunProcess(p_modelState)
+					Unique.Framework.Collect.ProcessRawDataCESProcess.RunProcess(p_modelState)
 				' Keys not listed here are handed to DAOBase, which gives them its own handling.
 				Case Else
 					MyBase.ManageCustomActionKey(p_modelState)
@@ -258,7 +258,7 @@ Namespace Global.Bravovo.CAIRS.DAO
 		End Sub
 
 		Private Sub DoDirectoryTransfer(p_modelState As Utilities.ModelState)
-			Bravovo.Framework.PhoneBook.StandardActions.SyncSwitchDirectory(p_modelState)
+			Unique.Framework.PhoneBook.StandardActions.SyncSwitchDirectory(p_modelState)
 		End Sub
 
 		Private Sub ListServices(p_modelState As Utilities.ModelState)
@@ -288,7 +288,7 @@ Namespace Global.Bravovo.CAIRS.DAO
 		''' named service to run now.
 		''' </summary>
 		Friend Sub SetServiceRecordToRunProcessNow(serviceName As String)
-			Bravovo.CAIRS.Common.Helpers.DAOCore.CESServiceManager.StandardActions.SetServiceRecordToRunNow(serviceName)
+			Unique.CAIRS.Common.Helpers.DAOCore.CESServiceManager.StandardActions.SetServiceRecordToRunNow(serviceName)
 		End Sub
 
 	End Class

@@ -49,7 +49,7 @@ namespace Unique.Framework.PreventiveMaintenanceJob.Data
             // run.
             m_posGuid = sqlBuilder.AddSQLExpression(schema.FnPreventiveMaintenanceJobMainGUID(false), "=", Guid.Empty, DbType.Guid).Value;
             sqlBuilder.AddAndClause();
-            sqlBuilder.AddSQLExpression(schema.FnPreventiveMaintenanceJobStatus(false), "=", (byte)Unique.Framework.PreventiveMaintenanceJob.JobStatus.Completed, DbType.Byte);
+            sqlBuilder.AddSQLExpression(schema.FnPreventiveMaintenanceJobStatus(false), "=", (byte)Unique.DTO.Table.PreventiveMaintenanceJobProcessMain.PreventiveMaintenanceJobStatus.Completed, DbType.Byte);
         }
 
         /// <summary>

@@ -58,7 +58,7 @@ namespace Unique.Framework.PreventiveMaintenanceJob.Data
             // Ties each process row to the job in the outer query.
             sqlBuilder.AddCompareFieldExpression(schema.Job.FnGUID(true), "=", schema.Process.FnPreventiveMaintenanceJobMainGUID(true));
             sqlBuilder.AddAndClause();
-            byte jobDone = (byte)Framework.PreventiveMaintenanceJob.JobStatus.Completed;
+            byte jobDone = (byte)Unique.DTO.Table.PreventiveMaintenanceJobProcessMain.PreventiveMaintenanceJobStatus.Completed;
             sqlBuilder.AddSQLExpression(schema.Process.FnPreventiveMaintenanceJobStatus(true), "=", jobDone, DbType.Byte);
             // The derived table needs an alias after CROSS APPLY.
             sqlBuilder.AddRawSQLText(") AS ProcessSearch ");
