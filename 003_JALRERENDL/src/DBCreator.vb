@@ -6,7 +6,7 @@ Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.Definition.General
-Imports Unique.CAIRS.Common.Schema.IClsConvertData
+Imports RunBeforeOption = Unique.CAIRS.Common.Schema.IClsConvertData.RunBeforeOption
 Imports Unique.CAIRS.Common.Schema.StoredProcedure.StoredProcedureBase
 Imports Unique.CAIRS.Common.Schema.Utility
 Imports Unique.CoreBase.Root.DAOCore
@@ -84,7 +84,7 @@ Public Class DBCreator
                 ' the database already had.
                 recoveryModel = DirectCast([Enum].Parse(GetType(Component.RecoveryModelType), oDbRecoveryModel.GetDatabaseRecoveryModel(initialCatalog), True), Component.RecoveryModelType)
                 If recoveryModel = Component.RecoveryModelType.Full Then
-                    oDbRecoveryModel.ChangeDatabaseRecoveryModel(initialCatalog, Component.RecoveryModelType.BulkLogged)
+                    oDbRecoveryModel.ChangeDatabaseRecoveryModel(initialCatalog, Component.RecoveryModelType.BULK_LOGGED)
                 End If
             Catch ex As Exception
             End Try

@@ -61,6 +61,8 @@ Public Class ADOMod
         CustomIndexFieldList
         AllowIndex
         AllowPrimaryKey
+        AllowDuplicates
+        AllowDBNNull
         ' Other names the code uses for the same keys.
         ClusterType = ClusteringOption
         FileGroupName = FileGroup

@@ -12,7 +12,7 @@ Imports Unique.Utilities.XLSX
 Imports System.Data
 
 Partial Friend Class BillExecution
-    Inherits Unique.CoreBase.Root.DAOCore.DAOBase
+    Inherits DAOBase
 
     Partial Friend Class BillExportManager
         Inherits Unique.CAIRS.Common.ExportBase.UniqueExportBase

@@ -14,7 +14,7 @@ Imports Unique.CAIRS.Common.Helpers.Table.Billing
 Imports Unique.DTO.Table
 
 Public Class BillingAccountFunding
-  Inherits Unique.CoreBase.DAOBase.DAOBase
+  Inherits DAOBase
 
   Public Sub New()
     MyBase.New(Settings())

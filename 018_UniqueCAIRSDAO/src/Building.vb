@@ -16,7 +16,7 @@ Imports Unique.CAIRS.Common.Util
 ''' still point at it or its terminals.
 ''' </summary>
 Public Class Building
-    Inherits Unique.CoreBase.DAOBase
+    Inherits DAOBase
 
     Public Sub New()
         MyBase.New(Settings())

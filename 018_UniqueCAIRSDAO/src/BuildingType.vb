@@ -12,7 +12,7 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Util
 
 Public Class BuildingType
-    Inherits Unique.CoreBase.DAOBase
+    Inherits DAOBase
 
     Public Sub New()
         MyBase.New(Settings())

@@ -14,7 +14,7 @@ Imports Unique.DTO
 ''' with the current user instead of the base data queries.
 ''' </summary>
 Public Class FileAttachments
-    Inherits Unique.CoreBase.Database.Data.DAOBase
+    Inherits DAOBase
     
 #Region " Actions "
 

@@ -12,7 +12,7 @@ Imports Unique.Utilities.search
 ''' the alternate listings generated from it.
 ''' </summary>
 Public Class NumberPlanAlternateRange
-    Inherits Unique.CoreBase.Root.DAOCore.DAOBase
+    Inherits DAOBase
 
 #Region "NumberPlanAlternateRange Helper"
     Private Shared m_actionClass As Unique.CAIRS.Common.Actions.NumberPlanAlternateRange

@@ -10,7 +10,7 @@ Imports Unique.CoreBase.Root.DAOCore.DAODataCommand
 ''' directly, not through this class.
 ''' </summary>
 Public Class NumberPlanAlternateRangeListing
-    Inherits Unique.CoreBase.Root.DAOCore.DAOBase
+    Inherits DAOBase
 
 #Region "NumberPlanAlternateRangeListing Helper"
 

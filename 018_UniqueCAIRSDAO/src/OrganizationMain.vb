@@ -2,7 +2,7 @@
 ''' Adds no members; all data access is inherited from DAOCoreBase.
 ''' </summary>
 Public Class OrganizationMain
-    Inherits Unique.CoreBase.DAO.DAOCoreBase
+    Inherits DAOCoreBase
 
     Public Sub New()
         MyBase.New(New Unique.CoreBase.DAO.DAOBase.DAOBaseHelper(String.Empty, Unique.CoreBase.DAO.DAOBase.DAOBaseHelper.Options.None))

@@ -12,10 +12,10 @@ Imports Unique.Framework.Security
 ''' Unrecognised action keys fall through silently and leave the model state unchanged.
 ''' </summary>
 Public Class SMA
-    Implements Framework.DAO.IDAOHandler
+    Implements Unique.CAIRS.DAO.IDAOHandler
 
     Private m_UserPrivs As Common.Privileges
-    Public Sub ProcessRequest(ByVal p_modelState As Utilities.ModelState, ByVal p_privileges As Unique.CAIRS.Common.Privileges) Implements Unique.Framework.DAO.IDAOHandler.ProcessRequest
+    Public Sub ProcessRequest(ByVal p_modelState As Utilities.ModelState, ByVal p_privileges As Unique.CAIRS.Common.Privileges) Implements Unique.CAIRS.DAO.IDAOHandler.ProcessRequest
         m_UserPrivs = p_privileges
         Dim action As String = p_modelState.ActionKey
 

@@ -15,7 +15,7 @@ Imports Unique.CAIRS.Common
 ''' Has no schema or displays. Its only own action is running a query submitted through the API.
 ''' </summary>
 Public Class SQLCommandWindow
-    Inherits Unique.Utilities.DAO.DAOBase
+    Inherits DAOBase
 
 
 #Region "  Construction  "

@@ -1,5 +1,5 @@
 Imports Unique.Framework.DAO
-Imports Unique.Framework.DAO.DAOHelper
+Imports Unique.CAIRS.DAO.DAOHelper
 Imports Unique.CAIRS.Common
 Imports Unique.Utilities
 Imports System.Data.Common
@@ -9,10 +9,10 @@ Imports System.Data.Common
 ''' only the highest may be deleted, so the numbering keeps no gaps.
 ''' </summary>
 Public Class SiteLevel
-    Implements Framework.DAO.IDAOHandler
+    Implements Unique.CAIRS.DAO.IDAOHandler
 
     Private m_UserPrivs As Common.Privileges
-    Public Sub ProcessRequest(ByVal p_modelState As Utilities.ModelState, ByVal p_privileges As Unique.CAIRS.Common.Privileges) Implements Unique.Framework.DAO.IDAOHandler.ProcessRequest
+    Public Sub ProcessRequest(ByVal p_modelState As Utilities.ModelState, ByVal p_privileges As Unique.CAIRS.Common.Privileges) Implements Unique.CAIRS.DAO.IDAOHandler.ProcessRequest
         ' Kept for the display builders, which filter by the caller's privileges.
         m_UserPrivs = p_privileges
         Dim action As String = p_modelState.ActionKey

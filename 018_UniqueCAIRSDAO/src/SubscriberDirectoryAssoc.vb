@@ -1,4 +1,4 @@
-Imports Unique.Framework.DAO.DAOBase
+Imports Unique.CAIRS.DAO.DAOBase
 Imports Unique.CAIRS.Common.Actions
 Imports Unique.Framework.DAO
 Imports Unique.Utilities

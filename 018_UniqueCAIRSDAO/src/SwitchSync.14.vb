@@ -9,7 +9,7 @@ Partial Public Class SwitchSync
     ''' Looks up feature code rows by manufacturer feature name alone, so rows for every switch
     ''' type and category that share the name are returned.
     ''' </summary>
-    Private Function GetSwitchFeatureCode_FeatureNameCommand(ByVal doHelper As DAOHelper, ByVal cairsKeyFeatureListFeature_Name As String) As Common.DbCommand
+    Private Function GetSwitchFeatureCode_FeatureNameCommand(ByVal doHelper As DAOHelper, ByVal cairsKeyFeatureListFeature_Name As String) As System.Data.Common.DbCommand
         Dim sfc As New Unique.CAIRS.Common.Schema.SwitchFeatureCode
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
         ' Only table and column names from the schema object are joined into the SQL text.
@@ -24,7 +24,7 @@ Partial Public Class SwitchSync
     ''' The GUID is compared against the Feature_Code column rather than a row GUID column, so
     ''' that column must hold the feature's GUID.
     ''' </summary>
-    Private Function GetSwitchFeatureCode_FeatureGUIDCommand(ByVal doHelper As DAOHelper, ByVal featureGUID As Guid) As Common.DbCommand
+    Private Function GetSwitchFeatureCode_FeatureGUIDCommand(ByVal doHelper As DAOHelper, ByVal featureGUID As Guid) As System.Data.Common.DbCommand
         Dim sfc As New Unique.CAIRS.Common.Schema.SwitchFeatureCode
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
         builder.AddRawSQLText("SELECT * From " & sfc.TableName)
@@ -37,7 +37,7 @@ Partial Public Class SwitchSync
     ''' Narrows a feature name lookup to one switch type and one feature category. A row is
     ''' returned only when all three conditions match.
     ''' </summary>
-    Private Function GetSwitchFeatureCode_SwitchType_Category_ManufacturerFeatureNameCommand(ByVal doHelper As DAOHelper, ByVal SwitchType As Int16, ByVal Category As Byte, ByVal ManufacturerFeatureName As String) As Common.DbCommand
+    Private Function GetSwitchFeatureCode_SwitchType_Category_ManufacturerFeatureNameCommand(ByVal doHelper As DAOHelper, ByVal SwitchType As Int16, ByVal Category As Byte, ByVal ManufacturerFeatureName As String) As System.Data.Common.DbCommand
         Dim sfc As New Unique.CAIRS.Common.Schema.SwitchFeatureCode
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
         builder.AddRawSQLText("SELECT * From " & sfc.TableName)
@@ -61,7 +61,7 @@ Partial Public Class SwitchSync
     ''' Returns the empty row set used when new association rows are added. Unlike the other
     ''' blank commands here, this one filters on SwitchGUID rather than on a row GUID column.
     ''' </summary>
-    Private Function GetSwitchFeatureSoftwareAssociation_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchFeatureSoftwareAssociation_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchFeatureSoftwareAssociation
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -76,7 +76,7 @@ Partial Public Class SwitchSync
     ''' Returns the empty hunt group row set, with every column, that is used when new hunt
     ''' group records are added.
     ''' </summary>
-    Private Function GetSwitchHuntGroup_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchHuntGroup_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchHuntGroup
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -91,7 +91,7 @@ Partial Public Class SwitchSync
     ''' The name is matched within one switch only, so hunt groups with the same name on other
     ''' switches are not returned.
     ''' </summary>
-    Private Function GetSwitchHuntGroup_HuntGroupName_SwitchGUID_Command(ByVal doHelper As DAOHelper, ByVal huntGroupName As String, ByVal switchGUID As Guid) As Common.DbCommand
+    Private Function GetSwitchHuntGroup_HuntGroupName_SwitchGUID_Command(ByVal doHelper As DAOHelper, ByVal huntGroupName As String, ByVal switchGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchHuntGroup
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -106,7 +106,7 @@ Partial Public Class SwitchSync
     End Function
 
     '** EQ10
-    Private Function GetSwitchHuntGroup_SwitchGUID_DirectoryLineGUIDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal directoryLineGUID As Guid) As Common.DbCommand
+    Private Function GetSwitchHuntGroup_SwitchGUID_DirectoryLineGUIDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal directoryLineGUID As Guid) As System.Data.Common.DbCommand
         ' Finds the hunt group on one switch that belongs to a given directory line. Both
         ' GUIDs must match.
         Dim rec As New Schema.SwitchHuntGroup
@@ -125,7 +125,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns the empty member row set used when new hunt group members are added.
     ''' </summary>
-    Private Function GetSwitchHuntGroupMember_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchHuntGroupMember_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchHuntGroupMember
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -140,7 +140,7 @@ Partial Public Class SwitchSync
     ''' Returns every member of one hunt group. No ORDER BY is applied, so callers must not
     ''' depend on the order of the rows.
     ''' </summary>
-    Private Function GetSwitchHuntGroupMember_directoryHuntGroupGUIDCommand(ByVal doHelper As DAOHelper, ByVal directoryHuntGroupGUID As Guid) As Common.DbCommand
+    Private Function GetSwitchHuntGroupMember_directoryHuntGroupGUIDCommand(ByVal doHelper As DAOHelper, ByVal directoryHuntGroupGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchHuntGroupMember
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -154,7 +154,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Selects a single hunt group member by its row GUID.
     ''' </summary>
-    Private Function GetSwitchHuntGroupMember_GUIDCommand(ByVal dao As DAOHelper, ByVal rowGUID As Guid) As Common.DbCommand
+    Private Function GetSwitchHuntGroupMember_GUIDCommand(ByVal dao As DAOHelper, ByVal rowGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchHuntGroupMember
         Dim builder As New DAOHelper.DAOCommandBuilder(dao)
 
@@ -173,7 +173,7 @@ Partial Public Class SwitchSync
     ''' </summary>
     Private Function GetSwitchLineClassCode_SwitchGUID_LCCCommand(ByVal doHelper As DAOHelper, _
                                                         ByVal switchGUID As Guid, _
-                                                        ByVal lcc As String) As Common.DbCommand
+                                                        ByVal lcc As String) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchLineClassCode
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -192,7 +192,7 @@ Partial Public Class SwitchSync
     ''' Selects one line class code row by its GUID.
     ''' </summary>
     Private Function GetSwitchLineClassCode_LCCGUIDCommand(ByVal doHelper As DAOHelper, _
-                                                ByVal lccGUID As Guid) As Common.DbCommand
+                                                ByVal lccGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchLineClassCode
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -206,7 +206,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns the empty line class code row set used when new codes are added.
     ''' </summary>
-    Private Function GetSwitchLineClassCode_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchLineClassCode_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchLineClassCode
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -225,7 +225,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns the report rows for one switch and report name. Both must match.
     ''' </summary>
-    Private Function GetSwitchReportCommand_SwitchGUID_ReportName(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal reportName As String) As Common.DbCommand
+    Private Function GetSwitchReportCommand_SwitchGUID_ReportName(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal reportName As String) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchReports
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -242,7 +242,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns the empty remote DN report row set used when new records are added.
     ''' </summary>
-    Private Function GetSwitchReportsEWSDRemoteDN_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchReportsEWSDRemoteDN_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchReports_EWSD_RemoteDN
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -256,7 +256,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns the empty set device report row set used when new records are added.
     ''' </summary>
-    Private Function GetSwitchReportsEWSDSetDevice_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchReportsEWSDSetDevice_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchReports_EWSD_SetDevice
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -272,7 +272,7 @@ Partial Public Class SwitchSync
     ''' numbers all match exactly. buttonNumber is compared as a whole string against
     ''' Button_Numbers.
     ''' </summary>
-    Private Function GetSwitchReportsEWSDSetDevice_SwitchGUID_Port_DirectoryNum_ButtonNumCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal portName As String, ByVal directoryNumber As String, ByVal buttonNumber As String) As Common.DbCommand
+    Private Function GetSwitchReportsEWSDSetDevice_SwitchGUID_Port_DirectoryNum_ButtonNumCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal portName As String, ByVal directoryNumber As String, ByVal buttonNumber As String) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchReports_EWSD_SetDevice
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -296,7 +296,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns every site association of one switch, with no ordering applied.
     ''' </summary>
-    Private Function GetSwitchSiteAssociation_SwitchGUIDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As Common.DbCommand
+    Private Function GetSwitchSiteAssociation_SwitchGUIDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSiteAssociation
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -311,7 +311,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns the empty hunt group sync row set used when new sync records are added.
     ''' </summary>
-    Private Function GetSwitchSyncDataHuntGroup_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchSyncDataHuntGroup_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSync_EWSD_HuntGroup
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -327,7 +327,7 @@ Partial Public Class SwitchSync
     ''' Returns the switch's hunt group sync rows that are not flagged UsedForReporting, so rows
     ''' kept for reporting stay out of the sync set.
     ''' </summary>
-    Private Function GetMultiSwitchSyncDataHuntGroup_SwitchCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As Common.DbCommand
+    Private Function GetMultiSwitchSyncDataHuntGroup_SwitchCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSync_EWSD_HuntGroup
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -350,7 +350,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Returns the empty key feature sync row set used when new sync records are added.
     ''' </summary>
-    Private Function GetSwitchSyncDataKeyFeature_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchSyncDataKeyFeature_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSync_EWSD_KeyFeature
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -366,7 +366,7 @@ Partial Public Class SwitchSync
     ''' Builds the same query as GetSwitchSyncDataKeyFeature_BlankCommand against the same key
     ''' feature table.
     ''' </summary>
-    Private Function GetCairsKeyFeatureData_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetCairsKeyFeatureData_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSync_EWSD_KeyFeature
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -382,7 +382,7 @@ Partial Public Class SwitchSync
     ''' Uses the same filter as the hunt group query: one switch, UsedForReporting false, sorted
     ''' by site name and then switch name.
     ''' </summary>
-    Private Function GetMultiSwitchSyncDataKeyFeature_SwitchCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As Common.DbCommand
+    Private Function GetMultiSwitchSyncDataKeyFeature_SwitchCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSync_EWSD_KeyFeature
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -404,7 +404,7 @@ Partial Public Class SwitchSync
 
 
     '** eq12: port / line
-    Private Function GetSwitchSync_EWSD_Port_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchSync_EWSD_Port_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         ' Returns the empty port sync row set used when new port records are added.
         Dim rec As New Schema.SwitchSync_EWSD_Port
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
@@ -422,7 +422,7 @@ Partial Public Class SwitchSync
     ''' Returns the ports of one switch, leaving out rows flagged UsedForReporting. They are
     ''' sorted by port name only.
     ''' </summary>
-    Private Function GetMultiSwitchSync_EWSD_Port_DAOCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As Common.DbCommand
+    Private Function GetMultiSwitchSync_EWSD_Port_DAOCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSync_EWSD_Port
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 
@@ -440,7 +440,7 @@ Partial Public Class SwitchSync
     End Function
 
     '** eq13: set device
-    Private Function GetSwitchSyncDataSetDevice_BlankCommand(ByVal doHelper As DAOHelper) As Common.DbCommand
+    Private Function GetSwitchSyncDataSetDevice_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
         ' Returns the empty set device sync row set used when new set device records are
         ' added.
         Dim rec As New Schema.SwitchSync_EWSD_SetDevice
@@ -457,7 +457,7 @@ Partial Public Class SwitchSync
     ''' <summary>
     ''' Selects one set device sync row by its GUID.
     ''' </summary>
-    Private Function GetSwitchSyncSetDevice_GUIDCommand(ByVal doHelper As DAOHelper, ByVal SyncTableItemGUID As Guid) As Common.DbCommand
+    Private Function GetSwitchSyncSetDevice_GUIDCommand(ByVal doHelper As DAOHelper, ByVal SyncTableItemGUID As Guid) As System.Data.Common.DbCommand
         Dim rec As New Schema.SwitchSync_EWSD_SetDevice
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
 

@@ -65,7 +65,7 @@ Public Class UCE_DigitsToAdd
         p_modelState.HashTable("NewSwitchName") = CStr(l_SwitchName)
     End Sub
 
-    Private Function GetSwitchNameCommand(dao As Unique.CoreBase.Database.Data.DAOHelper, switchGUID As Guid) As DbCommand
+    Private Function GetSwitchNameCommand(dao As DAOHelper, switchGUID As Guid) As DbCommand
         Dim l_switchFn = New Unique.CAIRS.Common.Schema.Switch
         Dim l_cmdBuilder = New DAOHelper.DAOCommandBuilder(dao)
         With l_cmdBuilder

@@ -1,4 +1,5 @@
 using Unique.Meta;
+using MetaSearch = Unique.Meta.MetaSearch;
 
 namespace Unique.CAIRS.Menus
 {

@@ -24,7 +24,7 @@ Namespace Actions
 Public Class ConnectionGroup
     Implements IActionClass
     Implements IActionBasic
-    Implements Schema.Interfaces.IActionSiteAssociation
+    Implements IActionSiteAssociation
 
     Public Const ClassName As String = "ConnectionGroup"
 
@@ -103,7 +103,7 @@ Public Class ConnectionGroup
     ''' Creates the schema object on first read and returns that same instance afterwards for this
     ''' object.
     ''' </summary>
-    Public ReadOnly Property SiteAssociationSchema() As Schema.Interfaces.IClsSiteAssociationSchema Implements Schema.Interfaces.IActionSiteAssociation.SiteAssociationSchema
+    Public ReadOnly Property SiteAssociationSchema() As Schema.Interfaces.IClsSiteAssociationSchema Implements IActionSiteAssociation.SiteAssociationSchema
         Get
             If m_schSiteAssoc Is Nothing Then
                 m_schSiteAssoc = New DTO.Table.ConnectionGroupSiteAssoc.SchemaName
@@ -112,13 +112,13 @@ Public Class ConnectionGroup
         End Get
     End Property
 
-    Public ReadOnly Property SelectSiteAssociationKey() As String Implements Schema.Interfaces.IActionSiteAssociation.SelectSiteAssociationKey
+    Public ReadOnly Property SelectSiteAssociationKey() As String Implements IActionSiteAssociation.SelectSiteAssociationKey
         Get
             Return SelectSiteAssoc
         End Get
     End Property
 
-    Public ReadOnly Property UpdateSiteAssociationKey() As String Implements Schema.Interfaces.IActionSiteAssociation.UpdateSiteAssociationKey
+    Public ReadOnly Property UpdateSiteAssociationKey() As String Implements IActionSiteAssociation.UpdateSiteAssociationKey
         Get
             Return UpdateSiteAssoc
         End Get

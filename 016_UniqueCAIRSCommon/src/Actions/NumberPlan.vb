@@ -75,7 +75,7 @@ Public Class NumberPlan
    End Property
 
    Private m_schSiteAssoc As Interfaces.IClsSiteAssociationSchema
-   Public ReadOnly Property SiteAssociationSchema As Interfaces.IClsSiteAssociationSchema Implements Interfaces.IActionSiteAssociation.SiteAssociationSchema
+   Public ReadOnly Property SiteAssociationSchema As Interfaces.IClsSiteAssociationSchema Implements IActionSiteAssociation.SiteAssociationSchema
       Get
          ' The schema is built on first read and then kept, so every later read on this instance
          ' returns the same object.
@@ -91,14 +91,14 @@ Public Class NumberPlan
    ''' "NumberPlan.SelectSiteAssoc".
    ''' </summary>
    Public Const SelectSiteAssoc As String = ClassName & ".SelectSiteAssoc"
-   Public ReadOnly Property SelectSiteAssociationKey As String Implements Interfaces.IActionSiteAssociation.SelectSiteAssociationKey
+   Public ReadOnly Property SelectSiteAssociationKey As String Implements IActionSiteAssociation.SelectSiteAssociationKey
       Get
          Return SelectSiteAssoc
       End Get
    End Property
 
    Public Const UpdateSiteAssoc As String = ClassName & ".UpdateSiteAssoc"
-   Public ReadOnly Property UpdateSiteAssociationKey As String Implements Interfaces.IActionSiteAssociation.UpdateSiteAssociationKey
+   Public ReadOnly Property UpdateSiteAssociationKey As String Implements IActionSiteAssociation.UpdateSiteAssociationKey
       Get
          Return UpdateSiteAssoc
       End Get

@@ -70,7 +70,7 @@ Public Class NumberPlanRangeOverview
 
    ' Actions for Site Association
    Private m_schSiteAssoc As Interfaces.IClsSiteAssociationSchema
-   Public ReadOnly Property SiteAssociationSchema As Interfaces.IClsSiteAssociationSchema Implements Interfaces.IActionSiteAssociation.SiteAssociationSchema
+   Public ReadOnly Property SiteAssociationSchema As Interfaces.IClsSiteAssociationSchema Implements IActionSiteAssociation.SiteAssociationSchema
       Get
          ' This uses the same site-association schema type as NumberPlan. It is built on first
          ' read and cached on the instance.
@@ -86,14 +86,14 @@ Public Class NumberPlanRangeOverview
    ''' type is shared, for example "NumberPlanRangeOverview.SelectSiteAssoc".
    ''' </summary>
    Public Const SelectSiteAssoc As String = ClassName & ".SelectSiteAssoc"
-   Public ReadOnly Property SelectSiteAssociationKey As String Implements Interfaces.IActionSiteAssociation.SelectSiteAssociationKey
+   Public ReadOnly Property SelectSiteAssociationKey As String Implements IActionSiteAssociation.SelectSiteAssociationKey
       Get
          Return SelectSiteAssoc
       End Get
    End Property
 
    Public Const UpdateSiteAssoc As String = ClassName & ".UpdateSiteAssoc"
-   Public ReadOnly Property UpdateSiteAssociationKey As String Implements Interfaces.IActionSiteAssociation.UpdateSiteAssociationKey
+   Public ReadOnly Property UpdateSiteAssociationKey As String Implements IActionSiteAssociation.UpdateSiteAssociationKey
       Get
          Return UpdateSiteAssoc
       End Get
@@ -101,7 +101,7 @@ Public Class NumberPlanRangeOverview
 
    ' Actions for Switch Association
    Private m_schSwitchAssoc As Interfaces.IClsSwitchAssociationSchema
-   Public ReadOnly Property SwitchAssociationSchema As Interfaces.IClsSwitchAssociationSchema Implements Interfaces.IActionSwitchAssociation.SwitchAssociationSchema
+   Public ReadOnly Property SwitchAssociationSchema As Interfaces.IClsSwitchAssociationSchema Implements IActionSwitchAssociation.SwitchAssociationSchema
       Get
          ' The switch schema is built on first read, and the same object is returned afterward.
          If m_schSwitchAssoc Is Nothing Then
@@ -112,14 +112,14 @@ Public Class NumberPlanRangeOverview
    End Property
 
    Public Const SelectSwitchAssoc As String = ClassName & ".SelectSwitchAssoc"
-   Public ReadOnly Property SelectSwitchAssociationKey As String Implements Interfaces.IActionSwitchAssociation.SelectSwitchAssociationKey
+   Public ReadOnly Property SelectSwitchAssociationKey As String Implements IActionSwitchAssociation.SelectSwitchAssociationKey
       Get
          Return SelectSwitchAssoc
       End Get
    End Property
 
    Public Const UpdateSwitchAssoc As String = ClassName & ".UpdateSwitchAssoc"
-   Public ReadOnly Property UpdateSwitchAssociationKey As String Implements Interfaces.IActionSwitchAssociation.UpdateSwitchAssociationKey
+   Public ReadOnly Property UpdateSwitchAssociationKey As String Implements IActionSwitchAssociation.UpdateSwitchAssociationKey
       Get
          Return UpdateSwitchAssoc
       End Get

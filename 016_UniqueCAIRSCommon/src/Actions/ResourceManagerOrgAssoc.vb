@@ -70,20 +70,20 @@ Namespace Actions
       End Get
     End Property
 
-    Public ReadOnly Property OrganizationAssociationSchema() As Schema.Interfaces.IClsOrganizationAssociationSchema Implements Interfaces.Bases.Association.Organization.IActionOrganizationAssociation.OrganizationAssociationSchema
+    Public ReadOnly Property OrganizationAssociationSchema() As Schema.Interfaces.IClsOrganizationAssociationSchema Implements IActionOrganizationAssociation.OrganizationAssociationSchema
       Get
         ' This class supplies no schema, so callers always get Nothing.
         Return Nothing
       End Get
     End Property
 
-    Public ReadOnly Property SelectOrganizationAssociationKey() As String Implements Interfaces.Bases.Association.Organization.IActionOrganizationAssociation.SelectOrganizationAssociationKey
+    Public ReadOnly Property SelectOrganizationAssociationKey() As String Implements IActionOrganizationAssociation.SelectOrganizationAssociationKey
       Get
         Return [List]
       End Get
     End Property
 
-    Public ReadOnly Property UpdateOrganizationAssociationKey() As String Implements Interfaces.Bases.Association.Organization.IActionOrganizationAssociation.UpdateOrganizationAssociationKey
+    Public ReadOnly Property UpdateOrganizationAssociationKey() As String Implements IActionOrganizationAssociation.UpdateOrganizationAssociationKey
       Get
         Return [Insert]
       End Get

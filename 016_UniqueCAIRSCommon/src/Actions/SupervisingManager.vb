@@ -153,14 +153,14 @@ Namespace Actions
 
 #Region "Interface IActionOrganizationAssociation"
 
-    Public ReadOnly Property OrganizationAssociationSchema() As Schema.Interfaces.IClsOrganizationAssociationSchema Implements Interfaces.Bases.Association.Organization.IActionOrganizationAssociation.OrganizationAssociationSchema
+    Public ReadOnly Property OrganizationAssociationSchema() As Schema.Interfaces.IClsOrganizationAssociationSchema Implements IActionOrganizationAssociation.OrganizationAssociationSchema
       Get
         ' Returns a new schema object on every read, so callers never share an instance.
         Return New Schema.SupervisingManagerOrgAssoc
       End Get
     End Property
 
-    Public ReadOnly Property SelectOrganizationAssociationKey() As String Implements Interfaces.Bases.Association.Organization.IActionOrganizationAssociation.SelectOrganizationAssociationKey
+    Public ReadOnly Property SelectOrganizationAssociationKey() As String Implements IActionOrganizationAssociation.SelectOrganizationAssociationKey
       Get
         ' Returns ListOrgAssoc, the same key that the organization association helper receives
         ' through Me.
@@ -168,7 +168,7 @@ Namespace Actions
       End Get
     End Property
 
-    Public ReadOnly Property UpdateOrganizationAssociationKey() As String Implements Interfaces.Bases.Association.Organization.IActionOrganizationAssociation.UpdateOrganizationAssociationKey
+    Public ReadOnly Property UpdateOrganizationAssociationKey() As String Implements IActionOrganizationAssociation.UpdateOrganizationAssociationKey
       Get
         Return UpdateOrgAssoc
       End Get

@@ -211,7 +211,7 @@ Namespace Actions
       ''' The list is created on first read, and the same instance is returned on later reads for
       ''' the life of this object.
       ''' </summary>
-      Public ReadOnly Property DisplayList As Display.Keys.TCOAccountAssociation.DisplayList Implements IActionAccountAssociation.DisplayList
+      Public ReadOnly Property DisplayList As Display.Keys.TCOAccountAssociation.DisplayList
          Get
             If m_displayList Is Nothing Then
                m_displayList = New Display.Keys.TCOAccountAssociation.DisplayList
@@ -224,7 +224,7 @@ Namespace Actions
       ''' <summary>
       ''' This is created lazily and cached, like DisplayList.
       ''' </summary>
-      Public ReadOnly Property DisplayListSearch As Display.Keys.TCOAccountAssociation.DisplayListSearch Implements IActionAccountAssociation.DisplayListSearch
+      Public ReadOnly Property DisplayListSearch As Display.Keys.TCOAccountAssociation.DisplayListSearch
          Get
             If m_displayListSearch Is Nothing Then
                m_displayListSearch = New Display.Keys.TCOAccountAssociation.DisplayListSearch

@@ -1,6 +1,5 @@
 using System;
 using Unique.CoreBase;
-using Unique.Lib.Logging;
 using Unique.Utilities;
 
 namespace Unique.Framework.CallRecord

@@ -16,7 +16,7 @@ Namespace Billing.Report.Builder
 #Region "Constructor"
         Public Sub New( _
             ByVal p_helpBillHistory As Common.Helpers.Billing.History, _
-            ByVal p_chargeType As Business.ChargeTypeIncludeOption, _
+            ByVal p_chargeType As ChargeTypeIncludeOption, _
             ByVal p_currencySymbol As String)
             MyBase.New(p_helpBillHistory, p_chargeType, p_currencySymbol)
         End Sub
@@ -24,7 +24,7 @@ Namespace Billing.Report.Builder
         Public Sub New( _
  ByVal e As DAOCore.DAODataCommand.ArgsBaseDataCommand, _
             ByVal p_helpBillHistory As Common.Helpers.Billing.History, _
-            ByVal p_chargeType As Business.ChargeTypeIncludeOption, _
+            ByVal p_chargeType As ChargeTypeIncludeOption, _
             ByVal p_currencySymbol As String)
             MyBase.New(e, p_helpBillHistory, p_chargeType, p_currencySymbol)
         End Sub
@@ -70,11 +70,11 @@ Namespace Billing.Report.Builder
         Inherits BaseCmdCallSummaryByType
 
 #Region "Constructor"
-        Public Sub New(ByVal p_helpBillHistory As Common.Helpers.Billing.History, ByVal p_chargeType As Business.ChargeTypeIncludeOption, ByVal p_currencySymbol As String)
+        Public Sub New(ByVal p_helpBillHistory As Common.Helpers.Billing.History, ByVal p_chargeType As ChargeTypeIncludeOption, ByVal p_currencySymbol As String)
             MyBase.New(p_helpBillHistory, p_chargeType, p_currencySymbol)
         End Sub
 
-        Public Sub New(ByVal e As DAOCore.DAODataCommand.ArgsBaseDataCommand, ByVal p_helpBillHistory As Common.Helpers.Billing.History, ByVal p_chargeType As Business.ChargeTypeIncludeOption, ByVal p_currencySymbol As String)
+        Public Sub New(ByVal e As DAOCore.DAODataCommand.ArgsBaseDataCommand, ByVal p_helpBillHistory As Common.Helpers.Billing.History, ByVal p_chargeType As ChargeTypeIncludeOption, ByVal p_currencySymbol As String)
             MyBase.New(e, p_helpBillHistory, p_chargeType, p_currencySymbol)
         End Sub
 #End Region

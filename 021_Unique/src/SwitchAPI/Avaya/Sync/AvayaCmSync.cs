@@ -1,5 +1,4 @@
 using Unique.Framework.StandardSets.Sync;
-using Unique.DTO.Simple;
 
 
 namespace Unique.SwitchAPI.Avaya.Sync

@@ -1,6 +1,5 @@
 using System.Dynamic;
 using Unique.DTO.Table;
-using Unique.DTO.Simple;
 using Unique.Utilities;
 
 namespace Unique.SwitchAPI.Avaya.Sync
