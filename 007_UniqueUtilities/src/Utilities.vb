@@ -304,7 +304,7 @@ Public Class DBFieldCollection
         Return Add(value, value.NameInView)
     End Function
 
-    Function Add(ByVal value As DBField, ByVal newNameInView As String, Optional ByVal aggregateType As DBField.SqlAggregateType = DBField.SqlAggregateType.None, Optional ByVal ReplacementTextForNullValue As String = Nothing, Optional ByVal NewDataType As Type = Nothing) As DBField
+    Overloads Function Add(ByVal value As DBField, ByVal newNameInView As String, Optional ByVal aggregateType As DBField.SqlAggregateType = DBField.SqlAggregateType.None, Optional ByVal ReplacementTextForNullValue As String = Nothing, Optional ByVal NewDataType As Type = Nothing) As DBField
         ' The passed DBField itself is changed, so every other holder of that instance sees
         ' the new name, aggregate and null text. The data type is changed only when
         ' NewDataType is given.

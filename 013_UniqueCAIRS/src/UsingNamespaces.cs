@@ -1,6 +1,5 @@
 // Namespaces that the using directives of the 013 files name, of which these files use no type.
 // Nothing else in the solution declares them; an empty declaration lets those directives stand.
-namespace Unique.C7.Menu.Action { }
 namespace Unique.CAIRS.Ajax { }
 namespace Unique.CAIRS.Ajax.OrdersTroublesSearchFields { }
 namespace Unique.CAIRS.Ajax.SearchFields { }
@@ -10,8 +9,6 @@ namespace Unique.CAIRS.Conversion { }
 namespace Unique.CAIRS.DL { }
 namespace Unique.CAIRS.Editing { }
 namespace Unique.CAIRS.Menu { }
-namespace Unique.CAIRS.Meta { }
-namespace Unique.CAIRS.Meta.Connection { }
 namespace Unique.CAIRS.MetaServices { }
 namespace Unique.CAIRS.NotificationCenter { }
 namespace Unique.CAIRS.OrdersTroubles { }

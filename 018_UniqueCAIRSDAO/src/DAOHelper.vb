@@ -367,7 +367,7 @@ Public Class DAOHelper
         Private m_clnParameters As List(Of Search.Item)
         Private m_hstParameters As System.Collections.Hashtable
         Private m_sqlBuilder As StringBuilder
-        Public ReadOnly Property GetSqlQuery As String
+        Public ReadOnly Property GetSqlQuery As String Implements ISQLBuilder.GetSqlQuery
             Get
                 Return m_sqlBuilder.ToString
             End Get
@@ -384,7 +384,7 @@ Public Class DAOHelper
             m_daoHelper = p_daoHelper
             Reset()
         End Sub
-        Public Sub Reset()
+        Public Sub Reset() Implements ISQLBuilder.Reset
             m_clnParameters = New List(Of Search.Item)
             m_hstParameters = New System.Collections.Hashtable
             m_sqlBuilder = New StringBuilder(2048)
@@ -394,11 +394,11 @@ Public Class DAOHelper
         ''' </summary>
         ''' <param name="sqlText">The SQL text.</param>
         ''' <remarks></remarks>
-        Public Sub AddRawSQLText(ByVal sqlText As String)
+        Public Sub AddRawSQLText(ByVal sqlText As String) Implements ISQLBuilder.AddRawSQLText
             m_sqlBuilder.Append(sqlText)
 
         End Sub
-        Public Sub AddCommaToSQLText()
+        Public Sub AddCommaToSQLText() Implements ISQLBuilder.AddCommaToSQLText
             m_sqlBuilder.Append(",")
         End Sub
         Public Sub AddReverseOrderByClause(ByVal standardOrderByClause As String)
@@ -480,10 +480,10 @@ Public Class DAOHelper
             ' With the default index of 0, the text is put in front of everything built so far.
             m_sqlBuilder.Insert(index, sqlText)
         End Sub
-        Public Sub AddSqlTopStatement(ByVal recordCount As Integer)
+        Public Sub AddSqlTopStatement(ByVal recordCount As Integer) Implements ISQLBuilder.AddSqlTopStatement
             AddRawSQLText(ReturnSqlTopStatement(recordCount))
         End Sub
-        Public Function ReturnSqlTopStatement(ByVal recordCount As Integer) As String
+        Public Function ReturnSqlTopStatement(ByVal recordCount As Integer) As String Implements ISQLBuilder.ReturnSqlTopStatement
             ' TOP (n) is SQL Server syntax. For example, 10 gives " TOP (10) ".
             Return " TOP (" & recordCount & ") "
         End Function
@@ -496,7 +496,7 @@ Public Class DAOHelper
         ''' <param name="parameterValue">The parameter value.</param>
         ''' <param name="parameterDataType">Type of the parameter data.</param>
         ''' <remarks></remarks>
-        Public Sub AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType)
+        Public Sub AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType) Implements ISQLBuilder.AddSQLExpression
             ' A qualified name such as "T.Col" gets the parameter name "T_Col", so no dot appears
             ' in the parameter name.
             If fieldName.Contains(".") Then
@@ -506,7 +506,7 @@ Public Class DAOHelper
                 AddSQLExpression(fieldName, [operator], fieldName, parameterValue, parameterDataType, True)
             End If
         End Sub
-        Public Sub AddSQLNullExpression(ByVal fieldName As String, ByVal [operator] As String)
+        Public Sub AddSQLNullExpression(ByVal fieldName As String, ByVal [operator] As String) Implements ISQLBuilder.AddSQLNullExpression
             AddRawSQLText(fieldName)
             AddRawSQLText(" ")
             AddRawSQLText([operator])
@@ -517,7 +517,7 @@ Public Class DAOHelper
         ''' </summary>
         ''' <param name="sqlText">The SQL text.</param>
         ''' <remarks></remarks>
-        Public Sub CreateRawSQLText(ByVal sqlText As String)
+        Public Sub CreateRawSQLText(ByVal sqlText As String) Implements ISQLBuilder.CreateRawSQLText
             ' This discards all text and parameters, like Reset, but starts with the given text.
             m_sqlBuilder = New StringBuilder(sqlText)
             m_clnParameters = New List(Of Search.Item)
@@ -533,7 +533,7 @@ Public Class DAOHelper
         ''' <param name="parameterDataType">Type of the parameter data.</param>
         ''' <param name="renameParameterIfDuplicate">if set to <c>true</c> [rename parameter if duplicate].</param>
         ''' <remarks></remarks>
-        Public Sub AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterName As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType, Optional ByVal renameParameterIfDuplicate As Boolean = True)
+        Public Sub AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterName As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType, Optional ByVal renameParameterIfDuplicate As Boolean = True) Implements ISQLBuilder.AddSQLExpression
 
             If renameParameterIfDuplicate Then
                 parameterName = AddSQLExpression_GetUnusedParameterName(parameterName)
@@ -559,7 +559,7 @@ Public Class DAOHelper
         End Sub
 
 
-        Public Sub AddSQLExpression(ByVal searchItem As Search.Item)
+        Public Sub AddSQLExpression(ByVal searchItem As Search.Item) Implements ISQLBuilder.AddSQLExpression
             ' When a compare-to field is set, this is a field-to-field comparison and no parameter
             ' is created. SearchOperator is appended with no added spacing.
             If Not searchItem.CompareToFieldTableName = String.Empty OrElse Not searchItem.CompareToFieldNameInView = String.Empty Then
@@ -600,7 +600,7 @@ Public Class DAOHelper
             AddRawSQLText(searchItem.SimpleSqlFunction.ToString)
             AddRawSQLText("(")
         End Sub
-        Public Sub AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterName As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType, ByVal SqlSimpleFunction As SimpleSqlFunctionType, Optional ByVal renameParameterIfDuplicate As Boolean = True)
+        Public Sub AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterName As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType, ByVal SqlSimpleFunction As SimpleSqlFunctionType, Optional ByVal renameParameterIfDuplicate As Boolean = True) Implements ISQLBuilder.AddSQLExpression
 
             If renameParameterIfDuplicate Then
                 parameterName = AddSQLExpression_GetUnusedParameterName(parameterName)
@@ -645,7 +645,7 @@ Public Class DAOHelper
         ''' <param name="parameterValue">The parameter value.</param>
         ''' <param name="parameterDataType">Type of the parameter data.</param>
         ''' <remarks></remarks>
-        Public Sub AddSQLParameter(ByVal parameterName As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType)
+        Public Sub AddSQLParameter(ByVal parameterName As String, ByVal parameterValue As Object, ByVal parameterDataType As DbType) Implements ISQLBuilder.AddSQLParameter
             ' The name is added to the ordered list but not to the duplicate-check hashtable, so
             ' later AddSQLExpression calls do not see it and no renaming happens here.
             AddRawSQLText(SQLParameterName(parameterName))
@@ -657,7 +657,7 @@ Public Class DAOHelper
         ''' <param name="searchGroup">The search group.</param>
         ''' <param name="p_addWhereClause">if set to <c>true</c> [p_add where clause].</param>
         ''' <remarks></remarks>
-        Public Sub AddWhereClauseFromSearchGroup(ByVal searchGroup As Search.Group, Optional ByVal p_addWhereClause As Boolean = True)
+        Public Sub AddWhereClauseFromSearchGroup(ByVal searchGroup As Search.Group, Optional ByVal p_addWhereClause As Boolean = True) Implements ISQLBuilder.AddWhereClauseFromSearchGroup
             ' WHERE is written only when the group has subgroups or items, so an empty group adds
             ' no keyword.
             If p_addWhereClause AndAlso (searchGroup.Groups.Count > 0 OrElse searchGroup.Items.Count > 0) Then
@@ -672,12 +672,12 @@ Public Class DAOHelper
         ''' <param name="searchGroup">The search group.</param>
         ''' <param name="searchKeywordPrefix">The search keyword prefix.</param>
         ''' <remarks></remarks>
-        Public Sub AddWhereClauseFromSearchGroup(ByVal searchGroup As Search.Group, ByVal searchKeywordPrefix As Keyword)
+        Public Sub AddWhereClauseFromSearchGroup(ByVal searchGroup As Search.Group, ByVal searchKeywordPrefix As Keyword) Implements ISQLBuilder.AddWhereClauseFromSearchGroup
             AddSearchClauseKeyword(searchKeywordPrefix)
             AddSearchGroup(searchGroup)
         End Sub
 
-        Public Sub AddSearchClauseKeyword(ByVal whichKeyword As Search.Keyword)
+        Public Sub AddSearchClauseKeyword(ByVal whichKeyword As Search.Keyword) Implements ISQLBuilder.AddSearchClauseKeyword
             Select Case whichKeyword
 
                 Case Search.Keyword.None

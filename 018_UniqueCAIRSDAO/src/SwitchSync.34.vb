@@ -47,7 +47,7 @@ Partial Public Class SwitchSync
 			Return GetFilterFields(False)
 		End Function
 
-		Private Function GetFilterFields(ByVal alwaysMatchPortGuid As Boolean) As FilterFields
+		Private Overloads Function GetFilterFields(ByVal alwaysMatchPortGuid As Boolean) As FilterFields
 			Dim portGuidField As String = SetMain.Fields.PortGUID.ToString
 			Dim btnLine As String = SetButton.Fields.SetButtonLineNo.ToString
 			Dim btnPos As String = SetButton.Fields.SetButtonPosition.ToString

@@ -7,7 +7,6 @@ using Unique.LMT.BusinessObjects;
 using Unique.Meta;
 using Unique.CAIRS.Conversion;
 using System.Collections.Generic;
-using Unique.CAIRS.Meta.Connection;
 using Unique.CTGB;
 using Unique.Meta.MetaSearch;
 

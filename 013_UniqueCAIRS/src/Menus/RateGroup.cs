@@ -6,7 +6,6 @@ using Unique.Meta;
 using Unique.CAIRS.Conversion;
 using System.Collections.Generic;
 using Unique.CAIRS.Ajax;
-using Unique.CAIRS.Meta.Connection;
 using Unique.CAIRS.OrdersTroubles;
 using Unique.CTGB;
 

@@ -6,7 +6,6 @@ using Unique.LMT.BusinessObjects;
 using Unique.Meta;
 using Unique.CAIRS.Conversion;
 using System.Collections.Generic;
-using Unique.CAIRS.Meta.Connection;
 using Unique.Meta.MetaSearch;
 
 namespace Unique.CAIRS.Menus

@@ -1,6 +1,5 @@
 using System.Collections.Generic;
 using Unique.CAIRS.Menu ;
-using Unique.CAIRS.Meta ;
 using Unique.Meta;
 using Unique.Meta.Cairs;
 using Unique.Meta.Menu;

@@ -1,5 +1,4 @@
 using Unique.CAIRS.Menu ;
-using Unique.CAIRS.Meta ;
 using Unique.Meta;
 using Unique.Meta.Cairs;
 using Unique.Meta.Menu;

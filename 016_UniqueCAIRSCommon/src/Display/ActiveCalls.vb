@@ -8,7 +8,7 @@ Namespace Display
             ''' Active call list over CallRecordList. Each wanted column is listed explicitly as
             ''' shown or hidden, and rows are limited by organization, site and account.
             ''' </summary>
-            Public Class DisplayListSP
+            Partial Public Class DisplayListSP
                 Inherits Interfaces.DisplayItemBase(Of Schema.View.CallRecordList)
 
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)

@@ -9,7 +9,7 @@ Partial Public Class Keys
         ''' Layout for column mapping rows. The two key columns are hidden; the three mapping
         ''' columns are visible and editable.
         ''' </summary>
-        Public Class DisplayList
+        Partial Public Class DisplayList
             Inherits DisplayItemBase(Of CAIRS.Common.Schema.Interface411_ColumnMapping)
             Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 displaySchema.SourceSchema = SchemaRef

@@ -28,7 +28,7 @@ Namespace Display
       ''' Displays the Standard Directory Number List for the StandardDirectory
       ''' </summary>
       ''' <remarks></remarks>
-      Public Class DisplayListCiscoSet
+      Partial Public Class DisplayListCiscoSet
         Inherits DisplayItemBase(Of StandardDirectoryCiscoSetList)
 
         Public Overrides ReadOnly Property OrderByFields() As String()
@@ -1177,7 +1177,7 @@ Namespace Display
       ''' Displays and part of a SystemMetadata
       ''' </summary>
       ''' <remarks></remarks>
-      Public Class DisplayInsertUpdate
+      Partial Public Class DisplayInsertUpdate
         Inherits DisplayItemBase(Of Schema.SystemMetadataMain)
 
         ''' <summary>

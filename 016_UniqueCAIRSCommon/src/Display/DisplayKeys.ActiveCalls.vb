@@ -13,7 +13,7 @@ Namespace Display
       ''' General call-record list. DisplayKey is not overridden here, so the base class provides
       ''' it. Columns are taken from the whole source schema rather than a fixed list.
       ''' </summary>
-      Public Class DisplayList
+      Partial Public Class DisplayList
         Inherits Interfaces.DisplayItemBase(Of View.CallRecordList)
         Public Overrides Sub Fill(displaySchema As Unique.CAIRS.Common.Display.Defaults.DisplaySchemaData, displayKey As String)
           ' Runs before any field is added, so the required values are on displaySchema when the
@@ -425,7 +425,7 @@ Namespace Display
       ''' Only the display key is set here. Fill, OrderByFields and SkipFillSchema all come from the
       ''' base class.
       ''' </summary>
-      Public Class DisplayListSP
+      Partial Public Class DisplayListSP
         Inherits Interfaces.DisplayItemBase(Of View.CallRecordList)
         Sub New()
 

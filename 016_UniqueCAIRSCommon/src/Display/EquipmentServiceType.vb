@@ -47,7 +47,7 @@ Namespace Display
 
             End Class
 
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits Interfaces.DisplayItemBase(Of Schema.EquipmentServiceType)
 
                 Public Sub New()

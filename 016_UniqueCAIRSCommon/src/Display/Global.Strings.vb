@@ -3,7 +3,6 @@ Partial Public Class Keys
     Partial Public Class OperatorRegion
         Inherits Interfaces.DisplayClassBase
 
-        Public Const List As String = "OperatorRegion.List"
 
         ''' <summary>
         ''' Only List and InsertUpdate have layout classes here. Every other key, including an empty

@@ -18,11 +18,6 @@ Namespace Display
         Partial Public Class UCE_DigitsToAdd
             Inherits DisplayClassBase
 
-            ''' <summary>
-            ''' The key is ClassName, a dot, then the item name. Code that looks up layouts by key
-            ''' relies on this exact text, so renaming ClassName changes the key.
-            ''' </summary>
-            Public Const List As String = UCE_DigitsToAdd.ClassName & "." & ItemNames.List
 
             ''' <summary>
             ''' Every field of the schema is added in DBFields order, all editable, then the display

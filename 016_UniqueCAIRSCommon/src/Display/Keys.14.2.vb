@@ -133,7 +133,7 @@ Partial Public Class Keys
         ''' Cisco sets of one standard directory. Sort order and SkipFillSchema come from
         ''' DisplayItemBase.
         ''' </summary>
-        Public Class DisplayListCiscoSet
+        Partial Public Class DisplayListCiscoSet
             Inherits Interfaces.DisplayItemBase(Of Schema.View.StandardDirectoryCiscoSetList)
 
             Public Overrides ReadOnly Property DisplayKey As String

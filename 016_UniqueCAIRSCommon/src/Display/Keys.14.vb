@@ -6,11 +6,6 @@ Namespace Display
         Partial Public Class AssignedInventoryReportFuture
             Inherits Interfaces.DisplayClassBase
 
-            ''' <summary>
-            ''' Written out in full rather than built from a ClassName constant, but it keeps the
-            ''' same "Class.Key" form, giving "AssignedInventoryReportFuture.List".
-            ''' </summary>
-            Public Const List As String = "AssignedInventoryReportFuture.List"
 
             ''' <summary>
             ''' Columns come from the shared default fill, so this class only decides which item

@@ -7,7 +7,6 @@ Namespace Display
         Partial Public Class BillingAccount
             Inherits Interfaces.DisplayClassBase
 
-            Public Const List As String = "BillingAccount.List"
 
 #Region "Unofficial Billing Account Fill Display Schema"
 

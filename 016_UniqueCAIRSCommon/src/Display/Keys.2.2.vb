@@ -169,8 +169,6 @@ Namespace Display
             ''' mapping keys to item classes entirely to the base class.
             ''' </summary>
             Friend Const ClassName As String = "Technician"
-            Public Const List As String = ClassName & "." & "List"
-            Public Const InsertUpdate As String = ClassName & "." & "InsertUpdate"
 
             Public Overrides ReadOnly Property Description As String
                 Get

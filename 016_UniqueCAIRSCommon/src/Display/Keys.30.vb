@@ -17,11 +17,6 @@ Partial Public Class Keys
 
     Partial Public Class ConfiguredSetsButtonProperties
         Inherits DisplayClassBase
-        ''' <summary>
-        ''' This key selects the button properties edit screen. All fields are editable, and the
-        ''' GUID field of joined tables is hidden.
-        ''' </summary>
-        Public Const InsertUpdate As String = "ConfiguredSetsButtonProperties.InsertUpdate"
 
         Public Overrides ReadOnly Property FriendlyName() As String
             Get

@@ -275,7 +275,6 @@ Partial Public Class Keys
     ''' </summary>
     Friend Const ClassName As String = "Subscribers"
     Public Const InsertUpdate As String = ClassName & ".InsertUpdate"
-    Public Const List As String = ClassName & ".List"
 
     Public Const ListLoggedInInfo As String = ClassName & ".List.LoggedInInfo"
     Public Const ListWithAssociation As String = ClassName & ".List.WithAssoc"

@@ -9,16 +9,6 @@ Namespace Display
         Partial Public Class SubscriberManager
             Inherits Interfaces.DisplayClassBase
 
-            ''' <summary>
-            ''' Display keys for the subscriber screens. Each key selects one Fill_ method below,
-            ''' and each of those assigns its own source schema before adding fields.
-            ''' </summary>
-            Public Const InsertUpdate As String = "SubscriberManager.InsertUpdate"
-            Public Const List As String = "SubscriberManager.List"
-            Public Const AcctList As String = "SubscriberManager.List.AccountList"
-            Public Const GroupOnly As String = "SubscriberManager.List.GroupListOnly"
-            Public Const ListDetails As String = "SubscriberManager.List.Details"
-            Public Const ListAssigned As String = "SubscriberManager.List.Assigned"
 
             ''' <summary>
             ''' Dispatch for the subscriber screens. The key decides both the source schema and the

@@ -20,11 +20,6 @@ Partial Public Class Keys
 
 #Region "Class constants - acts as a restriction on the string names of things"
 
-        ''' <summary>
-        ''' Written out in full rather than built from a ClassName constant. The value is
-        ''' "SetButtonFeaturesDetailed.List".
-        ''' </summary>
-        Public Const List As String = "SetButtonFeaturesDetailed.List"
 
 #End Region
 
@@ -1119,7 +1114,6 @@ Partial Public Class Keys
         Friend Const ClassName As String = "IntercomGroup"
 
         Public Const InsertUpdate As String = ClassName & ".InsertUpdate" '/New/Update/Delete
-        Public Const List As String = ClassName & ".List"
 
 
 #End Region

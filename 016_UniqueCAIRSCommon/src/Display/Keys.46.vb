@@ -3,8 +3,6 @@ Partial Public Class Keys
   Partial Public Class SwitchSync
     Inherits Interfaces.DisplayClassBase
 
-    Public Const SwitchSyncLogFull = "SwitchSync.List.SWITCHSYNCLOGFULL"
-    Public Const SwitchSyncImportLog = "SwitchSync.List.SWITCHSYNCIMPORTLOG"
 
     ''' <summary>
     ''' Builds the sync log list from the EWSD log schema. Of its nine fields, only GUID, SwitchGUID

@@ -289,11 +289,9 @@ Namespace Display
 #Region "Item Classes"
 
             Partial Public Class DisplayList
-                Inherits Interfaces.DisplayItemBase
 
             End Class
             Partial Public Class DisplayInsertUpdate
-                Inherits Interfaces.DisplayItemBase
 
             End Class
 

@@ -9,7 +9,6 @@ Namespace Display
         Partial Public Class TerminalConnection
             Inherits Interfaces.DisplayClassBase
 
-            Public Const List As String = "TerminalConnection.List"
             ''' <summary>
             ''' Each TerminalConnectionList view field is added. Only visibility depends on the
             ''' field, and the read-only setting is the same for all.

@@ -16,14 +16,6 @@ Namespace Display
 	Partial Public Class VendorMediaImportTemplateRowFilterAlternateMapping
 		Inherits DisplayClassBase
 
-		''' <summary>
-		''' These keys are Public Const, so their text is copied into every assembly that uses them
-		''' at compile time. If a value changes, those callers must be rebuilt, or they keep passing
-		''' the old key and fall through to the base class. Each value is the class name plus the
-		''' view name, which keeps the keys of the classes in this file apart.
-		''' </summary>
-		Public Const List As String = "VendorMediaImportTemplateRowFilterAlternateMapping.List"
-		Public Const InsertUpdate As String = "VendorMediaImportTemplateRowFilterAlternateMapping.InsertUpdate"
 
 		''' <summary>
 		''' FriendlyName always returns DisplayClassName, so the name users see cannot drift from

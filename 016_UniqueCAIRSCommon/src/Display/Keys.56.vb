@@ -14,9 +14,6 @@ Namespace Display
         Partial Public Class WorkOrderMain
             Inherits Interfaces.DisplayClassBase
 
-            Public Const List As String = "WorkOrderMain.List"
-            Public Const WorkOrderHeader As String = "WorkOrderMain.InsertUpdate.Header"
-            Public Const WorkOrderStatic As String = "WorkOrderMain.InsertUpdate.Static"
 
             ''' <summary>
             ''' Builds the edit-form layout for WorkOrderMain. Each table field becomes one display

@@ -15,11 +15,6 @@ Partial Public Class Keys
 	Partial Public Class WorkOrderActivityView
 		Inherits DisplayClassBase
 
-		''' <summary>
-		''' The key has the form "&lt;class&gt;.&lt;layout&gt;", the same pattern the other display
-		''' classes use.
-		''' </summary>
-		Public Const List As String = "WorkOrderActivityView.List"
 
 		Private Sub Fill_WorkOrderActivityView_List(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 			' Source Schema

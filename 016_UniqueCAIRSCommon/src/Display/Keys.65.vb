@@ -866,7 +866,7 @@ Partial Public Class Keys
         ''' Only DisplayKey is set here. Fill, the parent link, the sort order and SkipFillSchema
         ''' all come from DisplayItemBase.
         ''' </summary>
-        Public Class DisplayConnectivityList
+        Partial Public Class DisplayConnectivityList
             Inherits DisplayItemBase(Of Schema.View.CiscoConnectivityView)
 
             Public Overrides ReadOnly Property DisplayKey As String

@@ -9,7 +9,7 @@ Partial Public Class Keys
         ''' Connectivity rows from CiscoConnectivityView. The parent field is empty, so this list is
         ''' not filtered by a parent record and shows rows across all phones.
         ''' </summary>
-        Public Class DisplayConnectivityList
+        Partial Public Class DisplayConnectivityList
             Inherits Interfaces.DisplayItemBase(Of Schema.View.CiscoConnectivityView)
 
             Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)

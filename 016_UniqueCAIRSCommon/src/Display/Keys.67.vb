@@ -19,7 +19,7 @@ Namespace Display
             ''' This edit form hides the two JSON fields and leaves every other field to the
             ''' Fill_CustomList default.
             ''' </summary>
-            Public Class DisplayInsertUpdate
+            Partial Public Class DisplayInsertUpdate
                 Inherits Interfaces.DisplayItemBase(Of Schema.SystemMetadataMain)
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
                     Dim customListFieldOptions As New Dictionary(Of String, Interfaces.DisplayItemBase.CustomListFieldOptions)
@@ -538,7 +538,7 @@ Namespace Display
             End Class
 
 
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits Interfaces.DisplayItemBase(Of Schema.Interface411_ColumnMapping)
 
                 Public Overrides ReadOnly Property DisplayKey As String = List

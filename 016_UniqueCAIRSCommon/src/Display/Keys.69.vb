@@ -992,7 +992,7 @@ Namespace Display
             ''' Funded program list. This class sets no sort order or SkipFillSchema value of its
             ''' own, so both come from DisplayItemBase.
             ''' </summary>
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits DisplayItemBase(Of DbSchema.BillingFundedProgram)
 
                 Public Overrides ReadOnly Property DisplayKey As String

@@ -15,7 +15,7 @@ Namespace Display
             ''' <summary>
             ''' No DisplayKey or ParentGUIDFieldName override, so both come from DisplayItemBase.
             ''' </summary>
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits DisplayItemBase(Of Schema.BillingFundedProgram)
 
                 Public Overrides ReadOnly Property OrderByFields As String()
@@ -991,7 +991,7 @@ Namespace Display
             ''' Only DisplayKey is overridden; Fill, ordering, parent field and SkipFillSchema all
             ''' come from DisplayItemBase.
             ''' </summary>
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits DisplayItemBase(Of View.CallRecordList)
 
                 Public Overrides ReadOnly Property DisplayKey() As String

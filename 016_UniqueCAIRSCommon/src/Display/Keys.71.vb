@@ -23,7 +23,7 @@ Namespace Display
             ''' DisplayKey is not overridden here, so this layout takes its key from
             ''' DisplayItemBase.
             ''' </summary>
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits DisplayItemBase(Of Schema.EquipmentServiceType)
 
                 Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
@@ -1014,7 +1014,7 @@ Namespace Display
             ''' This layout overrides only DisplayKey. Fill, OrderByFields, ParentGUIDFieldName and
             ''' SkipFillSchema come from DisplayItemBase.
             ''' </summary>
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits DisplayItemBase(Of Schema.BillingAccountExcludeCallTypes)
 
                 Public Overrides ReadOnly Property DisplayKey() As String

@@ -17,7 +17,7 @@ Partial Public Class Keys
         ''' List of excluded call types. DisplayKey is not overridden, so the base class value
         ''' applies, unlike the other lists in this file, which return List.
         ''' </summary>
-        Public Class DisplayList
+        Partial Public Class DisplayList
             Inherits Interfaces.DisplayItemBase(Of Schema.BillingAccountExcludeCallTypes)
 
             Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, displayKey As String)

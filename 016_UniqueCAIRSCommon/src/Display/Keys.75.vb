@@ -944,7 +944,7 @@ Namespace Display
         Partial Public Class ServiceManagerOffTime
             Inherits DisplayClassBase
 
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits DisplayItemBase(Of Schema.ServiceManagerOffTime)
 
                 ' Default Constructor

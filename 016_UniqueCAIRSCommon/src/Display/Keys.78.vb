@@ -25,7 +25,7 @@ Namespace Display
             ''' <summary>
             ''' The list over TollTicketDetail overrides nothing but SkipFillSchema.
             ''' </summary>
-            Public Class DisplayList
+            Partial Public Class DisplayList
                 Inherits Interfaces.DisplayItemBase(Of Unique.CAIRS.Common.Schema.TollTicketDetail)
 
                 Public Overrides ReadOnly Property SkipFillSchema() As Boolean
@@ -1094,7 +1094,7 @@ Namespace Display
             ''' The detail display has its own key, ListDetail, so it does not clash with the
             ''' history list.
             ''' </summary>
-            Public Class DisplayListDetail
+            Partial Public Class DisplayListDetail
                 Inherits Interfaces.DisplayItemBase(Of Unique.CAIRS.Common.Schema.View.SwitchScriptHistoryDetail)
 
                 ''' <summary>

@@ -14,7 +14,7 @@ Partial Public Class Keys
         ''' This is the edit screen for SwitchScriptActionAssoc records. It fills with Editable and
         ''' supplies no sort fields.
         ''' </summary>
-        Public Class DisplayInsertUpdate
+        Partial Public Class DisplayInsertUpdate
             Inherits Interfaces.DisplayItemBase(Of Schema.SwitchScriptActionAssoc)
             Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
                 ' Both SwitchScript classes fill through Fill_SkipGuidWithoutRelationship, while

@@ -13,7 +13,7 @@ Namespace Display
 			''' List display for billed call charges. Rows come newest invoice first, and the schema
 			''' fill is turned off through SkipFillSchema.
 			''' </summary>
-			Public Class DisplayList
+			Partial Public Class DisplayList
 				Inherits Display.Interfaces.DisplayItemBase(Of Schema.BillingPeriodImportedCharges)
 				Public Overrides ReadOnly Property ParentGUIDFieldName() As String
 					Get
@@ -84,7 +84,7 @@ Namespace Display
 			''' List display for the adjustable work order view. Each view field gets its own
 			''' visibility and read-only setting.
 			''' </summary>
-			Public Class DisplayList
+			Partial Public Class DisplayList
 				Inherits Display.Interfaces.DisplayItemBase(Of Schema.View.WorkOrderAdjustable)
 
 				Public Overrides ReadOnly Property DisplayKey As String

@@ -20,7 +20,7 @@ Namespace Display
       ''' No DisplayKey or Fill override, so the base class supplies both. This class only sets
       ''' auto-fill fields, the parent field and the sort.
       ''' </summary>
-      Public Class DisplayList
+      Partial Public Class DisplayList
         Inherits DisplayItemBase(Of Schema.View.WorkOrderAdjustable)
         Public Overrides Function GetAutoFillFields() As System.Collections.Generic.Dictionary(Of String, AutoFillField)
           ' Dictionary.Add throws ArgumentException on a repeated key. Two entries that resolve to
@@ -781,7 +781,7 @@ Namespace Display
       ''' Only DisplayKey and Fill are set here. ParentGUIDFieldName, OrderByFields and
       ''' SkipFillSchema come from DisplayItemBase, unlike the field-map list, which sets all three.
       ''' </summary>
-      Public Class DisplayList
+      Partial Public Class DisplayList
         Inherits DisplayItemBase(Of Schema.WorkOrderExternalSystemSyncFieldDefault)
 
         Public Overrides ReadOnly Property DisplayKey As String

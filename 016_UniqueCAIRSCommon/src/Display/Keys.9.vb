@@ -96,16 +96,6 @@ Partial Public Class Keys
 
         End Function
 
-
-        Public Class DisplayList
-            Inherits DisplayItemBase
-        End Class
-
-
-        Public Class DisplayInsertUpdate
-            Inherits DisplayItemBase
-        End Class
-
     End Class
 
     Partial Public Class BilledAssignmentItemRecurring
@@ -159,20 +149,6 @@ Partial Public Class Keys
             Return MyBase.GetDisplayItemClass(displayKey)
 
         End Function
-
-
-        Public Class DisplayList
-            Inherits DisplayItemBase
-        End Class
-
-        Public Class DisplayListDetails
-            Inherits DisplayItemBase
-        End Class
-
-
-        Public Class DisplayInsertUpdate
-            Inherits DisplayItemBase
-        End Class
 
         ''' <summary>
         ''' fills the displaySchema for the specified view.
@@ -289,20 +265,6 @@ Partial Public Class Keys
             Return MyBase.GetDisplayItemClass(displayKey)
 
         End Function
-
-
-        Public Class DisplayList
-            Inherits DisplayItemBase
-        End Class
-
-
-        Public Class DisplayListDetails
-            Inherits DisplayItemBase
-        End Class
-
-        Public Class DisplayInsertUpdate
-            Inherits DisplayItemBase
-        End Class
 
         ''' <summary>
         ''' fills the displaySchema for the specified view.

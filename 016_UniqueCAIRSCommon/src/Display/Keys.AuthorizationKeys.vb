@@ -837,7 +837,7 @@ Namespace Display
 		Public Class VendorInvoiceListBilledCallCharge
 			Inherits Interfaces.DisplayClassBase
 
-			Public Class DisplayList
+			Partial Public Class DisplayList
 				Inherits Interfaces.DisplayItemBase(Of Schema.BillingPeriodImportedCharges)
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get

@@ -12,7 +12,7 @@ Namespace Display
 			''' Only the sort order and SkipFillSchema are overridden here. DisplayKey, Fill and
 			''' ParentGUIDFieldName come unchanged from DisplayItemBase.
 			''' </summary>
-			Public Class DisplayList
+			Partial Public Class DisplayList
 				Inherits Interfaces.DisplayItemBase(Of View.PhoneBookSwitchDirectoryDifference)
 
 				Public Overrides ReadOnly Property OrderByFields As String()

@@ -6,7 +6,7 @@ Partial Public Class Keys
 	Public Class WorkOrderExternalSystemSyncFieldDefault
 		Inherits Interfaces.DisplayClassBase
 
-		Public Class DisplayList
+		Partial Public Class DisplayList
             Inherits Interfaces.DisplayItemBase(Of Schema.WorkOrderExternalSystemSyncFieldDefault)
 
             ''' <summary>

@@ -770,7 +770,6 @@ Partial Public Class Keys
             End Get
         End Property
 
-        Public Const List As String = ClassName & ".List"
 
         Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
 

@@ -16,7 +16,7 @@ Namespace Display
 			''' This is the list of script history rows, read from the SwitchScriptHistoryDetail
 			''' view.
 			''' </summary>
-			Public Class DisplayListDetail
+			Partial Public Class DisplayListDetail
 				Inherits DisplayItemBase(Of Schema.View.SwitchScriptHistoryDetail)
 
 				Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -1106,7 +1106,7 @@ Namespace Display
 
 			Inherits DisplayClassBase
 
-			Public Class DisplayInsertUpdate
+			Partial Public Class DisplayInsertUpdate
 				Inherits DisplayItemBase(Of Schema.SwitchScriptActionAssoc)
 
 				Public Sub New()

@@ -12,7 +12,6 @@ Partial Public Class Keys
         ''' Renaming ClassName changes every key string callers pass in.
         ''' </summary>
         Friend Const ClassName As String = "BillingFundedProgramImportTemplateColumnMapping"
-        Public Const List As String = ClassName & ".List"
 
 #Region "Display Class Implementation"
         Public Overrides ReadOnly Property DisplayClassName() As String
@@ -732,12 +731,6 @@ Partial Public Class Keys
     Partial Public Class PortalManagerCalls
         Inherits Interfaces.DisplayClassBase
         Friend Const ClassName As String = "PortalManagerCalls"
-        Public Const List As String = ClassName & ".List"
-        ''' <summary>
-        ''' The key string ends in ".List.WithAccount", not in the constant's name. Callers must
-        ''' pass the string value.
-        ''' </summary>
-        Public Const ListWithAccountGuid As String = ClassName & ".List.WithAccount"
 
 #Region "Display Class Implementation"
         Public Overrides ReadOnly Property DisplayClassName() As String

@@ -11,7 +11,6 @@ Partial Public Class Keys
 
         Friend Const ClassName As String = "NumberPlanListing"
 
-        Public Const List As String = ClassName & ".List"
         Public Const ListAvailable As String = ClassName & ".ListAvailable"
         Public Const ListBySwitch As String = ClassName & ".ListBySwitch"
         Public Const ListAssigned As String = ClassName & ".ListAssigned"

@@ -7,7 +7,7 @@ Partial Public Class Keys
     Public Class PhoneBookSwitchDirectoryDifference
         Inherits Interfaces.DisplayClassBase
 
-        Public Class DisplayList
+        Partial Public Class DisplayList
             Inherits Interfaces.DisplayItemBase(Of Schema.View.PhoneBookSwitchDirectoryDifference)
 
             Public Sub New()

@@ -73,7 +73,7 @@ Partial Public Class Keys
         End Class
 
         ' List
-        Public Class DisplayList
+        Partial Public Class DisplayList
             Inherits Interfaces.DisplayItemBase(Of Schema.TollTicketDetail)
 
             Public Overrides ReadOnly Property DisplayKey() As String

@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using Unique.C7.Menu.Action;
 using Unique.Meta.Def;
 
 namespace Unique.Meta.Menu
@@ -15,6 +16,7 @@ namespace Unique.Meta.Menu
             ViewList = new List<MenuView>();
             ChildMenuList = new List<string>();
             SystemSettingsVisibility = new Dictionary<string, List<string>>();
+            CustomActions = new List<CustomActionBase>();
         }
 
         public string DBKey { get; set; }
@@ -28,5 +30,6 @@ namespace Unique.Meta.Menu
         public Dictionary<string, List<string>> SystemSettingsVisibility { get; set; }
         public List<MenuView> ViewList { get; set; }
         public List<string> ChildMenuList { get; set; }
+        public List<CustomActionBase> CustomActions { get; set; }
     }
 }

@@ -2,7 +2,6 @@ using System.Collections.Generic;
 using System.Web;
 
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.Expressions;
 using Unique.Lib.Model.Display;
 
 namespace Unique.Lib.Model.ParentDisplay

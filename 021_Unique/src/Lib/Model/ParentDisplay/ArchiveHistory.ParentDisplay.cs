@@ -1,7 +1,6 @@
 using System.Web;
 
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.Expressions;
 
 namespace Unique.Lib.Model.ParentDisplay
 {

@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Lib.NPoco.Expressions;
 
 namespace Unique.Lib.Model.ParentDisplay
 {

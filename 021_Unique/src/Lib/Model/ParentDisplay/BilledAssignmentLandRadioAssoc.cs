@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Lib.Poco;
 
 namespace Unique.Lib.Model.ParentDisplay
 {

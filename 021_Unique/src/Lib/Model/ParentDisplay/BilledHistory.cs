@@ -1,6 +1,5 @@
 using System.Collections.Generic;
 using Unique.Lib.NPoco;
-using Unique.Lib.Poco;
 
 namespace Unique.Lib.Model.ParentDisplay
 {

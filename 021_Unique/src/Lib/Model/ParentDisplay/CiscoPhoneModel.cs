@@ -1,10 +1,7 @@
 using System.ComponentModel.DataAnnotations;
-using Unique.Lib.Util;
 using Unique.Lib.NPoco;
 using Unique.Lib.Model.ParentDisplay;
 using Unique.Lib.Model.Display;
-using Unique.Lib.Tools;
-using Unique.Lib.ErrorLogger;
 using Unique.Lib.Model;
 
 namespace Unique.Lib.Model.ParentDisplay

@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Lib.Helper;
 
 namespace Unique.Lib.Model.ParentDisplay
 {

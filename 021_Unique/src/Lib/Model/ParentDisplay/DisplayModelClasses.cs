@@ -3,7 +3,6 @@ using Unique.Lib.Attributes;
 using Unique.Lib.Enums;
 using Unique.Lib.Model.Display;
 using Unique.Lib.NPoco;
-using Unique.Lib.Tools;
 using System;
 using System.Collections.Generic;
 using System.Runtime.CompilerServices;

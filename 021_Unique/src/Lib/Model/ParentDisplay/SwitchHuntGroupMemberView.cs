@@ -1,5 +1,4 @@
 using Unique.Lib.NPoco;
-using Unique.Math;
 
 namespace Unique.Lib.Model.ParentDisplay {
     /// <summary>

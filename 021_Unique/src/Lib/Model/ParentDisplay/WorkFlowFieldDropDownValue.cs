@@ -1,11 +1,9 @@
 using System.Data.Common;
 
-using Unique.Lib.Utility;
 using System.Linq.Expressions;
 using Unique.Lib;
 using Unique.Lib.Model.Display;
 using Unique.Lib.Model;
-using Unique.Lib.DAOMaster;
 
 namespace Unique.Lib.Model.ParentDisplay
 {

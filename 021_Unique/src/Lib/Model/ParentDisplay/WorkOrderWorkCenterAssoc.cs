@@ -1,12 +1,10 @@
 using System.Collections.Generic;
 using System.Data.Common;
 
-using Unique.Lib.Utility;
 using System.Linq.Expressions;
 using Unique.Lib;
 using Unique.Lib.Model.Display;
 using Unique.Lib.Model;
-using Unique.Lib.DAOMaster;
 
 namespace Unique.Lib.Model.ParentDisplay
 {

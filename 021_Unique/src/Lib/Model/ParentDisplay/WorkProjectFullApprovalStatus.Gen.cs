@@ -1,7 +1,6 @@
 using System.Diagnostics.CodeAnalysis;
 using Unique.Lib.Model.Display;
 using Unique.Lib.NPoco;
-using Unique.Lib.Model.Meta;
 namespace Unique.Lib.Model.ParentDisplay {
     /// <summary>
     /// Fully qualified base, because the bare name would mean this class itself.

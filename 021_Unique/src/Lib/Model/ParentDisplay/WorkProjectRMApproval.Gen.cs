@@ -2,7 +2,6 @@ using System.Collections.Generic;
 using System.Diagnostics.CodeAnalysis;
 using Unique.Lib.Model.Display;
 using Unique.Lib.NPoco;
-using Unique.Lib.Model.Meta;
 namespace Unique.Lib.Model.ParentDisplay {
     [ExplicitColumns]
     [DisplayModel()]

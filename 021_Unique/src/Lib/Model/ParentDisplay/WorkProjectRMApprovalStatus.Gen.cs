@@ -1,7 +1,6 @@
 using System.Diagnostics.CodeAnalysis;
 using Unique.Lib.Model.Display;
 using Unique.Lib.NPoco;
-using Unique.Lib.Model.Meta;
 namespace Unique.Lib.Model.ParentDisplay {
     /// <summary>
     /// Base named in full, because the short name would mean this class.

@@ -1,0 +1,28 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("BFTNMerge")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BFTNMerge : CairsDBRecord<BFTNMerge>
+    {
+        private System.Guid _SetButtonGUID;
+        [Column("SetButtonGUID")]
+        public System.Guid SetButtonGUID
+        {
+            get { return _SetButtonGUID; }
+            set { _SetButtonGUID = value; MarkColumnModified("SetButtonGUID"); }
+        }
+
+        private string _BFTN;
+        [Column("BFTN")]
+        public string BFTN
+        {
+            get { return _BFTN; }
+            set { _BFTN = value; MarkColumnModified("BFTN"); }
+        }
+    }
+}

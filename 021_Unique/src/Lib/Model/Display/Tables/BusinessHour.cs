@@ -1,0 +1,50 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("BusinessHours")]
+    [PrimaryKey("GUID", AutoIncrement = false)]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BusinessHour : CairsDBRecord<BusinessHour>
+    {
+        public BusinessHour()
+        {
+            GUID = Guid.NewGuid();
+        }
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private string _Day;
+        [Column("Day")]
+        public string Day
+        {
+            get { return _Day; }
+            set { _Day = value; MarkColumnModified("Day"); }
+        }
+
+        private short _OpenTime;
+        [Column("OpenTime")]
+        public short OpenTime
+        {
+            get { return _OpenTime; }
+            set { _OpenTime = value; MarkColumnModified("OpenTime"); }
+        }
+
+        private short _CloseTime;
+        [Column("CloseTime")]
+        public short CloseTime
+        {
+            get { return _CloseTime; }
+            set { _CloseTime = value; MarkColumnModified("CloseTime"); }
+        }
+    }
+}

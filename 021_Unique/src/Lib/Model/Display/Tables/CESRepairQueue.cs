@@ -1,0 +1,42 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("CESRepairQueue")]
+    [PrimaryKey("GUID", AutoIncrement = false)]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class CESRepairQueue : CairsDBRecord<CESRepairQueue>
+    {
+        public CESRepairQueue()
+        {
+            GUID = Guid.NewGuid();
+        }
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private byte _RepairType;
+        [Column("RepairType")]
+        public byte RepairType
+        {
+            get { return _RepairType; }
+            set { _RepairType = value; MarkColumnModified("RepairType"); }
+        }
+
+        private bool _ActionsBeforeRepair;
+        [Column("ActionsBeforeRepair")]
+        public bool ActionsBeforeRepair
+        {
+            get { return _ActionsBeforeRepair; }
+            set { _ActionsBeforeRepair = value; MarkColumnModified("ActionsBeforeRepair"); }
+        }
+    }
+}

@@ -1,0 +1,716 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("ConfiguredSetButtons")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ConfiguredSetButtons : CairsDBRecord<ConfiguredSetButtons>
+    {
+        private System.Guid _SetMainGUID;
+        [Column("SetMainGUID")]
+        public System.Guid SetMainGUID
+        {
+            get { return _SetMainGUID; }
+            set { _SetMainGUID = value; MarkColumnModified("SetMainGUID"); }
+        }
+
+        private System.Guid _SiteGUID;
+        [Column("SiteGUID")]
+        public System.Guid SiteGUID
+        {
+            get { return _SiteGUID; }
+            set { _SiteGUID = value; MarkColumnModified("SiteGUID"); }
+        }
+
+        private string _Set_Device_Identifier;
+        [Column("Set_Device_Identifier")]
+        public string Set_Device_Identifier
+        {
+            get { return _Set_Device_Identifier; }
+            set { _Set_Device_Identifier = value; MarkColumnModified("Set_Device_Identifier"); }
+        }
+
+        private string _PortDescription;
+        [Column("PortDescription")]
+        public string PortDescription
+        {
+            get { return _PortDescription; }
+            set { _PortDescription = value; MarkColumnModified("PortDescription"); }
+        }
+
+        private string _Trouble_Restoration_Priority;
+        [Column("Trouble_Restoration_Priority")]
+        public string Trouble_Restoration_Priority
+        {
+            get { return _Trouble_Restoration_Priority; }
+            set { _Trouble_Restoration_Priority = value; MarkColumnModified("Trouble_Restoration_Priority"); }
+        }
+
+        private string _IP_Address;
+        [Column("IP_Address")]
+        public string IP_Address
+        {
+            get { return _IP_Address; }
+            set { _IP_Address = value; MarkColumnModified("IP_Address"); }
+        }
+
+        private string _MAC_Address;
+        [Column("MAC_Address")]
+        public string MAC_Address
+        {
+            get { return _MAC_Address; }
+            set { _MAC_Address = value; MarkColumnModified("MAC_Address"); }
+        }
+
+        private string _Set_Misc_1;
+        [Column("Set_Misc_1")]
+        public string Set_Misc_1
+        {
+            get { return _Set_Misc_1; }
+            set { _Set_Misc_1 = value; MarkColumnModified("Set_Misc_1"); }
+        }
+
+        private string _Set_Misc_2;
+        [Column("Set_Misc_2")]
+        public string Set_Misc_2
+        {
+            get { return _Set_Misc_2; }
+            set { _Set_Misc_2 = value; MarkColumnModified("Set_Misc_2"); }
+        }
+
+        private string _Set_Misc_3;
+        [Column("Set_Misc_3")]
+        public string Set_Misc_3
+        {
+            get { return _Set_Misc_3; }
+            set { _Set_Misc_3 = value; MarkColumnModified("Set_Misc_3"); }
+        }
+
+        private string _Set_Misc_4;
+        [Column("Set_Misc_4")]
+        public string Set_Misc_4
+        {
+            get { return _Set_Misc_4; }
+            set { _Set_Misc_4 = value; MarkColumnModified("Set_Misc_4"); }
+        }
+
+        private string _Set_Misc_5;
+        [Column("Set_Misc_5")]
+        public string Set_Misc_5
+        {
+            get { return _Set_Misc_5; }
+            set { _Set_Misc_5 = value; MarkColumnModified("Set_Misc_5"); }
+        }
+
+        private string _Set_Misc_6;
+        [Column("Set_Misc_6")]
+        public string Set_Misc_6
+        {
+            get { return _Set_Misc_6; }
+            set { _Set_Misc_6 = value; MarkColumnModified("Set_Misc_6"); }
+        }
+
+        private string _Set_Misc_7;
+        [Column("Set_Misc_7")]
+        public string Set_Misc_7
+        {
+            get { return _Set_Misc_7; }
+            set { _Set_Misc_7 = value; MarkColumnModified("Set_Misc_7"); }
+        }
+
+        private string _Set_Misc_8;
+        [Column("Set_Misc_8")]
+        public string Set_Misc_8
+        {
+            get { return _Set_Misc_8; }
+            set { _Set_Misc_8 = value; MarkColumnModified("Set_Misc_8"); }
+        }
+
+        private string _Set_Misc_9;
+        [Column("Set_Misc_9")]
+        public string Set_Misc_9
+        {
+            get { return _Set_Misc_9; }
+            set { _Set_Misc_9 = value; MarkColumnModified("Set_Misc_9"); }
+        }
+
+        private string _Set_Misc_10;
+        [Column("Set_Misc_10")]
+        public string Set_Misc_10
+        {
+            get { return _Set_Misc_10; }
+            set { _Set_Misc_10 = value; MarkColumnModified("Set_Misc_10"); }
+        }
+
+        private string _Set_Misc_11;
+        [Column("Set_Misc_11")]
+        public string Set_Misc_11
+        {
+            get { return _Set_Misc_11; }
+            set { _Set_Misc_11 = value; MarkColumnModified("Set_Misc_11"); }
+        }
+
+        private string _Set_Misc_12;
+        [Column("Set_Misc_12")]
+        public string Set_Misc_12
+        {
+            get { return _Set_Misc_12; }
+            set { _Set_Misc_12 = value; MarkColumnModified("Set_Misc_12"); }
+        }
+
+        private string _Set_Misc_13;
+        [Column("Set_Misc_13")]
+        public string Set_Misc_13
+        {
+            get { return _Set_Misc_13; }
+            set { _Set_Misc_13 = value; MarkColumnModified("Set_Misc_13"); }
+        }
+
+        private string _Set_Misc_14;
+        [Column("Set_Misc_14")]
+        public string Set_Misc_14
+        {
+            get { return _Set_Misc_14; }
+            set { _Set_Misc_14 = value; MarkColumnModified("Set_Misc_14"); }
+        }
+
+        private string _Set_Misc_15;
+        [Column("Set_Misc_15")]
+        public string Set_Misc_15
+        {
+            get { return _Set_Misc_15; }
+            set { _Set_Misc_15 = value; MarkColumnModified("Set_Misc_15"); }
+        }
+
+        private string _Set_Misc_16;
+        [Column("Set_Misc_16")]
+        public string Set_Misc_16
+        {
+            get { return _Set_Misc_16; }
+            set { _Set_Misc_16 = value; MarkColumnModified("Set_Misc_16"); }
+        }
+
+        private string _Set_Misc_17;
+        [Column("Set_Misc_17")]
+        public string Set_Misc_17
+        {
+            get { return _Set_Misc_17; }
+            set { _Set_Misc_17 = value; MarkColumnModified("Set_Misc_17"); }
+        }
+
+        private string _Set_Misc_18;
+        [Column("Set_Misc_18")]
+        public string Set_Misc_18
+        {
+            get { return _Set_Misc_18; }
+            set { _Set_Misc_18 = value; MarkColumnModified("Set_Misc_18"); }
+        }
+
+        private string _Set_Misc_19;
+        [Column("Set_Misc_19")]
+        public string Set_Misc_19
+        {
+            get { return _Set_Misc_19; }
+            set { _Set_Misc_19 = value; MarkColumnModified("Set_Misc_19"); }
+        }
+
+        private string _Set_Misc_20;
+        [Column("Set_Misc_20")]
+        public string Set_Misc_20
+        {
+            get { return _Set_Misc_20; }
+            set { _Set_Misc_20 = value; MarkColumnModified("Set_Misc_20"); }
+        }
+
+        private string _Set_Name_In_Switch;
+        [Column("Set_Name_In_Switch")]
+        public string Set_Name_In_Switch
+        {
+            get { return _Set_Name_In_Switch; }
+            set { _Set_Name_In_Switch = value; MarkColumnModified("Set_Name_In_Switch"); }
+        }
+
+        private string _Coverage_Path_1;
+        [Column("Coverage_Path_1")]
+        public string Coverage_Path_1
+        {
+            get { return _Coverage_Path_1; }
+            set { _Coverage_Path_1 = value; MarkColumnModified("Coverage_Path_1"); }
+        }
+
+        private string _Coverage_Path_2;
+        [Column("Coverage_Path_2")]
+        public string Coverage_Path_2
+        {
+            get { return _Coverage_Path_2; }
+            set { _Coverage_Path_2 = value; MarkColumnModified("Coverage_Path_2"); }
+        }
+
+        private System.Guid _SetButtonGUID;
+        [Column("SetButtonGUID")]
+        public System.Guid SetButtonGUID
+        {
+            get { return _SetButtonGUID; }
+            set { _SetButtonGUID = value; MarkColumnModified("SetButtonGUID"); }
+        }
+
+        private System.Guid _SetGUID;
+        [Column("SetGUID")]
+        public System.Guid SetGUID
+        {
+            get { return _SetGUID; }
+            set { _SetGUID = value; MarkColumnModified("SetGUID"); }
+        }
+
+        private byte _Button_Number;
+        [Column("Button_Number")]
+        public byte Button_Number
+        {
+            get { return _Button_Number; }
+            set { _Button_Number = value; MarkColumnModified("Button_Number"); }
+        }
+
+        private byte _Button_Type;
+        [Column("Button_Type")]
+        public byte Button_Type
+        {
+            get { return _Button_Type; }
+            set { _Button_Type = value; MarkColumnModified("Button_Type"); }
+        }
+
+        private byte _Button_Channel;
+        [Column("Button_Channel")]
+        public byte Button_Channel
+        {
+            get { return _Button_Channel; }
+            set { _Button_Channel = value; MarkColumnModified("Button_Channel"); }
+        }
+
+        private string _Trouble_Priority;
+        [Column("Trouble_Priority")]
+        public string Trouble_Priority
+        {
+            get { return _Trouble_Priority; }
+            set { _Trouble_Priority = value; MarkColumnModified("Trouble_Priority"); }
+        }
+
+        private string _Personnel;
+        [Column("Personnel")]
+        public string Personnel
+        {
+            get { return _Personnel; }
+            set { _Personnel = value; MarkColumnModified("Personnel"); }
+        }
+
+        private string _Job_Description;
+        [Column("Job_Description")]
+        public string Job_Description
+        {
+            get { return _Job_Description; }
+            set { _Job_Description = value; MarkColumnModified("Job_Description"); }
+        }
+
+        private string _Office_Symbol;
+        [Column("Office_Symbol")]
+        public string Office_Symbol
+        {
+            get { return _Office_Symbol; }
+            set { _Office_Symbol = value; MarkColumnModified("Office_Symbol"); }
+        }
+
+        private string _Contact_Phone_Number;
+        [Column("Contact_Phone_Number")]
+        public string Contact_Phone_Number
+        {
+            get { return _Contact_Phone_Number; }
+            set { _Contact_Phone_Number = value; MarkColumnModified("Contact_Phone_Number"); }
+        }
+
+        private string _Key_Word;
+        [Column("Key_Word")]
+        public string Key_Word
+        {
+            get { return _Key_Word; }
+            set { _Key_Word = value; MarkColumnModified("Key_Word"); }
+        }
+
+        private string _Public_Display_Name;
+        [Column("Public_Display_Name")]
+        public string Public_Display_Name
+        {
+            get { return _Public_Display_Name; }
+            set { _Public_Display_Name = value; MarkColumnModified("Public_Display_Name"); }
+        }
+
+        private string _Private_Display_Name;
+        [Column("Private_Display_Name")]
+        public string Private_Display_Name
+        {
+            get { return _Private_Display_Name; }
+            set { _Private_Display_Name = value; MarkColumnModified("Private_Display_Name"); }
+        }
+
+        private string _Long_Display_Name;
+        [Column("Long_Display_Name")]
+        public string Long_Display_Name
+        {
+            get { return _Long_Display_Name; }
+            set { _Long_Display_Name = value; MarkColumnModified("Long_Display_Name"); }
+        }
+
+        private string _Alt_Number;
+        [Column("Alt_Number")]
+        public string Alt_Number
+        {
+            get { return _Alt_Number; }
+            set { _Alt_Number = value; MarkColumnModified("Alt_Number"); }
+        }
+
+        private string _Directory_Misc_1;
+        [Column("Directory_Misc_1")]
+        public string Directory_Misc_1
+        {
+            get { return _Directory_Misc_1; }
+            set { _Directory_Misc_1 = value; MarkColumnModified("Directory_Misc_1"); }
+        }
+
+        private string _Directory_Misc_2;
+        [Column("Directory_Misc_2")]
+        public string Directory_Misc_2
+        {
+            get { return _Directory_Misc_2; }
+            set { _Directory_Misc_2 = value; MarkColumnModified("Directory_Misc_2"); }
+        }
+
+        private string _Directory_Misc_3;
+        [Column("Directory_Misc_3")]
+        public string Directory_Misc_3
+        {
+            get { return _Directory_Misc_3; }
+            set { _Directory_Misc_3 = value; MarkColumnModified("Directory_Misc_3"); }
+        }
+
+        private string _Directory_Misc_4;
+        [Column("Directory_Misc_4")]
+        public string Directory_Misc_4
+        {
+            get { return _Directory_Misc_4; }
+            set { _Directory_Misc_4 = value; MarkColumnModified("Directory_Misc_4"); }
+        }
+
+        private string _Directory_Misc_5;
+        [Column("Directory_Misc_5")]
+        public string Directory_Misc_5
+        {
+            get { return _Directory_Misc_5; }
+            set { _Directory_Misc_5 = value; MarkColumnModified("Directory_Misc_5"); }
+        }
+
+        private string _Directory_Misc_6;
+        [Column("Directory_Misc_6")]
+        public string Directory_Misc_6
+        {
+            get { return _Directory_Misc_6; }
+            set { _Directory_Misc_6 = value; MarkColumnModified("Directory_Misc_6"); }
+        }
+
+        private string _Directory_Misc_7;
+        [Column("Directory_Misc_7")]
+        public string Directory_Misc_7
+        {
+            get { return _Directory_Misc_7; }
+            set { _Directory_Misc_7 = value; MarkColumnModified("Directory_Misc_7"); }
+        }
+
+        private string _Directory_Misc_8;
+        [Column("Directory_Misc_8")]
+        public string Directory_Misc_8
+        {
+            get { return _Directory_Misc_8; }
+            set { _Directory_Misc_8 = value; MarkColumnModified("Directory_Misc_8"); }
+        }
+
+        private string _Directory_Misc_9;
+        [Column("Directory_Misc_9")]
+        public string Directory_Misc_9
+        {
+            get { return _Directory_Misc_9; }
+            set { _Directory_Misc_9 = value; MarkColumnModified("Directory_Misc_9"); }
+        }
+
+        private string _Directory_Misc_10;
+        [Column("Directory_Misc_10")]
+        public string Directory_Misc_10
+        {
+            get { return _Directory_Misc_10; }
+            set { _Directory_Misc_10 = value; MarkColumnModified("Directory_Misc_10"); }
+        }
+
+        private string _Customer_Group;
+        [Column("Customer_Group")]
+        public string Customer_Group
+        {
+            get { return _Customer_Group; }
+            set { _Customer_Group = value; MarkColumnModified("Customer_Group"); }
+        }
+
+        private string _Customer_SubGroup;
+        [Column("Customer_SubGroup")]
+        public string Customer_SubGroup
+        {
+            get { return _Customer_SubGroup; }
+            set { _Customer_SubGroup = value; MarkColumnModified("Customer_SubGroup"); }
+        }
+
+        private string _CXGRP;
+        [Column("CXGRP")]
+        public string CXGRP
+        {
+            get { return _CXGRP; }
+            set { _CXGRP = value; MarkColumnModified("CXGRP"); }
+        }
+
+        private string _Ring_Type;
+        [Column("Ring_Type")]
+        public string Ring_Type
+        {
+            get { return _Ring_Type; }
+            set { _Ring_Type = value; MarkColumnModified("Ring_Type"); }
+        }
+
+        private string _Password;
+        [Column("Password")]
+        public string Password
+        {
+            get { return _Password; }
+            set { _Password = value; MarkColumnModified("Password"); }
+        }
+
+        private string _Profile;
+        [Column("Profile")]
+        public string Profile
+        {
+            get { return _Profile; }
+            set { _Profile = value; MarkColumnModified("Profile"); }
+        }
+
+        private string _ILNATT;
+        [Column("ILNATT")]
+        public string ILNATT
+        {
+            get { return _ILNATT; }
+            set { _ILNATT = value; MarkColumnModified("ILNATT"); }
+        }
+
+        private string _Zone;
+        [Column("Zone")]
+        public string Zone
+        {
+            get { return _Zone; }
+            set { _Zone = value; MarkColumnModified("Zone"); }
+        }
+
+        private string _Key_Dial_Tone_Feature;
+        [Column("Key_Dial_Tone_Feature")]
+        public string Key_Dial_Tone_Feature
+        {
+            get { return _Key_Dial_Tone_Feature; }
+            set { _Key_Dial_Tone_Feature = value; MarkColumnModified("Key_Dial_Tone_Feature"); }
+        }
+
+        private string _Hunt;
+        [Column("Hunt")]
+        public string Hunt
+        {
+            get { return _Hunt; }
+            set { _Hunt = value; MarkColumnModified("Hunt"); }
+        }
+
+        private string _SIP_Client_Type;
+        [Column("SIP_Client_Type")]
+        public string SIP_Client_Type
+        {
+            get { return _SIP_Client_Type; }
+            set { _SIP_Client_Type = value; MarkColumnModified("SIP_Client_Type"); }
+        }
+
+        private string _SIP_EP_Name;
+        [Column("SIP_EP_Name")]
+        public string SIP_EP_Name
+        {
+            get { return _SIP_EP_Name; }
+            set { _SIP_EP_Name = value; MarkColumnModified("SIP_EP_Name"); }
+        }
+
+        private string _SIP_VMG_Name;
+        [Column("SIP_VMG_Name")]
+        public string SIP_VMG_Name
+        {
+            get { return _SIP_VMG_Name; }
+            set { _SIP_VMG_Name = value; MarkColumnModified("SIP_VMG_Name"); }
+        }
+
+        private string _SIP_DN;
+        [Column("SIP_DN")]
+        public string SIP_DN
+        {
+            get { return _SIP_DN; }
+            set { _SIP_DN = value; MarkColumnModified("SIP_DN"); }
+        }
+
+        private string _SIP_Time_Zone;
+        [Column("SIP_Time_Zone")]
+        public string SIP_Time_Zone
+        {
+            get { return _SIP_Time_Zone; }
+            set { _SIP_Time_Zone = value; MarkColumnModified("SIP_Time_Zone"); }
+        }
+
+        private string _SIP_Location;
+        [Column("SIP_Location")]
+        public string SIP_Location
+        {
+            get { return _SIP_Location; }
+            set { _SIP_Location = value; MarkColumnModified("SIP_Location"); }
+        }
+
+        private string _SIP_Package;
+        [Column("SIP_Package")]
+        public string SIP_Package
+        {
+            get { return _SIP_Package; }
+            set { _SIP_Package = value; MarkColumnModified("SIP_Package"); }
+        }
+
+        private string _SIP_URI;
+        [Column("SIP_URI")]
+        public string SIP_URI
+        {
+            get { return _SIP_URI; }
+            set { _SIP_URI = value; MarkColumnModified("SIP_URI"); }
+        }
+
+        private string _SIP_Sub_Domain;
+        [Column("SIP_Sub_Domain")]
+        public string SIP_Sub_Domain
+        {
+            get { return _SIP_Sub_Domain; }
+            set { _SIP_Sub_Domain = value; MarkColumnModified("SIP_Sub_Domain"); }
+        }
+
+        private string _SIP_Group_DN;
+        [Column("SIP_Group_DN")]
+        public string SIP_Group_DN
+        {
+            get { return _SIP_Group_DN; }
+            set { _SIP_Group_DN = value; MarkColumnModified("SIP_Group_DN"); }
+        }
+
+        private string _SIP_Group_Type;
+        [Column("SIP_Group_Type")]
+        public string SIP_Group_Type
+        {
+            get { return _SIP_Group_Type; }
+            set { _SIP_Group_Type = value; MarkColumnModified("SIP_Group_Type"); }
+        }
+
+        private string _CICM_User;
+        [Column("CICM_User")]
+        public string CICM_User
+        {
+            get { return _CICM_User; }
+            set { _CICM_User = value; MarkColumnModified("CICM_User"); }
+        }
+
+        private string _Enterprise;
+        [Column("Enterprise")]
+        public string Enterprise
+        {
+            get { return _Enterprise; }
+            set { _Enterprise = value; MarkColumnModified("Enterprise"); }
+        }
+
+        private string _Switch_Hunt_Group;
+        [Column("Switch_Hunt_Group")]
+        public string Switch_Hunt_Group
+        {
+            get { return _Switch_Hunt_Group; }
+            set { _Switch_Hunt_Group = value; MarkColumnModified("Switch_Hunt_Group"); }
+        }
+
+        private string _LHK;
+        [Column("LHK")]
+        public string LHK
+        {
+            get { return _LHK; }
+            set { _LHK = value; MarkColumnModified("LHK"); }
+        }
+
+        private string _FDN;
+        [Column("FDN")]
+        public string FDN
+        {
+            get { return _FDN; }
+            set { _FDN = value; MarkColumnModified("FDN"); }
+        }
+
+        private string _DES;
+        [Column("DES")]
+        public string DES
+        {
+            get { return _DES; }
+            set { _DES = value; MarkColumnModified("DES"); }
+        }
+
+        private string _LNRS;
+        [Column("LNRS")]
+        public string LNRS
+        {
+            get { return _LNRS; }
+            set { _LNRS = value; MarkColumnModified("LNRS"); }
+        }
+
+        private string _LPK;
+        [Column("LPK")]
+        public string LPK
+        {
+            get { return _LPK; }
+            set { _LPK = value; MarkColumnModified("LPK"); }
+        }
+
+        private string _AST;
+        [Column("AST")]
+        public string AST
+        {
+            get { return _AST; }
+            set { _AST = value; MarkColumnModified("AST"); }
+        }
+
+        private string _VoiceMail;
+        [Column("VoiceMail")]
+        public string VoiceMail
+        {
+            get { return _VoiceMail; }
+            set { _VoiceMail = value; MarkColumnModified("VoiceMail"); }
+        }
+
+        private string _CPU_Options;
+        [Column("CPU_Options")]
+        public string CPU_Options
+        {
+            get { return _CPU_Options; }
+            set { _CPU_Options = value; MarkColumnModified("CPU_Options"); }
+        }
+
+        private string _Intercom_Address;
+        [Column("Intercom_Address")]
+        public string Intercom_Address
+        {
+            get { return _Intercom_Address; }
+            set { _Intercom_Address = value; MarkColumnModified("Intercom_Address"); }
+        }
+    }
+}

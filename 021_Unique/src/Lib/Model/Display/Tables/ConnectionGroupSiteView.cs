@@ -1,0 +1,44 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("ConnectionGroupSiteView")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class ConnectionGroupSiteView : CairsDBRecord<ConnectionGroupSiteView>
+    {
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private string _Connection_Name;
+        [Column("Connection_Name")]
+        public string Connection_Name
+        {
+            get { return _Connection_Name; }
+            set { _Connection_Name = value; MarkColumnModified("Connection_Name"); }
+        }
+
+        private string _Site;
+        [Column("Site")]
+        public string Site
+        {
+            get { return _Site; }
+            set { _Site = value; MarkColumnModified("Site"); }
+        }
+
+        private System.Guid _SiteGUID;
+        [Column("SiteGUID")]
+        public System.Guid SiteGUID
+        {
+            get { return _SiteGUID; }
+            set { _SiteGUID = value; MarkColumnModified("SiteGUID"); }
+        }
+    }
+}

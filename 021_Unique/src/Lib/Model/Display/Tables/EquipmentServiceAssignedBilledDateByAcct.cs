@@ -1,0 +1,52 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("EquipmentServiceAssignedBilledDateByAcct")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class EquipmentServiceAssignedBilledDateByAcct : CairsDBRecord<EquipmentServiceAssignedBilledDateByAcct>
+    {
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid? _BilledAssignmentAccountGUID;
+        [Column("BilledAssignmentAccountGUID")]
+        public System.Guid? BilledAssignmentAccountGUID
+        {
+            get { return _BilledAssignmentAccountGUID; }
+            set { _BilledAssignmentAccountGUID = value; MarkColumnModified("BilledAssignmentAccountGUID"); }
+        }
+
+        private System.DateTime? _Last_Run_Date;
+        [Column("Last_Run_Date")]
+        public System.DateTime? Last_Run_Date
+        {
+            get { return _Last_Run_Date; }
+            set { _Last_Run_Date = value; MarkColumnModified("Last_Run_Date"); }
+        }
+
+        private System.DateTime? _Bill_To_Date;
+        [Column("Bill_To_Date")]
+        public System.DateTime? Bill_To_Date
+        {
+            get { return _Bill_To_Date; }
+            set { _Bill_To_Date = value; MarkColumnModified("Bill_To_Date"); }
+        }
+
+        private System.DateTime? _MatchingBilledDate;
+        [Column("MatchingBilledDate")]
+        public System.DateTime? MatchingBilledDate
+        {
+            get { return _MatchingBilledDate; }
+            set { _MatchingBilledDate = value; MarkColumnModified("MatchingBilledDate"); }
+        }
+    }
+}

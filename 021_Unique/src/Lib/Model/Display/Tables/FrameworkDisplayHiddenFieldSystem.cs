@@ -1,0 +1,28 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("FrameworkDisplayHiddenFieldSystem")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class FrameworkDisplayHiddenFieldSystem : CairsDBRecord<FrameworkDisplayHiddenFieldSystem>
+    {
+        private string _DisplayKey;
+        [Column("DisplayKey")]
+        public string DisplayKey
+        {
+            get { return _DisplayKey; }
+            set { _DisplayKey = value; MarkColumnModified("DisplayKey"); }
+        }
+
+        private string _StandardFieldName;
+        [Column("StandardFieldName")]
+        public string StandardFieldName
+        {
+            get { return _StandardFieldName; }
+            set { _StandardFieldName = value; MarkColumnModified("StandardFieldName"); }
+        }
+    }
+}

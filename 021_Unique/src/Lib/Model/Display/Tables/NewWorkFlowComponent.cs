@@ -1,0 +1,92 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("NewWorkFlowComponents")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class NewWorkFlowComponent : CairsDBRecord<NewWorkFlowComponent>
+    {
+        private System.Guid _WorkFlowGUID;
+        [Column("WorkFlowGUID")]
+        public System.Guid WorkFlowGUID
+        {
+            get { return _WorkFlowGUID; }
+            set { _WorkFlowGUID = value; MarkColumnModified("WorkFlowGUID"); }
+        }
+
+        private System.Guid _WorkCenterGUID;
+        [Column("WorkCenterGUID")]
+        public System.Guid WorkCenterGUID
+        {
+            get { return _WorkCenterGUID; }
+            set { _WorkCenterGUID = value; MarkColumnModified("WorkCenterGUID"); }
+        }
+
+        private byte _Time_Frame;
+        [Column("Time_Frame")]
+        public byte Time_Frame
+        {
+            get { return _Time_Frame; }
+            set { _Time_Frame = value; MarkColumnModified("Time_Frame"); }
+        }
+
+        private byte _Data_Component;
+        [Column("Data_Component")]
+        public byte Data_Component
+        {
+            get { return _Data_Component; }
+            set { _Data_Component = value; MarkColumnModified("Data_Component"); }
+        }
+
+        private int _Position;
+        [Column("Position")]
+        public int Position
+        {
+            get { return _Position; }
+            set { _Position = value; MarkColumnModified("Position"); }
+        }
+
+        private string _Field_Name;
+        [Column("Field_Name")]
+        public string Field_Name
+        {
+            get { return _Field_Name; }
+            set { _Field_Name = value; MarkColumnModified("Field_Name"); }
+        }
+
+        private string _Table_Name;
+        [Column("Table_Name")]
+        public string Table_Name
+        {
+            get { return _Table_Name; }
+            set { _Table_Name = value; MarkColumnModified("Table_Name"); }
+        }
+
+        private bool? _IsOptional;
+        [Column("IsOptional")]
+        public bool? IsOptional
+        {
+            get { return _IsOptional; }
+            set { _IsOptional = value; MarkColumnModified("IsOptional"); }
+        }
+
+        private bool? _IsDataGroup;
+        [Column("IsDataGroup")]
+        public bool? IsDataGroup
+        {
+            get { return _IsDataGroup; }
+            set { _IsDataGroup = value; MarkColumnModified("IsDataGroup"); }
+        }
+
+        private bool? _IsComponent;
+        [Column("IsComponent")]
+        public bool? IsComponent
+        {
+            get { return _IsComponent; }
+            set { _IsComponent = value; MarkColumnModified("IsComponent"); }
+        }
+    }
+}

@@ -1,0 +1,52 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("SystemMetadataAssociation")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class SystemMetadataAssociation : CairsDBRecord<SystemMetadataAssociation>
+    {
+        private byte _ParentCategory;
+        [Column("ParentCategory")]
+        public byte ParentCategory
+        {
+            get { return _ParentCategory; }
+            set { _ParentCategory = value; MarkColumnModified("ParentCategory"); }
+        }
+
+        private string _ParentKey;
+        [Column("ParentKey")]
+        public string ParentKey
+        {
+            get { return _ParentKey; }
+            set { _ParentKey = value; MarkColumnModified("ParentKey"); }
+        }
+
+        private byte _ChildCategory;
+        [Column("ChildCategory")]
+        public byte ChildCategory
+        {
+            get { return _ChildCategory; }
+            set { _ChildCategory = value; MarkColumnModified("ChildCategory"); }
+        }
+
+        private string _ChildKey;
+        [Column("ChildKey")]
+        public string ChildKey
+        {
+            get { return _ChildKey; }
+            set { _ChildKey = value; MarkColumnModified("ChildKey"); }
+        }
+
+        private long _VersionStamp;
+        [VersionColumn("VersionStamp", VersionColumnType.RowVersion)]
+        public long VersionStamp
+        {
+            get { return _VersionStamp; }
+            set { _VersionStamp = value; }
+        }
+    }
+}

@@ -1,0 +1,28 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("SystemRelatedRecord")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class SystemRelatedRecord : CairsDBRecord<SystemRelatedRecord>
+    {
+        private System.Guid _ParentRecordGUID;
+        [Column("ParentRecordGUID")]
+        public System.Guid ParentRecordGUID
+        {
+            get { return _ParentRecordGUID; }
+            set { _ParentRecordGUID = value; MarkColumnModified("ParentRecordGUID"); }
+        }
+
+        private System.Guid _ChildRecordGUID;
+        [Column("ChildRecordGUID")]
+        public System.Guid ChildRecordGUID
+        {
+            get { return _ChildRecordGUID; }
+            set { _ChildRecordGUID = value; MarkColumnModified("ChildRecordGUID"); }
+        }
+    }
+}

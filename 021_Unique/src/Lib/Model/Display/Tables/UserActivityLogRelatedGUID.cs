@@ -1,0 +1,28 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("UserActivityLogRelatedGUID")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class UserActivityLogRelatedGUID : CairsDBRecord<UserActivityLogRelatedGUID>
+    {
+        private System.Guid _LogGUID;
+        [Column("LogGUID")]
+        public System.Guid LogGUID
+        {
+            get { return _LogGUID; }
+            set { _LogGUID = value; MarkColumnModified("LogGUID"); }
+        }
+
+        private System.Guid _RelatedGUID;
+        [Column("RelatedGUID")]
+        public System.Guid RelatedGUID
+        {
+            get { return _RelatedGUID; }
+            set { _RelatedGUID = value; MarkColumnModified("RelatedGUID"); }
+        }
+    }
+}
