@@ -2,7 +2,7 @@
 ''' Console start of the database creator: creates or updates the database that the CONNECTION
 ''' argument names, from the schema classes, with the command line that CommandLineManager parses.
 ''' </summary>
-Module DBCreatorStart
+Public Module DBCreatorStart
 
     Function Main(ByVal args As String()) As Integer
         Dim cmdLine As New DBCreator.CommandLineManager

@@ -1,5 +1,8 @@
-// Namespaces that the using directives of the 013 files name, of which these files use no type.
-// Nothing else in the solution declares them; an empty declaration lets those directives stand.
+// Namespaces that using directives of the 013 files name and that nothing in the solution declares
+// yet. The compiled files use no type of them; an empty declaration lets those directives stand.
+// (Unique.CAIRS.Meta and Unique.Enum are left out on purpose: declaring them would turn "Meta." and
+// "Enum." inside Unique.CAIRS away from Unique.Meta and System.Enum; the directives naming them,
+// and Unique.CAIRS.Meta.Connection, were dropped from the files.)
 namespace Unique.CAIRS.Ajax { }
 namespace Unique.CAIRS.Ajax.OrdersTroublesSearchFields { }
 namespace Unique.CAIRS.Ajax.SearchFields { }
@@ -29,7 +32,6 @@ namespace Unique.CoreBase.Stamp { }
 namespace Unique.DBCommandTools { }
 namespace Unique.DTO.Utilities { }
 namespace Unique.DataLibrary { }
-namespace Unique.Enum { }
 namespace Unique.LMT.BusinessObjects { }
 namespace Unique.ManagedDAO { }
 namespace Unique.Meta.Action { }

@@ -62,5 +62,13 @@ namespace Unique.CAIRS.Tests
                 .ToList();
             Assert.Empty(unknown);
         }
+
+        [Fact]
+        public void CleanKeyDropsPeriodsUnlessTheyAreKept()
+        {
+            // Generate keys enum translations by the cleaned full type name.
+            Assert.Equal("UniqueCAIRSMenusMenuBase", Unique.Meta.Util.Builder.CleanKey(typeof(MenuBase).FullName));
+            Assert.Equal("Unique.CAIRS.Menus", Unique.Meta.Util.Builder.CleanKey("Unique.CAIRS.Menus ()", true));
+        }
     }
 }

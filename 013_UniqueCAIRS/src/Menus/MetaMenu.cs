@@ -5,7 +5,6 @@ using Unique;
 using Unique.CAIRS;
 using Unique.CAIRS.MetaServices;
 using Unique.CairsCommon;
-using Unique.Enum;
 using Unique.Meta;
 
 namespace Unique.CAIRS.Menus

@@ -137,7 +137,7 @@ Namespace Display
       ''' </summary>
       ''' <remarks></remarks>
       Public Class DisplayListPhoneBook
-        Inherits DisplayItemBase(Of PhoneBookListing)
+        Inherits DisplayItemBase(Of Schema.PhoneBookListing)
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get

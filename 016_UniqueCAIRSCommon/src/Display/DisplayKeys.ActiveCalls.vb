@@ -254,7 +254,7 @@ Namespace Display
       ''' a view.
       ''' </summary>
       Public Class DisplayListForImportProject
-        Inherits Interfaces.DisplayItemBase(Of CallRecord)
+        Inherits Interfaces.DisplayItemBase(Of Schema.CallRecord)
 
         Sub New()
 
@@ -314,7 +314,7 @@ Namespace Display
       ''' Call records from one import project group, same columns as the project list.
       ''' </summary>
       Public Class DisplayListForImportProjectGroup
-        Inherits Interfaces.DisplayItemBase(Of CallRecord)
+        Inherits Interfaces.DisplayItemBase(Of Schema.CallRecord)
 
         Sub New()
 
@@ -370,7 +370,7 @@ Namespace Display
       ''' Only the parent key differs, so a column change is normally needed in all three classes.
       ''' </summary>
       Public Class DisplayListForImportProjectFileLevel
-        Inherits Interfaces.DisplayItemBase(Of CallRecord)
+        Inherits Interfaces.DisplayItemBase(Of Schema.CallRecord)
 
         Sub New()
 

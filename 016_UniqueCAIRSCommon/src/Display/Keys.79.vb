@@ -465,7 +465,7 @@ Partial Public Class Keys
         ''' it carries a custom per-field editability set.
         ''' </summary>
         Public Class DisplayInsertUpdate
-            Inherits Interfaces.DisplayItemBase(Of AutoNumberSchema)
+            Inherits Interfaces.DisplayItemBase(Of Schema.AutoNumberSchema)
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
@@ -506,7 +506,7 @@ Partial Public Class Keys
         ''' This is the list of auto-number setups, ordered by Component.
         ''' </summary>
         Public Class DisplayList
-            Inherits Interfaces.DisplayItemBase(Of AutoNumberSchema)
+            Inherits Interfaces.DisplayItemBase(Of Schema.AutoNumberSchema)
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get

@@ -457,7 +457,7 @@ Namespace Display
 
       ' InsertUpdate Order and Trouble share table and DO. They differ on Business Object only...
       Public MustInherit Class DisplayInsertUpdateBase
-        Inherits DisplayItemBase(Of WorkOrderMain)
+        Inherits DisplayItemBase(Of Schema.WorkOrderMain)
 
         ''' <summary>
         ''' Protected, so only subclasses such as DisplayInsertUpdateOrder and

@@ -20,7 +20,7 @@ Public MustInherit Class BaseMMTable
 
     Public ReadOnly Property ProductList() As System.Collections.Generic.List(Of String) Implements IClsProductSchema.ProductList
         Get
-            Return Unique.CUtil.ProductName.MoraleMinderOnly
+            Return ProductName.MoraleMinderOnly
         End Get
     End Property
 

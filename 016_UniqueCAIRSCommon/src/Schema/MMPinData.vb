@@ -12,7 +12,7 @@ Imports Unique.Utilities
 
 Namespace Schema
 	Partial Public Class MMPinData
-		Inherits Unique.CAIRS.Common.BaseMMTable
+		Inherits Unique.CAIRS.Common.Schema.BaseMMTable
 		Implements IClsDatabaseSchema, Unique.Utilities.IClsDataDefinition
 		
 		''' <summary>

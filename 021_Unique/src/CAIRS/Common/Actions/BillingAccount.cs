@@ -1,6 +1,6 @@
 using System.Collections;
 
-using Unique.CAIRS.Common.Actions.ActionBase;
+using Unique.CoreBase.ActionBase;
 
 
 

@@ -1,6 +1,5 @@
 using System.Collections;
 
-using Unique.CAIRS.Common.Actions.ActionBase;
 
 
 

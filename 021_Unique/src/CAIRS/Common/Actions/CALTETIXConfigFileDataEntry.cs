@@ -2,16 +2,10 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using UtilBase=Unique.Utilities;
-using UtilDb=CyveVik.Database;
-using Fac=CyveVik.Facade;
-using Construct=Unique.CAIRS.ASI.Construct;
-using ActionComp = Unique.CAIRS.Common.StandardAction.StandardAction;
 using Unique.CoreBase.ActionBase;
-using Unique.CoreBase.Components;
 
 namespace Unique.CAIRS.Common.Actions
 {
-    using CALTETIX = Unique.CAIRS.ASI.Construct.CAIRSConstCALTETIX;
 
     /// <summary>
     /// Action keys for config file data entries. Only the standard set is defined.

@@ -1,6 +1,5 @@
 using System;
 using System.Collections;
-using Unique.SecurityBase;
 using Unique.CoreBase.ActionBase;
 
 namespace Unique.CAIRS.Common.Actions

@@ -1,10 +1,6 @@
 using System.Collections;
 using System.Web;
-using Unique.CoreBase.Data.DataAccess;
-using Unique.CoreBase.Login;
 using Unique.CoreBase.ActionBase;
-using Unique.CoreBase.DataAccess;
-using Unique.CoreBase.Data.DataManagement;
 using Unique.Utilities;
 
 using Unique.Meta;

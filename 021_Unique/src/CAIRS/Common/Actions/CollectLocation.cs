@@ -1,13 +1,6 @@
 using System.Collections;
 using Unique.CoreBase.ActionBase;
-using Unique.CoreBase.Data;
-using Unique.NCoreBase.DAO;
 using Unique.Utilities;
-using Unique.Utilities.DataHandlers;
-using Unique.Utilities.DataMappers;
-using Unique.Utilities.Message;
-using Unique.Utilities.StoredProcedures;
-using Unique.Utilities.StoredProcedures.ReportingAndAuditing;
 
 namespace Unique.CAIRS.Common.Actions
 {

@@ -121,7 +121,7 @@ namespace Unique.CAIRS.Common.Actions
 		/// Registers a new instance with the given group under a fixed label instead of
 		/// ActionGroupName. A null group throws a NullReferenceException.
 		/// </summary>
-		public static void RelatedActionsAdd(Unique.CoreBase.ActionBase.ActionSecurityGroup actionGroup)
+		public static void RelatedActionsAdd(Unique.CAIRS.Common.Actions.ActionSecurityGroup actionGroup)
 		{
 			actionGroup.AddActionClass(new SwitchSyncManagement(), "Switch Sync Management");
 		}

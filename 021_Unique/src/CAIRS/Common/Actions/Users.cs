@@ -1,5 +1,4 @@
 using System.Collections;
-using Unique.DTO.Table.Users;
 using Unique.CAIRS.Common.Schema.Interfaces;
 using Unique.CoreBase.ActionBase;
 using Unique.Utilities;

@@ -1,17 +1,6 @@
 using Unique.Lib.NPoco;
 using System;
 using System.ComponentModel.DataAnnotations;
-using Unique.Framework.Utility;
-using EventLogger = Unique.Framework.Utility.EventLogger;
-using Unique.APIBase.BLL;
-using UB = Unique.Utilities.File.UniqueExcelBuilder;
-using UC = Unique.Utilities.File.UniqueCSVBuilder;
-using UCAN = Unique.Lib.Model.CAN;
-using UniqueFile = Unique.Utilities.File;
-using UX = Unique.Lib.Model.Extensions;
-using DH = Unique.DataHelper;
-using Unique.Framework.Interface;
-using Unique.Framework.BusinessLogicBase;
 
 namespace Unique.Lib.Model.Display
 {

@@ -1,6 +1,5 @@
 using System;
 using Unique.Lib.NPoco;
-using Unique.CairsDB;
 using Unique;
 using Unique.Lib.Model.Display;
 

@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using Unique.Lib.NPoco;
-using Unique.Lib.Reflection;
 
 	namespace Unique.Lib.Model.Display {
 		/// <summary>

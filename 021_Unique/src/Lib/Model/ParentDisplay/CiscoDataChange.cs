@@ -1,4 +1,3 @@
-using Unique.Lib.Metadata;
 using Unique.Lib.NPoco;
 
 namespace Unique.Lib.Model.ParentDisplay

@@ -1,6 +1,3 @@
-using Unique.Integrations;
-using Unique.Lib.Attributes;
-using Unique.Lib.Enums;
 using Unique.Lib.Model.Display;
 using Unique.Lib.NPoco;
 using System;

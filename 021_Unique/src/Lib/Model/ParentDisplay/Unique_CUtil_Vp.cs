@@ -3,9 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Unique.Lib.NPoco;
 using Unique.Lib.Model;
-using Unique.Lib.Model.Attributes;
 using Unique.Lib.Model.Display;
-using Unique.Lib.Model.VP;
 
 #pragma warning disable 1591
 

@@ -87,9 +87,9 @@ namespace Unique.Lib.Model.Display
             set { _Is_Aggregated = value; MarkColumnModified("Is_Aggregated"); }
         }
 
-        private Double? _Elapsed_Time;
+        private double? _Elapsed_Time;
         [Column("Elapsed_Time")]
-        public Double? Elapsed_Time
+        public double? Elapsed_Time
         {
             get { return _Elapsed_Time; }
             set { _Elapsed_Time = value; MarkColumnModified("Elapsed_Time"); }

@@ -71,17 +71,17 @@ namespace Unique.Lib.Model.Display
             set { _Total_Cost = value; MarkColumnModified("Total_Cost"); }
         }
 
-        private System.Int32? _Call_Count;
+        private int? _Call_Count;
         [Column("Call_Count")]
-        public System.Int32? Call_Count
+        public int? Call_Count
         {
             get { return _Call_Count; }
             set { _Call_Count = value; MarkColumnModified("Call_Count"); }
         }
 
-        private System.Double? _Total_Minutes;
+        private double? _Total_Minutes;
         [Column("Total_Minutes")]
-        public System.Double? Total_Minutes
+        public double? Total_Minutes
         {
             get { return _Total_Minutes; }
             set { _Total_Minutes = value; MarkColumnModified("Total_Minutes"); }

@@ -265,9 +265,9 @@ namespace Unique.Lib.Model.Display
             set { _Item_Number_or_Name = value; MarkColumnModified("Item_Number_or_Name"); }
         }
 
-        private Byte? _Item_Type;
+        private byte? _Item_Type;
         [Column("Item_Type")]
-        public Byte? Item_Type
+        public byte? Item_Type
         {
             get { return _Item_Type; }
             set { _Item_Type = value; MarkColumnModified("Item_Type"); }

@@ -97,9 +97,9 @@ namespace Unique.Lib.Model.Display
             set { _Check_Number = value; MarkColumnModified("Check_Number"); }
         }
 
-        private Byte? _Check_Status;
+        private byte? _Check_Status;
         [Column("Check_Status")]
-        public Byte? Check_Status
+        public byte? Check_Status
         {
             get { return _Check_Status; }
             set { _Check_Status = value; MarkColumnModified("Check_Status"); }

@@ -503,9 +503,9 @@ namespace Unique.Lib.Model.Display
             set { _Vendor_Call_Miscellaneous_10 = value; MarkColumnModified("Vendor_Call_Miscellaneous_10"); }
         }
 
-        private Int32? _Transaction_Number;
+        private int? _Transaction_Number;
         [Column("Transaction_Number")]
-        public Int32? Transaction_Number
+        public int? Transaction_Number
         {
             get { return _Transaction_Number; }
             set { _Transaction_Number = value; MarkColumnModified("Transaction_Number"); }

@@ -63,9 +63,9 @@ namespace Unique.Lib.Model.Display
             set { _Circuit_Description = value; MarkColumnModified("Circuit_Description"); }
         }
 
-        private Int16? _Default_Needed_Paths;
+        private short? _Default_Needed_Paths;
         [Column("Default_Needed_Paths")]
-        public Int16? Default_Needed_Paths
+        public short? Default_Needed_Paths
         {
             get { return _Default_Needed_Paths; }
             set { _Default_Needed_Paths = value; MarkColumnModified("Default_Needed_Paths"); }
@@ -519,25 +519,25 @@ namespace Unique.Lib.Model.Display
             set { _Network_Device_Identifier = value; MarkColumnModified("Network_Device_Identifier"); }
         }
 
-        private Int32? _Network_Device_Port;
+        private int? _Network_Device_Port;
         [Column("Network_Device_Port")]
-        public Int32? Network_Device_Port
+        public int? Network_Device_Port
         {
             get { return _Network_Device_Port; }
             set { _Network_Device_Port = value; MarkColumnModified("Network_Device_Port"); }
         }
 
-        private Int32? _Terminal_Position;
+        private int? _Terminal_Position;
         [Column("Terminal_Position")]
-        public Int32? Terminal_Position
+        public int? Terminal_Position
         {
             get { return _Terminal_Position; }
             set { _Terminal_Position = value; MarkColumnModified("Terminal_Position"); }
         }
 
-        private Int32? _Path_Position;
+        private int? _Path_Position;
         [Column("Path_Position")]
-        public Int32? Path_Position
+        public int? Path_Position
         {
             get { return _Path_Position; }
             set { _Path_Position = value; MarkColumnModified("Path_Position"); }
@@ -1255,9 +1255,9 @@ namespace Unique.Lib.Model.Display
             set { _Cross_Group_10_Path_4 = value; MarkColumnModified("Cross_Group_10_Path_4"); }
         }
 
-        private Int16? _Segment_Number;
+        private short? _Segment_Number;
         [Column("Segment_Number")]
-        public Int16? Segment_Number
+        public short? Segment_Number
         {
             get { return _Segment_Number; }
             set { _Segment_Number = value; MarkColumnModified("Segment_Number"); }

@@ -79,9 +79,9 @@ namespace Unique.Lib.Model.Display
             set { _CALTETIX_Station_Address_Message_Waiting = value; MarkColumnModified("CALTETIX_Station_Address_Message_Waiting"); }
         }
 
-        private System.Int32? _CALTETIX_Station_Address_Group_Priority;
+        private int? _CALTETIX_Station_Address_Group_Priority;
         [Column("CALTETIX_Station_Address_Group_Priority")]
-        public System.Int32? CALTETIX_Station_Address_Group_Priority
+        public int? CALTETIX_Station_Address_Group_Priority
         {
             get { return _CALTETIX_Station_Address_Group_Priority; }
             set { _CALTETIX_Station_Address_Group_Priority = value; MarkColumnModified("CALTETIX_Station_Address_Group_Priority"); }

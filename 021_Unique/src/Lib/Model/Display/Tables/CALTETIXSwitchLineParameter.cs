@@ -63,25 +63,25 @@ namespace Unique.Lib.Model.Display
             set { _Primary_Registrar_Address = value; MarkColumnModified("Primary_Registrar_Address"); }
         }
 
-        private Byte? _Primary_Registrar_Address_Type;
+        private byte? _Primary_Registrar_Address_Type;
         [Column("Primary_Registrar_Address_Type")]
-        public Byte? Primary_Registrar_Address_Type
+        public byte? Primary_Registrar_Address_Type
         {
             get { return _Primary_Registrar_Address_Type; }
             set { _Primary_Registrar_Address_Type = value; MarkColumnModified("Primary_Registrar_Address_Type"); }
         }
 
-        private Int32? _Primary_Registrar_Port;
+        private int? _Primary_Registrar_Port;
         [Column("Primary_Registrar_Port")]
-        public Int32? Primary_Registrar_Port
+        public int? Primary_Registrar_Port
         {
             get { return _Primary_Registrar_Port; }
             set { _Primary_Registrar_Port = value; MarkColumnModified("Primary_Registrar_Port"); }
         }
 
-        private Byte? _Primary_Registrar_Transport_Type;
+        private byte? _Primary_Registrar_Transport_Type;
         [Column("Primary_Registrar_Transport_Type")]
-        public Byte? Primary_Registrar_Transport_Type
+        public byte? Primary_Registrar_Transport_Type
         {
             get { return _Primary_Registrar_Transport_Type; }
             set { _Primary_Registrar_Transport_Type = value; MarkColumnModified("Primary_Registrar_Transport_Type"); }
@@ -95,9 +95,9 @@ namespace Unique.Lib.Model.Display
             set { _Secondary_Registrar_Address = value; MarkColumnModified("Secondary_Registrar_Address"); }
         }
 
-        private Int32? _Secondary_Registrar_Port;
+        private int? _Secondary_Registrar_Port;
         [Column("Secondary_Registrar_Port")]
-        public Int32? Secondary_Registrar_Port
+        public int? Secondary_Registrar_Port
         {
             get { return _Secondary_Registrar_Port; }
             set { _Secondary_Registrar_Port = value; MarkColumnModified("Secondary_Registrar_Port"); }
@@ -111,33 +111,33 @@ namespace Unique.Lib.Model.Display
             set { _Outbound_Proxy_Address = value; MarkColumnModified("Outbound_Proxy_Address"); }
         }
 
-        private Byte? _Outbound_Proxy_Address_Type;
+        private byte? _Outbound_Proxy_Address_Type;
         [Column("Outbound_Proxy_Address_Type")]
-        public Byte? Outbound_Proxy_Address_Type
+        public byte? Outbound_Proxy_Address_Type
         {
             get { return _Outbound_Proxy_Address_Type; }
             set { _Outbound_Proxy_Address_Type = value; MarkColumnModified("Outbound_Proxy_Address_Type"); }
         }
 
-        private Int32? _Outbound_Proxy_Port;
+        private int? _Outbound_Proxy_Port;
         [Column("Outbound_Proxy_Port")]
-        public Int32? Outbound_Proxy_Port
+        public int? Outbound_Proxy_Port
         {
             get { return _Outbound_Proxy_Port; }
             set { _Outbound_Proxy_Port = value; MarkColumnModified("Outbound_Proxy_Port"); }
         }
 
-        private Byte? _Outbound_Proxy_Transport_Type;
+        private byte? _Outbound_Proxy_Transport_Type;
         [Column("Outbound_Proxy_Transport_Type")]
-        public Byte? Outbound_Proxy_Transport_Type
+        public byte? Outbound_Proxy_Transport_Type
         {
             get { return _Outbound_Proxy_Transport_Type; }
             set { _Outbound_Proxy_Transport_Type = value; MarkColumnModified("Outbound_Proxy_Transport_Type"); }
         }
 
-        private Byte? _Backup_Server_Enabled;
+        private byte? _Backup_Server_Enabled;
         [Column("Backup_Server_Enabled")]
-        public Byte? Backup_Server_Enabled
+        public byte? Backup_Server_Enabled
         {
             get { return _Backup_Server_Enabled; }
             set { _Backup_Server_Enabled = value; MarkColumnModified("Backup_Server_Enabled"); }
@@ -151,9 +151,9 @@ namespace Unique.Lib.Model.Display
             set { _Backup_Server_Address = value; MarkColumnModified("Backup_Server_Address"); }
         }
 
-        private Int32? _Backup_Server_Port;
+        private int? _Backup_Server_Port;
         [Column("Backup_Server_Port")]
-        public Int32? Backup_Server_Port
+        public int? Backup_Server_Port
         {
             get { return _Backup_Server_Port; }
             set { _Backup_Server_Port = value; MarkColumnModified("Backup_Server_Port"); }
@@ -167,9 +167,9 @@ namespace Unique.Lib.Model.Display
             set { _Backup_Server_Outbound_Proxy_Address = value; MarkColumnModified("Backup_Server_Outbound_Proxy_Address"); }
         }
 
-        private Int32? _Registration_Expiry;
+        private int? _Registration_Expiry;
         [Column("Registration_Expiry")]
-        public Int32? Registration_Expiry
+        public int? Registration_Expiry
         {
             get { return _Registration_Expiry; }
             set { _Registration_Expiry = value; MarkColumnModified("Registration_Expiry"); }
@@ -183,57 +183,57 @@ namespace Unique.Lib.Model.Display
             set { _VM_Address = value; MarkColumnModified("VM_Address"); }
         }
 
-        private Byte? _MWI_Enabled;
+        private byte? _MWI_Enabled;
         [Column("MWI_Enabled")]
-        public Byte? MWI_Enabled
+        public byte? MWI_Enabled
         {
             get { return _MWI_Enabled; }
             set { _MWI_Enabled = value; MarkColumnModified("MWI_Enabled"); }
         }
 
-        private Byte? _Instant_Msg_Enabled;
+        private byte? _Instant_Msg_Enabled;
         [Column("Instant_Msg_Enabled")]
-        public Byte? Instant_Msg_Enabled
+        public byte? Instant_Msg_Enabled
         {
             get { return _Instant_Msg_Enabled; }
             set { _Instant_Msg_Enabled = value; MarkColumnModified("Instant_Msg_Enabled"); }
         }
 
-        private Byte? _Show_Missed_Call;
+        private byte? _Show_Missed_Call;
         [Column("Show_Missed_Call")]
-        public Byte? Show_Missed_Call
+        public byte? Show_Missed_Call
         {
             get { return _Show_Missed_Call; }
             set { _Show_Missed_Call = value; MarkColumnModified("Show_Missed_Call"); }
         }
 
-        private Byte? _One_Touch_VM;
+        private byte? _One_Touch_VM;
         [Column("One_Touch_VM")]
-        public Byte? One_Touch_VM
+        public byte? One_Touch_VM
         {
             get { return _One_Touch_VM; }
             set { _One_Touch_VM = value; MarkColumnModified("One_Touch_VM"); }
         }
 
-        private Byte? _Override_Server_Certificate_Validation;
+        private byte? _Override_Server_Certificate_Validation;
         [Column("Override_Server_Certificate_Validation")]
-        public Byte? Override_Server_Certificate_Validation
+        public byte? Override_Server_Certificate_Validation
         {
             get { return _Override_Server_Certificate_Validation; }
             set { _Override_Server_Certificate_Validation = value; MarkColumnModified("Override_Server_Certificate_Validation"); }
         }
 
-        private Byte? _Server_Certificate_Validation;
+        private byte? _Server_Certificate_Validation;
         [Column("Server_Certificate_Validation")]
-        public Byte? Server_Certificate_Validation
+        public byte? Server_Certificate_Validation
         {
             get { return _Server_Certificate_Validation; }
             set { _Server_Certificate_Validation = value; MarkColumnModified("Server_Certificate_Validation"); }
         }
 
-        private Byte? _Override_System_Certificate_From_Phone;
+        private byte? _Override_System_Certificate_From_Phone;
         [Column("Override_System_Certificate_From_Phone")]
-        public Byte? Override_System_Certificate_From_Phone
+        public byte? Override_System_Certificate_From_Phone
         {
             get { return _Override_System_Certificate_From_Phone; }
             set { _Override_System_Certificate_From_Phone = value; MarkColumnModified("Override_System_Certificate_From_Phone"); }
@@ -279,9 +279,9 @@ namespace Unique.Lib.Model.Display
             set { _Refresh_Rate = value; MarkColumnModified("Refresh_Rate"); }
         }
 
-        private Byte? _SMP_Out_Of_Range_Timer;
+        private byte? _SMP_Out_Of_Range_Timer;
         [Column("SMP_Out_Of_Range_Timer")]
-        public Byte? SMP_Out_Of_Range_Timer
+        public byte? SMP_Out_Of_Range_Timer
         {
             get { return _SMP_Out_Of_Range_Timer; }
             set { _SMP_Out_Of_Range_Timer = value; MarkColumnModified("SMP_Out_Of_Range_Timer"); }

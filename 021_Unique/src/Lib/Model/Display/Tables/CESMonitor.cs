@@ -5,10 +5,24 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("CESMonitor")]
+    [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class CESMonitor : CairsDBRecord<CESMonitor>
     {
+        public CESMonitor()
+        {
+            GUID = Guid.NewGuid();
+        }
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
         private System.DateTime? _Last_Check_In_Date;
         [Column("Last_Check_In_Date")]
         public System.DateTime? Last_Check_In_Date

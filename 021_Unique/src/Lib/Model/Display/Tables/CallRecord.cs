@@ -175,9 +175,9 @@ namespace Unique.Lib.Model.Display
             set { _Extension_Updated = value; MarkColumnModified("Extension_Updated"); }
         }
 
-        private Decimal? _Foreign_Currency;
+        private decimal? _Foreign_Currency;
         [Column("Foreign_Currency")]
-        public Decimal? Foreign_Currency
+        public decimal? Foreign_Currency
         {
             get { return _Foreign_Currency; }
             set { _Foreign_Currency = value; MarkColumnModified("Foreign_Currency"); }

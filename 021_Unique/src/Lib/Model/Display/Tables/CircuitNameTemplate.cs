@@ -10,6 +10,14 @@ namespace Unique.Lib.Model.Display
     [DisplayModel]
     public class CircuitNameTemplate : CairsDBRecord<CircuitNameTemplate>
     {
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
         private string _Circuit_Name;
         [Column("Circuit_Name")]
         public string Circuit_Name

@@ -10,6 +10,14 @@ namespace Unique.Lib.Model.Display
     [DisplayModel]
     public class CircuitType : CairsDBRecord<CircuitType>
     {
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
         private string _Circuit_Type;
         [Column("Circuit_Type")]
         public string Circuit_Type

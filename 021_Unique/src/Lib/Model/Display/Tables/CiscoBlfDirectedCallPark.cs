@@ -55,9 +55,9 @@ namespace Unique.Lib.Model.Display
             set { _ASCII_Label = value; MarkColumnModified("ASCII_Label"); }
         }
 
-        private Byte? _SwitchIndex;
+        private byte? _SwitchIndex;
         [Column("SwitchIndex")]
-        public Byte? SwitchIndex
+        public byte? SwitchIndex
         {
             get { return _SwitchIndex; }
             set { _SwitchIndex = value; MarkColumnModified("SwitchIndex"); }

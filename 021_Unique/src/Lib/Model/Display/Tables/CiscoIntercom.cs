@@ -87,17 +87,17 @@ namespace Unique.Lib.Model.Display
             set { _PresenceGroupGuid = value; MarkColumnModified("PresenceGroupGuid"); }
         }
 
-        private Byte? _Auto_Answer;
+        private byte? _Auto_Answer;
         [Column("Auto_Answer")]
-        public Byte? Auto_Answer
+        public byte? Auto_Answer
         {
             get { return _Auto_Answer; }
             set { _Auto_Answer = value; MarkColumnModified("Auto_Answer"); }
         }
 
-        private Byte? _SwitchIndex;
+        private byte? _SwitchIndex;
         [Column("SwitchIndex")]
-        public Byte? SwitchIndex
+        public byte? SwitchIndex
         {
             get { return _SwitchIndex; }
             set { _SwitchIndex = value; MarkColumnModified("SwitchIndex"); }

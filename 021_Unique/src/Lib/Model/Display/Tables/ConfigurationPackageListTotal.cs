@@ -9,17 +9,17 @@ namespace Unique.Lib.Model.Display
     [DisplayModel]
     public class ConfigurationPackageListTotal : CairsDBRecord<ConfigurationPackageListTotal>
     {
-        private Decimal? _Total_One_Time_Cost;
+        private decimal? _Total_One_Time_Cost;
         [Column("Total_One_Time_Cost")]
-        public Decimal? Total_One_Time_Cost
+        public decimal? Total_One_Time_Cost
         {
             get { return _Total_One_Time_Cost; }
             set { _Total_One_Time_Cost = value; MarkColumnModified("Total_One_Time_Cost"); }
         }
 
-        private Decimal? _Total_Recurring_Cost;
+        private decimal? _Total_Recurring_Cost;
         [Column("Total_Recurring_Cost")]
-        public Decimal? Total_Recurring_Cost
+        public decimal? Total_Recurring_Cost
         {
             get { return _Total_Recurring_Cost; }
             set { _Total_Recurring_Cost = value; MarkColumnModified("Total_Recurring_Cost"); }

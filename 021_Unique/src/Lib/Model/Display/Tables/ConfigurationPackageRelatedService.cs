@@ -25,9 +25,9 @@ namespace Unique.Lib.Model.Display
             set { _PackageGUID = value; MarkColumnModified("PackageGUID"); }
         }
 
-        private Int16? _Sort_Position;
+        private short? _Sort_Position;
         [Column("Sort_Position")]
-        public Int16? Sort_Position
+        public short? Sort_Position
         {
             get { return _Sort_Position; }
             set { _Sort_Position = value; MarkColumnModified("Sort_Position"); }
@@ -73,9 +73,9 @@ namespace Unique.Lib.Model.Display
             set { _Part_Name = value; MarkColumnModified("Part_Name"); }
         }
 
-        private Decimal? _Recurring_Cost;
+        private decimal? _Recurring_Cost;
         [Column("Recurring_Cost")]
-        public Decimal? Recurring_Cost
+        public decimal? Recurring_Cost
         {
             get { return _Recurring_Cost; }
             set { _Recurring_Cost = value; MarkColumnModified("Recurring_Cost"); }

@@ -129,9 +129,9 @@ namespace Unique.Lib.Model.Display
             set { _Description = value; MarkColumnModified("Description"); }
         }
 
-        private Int32? _SortOrder;
+        private int? _SortOrder;
         [Column("SortOrder")]
-        public Int32? SortOrder
+        public int? SortOrder
         {
             get { return _SortOrder; }
             set { _SortOrder = value; MarkColumnModified("SortOrder"); }

@@ -49,9 +49,9 @@ namespace Unique.Lib.Model.Display
             set { _Account_Number = value; MarkColumnModified("Account_Number"); }
         }
 
-        private Byte? _Account_Type;
+        private byte? _Account_Type;
         [Column("Account_Type")]
-        public Byte? Account_Type
+        public byte? Account_Type
         {
             get { return _Account_Type; }
             set { _Account_Type = value; MarkColumnModified("Account_Type"); }
@@ -129,9 +129,9 @@ namespace Unique.Lib.Model.Display
             set { _OrganizationGUID = value; MarkColumnModified("OrganizationGUID"); }
         }
 
-        private Byte? _ItemTypeValue;
+        private byte? _ItemTypeValue;
         [Column("ItemTypeValue")]
-        public Byte? ItemTypeValue
+        public byte? ItemTypeValue
         {
             get { return _ItemTypeValue; }
             set { _ItemTypeValue = value; MarkColumnModified("ItemTypeValue"); }

@@ -81,9 +81,9 @@ namespace Unique.Lib.Model.Display
             set { _Key_Dial_Tone_Feature = value; MarkColumnModified("Key_Dial_Tone_Feature"); }
         }
 
-        private Byte? _Active_Or_Suspended;
+        private byte? _Active_Or_Suspended;
         [Column("Active_Or_Suspended")]
-        public Byte? Active_Or_Suspended
+        public byte? Active_Or_Suspended
         {
             get { return _Active_Or_Suspended; }
             set { _Active_Or_Suspended = value; MarkColumnModified("Active_Or_Suspended"); }
@@ -169,9 +169,9 @@ namespace Unique.Lib.Model.Display
             set { _AcdGroupGUID = value; MarkColumnModified("AcdGroupGUID"); }
         }
 
-        private Int32? _Position;
+        private int? _Position;
         [Column("Position")]
-        public Int32? Position
+        public int? Position
         {
             get { return _Position; }
             set { _Position = value; MarkColumnModified("Position"); }
@@ -313,9 +313,9 @@ namespace Unique.Lib.Model.Display
             set { _CXGRP = value; MarkColumnModified("CXGRP"); }
         }
 
-        private Int32? _RAX;
+        private int? _RAX;
         [Column("RAX")]
-        public Int32? RAX
+        public int? RAX
         {
             get { return _RAX; }
             set { _RAX = value; MarkColumnModified("RAX"); }
@@ -545,9 +545,9 @@ namespace Unique.Lib.Model.Display
             set { _LPK = value; MarkColumnModified("LPK"); }
         }
 
-        private Byte? _RCO;
+        private byte? _RCO;
         [Column("RCO")]
-        public Byte? RCO
+        public byte? RCO
         {
             get { return _RCO; }
             set { _RCO = value; MarkColumnModified("RCO"); }
@@ -561,9 +561,9 @@ namespace Unique.Lib.Model.Display
             set { _AST = value; MarkColumnModified("AST"); }
         }
 
-        private Byte? _IAPG;
+        private byte? _IAPG;
         [Column("IAPG")]
-        public Byte? IAPG
+        public byte? IAPG
         {
             get { return _IAPG; }
             set { _IAPG = value; MarkColumnModified("IAPG"); }
@@ -681,9 +681,9 @@ namespace Unique.Lib.Model.Display
             set { _Long_Display_Name = value; MarkColumnModified("Long_Display_Name"); }
         }
 
-        private Byte? _Publishing;
+        private byte? _Publishing;
         [Column("Publishing")]
-        public Byte? Publishing
+        public byte? Publishing
         {
             get { return _Publishing; }
             set { _Publishing = value; MarkColumnModified("Publishing"); }
@@ -777,9 +777,9 @@ namespace Unique.Lib.Model.Display
             set { _Directory_Misc_10 = value; MarkColumnModified("Directory_Misc_10"); }
         }
 
-        private Byte? _Call_Appearance_Number;
+        private byte? _Call_Appearance_Number;
         [Column("Call_Appearance_Number")]
-        public Byte? Call_Appearance_Number
+        public byte? Call_Appearance_Number
         {
             get { return _Call_Appearance_Number; }
             set { _Call_Appearance_Number = value; MarkColumnModified("Call_Appearance_Number"); }

@@ -641,17 +641,17 @@ namespace Unique.Lib.Model.Display
             set { _Hybrid_Digital_CAIRS = value; MarkColumnModified("Hybrid_Digital_CAIRS"); }
         }
 
-        private Int32? _Primary_Number_Button;
+        private int? _Primary_Number_Button;
         [Column("Primary_Number_Button")]
-        public Int32? Primary_Number_Button
+        public int? Primary_Number_Button
         {
             get { return _Primary_Number_Button; }
             set { _Primary_Number_Button = value; MarkColumnModified("Primary_Number_Button"); }
         }
 
-        private Int32? _Primary_Number_Button_CAIRS;
+        private int? _Primary_Number_Button_CAIRS;
         [Column("Primary_Number_Button_CAIRS")]
-        public Int32? Primary_Number_Button_CAIRS
+        public int? Primary_Number_Button_CAIRS
         {
             get { return _Primary_Number_Button_CAIRS; }
             set { _Primary_Number_Button_CAIRS = value; MarkColumnModified("Primary_Number_Button_CAIRS"); }
@@ -737,49 +737,49 @@ namespace Unique.Lib.Model.Display
             set { _SetGUID_CAIRS = value; MarkColumnModified("SetGUID_CAIRS"); }
         }
 
-        private Byte? _Button_Number;
+        private byte? _Button_Number;
         [Column("Button_Number")]
-        public Byte? Button_Number
+        public byte? Button_Number
         {
             get { return _Button_Number; }
             set { _Button_Number = value; MarkColumnModified("Button_Number"); }
         }
 
-        private Byte? _Button_Number_CAIRS;
+        private byte? _Button_Number_CAIRS;
         [Column("Button_Number_CAIRS")]
-        public Byte? Button_Number_CAIRS
+        public byte? Button_Number_CAIRS
         {
             get { return _Button_Number_CAIRS; }
             set { _Button_Number_CAIRS = value; MarkColumnModified("Button_Number_CAIRS"); }
         }
 
-        private Byte? _Button_Type;
+        private byte? _Button_Type;
         [Column("Button_Type")]
-        public Byte? Button_Type
+        public byte? Button_Type
         {
             get { return _Button_Type; }
             set { _Button_Type = value; MarkColumnModified("Button_Type"); }
         }
 
-        private Byte? _Button_Type_CAIRS;
+        private byte? _Button_Type_CAIRS;
         [Column("Button_Type_CAIRS")]
-        public Byte? Button_Type_CAIRS
+        public byte? Button_Type_CAIRS
         {
             get { return _Button_Type_CAIRS; }
             set { _Button_Type_CAIRS = value; MarkColumnModified("Button_Type_CAIRS"); }
         }
 
-        private Byte? _Button_Channel;
+        private byte? _Button_Channel;
         [Column("Button_Channel")]
-        public Byte? Button_Channel
+        public byte? Button_Channel
         {
             get { return _Button_Channel; }
             set { _Button_Channel = value; MarkColumnModified("Button_Channel"); }
         }
 
-        private Byte? _Button_Channel_CAIRS;
+        private byte? _Button_Channel_CAIRS;
         [Column("Button_Channel_CAIRS")]
-        public Byte? Button_Channel_CAIRS
+        public byte? Button_Channel_CAIRS
         {
             get { return _Button_Channel_CAIRS; }
             set { _Button_Channel_CAIRS = value; MarkColumnModified("Button_Channel_CAIRS"); }
@@ -1025,17 +1025,17 @@ namespace Unique.Lib.Model.Display
             set { _Long_Display_Name_CAIRS = value; MarkColumnModified("Long_Display_Name_CAIRS"); }
         }
 
-        private Byte? _Publishing;
+        private byte? _Publishing;
         [Column("Publishing")]
-        public Byte? Publishing
+        public byte? Publishing
         {
             get { return _Publishing; }
             set { _Publishing = value; MarkColumnModified("Publishing"); }
         }
 
-        private Byte? _Publishing_CAIRS;
+        private byte? _Publishing_CAIRS;
         [Column("Publishing_CAIRS")]
-        public Byte? Publishing_CAIRS
+        public byte? Publishing_CAIRS
         {
             get { return _Publishing_CAIRS; }
             set { _Publishing_CAIRS = value; MarkColumnModified("Publishing_CAIRS"); }
@@ -1217,33 +1217,33 @@ namespace Unique.Lib.Model.Display
             set { _Directory_Misc_10_CAIRS = value; MarkColumnModified("Directory_Misc_10_CAIRS"); }
         }
 
-        private Byte? _Call_Appearance_Number;
+        private byte? _Call_Appearance_Number;
         [Column("Call_Appearance_Number")]
-        public Byte? Call_Appearance_Number
+        public byte? Call_Appearance_Number
         {
             get { return _Call_Appearance_Number; }
             set { _Call_Appearance_Number = value; MarkColumnModified("Call_Appearance_Number"); }
         }
 
-        private Byte? _Call_Appearance_Number_CAIRS;
+        private byte? _Call_Appearance_Number_CAIRS;
         [Column("Call_Appearance_Number_CAIRS")]
-        public Byte? Call_Appearance_Number_CAIRS
+        public byte? Call_Appearance_Number_CAIRS
         {
             get { return _Call_Appearance_Number_CAIRS; }
             set { _Call_Appearance_Number_CAIRS = value; MarkColumnModified("Call_Appearance_Number_CAIRS"); }
         }
 
-        private Byte? _Active_Or_Suspended;
+        private byte? _Active_Or_Suspended;
         [Column("Active_Or_Suspended")]
-        public Byte? Active_Or_Suspended
+        public byte? Active_Or_Suspended
         {
             get { return _Active_Or_Suspended; }
             set { _Active_Or_Suspended = value; MarkColumnModified("Active_Or_Suspended"); }
         }
 
-        private Byte? _Active_Or_Suspended_CAIRS;
+        private byte? _Active_Or_Suspended_CAIRS;
         [Column("Active_Or_Suspended_CAIRS")]
-        public Byte? Active_Or_Suspended_CAIRS
+        public byte? Active_Or_Suspended_CAIRS
         {
             get { return _Active_Or_Suspended_CAIRS; }
             set { _Active_Or_Suspended_CAIRS = value; MarkColumnModified("Active_Or_Suspended_CAIRS"); }
@@ -1441,17 +1441,17 @@ namespace Unique.Lib.Model.Display
             set { _CXGRP_CAIRS = value; MarkColumnModified("CXGRP_CAIRS"); }
         }
 
-        private Int32? _RAX;
+        private int? _RAX;
         [Column("RAX")]
-        public Int32? RAX
+        public int? RAX
         {
             get { return _RAX; }
             set { _RAX = value; MarkColumnModified("RAX"); }
         }
 
-        private Int32? _RAX_CAIRS;
+        private int? _RAX_CAIRS;
         [Column("RAX_CAIRS")]
-        public Int32? RAX_CAIRS
+        public int? RAX_CAIRS
         {
             get { return _RAX_CAIRS; }
             set { _RAX_CAIRS = value; MarkColumnModified("RAX_CAIRS"); }
@@ -1953,17 +1953,17 @@ namespace Unique.Lib.Model.Display
             set { _LPK_CAIRS = value; MarkColumnModified("LPK_CAIRS"); }
         }
 
-        private Byte? _RCO;
+        private byte? _RCO;
         [Column("RCO")]
-        public Byte? RCO
+        public byte? RCO
         {
             get { return _RCO; }
             set { _RCO = value; MarkColumnModified("RCO"); }
         }
 
-        private Byte? _RCO_CAIRS;
+        private byte? _RCO_CAIRS;
         [Column("RCO_CAIRS")]
-        public Byte? RCO_CAIRS
+        public byte? RCO_CAIRS
         {
             get { return _RCO_CAIRS; }
             set { _RCO_CAIRS = value; MarkColumnModified("RCO_CAIRS"); }
@@ -1985,17 +1985,17 @@ namespace Unique.Lib.Model.Display
             set { _AST_CAIRS = value; MarkColumnModified("AST_CAIRS"); }
         }
 
-        private Byte? _IAPG;
+        private byte? _IAPG;
         [Column("IAPG")]
-        public Byte? IAPG
+        public byte? IAPG
         {
             get { return _IAPG; }
             set { _IAPG = value; MarkColumnModified("IAPG"); }
         }
 
-        private Byte? _IAPG_CAIRS;
+        private byte? _IAPG_CAIRS;
         [Column("IAPG_CAIRS")]
-        public Byte? IAPG_CAIRS
+        public byte? IAPG_CAIRS
         {
             get { return _IAPG_CAIRS; }
             set { _IAPG_CAIRS = value; MarkColumnModified("IAPG_CAIRS"); }
@@ -2177,17 +2177,17 @@ namespace Unique.Lib.Model.Display
             set { _Expansion_Module_CAIRS = value; MarkColumnModified("Expansion_Module_CAIRS"); }
         }
 
-        private Int32? _Expansion_Module_Count;
+        private int? _Expansion_Module_Count;
         [Column("Expansion_Module_Count")]
-        public Int32? Expansion_Module_Count
+        public int? Expansion_Module_Count
         {
             get { return _Expansion_Module_Count; }
             set { _Expansion_Module_Count = value; MarkColumnModified("Expansion_Module_Count"); }
         }
 
-        private Int32? _Expansion_Module_Count_CAIRS;
+        private int? _Expansion_Module_Count_CAIRS;
         [Column("Expansion_Module_Count_CAIRS")]
-        public Int32? Expansion_Module_Count_CAIRS
+        public int? Expansion_Module_Count_CAIRS
         {
             get { return _Expansion_Module_Count_CAIRS; }
             set { _Expansion_Module_Count_CAIRS = value; MarkColumnModified("Expansion_Module_Count_CAIRS"); }

@@ -81,9 +81,9 @@ namespace Unique.Lib.Model.Display
             set { _First_Connection = value; MarkColumnModified("First_Connection"); }
         }
 
-        private Int32? _First_Pair;
+        private int? _First_Pair;
         [Column("First_Pair")]
-        public Int32? First_Pair
+        public int? First_Pair
         {
             get { return _First_Pair; }
             set { _First_Pair = value; MarkColumnModified("First_Pair"); }

@@ -41,9 +41,9 @@ namespace Unique.Lib.Model.Display
             set { _Circuit_Name = value; MarkColumnModified("Circuit_Name"); }
         }
 
-        private System.Int16? _Segment_Number;
+        private short? _Segment_Number;
         [Column("Segment_Number")]
-        public System.Int16? Segment_Number
+        public short? Segment_Number
         {
             get { return _Segment_Number; }
             set { _Segment_Number = value; MarkColumnModified("Segment_Number"); }

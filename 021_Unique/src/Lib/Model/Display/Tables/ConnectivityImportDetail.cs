@@ -57,9 +57,9 @@ namespace Unique.Lib.Model.Display
             set { _Connection_Name = value; MarkColumnModified("Connection_Name"); }
         }
 
-        private System.Int32? _Path_Number;
+        private int? _Path_Number;
         [Column("Path_Number")]
-        public System.Int32? Path_Number
+        public int? Path_Number
         {
             get { return _Path_Number; }
             set { _Path_Number = value; MarkColumnModified("Path_Number"); }
@@ -73,9 +73,9 @@ namespace Unique.Lib.Model.Display
             set { _ConnectionPathGUID = value; MarkColumnModified("ConnectionPathGUID"); }
         }
 
-        private System.Int32? _Channel_Number;
+        private int? _Channel_Number;
         [Column("Channel_Number")]
-        public System.Int32? Channel_Number
+        public int? Channel_Number
         {
             get { return _Channel_Number; }
             set { _Channel_Number = value; MarkColumnModified("Channel_Number"); }
@@ -89,9 +89,9 @@ namespace Unique.Lib.Model.Display
             set { _PathUsageGUID = value; MarkColumnModified("PathUsageGUID"); }
         }
 
-        private System.Byte? _Import_Status;
+        private byte? _Import_Status;
         [Column("Import_Status")]
-        public System.Byte? Import_Status
+        public byte? Import_Status
         {
             get { return _Import_Status; }
             set { _Import_Status = value; MarkColumnModified("Import_Status"); }
@@ -105,17 +105,17 @@ namespace Unique.Lib.Model.Display
             set { _Import_Notes = value; MarkColumnModified("Import_Notes"); }
         }
 
-        private System.Int32? _Terminal_Position;
+        private int? _Terminal_Position;
         [Column("Terminal_Position")]
-        public System.Int32? Terminal_Position
+        public int? Terminal_Position
         {
             get { return _Terminal_Position; }
             set { _Terminal_Position = value; MarkColumnModified("Terminal_Position"); }
         }
 
-        private System.Int32? _Path_Position;
+        private int? _Path_Position;
         [Column("Path_Position")]
-        public System.Int32? Path_Position
+        public int? Path_Position
         {
             get { return _Path_Position; }
             set { _Path_Position = value; MarkColumnModified("Path_Position"); }

@@ -17,17 +17,17 @@ namespace Unique.Lib.Model.Display
             set { _GUID = value; MarkColumnModified("GUID"); }
         }
 
-        private Int16? _FirstTerminalPosition;
+        private short? _FirstTerminalPosition;
         [Column("FirstTerminalPosition")]
-        public Int16? FirstTerminalPosition
+        public short? FirstTerminalPosition
         {
             get { return _FirstTerminalPosition; }
             set { _FirstTerminalPosition = value; MarkColumnModified("FirstTerminalPosition"); }
         }
 
-        private Int16? _FirstPathPosition;
+        private short? _FirstPathPosition;
         [Column("FirstPathPosition")]
-        public Int16? FirstPathPosition
+        public short? FirstPathPosition
         {
             get { return _FirstPathPosition; }
             set { _FirstPathPosition = value; MarkColumnModified("FirstPathPosition"); }

@@ -97,25 +97,25 @@ namespace Unique.Lib.Model.Display
             set { _OutFrameGUID = value; MarkColumnModified("OutFrameGUID"); }
         }
 
-        private Int16? _Out_Row;
+        private short? _Out_Row;
         [Column("Out_Row")]
-        public Int16? Out_Row
+        public short? Out_Row
         {
             get { return _Out_Row; }
             set { _Out_Row = value; MarkColumnModified("Out_Row"); }
         }
 
-        private Int16? _Out_Block;
+        private short? _Out_Block;
         [Column("Out_Block")]
-        public Int16? Out_Block
+        public short? Out_Block
         {
             get { return _Out_Block; }
             set { _Out_Block = value; MarkColumnModified("Out_Block"); }
         }
 
-        private Int16? _Out_Pin;
+        private short? _Out_Pin;
         [Column("Out_Pin")]
-        public Int16? Out_Pin
+        public short? Out_Pin
         {
             get { return _Out_Pin; }
             set { _Out_Pin = value; MarkColumnModified("Out_Pin"); }
@@ -161,25 +161,25 @@ namespace Unique.Lib.Model.Display
             set { _InFrameGUID = value; MarkColumnModified("InFrameGUID"); }
         }
 
-        private Int16? _In_Row;
+        private short? _In_Row;
         [Column("In_Row")]
-        public Int16? In_Row
+        public short? In_Row
         {
             get { return _In_Row; }
             set { _In_Row = value; MarkColumnModified("In_Row"); }
         }
 
-        private Int16? _In_Block;
+        private short? _In_Block;
         [Column("In_Block")]
-        public Int16? In_Block
+        public short? In_Block
         {
             get { return _In_Block; }
             set { _In_Block = value; MarkColumnModified("In_Block"); }
         }
 
-        private Int16? _In_Pin;
+        private short? _In_Pin;
         [Column("In_Pin")]
-        public Int16? In_Pin
+        public short? In_Pin
         {
             get { return _In_Pin; }
             set { _In_Pin = value; MarkColumnModified("In_Pin"); }

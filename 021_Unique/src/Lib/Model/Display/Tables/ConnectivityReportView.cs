@@ -41,9 +41,9 @@ namespace Unique.Lib.Model.Display
             set { _Circuit_Name = value; MarkColumnModified("Circuit_Name"); }
         }
 
-        private Int16? _Segment_Number;
+        private short? _Segment_Number;
         [Column("Segment_Number")]
-        public Int16? Segment_Number
+        public short? Segment_Number
         {
             get { return _Segment_Number; }
             set { _Segment_Number = value; MarkColumnModified("Segment_Number"); }
@@ -129,17 +129,17 @@ namespace Unique.Lib.Model.Display
             set { _DedicatedPlant = value; MarkColumnModified("DedicatedPlant"); }
         }
 
-        private Int32? _Path;
+        private int? _Path;
         [Column("Path")]
-        public Int32? Path
+        public int? Path
         {
             get { return _Path; }
             set { _Path = value; MarkColumnModified("Path"); }
         }
 
-        private Int16? _Path_Position;
+        private short? _Path_Position;
         [Column("Path_Position")]
-        public Int16? Path_Position
+        public short? Path_Position
         {
             get { return _Path_Position; }
             set { _Path_Position = value; MarkColumnModified("Path_Position"); }
@@ -225,9 +225,9 @@ namespace Unique.Lib.Model.Display
             set { _Previous_Connection = value; MarkColumnModified("Previous_Connection"); }
         }
 
-        private Int32? _Previous_Path;
+        private int? _Previous_Path;
         [Column("Previous_Path")]
-        public Int32? Previous_Path
+        public int? Previous_Path
         {
             get { return _Previous_Path; }
             set { _Previous_Path = value; MarkColumnModified("Previous_Path"); }
@@ -265,9 +265,9 @@ namespace Unique.Lib.Model.Display
             set { _Next_Connection = value; MarkColumnModified("Next_Connection"); }
         }
 
-        private Int32? _Next_Path;
+        private int? _Next_Path;
         [Column("Next_Path")]
-        public Int32? Next_Path
+        public int? Next_Path
         {
             get { return _Next_Path; }
             set { _Next_Path = value; MarkColumnModified("Next_Path"); }

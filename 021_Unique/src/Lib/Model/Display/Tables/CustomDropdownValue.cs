@@ -47,9 +47,9 @@ namespace Unique.Lib.Model.Display
             set { _Notes = value; MarkColumnModified("Notes"); }
         }
 
-        private Int32? _Sort;
+        private int? _Sort;
         [Column("Sort")]
-        public Int32? Sort
+        public int? Sort
         {
             get { return _Sort; }
             set { _Sort = value; MarkColumnModified("Sort"); }

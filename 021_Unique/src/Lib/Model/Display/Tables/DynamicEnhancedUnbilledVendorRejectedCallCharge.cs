@@ -33,9 +33,9 @@ namespace Unique.Lib.Model.Display
             set { _Invoice_Date = value; MarkColumnModified("Invoice_Date"); }
         }
 
-        private Int32? _Total_Calls;
+        private int? _Total_Calls;
         [Column("Total_Calls")]
-        public Int32? Total_Calls
+        public int? Total_Calls
         {
             get { return _Total_Calls; }
             set { _Total_Calls = value; MarkColumnModified("Total_Calls"); }

@@ -97,9 +97,9 @@ namespace Unique.Lib.Model.Display
             set { _Failed_To_Resend_To = value; MarkColumnModified("Failed_To_Resend_To"); }
         }
 
-        private Int32? _Attachment_Count;
+        private int? _Attachment_Count;
         [Column("Attachment_Count")]
-        public Int32? Attachment_Count
+        public int? Attachment_Count
         {
             get { return _Attachment_Count; }
             set { _Attachment_Count = value; MarkColumnModified("Attachment_Count"); }

@@ -57,25 +57,25 @@ namespace Unique.Lib.Model.Display
             set { _SiteGUID = value; MarkColumnModified("SiteGUID"); }
         }
 
-        private Decimal? _Medium_Safety_Stock_Level;
+        private decimal? _Medium_Safety_Stock_Level;
         [Column("Medium_Safety_Stock_Level")]
-        public Decimal? Medium_Safety_Stock_Level
+        public decimal? Medium_Safety_Stock_Level
         {
             get { return _Medium_Safety_Stock_Level; }
             set { _Medium_Safety_Stock_Level = value; MarkColumnModified("Medium_Safety_Stock_Level"); }
         }
 
-        private Decimal? _Low_Safety_Stock_Level;
+        private decimal? _Low_Safety_Stock_Level;
         [Column("Low_Safety_Stock_Level")]
-        public Decimal? Low_Safety_Stock_Level
+        public decimal? Low_Safety_Stock_Level
         {
             get { return _Low_Safety_Stock_Level; }
             set { _Low_Safety_Stock_Level = value; MarkColumnModified("Low_Safety_Stock_Level"); }
         }
 
-        private Decimal? _Total_Quantity_Available;
+        private decimal? _Total_Quantity_Available;
         [Column("Total_Quantity_Available")]
-        public Decimal? Total_Quantity_Available
+        public decimal? Total_Quantity_Available
         {
             get { return _Total_Quantity_Available; }
             set { _Total_Quantity_Available = value; MarkColumnModified("Total_Quantity_Available"); }

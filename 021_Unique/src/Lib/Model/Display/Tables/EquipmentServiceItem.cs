@@ -95,9 +95,9 @@ namespace Unique.Lib.Model.Display
             set { _Item_Status = value; MarkColumnModified("Item_Status"); }
         }
 
-        private Decimal? _Total_Quantity_Available;
+        private decimal? _Total_Quantity_Available;
         [Column("Total_Quantity_Available")]
-        public Decimal? Total_Quantity_Available
+        public decimal? Total_Quantity_Available
         {
             get { return _Total_Quantity_Available; }
             set { _Total_Quantity_Available = value; MarkColumnModified("Total_Quantity_Available"); }

@@ -49,33 +49,33 @@ namespace Unique.Lib.Model.Display
             set { _Allow_Cost_Adjustment = value; MarkColumnModified("Allow_Cost_Adjustment"); }
         }
 
-        private Decimal? _One_Time_Cost;
+        private decimal? _One_Time_Cost;
         [Column("One_Time_Cost")]
-        public Decimal? One_Time_Cost
+        public decimal? One_Time_Cost
         {
             get { return _One_Time_Cost; }
             set { _One_Time_Cost = value; MarkColumnModified("One_Time_Cost"); }
         }
 
-        private Decimal? _Recurring_Cost;
+        private decimal? _Recurring_Cost;
         [Column("Recurring_Cost")]
-        public Decimal? Recurring_Cost
+        public decimal? Recurring_Cost
         {
             get { return _Recurring_Cost; }
             set { _Recurring_Cost = value; MarkColumnModified("Recurring_Cost"); }
         }
 
-        private Decimal? _Total_One_Time_Cost;
+        private decimal? _Total_One_Time_Cost;
         [Column("Total_One_Time_Cost")]
-        public Decimal? Total_One_Time_Cost
+        public decimal? Total_One_Time_Cost
         {
             get { return _Total_One_Time_Cost; }
             set { _Total_One_Time_Cost = value; MarkColumnModified("Total_One_Time_Cost"); }
         }
 
-        private Decimal? _Total_Recurring_Cost;
+        private decimal? _Total_Recurring_Cost;
         [Column("Total_Recurring_Cost")]
-        public Decimal? Total_Recurring_Cost
+        public decimal? Total_Recurring_Cost
         {
             get { return _Total_Recurring_Cost; }
             set { _Total_Recurring_Cost = value; MarkColumnModified("Total_Recurring_Cost"); }
@@ -137,49 +137,49 @@ namespace Unique.Lib.Model.Display
             set { _DefaultTypeOfServiceGUID = value; MarkColumnModified("DefaultTypeOfServiceGUID"); }
         }
 
-        private Byte? _Zero_Cost_Billing_Policy;
+        private byte? _Zero_Cost_Billing_Policy;
         [Column("Zero_Cost_Billing_Policy")]
-        public Byte? Zero_Cost_Billing_Policy
+        public byte? Zero_Cost_Billing_Policy
         {
             get { return _Zero_Cost_Billing_Policy; }
             set { _Zero_Cost_Billing_Policy = value; MarkColumnModified("Zero_Cost_Billing_Policy"); }
         }
 
-        private Byte? _Default_Zero_Cost_Billing_Policy;
+        private byte? _Default_Zero_Cost_Billing_Policy;
         [Column("Default_Zero_Cost_Billing_Policy")]
-        public Byte? Default_Zero_Cost_Billing_Policy
+        public byte? Default_Zero_Cost_Billing_Policy
         {
             get { return _Default_Zero_Cost_Billing_Policy; }
             set { _Default_Zero_Cost_Billing_Policy = value; MarkColumnModified("Default_Zero_Cost_Billing_Policy"); }
         }
 
-        private Byte? _Vendor_Import_Charge_Billing_Policy;
+        private byte? _Vendor_Import_Charge_Billing_Policy;
         [Column("Vendor_Import_Charge_Billing_Policy")]
-        public Byte? Vendor_Import_Charge_Billing_Policy
+        public byte? Vendor_Import_Charge_Billing_Policy
         {
             get { return _Vendor_Import_Charge_Billing_Policy; }
             set { _Vendor_Import_Charge_Billing_Policy = value; MarkColumnModified("Vendor_Import_Charge_Billing_Policy"); }
         }
 
-        private Byte? _System_Charge_Billing_Policy;
+        private byte? _System_Charge_Billing_Policy;
         [Column("System_Charge_Billing_Policy")]
-        public Byte? System_Charge_Billing_Policy
+        public byte? System_Charge_Billing_Policy
         {
             get { return _System_Charge_Billing_Policy; }
             set { _System_Charge_Billing_Policy = value; MarkColumnModified("System_Charge_Billing_Policy"); }
         }
 
-        private Byte? _Default_Vendor_Import_Charge_Billing_Policy;
+        private byte? _Default_Vendor_Import_Charge_Billing_Policy;
         [Column("Default_Vendor_Import_Charge_Billing_Policy")]
-        public Byte? Default_Vendor_Import_Charge_Billing_Policy
+        public byte? Default_Vendor_Import_Charge_Billing_Policy
         {
             get { return _Default_Vendor_Import_Charge_Billing_Policy; }
             set { _Default_Vendor_Import_Charge_Billing_Policy = value; MarkColumnModified("Default_Vendor_Import_Charge_Billing_Policy"); }
         }
 
-        private Byte? _Default_System_Charge_Billing_Policy;
+        private byte? _Default_System_Charge_Billing_Policy;
         [Column("Default_System_Charge_Billing_Policy")]
-        public Byte? Default_System_Charge_Billing_Policy
+        public byte? Default_System_Charge_Billing_Policy
         {
             get { return _Default_System_Charge_Billing_Policy; }
             set { _Default_System_Charge_Billing_Policy = value; MarkColumnModified("Default_System_Charge_Billing_Policy"); }
@@ -281,25 +281,25 @@ namespace Unique.Lib.Model.Display
             set { _Delete_Date = value; MarkColumnModified("Delete_Date"); }
         }
 
-        private Decimal? _Adjusted_One_Time_Cost;
+        private decimal? _Adjusted_One_Time_Cost;
         [Column("Adjusted_One_Time_Cost")]
-        public Decimal? Adjusted_One_Time_Cost
+        public decimal? Adjusted_One_Time_Cost
         {
             get { return _Adjusted_One_Time_Cost; }
             set { _Adjusted_One_Time_Cost = value; MarkColumnModified("Adjusted_One_Time_Cost"); }
         }
 
-        private Decimal? _Adjusted_Recurring_Cost;
+        private decimal? _Adjusted_Recurring_Cost;
         [Column("Adjusted_Recurring_Cost")]
-        public Decimal? Adjusted_Recurring_Cost
+        public decimal? Adjusted_Recurring_Cost
         {
             get { return _Adjusted_Recurring_Cost; }
             set { _Adjusted_Recurring_Cost = value; MarkColumnModified("Adjusted_Recurring_Cost"); }
         }
 
-        private Decimal? _Quantity;
+        private decimal? _Quantity;
         [Column("Quantity")]
-        public Decimal? Quantity
+        public decimal? Quantity
         {
             get { return _Quantity; }
             set { _Quantity = value; MarkColumnModified("Quantity"); }
@@ -369,17 +369,17 @@ namespace Unique.Lib.Model.Display
             set { _Notes = value; MarkColumnModified("Notes"); }
         }
 
-        private Decimal? _Imported_Foreign_Currency_One_Time_Cost;
+        private decimal? _Imported_Foreign_Currency_One_Time_Cost;
         [Column("Imported_Foreign_Currency_One_Time_Cost")]
-        public Decimal? Imported_Foreign_Currency_One_Time_Cost
+        public decimal? Imported_Foreign_Currency_One_Time_Cost
         {
             get { return _Imported_Foreign_Currency_One_Time_Cost; }
             set { _Imported_Foreign_Currency_One_Time_Cost = value; MarkColumnModified("Imported_Foreign_Currency_One_Time_Cost"); }
         }
 
-        private Decimal? _Imported_Foreign_Currency_Recurring_Cost;
+        private decimal? _Imported_Foreign_Currency_Recurring_Cost;
         [Column("Imported_Foreign_Currency_Recurring_Cost")]
-        public Decimal? Imported_Foreign_Currency_Recurring_Cost
+        public decimal? Imported_Foreign_Currency_Recurring_Cost
         {
             get { return _Imported_Foreign_Currency_Recurring_Cost; }
             set { _Imported_Foreign_Currency_Recurring_Cost = value; MarkColumnModified("Imported_Foreign_Currency_Recurring_Cost"); }

@@ -63,25 +63,25 @@ namespace Unique.Lib.Model.Display
             set { _Return_Policy = value; MarkColumnModified("Return_Policy"); }
         }
 
-        private Byte? _Default_Zero_Cost_Billing_Policy;
+        private byte? _Default_Zero_Cost_Billing_Policy;
         [Column("Default_Zero_Cost_Billing_Policy")]
-        public Byte? Default_Zero_Cost_Billing_Policy
+        public byte? Default_Zero_Cost_Billing_Policy
         {
             get { return _Default_Zero_Cost_Billing_Policy; }
             set { _Default_Zero_Cost_Billing_Policy = value; MarkColumnModified("Default_Zero_Cost_Billing_Policy"); }
         }
 
-        private Byte? _Default_Vendor_Import_Charge_Billing_Policy;
+        private byte? _Default_Vendor_Import_Charge_Billing_Policy;
         [Column("Default_Vendor_Import_Charge_Billing_Policy")]
-        public Byte? Default_Vendor_Import_Charge_Billing_Policy
+        public byte? Default_Vendor_Import_Charge_Billing_Policy
         {
             get { return _Default_Vendor_Import_Charge_Billing_Policy; }
             set { _Default_Vendor_Import_Charge_Billing_Policy = value; MarkColumnModified("Default_Vendor_Import_Charge_Billing_Policy"); }
         }
 
-        private Byte? _Default_System_Charge_Billing_Policy;
+        private byte? _Default_System_Charge_Billing_Policy;
         [Column("Default_System_Charge_Billing_Policy")]
-        public Byte? Default_System_Charge_Billing_Policy
+        public byte? Default_System_Charge_Billing_Policy
         {
             get { return _Default_System_Charge_Billing_Policy; }
             set { _Default_System_Charge_Billing_Policy = value; MarkColumnModified("Default_System_Charge_Billing_Policy"); }

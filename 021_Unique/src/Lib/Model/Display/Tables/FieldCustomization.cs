@@ -10,6 +10,14 @@ namespace Unique.Lib.Model.Display
     [DisplayModel]
     public class FieldCustomization : CairsDBRecord<FieldCustomization>
     {
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
         private string _Original_Field_Name;
         [Column("Original_Field_Name")]
         public string Original_Field_Name
@@ -32,6 +40,14 @@ namespace Unique.Lib.Model.Display
         {
             get { return _Custom_Field_Name; }
             set { _Custom_Field_Name = value; MarkColumnModified("Custom_Field_Name"); }
+        }
+
+        private string _Mask;
+        [Column("Mask")]
+        public string Mask
+        {
+            get { return _Mask; }
+            set { _Mask = value; MarkColumnModified("Mask"); }
         }
 
         private byte? _Minimum_Length;
@@ -104,6 +120,14 @@ namespace Unique.Lib.Model.Display
         {
             get { return _Visible_In_SP; }
             set { _Visible_In_SP = value; MarkColumnModified("Visible_In_SP"); }
+        }
+
+        private long _VersionStamp;
+        [VersionColumn("VersionStamp", VersionColumnType.RowVersion)]
+        public long VersionStamp
+        {
+            get { return _VersionStamp; }
+            set { _VersionStamp = value; }
         }
     }
 }

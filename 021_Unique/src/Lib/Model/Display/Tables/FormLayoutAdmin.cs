@@ -38,5 +38,13 @@ namespace Unique.Lib.Model.Display
             get { return _Version; }
             set { _Version = value; MarkColumnModified("Version"); }
         }
+
+        private byte[] _Data;
+        [Column("Data")]
+        public byte[] Data
+        {
+            get { return _Data; }
+            set { _Data = value; MarkColumnModified("Data"); }
+        }
     }
 }

@@ -105,9 +105,9 @@ namespace Unique.Lib.Model.Display
             set { _Protected_Record = value; MarkColumnModified("Protected_Record"); }
         }
 
-        private Decimal? _Per_Minute_Rate;
+        private decimal? _Per_Minute_Rate;
         [Column("Per_Minute_Rate")]
-        public Decimal? Per_Minute_Rate
+        public decimal? Per_Minute_Rate
         {
             get { return _Per_Minute_Rate; }
             set { _Per_Minute_Rate = value; MarkColumnModified("Per_Minute_Rate"); }

@@ -25,9 +25,9 @@ namespace Unique.Lib.Model.Display
             set { _Order_Number = value; MarkColumnModified("Order_Number"); }
         }
 
-        private Decimal? _Total_One_Time_Cost;
+        private decimal? _Total_One_Time_Cost;
         [Column("Total_One_Time_Cost")]
-        public Decimal? Total_One_Time_Cost
+        public decimal? Total_One_Time_Cost
         {
             get { return _Total_One_Time_Cost; }
             set { _Total_One_Time_Cost = value; MarkColumnModified("Total_One_Time_Cost"); }

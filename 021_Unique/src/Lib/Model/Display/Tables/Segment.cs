@@ -31,9 +31,9 @@ namespace Unique.Lib.Model.Display
             set { _CircuitGUID = value; MarkColumnModified("CircuitGUID"); }
         }
 
-        private System.Int16? _Segment_Number;
+        private short? _Segment_Number;
         [Column("Segment_Number")]
-        public System.Int16? Segment_Number
+        public short? Segment_Number
         {
             get { return _Segment_Number; }
             set { _Segment_Number = value; MarkColumnModified("Segment_Number"); }
@@ -127,9 +127,9 @@ namespace Unique.Lib.Model.Display
             set { _Segment_Miscellaneous_5 = value; MarkColumnModified("Segment_Miscellaneous_5"); }
         }
 
-        private System.Int64? _DB_Gain;
+        private long? _DB_Gain;
         [Column("DB_Gain")]
-        public System.Int64? DB_Gain
+        public long? DB_Gain
         {
             get { return _DB_Gain; }
             set { _DB_Gain = value; MarkColumnModified("DB_Gain"); }

@@ -39,9 +39,9 @@ namespace Unique.Lib.Model.Display
             set { _Date_Last_Completed = value; MarkColumnModified("Date_Last_Completed"); }
         }
 
-        private System.Byte? _Last_Reported_Status;
+        private byte? _Last_Reported_Status;
         [Column("Last_Reported_Status")]
-        public System.Byte? Last_Reported_Status
+        public byte? Last_Reported_Status
         {
             get { return _Last_Reported_Status; }
             set { _Last_Reported_Status = value; MarkColumnModified("Last_Reported_Status"); }
@@ -55,17 +55,17 @@ namespace Unique.Lib.Model.Display
             set { _Status_Last_Updated_Date = value; MarkColumnModified("Status_Last_Updated_Date"); }
         }
 
-        private System.Int32? _Process_Current_Record;
+        private int? _Process_Current_Record;
         [Column("Process_Current_Record")]
-        public System.Int32? Process_Current_Record
+        public int? Process_Current_Record
         {
             get { return _Process_Current_Record; }
             set { _Process_Current_Record = value; MarkColumnModified("Process_Current_Record"); }
         }
 
-        private System.Int32? _Total_Records_To_Process;
+        private int? _Total_Records_To_Process;
         [Column("Total_Records_To_Process")]
-        public System.Int32? Total_Records_To_Process
+        public int? Total_Records_To_Process
         {
             get { return _Total_Records_To_Process; }
             set { _Total_Records_To_Process = value; MarkColumnModified("Total_Records_To_Process"); }

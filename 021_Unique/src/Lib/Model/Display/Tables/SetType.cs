@@ -34,9 +34,9 @@ namespace Unique.Lib.Model.Display
             set { _Set_Category = value; MarkColumnModified("Set_Category"); }
         }
 
-        private System.Byte? _Set_Manufacturer;
+        private byte? _Set_Manufacturer;
         [Column("Set_Manufacturer")]
-        public System.Byte? Set_Manufacturer
+        public byte? Set_Manufacturer
         {
             get { return _Set_Manufacturer; }
             set { _Set_Manufacturer = value; MarkColumnModified("Set_Manufacturer"); }

@@ -31,9 +31,9 @@ namespace Unique.Lib.Model.Display
             set { _Is_Primary = value; MarkColumnModified("Is_Primary"); }
         }
 
-        private Int16? _Button_Number;
+        private short? _Button_Number;
         [Column("Button_Number")]
-        public Int16? Button_Number
+        public short? Button_Number
         {
             get { return _Button_Number; }
             set { _Button_Number = value; MarkColumnModified("Button_Number"); }
@@ -47,17 +47,17 @@ namespace Unique.Lib.Model.Display
             set { _Button_Type = value; MarkColumnModified("Button_Type"); }
         }
 
-        private Int32? _Button_Channel;
+        private int? _Button_Channel;
         [Column("Button_Channel")]
-        public Int32? Button_Channel
+        public int? Button_Channel
         {
             get { return _Button_Channel; }
             set { _Button_Channel = value; MarkColumnModified("Button_Channel"); }
         }
 
-        private Int32? _Expansion_Group_Number;
+        private int? _Expansion_Group_Number;
         [Column("Expansion_Group_Number")]
-        public Int32? Expansion_Group_Number
+        public int? Expansion_Group_Number
         {
             get { return _Expansion_Group_Number; }
             set { _Expansion_Group_Number = value; MarkColumnModified("Expansion_Group_Number"); }

@@ -17,9 +17,9 @@ namespace Unique.Lib.Model.Display
             set { _GUID = value; MarkColumnModified("GUID"); }
         }
 
-        private System.Int16? _Button_Number;
+        private short? _Button_Number;
         [Column("Button_Number")]
-        public System.Int16? Button_Number
+        public short? Button_Number
         {
             get { return _Button_Number; }
             set { _Button_Number = value; MarkColumnModified("Button_Number"); }

@@ -97,9 +97,9 @@ namespace Unique.Lib.Model.Display
             set { _Button_Number = value; MarkColumnModified("Button_Number"); }
         }
 
-        private Byte? _Call_Appearance_Number;
+        private byte? _Call_Appearance_Number;
         [Column("Call_Appearance_Number")]
-        public Byte? Call_Appearance_Number
+        public byte? Call_Appearance_Number
         {
             get { return _Call_Appearance_Number; }
             set { _Call_Appearance_Number = value; MarkColumnModified("Call_Appearance_Number"); }
@@ -169,9 +169,9 @@ namespace Unique.Lib.Model.Display
             set { _CXGRP = value; MarkColumnModified("CXGRP"); }
         }
 
-        private Int32? _RAX;
+        private int? _RAX;
         [Column("RAX")]
-        public Int32? RAX
+        public int? RAX
         {
             get { return _RAX; }
             set { _RAX = value; MarkColumnModified("RAX"); }
@@ -209,17 +209,17 @@ namespace Unique.Lib.Model.Display
             set { _Port_Name = value; MarkColumnModified("Port_Name"); }
         }
 
-        private Byte? _Card_Type;
+        private byte? _Card_Type;
         [Column("Card_Type")]
-        public Byte? Card_Type
+        public byte? Card_Type
         {
             get { return _Card_Type; }
             set { _Card_Type = value; MarkColumnModified("Card_Type"); }
         }
 
-        private Byte? _Set_Category;
+        private byte? _Set_Category;
         [Column("Set_Category")]
-        public Byte? Set_Category
+        public byte? Set_Category
         {
             get { return _Set_Category; }
             set { _Set_Category = value; MarkColumnModified("Set_Category"); }

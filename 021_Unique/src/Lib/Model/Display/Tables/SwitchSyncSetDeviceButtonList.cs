@@ -49,9 +49,9 @@ namespace Unique.Lib.Model.Display
             set { _SetGUID = value; MarkColumnModified("SetGUID"); }
         }
 
-        private Byte? _Call_Appearance_Number;
+        private byte? _Call_Appearance_Number;
         [Column("Call_Appearance_Number")]
-        public Byte? Call_Appearance_Number
+        public byte? Call_Appearance_Number
         {
             get { return _Call_Appearance_Number; }
             set { _Call_Appearance_Number = value; MarkColumnModified("Call_Appearance_Number"); }

@@ -47,9 +47,9 @@ namespace Unique.Lib.Model.Display
             set { _Port_Name = value; MarkColumnModified("Port_Name"); }
         }
 
-        private Byte? _Set_Category;
+        private byte? _Set_Category;
         [Column("Set_Category")]
-        public Byte? Set_Category
+        public byte? Set_Category
         {
             get { return _Set_Category; }
             set { _Set_Category = value; MarkColumnModified("Set_Category"); }
@@ -87,17 +87,17 @@ namespace Unique.Lib.Model.Display
             set { _Set_Name_In_Switch = value; MarkColumnModified("Set_Name_In_Switch"); }
         }
 
-        private Byte? _Button_Number;
+        private byte? _Button_Number;
         [Column("Button_Number")]
-        public Byte? Button_Number
+        public byte? Button_Number
         {
             get { return _Button_Number; }
             set { _Button_Number = value; MarkColumnModified("Button_Number"); }
         }
 
-        private Byte? _Call_Appearance_Number;
+        private byte? _Call_Appearance_Number;
         [Column("Call_Appearance_Number")]
-        public Byte? Call_Appearance_Number
+        public byte? Call_Appearance_Number
         {
             get { return _Call_Appearance_Number; }
             set { _Call_Appearance_Number = value; MarkColumnModified("Call_Appearance_Number"); }
@@ -207,17 +207,17 @@ namespace Unique.Lib.Model.Display
             set { _Ring_Type = value; MarkColumnModified("Ring_Type"); }
         }
 
-        private Byte? _Set_Manufacturer;
+        private byte? _Set_Manufacturer;
         [Column("Set_Manufacturer")]
-        public Byte? Set_Manufacturer
+        public byte? Set_Manufacturer
         {
             get { return _Set_Manufacturer; }
             set { _Set_Manufacturer = value; MarkColumnModified("Set_Manufacturer"); }
         }
 
-        private Byte? _Status;
+        private byte? _Status;
         [Column("Status")]
-        public Byte? Status
+        public byte? Status
         {
             get { return _Status; }
             set { _Status = value; MarkColumnModified("Status"); }

@@ -81,25 +81,25 @@ namespace Unique.Lib.Model.Display
             set { _Room = value; MarkColumnModified("Room"); }
         }
 
-        private Double? _Latitude;
+        private double? _Latitude;
         [Column("Latitude")]
-        public Double? Latitude
+        public double? Latitude
         {
             get { return _Latitude; }
             set { _Latitude = value; MarkColumnModified("Latitude"); }
         }
 
-        private Double? _Longitude;
+        private double? _Longitude;
         [Column("Longitude")]
-        public Double? Longitude
+        public double? Longitude
         {
             get { return _Longitude; }
             set { _Longitude = value; MarkColumnModified("Longitude"); }
         }
 
-        private Double? _Elevation;
+        private double? _Elevation;
         [Column("Elevation")]
-        public Double? Elevation
+        public double? Elevation
         {
             get { return _Elevation; }
             set { _Elevation = value; MarkColumnModified("Elevation"); }

@@ -39,9 +39,9 @@ namespace Unique.Lib.Model.Display
             set { _ConnectionGroupGUID = value; MarkColumnModified("ConnectionGroupGUID"); }
         }
 
-        private System.Int32? _Sort;
+        private int? _Sort;
         [Column("Sort")]
-        public System.Int32? Sort
+        public int? Sort
         {
             get { return _Sort; }
             set { _Sort = value; MarkColumnModified("Sort"); }

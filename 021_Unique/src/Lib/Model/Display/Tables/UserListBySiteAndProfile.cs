@@ -225,25 +225,25 @@ namespace Unique.Lib.Model.Display
             set { _Manage_Record_Layouts = value; MarkColumnModified("Manage_Record_Layouts"); }
         }
 
-        private Byte? _File_Attachment_Permission;
+        private byte? _File_Attachment_Permission;
         [Column("File_Attachment_Permission")]
-        public Byte? File_Attachment_Permission
+        public byte? File_Attachment_Permission
         {
             get { return _File_Attachment_Permission; }
             set { _File_Attachment_Permission = value; MarkColumnModified("File_Attachment_Permission"); }
         }
 
-        private Byte? _Note_Permission;
+        private byte? _Note_Permission;
         [Column("Note_Permission")]
-        public Byte? Note_Permission
+        public byte? Note_Permission
         {
             get { return _Note_Permission; }
             set { _Note_Permission = value; MarkColumnModified("Note_Permission"); }
         }
 
-        private Byte? _Note_Category_Permission;
+        private byte? _Note_Category_Permission;
         [Column("Note_Category_Permission")]
-        public Byte? Note_Category_Permission
+        public byte? Note_Category_Permission
         {
             get { return _Note_Category_Permission; }
             set { _Note_Category_Permission = value; MarkColumnModified("Note_Category_Permission"); }

@@ -161,17 +161,17 @@ namespace Unique.Lib.Model.Display
             set { _Called_Number = value; MarkColumnModified("Called_Number"); }
         }
 
-        private Int64? _Duration_In_Seconds;
+        private long? _Duration_In_Seconds;
         [Column("Duration_In_Seconds")]
-        public Int64? Duration_In_Seconds
+        public long? Duration_In_Seconds
         {
             get { return _Duration_In_Seconds; }
             set { _Duration_In_Seconds = value; MarkColumnModified("Duration_In_Seconds"); }
         }
 
-        private Double? _Data_Usage_In_KB;
+        private double? _Data_Usage_In_KB;
         [Column("Data_Usage_In_KB")]
-        public Double? Data_Usage_In_KB
+        public double? Data_Usage_In_KB
         {
             get { return _Data_Usage_In_KB; }
             set { _Data_Usage_In_KB = value; MarkColumnModified("Data_Usage_In_KB"); }
@@ -201,9 +201,9 @@ namespace Unique.Lib.Model.Display
             set { _Billing_Currency = value; MarkColumnModified("Billing_Currency"); }
         }
 
-        private Decimal? _Exchange_Rate;
+        private decimal? _Exchange_Rate;
         [Column("Exchange_Rate")]
-        public Decimal? Exchange_Rate
+        public decimal? Exchange_Rate
         {
             get { return _Exchange_Rate; }
             set { _Exchange_Rate = value; MarkColumnModified("Exchange_Rate"); }
@@ -217,9 +217,9 @@ namespace Unique.Lib.Model.Display
             set { _Tariff = value; MarkColumnModified("Tariff"); }
         }
 
-        private Decimal? _Foreign_Currency;
+        private decimal? _Foreign_Currency;
         [Column("Foreign_Currency")]
-        public Decimal? Foreign_Currency
+        public decimal? Foreign_Currency
         {
             get { return _Foreign_Currency; }
             set { _Foreign_Currency = value; MarkColumnModified("Foreign_Currency"); }

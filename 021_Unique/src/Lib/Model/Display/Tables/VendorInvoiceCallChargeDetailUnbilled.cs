@@ -113,9 +113,9 @@ namespace Unique.Lib.Model.Display
             set { _Cost = value; MarkColumnModified("Cost"); }
         }
 
-        private Decimal? _Foreign_Currency_Cost;
+        private decimal? _Foreign_Currency_Cost;
         [Column("Foreign_Currency_Cost")]
-        public Decimal? Foreign_Currency_Cost
+        public decimal? Foreign_Currency_Cost
         {
             get { return _Foreign_Currency_Cost; }
             set { _Foreign_Currency_Cost = value; MarkColumnModified("Foreign_Currency_Cost"); }
@@ -249,9 +249,9 @@ namespace Unique.Lib.Model.Display
             set { _Vendor_Equipment_Name = value; MarkColumnModified("Vendor_Equipment_Name"); }
         }
 
-        private Decimal? _Quantity;
+        private decimal? _Quantity;
         [Column("Quantity")]
-        public Decimal? Quantity
+        public decimal? Quantity
         {
             get { return _Quantity; }
             set { _Quantity = value; MarkColumnModified("Quantity"); }

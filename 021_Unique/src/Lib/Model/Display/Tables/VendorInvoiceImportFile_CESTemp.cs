@@ -55,9 +55,9 @@ namespace Unique.Lib.Model.Display
             set { _File_Data = value; MarkColumnModified("File_Data"); }
         }
 
-        private Int32? _File_Data_Size;
+        private int? _File_Data_Size;
         [Column("File_Data_Size")]
-        public Int32? File_Data_Size
+        public int? File_Data_Size
         {
             get { return _File_Data_Size; }
             set { _File_Data_Size = value; MarkColumnModified("File_Data_Size"); }

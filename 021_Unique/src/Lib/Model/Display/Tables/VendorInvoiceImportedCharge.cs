@@ -47,9 +47,9 @@ namespace Unique.Lib.Model.Display
             set { _Item_Number_or_Name = value; MarkColumnModified("Item_Number_or_Name"); }
         }
 
-        private Byte? _Item_Type;
+        private byte? _Item_Type;
         [Column("Item_Type")]
-        public Byte? Item_Type
+        public byte? Item_Type
         {
             get { return _Item_Type; }
             set { _Item_Type = value; MarkColumnModified("Item_Type"); }
@@ -79,9 +79,9 @@ namespace Unique.Lib.Model.Display
             set { _Cost = value; MarkColumnModified("Cost"); }
         }
 
-        private Decimal? _Foreign_Currency_Cost;
+        private decimal? _Foreign_Currency_Cost;
         [Column("Foreign_Currency_Cost")]
-        public Decimal? Foreign_Currency_Cost
+        public decimal? Foreign_Currency_Cost
         {
             get { return _Foreign_Currency_Cost; }
             set { _Foreign_Currency_Cost = value; MarkColumnModified("Foreign_Currency_Cost"); }
@@ -135,9 +135,9 @@ namespace Unique.Lib.Model.Display
             set { _Vendor_Equipment_Name = value; MarkColumnModified("Vendor_Equipment_Name"); }
         }
 
-        private Decimal? _Quantity;
+        private decimal? _Quantity;
         [Column("Quantity")]
-        public Decimal? Quantity
+        public decimal? Quantity
         {
             get { return _Quantity; }
             set { _Quantity = value; MarkColumnModified("Quantity"); }

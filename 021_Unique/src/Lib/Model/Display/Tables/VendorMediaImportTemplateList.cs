@@ -129,9 +129,9 @@ namespace Unique.Lib.Model.Display
             set { _Exclude_Matches = value; MarkColumnModified("Exclude_Matches"); }
         }
 
-        private Int16? _Order_Of_Execution;
+        private short? _Order_Of_Execution;
         [Column("Order_Of_Execution")]
-        public Int16? Order_Of_Execution
+        public short? Order_Of_Execution
         {
             get { return _Order_Of_Execution; }
             set { _Order_Of_Execution = value; MarkColumnModified("Order_Of_Execution"); }
@@ -185,9 +185,9 @@ namespace Unique.Lib.Model.Display
             set { _AltMap_BillableItemGUID = value; MarkColumnModified("AltMap_BillableItemGUID"); }
         }
 
-        private Int16? _AltMap_Column_Index;
+        private short? _AltMap_Column_Index;
         [Column("AltMap_Column_Index")]
-        public Int16? AltMap_Column_Index
+        public short? AltMap_Column_Index
         {
             get { return _AltMap_Column_Index; }
             set { _AltMap_Column_Index = value; MarkColumnModified("AltMap_Column_Index"); }

@@ -65,9 +65,9 @@ namespace Unique.Lib.Model.Display
             set { _Exclude_Matches = value; MarkColumnModified("Exclude_Matches"); }
         }
 
-        private Int16? _Order_Of_Execution;
+        private short? _Order_Of_Execution;
         [Column("Order_Of_Execution")]
-        public Int16? Order_Of_Execution
+        public short? Order_Of_Execution
         {
             get { return _Order_Of_Execution; }
             set { _Order_Of_Execution = value; MarkColumnModified("Order_Of_Execution"); }

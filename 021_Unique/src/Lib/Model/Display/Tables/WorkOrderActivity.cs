@@ -79,6 +79,14 @@ namespace Unique.Lib.Model.Display
             set { _Work_Center_Status = value; MarkColumnModified("Work_Center_Status"); }
         }
 
+        private string _Activity_Note;
+        [Column("Activity_Note")]
+        public string Activity_Note
+        {
+            get { return _Activity_Note; }
+            set { _Activity_Note = value; MarkColumnModified("Activity_Note"); }
+        }
+
         private string _Component_Name;
         [Column("Component_Name")]
         public string Component_Name

@@ -49,9 +49,9 @@ namespace Unique.Lib.Model.Display
             set { _OrderGUID = value; MarkColumnModified("OrderGUID"); }
         }
 
-        private System.Int32? _Resource_Approval_Status;
+        private int? _Resource_Approval_Status;
         [Column("Resource_Approval_Status")]
-        public System.Int32? Resource_Approval_Status
+        public int? Resource_Approval_Status
         {
             get { return _Resource_Approval_Status; }
             set { _Resource_Approval_Status = value; MarkColumnModified("Resource_Approval_Status"); }

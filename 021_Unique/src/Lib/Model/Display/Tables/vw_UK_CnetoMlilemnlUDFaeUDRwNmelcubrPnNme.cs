@@ -25,25 +25,25 @@ namespace Unique.Lib.Model.Display
             set { _FrameGUID = value; MarkColumnModified("FrameGUID"); }
         }
 
-        private Int16? _Row_Number;
+        private short? _Row_Number;
         [Column("Row_Number")]
-        public Int16? Row_Number
+        public short? Row_Number
         {
             get { return _Row_Number; }
             set { _Row_Number = value; MarkColumnModified("Row_Number"); }
         }
 
-        private Int16? _Block_Number;
+        private short? _Block_Number;
         [Column("Block_Number")]
-        public Int16? Block_Number
+        public short? Block_Number
         {
             get { return _Block_Number; }
             set { _Block_Number = value; MarkColumnModified("Block_Number"); }
         }
 
-        private Int16? _Pin_Number;
+        private short? _Pin_Number;
         [Column("Pin_Number")]
-        public Int16? Pin_Number
+        public short? Pin_Number
         {
             get { return _Pin_Number; }
             set { _Pin_Number = value; MarkColumnModified("Pin_Number"); }

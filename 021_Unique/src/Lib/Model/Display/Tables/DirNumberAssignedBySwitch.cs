@@ -1,0 +1,68 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("DirNumberAssignedBySwitch")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class DirNumberAssignedBySwitch : CairsDBRecord<DirNumberAssignedBySwitch>
+    {
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid _NumberPlanGUID;
+        [Column("NumberPlanGUID")]
+        public System.Guid NumberPlanGUID
+        {
+            get { return _NumberPlanGUID; }
+            set { _NumberPlanGUID = value; MarkColumnModified("NumberPlanGUID"); }
+        }
+
+        private string _Directory_Number;
+        [Column("Directory_Number")]
+        public string Directory_Number
+        {
+            get { return _Directory_Number; }
+            set { _Directory_Number = value; MarkColumnModified("Directory_Number"); }
+        }
+
+        private byte _Number_Type;
+        [Column("Number_Type")]
+        public byte Number_Type
+        {
+            get { return _Number_Type; }
+            set { _Number_Type = value; MarkColumnModified("Number_Type"); }
+        }
+
+        private string _Port_Number;
+        [Column("Port_Number")]
+        public string Port_Number
+        {
+            get { return _Port_Number; }
+            set { _Port_Number = value; MarkColumnModified("Port_Number"); }
+        }
+
+        private System.Guid? _SwitchGUID;
+        [Column("SwitchGUID")]
+        public System.Guid? SwitchGUID
+        {
+            get { return _SwitchGUID; }
+            set { _SwitchGUID = value; MarkColumnModified("SwitchGUID"); }
+        }
+
+        private System.Guid? _DirectoryLineGUID;
+        [Column("DirectoryLineGUID")]
+        public System.Guid? DirectoryLineGUID
+        {
+            get { return _DirectoryLineGUID; }
+            set { _DirectoryLineGUID = value; MarkColumnModified("DirectoryLineGUID"); }
+        }
+    }
+}

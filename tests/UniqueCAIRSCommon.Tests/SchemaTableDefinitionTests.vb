@@ -1,0 +1,41 @@
+Imports Unique.CAIRS.Common.Schema
+
+Public Class SchemaTableDefinitionTests
+
+    Private Shared Function NewTable(ByVal schema As CurrencyExchangeRateMain) As DataSet
+        Dim ds As New DataSet
+        Dim tbl As DataTable = ds.Tables.Add(schema.TableName)
+        For Each fld As Unique.Utilities.DBField In schema.DBFields
+            tbl.Columns.Add(fld.PermName)
+        Next
+        Return ds
+    End Function
+
+    <Fact>
+    Public Sub FieldsFollowTheFieldsEnum()
+        Dim schema As New CurrencyExchangeRateMain
+        Assert.Equal("CurrencyExchangeRateMain", schema.TableName)
+        Assert.Equal(10, schema.DBFields.Count)
+        Assert.Equal("Billing_Currency", schema.Fn(CurrencyExchangeRateMain.Fields.Billing_Currency))
+        Assert.Equal("CurrencyExchangeRateMain.GUID", schema.Fn(CurrencyExchangeRateMain.Fields.GUID, True))
+        Assert.Equal(50, schema(CurrencyExchangeRateMain.Fields.Billing_Currency).MaxLength)
+    End Sub
+
+    <Fact>
+    Public Sub GuidIsThePrimaryKeyAndTheCurrencyNameIsUnique()
+        Dim schema As New CurrencyExchangeRateMain
+        Dim ds As DataSet = NewTable(schema)
+
+        schema.CreateTableConstraints(ds)
+
+        Dim constraints = ds.Tables(schema.TableName).Constraints
+        Assert.Equal(2, constraints.Count)
+        Dim pk = DirectCast(constraints(0), UniqueConstraint)
+        Assert.True(pk.IsPrimaryKey)
+        Assert.Equal("PK_CurrencyExchangeRateMain_GUID", pk.ConstraintName)
+        Dim uk = DirectCast(constraints(1), UniqueConstraint)
+        Assert.False(uk.IsPrimaryKey)
+        Assert.Equal("Billing_Currency", uk.Columns(0).ColumnName)
+    End Sub
+
+End Class
