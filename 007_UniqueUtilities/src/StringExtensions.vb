@@ -15,4 +15,12 @@ Public Module StringExtensions
         Return StringManip.RemoveUnderscoresFromText(text)
     End Function
 
+    ''' <summary>
+    ''' The variable name spaced out for display, as StringManip.FormatVariableNameForDisplay gives it.
+    ''' </summary>
+    <Extension()>
+    Public Function FormatVariableNameForDisplay(variableName As String) As String
+        Return StringManip.FormatVariableNameForDisplay(variableName)
+    End Function
+
 End Module

@@ -34,4 +34,12 @@ Public Class ActionsTests
         Assert.Equal(New Execute() {Execute.Before, Execute.During, Execute.After}, rangeFlags.Options)
     End Sub
 
+    <Fact>
+    Public Sub ActionKeyNamesItsDataClass()
+        Assert.Equal("ConnectionPath", ActionParser.GetRootAction(ConnectionPath.Insert))
+        Assert.Equal("Unique.CAIRS.DAO.WorkOrderMain", ActionParser.GetDAOInstanceName("WorkOrderMain.UPDATE"))
+        Assert.Equal("Unique.CAIRS.DAO.BillingAccountOrgAssoc", ActionParser.GetBOInstanceName("BillingAccountOrgAssoc.LIST"))
+        Assert.Throws(Of Exception)(Function() ActionParser.GetBOInstanceName("ConnectionPath.LIST"))
+    End Sub
+
 End Class

@@ -86,7 +86,7 @@ namespace Unique.CAIRS.Common.Actions
             {
                 // The schema is created only while the field is still null, so later reads reuse
                 // the first instance instead of creating a new one.
-                if (m_schSiteAssoc == null) m_schSiteAssoc = new Template411SiteAssoc.SchemaName();
+                if (m_schSiteAssoc == null) m_schSiteAssoc = new Unique.DTO.Table.Template411SiteAssoc.SchemaName();
                 return m_schSiteAssoc;
             }
         }
