@@ -312,15 +312,15 @@ End Function
             ' A single-key item matches only through its own interface type, and then only on its
             ' SingleKeyTypeField, which TestSingleKey checks.
             If securityItem.IsLimitedToSingleKey Then
-                If securityItem.SingleKeyTypeInterfaceObjectType <> SecuredObjectIDEnum.ActionBasic Then
+                If securityItem.SingleKeyTypeInterfaceObjectType <> Table.ActionSecurity.SecurityObjectType.Basic_Actions Then
                     Return False
                 End If
             End If
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.SelectActionKey, action.ListKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.SelectOneKey, action.SelectKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.UpdateActionKey, action.UpdateKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.InsertActionKey, action.InsertKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.DeleteActionKey, action.DeleteKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_List, action.ListKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Select, action.SelectKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Update, action.UpdateKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Add, action.InsertKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Delete, action.DeleteKey, actionKey) Then Return True
         End If
         Return False
     End Function
@@ -344,12 +344,12 @@ End Function
             Dim action As IActionOrganizationAssociation = DirectCast(securityItem.ActionClass, IActionOrganizationAssociation)
 
             If securityItem.IsLimitedToSingleKey Then
-                If securityItem.SingleKeyTypeInterfaceObjectType <> SecuredObjectIDEnum.ActionOrganizationAssociation Then
+                If securityItem.SingleKeyTypeInterfaceObjectType <> Table.ActionSecurity.SecurityObjectType.Organization_Actions Then
                     Return False
                 End If
             End If
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.SelectOneKey, action.SelectOrganizationAssociationKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.UpdateActionKey, action.UpdateOrganizationAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Select, action.SelectOrganizationAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Update, action.UpdateOrganizationAssociationKey, actionKey) Then Return True
         End If
         Return False
     End Function
@@ -359,12 +359,12 @@ End Function
             Dim action As IActionProfileAssociation = DirectCast(securityItem.ActionClass, IActionProfileAssociation)
 
             If securityItem.IsLimitedToSingleKey Then
-                If securityItem.SingleKeyTypeInterfaceObjectType <> SecuredObjectIDEnum.ActionProfileAssociation Then
+                If securityItem.SingleKeyTypeInterfaceObjectType <> Table.ActionSecurity.SecurityObjectType.Profile_Actions Then
                     Return False
                 End If
             End If
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.SelectOneKey, action.SelectProfileAssociationKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.UpdateActionKey, action.UpdateProfileAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Select, action.SelectProfileAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Update, action.UpdateProfileAssociationKey, actionKey) Then Return True
         End If
         Return False
     End Function
@@ -374,12 +374,12 @@ End Function
             Dim action As IActionSiteAssociation = DirectCast(securityItem.ActionClass, IActionSiteAssociation)
 
             If securityItem.IsLimitedToSingleKey Then
-                If securityItem.SingleKeyTypeInterfaceObjectType <> SecuredObjectIDEnum.ActionSiteAssociation Then
+                If securityItem.SingleKeyTypeInterfaceObjectType <> Table.ActionSecurity.SecurityObjectType.Site_Actions Then
                     Return False
                 End If
             End If
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.SelectOneKey, action.SelectSiteAssociationKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.UpdateActionKey, action.UpdateSiteAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Select, action.SelectSiteAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Update, action.UpdateSiteAssociationKey, actionKey) Then Return True
         End If
         Return False
     End Function
@@ -389,12 +389,12 @@ End Function
             Dim action As IActionSwitchAssociation = DirectCast(securityItem.ActionClass, IActionSwitchAssociation)
 
             If securityItem.IsLimitedToSingleKey Then
-                If securityItem.SingleKeyTypeInterfaceObjectType <> SecuredObjectIDEnum.ActionSwitchAssociation Then
+                If securityItem.SingleKeyTypeInterfaceObjectType <> Table.ActionSecurity.SecurityObjectType.Switch_Actions Then
                     Return False
                 End If
             End If
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.SelectOneKey, action.SelectSwitchAssociationKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.UpdateActionKey, action.UpdateSwitchAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Select, action.SelectSwitchAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Update, action.UpdateSwitchAssociationKey, actionKey) Then Return True
         End If
         Return False
     End Function
@@ -404,12 +404,12 @@ End Function
             Dim action As IActionWorkCenterAssociation = DirectCast(securityItem.ActionClass, IActionWorkCenterAssociation)
 
             If securityItem.IsLimitedToSingleKey Then
-                If securityItem.SingleKeyTypeInterfaceObjectType <> SecuredObjectIDEnum.ActionWorkCenterAssociation Then
+                If securityItem.SingleKeyTypeInterfaceObjectType <> Table.ActionSecurity.SecurityObjectType.Work_Center_Actions Then
                     Return False
                 End If
             End If
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.SelectOneKey, action.SelectWorkCenterAssociationKey, actionKey) Then Return True
-            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.UpdateActionKey, action.UpdateWorkCenterAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Select, action.SelectWorkCenterAssociationKey, actionKey) Then Return True
+            If LogAction_ActionKeyExists_TestSingleKey(securityItem, Table.ActionSecurity.Fields.Allow_Update, action.UpdateWorkCenterAssociationKey, actionKey) Then Return True
         End If
         Return False
     End Function

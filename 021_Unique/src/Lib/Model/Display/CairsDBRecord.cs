@@ -5,17 +5,10 @@ namespace Unique.Lib.Model.Display
 {
     /// <summary>
     /// Base of the table models: each column setter reports itself through MarkColumnModified, so
-    /// the record knows which columns were changed since it was made.
+    /// the record knows which columns were changed since it was made (kept by CairsSqlServerDB.Record).
     /// </summary>
     [Serializable]
-    public class CairsDBRecord<T> where T : new()
+    public class CairsDBRecord<T> : CairsSqlServerDB.Record<T> where T : new()
     {
-        private readonly HashSet<string> _modifiedColumns = new HashSet<string>();
-
-        /// <summary>Notes that the named column was set.</summary>
-        protected void MarkColumnModified(string columnName)
-        {
-            _modifiedColumns.Add(columnName);
-        }
     }
 }
