@@ -84,8 +84,8 @@ Public Class SwitchResponse
 
             ' Only these two codes mean the request is still pending. Any other code ends the
             ' loop, whether it is a success or a failure.
-            If (m_strSwitchResponseCode = SwitchRequest.ProcessStatus.NOT_EXECUTED _
-                OrElse m_strSwitchResponseCode = SwitchRequest.ProcessStatus.PROCESSING) Then
+            If (m_strSwitchResponseCode = SwitchRequest.ProcessStatus.NotExecuted _
+                OrElse m_strSwitchResponseCode = SwitchRequest.ProcessStatus.InProcess) Then
                 Threading.Thread.Sleep(SWITCH_RESPONSE_THREAD_DELAY)
                 Continue While
             Else 'ERROR 
@@ -111,17 +111,17 @@ Public Class SwitchResponse
         Select Case p_inputSwitchResponseCode
             Case SwitchRequest.ProcessStatus.CANCELLED
                 strMessageToReturn = My.Settings.SwitchRequestCancelled
-            Case SwitchRequest.ProcessStatus.OK
+            Case SwitchRequest.ProcessStatus.Completed
                 strMessageToReturn = My.Settings.SwitchRequestCompleted
-            Case SwitchRequest.ProcessStatus.OK_WITH_WARNINGS
+            Case SwitchRequest.ProcessStatus.CompletedWithWarnings
                 strMessageToReturn = My.Settings.SwitchRequestCompletedWithWarnings
-            Case SwitchRequest.ProcessStatus.NOK
+            Case SwitchRequest.ProcessStatus.Failed
                 strMessageToReturn = My.Settings.SwitchRequestFailed
-            Case SwitchRequest.ProcessStatus.PROCESSING
+            Case SwitchRequest.ProcessStatus.InProcess
                 strMessageToReturn = My.Settings.SwitchRequestInProcess
-            Case SwitchRequest.ProcessStatus.NOT_EXECUTED
+            Case SwitchRequest.ProcessStatus.NotExecuted
                 strMessageToReturn = My.Settings.SwitchRequestNotExecuted
-            Case SwitchRequest.ProcessStatus.REQUEST_NOT_FOUND
+            Case SwitchRequest.ProcessStatus.NotFound
                 strMessageToReturn = My.Settings.SwitchRequestNotFound
             Case SwitchRequest.ProcessStatus.UNATTENDED
                 strMessageToReturn = My.Settings.SwitchRequestUnattended

@@ -49,7 +49,7 @@ namespace Remedy.Lib.Cairs
 			CreateEntireOrder _createEntireOrder = new CreateEntireOrder();
 			try
 			{
-				WorkOrderMain.DTOBasic newCairsWorkOrder = MapNPocoToDTO(cairsWorkOrder);
+				Unique.DTO.Table.WorkOrderMain.DTOBasic newCairsWorkOrder = MapNPocoToDTO(cairsWorkOrder);
 				_createEntireOrder.CreateNewOrder(newCairsWorkOrder);
 				return Result.Success();
 			}
@@ -63,9 +63,9 @@ namespace Remedy.Lib.Cairs
 			}
 		}
 
-		private WorkOrderMain.DTOBasic MapNPocoToDTO(WorkOrderMain cairsWorkOrder)
+		private Unique.DTO.Table.WorkOrderMain.DTOBasic MapNPocoToDTO(WorkOrderMain cairsWorkOrder)
 		{
-			WorkOrderMain.DTOBasic newCairsWorkOrder = new WorkOrderMain.DTOBasic();
+			Unique.DTO.Table.WorkOrderMain.DTOBasic newCairsWorkOrder = new Unique.DTO.Table.WorkOrderMain.DTOBasic();
 			newCairsWorkOrder.WorkFlowGUID = WorkFlowGuid;
 			newCairsWorkOrder.SiteGUID = cairsWorkOrder.SiteGUID;
 			newCairsWorkOrder.CreatedByUserGUID = cairsWorkOrder.Created_By_User_GUID;
@@ -153,7 +153,7 @@ namespace Remedy.Lib.Cairs
 			string trouble = service.IsTrouble ? "1" : "0";
 			string remedyTicketStatus = FieldMap.GetValueFromSpecialField(FieldMap.SpecialField.Status, remedyTicket.Value);
 			string remedyTicketStatusReason = FieldMap.GetValueFromSpecialField(FieldMap.SpecialField.Status_Reason, remedyTicket.Value);
-			WorkOrderMain.CurrentStatus ticketStatus;
+			Unique.DTO.Table.WorkOrderMain.CurrentStatus ticketStatus;
 			if (!Enum.TryParse(remedyTicketStatus, out ticketStatus))
 			{
 				Logger.Error($"The status value passed in {remedyTicketStatus} is not a valid CAIRS Work Order status value. The CAIRS ticket with Remedy number {remedyTicketNumber} status was not updated.", m_RCISettings);

@@ -29,7 +29,8 @@ namespace Unique.Lib.Model.Display
 
         /// <summary>
         /// Base of the table models: reads and deletes rows of T, and saves a record by inserting it
-        /// when it did not come from the database, else by updating the columns set since.
+        /// (with a new GUID when it has none) when it did not come from the database, else by
+        /// updating the columns set since.
         /// Fetch, FirstOrDefault and SingleOrDefault also fill the [ForeignKey] properties of the
         /// rows; FetchSimple reads the rows alone.
         /// </summary>
@@ -58,9 +59,17 @@ namespace Unique.Lib.Model.Display
                 using (var db = new CairsSqlServerDB())
                 {
                     if (_loaded)
+                    {
                         db.Update(this, _modifiedColumns);
+                    }
                     else
+                    {
+                        // A new record without a GUID gets one here.
+                        var guid = GetType().GetProperty("GUID");
+                        if (guid != null && guid.PropertyType == typeof(Guid) && (Guid)guid.GetValue(this) == Guid.Empty)
+                            guid.SetValue(this, Guid.NewGuid());
                         db.Insert((T)(object)this);
+                    }
                 }
                 MarkLoaded();
             }

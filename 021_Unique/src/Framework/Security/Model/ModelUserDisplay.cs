@@ -1,0 +1,58 @@
+using System;
+
+namespace Unique.Framework.Security.Model
+{
+    /// <summary>
+    /// A user's id and names for display. DisplayName is the full display name when one was
+    /// given, else "First Last", else the user name.
+    /// </summary>
+    [Serializable]
+    public class ModelUserDisplay : IDisplayUserName
+    {
+        private string m_fullDisplayName;
+
+        public ModelUserDisplay()
+        {
+        }
+
+        public ModelUserDisplay(Guid userGuid, string userName, string firstName, string lastName)
+        {
+            GUID = userGuid;
+            UserName = userName;
+            FirstName = firstName;
+            LastName = lastName;
+        }
+
+        public ModelUserDisplay(Unique.DTO.Table.UserLookup.DTOBasic dtoLookup)
+            : this(dtoLookup.GUID, dtoLookup.UserName, dtoLookup.FirstName, dtoLookup.LastName)
+        {
+        }
+
+        public Guid GUID { get; set; }
+        public string UserName { get; set; }
+        public string FirstName { get; set; }
+        public string LastName { get; set; }
+
+        public string FullDisplayName
+        {
+            get
+            {
+                if (!string.IsNullOrEmpty(m_fullDisplayName))
+                    return m_fullDisplayName;
+                string name = ((FirstName ?? string.Empty) + " " + (LastName ?? string.Empty)).Trim();
+                return name.Length > 0 ? name : UserName;
+            }
+            set { m_fullDisplayName = value; }
+        }
+
+        public string DisplayName
+        {
+            get { return FullDisplayName; }
+        }
+
+        public override string ToString()
+        {
+            return DisplayName;
+        }
+    }
+}
