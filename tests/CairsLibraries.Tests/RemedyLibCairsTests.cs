@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
+using System.Linq;
 using Remedy.Lib.Cairs;
 using Remedy.Lib.Models;
 using Remedy.Lib.Remedy;
@@ -27,6 +28,12 @@ namespace CairsLibraries.Tests
                 [Call_Pricing_Group] uniqueidentifier NULL, [Site_911_Prefix] nvarchar(10) NULL, [Unit_Value] int NOT NULL,
                 [Billing_Interval] tinyint NOT NULL, [Round_First_Period] bit NOT NULL, [Round_to_Next_Period] bit NOT NULL,
                 [Rax] int NULL, [Cxgrp] nvarchar(50) NULL)");
+            Execute(DAOSettings.OverrideConnectionString, @"CREATE TABLE [OfficeHuntGroup] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY,
+                [SiteGUID] uniqueidentifier NOT NULL, [SwitchGUID] uniqueidentifier NOT NULL, [Office_Hunt_Name] nvarchar(50) NULL,
+                [Description] nvarchar(255) NULL)");
+            Execute(DAOSettings.OverrideConnectionString, @"CREATE TABLE [OfficeHuntGroupMember] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY,
+                [OfficeHuntGroupGUID] uniqueidentifier NOT NULL, [Number] uniqueidentifier NOT NULL,
+                [Forward_Number] uniqueidentifier NOT NULL, [Position] int NOT NULL)");
         }
 
         static void Execute(string connectionString, string sql)
@@ -71,6 +78,21 @@ namespace CairsLibraries.Tests
             var rows = CairsSqlServerDB.Record<Site>.Fetch("WHERE Site = @0", "Remedy South");
             Assert.Single(rows);
             Assert.Equal("changed", rows[0].Site_Description);
+        }
+
+        [Fact]
+        public void FetchFillsForeignKeyRecordsAndFetchSimpleDoesNot()
+        {
+            var group = new OfficeHuntGroup { Office_Hunt_Name = "Front desk" };
+            group.Save();
+            new OfficeHuntGroupMember { OfficeHuntGroupGUID = group.GUID, Position = 1 }.Save();
+            new OfficeHuntGroupMember { OfficeHuntGroupGUID = group.GUID, Position = 2 }.Save();
+
+            var full = CairsSqlServerDB.Record<Unique.Lib.Model.ParentDisplay.OfficeHuntGroup>.Fetch("WHERE GUID = @0", group.GUID);
+            var simple = CairsSqlServerDB.Record<Unique.Lib.Model.ParentDisplay.OfficeHuntGroup>.FetchSimple("WHERE GUID = @0", group.GUID);
+
+            Assert.Equal(2, full[0].OfficeHuntGroupMemberRecords.Count());
+            Assert.Null(simple[0].OfficeHuntGroupMemberRecords);
         }
 
         [Fact]

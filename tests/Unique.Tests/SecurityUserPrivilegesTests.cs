@@ -60,5 +60,22 @@ namespace Unique.Tests
             Assert.False(user.IsLimitedByOrg);
             Assert.True(user.IsActionAllowed("Billing.Run"));
         }
+
+        [Fact]
+        public void ReadAndAddNotePermissionAddsButDoesNotUpdate()
+        {
+            UserPrivileges user = new UserPrivileges { NotePermission = Unique.DTO.Table.User.NotePermission.Read_and_Add };
+
+            user.VerifyAllowNoteAdd();
+            Assert.Throws<ApplicationException>(() => user.VerifyAllowNoteUpdate());
+        }
+
+        [Fact]
+        public void UceNotificationsOffShowNoEventType()
+        {
+            UserPrivileges user = new UserPrivileges { UCENotifications = (byte)Unique.DTO.Table.User.UCENotificationType.None };
+
+            Assert.True(user.GetUCEMinimumNotificationLevel() > (int)Unique.DTO.Table.User.UCENotificationType.Critical);
+        }
     }
 }

@@ -107,7 +107,7 @@ public class PortalPrivilegesLoader : Unique.Utilities.BaseClass.DisposableBase
         }
 
         // Throw exception if user is unofficial and they are not allowed to login to sub portal
-        if (dtoValue.Subscriber.AccountType == (int)Unique.DataDict.SubscriberMain.dc_SubscriberMain_AccountType.Unofficial)
+        if (dtoValue.Subscriber.AccountType == (int)Unique.DTO.Table.SubscriberMain.AccountType.Unofficial)
         {
             throw new UnofficialNotAllowedException();
         }
@@ -449,24 +449,24 @@ public class PortalPrivilegesLoader : Unique.Utilities.BaseClass.DisposableBase
             dtoLookup.CertificateSerialNumber = dtoSubscriber.CertificateSerialNumber;
             dtoLookup.CertificateEDIPI = dtoSubscriber.CertificateEDIPI;
             dtoLookup.CertificateBytes = dtoSubscriber.CertificateBytes;
-            dtoLookup.LoginType = (int)Unique.DataDict.SubscriberMain.dc_SubscriberMain_LoginType.Certificate;
+            dtoLookup.LoginType = (int)Unique.DTO.Table.UserLookup.LoginType.Certificate;
         }
         else
         {
             dtoLookup.UserName = dtoSubscriber.UserName;
             if (String.IsNullOrEmpty(dtoSubscriber.Password))
             {
-                dtoLookup.LoginType = (int)Unique.DataDict.SubscriberMain.dc_SubscriberMain_LoginType.Windows;
+                dtoLookup.LoginType = (int)Unique.DTO.Table.UserLookup.LoginType.Windows;
             }
             else
             {
-                dtoLookup.LoginType = (int)Unique.DataDict.SubscriberMain.dc_SubscriberMain_LoginType.Standard;
+                dtoLookup.LoginType = (int)Unique.DTO.Table.UserLookup.LoginType.Forms;
             }
             dtoLookup.CertificateBytes = new byte[1];
         }
 
         dtoLookup.EmailAddress = dtoSubscriber.EmailAddress;
-        dtoLookup.UserType = (int)Unique.DataDict.SubscriberMain.dc_UserLookup_UserType.Subscriber;
+        dtoLookup.UserType = (int)Unique.DTO.Table.UserLookup.UserType.Subscriber;
     }
 
     private void UpdateLastLoginInfo(SubscriberDTOUser dto, bool updateLastLoginRecord)

@@ -76,6 +76,94 @@ namespace Unique.Framework.Security.Model
             return ProfileAssoc.All(limit);
         }
 
+        /// <summary>The user's UCE notification setting (User.UCENotificationType).</summary>
+        public byte UCENotifications { get; set; }
+        public Unique.DTO.Table.User.NotePermission NotePermission { get; set; }
+        public Unique.DTO.Table.User.FilePermission FilePermission { get; set; }
+        public Unique.DTO.Table.User.NoteCategoryPermission NoteCategoryPermission { get; set; }
+
+        public int UCENotificationLevel()
+        {
+            return UCENotifications;
+        }
+
+        /// <summary>
+        /// The lowest UCE event type the user is shown: the notification setting itself, or
+        /// above every type when notifications are off.
+        /// </summary>
+        public int GetUCEMinimumNotificationLevel()
+        {
+            if (UCENotifications == (byte)Unique.DTO.Table.User.UCENotificationType.None)
+                return (int)Unique.DTO.Table.User.UCENotificationType.Critical + 1;
+            return UCENotifications;
+        }
+
+        public bool AllowListNotes
+        {
+            get { return NotePermission != Unique.DTO.Table.User.NotePermission.None; }
+        }
+
+        public bool AllowManageCategories
+        {
+            get { return NoteCategoryPermission == Unique.DTO.Table.User.NoteCategoryPermission.Full; }
+        }
+
+        public bool AllowListFileAttachments
+        {
+            get { return FilePermission != Unique.DTO.Table.User.FilePermission.None; }
+        }
+
+        public bool AllowOpenFileAttachments
+        {
+            get { return FilePermission != Unique.DTO.Table.User.FilePermission.None; }
+        }
+
+        public bool AllowAddFileAttachments
+        {
+            get { return FilePermission == Unique.DTO.Table.User.FilePermission.Full || FilePermission == Unique.DTO.Table.User.FilePermission.All_But_Delete; }
+        }
+
+        public bool AllowDeleteFileAttachments
+        {
+            get { return FilePermission == Unique.DTO.Table.User.FilePermission.Full; }
+        }
+
+        public void VerifyAllowNoteAdd()
+        {
+            Verify(NotePermission == Unique.DTO.Table.User.NotePermission.Full || NotePermission == Unique.DTO.Table.User.NotePermission.All_But_Delete || NotePermission == Unique.DTO.Table.User.NotePermission.Read_and_Add, "add notes");
+        }
+
+        public void VerifyAllowNoteUpdate()
+        {
+            Verify(NotePermission == Unique.DTO.Table.User.NotePermission.Full || NotePermission == Unique.DTO.Table.User.NotePermission.All_But_Delete, "update notes");
+        }
+
+        public void VerifyAllowNoteDelete()
+        {
+            Verify(NotePermission == Unique.DTO.Table.User.NotePermission.Full, "delete notes");
+        }
+
+        public void VerifyAllowManageCategories()
+        {
+            Verify(AllowManageCategories, "manage note categories");
+        }
+
+        public void VerifyAllowAddFileAttachments()
+        {
+            Verify(AllowAddFileAttachments, "add file attachments");
+        }
+
+        public void VerifyAllowDeleteFileAttachments()
+        {
+            Verify(AllowDeleteFileAttachments, "delete file attachments");
+        }
+
+        private static void Verify(bool allowed, string what)
+        {
+            if (!allowed)
+                throw new ApplicationException("Your user privileges do not give you permission to " + what + ".  If you believe this to be in error, please contact your system administrator.");
+        }
+
         public bool IsRevoked()
         {
             return CurrentState == UserStatus.Revoked;

@@ -112,10 +112,10 @@ namespace Unique.Lib.Model.Display
 
             private static List<T> Loaded(CairsSqlServerDB db, List<T> rows, bool withForeignKeys)
             {
-                foreach (var row in rows.OfType<Record<T>>())
+                foreach (var row in rows.Where(r => r != null))
                 {
                     if (withForeignKeys) LoadForeignKeys(db, row);
-                    row.MarkLoaded();
+                    (row as ILoadedRecord)?.MarkLoaded();
                 }
                 return rows;
             }
