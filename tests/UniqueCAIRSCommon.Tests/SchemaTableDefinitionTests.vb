@@ -38,4 +38,22 @@ Public Class SchemaTableDefinitionTests
         Assert.Equal("Billing_Currency", uk.Columns(0).ColumnName)
     End Sub
 
+    <Fact>
+    Public Sub ClassicMenusIsStoredInTheClassicMenusByUserTableKeyedByGuid()
+        Dim schema As New ClassicMenusByUser.ClassicMenus
+        Assert.Equal("ClassicMenusByUser", schema.TableName)
+        Assert.Equal(3, schema.DBFields.Count)
+        Dim ds As New DataSet
+        Dim tbl As DataTable = ds.Tables.Add(schema.TableName)
+        For Each fld As Unique.Utilities.DBField In schema.DBFields
+            tbl.Columns.Add(fld.PermName)
+        Next
+
+        schema.CreateTableConstraints(ds)
+
+        Dim uk = DirectCast(tbl.Constraints(0), UniqueConstraint)
+        Assert.Equal(1, tbl.Constraints.Count)
+        Assert.Equal("GUID", uk.Columns(0).ColumnName)
+    End Sub
+
 End Class

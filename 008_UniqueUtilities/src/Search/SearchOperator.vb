@@ -7,6 +7,7 @@ Public Enum SearchOperator
    [AND]
    [OR]
    OR_Operator = [OR]
+   OrOperator = [OR]
 End Enum
 
 End Namespace

@@ -383,7 +383,7 @@ Namespace Schema
     Partial Class AppearanceByUser
         Partial Class LastReportByUser
             Private m_DbFields As DBFieldCollection
-            Public Const TblName As String = "LastReportByUser"
+            Public Const TblName As String = "AppearanceByUser"
         End Class
     End Class
 End Namespace
@@ -459,123 +459,10 @@ Namespace Schema
     End Class
 End Namespace
 
-' Schema/AuthorizationCodeDeleted.vb
-Namespace Schema
-    Partial Class AuthorizationCodeDeleted
-        Public Const TblName As String = "AuthorizationCodeDeleted"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/BaseBillingDiscrepancyByType.vb
-Namespace Schema
-    Partial Class BaseBillingDiscrepancyByType
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/BillingDiscrepancyCallRecord.vb
-Namespace Schema
-    Partial Class BillingDiscrepancyCallRecord
-        Public Const TblName As String = "BillingDiscrepancyCallRecord"
-    End Class
-End Namespace
-
-' Schema/BillingDiscrepancyOneTimeCharge.vb
-Namespace Schema
-    Partial Class BillingDiscrepancyOneTimeCharge
-        Public Const TblName As String = "BillingDiscrepancyOneTimeCharge"
-    End Class
-End Namespace
-
-' Schema/BillingDiscrepancyRecurringCharge.vb
-Namespace Schema
-    Partial Class BillingDiscrepancyRecurringCharge
-        Public Const TblName As String = "BillingDiscrepancyRecurringCharge"
-    End Class
-End Namespace
-
-' Schema/BillingFundedProgramImportTemplateColumnMapping.vb
-Namespace Schema
-    Partial Class BillingFundedProgramImportTemplateColumnMapping
-        Public Const TblName As String = "BillingFundedProgramImportTemplateColumnMapping"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/BillingFundedProgramImportTemplateFailureLog.vb
-Namespace Schema
-    Partial Class BillingFundedProgramImportTemplateFailureLog
-        Public Const TblName As String = "BillingFundedProgramImportTemplateFailureLog"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/CiscoRoutePartitionStandardButtonAssociation.vb
-Namespace Schema
-    Partial Class CiscoRoutePartitionStandardButtonAssociation
-        Public Const TblName As String = "CiscoRoutePartitionStandardButtonAssociation"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/CollectBlock.vb
-Namespace Schema
-    Partial Class CollectBlock
-        Public Const TblName As String = "CollectBlock"
-    End Class
-End Namespace
-
-' Schema/CollectLocationPreference.vb
-Namespace Schema
-    Partial Class CollectLocationPreference
-        Public Const TblName As String = "CollectLocationPreference"
-    End Class
-End Namespace
-
-' Schema/CollectSession.vb
-Namespace Schema
-    Partial Class CollectSession
-        Public Const TblName As String = "CollectSession"
-    End Class
-End Namespace
-
 ' Schema/ControlNumberAutomaticCreationLog.vb
 Namespace Schema
     Partial Class ControlNumberAutomaticCreationLog
         Public Const TblName As String = "ControlNumberAutomaticCreationLog"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/CoreDisplayFieldPositionUser.vb
-Namespace Schema
-    Partial Class CoreDisplayFieldPositionUser
-        Public Const TblName As String = "CoreDisplayFieldPositionUser"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/CoreDisplaySystem.vb
-Namespace Schema
-    Partial Class CoreDisplaySystem
-        Public Const TblName As String = "CoreDisplaySystem"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/CoreDisplayUser.vb
-Namespace Schema
-    Partial Class CoreDisplayUser
-        Public Const TblName As String = "CoreDisplayUser"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/MMActiveCall.vb
-Namespace Schema
-    Partial Class MMActiveCall
-        Public Const TblName As String = "MMActiveCall"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
@@ -612,118 +499,11 @@ Namespace Schema
     End Class
 End Namespace
 
-' Schema/MMDialPatternDeviceAssoc.vb
-Namespace Schema
-    Partial Class MMDialPatternDeviceAssoc
-        Public Const TblName As String = "MMDialPatternDeviceAssoc"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/MMEventLog.vb
-Namespace Schema
-    Partial Class MMEventLog
-        Public Const TblName As String = "MMEventLog"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
 ' Schema/MMSecurityLevel.vb
 Namespace Schema
     Partial Class MMSecurityLevel
         Public Const TblName As String = "MMSecurityLevel"
         Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/MissingUnbilledCallRecordAccounts.2.vb
-Namespace Schema
-    Partial Class View
-        Partial Class MissingUnbilledCallRecordAccounts
-            Public Const ViewNameShared As String = "MissingUnbilledCallRecordAccounts"
-        End Class
-    End Class
-End Namespace
-
-' Schema/PhoneBookSearchFrequentListingTag.vb
-Namespace Schema
-    Partial Class PhoneBookSearchFrequentListingTag
-        Public Const TblName As String = "PhoneBookSearchFrequentListingTag"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/PreventiveMaintenanceJobHardwareAssoc.vb
-Namespace Schema
-    Partial Class PreventiveMaintenanceJobHardwareAssoc
-        Public Const TblName As String = "PreventiveMaintenanceJobHardwareAssoc"
-    End Class
-End Namespace
-
-' Schema/PreventiveMaintenanceJobStandardSetDeviceAssoc.vb
-Namespace Schema
-    Partial Class PreventiveMaintenanceJobStandardSetDeviceAssoc
-        Public Const TblName As String = "PreventiveMaintenanceJobStandardSetDeviceAssoc"
-    End Class
-End Namespace
-
-' Schema/ReportTemplateBandField.vb
-Namespace Schema
-    Partial Class ReportTemplateBandField
-        Public Const TblName As String = "ReportTemplateBandField"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/Schema.CircuitNameTemplate.vb
-Namespace Schema
-    Partial Class CircuitNameTemplate
-        Public Const TblName As String = "CircuitNameTemplate"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SecurityMonitor.vb
-Namespace Schema
-    Partial Class SecurityMonitor
-        Public Const TblName As String = "SecurityMonitor"
-    End Class
-End Namespace
-
-' Schema/ServiceManagerCancellation.vb
-Namespace Schema
-    Partial Class ServiceManagerCancellation
-        Public Const TblName As String = "ServiceManagerCancellation"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/ServiceManagerLoggingDetail.vb
-Namespace Schema
-    Partial Class ServiceManagerLoggingDetail
-        Public Const TblName As String = "ServiceManagerLoggingDetail"
-    End Class
-End Namespace
-
-' Schema/ServiceManagerRunTime.vb
-Namespace Schema
-    Partial Class ServiceManagerRunTime
-        Public Const TblName As String = "ServiceManagerRunTime"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SetTemplateBtnFeatureDecision.vb
-Namespace Schema
-    Partial Class SetTemplateBtnFeatureDecision
-        Public Const TblName As String = "SetTemplateBtnFeatureDecision"
-    End Class
-End Namespace
-
-' Schema/SetTemplateButtonFeature.vb
-Namespace Schema
-    Partial Class SetTemplateButtonFeature
-        Public Const TblName As String = "SetTemplateButtonFeature"
     End Class
 End Namespace
 
@@ -735,121 +515,11 @@ Namespace Schema
     End Class
 End Namespace
 
-' Schema/SwitchHuntGroupMemberBase.vb
-Namespace Schema
-    Partial Class SwitchHuntGroupMemberBase
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchIntercomGroupMemberBase.vb
-Namespace Schema
-    Partial Class SwitchIntercomGroupMemberBase
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchOfficeHuntGroupMemberBase.vb
-Namespace Schema
-    Partial Class SwitchOfficeHuntGroupMemberBase
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchPackageBySoftwareLoad.vb
-Namespace Schema
-    Partial Class SwitchPackageBySoftwareLoad
-        Public Const TblName As String = "SwitchPackageBySoftwareLoad"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchPortCaptureDetail.vb
-Namespace Schema
-    Partial Class SwitchPortCaptureDetail
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchScriptCode.vb
-Namespace Schema
-    Partial Class SwitchScriptCode
-        Public Const TblName As String = "SwitchScriptCode"
-    End Class
-End Namespace
-
-' Schema/SwitchScriptParameter.vb
-Namespace Schema
-    Partial Class SwitchScriptParameter
-        Public Const TblName As String = "SwitchScriptParameter"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchScriptParameter.vb
-Namespace Schema
-    Partial Class SwitchScriptWorkFlowAssociation
-        Public Const TblName As String = "SwitchScriptWorkFlowAssociation"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchScriptParameter.vb
-Namespace Schema
-    Partial Class SwitchScriptWorkFlowAssociationFld
-        Public Const TblName As String = "SwitchScriptWorkFlowAssociationFld"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchSyncDaily.vb
-Namespace Schema
-    Partial Class SwitchSyncDaily
-        Public Const TblName As String = "SwitchSyncDaily"
-    End Class
-End Namespace
-
-' Schema/SwitchSyncLogDetails.vb
-Namespace Schema
-    Partial Class SwitchSyncLogDetails
-        Public Const TblName As String = "SwitchSyncLogDetails"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/SwitchSyncWeekly.vb
-Namespace Schema
-    Partial Class SwitchSyncWeekly
-        Public Const TblName As String = "SwitchSyncWeekly"
-    End Class
-End Namespace
-
-' Schema/SystemMetadataAssociation.vb
-Namespace Schema
-    Partial Class SystemMetadataAssociation
-        Public Const TblName As String = "SystemMetadataAssociation"
-    End Class
-End Namespace
-
-' Schema/SystemMetadataAssociationPending.vb
-Namespace Schema
-    Partial Class SystemMetadataAssociationPending
-        Public Const TblName As String = "SystemMetadataAssociationPending"
-    End Class
-End Namespace
-
-' Schema/SystemMetadataLibrary.vb
-Namespace Schema
-    Partial Class SystemMetadataLibrary
-        Public Const TblName As String = "SystemMetadataLibrary"
-    End Class
-End Namespace
-
 ' Schema/SystemSchema_StoredData.ClassicMenusByUser.vb
 Namespace Schema
     Partial Class ClassicMenusByUser
         Partial Class ClassicMenus
-            Public Const TblName As String = "ClassicMenus"
+            Public Const TblName As String = "ClassicMenusByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class
@@ -859,7 +529,7 @@ End Namespace
 Namespace Schema
     Partial Class FavoriteMenusByUser
         Partial Class FavoriteMenus
-            Public Const TblName As String = "FavoriteMenus"
+            Public Const TblName As String = "FavoriteMenusByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class
@@ -869,7 +539,7 @@ End Namespace
 Namespace Schema
     Partial Class RecentRecordsByUser
         Partial Class RecentRecords
-            Public Const TblName As String = "RecentRecords"
+            Public Const TblName As String = "RecentRecordsByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class
@@ -879,7 +549,7 @@ End Namespace
 Namespace Schema
     Partial Class ShortcutsByUser
         Partial Class Shortcuts
-            Public Const TblName As String = "Shortcuts"
+            Public Const TblName As String = "ShortcutsByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class
@@ -901,78 +571,6 @@ Namespace Schema
     End Class
 End Namespace
 
-' Schema/TDMToVoipProjectErrors.vb
-Namespace Schema
-    Partial Class TDMToVoipProjectErrors
-        Public Const TblName As String = "TDMToVoipProjectErrors"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/TDMToVoipProjectLogItems.vb
-Namespace Schema
-    Partial Class TDMToVoipProjectLogItems
-        Public Const TblName As String = "TDMToVoipProjectLogItems"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/UM8700MailboxCallProcessor.vb
-Namespace Schema
-    Partial Class UM8700MailboxCallProcessor
-        Public Const TblName As String = "UM8700MailboxCallProcessor"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/UM8700MailboxSubscriber.vb
-Namespace Schema
-    Partial Class UM8700MailboxDistributionList
-        Public Const TblName As String = "UM8700MailboxDistributionList"
-    End Class
-End Namespace
-
-' Schema/UM8700MailboxSubscriber.vb
-Namespace Schema
-    Partial Class UM8700MailboxSubscriber
-        Public Const TblName As String = "UM8700MailboxSubscriber"
-    End Class
-End Namespace
-
-' Schema/UM8700PasswordReset.vb
-Namespace Schema
-    Partial Class UM8700PasswordReset
-        Public Const TblName As String = "UM8700PasswordReset"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/UserActivityLogPrimaryRecord.vb
-Namespace Schema
-    Partial Class UserActivityLogPrimaryRecord
-        Public Const TblName As String = "UserActivityLogPrimaryRecord"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/VendorInvoiceExchangeRate.vb
-Namespace Schema
-    Partial Class VendorInvoiceExchangeRate
-        Public Const TblName As String = "VendorInvoiceExchangeRate"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-
-' Schema/View.BillingUncertifiedBillsList.vb
-Namespace Schema
-    Partial Class View
-        Partial Class BillingUncertifiedBillsList
-            Public Const ViewNameShared As String = "BillingUncertifiedBillsList"
-            Private m_DbFields As DBFieldCollection
-        End Class
-    End Class
-End Namespace
-
 ' Schema/WorkTicketGroup.vb
 Namespace Schema
     Partial Class WorkTicketGroup
@@ -980,12 +578,3 @@ Namespace Schema
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
-
-' Schema/WorkTicketGroupAssoc.vb
-Namespace Schema
-    Partial Class WorkTicketGroupAssoc
-        Public Const TblName As String = "WorkTicketGroupAssoc"
-        Private m_DbFields As DBFieldCollection
-    End Class
-End Namespace
-

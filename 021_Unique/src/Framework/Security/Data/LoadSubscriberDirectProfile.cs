@@ -36,7 +36,15 @@ namespace Unique.Framework.Security.Data
             if (!dtoSubscriber.ProfileGUID.HasValue || dtoSubscriber.ProfileGUID.Value == Guid.Empty)
                 return;
 
-            Guid profileGuid = dtoSubscriber.ProfileGUID.Value;
+            this.AddProfile(userModel, dtoSubscriber.ProfileGUID.Value);
+        }
+
+        /// <summary>
+        /// Adds one profile's rights and associations to the user; a missing or disabled profile
+        /// adds nothing.
+        /// </summary>
+        public void AddProfile(UserPrivileges userModel, Guid profileGuid)
+        {
             Unique.DTO.Table.ProfileMain.DTOBasic dtoProfile = this.CmdLoadProfile.TryLoadDataByGuid(profileGuid);
             if (dtoProfile == null || dtoProfile.Disabled)
                 return;

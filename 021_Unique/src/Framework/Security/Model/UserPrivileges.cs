@@ -20,6 +20,7 @@ namespace Unique.Framework.Security.Model
             OrgAssoc = new HashSet<Guid>();
             AccountAssoc = new HashSet<Guid>();
             WorkCenters = new HashSet<Guid>();
+            BetaFeatures = new BetaFeatures();
         }
 
         public Guid UserGUID { get; set; }
@@ -31,6 +32,7 @@ namespace Unique.Framework.Security.Model
         public string UserSource { get; set; }
         public string Source { get; set; }
         public DateTime DateTimeLoaded { get; set; }
+        public Unique.Utilities.ByRefObject DateLastChanged { get; set; }
         public string PreviousLoginLocation { get; set; }
         public DateTime? PreviousLoginDate { get; set; }
         public bool ResetPassword { get; set; }
@@ -47,6 +49,7 @@ namespace Unique.Framework.Security.Model
         public HashSet<Guid> OrgAssoc { get; private set; }
         public HashSet<Guid> AccountAssoc { get; private set; }
         public HashSet<Guid> WorkCenters { get; private set; }
+        public BetaFeatures BetaFeatures { get; private set; }
 
         /// <summary>The sites of every profile the user holds.</summary>
         public HashSet<Guid> SiteAssoc

@@ -390,5 +390,24 @@ namespace Unique.Lib.Model.Display
             get { return _Subscriber_Date_5; }
             set { _Subscriber_Date_5 = value; MarkColumnModified("Subscriber_Date_5"); }
         }
+
+        /// <summary>A subscriber that is not on record is neither authorized nor allowed, and counts as disabled.</summary>
+        public static bool IsAuthorized(Guid subscriberGuid)
+        {
+            SubscriberMain subscriber = FirstOrDefault("WHERE GUID = @0", subscriberGuid);
+            return subscriber != null && subscriber.Authorized.GetValueOrDefault();
+        }
+
+        public static bool IsDisabled(Guid subscriberGuid)
+        {
+            SubscriberMain subscriber = FirstOrDefault("WHERE GUID = @0", subscriberGuid);
+            return subscriber == null || subscriber.Disabled.GetValueOrDefault();
+        }
+
+        public static bool IsAllowed(Guid subscriberGuid)
+        {
+            SubscriberMain subscriber = FirstOrDefault("WHERE GUID = @0", subscriberGuid);
+            return subscriber != null && subscriber.Authorized.GetValueOrDefault() && !subscriber.Disabled.GetValueOrDefault();
+        }
     }
 }
