@@ -5,4 +5,6 @@ Public Enum EnumSortOption
     Unsorted = 0
     Alphabetical = 1
     Numerical = 2
+    ValuesAlphabetically = Alphabetical
+    KeysNumericalOrder = Numerical
 End Enum

@@ -35,7 +35,7 @@ Namespace Display
 
         Public Shared Sub SetColumnToDateAndTime(dc As Data.DataColumn)
 
-            ColumnDataFormat(dc) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateTime
+            ColumnDataFormat(dc) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateAndTime
 
         End Sub
 

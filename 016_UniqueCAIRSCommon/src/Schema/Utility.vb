@@ -9,7 +9,7 @@ Imports Unique.Utilities
 Imports System.IO
 Imports System.Text
 Imports System.Reflection
-Imports Unique.Cairs.APIBase.StoredProcedure
+Imports Unique.CAIRS.Common.Schema.StoredProcedure
 
 Namespace Schema
 
@@ -115,7 +115,7 @@ Namespace Schema
       Dim newDs As New DataSet
       Dim newTable As New DataTable(schema.TableOrViewName)
       newDs.Tables.Add(newTable)
-      Dim ddHelper As New Unique.CAIRS.Common.Schema.Helpers.DropdownHelper
+      Dim ddHelper As New Unique.CAIRS.Common.DropdownHelper
 
       For Each schemaField As DBField In schema.DataFields
         ' For each database View field, add a column to the datatable
@@ -182,7 +182,7 @@ Namespace Schema
       Dim iClsDbSchema As IClsDatabaseSchema = GetSchemaClassFromTableName(tableName)
       If iClsDbSchema Is Nothing Then Return Nothing
 
-      For Each dbfld As DBField In iClsDbSchema.DBFields
+      For Each dbfld As DBField In DirectCast(iClsDbSchema, IClsDataDefinition).DataFields
         If dbfld.PermName = fieldName Then Return dbfld.Relationship
       Next
       Return Nothing
@@ -198,7 +198,7 @@ Namespace Schema
       objSchema = System.Activator.CreateInstance(objType)
       Dim FncStandard As IClsDatabaseSchema
       FncStandard = CType(objSchema, IClsDatabaseSchema)
-      For Each dbfld As DBField In FncStandard.DBFields
+      For Each dbfld As DBField In DirectCast(FncStandard, IClsDataDefinition).DataFields
         If dbfld.PermName = fieldName Then Return dbfld
       Next
       Return Nothing
@@ -413,14 +413,14 @@ Namespace Schema
           ApplyBetaListToSchemaClass(FncStandard, lstBetaSchema)
           ' The check runs before the table is added, so an over-long name leaves dsNew holding
           ' only the tables that came before it.
-          If Len(FncStandard.TableName) > maxNameSize Then
-            Throw New ApplicationException("The table name, " & FncStandard.TableName & " is " & Len(FncStandard.TableName) & " characters long.  For DBMS compatibility, names longer than " & maxNameSize.ToString & " characters are not supported.")
+          If Len(DirectCast(FncStandard, IClsDataDefinition).TableOrViewName) > maxNameSize Then
+            Throw New ApplicationException("The table name, " & DirectCast(FncStandard, IClsDataDefinition).TableOrViewName & " is " & Len(DirectCast(FncStandard, IClsDataDefinition).TableOrViewName) & " characters long.  For DBMS compatibility, names longer than " & maxNameSize.ToString & " characters are not supported.")
           End If
-          Dim newTable As New DataTable(FncStandard.TableName)
-          Dim schemaFields As DBFieldCollection = FncStandard.DBFields
+          Dim newTable As New DataTable(DirectCast(FncStandard, IClsDataDefinition).TableOrViewName)
+          Dim schemaFields As DBFieldCollection = DirectCast(FncStandard, IClsDataDefinition).DataFields
           For Each fld As DBField In schemaFields
             If Len(fld.PermName) > maxNameSize Then
-              Throw New ApplicationException("The field name, " & fld.PermName & ", in table, " & FncStandard.TableName & " is " & Len(fld.PermName) & " characters long.  For DBMS compatibility, names longer than " & maxNameSize.ToString & " characters are not supported.")
+              Throw New ApplicationException("The field name, " & fld.PermName & ", in table, " & DirectCast(FncStandard, IClsDataDefinition).TableOrViewName & " is " & Len(fld.PermName) & " characters long.  For DBMS compatibility, names longer than " & maxNameSize.ToString & " characters are not supported.")
             End If
             ADOMod.CreateDBAddField(newTable, CType(fld, IDbField))
           Next
@@ -714,7 +714,7 @@ Namespace Schema
 
           'Now this view hasn't been ordered in, so lets add this view because all of its 
           'dependents have been ordred in in the proper order at this point.
-          hstOrderedViews.Add(viewToAdd.ViewName, viewToAdd(databaseType))
+          hstOrderedViews.Add(viewToAdd.ViewName, viewToAdd.CreateViewSelectQueryText(databaseType))
           ' The table value comes from the view's default property for this database type. lst
           ' records the same names in placement order, and callers read it back as
           ' inOrderLstViewNames.
@@ -744,7 +744,7 @@ Namespace Schema
           objSchema = CType(System.Activator.CreateInstance(thing), IClsDatabaseSchema)
 
           'Check to see if we should add this table based upon the schema settings for visibletouser.
-          If HideInvisibleTables AndAlso objSchema.VisibleToUser = False Then Continue For
+          If HideInvisibleTables AndAlso CBool(CallByName(objSchema, "VisibleToUser", CallType.Get)) = False Then Continue For
           ' The visibility filter runs before the beta list is applied. SortedDictionary.Add
           ' throws if two classes give the same TableName.
           If includeFieldCustomizationTable Then
@@ -752,12 +752,12 @@ Namespace Schema
             ApplyBetaListToSchemaClass(objSchema, lstBetaSchema)
             ' Keys sort with the default string comparer, so both data dictionaries list tables in
             ' this order.
-            sortedTables.Add(objSchema.TableName, objSchema)
+            sortedTables.Add(DirectCast(objSchema, IClsDataDefinition).TableOrViewName, objSchema)
           Else
             'only add non-FieldCustomization tables.
-            If Not objSchema.TableName.ToString.Equals("FieldCustomization") Then
+            If Not DirectCast(objSchema, IClsDataDefinition).TableOrViewName.ToString.Equals("FieldCustomization") Then
               ApplyBetaListToSchemaClass(objSchema, lstBetaSchema)
-              sortedTables.Add(objSchema.TableName, objSchema)
+              sortedTables.Add(DirectCast(objSchema, IClsDataDefinition).TableOrViewName, objSchema)
             End If
           End If
         Next
@@ -786,9 +786,9 @@ Namespace Schema
         ' and stays DBNull in every row.
         sortedTables = ListCAIRSTablesInArray(lstBetaSchema, lstProducts, HideVisibleTables, False)
         For Each KeyValue As KeyValuePair(Of String, IClsDatabaseSchema) In sortedTables
-          For Each resultDBF As DBField In KeyValue.Value.DBFields
+          For Each resultDBF As DBField In DirectCast(KeyValue.Value, IClsDataDefinition).DataFields
             Dim newrow As DataRow = newTable.NewRow
-            newrow("TableName") = KeyValue.Value.TableName
+            newrow("TableName") = DirectCast(KeyValue.Value, IClsDataDefinition).TableOrViewName
             newrow("FieldName") = resultDBF.NameInView
             newTable.Rows.Add(newrow)
           Next
@@ -838,11 +838,11 @@ Namespace Schema
           Dim schSource As IClsDatabaseSchema = kv.Value
           'Read Tables
 
-          Dim dt As DataTable = ds.Tables.Item(schSource.TableName)
+          Dim dt As DataTable = ds.Tables.Item(DirectCast(schSource, IClsDataDefinition).TableOrViewName)
           'Write a table separator
           fileHandle.Write(dt.TableName)
           fileHandle.Write(" : ")
-          fileHandle.WriteLine(schSource.Description)
+          fileHandle.WriteLine(CStr(CallByName(schSource, "Description", CallType.Get)))
 
           'Loop through columns
           For Each col As DataColumn In dt.Columns
@@ -863,7 +863,7 @@ Namespace Schema
             ' Required is the inverse of AllowDBNull, written as True or False.
             fileHandle.Write((Not col.AllowDBNull).ToString)
             fileHandle.Write(vbTab)
-            fileHandle.Write(schSource.DBFields(col.ColumnName).FieldDescription)
+            fileHandle.Write(DirectCast(schSource, IClsDataDefinition).DataFields(col.ColumnName).FieldDescription)
             fileHandle.WriteLine("")
           Next
           fileHandle.WriteLine("")
@@ -938,7 +938,7 @@ Namespace Schema
       Private Sub GenerateDataDictionary_DoWork_HTML_Contents_WriteTableLink(ByVal c_titleSuffix As String, fileHandle As StreamWriter, schTable As IClsDatabaseSchema)
         ' The link target is "#" plus the table name. The details section writes a link to "#"
         ' plus table name plus suffix.
-        fileHandle.Write(HTMLCode.Elements.HyperLink("#" & schTable.TableName, schTable.TableName & c_titleSuffix, schTable.TableName, True))
+        fileHandle.Write(HTMLCode.Elements.HyperLink("#" & DirectCast(schTable, IClsDataDefinition).TableOrViewName, DirectCast(schTable, IClsDataDefinition).TableOrViewName & c_titleSuffix, DirectCast(schTable, IClsDataDefinition).TableOrViewName, True))
         fileHandle.WriteLine("<br />")
       End Sub
 
@@ -949,17 +949,17 @@ Namespace Schema
           Dim schSource As IClsDatabaseSchema = kv.Value
           'Read Tables
 
-          dt = ds.Tables(schSource.TableName)
+          dt = ds.Tables(DirectCast(schSource, IClsDataDefinition).TableOrViewName)
           Dim schTable As IClsDatabaseSchema = kv.Value
 
           'Write a table separator
           fileHandle.Write(HTMLCode.StartTag("p", Nothing))
           fileHandle.Write(HTMLCode.StartTag("H3", Nothing))
-          fileHandle.Write(HTMLCode.Elements.HyperLink("#" & dt.TableName & c_titleSuffix, dt.TableName, schSource.TableName & " Table", True))
+          fileHandle.Write(HTMLCode.Elements.HyperLink("#" & dt.TableName & c_titleSuffix, dt.TableName, DirectCast(schSource, IClsDataDefinition).TableOrViewName & " Table", True))
           fileHandle.Write(HTMLCode.EndTag("H3"))
           fileHandle.WriteLine(HTMLCode.EndTag("p"))
 
-          fileHandle.Write(schTable.Description)
+          fileHandle.Write(CStr(CallByName(schTable, "Description", CallType.Get)))
           fileHandle.WriteLine("<br />")
 
           GenerateDataDictionary_DoWork_HTML_TableDetails_Fields(fileHandle, dt, schTable)
@@ -1008,7 +1008,7 @@ Namespace Schema
           If col.ColumnName = "GUID" Then
             fileHandle.Write(HTMLCode.FullTag("td", "Uniquely identifies each record in this table", Nothing))
           Else
-            fileHandle.Write(HTMLCode.FullTag("td", relatedClass.DBFields(col.ColumnName).FieldDescription, Nothing))
+            fileHandle.Write(HTMLCode.FullTag("td", DirectCast(relatedClass, IClsDataDefinition).DataFields(col.ColumnName).FieldDescription, Nothing))
           End If
           fileHandle.WriteLine(HTMLCode.EndTag("tr"))
         Next
@@ -1019,8 +1019,8 @@ Namespace Schema
           ' The Try is per column, so a column that fails the lookup skips only its own value
           ' table.
           Try
-            If relatedClass.DBFields(col.ColumnName).DropdownManager IsNot Nothing Then
-              If relatedClass.DBFields(col.ColumnName).DropdownManager.EnumType IsNot Nothing Then
+            If DirectCast(relatedClass, IClsDataDefinition).DataFields(col.ColumnName).DropdownManager IsNot Nothing Then
+              If DirectCast(relatedClass, IClsDataDefinition).DataFields(col.ColumnName).DropdownManager.EnumType IsNot Nothing Then
                 fileHandle.Write(HTMLCode.StartTag("p", Nothing))
                 fileHandle.Write(HTMLCode.StartTag("H3", Nothing))
                 fileHandle.Write(col.ColumnName)
@@ -1034,8 +1034,8 @@ Namespace Schema
                 fileHandle.WriteLine(HTMLCode.EndTag("tr"))
                 ' GetValues and GetNames both come back sorted by value, so the same index pairs a
                 ' value with its name.
-                Dim values As Array = [Enum].GetValues(relatedClass.DBFields(col.ColumnName).DropdownManager.EnumType)
-                Dim names As String() = [Enum].GetNames(relatedClass.DBFields(col.ColumnName).DropdownManager.EnumType)
+                Dim values As Array = [Enum].GetValues(DirectCast(relatedClass, IClsDataDefinition).DataFields(col.ColumnName).DropdownManager.EnumType)
+                Dim names As String() = [Enum].GetNames(DirectCast(relatedClass, IClsDataDefinition).DataFields(col.ColumnName).DropdownManager.EnumType)
                 For index As Integer = 0 To names.Length - 1
                   Dim value As [Object] = values.GetValue(index)
                   Dim strValue As String
@@ -1373,20 +1373,20 @@ Namespace Schema
     End Function
 
     ''' <summary>Sets the primary record query properties to defaults.  If you need other fields to look up, add them after the default primary query fields are retrieved.</summary>
-    Public Shared Sub SetPrimaryRecordQuery_DefaultProperties(ByRef p_query As Unique.CAIRS.Common.Schema.Helpers.QueryConstructor, p_srcSchemaRef As IClsPrimaryRecordInExternalTable, Optional p_setDefaultSelectFields As Boolean = True, Optional p_setDefaultFirstTable As Boolean = True)
+    Public Shared Sub SetPrimaryRecordQuery_DefaultProperties(ByRef p_query As Unique.CAIRS.Common.QueryConstructor, p_srcSchemaRef As IClsPrimaryRecordInExternalTable, Optional p_setDefaultSelectFields As Boolean = True, Optional p_setDefaultFirstTable As Boolean = True)
       ' Defaults are appended to the existing list and never cleared, so calling this twice adds
       ' the two fields twice.
       If p_setDefaultSelectFields Then
-        If p_query.SelectFieldList Is Nothing Then p_query.SelectFieldList = New List(Of Unique.CAIRS.Common.Schema.Helpers.QueryConstructor.FieldWrapper)
+        If p_query.SelectFieldList Is Nothing Then p_query.SelectFieldList = New List(Of Unique.CAIRS.Common.QueryConstructor.FieldWrapper)
         With p_query.SelectFieldList
           ' The GUID field is qualified with the source table name, but the external primary field
           ' is not. p_srcSchemaRef must also implement IClsDataDefinition, or DirectCast throws.
-          .Add(New Unique.CAIRS.Common.Schema.Helpers.QueryConstructor.FieldWrapper(p_srcSchemaRef.FnGUIDField, DirectCast(p_srcSchemaRef, IClsDataDefinition).TableOrViewName, Nothing, Nothing))
-          .Add(New Unique.CAIRS.Common.Schema.Helpers.QueryConstructor.FieldWrapper(p_srcSchemaRef.FnExternalPrimaryRecordField, Nothing, Nothing, Nothing))
+          .Add(New Unique.CAIRS.Common.QueryConstructor.FieldWrapper(p_srcSchemaRef.FnGUIDField, DirectCast(p_srcSchemaRef, IClsDataDefinition).TableOrViewName, Nothing, Nothing))
+          .Add(New Unique.CAIRS.Common.QueryConstructor.FieldWrapper(p_srcSchemaRef.FnExternalPrimaryRecordField, Nothing, Nothing, Nothing))
         End With
       End If
 
-      If p_setDefaultFirstTable Then p_query.FirstTable = New Unique.CAIRS.Common.Schema.Helpers.QueryConstructor.TableWrapper(DirectCast(p_srcSchemaRef, IClsDataDefinition).TableOrViewName, Nothing)
+      If p_setDefaultFirstTable Then p_query.FirstTable = New Unique.CAIRS.Common.QueryConstructor.TableWrapper(DirectCast(p_srcSchemaRef, IClsDataDefinition).TableOrViewName, Nothing)
     End Sub
 
     ''' <summary>
