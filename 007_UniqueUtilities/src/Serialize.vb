@@ -1,10 +1,9 @@
 Imports System.IO
-Imports System.IO.Compression
 Imports System.Runtime.Serialization.Formatters.Binary
 
 ''' <summary>
 ''' Turns objects and ModelStates into bytes and back with the binary formatter. A ModelState may
-''' be GZip-compressed; DeserializeModelState reads either form.
+''' be compressed by CompressionHelper; DeserializeModelState reads either form.
 ''' </summary>
 Public Class Serialize
 
@@ -26,23 +25,13 @@ Public Class Serialize
     Public Function SerializeModelState(ByVal p_modelState As ModelState, ByVal compress As Boolean) As Byte()
         Dim bytes As Byte() = SerializeBinary(p_modelState)
         If Not compress Then Return bytes
-        Using ms As New MemoryStream()
-            Using gz As New GZipStream(ms, CompressionMode.Compress)
-                gz.Write(bytes, 0, bytes.Length)
-            End Using
-            Return ms.ToArray()
-        End Using
+        Return CompressionHelper.Compress(bytes)
     End Function
 
     Public Function DeserializeModelState(ByVal bytes As Byte()) As ModelState
         ' GZip data starts with 1F 8B; anything else is the plain binary form.
         If bytes.Length > 1 AndAlso bytes(0) = &H1F AndAlso bytes(1) = &H8B Then
-            Using gz As New GZipStream(New MemoryStream(bytes), CompressionMode.Decompress)
-                Using ms As New MemoryStream()
-                    gz.CopyTo(ms)
-                    bytes = ms.ToArray()
-                End Using
-            End Using
+            bytes = CompressionHelper.Decompress(bytes)
         End If
         Return DirectCast(DeserializeBinary(bytes), ModelState)
     End Function
