@@ -19,15 +19,15 @@ Partial Class CAIRSDetailsListForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents GridSearchControl1 As CAIRS.ControlUtilities.GridSearchControl
-    Friend WithEvents GridControl1 As CAIRS.ControlUtilities.GridControl
+    Friend WithEvents GridSearchControl1 As CAIRS.GridSearchControl
+    Friend WithEvents GridControl1 As CAIRS.GridControl
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-		Me.GridSearchControl1 = New CAIRS.ControlUtilities.GridSearchControl()
-		Me.GridControl1 = New CAIRS.ControlUtilities.GridControl()
+		Me.GridSearchControl1 = New CAIRS.GridSearchControl()
+		Me.GridControl1 = New CAIRS.GridControl()
 		Me.SuspendLayout()
 		'
 		'GridSearchControl1

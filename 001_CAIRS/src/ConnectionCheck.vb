@@ -297,7 +297,7 @@ Public Class LoginWeb
 
     Friend Sub LoadCertificate()
         Dim saveForm As New FrmSaveCertificate(_webService)
-        Dim selectedCert As Security.Cryptography.X509Certificates.X509Certificate2 = GetSelectedCert()
+        Dim selectedCert As System.Security.Cryptography.X509Certificates.X509Certificate2 = GetSelectedCert()
 
         ' Nothing when the user picks no certificate. The caller retries regardless.
         If selectedCert IsNot Nothing Then
@@ -306,11 +306,11 @@ Public Class LoginWeb
 
     End Sub
 
-    Private Function GetSelectedCert() As Security.Cryptography.X509Certificates.X509Certificate2
-        Dim cert As Security.Cryptography.X509Certificates.X509Certificate2
-        Dim certCol As Security.Cryptography.X509Certificates.X509Certificate2Collection = GetCertCollection()
+    Private Function GetSelectedCert() As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Dim cert As System.Security.Cryptography.X509Certificates.X509Certificate2
+        Dim certCol As System.Security.Cryptography.X509Certificates.X509Certificate2Collection = GetCertCollection()
         RemoveCertificatesNotForClientAuthentication(certCol)
-        Dim selCert As Security.Cryptography.X509Certificates.X509Certificate2Collection = Security.Cryptography.X509Certificates.X509Certificate2UI.SelectFromCollection(certCol, "Certificates", "Please select a certificate..", Security.Cryptography.X509Certificates.X509SelectionFlag.SingleSelection)
+        Dim selCert As System.Security.Cryptography.X509Certificates.X509Certificate2Collection = System.Security.Cryptography.X509Certificates.X509Certificate2UI.SelectFromCollection(certCol, "Certificates", "Please select a certificate..", System.Security.Cryptography.X509Certificates.X509SelectionFlag.SingleSelection)
         If selCert.Count = 0 Then Return Nothing
 
         cert = selCert.Item(0)
@@ -320,12 +320,12 @@ Public Class LoginWeb
     End Function
 
 
-    Private Function GetCertCollection() As Security.Cryptography.X509Certificates.X509Certificate2Collection
+    Private Function GetCertCollection() As System.Security.Cryptography.X509Certificates.X509Certificate2Collection
         ' This is the current user's personal store. OpenExistingOnly makes Open throw rather than
         ' create the store.
-        Dim store As New Security.Cryptography.X509Certificates.X509Store("my", Security.Cryptography.X509Certificates.StoreLocation.CurrentUser)
+        Dim store As New System.Security.Cryptography.X509Certificates.X509Store("my", System.Security.Cryptography.X509Certificates.StoreLocation.CurrentUser)
         Try
-            store.Open(Security.Cryptography.X509Certificates.OpenFlags.ReadWrite Or Security.Cryptography.X509Certificates.OpenFlags.OpenExistingOnly)
+            store.Open(System.Security.Cryptography.X509Certificates.OpenFlags.ReadWrite Or System.Security.Cryptography.X509Certificates.OpenFlags.OpenExistingOnly)
             Return store.Certificates
         Finally
             store.Close()
@@ -336,18 +336,18 @@ Public Class LoginWeb
     ''' Keeps only certificates whose enhanced key usage lists client authentication. Certificates
     ''' without that extension are removed too. The passed collection is changed in place.
     ''' </summary>
-    Private Sub RemoveCertificatesNotForClientAuthentication(ByVal certCollection As Security.Cryptography.X509Certificates.X509Certificate2Collection)
+    Private Sub RemoveCertificatesNotForClientAuthentication(ByVal certCollection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection)
 
-        Dim certListToRemove As New List(Of Security.Cryptography.X509Certificates.X509Certificate2)
+        Dim certListToRemove As New List(Of System.Security.Cryptography.X509Certificates.X509Certificate2)
 
-        Dim Cert As Security.Cryptography.X509Certificates.X509Certificate2
+        Dim Cert As System.Security.Cryptography.X509Certificates.X509Certificate2
         For Each Cert In certCollection
             Dim ClientAuthFound As Boolean = False
-            Dim extension As Security.Cryptography.X509Certificates.X509Extension
+            Dim extension As System.Security.Cryptography.X509Certificates.X509Extension
             For Each extension In Cert.Extensions
-                Dim ekuExt = TryCast(extension, Security.Cryptography.X509Certificates.X509EnhancedKeyUsageExtension)
+                Dim ekuExt = TryCast(extension, System.Security.Cryptography.X509Certificates.X509EnhancedKeyUsageExtension)
                 If ekuExt IsNot Nothing Then
-                    Dim oid As Security.Cryptography.Oid
+                    Dim oid As System.Security.Cryptography.Oid
                     For Each oid In ekuExt.EnhancedKeyUsages
                         If oid.Value = "1.3.6.1.5.5.7.3.2" Then  'This is the Value of the object identifier for Client Authentication
                             ClientAuthFound = True
@@ -363,7 +363,7 @@ Public Class LoginWeb
 
         ' Removed after the scan because the collection cannot change while it is being
         ' enumerated.
-        Dim removeCert As Security.Cryptography.X509Certificates.X509Certificate2
+        Dim removeCert As System.Security.Cryptography.X509Certificates.X509Certificate2
         For Each removeCert In certListToRemove
             certCollection.Remove(removeCert)
         Next

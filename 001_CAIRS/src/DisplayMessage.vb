@@ -32,7 +32,7 @@ Public Class DisplayMessage
         Else
             ' If Settings is Nothing, the null-conditional makes hide Nothing. The next line then
             ' turns that into False, which shows the technical-details toolbar.
-            Dim hide = Unique.Framework.SystemSetting.Data.ApplicationData.Settings?.GetBool("Hide Technical Details In Errors")
+            Dim hide = Unique.Framework.SystemSetting.Data.ApplicationData.Settings?.GetBool("Hide Technical Details In Errors", False)
             Dim hideData As Boolean = hide.GetValueOrDefault(False)
             Dim err As New ExceptionMessageBox(ex, ExceptionMessageBoxButtons.OK, icon)
             ' When the setting is True, the toolbar is hidden, so users cannot copy or expand the
@@ -59,7 +59,7 @@ Public Class DisplayMessage
         End If
         ' The settings lookup runs on the fall-through path too, so a suppressed non-OK call still
         ' reads the setting before showing the dialog.
-        Dim hide = Unique.Framework.SystemSetting.Data.ApplicationData.Settings?.GetBool("Hide Technical Details In Errors")
+        Dim hide = Unique.Framework.SystemSetting.Data.ApplicationData.Settings?.GetBool("Hide Technical Details In Errors", False)
         Dim hideData As Boolean = hide.GetValueOrDefault(False)
         Dim err As New ExceptionMessageBox(ex, ExceptionMessageBoxButtons.OK, icon)
         err.ShowToolBar = Not hideData
@@ -476,7 +476,7 @@ ByVal caption As String) As DialogResult
         htmlBox.Location = location
         htmlBox.WindowState = windowState
         htmlBox.ShowMenuBar = showMenuBar
-        htmlBox.HTML = HTML
+        htmlBox.HtmlText = HTML
 
         ' ShowDialog with a Nothing owner falls back to the active window as owner.
         If isDialog Then

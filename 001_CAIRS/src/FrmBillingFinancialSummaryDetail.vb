@@ -130,7 +130,7 @@ Class FrmBillingFinancialSummaryDetail
     Private Function SiteSearchGroup(ByVal dtSiteAssoc As DataTable) As Search.Group
         ' OR group with one item per associated site, so a row matches if its site is any of them.
         ' The caller ANDs this with the date group.
-        Dim grpSearchSites As New Search.Group(SearchOperator.OR_Operator)
+        Dim grpSearchSites As New Search.Group(SearchOperator.[OR])
         Dim schSiteAssoc As New Unique.CAIRS.Common.Schema.UFSummaryProjectSiteAssoc
         Dim fieldSiteGuid As String = schSiteAssoc.Fn(Unique.CAIRS.Common.Schema.UFSummaryProjectSiteAssoc.Fields.SiteGUID)
 

@@ -32,7 +32,7 @@ Partial Class FrmBulkPhoneSearchTagDetail
         Dim DockAreaPane3 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("a0014862-07fb-41ea-be66-f421e020d39a"))
         Dim DockAreaPane4 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("c5ecb896-5970-450b-98ff-34e2d4271f84"))
         Me.grpSearch = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.amcSearch = New UniqueWPFToolKit.AddModifyDisplayControl()
+        Me.amcSearch = New CAIRS.AddModifyDisplayControl()
         Me.grpFrequentNumbers = New Infragistics.Win.Misc.UltraGroupBox()
         Me.ElementHost1 = New System.Windows.Forms.Integration.ElementHost()
         Me.FrequentListingsControl1 = New Unique.CAIRS.WPF.PhoneBook.FrequentListingsControl()
@@ -358,7 +358,7 @@ Partial Class FrmBulkPhoneSearchTagDetail
     Friend WithEvents DockableWindow3 As Infragistics.Win.UltraWinDock.DockableWindow
     Friend WithEvents WindowDockingArea8 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents DockableWindow1 As Infragistics.Win.UltraWinDock.DockableWindow
-    Friend WithEvents amcSearch As UniqueWPFToolKit.AddModifyDisplayControl
+    Friend WithEvents amcSearch As CAIRS.AddModifyDisplayControl
     Friend WithEvents grdResults As GridControl
     Friend WithEvents ElementHost1 As System.Windows.Forms.Integration.ElementHost
     Friend FrequentListingsControl1 As Unique.CAIRS.WPF.PhoneBook.FrequentListingsControl

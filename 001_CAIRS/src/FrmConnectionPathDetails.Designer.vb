@@ -34,10 +34,10 @@ Partial Class FrmConnectionPathDetails
     Dim DockAreaPane4 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("9de47499-fe73-4e78-848f-a782ee46d93d"))
     Dim DockAreaPane5 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("f0ad4d5f-b2db-4025-9244-d26779561797"))
     Me.amcSubFormDerived = New CAIRS.AddModifyDisplayControl
-    Me.grdAssignmentList = New CAIRS.ControlUtilities.GridTreeController.GridControl
+    Me.grdAssignmentList = New CAIRS.GridControl
     Me.grpAppearances = New Infragistics.Win.Misc.UltraGroupBox
-    Me.grdPathAppearances = New CAIRS.ControlUtilities.GridTreeController.GridControl
-    Me.GridSearchControl1 = New CAIRS.ControlUtilities.GridTreeController.GridSearchControl
+    Me.grdPathAppearances = New CAIRS.GridControl
+    Me.GridSearchControl1 = New CAIRS.GridSearchControl
     Me.UltraDockManager1 = New Infragistics.Win.UltraWinDock.UltraDockManager(Me.components)
     Me._FrmGenericEditDetailsUnpinnedTabAreaLeft = New Infragistics.Win.UltraWinDock.UnpinnedTabArea
     Me._FrmGenericEditDetailsUnpinnedTabAreaRight = New Infragistics.Win.UltraWinDock.UnpinnedTabArea
@@ -339,8 +339,8 @@ Partial Class FrmConnectionPathDetails
     Me.ResumeLayout(False)
 
   End Sub
-  Friend WithEvents grdPathAppearances As ControlUtilities.GridTreeController.GridControl
-  Friend WithEvents GridSearchControl1 As ControlUtilities.GridTreeController.GridSearchControl
+  Friend WithEvents grdPathAppearances As CAIRS.GridControl
+  Friend WithEvents GridSearchControl1 As CAIRS.GridSearchControl
   Friend WithEvents amcSubFormDerived As AddModifyDisplayControl
   Friend WithEvents UltraDockManager1 As Infragistics.Win.UltraWinDock.UltraDockManager
   Friend WithEvents _FrmGenericEditDetailsAutoHideControl As Infragistics.Win.UltraWinDock.AutoHideControl
@@ -350,7 +350,7 @@ Partial Class FrmConnectionPathDetails
   Friend WithEvents _FrmGenericEditDetailsUnpinnedTabAreaLeft As Infragistics.Win.UltraWinDock.UnpinnedTabArea
   Friend WithEvents grpAppearances As Infragistics.Win.Misc.UltraGroupBox
   Friend WithEvents DockableWindow1 As Infragistics.Win.UltraWinDock.DockableWindow
-  Friend WithEvents grdAssignmentList As ControlUtilities.GridTreeController.GridControl
+  Friend WithEvents grdAssignmentList As CAIRS.GridControl
   Friend WithEvents DockableWindow3 As Infragistics.Win.UltraWinDock.DockableWindow
   Friend WithEvents WindowDockingArea7 As Infragistics.Win.UltraWinDock.WindowDockingArea
   Friend WithEvents WindowDockingArea3 As Infragistics.Win.UltraWinDock.WindowDockingArea

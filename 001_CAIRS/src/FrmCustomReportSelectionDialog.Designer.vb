@@ -22,8 +22,8 @@ Partial Class FrmCustomReportSelectionDialog
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.srchTemplates = New Unique.Cairs.GridSearchControl()
-        Me.grdTemplate = New Unique.Cairs.GridControl()
+        Me.srchTemplates = New CAIRS.GridSearchControl()
+        Me.grdTemplate = New CAIRS.GridControl()
         Me.grpCommands = New Infragistics.Win.Misc.UltraGroupBox()
         Me.btnCancel = New Infragistics.Win.Misc.UltraButton()
         Me.btnBuildReport = New Infragistics.Win.Misc.UltraButton()
@@ -107,8 +107,8 @@ Partial Class FrmCustomReportSelectionDialog
 
     End Sub
 
-    Friend WithEvents srchTemplates As Unique.Cairs.GridSearchControl
-    Friend WithEvents grdTemplate As Unique.Cairs.GridControl
+    Friend WithEvents srchTemplates As CAIRS.GridSearchControl
+    Friend WithEvents grdTemplate As CAIRS.GridControl
     Friend WithEvents grpCommands As Infragistics.Win.Misc.UltraGroupBox
     Friend WithEvents btnCancel As Infragistics.Win.Misc.UltraButton
     Friend WithEvents btnBuildReport As Infragistics.Win.Misc.UltraButton

@@ -35,14 +35,14 @@ Partial Class FrmCustomerCodeDetail
         Dim DockAreaPane6 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("843a52eb-b548-46c9-b426-4b4b40309b76"))
         Dim DockAreaPane7 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("b47594ce-ff5f-4b6c-b86d-ae82ba4e904a"))
         Me.grpAssignedNameOrNumber = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.grdAssignedNameOrNumber = New CAIRS.ControlUtilities.GridControl()
+        Me.grdAssignedNameOrNumber = New CAIRS.GridControl()
         Me.grpUnassigedNumber = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.grdUnassignedNumber = New CAIRS.ControlUtilities.GridControl()
-        Me.srchAvailable = New CAIRS.ControlUtilities.GridTreeController.GridSearchControl()
+        Me.grdUnassignedNumber = New CAIRS.GridControl()
+        Me.srchAvailable = New CAIRS.GridSearchControl()
         Me.grpRelatedAccounts = New Infragistics.Win.Misc.UltraGroupBox()
         Me.AccountManagementControl1 = New CAIRS.AccountManagementControl()
         Me.grpCustomerCodeDetail = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.amcCustomerCodeDetail = New CAIRS.ControlUtilities.AddModifyDisplayControl()
+        Me.amcCustomerCodeDetail = New CAIRS.AddModifyDisplayControl()
         Me.UltraDockManager1 = New Infragistics.Win.UltraWinDock.UltraDockManager(Me.components)
         Me._FrmGenericEditDetailsUnpinnedTabAreaLeft = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
         Me._FrmGenericEditDetailsUnpinnedTabAreaRight = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
@@ -470,10 +470,10 @@ Partial Class FrmCustomerCodeDetail
     Friend WithEvents grpAssignedNameOrNumber As Infragistics.Win.Misc.UltraGroupBox
     Friend WithEvents grpUnassigedNumber As Infragistics.Win.Misc.UltraGroupBox
     Friend WithEvents grpCustomerCodeDetail As Infragistics.Win.Misc.UltraGroupBox
-    Friend WithEvents amcCustomerCodeDetail As CAIRS.ControlUtilities.AddModifyDisplayControl
+    Friend WithEvents amcCustomerCodeDetail As CAIRS.AddModifyDisplayControl
     Friend WithEvents grpRelatedAccounts As Infragistics.Win.Misc.UltraGroupBox
-    Friend WithEvents grdAssignedNameOrNumber As ControlUtilities.GridControl
-    Friend WithEvents grdUnassignedNumber As ControlUtilities.GridControl
+    Friend WithEvents grdAssignedNameOrNumber As CAIRS.GridControl
+    Friend WithEvents grdUnassignedNumber As CAIRS.GridControl
     Friend WithEvents WindowDockingArea5 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents DockableWindow1 As Infragistics.Win.UltraWinDock.DockableWindow
     Friend WithEvents WindowDockingArea6 As Infragistics.Win.UltraWinDock.WindowDockingArea
@@ -485,7 +485,7 @@ Partial Class FrmCustomerCodeDetail
     Friend WithEvents WindowDockingArea2 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents WindowDockingArea3 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents WindowDockingArea4 As Infragistics.Win.UltraWinDock.WindowDockingArea
-    Friend WithEvents srchAvailable As ControlUtilities.GridTreeController.GridSearchControl
+    Friend WithEvents srchAvailable As CAIRS.GridSearchControl
     Friend WithEvents AccountManagementControl1 As AccountManagementControl
     Friend WithEvents UltraStatusBar1 As Infragistics.Win.UltraWinStatusBar.UltraStatusBar
 End Class

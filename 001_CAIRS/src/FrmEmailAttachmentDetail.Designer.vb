@@ -22,8 +22,8 @@ Partial Class FrmEmailAttachmentDetail
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.GridControl1 = New Unique.CAIRS.Common.GridControl
-        Me.amcSubFormDerived = New Unique.CAIRS.Common.AddModifyDisplayControl
+        Me.GridControl1 = New CAIRS.GridControl
+        Me.amcSubFormDerived = New CAIRS.AddModifyDisplayControl
         Me.SuspendLayout()
         '
         'GridControl1
@@ -69,6 +69,6 @@ Partial Class FrmEmailAttachmentDetail
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents GridControl1 As Unique.CAIRS.Common.GridControl
-    Friend WithEvents amcSubFormDerived As Unique.CAIRS.Common.AddModifyDisplayControl
+    Friend WithEvents GridControl1 As CAIRS.GridControl
+    Friend WithEvents amcSubFormDerived As CAIRS.AddModifyDisplayControl
 End Class

@@ -30,11 +30,11 @@ Partial Class FrmGeneralSelectionList
         Dim DockAreaPane3 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.DockedLeft, New System.Guid("87caa2ee-8661-48ce-b1c8-7445a31118d0"))
         Dim DockAreaPane4 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.DockedLeft, New System.Guid("b668236c-0131-473e-9d54-3c04c636a4fe"))
         Me.grpSelected = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.grdSelected = New Unique.Cairs.GridControl()
-        Me.srchSelected = New Unique.Cairs.GridSearchControl()
+        Me.grdSelected = New CAIRS.GridControl()
+        Me.srchSelected = New CAIRS.GridSearchControl()
         Me.grpSearch = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.grdSearchComponents = New Unique.Cairs.GridControl()
-        Me.srchSearchComponent = New Unique.Cairs.GridSearchControl()
+        Me.grdSearchComponents = New CAIRS.GridControl()
+        Me.srchSearchComponent = New CAIRS.GridSearchControl()
         Me.UltraDockManager1 = New Infragistics.Win.UltraWinDock.UltraDockManager(Me.components)
         Me._FrmComponentsForPMJUnpinnedTabAreaLeft = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
         Me._FrmComponentsForPMJUnpinnedTabAreaRight = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
@@ -307,7 +307,7 @@ Partial Class FrmGeneralSelectionList
 
     End Sub
     Friend WithEvents grpSelected As Infragistics.Win.Misc.UltraGroupBox
-    Private WithEvents grdSelected As Unique.Cairs.GridControl
+    Private WithEvents grdSelected As CAIRS.GridControl
     Friend WithEvents UltraDockManager1 As Infragistics.Win.UltraWinDock.UltraDockManager
     Friend WithEvents _FrmComponentsForPMJUnpinnedTabAreaLeft As Infragistics.Win.UltraWinDock.UnpinnedTabArea
     Friend WithEvents _FrmComponentsForPMJUnpinnedTabAreaRight As Infragistics.Win.UltraWinDock.UnpinnedTabArea
@@ -315,10 +315,10 @@ Partial Class FrmGeneralSelectionList
     Friend WithEvents _FrmComponentsForPMJUnpinnedTabAreaBottom As Infragistics.Win.UltraWinDock.UnpinnedTabArea
     Friend WithEvents _FrmComponentsForPMJAutoHideControl As Infragistics.Win.UltraWinDock.AutoHideControl
     Friend WithEvents DockableWindow1 As Infragistics.Win.UltraWinDock.DockableWindow
-    Private WithEvents srchSelected As Unique.Cairs.GridSearchControl
+    Private WithEvents srchSelected As CAIRS.GridSearchControl
     Friend WithEvents grpSearch As Infragistics.Win.Misc.UltraGroupBox
-    Private WithEvents grdSearchComponents As Unique.Cairs.GridControl
-    Private WithEvents srchSearchComponent As Unique.Cairs.GridSearchControl
+    Private WithEvents grdSearchComponents As CAIRS.GridControl
+    Private WithEvents srchSearchComponent As CAIRS.GridSearchControl
     Friend WithEvents WindowDockingArea2 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents WindowDockingArea3 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents DockableWindow2 As Infragistics.Win.UltraWinDock.DockableWindow

@@ -22,9 +22,9 @@ Partial Class FrmHistoryDetailDetails
 	' Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> _
 	Private Sub InitializeComponent()
-        Me.GridControl1 = New Unique.Cairs.WinForm.GridControl()
-        Me.GridSearchControl1 = New Unique.Cairs.WinForm.GridSearchControl()
-        Me.amcSubFormDerived = New Unique.Cairs.WinForm.AddModifyDisplayControl()
+        Me.GridControl1 = New CAIRS.GridControl()
+        Me.GridSearchControl1 = New CAIRS.GridSearchControl()
+        Me.amcSubFormDerived = New CAIRS.AddModifyDisplayControl()
         Me.SuspendLayout()
         '
         'GridControl1
@@ -81,8 +81,8 @@ Partial Class FrmHistoryDetailDetails
         Me.ResumeLayout(False)
 
     End Sub
-	Friend WithEvents GridControl1 As Unique.Cairs.WinForm.GridControl
-    Friend WithEvents GridSearchControl1 As Unique.Cairs.WinForm.GridSearchControl
-	Friend WithEvents amcSubFormDerived As Unique.Cairs.WinForm.AddModifyDisplayControl
+	Friend WithEvents GridControl1 As CAIRS.GridControl
+    Friend WithEvents GridSearchControl1 As CAIRS.GridSearchControl
+	Friend WithEvents amcSubFormDerived As CAIRS.AddModifyDisplayControl
 
 End Class

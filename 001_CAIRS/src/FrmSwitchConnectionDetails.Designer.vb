@@ -32,9 +32,9 @@ Partial Class FrmSwitchConnectionDetails
         Dim DockableControlPane2 As Infragistics.Win.UltraWinDock.DockableControlPane = New Infragistics.Win.UltraWinDock.DockableControlPane(New System.Guid("0ad68a3e-94ea-4720-ba3b-117a3e5e874a"), New System.Guid("dce12fef-9423-4416-a837-9abf4c89327d"), -1, New System.Guid("29507fc8-5c2a-43d6-8d21-c7f007156948"), -1)
         Dim DockAreaPane5 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.DockedLeft, New System.Guid("dce12fef-9423-4416-a837-9abf4c89327d"))
         Me.grpConnection = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.GridControl1 = New Unique.CAIRS.WPF.Controls.GridControl()
-        Me.GridSearchControl1 = New Unique.CAIRS.WPF.Controls.GridSearchControl()
-        Me.amcSubFormDerived = New Unique.CAIRS.WPF.Controls.AddModifyDisplayControl()
+        Me.GridControl1 = New CAIRS.GridControl()
+        Me.GridSearchControl1 = New CAIRS.GridSearchControl()
+        Me.amcSubFormDerived = New CAIRS.AddModifyDisplayControl()
         Me.UltraDockManager1 = New Infragistics.Win.UltraWinDock.UltraDockManager(Me.components)
         Me._FrmGenericEditDetailsUnpinnedTabAreaLeft = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
         Me._FrmGenericEditDetailsUnpinnedTabAreaRight = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
@@ -48,7 +48,7 @@ Partial Class FrmSwitchConnectionDetails
         Me.WindowDockingArea1 = New Infragistics.Win.UltraWinDock.WindowDockingArea()
         Me.WindowDockingArea3 = New Infragistics.Win.UltraWinDock.WindowDockingArea()
         Me.grpSwitchSpecific = New Infragistics.Win.Misc.UltraGroupBox()
-        Me.amcSwitchSpecific = New Unique.CAIRS.WPF.Controls.AddModifyDisplayControl()
+        Me.amcSwitchSpecific = New CAIRS.AddModifyDisplayControl()
         Me.WindowDockingArea5 = New Infragistics.Win.UltraWinDock.WindowDockingArea()
         Me.DockableWindow3 = New Infragistics.Win.UltraWinDock.DockableWindow()
         CType(Me.grpConnection, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -367,9 +367,9 @@ Partial Class FrmSwitchConnectionDetails
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents GridControl1 As Unique.CAIRS.WPF.Controls.GridControl
-    Friend WithEvents GridSearchControl1 As Unique.CAIRS.WPF.Controls.GridSearchControl
-    Friend WithEvents amcSubFormDerived As Unique.CAIRS.WPF.Controls.AddModifyDisplayControl
+    Friend WithEvents GridControl1 As CAIRS.GridControl
+    Friend WithEvents GridSearchControl1 As CAIRS.GridSearchControl
+    Friend WithEvents amcSubFormDerived As CAIRS.AddModifyDisplayControl
     Friend WithEvents UltraDockManager1 As Infragistics.Win.UltraWinDock.UltraDockManager
     Friend WithEvents grpConnection As Infragistics.Win.Misc.UltraGroupBox
     Friend WithEvents _FrmGenericEditDetailsAutoHideControl As Infragistics.Win.UltraWinDock.AutoHideControl
@@ -384,7 +384,7 @@ Partial Class FrmSwitchConnectionDetails
     Friend WithEvents WindowDockingArea2 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents WindowDockingArea4 As Infragistics.Win.UltraWinDock.WindowDockingArea
     Friend WithEvents grpSwitchSpecific As Infragistics.Win.Misc.UltraGroupBox
-    Friend WithEvents amcSwitchSpecific As Unique.CAIRS.WPF.Controls.AddModifyDisplayControl
+    Friend WithEvents amcSwitchSpecific As CAIRS.AddModifyDisplayControl
     Friend WithEvents DockableWindow3 As Infragistics.Win.UltraWinDock.DockableWindow
     Friend WithEvents WindowDockingArea5 As Infragistics.Win.UltraWinDock.WindowDockingArea
 End Class

@@ -31,8 +31,8 @@ Partial Class FrmVoIPSwitchSyncRequestDetail
         Dim AreaPaneDockableGroupPane3 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("550f9bba-f744-4c2e-8cbd-b75c82956113"))
         Dim AreaPaneDockableGroupPane4 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("72458d9b-d4dc-4a07-8dec-34ad16b7d1ce"))
         Dim AreaPaneDockableGroupPane5 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.Floating, New System.Guid("fb871c96-1830-40f7-be1d-28b4bd764e68"))
-        Me.amcMain = New Unique.CAIRS.AddModifyDisplayControl()
-        Me.amcHistory = New Unique.CAIRS.AddModifyDisplayControl()
+        Me.amcMain = New CAIRS.AddModifyDisplayControl()
+        Me.amcHistory = New CAIRS.AddModifyDisplayControl()
         Me.UltraDockManager1 = New Infragistics.Win.UltraWinDock.UltraDockManager(Me.components)
         Me._FrmGenericEditDetailsUnpinnedTabAreaLeft = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
         Me._FrmGenericEditDetailsUnpinnedTabAreaRight = New Infragistics.Win.UltraWinDock.UnpinnedTabArea()
@@ -319,8 +319,8 @@ Partial Class FrmVoIPSwitchSyncRequestDetail
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents amcHistory As Unique.CAIRS.AddModifyDisplayControl
-    Friend WithEvents amcMain As Unique.CAIRS.AddModifyDisplayControl
+    Friend WithEvents amcHistory As CAIRS.AddModifyDisplayControl
+    Friend WithEvents amcMain As CAIRS.AddModifyDisplayControl
     Friend WithEvents UltraDockManager1 As Infragistics.Win.UltraWinDock.UltraDockManager
     Friend WithEvents _FrmGenericEditDetailsUnpinnedTabAreaLeft As Infragistics.Win.UltraWinDock.UnpinnedTabArea
     Friend WithEvents _FrmGenericEditDetailsUnpinnedTabAreaRight As Infragistics.Win.UltraWinDock.UnpinnedTabArea

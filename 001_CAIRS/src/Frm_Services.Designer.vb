@@ -22,7 +22,7 @@ Partial Class Frm_Services
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.GridSearchControl1 = New Unique.CAIRS.Common.GridSearchControl()
+        Me.GridSearchControl1 = New CAIRS.GridSearchControl()
         Me.SuspendLayout()
         '
         'GridSearchControl1
@@ -53,5 +53,5 @@ Partial Class Frm_Services
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents GridSearchControl1 As Unique.CAIRS.Common.GridSearchControl
+    Friend WithEvents GridSearchControl1 As CAIRS.GridSearchControl
 End Class

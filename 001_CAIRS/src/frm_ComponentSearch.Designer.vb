@@ -25,8 +25,8 @@ Partial Class frm_ComponentSearch
         Me.components = New System.ComponentModel.Container
         Dim UltraDataColumn1 As Infragistics.Win.UltraWinDataSource.UltraDataColumn = New Infragistics.Win.UltraWinDataSource.UltraDataColumn("Component")
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frm_ComponentSearch))
-        Me.grdObjectList = New CAIRS.ControlUtilities.GridControl
-        Me.GridSearchControl1 = New CAIRS.CAIRS.ControlUtilities.GridSearchControl
+        Me.grdObjectList = New CAIRS.GridControl
+        Me.GridSearchControl1 = New CAIRS.GridSearchControl
         Me.UltraDataSource1 = New Infragistics.Win.UltraWinDataSource.UltraDataSource(Me.components)
         CType(Me.UltraDataSource1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -78,8 +78,8 @@ Partial Class frm_ComponentSearch
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents grdObjectList As CAIRS.ControlUtilities.GridControl
-    Friend WithEvents GridSearchControl1 As CAIRS.CAIRS.ControlUtilities.GridSearchControl
+    Friend WithEvents grdObjectList As CAIRS.GridControl
+    Friend WithEvents GridSearchControl1 As CAIRS.GridSearchControl
     Friend WithEvents UltraDataSource1 As Infragistics.Win.UltraWinDataSource.UltraDataSource
 
 End Class

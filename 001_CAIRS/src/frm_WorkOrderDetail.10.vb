@@ -15,7 +15,7 @@ Imports CAIRS.UICore
 Imports CAIRS.ControlUtilities
 
 Partial Public Class frm_WorkOrderDetail
-    Inherits Unique.CAIRS.Common.FrmGenericEditDetails
+    Inherits CAIRS.FrmGenericEditDetails
 
 #Region "Save Export Selections"
 

@@ -93,8 +93,8 @@ Public Class CAIRSDBDefaults
                 ' run their conversions and report.
                 If runBeforeOption <> Common.Schema.IClsConvertData.RunBeforeOption.AfterHistoryConverted Then Return conversionResults
                 rowData(ver.Fn(Common.Schema.Version.Fields.Version_Number, False)) = Common.Schema.Version.VersionNumber
-                rowData(ver.Fn(Common.Schema.Version.Fields.Update_Date, False)) = Now
-                rowData(ver.Fn(Common.Schema.Version.Fields.Conversion_Complete, False)) = True
+                rowData(ver.Fn(Common.Schema.Version.Fields.Conversion_Date, False)) = Now
+                rowData(ver.Fn(Common.Schema.Version.Fields.Require_System_Init, False)) = True
                 ' A row made by NewRow is still detached and must be added before the update. An
                 ' existing row is only changed.
                 If rowData.RowState = DataRowState.Detached Then rowSchema.Rows.Add(rowData)
@@ -335,9 +335,9 @@ Public Class CAIRSDBDefaults
         Dim tbl As New Common.Schema.UserProfileAssociation
         Dim db As IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(m_dbConStr)
         Dim insertCmd As IInsertCommandBuilder = db.CreateInsertCommandBuilder(tbl.TableName)
-        insertCmd.AddField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.Profile_Guid, False), profileGuid, DbType.Guid)
-        insertCmd.AddField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.User_Guid, False), userGUID, DbType.Guid)
-        insertCmd.AddField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.Precedence, False), precedenceLevel, DbType.Int32)
+        insertCmd.AddField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.ProfileGUID, False), profileGuid, DbType.Guid)
+        insertCmd.AddField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.UserGUID, False), userGUID, DbType.Guid)
+        insertCmd.AddField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.PrecedenceLevel, False), precedenceLevel, DbType.Int32)
 
         Using cmd As System.Data.Common.DbCommand = insertCmd.BuildDbCommand(True)
             db.ExecutionManager.ExecuteNonQuery(cmd)
@@ -350,13 +350,13 @@ Public Class CAIRSDBDefaults
         Dim tbl As New Common.Schema.UserProfileAssociation
         Dim cmdBuilder As ICommandBuilder = db.CreateCommandBuilder
         cmdBuilder.AddSelectClause()
-        cmdBuilder.AddAggregateField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.User_Guid, False), Unique.Utilities.SQLAggregateFunction.Count)
+        cmdBuilder.AddAggregateField(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.UserGUID, False), Unique.Utilities.SQLAggregateFunction.Count)
         cmdBuilder.AddFromClause()
         cmdBuilder.AddRawSQLText(tbl.TableName)
         cmdBuilder.AddWhereClause()
-        cmdBuilder.AddSQLExpression(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.User_Guid, False), "=", userGuid, DbType.Guid)
+        cmdBuilder.AddSQLExpression(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.UserGUID, False), "=", userGuid, DbType.Guid)
         cmdBuilder.AddAndClause()
-        cmdBuilder.AddSQLExpression(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.Profile_Guid, False), "=", profileGuid, DbType.Guid)
+        cmdBuilder.AddSQLExpression(tbl.Fn(Common.Schema.UserProfileAssociation.Fields.ProfileGUID, False), "=", profileGuid, DbType.Guid)
         Using cmd As System.Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)
             ' Counts matching rows, so any count above zero means the association already exists.
             Return CInt(db.ExecutionManager.ExecuteScalar(cmd)) > 0
@@ -375,14 +375,14 @@ Public Class CAIRSDBDefaults
         userGuid = Guid.NewGuid
         Dim db As IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(m_dbConStr)
         Dim insertCmd As IInsertCommandBuilder = db.CreateInsertCommandBuilder(tbl.TableName)
-        insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.User_Guid, False), userGuid, DbType.Guid)
+        insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.GUID, False), userGuid, DbType.Guid)
         insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.User_Name, False), username, DbType.String)
         ' Empty optional values are left out of the insert, so the column gets its database
         ' default.
         If firstName <> "" Then insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.First_Name, False), firstName, DbType.String)
         If lastName <> "" Then insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Last_Name, False), lastName, DbType.String)
-        If email <> "" Then insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Email, False), email, DbType.String)
-        insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Deleted, False), False, DbType.Boolean)
+        If email <> "" Then insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Email_Address, False), email, DbType.String)
+        insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Disabled, False), False, DbType.Boolean)
         insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Activation_Status, False), True, DbType.Boolean)
         insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Delegate_Password, False), False, DbType.Boolean)
         insertCmd.AddField(tbl.Fn(Common.Schema.User.Fields.Enterprise_User, False), False, DbType.Boolean)
@@ -399,7 +399,7 @@ Public Class CAIRSDBDefaults
         Dim tbl As New Common.Schema.User
         Dim cmdBuilder As ICommandBuilder = db.CreateCommandBuilder
         cmdBuilder.AddSelectClause()
-        cmdBuilder.AddRawSQLText(tbl.Fn(Common.Schema.User.Fields.User_Guid, False))
+        cmdBuilder.AddRawSQLText(tbl.Fn(Common.Schema.User.Fields.GUID, False))
         cmdBuilder.AddFromClause()
         cmdBuilder.AddRawSQLText(tbl.TableName)
         cmdBuilder.AddWhereClause()
@@ -419,9 +419,9 @@ Public Class CAIRSDBDefaults
         profileGuid = Guid.NewGuid
         Dim db As IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(m_dbConStr)
         Dim insertCmd As IInsertCommandBuilder = db.CreateInsertCommandBuilder(tbl.TableName)
-        insertCmd.AddField(tbl.Fn(Common.Schema.Profile.Fields.Profile_Guid, False), profileGuid, DbType.Guid)
+        insertCmd.AddField(tbl.Fn(Common.Schema.Profile.Fields.GUID, False), profileGuid, DbType.Guid)
         insertCmd.AddField(tbl.Fn(Common.Schema.Profile.Fields.Profile_Name, False), name, DbType.String)
-        insertCmd.AddField(tbl.Fn(Common.Schema.Profile.Fields.Deleted, False), False, DbType.Boolean)
+        insertCmd.AddField(tbl.Fn(Common.Schema.Profile.Fields.Disabled, False), False, DbType.Boolean)
         insertCmd.AddField(tbl.Fn(Common.Schema.Profile.Fields.Custom_Profile, False), False, DbType.Boolean)
 
         Using cmd As System.Data.Common.DbCommand = insertCmd.BuildDbCommand(True)
@@ -438,7 +438,7 @@ Public Class CAIRSDBDefaults
         Dim tbl As New Common.Schema.Profile
         Dim cmdBuilder As ICommandBuilder = db.CreateCommandBuilder
         cmdBuilder.AddSelectClause()
-        cmdBuilder.AddRawSQLText(tbl.Fn(Common.Schema.Profile.Fields.Profile_Guid, False))
+        cmdBuilder.AddRawSQLText(tbl.Fn(Common.Schema.Profile.Fields.GUID, False))
         cmdBuilder.AddFromClause()
         cmdBuilder.AddRawSQLText(tbl.TableName)
         cmdBuilder.AddWhereClause()
@@ -481,9 +481,9 @@ Public Class CAIRSDBDefaults
         connectionKeyGuid = Guid.NewGuid
         Dim db As IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(m_dbConStr)
         Dim insertCmd As IInsertCommandBuilder = db.CreateInsertCommandBuilder(tbl.TableName)
-        insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key_Guid, False), connectionKeyGuid, DbType.Guid)
-        insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key_Name, False), connectionKey, DbType.String)
-        insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key_Description, False), desc, DbType.String)
+        insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.GUID, False), connectionKeyGuid, DbType.Guid)
+        insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key, False), connectionKey, DbType.String)
+        insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Description, False), desc, DbType.String)
 
         Using cmd As System.Data.Common.DbCommand = insertCmd.BuildDbCommand(True)
             db.ExecutionManager.ExecuteNonQuery(cmd)
@@ -495,11 +495,11 @@ Public Class CAIRSDBDefaults
         Dim tbl As New Common.Schema.SwitchConnectionKeyDefinition
         Dim cmdBuilder As ICommandBuilder = db.CreateCommandBuilder
         cmdBuilder.AddSelectClause()
-        cmdBuilder.AddRawSQLText(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key_Guid, False))
+        cmdBuilder.AddRawSQLText(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.GUID, False))
         cmdBuilder.AddFromClause()
         cmdBuilder.AddRawSQLText(tbl.TableName)
         cmdBuilder.AddWhereClause()
-        cmdBuilder.AddSQLExpression(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key_Name, False), "=", connectionKeyName, DbType.String)
+        cmdBuilder.AddSQLExpression(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key, False), "=", connectionKeyName, DbType.String)
         Using cmd As System.Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)
             Return Unique.Utilities.GuidHelper.ObjectToGuid(db.ExecutionManager.ExecuteScalar(cmd))
         End Using
@@ -536,19 +536,19 @@ Public Class CAIRSDBDefaults
                 ' later pass lands on the day after the previous last billing day.
                 firstDayOfBilling = firstDayOfBilling.AddDays(1)
                 Dim insertCmd As IInsertCommandBuilder = con.CreateInsertCommandBuilder(tbl.TableName)
-                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Billing_Cycle_Plan_GUID, False), Guid.NewGuid, DbType.Guid)
-                ' Cycle_Month runs from 1 to 12, in step with the month of firstDayOfBilling.
-                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Cycle_Month, False), i, DbType.Byte)
-                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.First_Billing_Day, False), firstDayOfBilling, DbType.Date)
+                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.GUID, False), Guid.NewGuid, DbType.Guid)
+                ' Sequence runs from 1 to 12, in step with the month of firstDayOfBilling.
+                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Sequence, False), i, DbType.Byte)
+                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.From_Date, False), firstDayOfBilling, DbType.Date)
                 ' Moves to the last day of the month just started. Example: Jan 1 2010 gives Feb 1
                 ' minus one day, so Jan 31. The next pass adds one day, so Feb 1, and Feb 1 gives
                 ' Feb 28.
                 firstDayOfBilling = firstDayOfBilling.AddMonths(1).AddDays(-1)
-                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Last_Billing_Day, False), firstDayOfBilling, DbType.Date)
+                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.To_Date, False), firstDayOfBilling, DbType.Date)
                 ' Invoice and payment days count from the last billing day, not the first.
                 ' Example: Jan 31 gives an invoice on Feb 5 and a payment on Feb 20 (5 + 15 days).
-                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Invoice_Day, False), firstDayOfBilling.AddDays(invoiceDay), DbType.Date)
-                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Payment_Day, False), firstDayOfBilling.AddDays(invoiceDay + paymentDay), DbType.Date)
+                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Billing_Date, False), firstDayOfBilling.AddDays(invoiceDay), DbType.Date)
+                insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Due_Date, False), firstDayOfBilling.AddDays(invoiceDay + paymentDay), DbType.Date)
                 insertCmd.AddField(tbl.Fn(Common.Schema.BillingCyclePlan.Fields.Account_Type, False), accountType, DbType.Byte)
 
                 Using cmd As System.Data.Common.DbCommand = insertCmd.BuildDbCommand(True)

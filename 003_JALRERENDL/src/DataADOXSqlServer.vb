@@ -88,16 +88,16 @@ Partial Public Class DataADOXSqlServer
             ' Ordinals are computed once. Every change row is read and written by these positions,
             ' not by column name.
             m_dtChanges = Helpers.Utility.GetDataTableFromSchema(SchChanges) 'Table changes
-            m_posTable = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.TableName)).Ordinal 'Table
-            m_posSchemaTable = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.SchemaTableName)).Ordinal 'Table
-            m_posDbField = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.FieldName)).Ordinal 'FieldName
-            m_posSchField = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.SchemaFieldName)).Ordinal 'SchemaFieldName
-            m_posDesc = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.description)).Ordinal 'Description
-            m_posSysAction = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.systemaction)).Ordinal 'SystemAction
-            m_posLength = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.MaxLength)).Ordinal 'Max Length
-            m_posChangeDate = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.ChangeDate)).Ordinal 'Change date
-            m_posDataType = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.DataType)).Ordinal 'DataType
-            m_posDataTypeSch = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.SchemaDataType)).Ordinal 'SchemaDataType
+            m_posTable = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Database_Table_Name)).Ordinal 'Table
+            m_posSchemaTable = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Schema_Table_Name)).Ordinal 'Table
+            m_posDbField = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Database_Field_Name)).Ordinal 'FieldName
+            m_posSchField = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Schema_Field_Name)).Ordinal 'SchemaFieldName
+            m_posDesc = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Description)).Ordinal 'Description
+            m_posSysAction = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.System_Defined_Action)).Ordinal 'SystemAction
+            m_posLength = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Length_In_Schema)).Ordinal 'Max Length
+            m_posChangeDate = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Change_Date)).Ordinal 'Change date
+            m_posDataType = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.SQL_Type)).Ordinal 'DataType
+            m_posDataTypeSch = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Schema_Type)).Ordinal 'SchemaDataType
         End Sub
 
         Public Property DtChanges() As DataTable
@@ -354,7 +354,7 @@ Partial Public Class DataADOXSqlServer
 
         dsChanges.Tables.Add(dbCreator.DtChanges)
         Dim ddHelper As New DropdownHelper
-        ddHelper.BuildEnumDropdown(dsChanges, dbCreator.SchChanges.Fn(DataChange.Fields.SystemAction), GetType(SystemActions))
+        ddHelper.BuildEnumDropdown(dsChanges, dbCreator.SchChanges.Fn(DataChange.Fields.System_Defined_Action), GetType(SystemActions))
         ddHelper.BuildEnumDropdown(dsChanges, dbCreator.SchChanges.Fn(DataChange.Fields.Description), GetType(Description))
 
         Return dsChanges
@@ -380,28 +380,28 @@ Partial Public Class DataADOXSqlServer
         If schItem IsNot Nothing Then
             ' A rename is proposed only if the new name is not already a column of the database
             ' table. Otherwise the row falls through to the ignore default below.
-            If schItem.SystemAction = DataChange.SystemActions.RenameData Then
+            If schItem.SystemAction = DataChange.SystemActions.Rename Then
                 'They renamed a data field
                 If Not dataInfo.DtDatabase.Columns.Contains(schItem.NewFieldName) Then
                     bHasChangeItem = True
                     dtrRowChange(dataInfo.PosSchField) = schItem.NewFieldName
-                    dtrRowChange(dataInfo.PosDesc) = DataChange.Description.NewName
-                    dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.RenameData
+                    dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Renamed_Field_In_Schema
+                    dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.Rename
                 End If
-            ElseIf schItem.SystemAction = DataChange.SystemActions.DeleteData Then
+            ElseIf schItem.SystemAction = DataChange.SystemActions.Delete Then
                 bHasChangeItem = True
-                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.RemoveData
-                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.DeleteData
+                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Field_Deleted_In_Schema
+                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.Delete
             End If
             ' The schema change date is copied only when the change item was actually applied to
             ' the row.
             If bHasChangeItem Then dtrRowChange(dataInfo.PosChangeDate) = schItem.DateChanged
         End If
-        ' This is the default for an extra database column. DbManagerIgnore rows are skipped by
+        ' This is the default for an extra database column. Manual_Change_Needed rows are skipped by
         ' ApplyDatabaseChanges, so such columns are reported but never dropped.
         If Not bHasChangeItem Then
-            dtrRowChange(dataInfo.PosDesc) = DataChange.Description.RemoveField
-            dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.DbManagerIgnore
+            dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Extra_Field_In_Database
+            dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.Manual_Change_Needed
         End If
 
         dataInfo.DtChanges.Rows.Add(dtrRowChange)
@@ -434,8 +434,8 @@ Partial Public Class DataADOXSqlServer
                 dtrRowChange(dataInfo.PosTable) = dataInfo.TableName
                 dtrRowChange(dataInfo.PosDbField) = dataInfo.DbColumnName
                 dtrRowChange(dataInfo.PosSchField) = dataInfo.DbColumnName
-                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.DataType
-                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.UpdateField
+                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Data_Type_Mismatch
+                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.Alter_Field_Partial
                 dtrRowChange(dataInfo.PosDataType) = dataInfo.DbDataTypeAsString
                 dtrRowChange(dataInfo.PosDataTypeSch) = dataInfo.SchemaDataTypeAsString
                 dataInfo.DtChanges.Rows.Add(dtrRowChange)
@@ -454,8 +454,8 @@ Partial Public Class DataADOXSqlServer
                 dtrRowChange(dataInfo.PosTable) = dataInfo.TableName
                 dtrRowChange(dataInfo.PosDbField) = dataInfo.DbColumnName
                 dtrRowChange(dataInfo.PosSchField) = dataInfo.DbColumnName
-                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.FieldLength
-                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.UpdateField
+                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Database_Field_Length_Too_Short
+                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.Alter_Field_Partial
                 ' The schema length is stored as the target length.
                 dtrRowChange(dataInfo.PosLength) = dataInfo.DcSchema.MaxLength
                 dtrRowChange(dataInfo.PosDataType) = dataInfo.DbDataTypeAsString
@@ -470,15 +470,15 @@ Partial Public Class DataADOXSqlServer
             dtrRowChange(dataInfo.PosSchField) = dataInfo.DbColumnName
             dtrRowChange(dataInfo.PosDataType) = dataInfo.DbDataTypeAsString
             dtrRowChange(dataInfo.PosDataTypeSch) = dataInfo.SchemaDataTypeAsString
-            ' A schema column that allows nulls is recorded as UpdateField. A schema column that
-            ' disallows them is recorded as DeleteField, which ApplyDatabaseChanges applies
+            ' A schema column that allows nulls is recorded as Alter_Field_Partial. A schema column that
+            ' disallows them is recorded as Alter_Field_Full, which ApplyDatabaseChanges applies
             ' through AlterField with True.
             If dataInfo.DcSchema.AllowDBNull = True Then
-                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Nullable
-                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.UpdateField
+                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Data_Field_Should_Be_Optional
+                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.Alter_Field_Partial
             Else
-                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.NotNullable
-                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.DeleteField
+                dtrRowChange(dataInfo.PosDesc) = DataChange.Description.Data_Field_Should_Be_Required
+                dtrRowChange(dataInfo.PosSysAction) = DataChange.SystemActions.Alter_Field_Full
             End If
             dataInfo.DtChanges.Rows.Add(dtrRowChange)
         End If
@@ -510,7 +510,7 @@ Partial Public Class DataADOXSqlServer
                     Dim schItem As ChangeSchemaItem
                     Dim bHasChangeItem As Boolean = False
                     schItem = dataInfo.FindCurrentChangeSchemaItem(dataInfo.SchemaColumnName)
-                    If schItem IsNot Nothing AndAlso schItem.SystemAction = DataChange.SystemActions.RenameData Then
+                    If schItem IsNot Nothing AndAlso schItem.SystemAction = DataChange.SystemActions.Rename Then
                         'They renamed a data field.  
                         If dataInfo.DtDatabase.Columns.Contains(schItem.OldFieldName) Then
                             'Presumably, this is the renamed data field.  
@@ -542,14 +542,14 @@ Partial Public Class DataADOXSqlServer
         ' whose action is 0.
         If dataInfo.LstChangedTablesAndViews.TryGetValue(dataInfo.TableName, schItem) Then
             Select Case schItem.SystemAction
-                Case DataChange.SystemActions.DeleteTable
-                    iSystemAction = DataChange.SystemActions.DeleteTable
-                Case DataChange.SystemActions.RenameTable
-                    iSystemAction = DataChange.SystemActions.RenameTable
+                Case DataChange.SystemActions.Delete_Table
+                    iSystemAction = DataChange.SystemActions.Delete_Table
+                Case DataChange.SystemActions.Rename_Table
+                    iSystemAction = DataChange.SystemActions.Rename_Table
                     ' The target name goes in the schema-table column. ApplyDatabaseChanges reads
                     ' it for RenameTable.
                     drRowChange(dataInfo.PosSchemaTable) = schItem.NewTableName
-                    iDesc = DataChange.Description.NewTableName
+                    iDesc = DataChange.Description.Renamed_Table_In_Schema
                 Case Else
                     ' Any other action aborts the whole scan, not only this table.
                     Throw New ApplicationException("Invalid system action specified for missing table management.  Table name = " & dataInfo.TableName)
@@ -567,8 +567,8 @@ Partial Public Class DataADOXSqlServer
         ' action at 0 so the row is skipped on apply.
         If dataInfo.LstChangedTablesAndViews.TryGetValue(dataInfo.ViewName, schItem) Then
             Select Case schItem.SystemAction
-                Case DataChange.SystemActions.DeleteView
-                    iSystemAction = DataChange.SystemActions.DeleteView
+                Case DataChange.SystemActions.Delete_View
+                    iSystemAction = DataChange.SystemActions.Delete_View
                 Case Else
                     Throw New ApplicationException("Invalid system action specified for missing view management.  View name = " & dataInfo.ViewName)
             End Select
@@ -578,7 +578,7 @@ Partial Public Class DataADOXSqlServer
         ' The view name is stored in the table column. DeleteView in ApplyDatabaseChanges reads it
         ' from there.
         drRowChange(dataInfo.PosTable) = dataInfo.ViewName
-        drRowChange(dataInfo.PosDesc) = DataChange.Description.ViewMissingInSchema
+        drRowChange(dataInfo.PosDesc) = DataChange.Description.Extra_View_In_Database
         drRowChange(dataInfo.PosSysAction) = iSystemAction
         dataInfo.DtChanges.Rows.Add(drRowChange)
     End Sub
@@ -683,7 +683,7 @@ Partial Public Class DataADOXSqlServer
                 systemAction = CType(changeRow(dbCreator.PosSysAction), DataChange.SystemActions)
                 Select Case systemAction
                     ' These rows are skipped before any constraint is touched.
-                    Case 0, DataChange.SystemActions.DbManagerIgnore, DataChange.SystemActions.AddField
+                    Case 0, DataChange.SystemActions.Manual_Change_Needed, DataChange.SystemActions.Perform_User_Defined_Action
                         Continue For
                     Case Else
                         'ok
@@ -725,7 +725,7 @@ Partial Public Class DataADOXSqlServer
                 End If
 
                 Select Case systemAction
-                    Case DataChange.SystemActions.UpdateField  'Schema field resized
+                    Case DataChange.SystemActions.Alter_Field_Partial  'Schema field resized
                         If col Is Nothing Then
                             'Table or field name not in schema anymore.  
                         Else
@@ -734,18 +734,18 @@ Partial Public Class DataADOXSqlServer
 
                     ' Rows with this action come from a nullability mismatch where the schema
                     ' column disallows nulls.
-                    Case DataChange.SystemActions.DeleteField 'Schema considers this field nullable.
+                    Case DataChange.SystemActions.Alter_Field_Full 'Schema considers this field nullable.
                         If col Is Nothing Then
                             'Table or field name not in schema anymore.  
                         Else
                             tableCreate.AlterField(sTableName, col, True)
                         End If
 
-                    Case DataChange.SystemActions.DeleteData 'Schema column has been removed
+                    Case DataChange.SystemActions.Delete 'Schema column has been removed
                         ' Dropping needs no schema column, only the database name.
                         tableCreate.DeleteField(sTableName, sFieldNameData)
 
-                    Case DataChange.SystemActions.RenameData 'Schema column is renamed
+                    Case DataChange.SystemActions.Rename 'Schema column is renamed
                         If col Is Nothing Then
                             'Table or field name not in schema anymore.  
                         Else
@@ -756,13 +756,13 @@ Partial Public Class DataADOXSqlServer
                             tableCreate.RenameField(sTableName, sFieldNameData, sFieldNameNew)
                         End If
 
-                    Case SystemActions.DeleteTable
+                    Case SystemActions.Delete_Table
                         tableCreate.DeleteTable(sTableName)
 
-                    Case SystemActions.DeleteView
+                    Case SystemActions.Delete_View
                         tableCreate.DeleteView(sTableName)
 
-                    Case SystemActions.RenameTable
+                    Case SystemActions.Rename_Table
                         ' The second argument is the new table name taken from the schema-table
                         ' column.
                         tableCreate.RenameTable(sTableName, sSchemaTable)

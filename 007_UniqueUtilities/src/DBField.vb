@@ -418,6 +418,8 @@ Public Class DBField
     ''' </summary>
     Public Enum SqlAggregateType
         None = 0
+        ' The name some schema classes give None.
+        NotSpecified = None
         GroupBy = 1
         Min = 2
         Max = 3

@@ -7,4 +7,5 @@ Public Enum EnumSortOption
     Numerical = 2
     ValuesAlphabetically = Alphabetical
     KeysNumericalOrder = Numerical
+    ByDescription = Alphabetical
 End Enum

@@ -20,10 +20,10 @@ Public Class ReflectionHelper
         As Generic.List(Of Type)
 
         Try
-            ' With no filter, FindTypes returns every type in the module, public or not. A type
-            ' that fails to load raises ReflectionTypeLoadException here.
+            ' GetTypes returns every type in the module, public or not (FindTypes with no filter
+            ' fails under Mono). A type that fails to load raises ReflectionTypeLoadException here.
             Dim theTypes() As Type = _
-                moduleToSearch.FindTypes(Nothing, Nothing)
+                moduleToSearch.GetTypes()
 
             Dim theClasses As New Generic.List(Of Type)
 
@@ -68,7 +68,7 @@ Public Class ReflectionHelper
         ' implements the interface. Returns Nothing if none does. Load failures are not wrapped
         ' here.
         Dim theTypes() As Type = _
-            moduleToSearch.FindTypes(Nothing, Nothing)
+            moduleToSearch.GetTypes()
         Dim theClasses As New Generic.List(Of Type)
 
         For Each printType As Type In theTypes
@@ -87,7 +87,7 @@ Public Class ReflectionHelper
                                               ByVal baseType As Type) As Generic.List(Of Type)
         Dim l As System.Collections.Generic.List(Of System.Type) = New Generic.List(Of Type)
 
-        Dim allTypes() As Type = moduleToSearch.FindTypes(Nothing, Nothing)
+        Dim allTypes() As Type = moduleToSearch.GetTypes()
 
         For Each possible As Type In allTypes
             ' Open generic types are skipped.

@@ -263,6 +263,17 @@ Public Class DBFieldCollection
         m_collectionSyncronized = True
     End Sub
 
+    ''' <summary>
+    ''' The table the collection's fields belong to, read from the first field; empty for an empty
+    ''' collection.
+    ''' </summary>
+    ReadOnly Property TableName As String
+        Get
+            If Me.Count = 0 Then Return String.Empty
+            Return Me(0).TableName
+        End Get
+    End Property
+
     ReadOnly Property IsSyncronized As Boolean
         Get
             IsSyncronized = Me.m_collectionSyncronized

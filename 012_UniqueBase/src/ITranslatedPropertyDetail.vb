@@ -31,5 +31,7 @@ Public Interface ITranslatedPropertyDetail
 	Function GetBusinessObject() As Object
 	Sub SetBusinessObject(ByVal busObj As Object)
 	Sub AddFieldAction(ByVal newAction As IFieldAction)
+	ReadOnly Property HasFieldActions As Boolean
+	ReadOnly Property FieldActions As IList(Of IFieldAction)
 
 End Interface

@@ -439,7 +439,7 @@ Public Class TranslatedPropertyDetail(Of DataType, BO As {IBusinessBase}, BL As 
     ''' The action list is only created by the first AddFieldAction, so FieldActions is Nothing
     ''' until then.
     ''' </summary>
-    Public ReadOnly Property HasFieldActions As Boolean
+    Public ReadOnly Property HasFieldActions As Boolean Implements ITranslatedPropertyDetail.HasFieldActions
         Get
             Return Me.FieldActions IsNot Nothing AndAlso Me.FieldActions.Any()
         End Get
@@ -454,7 +454,7 @@ Public Class TranslatedPropertyDetail(Of DataType, BO As {IBusinessBase}, BL As 
         m_lstFieldActions.Add(newAction)
     End Sub
 
-    Public ReadOnly Property FieldActions As IList(Of IFieldAction)
+    Public ReadOnly Property FieldActions As IList(Of IFieldAction) Implements ITranslatedPropertyDetail.FieldActions
         Get
             Return m_lstFieldActions
         End Get

@@ -1009,7 +1009,7 @@ End Function
         Private ReadOnly Property PerformActionURL As String
             Get
                 If m_PerformActionURL Is Nothing Then
-                    m_PerformActionURL = GetMethodURL(LORVEBEX.Methods.PerformAction)
+                    m_PerformActionURL = GetMethodURL(CAIRSConstants.LORVEBEX.Methods.PerformAction)
                 End If
 
                 Return m_PerformActionURL
@@ -1019,7 +1019,7 @@ End Function
         Private ReadOnly Property RespondURL As String
             Get
                 If m_RespondURL Is Nothing Then
-                    m_RespondURL = GetMethodURL(LORVEBEX.Methods.Respond)
+                    m_RespondURL = GetMethodURL(CAIRSConstants.LORVEBEX.Methods.Respond)
                 End If
 
                 Return m_RespondURL
@@ -1029,7 +1029,7 @@ End Function
         Private ReadOnly Property TestDatabaseConnectionURL As String
             Get
                 If m_TestDatabaseConnectionURL Is Nothing Then
-                    m_TestDatabaseConnectionURL = GetMethodURL(LORVEBEX.Methods.TestDatabaseConnection)
+                    m_TestDatabaseConnectionURL = GetMethodURL(CAIRSConstants.LORVEBEX.Methods.TestDatabaseConnection)
                 End If
 
                 Return m_TestDatabaseConnectionURL
@@ -1039,14 +1039,14 @@ End Function
         Private ReadOnly Property ViewCurrentUserURL As String
             Get
                 If m_ViewCurrentUserURL Is Nothing Then
-                    m_ViewCurrentUserURL = GetMethodURL(LORVEBEX.Methods.ViewCurrentUser)
+                    m_ViewCurrentUserURL = GetMethodURL(CAIRSConstants.LORVEBEX.Methods.ViewCurrentUser)
                 End If
 
                 Return m_ViewCurrentUserURL
             End Get
         End Property
 
-        Private Function GetMethodURL(p_method As LORVEBEX.Methods) As String
+        Private Function GetMethodURL(p_method As CAIRSConstants.LORVEBEX.Methods) As String
             ' Gives the page URL followed by "?Method=" and the enum member name, e.g.
             ' "?Method=PerformAction".
             Return Me.HttpServiceURL & "?Method=" & p_method.ToString

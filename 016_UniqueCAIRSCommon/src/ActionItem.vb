@@ -9,4 +9,24 @@ Public Class ActionItem
     Public Property ImageIndexLarge As Integer
     Public Property Enabled As Boolean
     Public Property Visible As Boolean
+
+    ''' <summary>
+    ''' The caption a user reads for an action key: its root (the action class) as words, then each
+    ''' further part, so "ControlNumbersAssigned.DELETE" gives "Control Numbers Assigned - Delete".
+    ''' </summary>
+    Public Shared Function DeriveActionCaption(ByVal actionKey As String) As String
+        If String.IsNullOrEmpty(actionKey) Then Return String.Empty
+        Dim parts() As String = actionKey.Split(New String() {ActionDelim}, StringSplitOptions.RemoveEmptyEntries)
+        Dim words As New List(Of String)
+        words.Add(StringManip.FormatVariableNameForDisplay(parts(0)))
+        For Each part As String In parts.Skip(1)
+            ' An upper-case part such as DELETE or MYWORKORDERS has no word breaks to find.
+            If part = part.ToUpperInvariant() Then
+                words.Add(StrConv(part, VbStrConv.ProperCase))
+            Else
+                words.Add(StringManip.FormatVariableNameForDisplay(part))
+            End If
+        Next
+        Return String.Join(" - ", words)
+    End Function
 End Class

@@ -61,7 +61,7 @@ Public Class DropdownHelper
     ''' 	17/02/2006	Created
     ''' </history>
     ''' -----------------------------------------------------------------------------
-    Public Sub BuildEnumDropdown(ByVal ds As DataSet, ByVal p_colName As String, ByVal enumType As Type, ByVal lstEnumExcludedValues As List(Of Object))
+    Public Sub BuildEnumDropdown(ByVal ds As DataSet, ByVal p_colName As String, ByVal enumType As Type, Optional ByVal lstEnumExcludedValues As List(Of Object) = Nothing)
 
         ' A dropdown already in the dataset is left as it is, so the exclusions of this call are
         ' then ignored.

@@ -372,7 +372,7 @@ Imports Unique.Utilities
 
     Public Function BuildWorkCenterSearch(fnWorkCenterGuid As String) As Utilities.Search.Group
         Dim searchGroup As Utilities.Search.Group
-        searchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.OrOperator)
+        searchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
         ' Adds one OR item per work center, so a record in any of the user's work centers matches.
         For Each WorkCenterGuid As Guid In Me.WorkCenterGuids
             searchGroup.AddItemToSearch(New Utilities.Search.Item(fnWorkCenterGuid, "=", WorkCenterGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
@@ -492,7 +492,7 @@ Imports Unique.Utilities
     '
     Private Function GenericLimitByAddSearch(ByVal p_limitByList As Dictionary(Of Guid, Guid), ByVal tableName As String, ByVal fieldName As String, ByVal includeNullInSearch As Boolean) As Utilities.Search.Group
         Dim fnLimitBy As String = Utilities.ADOMod.SQLCombineTableAndFieldName(tableName, fieldName)
-        Dim grpLimitBy As New Search.Group(Search.SearchOperator.OrOperator)
+        Dim grpLimitBy As New Search.Group(Search.SearchOperator.[OR])
         ' Every item in the group shares this parameter name. For example, field SiteGUID gives
         ' the parameter name SiteGUIDProfile.
         Dim limitByParamName As String = fieldName & "Profile"
@@ -513,7 +513,7 @@ Imports Unique.Utilities
     End Function
 
     Public Function LimitByOwnershipAddSearch(ByVal tableName As String, ByVal fnSubscriberGUID As String, ByVal fldTCOGUID As Utilities.DBField) As Utilities.Search.Group
-        Dim searchGroup As New Search.Group(Search.SearchOperator.OrOperator)
+        Dim searchGroup As New Search.Group(Search.SearchOperator.[OR])
         ' The user's own records are always part of the OR group, whatever IsLimitedByOwnership
         ' says.
         searchGroup.AddItemToSearch(New Search.Item(fnSubscriberGUID, "=", UserGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None))

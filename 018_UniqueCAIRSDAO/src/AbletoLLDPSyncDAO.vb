@@ -322,7 +322,7 @@ Class SyncProjectSearchGroups
             New Item(Schema.SwitchSyncCommonFields.SwitchSyncRecordState.ToString(), "<>",
                      Schema.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
 
-        Dim rowExceptionGrp As New Group(SearchOperator.OrOperator)
+        Dim rowExceptionGrp As New Group(SearchOperator.[OR])
 
         rowExceptionGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRowException.ToString(),
                                                  " NOT LIKE ", "%EXCEPTION%", DbType.String))

@@ -175,7 +175,7 @@ Public Class DirectoryLine
 
         ' The OR group holds one condition per SetButton row, so lines on any of the given
         ' buttons are returned.
-        Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.OrOperator)
+        Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
         For Each dr As DataRow In dsMain.Tables("SetButton").Rows
             searchGroup.AddItemToSearch(New Utilities.Search.Item(Common.Schema.DirectoryLine.Fields.SetButtonGUID.ToString, "=", dr(Common.Schema.SetButton.Fields.GUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         Next

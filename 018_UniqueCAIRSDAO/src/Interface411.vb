@@ -432,7 +432,7 @@ Public Class Interface411
                                     fnFullSiteGuid As String,
                                     Optional tableName As String = "")
     ''Create a search type of OR containing all of our criteria
-    Dim siteSearchGroup As New Search.Group(Search.SearchOperator.OR_Operator)
+    Dim siteSearchGroup As New Search.Group(Search.SearchOperator.[OR])
     Dim firstEntry As Boolean = True
     cmdBuilder.AddRawSQLText(" WHERE (")
 

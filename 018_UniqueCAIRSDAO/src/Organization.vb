@@ -928,7 +928,7 @@ Public Class Organization
             Next
         End Sub
 
-        Private Default ReadOnly Property GetTextStyle(ByVal headingType As TextHeading) As Style
+        Private ReadOnly Property GetTextStyle(ByVal headingType As TextHeading) As Style
             Get
                 Return m_textStyles(headingType)
 

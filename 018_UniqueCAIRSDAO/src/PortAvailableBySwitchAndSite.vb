@@ -344,7 +344,7 @@ Public Class PortAvailableBySwitchAndSite
     ''' Splits on " OR " only when that exact upper-case text is present, otherwise on " AND ".
     ''' Mixed text is split by OR alone.
     ''' </summary>
-    Private Shared Function GetSearchTextSearchGroup(ByVal searchText As String) As Group
+    Private Shared Function GetSearchTextSearchGroup(ByVal searchText As String) As Search.Group
         Dim groupOperator As SearchOperator
         Dim splitOn As String
         If searchText.Contains(" OR ") Then

@@ -144,7 +144,7 @@ Public Class TollTicketControlNumbers
 
 		Dim TCOGUID As Guid = Guid.Empty
 		Dim item As Utilities.Search.Item
-		Dim group_level1 As New Utilities.Search.Group(Search.SearchOperator.OR_Operator)
+		Dim group_level1 As New Utilities.Search.Group(Search.SearchOperator.[OR])
 		Dim group_level2 As New Utilities.Search.Group(Search.SearchOperator.AND_Operator)
 
 		' Filters take precedence in this order: ListOfSomeType, then a ControlNumber entry, then

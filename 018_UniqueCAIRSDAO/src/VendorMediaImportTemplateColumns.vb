@@ -217,7 +217,7 @@ Public Class VendorMediaImportTemplateColumns
 
         'wherclause 2 --item is availabile to add
 
-        Dim groupItemAvailable As New Search.Group(SearchOperator.OrOperator)
+        Dim groupItemAvailable As New Search.Group(SearchOperator.[OR])
         ' IS is used with DBNull because an = comparison with NULL never matches in SQL.
         groupItemAvailable.AddItemToSearch(New Item(schemaAvailItem.FnAdditional(View.EquipmentServiceItemAvailability.AdditionalFields.EquipmentGUID), " IS ", System.DBNull.Value, DbType.Guid, "", SimpleSqlFunctionType.None))
         groupItemAvailable.AddItemToSearch(New Item(schemaAvailItem.FnAdditional(View.EquipmentServiceItemAvailability.AdditionalFields.EquipmentGUID), "=", itemGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
@@ -266,7 +266,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim mainGroup As New Search.Group(Search.SearchOperator.AndOperator)
         mainGroup.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.EquipmentGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
 
-        Dim subgroup As New Search.Group(Search.SearchOperator.OrOperator)
+        Dim subgroup As New Search.Group(Search.SearchOperator.[OR])
         subgroup.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableTypeGUID, False), "=", billTypeGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
         subgroup.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableTypeGUID, False), " IS ", DBNull.Value, DbType.Guid, "", SimpleSqlFunctionType.None))
 
@@ -379,7 +379,7 @@ Public Class VendorMediaImportTemplateColumns
         cmdDrop.AddRawSQLText(" FROM ")
         cmdDrop.AddRawSQLText(schDropCost.TableName)
 
-        Dim group As New Search.Group(Search.SearchOperator.OrOperator)
+        Dim group As New Search.Group(Search.SearchOperator.[OR])
         If Not datasourceTable Is Nothing Then
             For Each row As DataRow In datasourceTable.Rows
                 ' A row whose value converts to Guid.Empty adds no term, so rows without a
@@ -446,7 +446,7 @@ Public Class VendorMediaImportTemplateColumns
         cmdDrop.AddRawSQLText(" FROM ")
         cmdDrop.AddRawSQLText(schDropItem.TableName)
 
-        Dim group As New Search.Group(Search.SearchOperator.OrOperator)
+        Dim group As New Search.Group(Search.SearchOperator.[OR])
         If Not datasourceTable Is Nothing Then
             For Each row As DataRow In datasourceTable.Rows
 

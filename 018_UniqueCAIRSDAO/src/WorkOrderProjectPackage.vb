@@ -120,7 +120,7 @@ Public Class WorkOrderProjectPackage
 		Next
 
 		' Second,  Do List of details for the packages.
-		Dim searchDetails As New Utilities.Search.Group(Utilities.Search.SearchOperator.OrOperator)
+		Dim searchDetails As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
 
 		For Each eachPacakgeGuid As Guid In packageGuidList
 			searchDetails.AddItemToSearch(New Utilities.Search.Item("GUID", "=", eachPacakgeGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))

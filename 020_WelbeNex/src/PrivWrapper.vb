@@ -156,7 +156,7 @@ Friend Class PrivWrapper
     ''' "fld = a OR fld = b". With no associations the group has no items.
     ''' </summary>
     Public Function GetLimitByAccountSearchCriteria(acctFld As String) As ISearchCriteria Implements IUserSession.GetLimitByAccountSearchCriteria
-        Dim mySearchGroup As New SearchGroup(SearchOperator.OR_Operator)
+        Dim mySearchGroup As New SearchGroup(SearchOperator.[OR])
 
         For Each MyGuid In UserPrivs.CoreUser.AccountAssoc
             Dim mySearchItem As New Item(acctFld, "=", MyGuid, System.Data.DbType.Guid)
@@ -171,7 +171,7 @@ Friend Class PrivWrapper
     ''' Same OR pattern, one item per associated organisation.
     ''' </summary>
     Public Function GetLimitByOrgSearchCriteria(orgFld As String) As ISearchCriteria Implements IUserSession.GetLimitByOrgSearchCriteria
-        Dim mySearchGroup As New SearchGroup(SearchOperator.OR_Operator)
+        Dim mySearchGroup As New SearchGroup(SearchOperator.[OR])
         For Each MyGuid In UserPrivs.CoreUser.OrgAssoc
             Dim mySearchItem As New Item(orgFld, "=", MyGuid, System.Data.DbType.Guid)
             mySearchGroup.Items.Add(mySearchItem)
@@ -185,7 +185,7 @@ Friend Class PrivWrapper
     ''' </summary>
     Public Function GetLimitBySiteSearchCriteria(siteFld As String) As ISearchCriteria Implements IUserSession.GetLimitBySiteSearchCriteria
 
-        Dim mySearchGroup As New SearchGroup(SearchOperator.OR_Operator)
+        Dim mySearchGroup As New SearchGroup(SearchOperator.[OR])
 
         For Each MyGuid In UserPrivs.CoreUser.SiteAssoc
             Dim mySearchItem As New Item(siteFld, "=", MyGuid, System.Data.DbType.Guid)

@@ -178,6 +178,15 @@ namespace C1.Win.C1FlexGrid
             get { return GridColumn?.Visible ?? grid.View.RowHeadersVisible; }
             set { if (GridColumn != null) GridColumn.Visible = value; else grid.View.RowHeadersVisible = value; }
         }
+        /// <summary>The index of the bound table column, -1 when the column is bound to none.</summary>
+        public int DataIndex
+        {
+            get
+            {
+                var table = (ListBindingHelper.GetList(grid.DataSource, grid.DataMember) as System.Data.DataView)?.Table;
+                return table == null || GridColumn == null ? -1 : table.Columns.IndexOf(GridColumn.DataPropertyName);
+            }
+        }
     }
 
     public class ColumnCollection

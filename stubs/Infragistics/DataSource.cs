@@ -53,11 +53,11 @@ namespace Infragistics.Win.UltraWinDataSource
             CellDataRequested?.Invoke(this, e);
             return e;
         }
-        internal bool OnCellDataUpdating(UltraDataRow r, UltraDataColumn c, object value)
+        internal CellDataUpdatingEventArgs OnCellDataUpdating(UltraDataRow r, UltraDataColumn c, object value)
         {
             var e = new CellDataUpdatingEventArgs(r, c, value);
             CellDataUpdating?.Invoke(this, e);
-            return !e.Cancel;
+            return e;
         }
         internal void OnCellDataUpdated(UltraDataRow r, UltraDataColumn c) { CellDataUpdated?.Invoke(this, new CellDataUpdatedEventArgs(r, c)); }
         internal bool OnRowAdding(UltraDataRowsCollection r)
@@ -191,12 +191,13 @@ namespace Infragistics.Win.UltraWinDataSource
             return data;
         }
 
-        /// <summary>CellDataUpdating may cancel; else the value is kept and CellDataUpdated raised.</summary>
+        /// <summary>CellDataUpdating may cancel; else the value is kept (unless CacheData is cleared, when the next read asks CellDataRequested) and CellDataUpdated raised.</summary>
         public void SetCellValue(UltraDataColumn column, object value)
         {
             var source = Band.DataSource;
-            if (!source.OnCellDataUpdating(this, column, value)) return;
-            values[column] = value;
+            var e = source.OnCellDataUpdating(this, column, value);
+            if (e.Cancel) return;
+            if (e.CacheData) values[column] = value; else values.Remove(column);
             source.OnCellDataUpdated(this, column);
             ParentCollection?.OnItemChanged(this);
         }
@@ -372,6 +373,8 @@ namespace Infragistics.Win.UltraWinDataSource
         public UltraDataRow Row { get; }
         public UltraDataColumn Column { get; }
         public object NewValue { get; }
+        /// <summary>Whether the source keeps the new value; the handler that stores it itself clears this.</summary>
+        public bool CacheData { get; set; } = true;
     }
 
     public class CellDataUpdatedEventArgs : EventArgs

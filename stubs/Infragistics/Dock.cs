@@ -15,12 +15,12 @@ using Infragistics.Win.UltraWinTabs;
 namespace Infragistics.Win.UltraWinDock
 {
     public enum DockedLocation { Floating, DockedLeft, DockedRight, DockedTop, DockedBottom }
-    public enum ChildPaneStyle { HorizontalSplit, VerticalSplit, TabGroup, SlidingGroup }
-    public enum WindowStyle { Default, Standard, Flat, Office2000, OfficeXP, Office2003, VisualStudio2005, Office2007, WindowsVista, VisualStudio2008 }
-    public enum DockAreaLayoutStyle { Default, FillContainer, OffsetTabs }
-    public enum DragWindowStyle { Default, Outline, OutlineWithIndicators, Full, LayeredWindow, LayeredWindowWithIndicators }
-    public enum CaptionStyle { Default, Normal, AllText, VisualStudio2005, Office2007 }
-    public enum AnimationSpeed { StandardSpeed, VerySlow, Slow, Fast, VeryFast, Instant }
+    public enum ChildPaneStyle { HorizontalSplit, VerticalSplit, TabGroup, SlidingGroup, Dynamic }
+    public enum WindowStyle { Default, Standard, Flat, Office2000, OfficeXP, Office2003, VisualStudio2005, Office2007, WindowsVista, VisualStudio2008, AppStylist, BeaconApplication, Boxed, DockArea, DockablePaneWithTabs, EnhancedToolWindow, FormStyle, HwndHost, LayeredAndCaption, List, MDI, Office11OutlookBar, Office12, Office2003SoftBorders, Office2005, Office2007Dock, Office2007ToolWindow, Office2008, RoundAllCorners, SlideAndFadeWindowsXP, SlideInTab, SlidingTabs, SmartTab, Solid3D, SolidOpacity, SquareOS, StandardToolWindow, TabGroup, Tabbed, Tool, ToolWindow, UltraApplication, VS2005, VS2005PropertyPad, VS2005ToolWindow, VS2008Toolbox, VSNet, VerticalDocument, VisualStudio2005AutoHideWindowWithShadow, VisualStudio2005OptionsDialog, VisualStudio2005ToolWindowAlternate, VisualStudio2010, VisualStudio70, Window, Window2000 }
+    public enum DockAreaLayoutStyle { Default, FillContainer, OffsetTabs, Auto, AutoSync, BeforeSibling, BestFit, CascadingTabGroups, Container, DeferredLayout, DisplayAreaOverlap, DockContainer, DomainSpecific, EqualSized, ExactArrangement, ExactPercentInTarget, ExpandToFillSpace, ExtendContainerSizeAtSides, ExtendTabGroupsToContainerEdges, Fill, FillDockAreas, Flow, GridBagLayout, Horizontal, MaxColumns, MergeNonOverlappingPanes, MultiplePanesSideBySide, OuterBorders, PanesEvenlyByDockArea, ResizeAllAreas, RowsShareWidth, SeparateAreas, SideBySide, SimpleLayout, Simplified, SingleBand, SingleDockAreaImmovableTabGroup, SingleMaximizePane, SinglePaneHeaders, SingleTabStack, SizeInWeight, SnapToAdjacentPanes, SplitAsWide, SplitBorders, SplitWithTabsEqual, StackedWithDocumentsOnBottom, TilePreviously, TopBottomAndMiddle, TraditionalDocking, UseGroupLocationHint, VS2005, VertSplitHTab, VisualStudio, WithRootLayoutManager, XPTaskBarLayout }
+    public enum DragWindowStyle { Default, Outline, OutlineWithIndicators, Full, LayeredWindow, LayeredWindowWithIndicators, Aero, AeroDockWindowAndPane, AlphaBlend, BackgroundTransparentNoCaption, BehindControl, Caption, Classic, Complex, GhostCaptionAndImage, GhostedWindowWithOutline, ImmediateDock, ImmediateDrag, LayeredAndCaption, LayeredSemiTransparent, LayeredShadowed, LiveDockAndSiblingPreviews, LiveFloatingWindow, LiveIndicators, LiveWindows, LiveWithoutAlphaBlendForm, MiniWindow, MinimumOpacity, OpaqueWhileDocked, PanesWithTransparency, SemiTransparent, SemiTransparentWindow, ShowPaneContents, Simple, SimpleTransparent, SimpleWindow, SingleWindow, SmallCaptionOnly, SmallCaptionWithImageAndText, SmoothRectangularDotted, SmoothRectangularOutline, SolidOpacity, SolidTransparent, SolidWindowNoOpacity, SplitWindow, SquareEdgesTransparent, StandardDisplay, TabbedPaneFull, ToolWindow, TranslucentBlend, TranslucentComplex, TranslucentDragWindow, TranslucentImage, TransparentFullContent, TransparentLayeredWindow, TransparentUI, TransparentWindow, TransparentWithoutOpacity, WindowOnly, WindowOutline, WindowPreview, WindowRegion, WindowsForm, WindowsFormsTransparent, WindowsVista }
+    public enum CaptionStyle { Default, Normal, AllText, VisualStudio2005, Office2007, Auto, Automatic, BeforeButtons, CaptionAndPinButton, ClientArea, Dynamic, Dynamic_VisualStudio2005, ExplorerBar, ForegroundImages, GroupPane, HeaderAndCaption, Hidden, Hide, Horizontal, Large, LeftAligned, LeftAlignedText, Medium, Near, None, OfficeXP, Property, ShortSmooth, ShowActionButtons, ShowText, Show_Close_And_Pin_Buttons, Small, SmallHidden, SmallHorizontal, SmallText, SmallTextAndClose, SmallTitleBarWithResizableButtons, SmallWithoutButtons, SmartText, SmartWithText, Tabs, TextAlignLeft, ToolWindow, Top, VS2005, VS2005_Office2007, Vertical, VerticalSmart, VistaOutlook, VisualStudio, VisualStudio2008, WindowsXP, XP }
+    public enum AnimationSpeed { StandardSpeed, VerySlow, Slow, Fast, VeryFast, Instant, Faster, Fastest, FiftyMilliseconds, Greased, Immediate, Lightning, Medium, Slowest, Speed10, StandardSpeedPlus10, StandardSpeedPlus5, Super, T200MilliSec, UltraFast, UltraFastAnimation, UltraFastSpeed, UltraSlow, UseVistaAnimationStyle, VeryFastAnimation }
 
     /// <summary>A dockable pane: a control pane or a group of panes.</summary>
     public abstract class DockablePaneBase : KeyedSubObjectBase, ITabItem
@@ -176,8 +176,22 @@ namespace Infragistics.Win.UltraWinDock
         public DockableControlPane this[Control control] { get { return Items.First(p => p.Control == control); } }
         public bool Contains(Control control) { return Items.Any(p => p.Control == control); }
         public bool Contains(string key) { return Items.Any(p => string.Equals(p.Key, key, StringComparison.OrdinalIgnoreCase)); }
-        public IEnumerator<DockableControlPane> GetEnumerator() { return Items.GetEnumerator(); }
+        public DockableControlPaneEnumerator GetEnumerator() { return new DockableControlPaneEnumerator(Items); }
+        IEnumerator<DockableControlPane> IEnumerable<DockableControlPane>.GetEnumerator() { return GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
+    }
+
+    /// <summary>Walks the control panes of a manager as they were when it was made.</summary>
+    public class DockableControlPaneEnumerator : IEnumerator<DockableControlPane>
+    {
+        private readonly List<DockableControlPane> panes;
+        private int position = -1;
+        internal DockableControlPaneEnumerator(List<DockableControlPane> panes) { this.panes = panes; }
+        public DockableControlPane Current { get { return panes[position]; } }
+        object IEnumerator.Current { get { return Current; } }
+        public bool MoveNext() { return ++position < panes.Count; }
+        public void Reset() { position = -1; }
+        public void Dispose() { }
     }
 
     public class PaneHiddenEventArgs : EventArgs
@@ -287,9 +301,9 @@ namespace Infragistics.Win.UltraWinDock
 
     /// <summary>The strip (designer-placed) where unpinned panes show as tabs.</summary>
     [ToolboxItem(false)]
-    public class UnpinnedTabArea : Panel
+    public class UnpinnedTabArea : ManagedContainerControlBase
     {
-        public UltraDockManager Owner { get; set; }
+        public new UltraDockManager Owner { get { return base.Owner as UltraDockManager; } set { base.Owner = value; } }
     }
 
     /// <summary>The flyout (designer-placed) that shows an unpinned pane.</summary>

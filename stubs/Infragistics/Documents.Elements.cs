@@ -35,6 +35,8 @@ namespace Infragistics.Documents.Report
         public ICanvas AddCanvas() { return Add(new CanvasElement()); }
         public IBand AddBand() { return Add(new BandElement()); }
         public TOC.ITOC AddTOC() { return Add(new TocElement()); }
+        /// <summary>An area in the flow where texts and canvases are placed at given positions; as high as what it holds.</summary>
+        public ISite AddSite() { return Add(new Section.SiteElement()); }
 
         /// <summary>An image at its own size (pixels at 96 dpi, in points), as a canvas that draws it.</summary>
         public IImage AddImage(Image image)
@@ -68,6 +70,12 @@ namespace Infragistics.Documents.Report
         public Pen Pen { get; set; } = Graphics.Pens.Black;
         public Brush Brush { get; set; } = Graphics.Brushes.Black;
         public Font Font { get; set; } = new Font("Arial", 10);
+        private static readonly System.Drawing.Bitmap measureSurface = new System.Drawing.Bitmap(1, 1);
+
+        public System.Drawing.Graphics CreateGraphics()
+        {
+            lock (measureSurface) return System.Drawing.Graphics.FromImage(measureSurface);
+        }
 
         private void Record(Action<IGraphics> op)
         {
@@ -88,6 +96,8 @@ namespace Infragistics.Documents.Report
     {
         public string Text;
         public Style Style;
+        /// <summary>Stands for the number of the page it is drawn on.</summary>
+        public bool PageNumber;
     }
 
     internal class TextElement : ReportElement, IText
@@ -100,6 +110,8 @@ namespace Infragistics.Documents.Report
         public void AddContent(string text) { Runs.Add(new TextRun { Text = text ?? string.Empty }); }
         public void AddContent(string text, Style style) { Runs.Add(new TextRun { Text = text ?? string.Empty, Style = style }); }
         public void AddLineFeed() { Runs.Add(new TextRun { Text = "\n" }); }
+        public TextHeading Heading { get; set; }
+        public void AddPageNumber(PageNumberFormat format, Style style) { Runs.Add(new TextRun { Text = string.Empty, Style = style, PageNumber = true }); }
 
         /// <summary>Adds text written with simple markup; the tags are dropped and the text kept.</summary>
         public void AddRichContent(string text)
@@ -121,6 +133,7 @@ namespace Infragistics.Documents.Report
     internal class TableRowElement : ReportElement, ITableRow
     {
         internal readonly List<TableCellElement> Cells = new List<TableCellElement>();
+        public bool KeepWithNext { get; set; }
         public ITableCell AddCell() { TableCellElement cell = new TableCellElement(); Cells.Add(cell); return cell; }
     }
 
@@ -222,7 +235,14 @@ namespace Infragistics.Documents.Report.Text
         void AddRichContent(string text);
         void AddRichContent(string text, Style style);
         void AddLineFeed();
+        /// <summary>The heading level of the text (for a table of contents).</summary>
+        TextHeading Heading { get; set; }
+        /// <summary>Adds the number of the page the text is drawn on.</summary>
+        void AddPageNumber(PageNumberFormat format, Style style);
     }
+
+    public enum TextHeading { None, Heading1, Heading2, Heading3, Heading4, Heading5, Heading6, Heading7, Heading8, Heading9 }
+    public enum PageNumberFormat { Numeric }
 }
 
 namespace Infragistics.Documents.Report.Table
@@ -242,6 +262,8 @@ namespace Infragistics.Documents.Report.Table
         Borders Borders { get; set; }
         Background Background { get; set; }
         Height Height { get; set; }
+        /// <summary>Whether the row stays on the same page as the row after it.</summary>
+        bool KeepWithNext { get; set; }
         ITableCell AddCell();
     }
 
@@ -353,6 +375,7 @@ namespace Infragistics.Documents.Report.Band
         IRule AddRule();
         ICanvas AddCanvas();
         TOC.ITOC AddTOC();
+        ISite AddSite();
     }
 }
 

@@ -153,13 +153,21 @@ namespace Infragistics.Documents.Report
         public float Width { get; set; }
         public float Height { get; set; }
         internal readonly List<Action<IPageCanvas>> Drawing = new List<Action<IPageCanvas>>();
-        public void Draw(IPageCanvas canvas) { foreach (Action<IPageCanvas> d in Drawing) d(canvas); }
+        /// <summary>The page's number in its section (from the section's numbering start).</summary>
+        public int Number { get; set; }
+        public void Draw(IPageCanvas canvas)
+        {
+            ReportLayout.DrawingPageNumber = Number;
+            foreach (Action<IPageCanvas> d in Drawing) d(canvas);
+        }
     }
 
     /// <summary>Lays a report out on pages: each section's content flows down its pages.</summary>
     internal class ReportLayout
     {
         private static readonly Style DefaultStyle = new Style(new Font("Arial", 10), Graphics.Brushes.Black);
+        /// <summary>The number of the page being drawn, which page-number text shows.</summary>
+        [ThreadStatic] internal static int DrawingPageNumber;
         private static XGraphics measure;
 
         public static List<LaidOutPage> Paginate(Report report)
@@ -210,6 +218,7 @@ namespace Infragistics.Documents.Report
             {
                 current = new LaidOutPage { Width = pageWidth, Height = pageHeight };
                 pages.Add(current);
+                current.Number = pages.Count - 1 + (section.PeekPageNumbering?.Start ?? 1);
                 int number = pages.Count;
                 foreach (DecorationElement decoration in section.Decorations.Where(d => d.Rear && d.Covers(number)))
                     AddSite(current, decoration, m.Left, m.Top, contentWidth);
@@ -298,6 +307,7 @@ namespace Infragistics.Documents.Report
             else if (element is GapElement gap) content = new List<Block> { new Block { Height = HeightOf(gap.Height, 10) } };
             else if (element is RuleElement rule) content = new List<Block> { RuleBlock(rule, inner) };
             else if (element is CanvasElement canvas) content = new List<Block> { CanvasBlock(canvas) };
+            else if (element is SiteElement site) content = new List<Block> { SiteBlock(site, inner) };
             else if (element is TableElement table) content = LayoutTable(table, inner);
             else if (element is GridElement grid) content = LayoutGrid(grid, inner);
             else if (element is BandElement band) content = LayoutBand(band, inner);
@@ -355,6 +365,29 @@ namespace Infragistics.Documents.Report
             return new Block { Height = Math.Max(1, pen.Width) + 2, Draw = (g, x, y) => g.DrawLine(pen, x, y + 1, x + width, y + 1) };
         }
 
+        /// <summary>A site in the flow: its texts and canvases at their positions; as high as the lowest of them reaches.</summary>
+        private Block SiteBlock(SiteElement site, float width)
+        {
+            List<Tuple<float, float, Block>> placed = new List<Tuple<float, float, Block>>();
+            float height = 0;
+            foreach (object child in site.Children)
+            {
+                if (child is TextElement text)
+                {
+                    float y = text.Y;
+                    foreach (Block b in LayoutText(text, Math.Max(1, width - text.X))) { placed.Add(Tuple.Create(text.X, y, b)); y += b.Height; }
+                    height = Math.Max(height, y);
+                }
+                else if (child is CanvasElement canvas)
+                {
+                    Block b = CanvasBlock(canvas);
+                    placed.Add(Tuple.Create(canvas.X, canvas.Y, b));
+                    height = Math.Max(height, canvas.Y + b.Height);
+                }
+            }
+            return new Block { Height = height, Draw = (g, x, y) => { foreach (var p in placed) p.Item3.Draw?.Invoke(g, x + p.Item1, y + p.Item2); } };
+        }
+
         private Block CanvasBlock(CanvasElement canvas)
         {
             float height = HeightOf(canvas.Height, 20);
@@ -374,6 +407,7 @@ namespace Infragistics.Documents.Report
             public Color Color;
             public float Width;
             public float Height;
+            public bool PageNumber;
         }
 
         /// <summary>Breaks the text into lines at the width; each line is a block.</summary>
@@ -397,7 +431,7 @@ namespace Infragistics.Documents.Report
                     Draw = (g, x, y) =>
                     {
                         float sx = x + p.Left + (h == Alignment.Right ? inner - lineWidth : h == Alignment.Center ? (inner - lineWidth) / 2 : 0);
-                        foreach (Segment s in line) { g.DrawText(s.Text, s.Font, s.Color, sx, y + top); sx += s.Width; }
+                        foreach (Segment s in line) { g.DrawText(s.PageNumber ? DrawingPageNumber.ToString() : s.Text, s.Font, s.Color, sx, y + top); sx += s.Width; }
                     }
                 });
             }
@@ -434,6 +468,15 @@ namespace Infragistics.Documents.Report
                 XFont xfont = ToXFont(font);
                 Color color = style.Brush?.MainColor;
                 float height = (float)xfont.GetHeight();
+                if (run.PageNumber)
+                {
+                    // Room for a number of up to four digits; the number itself is known when the page is drawn.
+                    float nw = (float)measure.MeasureString("0000", xfont).Width;
+                    if (x + nw > width && x > 0) { lines.Add(new List<Segment>()); x = 0; }
+                    lines[lines.Count - 1].Add(new Segment { Text = string.Empty, PageNumber = true, Font = font, Color = color, Width = nw, Height = height });
+                    x += nw;
+                    continue;
+                }
                 string[] paragraphs = run.Text.Replace("\r\n", "\n").Replace('\r', '\n').Split('\n');
                 for (int pi = 0; pi < paragraphs.Length; pi++)
                 {
@@ -474,16 +517,31 @@ namespace Infragistics.Documents.Report
             float fixedSum = widths.Sum(w => w is FixedWidth f ? f.Value : 0);
             float relSum = widths.Sum(w => w is FixedWidth ? 0 : w is RelativeWidth r ? r.Value : 1);
             float left = Math.Max(0, total - fixedSum);
-            return widths.Select(w => w is FixedWidth f ? f.Value : (relSum <= 0 ? 0 : left * (w is RelativeWidth r ? r.Value : 1) / relSum)).ToArray();
+            return widths.Select(w => w is FixedWidth f ? f.Value
+                : w is RelativeWidth r ? Math.Max(r.Minimum, Math.Min(r.Maximum, relSum <= 0 ? 0 : left * r.Value / relSum))
+                : (relSum <= 0 ? 0 : left / relSum)).ToArray();
         }
 
         private List<Block> LayoutTable(TableElement table, float width)
         {
             List<Block> blocks = new List<Block>();
+            bool keepWithPrevious = false;
             foreach (TableRowElement row in table.Rows)
             {
                 float[] widths = Widths(row.Cells.Select(c => c.Width).ToList(), width);
-                blocks.Add(RowBlock(row.Cells.Cast<ContainerElement>().ToList(), widths, row.Height, row.Background, row.Borders));
+                Block block = RowBlock(row.Cells.Cast<ContainerElement>().ToList(), widths, row.Height, row.Background, row.Borders);
+                // A row kept with the next one is laid out as one block with it, so no page break falls between them.
+                if (keepWithPrevious && blocks.Count > 0)
+                {
+                    Block first = blocks[blocks.Count - 1];
+                    blocks[blocks.Count - 1] = new Block
+                    {
+                        Height = first.Height + block.Height,
+                        Draw = (g, x, y) => { first.Draw?.Invoke(g, x, y); block.Draw?.Invoke(g, x, y + first.Height); }
+                    };
+                }
+                else blocks.Add(block);
+                keepWithPrevious = row.KeepWithNext;
             }
             return blocks;
         }

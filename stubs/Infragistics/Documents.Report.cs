@@ -9,7 +9,8 @@ using Infragistics.Documents.Graphics;
 namespace Infragistics.Documents.Report
 {
     public enum FileFormat { PDF, XPS }
-    public enum Alignment { Left, Center, Right, Top, Middle, Bottom, Justify }
+    /// <summary>Placement of text; Far is the end of the line (right).</summary>
+    public enum Alignment { Left, Center, Right, Top, Middle, Bottom, Justify, Far = Right }
 
     /// <summary>Horizontal and vertical placement of text.</summary>
     public class TextAlignment
@@ -102,7 +103,15 @@ namespace Infragistics.Documents.Report
     /// <summary>A width: fixed (points), relative (share of what is left) or automatic (the content's).</summary>
     public abstract class Width { }
     public class FixedWidth : Width { public FixedWidth(float value) { Value = value; } public float Value { get; } }
-    public class RelativeWidth : Width { public RelativeWidth(float value) { Value = value; } public float Value { get; } }
+    public class RelativeWidth : Width
+    {
+        public RelativeWidth(float value) { Value = value; }
+        /// <summary>A share of the free width that stays between minimum and maximum points.</summary>
+        public RelativeWidth(float value, float minimum, float maximum) : this(value) { Minimum = minimum; Maximum = maximum; }
+        public float Value { get; }
+        public float Minimum { get; }
+        public float Maximum { get; } = float.MaxValue;
+    }
     public class AutoWidth : Width { private AutoWidth() { } public static AutoWidth Instance { get; } = new AutoWidth(); }
 
     public abstract class Height { }
@@ -128,6 +137,8 @@ namespace Infragistics.Documents.Report
     {
         Width Width { get; set; }
         Height Height { get; set; }
+        /// <summary>A graphics object to measure text with (the caller disposes it).</summary>
+        System.Drawing.Graphics CreateGraphics();
     }
 
     /// <summary>An area where elements are placed at given positions.</summary>

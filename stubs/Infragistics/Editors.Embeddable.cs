@@ -130,6 +130,23 @@ namespace Infragistics.Win
     {
         public EditorWithCombo() { }
         public EditorWithCombo(DefaultEditorOwner owner) : base(owner) { }
+
+        /// <summary>
+        /// Whether the editor holds a valid value: with a value list (the cell's, else the editor's),
+        /// the typed or shown text must be one of its items; without one, any text is valid.
+        /// </summary>
+        public bool IsValid
+        {
+            get
+            {
+                if (Cell == null) return false;
+                IValueList list = Cell.ValueListResolved ?? ValueList;
+                if (list == null) return true;
+                int index = -1;
+                list.GetValue(CurrentEditText, ref index);
+                return index >= 0;
+            }
+        }
     }
 
     public class CheckEditor : EmbeddableEditorBase

@@ -252,8 +252,31 @@ namespace Infragistics.Win.UltraWinEditors
         {
             get
             {
-                if (valueList == null) { valueList = new ValueList(); valueList.ItemsChanged += (s, e) => Sync(); }
+                if (valueList == null) { valueList = new ValueList(); valueList.ItemsChanged += OnItemsChanged; }
                 return valueList;
+            }
+            set
+            {
+                if (valueList != null) valueList.ItemsChanged -= OnItemsChanged;
+                valueList = value;
+                if (valueList != null) valueList.ItemsChanged += OnItemsChanged;
+                checkedIndex = -1;
+                Sync();
+            }
+        }
+
+        private void OnItemsChanged(object sender, EventArgs e) { Sync(); }
+
+        /// <summary>The control's element: one child for the item area, holding an element per option button (its bounds).</summary>
+        public UIElement UIElement
+        {
+            get
+            {
+                UIElement control = new UIElement(null, ClientRectangle, this) { Control = this };
+                UIElement area = new UIElement(control, panel.Bounds, ValueList);
+                foreach (Control button in panel.Controls)
+                    new UIElement(area, new Rectangle(panel.Left + button.Left, panel.Top + button.Top, button.Width, button.Height), button.Text);
+                return control;
             }
         }
 
@@ -309,7 +332,7 @@ namespace Infragistics.Win.UltraWinEditors
     /// <summary>A picture box with an appearance, over PictureBox.</summary>
     public partial class UltraPictureBox : PictureBox, ISupportInitialize
     {
-        public UIElementBorderStyle BorderShadowColor { get; set; }
+        public Color BorderShadowColor { get; set; }
         public new UIElementBorderStyle BorderStyle { get; set; }
         public bool AutoSize { get { return SizeMode == PictureBoxSizeMode.AutoSize; } set { SizeMode = value ? PictureBoxSizeMode.AutoSize : PictureBoxSizeMode.Zoom; } }
         public void BeginInit() { }

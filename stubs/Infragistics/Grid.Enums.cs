@@ -27,7 +27,7 @@ namespace Infragistics.Win.UltraWinGrid
     public enum ShowExpansionIndicator { Default, Always, Never, CheckOnDisplay, CheckOnExpand }
     public enum CellDisplayStyle { Default, FullEditorDisplay, PlainText, FormattedText }
     public enum ButtonDisplayStyle { Default, Always, OnMouseEnter, OnCellActivate, OnRowActivate }
-    public enum UltraGridAction { NextRow, PrevRow, FirstRowInGrid, LastRowInGrid, NextCell, PrevCell, EnterEditMode, ExitEditMode, ToggleRowExpansion, ExpandRow, CollapseRow, ActivateCell, UndoCell, CommitRow, DeleteRows, ToggleCheckbox, FirstCellInRow, LastCellInRow, NextCellByTab, PrevCellByTab, PageDownRow, PageUpRow, AboveCell, BelowCell, ToggleDropdown, CloseDropdown }
+    public enum UltraGridAction { NextRow, PrevRow, FirstRowInGrid, LastRowInGrid, NextCell, PrevCell, EnterEditMode, ExitEditMode, ToggleRowExpansion, ExpandRow, CollapseRow, ActivateCell, UndoCell, CommitRow, DeleteRows, ToggleCheckbox, FirstCellInRow, LastCellInRow, NextCellByTab, PrevCellByTab, PageDownRow, PageUpRow, AboveCell, BelowCell, ToggleDropdown, CloseDropdown, DropdownCell }
 
     public class InitializeLayoutEventArgs : EventArgs
     {
@@ -58,7 +58,8 @@ namespace Infragistics.Win.UltraWinGrid
     {
         public BeforeCellUpdateEventArgs(UltraGridCell cell, object newValue) { Cell = cell; NewValue = newValue; }
         public UltraGridCell Cell { get; }
-        public object NewValue { get; }
+        /// <summary>The value about to be written; a handler may replace it.</summary>
+        public object NewValue { get; set; }
     }
 
     public class RowEventArgs : EventArgs
@@ -80,7 +81,8 @@ namespace Infragistics.Win.UltraWinGrid
         public RowArea RowArea { get; }
     }
 
-    public enum RowArea { Cell, RowSelectorArea, Other }
+    /// <summary>Where in a row a click fell; DataRow and Rows name the row's data area, which is its cells.</summary>
+    public enum RowArea { Cell, RowSelectorArea, Other, DataRow = Cell, Rows = Cell }
 
     public class DoubleClickCellEventArgs : EventArgs
     {

@@ -48,7 +48,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal Appearance PeekRowAlternateAppearance { get { return rowAlternateAppearance; } }
         internal Appearance PeekSelectedRowAppearance { get { return selectedRowAppearance ?? activeRowAppearance; } }
 
-        private AllowAddNew allowAddNew; private DefaultableBoolean allowDelete, allowUpdate, rowSelectors, allowColSizing;
+        private AllowAddNew allowAddNew; private DefaultableBoolean allowDelete, allowUpdate, rowSelectors;
         private CellClickAction cellClickAction; private HeaderClickAction headerClickAction;
         private SelectType selectTypeCell, selectTypeCol, selectTypeRow;
         public AllowAddNew AllowAddNew { get { return allowAddNew; } set { Set(ref allowAddNew, value); } }
@@ -74,7 +74,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>The grid's layout: bands, override settings, appearances and the element tree.</summary>
-    public class UltraGridLayout : KeyedSubObjectBase
+    public partial class UltraGridLayout : KeyedSubObjectBase
     {
         private readonly UltraGrid grid;
         private Appearance appearance;
@@ -119,7 +119,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridUIElement UIElement { get { return grid == null ? null : new UltraGridUIElement(grid); } }
     }
 
-    public class BandsCollection : KeyedSubObjectsCollectionBase<UltraGridBand>
+    public partial class BandsCollection : KeyedSubObjectsCollectionBase<UltraGridBand>
     {
         private readonly UltraGridLayout layout;
         internal BandsCollection(UltraGridLayout layout) { this.layout = layout; }
@@ -327,6 +327,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (format != null) gridColumn.DefaultCellStyle.Format = format;
             if (nullText != null) gridColumn.DefaultCellStyle.NullValue = nullText;
             gridColumn.ReadOnly = cellActivation != Activation.AllowEdit;
+            ApplyMaxLength();
             if (header != null && header.StoredVisiblePosition >= 0 && gridColumn.DataGridView != null)
                 gridColumn.DisplayIndex = Math.Min(header.StoredVisiblePosition, gridColumn.DataGridView.Columns.Count - 1);
             Apply();
@@ -354,7 +355,7 @@ namespace Infragistics.Win.UltraWinGrid
         public void PerformAutoResize() { PerformAutoResize(PerformAutoSizeType.VisibleRows, true); }
     }
 
-    public class ColumnsCollection : KeyedSubObjectsCollectionBase<UltraGridColumn>
+    public partial class ColumnsCollection : KeyedSubObjectsCollectionBase<UltraGridColumn>
     {
         private readonly UltraGridBand band;
         internal ColumnsCollection(UltraGridBand band) { this.band = band; }
@@ -400,7 +401,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>The columns a band is sorted by, in order; changing it sorts the grid.</summary>
-    public class SortedColumnsCollection : KeyedSubObjectsCollectionBase<UltraGridColumn>
+    public partial class SortedColumnsCollection : KeyedSubObjectsCollectionBase<UltraGridColumn>
     {
         private readonly UltraGridBand band;
         internal SortedColumnsCollection(UltraGridBand band) { this.band = band; }
@@ -416,6 +417,8 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         public int Add(string key, bool descending) { return Add(band.Columns[key], descending); }
+        public int Add(string key, bool descending, bool groupBy) { return Add(band.Columns[key], descending, groupBy); }
+        public void Remove(string key) { UltraGridColumn column = Find(key); if (column != null) Remove(column); }
 
         public void Remove(UltraGridColumn column)
         {

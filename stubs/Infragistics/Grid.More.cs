@@ -152,7 +152,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>The scrolling part of the grid's rows.</summary>
-    public class RowScrollRegion
+    public partial class RowScrollRegion
     {
         private readonly UltraGrid grid;
         internal RowScrollRegion(UltraGrid grid) { this.grid = grid; }
@@ -281,7 +281,7 @@ namespace Infragistics.Win.UltraWinGrid
         private CellDisplayStyle? cellDisplayStyle;
 
         /// <summary>The value list the cell uses: its column's, or that of its editor.</summary>
-        public IValueList ValueListResolved { get { return Column.ValueList ?? (editor ?? Column.Editor)?.ValueList; } }
+        public IValueList ValueListResolved { get { return ValueList ?? (editor ?? Column.Editor)?.ValueList; } }
         /// <summary>The value the cell had before the edit in progress.</summary>
         public object OriginalValue { get { return GridCell.Value ?? DBNull.Value; } }
         public bool CanEnterEditMode { get { return Activation == Activation.AllowEdit && !Row.Grid.GridView.ReadOnly && !Column.GridColumn.ReadOnly; } }
@@ -309,6 +309,9 @@ namespace Infragistics.Win.UltraWinGrid
 
         public string GetCellText(UltraGridColumn column) { return Cells[column].Text; }
         public object GetCellValue(UltraGridColumn column) { return Cells[column].Value; }
+        public object GetCellValue(string columnKey) { return Cells[columnKey].Value; }
+        /// <summary>Whether an appearance has been set or asked for on this row.</summary>
+        public bool HasAppearance { get { return appearance != null; } }
         public bool HasCell(UltraGridColumn column) { return column != null && column.Band == Band; }
         public bool HasCell(string columnKey) { return Band.Columns.Exists(columnKey); }
         public ChildBandsCollection ChildBands { get { return NoChildBands; } }
@@ -323,7 +326,17 @@ namespace Infragistics.Win.UltraWinGrid
             set { description = value; }
         }
         private string description;
-        public bool Expanded { get; set; }
+        /// <summary>Expanding raises the grid's BeforeRowExpanded, which may cancel it.</summary>
+        public bool Expanded
+        {
+            get { return expanded; }
+            set
+            {
+                if (value && !expanded && !grid.RaiseBeforeRowExpanded(this)) return;
+                expanded = value;
+            }
+        }
+        private bool expanded;
         public bool IsExpanded { get { return Expanded; } }
         public void ExpandAll() { Expanded = true; }
         public void CollapseAll() { Expanded = false; }
@@ -417,7 +430,7 @@ namespace Infragistics.Win.UltraWinGrid
                     BeforeCellActivate(this, args);
                     if (args.Cancel) { BeginInvoke((Action)(() => { if (view.CurrentCell != null && view.CurrentCell.RowIndex == e.RowIndex && view.CurrentCell.ColumnIndex == e.ColumnIndex) view.CurrentCell = null; })); return; }
                 }
-                if (cell.Column.EditorControl is EditorControlBase editor && editor.FirstDropDownButton is DropDownEditorButton button && cell.CanEnterEditMode)
+                if (cell.EditorControlResolved is EditorControlBase editor && editor.FirstDropDownButton is DropDownEditorButton button && cell.CanEnterEditMode)
                 {
                     Rectangle r = view.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, false);
                     BeginInvoke((Action)(() => editor.DropDownButton(button, cell, view.RectangleToScreen(r))));

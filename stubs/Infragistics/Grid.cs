@@ -58,6 +58,7 @@ namespace Infragistics.Win.UltraWinGrid
             grid.CellParsing += Grid_CellParsing;
             grid.EditingControlShowing += (s, e) =>
             {
+                displayLayout.Override.PeekEditCellAppearance?.ApplyTo(e.Control);
                 DataGridViewCell current = grid.CurrentCell;
                 if (current == null || !(grid.Columns[current.ColumnIndex].Tag is UltraGridColumn column) || !(e.Control is TextBox box)) return;
                 EmbeddableEditorBase editor = WrapRow(current.OwningRow).Cells[column].Editor ?? column.Editor;
@@ -244,6 +245,7 @@ namespace Infragistics.Win.UltraWinGrid
                 c.SortMode = header == HeaderClickAction.Select ? DataGridViewColumnSortMode.NotSortable : DataGridViewColumnSortMode.Programmatic;
 
             if (displayLayout.Bands.Count > 0) grid.ColumnHeadersVisible = displayLayout.Bands[0].ColHeadersVisible;
+            ApplyBehaviourSettings(o, b);
             ApplyAppearance(o, grid.DefaultCellStyle, x => x.PeekCellAppearance);
             ApplyAppearance(b, grid.DefaultCellStyle, x => x.PeekCellAppearance);
             ApplyAppearance(o, grid.ColumnHeadersDefaultCellStyle, x => x.PeekHeaderAppearance);
@@ -441,6 +443,11 @@ namespace Infragistics.Win.UltraWinGrid
                 case UltraGridAction.CommitRow: return grid.EndEdit() && CommitCurrentRow();
                 case UltraGridAction.UndoCell: return grid.CancelEdit();
                 case UltraGridAction.DeleteRows: return DeleteSelectedRows(false);
+                case UltraGridAction.DropdownCell:
+                    // Opens the active cell's list: the editor is entered first when it is not being edited.
+                    if (cell == null || (!ActiveCell.IsInEditMode && !grid.BeginEdit(false))) return false;
+                    ActiveCell.DroppedDown = true;
+                    return ActiveCell.DroppedDown;
                 case UltraGridAction.ToggleCheckbox:
                     if (cell is DataGridViewCheckBoxCell) { ActiveCell.Value = !(cell.Value is bool && (bool)cell.Value); return true; }
                     return false;
@@ -531,6 +538,7 @@ namespace Infragistics.Win.UltraWinGrid
             BeforeCellUpdateEventArgs args = new BeforeCellUpdateEventArgs(WrapRow(r).Cells[e.ColumnIndex], e.FormattedValue);
             BeforeCellUpdate(this, args);
             if (args.Cancel) { e.Cancel = true; grid.CancelEdit(); }
+            else if (!Equals(args.NewValue, e.FormattedValue)) replacedValue = new KeyValuePair<DataGridViewCell, object>(r.Cells[e.ColumnIndex], args.NewValue);
         }
 
         internal void RaiseInitializeRow(UltraGridRow row)
@@ -538,11 +546,12 @@ namespace Infragistics.Win.UltraWinGrid
             InitializeRow?.Invoke(this, new InitializeRowEventArgs(row, true));
         }
 
-        internal bool RaiseBeforeCellUpdate(UltraGridCell cell, object newValue)
+        internal bool RaiseBeforeCellUpdate(UltraGridCell cell, ref object newValue)
         {
             if (BeforeCellUpdate == null) return true;
             BeforeCellUpdateEventArgs args = new BeforeCellUpdateEventArgs(cell, newValue);
             BeforeCellUpdate(this, args);
+            newValue = args.NewValue;
             return !args.Cancel;
         }
 
@@ -587,7 +596,7 @@ namespace Infragistics.Win.UltraWinGrid
                 e.Value = editor.ToDisplay(e.Value, WrapRow(r).Cells[column]);
                 e.FormattingApplied = true;
             }
-            IValueList valueList = column?.ValueList ?? editor?.ValueList;
+            IValueList valueList = (column != null && rowWrappers.TryGetValue(r, out row) ? row.Cells[column].ValueList : column?.ValueList) ?? editor?.ValueList;
             if (valueList != null && e.Value != null && !(e.Value is DBNull))
             {
                 int index = -1;
@@ -600,6 +609,14 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Typed text goes back through the editor's data filter to the cell value.</summary>
         private void Grid_CellParsing(object sender, DataGridViewCellParsingEventArgs e)
         {
+            if (replacedValue.Key != null && e.RowIndex >= 0 && e.ColumnIndex >= 0 && replacedValue.Key == grid.Rows[e.RowIndex].Cells[e.ColumnIndex])
+            {
+                // BeforeCellUpdate replaced the typed value.
+                e.Value = replacedValue.Value ?? DBNull.Value;
+                e.ParsingApplied = true;
+                replacedValue = default(KeyValuePair<DataGridViewCell, object>);
+                return;
+            }
             if (e.ColumnIndex < 0 || e.RowIndex < 0 || !(grid.Columns[e.ColumnIndex].Tag is UltraGridColumn column)) return;
             UltraGridCell cell = WrapRow(grid.Rows[e.RowIndex]).Cells[column];
             EmbeddableEditorBase editor = cell.Editor ?? column.Editor;
@@ -903,10 +920,8 @@ namespace Infragistics.Win.UltraWinGrid
             return null;
         }
 
-        public IEnumerator<UltraGridCell> GetEnumerator()
-        {
-            foreach (UltraGridColumn column in row.Band.Columns) yield return this[column];
-        }
+        public CellEnumerator GetEnumerator() { return new CellEnumerator(row.Band.Columns.Cast<UltraGridColumn>().Select(c => this[c]).ToList()); }
+        IEnumerator<UltraGridCell> IEnumerable<UltraGridCell>.GetEnumerator() { return GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
 
@@ -939,7 +954,7 @@ namespace Infragistics.Win.UltraWinGrid
             get { return GridCell.Value ?? DBNull.Value; }
             set
             {
-                if (!Row.Grid.RaiseBeforeCellUpdate(this, value)) return;
+                if (!Row.Grid.RaiseBeforeCellUpdate(this, ref value)) return;
                 DataGridViewCell cell = GridCell;
                 if (value == null && cell.OwningColumn.DataPropertyName.Length > 0) value = DBNull.Value;
                 cell.Value = value;
@@ -957,7 +972,13 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
-        public IValueList ValueList { get { return Column.ValueList; } }
+        /// <summary>The cell's own value list; when unset, its column's.</summary>
+        public IValueList ValueList
+        {
+            get { return valueList ?? Column.ValueList; }
+            set { valueList = value; Row.Grid.GridView.InvalidateCell(GridCell); }
+        }
+        private IValueList valueList;
 
         /// <summary>The cell's own editor; when unset the column's is used.</summary>
         public EmbeddableEditorBase Editor
@@ -1018,7 +1039,7 @@ namespace Infragistics.Win.UltraWinGrid
         public SelectedColsCollection Columns { get { return new SelectedColsCollection(grid); } }
     }
 
-    public class SelectedRowsCollection : IEnumerable<UltraGridRow>, IEnumerable
+    public partial class SelectedRowsCollection : IEnumerable<UltraGridRow>, IEnumerable
     {
         private readonly UltraGrid grid;
         internal SelectedRowsCollection(UltraGrid grid) { this.grid = grid; }
@@ -1076,7 +1097,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>The grid's top element: hit tests map a point to header, row selector, row and cell elements.</summary>
-    public class UltraGridUIElement : UIElement
+    public partial class UltraGridUIElement : UIElement
     {
         private readonly UltraGrid grid;
         public UltraGridUIElement(UltraGrid grid) : base(null) { this.grid = grid; Rect = grid.ClientRectangle; Control = grid; }

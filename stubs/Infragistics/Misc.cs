@@ -7,8 +7,8 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc
 {
-    public enum GroupBoxBorderStyle { Default, None, Rectangular3D, RectangularInset, RectangularRaised, RectangularSolid, RectangularDotted, RectangularDashed, RectangularDoubleSolid, RectangularDoubleInset, GroupBox, HeaderSolid, HeaderDotted, HeaderDashed, HeaderDoubleSolid, HeaderDoubleInset, Office2007Ribbon, Rounded }
-    public enum GroupBoxViewStyle { Default, Office2000, OfficeXP, Office2003, Office2007, VisualStudio2005, XP, XPThemed }
+    public enum GroupBoxBorderStyle { Default, None, Rectangular3D, RectangularInset, RectangularRaised, RectangularSolid, RectangularDotted, RectangularDashed, RectangularDoubleSolid, RectangularDoubleInset, GroupBox, HeaderSolid, HeaderDotted, HeaderDashed, HeaderDoubleSolid, HeaderDoubleInset, Office2007Ribbon, Rounded, AllRectangular, ApplicationWorkspaceGradient, BoxIn3D, Boxed, ButtonFace, Close, Etched, GlassRectangle, GroupBoxCompleteSpecial, HeaderLine, HeaderOnly, Invisible, Office2003, Office2003FormTitle, Office2003Ribbon, Office2007GroupBoxCaptionArea, Office2007LightGlassRounded, Office2007PrimaryBorder, OfficeCategory, PanelDeprecated, PictureFrame, RaisedInner, Rectangle, Rectangle3D, Rectangular, Rectangular1Lined, RectangularAlternate3D, RectangularEtched, Rounded1, Rounded3, Rounded4, RoundedCorners, RoundedDatePicker, RoundedSharp, RoundedSharpCorners, RoundedSoft, RoundedSoftBorder, RoundedSoftDouble, RoundedSoftRectangle, RoundedSoftSquare, RoundedSolid, RoundedSolidBorders, RoundedSquare, RoundedWithCaption, ShadeBottomAndRightSide, StandardFooter, Style3D, ThemedCustom, Typical, UltraSpecialRoundedTabInHeader, UseWindowsStyle, WindowsVista, WindowsXPBorder }
+    public enum GroupBoxViewStyle { Default, Office2000, OfficeXP, Office2003, Office2007, VisualStudio2005, XP, XPThemed, Office, Office2010, Standard, VS2005, WindowsXP, WindowsXPTaskPane, XPCommandBar }
     public enum GroupBoxHeaderPosition { Default, TopInsideBorder, TopOnBorder, TopOutsideBorder, BottomInsideBorder, BottomOnBorder, BottomOutsideBorder, LeftInsideBorder, LeftOnBorder, LeftOutsideBorder, RightInsideBorder, RightOnBorder, RightOutsideBorder }
     public enum GroupBoxCaptionAlignment { Default, Near, Center, Far }
 
@@ -216,9 +216,9 @@ namespace Infragistics.Win.UltraWinToolTip
 
 namespace Infragistics.Win.UltraWinStatusBar
 {
-    public enum ViewStyle { Default, Standard, Office2003, Office2007, VisualStudio2005 }
+    public enum ViewStyle { Default, Standard, Office2003, Office2007, VisualStudio2005, RoundedFlat }
     public enum PanelSizingMode { Default, Fixed, Automatic, Adjustable, Spring }
-    public enum PanelStyle { Text, AutoStatusText, Date, Time, Progress, Button, StateButton, ControlContainer, Marquee, KeyState, MDIList, CursorPosition }
+    public enum PanelStyle { Text, AutoStatusText, Date, Time, Progress, Button, StateButton, ControlContainer, Marquee, KeyState, MDIList, CursorPosition, ProgressBarWithText }
 
     /// <summary>A panel of the status bar.</summary>
     public class UltraStatusPanel : Shared.KeyedSubObjectBase

@@ -10,7 +10,7 @@ using Infragistics.Shared;
 
 namespace Infragistics.Win.UltraWinTabs
 {
-    public enum TabStyle { Default, Flat, Office2003, Office2007Ribbon, Office2007SuperTab, PropertyPage, PropertyPage2003, PropertyPageFlat, StateButtons, VisualStudio, VisualStudio2005, WindowsVista, Wizard, Excel, ScenicRibbon, Office2010Ribbon }
+    public enum TabStyle { Default, Flat, Office2003, Office2007Ribbon, Office2007SuperTab, PropertyPage, PropertyPage2003, PropertyPageFlat, StateButtons, VisualStudio, VisualStudio2005, WindowsVista, Wizard, Excel, ScenicRibbon, Office2010Ribbon, Button, ButtonAndVisualStudio, ButtonSquare, Dockable, ExcelDefault, ExcelDocument, ExcelProduction, HotTrackItemWithBorder, HotTrackRectangularBlue, IDE, IE7, IE8Tab, JustCheckedActive, MicrosoftOffice2003Publisher, Office2003OneNote, Office2007, Office2007ButtonSelectorTab, Office2007RibbonQuickAccessToolbar, Outlook, ScrollTabs, SlantedBack, SquareSolidWithEmbossedText, SquareTab, SquareWithFullFocusRect, System, SystemWithSelectedEffect, TabsOnLeft, UltraFlat, UltraFlatButton, VS2005, VS2008, VS2008Wide, VisualStudio2005Alternative, VisualStudio2005File, VisualStudio2005ToolWindow, WindowsXPExplorerBar }
     public enum TabOrientation { Default, TopLeft, TopRight, BottomLeft, BottomRight, LeftTop, LeftBottom, RightTop, RightBottom }
     public enum TextOrientation { Default, Horizontal, Vertical, VerticalFacingLeft }
     public enum TabCloseButtonLocation { Default, None, HeaderArea, Tab }
@@ -36,7 +36,7 @@ namespace Infragistics.Win.UltraWinTabControl
     using Infragistics.Win.UltraWinTabs;
 
     public enum ViewStyle { Default, Standard, Office2003, Office2007, VisualStudio2005, Office2010 }
-    public enum UltraTabControlStyle { Default, Flat, Office2003, Office2007Ribbon, PropertyPage, PropertyPage2003, PropertyPageFlat, StateButtons, VisualStudio, VisualStudio2005, Wizard, Excel, WindowsVista }
+    public enum UltraTabControlStyle { Default, Flat, Office2003, Office2007Ribbon, PropertyPage, PropertyPage2003, PropertyPageFlat, StateButtons, VisualStudio, VisualStudio2005, Wizard, Excel, WindowsVista, Office2010Backstage }
 
     /// <summary>The page that holds the controls of one tab, over TabPage.</summary>
     [ToolboxItem(false)]

@@ -27,7 +27,6 @@ namespace Infragistics.Win.UltraWinToolbars
         public TextPlacement TextPlacement { get; set; }
     }
 
-    public enum TextPlacement { Default, Top, Bottom, Left, Right, Center }
 
     /// <summary>A captioned group of a gallery's items, shown under its caption in the gallery's drop-down.</summary>
     public class GalleryToolItemGroup : KeyedSubObjectBase
@@ -87,6 +86,12 @@ namespace Infragistics.Win.UltraWinToolbars
         public RibbonToolSize MaximumSizeOnRibbon { get; set; }
         public string Caption { get; set; }
         public bool Visible { get; set; } = true;
+        /// <summary>How this instance shows; Default uses the shared setting.</summary>
+        public ToolDisplayStyle DisplayStyle { get; set; }
+        private ToolAppearances small;
+        /// <summary>This instance's small image; the shared one when it has none.</summary>
+        public ToolAppearances AppearancesSmall { get { return small ?? (small = new ToolAppearances()); } }
+        internal Image SmallImage { get { return small?.Appearance.Image as Image; } }
     }
 
     public class ToolClickEventArgs : EventArgs
@@ -189,6 +194,8 @@ namespace Infragistics.Win.UltraWinToolbars
         }
 
         public InstanceProps InstanceProps { get { return instanceProps ?? (instanceProps = new InstanceProps()); } }
+        /// <summary>The caption the tool shows: this instance's, else the shared one.</summary>
+        public string CaptionResolved { get { return Caption; } }
 
         public string Caption { get { return InstanceProps.Caption ?? SharedProps.Caption; } }
         public bool EnabledResolved { get { return SharedProps.Enabled; } }
@@ -229,9 +236,11 @@ namespace Infragistics.Win.UltraWinToolbars
             item.ToolTipText = SharedProps.ToolTipText ?? SharedProps.DescriptionOnMenu;
             item.Enabled = SharedProps.Enabled;
             item.Visible = VisibleResolved;
-            item.Image = SharedProps.SmallImage;
+            item.Image = InstanceProps.SmallImage ?? SharedProps.SmallImage;
             if (item is ToolStripMenuItem menuItem) menuItem.ShortcutKeys = (Keys)SharedProps.Shortcut;
-            item.DisplayStyle = SharedProps.DisplayStyle == ToolDisplayStyle.ImageOnlyOnToolbars && item.Image != null && !OwnerIsMenu ? ToolStripItemDisplayStyle.Image : ToolStripItemDisplayStyle.ImageAndText;
+            ToolDisplayStyle display = InstanceProps.DisplayStyle != ToolDisplayStyle.Default ? InstanceProps.DisplayStyle : SharedProps.DisplayStyle;
+            item.DisplayStyle = display == ToolDisplayStyle.ImageOnlyOnToolbars && item.Image != null && !OwnerIsMenu ? ToolStripItemDisplayStyle.Image
+                : display == ToolDisplayStyle.TextOnlyAlways ? ToolStripItemDisplayStyle.Text : ToolStripItemDisplayStyle.ImageAndText;
         }
 
         internal virtual ToolStripMenuItem CreateMenuItem()
@@ -259,6 +268,8 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         private bool isChecked;
         public StateButtonTool(string key) : base(key) { }
+        /// <summary>A state button of the option set with the given key (one of its buttons is checked at a time).</summary>
+        public StateButtonTool(string key, string optionSetKey) : base(key) { OptionSetKey = string.IsNullOrEmpty(optionSetKey) ? null : optionSetKey; }
         public bool Checked
         {
             get { return Root is StateButtonTool root && root != this ? root.Checked : isChecked; }
@@ -569,6 +580,12 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         private Appearance appearance;
         public Appearance Appearance { get { return appearance ?? (appearance = new Appearance()); } set { appearance = value; } }
+        /// <summary>Where a toolbar's tools place their captions.</summary>
+        public TextPlacement CaptionPlacement { get; set; }
+        /// <summary>The size of a gallery item's image area.</summary>
+        public Size ImageAreaSize { get; set; }
+        /// <summary>Where a gallery item's text goes beside its image.</summary>
+        public TextPlacement TextPlacement { get; set; }
     }
 
     public partial class GalleryToolItemEventArgs : EventArgs
@@ -795,6 +812,8 @@ namespace Infragistics.Win.UltraWinToolbars
         private readonly RibbonGroup group;
         internal QuickAccessToolbar(RibbonGroup group) { this.group = group; }
         public ToolsCollection Tools { get { return group.Tools; } }
+        /// <summary>The area's tools (the stand-in has no tools inherited from a base form).</summary>
+        public ToolsCollection NonInheritedTools { get { return Tools; } }
         public bool Visible { get; set; } = true;
     }
 
@@ -803,6 +822,8 @@ namespace Infragistics.Win.UltraWinToolbars
         private readonly RibbonGroup group;
         internal TabItemToolbar(RibbonGroup group) { this.group = group; }
         public ToolsCollection Tools { get { return group.Tools; } }
+        /// <summary>The area's tools (the stand-in has no tools inherited from a base form).</summary>
+        public ToolsCollection NonInheritedTools { get { return Tools; } }
     }
 
     /// <summary>The ribbon: tabs of groups of tools, the application menu and the quick access toolbar.</summary>

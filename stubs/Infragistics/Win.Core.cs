@@ -16,7 +16,7 @@ namespace Infragistics.Win
     public enum GradientStyle { Default, None, Vertical, Horizontal, BackwardDiagonal, ForwardDiagonal, Elliptical, Rectangular, Circular, GlassTop37, GlassTop50, GlassTop20Bright, GlassTop37Bright, GlassTop50Bright, GlassBottom20, GlassBottom37, GlassBottom50, VerticalBump, HorizontalBump, VerticalWithGlassTop50, VerticalWithGlassBottom50, VerticalWithGlassLeft50, VerticalWithGlassRight50, HorizontalWithGlassTop50, HorizontalWithGlassBottom50, HorizontalWithGlassLeft50, HorizontalWithGlassRight50 }
     public enum GradientAlignment { Default, Element, Client, Form, Container }
     public enum UIElementBorderStyle { Default, None, Dotted, Dashed, Solid, Inset, Raised, InsetSoft, RaisedSoft, Rounded1, Rounded1Etched, Rounded3, Rounded4, Rounded4Thick, TwoColor, WindowsVista, Etched }
-    public enum UIElementButtonStyle { Default, Button, Button3D, Flat, Borderless, Office2003ToolbarButton, Office2007RibbonButton, Office2010Button, PopupBorderless, PopupSoft, Button3DOld, OfficeXPToolbarButton, ScenicRibbonButton, VisualStudio2005Button, VisualStudio2005Toolbox, WindowsVistaButton, WindowsVistaToolbarButton, WindowsXPCommandButton, ButtonSoft, ButtonSoftExtended }
+    public enum UIElementButtonStyle { Default, Button, Button3D, Flat, Borderless, Office2003ToolbarButton, Office2007RibbonButton, Office2010Button, PopupBorderless, PopupSoft, Button3DOld, OfficeXPToolbarButton, ScenicRibbonButton, VisualStudio2005Button, VisualStudio2005Toolbox, WindowsVistaButton, WindowsVistaToolbarButton, WindowsXPCommandButton, ButtonSoft, ButtonSoftExtended, Office2003Button, Office2010BackstageButton, Office2010ButtonSeriesCommandButton, Office2010CommandLink, OfficeXPButton, VistaButton, VisualStudio2005Toolbar, WindowsVista, WindowsVistaCommand }
     public enum TextTrimming { Default, None, Character, Word, EllipsisCharacter, EllipsisWord, EllipsisPath }
     public enum HeaderStyle { Default, Standard, WindowsXPCommand, XPThemed, WindowsVista }
     public enum ToolTipImage { Default, None, Info, Warning, Error, Question, Custom }
@@ -72,7 +72,7 @@ namespace Infragistics.Win
     /// standard control can show (colours, font, alignment, image).
     /// </summary>
     [Serializable]
-    public partial class Appearance : KeyedSubObjectBase
+    public partial class Appearance : AppearanceBase
     {
         private Color backColor = Color.Empty, foreColor = Color.Empty;
         private FontData fontData;
@@ -122,6 +122,12 @@ namespace Infragistics.Win
                 if (fontData.Underline != DefaultableBoolean.Default) target.FontData.Underline = fontData.Underline;
                 if (fontData.Strikeout != DefaultableBoolean.Default) target.FontData.Strikeout = fontData.Strikeout;
             }
+        }
+
+        /// <summary>Fills the resolved data with this appearance's values for the flags still asked for, clearing those flags.</summary>
+        public void MergeData(ref AppearanceData appData, ref AppearancePropFlags flags)
+        {
+            AppearanceData.Merge(ref appData, this, ref flags);
         }
 
         public void Reset()
@@ -222,6 +228,7 @@ namespace Infragistics.Win
         public void RemoveAt(int index) { InternalRemove(items[index]); }
         public void Clear() { InternalClear(); }
         public void Insert(int index, ValueListItem item) { items.Insert(index, item); OnItemAdded(item); }
+        public void AddRange(ValueListItem[] items) { foreach (ValueListItem item in items) Add(item); }
         protected override void OnItemAdded(ValueListItem item) { base.OnItemAdded(item); owner?.OnItemsChanged(); }
         protected override void OnItemRemoved(ValueListItem item) { base.OnItemRemoved(item); owner?.OnItemsChanged(); }
     }
@@ -270,6 +277,19 @@ namespace Infragistics.Win
         {
             for (int i = 0; i < ValueListItems.Count; i++)
                 if (string.Equals(ValueListItems[i].DisplayText, text, StringComparison.OrdinalIgnoreCase)) { index = i; return ValueListItems[i].DataValue; }
+            index = -1;
+            return null;
+        }
+
+        public object GetValue(string text, ref int index, int beginAtIndex, bool partial)
+        {
+            for (int i = Math.Max(0, beginAtIndex); i < ValueListItems.Count; i++)
+            {
+                string shown = ValueListItems[i].DisplayText ?? string.Empty;
+                bool match = partial ? shown.StartsWith(text ?? string.Empty, StringComparison.CurrentCultureIgnoreCase)
+                                     : string.Equals(shown, text, StringComparison.OrdinalIgnoreCase);
+                if (match) { index = i; return ValueListItems[i].DataValue; }
+            }
             index = -1;
             return null;
         }
@@ -480,8 +500,16 @@ namespace Infragistics.Win
         public static Office2007ColorScheme ColorScheme
         {
             get { return colorScheme; }
-            set { if (colorScheme != value) { colorScheme = value; colorSchemeChanged?.Invoke(null, EventArgs.Empty); } }
+            set { if (colorScheme != value) { colorScheme = value; colorSchemeChanged?.Invoke(null, EventArgs.Empty); Office2007ColorSchemeChangedNotifier.OnColorSchemeChanged(); } }
         }
+    }
+
+    /// <summary>Tells the library's own listeners (not public) that the Office 2007 colour scheme changed.</summary>
+    internal static class Office2007ColorSchemeChangedNotifier
+    {
+        private static EventHandler colorSchemeChanged;
+        internal static event EventHandler ColorSchemeChanged { add { colorSchemeChanged += value; } remove { colorSchemeChanged -= value; } }
+        internal static void OnColorSchemeChanged() { colorSchemeChanged?.Invoke(null, EventArgs.Empty); }
     }
 
     public enum Office2007ColorScheme { Blue, Black, Silver }

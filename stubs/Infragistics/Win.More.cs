@@ -1,7 +1,8 @@
 // Stands in for more members of Infragistics' WinForms controls that the product's designer code
 // and forms set: text rendering and image sizes of labels and buttons, status bar panels, tab text
 // orientation, transparent image colours, value list look-up by text, the dock manager's binary
-// layout, and the Office 2007 colour table.
+// layout, the Office 2007 colour table, where text goes beside an image (TextPlacement), the base of
+// designer-placed managed containers, and the glyphs an option set may draw.
 using System;
 using System.ComponentModel;
 using System.Drawing;
@@ -70,6 +71,14 @@ namespace Infragistics.Win.UltraWinStatusBar
     public partial class UltraStatusBar
     {
         private bool panelsVisible = true;
+        private Appearance appearance;
+
+        /// <summary>The bar's colours and font, applied to the strip.</summary>
+        public Appearance Appearance
+        {
+            get { return appearance ?? (appearance = new Appearance()); }
+            set { appearance = value; appearance?.ApplyTo(this); }
+        }
 
         /// <summary>With False, the bar shows its Text instead of its panels.</summary>
         public bool PanelsVisible
@@ -187,5 +196,24 @@ namespace Infragistics.Win.UltraWinDock
                 }
             }
         }
+    }
+}
+
+namespace Infragistics.Win
+{
+    /// <summary>Where a caption or text goes beside an image.</summary>
+    public enum TextPlacement { Default, Top, Bottom, Left, Right, Center }
+
+    /// <summary>A designer-placed container whose owner (a manager component) fills and arranges it.</summary>
+    [System.ComponentModel.ToolboxItem(false)]
+    public class ManagedContainerControlBase : System.Windows.Forms.Panel
+    {
+        public System.ComponentModel.Component Owner { get; set; }
+    }
+
+    /// <summary>The drawing glyphs an option set or check box may use; Office2007RadioButtonGlyphInfo draws option buttons round.</summary>
+    public static class UIElementDrawParams
+    {
+        public static readonly object Office2007RadioButtonGlyphInfo = "Office2007RadioButton";
     }
 }

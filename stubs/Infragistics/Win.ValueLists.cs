@@ -39,6 +39,8 @@ namespace Infragistics.Win
         string GetText(object dataValue, ref int index);
         object GetValue(int index);
         object GetValue(string text, ref int index);
+        /// <summary>The value of the first item from beginAtIndex on whose text is text (or, when partial, starts with it); index is set to that item.</summary>
+        object GetValue(string text, ref int index, int beginAtIndex, bool partial);
         bool IsDroppedDown { get; }
         int ItemCount { get; }
         event ValueListChangedEventHandler ListChanged;

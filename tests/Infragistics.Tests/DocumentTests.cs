@@ -40,6 +40,39 @@ namespace Infragistics.Tests
             Assert.True(report.Generate().Count > 1);
         }
 
+        private class TextRecorder : Documents.Report.IPageCanvas
+        {
+            public readonly System.Collections.Generic.List<string> Texts = new System.Collections.Generic.List<string>();
+            public void DrawText(string text, Documents.Graphics.Font font, Documents.Graphics.Color color, float x, float y) { Texts.Add(text); }
+            public void DrawLine(Documents.Graphics.Pen pen, float x1, float y1, float x2, float y2) { }
+            public void DrawRectangle(Documents.Graphics.Pen pen, float x, float y, float width, float height) { }
+            public void FillRectangle(Documents.Graphics.Color color, float x, float y, float width, float height) { }
+            public void DrawImage(Documents.Graphics.Image image, float x, float y, float width, float height) { }
+        }
+
+        [Fact]
+        public void PageNumberText_ShowsTheNumberOfEachPage()
+        {
+            Report report = new Report();
+            ISection section = report.AddSection();
+            IBand band = section.AddBand();
+            band.Header.Repeat = true;
+            Documents.Report.Text.IText header = band.Header.AddText();
+            header.AddContent("Page ");
+            header.AddPageNumber(Documents.Report.Text.PageNumberFormat.Numeric, null);
+            IGrid grid = band.AddGrid();
+            grid.AddColumn();
+            for (int i = 0; i < 200; i++) grid.AddRow().AddCell().AddText().AddContent("Row " + i);
+
+            var pages = report.Generate();
+            TextRecorder first = new TextRecorder(), second = new TextRecorder();
+            ((Documents.Report.LaidOutPage)pages[0]).Draw(first);
+            ((Documents.Report.LaidOutPage)pages[1]).Draw(second);
+
+            Assert.Equal(new[] { "Page ", "1" }, first.Texts.GetRange(0, 2));
+            Assert.Equal(new[] { "Page ", "2" }, second.Texts.GetRange(0, 2));
+        }
+
         [Fact]
         public void Xps_IsRefused()
         {

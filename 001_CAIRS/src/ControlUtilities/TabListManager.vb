@@ -4,13 +4,13 @@ Public Class TabListManager
 
     Public Event CallbackInvoked()
 
-    Friend WithEvents GridSearchControl1 As CAIRS.ControlUtilities.GridSearchControl
-    Friend WithEvents GridControl1 As CAIRS.ControlUtilities.GridControl
-    Private WithEvents amcPreview As CAIRS.ControlUtilities.AddModifyDisplayControl
+    Friend WithEvents GridSearchControl1 As CAIRS.GridSearchControl
+    Friend WithEvents GridControl1 As CAIRS.GridControl
+    Private WithEvents amcPreview As CAIRS.AddModifyDisplayControl
 
     Protected m_frmDetails As FrmGenericEditDetails
     Private WithEvents m_frmTab As CAIRS.Utilities.CAIRSDetailsFormBase
-    Private m_amcDetails As CAIRS.ControlUtilities.AddModifyDisplayControl
+    Private m_amcDetails As CAIRS.AddModifyDisplayControl
     Protected m_settings As CAIRS.CAIRSDetailsListForm.TabListHelper
     Private m_searchGuid As Guid
     Private m_searchGuidIsParentGuid As Boolean
@@ -118,8 +118,8 @@ Public Class TabListManager
     Private Sub Initialize_AddGridControls(ByVal frm As Form, ByVal settings As CAIRSDetailsListForm.TabListHelper)
         m_settings = settings
 
-        Me.GridSearchControl1 = New CAIRS.ControlUtilities.GridSearchControl
-        Me.GridControl1 = New CAIRS.ControlUtilities.GridControl
+        Me.GridSearchControl1 = New CAIRS.GridSearchControl
+        Me.GridControl1 = New CAIRS.GridControl
 
         Me.GridSearchControl1.BannerImage = m_settings.BannerImage
         Me.GridSearchControl1.BannerLabelText = m_settings.Caption

@@ -24,7 +24,7 @@ Public Class TextSyncHelper
     End Function
     '''<summary>Copies the text displayed by a text box to the text of its corresponding
     ''' data in an AddModifyDisplayControl.</summary>
-    Public Shared Sub TextBoxToAmc(ByVal txt As Infragistics.Win.UltraWinEditors.UltraTextEditor, ByVal amc As CAIRS.UICore.AddModifyDisplayControl, ByVal columnKey As String)
+    Public Shared Sub TextBoxToAmc(ByVal txt As Infragistics.Win.UltraWinEditors.UltraTextEditor, ByVal amc As CAIRS.AddModifyDisplayControl, ByVal columnKey As String)
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''*
         ' The AMC deals in strongly typed data, so you have to be careful to
         ' cast the data (ObjectToString) and know the type.
@@ -39,7 +39,7 @@ Public Class TextSyncHelper
     End Sub
     '''<summary>Copies the information from the AddModifyControl cell to the screen cell
     ''' and sets its read-only or not property.</summary>
-    Public Shared Sub AmcToTextBox(ByVal amc As CAIRS.UICore.AddModifyDisplayControl, _
+    Public Shared Sub AmcToTextBox(ByVal amc As CAIRS.AddModifyDisplayControl, _
         ByVal columnKey As String, ByVal txt As Infragistics.Win.UltraWinEditors.UltraTextEditor)
         Dim cell As Infragistics.Win.UltraWinGrid.UltraGridCell = amc.GridCell(columnKey)
         TextSyncHelper.CellToTextBox(cell, txt)

@@ -6,8 +6,6 @@ Public Enum SearchOperator
    ''' </summary>
    [AND]
    [OR]
-   OR_Operator = [OR]
-   OrOperator = [OR]
 End Enum
 
 End Namespace

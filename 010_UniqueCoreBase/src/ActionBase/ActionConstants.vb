@@ -77,6 +77,9 @@ Public Enum Execute
     ForceAllow
     AllowOnClient
     AllowOnServer
+    NotSet
+    Allow
+    Deny
 End Enum
 
 ''' <summary>

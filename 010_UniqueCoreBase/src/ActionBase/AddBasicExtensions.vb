@@ -23,7 +23,7 @@ Partial Public Class AddBasic
 End Class
 
 ''' <summary>
-''' AddBasic's registrations written as methods of the action table: hstActions.AddActionToHashTable(key, ...).
+''' AddBasic's and AddAssoc's registrations written as methods of the action table: hstActions.AddActionToHashTable(key, ...).
 ''' </summary>
 Public Module ActionHashtableExtensions
     <Extension()>
@@ -39,6 +39,16 @@ Public Module ActionHashtableExtensions
     <Extension()>
     Public Sub AddBasicActionsToHashTable(ByVal hstActions As Hashtable, ByVal actionClass As Object, ByVal includeSubActions As Boolean)
         AddBasic.AddBasicActionsToHashTable(hstActions, actionClass, includeSubActions)
+    End Sub
+
+    <Extension()>
+    Public Sub AddOrganizationAssocActionsToHashTable(ByVal hstActions As Hashtable, ByVal organizationAssocActions As Global.Unique.CAIRS.Common.Actions.IActionOrganizationAssociation)
+        AddAssoc.AddOrganizationAssocActionsToHashTable(hstActions, organizationAssocActions)
+    End Sub
+
+    <Extension()>
+    Public Sub AddSiteAssocActionsToHashTable(ByVal hstActions As Hashtable, ByVal siteAssocActions As Global.Unique.CAIRS.Common.Actions.IActionSiteAssociation)
+        AddAssoc.AddSiteAssocActionsToHashTable(hstActions, siteAssocActions)
     End Sub
 End Module
 

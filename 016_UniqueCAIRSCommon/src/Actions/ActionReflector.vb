@@ -144,7 +144,7 @@ Namespace Actions
 			aMods = [Assembly].GetExecutingAssembly.GetModules(False)
 			alTypes = objReflector.ReturnAllClassTypesMatchingInterfaceInModule(aMods(0), GetType(CoreBase.ActionBase.IActionClass).Name)
 			' Types found by ActionBase.ActionReflector are appended to the list.
-			alTypes2 = Unique.CAIRS.Common.Actions.ActionBase.ActionReflector.ReturnAllActionSchemaClassTypes
+			alTypes2 = Unique.CoreBase.ActionBase.ActionReflector.ReturnAllActionSchemaClassTypes
 			alTypes.AddRange(alTypes2)
 			Return alTypes
 		End Function
@@ -158,7 +158,7 @@ Namespace Actions
 			If aType Is Nothing Then
 				' If the class is not in this assembly's first module, the lookup is passed to
 				' ActionBase.ActionReflector.
-				Return Unique.CAIRS.Common.Actions.ActionBase.ActionReflector.GetActionClassByName(className)
+				Return Unique.CoreBase.ActionBase.ActionReflector.GetActionClassByName(className)
 			Else
 				If aType Is Nothing Then
 					Return Nothing

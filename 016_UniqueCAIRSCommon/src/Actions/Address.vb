@@ -101,18 +101,18 @@ Namespace Actions
         Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             Dim returnValue As New Hashtable
 
-            Common.AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
+            AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
 
             ' When False, only what the basic helper adds is returned. Every sub-action here may
             ' run Local, Remote or Web.
             If includeSubActions Then
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetAccountOwnerAddress, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.Cleanup, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.AccountAssignedList, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.AccountUnassignedList, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.AssignToAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.RemoveFromAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.CountAssigned, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetAccountOwnerAddress, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.Cleanup, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.AccountAssignedList, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.AccountUnassignedList, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.AssignToAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.RemoveFromAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.CountAssigned, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
             End If
 
             Return returnValue

@@ -92,7 +92,7 @@ Namespace Actions
 
             ' No sub-actions are added after this call, so the result is whatever the basic helper
             ' builds for the given flag.
-            Common.AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
+            AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
 
             If includeSubActions Then
             End If

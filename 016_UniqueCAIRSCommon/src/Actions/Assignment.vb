@@ -66,13 +66,13 @@ Namespace Actions
         Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             Dim returnValue As New Hashtable
 
-            Common.AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
+            AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
 
             If includeSubActions Then
                 ' Both sub-actions may run Remote, Web or Local, the same three modes the other
                 ' classes allow.
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.AddMissingAssignmentRecords, New Execute() {Execute.Remote, Execute.Web, Execute.Local})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.AddMissingPortGUIDToCrossConnect, New Execute() {Execute.Remote, Execute.Web, Execute.Local})
+                AddBasic.AddActionToHashTable(returnValue, Me.AddMissingAssignmentRecords, New Execute() {Execute.Remote, Execute.Web, Execute.Local})
+                AddBasic.AddActionToHashTable(returnValue, Me.AddMissingPortGUIDToCrossConnect, New Execute() {Execute.Remote, Execute.Web, Execute.Local})
             End If
 
             Return returnValue

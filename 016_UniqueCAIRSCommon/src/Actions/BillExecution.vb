@@ -132,44 +132,44 @@ Namespace Actions
         Public Function GetAllActions(includeSubActions As Boolean) As System.Collections.Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             Dim returnValue As New Hashtable
 
-            Common.AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
+            AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
             ' Every key declared above beyond the basic ones is added here, each for Local, Remote
             ' and Web. A new constant must be added here as well to be returned.
             If includeSubActions Then
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetCertifiedBillRecord, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBilledHistoryGUIDForAcctFromToDates, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetLastBillHistory, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetCertifiedBillRecord, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBilledHistoryGUIDForAcctFromToDates, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetLastBillHistory, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBillingPeriod, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBillingPeriodNew, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetYear, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBillingPeriodForSMAllAccNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBilledHistoryGUIDForSMAllAcc, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetYearForAllAccNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBillDateRangeForShowAll, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListSummary, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListBillDateRange, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListSummaryByDate, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListSummaryByDateAndAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBillingPeriod, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBillingPeriodNew, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetYear, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBillingPeriodForSMAllAccNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBilledHistoryGUIDForSMAllAcc, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetYearForAllAccNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBillDateRangeForShowAll, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListSummary, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListBillDateRange, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListSummaryByDate, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListSummaryByDateAndAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetReportAsPDF, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetReportAsXPS, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetReportAsPDF, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetReportAsXPS, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListBillsByDelivery, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.DeliverBill, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.AddMissingNumberToBilledAssignmentSetMain, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.AddMissingBilledAssignmentRecords, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.UpdateSiteInBilledAssignmentRecords, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListBillInfoByNumberOrCircuit, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.RollbackByBillCycleHistory, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.RollbackBySearch, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListBillsByDelivery, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.DeliverBill, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.AddMissingNumberToBilledAssignmentSetMain, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.AddMissingBilledAssignmentRecords, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.UpdateSiteInBilledAssignmentRecords, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListBillInfoByNumberOrCircuit, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.RollbackByBillCycleHistory, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.RollbackBySearch, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListBillingCombinedFinancialSummary, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListBillingCombinedFinancialSummary, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.InsertBillingRollbackRequestTable, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ManageRollbackBillCESProcess, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.InsertBillingRollbackRequestTable, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ManageRollbackBillCESProcess, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetFiscalYearList, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetFiscalYearList, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
             End If
 
             Return returnValue

@@ -106,22 +106,22 @@ Namespace Actions
         Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             Dim returnValue As New Hashtable
 
-            Common.AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
+            AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
 
             ' Every extra key declared above is registered here, each for Local, Remote and Web. A
             ' new constant is returned by this method only once it is added here too.
             If includeSubActions Then
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetDropdown, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBilledAssignmentGuidThruSetMain, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetBilledAssignmentGuidThruCircuit, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetCircuitRecord, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetDropdown, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBilledAssignmentGuidThruSetMain, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetBilledAssignmentGuidThruCircuit, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetCircuitRecord, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListUnassigned, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListCallNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListUnassigned, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListCallNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.TryFixOverlappingRecords, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.TryFixOverlappingRecords, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
 
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ResolveNewRowValues, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ResolveNewRowValues, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
             End If
 
             Return returnValue

@@ -100,17 +100,17 @@ Namespace Actions
         Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements Unique.CoreBase.ActionBase.IActionClass.GetAllActions
             Dim returnValue As New Hashtable
 
-            Common.AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
+            AddBasic.AddBasicActionsToHashTable(returnValue, Me, includeSubActions)
 
             ' All six extra keys are registered only when includeSubActions is True, each for
             ' Local, Remote and Web.
             If includeSubActions Then
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.GetDropdown, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.FixDeleteDate, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.FindEquipmentOrServicesWithoutCoveringAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListByNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListDynamic, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
-                Common.AddBasic.AddActionToHashTable(returnValue, Me.ListDynamicByNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.GetDropdown, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.FixDeleteDate, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.FindEquipmentOrServicesWithoutCoveringAccount, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListByNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListDynamic, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
+                AddBasic.AddActionToHashTable(returnValue, Me.ListDynamicByNumber, New Execute() {Execute.Local, Execute.Remote, Execute.Web})
             End If
 
             Return returnValue

@@ -149,7 +149,7 @@ Namespace Display
                     For Each field In SourceSchema.DataFields
                         If field.Relationship IsNot Nothing Then
 
-                            If field.Relationship.RelatedTable = Schema.Site.Fields.TableName Then
+                            If field.Relationship.RelatedTable = Schema.Site.TblName Then
                                 SiteField = field
                                 LimitBySite = True
 
@@ -172,7 +172,7 @@ Namespace Display
             ''' Org_GUID field, then the first field related to the OrgData table.
             ''' </summary>
             Public Function CheckForAndSetupOrgLimit() As Boolean
-                Dim orgGUIDName = Schema.Organization.Fields.GUID.ToString
+                Dim orgGUIDName = Schema.OrgData.Fields.GUID.ToString
                 Dim orgGUIDNameUS = Schema.OrgData.Fields.Org_GUID.ToString
 
                 If LimitByOrganization AndAlso OrgField IsNot Nothing Then
@@ -189,12 +189,12 @@ Namespace Display
 
                     ' When the source is the OrgData table itself, its related fields are never
                     ' taken as its org limit.
-                    If SourceSchema.TableOrViewName <> Schema.OrgData.Fields.TableName Then
+                    If SourceSchema.TableOrViewName <> Schema.OrgData.TblName Then
 
                         For Each field In SourceSchema.DataFields
                             If field.Relationship IsNot Nothing Then
 
-                                If field.Relationship.RelatedTable = Schema.OrgData.Fields.TableName Then
+                                If field.Relationship.RelatedTable = Schema.OrgData.TblName Then
                                     OrgField = field
                                     LimitByOrganization = True
 

@@ -842,7 +842,7 @@ Namespace Display
       ''' </summary>
       ''' <remarks></remarks>
       Public Class DisplayInsertUpdate
-        Inherits DisplayItemBase(Of TDMToVoipProjectItems)
+        Inherits DisplayItemBase(Of Schema.TDMToVoipProjectItems)
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
@@ -859,7 +859,7 @@ Namespace Display
         Public Overrides ReadOnly Property OrderByFields() As String()
           Get
             ' The item form sorts on VoIP_Number and the item list on Old_Number.
-            Return New String() {SchemaRef.Fn(Of TDMToVoipProjectItems)(TDMToVoipProjectItems.Fields.VoIP_Number)}
+            Return New String() {SchemaRef.Fn(Of Schema.TDMToVoipProjectItems)(Schema.TDMToVoipProjectItems.Fields.VoIP_Number)}
           End Get
         End Property
 

@@ -84,7 +84,7 @@ Namespace Display
 
 			''' <summary>
 			''' The source schema is assigned before the key is checked, so it is set for every key.
-			''' An unknown key then throws through Keys.ThrowDisplayItemClassNotFoundException
+			''' An unknown key then throws through ThrowDisplayItemClassNotFoundException
 			''' rather than returning an empty schema.
 			''' </summary>
 			Private Sub Fill_PortalCallsByExtension(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
@@ -94,7 +94,7 @@ Namespace Display
 						Fill_PortalCallsByExtension_List(displaySchema, displayKey)
 					Case Else
 						' List is the only key this class accepts.
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 
@@ -157,7 +157,7 @@ Namespace Display
 					Case List
 						Fill_PortalChargesOneTime_List(displaySchema, displayKey)
 					Case Else
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 
@@ -231,7 +231,7 @@ Namespace Display
 					Case List
 						Fill_PortalChargesRecurring_List(displaySchema, displayKey)
 					Case Else
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 
@@ -300,7 +300,7 @@ Namespace Display
 					Case List
 						Fill_PortalCurrentCharges_List(displaySchema, displayKey)
 					Case Else
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 
@@ -357,7 +357,7 @@ Namespace Display
 					Case List
 						Fill_PortalCurrentChargesTotal_List(displaySchema, displayKey)
 					Case Else
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 
@@ -413,7 +413,7 @@ Namespace Display
 					Case List
 						Fill_PortalRunningBalance_List(displaySchema, displayKey)
 					Case Else
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 
@@ -480,7 +480,7 @@ Namespace Display
 					Case ListDetails
 						Fill_PackageOrderSelection_ListDetails(displaySchema, displayKey)
 					Case Else
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 
@@ -598,7 +598,7 @@ Namespace Display
 					Case List
 						Fill_PortalTroubleHistoryList_List(displaySchema, displayKey)
 					Case Else
-						Keys.ThrowDisplayItemClassNotFoundException(displayKey)
+						ThrowDisplayItemClassNotFoundException(displayKey)
 				End Select
 			End Sub
 

@@ -66,6 +66,8 @@ Namespace Display
             End Function
 
 
+            ' DisplayList and DisplayInsertUpdate of WorkTicketGroupAllowedUsers: a second copy, in an older FillClass/IDisplayItem design that no base class declares, of the classes built from Keys.WorkTicketGroupAllowedUsers.vb; one copy is built.
+#If OLDER_FILLCLASS_DESIGN Then
             ''' <summary>
             ''' The list screen shows readable names, while the insert/update screen below works
             ''' with the GUID fields.
@@ -177,6 +179,7 @@ Namespace Display
                 End Property
 
             End Class
+#End If
         End Class
 
         ''' <summary>
@@ -231,6 +234,8 @@ Namespace Display
             End Function
 
 
+            ' DisplayList and DisplayInsertUpdate of WorkTicketGroupAssoc: a second copy, in an older FillClass/IDisplayItem design that no base class declares, of the classes built from Display.Keys.3.vb; one copy is built.
+#If OLDER_FILLCLASS_DESIGN Then
             Public Class DisplayList
                 Inherits DisplayItemBase
                 Implements IDisplayItem
@@ -326,6 +331,7 @@ Namespace Display
                 End Property
 
             End Class
+#End If
         End Class
 
         Private Enum TerminalPathListType As Integer

@@ -2,6 +2,7 @@ Namespace Display
 ''' <summary>
 ''' The shared item parts of display keys: a display class builds its keys as
 ''' ClassName &amp; "." &amp; Const_DisplayKeyList, giving "BillingAccount.List".
+''' WorkOrderSelect follows the class name directly, giving "AuthorizationCode.WorkOrderSelect".
 ''' </summary>
 Partial Public Class Keys
     Public Const Const_DisplayKeyList As String = ItemNames.List
@@ -16,6 +17,6 @@ Partial Public Class Keys
     Public Const Const_DisplayKeyListPendingStatusChange As String = ItemNames.List & Delimiter & "PendingStatusChange"
     Public Const Const_DisplayKeyListByBadPayment As String = ItemNames.List & Delimiter & "ByBadPayment"
     Public Const Const_DisplayKeyListByDirNumber As String = ItemNames.List & Delimiter & "ByDirNumber"
-    Public Const Const_DisplayKeyWorkOrderSelect As String = ItemNames.List & Delimiter & "WorkOrderSelect"
+    Public Const Const_DisplayKeyWorkOrderSelect As String = "WorkOrderSelect"
 End Class
 End Namespace

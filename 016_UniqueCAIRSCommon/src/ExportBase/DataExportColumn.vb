@@ -148,7 +148,7 @@ Public Class DataExportColumn
       Select Case propDataFormat
         Case ADONet.Properties.DataFormat.Currency
           ' Call record exports pass True to the currency format. Other tables pass False.
-          Return Format(CDec(rawValue), UCConstants.Currency.decimalDigitOpt(CurrencySymbol, ExportDataColumn.Table.TableName = "CallRecordList"))
+          Return Strings.Format(CDec(rawValue), UCConstants.Currency.decimalDigitOpt(CurrencySymbol, ExportDataColumn.Table.TableName = "CallRecordList"))
         'do not need to build mask format...already currency
         Case ADONet.Properties.DataFormat.ShortDate
           ' Text that is not a date is returned as it is.

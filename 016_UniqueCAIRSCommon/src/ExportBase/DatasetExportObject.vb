@@ -397,7 +397,7 @@ Public Class DatasetExportObject
         Next
         Return lstColumns
     End Function
-    Public Overrides Sub DoExcelExport_ExportDataXLSX(doc As Document, ByRef sheetNumber As Integer, ByRef exportRowIndex As Integer)
+    Public Overrides Sub DoExcelExport_ExportDataXLSX(doc As Unique.DataFile.XLSX.Export.Document, ByRef sheetNumber As Integer, ByRef exportRowIndex As Integer)
         ' A single row is written vertically, with one caption and value pair per line. Two or
         ' more rows are written as a normal table.
         If TableToExport.Rows.Count = 1 Then
@@ -410,7 +410,7 @@ Public Class DatasetExportObject
     ''' <summary>
     ''' Each visible column becomes one sheet row holding a heading cell and a value cell.
     ''' </summary>
-    Public Sub ExportToExcel_DataRowXLSX(ByVal dr As DataRow, doc As Document, ByRef sheetNumber As Integer)
+    Public Sub ExportToExcel_DataRowXLSX(ByVal dr As DataRow, doc As Unique.DataFile.XLSX.Export.Document, ByRef sheetNumber As Integer)
         Dim nonVisibleColumnCount As Integer = 0
         'Determine and create columns
         For Each dc As DataColumn In dr.Table.Columns
@@ -462,7 +462,7 @@ Public Class DatasetExportObject
     ''' The same two filters appear in the heading loop and the row loop and must stay identical, or
     ''' the cells shift under the wrong headings.
     ''' </summary>
-    Public Sub ExportToExcel_DataTableXLSX(p_objExportManager As UniqueExportBase, doc As Document, ByRef exportRowIndex As Integer, indentLevel As Integer, ByRef sheetNumber As Integer)
+    Public Sub ExportToExcel_DataTableXLSX(p_objExportManager As UniqueExportBase, doc As Unique.DataFile.XLSX.Export.Document, ByRef exportRowIndex As Integer, indentLevel As Integer, ByRef sheetNumber As Integer)
         With m_dtExport.Columns
             doc.WorkSheets(sheetNumber).AddRow(Nothing)
 
@@ -723,7 +723,7 @@ Public Class DatasetExportObject
     ''' addAllColumns bypasses the visibility check. Each row becomes an element named after the
     ''' table, with one child element per column name.
     ''' </summary>
-    Public Function DoXMLExport(ByVal exportManager As UniqueExportBase, addAllColumns As Boolean) As Boolean
+    Public Overloads Function DoXMLExport(ByVal exportManager As UniqueExportBase, addAllColumns As Boolean) As Boolean
         If Not Unique.Utilities.ADOMod.IsDataTableWithRows(m_dtExport) Then
             Return False
         End If

@@ -8,7 +8,7 @@ Namespace Schema
 Public MustInherit Class BaseDisplayCustomization
     Implements Utilities.IClsDataDefinition
 
-    Implements Utility.IClsChangedSchema
+    Implements IClsChangedSchema
 
     ''' <summary>
     ''' Member names are the column names. Fn and GetFields use ToString, so renaming a member
@@ -55,7 +55,7 @@ Public MustInherit Class BaseDisplayCustomization
     ''' <summary>
     ''' We wish to standardize field names therefore we will just update them
     ''' </summary>
-    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements Utility.IClsChangedSchema.GetChanges
+    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
         Dim lstChanges As New List(Of Utility.ChangeSchemaItem)
 
         ' Records Sort as the earlier name of Position. The target follows the enum member name,

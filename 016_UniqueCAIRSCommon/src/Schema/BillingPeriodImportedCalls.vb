@@ -11,7 +11,7 @@ Namespace Schema
 	Public Class BillingPeriodImportedCalls
 		Implements Utilities.IClsDataDefinition
 		Implements IClsDatabaseSchema
-		Implements Utility.IClsChangedSchema
+		Implements IClsChangedSchema
 		Public Sub New()
 		End Sub
 
@@ -339,7 +339,7 @@ Namespace Schema
 		''' Renaming a Fields member renames its column, so each rename needs an entry here for
 		''' existing databases.
 		''' </summary>
-		Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements Utility.IClsChangedSchema.GetChanges
+		Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
 			Dim oList As New List(Of Utility.ChangeSchemaItem)
 			oList.Add(Utility.ChangeSchemaItem.RenamedField("Call_Date", Fields.Call_Date_and_Time.ToString, New Date(2016, 11, 2)))
 			oList.Add(Utility.ChangeSchemaItem.RenamedField("Call_Duration", Fields.Duration_In_Seconds.ToString, New Date(2016, 11, 2)))

@@ -330,6 +330,7 @@ Namespace Schema
         End Enum
 
         Public Enum ExtraFields
+            None
         End Enum
 
         ''' <summary>
@@ -551,6 +552,7 @@ Namespace Schema
         End Enum
 
         Public Enum ExtraFields
+            None
         End Enum
 
         Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

@@ -142,14 +142,14 @@ Namespace Schema
             ''' Runs after tables and views exist, so the template tables are present when the
             ''' repair writes to them.
             ''' </summary>
-            Public Overrides ReadOnly Property RunBeforeSetting As clsConvertDataBase.IClsConvertData.RunBeforeOption
+            Public Overrides ReadOnly Property RunBeforeSetting As IClsConvertData.RunBeforeOption
                 Get
                     Return IClsConvertData.RunBeforeOption.AfterTableAndViewCreation
                 End Get
             End Property
 
 
-            Public Overrides Sub RunConversion(ByVal params As clsConvertDataBase.IConvertDataParams)
+            Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
                 Dim daoMgr As IDAOManager = DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
                 Dim updater As New Unique.CAIRS.Common.Helpers.DAOCore.Repair.Settings.UpdateEmailTemplates(daoMgr)
 
@@ -196,7 +196,7 @@ Namespace Schema
             End Property
 
 
-            Public Overrides ReadOnly Property RunBeforeSetting As clsConvertDataBase.IClsConvertData.RunBeforeOption
+            Public Overrides ReadOnly Property RunBeforeSetting As IClsConvertData.RunBeforeOption
                 Get
                     Return IClsConvertData.RunBeforeOption.AfterTableAndViewCreation
                 End Get
@@ -207,7 +207,7 @@ Namespace Schema
             ''' Databases without the notice table are left untouched rather than failing the
             ''' upgrade.
             ''' </summary>
-            Public Overrides Sub RunConversion(ByVal params As clsConvertDataBase.IConvertDataParams)
+            Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
                 Dim schema As New QuerySchema
                 Dim ddArgs As New DAODataCommand.ArgsBaseDataCommand()
 
@@ -318,12 +318,12 @@ Namespace Schema
                 End Get
             End Property
 
-            Public Overrides ReadOnly Property RunBeforeSetting As clsConvertDataBase.IClsConvertData.RunBeforeOption
+            Public Overrides ReadOnly Property RunBeforeSetting As IClsConvertData.RunBeforeOption
                 Get
                     Return IClsConvertData.RunBeforeOption.AfterTableAndViewCreation
                 End Get
             End Property
-            Public Overrides Sub RunConversion(params As clsConvertDataBase.IConvertDataParams)
+            Public Overrides Sub RunConversion(params As IConvertDataParams)
                 Dim daoMgr As IDAOManager = DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
                 Dim menuMgr As New Unique.SP.Security.DefaultPrivilegesManager(daoMgr)
                 menuMgr.CreateMissingDefaults()

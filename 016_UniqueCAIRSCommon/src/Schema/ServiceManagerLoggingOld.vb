@@ -5,7 +5,7 @@ Namespace Schema
 Public Class ServiceManagerLoggingOld
     Implements Utilities.IClsDataDefinition
 
-    Implements Utility.IClsChangedSchema
+    Implements IClsChangedSchema
     ''' <summary>
     ''' Stored by position in the Byte column Last_Status: Completed is 0 and Paused is 7.
     ''' Reordering or inserting members changes the meaning of rows already saved, so new members go
@@ -28,7 +28,7 @@ Public Class ServiceManagerLoggingOld
         By_Cycle_Time
         Manual
     End Enum
-    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements Utility.IClsChangedSchema.GetChanges
+    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
         Dim lstChanges As New List(Of Utility.ChangeSchemaItem)
 
         ' Records Status_Option as the earlier name of Last_Status.

@@ -8,7 +8,7 @@ Namespace Schema
 ''' way to enable buttons in different switches.
 ''' </summary>
 Public Class StandardFeature
-    Implements IClsDatabaseSchema, Utility.IClsDataDefinition
+    Implements IClsDatabaseSchema, IClsDataDefinition
 
     Const TblName As String = "StandardFeature"
 
@@ -52,24 +52,24 @@ Public Class StandardFeature
         End Get
     End Property
 
-    Private Function GetFields() As Utility.DBFieldCollection
-        m_DbFields = New Utility.DBFieldCollection
+    Private Function GetFields() As DBFieldCollection
+        m_DbFields = New DBFieldCollection
         With m_DbFields
-            .Add(New Utility.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
-            .Add(New Utility.DBField(TableName, Fields.StandardSetDeviceGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "The set device that this button is related to."))
+            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
+            .Add(New DBField(TableName, Fields.StandardSetDeviceGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "The set device that this button is related to."))
             ' This field is optional. A null button GUID marks a feature of the whole device
             ' rather than of one button.
-            .Add(New Utility.DBField(TableName, Fields.StandardButtonGUID.ToString, False, GetType(Guid), , Utility.DbFieldDefault.Default, StandardButton.GUIDRelationship, , , "The standard button that this feature relates to.  If this is a device feature, the button guid will be null."))
-            .Add(New Utility.DBField(TableName, Fields.SwitchFeatureCodeGUID.ToString, False, GetType(Guid), , Utility.DbFieldDefault.Default, SwitchFeatureCode.GUIDRelationship(Nothing), , , "Feature Reference - Relates to the specific implementation of a feature for the switch type that relates to the currently selected switch."))
-            .Add(New Utility.DBField(TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), , Utility.DbFieldDefault.Default, , , , "The exact text from the switch, which describes this feature, if any."))
+            .Add(New DBField(TableName, Fields.StandardButtonGUID.ToString, False, GetType(Guid), , Utility.DbFieldDefault.Default, StandardButton.GUIDRelationship, , , "The standard button that this feature relates to.  If this is a device feature, the button guid will be null."))
+            .Add(New DBField(TableName, Fields.SwitchFeatureCodeGUID.ToString, False, GetType(Guid), , Utility.DbFieldDefault.Default, SwitchFeatureCode.GUIDRelationship(Nothing), , , "Feature Reference - Relates to the specific implementation of a feature for the switch type that relates to the currently selected switch."))
+            .Add(New DBField(TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), , Utility.DbFieldDefault.Default, , , , "The exact text from the switch, which describes this feature, if any."))
             ' Position is optional. The field description says features without a position display
             ' ahead of positioned ones.
-            .Add(New Utility.DBField(TableName, Fields.Feature_Position.ToString, False, GetType(Integer), , Utility.DbFieldDefault.Default, , , , "The position of the feature if in a list of multiple features.  Features with no position will be displayed first."))
+            .Add(New DBField(TableName, Fields.Feature_Position.ToString, False, GetType(Integer), , Utility.DbFieldDefault.Default, , , , "The position of the feature if in a list of multiple features.  Features with no position will be displayed first."))
         End With
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -77,7 +77,7 @@ Public Class StandardFeature
             Return m_DbFields
         End Get
     End Property
-    Dim m_DbFields As Utility.DBFieldCollection
+    Dim m_DbFields As DBFieldCollection
 
     Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
@@ -102,7 +102,7 @@ Public Class StandardFeature
         CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.SwitchFeatureCodeGUID))
     End Sub
 
-    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utility.DBField
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
         Get
             Return DBFields.Item(WhichField.ToString)
         End Get
@@ -139,10 +139,10 @@ Public Class StandardFeature
         End With
     End Sub
 
-    Friend Shared Function GUIDRelationship() As Utility.DBField.SchemaRelationship
+    Friend Shared Function GUIDRelationship() As DBField.SchemaRelationship
         ' Rows that point at a feature through this relationship show it by its
         ' Switch_Feature_Text. StandardFeatureParameter.StandardFeatureGUID uses this.
-        Return New Utility.DBField.SchemaRelationship(New StandardFeature, Fields.GUID.ToString, {Fields.Switch_Feature_Text.ToString})
+        Return New DBField.SchemaRelationship(New StandardFeature, Fields.GUID.ToString, {Fields.Switch_Feature_Text.ToString})
     End Function
 
 #End Region

@@ -7,7 +7,7 @@ Namespace Schema
 ''' Detailed information for standard feature parameters.  
 ''' </summary>
 Public Class StandardFeatureParameter
-    Implements IClsDatabaseSchema, Utility.IClsDataDefinition, IClsChangedSchema
+    Implements IClsDatabaseSchema, IClsDataDefinition, IClsChangedSchema
 
     Const TblName As String = "StandardFeatureParameter"
 
@@ -75,21 +75,21 @@ Public Class StandardFeatureParameter
         End Get
     End Property
 
-    Private Function GetFields() As Utility.DBFieldCollection
-        m_DbFields = New Utility.DBFieldCollection
+    Private Function GetFields() As DBFieldCollection
+        m_DbFields = New DBFieldCollection
         With m_DbFields
-            .Add(New Utility.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
+            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
 
-            .Add(New Utility.DBField(TableName, Fields.StandardFeatureGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, StandardFeature.GUIDRelationship, , , "Relates to the standard button feature."))
-            .Add(New Utility.DBField(TableName, Fields.SwitchFeatureCodeCustomFieldGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, SwitchFeatureCodeCustomField.GUIDRelationship, , , "Relates to the custom field for the related feature."))
+            .Add(New DBField(TableName, Fields.StandardFeatureGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, StandardFeature.GUIDRelationship, , , "Relates to the standard button feature."))
+            .Add(New DBField(TableName, Fields.SwitchFeatureCodeCustomFieldGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, SwitchFeatureCodeCustomField.GUIDRelationship, , , "Relates to the custom field for the related feature."))
             ' The setting value is optional. When present, the custom relationship ties it to the
             ' custom field's value list.
-            .Add(New Utility.DBField(TableName, Fields.Feature_Setting_Value.ToString, False, GetType(String), , Utility.DbFieldDefault.Default, , , , "The setting value for the feature custom field."))
+            .Add(New DBField(TableName, Fields.Feature_Setting_Value.ToString, False, GetType(String), , Utility.DbFieldDefault.Default, , , , "The setting value for the feature custom field."))
         End With
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             If m_DbFields Is Nothing Then
                 m_DbFields = GetFields()
@@ -97,7 +97,7 @@ Public Class StandardFeatureParameter
             Return m_DbFields
         End Get
     End Property
-    Dim m_DbFields As Utility.DBFieldCollection
+    Dim m_DbFields As DBFieldCollection
 
     Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
@@ -117,7 +117,7 @@ Public Class StandardFeatureParameter
         CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.SwitchFeatureCodeCustomFieldGUID))
     End Sub
 
-    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utility.DBField
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
         Get
             Return DBFields.Item(WhichField.ToString)
         End Get

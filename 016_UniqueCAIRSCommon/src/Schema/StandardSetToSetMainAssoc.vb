@@ -7,7 +7,7 @@ Namespace Schema
 ''' basically creates an association between a standard and a set main record.
 ''' </summary>
 Public Class StandardSetToSetMainAssoc
-    Implements IClsDatabaseSchema, Utility.IClsDataDefinition
+    Implements IClsDatabaseSchema, IClsDataDefinition
 
     'Helper constants for Meta-Meta layer related field names
     Const TblName As String = "StandardSetToSetMainAssoc"
@@ -38,17 +38,17 @@ Public Class StandardSetToSetMainAssoc
         End Get
     End Property
 
-    Private Function GetFields() As Utility.DBFieldCollection
-        m_DbFields = New Utility.DBFieldCollection
+    Private Function GetFields() As DBFieldCollection
+        m_DbFields = New DBFieldCollection
         With m_DbFields
-            .Add(New Utility.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
-            .Add(New Utility.DBField(TableName, Fields.StandardSetGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "Foreign key referencing the standard set device record"))
-            .Add(New Utility.DBField(TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "Foreign key referencing the set main record"))
+            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
+            .Add(New DBField(TableName, Fields.StandardSetGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "Foreign key referencing the standard set device record"))
+            .Add(New DBField(TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "Foreign key referencing the set main record"))
         End With
         Return m_DbFields
     End Function
 
-    Public ReadOnly Property DBFields() As Utility.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+    Public ReadOnly Property DBFields() As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
         Get
             ' GetFields also assigns m_DbFields itself. The field list is built once per instance,
             ' on first access.
@@ -58,7 +58,7 @@ Public Class StandardSetToSetMainAssoc
             Return m_DbFields
         End Get
     End Property
-    Dim m_DbFields As Utility.DBFieldCollection
+    Dim m_DbFields As DBFieldCollection
 
     Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
@@ -81,7 +81,7 @@ Public Class StandardSetToSetMainAssoc
         ADOMod.CreateIndexNonUnique(dsNew.Tables(TableName), Fn(Fields.SetMainGUID))
     End Sub
 
-    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utility.DBField
+    Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
         Get
             Return DBFields.Item(WhichField.ToString)
         End Get

@@ -12,7 +12,7 @@ Namespace Schema
     Partial Public Class View
 
         Partial Public Class UserListByProfile
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
 
@@ -46,7 +46,7 @@ Namespace Schema
 
         End Class
         Partial Public Class ServiceManagerStatusView
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
 
@@ -186,7 +186,7 @@ Namespace Schema
         End Class
 
         Partial Public Class ServiceManagerPendingRunRequests
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
 
@@ -290,7 +290,7 @@ Namespace Schema
         End Class
 
         Partial Public Class UserCertListBySiteAndProfile
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
             ''' <summary>
@@ -439,7 +439,7 @@ Namespace Schema
 
 
         Partial Public Class UserCertListBySite
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
             ''' <summary>
@@ -564,7 +564,7 @@ Namespace Schema
         End Class
 
         Partial Public Class UserCertListByProfile
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
             ''' <summary>
@@ -689,7 +689,7 @@ Namespace Schema
         End Class
 
         Partial Public Class ActiveCairsUsers
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
 
@@ -829,7 +829,7 @@ Namespace Schema
         End Class
 
         Partial Public Class UserProfileSiteMetadataSecurityLimit
-            Inherits DAOCore.IClsDatabaseView
+            Implements IClsDatabaseView
             Implements Utilities.IClsDataDefinition
 
 

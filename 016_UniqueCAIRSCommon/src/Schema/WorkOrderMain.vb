@@ -99,7 +99,7 @@ Namespace Schema
 		''' One table name serves both the data definition and the account-user schema, so the
 		''' dropdowns query against Work_Order_Main's names.
 		''' </summary>
-		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
+		Public ReadOnly Property TableName() As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsAccountUserSchema.TableName
 			Get
 				Return TblName
 			End Get
@@ -352,26 +352,26 @@ Namespace Schema
     ''' These Fn* properties let the dropdown classes find the site, organization, account and
     ''' subscriber columns without knowing this schema.
     ''' </summary>
-    Public ReadOnly Property FnBillingAccountGUID() As String
+    Public ReadOnly Property FnBillingAccountGUID() As String Implements IClsAccountUserSchema.FnBillingAccountGUID
       Get
         Return Fn(Fields.AccountGUID)
       End Get
     End Property
 
 
-		Public ReadOnly Property FnOrganizationGUID() As String
+		Public ReadOnly Property FnOrganizationGUID() As String Implements IClsAccountUserSchema.FnOrganizationGUID
 			Get
 				Return Fn(Fields.OrganizationGUID)
 			End Get
 		End Property
 
-		Public ReadOnly Property FnSiteGUID() As String
+		Public ReadOnly Property FnSiteGUID() As String Implements IClsAccountUserSchema.FnSiteGUID
 			Get
 				Return Fn(Fields.SiteGUID)
 			End Get
 		End Property
 
-		Public ReadOnly Property FnSubscriberGUID() As String
+		Public ReadOnly Property FnSubscriberGUID() As String Implements IClsAccountUserSchema.FnSubscriberGUID
 			Get
 				Return Fn(Fields.SubscriberGUID)
 			End Get
@@ -381,7 +381,7 @@ Namespace Schema
 		''' Only the first two misc columns appear in the change list, each paired with its own
 		''' name.
 		''' </summary>
-		Public Function GetChanges() As List(Of Utility.ChangeSchemaItem)
+		Public Function GetChanges() As List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
 			Dim retList As New List(Of Utility.ChangeSchemaItem)
 
 			retList.Add(New Utility.ChangeSchemaItem("Priority", Fields.Order_Trouble_Misc_1.ToString, New DateTime(2012, 9, 5)))

@@ -6,12 +6,9 @@ using System.Windows.Controls;
 using System.Windows.Input;
 using System.Windows.Media;
 using System.Windows.Threading;
-using Unique.CAIRS.AppSetup;
 using Unique.CAIRS.WPF.Loading;
 using Unique.DTO.Table.PassthroughDevice;
 using Unique.NetworkTools.SSHConsole;
-using Unique.NetworkTools.SSHConsole.Extensions;
-using Unique.NetworkTools.SSHConsole.SSHPConsole;
 using Unique.SwitchAPI.PassthroughDevice;
 using Unique.Utilities;
 
@@ -214,7 +211,7 @@ namespace Unique.CAIRS.WPF.NetworkTools
 
         // 22 is the standard SSH port. No other port can be chosen from this screen.
         var defaultPort = 22;
-        _sshClient = new SSHClient(host, username, password, EolOptions.crlf, defaultPort, sshAuthenticationMethod);
+        _sshClient = new SSHClient(host, username, password, EolOptions.CRLF, defaultPort, sshAuthenticationMethod);
 
         
 

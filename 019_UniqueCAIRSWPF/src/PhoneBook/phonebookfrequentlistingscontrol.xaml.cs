@@ -1,4 +1,3 @@
-using Unique.Utilities.Base;
 using System;
 using System.Windows;
 using System.Windows.Controls;

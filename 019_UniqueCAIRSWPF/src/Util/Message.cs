@@ -20,7 +20,7 @@ namespace Unique.CAIRS.WPF.Util
             {
                 // A missing Settings object or a missing key leaves the technical details toolbar
                 // visible.
-                bool hideDetail = Framework.SystemSetting.Data.ApplicationData.Settings?.GetBool("Hide Technical Details In Errors") ?? false;
+                bool hideDetail = Framework.SystemSetting.Data.ApplicationData.Settings?.GetBool("Hide Technical Details In Errors", false) ?? false;
                 var msgBox = new ExceptionMessageBox(ex, ExceptionMessageBoxButtons.OK, ExceptionMessageBoxSymbol.Error);
                 msgBox.ShowToolBar = !hideDetail;
                 msgBox.Show(null);

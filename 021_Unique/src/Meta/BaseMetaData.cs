@@ -1,4 +1,6 @@
 using Unique.Meta.Def;
+using Unique.Meta.Package.Data;
+using Unique.Meta.Validation;
 
 namespace Unique.Meta
 {
@@ -21,5 +23,22 @@ namespace Unique.Meta
         public string Key { get; set; }
 
         public string Caption { get; set; }
+
+        /// <summary>
+        /// The item as the JSON that a SystemMetadataMain row stores (JSONStandard).
+        /// </summary>
+        public string Serialize()
+        {
+            return Util.Builder.SerializeObject(this);
+        }
+
+        /// <summary>
+        /// Checks the item against the metadata that stands; each problem is a row of the table
+        /// returned. An item kind with no rules of its own has none.
+        /// </summary>
+        public virtual MetaTable ValidateMetadata(ValidationParams passedParams)
+        {
+            return MetaTable.GetNewMetaTable();
+        }
     }
 }

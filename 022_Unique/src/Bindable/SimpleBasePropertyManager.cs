@@ -21,7 +21,7 @@ namespace Unique.Bindable
         /// <summary>
         /// Returns True when the field took a new value (and PropertyChanged was raised).
         /// </summary>
-        protected bool SetPropertyField<T>(ref T field, T value, string propertyName)
+        protected bool SetPropertyField<T>(ref T field, T value, [System.Runtime.CompilerServices.CallerMemberName] string propertyName = null)
         {
             if (EqualityComparer<T>.Default.Equals(field, value)) return false;
             field = value;

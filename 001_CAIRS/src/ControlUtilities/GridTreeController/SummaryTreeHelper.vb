@@ -196,7 +196,7 @@ Namespace ControlUtilities.GridTreeController
         ''' <param name="viewToLoad"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function CreateTreeController(ByVal viewToLoad As String, ByVal grdPickList As GridControls.GridControl) As UniqueGridTreeController
+        Public Function CreateTreeController(ByVal viewToLoad As String, ByVal grdPickList As CAIRS.GridControl) As UniqueGridTreeController
             ' The parent band's action is resolved first, and actionName is then reused for the
             ' child band.
             Dim actionName = CreateTreeController_DetermineListAction(viewToLoad, False)

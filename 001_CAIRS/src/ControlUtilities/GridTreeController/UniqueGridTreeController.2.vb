@@ -20,7 +20,7 @@ Namespace ControlUtilities.GridTreeController
 
 Partial Public Class UniqueGridTreeController
     Inherits Unique.Utilities.BaseClass.DisposableBase
-    Implements CAIRS.Common.UIComponent.DataEntity.IStandardDataForm
+    Implements ICAIRSDataForm
 
 #Region " Variables "
     Private ev As Boolean
@@ -38,7 +38,7 @@ Partial Public Class UniqueGridTreeController
 #End Region
 
 #Region " Add Bands to Data Source "
-    Public ReadOnly Property HasChanges() As Boolean Implements CAIRS.Common.UIComponent.DataEntity.IStandardDataForm.HasChanges
+    Public ReadOnly Property HasChanges() As Boolean Implements ICAIRSDataForm.HasChanges
         Get
             ' A pending one-time save model counts as a change by itself. Returning here also
             ' means the model build below never consumes it.
@@ -84,7 +84,7 @@ Partial Public Class UniqueGridTreeController
         End Get
     End Property
 
-    Public Function ValidateData(ByVal showCantSaveErrorIfFound As Boolean) As Boolean Implements CAIRS.Common.UIComponent.DataEntity.IStandardDataForm.ValidateData
+    Public Function ValidateData(ByVal showCantSaveErrorIfFound As Boolean) As Boolean
         ' Incomplete new rows are checked before required fields, so only the first kind of
         ' failure is reported.
         If (Me.HasIncompleteNewRecords(showCantSaveErrorIfFound)) Then
@@ -104,7 +104,7 @@ Partial Public Class UniqueGridTreeController
             Dim allChildBands As List(Of ZenleMexBand) = Me.PrimaryBand.GetAllChildBands
 
             For Each ub As ZenleMexBand In allChildBands
-                If ub.HasIncompleteNewRecords(False) Then
+                If ub.HasPendingAddRow(False) Then
                     ' A pending add row that has no grid row, or whose grid row is still the
                     ' grid's add row, is skipped. Only rows already committed to the grid block
                     ' saving.
@@ -451,7 +451,7 @@ Partial Public Class UniqueGridTreeController
 #End Region
 
 #Region " Save Methods "
-    Public Function SaveData() As Boolean Implements CAIRS.Common.UIComponent.DataEntity.IStandardDataForm.SaveData
+    Public Function SaveData() As Boolean Implements ICAIRSDataForm.SaveData
         ' The pending edit is committed before HasChanges, so a save is never skipped because an
         ' edit was still open.
         If Not Me.CommitActiveCellEdit Then Return False

@@ -9,7 +9,7 @@ Namespace ControlUtilities.GridTreeController
 
     Partial Public Class UniqueGridTreeController
         Inherits Unique.Utilities.BaseClass.DisposableBase
-        Implements IStandardDataForm
+        Implements ICAIRSDataForm
 
 
         Public Event AfterDataChanged As AfterDataChangedEventHandler
@@ -651,7 +651,7 @@ Namespace ControlUtilities.GridTreeController
             Dim uniqueBand As ZenleMexBand = PrimaryBand.GetChildBandByKey(bandKeyWithNewRow)
 
             ' Only one incomplete new row per band is allowed at a time.
-            If uniqueBand.HasPendingRowMissingData = True Then
+            If uniqueBand.HasPendingAddRow(False) = True Then
 
                 e.Cancel = True
 

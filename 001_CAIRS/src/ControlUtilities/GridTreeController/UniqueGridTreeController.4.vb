@@ -12,7 +12,7 @@ Namespace ControlUtilities.GridTreeController
 
     Partial Public Class UniqueGridTreeController
         Inherits Unique.Utilities.BaseClass.DisposableBase
-        Implements IStandardDataForm
+        Implements ICAIRSDataForm
 
 #Region " Class Variables "
 

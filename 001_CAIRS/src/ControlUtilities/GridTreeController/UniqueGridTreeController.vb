@@ -19,7 +19,7 @@ Namespace ControlUtilities.GridTreeController
 
     Partial Public Class UniqueGridTreeController
         Inherits DisposableBase
-        Implements IStandardDataForm
+        Implements ICAIRSDataForm
 
 #Region "Members"
 

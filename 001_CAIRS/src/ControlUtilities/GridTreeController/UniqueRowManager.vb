@@ -52,10 +52,10 @@ Namespace ControlUtilities.GridTreeController
     ''' related to this manager.
     ''' </summary>
     ''' <param name="relatedUltraDataColumn"></param>
-    Default Public Overloads ReadOnly Property CellData(ByVal relatedUltraDataColumn As UltraDataColumn) As Object
+    Default Public Overloads ReadOnly Property Item(ByVal relatedUltraDataColumn As UltraDataColumn) As Object
       Get
         Dim strColumnName As String = relatedUltraDataColumn.Key
-        Return Me.CellData(strColumnName)
+        Return Me.Item(strColumnName)
       End Get
     End Property
     ''' <summary>
@@ -63,11 +63,11 @@ Namespace ControlUtilities.GridTreeController
     ''' related to this manager.
     ''' </summary>
     ''' <param name="originalColumnName"></param>
-    Default Public ReadOnly Overloads Property CellData(ByVal originalColumnName As String) As Object
+    Default Public ReadOnly Overloads Property Item(ByVal originalColumnName As String) As Object
       Get
         ' An unknown column name makes Columns(...) return Nothing, so this line throws.
         Dim colIndex As Integer = Me.RelatedBand.PrimaryDataTable.Columns(originalColumnName).Ordinal
-        Return Me.CellData(colIndex)
+        Return Me.Item(colIndex)
       End Get
     End Property
 
@@ -76,7 +76,7 @@ Namespace ControlUtilities.GridTreeController
     ''' related to this manager.
     ''' </summary>
     ''' <param name="columnIndex"></param>
-    Default Friend ReadOnly Overloads Property CellData(ByVal columnIndex As Integer) As Object
+    Default Friend ReadOnly Overloads Property Item(ByVal columnIndex As Integer) As Object
       Get
         Try
           ' Rows whose load failed report Nothing for every cell.

@@ -7,12 +7,12 @@ Namespace My.Resources
     '''<summary>
     '''  A strongly-typed resource class, for looking up localized strings, etc.
     '''</summary>
-    Partial Friend Module Images
+    Partial Friend Class Images
         
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Expansion_Module_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Expansion_Module_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Expansion_Module_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -22,7 +22,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -32,7 +32,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Core_Data_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Core_Data_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Core_Data_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -42,7 +42,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Core_Data_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Core_Data_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Core_Data_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -52,7 +52,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Core_Data_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Core_Data_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Core_Data_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -62,7 +62,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Core_Data_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Core_Data_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Core_Data_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -72,7 +72,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Features_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Features_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Features_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -82,7 +82,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Features_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Features_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Features_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -92,7 +92,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Features_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Features_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Features_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -102,7 +102,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Features_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Features_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Features_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -112,7 +112,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Features_72() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Features_72() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Features_72", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -122,7 +122,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Script_16_11() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Script_16_11() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Script_16_11", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -132,7 +132,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Script_24_1() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Script_24_1() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Script_24_1", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -142,7 +142,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Script_32_1() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Script_32_1() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Script_32_1", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -152,7 +152,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Script_48_1() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Script_48_1() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Script_48_1", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -162,7 +162,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Script_72_1() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Script_72_1() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Script_72_1", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -172,7 +172,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Set_Type_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Set_Type_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Set_Type_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -182,7 +182,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Set_Type_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Set_Type_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Set_Type_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -192,7 +192,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Set_Type_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Set_Type_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Set_Type_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -202,7 +202,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Export_Setting_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Export_Setting_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Export_Setting_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -212,7 +212,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Facilities__24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Facilities__24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Facilities__24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -222,7 +222,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Facilities_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Facilities_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Facilities_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -232,7 +232,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Favorites_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Favorites_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Favorites_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -242,7 +242,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Favorites_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Favorites_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Favorites_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -252,7 +252,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Favorites_Information() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Favorites_Information() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Favorites_Information", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -262,7 +262,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Key_Map_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Key_Map_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Key_Map_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -272,7 +272,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Key_Map_Modify_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Key_Map_Modify_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Key_Map_Modify_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -282,7 +282,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Packages() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Packages() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Packages", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -292,7 +292,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Packages_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Packages_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Packages_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -302,7 +302,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Packages_Add() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Packages_Add() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Packages_Add", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -312,7 +312,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Packages_Delete() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Packages_Delete() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Packages_Delete", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -322,7 +322,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Template_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Template_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Template_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -332,7 +332,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Template_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Template_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Template_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -342,7 +342,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Feature_Templates_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Feature_Templates_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Feature_Templates_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -352,7 +352,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Features_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Features_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Features_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -362,7 +362,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Features_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Features_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Features_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -372,7 +372,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Field_Customization_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Field_Customization_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Field_Customization_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -382,7 +382,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Field_Customization_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Field_Customization_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Field_Customization_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -392,7 +392,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Field_Customization_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Field_Customization_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Field_Customization_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -402,7 +402,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fill_Created_Date_Field_for_all_Bill_Acc_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -412,7 +412,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fill_Created_Date_Field_for_all_Bill_Acc_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -422,7 +422,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fill_Created_Date_Field_for_all_Bill_Acc_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -432,7 +432,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fill_Created_Date_Field_for_all_Bill_Acc_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -442,7 +442,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_72() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fill_Created_Date_Field_for_all_Bill_Acc_72() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fill_Created_Date_Field_for_all_Bill_Acc_72", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -452,7 +452,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fill_Percentage_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fill_Percentage_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fill_Percentage_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -462,7 +462,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Finance_Sum_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Finance_Sum_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Finance_Sum_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -472,7 +472,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Finance_Sum_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Finance_Sum_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Finance_Sum_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -482,7 +482,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Finance_Sum_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Finance_Sum_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Finance_Sum_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -492,7 +492,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Finance_Sum_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Finance_Sum_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Finance_Sum_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -502,7 +502,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Finance_Sum_72() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Finance_Sum_72() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Finance_Sum_72", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -512,7 +512,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fix_Directory_Lines_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fix_Directory_Lines_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fix_Directory_Lines_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -522,7 +522,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fix_Directory_Lines_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fix_Directory_Lines_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fix_Directory_Lines_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -532,7 +532,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fix_Directory_Lines_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fix_Directory_Lines_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fix_Directory_Lines_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -542,7 +542,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Fix_Directory_Lines_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Fix_Directory_Lines_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Fix_Directory_Lines_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -552,7 +552,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Font_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Font_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Font_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -562,7 +562,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Font_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Font_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Font_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -572,7 +572,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Font_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Font_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Font_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -582,7 +582,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -592,7 +592,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -602,7 +602,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -612,7 +612,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -622,7 +622,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Add_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Add_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Add_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -632,7 +632,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Add_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Add_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Add_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -642,7 +642,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Add_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Add_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Add_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -652,7 +652,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Add_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Add_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Add_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -662,7 +662,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Configuration_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Configuration_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Configuration_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -672,7 +672,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Configuration_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Configuration_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Configuration_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -682,7 +682,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Configuration_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Configuration_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Configuration_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -692,7 +692,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Configuration_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Configuration_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Configuration_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -702,7 +702,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Delete_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Delete_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Delete_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -712,7 +712,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Delete_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Delete_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Delete_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -722,7 +722,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Delete_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Delete_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Delete_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -732,7 +732,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Delete_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Delete_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Delete_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -742,7 +742,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Error_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Error_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Error_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -752,7 +752,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Error_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Error_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Error_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -762,7 +762,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Error_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Error_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Error_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -772,7 +772,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Frames_Error_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Frames_Error_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Frames_Error_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -782,7 +782,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Equipemnt_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Equipemnt_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Equipemnt_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -792,7 +792,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -802,7 +802,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_161() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_161() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_161", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -812,7 +812,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -822,7 +822,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_241() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_241() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_241", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -832,7 +832,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -842,7 +842,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_321() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_321() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_321", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -852,7 +852,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -862,7 +862,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_481() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_481() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_481", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -872,7 +872,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_72() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_72() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_72", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -882,7 +882,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Error_Log_721() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Error_Log_721() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Error_Log_721", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -892,7 +892,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property General_Ledger_Check() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property General_Ledger_Check() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("General_Ledger_Check", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -902,7 +902,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Global_Changes_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Global_Changes_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Global_Changes_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -912,7 +912,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Go_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Go_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Go_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -922,7 +922,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Double_Line_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Double_Line_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Double_Line_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -932,7 +932,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Double_Line_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Double_Line_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Double_Line_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -942,7 +942,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Double_Line_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Double_Line_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Double_Line_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -952,7 +952,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Double_Line_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Double_Line_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Double_Line_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -962,7 +962,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Line_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Line_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Line_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -972,7 +972,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Line_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Line_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Line_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -982,7 +982,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Line_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Line_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Line_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -992,7 +992,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Line_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Line_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Line_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -1002,7 +1002,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_No_Line_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_No_Line_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_No_Line_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -1012,7 +1012,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_No_Line_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_No_Line_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_No_Line_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -1022,7 +1022,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_No_Line_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_No_Line_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_No_Line_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -1032,7 +1032,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_No_Line_48() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_No_Line_48() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_No_Line_48", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -1042,7 +1042,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Thick_Line_16() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Thick_Line_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Thick_Line_16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -1052,7 +1052,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Thick_Line_24() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Thick_Line_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Thick_Line_24", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -1062,11 +1062,11 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Grid_Thick_Line_32() As System.Drawing.Bitmap
+        Friend Shared ReadOnly Property Grid_Thick_Line_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Grid_Thick_Line_32", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
-    End Module
+    End Class
 End Namespace

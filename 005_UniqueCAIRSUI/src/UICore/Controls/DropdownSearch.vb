@@ -904,7 +904,7 @@ Public Class DropdownSearch
     ''' <param name="index">An ordinal index that represents the position that the Item occurs within the ValueList.</param>
     ''' <param name="p_partial">Indicates whether text is intended to be a partial or full match. A value of <b>true</b> indicates that a partial match is sufficient.</param>
     ''' <returns>A constant value of <see cref="System.DBNull.Value"/> if no match is found; otherwise the data value and index.</returns>
-    Protected Function GetValue(ByVal text As String, ByRef index As Integer, ByVal beginAtIndex As Integer, ByVal p_partial As Boolean) As Object
+    Protected Function GetValue(ByVal text As String, ByRef index As Integer, ByVal beginAtIndex As Integer, ByVal p_partial As Boolean) As Object Implements IValueList.GetValue
         Debug.Print("GetValue3 - " & text & " - Partial = " & p_partial.ToString & ", Begin index = " & beginAtIndex.ToString)
         ' Any nonzero start index is turned into a full scan from 0. The loop below therefore
         ' always starts at the first row, and the first match in table order wins.

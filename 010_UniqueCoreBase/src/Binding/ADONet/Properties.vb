@@ -140,6 +140,9 @@ Namespace Binding.ADONet
             DateAndTime
             Percentage
             MonthDay
+            ShortDate
+            ShortTime
+            Time_Rounded_mmss_Tenths
         End Enum
 
         ''' <summary>

@@ -5,7 +5,6 @@ Namespace Binding.General
 Public Interface IUpdatableRow
     Inherits IBaseRow
 
-    ReadOnly Property HasColumn(columnName As String) As Boolean
     Property Value(columnName As String) As Object
     Sub SetColumnError(columnName As String, errorMessage As String)
     Sub ClearColumnError(columnName As String)

@@ -11,9 +11,16 @@ Namespace Root.DAOCore
 
         ''' <summary>
         ''' When this is non-empty, the factory ignores any setting name or connection string passed
-        ''' to it.
+        ''' to it. It is held by Unique.Meta.Setting.DAOSettings, so the NPoco database uses it too.
         ''' </summary>
         Public Shared Property OverrideConnectionString As String
+            Get
+                Return Global.Unique.Meta.Setting.DAOSettings.OverrideConnectionString
+            End Get
+            Set(value As String)
+                Global.Unique.Meta.Setting.DAOSettings.OverrideConnectionString = value
+            End Set
+        End Property
 
 
         Private Shared m_commandTimeout As Integer?

@@ -35,9 +35,9 @@ Namespace Display.Interfaces
         End Sub
         ''' <summary>
         ''' GUID, VersionStamp and the AuthCodeGUID field are always hidden and read-only. The
-        ''' parent field follows ShowParentGUIDField. Everything else is visible with isReadonly.
+        ''' parent field follows ShowParentGUIDField. Everything else is visible with isReadonly (Editable when omitted).
         ''' </summary>
-        Protected Sub Fill_SkipGuidField(displaySchema As Defaults.DisplaySchemaData, displayKey As String, isReadonly As Schema.BaseDisplayCustomization.IsReadonly)
+        Protected Sub Fill_SkipGuidField(displaySchema As Defaults.DisplaySchemaData, displayKey As String, Optional isReadonly As Schema.BaseDisplayCustomization.IsReadonly = Schema.BaseDisplayCustomization.IsReadonly.Editable)
             Fill__SetRequiredValues(displaySchema, displayKey)
             Dim tableOrViewName = displaySchema.SourceSchema.TableOrViewName
             With displaySchema

@@ -19,11 +19,11 @@ Public Class SwitchSoftwareLoad
         MyBase.New(dsMain)
     End Sub
 
-    Public Overrides ReadOnly Property [AffectedTableFields]() As CoreBase.TableField()
+    Public Overrides ReadOnly Property [AffectedTableFields]() As TableField()
         Get
             Dim SwitchFeatureSoftwareAssociationTableSchema As New CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation
             ' Only this association column holds a software load's GUID among the affected fields.
-            Dim dataFieldList As CoreBase.TableField() = {New CoreBase.TableField(SwitchFeatureSoftwareAssociationTableSchema.TableName, SwitchFeatureSoftwareAssociationTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.Software_Load_GUID))}
+            Dim dataFieldList As TableField() = {New TableField(SwitchFeatureSoftwareAssociationTableSchema.TableName, SwitchFeatureSoftwareAssociationTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.Software_Load_GUID))}
             Return dataFieldList
         End Get
     End Property
@@ -105,11 +105,11 @@ Public Class SwitchFeature
         End Get
     End Property
 
-    Public Overrides ReadOnly Property [AffectedTableFields]() As CoreBase.TableField()
+    Public Overrides ReadOnly Property [AffectedTableFields]() As TableField()
         Get
             ' The table name is a literal and the column is the enum member's text, not TableName
             ' and Fn from the schema, so both must match the real names.
-            Dim dataFieldList As CoreBase.TableField() = {New CoreBase.TableField("SwitchFeatureCode", Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Feature_GUID.ToString)}
+            Dim dataFieldList As TableField() = {New TableField("SwitchFeatureCode", Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Feature_GUID.ToString)}
             Return dataFieldList
         End Get
     End Property
@@ -184,17 +184,17 @@ Public Class SwitchFeatureCode
     End Sub
 
 #End Region ' Constructors & Initializers
-    Public Overrides ReadOnly Property [AffectedTableFields]() As CoreBase.TableField()
+    Public Overrides ReadOnly Property [AffectedTableFields]() As TableField()
         Get
             Dim SwitchFeatureSoftwareAssociationTableSchema As New CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation
             Dim SwitchFeatureDependencyTableSchema As New CAIRS.Common.Schema.SwitchFeatureDependency
             Dim SwitchFeatureCodeCustomFieldTableSchema As New CAIRS.Common.Schema.SwitchFeatureCodeCustomField
             ' SwitchFeatureDependency appears twice because a code's GUID can be held in either
             ' its CodeGuid or its RequiredCodeGuid column.
-            Dim dataFieldList As CoreBase.TableField() = {New CoreBase.TableField(SwitchFeatureSoftwareAssociationTableSchema.TableName, SwitchFeatureSoftwareAssociationTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID)),
-                                                          New CoreBase.TableField(SwitchFeatureDependencyTableSchema.TableName, SwitchFeatureDependencyTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureDependency.Fields.CodeGuid)),
-                                                          New CoreBase.TableField(SwitchFeatureDependencyTableSchema.TableName, SwitchFeatureDependencyTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureDependency.Fields.RequiredCodeGuid)),
-                                                          New CoreBase.TableField(SwitchFeatureCodeCustomFieldTableSchema.TableName, SwitchFeatureCodeCustomFieldTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureCodeCustomField.Fields.CodeGUID))}
+            Dim dataFieldList As TableField() = {New TableField(SwitchFeatureSoftwareAssociationTableSchema.TableName, SwitchFeatureSoftwareAssociationTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID)),
+                                                          New TableField(SwitchFeatureDependencyTableSchema.TableName, SwitchFeatureDependencyTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureDependency.Fields.CodeGuid)),
+                                                          New TableField(SwitchFeatureDependencyTableSchema.TableName, SwitchFeatureDependencyTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureDependency.Fields.RequiredCodeGuid)),
+                                                          New TableField(SwitchFeatureCodeCustomFieldTableSchema.TableName, SwitchFeatureCodeCustomFieldTableSchema.Fn(CAIRS.Common.Schema.SwitchFeatureCodeCustomField.Fields.CodeGUID))}
             Return dataFieldList
         End Get
     End Property
@@ -283,10 +283,10 @@ Partial Public Class SwitchFeatureCodeCustomField
         End Get
     End Property
 
-    Public Overrides ReadOnly Property [AffectedTableFields]() As CoreBase.TableField()
+    Public Overrides ReadOnly Property [AffectedTableFields]() As TableField()
         Get
             Dim schSwitchFeatureCodeCustomFieldList As New CAIRS.Common.Schema.SwitchFeatureCodeCustomFieldList()
-            Dim dataFieldList As CoreBase.TableField() = {New CoreBase.TableField(schSwitchFeatureCodeCustomFieldList.TableName, schSwitchFeatureCodeCustomFieldList.Fn(CAIRS.Common.Schema.SwitchFeatureCodeCustomFieldList.Fields.CodeFieldGUID))}
+            Dim dataFieldList As TableField() = {New TableField(schSwitchFeatureCodeCustomFieldList.TableName, schSwitchFeatureCodeCustomFieldList.Fn(CAIRS.Common.Schema.SwitchFeatureCodeCustomFieldList.Fields.CodeFieldGUID))}
             Return dataFieldList
         End Get
     End Property

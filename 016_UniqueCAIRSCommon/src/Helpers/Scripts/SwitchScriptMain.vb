@@ -41,13 +41,13 @@ Public Class SwitchScriptMain
         End Get
     End Property
 
-    Public Overrides ReadOnly Property [AffectedTableFields]() As CoreBase.TableField()
+    Public Overrides ReadOnly Property [AffectedTableFields]() As TableField()
         Get
             Dim SwitchScriptCodeTableSchema As New CAIRS.Common.Schema.SwitchScriptCode
             Dim SwitchScriptParameterTableSchema As New CAIRS.Common.Schema.SwitchScriptParameter
             ' Both child tables refer back to a script through their ScriptGUID column.
-            Dim dataFieldList As CoreBase.TableField() = {New CoreBase.TableField(SwitchScriptCodeTableSchema.TableName, SwitchScriptCodeTableSchema.Fn(CAIRS.Common.Schema.SwitchScriptCode.Fields.ScriptGUID)),
-                                                          New CoreBase.TableField(SwitchScriptParameterTableSchema.TableName, SwitchScriptParameterTableSchema.Fn(CAIRS.Common.Schema.SwitchScriptParameter.Fields.ScriptGUID))}
+            Dim dataFieldList As TableField() = {New TableField(SwitchScriptCodeTableSchema.TableName, SwitchScriptCodeTableSchema.Fn(CAIRS.Common.Schema.SwitchScriptCode.Fields.ScriptGUID)),
+                                                          New TableField(SwitchScriptParameterTableSchema.TableName, SwitchScriptParameterTableSchema.Fn(CAIRS.Common.Schema.SwitchScriptParameter.Fields.ScriptGUID))}
             Return dataFieldList
         End Get
     End Property
@@ -97,7 +97,7 @@ Public Class SwitchSettingDefinition
         End Get
     End Property
 
-    Public Overrides ReadOnly Property [AffectedTableFields]() As CoreBase.TableField()
+    Public Overrides ReadOnly Property [AffectedTableFields]() As TableField()
         Get
             ' Returns Nothing rather than an empty array, so callers must handle Nothing.
             Return Nothing
@@ -156,7 +156,7 @@ Public Class SwitchScriptRelease
         End Get
     End Property
 
-    Public Overrides ReadOnly Property [AffectedTableFields]() As CoreBase.TableField()
+    Public Overrides ReadOnly Property [AffectedTableFields]() As TableField()
         Get
             ' Nothing means no other table's column is listed as depending on a release.
             Return Nothing

@@ -9,7 +9,7 @@ Imports ZenleMex
 
 Namespace Helpers.SwitchSync
     Public Class StartSyncArgs
-        Public Property DTOProject As SwitchSyncProject.DTOBasic
+        Public Property DTOProject As DTO.Table.SwitchSyncProject.DTOBasic
         Public Property DumpRange As String
         ''' <summary>
         ''' Each instance gets its own new log id unless a caller overwrites it.

@@ -17,7 +17,14 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
         CollapseOff,
         CopyReport,
         GenerateView,
-        CopyView
+        CopyView,
+        Select,
+        CreateCustomReport,
+        ImportCustomReport,
+        EditCustomReport,
+        CopyCustomReport,
+        CloseReportMenu,
+        OpenReportMenu
     }
 
     public delegate void ReportActionCallback(object sender, ReportActionArgs e);

@@ -3,8 +3,6 @@ using System.Collections.Generic;
 using System.Windows;
 using System.Windows.Controls;
 using Unique.CAIRS.WPF.Util;
-using Unique.CoreBase.Base;
-using Unique.Framework.Enterprise;
 using Unique.DTO.Model;
 using Unique.DTO.Table.CiscoDevicePool;
 using Unique.Utilities;

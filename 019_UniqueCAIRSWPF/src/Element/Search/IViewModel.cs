@@ -1,7 +1,3 @@
-using Unique.Framework.DAO.DbObject;
-using Unique.Framework.Entity.Model;
-using Unique.Framework.Model;
-using Unique.Framework.EntityAdapter;
 using System.ComponentModel;
 
 namespace Unique.CAIRS.WPF.Element.Search

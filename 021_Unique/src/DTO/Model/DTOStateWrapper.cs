@@ -7,6 +7,9 @@ using Unique.CoreBase.DTO.Reflection.Utility;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table.SystemDataChange;
+using Unique.Framework.Security.Model;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using Transfer = Unique.CoreBase.DTO.Transfer;
 using Newtonsoft.Json;
 using System.Collections.Generic;
 

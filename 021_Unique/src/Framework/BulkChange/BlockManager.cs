@@ -5,6 +5,7 @@ using Unique.CoreBase.DTO;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities;
+using Transfer = Unique.CoreBase.DTO.Transfer;
 
 namespace Unique.Framework.BulkChange
 {

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using Unique.Meta;
-using Unique.Common.ListItemDescriptors;
 
 using Unique.Utilities.MetaGroupTopology;
 

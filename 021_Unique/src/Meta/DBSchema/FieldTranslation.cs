@@ -177,12 +177,12 @@ namespace Unique.Meta.DBSchema
         /// </summary>
         class LookupResult : IDTOBase
         {
-            [Column(FdDropdownKey)]
+            [Unique.Utilities.DTO.Reflection.Column(FdDropdownKey)]
             public object DropdownKey { get; set; } // object instead of Guid to avoid conversion errors when the key is not a GUID
         
             public const string FdDropdownKey = "DropdownKey";
         
-            [Column(FdDisplayValue)]
+            [Unique.Utilities.DTO.Reflection.Column(FdDisplayValue)]
             public string DisplayValue { get; set; }
         
             public const string FdDisplayValue = "DisplayValue";

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using Unique.DTO.Table.SystemMetadataMain;
 using Unique.Meta.Validation;
-using Unique.Reflection;
 using Unique.Utilities;
 using Newtonsoft.Json;
 using Unique.Meta.Package.Data;

@@ -190,7 +190,7 @@ Namespace Root.DAOCore.DDL
 		''' nullable even if dcSchema asks for NOT NULL. In that case dcSchema is changed in place,
 		''' so the caller sees AllowDBNull = True afterwards.
 		''' </summary>
-		Public Sub AlterField(ByVal tableName As String, ByVal dcSchema As DataColumn, ByVal markRequiredIfNeeded As Boolean)
+		Public Sub AlterField(ByVal tableName As String, ByVal dcSchema As DataColumn, Optional ByVal markRequiredIfNeeded As Boolean = False)
 			Dim changeSchemaToNullable As Boolean = False
 			If Not markRequiredIfNeeded Then
 				If Not dcSchema.AllowDBNull Then

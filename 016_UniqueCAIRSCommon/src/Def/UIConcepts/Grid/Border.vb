@@ -10,6 +10,7 @@ Public Class Border
         None
         SingleLine
         DoubleLine
+        Medium
     End Enum
 
     ''' <summary>

@@ -5,8 +5,8 @@ Namespace Helpers.DAOCore.Billing
 Public Class BillingRange(Of R)
   Implements IBillingRange(Of R)
 
-  Public Property StartDate As Date Implements IDateRangeWithNullableEnd.StartDate
-  Public Property EndDate As Date? Implements IDateRangeWithNullableEnd.EndDate
+  Public Property StartDate As Date Implements CoreBase.DateRange.IDateRange.StartDate
+  Public Property EndDate As Date? Implements CoreBase.DateRange.IDateRange.EndDate
 
   ''' <summary>
   ''' This is a shallow MemberwiseClone. R must be the runtime type itself, as BillingRange does, or

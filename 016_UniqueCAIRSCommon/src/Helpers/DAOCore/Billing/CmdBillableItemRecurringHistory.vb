@@ -12,7 +12,7 @@ Namespace Helpers.DAOCore.Billing
     ''' equals Last_Bill_Date, unless either value is null.
     ''' </summary>
     Public MustInherit Class CmdBillableItemRecurringHistoryBase
-        Inherits BaseManagedQuery(Of DTOBasic)
+        Inherits BaseManagedQuery(Of DTO.View.EquipmentServiceBilledRecurringHistory.DTOBasic)
 
         Protected m_posBilledAssnGuid As Integer
         Protected m_posEndDate As Integer
@@ -95,7 +95,7 @@ Namespace Helpers.DAOCore.Billing
         ''' The reader is closed when this returns, so callers get only what LoadAllRecords read
         ''' before that.
         ''' </summary>
-        Protected Function LoadAll_DoLoad() As IEnumerable(Of DTOBasic)
+        Protected Function LoadAll_DoLoad() As IEnumerable(Of DTO.View.EquipmentServiceBilledRecurringHistory.DTOBasic)
             Using dataReader As DbDataReader = Me.ExecuteReader()
                 Me.InitTransferHelper(dataReader)
                 Return Me.TransferHelper.LoadAllRecords
@@ -136,7 +136,7 @@ Namespace Helpers.DAOCore.Billing
             Me.m_dbCommand.Parameters(m_posAcctManagementGuid.Value).Value = accountManagementGuid
         End Sub
 
-        Public Function LoadAll(billedAssnGuid As Guid, billingEndDate As Date, accountManagementGuid As Guid) As IEnumerable(Of DTOBasic)
+        Public Function LoadAll(billedAssnGuid As Guid, billingEndDate As Date, accountManagementGuid As Guid) As IEnumerable(Of DTO.View.EquipmentServiceBilledRecurringHistory.DTOBasic)
             SetParameterValues(billedAssnGuid, billingEndDate, accountManagementGuid)
             Return LoadAll_DoLoad()
         End Function
@@ -172,7 +172,7 @@ Namespace Helpers.DAOCore.Billing
             Me.m_dbCommand.Parameters(m_posEndDate).Value = billingEndDate
         End Sub
 
-        Public Function LoadAll(billedAssnGuid As Guid, billingEndDate As Date) As IEnumerable(Of DTOBasic)
+        Public Function LoadAll(billedAssnGuid As Guid, billingEndDate As Date) As IEnumerable(Of DTO.View.EquipmentServiceBilledRecurringHistory.DTOBasic)
             SetParameterValues(billedAssnGuid, billingEndDate)
             Return LoadAll_DoLoad()
         End Function

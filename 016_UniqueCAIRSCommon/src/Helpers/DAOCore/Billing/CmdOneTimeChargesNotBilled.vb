@@ -8,7 +8,7 @@ Namespace Helpers.DAOCore.Billing
 	''' BilledHistoryGUID, meaning one-time charges never billed.
 	''' </summary>
 	Public Class CmdOneTimeChargesNotBilled
-		Inherits BaseManagedQuery(Of DTOBasic)
+		Inherits BaseManagedQuery(Of DTO.View.EquipmentServiceItemAssignedList.DTOBasic)
 
 		Private m_posBilledAssnGuid As Integer
 		Private m_posStartDate As Integer
@@ -64,7 +64,7 @@ Namespace Helpers.DAOCore.Billing
 		''' If installStartDate is later than installEndDate, no row can satisfy both bounds and the
 		''' result is empty.
 		''' </summary>
-		Public Function LoadAll(ByVal billedAssnGuid As Guid, installStartDate As Date, installEndDate As Date) As IEnumerable(Of DTOBasic)
+		Public Function LoadAll(ByVal billedAssnGuid As Guid, installStartDate As Date, installEndDate As Date) As IEnumerable(Of DTO.View.EquipmentServiceItemAssignedList.DTOBasic)
 			Me.m_dbCommand.Parameters(Me.m_posBilledAssnGuid).Value = billedAssnGuid
 			Me.m_dbCommand.Parameters(Me.m_posStartDate).Value = installStartDate
 			Me.m_dbCommand.Parameters(Me.m_posEndDate).Value = installEndDate

@@ -210,7 +210,7 @@ Public Class StandardActions
     ''' </summary>
     Public Shared Function AddService(ByVal serviceActionName As String, ByVal StartWaitTimeSec As Integer, ByVal CyclePeriodSec As Integer, _
     Optional ByVal Disabled As Boolean = False, _
-    Optional ByVal StartupType As Unique.DTO.Table.ServiceManagerLogging.StartupType = Unique.DTO.Table.ServiceManagerLogging.StartupType.CyclePeriod) As ModelService
+    Optional ByVal StartupType As Unique.DTO.Table.ServiceManagerLogging.StartupType = Unique.DTO.Table.ServiceManagerLogging.StartupType.By_Cycle_Time) As ModelService
 
         Dim dto As New Unique.DTO.Table.ServiceManagerConfiguration.DTOBasic
         dto.GUID = System.Guid.NewGuid
@@ -274,7 +274,7 @@ Public Class StandardActions
     End Function
 
     ''' <summary>
-    ''' Only StartWait services get an automatic time. Any other startup type stores the scheduled
+    ''' Only By_Cycle_Time services get an automatic time. Any other startup type stores the scheduled
     ''' time as found, which may be Nothing.
     ''' </summary>
     Public Shared Sub InitializeNextExpectedRunTime(ByVal serviceModel As ModelService, ByVal defaultStartWaitTimeMs As Integer)
@@ -285,7 +285,7 @@ Public Class StandardActions
         Dim cycleMS As Double
         ' The value is added as seconds despite the name. The default is whole seconds by integer
         ' division, e.g. 2500 ms gives 2.
-        If serviceModel.StartupType = Unique.DTO.Table.ServiceManagerLogging.StartupType.StartWait Then
+        If serviceModel.StartupType = Unique.DTO.Table.ServiceManagerLogging.StartupType.By_Cycle_Time Then
             If serviceModel.Config.CyclePeriodSec.HasValue Then
                 cycleMS = serviceModel.Config.CyclePeriodSec.Value
             Else
@@ -329,7 +329,7 @@ Public Class StandardActions
                 ' The interval counts from newDate, not now. Example: CyclePeriodSec unset and
                 ' 90000 ms give newDate + 90 s. When newDate is Nothing, only the scheduled time
                 ' is stored.
-                If serviceModel.StartupType = Unique.DTO.Table.ServiceManagerLogging.StartupType.StartWait Then
+                If serviceModel.StartupType = Unique.DTO.Table.ServiceManagerLogging.StartupType.By_Cycle_Time Then
                     Dim defaultStartUp As Integer = serviceModel.Config.CyclePeriodSec.GetValueOrDefault(defaultCyclePeriodMs \ 1000)
                     Dim nextAutoStartDTM As DateTime = DateAdd(DateInterval.Second, defaultStartUp, newDate.Value)
                     If nextRunDTM.HasValue Then

@@ -3,8 +3,6 @@ Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.DTO.Table
 Imports Unique.Utilities.DateTimeHelper
 Imports Unique.Utilities.GuidHelper
-Imports Unique.CoreBase.Root.DAOCore.ICommandBuilderBase
-Imports Unique.CoreBase.Root.DAOCore.IExecutionProvider
 Imports Unique.CoreBase.Root.DAOCore
 Imports Unique.Framework.Logging
 Imports Unique.Utilities

@@ -1,5 +1,3 @@
-Imports Unique.CoreBase.Root.DAOCore.ICommandBuilderBase
-Imports Unique.CoreBase.Root.DAOCore.IExecutionProvider
 Imports Unique.CoreBase.Root.DAOCore.DAODataCommand
 Imports Unique.CoreBase.Root.DAOCore
 
@@ -13,7 +11,7 @@ Namespace Helpers.DAOCore.ConfigSetSync
     ''' reused, so calls on one instance must not overlap.
     ''' </summary>
     Public Class SelectSiteGUID
-        Inherits DataLoaderByGUID(Of Site)
+        Inherits DataLoaderByGUID(Of Schema.Site)
 
 #Region "Construction"
 
@@ -52,9 +50,9 @@ Namespace Helpers.DAOCore.ConfigSetSync
         ''' String.Empty only seeds the parameter. LoadGuid replaces it before every run.
         ''' </summary>
         Protected Overrides Sub ConfigureBuilder(ByVal sqlBuilder As Unique.CoreBase.Root.DAOCore.ICommandBuilder)
-            sqlBuilder.AddRawSQLText("SELECT " & Sch.Fn(Site.Fields.GUID, True) & " FROM " & Sch.TableName)
+            sqlBuilder.AddRawSQLText("SELECT " & Sch.Fn(Schema.Site.Fields.GUID, True) & " FROM " & Sch.TableName)
             sqlBuilder.AddWhereClause()
-            sqlBuilder.AddSQLExpression(Sch.Fn(Site.Fields.Site, False), "=", String.Empty, DbType.String)
+            sqlBuilder.AddSQLExpression(Sch.Fn(Schema.Site.Fields.Site, False), "=", String.Empty, DbType.String)
         End Sub
 
         Public Function LoadGuid(ByVal siteName As String) As Guid

@@ -1,7 +1,5 @@
 Imports Unique.CoreBase.Root.DAOCore.DAODataCommand
 Imports Unique.Utilities.GuidHelper
-Imports Unique.CoreBase.Root.DAOCore.ICommandBuilderBase
-Imports Unique.CoreBase.Root.DAOCore.IExecutionProvider
 Imports Unique.CoreBase.Root.DAOCore
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.View

@@ -95,7 +95,7 @@ Namespace Helpers.DAOCore.Log
 		''' <summary>
 		''' See UpdateMessage
 		''' </summary>
-		Public Sub UpdateMessage(ByVal additionalInformation As String, Optional ByVal minimumLevel As ServiceManagerLogging.NotificationLevel = ServiceManagerLogging.NotificationLevel.Default)
+		Public Sub UpdateMessage(ByVal additionalInformation As String, Optional ByVal minimumLevel As ServiceManagerLogging.NotificationLevel = ServiceManagerLogging.NotificationLevel.Standard)
 			If Me.Helper Is Nothing Then Exit Sub
 			Me.Helper.UpdateMessage(additionalInformation, minimumLevel)
 		End Sub
@@ -133,7 +133,7 @@ Namespace Helpers.DAOCore.Log
 		''' <summary>
 		''' data transfer object containing service configuration data
 		''' </summary>
-		Private m_dtoConfig As DTOBasic
+		Private m_dtoConfig As DTO.Table.ServiceManagerConfiguration.DTOBasic
 		''' <summary>
 		''' flag indicating initialization failure
 		''' </summary>
@@ -181,7 +181,7 @@ Namespace Helpers.DAOCore.Log
 			m_errorLog = New ExceptionLogHelper
 			m_schService = New Schema.ServiceManagerConfiguration
 			m_helperDAO = DAOFactory.CreateGeneralDAOManager
-			m_dtoConfig = New DTOBasic
+			m_dtoConfig = New DTO.Table.ServiceManagerConfiguration.DTOBasic
 			' Until a configuration loads, the level reads None, so UpdateCurrentRecord writes
 			' nothing.
 			m_dtoConfig.GUID = Guid.Empty
@@ -250,7 +250,7 @@ Namespace Helpers.DAOCore.Log
 		''' Lookup errors are wrapped with the original as the inner exception. Initialize then
 		''' catches and logs them.
 		''' </summary>
-		Private Function Initialize_LoadDTOConfig(serviceName As String) As DTOBasic
+		Private Function Initialize_LoadDTOConfig(serviceName As String) As DTO.Table.ServiceManagerConfiguration.DTOBasic
 			Try
 				Using cmdLoadService As New GetServiceByName
 					Return cmdLoadService.ForceLoadService(serviceName)
@@ -340,7 +340,7 @@ Namespace Helpers.DAOCore.Log
 		''' updates a message
 		''' </summary>
 		''' <param name="additionalInformation">additional messages (in the event of multiple message segments this is the last one to be updated)</param>
-		Public Sub UpdateMessage(ByVal additionalInformation As String, Optional ByVal minimumLevel As ServiceManagerLogging.NotificationLevel = ServiceManagerLogging.NotificationLevel.Default)
+		Public Sub UpdateMessage(ByVal additionalInformation As String, Optional ByVal minimumLevel As ServiceManagerLogging.NotificationLevel = ServiceManagerLogging.NotificationLevel.Standard)
 			' This runs before the failure check, so a pause or shutdown request is honoured even
 			' after initialization failed.
 			Meta.Process.DbPause.CheckPauseOrShutdown()

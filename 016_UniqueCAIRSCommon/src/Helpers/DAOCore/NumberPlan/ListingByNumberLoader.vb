@@ -1,5 +1,4 @@
 Imports Unique.CoreBase.Root.DAOCore
-Imports Unique.CoreBase.Root.DAOCore.ICommandBuilderBase
 Imports Unique.CoreBase.Root.DAOCore.DAODataCommand
 Imports Unique.CAIRS.Common.Schema
 

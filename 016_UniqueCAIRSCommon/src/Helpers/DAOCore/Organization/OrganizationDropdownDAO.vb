@@ -181,7 +181,7 @@ Namespace Helpers.DAOCore.Organization
 			Dim subscriberGuidField As String = m_schAccountUser.FnSubscriberGUID
 			Dim accountGuidValue As Guid = Guid.Empty
 			Dim subscriberGuidValue As Guid = Guid.Empty
-			Dim inferredSubscriber As DTOBasic = Nothing
+			Dim inferredSubscriber As DTO.Table.SubscriberMain.DTOBasic = Nothing
 
 			Dim translationTable As DataTable = Common.Helpers.Utility.ModelHelper.GetPrimaryTable(ModelDropdown, Common.Helpers.Utility.ModelHelper.MissingReturnValueAction.ReturnNothing)
 			If ADOMod.IsDataTableWithRows(translationTable) Then
@@ -233,12 +233,12 @@ Namespace Helpers.DAOCore.Organization
 		''' Returns the subscriber only when it exists, is Unofficial and has a non-empty
 		''' organization GUID. An empty GUID skips the lookup.
 		''' </summary>
-		Private Function TryLoadSelectedUnofficialSubscriberWithOrg(ByVal subscriberGuid As Guid) As DTOBasic
+		Private Function TryLoadSelectedUnofficialSubscriberWithOrg(ByVal subscriberGuid As Guid) As DTO.Table.SubscriberMain.DTOBasic
 			If subscriberGuid = Guid.Empty Then
 				Return Nothing
 			Else
-				Using dao As New DAODataCommand.StandardLoadSingle(Of DTOBasic)
-					Dim subDTO As DTOBasic = dao.TryLoadDataByGuid(subscriberGuid)
+				Using dao As New DAODataCommand.StandardLoadSingle(Of DTO.Table.SubscriberMain.DTOBasic)
+					Dim subDTO As DTO.Table.SubscriberMain.DTOBasic = dao.TryLoadDataByGuid(subscriberGuid)
 					If (subDTO IsNot Nothing) AndAlso (subDTO.AccountType = Common.Helpers.Utility.EnumObjects.AccountTypeEnum.Unofficial) AndAlso (subDTO.OrganizationGUID.GetValueOrDefault <> Guid.Empty) Then
 						Return subDTO
 					End If

@@ -35,7 +35,7 @@ Public Class BilledAssignmentAccount
 
     Public Property BillingEndDate() As Date? Implements IBilledAssignmentAccount.BillingEndDate
 
-    Public Property IsAutomaticAdjustment As Boolean? Implements IBilledAssignmentAccount.IsAutomaticAdjustment
+    Public Property IsAutomaticAdjustment As Boolean?
 
 #End Region '/////////////////////////////////////////////////////////////////////////////////////////////
 #Region " Public / Imports Properties "

@@ -38,7 +38,7 @@ Namespace Helpers.DTOBasic.Billing
     ''' One property backs both interfaces, so a value set through IOrgRecord is the one
     ''' IBilledAssignmentItem returns.
     ''' </summary>
-    Property OrganizationGUID As Guid Implements IOrgRecord.OrganizationGUID, IBilledAssignmentItem.OrganizationGUID
+    Property OrganizationGUID As Guid Implements IOrgRecord.OrganizationGUID, IOrgRecord.Guid, IBilledAssignmentItem.OrganizationGUID
     Property BilledAssignmentItemGUID As Guid Implements IBilledAssignmentItem.BilledAssignmentItemGUID
     Property BilledHistoryGUID As Guid Implements IBilledAssignmentItem.BilledHistoryGUID
     Property EquipmentorServiceName As String Implements IBilledAssignmentItem.EquipmentorServiceName
@@ -47,16 +47,16 @@ Namespace Helpers.DTOBasic.Billing
     Property EquipmentorServiceType As String Implements IBilledAssignmentItem.EquipmentorServiceType
     Property IsServiceType As Boolean Implements IBilledAssignmentItem.IsServiceType
     Property InstallDate As Date Implements IBilledAssignmentItem.InstallDate
-    Property SiteName As String Implements ISiteRecord.SiteName, IBilledAssignmentItem.SiteName
-    Property SiteCode As String Implements ISiteRecord.SiteCode, IBilledAssignmentItem.SiteCode
-    Property SiteGUID As Guid Implements ISiteRecord.SiteGUID, IBilledAssignmentItem.SiteGUID
+    Property SiteName As String Implements ISiteRecord.SiteName, ISiteRecord.Name, IBilledAssignmentItem.SiteName
+    Property SiteCode As String Implements ISiteRecord.SiteCode, ISiteRecord.Code, IBilledAssignmentItem.SiteCode
+    Property SiteGUID As Guid Implements ISiteRecord.SiteGUID, IBase.Guid, IBilledAssignmentItem.SiteGUID
     Property SerialNumber As String Implements IBilledAssignmentItem.SerialNumber
     Property Quantity As Decimal Implements IBilledAssignmentItem.Quantity
     Property OrderorTroubleNumber As String Implements IBilledAssignmentItem.OrderorTroubleNumber
     Property BuildingName As String Implements IBilledAssignmentItem.BuildingName
-    Property OrganizationName As String Implements IOrgRecord.OrganizationName, IBilledAssignmentItem.OrganizationName
-    Property OrganizationPath As String Implements IOrgRecord.OrganizationPath, IBilledAssignmentItem.OrganizationPath
-    Property OrganizationAbbreviation As String Implements IOrgRecord.OrganizationAbbreviation, IBilledAssignmentItem.OrganizationAbbreviation
+    Property OrganizationName As String Implements IOrgRecord.OrganizationName, IOrgRecord.Name, IBilledAssignmentItem.OrganizationName
+    Property OrganizationPath As String Implements IOrgRecord.OrganizationPath, IOrgRecord.Path, IBilledAssignmentItem.OrganizationPath
+    Property OrganizationAbbreviation As String Implements IOrgRecord.OrganizationAbbreviation, IOrgRecord.Abbreviation, IBilledAssignmentItem.OrganizationAbbreviation
     Property ItemNameorNumber As String Implements IBilledAssignmentItem.ItemNameorNumber
     Property ItemType As BilledAssignment.ItemType Implements IBilledAssignmentItem.ItemType
     Property TypeOfServiceGUID As Guid Implements IBilledAssignmentItem.TypeOfServiceGUID

@@ -4,9 +4,9 @@ Namespace Helpers.DTOBasic.Site
 	Public Class SiteRecord
 		Implements ISiteRecord
 
-		Public Property Guid As Guid Implements IBase.Guid
-		Public Property Name As String Implements ISiteRecord.Name
-		Public Property Code As String Implements ISiteRecord.Code
+		Public Property Guid As Guid Implements IBase.Guid, ISiteRecord.SiteGUID
+		Public Property Name As String Implements ISiteRecord.Name, ISiteRecord.SiteName
+		Public Property Code As String Implements ISiteRecord.Code, ISiteRecord.SiteCode
 
 		''' <summary>
 		''' Copies identity, name and code. Guid comes through IBase, not ISiteRecord.

@@ -6,7 +6,7 @@ Namespace Helpers.Table.Settings
   ''' currency and required flags. Values works on the current row by cached column ordinals.
   ''' </summary>
   Public Class FieldCustomization
-    Inherits Helpers.Table.TableHelperBase(Of Schema.FieldCustomization)
+    Inherits Helpers.TableHelperBase(Of Schema.FieldCustomization)
 
 #Region "Constructors"
     Public Sub New(p_drData As DataRow)

@@ -8,7 +8,7 @@ Namespace Helpers.Table.Settings
   ''' column ordinals cached when the table is initialized.
   ''' </summary>
   Public Class ServiceManagerConfiguration
-    Inherits Helpers.Table.TableHelperBase(Of Schema.ServiceManagerConfiguration)
+    Inherits Helpers.TableHelperBase(Of Schema.ServiceManagerConfiguration)
 
 #Region "Constructors"
     Public Sub New(p_drData As DataRow)

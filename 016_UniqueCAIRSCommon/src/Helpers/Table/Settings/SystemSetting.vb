@@ -6,7 +6,7 @@ Namespace Helpers.Table.Settings
   ''' ordinal, and the ordinals are resolved once per table.
   ''' </summary>
   Public Class SystemSetting
-    Inherits Helpers.Table.TableHelperBase(Of Schema.SystemSettings)
+    Inherits Helpers.TableHelperBase(Of Schema.SystemSettings)
 
 
 #Region "Constructors"

@@ -32,7 +32,7 @@ Namespace Billing.Report.Builder
 
 #Region "statement builder"
         'Charge Detail by Extension 
-        Protected Overrides Function ExecuteReader(ByVal values As Report.Configuration.ISectionDataValue) As DbDataReader
+        Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As DbDataReader
             Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
 
             Return ExecuteReader(myExtension)
@@ -81,7 +81,7 @@ Namespace Billing.Report.Builder
 
 #Region "statement builder"
         'Charge Detail by Extension 
-        Protected Overrides Function ExecuteReader(ByVal values As Report.Configuration.ISectionDataValue) As DbDataReader
+        Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As DbDataReader
             Dim s As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
 
             Return ExecuteReader(s)

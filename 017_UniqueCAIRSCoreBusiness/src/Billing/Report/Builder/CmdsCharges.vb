@@ -351,7 +351,7 @@ Namespace Billing.Report.Builder
 
 #Region "statement builder"
         '//  GetCommand Query
-        Protected Overrides Function ExecuteReader(ByVal values As Report.Configuration.ISectionDataValue) As DbDataReader
+        Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As DbDataReader
             Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
             Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType))
 
@@ -586,7 +586,7 @@ Namespace Billing.Report.Builder
             MyBase.New(p_helpBillHistory, p_chargeType, p_currencySymbol)
         End Sub
         
-        Protected Overrides Function ExecuteReader(ByVal values As Report.Configuration.ISectionDataValue) As System.Data.Common.DbDataReader
+        Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As System.Data.Common.DbDataReader
             Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
             Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType))
 

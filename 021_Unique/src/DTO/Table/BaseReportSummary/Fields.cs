@@ -16,6 +16,7 @@ namespace Unique.DTO.Table.BaseReportSummary
 		/// <summary>
 		/// The type of row to display (Standard, Bold, etc.)
 		/// </summary>
-		RowType
+		RowType,
+		GridSortKey
 	}
 }

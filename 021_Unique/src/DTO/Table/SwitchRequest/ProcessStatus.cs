@@ -8,6 +8,7 @@ namespace Unique.DTO.Table.SwitchRequest
 	{
 		NotExecuted					= 0,
 		Completed					= 1,
+		FinishedSuccessful			= Completed,
 		InProcess					= 2,
 		Failed						= 3,
 		Cancelled					= 4,

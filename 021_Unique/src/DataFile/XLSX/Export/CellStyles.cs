@@ -26,7 +26,29 @@ namespace Unique.DataFile.XLSX.Export
         ForeignCurrencySummary2 = 18,
         SegoeUI_AR              = 19,
         TopBorderBoldSegoeUI = 20,
-        WrappedText             = 21
+        WrappedText             = 21,
+        Heading = 22,
+        Heading_UserSpecified = 23,
+        Heading_Text = 24,
+        DataFile_HeadingRow = 25,
+        HeaderSimple = 26,
+        BoldAndUnderline = 27,
+        NormalTopBorder = 28,
+        TotalFormatCurrency = 29,
+        IntegerCount = 30,
+        Time = 31,
+        CurrencySymbol = 32,
+        CurrencySymbolSwitch = 33,
+        CurrencySymbolNonHardCoded = 34,
+        CurrencySymbolNonHardCodedForeign = 35,
+        CurrencySymbolTopBorder = 36,
+        CurrencyData = 37,
+        TextWrap = 38,
+        DataWrapBottom = 39,
+        DataWrapSub = 40,
+        Normal_Currency_ForeColor_Black = 41,
+        ReportSubTotal_Currency_Blue = 42,
+        ReportTotal_Currency_Black = 43
 
     }
 }

@@ -64,7 +64,7 @@ public class UserReferenceLoader : BaseManagedQuery<DTOBasic>
             dtoLookup.GUID = userGuid;
             dtoLookup.UserName = "<Unknown>";
             dtoLookup.FirstName = "<Unknown>";
-            dtoLookup.FirstName = "<Unknown>";
+            dtoLookup.LastName = "<Unknown>";
         }
 
         return new ModelUserDisplay(dtoLookup);

@@ -74,6 +74,26 @@ namespace Unique.Lib.Model.Display
                 MarkLoaded();
             }
 
+            /// <summary>Writes the record over its row by primary key: the columns set since it was read, or all of them.</summary>
+            public void Update()
+            {
+                using (var db = new CairsSqlServerDB())
+                {
+                    if (_loaded)
+                        db.Update(this, _modifiedColumns);
+                    else
+                        db.Update(this);
+                }
+                MarkLoaded();
+            }
+
+            /// <summary>Deletes the record's row by primary key.</summary>
+            public void Delete()
+            {
+                using (var db = new CairsSqlServerDB())
+                    db.Delete(this);
+            }
+
             public static List<T> Fetch(string sql, params object[] args)
             {
                 using (var db = new CairsSqlServerDB())
@@ -96,6 +116,12 @@ namespace Unique.Lib.Model.Display
             {
                 using (var db = new CairsSqlServerDB())
                     return Loaded(db, new List<T> { db.FirstOrDefault<T>(sql, args) }, true)[0];
+            }
+
+            public static T FirstOrDefault(Sql sql)
+            {
+                using (var db = new CairsSqlServerDB())
+                    return Loaded(db, new List<T> { db.FirstOrDefault<T>(sql) }, true)[0];
             }
 
             public static T SingleOrDefault(string sql, params object[] args)

@@ -17,5 +17,7 @@ namespace Unique.Snare.Record.Container
         public ReadColumnsCollection Columns { get; private set; }
 
         public ReadRowsCollection Rows { get; private set; }
+
+        public Unique.Snare.Record.Display.IDisplayData Display { get; set; }
     }
 }

@@ -86,7 +86,7 @@ Namespace Helpers.DAOCore.Base.Display
         ''' </summary>
         Private Sub BuildItem(ByVal mainSearchGroup As Utilities.Search.Group, ByVal searchData As Search.Item, ByVal schemaDataTable As DataTable, ByVal dsDropDowns As DataSet)
             Dim item As Search.Item
-            Dim hiddenFieldGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.OrOperator)
+            Dim hiddenFieldGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
             For Each field As DataColumn In schemaDataTable.Columns
                 If (searchData.FieldName <> String.Empty AndAlso field.ColumnName.ToLower <> searchData.FieldName.ToLower) AndAlso (Replace(field.Caption.ToLower, Space(1), "_") <> searchData.FieldName.ToLower) Then
                     Continue For
@@ -163,7 +163,7 @@ Namespace Helpers.DAOCore.Base.Display
                 Next
             End If
 
-            Dim dataValueSearchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.OrOperator)
+            Dim dataValueSearchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
             ' The parameter DbType follows the type of the original column: Guid, String, or Int32
             ' for anything else.
             If originalField.DataType Is GetType(Guid) Then

@@ -98,7 +98,7 @@ Public Class BillingSettings
     Public Property UseFundedProgram As Boolean
     Public Property UseDynamicBilling As Boolean
     Public Property FullDynamicOn As Boolean
-    Public Property Plan As BillingCyclePlan
+    Public Property Plan As Helpers.Utility.Billing.BillingCyclePlan
 
     Public Function GetDefaultAccountGUIDByChargeType(chargeType As BilledAssignmentAccounts.ChargeType) As Guid?
         ' Every charge type resolves to the default call account.

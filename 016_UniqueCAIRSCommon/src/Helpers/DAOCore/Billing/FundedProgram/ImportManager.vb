@@ -64,7 +64,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
       Using dataCommand As New StandardLoadByCriteria(Of DTO.Table.BillingFundedProgramImportTemplateMain.DTOBasic)
         Dim col_Template As List(Of DTO.Table.BillingFundedProgramImportTemplateMain.DTOBasic)
         col_Template = dataCommand.LoadAll
-        Using cmdTemplateColMapping As New StandardLoadByRelatedGuid(Of DTOBasic)
+        Using cmdTemplateColMapping As New StandardLoadByRelatedGuid(Of DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic)
           cmdTemplateColMapping.SearchGuidFieldName = "FundedProgramImportTemplateGUID"
 
           'Loop through templates until we find a match
@@ -110,7 +110,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
                       colMapping(cntMapping) = objColMapping
                       myTemplate.LookupColumn.Item(myDataColumn) = colMapping
                     Else
-                      Dim colMapping(0) As DTOBasic
+                      Dim colMapping(0) As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic
                       colMapping(0) = objColMapping
                       myTemplate.LookupColumn.Add(myDataColumn, colMapping)
                     End If
@@ -157,7 +157,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
 
 #Region " Helpers - Validate Value Transformations "
     'Considers transformation rules
-    Public Function NeedsTransformation(ByVal dtoColumn As DTOBasic) As Boolean
+    Public Function NeedsTransformation(ByVal dtoColumn As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic) As Boolean
       ' When neither rule is set, the function falls through to the implicit False.
       If String.IsNullOrEmpty(dtoColumn.ReplaceTextRegularExpression) = False Then
         Return True
@@ -168,7 +168,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
       End If
     End Function
 
-    Public Function ApplyTransformationsToValue(ByVal rawValue As Object, ByVal dtoColumn As DTOBasic) As String
+    Public Function ApplyTransformationsToValue(ByVal rawValue As Object, ByVal dtoColumn As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic) As String
       'Get objValue
       Dim objValue As String
       ' Convert.ToString turns Nothing and DBNull into an empty string, so blank cells reach the
@@ -192,7 +192,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
       Return objValue
     End Function
 
-    Public Function ApplyTransformationsToValueWithMask(ByVal rawValue As Object, ByVal dtoColumn As DTOBasic, ByVal maskHelper As MaskDropdown) As String
+    Public Function ApplyTransformationsToValueWithMask(ByVal rawValue As Object, ByVal dtoColumn As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic, ByVal maskHelper As MaskDropdown) As String
       Dim retVal As String
       retVal = ApplyTransformationsToValue(rawValue, dtoColumn)
 
@@ -207,7 +207,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
       Return retVal
     End Function
 
-    Public Overloads Function ApplyFormatToValue(ByVal newValue As String, ByVal dtoColumn As DTOBasic) As String
+    Public Overloads Function ApplyFormatToValue(ByVal newValue As String, ByVal dtoColumn As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic) As String
       Return ApplyFormatToValue(newValue, dtoColumn.FormatString)
     End Function
     Public Overloads Function ApplyFormatToValue(ByVal newValue As String, formatString As String) As String
@@ -231,7 +231,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
       Return newValue
     End Function
 
-    Public Overloads Function ApplyRegexToValue(ByVal newValue As String, ByVal dtoColumn As DTOBasic) As String
+    Public Overloads Function ApplyRegexToValue(ByVal newValue As String, ByVal dtoColumn As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic) As String
       Return ApplyRegexToValue(newValue, dtoColumn.ReplaceTextRegularExpression)
     End Function
     Public Overloads Function ApplyRegexToValue(ByVal newValue As String, ByVal regexString As String) As String
@@ -288,7 +288,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
           mydata.AccountAssoc = myCmd.CmdInsertAccountAssoc.NewDTO
           mydata.CustomerCodeAccountAssoc = myCmd.CmdInsertCCAccountAssoc.NewDTO
 
-          Dim colMapping() As DTOBasic = Nothing
+          Dim colMapping() As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic = Nothing
 
           'Loop through all of our columns
           For Each dcImport As DataColumn In DtImport.Columns
@@ -296,7 +296,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
             If myTemplate.LookupColumn.TryGetValue(dcImport, colMapping) Then
               ' Columns are visited in table order, so when two columns feed the same system
               ' field, the one further right wins.
-              For Each colObject As DTOBasic In colMapping
+              For Each colObject As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic In colMapping
                 'Load in the value
                 Dim objValue As String = ApplyTransformationsToValueWithMask(drImport.Item(dcImport), colObject, maskHelper)
 
@@ -859,7 +859,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
         Dim previous_MyData As New ImportData
         Dim isPreviousRowAProcessRecord As Boolean
 
-        Dim dbSortedDataColumns As New SortedDictionary(Of Int16, DTOBasic)
+        Dim dbSortedDataColumns As New SortedDictionary(Of Int16, DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic)
         For Each objColMapping In myTemplate.Columns
           If objColMapping.Sort.HasValue Then
             ' The key drops the sign, which GetSortedDataRows reads again for the direction. Two
@@ -897,12 +897,12 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
           mydata.AccountAssoc = myCmd.CmdInsertAccountAssoc.NewDTO
           mydata.BillingAccount = myCmd.CmdInsertBillingAccount.NewDTO
 
-          Dim colMapping() As DTOBasic = Nothing
+          Dim colMapping() As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic = Nothing
 
           For Each dcImport As DataColumn In DtImport.Columns
             'Find all mappings for a given column
             If myTemplate.LookupColumn.TryGetValue(dcImport, colMapping) Then
-              For Each colObject As DTOBasic In colMapping
+              For Each colObject As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic In colMapping
                 'Load in the value
                 Dim objValue As String = ApplyTransformationsToValueWithMask(drImport.Item(dcImport.Ordinal), colObject, maskHelper)
 
@@ -1023,23 +1023,23 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
     ''' Sort. Example: Sort 1 and -2 give "ColA ASC , ColB DESC ". A mapping whose field has no
     ''' column is left out.
     ''' </summary>
-    Private Function GetSortedDataRows(ByVal dicSort As SortedDictionary(Of Int16, DTOBasic), ByVal myTemplate As TemplateInfo) As String
+    Private Function GetSortedDataRows(ByVal dicSort As SortedDictionary(Of Int16, DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic), ByVal myTemplate As TemplateInfo) As String
       Dim maskHelper As New MaskDropdown
 
       Dim strSortString As String = ""
-      For Each kvp As KeyValuePair(Of Int16, DTOBasic) In dicSort
+      For Each kvp As KeyValuePair(Of Int16, DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic) In dicSort
 
-        Dim objColMapping As DTOBasic = kvp.Value
+        Dim objColMapping As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic = kvp.Value
 
 
-        Dim colMapping() As DTOBasic = Nothing
+        Dim colMapping() As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic = Nothing
         Dim hasBeenSuccessMapping As Boolean = False
 
         For Each dcImport As DataColumn In DtImport.Columns
           'Find all mappings for a given column
 
           If myTemplate.LookupColumn.TryGetValue(dcImport, colMapping) Then
-            For Each colObject As DTOBasic In colMapping
+            For Each colObject As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic In colMapping
 
               Select Case colObject.RelatedSystemFieldName
                 Case objColMapping.RelatedSystemFieldName
@@ -1265,7 +1265,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
       End If
     End Function
 
-    Private Function ColumnMatchesImportTable(ByVal dColCompare As DataColumn, ByVal dtoColumn As DTOBasic, ByVal dtoTemplate As DTO.Table.BillingFundedProgramImportTemplateMain.DTOBasic) As Boolean
+    Private Function ColumnMatchesImportTable(ByVal dColCompare As DataColumn, ByVal dtoColumn As DTO.Table.BillingFundedProgramImportTemplateColumnMapping.DTOBasic, ByVal dtoTemplate As DTO.Table.BillingFundedProgramImportTemplateMain.DTOBasic) As Boolean
       If dColCompare Is Nothing Then
         Return False
       End If

@@ -114,7 +114,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             Private Function UpdateAllByType(accountType As BillingAccount.Account_Type, planHelper As BillingCyclePlan) As Integer
                 Dim intTotalUpdated As Integer = 0
                 Do
-                    Dim lst As IEnumerable(Of DTOBasic) = CmdList.ListTopRows(accountType)
+                    Dim lst As IEnumerable(Of DTO.Table.BilledHistory.DTOBasic) = CmdList.ListTopRows(accountType)
                     Dim intCountPerLoop As Integer = 0
                     For Each dto In lst
                         Dim info = planHelper.GetBillCyclePlanGUIDFromBillEndDate(dto.BillToDate, accountType)
@@ -146,7 +146,7 @@ Namespace Helpers.DAOCore.Repair.Billing
         ''' type of their billing account.
         ''' </summary>
         Private Class ListTopBilledHistoryNoCycleCommand
-            Inherits BaseManagedQuery(Of DTOBasic)
+            Inherits BaseManagedQuery(Of DTO.Table.BilledHistory.DTOBasic)
 
             Public Sub New(cnx As IConnectionManager)
                 MyBase.New(cnx, Nothing)
@@ -174,7 +174,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             Private m_posAccountType As Integer
             Public ReadOnly MaxRecords As Integer = 500
 
-            Public Function ListTopRows(accountType As Unique.DTO.Table.BillingAccount.AccountType) As IEnumerable(Of DTOBasic)
+            Public Function ListTopRows(accountType As Unique.DTO.Table.BillingAccount.AccountType) As IEnumerable(Of DTO.Table.BilledHistory.DTOBasic)
                 ' The account type is sent as a byte to match the parameter's DbType.Byte.
                 m_dbCommand.Parameters(m_posAccountType).Value = CByte(accountType)
                 Return BaseLoadAll()
@@ -207,7 +207,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             Private m_posCyclePlan As Integer
             Private m_posGuid As Integer
 
-            Public Function Update(dto As DTOBasic) As Integer
+            Public Function Update(dto As DTO.Table.BilledHistory.DTOBasic) As Integer
                 m_dbCommand.Parameters(m_posCyclePlan).Value = dto.BillingCyclePlanGUID.Value
                 m_dbCommand.Parameters(m_posGuid).Value = dto.GUID
 

@@ -43,7 +43,7 @@ Namespace Helpers.DAOCore.Repair.Billing
                 cnx.OpenConnection()
                 Dim cyclePlanLoader As New CyclePlanLoader(DAOManager)
                 Dim helper As BillingCyclePlan = cyclePlanLoader.Load(cnx)
-                Dim schCallRecord As New CallRecord
+                Dim schCallRecord As New Schema.CallRecord
                 Dim schVendorMediaImportFile As New VendorMediaImportProjectFile
                 Using dCmdUpdate As DbCommand = CreateCommandUpdateCallRecord(schCallRecord, cnx)
                     Using dCmdSelect As DbCommand = CreateSelectCallRecordCommand(schCallRecord, schVendorMediaImportFile)
@@ -72,7 +72,7 @@ Namespace Helpers.DAOCore.Repair.Billing
         ''' The update also marks the call record as priced. The billed-assignment update does not
         ''' do this.
         ''' </summary>
-        Private Function CreateCommandUpdateCallRecord(schCallRecord As CallRecord, cnx As IConnectionManager) As DbCommand
+        Private Function CreateCommandUpdateCallRecord(schCallRecord As Schema.CallRecord, cnx As IConnectionManager) As DbCommand
             Dim cmdBuilder As ICommandBuilder = cnx.CreateCommandBuilder()
             cmdBuilder.AddRawSQLText("UPDATE ")
             cmdBuilder.AddRawSQLText(schCallRecord.TableName)
@@ -103,7 +103,7 @@ Namespace Helpers.DAOCore.Repair.Billing
         ''' Selects call records that have a file link but no group link, together with the file's
         ''' group GUID. The inner join skips records whose file link points at no file.
         ''' </summary>
-        Private Function CreateSelectCallRecordCommand(schCallRecord As CallRecord, schFile As VendorMediaImportProjectFile) As DbCommand
+        Private Function CreateSelectCallRecordCommand(schCallRecord As Schema.CallRecord, schFile As VendorMediaImportProjectFile) As DbCommand
             Dim cmdBuilder As ICommandBuilder = DAOManager.CreateCommandBuilder
             cmdBuilder.AddRawSQLText("SELECT ")
             cmdBuilder.AddRawSQLText(schCallRecord.Fn(Schema.CallRecord.Fields.GUID, True))

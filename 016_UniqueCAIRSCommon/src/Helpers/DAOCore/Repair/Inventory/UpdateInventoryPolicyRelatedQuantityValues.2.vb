@@ -83,7 +83,7 @@ Namespace Helpers.DAOCore.Repair.Inventory
 				End Using
 			End Function
 
-			Private m_posInventoryPolicy As ICommandParameterPosition
+			Private m_posInventoryPolicy As Integer?
 
 		End Class
 
@@ -149,7 +149,7 @@ Namespace Helpers.DAOCore.Repair.Inventory
 				End Using
 			End Function
 
-			Private m_posGuid As ICommandParameterPosition
+			Private m_posGuid As Integer?
 
 		End Class
 
@@ -215,7 +215,7 @@ Namespace Helpers.DAOCore.Repair.Inventory
 				End Using
 			End Function
 
-			Private m_posGuid As ICommandParameterPosition
+			Private m_posGuid As Integer?
 
 		End Class
 
@@ -318,7 +318,7 @@ Namespace Helpers.DAOCore.Repair.Inventory
 				End Using
 			End Function
 
-			Private m_posGuid As ICommandParameterPosition
+			Private m_posGuid As Integer?
 
 		End Class
 
@@ -382,8 +382,8 @@ Namespace Helpers.DAOCore.Repair.Inventory
 
 			End Function
 
-			Private m_posQuantity As ICommandParameterPosition
-			Private m_posGuid As ICommandParameterPosition
+			Private m_posQuantity As Integer?
+			Private m_posGuid As Integer?
 
 		End Class
 

@@ -14,12 +14,12 @@ Public Interface ISectionFieldValueClass
     Property ReportConfigurationGUID() As System.Guid
     Property Position() As Integer
     Property ElementType() As Short
-    Property CommonElementType() As BaseReportConfigurationSection.CommonReportElementType
+    Property CommonElementType() As DTO.Table.BaseReportConfigurationSection.CommonReportElementType
     ''' <summary>
     ''' ElementDataField, FontSize and the include dates are Nullable. Check HasValue before reading
     ''' Value, because Value throws when empty.
     ''' </summary>
-    Property ElementDataField() As Nullable(Of BaseBillingReportConfigurationSection.ElementDataField)
+    Property ElementDataField() As Nullable(Of DTO.Table.BaseBillingReportConfigurationSection.ElementDataField)
     Property Text() As String
     Property FontName() As String
     Property FontSize() As Nullable(Of Single)

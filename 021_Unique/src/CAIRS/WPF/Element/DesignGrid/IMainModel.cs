@@ -59,6 +59,6 @@ namespace Unique.CAIRS.WPF.Element.DesignGrid
         /// <summary>
         /// The expandArea and addArea flags are independent of each other.
         /// </summary>
-        void SetSelectedArea(CellModel selectedCell, bool expandArea, bool addArea);
+        void SetSelectedArea(CellModel selectedCell, bool expandArea = false, bool addArea = false);
     }
 }

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("AutoNumberPeerAssociation")]
+    [PrimaryKey("From_Component,To_Component", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class AutoNumberPeerAssociation : CairsDBRecord<AutoNumberPeerAssociation>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("Building")]
+    [PrimaryKey("Building_Name,SiteGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class Building : CairsDBRecord<Building>

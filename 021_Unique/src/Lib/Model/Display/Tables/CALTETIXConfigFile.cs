@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("CALTETIXConfigFile")]
+    [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class CALTETIXConfigFile : CairsDBRecord<CALTETIXConfigFile>
@@ -64,5 +65,22 @@ namespace Unique.Lib.Model.Display
             get { return _Disabled; }
             set { _Disabled = value; MarkColumnModified("Disabled"); }
         }
-    }
+    
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid? _CALTETIXUserAgentOrSetTypeGUID;
+        [Column("CALTETIXUserAgentOrSetTypeGUID")]
+        public System.Guid? CALTETIXUserAgentOrSetTypeGUID
+        {
+            get { return _CALTETIXUserAgentOrSetTypeGUID; }
+            set { _CALTETIXUserAgentOrSetTypeGUID = value; MarkColumnModified("CALTETIXUserAgentOrSetTypeGUID"); }
+        }
+}
 }

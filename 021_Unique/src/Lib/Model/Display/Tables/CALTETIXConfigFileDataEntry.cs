@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("CALTETIXConfigFileDataEntry")]
+    [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class CALTETIXConfigFileDataEntry : CairsDBRecord<CALTETIXConfigFileDataEntry>
@@ -120,5 +121,22 @@ namespace Unique.Lib.Model.Display
             get { return _Sync_from_File_to_cairs_system; }
             set { _Sync_from_File_to_cairs_system = value; MarkColumnModified("Sync_from_File_to_cairs_system"); }
         }
-    }
+    
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid _CALTETIXConfigFileGUID;
+        [Column("CALTETIXConfigFileGUID")]
+        public System.Guid CALTETIXConfigFileGUID
+        {
+            get { return _CALTETIXConfigFileGUID; }
+            set { _CALTETIXConfigFileGUID = value; MarkColumnModified("CALTETIXConfigFileGUID"); }
+        }
+}
 }

@@ -40,5 +40,22 @@ namespace Unique.Lib.Model.Display
             get { return _CPU_Options; }
             set { _CPU_Options = value; MarkColumnModified("CPU_Options"); }
         }
-    }
+    
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid _CallPickupGroupGUID;
+        [Column("CallPickupGroupGUID")]
+        public System.Guid CallPickupGroupGUID
+        {
+            get { return _CallPickupGroupGUID; }
+            set { _CallPickupGroupGUID = value; MarkColumnModified("CallPickupGroupGUID"); }
+        }
+}
 }

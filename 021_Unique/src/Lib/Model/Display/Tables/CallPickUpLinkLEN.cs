@@ -24,5 +24,22 @@ namespace Unique.Lib.Model.Display
             get { return _Lowest_Link_LEN; }
             set { _Lowest_Link_LEN = value; MarkColumnModified("Lowest_Link_LEN"); }
         }
-    }
+    
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid _SwitchGUID;
+        [Column("SwitchGUID")]
+        public System.Guid SwitchGUID
+        {
+            get { return _SwitchGUID; }
+            set { _SwitchGUID = value; MarkColumnModified("SwitchGUID"); }
+        }
+}
 }

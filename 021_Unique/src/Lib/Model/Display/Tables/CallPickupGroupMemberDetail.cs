@@ -64,5 +64,38 @@ namespace Unique.Lib.Model.Display
             get { return _Switch_Name; }
             set { _Switch_Name = value; MarkColumnModified("Switch_Name"); }
         }
-    }
+    
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Nullable<byte> _Button_Number;
+        [Column("Button_Number")]
+        public System.Nullable<byte> Button_Number
+        {
+            get { return _Button_Number; }
+            set { _Button_Number = value; MarkColumnModified("Button_Number"); }
+        }
+
+        private System.Nullable<System.Guid> _SiteGUID;
+        [Column("SiteGUID")]
+        public System.Nullable<System.Guid> SiteGUID
+        {
+            get { return _SiteGUID; }
+            set { _SiteGUID = value; MarkColumnModified("SiteGUID"); }
+        }
+
+        private System.Guid _SwitchGUID;
+        [Column("SwitchGUID")]
+        public System.Guid SwitchGUID
+        {
+            get { return _SwitchGUID; }
+            set { _SwitchGUID = value; MarkColumnModified("SwitchGUID"); }
+        }
+}
 }

@@ -40,5 +40,30 @@ namespace Unique.Lib.Model.Display
             get { return _Site; }
             set { _Site = value; MarkColumnModified("Site"); }
         }
-    }
+    
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid _SiteGUID;
+        [Column("SiteGUID")]
+        public System.Guid SiteGUID
+        {
+            get { return _SiteGUID; }
+            set { _SiteGUID = value; MarkColumnModified("SiteGUID"); }
+        }
+
+        private System.Guid _SwitchGUID;
+        [Column("SwitchGUID")]
+        public System.Guid SwitchGUID
+        {
+            get { return _SwitchGUID; }
+            set { _SwitchGUID = value; MarkColumnModified("SwitchGUID"); }
+        }
+}
 }

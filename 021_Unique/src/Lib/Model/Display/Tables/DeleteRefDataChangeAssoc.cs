@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("DeleteRefDataChangeAssoc")]
+    [PrimaryKey("DeleteRefGUID,SystemDataChangeGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class DeleteRefDataChangeAssoc : CairsDBRecord<DeleteRefDataChangeAssoc>

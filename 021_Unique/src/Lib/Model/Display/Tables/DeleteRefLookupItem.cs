@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("DeleteRefLookupItem")]
+    [PrimaryKey("DeleteRefGUID,RecordGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class DeleteRefLookupItem : CairsDBRecord<DeleteRefLookupItem>

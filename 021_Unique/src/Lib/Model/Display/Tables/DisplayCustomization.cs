@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("DisplayCustomization")]
+    [PrimaryKey("DisplayKey,Field_Name,Table_Name", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class DisplayCustomization : CairsDBRecord<DisplayCustomization>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("EquipmentServiceSetTypeAssoc")]
+    [PrimaryKey("BillableCostGUID,SetTypeGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class EquipmentServiceSetTypeAssoc : CairsDBRecord<EquipmentServiceSetTypeAssoc>

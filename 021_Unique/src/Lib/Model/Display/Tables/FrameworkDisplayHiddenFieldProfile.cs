@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("FrameworkDisplayHiddenFieldProfile")]
+    [PrimaryKey("DisplayKey,StandardFieldName", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class FrameworkDisplayHiddenFieldProfile : CairsDBRecord<FrameworkDisplayHiddenFieldProfile>

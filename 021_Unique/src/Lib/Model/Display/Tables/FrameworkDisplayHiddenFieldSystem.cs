@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("FrameworkDisplayHiddenFieldSystem")]
+    [PrimaryKey("DisplayKey,StandardFieldName", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class FrameworkDisplayHiddenFieldSystem : CairsDBRecord<FrameworkDisplayHiddenFieldSystem>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("FrameworkDisplayHiddenFieldUser")]
+    [PrimaryKey("DisplayKey,StandardFieldName", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class FrameworkDisplayHiddenFieldUser : CairsDBRecord<FrameworkDisplayHiddenFieldUser>

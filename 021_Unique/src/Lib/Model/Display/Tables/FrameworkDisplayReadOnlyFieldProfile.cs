@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("FrameworkDisplayReadOnlyFieldProfile")]
+    [PrimaryKey("DisplayKey,StandardFieldName", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class FrameworkDisplayReadOnlyFieldProfile : CairsDBRecord<FrameworkDisplayReadOnlyFieldProfile>

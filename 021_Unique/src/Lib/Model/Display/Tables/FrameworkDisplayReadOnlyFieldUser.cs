@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("FrameworkDisplayReadOnlyFieldUser")]
+    [PrimaryKey("DisplayKey,StandardFieldName", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class FrameworkDisplayReadOnlyFieldUser : CairsDBRecord<FrameworkDisplayReadOnlyFieldUser>

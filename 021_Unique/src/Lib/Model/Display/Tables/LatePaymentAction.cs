@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("LatePaymentActions")]
+    [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class LatePaymentAction : CairsDBRecord<LatePaymentAction>
@@ -48,5 +49,46 @@ namespace Unique.Lib.Model.Display
             get { return _Description; }
             set { _Description = value; MarkColumnModified("Description"); }
         }
-    }
+    
+
+        private System.Guid _GUID;
+        [Column("GUID")]
+        public System.Guid GUID
+        {
+            get { return _GUID; }
+            set { _GUID = value; MarkColumnModified("GUID"); }
+        }
+
+        private System.Guid? _NoticeTemplateGUID;
+        [Column("NoticeTemplateGUID")]
+        public System.Guid? NoticeTemplateGUID
+        {
+            get { return _NoticeTemplateGUID; }
+            set { _NoticeTemplateGUID = value; MarkColumnModified("NoticeTemplateGUID"); }
+        }
+
+        private System.Guid? _CommanderNoticeGUID;
+        [Column("CommanderNoticeGUID")]
+        public System.Guid? CommanderNoticeGUID
+        {
+            get { return _CommanderNoticeGUID; }
+            set { _CommanderNoticeGUID = value; MarkColumnModified("CommanderNoticeGUID"); }
+        }
+
+        private System.Guid? _WorkFlowGUID;
+        [Column("WorkFlowGUID")]
+        public System.Guid? WorkFlowGUID
+        {
+            get { return _WorkFlowGUID; }
+            set { _WorkFlowGUID = value; MarkColumnModified("WorkFlowGUID"); }
+        }
+
+        private System.Guid? _SiteGUID;
+        [Column("SiteGUID")]
+        public System.Guid? SiteGUID
+        {
+            get { return _SiteGUID; }
+            set { _SiteGUID = value; MarkColumnModified("SiteGUID"); }
+        }
+}
 }

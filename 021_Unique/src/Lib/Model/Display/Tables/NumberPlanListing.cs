@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("NumberPlanListing")]
+    [PrimaryKey("Directory_Number,NumberPlanGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class NumberPlanListing : CairsDBRecord<NumberPlanListing>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("OrderTroubleWorkCenterAssoc")]
+    [PrimaryKey("OrderGUID,WorkFlowWorkCenterAssocGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class OrderTroubleWorkCenterAssoc : CairsDBRecord<OrderTroubleWorkCenterAssoc>

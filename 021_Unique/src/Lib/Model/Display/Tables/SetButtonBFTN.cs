@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SetButtonBFTN")]
+    [PrimaryKey("BFTN,SetButtonGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SetButtonBFTN : CairsDBRecord<SetButtonBFTN>

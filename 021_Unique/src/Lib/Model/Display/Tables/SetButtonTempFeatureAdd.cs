@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SetButtonTempFeatureAdds")]
+    [PrimaryKey("SetButtonGUID,SwitchFeatureCodeGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SetButtonTempFeatureAdd : CairsDBRecord<SetButtonTempFeatureAdd>

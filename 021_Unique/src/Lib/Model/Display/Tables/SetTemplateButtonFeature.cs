@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SetTemplateButtonFeature")]
+    [PrimaryKey("FeatureGUID,SetTemplateGUID,SetTypeVirtualButtonGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SetTemplateButtonFeature : CairsDBRecord<SetTemplateButtonFeature>

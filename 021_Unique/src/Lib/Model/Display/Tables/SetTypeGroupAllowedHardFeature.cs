@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SetTypeGroupAllowedHardFeature")]
+    [PrimaryKey("CodeGuid,SetTypeBySwitchGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SetTypeGroupAllowedHardFeature : CairsDBRecord<SetTypeGroupAllowedHardFeature>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SetTypeGroupAllowedSoftFeature")]
+    [PrimaryKey("CodeGuid,SetTypeBySwitchGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SetTypeGroupAllowedSoftFeature : CairsDBRecord<SetTypeGroupAllowedSoftFeature>

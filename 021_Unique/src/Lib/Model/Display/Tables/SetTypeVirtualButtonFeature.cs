@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SetTypeVirtualButtonFeature")]
+    [PrimaryKey("CodeGUID,VirtualButtonGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SetTypeVirtualButtonFeature : CairsDBRecord<SetTypeVirtualButtonFeature>

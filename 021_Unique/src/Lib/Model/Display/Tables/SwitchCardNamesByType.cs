@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchCardNamesByType")]
+    [PrimaryKey("Card_Name,Card_Type,Switch_Type", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchCardNamesByType : CairsDBRecord<SwitchCardNamesByType>

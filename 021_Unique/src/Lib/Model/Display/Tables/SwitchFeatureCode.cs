@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchFeatureCode")]
+    [PrimaryKey("Feature_Category,Feature_GUID,Switch_Type", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchFeatureCode : CairsDBRecord<SwitchFeatureCode>

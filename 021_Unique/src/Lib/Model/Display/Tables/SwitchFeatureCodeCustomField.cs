@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchFeatureCodeCustomField")]
+    [PrimaryKey("CodeGUID,Decision_Field_Name", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchFeatureCodeCustomField : CairsDBRecord<SwitchFeatureCodeCustomField>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchFeatureCodeCustomFldList")]
+    [PrimaryKey("CodeFieldGUID,Value", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchFeatureCodeCustomFldList : CairsDBRecord<SwitchFeatureCodeCustomFldList>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchFeatureDependency")]
+    [PrimaryKey("CodeGuid,RequiredCodeGuid,Switch_Type", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchFeatureDependency : CairsDBRecord<SwitchFeatureDependency>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchFeaturePackageAssoc")]
+    [PrimaryKey("Code_GUID,Package_GUID,Software_Load_GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchFeaturePackageAssoc : CairsDBRecord<SwitchFeaturePackageAssoc>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchFeatureSoftwareAssoc")]
+    [PrimaryKey("Code_GUID,Software_Load_GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchFeatureSoftwareAssoc : CairsDBRecord<SwitchFeatureSoftwareAssoc>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchMemory")]
+    [PrimaryKey("Category,Data,SwitchGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchMemory : CairsDBRecord<SwitchMemory>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchPortCaptureDetail")]
+    [PrimaryKey("Port_Name,SwitchPortCaptureMainGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchPortCaptureDetail : CairsDBRecord<SwitchPortCaptureDetail>

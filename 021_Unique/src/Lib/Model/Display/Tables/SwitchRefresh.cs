@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchRefresh")]
+    [PrimaryKey("Switch_Computer_Name,Switch_Instance_Number,SwitchGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchRefresh : CairsDBRecord<SwitchRefresh>

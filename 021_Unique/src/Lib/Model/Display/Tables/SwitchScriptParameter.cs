@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchScriptParameter")]
+    [PrimaryKey("Parameter_Name,ScriptGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchScriptParameter : CairsDBRecord<SwitchScriptParameter>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchScriptWorkFlowAssocFld")]
+    [PrimaryKey("Script_Parameter_SortPosition,ScriptWorkFlowGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchScriptWorkFlowAssocFld : CairsDBRecord<SwitchScriptWorkFlowAssocFld>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchScrptWrkFloAssocCanclFld")]
+    [PrimaryKey("CancelScriptWorkFlowGUID,Script_Parameter_SortPosition", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchScrptWrkFloAssocCanclFld : CairsDBRecord<SwitchScrptWrkFloAssocCanclFld>

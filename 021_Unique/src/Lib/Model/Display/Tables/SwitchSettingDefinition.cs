@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SwitchSettingDefinition")]
+    [PrimaryKey("Setting_Category,Setting_Name,Setting_Type", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchSettingDefinition : CairsDBRecord<SwitchSettingDefinition>

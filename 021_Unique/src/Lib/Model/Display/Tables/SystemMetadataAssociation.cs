@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SystemMetadataAssociation")]
+    [PrimaryKey("ChildCategory,ChildKey,ParentCategory,ParentKey", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SystemMetadataAssociation : CairsDBRecord<SystemMetadataAssociation>

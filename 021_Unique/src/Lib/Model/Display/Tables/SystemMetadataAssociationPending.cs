@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SystemMetadataAssociationPending")]
+    [PrimaryKey("ChildCategory,ChildKey,ParentCategory,ParentKey", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SystemMetadataAssociationPending : CairsDBRecord<SystemMetadataAssociationPending>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("SystemRelatedRecord")]
+    [PrimaryKey("ChildRecordGUID,ParentRecordGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class SystemRelatedRecord : CairsDBRecord<SystemRelatedRecord>

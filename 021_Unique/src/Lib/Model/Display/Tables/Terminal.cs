@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("Terminal")]
+    [PrimaryKey("BuildingGUID,Terminal_Name", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class Terminal : CairsDBRecord<Terminal>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("UserActivityLogRelatedGUID")]
+    [PrimaryKey("LogGUID,RelatedGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class UserActivityLogRelatedGUID : CairsDBRecord<UserActivityLogRelatedGUID>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("UserDisplayCustomization")]
+    [PrimaryKey("DisplayKey,Field_Name,Table_Name,UserGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class UserDisplayCustomization : CairsDBRecord<UserDisplayCustomization>

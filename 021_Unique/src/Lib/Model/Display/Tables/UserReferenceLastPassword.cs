@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("UserReferenceLastPasswords")]
+    [PrimaryKey("ChangeDate,UserReferenceGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class UserReferenceLastPassword : CairsDBRecord<UserReferenceLastPassword>

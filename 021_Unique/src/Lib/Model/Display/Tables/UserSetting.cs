@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("UserSettings")]
+    [PrimaryKey("Setting_Name,UserGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class UserSetting : CairsDBRecord<UserSetting>

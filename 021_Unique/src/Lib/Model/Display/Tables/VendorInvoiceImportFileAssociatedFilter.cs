@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("VendorInvoiceImportFileAssociatedFilters")]
+    [PrimaryKey("AssociatedGUID,VendorInvoiceImportFileGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class VendorInvoiceImportFileAssociatedFilter : CairsDBRecord<VendorInvoiceImportFileAssociatedFilter>

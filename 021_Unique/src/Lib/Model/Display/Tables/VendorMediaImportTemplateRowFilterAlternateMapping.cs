@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("VendorMediaImportTemplateRowFilterAlternateMapping")]
+    [PrimaryKey("VendorMediaImportTemplateColumnGUID,VendorMediaImportTemplateRowFilterGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class VendorMediaImportTemplateRowFilterAlternateMapping : CairsDBRecord<VendorMediaImportTemplateRowFilterAlternateMapping>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkFlowWorkCenterAssoc")]
+    [PrimaryKey("TimeFrame,WorkCenterGUID,WorkFlowGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkFlowWorkCenterAssoc : CairsDBRecord<WorkFlowWorkCenterAssoc>

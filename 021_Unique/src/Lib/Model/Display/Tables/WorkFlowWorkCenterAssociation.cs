@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkFlowWorkCenterAssociation")]
+    [PrimaryKey("Time_Frame,WorkCenterGUID,WorkFlowGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkFlowWorkCenterAssociation : CairsDBRecord<WorkFlowWorkCenterAssociation>

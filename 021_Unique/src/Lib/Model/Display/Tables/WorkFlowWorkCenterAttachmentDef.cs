@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkFlowWorkCenterAttachmentDef")]
+    [PrimaryKey("GUID,SchemaKey,WorkFlowWorkCenterAssocGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkFlowWorkCenterAttachmentDef : CairsDBRecord<WorkFlowWorkCenterAttachmentDef>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkOrderAssetReservation")]
+    [PrimaryKey("AssetGUID,WorkOrderGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkOrderAssetReservation : CairsDBRecord<WorkOrderAssetReservation>

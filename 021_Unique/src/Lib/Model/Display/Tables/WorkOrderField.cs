@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkOrderField")]
+    [PrimaryKey("OrderGUID,Standard_Field_Name,Table_Name", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkOrderField : CairsDBRecord<WorkOrderField>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkOrderFieldPosition")]
+    [PrimaryKey("OrderFieldGUID,OrderGUID,OrderWorkCenterGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkOrderFieldPosition : CairsDBRecord<WorkOrderFieldPosition>

@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkOrderOrgAssoc")]
+    [PrimaryKey("OrgGUID,WorkOrderGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkOrderOrgAssoc : CairsDBRecord<WorkOrderOrgAssoc>

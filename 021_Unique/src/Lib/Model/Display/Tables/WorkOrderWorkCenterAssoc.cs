@@ -5,6 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("WorkOrderWorkCenterAssoc")]
+    [PrimaryKey("OrderGUID,Time_Frame,WorkCenterGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkOrderWorkCenterAssoc : CairsDBRecord<WorkOrderWorkCenterAssoc>

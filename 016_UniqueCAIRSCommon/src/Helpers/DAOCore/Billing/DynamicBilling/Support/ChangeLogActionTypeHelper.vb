@@ -6,7 +6,7 @@ Namespace Helpers.DAOCore.Billing.DynamicBilling.Support
 Public Class ChangeLogActionTypeHelper
 
     ''' <summary>
-    ''' Only AddAccount counts as a billing change. Keep this in step with
+    ''' Only Billing counts as a billing change. Keep this in step with
     ''' CreateSearchForBillingLogActionTypes.
     ''' </summary>
     Public Shared Function IsDTOForBillingLogActionType(dto As BilledAssignmentAccountChange.DTOBasic) As Boolean
@@ -20,7 +20,7 @@ Public Class ChangeLogActionTypeHelper
     Public Shared Function IsLogActionTypeForBilling(logActionType As Byte) As Boolean
 
         Select Case logActionType
-            Case BilledAssignmentAccountChange.LogActionType.AddAccount
+            Case BilledAssignmentAccountChange.LogActionType.Billing
                 Return True
 
             Case Else
@@ -34,10 +34,10 @@ Public Class ChangeLogActionTypeHelper
 
         ' The items are ORed, so each further billing action type needs its own item here and a
         ' matching case above.
-        Dim result As New Group(SearchOperator.Oring)
-        Dim fieldName As String = BilledAssignmentAccountChange.FieldNames.LogActionType
+        Dim result As New Group(SearchOperator.[OR])
+        Dim fieldName As String = BilledAssignmentAccountChange.SchemaDef.FdLogActionType
 
-        result.AddItemToSearch(CreateLogActionTypeSearchItem(fieldName, LogActionType.AddAccount))
+        result.AddItemToSearch(CreateLogActionTypeSearchItem(fieldName, LogActionType.Billing))
 
         Return result
 

@@ -7,7 +7,7 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
 	''' Creates a call number assignment from a matching assignment.
 	''' </summary>
 	Class CmdCreateCallNumberAssnFromMatchingAssn
-		Inherits DAODataCommand.BaseInsertCommand(Of BilledAssignment)
+		Inherits DAODataCommand.BaseInsertCommand(Of Schema.BilledAssignment)
 
 		Public Sub New()
 			MyBase.New()
@@ -40,16 +40,16 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
 		Protected Overrides Sub ConfigureBuilder(ByVal sqlBuilder As IInsertCommandBuilder)
 
 			' Item_GUID
-			m_posGuid = sqlBuilder.AddField(Sch.Fn(BilledAssignment.Fields.GUID), Guid.Empty, DbType.Guid)
+			m_posGuid = sqlBuilder.AddField(Sch.Fn(Schema.BilledAssignment.Fields.GUID), Guid.Empty, DbType.Guid)
 
 			' Item_Number_or_Name
-			m_posAssnName = sqlBuilder.AddField(Sch.Fn(BilledAssignment.Fields.Item_Number_or_Name), String.Empty, DbType.String)
+			m_posAssnName = sqlBuilder.AddField(Sch.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), String.Empty, DbType.String)
 
 			' Item_Type
-			sqlBuilder.AddField(Sch.Fn(BilledAssignment.Fields.Item_Type), CByte(12), DbType.Byte)
+			sqlBuilder.AddField(Sch.Fn(Schema.BilledAssignment.Fields.Item_Type), CByte(12), DbType.Byte)
 
 			' Install_Date
-			m_posInstallDate = sqlBuilder.AddField(Sch.Fn(BilledAssignment.Fields.Install_Date), DateTime.Now, DbType.Date)
+			m_posInstallDate = sqlBuilder.AddField(Sch.Fn(Schema.BilledAssignment.Fields.Install_Date), DateTime.Now, DbType.Date)
 
 		End Sub
 

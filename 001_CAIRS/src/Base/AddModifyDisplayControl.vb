@@ -1,0 +1,544 @@
+Imports Infragistics.Win
+Imports Infragistics.Win.UltraWinGrid
+
+''' <summary>
+''' The client's record editor: one record (the first row of a table of a loaded DataSet or
+''' ModelState) shown in a grid, as a card (field captions down the left, values beside them) or
+''' as a row, with the field captions and editability the DataSet gives. It keeps the values
+''' the user changes (CurrentFieldValue, HasChanges), checks the required fields and saves the
+''' record through the client facade (Save).
+''' </summary>
+Partial Public Class AddModifyDisplayControl
+    Inherits UserControl
+
+#Region "Events"
+
+    Public Class BeforeDropdownLoadedEventArgs
+        Inherits System.ComponentModel.CancelEventArgs
+        Public Sub New(ByVal p_columnKey As String)
+            ColumnKey = p_columnKey
+        End Sub
+        Public ReadOnly Property ColumnKey As String
+    End Class
+
+    Public Class AfterDropdownLoadedEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal p_columnKey As String, ByVal p_values As ValueList)
+            ColumnKey = p_columnKey
+            Values = p_values
+        End Sub
+        Public ReadOnly Property ColumnKey As String
+        Public ReadOnly Property Values As ValueList
+    End Class
+
+    Public Event GridAfterCellUpdate(ByVal e As CellEventArgs)
+    Public Event GridBeforeCellUpdate(ByVal e As BeforeCellUpdateEventArgs)
+    Public Event GridBeforeRowUpdate(ByVal e As CancelableRowEventArgs)
+    Public Event GridAfterRowUpdate(ByVal e As RowEventArgs)
+    Public Event GridCellChange(ByVal sender As Object, ByVal e As CellEventArgs)
+    Public Event GridBeforeCellActivate(ByVal sender As Object, ByVal e As CancelableCellEventArgs)
+    Public Event GridHeaderClick(ByVal sender As Object, ByVal e As DoubleClickRowEventArgs)
+    Public Event GridCreated(ByVal sender As Object, ByVal grid As UltraGrid)
+    Public Event GridOverrideCellEditMode(ByVal columnName As String, ByRef cellEditMode As Activation)
+    Public Event DataFillLastValuesSaved(ByVal sender As Object, ByVal e As EventArgs)
+    Public Event FocusChanged(ByVal sender As Object, ByVal e As Unique.Framework.MetaAssoc.Client.FocusChangedEventArgs)
+    Public Event BeforeDropdownLoaded(ByVal sender As Object, ByVal e As BeforeDropdownLoadedEventArgs)
+    Public Event AfterDropdownLoaded(ByVal sender As Object, ByVal e As AfterDropdownLoadedEventArgs)
+
+#End Region
+
+    Private WithEvents m_grid As UltraGrid
+    Private ReadOnly m_banner As New Label With {.Dock = DockStyle.Top, .Height = 28, .Visible = False, .ImageAlign = ContentAlignment.MiddleLeft, .TextAlign = ContentAlignment.MiddleLeft}
+    Private m_modelState As Unique.Utilities.ModelState
+    Private m_displayData As DataSet
+    Private m_tableIndex As Integer
+    Private m_displayTable As DataTable
+    Private m_deleteActionKey As String
+    Private m_hasChanges As Boolean
+    Private m_isReadOnly As Boolean
+    Private m_showCardView As Boolean = True
+    Private m_readOnlyActivation As Activation = Activation.NoEdit
+    Private m_loading As Boolean
+
+    Public Sub New()
+        MyBase.New()
+        m_grid = New UltraGrid With {.Name = "TheGrid", .Dock = DockStyle.Fill}
+        Me.Controls.Add(m_grid)
+        Me.Controls.Add(m_banner)
+        RaiseEvent GridCreated(Me, m_grid)
+    End Sub
+
+#Region "Properties"
+
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden), System.ComponentModel.Browsable(False)>
+    Public ReadOnly Property TheGrid As UltraGrid
+        Get
+            Return m_grid
+        End Get
+    End Property
+
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden), System.ComponentModel.Browsable(False)>
+    Public ReadOnly Property UGrid As UltraGrid
+        Get
+            Return m_grid
+        End Get
+    End Property
+
+    ''' <summary>The ModelState the record was loaded (and is saved) with.</summary>
+    Public Property ModelState As Unique.Utilities.ModelState
+        Get
+            Return m_modelState
+        End Get
+        Set(value As Unique.Utilities.ModelState)
+            m_modelState = value
+        End Set
+    End Property
+
+    ''' <summary>The DataSet of the record shown.</summary>
+    Public Property DisplayData As DataSet
+        Get
+            Return m_displayData
+        End Get
+        Set(value As DataSet)
+            If value Is Nothing Then
+                m_displayData = Nothing
+                m_grid.DataSource = Nothing
+            Else
+                Bind(value, m_tableIndex)
+            End If
+        End Set
+    End Property
+
+    ''' <summary>The table of the record shown.</summary>
+    Public ReadOnly Property DisplayTable As DataTable
+        Get
+            If m_displayData Is Nothing OrElse m_tableIndex >= m_displayData.Tables.Count Then Return Nothing
+            Return m_displayData.Tables(m_tableIndex)
+        End Get
+    End Property
+
+    Public ReadOnly Property TableName As String
+        Get
+            Return If(DisplayTable Is Nothing, String.Empty, DisplayTable.TableName)
+        End Get
+    End Property
+
+    ''' <summary>The data row of the record (Nothing before a record was loaded).</summary>
+    Public ReadOnly Property PrimaryDataRow As DataRow
+        Get
+            If DisplayTable Is Nothing OrElse DisplayTable.Rows.Count = 0 Then Return Nothing
+            Return DisplayTable.Rows(0)
+        End Get
+    End Property
+
+    ''' <summary>The grid row of the record.</summary>
+    Public ReadOnly Property GridRow As UltraGridRow
+        Get
+            If m_grid.Rows.Count = 0 Then Return Nothing
+            Return m_grid.Rows(0)
+        End Get
+    End Property
+
+    ''' <summary>The grid cell of a field of the record.</summary>
+    Public ReadOnly Property GridCell(ByVal fieldName As String) As UltraGridCell
+        Get
+            If GridRow Is Nothing OrElse Not GridRow.Band.Columns.Exists(fieldName) Then Return Nothing
+            Return GridRow.Cells(fieldName)
+        End Get
+    End Property
+
+    Public ReadOnly Property DataInitialized As Boolean
+        Get
+            Return PrimaryDataRow IsNot Nothing
+        End Get
+    End Property
+
+    ''' <summary>True when the record is new (added, not yet saved).</summary>
+    Public ReadOnly Property IsNewRecord As Boolean
+        Get
+            Return PrimaryDataRow IsNot Nothing AndAlso PrimaryDataRow.RowState = DataRowState.Added
+        End Get
+    End Property
+
+    Public ReadOnly Property IsReadOnly As Boolean
+        Get
+            Return m_isReadOnly
+        End Get
+    End Property
+
+    ''' <summary>True when the user changed the record since it was loaded or saved.</summary>
+    Public Property HasChanges As Boolean
+        Get
+            If m_hasChanges Then Return True
+            m_grid.UpdateData()
+            Return PrimaryDataRow IsNot Nothing AndAlso PrimaryDataRow.RowState = DataRowState.Modified
+        End Get
+        Set(value As Boolean)
+            m_hasChanges = value
+        End Set
+    End Property
+
+    ''' <summary>The error of the last load (Nothing when it succeeded); the grid then shows it.</summary>
+    Public Property LoadException As Exception
+
+    Public Property Caption As String
+        Get
+            Return m_grid.Text
+        End Get
+        Set(value As String)
+            m_grid.Text = value
+        End Set
+    End Property
+
+    Public Property ShowCaption As Boolean = True
+
+    ''' <summary>Shows the record as a card (fields down the left) rather than as a row.</summary>
+    Public Property ShowCardView As Boolean
+        Get
+            Return m_showCardView
+        End Get
+        Set(value As Boolean)
+            SetCardView(value)
+        End Set
+    End Property
+
+    Public Property BannerImage As Image
+        Get
+            Return m_banner.Image
+        End Get
+        Set(value As Image)
+            m_banner.Image = value
+        End Set
+    End Property
+
+    Public Property BannerLabelText As String
+        Get
+            Return m_banner.Text
+        End Get
+        Set(value As String)
+            m_banner.Text = value
+        End Set
+    End Property
+
+    Public Property BannerVisible As Boolean
+        Get
+            Return m_banner.Visible
+        End Get
+        Set(value As Boolean)
+            m_banner.Visible = value
+        End Set
+    End Property
+
+    ''' <summary>The banner shows the caption as its text.</summary>
+    Public Property ShowBannerCaption As Boolean
+
+    ''' <summary>The display customization used when the user has none of their own.</summary>
+    Public Property DefaultCustomDisplayDataset As DataSet
+
+    ''' <summary>Fields whose drop-down lists are not loaded.</summary>
+    Public Property DontRetrieveDropDown As List(Of String)
+
+    ''' <summary>Only these fields are shown (Nothing: all of them).</summary>
+    Public Property LstLimitFieldVisibility As List(Of String)
+
+    ''' <summary>Validation checks only the fields in LstLimitFieldVisibility.</summary>
+    Public Property IsValidateParticularFields As Boolean
+
+    ''' <summary>Byte array fields show an image chooser.</summary>
+    Public Property ShowImageSelectorOnByteField As Boolean = True
+
+    ''' <summary>Changes of the column layout are not saved as the user's display customization.</summary>
+    Public Property SuspendDisplayCustomizationChangeSaving As Boolean
+
+    ''' <summary>No wait indicator is shown while loading.</summary>
+    Public Property SkipLoadIndicator As Boolean
+
+    ''' <summary>The work order the record is edited for (Guid.Empty: none).</summary>
+    Public Property WorkOrderGUID As Guid
+
+    Public Property WorkOrderNumber As String
+
+#End Region
+
+#Region "Loading"
+
+    ''' <summary>Shows the record of a loaded ModelState (its DataSet, table tableIndex).</summary>
+    Public Sub Initialize(ByVal p_modelState As Unique.Utilities.ModelState, Optional ByVal tableIndex As Integer = 0, Optional ByVal displayTable As DataTable = Nothing)
+        m_modelState = p_modelState
+        m_displayTable = displayTable
+        Bind(If(p_modelState Is Nothing, Nothing, TryCast(p_modelState.HashTable("DataSet"), DataSet)), tableIndex)
+    End Sub
+
+    ''' <summary>Shows the record of a loaded ModelState; deleteActionKey deletes it.</summary>
+    Public Sub Initialize(ByVal p_modelState As Unique.Utilities.ModelState, ByVal deleteActionKey As String)
+        m_deleteActionKey = deleteActionKey
+        Initialize(p_modelState, 0, Nothing)
+    End Sub
+
+    ''' <summary>Shows the first record of table tableIndex of a DataSet; isReadOnly shows it without editing.</summary>
+    Public Sub Initialize(ByVal ds As DataSet, Optional ByVal tableIndex As Integer = 0, Optional ByVal isReadOnly As Boolean = False)
+        m_modelState = Nothing
+        Bind(ds, tableIndex)
+        If isReadOnly Then MakeReadOnly(Activation.NoEdit)
+    End Sub
+
+    ''' <summary>Shows the first record of a DataSet with the fields a display table lists.</summary>
+    Public Sub Initialize(ByVal ds As DataSet, ByVal displayTable As DataTable, Optional ByVal p_modelState As Unique.Utilities.ModelState = Nothing)
+        m_modelState = p_modelState
+        m_displayTable = displayTable
+        Bind(ds, 0)
+    End Sub
+
+    Private Sub Bind(ByVal ds As DataSet, ByVal tableIndex As Integer)
+        m_loading = True
+        Try
+            m_displayData = ds
+            m_tableIndex = tableIndex
+            m_hasChanges = False
+            If ds Is Nothing OrElse tableIndex >= ds.Tables.Count Then
+                m_grid.DataSource = Nothing
+                If LoadException IsNot Nothing Then m_grid.Text = LoadException.Message
+                Exit Sub
+            End If
+            m_grid.DataSource = ds.Tables(tableIndex)
+            FormatColumns()
+            SetCardView(m_showCardView)
+            If ShowBannerCaption AndAlso Not String.IsNullOrEmpty(Caption) Then BannerLabelText = Caption
+        Finally
+            m_loading = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Captions from the table; the fields of the display table (or LstLimitFieldVisibility) are
+    ''' shown, GUID keys hidden; read-only columns (and all of them when the control is read-only)
+    ''' cannot be edited, unless the form overrides it (GridOverrideCellEditMode).
+    ''' </summary>
+    Private Sub FormatColumns()
+        Dim table As DataTable = DisplayTable
+        If table Is Nothing OrElse m_grid.DisplayLayout.Bands.Count = 0 Then Exit Sub
+        Dim band As UltraGridBand = m_grid.DisplayLayout.Bands(0)
+        Dim visibleFields As HashSet(Of String) = ShownFields()
+        For Each dc As DataColumn In table.Columns
+            If Not band.Columns.Exists(dc.ColumnName) Then Continue For
+            Dim col As UltraGridColumn = band.Columns(dc.ColumnName)
+            col.Header.Caption = dc.Caption
+            col.Hidden = (visibleFields IsNot Nothing AndAlso Not visibleFields.Contains(dc.ColumnName)) OrElse (dc.DataType Is GetType(Guid) AndAlso visibleFields Is Nothing)
+            Dim mode As Activation = If(m_isReadOnly, m_readOnlyActivation, If(dc.ReadOnly OrElse dc.AutoIncrement, Activation.NoEdit, Activation.AllowEdit))
+            RaiseEvent GridOverrideCellEditMode(dc.ColumnName, mode)
+            col.CellActivation = mode
+        Next
+    End Sub
+
+    Private Function ShownFields() As HashSet(Of String)
+        If LstLimitFieldVisibility IsNot Nothing AndAlso LstLimitFieldVisibility.Count > 0 Then Return New HashSet(Of String)(LstLimitFieldVisibility, StringComparer.OrdinalIgnoreCase)
+        If m_displayTable Is Nothing OrElse m_displayTable.Columns.Count = 0 Then Return Nothing
+        Dim nameColumn As DataColumn = If(m_displayTable.Columns.Contains("FieldNameInView"), m_displayTable.Columns("FieldNameInView"), m_displayTable.Columns(0))
+        Return New HashSet(Of String)(m_displayTable.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(nameColumn))), StringComparer.OrdinalIgnoreCase)
+    End Function
+
+    ''' <summary>Shows the record as a card (True) or as a row.</summary>
+    Public Sub SetCardView(ByVal cardView As Boolean)
+        m_showCardView = cardView
+        If m_grid.DisplayLayout.Bands.Count = 0 Then Exit Sub
+        m_grid.DisplayLayout.Bands(0).CardView = cardView
+    End Sub
+
+    ''' <summary>Makes every field read-only with this activation (NoEdit, ActivateOnly, Disabled).</summary>
+    Public Sub MakeReadOnly(ByVal activation As Activation)
+        m_isReadOnly = True
+        m_readOnlyActivation = activation
+        FormatColumns()
+    End Sub
+
+#End Region
+
+#Region "Values"
+
+    ''' <summary>
+    ''' The value of a field of the record. Setting it changes the record: setHasChangesOnSet marks
+    ''' the record changed, suppressEvents raises no cell events, allowEditDefaultValue also sets
+    ''' a field the user cannot edit.
+    ''' </summary>
+    Public Property CurrentFieldValue(ByVal fieldName As String, Optional ByVal setHasChangesOnSet As Boolean = True, Optional ByVal suppressEvents As Boolean = False, Optional ByVal allowEditDefaultValue As Boolean = False) As Object
+        Get
+            m_grid.UpdateData()
+            Dim row As DataRow = PrimaryDataRow
+            If row Is Nothing OrElse Not row.Table.Columns.Contains(fieldName) Then Return Nothing
+            Return row(fieldName)
+        End Get
+        Set(value As Object)
+            Dim row As DataRow = PrimaryDataRow
+            If row Is Nothing Then Throw New InvalidOperationException("No record is loaded.")
+            If Not row.Table.Columns.Contains(fieldName) Then Throw New ArgumentException("The record has no field " & fieldName & ".", NameOf(fieldName))
+            Dim col As DataColumn = row.Table.Columns(fieldName)
+            If col.ReadOnly AndAlso Not allowEditDefaultValue Then Throw New InvalidOperationException("The field " & fieldName & " cannot be changed.")
+            Dim wasReadOnly As Boolean = col.ReadOnly
+            col.ReadOnly = False
+            m_loading = suppressEvents
+            Try
+                row(fieldName) = If(value, DBNull.Value)
+            Finally
+                col.ReadOnly = wasReadOnly
+                m_loading = False
+            End Try
+            If setHasChangesOnSet Then m_hasChanges = True
+            If Not suppressEvents AndAlso GridCell(fieldName) IsNot Nothing Then RaiseEvent GridAfterCellUpdate(New CellEventArgs(GridCell(fieldName)))
+        End Set
+    End Property
+
+    ''' <summary>The value in the cell being edited (else the record's value).</summary>
+    Public ReadOnly Property CurrentCellValue(ByVal fieldName As String) As Object
+        Get
+            Dim cell As UltraGridCell = GridCell(fieldName)
+            If cell IsNot Nothing AndAlso cell Is m_grid.ActiveCell AndAlso cell.IsInEditMode Then Return cell.Text
+            Return CurrentFieldValue(fieldName)
+        End Get
+    End Property
+
+    ''' <summary>Sets the key of a record the record refers to (e.g. its parent); allowEdit lets the user change it.</summary>
+    Public Sub UpdateReferenceFieldValue(ByVal fieldName As String, ByVal value As Guid, Optional ByVal allowEdit As Boolean = False)
+        If PrimaryDataRow Is Nothing OrElse Not PrimaryDataRow.Table.Columns.Contains(fieldName) Then Exit Sub
+        CurrentFieldValue(fieldName, True, True, True) = Unique.Utilities.GuidHelper.GuidToDbObject(value)
+        Dim cell As UltraGridCell = GridCell(fieldName)
+        If cell IsNot Nothing Then cell.Column.CellActivation = If(allowEdit, Activation.AllowEdit, Activation.NoEdit)
+    End Sub
+
+    ''' <summary>The most characters a text field may have (Nothing when it has no limit or is not in the record).</summary>
+    Public ReadOnly Property FieldMaxLength(ByVal fieldName As String) As Integer?
+        Get
+            If DisplayTable Is Nothing OrElse Not DisplayTable.Columns.Contains(fieldName) Then Return Nothing
+            Dim length As Integer = DisplayTable.Columns(fieldName).MaxLength
+            If length <= 0 Then Return Nothing
+            Return length
+        End Get
+    End Property
+
+    Public ReadOnly Property FieldExistsInPrimaryTable(ByVal fieldName As String) As Boolean
+        Get
+            Return DisplayTable IsNot Nothing AndAlso DisplayTable.Columns.Contains(fieldName)
+        End Get
+    End Property
+
+    ''' <summary>True when every field that may not be empty has a value.</summary>
+    Public Function AllRequiredFieldsHaveValue() As Boolean
+        Return MissingRequiredFields().Count = 0
+    End Function
+
+    Private Function MissingRequiredFields() As List(Of String)
+        Dim missing As New List(Of String)
+        Dim row As DataRow = PrimaryDataRow
+        If row Is Nothing Then Return missing
+        Dim limit As HashSet(Of String) = If(IsValidateParticularFields AndAlso LstLimitFieldVisibility IsNot Nothing, New HashSet(Of String)(LstLimitFieldVisibility, StringComparer.OrdinalIgnoreCase), Nothing)
+        For Each dc As DataColumn In row.Table.Columns
+            If dc.AllowDBNull OrElse dc.AutoIncrement OrElse dc.DefaultValue IsNot DBNull.Value Then Continue For
+            If limit IsNot Nothing AndAlso Not limit.Contains(dc.ColumnName) Then Continue For
+            If row.IsNull(dc) OrElse (dc.DataType Is GetType(String) AndAlso CStr(row(dc)).Trim() = String.Empty) Then missing.Add(dc.Caption)
+        Next
+        Return missing
+    End Function
+
+    ''' <summary>Checks the record before a save: the required fields must have values. showErrors tells the user which are missing.</summary>
+    Public Function ValidateAMCData(Optional ByVal showErrors As Boolean = True) As Boolean
+        m_grid.UpdateData()
+        Dim missing As List(Of String) = MissingRequiredFields()
+        If missing.Count = 0 Then Return True
+        If showErrors Then DisplayMessage.ShowMessage("The following fields require a value: " & String.Join(", ", missing), MsgBoxStyle.Exclamation, "Cannot save")
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Saves the record's changes with this action key through the client facade. validateData
+    ''' checks the required fields first; manageErrorsInternally shows a failure to the user
+    ''' (else it is thrown). Returns True when saved or when there was nothing to save.
+    ''' </summary>
+    Public Function Save(ByVal actionKey As String, Optional ByVal manageErrorsInternally As Boolean = True, Optional ByVal validateData As Boolean = True) As Boolean
+        m_grid.UpdateData()
+        If m_displayData Is Nothing Then Return False
+        If Not m_displayData.HasChanges() AndAlso Not m_hasChanges Then Return True
+        If validateData AndAlso Not ValidateAMCData(manageErrorsInternally) Then Return False
+
+        Dim saveModel As New Unique.Utilities.ModelState(actionKey)
+        If m_modelState IsNot Nothing Then
+            For Each key As Object In m_modelState.HashTable.Keys
+                If Not Equals(key, "DataSet") Then saveModel.HashTable(key) = m_modelState.HashTable(key)
+            Next
+        End If
+        saveModel.HashTable("DataSet") = If(m_displayData.GetChanges(), m_displayData)
+        Try
+            WinController.TransferControlNoUI(saveModel)
+        Catch ex As Exception
+            If Not manageErrorsInternally Then Throw
+            DisplayMessage.ShowErrorForm(Me.FindForm(), ex)
+            Return False
+        End Try
+
+        Dim saved As DataSet = TryCast(saveModel.HashTable("DataSet"), DataSet)
+        m_modelState = saveModel
+        If saved IsNot Nothing AndAlso saved IsNot m_displayData AndAlso saved.Tables.Count > m_tableIndex Then
+            saved.AcceptChanges()
+            Bind(saved, m_tableIndex)
+        Else
+            AcceptChanges()
+        End If
+        Return True
+    End Function
+
+    ''' <summary>Marks the record's values as saved.</summary>
+    Public Sub AcceptChanges()
+        If m_displayData IsNot Nothing Then m_displayData.AcceptChanges()
+        m_hasChanges = False
+    End Sub
+
+    ''' <summary>Loads the drop-down list of a field from the column's value list source (unless DontRetrieveDropDown names it).</summary>
+    Public Sub LoadDropDown(ByVal fieldName As String, ByVal forceReload As Boolean)
+        If DontRetrieveDropDown IsNot Nothing AndAlso DontRetrieveDropDown.Contains(fieldName) Then Exit Sub
+        Dim cell As UltraGridCell = GridCell(fieldName)
+        If cell Is Nothing Then Exit Sub
+        Dim before As New BeforeDropdownLoadedEventArgs(fieldName)
+        RaiseEvent BeforeDropdownLoaded(Me, before)
+        If before.Cancel Then Exit Sub
+        Dim values As ValueList = TryCast(cell.Column.ValueList, ValueList)
+        If values Is Nothing OrElse forceReload Then
+            values = New ValueList()
+            For Each value In DisplayTable.AsEnumerable().Select(Function(r) r(fieldName)).Where(Function(v) Not IsDBNull(v)).Distinct()
+                values.ValueListItems.Add(value, value.ToString())
+            Next
+            cell.Column.ValueList = values
+        End If
+        RaiseEvent AfterDropdownLoaded(Me, New AfterDropdownLoadedEventArgs(fieldName, values))
+    End Sub
+
+    Public Sub LoadDropDown(ByVal cell As UltraGridCell, ByVal forceReload As Boolean)
+        LoadDropDown(cell.Column.Key, forceReload)
+    End Sub
+
+#End Region
+
+#Region "Grid events"
+
+    Private Sub m_grid_AfterCellUpdate(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grid.AfterCellUpdate
+        If m_loading Then Exit Sub
+        m_hasChanges = True
+        RaiseEvent GridAfterCellUpdate(e)
+    End Sub
+
+    Private Sub m_grid_BeforeCellUpdate(ByVal sender As Object, ByVal e As BeforeCellUpdateEventArgs) Handles m_grid.BeforeCellUpdate
+        If Not m_loading Then RaiseEvent GridBeforeCellUpdate(e)
+    End Sub
+
+    Private Sub m_grid_AfterRowUpdate(ByVal sender As Object, ByVal e As RowEventArgs) Handles m_grid.AfterRowUpdate
+        If Not m_loading Then RaiseEvent GridAfterRowUpdate(e)
+    End Sub
+
+    Private Sub m_grid_CellChange(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grid.CellChange
+        If Not m_loading Then RaiseEvent GridCellChange(Me, e)
+    End Sub
+
+    Private Sub m_grid_DoubleClickHeader(ByVal sender As Object, ByVal e As DoubleClickHeaderEventArgs) Handles m_grid.DoubleClickHeader
+        If GridRow IsNot Nothing Then RaiseEvent GridHeaderClick(Me, New DoubleClickRowEventArgs(GridRow, RowArea.Cell))
+    End Sub
+
+#End Region
+
+End Class

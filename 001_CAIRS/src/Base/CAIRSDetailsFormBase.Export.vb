@@ -1,0 +1,72 @@
+Imports Unique.CAIRS.Common.ExportBase
+Imports CAIRS.ControlUtilities.Export
+
+''' <summary>
+''' Export and print of a data form: the form lists what it shows as export objects
+''' (GetExportObjects_AddObjects) and ExportManager writes them to Excel, PDF, XML or tab text, or
+''' prints them.
+''' </summary>
+Partial Public Class CAIRSDetailsFormBase
+
+    ''' <summary>Adds the form's export objects, in the order they are exported; the base form has none.</summary>
+    Protected Overridable Sub GetExportObjects_AddObjects(ByVal lstExport As List(Of ExportableBaseObject))
+    End Sub
+
+    ''' <summary>The export objects of the form.</summary>
+    Public Function GetExportObjects() As List(Of ExportableBaseObject)
+        Dim lstExport As New List(Of ExportableBaseObject)
+        GetExportObjects_AddObjects(lstExport)
+        Return lstExport
+    End Function
+
+    Private Function GetExportObjectsOrTellUser() As List(Of ExportableBaseObject)
+        Dim lstExport As List(Of ExportableBaseObject) = GetExportObjects()
+        If lstExport.Count = 0 Then
+            DisplayMessage.ShowMessage("The current form has no data to export.", MsgBoxStyle.Information)
+            Return Nothing
+        End If
+        Return lstExport
+    End Function
+
+    Public Overridable Sub ExportToExcel(ByVal exportOption As UniqueExportBase.ExportOption, Optional ByVal createSummaryReport As Boolean = False)
+        Dim lstExport = GetExportObjectsOrTellUser()
+        If lstExport Is Nothing Then Exit Sub
+        Using manager As New ExportManager(ExportCaption, exportOption)
+            manager.ExportToExcel(lstExport)
+        End Using
+    End Sub
+
+    Public Overridable Sub ExportToPDF(ByVal exportOption As UniqueExportBase.ExportOption, Optional ByVal createSummaryReport As Boolean = False)
+        Dim lstExport = GetExportObjectsOrTellUser()
+        If lstExport Is Nothing Then Exit Sub
+        Using manager As New ExportManager(ExportCaption, exportOption)
+            manager.ExportToPDF(lstExport)
+        End Using
+    End Sub
+
+    Public Overridable Sub ExportToXML()
+        Dim lstExport = GetExportObjectsOrTellUser()
+        If lstExport Is Nothing Then Exit Sub
+        Using manager As New ExportManager(ExportCaption, UniqueExportBase.ExportOption.Standard)
+            manager.ExportToXML(lstExport)
+        End Using
+    End Sub
+
+    Public Overridable Sub ExportToTabText()
+        Dim lstExport = GetExportObjectsOrTellUser()
+        If lstExport Is Nothing Then Exit Sub
+        Using manager As New ExportManager(ExportCaption, UniqueExportBase.ExportOption.Standard)
+            manager.ExportToTab(lstExport)
+        End Using
+    End Sub
+
+    ''' <summary>Prints the form's data (the PDF layout, sent to the printer).</summary>
+    Public Overridable Sub SendToPrinter(ByVal exportOption As UniqueExportBase.ExportOption, Optional ByVal createSummaryReport As Boolean = False)
+        Dim lstExport = GetExportObjectsOrTellUser()
+        If lstExport Is Nothing Then Exit Sub
+        Using manager As New ExportManager(ExportCaption, exportOption)
+            manager.ExportToPDF(lstExport, True)
+        End Using
+    End Sub
+
+End Class

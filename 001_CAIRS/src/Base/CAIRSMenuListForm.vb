@@ -1,0 +1,463 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports Unique.CAIRS.Common
+Imports Unique.CoreBase.ActionBase
+Imports CAIRS.ControlUtilities.Generic
+
+''' <summary>
+''' A menu form that lists the records of one kind (the List action of its MenuListHelper) in a
+''' grid, and creates, opens and deletes them with the kind's actions: a new or double-clicked
+''' record opens in the kind's edit window (CreateNewEditForm), which calls back to reload the
+''' list after a save.
+''' </summary>
+Public Class CAIRSMenuListForm
+    Inherits CAIRSMenuForm
+
+#Region "MenuListHelper"
+
+    ''' <summary>
+    ''' The settings of a list form: the kind's actions (list, new, open, update, delete and
+    ''' custom action groups), the banner, the caption, the images of the actions and the views.
+    ''' </summary>
+    Public Class MenuListHelper
+
+        ''' <summary>When an action can be run: always, or only with a record selected.</summary>
+        Public Enum EnableForRecordState
+            Always
+            SelectedRow
+        End Enum
+
+        ''' <summary>The actions of a list form.</summary>
+        Public Class MenuActions
+
+            ''' <summary>Where a custom action group's button stands.</summary>
+            Public Enum LeftToRight
+                Left
+                Right
+            End Enum
+
+            ''' <summary>One action: its key, the index of its image and an own caption.</summary>
+            Public Class ActionItem
+                Public Key As String
+                Public ImageIndex As Integer = -1
+                Public CustomCaption As String
+                Public EnableFor As EnableForRecordState = EnableForRecordState.Always
+
+                Public Sub New(ByVal actionKey As String, Optional ByVal p_imageIndex As Integer = -1, Optional ByVal p_customCaption As String = Nothing)
+                    Key = actionKey
+                    ImageIndex = p_imageIndex
+                    CustomCaption = p_customCaption
+                End Sub
+
+                Public Sub New(ByVal actionKey As String, ByVal p_enableFor As EnableForRecordState)
+                    Me.New(actionKey)
+                    EnableFor = p_enableFor
+                End Sub
+            End Class
+
+            ''' <summary>A custom group of actions (its own list, add, modify and delete keys) shown as one action.</summary>
+            Public Class ActionGroup
+                Public Group As UniqueActionSet
+                Public ImageIndex As Integer = -1
+                Public Placement As LeftToRight = LeftToRight.Left
+
+                Public Sub New(ByVal p_group As UniqueActionSet, Optional ByVal p_imageIndex As Integer = -1)
+                    Group = p_group
+                    ImageIndex = p_imageIndex
+                End Sub
+
+                Public Sub New(ByVal p_group As UniqueActionSet, ByVal p_placement As LeftToRight)
+                    Me.New(p_group)
+                    Placement = p_placement
+                End Sub
+            End Class
+
+            Public InsertBegin As ActionItem
+            Public Insert As ActionItem
+            Public SelectRecord As ActionItem
+            Public Update As ActionItem
+            Public Delete As ActionItem
+            Public List As ActionItem
+            Public SummaryList As ActionItem
+            Public ReadOnly CustomActionGroups As New List(Of ActionGroup)
+        End Class
+
+        Private ReadOnly m_actionItems As New MenuActions
+        Private ReadOnly m_basicActions As IActionBasic
+
+        Public BannerImage As Image
+        Public Caption As String
+        Public ImageList As ImageList
+        ''' <summary>The column keys the list can be grouped by (its views).</summary>
+        Public ReadOnly ViewList As New List(Of String)
+        ''' <summary>Offer every column of the list as a view.</summary>
+        Public ShowAllViews As Boolean
+        ''' <summary>Offer the simple list view.</summary>
+        Public IncludeSimpleView As Boolean
+
+        Public Sub New()
+        End Sub
+
+        ''' <summary>The list, new, open, update and delete actions are the kind's basic actions.</summary>
+        Public Sub New(ByVal basicActions As IActionBasic)
+            m_basicActions = basicActions
+            If basicActions Is Nothing Then Exit Sub
+            With m_actionItems
+                .List = New MenuActions.ActionItem(basicActions.ListKey)
+                .InsertBegin = New MenuActions.ActionItem(basicActions.InsertBeginKey)
+                .Insert = New MenuActions.ActionItem(basicActions.InsertKey)
+                .SelectRecord = New MenuActions.ActionItem(basicActions.SelectKey, EnableForRecordState.SelectedRow)
+                .Update = New MenuActions.ActionItem(basicActions.UpdateKey)
+                .Delete = New MenuActions.ActionItem(basicActions.DeleteKey, EnableForRecordState.SelectedRow)
+            End With
+        End Sub
+
+        Public ReadOnly Property ActionItems As MenuActions
+            Get
+                Return m_actionItems
+            End Get
+        End Property
+
+        ''' <summary>The kind's basic actions (Nothing when the settings name the keys one by one).</summary>
+        Public ReadOnly Property BasicActions As IActionBasic
+            Get
+                Return m_basicActions
+            End Get
+        End Property
+
+        ''' <summary>The keys of the actions as an action set, for the edit window.</summary>
+        Public Function CreateActionSet() As ActionSetBase
+            Dim actionSet As New ActionSetBase
+            actionSet.ListActionKey = KeyOf(m_actionItems.List)
+            actionSet.AddBeginActionKey = KeyOf(m_actionItems.InsertBegin)
+            actionSet.AddActionKey = KeyOf(m_actionItems.Insert)
+            actionSet.SelectActionKey = KeyOf(m_actionItems.SelectRecord)
+            actionSet.ModifyActionKey = KeyOf(m_actionItems.Update)
+            actionSet.DeleteActionKey = KeyOf(m_actionItems.Delete)
+            actionSet.CustomCaption = Caption
+            Return actionSet
+        End Function
+
+        Friend Shared Function KeyOf(ByVal item As MenuActions.ActionItem) As String
+            If item Is Nothing Then Return String.Empty
+            Return If(item.Key, String.Empty)
+        End Function
+    End Class
+
+#End Region
+
+#Region "Construction"
+
+    Protected m_Settings As MenuListHelper
+    ''' <summary>The view the list was loaded with last.</summary>
+    Protected m_lastViewLoaded As String
+    Protected WithEvents grdPickList As GridControl
+
+    Public Sub New()
+        Me.New(Nothing, Nothing)
+    End Sub
+
+    Public Sub New(ByVal settings As MenuListHelper, ByVal e As NewCAIRSMenuFormEventArgs)
+        MyBase.New(e)
+        m_Settings = If(settings, New MenuListHelper)
+        grdPickList = New GridControl With {.Name = "grdPickList", .Dock = DockStyle.Fill}
+        grdPickList.SelectTypeReadOnlyRow = SelectType.Single
+        Me.Controls.Add(grdPickList)
+        If Not String.IsNullOrEmpty(m_Settings.Caption) Then Me.Text = m_Settings.Caption
+        If m_Settings.BannerImage IsNot Nothing Then Me.Icon = UI.Utilities.IconHelper.GetIcon(m_Settings.BannerImage)
+    End Sub
+
+    Public Overrides ReadOnly Property Settings As MenuListHelper
+        Get
+            Return m_Settings
+        End Get
+    End Property
+
+#End Region
+
+#Region "Loading"
+
+    ''' <summary>The key of the list action the form shows.</summary>
+    Protected ReadOnly Property ListActionKey As String
+        Get
+            Return MenuListHelper.KeyOf(m_Settings.ActionItems.List)
+        End Get
+    End Property
+
+    ''' <summary>The action keys the user needs to open this form (its list).</summary>
+    Public Overridable ReadOnly Property ActionKeysRequired As List(Of String)
+        Get
+            Dim keys As New List(Of String)
+            If ListActionKey <> String.Empty Then keys.Add(ListActionKey)
+            Return keys
+        End Get
+    End Property
+
+    Public Overrides Sub LoadData()
+        InitForm()
+    End Sub
+
+    ''' <summary>Loads the list; False when it could not be loaded (the grid shows why).</summary>
+    Protected Overridable Function InitForm() As Boolean
+        If ListActionKey = String.Empty Then Return False
+        InitForm_DoInit_InitGrid_InitControl(New Unique.Utilities.ModelState(ListActionKey), True)
+        If m_lastViewLoaded IsNot Nothing Then DoViewGrouping(m_lastViewLoaded)
+        Return grdPickList.LoadException Is Nothing
+    End Function
+
+    ''' <summary>Gives the grid the list ModelState; loadDataOnInit loads the rows now.</summary>
+    Protected Overridable Sub InitForm_DoInit_InitGrid_InitControl(ByVal modelList As Unique.Utilities.ModelState, ByVal loadDataOnInit As Boolean)
+        grdPickList.InitControl(modelList, False, True, loadDataOnInit)
+    End Sub
+
+    Public Overrides Function GetUltraGrid() As UltraGrid
+        Return grdPickList.UltraGrid
+    End Function
+
+    Public Overrides Function GetImageListForActionItems() As ImageList
+        Return m_Settings.ImageList
+    End Function
+
+    ''' <summary>The list's views: the view list of the settings, or every shown column with ShowAllViews.</summary>
+    Public Overrides Function SetViews(Optional ByVal testOnly As Boolean = False) As Boolean
+        If testOnly Then Return m_Settings.ViewList.Count > 0 OrElse m_Settings.ShowAllViews
+        Dim table As DataTable = grdPickList.GridPrimaryDataTable
+        Dim keys As IEnumerable(Of String) = m_Settings.ViewList
+        If m_Settings.ShowAllViews AndAlso table IsNot Nothing Then
+            keys = table.Columns.Cast(Of DataColumn).Where(Function(c) c.DataType IsNot GetType(Guid)).Select(Function(c) c.ColumnName)
+        End If
+        For Each key As String In keys
+            If table IsNot Nothing AndAlso table.Columns.Contains(key) Then
+                SetView(key, table.Columns(key).Caption)
+            Else
+                SetViews_ViewKeyNotInTable(key, table IsNot Nothing)
+            End If
+        Next
+        Return True
+    End Function
+
+    ''' <summary>A view whose column is not in the loaded list is offered under its key.</summary>
+    Protected Overridable Sub SetViews_ViewKeyNotInTable(ByVal viewKey As String, ByVal dataIsAvailable As Boolean)
+        SetView(viewKey, Unique.Utilities.StringManip.FormatVariableNameForDisplay(viewKey))
+    End Sub
+
+    Public Overrides ReadOnly Property IncludeSimpleView As Boolean
+        Get
+            Return m_Settings.IncludeSimpleView
+        End Get
+    End Property
+
+    Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
+        m_lastViewLoaded = columnName
+        MyBase.DoViewGrouping(columnName)
+    End Sub
+
+#End Region
+
+#Region "Actions"
+
+    ''' <summary>The new, open and delete actions of the settings, then the custom action groups.</summary>
+    Public Overrides Sub SetDefaultActions()
+        With m_Settings.ActionItems
+            SetDefaultActions_Add(.InsertBegin)
+            SetDefaultActions_Add(.SelectRecord)
+            SetDefaultActions_Add(.Delete)
+            For Each group In .CustomActionGroups
+                If group.Group Is Nothing Then Continue For
+                SetAction(group.Group.PrimaryActionKey, True, group.ImageIndex, group.Group.CustomCaption)
+            Next
+        End With
+    End Sub
+
+    Private Sub SetDefaultActions_Add(ByVal item As MenuListHelper.MenuActions.ActionItem)
+        If item Is Nothing OrElse String.IsNullOrEmpty(item.Key) Then Exit Sub
+        Dim enabled As Boolean = item.EnableFor = MenuListHelper.EnableForRecordState.Always OrElse SelectedRow() IsNot Nothing
+        SetAction(item.Key, enabled, item.ImageIndex, item.CustomCaption)
+    End Sub
+
+    Public Overrides Sub DoAction(ByVal actionKey As String)
+        With m_Settings.ActionItems
+            If actionKey = MenuListHelper.KeyOf(.InsertBegin) Then
+                CreateNewRecord()
+            ElseIf actionKey = MenuListHelper.KeyOf(.SelectRecord) Then
+                EditSelectedRecord()
+            ElseIf actionKey = MenuListHelper.KeyOf(.Delete) Then
+                DeleteSelectedRecord()
+            Else
+                Dim group = .CustomActionGroups.FirstOrDefault(Function(g) g.Group IsNot Nothing AndAlso g.Group.PrimaryActionKey = actionKey)
+                If group IsNot Nothing Then
+                    DoAction_ProcessActionGroup(group.Group)
+                Else
+                    DoAction_ManageCustomActionKey(actionKey)
+                End If
+            End If
+        End With
+    End Sub
+
+    ''' <summary>A custom action group opens a list window of its records for the selected record.</summary>
+    Protected Overridable Sub DoAction_ProcessActionGroup(ByVal actionSet As UniqueActionSet)
+        Dim caption As String = If(actionSet.CustomCaption, Me.Text)
+        Dim frm As New FrmGenericListMain(AddressOf CallBack, New ControlUtilities.UltraToolbar.ToolHelper(caption, DisplayOptionForForm), actionSet)
+        frm.ShowForm(SelectedGuid())
+    End Sub
+
+    ''' <summary>An action of the form's own; the base list form has none besides its settings' actions.</summary>
+    Protected Overridable Sub DoAction_ManageCustomActionKey(ByVal actionKey As String)
+        DisplayMessage.ShowMessage("The action " & actionKey & " is not available on this list.", MsgBoxStyle.Information)
+    End Sub
+
+    ''' <summary>A ribbon tool of the list runs the action with the tool's key.</summary>
+    Protected Overridable Sub ManageCustomActions(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+        DoAction(e.Tool.Key)
+    End Sub
+
+    Public Overrides ReadOnly Property DeleteSupported As Boolean
+        Get
+            Dim key As String = MenuListHelper.KeyOf(m_Settings.ActionItems.Delete)
+            Return key <> String.Empty AndAlso Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed(key)
+        End Get
+    End Property
+
+    ''' <summary>The Add New button of the main window creates a record of this list's kind, when the user may.</summary>
+    Public Overrides Function NewRecordManager() As CAIRSMenuActionHelper
+        Dim key As String = MenuListHelper.KeyOf(m_Settings.ActionItems.InsertBegin)
+        If key = String.Empty OrElse Not Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed(key) Then Return New CAIRSMenuActionHelper()
+        Return New CAIRSMenuActionHelper(m_Settings.BannerImage, If(m_Settings.Caption, Me.Text), AddressOf CreateNewRecord)
+    End Function
+
+#End Region
+
+#Region "Records"
+
+    ''' <summary>The row selected in the list (else the active row; Nothing when none).</summary>
+    Protected Function SelectedRow() As UltraGridRow
+        Dim grid As UltraGrid = grdPickList.UltraGrid
+        If grid.Selected.Rows.Count > 0 Then Return grid.Selected.Rows(0)
+        Return grid.ActiveRow
+    End Function
+
+    ''' <summary>The name of the field with the record's key (the first GUID column of the list).</summary>
+    Protected Overridable ReadOnly Property PrimaryKeyFieldName As String
+        Get
+            Dim table As DataTable = grdPickList.GridPrimaryDataTable
+            If table Is Nothing Then Return String.Empty
+            If table.PrimaryKey.Length = 1 Then Return table.PrimaryKey(0).ColumnName
+            Dim col As DataColumn = table.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Guid))
+            Return If(col Is Nothing, String.Empty, col.ColumnName)
+        End Get
+    End Property
+
+    ''' <summary>Whether the record's key is a GUID.</summary>
+    Protected Overridable ReadOnly Property PrimaryKeyIsGuid As Boolean
+        Get
+            Return True
+        End Get
+    End Property
+
+    ''' <summary>The key of the record in a row (Guid.Empty when the row has none).</summary>
+    Protected Function SelectedGuidInRow(ByVal row As UltraGridRow) As Guid
+        If row Is Nothing OrElse PrimaryKeyFieldName = String.Empty OrElse Not row.Band.Columns.Exists(PrimaryKeyFieldName) Then Return Guid.Empty
+        Return Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(PrimaryKeyFieldName).Value)
+    End Function
+
+    Protected Function SelectedGuid() As Guid
+        Return SelectedGuidInRow(SelectedRow())
+    End Function
+
+    ''' <summary>The edit window of this list's records; it reloads the list after a save.</summary>
+    Protected Overridable Function CreateNewEditForm() As FrmGenericEditMain
+        Return New FrmGenericEditMain(AddressOf CallBack, m_Settings.CreateActionSet(), New ControlUtilities.UltraToolbar.ToolHelper(If(m_Settings.Caption, Me.Text), DisplayOptionForForm), AddressOf ExecuteDeleteRecord)
+    End Function
+
+    ''' <summary>Opens a new record in the edit window.</summary>
+    Protected Overridable Sub CreateNewRecord()
+        Dim frm As FrmGenericEditMain = CreateNewEditForm()
+        If frm IsNot Nothing Then frm.ShowForm(Guid.Empty)
+    End Sub
+
+    ''' <summary>Opens the selected record in the edit window.</summary>
+    Protected Overridable Sub EditSelectedRecord()
+        Dim row As UltraGridRow = SelectedRow()
+        If row Is Nothing Then
+            DisplayMessage.ShowMessage("Please select a record first.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        EditSelectedRecord_CreateAndShowEditForm(row)
+    End Sub
+
+    Protected Overridable Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As UltraGridRow)
+        Dim recordGuid As Guid = SelectedGuidInRow(row)
+        If recordGuid = Guid.Empty Then Exit Sub
+        Dim frm As FrmGenericEditMain = CreateNewEditForm()
+        If frm IsNot Nothing Then frm.ShowForm(recordGuid)
+    End Sub
+
+    Private Sub grdPickList_DoubleClickRow(ByVal sender As Object, ByVal e As DoubleClickRowEventArgs) Handles grdPickList.DoubleClickRow
+        If e.Row Is Nothing OrElse MenuListHelper.KeyOf(m_Settings.ActionItems.SelectRecord) = String.Empty Then Exit Sub
+        Try
+            EditSelectedRecord_CreateAndShowEditForm(e.Row)
+        Catch ex As Exception
+            DisplayMessage.ShowErrorForm(Me, ex)
+        End Try
+    End Sub
+
+    Private Sub grdPickList_AfterSelectChange(ByVal sender As Object, ByVal e As AfterSelectChangeEventArgs) Handles grdPickList.AfterSelectChange
+        Dim hasRow As Boolean = SelectedRow() IsNot Nothing
+        For Each item In {m_Settings.ActionItems.SelectRecord, m_Settings.ActionItems.Delete}
+            If item IsNot Nothing AndAlso item.EnableFor = MenuListHelper.EnableForRecordState.SelectedRow AndAlso MenuActions.ContainsKey(MenuListHelper.KeyOf(item)) Then SetActionEnabled(item.Key, hasRow)
+        Next
+    End Sub
+
+    ''' <summary>Deletes the selected record.</summary>
+    Public Overrides Sub DeleteSelectedRecord()
+        Dim recordGuid As Guid = SelectedGuid()
+        If recordGuid = Guid.Empty Then
+            DisplayMessage.ShowMessage("Please select a record to delete.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        ExecuteDeleteRecord(recordGuid, Me, True)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes a record of this list's kind: after the user agrees (showWarning), the record is
+    ''' loaded with the kind's Select action and sent back deleted with its Delete action; the list
+    ''' then reloads. The edit window deletes through this too.
+    ''' </summary>
+    Protected Overridable Function ExecuteDeleteRecord(ByVal recordGuid As Guid, ByVal ownerForm As Form, Optional ByVal showWarning As Boolean = True) As Boolean
+        Dim deleteKey As String = MenuListHelper.KeyOf(m_Settings.ActionItems.Delete)
+        Dim selectKey As String = MenuListHelper.KeyOf(m_Settings.ActionItems.SelectRecord)
+        If deleteKey = String.Empty OrElse selectKey = String.Empty Then
+            DisplayMessage.ShowMessage("The delete option is not available from this form.", MsgBoxStyle.Information)
+            Return False
+        End If
+        If showWarning AndAlso DisplayMessage.Show("Are you sure you want to delete the selected record?", "Delete Record", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Return False
+
+        Dim selectModel As New Unique.Utilities.ModelState(selectKey)
+        selectModel.HashTable("GUID") = recordGuid
+        If Not WinController.TransferControl(selectModel, ownerForm, True) Then Return False
+        Dim record As DataSet = TryCast(selectModel.HashTable("DataSet"), DataSet)
+        If record Is Nothing OrElse record.Tables.Count = 0 OrElse record.Tables(0).Rows.Count = 0 Then
+            DisplayMessage.ShowMessage("No data found to delete.", MsgBoxStyle.Exclamation, "Delete Error")
+            Return False
+        End If
+        record.Tables(0).Rows(0).Delete()
+
+        Dim deleteModel As New Unique.Utilities.ModelState(deleteKey)
+        deleteModel.HashTable("DataSet") = record.GetChanges()
+        If Not WinController.TransferControl(deleteModel, ownerForm, True) Then Return False
+        Callback_Execute()
+        Return True
+    End Function
+
+    ''' <summary>Called by the edit window after it saved or deleted: the list reloads.</summary>
+    Public Sub CallBack()
+        Callback_Execute()
+    End Sub
+
+    Protected Overridable Sub Callback_Execute()
+        If Me.IsDisposed Then Exit Sub
+        LoadData()
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,481 @@
+
+Imports Unique.CAIRS.Common
+Imports Unique.CoreBase.ActionBase
+Imports CAIRS.ControlUtilities
+
+''' <summary>
+''' The edit window of one record: a ribbon (UltraToolbar) with save, save and new, delete,
+''' refresh, print and export, and the record's details form (CreateDetailsForm, a
+''' FrmGenericEditDetails) as its MDI child, which loads and saves the record through the client
+''' facade with the window's action keys. Other views of the record (history, related lists) are
+''' shown in its place. After a save or delete the window calls back to the list that opened it.
+''' </summary>
+Partial Public Class FrmGenericEditMain
+    Inherits CAIRSMainFormBase
+    Implements IUniqueToolbarProvider
+
+    ''' <summary>Called after the record was saved or deleted (the opening list reloads).</summary>
+    Public Delegate Sub Callback()
+
+    Public Const HistoryToolKey As String = "ViewHistory"
+
+    Protected m_callBack As Callback
+    Protected m_basicActions As ActionSetBase
+    Protected m_deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate
+    Protected WithEvents m_Toolbar As UltraToolbar
+    Protected WithEvents m_frmDetails As FrmGenericEditDetails
+    Protected m_frmHistory As FrmGenericEditDetails
+    Protected m_detailRecordGUID As Guid
+    ''' <summary>Closing asks whether to save the changes (False: close without asking).</summary>
+    Protected doesSaveChangesPrompt As Boolean = True
+    Private m_closingAfterSave As Boolean
+
+#Region "Construction"
+
+    Public Sub New(ByVal p_callBack As Callback, ByVal p_basicActions As ActionSetBase, ByVal settings As UltraToolbar.ToolHelper, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
+        MyBase.New()
+        m_callBack = p_callBack
+        m_basicActions = If(p_basicActions, New ActionSetBase)
+        m_deleteFunction = deleteFunction
+        If settings Is Nothing Then settings = New UltraToolbar.ToolHelper(If(m_basicActions.CustomCaption, String.Empty), 0)
+        m_Toolbar = New UltraToolbar(Me, settings)
+        Me.IsMdiContainer = True
+    End Sub
+
+    Public Sub New(ByVal p_callBack As Callback, ByVal p_basicActions As IActionBasic, ByVal settings As UltraToolbar.ToolHelper, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
+        Me.New(p_callBack, New ActionSetBase(p_basicActions), settings, deleteFunction)
+    End Sub
+
+    Public Sub New(ByVal p_callBack As Callback, ByVal actionKeyInsertBegin As String, ByVal actionKeyInsert As String, ByVal actionKeySelect As String, ByVal actionKeyUpdate As String, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate, ByVal settings As UltraToolbar.ToolHelper)
+        Me.New(p_callBack, New ActionSetBase With {.AddBeginActionKey = actionKeyInsertBegin, .AddActionKey = actionKeyInsert, .SelectActionKey = actionKeySelect, .ModifyActionKey = actionKeyUpdate}, settings, deleteFunction)
+    End Sub
+
+    ''' <summary>Adds the History button (the record's change history) to a ribbon group.</summary>
+    Public Shared Sub AddHistoryStateButtonTool(ByVal settings As UltraToolbar.ToolHelper)
+        settings.AddStateButtonTool(HistoryToolKey, "History", My.Resources.Images.History_32, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large)
+    End Sub
+
+#End Region
+
+#Region "Properties"
+
+    Public ReadOnly Property ToolHelper As UltraToolbar.ToolHelper Implements IUniqueToolbarProvider.ToolHelper
+        Get
+            Return m_Toolbar.SettingsToolHelper
+        End Get
+    End Property
+
+    Public ReadOnly Property ToolBar As UltraToolbar
+        Get
+            Return m_Toolbar
+        End Get
+    End Property
+
+    Public ReadOnly Property FormDisplayOption As Long
+        Get
+            Return m_Toolbar.SettingsToolHelper.FormDisplayOptions
+        End Get
+    End Property
+
+    ''' <summary>The key of the record shown (Guid.Empty for a new record not yet saved).</summary>
+    Public ReadOnly Property DetailRecordGUID As Guid
+        Get
+            If m_frmDetails IsNot Nothing AndAlso m_frmDetails.GuidFieldValue <> Guid.Empty Then Return m_frmDetails.GuidFieldValue
+            Return m_detailRecordGUID
+        End Get
+    End Property
+
+    ''' <summary>The key of the record in the details form.</summary>
+    Protected Overridable ReadOnly Property GuidFieldValue As Guid
+        Get
+            If m_frmDetails Is Nothing Then Return Guid.Empty
+            Return m_frmDetails.GuidFieldValue
+        End Get
+    End Property
+
+    ''' <summary>The details form's display control.</summary>
+    Protected ReadOnly Property AMC As AddModifyDisplayControl
+        Get
+            If m_frmDetails Is Nothing Then Return Nothing
+            Return m_frmDetails.amcDetails
+        End Get
+    End Property
+
+    ''' <summary>The menu item and display option the window was opened for.</summary>
+    Public Property MenuProperties As NewCAIRSMenuFormEventArgs
+
+    ''' <summary>The schema key the window's field metadata and reports are kept under.</summary>
+    Public Property PrimarySchemaMetadataKey As String
+
+#End Region
+
+#Region "Show"
+
+    ''' <summary>The details form of the record; forms with their own details override it.</summary>
+    Protected Overridable Function CreateDetailsForm() As FrmGenericEditDetails
+        Return New FrmGenericEditDetails(m_basicActions, m_deleteFunction)
+    End Function
+
+    ''' <summary>Runs once the details form was created, before it loads.</summary>
+    Protected Overridable Function CreateDetailsForm_AfterFormCreated(ByVal frmDetails As FrmGenericEditDetails) As FrmGenericEditDetails
+        frmDetails.MdiParent = Me
+        AddHandler frmDetails.AfterDetailsLoaded, AddressOf AfterDetailsLoaded
+        AddHandler frmDetails.UpdateFormCaption, AddressOf UpdatingFormCaption
+        AddHandler frmDetails.GridOverrideCellEditMode, AddressOf GridOverrideCellEditModeOnDetailsForm
+        Return frmDetails
+    End Function
+
+    Private Function EnsureDetailsForm() As FrmGenericEditDetails
+        If m_frmDetails Is Nothing OrElse m_frmDetails.IsDisposed Then
+            m_frmDetails = CreateDetailsForm_AfterFormCreated(CreateDetailsForm())
+        End If
+        Return m_frmDetails
+    End Function
+
+    ''' <summary>Opens a new record.</summary>
+    Public Overridable Function ShowForm() As Boolean
+        Return ShowForm(Guid.Empty)
+    End Function
+
+    ''' <summary>Loads the record with this key (Guid.Empty: a new record) and shows the window.</summary>
+    Public Overridable Function ShowForm(ByVal detailRecordGuid As Guid) As Boolean
+        Return ShowForm(detailRecordGuid, Guid.Empty, String.Empty)
+    End Function
+
+    ''' <summary>
+    ''' Loads the record (or a new one) of a parent record: parentFieldName names the field that
+    ''' holds the parent's key; allowEditParent lets the user change it.
+    ''' </summary>
+    Public Overridable Function ShowForm(ByVal detailRecordGuid As Guid, ByVal parentRecordGuid As Guid, ByVal parentFieldName As String, Optional ByVal allowEditParent As Boolean = False) As Boolean
+        m_detailRecordGUID = detailRecordGuid
+        If Not ShowForm_LoadData(detailRecordGuid, parentRecordGuid, parentFieldName, allowEditParent) Then
+            Me.Close()
+            Return False
+        End If
+        ShowForm_Show()
+        Return True
+    End Function
+
+    ''' <summary>Loads the record whose field relatedStateItemKey has this value.</summary>
+    Public Overridable Function ShowForm(ByVal detailRecordValue As Object, ByVal relatedStateItemKey As String) As Boolean
+        If Not ShowForm_LoadData(detailRecordValue, relatedStateItemKey) Then
+            Me.Close()
+            Return False
+        End If
+        ShowForm_Show()
+        Return True
+    End Function
+
+    ''' <summary>Opens a new record.</summary>
+    Public Overridable Function ShowAddNewForm() As Boolean
+        Return ShowForm(Guid.Empty)
+    End Function
+
+    Protected Overridable Function ShowForm_LoadData(ByVal detailRecordGuid As Guid, ByVal parentRecordGuid As Guid, ByVal parentFieldName As String, Optional ByVal allowEditParent As Boolean = False) As Boolean
+        Dim frm As FrmGenericEditDetails = EnsureDetailsForm()
+        Dim loaded As Boolean
+        If detailRecordGuid = Guid.Empty Then
+            loaded = frm.NewRecord(parentRecordGuid)
+        Else
+            loaded = frm.LoadDetails(detailRecordGuid, parentRecordGuid)
+        End If
+        If Not loaded Then Return False
+        If detailRecordGuid = Guid.Empty Then
+            If parentRecordGuid <> Guid.Empty AndAlso Not String.IsNullOrEmpty(parentFieldName) AndAlso frm.amcDetails IsNot Nothing Then
+                frm.amcDetails.UpdateReferenceFieldValue(parentFieldName, parentRecordGuid, allowEditParent)
+            End If
+            ShowForm_SetOtherDefaultFieldValues()
+        End If
+        Return True
+    End Function
+
+    Protected Overridable Function ShowForm_LoadData(ByVal detailRecordValue As Object, ByVal relatedStateItemKey As String) As Boolean
+        Return EnsureDetailsForm().LoadDetails(detailRecordValue, relatedStateItemKey)
+    End Function
+
+    ''' <summary>Sets the default values of a new record's other fields; forms with such fields override it.</summary>
+    Protected Overridable Sub ShowForm_SetOtherDefaultFieldValues()
+    End Sub
+
+    Private Sub ShowForm_Show()
+        Me.Show()
+        Main.PositionToMainForm(Me, True)
+        ShowDetails(False)
+        ShowFormAfterDetailsLoadedSuccessfully()
+    End Sub
+
+    ''' <summary>Runs after the record was loaded and the window shown.</summary>
+    Protected Overridable Sub ShowFormAfterDetailsLoadedSuccessfully()
+        Me.BringToFront()
+    End Sub
+
+    ''' <summary>Shows the details form (savePreference: remember the details as the view to open with).</summary>
+    Protected Overridable Sub ShowDetails(ByVal savePreference As Boolean)
+        If m_frmDetails Is Nothing Then Exit Sub
+        ShowSubForm(m_frmDetails)
+        m_frmDetails.BringToFront()
+        Dim detailsKey As String = m_Toolbar.SettingsToolHelper.ViewDetailsStateToolKey
+        If Not String.IsNullOrEmpty(detailsKey) Then m_Toolbar.UpdateToolCheckedValue(detailsKey)
+    End Sub
+
+    ''' <summary>The details button of the ribbon was clicked.</summary>
+    Protected Sub ShowDetailsFromRibbon()
+        If Not RecordExistsVerification() Then Exit Sub
+        ShowDetails(True)
+    End Sub
+
+    ''' <summary>Another view of the record could not be shown: the details come back.</summary>
+    Protected Sub ShowDetailsAltFormFailed()
+        ShowDetails(False)
+    End Sub
+
+    ''' <summary>Shows the change history of the record in place of the details.</summary>
+    Protected Overridable Sub ShowHistory()
+        If Not RecordExistsVerification() Then
+            ShowDetailsAltFormFailed()
+            Exit Sub
+        End If
+        If m_frmHistory Is Nothing OrElse m_frmHistory.IsDisposed Then
+            m_frmHistory = New FrmHistoryDetailDetails()
+            m_frmHistory.MdiParent = Me
+            If Not m_frmHistory.LoadDetails(DetailRecordGUID) Then
+                m_frmHistory.Dispose()
+                m_frmHistory = Nothing
+                ShowDetailsAltFormFailed()
+                Exit Sub
+            End If
+        End If
+        ShowSubForm(m_frmHistory)
+        m_frmHistory.BringToFront()
+    End Sub
+
+    ''' <summary>True when the record has been saved; else the user is told to save it first.</summary>
+    Protected Function RecordExistsVerification() As Boolean
+        If m_frmDetails IsNot Nothing AndAlso Not m_frmDetails.IsNewRecord Then Return True
+        DisplayMessage.ShowMessage("Please save the record first.", MsgBoxStyle.Information)
+        Return False
+    End Function
+
+    ''' <summary>Runs after the details form loaded the record.</summary>
+    Protected Overridable Sub AfterDetailsLoaded(ByVal sender As Object, ByVal e As FrmGenericEditDetails.AfterDetailsLoadedEventArgs)
+        m_detailRecordGUID = e.DetailRecordGuid
+    End Sub
+
+    ''' <summary>The details form asks for the window caption to follow the record.</summary>
+    Protected Overridable Sub UpdatingFormCaption(ByVal e As FrmGenericEditDetails.UpdateFormCaptionEventArgs)
+        If Not String.IsNullOrEmpty(e.NewCaption) Then Me.Text = ToolHelper.FormCaption & " - " & e.NewCaption
+    End Sub
+
+    ''' <summary>Lets the window make a column of the details grid read-only or editable.</summary>
+    Protected Overridable Sub GridOverrideCellEditModeOnDetailsForm(ByVal columnName As String, ByRef cellEditMode As Infragistics.Win.UltraWinGrid.Activation)
+    End Sub
+
+    Protected Overridable Sub Form_Load(ByVal sender As Object, ByVal e As EventArgs)
+        If m_frmDetails IsNot Nothing AndAlso Not m_frmDetails.Visible Then ShowDetails(False)
+    End Sub
+
+    Private Sub FrmGenericEditMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        Form_Load(sender, e)
+    End Sub
+
+#End Region
+
+#Region "Save, delete, refresh"
+
+    ''' <summary>True when the record has changes not yet saved.</summary>
+    Friend Overridable Function HasChanges() As Boolean
+        Return m_frmDetails IsNot Nothing AndAlso Not m_frmDetails.IsDisposed AndAlso m_frmDetails.HasChanges
+    End Function
+
+    ''' <summary>Saves the record; closeAfterSave closes the window after a successful save.</summary>
+    Friend Overridable Function SaveAll(ByVal closeAfterSave As Boolean) As Boolean
+        If m_frmDetails Is Nothing Then Return False
+        If Not m_frmDetails.SaveDetails() Then Return False
+        Return SaveAll_AfterSave(closeAfterSave)
+    End Function
+
+    ''' <summary>Runs after a successful save: the list is told and, when asked, the window closes.</summary>
+    Protected Overridable Function SaveAll_AfterSave(ByRef formWillCloseAfterSuccessfulSave As Boolean) As Boolean
+        m_detailRecordGUID = m_frmDetails.GuidFieldValue
+        InitCallBack()
+        If formWillCloseAfterSuccessfulSave Then
+            m_closingAfterSave = True
+            Me.Close()
+        End If
+        Return True
+    End Function
+
+    ''' <summary>Saves the record and opens a new one in its place.</summary>
+    Protected Overridable Sub SaveThenNew()
+        If Not SaveAll(False) Then Exit Sub
+        Dim newForm As FrmGenericEditMain = DirectCast(Activator.CreateInstance(Me.GetType(), NewFormArguments()), FrmGenericEditMain)
+        If Not SaveThenNew_AfterNew_ResetCustomFormType(newForm, Guid.Empty) Then Exit Sub
+        If newForm.ShowForm(Guid.Empty) Then
+            SaveThenNew_AfterNew(newForm.DetailRecordGUID)
+            m_closingAfterSave = True
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>The arguments the window's type is created with for Save and New.</summary>
+    Protected Overridable Function NewFormArguments() As Object()
+        Return New Object() {m_callBack, m_basicActions, New UltraToolbar.ToolHelper(ToolHelper.FormCaption, FormDisplayOption), m_deleteFunction}
+    End Function
+
+    ''' <summary>Lets the new window of Save and New take over settings of this one; False stops it.</summary>
+    Protected Overridable Function SaveThenNew_AfterNew_ResetCustomFormType(ByVal frm As Form, ByVal newRecordGuid As Guid) As Boolean
+        Return True
+    End Function
+
+    ''' <summary>Runs after Save and New opened the new record.</summary>
+    Protected Overridable Sub SaveThenNew_AfterNew(ByVal newRecordGuid As Guid)
+    End Sub
+
+    ''' <summary>Calls back to the list that opened the window.</summary>
+    Protected Sub InitCallBack()
+        If m_callBack IsNot Nothing Then m_callBack.Invoke()
+    End Sub
+
+    ''' <summary>Deletes the record (after the user agreed) and closes the window.</summary>
+    Friend Overridable Sub Delete()
+        If m_frmDetails Is Nothing Then Exit Sub
+        If m_frmDetails.DeleteRecord() Then
+            InitCallBack()
+            doesSaveChangesPrompt = False
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>Loads the record again, after asking whether to save its changes first.</summary>
+    Friend Overridable Sub RefreshForm()
+        If m_frmDetails Is Nothing OrElse m_frmDetails.IsNewRecord Then Exit Sub
+        If HasChanges() Then
+            Select Case DisplayMessage.Show("Do you want to save your current changes before you refresh this record?", "Refresh", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                Case DialogResult.Cancel
+                    Exit Sub
+                Case DialogResult.Yes
+                    If Not SaveAll(False) Then Exit Sub
+            End Select
+        End If
+        ListClearAttachedForms()
+        m_frmDetails.LoadDetails(DetailRecordGUID)
+    End Sub
+
+    ''' <summary>Closes the other views of the record (they are loaded again when shown).</summary>
+    Protected Overridable Sub ListClearAttachedForms()
+        If m_frmHistory IsNot Nothing Then
+            m_frmHistory.Close()
+            m_frmHistory = Nothing
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Asks whether to save the changes before an action that needs the saved record: True when
+    ''' there are none or they were saved (or, when cancelAllowed is False, dropped).
+    ''' </summary>
+    Public Function PromptSaveBeforeContinue(ByVal cancelAllowed As Boolean) As Boolean
+        If Not HasChanges() Then Return True
+        Dim buttons As MessageBoxButtons = If(cancelAllowed, MessageBoxButtons.YesNoCancel, MessageBoxButtons.YesNo)
+        Select Case DisplayMessage.Show("The record has changes. Save them before continuing?", "Save changes", buttons, MessageBoxIcon.Question)
+            Case DialogResult.Yes
+                Return SaveAll(False)
+            Case DialogResult.No
+                Return Not cancelAllowed OrElse Not m_frmDetails.IsNewRecord
+            Case Else
+                Return False
+        End Select
+    End Function
+
+    ''' <summary>Releases the record lock when the window closes.</summary>
+    Protected Overridable Sub UnlockRecordOnClose()
+        If m_frmDetails IsNot Nothing AndAlso Not m_frmDetails.IsDisposed AndAlso Not m_frmDetails.IsNewRecord Then m_frmDetails.UnlockRecord()
+    End Sub
+
+    Private Sub FrmGenericEditMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If m_closingAfterSave OrElse Not doesSaveChangesPrompt OrElse Not HasChanges() Then Exit Sub
+        Select Case DisplayMessage.Show("Save changes before closing?", "Save changes notification", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+            Case DialogResult.Cancel
+                e.Cancel = True
+            Case DialogResult.Yes
+                If Not SaveAll(False) Then e.Cancel = True
+        End Select
+    End Sub
+
+    Private Sub FrmGenericEditMain_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        UnlockRecordOnClose()
+    End Sub
+
+#End Region
+
+#Region "Ribbon"
+
+    ''' <summary>Enables or disables the tools of one ribbon group.</summary>
+    Public Sub EnableRibbonActionsByGroup(ByVal groupCaption As String, ByVal enabled As Boolean)
+        EnableRibbonActionsByGroup(m_Toolbar, groupCaption, enabled)
+    End Sub
+
+    Public Sub EnableRibbonActionsByGroup(ByVal toolbar As UltraToolbar, ByVal groupCaption As String, ByVal enabled As Boolean)
+        For Each tab As Infragistics.Win.UltraWinToolbars.RibbonTab In toolbar.UltraToolbarsManager1.Ribbon.Tabs
+            For Each group As Infragistics.Win.UltraWinToolbars.RibbonGroup In tab.Groups
+                If group.Caption <> groupCaption AndAlso group.Key <> groupCaption Then Continue For
+                For Each tool As Infragistics.Win.UltraWinToolbars.ToolBase In group.Tools
+                    tool.SharedProps.Enabled = enabled
+                Next
+            Next
+        Next
+    End Sub
+
+    Private Sub m_Toolbar_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles m_Toolbar.ToolClick
+        Dim clickedToolName As String = "(unknown)"
+        Try
+            clickedToolName = e.Tool.Key
+            Select Case clickedToolName
+                Case UltraToolbar.StandardKeys.SaveAndClose
+                    SaveAll(True)
+                Case UltraToolbar.StandardKeys.SaveNoClose
+                    SaveAll(False)
+                Case UltraToolbar.StandardKeys.SaveAndNew
+                    SaveThenNew()
+                Case UltraToolbar.StandardKeys.Delete
+                    Delete()
+                Case UltraToolbar.StandardKeys.Close
+                    Me.Close()
+                Case UltraToolbar.StandardKeys.Refresh
+                    RefreshForm()
+                Case UltraToolbar.StandardKeys.AddTrainingLink
+                    ShowTrainingAddLinkDialog(m_Toolbar)
+                Case Else
+                    Dim handled As Boolean = False
+                    ManageToolClick_Export(clickedToolName, handled)
+                    If Not handled Then ManageCustomActions(sender, e)
+            End Select
+        Catch ex As Exception
+            DisplayMessage.ShowErrorForm(Me, New ApplicationException("Failed to execute ribbon action, " & clickedToolName, ex))
+        End Try
+    End Sub
+
+    ''' <summary>The print and export tools (FrmGenericEditMain.Export.vb); handled tells whether the key was one.</summary>
+    Partial Private Sub ManageToolClick_Export(ByVal toolKey As String, ByRef handled As Boolean)
+    End Sub
+
+    ''' <summary>The ribbon tools of the window's own: the details and history views.</summary>
+    Protected Overridable Sub ManageCustomActions(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+        Select Case e.Tool.Key
+            Case ToolHelper.ViewDetailsStateToolKey
+                ShowDetailsFromRibbon()
+            Case HistoryToolKey
+                ShowHistory()
+        End Select
+    End Sub
+
+    Public Sub LoadDockManagerLayout(ByVal p_layoutManager As DockManager.LayoutManager) Implements IUniqueToolbarProvider.LoadDockManagerLayout
+        If p_layoutManager IsNot Nothing Then p_layoutManager.LoadInitialLayout()
+    End Sub
+
+    Public Sub SaveDockManagerLayout(ByVal p_layoutManager As DockManager.LayoutManager) Implements IUniqueToolbarProvider.SaveDockManagerLayout
+        If p_layoutManager IsNot Nothing Then p_layoutManager.SaveLastLayout()
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,218 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports Infragistics.Win.UltraWinDataSource
+Imports CAIRS.ControlUtilities.Generic
+
+Namespace ControlUtilities.GridTreeController
+
+    ''' <summary>
+    ''' The start of the tree list: the controller is made for a grid and the action set of its
+    ''' top band, loads the top band's rows for a parent record or search criteria (at once or in
+    ''' the background) into the UltraDataSource the grid shows, and reloads them. The rows' data
+    ''' then comes block by block as the grid asks for it (the other parts of this class).
+    ''' </summary>
+    Partial Public Class UniqueGridTreeController
+
+#Region "Events"
+        Public Event AfterBuildContextMenu As AfterBuildContextMenuEventHandler
+        Public Event AfterDataLoaded As AfterDataLoadedEventHandler
+        Public Event AfterFirstSearchAttempt As AfterFirstSearchAttemptEventHandler
+        Public Event AfterSaveData As AfterSaveDataEventHandler
+        Public Event BeforeAccessChildBands As BeforeAccessChildBandsEventHandler
+        Public Event BeforeAddDeleteActionsToContextMenu As BeforeAddDeleteActionsToContextMenuEventHandler
+        Public Event BeforeBuildContextMenu As BeforeBuildContextMenuEventHandler
+        Public Event BeforeCellActive As BeforeCellActiveEventHandler
+        Public Event BeforeCellUpdate As BeforeCellUpdateEventHandler
+        Public Event BeforeDataReload As BeforeDataReloadEventHandler
+        Public Event BeforeLoadDropdownBuildModel As BeforeLoadDropdownBuildModelEventHandler
+        Public Event BeforeSearch As BeforeSearchEventHandler
+        Public Event DataLoaded As DataLoadedEventHandler
+        Public Event DataSaved As DataSavedEventHandler
+        Public Event DoubleClickRow As DoubleClickRowEventHandler
+        Public Event KeypressForValidatingField As KeypressForValidatingFieldEventHandler
+        Public Event LoadDataFailed As LoadDataFailedEventHandler
+        Public Event LoadData_BeforeDataLoaded As LoadData_BeforeDataLoadedEventHandler
+#End Region
+
+        ''' <summary>A tree list on this grid whose top band lists the records of the action set.</summary>
+        Public Sub New(ByVal grid As UltraGrid, ByVal actionSet As UniqueActionSet)
+            MyBase.New()
+            m_ultraGridControl = grid
+            m_UltraData = New UltraDataSource()
+            m_primaryBand = New ZenleMexBand(Me, actionSet)
+            InitializeGrid()
+        End Sub
+
+        ''' <summary>Loads the records of the top band the data source loads itself (a custom load, e.g. from a file).</summary>
+        Public Sub New(ByVal grid As UltraGrid, ByVal actionSet As UniqueActionSet, ByVal customLoad As LoadDataDelegate)
+            Me.New(grid, actionSet)
+            m_customLoadDelegate = customLoad
+        End Sub
+
+        ''' <summary>The grid row the user is on.</summary>
+        Public ReadOnly Property ActiveRow As UltraGridRow
+            Get
+                Return m_ultraGridControl.ActiveRow
+            End Get
+        End Property
+
+        ''' <summary>The row manager of the grid row the user is on (Nothing when none).</summary>
+        Public ReadOnly Property ActiveRowManager As UniqueRowManager
+            Get
+                If m_ultraGridControl.ActiveRow Is Nothing Then Return Nothing
+                Return RowManagerForGridRow(m_ultraGridControl.ActiveRow)
+            End Get
+        End Property
+
+        Public ReadOnly Property DataInitialized As Boolean
+            Get
+                Return m_dataInitialized
+            End Get
+        End Property
+
+        ''' <summary>Each cell's drop-down list is loaded for its row (the lists depend on other fields of the row).</summary>
+        Public Property ManageDropdownsPerCell As Boolean
+
+        ''' <summary>
+        ''' Loads every row of a collection that has not been loaded yet (rather than block by block
+        ''' as the grid shows them), e.g. before rows are dropped among them. Returns False when a
+        ''' load failed; showErrors tells the user why. progressCaption is shown in the grid while it loads.
+        ''' </summary>
+        Public Function FetchAllDataFromServer(ByVal rows As UltraDataRowsCollection, ByVal showErrors As Boolean, Optional ByVal progressCaption As String = Nothing) As Boolean
+            Dim oldText As String = m_ultraGridControl.Text
+            If Not String.IsNullOrEmpty(progressCaption) Then m_ultraGridControl.Text = progressCaption
+            Try
+                For Each row As UltraDataRow In rows
+                    If Not IsRowInitialized(row) Then ManageCellDataRequested_LoadData(row, True)
+                Next
+                Return True
+            Catch ex As Exception
+                If showErrors Then DisplayMessage.ShowErrorForm(Me.ParentForm, ex)
+                Return False
+            Finally
+                m_ultraGridControl.Text = oldText
+            End Try
+        End Function
+
+        ''' <summary>Tells the forms a save ran (whether it succeeded).</summary>
+        Private Sub OnAfterSaveData(ByVal modelSave As Unique.Utilities.ModelState, ByVal isSuccessful As Boolean)
+            RaiseEvent AfterSaveData(Me, New AfterSaveDataEventArgs With {.IsSuccessful = isSuccessful, .ModelData = modelSave})
+        End Sub
+
+        ''' <summary>Lets the forms add to the model that loads a drop-down list of a row.</summary>
+        Private Sub OnLoadDropdownBuildModel(ByVal modelDropdown As Unique.Utilities.ModelState, ByVal rowManager As UniqueRowManager, ByVal relatedSchema As Unique.Utilities.IClsDataDefinition, ByVal dropdownField As Unique.Utilities.DBField)
+            RaiseEvent BeforeLoadDropdownBuildModel(Me, New BeforeLoadDropdownBuildModelEventArgs With {.TreeController = Me, .ModelDropdown = modelDropdown, .RowManager = rowManager, .RelatedSchema = relatedSchema, .DropdownField = dropdownField})
+        End Sub
+
+        ''' <summary>The key the sort order of this grid's list is kept under.</summary>
+        Private Shared Function GetSortKeyParameters(ByVal modelState As Unique.Utilities.ModelState, ByVal grid As UltraGrid) As IsolatedStorageScreenSort.SortKeyParams
+            Return IsolatedStorageScreenSort.SortKeyParams.GetSortKeyParameters(modelState, grid)
+        End Function
+
+        #Region "Loading"
+
+        ''' <summary>Loads the records of a parent record (Guid.Empty: with no parent).</summary>
+        Public Function LoadData(ByVal searchGuid As Guid) As Boolean
+            Return LoadData(New List(Of Unique.Utilities.UniqueModelStateItem), searchGuid)
+        End Function
+
+        ''' <summary>Loads the records the criteria select (and, when given, of a parent record).</summary>
+        Public Function LoadData(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), Optional ByVal searchGuid As Guid = Nothing) As Boolean
+            Try
+                LoadData_Begin(customParameters, searchGuid)
+                LoadData_Complete(False)
+                Return True
+            Catch ex As Exception
+                Return LoadData_Failed(ex)
+            End Try
+        End Function
+
+        ''' <summary>Loads the records in the background; DataLoaded and AfterDataLoaded tell when they came.</summary>
+        Public Sub LoadDataAsync(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), Optional ByVal searchGuid As Guid = Nothing)
+            Try
+                LoadData_Begin(customParameters, searchGuid)
+            Catch ex As Exception
+                LoadData_Failed(ex)
+                Exit Sub
+            End Try
+            ' The grid is bound once the form is idle, so the caller (a form being shown) is not held.
+            Dim form As Form = m_ultraGridControl.FindForm()
+            If form IsNot Nothing AndAlso form.IsHandleCreated Then
+                form.BeginInvoke(New Action(AddressOf LoadDataAsync_Complete))
+            Else
+                LoadDataAsync_Complete()
+            End If
+        End Sub
+
+        Private Sub LoadDataAsync_Complete()
+            Try
+                LoadData_Complete(True)
+            Catch ex As Exception
+                LoadData_Failed(ex)
+            End Try
+        End Sub
+
+        ''' <summary>
+        ''' Builds the top band's list ModelState (its list action, the parent record's GUID and the
+        ''' criteria) and sets the band up on the data source.
+        ''' </summary>
+        Private Sub LoadData_Begin(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), ByVal searchGuid As Guid)
+            If customParameters Is Nothing Then customParameters = New List(Of Unique.Utilities.UniqueModelStateItem)
+            Dim before As New BeforeDataLoadedEventArgs(customParameters)
+            RaiseEvent LoadData_BeforeDataLoaded(Me, before)
+
+            m_primaryRecordSearchGuid = searchGuid
+            Dim model As New Unique.Utilities.ModelState(PrimaryBand.Actions.ListActionKey)
+            If searchGuid <> Guid.Empty Then model.HashTable("GUID") = searchGuid
+            For Each item In customParameters
+                If String.IsNullOrEmpty(item.ColumnName) Then model.HashTable(item.KeyInModelState) = item.ValueInModelState
+            Next
+            PrimaryBand.ParentRowSearchColumns = customParameters
+
+            m_myAsyncLoad = New LoadDataInitializerClass With {.ModelMain = model, .LstBands = PrimaryBand.GetAllChildBands(), .CustomParameters = customParameters}
+            m_dataInitialized = False
+            PrimaryBand.Initialize(m_UltraData.Band, model, True)
+        End Sub
+
+        ''' <summary>Binds the data source and starts the top band's search, which loads its first rows.</summary>
+        Private Sub LoadData_Complete(ByVal loadedAsync As Boolean)
+            InitializeDataSource()
+            m_dataInitialized = True
+            Search(PrimaryBand, PrimaryBand.SearchText, True)
+            m_myAsyncLoad = Nothing
+            Dim e As New DataLoadedEventArgs(loadedAsync)
+            RaiseEvent DataLoaded(Me, e)
+            RaiseEvent AfterDataLoaded(Me, e)
+        End Sub
+
+        ''' <summary>Tells the form the load failed; the grid shows the error unless the form handled it.</summary>
+        Private Function LoadData_Failed(ByVal ex As Exception) As Boolean
+            m_myAsyncLoad = Nothing
+            Dim e As New ErrorEventArgs(ex)
+            RaiseEvent LoadDataFailed(Me, e)
+            If Not e.Handled Then
+                m_ultraGridControl.Text = "An error occurred while loading the data: " & ex.Message
+                DisplayMessage.ShowErrorForm(Me.ParentForm, ex)
+            End If
+            Return False
+        End Function
+
+        ''' <summary>Loads the rows again with the criteria and search of the last load.</summary>
+        Public Function ReloadData() As Boolean
+            Dim e As New BeforeDataReloadEventArgs()
+            RaiseEvent BeforeDataReload(Me, e)
+            If e.Handled Then Return Not e.Failed
+            Try
+                Search(PrimaryBand, PrimaryBand.SearchText, True)
+                RaiseEvent DataLoaded(Me, New DataLoadedEventArgs(False))
+                RaiseEvent AfterDataLoaded(Me, New DataLoadedEventArgs(False))
+                Return True
+            Catch ex As Exception
+                Return LoadData_Failed(ex)
+            End Try
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace

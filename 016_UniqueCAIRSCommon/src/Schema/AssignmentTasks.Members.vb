@@ -1,0 +1,27 @@
+' Gap file: members that the classes of AssignmentTasks.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class WorkOrderAssetReservation
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class WorkOrderOrgAssoc
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class WorkOrderWorkCenterAssoc
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class OrderTroubleActivity
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

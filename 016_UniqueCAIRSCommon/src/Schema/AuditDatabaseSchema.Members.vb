@@ -1,0 +1,33 @@
+' Gap file: members that the classes of AuditDatabaseSchema.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SubscriberColumnDefs
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class HelpLinks
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class HelpFiles
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SPLogos
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SPFilesToDownload
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,9 @@
+' Gap file: members that the classes of BilledAssignmentSubscriberAssoc.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class BilledAssignmentSubscriberAssoc
+        Public Const TblName As String = "BilledAssignmentSubscriberAssoc"
+    End Class
+End Namespace

@@ -1,0 +1,26 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of BillingCertifiedBillsList.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingCertifiedBillsList
+            Public Enum Fields
+                GUID
+                BillingCyclePlanGUID
+                Account_Number
+                SubscriberGUID
+                Subscriber
+                First_Name
+                Last_Name
+                Fiscal_Year
+                From_Date
+                To_Date
+                Certified_Date
+                Certified_Note
+                BillingAccountGuid
+            End Enum
+        End Class
+    End Class
+End Namespace

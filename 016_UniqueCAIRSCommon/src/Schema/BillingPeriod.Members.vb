@@ -1,0 +1,15 @@
+' Gap file: members that the classes of BillingPeriod.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class BillingPeriod
+        Public Const TblName As String = "BillingPeriod"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class BillingPeriodRun
+        Public Const TblName As String = "BillingPeriodRun"
+    End Class
+End Namespace

@@ -1,0 +1,15 @@
+' Gap file: members that the classes of BillingReportGenerationPreference.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class BillingReportGenerationPreferenceSystem
+        Public Const TblName As String = "BillingReportGenerationPreferenceSystem"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class BillingReportGenerationPreferenceAccount
+        Public Const TblName As String = "BillingReportGenerationPreferenceAccount"
+    End Class
+End Namespace

@@ -1,0 +1,21 @@
+' Gap file: members that the classes of BulkImportFileSchema.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class BulkImportProject
+        Public Const TblName As String = "BulkImportProject"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class BulkImportFile
+        Public Const TblName As String = "BulkImportFile"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class StandardReportProcessEmailLog
+        Public Const TblName As String = "StandardReportProcessEmailLog"
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of CAIRS_SetManagement.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SetTypeBySwitchType
+        Public Const TblName As String = "SetTypeBySwitchType"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SetTypeGroupAllowedHardFeature
+        Public Const TblName As String = "SetTypeGroupAllowedHardFeature"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SetTypeGroupAllowedSoftFeature
+        Public Const TblName As String = "SetTypeGroupAllowedSoftFeature"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,18 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of CALTETIXStationActiveConfigFile.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class CALTETIXStationActiveConfigFile
+        Public Enum Fields
+            GUID
+            CALTETIXStationGUID
+            CALTETIXConfigFileGUID
+            Config_File_Generated_by_cairs_System
+            Config_File_Date_Applied
+            Config_File_Relative_Path
+            Config_File_Text
+        End Enum
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of CairsSchemaEnums.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class ConnectionGroupRun
+        Public Const TblName As String = "ConnectionGroupRun"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class ConnectionGroupSequence
+        Public Const TblName As String = "ConnectionGroupSequence"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class ConnectionType
+        Public Const TblName As String = "ConnectionType"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,25 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of CiscoExtensionMobilityLoginInformation.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class CiscoExtensionMobilityLoginInformation
+            Public Enum Fields
+                Set_Name
+                Profile_Name
+                Set_IP_Address
+                Current_Logged_In_User
+                Last_Logged_In_User
+                Login_Date
+                SetCiscoPhoneGuid
+                ProfileCiscoPhoneGuid
+                SetStandardSetGuid
+                ProfileStandardSetGuid
+                CurrentOwnerUserGuid
+                LastOwnerUserGuid
+            End Enum
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of CiscoProtocolSpecificInformationGroup.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class CiscoProtocolSpecificInformationGroup
+        Public Const TblName As String = "CiscoProtocolSpecificInformationGroup"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CiscoPacketCaptureMode
+        Public Const TblName As String = "CiscoPacketCaptureMode"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CiscoDeviceSecurityProfile
+        Public Const TblName As String = "CiscoDeviceSecurityProfile"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

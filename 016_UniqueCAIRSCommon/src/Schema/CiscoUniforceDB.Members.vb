@@ -1,0 +1,24 @@
+' Gap file: members that the classes of CiscoUniforceDB.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class CiscoDeviceProfileInformationGroup
+        Public Const TblName As String = "CiscoDeviceProfileInformationGroup"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CiscoDevicePool
+        Public Const TblName As String = "CiscoDevicePool"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CiscoCommonDeviceConfiguration
+        Public Const TblName As String = "CiscoCommonDeviceConfiguration"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of ClsSchema.2.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SwitchSpeedDialGroupDataSync
+        Public Const TblName As String = "SwitchSpeedDialGroupDataSync"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class AutomaticCallDistributionGroup
+        Public Const TblName As String = "AutomaticCallDistributionGroup"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class AutomaticCallDistributionMember
+        Public Const TblName As String = "AutomaticCallDistributionMember"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of ClsSchemaCairsBilling.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class BillingAccountFolderAssoc
+        Public Const TblName As String = "BillingAccountFolderAssoc"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class BilledHistoryFolderAssoc
+        Public Const TblName As String = "BilledHistoryFolderAssoc"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class BillingAccountFunding
+        Public Const TblName As String = "BillingAccountFunding"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of CollectSource.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class CollectSource
+        Public Const TblName As String = "CollectSource"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CollectSourcePreference
+        Public Const TblName As String = "CollectSourcePreference"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CollectLocation
+        Public Const TblName As String = "CollectLocation"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

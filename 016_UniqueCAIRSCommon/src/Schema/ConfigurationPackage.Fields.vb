@@ -1,0 +1,26 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of ConfigurationPackage.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class ConfigurationPackage
+        Public Enum Fields
+            GUID
+            Package_Name
+            Package_Type
+            Package_Action
+            PackageCategoryGUID
+            WorkFlowGUID
+            Is_Private
+            Limit_By_Site
+            Limit_By_Organization
+            Limit_By_Subscriber_Type
+            Requires_Resource_Approval
+            Require_File_Attachment
+            File_Attachment_Note
+            Description
+            SortOrder
+        End Enum
+    End Class
+End Namespace

@@ -1,0 +1,27 @@
+' Gap file: members that the classes of ConnectionFillPercentage.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectionFillPercentage_Group
+            Public Const ViewNameShared As String = "ConnectionFillPercentage_Group"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectionFillPercentage_Total
+            Public Const ViewNameShared As String = "ConnectionFillPercentage_Total"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectionFillPercentage
+            Public Const ViewNameShared As String = "ConnectionFillPercentage"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,35 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of Connectivity.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class Connectivity
+            Public Enum Fields
+                GUID
+                AssignmentGUID
+                SiteGUID
+                BuildingGUID
+                CrossNetworkGUID
+                NetworkDeviceGUID
+                NetworkDevicePortGUID
+                Alternate_Location
+                Directory_Building_Name
+                Floor
+                Room
+                Jack
+                Connectivity_Misc_1
+                Connectivity_Misc_2
+                Connectivity_Misc_3
+                Dedicated_Plant
+                DedicatedPortGUID
+                Latitude
+                Longitude
+                Elevation
+                Connection_Sequence
+                Include_In_911
+            End Enum
+        End Class
+    End Class
+End Namespace

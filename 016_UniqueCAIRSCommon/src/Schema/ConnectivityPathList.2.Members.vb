@@ -1,0 +1,37 @@
+' Gap file: members that the classes of ConnectivityPathList.2.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectivityPathList
+            Public Const ViewNameShared As String = "ConnectivityPathList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectivityConnectionPickList
+            Public Const ViewNameShared As String = "ConnectivityConnectionPickList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectivityMinimumPosition
+            Public Const ViewNameShared As String = "ConnectivityMinimumPosition"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectivityFirstPath
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,52 @@
+' Gap file: members that the classes of CustomizationSchemas.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class CurrencyExchangeRateType
+        Public Const TblName As String = "CurrencyExchangeRateType"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class FrameworkFieldCustomName
+        Public Const TblName As String = "FrameworkFieldCustomName"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class FrameworkDisplayHiddenFieldSystem
+        Public Const TblName As String = "FrameworkDisplayHiddenFieldSystem"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class FrameworkDisplayHiddenFieldProfile
+        Public Const TblName As String = "FrameworkDisplayHiddenFieldProfile"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class FrameworkDisplayHiddenFieldUser
+        Public Const TblName As String = "FrameworkDisplayHiddenFieldUser"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class FrameworkDisplayReadOnlyFieldProfile
+        Public Const TblName As String = "FrameworkDisplayReadOnlyFieldProfile"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class FrameworkDisplayReadOnlyFieldUser
+        Public Const TblName As String = "FrameworkDisplayReadOnlyFieldUser"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,17 @@
+' Gap file: members that the classes of DeleteRef.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class DeleteRef
+        Public Const TblName As String = "DeleteRef"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class DeleteRefItem
+        Public Const TblName As String = "DeleteRefItem"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,41 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of DirectoryLine.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class DirectoryLine
+        Public Enum Fields
+            NumberPlanListingGUID
+            SetButtonGUID
+            GUID
+            PrimaryDirectoryLineListingGUID
+            DirLinePropsGUID
+            Trouble_Priority
+            Yearly_Audit_Date
+            Install_Date
+            Personnel
+            Job_Description
+            Office_Symbol
+            Contact_Phone_Number
+            Key_Word
+            Public_Display_Name
+            Private_Display_Name
+            Long_Display_Name
+            Publishing
+            Alt_Number
+            Directory_Misc_1
+            Directory_Misc_2
+            Directory_Misc_3
+            Directory_Misc_4
+            Directory_Misc_5
+            Directory_Misc_6
+            Directory_Misc_7
+            Directory_Misc_8
+            Directory_Misc_9
+            Directory_Misc_10
+            Call_Appearance_Number
+            Active_Or_Suspended
+        End Enum
+    End Class
+End Namespace

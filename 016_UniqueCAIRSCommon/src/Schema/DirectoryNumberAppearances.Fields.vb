@@ -1,0 +1,24 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of DirectoryNumberAppearances.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirectoryNumberAppearances
+            Public Enum Fields
+                Is_Primary_Appearance
+                GUID
+                SiteGUID
+                SwitchGUID
+                DirectoryLineGUID
+                Primary_Number
+                Port
+                Button_Number
+                Button_Type
+                Directory_Number
+                NumberPlanListingGUID
+            End Enum
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,31 @@
+' Gap file: members that the classes of HelpCodes.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class CoreFieldName
+        Public Const TblName As String = "CoreFieldName"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CoreDisplayKey
+        Public Const TblName As String = "CoreDisplayKey"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CrossImportDetail
+        Public Const TblName As String = "CrossImportDetail"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CrossImportRawDetail
+        Public Const TblName As String = "CrossImportRawDetail"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

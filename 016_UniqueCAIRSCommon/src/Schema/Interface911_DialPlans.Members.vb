@@ -1,0 +1,10 @@
+' Gap file: members that the classes of Interface911_DialPlans.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class Interface911_DialPlans
+        Public Const TblName As String = "Interface911_DialPlans"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,38 @@
+' Gap file: members that the classes of MMLineManagerSettings.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class MMLocalSetting
+        Public Const TblName As String = "MMLocalSetting"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class MMEnterpriseSetting
+        Public Const TblName As String = "MMEnterpriseSetting"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class MMLineManager
+        Public Const TblName As String = "MMLineManager"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class MMLineManagerSetting
+        Public Const TblName As String = "MMLineManagerSetting"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class MMLineDevice
+        Public Const TblName As String = "MMLineDevice"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,11 @@
+' Gap file: members that the classes of SP_SetAS5300.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class SP_SetAS5300
+            Public Const ViewNameShared As String = "SP_SetAS5300"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,15 @@
+' Gap file: members that the classes of Schema.2.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class StandardSetTemplateCALTETIXStation
+        Public Const TblName As String = "StandardSetTemplateCALTETIXStation"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class UM8700Mailbox
+        Public Const TblName As String = "UM8700Mailbox"
+    End Class
+End Namespace

@@ -1,0 +1,31 @@
+' Gap file: members that the classes of SchemaDefinitions.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class NetworkDeviceConnectionPath
+        Public Const TblName As String = "NetworkDeviceConnectionPath"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CrossNetworkDevicePort
+        Public Const TblName As String = "CrossNetworkDevicePort"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class CrossNetworkDevicePortPath
+        Public Const TblName As String = "CrossNetworkDevicePortPath"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class NetworkDeviceAdapterType
+        Public Const TblName As String = "NetworkDeviceAdapterType"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

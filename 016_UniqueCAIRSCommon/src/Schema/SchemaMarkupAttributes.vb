@@ -1,0 +1,42 @@
+' Gap file: markup that schema classes put on their Fields enum members and view classes, beside
+' DBFieldDefinitionAttribute: the type a field's dropdown is filled from, the schema class a field
+' relates to, and whether a view's field names are set up from its Fields enum.
+Namespace Schema
+
+    ''' <summary>The type a field's dropdown is filled from: an enum of the values, or a dropdown manager class.</summary>
+    <AttributeUsage(AttributeTargets.Field, AllowMultiple:=False)>
+    Public Class DropdownManagerAttribute
+        Inherits Attribute
+
+        Public ReadOnly Property DropdownType As Type
+
+        Public Sub New(ByVal dropdownType As Type)
+            Me.DropdownType = dropdownType
+        End Sub
+    End Class
+
+    ''' <summary>The schema class whose GUID a field holds.</summary>
+    <AttributeUsage(AttributeTargets.Field, AllowMultiple:=False)>
+    Public Class DBFieldSchemaRelationshipAttribute
+        Inherits Attribute
+
+        Public ReadOnly Property RelatedSchema As Type
+
+        Public Sub New(ByVal relatedSchema As Type)
+            Me.RelatedSchema = relatedSchema
+        End Sub
+    End Class
+
+    ''' <summary>Whether a view's field names are set up from the members of its Fields enum.</summary>
+    <AttributeUsage(AttributeTargets.Class, AllowMultiple:=False)>
+    Public Class DBField_InitializeFieldNamesAttribute
+        Inherits Attribute
+
+        Public ReadOnly Property InitializeFieldNames As Boolean
+
+        Public Sub New(ByVal initializeFieldNames As Boolean)
+            Me.InitializeFieldNames = initializeFieldNames
+        End Sub
+    End Class
+
+End Namespace

@@ -1,0 +1,39 @@
+' Gap file: members that the classes of Set.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SetButtonBase
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SetButtonProposed
+        Public Const TblName As String = "SetButtonProposed"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SetOwnershipBase
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SetOwnershipProposed
+        Public Const TblName As String = "SetOwnershipProposed"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SetInstallationBase
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SetInstallationProposed
+        Public Const TblName As String = "SetInstallationProposed"
+    End Class
+End Namespace

@@ -1,0 +1,9 @@
+' Gap file: members that the classes of SwitchOfficeHuntGroupMemberProposed.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SwitchOfficeHuntGroupMemberProposed
+        Public Const TblName As String = "SwitchOfficeHuntGroupMemberProposed"
+    End Class
+End Namespace

@@ -1,0 +1,55 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of SwitchSchema.2.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class SwitchRequest
+        Public Enum Fields
+            GUID
+            SwitchGUID
+            OrderGUID
+            UserGUID
+            ScriptGUID
+            ProcessName
+            RequestDate
+            Status
+            StartDate
+            PrecursorGUID
+            RequestKey
+        End Enum
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchRequestLog
+        Public Enum Fields
+            RequestGUID
+            CommData
+            EventData
+            TraceData
+        End Enum
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchRequestParameter
+        Public Enum Fields
+            RequestGUID
+            Parameter_Name
+            Parameter_Value
+        End Enum
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchRequestReturnValue
+        Public Enum Fields
+            RequestGUID
+            ReturnValue
+            NotificationMessage
+            WarningMessage
+            ErrorMesssage
+        End Enum
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of SwitchScriptParameter.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SwitchScriptParameter
+        Public Const TblName As String = "SwitchScriptParameter"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchScriptWorkFlowAssociation
+        Public Const TblName As String = "SwitchScriptWorkFlowAssoc"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchScriptWorkFlowAssociationFld
+        Public Const TblName As String = "SwitchScriptWorkFlowAssocFld"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,28 @@
+' Gap file: members that the classes of SwitchScriptWorkFlowAssociationCancel.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SwitchScriptWorkFlowAssociationCancelFld
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchScriptTableAssoc
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchScriptRelease
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SMALogging
+        Public Const TblName As String = "SMALogging"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,17 @@
+' Gap file: members that the classes of Switch_Hunt_Groups.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SwitchHuntGroup
+        Public Const TblName As String = "SwitchHuntGroup"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchHuntGroupMember
+        Public Const TblName As String = "SwitchHuntGroupMember"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,19 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of SystemSettings.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class SystemSettings
+        Public Enum Fields
+            Setting_Value
+            System_Setting_Description
+            GUID
+            Setting_Name
+            Category
+            Data_Type
+            Min_Number_Value
+            Max_Number_Value
+        End Enum
+    End Class
+End Namespace

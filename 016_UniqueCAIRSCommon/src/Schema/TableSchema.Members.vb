@@ -1,0 +1,27 @@
+' Gap file: members that the classes of TableSchema.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class SwitchSyncHistory
+        Public Const TblName As String = "SwitchSyncHistory"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class SwitchSyncHistoryChangeAssoc
+        Public Const TblName As String = "SwitchSyncHistoryChangeAssoc"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class TDMToVoipAssociationMain
+        Public Const TblName As String = "TDMToVoipAssociationMain"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class TDMToVoipAssociationItems
+        Public Const TblName As String = "TDMToVoipAssociationItems"
+    End Class
+End Namespace

@@ -1,0 +1,15 @@
+' Gap file: members that the classes of UM8700MailboxSubscriber.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class UM8700MailboxSubscriber
+        Public Const TblName As String = "UM8700MailboxSubscriber"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class UM8700MailboxDistributionList
+        Public Const TblName As String = "UM8700MailboxDistributionList"
+    End Class
+End Namespace

@@ -1,0 +1,21 @@
+' Gap file: members that the classes of Unique.CAIRS.APIBase.Schema.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class StandardReportEmail
+        Public Const TblName As String = "StandardReportEmail"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class StandardReportSearch
+        Public Const TblName As String = "StandardReportSearch"
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class StandardReportProcessMain
+        Public Const TblName As String = "StandardReportProcessMain"
+    End Class
+End Namespace

@@ -1,0 +1,24 @@
+' Gap file: members that the classes of VendorInvoiceImportFile.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class VendorInvoiceImportFile
+        Public Const TblName As String = "VendorInvoiceImportFile"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class VendorInvoiceImportFile_CESTemp
+        Public Const TblName As String = "VendorInvoiceImportFile_CESTemp"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class VendorInvoiceImportFileAssociatedFilters
+        Public Const TblName As String = "VendorInvoiceImportFileAssociatedFilters"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

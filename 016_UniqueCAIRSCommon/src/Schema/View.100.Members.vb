@@ -1,0 +1,35 @@
+' Gap file: members that the classes of View.100.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class TerminalAppearanceUsage
+            Public Const ViewNameShared As String = "TerminalAppearanceUsage"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class TerminalConnectionList
+            Public Const ViewNameShared As String = "TerminalConnectionList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class TerminalFrameList
+            Public Const ViewNameShared As String = "TerminalFrameList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class TerminalFrameUsage
+            Public Const ViewNameShared As String = "TerminalFrameUsage"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,35 @@
+' Gap file: members that the classes of View.102.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class UCECallDialRateZoneList
+            Public Const ViewNameShared As String = "UCECallDialRateZoneList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class UnassignedSubBillingAccounts
+            Public Const ViewNameShared As String = "UnassignedSubBillingAccounts"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class UserActivityLogList
+            Public Const ViewNameShared As String = "UserActivityLogList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class UserActivityLogRecordList
+            Public Const ViewNameShared As String = "UserActivityLogRecordList"
+        End Class
+    End Class
+End Namespace

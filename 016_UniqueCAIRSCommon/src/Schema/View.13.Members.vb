@@ -1,0 +1,39 @@
+' Gap file: members that the classes of View.13.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardSetPrimaryNumber
+            Public Const ViewNameShared As String = "StandardSetPrimaryNumber"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardDirectoryRelatedSetList
+            Public Const ViewNameShared As String = "StandardDirectoryRelatedSetList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardDirectoryCiscoSetClassic
+            Public Const ViewNameShared As String = "StandardDirectoryCiscoSetClassic"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardDirectoryCiscoSetList
+            Public Const ViewNameShared As String = "StandardDirectoryCiscoSetList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

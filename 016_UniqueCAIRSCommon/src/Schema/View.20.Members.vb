@@ -1,0 +1,36 @@
+' Gap file: members that the classes of View.20.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class DynamicBillingInvoiceDiscrepancies
+            Public Const ViewNameShared As String = "DynamicBillingInvoiceDiscrepancies"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class FundedProgramDynamicBillingSummaryBase
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class FundedProgramDynamicBillingFB60
+            Public Const ViewNameShared As String = "FundedProgramDynamicBillingFB60"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class FundedProgramDynamicBillingFV50
+            Public Const ViewNameShared As String = "FundedProgramDynamicBillingFV50"
+        End Class
+    End Class
+End Namespace

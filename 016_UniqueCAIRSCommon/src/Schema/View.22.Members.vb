@@ -1,0 +1,46 @@
+' Gap file: members that the classes of View.22.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingRunVendorCallNumberChargeTotalsAggregate
+            Public Const ViewNameShared As String = "BillingRunVendorCallNumberChargeTotalsAggregate"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingRunVendorCallTotalsAggregate
+            Public Const ViewNameShared As String = "BillingRunVendorCallTotalsAggregate"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingRunCostTransferInvoices
+            Public Const ViewNameShared As String = "BillingRunCostTransferInvoices"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingPeriodFV50ByFunded
+            Public Const ViewNameShared As String = "BillingPeriodFV50ByFunded"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingPeriodFB60ByFunded
+            Public Const ViewNameShared As String = "BillingPeriodFB60ByFunded"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,27 @@
+' Gap file: members that the classes of View.27.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class CiscoEquipmentServicesView
+            Public Const ViewNameShared As String = "CiscoEquipmentServicesView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CiscoButtonSwitchView
+            Public Const ViewNameShared As String = "CiscoButtonSwitchView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PrimaryNumberOnSetCisco
+            Public Const ViewNameShared As String = "PrimaryNumberOnSetCisco"
+        End Class
+    End Class
+End Namespace

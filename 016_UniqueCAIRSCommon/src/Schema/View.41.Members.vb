@@ -1,0 +1,30 @@
+' Gap file: members that the classes of View.41.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class VendorInvoiceImportedChargeDetailAll
+            Public Const ViewNameShared As String = "VendorInvoiceImportedChargeDetailAll"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class VendorInvoiceCallChargeDetailBilled
+            Public Const ViewNameShared As String = "VendorInvoiceCallChargeDetailBilled"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class VendorInvoiceCallChargeDetailUnbilled
+            Public Const ViewNameShared As String = "VendorInvoiceCallChargeDetailUnbilled"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,27 @@
+' Gap file: members that the classes of View.44.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class BaseEquipmentAndServicesBelowSafetyStockLevel
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentAndServicesBelowMediumSafetyStock
+            Public Const ViewNameShared As String = "EquipmentAndServicesBelowMediumSafetyStock"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentAndServicesBelowLowSafetyStock
+            Public Const ViewNameShared As String = "EquipmentAndServicesBelowLowSafetyStock"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,28 @@
+' Gap file: members that the classes of View.53.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingAccountBySiteAndOrg
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingAccountBySite
+            Public Const ViewNameShared As String = "BillingAccountBySite"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingAccountList
+            Public Const ViewNameShared As String = "BillingAccountList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

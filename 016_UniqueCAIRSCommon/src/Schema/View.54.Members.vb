@@ -1,0 +1,39 @@
+' Gap file: members that the classes of View.54.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountBalanceWithStanding
+            Public Const ViewNameShared As String = "AccountBalanceWithStanding"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountBalanceOfficialComplete
+            Public Const ViewNameShared As String = "AccountBalanceOfficialComplete"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountBalanceUnofficialComplete
+            Public Const ViewNameShared As String = "AccountBalanceUnofficialComplete"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountLastStatus
+            Public Const ViewNameShared As String = "AccountLastStatus"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

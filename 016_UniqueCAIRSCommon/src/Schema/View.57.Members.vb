@@ -1,0 +1,27 @@
+' Gap file: members that the classes of View.57.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class CircuitOnlyDetailList
+            Public Const ViewNameShared As String = "CircuitOnlyDetailList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CircuitByActiveAccount
+            Public Const ViewNameShared As String = "CircuitByActiveAccount"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CircuitByLocation
+            Public Const ViewNameShared As String = "CircuitByLocation"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,30 @@
+' Gap file: members that the classes of View.58.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class CircuitConnectivity
+            Public Const ViewNameShared As String = "CircuitConnectivity"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectivityImportDetail
+            Public Const ViewNameShared As String = "ConnectivityImportDetail"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectivityImportRawDetail
+            Public Const ViewNameShared As String = "ConnectivityImportRawDetail"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,30 @@
+' Gap file: members that the classes of View.59.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class BuildingAssignmentList
+            Public Const ViewNameShared As String = "BuildingAssignmentList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BuildingFillPercentage_Group
+            Public Const ViewNameShared As String = "BuildingFillPercentage_Group"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BuildingFillPercentage_Total
+            Public Const ViewNameShared As String = "BuildingFillPercentage_Total"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,68 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of View.62.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirNumAvailableBySwitchAndSite
+            Public Enum Fields
+                GUID
+                NumberPlanGUID
+                Directory_Number
+                Number_Type
+                Port_Number
+                SwitchGUID
+                DirectoryLineGUID
+                Originating_Type
+                Status
+                SiteGUID
+                Date_Last_Deleted
+                Months_Before_Reuse
+            End Enum
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirectoryNumberBySwitchAndSite
+            Public Enum Fields
+                GUID
+                NumberPlanGUID
+                Directory_Number
+                Number_Type
+                Port_Number
+                SwitchGUID
+                DirectoryLineGUID
+                Originating_Type
+                Status
+                SiteGUID
+                Date_Last_Deleted
+                Months_Before_Reuse
+            End Enum
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirectoryNumberBySwitchAndSiteForVoIp
+            Public Enum Fields
+                GUID
+                NumberPlanGUID
+                Directory_Number
+                Number_Type
+                Port_Number
+                SwitchGUID
+                DirectoryLineGUID
+                Originating_Type
+                Assigned_Switch
+                Status
+                SiteGUID
+                Date_Last_Deleted
+                Months_Before_Reuse
+            End Enum
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,29 @@
+' Gap file: members that the classes of View.62.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirectoryNumberBySwitchAndSite
+            Public Const ViewNameShared As String = "DirectoryNumberBySwitchAndSite"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirectoryNumberBySwitchAndSiteForVoIp
+            Public Const ViewNameShared As String = "DirectoryNumberBySwitchAndSiteForVoIp"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirNumAvailableBySwitchAndSite
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,30 @@
+' Gap file: members that the classes of View.64.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class DirectoryLinePhoneBookLookup
+            Public Const ViewNameShared As String = "DirectoryLinePhoneBookLookup"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class As5300PhoneBookLookup
+            Public Const ViewNameShared As String = "As5300PhoneBookLookup"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CiscoPhoneBookLookup
+            Public Const ViewNameShared As String = "CiscoPhoneBookLookup"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

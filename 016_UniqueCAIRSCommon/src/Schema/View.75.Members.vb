@@ -1,0 +1,30 @@
+' Gap file: members that the classes of View.75.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkPackageList
+            Public Const ViewNameShared As String = "WorkPackageList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkPackageDescriptionField
+            Public Const ViewNameShared As String = "WorkPackageDescriptionField"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PackageItemDetailList
+            Public Const ViewNameShared As String = "PackageItemDetailList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

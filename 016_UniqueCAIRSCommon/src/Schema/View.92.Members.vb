@@ -1,0 +1,47 @@
+' Gap file: members that the classes of View.92.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class SubscriberUnofficialDetail
+            Public Const ViewNameShared As String = "SubscriberUnofficialDetail"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SubscriberAccountCurrentView
+            Public Const ViewNameShared As String = "SubscriberAccountCurrentView"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SubscriberNotesView
+            Public Const ViewNameShared As String = "SubscriberNotesView"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SwitchFeaturesByPackageDetailed
+            Public Const ViewNameShared As String = "SwitchFeaturesByPackageDetailed"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SwitchFeaturesDetailed
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

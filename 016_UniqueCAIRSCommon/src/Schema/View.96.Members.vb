@@ -1,0 +1,43 @@
+' Gap file: members that the classes of View.96.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class OfficeHuntGroupMemberList
+            Public Const ViewNameShared As String = "OfficeHuntGroupMemberList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class IntercomGroupMemberView
+            Public Const ViewNameShared As String = "IntercomGroupMemberView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CallPickUpGroupMemberView
+            Public Const ViewNameShared As String = "CallPickUpGroupMemberView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class LineClassCodeFix
+            Public Const ViewNameShared As String = "LineClassCodeFix"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SwitchSpeedDialGroupView
+            Public Const ViewNameShared As String = "SwitchSpeedDialGroupView"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,22 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of View.97.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class SwitchScriptLookup
+            Public Enum Fields
+                GUID
+                SetCategory
+                SwitchType
+                ScriptTable
+                RelatedCAIRSTable
+                RelatedCAIRSField
+                Ignore_On_Changes
+                RowState
+                Needs_Original_Value
+            End Enum
+        End Class
+    End Class
+End Namespace

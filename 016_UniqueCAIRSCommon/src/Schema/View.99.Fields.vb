@@ -1,0 +1,31 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of View.99.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class TerminalAppearanceList
+            Public Enum Fields
+                Connected
+                GUID
+                ConnectionGUID
+                ConnectionPathGUID
+                BuildingGUID
+                Building_Name
+                TerminalGUID
+                Connection_Name
+                Path_Number
+                Item_Number_or_Name
+                Port
+                Binding_Post
+                FrameGUID
+                Row_Number
+                Block_Number
+                Pin_Number
+                Working
+                Reserved
+            End Enum
+        End Class
+    End Class
+End Namespace

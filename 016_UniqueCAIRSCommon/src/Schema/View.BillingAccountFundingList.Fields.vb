@@ -1,0 +1,34 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of View.BillingAccountFundingList.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingAccountFundingList
+            Public Enum Fields
+                Subscriber
+                User_Name
+                Received_Date
+                Received_Time
+                GUID
+                BillingAccountGUID
+                BilledHistoryGUID
+                UserGUID
+                Invoice_Number
+                Account_Number
+                Amount_Due
+                Amount_Submitted
+                Change_Given
+                Net_Payment
+                Check_Number
+                Check_Status
+                Payment_Location
+                Payment_Type
+                Payment_Method
+                Fiscal_Year
+                Note
+            End Enum
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,29 @@
+' Gap file: members that the classes of ViewAndFunctionSchemaDef.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkFlowWorkCenterView
+            Public Const ViewNameShared As String = "WorkFlowWorkCenterView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkFlowDataFieldsView
+            Public Const ViewNameShared As String = "WorkFlowDataFieldsView"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkFlowWorkCenterTimeFrames
+            Public Const ViewNameShared As String = "WorkFlowWorkCenterTimeFrames"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,35 @@
+' Gap file: members that the classes of ViewCALTETIXPhoneImportView.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class CALTETIXPhoneImportView
+            Public Const ViewNameShared As String = "CALTETIXPhoneImportView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CALTETIXUserWithAddressAssoc
+            Public Const ViewNameShared As String = "CALTETIXUserWithAddressAssoc"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardDirectorySingleRecord
+            Public Const ViewNameShared As String = "StandardDirectorySingleRecord"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardDirectoryList
+            Public Const ViewNameShared As String = "StandardDirectoryList"
+        End Class
+    End Class
+End Namespace

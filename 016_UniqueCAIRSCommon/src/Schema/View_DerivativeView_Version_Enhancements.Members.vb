@@ -1,0 +1,39 @@
+' Gap file: members that the classes of View_DerivativeView_Version_Enhancements.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkProjectWithManagerRef
+            Public Const ViewNameShared As String = "WorkProjectWithManagerRef"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkProjectWithManagerRefTCO
+            Public Const ViewNameShared As String = "WorkProjectWithManagerRefTCO"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConfigurationPackageListTotals
+            Public Const ViewNameShared As String = "ConfigurationPackageListTotals"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConfigurationPackagesWithCategories
+            Public Const ViewNameShared As String = "ConfigurationPackagesWithCategories"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,30 @@
+' Gap file: members that the classes of View_Schema_AccountDaysPastDue.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountLastCurrentDueDate
+            Public Const ViewNameShared As String = "AccountLastCurrentDueDate"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountDaysPastDue
+            Public Const ViewNameShared As String = "AccountDaysPastDue"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountOverdueBalance
+            Public Const ViewNameShared As String = "AccountOverdueBalance"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,35 @@
+' Gap file: members that the classes of Views.2.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class GlobalSearchAuthorizationCode
+            Public Const ViewNameShared As String = "GlobalSearchAuthorizationCode"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class GlobalSearchProfile
+            Public Const ViewNameShared As String = "GlobalSearchProfile"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class GlobalSearchUser
+            Public Const ViewNameShared As String = "GlobalSearchUser"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class GlobalSearchPhoneBook
+            Public Const ViewNameShared As String = "GlobalSearchPhoneBook"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,21 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of WorkOrderDescriptionView.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkOrderDescriptionView
+            Public Enum Fields
+                GUID
+                SiteGUID
+                Order_Number
+                Site_Name
+                Building_Name
+                Description
+                Status
+                Current_Time_Frame
+            End Enum
+        End Class
+    End Class
+End Namespace

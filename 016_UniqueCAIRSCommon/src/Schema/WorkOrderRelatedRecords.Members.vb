@@ -1,0 +1,24 @@
+' Gap file: members that the classes of WorkOrderRelatedRecords.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class WorkOrderRelatedRecords
+        Public Const TblName As String = "WorkOrderRelatedRecords"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class WorkOrderRelatedModelStates
+        Public Const TblName As String = "WorkOrderRelatedModelStates"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class WorkOrderExternalSystemSyncMain
+        Public Const TblName As String = "WorkOrderExternalSystemSyncMain"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

@@ -1,0 +1,20 @@
+' Gap file: the Fields / AdditionalFields enums that the classes of WorkProjectRMPendingApproval.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.2.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkProjectRMPendingApproval
+            Public Enum AdditionalFields
+                Site
+                Organization_Name
+                Building_Name
+                Total_Pending_Resource_Approval
+                Circuit_Name
+                Directory_Number
+                Resource_Approval_Status
+            End Enum
+        End Class
+    End Class
+End Namespace

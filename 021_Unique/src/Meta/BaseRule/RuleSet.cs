@@ -1,0 +1,10 @@
+namespace Unique.Meta.BaseRule
+{
+    /// <summary>
+    /// The metadata rules of one table, which the data layer stores in a ModelState under
+    /// "Metadata_RuleSet" and the edit controls pass on (IMetaEditControl.MetaRuleSet).
+    /// </summary>
+    public class RuleSet
+    {
+    }
+}

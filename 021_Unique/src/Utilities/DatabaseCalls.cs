@@ -1,0 +1,67 @@
+using System.Collections.Generic;
+using Unique.Lib.Model.Display;
+using Unique.Lib.NPoco;
+using Unique.Meta.Setting;
+
+namespace Unique.Utilities
+{
+    /// <summary>
+    /// Runs NPoco Sql on the product's database (CairsSqlServerDB). A "simple" query runs as it
+    /// is; ExecuteQuery and ExecuteQueries run in a transaction, so a failing statement leaves
+    /// nothing behind.
+    /// </summary>
+    public static class DatabaseCalls
+    {
+        /// <summary>Runs the statement on the given database, or on a new one; returns the rows affected.</summary>
+        public static int ExecuteSimpleQuery(Sql sql, CairsSqlServerDB db = null)
+        {
+            if (db != null)
+                return db.Execute(sql);
+            using (CairsSqlServerDB newDb = new CairsSqlServerDB())
+            {
+                return newDb.Execute(sql);
+            }
+        }
+
+        public static int ExecuteQuery(Sql sql)
+        {
+            return ExecuteQueries(new List<Sql> { sql });
+        }
+
+        /// <summary>Runs the statements in order in one transaction; returns the rows affected in all.</summary>
+        public static int ExecuteQueries(List<Sql> sqlList)
+        {
+            int rows = 0;
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            using (var transaction = db.GetTransaction())
+            {
+                foreach (Sql sql in sqlList)
+                {
+                    rows += db.Execute(sql);
+                }
+                transaction.Complete();
+            }
+            return rows;
+        }
+
+        /// <summary>Reads the rows into T; with useExtendedTimeout the command may run for the extended timeout.</summary>
+        public static List<T> GenericFetch<T>(Sql sql, bool useExtendedTimeout)
+        {
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            {
+                if (useExtendedTimeout) db.CommandTimeout = DAOSettings.CommandTimeoutExtended;
+                return db.Fetch<T>(sql);
+            }
+        }
+
+        /// <summary>The first row's value, or default(T) when there is none.</summary>
+        public static T GenericFetchFirst<T>(Sql sql, bool useExtendedTimeout)
+        {
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            {
+                if (useExtendedTimeout) db.CommandTimeout = DAOSettings.CommandTimeoutExtended;
+                return db.FirstOrDefault<T>(sql);
+            }
+        }
+    }
+}

@@ -1,0 +1,56 @@
+''' <summary>The client's record editor: the rules it applies before a record is saved.</summary>
+Public Class AddModifyDisplayControlTests
+
+    Private Shared Function NewRecord() As DataSet
+        Dim ds As New DataSet
+        Dim t As DataTable = ds.Tables.Add("Manufacturer")
+        t.Columns.Add("GUID", GetType(Guid))
+        Dim name As DataColumn = t.Columns.Add("Name", GetType(String))
+        name.AllowDBNull = False
+        name.Caption = "Manufacturer Name"
+        t.Columns.Add("Note", GetType(String))
+        t.Rows.Add(Guid.NewGuid, "  ", DBNull.Value)
+        Return ds
+    End Function
+
+    <Fact>
+    Public Sub ARecordWithAnEmptyRequiredFieldIsNotValid()
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(NewRecord(), 0, False)
+            Assert.True(amc.IsNewRecord)
+            Assert.False(amc.AllRequiredFieldsHaveValue())
+            Assert.False(amc.ValidateAMCData(False))
+
+            amc.CurrentFieldValue("Name") = "Acme"
+            Assert.True(amc.HasChanges)
+            Assert.True(amc.ValidateAMCData(False))
+            Assert.Equal("Acme", amc.CurrentFieldValue("Name"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavingARecordWithoutChangesSendsNothing()
+        Dim ds As DataSet = NewRecord()
+        ds.Tables(0).Rows(0)("Name") = "Acme"
+        ds.AcceptChanges()
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(ds, 0, False)
+            Assert.False(amc.HasChanges)
+            ' No action is run: an unknown key would fail if it were sent.
+            Assert.True(amc.Save("NoSuchAction.UPDATE", False, True))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AReadOnlyFieldIsNotChangedByTheForm()
+        Dim ds As DataSet = NewRecord()
+        ds.Tables(0).Columns("Note").ReadOnly = True
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(ds, 0, False)
+            Assert.Throws(Of InvalidOperationException)(Sub() amc.CurrentFieldValue("Note") = "x")
+            amc.CurrentFieldValue("Note", True, False, True) = "default"
+            Assert.Equal("default", amc.CurrentFieldValue("Note"))
+        End Using
+    End Sub
+
+End Class
