@@ -43,4 +43,24 @@ Public Class GridControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ACellGetsItsOwnEmptyDropDownList()
+        Using grid As New CAIRS.GridControl
+            grid.InitControl(ListData())
+            Dim band As UltraGridBand = grid.UltraGrid.DisplayLayout.Bands(0)
+            Dim columnList As New Infragistics.Win.ValueList()
+            columnList.ValueListItems.Add("North", "North")
+            band.Columns("Name").ValueList = columnList
+            Dim cell As UltraGridCell = grid.UltraGrid.Rows(0).Cells("Name")
+
+            CAIRS.Displays.BuildEmptyDropdownForCell(grid.UltraGrid, cell, True)
+
+            Dim own As Infragistics.Win.ValueList = CType(cell.ValueList, Infragistics.Win.ValueList)
+            Assert.NotSame(columnList, own)
+            Assert.Equal(0, own.ValueListItems.Count)
+            Assert.Same(columnList, grid.UltraGrid.Rows(1).Cells("Name").ValueList)
+            Assert.Equal(DBNull.Value, cell.Value)
+        End Using
+    End Sub
+
 End Class

@@ -4,6 +4,7 @@ Imports CAIRS.Code
 ''' LocalSettings reads the process's own command line (here the test runner's, which has no
 ''' client switch).
 ''' </summary>
+<Collection("User settings")>
 Public Class LocalSettingsTests
 
     <Fact>

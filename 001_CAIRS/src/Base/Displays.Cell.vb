@@ -2,8 +2,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
-''' The drop-down lists of single cells (a cell's own list, set on the cell): they build once the
-''' grid stand-in lets UltraGridCell.ValueList be set.
+''' The drop-down lists of single cells (a cell's own list, set on the cell).
 ''' </summary>
 Partial Public NotInheritable Class Displays
 

@@ -106,8 +106,8 @@ Namespace Display
 
                         With SourceSchema.DataFields
 
-                            If .Contains(Schema.Site.Fields.GUID) Then
-                                Return .Item(Schema.Site.Fields.GUID).TableName
+                            If .Contains(Schema.Site.Fields.GUID.ToString) Then
+                                Return .Item(Schema.Site.Fields.GUID.ToString).TableName
                             Else
                                 If m_primaryTblName Is Nothing Then
                                     Return String.Empty

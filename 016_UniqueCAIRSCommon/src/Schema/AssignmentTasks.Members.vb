@@ -1,27 +1,32 @@
 ' Gap file: members that the classes of AssignmentTasks.vb use and that none of their parts declares: the
 ' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
-' gives for the class where it has it, otherwise the class's own name).
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
 
 Namespace Schema
     Partial Class WorkOrderAssetReservation
+        Public Const TblName As String = "WorkOrderAssetReservation"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class WorkOrderOrgAssoc
+        Public Const TblName As String = "WorkOrderOrgAssoc"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class WorkOrderWorkCenterAssoc
+        Public Const TblName As String = "WorkOrderWorkCenterAssoc"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class OrderTroubleActivity
+        Public Const TblName As String = "OrderTroubleActivity"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

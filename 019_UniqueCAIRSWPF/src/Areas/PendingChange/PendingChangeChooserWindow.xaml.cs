@@ -2,9 +2,6 @@ using Unique.CAIRS.WPF.Util;
 using Microsoft.SqlServer.MessageBox;
 using System.Windows;
 using System.Windows.Controls;
-using Unique.Framework.PendingImport;
-using Unique.Framework.PendingImport.Model;
-using Unique.CAIRS.WPF.Element.Form;
 
 namespace Unique.CAIRS.WPF.Areas.PendingChange
 {
