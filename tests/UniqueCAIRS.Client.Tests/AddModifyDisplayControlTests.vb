@@ -53,4 +53,21 @@ Public Class AddModifyDisplayControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AResetDropDownIsLoadedAgain()
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(NewRecord(), 0, False)
+            amc.LoadDropDown("Note", False)
+            Dim first As Object = amc.GridCell("Note").Column.ValueList
+            Assert.NotNull(first)
+
+            amc.ResetDropdown("Note")
+            Assert.Null(amc.GridCell("Note").Column.ValueList)
+
+            amc.LoadDropDown("Note", False)
+            Assert.NotNull(amc.GridCell("Note").Column.ValueList)
+            Assert.NotSame(first, amc.GridCell("Note").Column.ValueList)
+        End Using
+    End Sub
+
 End Class

@@ -513,6 +513,13 @@ Partial Public Class AddModifyDisplayControl
         LoadDropDown(cell.Column.Key, forceReload)
     End Sub
 
+    ''' <summary>Drops a field's loaded drop-down list, so that the next LoadDropDown loads it again.</summary>
+    Public Sub ResetDropdown(ByVal fieldName As String)
+        Dim cell As UltraGridCell = GridCell(fieldName)
+        If cell Is Nothing Then Exit Sub
+        cell.Column.ValueList = Nothing
+    End Sub
+
 #End Region
 
 #Region "Grid events"

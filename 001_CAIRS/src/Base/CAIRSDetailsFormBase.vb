@@ -10,6 +10,9 @@ Partial Public Class CAIRSDetailsFormBase
         MyBase.New()
     End Sub
 
+    ''' <summary>True while a wait or progress dialog (Frm_WaitDialog, FrmSwitchProgressNew) is shown over the form.</summary>
+    Public Property IsDialogDisplayed As Boolean
+
     ''' <summary>The caption of the form's data in exports and print-outs.</summary>
     Public Overridable ReadOnly Property ExportCaption As String
         Get

@@ -52,8 +52,8 @@ Namespace Schema
 				' Unlike the other GUID keys in these tables, no DbFieldDefault is given for this
 				' GUID.
 				.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-				.Add(New DBField(TableName, Fields.Action_Key.ToString, True, GetType(System.String), 100, Description:=""))
-				.Add(New DBField(TableName, Fields.Action_Name.ToString, True, GetType(System.String), 100, Description:=""))
+				.Add(New DBField(TableName, Fields.Action_Key.ToString, True, GetType(System.String), 100, p_fieldDescription:=""))
+				.Add(New DBField(TableName, Fields.Action_Name.ToString, True, GetType(System.String), 100, p_fieldDescription:=""))
 
 			End With
 

@@ -84,11 +84,11 @@ Namespace Schema
 						IsKeyField:=True, FieldType:=GetType(Short),
 						FieldDefault:=DbFieldDefault.Hide))
 			' READ ONLY
-			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanView.ToString, False, FieldType:=GetType(Boolean), FieldDefault:=DbFieldDefault.Hide))
-			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanAdd.ToString, False, FieldType:=GetType(Boolean), FieldDefault:=DbFieldDefault.Hide))
-			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanEdit.ToString, False, FieldType:=GetType(Boolean), FieldDefault:=DbFieldDefault.Hide))
-			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanDelete.ToString, False, FieldType:=GetType(Boolean), FieldDefault:=DbFieldDefault.Hide))
-			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanExport.ToString, False, FieldType:=GetType(Boolean), FieldDefault:=DbFieldDefault.Hide))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanView.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Hide))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanAdd.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Hide))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanEdit.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Hide))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanDelete.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Hide))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanExport.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Hide))
 			Return m_DbFields
 		End Function
 	End Class

@@ -62,29 +62,29 @@ Namespace Schema
                                        Fields.CallRecordGUID.ToString,
                                        True,
                                        GetType(System.Guid),
-                                       DbFieldDefault:=DbFieldDefault.FromForeignKeyOrCreateNew,
-                                       Description:="The call that these charges are related to."))
+                                       p_fieldDefaultValue:=DbFieldDefault.FromForeignKeyOrCreateNew,
+                                       p_fieldDescription:="The call that these charges are related to."))
 
             m_DbFields.Add(New DBField(TableName,
                                        Fields.BilledHistoryGUID.ToString,
                                        True,
                                        GetType(System.Guid),
-                                       DbFieldDefault:=DbFieldDefault.FromForeignKeyOrCreateNew,
-                                       Description:="The bill that this call is related to."))
+                                       p_fieldDefaultValue:=DbFieldDefault.FromForeignKeyOrCreateNew,
+                                       p_fieldDescription:="The bill that this call is related to."))
 
             m_DbFields.Add(New DBField(TableName,
                                        Fields.Cost.ToString,
                                        True,
                                        GetType(System.Decimal),
-                                       DbFieldDefault:=DbFieldDefault.FromForeignKeyOrCreateNew,
-                                       Description:="The billed reimbursable cost for this call."))
+                                       p_fieldDefaultValue:=DbFieldDefault.FromForeignKeyOrCreateNew,
+                                       p_fieldDescription:="The billed reimbursable cost for this call."))
 
             m_DbFields.Add(New DBField(TableName,
                                        Fields.Mission_Funded_Cost.ToString,
                                        True,
                                        GetType(System.Decimal),
-                                       DbFieldDefault:=DbFieldDefault.FromForeignKeyOrCreateNew,
-                                       Description:="The billed mission-funded cost for this call."))
+                                       p_fieldDefaultValue:=DbFieldDefault.FromForeignKeyOrCreateNew,
+                                       p_fieldDescription:="The billed mission-funded cost for this call."))
 
             Return m_DbFields
         End Function

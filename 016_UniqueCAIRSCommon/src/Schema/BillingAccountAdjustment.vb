@@ -45,32 +45,32 @@ Partial Public Class BillingAccountAdjustment
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
 
         m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid),
-                                    strDescription:="Identifies the account that this adjustment applies to."))
+                                    p_fieldDescription:="Identifies the account that this adjustment applies to."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.BilledAssignmentGUID.ToString, False, GetType(Guid), strDescription:=""))
+        m_DbFields.Add(New DBField(TableName, Fields.BilledAssignmentGUID.ToString, False, GetType(Guid), p_fieldDescription:=""))
         m_DbFields.Add(New DBField(TableName, Fields.BilledHistoryGUID.ToString, False, GetType(Guid),
-                                   strDescription:="If this adjustment has been applied to a bill, this is a reference to the bill."))
+                                   p_fieldDescription:="If this adjustment has been applied to a bill, this is a reference to the bill."))
 
         m_DbFields.Add(New DBField(TableName, Fields.Adjustment_Amount.ToString, True, GetType(Decimal),
-                                    strDescription:="The currency amount of the adjustment."))
+                                    p_fieldDescription:="The currency amount of the adjustment."))
 
         m_DbFields.Add(New DBField(TableName, Fields.Adjustment_Date.ToString, True, GetType(DateTime),
-                                    strDescription:="The date the adjustment was made."))
+                                    p_fieldDescription:="The date the adjustment was made."))
 
         ' With a Null default, an adjustment has no type of service unless one is set.
         m_DbFields.Add(New DBField(TableName, Fields.TypeOfServiceGUID.ToString, False, GetType(Guid), , DbFieldDefault.Null,
-                                   schema:=TypeOfService.GUIDRelationship(),
-                                   strDescription:="Provides a reference to the Type of Service given for Services provided."))
+                                   TypeOfService.GUIDRelationship(),
+                                   p_fieldDescription:="Provides a reference to the Type of Service given for Services provided."))
 
         m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(Guid),
-                                   schema:=Site.GUIDRelationship(Nothing, False),
-                                   strDescription:="The related site for this adjustment."))
+                                   p_schemaRelationship:=Site.GUIDRelationship(Nothing, False),
+                                   p_fieldDescription:="The related site for this adjustment."))
 
         m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid),
-                                   schema:=OrgData.GUIDRelationship(Nothing),
-                                   strDescription:="The related organization for this adjustment."))
+                                   p_schemaRelationship:=OrgData.GUIDRelationship(Nothing),
+                                   p_fieldDescription:="The related organization for this adjustment."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Note.ToString, False, GetType(String), strDescription:="A note related to this adjustment."))
+        m_DbFields.Add(New DBField(TableName, Fields.Note.ToString, False, GetType(String), p_fieldDescription:="A note related to this adjustment."))
         Return m_DbFields
     End Function
 

@@ -23,11 +23,11 @@ Namespace Schema
 
 			m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
 
-			m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault,, descr:="The account that is associated to a call type and a reimbursable type."))
+			m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault,, p_fieldDescription:="The account that is associated to a call type and a reimbursable type."))
 
-			m_DbFields.Add(New DBField(TableName, Fields.EquipmentServiceTypeGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault,EquipmentServiceType.GUIDRelationship(""), descr:="The call type that has a different type of service for the related account."))
+			m_DbFields.Add(New DBField(TableName, Fields.EquipmentServiceTypeGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault,EquipmentServiceType.GUIDRelationship(""), p_fieldDescription:="The call type that has a different type of service for the related account."))
 
-			m_DbFields.Add(New DBField(TableName, Fields.TypeOfServiceGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault,TypeOfService.GUIDRelationship(), descr:="The type of service to use for this call type when this account gets billed."))
+			m_DbFields.Add(New DBField(TableName, Fields.TypeOfServiceGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault,TypeOfService.GUIDRelationship(), p_fieldDescription:="The type of service to use for this call type when this account gets billed."))
 
 			Return m_DbFields
 		End Function

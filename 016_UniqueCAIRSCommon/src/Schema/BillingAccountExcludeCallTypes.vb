@@ -35,15 +35,15 @@ Partial Public Class BillingAccountExcludeCallTypes
         ' Gives each setting row its own Guid key.
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
         m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid),
-                                    strDescription:="The account that is associated to a call type and a reimbursable type."))
+                                    p_fieldDescription:="The account that is associated to a call type and a reimbursable type."))
         m_DbFields.Add(New DBField(TableName, Fields.CallTypeGUID.ToString, True, GetType(Guid),
-                                   schema:=UCE_CallTypes.GUIDRelationship(Nothing),
-                                   strDescription:="The call type that has a different type of service for the related account."))
+                                   p_schemaRelationship:=UCE_CallTypes.GUIDRelationship(Nothing),
+                                   p_fieldDescription:="The call type that has a different type of service for the related account."))
 
         ' A Zero default makes a new row False, so the call type stays on the bill until this is
         ' set.
         m_DbFields.Add(New DBField(TableName, Fields.Exclude_From_Bill.ToString, True, GetType(Boolean), , DbFieldDefault.Zero,
-                                    strDescription:="Include in printed bill or not."))
+                                    p_fieldDescription:="Include in printed bill or not."))
 
         Return m_DbFields
     End Function

@@ -34,9 +34,9 @@ Partial Public Class BillingAccountOrgAssoc
 
         ' Gives the link row its own Guid key, apart from the account and organization pair.
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
-        m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid), schema:=Schema.BillingAccount.GUIDRelationship(True, Nothing)))
+        m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid), p_schemaRelationship:=Schema.BillingAccount.GUIDRelationship(True, Nothing)))
         m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, True, GetType(Guid), , DbFieldDefault.Null,
-        schema:=OrgData.GUIDRelationship(Nothing), strDescription:="Identifies the Organization."))
+        OrgData.GUIDRelationship(Nothing), p_fieldDescription:="Identifies the Organization."))
 
         Return m_DbFields
     End Function

@@ -34,9 +34,9 @@ Partial Public Class BillingAccountSiteAssoc
 
         ' Gives the link row its own Guid key, apart from the account and site pair.
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
-        m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid), schema:=Schema.BillingAccount.GUIDRelationship(True, Nothing), strDescription:="Billing Account."))
+        m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(Guid), p_schemaRelationship:=Schema.BillingAccount.GUIDRelationship(True, Nothing), p_fieldDescription:="Billing Account."))
         m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(Guid), , DbFieldDefault.Null,
-        schema:=Site.GUIDRelationship(Nothing, False), strDescription:="Identifies the Site for the Association with the Billing Account Site."))
+        Site.GUIDRelationship(Nothing, False), p_fieldDescription:="Identifies the Site for the Association with the Billing Account Site."))
 
         Return m_DbFields
     End Function

@@ -34,10 +34,10 @@ Partial Public Class BillingFundedProgram
 
         'Fields
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.NewGUID))
-        m_DbFields.Add(New DBField(TableName, Fields.Funded_Program.ToString, True, GetType(String), 100, Description:="The funded program identifier."))
+        m_DbFields.Add(New DBField(TableName, Fields.Funded_Program.ToString, True, GetType(String), 100, p_fieldDescription:="The funded program identifier."))
         ' Mission_Funded takes DbFieldDefault.Zero, so rows added without a value get that
         ' default.
-        m_DbFields.Add(New DBField(TableName, Fields.Mission_Funded.ToString, True, GetType(Boolean), 0, DbFieldDefault.Zero, Description:="Track if funded program is mission funded."))
+        m_DbFields.Add(New DBField(TableName, Fields.Mission_Funded.ToString, True, GetType(Boolean), 0, DbFieldDefault.Zero, p_fieldDescription:="Track if funded program is mission funded."))
 
         Return m_DbFields
     End Function

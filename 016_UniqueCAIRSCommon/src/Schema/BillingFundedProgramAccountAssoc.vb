@@ -55,28 +55,28 @@ Namespace Schema
         ''' </summary>
         Private Function GetFields() As Utilities.DBFieldCollection
             m_DbFields = New Utilities.DBFieldCollection
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.None))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.FundedProgramGUID.ToString, True, GetType(System.Guid), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Blank, dbRelationship:=BillingFundedProgram.GUIDRelationship(), dbDescription:="The funded program that the billing account is related to."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.None))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.FundedProgramGUID.ToString, True, GetType(System.Guid), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Blank, p_schemaRelationship:=BillingFundedProgram.GUIDRelationship(), p_fieldDescription:="The funded program that the billing account is related to."))
             ' Each account may be linked only once (see the unique constraint in
             ' CreateTableConstraints), so the dropdown hides accounts that are already linked.
-            Dim accountField As New Utilities.DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(System.Guid), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Blank, dbRelationship:=BillingAccount.GUIDRelationship(False, Nothing), dbDescription:="The billing account that is under the related funded program.")
+            Dim accountField As New Utilities.DBField(TableName, Fields.BillingAccountGUID.ToString, True, GetType(System.Guid), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Blank, p_schemaRelationship:=BillingAccount.GUIDRelationship(False, Nothing), p_fieldDescription:="The billing account that is under the related funded program.")
             accountField.DropdownManager = New BillingAccountDropDownManager
             accountField.DropdownManager.DropDownExcludeUsedData = True
             m_DbFields.Add(accountField)
 
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Funds_Center.ToString, False, GetType(String), dbFieldSize:=50, dbDescription:="A code that identifies the Funds Center used in another accounting system."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Fund.ToString, False, GetType(String), dbFieldSize:=50, dbDescription:="A code that identifies the Fund used in another accounting system."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Functional_Area.ToString, False, GetType(String), dbFieldSize:=50, dbDescription:="A code that identifies the Functional Area used in another accounting system."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Fund_Status_Information.ToString, False, GetType(String), dbFieldSize:=50, dbDescription:="General Information on the status of a fund."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Additional_Fund_Information.ToString, False, GetType(String), dbFieldSize:=0, dbDescription:="Additional information about the funded program account."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Distribution_FA.ToString, False, GetType(String), dbFieldSize:=50, dbDescription:="A code that identifies the Distribution FA used in another accounting system."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Funds_Center.ToString, False, GetType(String), 50, p_fieldDescription:="A code that identifies the Funds Center used in another accounting system."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Fund.ToString, False, GetType(String), 50, p_fieldDescription:="A code that identifies the Fund used in another accounting system."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Functional_Area.ToString, False, GetType(String), 50, p_fieldDescription:="A code that identifies the Functional Area used in another accounting system."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Fund_Status_Information.ToString, False, GetType(String), 50, p_fieldDescription:="General Information on the status of a fund."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Additional_Fund_Information.ToString, False, GetType(String), 0, p_fieldDescription:="Additional information about the funded program account."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Distribution_FA.ToString, False, GetType(String), 50, p_fieldDescription:="A code that identifies the Distribution FA used in another accounting system."))
             ' Allotment and Available_Allotment are required and default to zero, so a new link
             ' starts with no funds rather than null.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Allotment.ToString, True, GetType(Decimal), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Zero, dbDescription:="The total funds allocated to this account."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Available_Allotment.ToString, True, GetType(Decimal), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Zero, dbDescription:="The total funds available to this account at the time that the funding was last updated."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Allotment.ToString, True, GetType(Decimal), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Zero, p_fieldDescription:="The total funds allocated to this account."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Available_Allotment.ToString, True, GetType(Decimal), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Zero, p_fieldDescription:="The total funds available to this account at the time that the funding was last updated."))
             ' Optional. Bills run after this date are the ones to apply against
             ' Available_Allotment.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Funding_Updated_Date.ToString, False, GetType(System.DateTime), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Blank, dbDescription:="The date that the funds totals were last updated.  This information is used to determine which bills have run since that date and should be applied to the account balance."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Funding_Updated_Date.ToString, False, GetType(System.DateTime), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Blank, p_fieldDescription:="The date that the funds totals were last updated.  This information is used to determine which bills have run since that date and should be applied to the account balance."))
 
             Return m_DbFields
         End Function

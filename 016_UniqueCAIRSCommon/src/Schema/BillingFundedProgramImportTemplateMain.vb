@@ -54,17 +54,17 @@ Namespace Schema
         End Property
         Private Function GetFields() As Utilities.DBFieldCollection
             m_DbFields = New Utilities.DBFieldCollection
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.None))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Template_Name.ToString, True, GetType(System.String), dbFieldSize:=255, dbDescription:="A name for the template that identifies the data being imported."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.None))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Template_Name.ToString, True, GetType(System.String), 255, p_fieldDescription:="A name for the template that identifies the data being imported."))
             ' The enum dropdown lists the ImportType members. Any stored value must fit a Byte.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Import_Type.ToString, True, GetType(System.Byte), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Blank, dbDescription:="The type of data being imported.", dbDropdownManager:=New Utilities.DBField.EnumDropdownManagerClass(Of ImportType)))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Model_File_Path.ToString, True, GetType(System.String), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Blank, dbDescription:="The path and file name of the file that was used to create this template."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Import_Type.ToString, True, GetType(System.Byte), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Blank, p_fieldDescription:="The type of data being imported.", p_dropdownClass:=New Utilities.DBField.EnumDropdownManagerClass(Of ImportType)))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Model_File_Path.ToString, True, GetType(System.String), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Blank, p_fieldDescription:="The path and file name of the file that was used to create this template."))
             ' Optional. A Byte caps the skip count at 0 to 255.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Rows_Before_Header.ToString, False, GetType(System.Byte), dbFieldSize:=0, dbDescription:="The number of rows above the header row that need to be skipped, up to 255."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Rows_Before_Header.ToString, False, GetType(System.Byte), 0, p_fieldDescription:="The number of rows above the header row that need to be skipped, up to 255."))
             ' Required flag. A disabled template stays in the table but is not used for imports.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Disabled.ToString, True, GetType(System.Boolean), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Blank, dbDescription:="If True, then this Template will not be used when importing data."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Disabled.ToString, True, GetType(System.Boolean), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Blank, p_fieldDescription:="If True, then this Template will not be used when importing data."))
             ' Optional Int16 and 1-based: 1 is the leftmost worksheet of an xlsx file.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sheet_Number.ToString, False, GetType(System.Int16), dbFieldSize:=0, dbDefault:=Utilities.DbFieldDefault.Blank, dbDescription:="If the media type is xlsx, then this is the number of the worksheet, starting with 1 and counting from left to right."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sheet_Number.ToString, False, GetType(System.Int16), 0, p_fieldDefaultValue:=Utilities.DbFieldDefault.Blank, p_fieldDescription:="If the media type is xlsx, then this is the number of the worksheet, starting with 1 and counting from left to right."))
 
             Return m_DbFields
         End Function

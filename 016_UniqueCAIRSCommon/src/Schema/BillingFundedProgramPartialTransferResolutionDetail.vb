@@ -38,21 +38,21 @@ Namespace Schema
             ' enum member changes both, so they stay in step.
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
             m_DbFields.Add(New DBField(TableName, Fields.TransferResolutionMainGUID.ToString, True, GetType(Guid), 0, Unique.Utilities.DbFieldDefault.DataEntry, _
-                                      strDescription:="Relates back to the main transfer resolution record so that transfers can be easily be grouped together into reports."))
+                                      p_fieldDescription:="Relates back to the main transfer resolution record so that transfers can be easily be grouped together into reports."))
             m_DbFields.Add(New DBField(TableName, Fields.Historical_Account_Number.ToString, True, GetType(String), 255, Unique.Utilities.DbFieldDefault.DataEntry, _
-                                      strDescription:="The billing account that the transfer resolution was for."))
+                                      p_fieldDescription:="The billing account that the transfer resolution was for."))
             ' The historical GUIDs get indexes but no foreign key. These rows keep their values
             ' after the original account or funded program is gone.
             m_DbFields.Add(New DBField(TableName, Fields.HistoricalBillingAccountGUID.ToString, True, GetType(Guid), 0, Unique.Utilities.DbFieldDefault.DataEntry, _
-                                      strDescription:="Historical reference to the original account.  Can be used for joining if the original account still exists."))
+                                      p_fieldDescription:="Historical reference to the original account.  Can be used for joining if the original account still exists."))
             m_DbFields.Add(New DBField(TableName, Fields.Historical_Funded_Program.ToString, True, GetType(String), 255, Unique.Utilities.DbFieldDefault.DataEntry, _
-                                      strDescription:="The funded program that the transfer resolution was for."))
+                                      p_fieldDescription:="The funded program that the transfer resolution was for."))
             m_DbFields.Add(New DBField(TableName, Fields.HistoricalBillingFundedProgramGUID.ToString, True, GetType(Guid), 0, Unique.Utilities.DbFieldDefault.DataEntry, _
-                                      strDescription:="Historical reference to the original funded program.  Can be used for joining if the original account still exists."))
+                                      p_fieldDescription:="Historical reference to the original funded program.  Can be used for joining if the original account still exists."))
             m_DbFields.Add(New DBField(TableName, Fields.Total_Account_Resolved_Cost.ToString, True, GetType(Decimal), 0, Unique.Utilities.DbFieldDefault.DataEntry, _
-                                      strDescription:="The total cost resolved for this transfer."))
+                                      p_fieldDescription:="The total cost resolved for this transfer."))
             m_DbFields.Add(New DBField(TableName, Fields.Total_Account_Foreign_Currency_Resolved_Cost.ToString, False, GetType(Decimal), 0, Unique.Utilities.DbFieldDefault.DataEntry, _
-                                      strDescription:="The total cost resolved for this transfer, in foreign currency."))
+                                      p_fieldDescription:="The total cost resolved for this transfer, in foreign currency."))
 
             Return m_DbFields
         End Function

@@ -62,16 +62,16 @@ Partial Public Class BillingPeriod
         m_DbFields = New Utilities.DBFieldCollection
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString(), True, GetType(System.Guid)))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Start_Date.ToString(), True, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The starting Date Of this billing period."))
+            , p_fieldDescription:="The starting Date Of this billing period."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_End_Date.ToString(), True, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The ending Date Of this billing period."))
+            , p_fieldDescription:="The ending Date Of this billing period."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.FiscalYearGUID.ToString(), False, GetType(Guid), 0, Utilities.DbFieldDefault.CurrentDate _
-           , RelationShip:=BillingFiscalYear.GUIDRelationship, Descriptions:="The fiscal year reference, using the Fiscal Year table."))
+           , BillingFiscalYear.GUIDRelationship, p_fieldDescription:="The fiscal year reference, using the Fiscal Year table."))
 
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Email_Request_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-   , Descriptions:="The date email billing period action was taken."))
+   , p_fieldDescription:="The date email billing period action was taken."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Email_Sent_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-, Descriptions:="The date email was sent or attempted for customer codes related to billing period."))
+, p_fieldDescription:="The date email was sent or attempted for customer codes related to billing period."))
 
         Return m_DbFields
     End Function
@@ -213,54 +213,54 @@ Partial Public Class BillingPeriodRun
         m_DbFields = New Utilities.DBFieldCollection
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString(), True, GetType(System.Guid)))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.BillingPeriodGUID.ToString(), True, GetType(System.Guid), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The billing period that this billing run is under."))
+            , p_fieldDescription:="The billing period that this billing run is under."))
         ' The run type is stored as a Byte and edited through a dropdown over BillingRunType.
         ' Every value of that enum must fit in 0 to 255.
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Type.ToString(), True, GetType(Byte), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The type of this billing period.  A primary bill cannot be duplicated And must come after the previous billing period in the fiscal year.  A transfer bill Is designed for corrections, can be issued at any time, And can be duplicated as needed." _
-            , DropdownManager:=New Utilities.DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodRun.BillingRunType)))
+            , p_fieldDescription:="The type of this billing period.  A primary bill cannot be duplicated And must come after the previous billing period in the fiscal year.  A transfer bill Is designed for corrections, can be issued at any time, And can be duplicated as needed." _
+            , p_dropdownClass:=New Utilities.DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodRun.BillingRunType)))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Creation_Date.ToString(), True, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The date and time that this billing period was created."))
+            , p_fieldDescription:="The date and time that this billing period was created."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Completion_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The date and time that this billing period was completed."))
+            , p_fieldDescription:="The date and time that this billing period was completed."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Commit_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="Having the commit date set indicates that these charges are accounted for in the Available Allotment in the related funded program record." _
+            , p_fieldDescription:="Having the commit date set indicates that these charges are accounted for in the Available Allotment in the related funded program record." _
             & "The commit date gets set by the following actions:  The Status of Funded for all funded programs gets imported.  The user commits the billing period from cairs.net, which also updates the Available Allotment."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Release_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The date and time that this billing period was released."))
+            , p_fieldDescription:="The date and time that this billing period was released."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Finalize_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The date and time that this billing period was available after it was released.  Before the billing period is available, all of the charges related to that billing period must be transferred from the active tables to the released tables."))
+            , p_fieldDescription:="The date and time that this billing period was available after it was released.  Before the billing period is available, all of the charges related to that billing period must be transferred from the active tables to the released tables."))
 
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorInvoiceGUID.ToString(), False, GetType(System.Guid), 0, Utilities.DbFieldDefault.CurrentDate _
-            , Descriptions:="The Vendor Invoice to be billed, if only billing a single invoice."))
+            , p_fieldDescription:="The Vendor Invoice to be billed, if only billing a single invoice."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Effective_Date_For_Exchange_Rate.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-              , Descriptions:="The effective date that determines the exchange rate that is applied.  If not provided, the creation date of the billing run is used."))
+              , p_fieldDescription:="The effective date that determines the exchange rate that is applied.  If not provided, the creation date of the billing run is used."))
         ' The description is built from the enum name, so it stays correct if
         ' Effective_Date_For_Exchange_Rate is renamed.
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Exchange_Rate_Applied_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-   , Descriptions:=String.Format("Used to determine if the {0} has been applied or not.  ", Fields.Effective_Date_For_Exchange_Rate.ToString()) _
+   , p_fieldDescription:=String.Format("Used to determine if the {0} has been applied or not.  ", Fields.Effective_Date_For_Exchange_Rate.ToString()) _
    & String.Format("If this date is blank, and the {0} is not, then the newer rate has not been applied yet.  ", Fields.Effective_Date_For_Exchange_Rate.ToString()) _
    & "When complete, this will be the date and time that the updated rates were applied."))
 
 
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Bill_To_Default_Account.ToString(), False, GetType(Boolean), 0, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Used to track if entire bill was was applied to default account for that fiscal year."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Bill_To_Default_Account.ToString(), False, GetType(Boolean), 0, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Used to track if entire bill was was applied to default account for that fiscal year."))
 
         ' This is the only field here with a SetFalse default, so new rows start with no errors
         ' flagged. The length argument is left out, unlike the 0 passed elsewhere.
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.BillingRunHasErrors.ToString(), True, GetType(Boolean), , Utilities.DbFieldDefault.SetFalse, Descriptions:="Used to track is a billing run has errors."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.BillingRunHasErrors.ToString(), True, GetType(Boolean), , Utilities.DbFieldDefault.SetFalse, p_fieldDescription:="Used to track is a billing run has errors."))
         ' Each of the ten Misc columns is a free text string limited to 255.
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_1.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_2.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_3.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_4.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_5.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_6.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_7.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_8.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_9.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_10.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, Descriptions:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_1.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_2.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_3.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_4.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_5.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_6.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_7.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_8.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_9.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_10.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Global_Report_Process_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
-       , Descriptions:="The date and time that global Report had file created on server and email attempted."))
+       , p_fieldDescription:="The date and time that global Report had file created on server and email attempted."))
 
 
         Return m_DbFields

@@ -47,94 +47,94 @@ Partial Public Class BillingPeriodAggregate_Details
         ' This is the only column tied by a real constraint, through BillingPeriodRun.RelateToGUID
         ' in CreateForeignKeyConstraints.
         m_DbFields.Add(New DBField(TableName, Fields.BillingRunGUID.ToString, True, GetType(Guid),,
-            Description:="Relates to the billing period that this sub-total is a part of."))
+            p_fieldDescription:="Relates to the billing period that this sub-total is a part of."))
         ' The length is read from the related table's field, so text copied from there fits.
         ' Changing that table's length changes this column too.
         m_DbFields.Add(New DBField(TableName, Fields.Customer_Code.ToString, False, GetType(String), Rel.CustomerCode(BillingCustomerCode.Fields.Customer_Code).MaxLength,
-            Description:="The customer code that manages the account that incurred these charges."))
+            p_fieldDescription:="The customer code that manages the account that incurred these charges."))
         m_DbFields.Add(New DBField(TableName, Fields.Item_Number_or_Name.ToString, False, GetType(String), 255,
-            Description:="Provides the Assignment Name."))
+            p_fieldDescription:="Provides the Assignment Name."))
         m_DbFields.Add(New DBField(TableName, Fields.Invoice_Number.ToString, False, GetType(String), 255,
-             Description:="Provides the Invoice Number."))
+             p_fieldDescription:="Provides the Invoice Number."))
         m_DbFields.Add(New DBField(TableName, Fields.Invoice_Date.ToString, False, GetType(Date),
-             Description:="Provides the Invoice Date."))
+             p_fieldDescription:="Provides the Invoice Date."))
         ' Stored as a Byte, so every ItemType value must lie in 0 to 255.
         m_DbFields.Add(New DBField(TableName, Fields.Item_Type.ToString, False, GetType(Byte),
-            Description:="Provides the Assignment Type.") With {
+            p_fieldDescription:="Provides the Assignment Type.") With {
             .DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.BilledAssignment.ItemType))})
         m_DbFields.Add(New DBField(TableName, Fields.Call_Type.ToString, False, GetType(String), 100,
-             Description:="The call type associated with this call."))
+             p_fieldDescription:="The call type associated with this call."))
         m_DbFields.Add(New DBField(TableName, Fields.Vendor_Name.ToString, False, GetType(String), Rel.Vendor(Vendor.Fields.Vendor_Name).MaxLength,
-            Description:="The vendor that provided the equipment or services related to these charges."))
+            p_fieldDescription:="The vendor that provided the equipment or services related to these charges."))
         m_DbFields.Add(New DBField(TableName, Fields.Organization_Name.ToString, False, GetType(String), Rel.Org(OrgData.Fields.Organization_Name).MaxLength,
-            Description:="The organization that incurred these charges."))
+            p_fieldDescription:="The organization that incurred these charges."))
         m_DbFields.Add(New DBField(TableName, Fields.Tariff.ToString, False, GetType(String), 255,
-            Description:="The name for the taxes or duty to be paid as it relates to this cell phone."))
+            p_fieldDescription:="The name for the taxes or duty to be paid as it relates to this cell phone."))
         m_DbFields.Add(New DBField(TableName, Fields.Total_Amount.ToString, True, GetType(Decimal),
-            Description:="The total amount billed."))
+            p_fieldDescription:="The total amount billed."))
         m_DbFields.Add(New DBField(TableName, Fields.Has_Detail.ToString, True, GetType(Boolean),
-            Description:="Determines whether or not a summary item has call detail."))
+            p_fieldDescription:="Determines whether or not a summary item has call detail."))
         m_DbFields.Add(New DBField(TableName, Fields.VendorGUID.ToString, False, GetType(Guid),,
-            Description:="A historical reference to the related vendor.  The related record may not exist anymore."))
+            p_fieldDescription:="A historical reference to the related vendor.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid),,
-            Description:="A historical reference to the related organization.  The related record may not exist anymore."))
+            p_fieldDescription:="A historical reference to the related organization.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, False, GetType(Guid),,
-            Description:="A historical reference to the related customer code.  The related record may not exist anymore."))
+            p_fieldDescription:="A historical reference to the related customer code.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.Site.ToString, False, GetType(String), Rel.Site(Site.Fields.Site).MaxLength,
-            Description:="The site that relates to the billing information for these charges."))
+            p_fieldDescription:="The site that relates to the billing information for these charges."))
         m_DbFields.Add(New DBField(TableName, Fields.Funded_Program.ToString, False, GetType(String), Rel.FundedProgram(BillingFundedProgram.Fields.Funded_Program).MaxLength,
-            Description:="The funded program that will provide funding for these charges."))
+            p_fieldDescription:="The funded program that will provide funding for these charges."))
         ' This calls DBFieldItem by name; the other lookups reach the same member through the
         ' default property.
         m_DbFields.Add(New DBField(TableName, Fields.Account_Number.ToString, False, GetType(String), Rel.BillingAccount.DBFieldItem(BillingAccount.Fields.Account_Number).MaxLength,
-            Description:="The account that incurred these charges."))
+            p_fieldDescription:="The account that incurred these charges."))
         m_DbFields.Add(New DBField(TableName, Fields.Exchange_Rate_Type.ToString, False, GetType(String), 255,
-             Description:="The type of the exchange rate used for billing."))
+             p_fieldDescription:="The type of the exchange rate used for billing."))
         m_DbFields.Add(New DBField(TableName, Fields.Billing_Currency.ToString, False, GetType(String), 255,
-             Description:="The name of the currency exchange rate used for billing."))
+             p_fieldDescription:="The name of the currency exchange rate used for billing."))
         m_DbFields.Add(New DBField(TableName, Fields.Type_of_Service_ID.ToString, False, GetType(String), Rel.TypeOfService(TypeOfService.Fields.Type_of_Service_ID).MaxLength,
-             Description:="The Type of Service ID that identifies the cost center for these charges."))
+             p_fieldDescription:="The Type of Service ID that identifies the cost center for these charges."))
         ' Stored as a Byte, so BillingActionType values must lie in 0 to 255. This uses the
         ' generic enum dropdown, while Item_Type and ChargeType pass the enum type instead.
         m_DbFields.Add(New DBField(TableName, Fields.Billing_Action_Type.ToString, True, GetType(Byte),
-             DropdownManager:=New DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodAggregate.BillingActionType),
-             Description:="The category of cost that was billed."))
+             p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodAggregate.BillingActionType),
+             p_fieldDescription:="The category of cost that was billed."))
         ' Stored as a Byte, so CostType values must lie in 0 to 255.
         m_DbFields.Add(New DBField(TableName, Fields.Cost_Type.ToString, True, GetType(Byte),
-            DropdownManager:=New DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodAggregate.CostType),
-            Description:="The type of cost that was billed."))
+            p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodAggregate.CostType),
+            p_fieldDescription:="The type of cost that was billed."))
 
         ' This is the only field given a zero default; the others state none or leave it out. The
         ' ChargeType enum comes from BilledAssignmentAccounts, not from this table's own DTO.
         m_DbFields.Add(New DBField(TableName, Fields.ChargeType.ToString, True, GetType(Byte), , DbFieldDefault.Zero,
-            Description:="Charge Type of billing") With {
+            p_fieldDescription:="Charge Type of billing") With {
             .DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.BilledAssignmentAccounts.ChargeType))})
 
         m_DbFields.Add(New DBField(TableName, Fields.Is_Mission_Funded.ToString, True, GetType(Boolean),
-            Description:="Determines whether or not the charges were mission-funded."))
+            p_fieldDescription:="Determines whether or not the charges were mission-funded."))
         m_DbFields.Add(New DBField(TableName, Fields.Foreign_Currency_Total_Amount.ToString, False, GetType(Decimal),
-             Description:="The total amount billed, in foreign currency."))
+             p_fieldDescription:="The total amount billed, in foreign currency."))
         m_DbFields.Add(New DBField(TableName, Fields.Exchange_Rate.ToString, False, GetType(Decimal),
-             Description:="The exchange rate used for billing."))
+             p_fieldDescription:="The exchange rate used for billing."))
         m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(Guid),,
-             Description:="A historical reference to the related site.  The related record may not exist anymore."))
+             p_fieldDescription:="A historical reference to the related site.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.BillingFundedProgramGUID.ToString, True, GetType(Guid),,
-             Description:="A historical reference to the related funded program.  The related record may not exist anymore."))
+             p_fieldDescription:="A historical reference to the related funded program.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.FundedAccountAssocGUID.ToString, False, GetType(Guid),,
-             Description:="A historical reference to the related account associated to the related funded program.  The related record may not exist anymore."))
+             p_fieldDescription:="A historical reference to the related account associated to the related funded program.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString, False, GetType(Guid),,
-             Description:="A historical reference to the related billing account.  The related record may not exist anymore."))
+             p_fieldDescription:="A historical reference to the related billing account.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.TypeOfServiceGUID.ToString, False, GetType(Guid),,
-             Description:="A historical reference to the related type of service.  The related record may not exist anymore."))
+             p_fieldDescription:="A historical reference to the related type of service.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.VendorInvoiceGUID.ToString, False, GetType(Guid),,
-             Description:="Reference to the Vendor Invoice."))
+             p_fieldDescription:="Reference to the Vendor Invoice."))
 
         m_DbFields.Add(New DBField(TableName, Fields.ExchangeRateTypeGUID.ToString, False, GetType(Guid),,
-            Description:="A historical reference to the related exhange rate type.  The related record may not exist anymore."))
+            p_fieldDescription:="A historical reference to the related exhange rate type.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.CurrencyExchangeRateMainGUID.ToString, False, GetType(Guid),,
-            Description:="A historical reference to the currency exhange rate.  The related record may not exist anymore."))
+            p_fieldDescription:="A historical reference to the currency exhange rate.  The related record may not exist anymore."))
         m_DbFields.Add(New DBField(TableName, Fields.CurrencyExchangeRateDetailGUID.ToString, False, GetType(Guid),,
-            Description:="A historical reference to the currency exhange rate value used during billing.  The related record may not exist anymore."))
+            p_fieldDescription:="A historical reference to the currency exhange rate value used during billing.  The related record may not exist anymore."))
 
 
         Return m_DbFields

@@ -35,11 +35,11 @@ Partial Public Class BillingPeriodEmail
 
         'Fields
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.NewGUID))
-        m_DbFields.Add(New DBField(TableName, Fields.BillingPeriodGUID.ToString, True, GetType(Guid), Description:="Reference to the Billing Period the email log belongs to."))
+        m_DbFields.Add(New DBField(TableName, Fields.BillingPeriodGUID.ToString, True, GetType(Guid), p_fieldDescription:="Reference to the Billing Period the email log belongs to."))
         ' Only CustomerCodeGUID carries a field-level relationship. The billing period link exists
         ' only as the foreign key in CreateForeignKeyConstraints.
-        m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, False, GetType(Guid), Relationship:=BillingCustomerCode.GUIDRelationship, Description:="Reference to the Customer Code the email log belongs to."))
-        m_DbFields.Add(New DBField(TableName, Fields.Log_Message.ToString, False, GetType(String), Description:="Email Log"))
+        m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, False, GetType(Guid), p_schemaRelationship:=BillingCustomerCode.GUIDRelationship, p_fieldDescription:="Reference to the Customer Code the email log belongs to."))
+        m_DbFields.Add(New DBField(TableName, Fields.Log_Message.ToString, False, GetType(String), p_fieldDescription:="Email Log"))
 
         Return m_DbFields
     End Function

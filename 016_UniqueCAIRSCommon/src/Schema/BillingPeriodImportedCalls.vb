@@ -89,195 +89,195 @@ Namespace Schema
 			m_DbFields = New Utilities.DBFieldCollection()
 
 			' GUID has no default value, so every inserted row needs its GUID supplied.
-			m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid), DefaultValueEnum:=DBFieldDefault.None))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DBFieldDefault.None))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.BillingRunGUID.ToString, True, GetType(Guid),
-				Desc:="Reference to the billing period that this call was billed in."))
+				p_fieldDescription:="Reference to the billing period that this call was billed in."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Call_Date_and_Time.ToString, True, GetType(Date),
-				Desc:="The date and time that the call was made."))
+				p_fieldDescription:="The date and time that the call was made."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Extension.ToString, True, GetType(String), Width:=40,
-				Desc:="The extension billed for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Extension.ToString, True, GetType(String), 40,
+				p_fieldDescription:="The extension billed for this call."))
 
 			' Stored as a Byte, and the dropdown limits it to BilledAssignment.ItemType values.
 			' Its default is zero.
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Item_Type.ToString, False, GetType(Byte), DefaultValueEnum:=DBFieldDefault.Zero, Desc:="The type of item that is responsible for the imported charge.") With {
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Item_Type.ToString, False, GetType(Byte), p_fieldDefaultValue:=DBFieldDefault.Zero, p_fieldDescription:="The type of item that is responsible for the imported charge.") With {
 				.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.BilledAssignment.ItemType))})
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Commercial_Number.ToString, False, GetType(String), Width:=40,
-				Desc:="The commercial number related to the extension billed for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Commercial_Number.ToString, False, GetType(String), 40,
+				p_fieldDescription:="The commercial number related to the extension billed for this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Called_Number.ToString, False, GetType(String), Width:=40,
-				Desc:="The number that called or was called by the extension."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Called_Number.ToString, False, GetType(String), 40,
+				p_fieldDescription:="The number that called or was called by the extension."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Auth_Code.ToString, False, GetType(String), Width:=255,
-				Desc:="The Auth Code that was used when this call was made."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Auth_Code.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The Auth Code that was used when this call was made."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Call_Type.ToString, False, GetType(String), Width:=255,
-				Desc:="The call type associated with this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Call_Type.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The call type associated with this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Country.ToString, False, GetType(String), Width:=255,
-				Desc:="The country related to this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Country.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The country related to this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.State.ToString, False, GetType(String), Width:=255,
-				Desc:="The state related to this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.State.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The state related to this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.City.ToString, False, GetType(String), Width:=255,
-				Desc:="The city related to this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.City.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The city related to this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Duration_In_Seconds.ToString, False, GetType(Long),
-				Desc:="The call duration in seconds."))
+				p_fieldDescription:="The call duration in seconds."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Data_Usage_In_KB.ToString, False, GetType(Double),
-				Desc:="The data usage for the call, rounded to KB (kilobytes)"))
+				p_fieldDescription:="The data usage for the call, rounded to KB (kilobytes)"))
 
 			' Money columns (Cost, Foreign_Currency_Cost, Exchange_Rate) use Decimal so amounts
 			' don't pick up binary floating-point rounding. Data usage is a measurement and uses
 			' Double.
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Cost.ToString, True, GetType(Decimal),
-				Desc:="The local currency cost of this call."))
+				p_fieldDescription:="The local currency cost of this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Foreign_Currency_Cost.ToString, False, GetType(Decimal),
-				Desc:="The foreign currency cost of this call."))
+				p_fieldDescription:="The foreign currency cost of this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Tariff.ToString, False, GetType(String), Width:=255,
-				Desc:="The name for the taxes or duty to be paid as it relates to this charge. This could also be a calling plan that relates to this charge."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Tariff.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The name for the taxes or duty to be paid as it relates to this charge. This could also be a calling plan that relates to this charge."))
 
 			' Stored as a Byte, and its values come from the BilledAssignmentAccounts.ChargeType
 			' enum.
-			m_DbFields.Add(New DBField(Me.TableName, Fields.ChargeType.ToString, True, GetType(Byte), Desc:="Charge Type for billed charges", DefaultValueEnum:=DBFieldDefault.NullableOrEmpryGuidOrEmptyorZeroOrFalse) With {
+			m_DbFields.Add(New DBField(Me.TableName, Fields.ChargeType.ToString, True, GetType(Byte), p_fieldDescription:="Charge Type for billed charges", p_fieldDefaultValue:=DBFieldDefault.NullableOrEmpryGuidOrEmptyorZeroOrFalse) With {
 				.DropdownManager = New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType))})
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Site.ToString, False, GetType(String), Width:=255,
-				Desc:="The name of the site at the time of billing."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Site.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The name of the site at the time of billing."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Account_Number.ToString, False, GetType(String), Width:=255,
-				Desc:="The account number billed for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Account_Number.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The account number billed for this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Customer_Code.ToString, False, GetType(String), Width:=255,
-				Desc:="The customer code billed for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Customer_Code.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The customer code billed for this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Funded_Program.ToString, False, GetType(String), Width:=255,
-				Desc:="The funded program that the funds came from."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Funded_Program.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The funded program that the funds came from."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Organization_Name.ToString, False, GetType(String), Width:=255,
-				Desc:="The name of the organization billed for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Organization_Name.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The name of the organization billed for this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Organization_Path.ToString, False, GetType(String),
-				Desc:="The full organization path billed for this call."))
+				p_fieldDescription:="The full organization path billed for this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Subscriber_Name.ToString, False, GetType(String), Width:=255,
-				Desc:="The name of the subscriber billed for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Subscriber_Name.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The name of the subscriber billed for this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Name.ToString, True, GetType(String), Width:=255,
-				Desc:="The name of the vendor that billed for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Name.ToString, True, GetType(String), 255,
+				p_fieldDescription:="The name of the vendor that billed for this call."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Invoice_Number.ToString, True, GetType(String), Width:=255,
-				Desc:="The Invoice Number that this call was billed from."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Invoice_Number.ToString, True, GetType(String), 255,
+				p_fieldDescription:="The Invoice Number that this call was billed from."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Invoice_Date.ToString, True, GetType(Date),
-				Desc:="The date of the Invoice that this call charge was billed from."))
+				p_fieldDescription:="The date of the Invoice that this call charge was billed from."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Customer_Number.ToString, False, GetType(String), Width:=255,
-				Desc:="The Customer Number that the call was billed to."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Customer_Number.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The Customer Number that the call was billed to."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Exchange_Rate_Type.ToString, False, GetType(String), Width:=255,
-				Desc:="The type of the exchange rate used for billing."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Exchange_Rate_Type.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The type of the exchange rate used for billing."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Billing_Currency.ToString, False, GetType(String), Width:=255,
-				Desc:="The name of the currency exchange rate used for billing."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Billing_Currency.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The name of the currency exchange rate used for billing."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Exchange_Rate.ToString, False, GetType(Decimal),
-				Desc:="The exchange rate used for billing."))
+				p_fieldDescription:="The exchange rate used for billing."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Is_Mission_Funded.ToString, True, GetType(Boolean),
-				Desc:="Determines if the cost is mission funded or not.", DefaultValueEnum:=DBFieldDefault.NullableOrEmpryGuidOrEmptyorZeroOrFalse))
+				p_fieldDescription:="Determines if the cost is mission funded or not.", p_fieldDefaultValue:=DBFieldDefault.NullableOrEmpryGuidOrEmptyorZeroOrFalse))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Type_of_Service_ID.ToString, False, GetType(String), Width:=255,
-				Desc:="The type of service ID for this call."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Type_of_Service_ID.ToString, False, GetType(String), 255,
+				p_fieldDescription:="The type of service ID for this call."))
 
 			' This uses the generic enum dropdown manager, where other columns use
 			' DropdownManagerClass. The values are defined by
 			' BillingPeriodAggregate.BillingActionType.
 			m_DbFields.Add(New DBField(Me.TableName, Fields.BillingActionType.ToString, True, GetType(Byte),
-				DropdownManager:=New DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodAggregate.BillingActionType),
-				Desc:="The billing action for this call record.  Defined by the BillingActionType in the BillingPeriodAggregate table."))
+				p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of DTO.Table.BillingPeriodAggregate.BillingActionType),
+				p_fieldDescription:="The billing action for this call record.  Defined by the BillingActionType in the BillingPeriodAggregate table."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.VendorInvoiceGUID.ToString, True, GetType(Guid),
-				Desc:="A historical reference to the invoice that this call was imported from."))
+				p_fieldDescription:="A historical reference to the invoice that this call was imported from."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.TypeOfServiceGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the original type of service for this call."))
+				p_fieldDescription:="A historical reference to the original type of service for this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.VendorGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the vendor that billed for this call."))
+				p_fieldDescription:="A historical reference to the vendor that billed for this call."))
 
 			' A rebilled copy keeps the original record's GUID in this column, so every record
 			' from one call shares this value.
 			m_DbFields.Add(New DBField(Me.TableName, Fields.OriginalCallRecordGUID.ToString, True, GetType(Guid),
-				Desc:="The GUID of the original call record.  If the call is ever rebilled, this could be determined through this field because the GUID will match the rebilled records."))
+				p_fieldDescription:="The GUID of the original call record.  If the call is ever rebilled, this could be determined through this field because the GUID will match the rebilled records."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.BillingAccountGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the original account billed for this call."))
+				p_fieldDescription:="A historical reference to the original account billed for this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the original organization billed for this call."))
+				p_fieldDescription:="A historical reference to the original organization billed for this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.SiteGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the site billed for this call."))
+				p_fieldDescription:="A historical reference to the site billed for this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.SubscriberGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the subscriber billed for this call."))
+				p_fieldDescription:="A historical reference to the subscriber billed for this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.VendorImportFileGUID.ToString, True, GetType(Guid),
-				Desc:="A historical reference to the vendor invoice file that this call was imported from."))
+				p_fieldDescription:="A historical reference to the vendor invoice file that this call was imported from."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CustomerCodeGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the customer code billed for this call."))
+				p_fieldDescription:="A historical reference to the customer code billed for this call."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.FundedProgramGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the funded program where the funding for this call came from."))
+				p_fieldDescription:="A historical reference to the funded program where the funding for this call came from."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.FundedAccountAssocGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the funded program associated account where the funding for this call came from."))
+				p_fieldDescription:="A historical reference to the funded program associated account where the funding for this call came from."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CurrencyExchangeRateDetailGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the Currency Exchange Rate that was used to convert from the foreign cost."))
+				p_fieldDescription:="A historical reference to the Currency Exchange Rate that was used to convert from the foreign cost."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.ExchangeRateTypeGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the related exhange rate type.  The related record may not exist anymore."))
+				p_fieldDescription:="A historical reference to the related exhange rate type.  The related record may not exist anymore."))
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CurrencyExchangeRateMainGUID.ToString, False, GetType(Guid),
-				Desc:="A historical reference to the currency exhange rate.  The related record may not exist anymore."))
+				p_fieldDescription:="A historical reference to the currency exhange rate.  The related record may not exist anymore."))
 
 			' Set only for calls that were rebilled. BillingRunGUID still names the run the call
 			' was first billed in.
 			m_DbFields.Add(New DBField(Me.TableName, Fields.RebilledBillingRunGUID.ToString, False, GetType(Guid),
-				Desc:="If a call was billed to the wrong account and later rebilled, then this is a reference to the billing period that this call was rebilled in."))
+				p_fieldDescription:="If a call was billed to the wrong account and later rebilled, then this is a reference to the billing period that this call was rebilled in."))
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_1.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_2.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_3.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_4.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_5.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_6.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_7.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_8.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_9.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_10.ToString, False, GetType(String), Width:=255,
-				Desc:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_1.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_2.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_3.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_4.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_5.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_6.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_7.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_8.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_9.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Call_Miscellaneous_10.ToString, False, GetType(String), 255,
+				p_fieldDescription:="Extra information related to the call record."))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Transaction_Number.ToString, False, GetType(Integer),
-				Desc:="Transaction number as charges are set to rebill, needed to correctly identify charge to move."))
+				p_fieldDescription:="Transaction number as charges are set to rebill, needed to correctly identify charge to move."))
 
 			Return m_DbFields
 		End Function

@@ -27,14 +27,14 @@ Partial Public Class BillingRunEmail
 
         'Fields
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.NewGUID))
-        m_DbFields.Add(New DBField(TableName, Fields.BillingRunGUID.ToString, True, GetType(Guid), Description:="Reference to the Billing Run the email log belongs to."))
+        m_DbFields.Add(New DBField(TableName, Fields.BillingRunGUID.ToString, True, GetType(Guid), p_fieldDescription:="Reference to the Billing Run the email log belongs to."))
         ' CustomerCodeGUID also carries a field relationship to BillingCustomerCode's GUID.
         ' BillingRunGUID gets its link only as a foreign key.
-        m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, True, GetType(Guid), Relationship:=BillingCustomerCode.GUIDRelationship, Description:="Reference to the Customer Code the email log belongs to."))
-        m_DbFields.Add(New DBField(TableName, Fields.Activity_Date.ToString, False, GetType(Date), Description:="Activity Date"))
+        m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, True, GetType(Guid), p_schemaRelationship:=BillingCustomerCode.GUIDRelationship, p_fieldDescription:="Reference to the Customer Code the email log belongs to."))
+        m_DbFields.Add(New DBField(TableName, Fields.Activity_Date.ToString, False, GetType(Date), p_fieldDescription:="Activity Date"))
         ' One run and customer code pair can have several rows, so the GUID is what sets each log
         ' entry apart.
-        m_DbFields.Add(New DBField(TableName, Fields.Log_Message.ToString, False, GetType(String), Description:="Email Log"))
+        m_DbFields.Add(New DBField(TableName, Fields.Log_Message.ToString, False, GetType(String), p_fieldDescription:="Email Log"))
 
         Return m_DbFields
     End Function

@@ -31,10 +31,10 @@ Partial Public Class BillingRunInsufficientFunds
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.NewGUID))
         ' This field is later related to BillingPeriodRun's GUID, not to a table named after the
         ' field.
-        m_DbFields.Add(New DBField(TableName, Fields.BillingRunGUID.ToString, True, GetType(Guid), Description:="Reference to the billing run the insuffienct funds belong to."))
-        m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, True, GetType(Guid), Relationship:=BillingCustomerCode.GUIDRelationship, Description:="Reference to the customer code the insuffienct funds belong to."))
+        m_DbFields.Add(New DBField(TableName, Fields.BillingRunGUID.ToString, True, GetType(Guid), p_fieldDescription:="Reference to the billing run the insuffienct funds belong to."))
+        m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, True, GetType(Guid), p_schemaRelationship:=BillingCustomerCode.GUIDRelationship, p_fieldDescription:="Reference to the customer code the insuffienct funds belong to."))
         ' Decimal keeps the unbilled amount exact, where a floating type would round it.
-        m_DbFields.Add(New DBField(TableName, Fields.Insufficient_Funds.ToString, True, GetType(Decimal), Description:="The amount that was not able to be billed to the funded program associated to the customer code."))
+        m_DbFields.Add(New DBField(TableName, Fields.Insufficient_Funds.ToString, True, GetType(Decimal), p_fieldDescription:="The amount that was not able to be billed to the funded program associated to the customer code."))
 
 
 

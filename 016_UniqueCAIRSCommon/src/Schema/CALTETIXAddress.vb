@@ -77,19 +77,19 @@ Namespace Schema
 			m_DbFields = New DBFieldCollection
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid)))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Parms, NewParm:=Switch.GUIDRelationship(Nothing), Description:="Relates to the cairs.net switch record that this data was synced under."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Type.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, NewDropDownManagerClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.AddressType)))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Parms, Switch.GUIDRelationship(Nothing), p_fieldDescription:="Relates to the cairs.net switch record that this data was synced under."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Type.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.AddressType)))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Number.ToString, True, GetType(String), 255, DbFieldDefault.Parms))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_First_Name.ToString, False, GetType(String), 128, DbFieldDefault.Parms))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Last_Name.ToString, False, GetType(String), 128, DbFieldDefault.Parms))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Category.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, NewDropDownManagerClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.AddressCategory)))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Behavior.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, NewDropDownManagerClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.AddressBehavior)))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Category.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.AddressCategory)))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Behavior.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.AddressBehavior)))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Show_In_Phonebook.ToString, True, GetType(Boolean), 0, DbFieldDefault.Parms))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Mailbox_Name.ToString, False, GetType(String), 255, DbFieldDefault.Parms))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Aware_In_IVR.ToString, True, GetType(Boolean), 0, DbFieldDefault.Parms))
 			' This is the only column here whose default is Zero rather than Parms.
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_AA_Permissions.ToString, True, GetType(Integer), 0, DbFieldDefault.Zero))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Recording_Type.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, NewDropDownManagerClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.RecordingType)))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Recording_Type.ToString, True, GetType(Integer), 0, DbFieldDefault.Parms, p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.RecordingType)))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Assigned.ToString, True, GetType(Boolean), 0, DbFieldDefault.Parms))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Address_Primary.ToString, True, GetType(Boolean), 0, DbFieldDefault.Parms))
 

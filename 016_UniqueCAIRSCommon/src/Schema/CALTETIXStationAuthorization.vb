@@ -29,7 +29,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.CALTETIXStationGUID.ToString, True, GetType(Guid), , , , , , "The CALTETIX Station reference that this authorization relates to."))
             ' Named arguments set ManageDefault and Description without counting positional
             ' commas.
-            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Use_Authorization.ToString, True, GetType(Boolean), , ManageDefault:=DbFieldDefault.[Default], Description:="Indicates whether or not authorization is used for this station."))
+            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Use_Authorization.ToString, True, GetType(Boolean), , DbFieldDefault.[Default], p_fieldDescription:="Indicates whether or not authorization is used for this station."))
             ' Capped at 255 characters and passed False. The description says the account is
             ' needed when CALTETIX_Use_Authorization is on, so that requirement depends on another
             ' column, not on this flag.

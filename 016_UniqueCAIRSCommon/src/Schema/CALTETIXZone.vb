@@ -59,8 +59,8 @@ Namespace Schema
 			m_DbFields = New DBFieldCollection
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid)))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Parms, NewParm:=Switch.GUIDRelationship(Nothing), Description:="Relates to the cairs.net switch record that this data was synced under."))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Zone_Name.ToString, True, GetType(String), 200, DbFieldDefault.Parms, Description:="The name of the zone."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Parms, Switch.GUIDRelationship(Nothing), p_fieldDescription:="Relates to the cairs.net switch record that this data was synced under."))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Zone_Name.ToString, True, GetType(String), 200, DbFieldDefault.Parms, p_fieldDescription:="The name of the zone."))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Zone_Enable_Music_On_Hold.ToString, True, GetType(Boolean), 0, DbFieldDefault.Parms))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Zone_MCast_Address.ToString, False, GetType(String), 255, DbFieldDefault.Parms))
 			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIX_Zone_MCast_Port.ToString, False, GetType(Integer), 0, DbFieldDefault.Parms))

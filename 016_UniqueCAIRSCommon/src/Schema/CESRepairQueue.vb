@@ -46,14 +46,14 @@ Partial Public Class CESRepairQueue : Implements IClsDatabaseSchema, IClsDataDef
     m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
 
     ' RepairType is stored as a Byte, so its values must fit 0 to 255.
-    Dim RepairTypeFld As New DBField(TableName, Fields.RepairType.ToString, True, GetType(Byte), Default:=DbFieldDefault.Numeric_zero, CommentsKey:="Provides the Repair for CES to run")
+    Dim RepairTypeFld As New DBField(TableName, Fields.RepairType.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="Provides the Repair for CES to run")
 
     ' The dropdown lists the members of the DTO CESRepairQueue.RepairType enum, so stored values
     ' map to those members.
     RepairTypeFld.DropdownManager = New DBField.DropdownManagerClass(GetType(Global.Unique.DTO.Table.CESRepairQueue.RepairType))
     m_DbFields.Add(RepairTypeFld)
 
-    m_DbFields.Add(New DBField(TableName, Fields.ActionsBeforeRepair.ToString, True, GetType(Boolean), Default:=DbFieldDefault.Checked_unchecked, CommentsKey:="Any action needed to be run before repair."))
+    m_DbFields.Add(New DBField(TableName, Fields.ActionsBeforeRepair.ToString, True, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Checked_unchecked, p_fieldDescription:="Any action needed to be run before repair."))
     Return m_DbFields
 
   End Function

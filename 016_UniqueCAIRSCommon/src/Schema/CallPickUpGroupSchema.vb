@@ -40,12 +40,12 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
             ' SwitchGUID is required and uses the SwitchListBySite GUID relationship.
             ' CreateForeignKeyConstraints ties it to the Switch table.
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), relationship:=View.SwitchListBySite.GUIDRelationship, description:="Identifies the Switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), p_schemaRelationship:=View.SwitchListBySite.GUIDRelationship, p_fieldDescription:="Identifies the Switch."))
             ' The name is required and limited to 25 characters. It only has to be unique within
             ' one switch, so two switches may each have a group with the same name.
-            m_DbFields.Add(New DBField(TableName, Fields.Call_Pickup_Name.ToString, True, GetType(String), MaxLength:=25, Relationship:=Nothing, FieldDescription:="Provides the Group Name for the selected Call Pick Up Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.Call_Pickup_Name.ToString, True, GetType(String), 25, p_schemaRelationship:=Nothing, p_fieldDescription:="Provides the Group Name for the selected Call Pick Up Group."))
             ' This is the only optional field, and it allows up to 255 characters.
-            m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), MaxLength:=255, Relationship:=Nothing, FieldDescription:="Provides a Description for the selected Call Pick Up Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), 255, p_schemaRelationship:=Nothing, p_fieldDescription:="Provides a Description for the selected Call Pick Up Group."))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
@@ -309,13 +309,13 @@ Namespace Schema
 
             ' This filters the group relationship on ConfiguredSetDevice.SwitchGUID.
             Dim SRF As New DBField.SchemaRelationshipFilter({tblConfiguredSetDevice.Fn(tblConfiguredSetDevice.Fields.SwitchGUID, True)})
-            Dim fld As New DBField(TableName, Fields.CallPickUpGroupGUID.ToString, True, GetType(Guid), relationship:=CallPickUpGroup.GUIDRelationship, description:="Identifies  the Call Pick Up Group.", SchemaRelateFilter:=SRF)
+            Dim fld As New DBField(TableName, Fields.CallPickUpGroupGUID.ToString, True, GetType(Guid), p_schemaRelationship:=CallPickUpGroup.GUIDRelationship, p_fieldDescription:="Identifies  the Call Pick Up Group.", p_schemaRelationshipFilter:=SRF)
             m_DbFields.Add(fld)
             ' SetButtonGUID is required and uses the DirectoryNumberAssigned relationship, so a
             ' member is picked by its telephone number.
-            m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString, True, GetType(Guid), relationship:=View.DirectoryNumberAssigned.SetButtonGUIDRelationship, description:="Provides the Telephone Number for the selected Call Pick Up Group Member."))
+            m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString, True, GetType(Guid), p_schemaRelationship:=View.DirectoryNumberAssigned.SetButtonGUIDRelationship, p_fieldDescription:="Provides the Telephone Number for the selected Call Pick Up Group Member."))
             ' The options field is optional, up to 200 characters.
-            m_DbFields.Add(New DBField(TableName, Fields.CPU_Options.ToString, False, GetType(String), MaxLength:=200, description:="Provides options associted to the CPU"))
+            m_DbFields.Add(New DBField(TableName, Fields.CPU_Options.ToString, False, GetType(String), 200, p_fieldDescription:="Provides options associted to the CPU"))
             Return m_DbFields
 
         End Function
@@ -477,8 +477,8 @@ Namespace Schema
 
             ' Both states are stored as Byte, so only values 0 to 255 fit. Their dropdown lists
             ' come from the SwitchSyncProject enums.
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), dropdownManager:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), dropdownManager:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(String)))
 
             Dim groupMember As New CallPickUpGroupMember
@@ -492,11 +492,11 @@ Namespace Schema
                 ' CallPickUpGroupMemberGUID.
                 If viewName = "GUID" Then viewName = groupMember.TableName & "GUID"
                 m_DbFields.Add(New DBField(TableName, viewName, False, fieldItem.DataType, fieldItem.MaxLength, DbFieldDefault.Ignore _
-                                           , fieldItem.Relationship, description:=fieldItem.FieldDescription, dropdownManager:=fieldItem.DropdownManager _
-                                           , customDropdown:=fieldItem.CustomDropDown, SchemaRelateFilter:=fieldItem.SchemaRelateFilter))
+                                           , fieldItem.Relationship, p_fieldDescription:=fieldItem.FieldDescription, p_dropdownClass:=fieldItem.DropdownManager _
+                                           , p_customDropDown:=fieldItem.CustomDropDown, p_schemaRelationshipFilter:=fieldItem.SchemaRelateFilter))
                 m_DbFields.Add(New DBField(TableName, viewName + Unique.CAIRS.Common.SwitchSyncProjectSpecs.SuffixForCaColumn, False, fieldItem.DataType, fieldItem.MaxLength, DbFieldDefault.Ignore _
-                           , fieldItem.Relationship, description:=fieldItem.FieldDescription, dropdownManager:=fieldItem.DropdownManager _
-                           , customDropdown:=fieldItem.CustomDropDown, SchemaRelateFilter:=fieldItem.SchemaRelateFilter))
+                           , fieldItem.Relationship, p_fieldDescription:=fieldItem.FieldDescription, p_dropdownClass:=fieldItem.DropdownManager _
+                           , p_customDropDown:=fieldItem.CustomDropDown, p_schemaRelationshipFilter:=fieldItem.SchemaRelateFilter))
             Next
 
             Return m_DbFields

@@ -35,9 +35,9 @@ Private Function GetFields() As DBFieldCollection
     m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
     ' The metadata link is attached to the field itself through
     ' SystemMetadataMain.KeyRelationship().
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.MetadataKey.ToString, True, GetType(String), MetadataKeyLength, DbFieldDefault.None, SystemMetadataMain.KeyRelationship(), Description:="The key used to look up this metadata."))
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.UserGuid.ToString, True, GetType(Guid), DefaultValue:=DbFieldDefault.None, Description:="The user for this chart detail."))
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.SubKey.ToString, True, GetType(String), MetadataKeyLength, Description:="The sub key to be used to look up the record.", DefaultValue:=DbFieldDefault.None))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.MetadataKey.ToString, True, GetType(String), MetadataKeyLength, DbFieldDefault.None, SystemMetadataMain.KeyRelationship(), p_fieldDescription:="The key used to look up this metadata."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.UserGuid.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The user for this chart detail."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.SubKey.ToString, True, GetType(String), MetadataKeyLength, p_fieldDescription:="The sub key to be used to look up the record.", p_fieldDefaultValue:=DbFieldDefault.None))
     Return m_DbFields
 End Function
 

@@ -32,8 +32,8 @@ Namespace Schema
 	Private Function GetFields() As DBFieldCollection
 		m_DbFields = New DBFieldCollection
 		m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.None))
-		m_DbFields.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Null, comment:="The user."))
-        m_DbFields.Add(New DBField(TableName, Fields.ChartGrid.ToString, False, GetType(String), 0, DbFieldDefault.Null, comment:="The chart grid."))
+		m_DbFields.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Null, p_fieldDescription:="The user."))
+        m_DbFields.Add(New DBField(TableName, Fields.ChartGrid.ToString, False, GetType(String), 0, DbFieldDefault.Null, p_fieldDescription:="The chart grid."))
 		Return m_DbFields
 	End Function
 

@@ -37,10 +37,10 @@ Namespace Schema
             ' through DBFields.
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.UseGlobalValue))
-            m_DbFields.Add(New DBField(TableName, Fields.Last_Sync_Time.ToString, True, GetType(Date), 0, DbFieldDefault.UseGlobalValue, Description:="The date and time that this phone was last synced."))
+            m_DbFields.Add(New DBField(TableName, Fields.Last_Sync_Time.ToString, True, GetType(Date), 0, DbFieldDefault.UseGlobalValue, p_fieldDescription:="The date and time that this phone was last synced."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.JSONObjectData.ToString, True, GetType(String), 0, DbFieldDefault.UseGlobalValue, Description:="The cached data, in JSON format.  This is the data as it is represented in cairs.net."))
-            m_DbFields.Add(New DBField(TableName, Fields.Last_Compare_Time.ToString, True, GetType(Date), 0, DbFieldDefault.UseGlobalValue, Description:="The date and time that this phone was last compared with data in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.JSONObjectData.ToString, True, GetType(String), 0, DbFieldDefault.UseGlobalValue, p_fieldDescription:="The cached data, in JSON format.  This is the data as it is represented in cairs.net."))
+            m_DbFields.Add(New DBField(TableName, Fields.Last_Compare_Time.ToString, True, GetType(Date), 0, DbFieldDefault.UseGlobalValue, p_fieldDescription:="The date and time that this phone was last compared with data in the switch."))
 
 
             Return m_DbFields

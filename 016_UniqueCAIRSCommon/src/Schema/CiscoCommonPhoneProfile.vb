@@ -29,11 +29,11 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, CiscoCommonPhoneProfile.Fields.GUID.ToString, True, GetType(Guid)))
             '   Key Fields -
             m_DbFields.Add(New DBField(TableName, CiscoCommonPhoneProfile.Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.FromParent _
-                                       , Description:="Relates to the switch that this relates to."))
+                                       , p_fieldDescription:="Relates to the switch that this relates to."))
 
             '   User Entered Fields- 
             m_DbFields.Add(New DBField(TableName, CiscoCommonPhoneProfile.Fields.Common_Phone_Profile.ToString, True, GetType(String), 64, DbFieldDefault.FromParent, , , , _
-                                       Description:="Name for Standard Sets"))
+                                       "Name for Standard Sets"))
 
             Return m_DbFields
         End Function

@@ -123,193 +123,193 @@ Partial Public Class CiscoDeviceInformationGroup
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.NewGuid))
         ' This is the owning phone. It is the column that cascades from CiscoPhone, is unique per
         ' table, and is the required parent for switch sync.
-        m_DbFields.Add(New DBField(TableName, Fields.CiscoPhoneGuid.ToString, True, GetType(Guid), Description:="CiscoPhone record guid"))
+        m_DbFields.Add(New DBField(TableName, Fields.CiscoPhoneGuid.ToString, True, GetType(Guid), p_fieldDescription:="CiscoPhone record guid"))
 
         '--Device Is Enabled 
         m_DbFields.Add(New DBField(TableName, Fields.Device_Is_Enabled.ToString, True, GetType(Boolean),
-                                   Description:="Device is enabled in switch."))
+                                   p_fieldDescription:="Device is enabled in switch."))
 
         '--Device_Is_Trusted 
         m_DbFields.Add(New DBField(TableName, Fields.Device_Is_Trusted.ToString, True, GetType(Boolean),
-                                   Description:="Device is trusted in switch."))
+                                   p_fieldDescription:="Device is trusted in switch."))
 
         '--Device_Name 
         m_DbFields.Add(New DBField(TableName, Fields.Device_Name.ToString, True, GetType(String), 128,
-             Description:="Device Name in Cisco."))
+             p_fieldDescription:="Device Name in Cisco."))
 
         '-- Description
         m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String),
-            Description:="Description in Cisco."))
+            p_fieldDescription:="Description in Cisco."))
 
         '-- DevicePoolGuid
         m_DbFields.Add(New DBField(TableName, Fields.DevicePoolGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoDevicePool.GUIDRelationship,
-                                   Description:="Device Pool guid"))
+                       p_schemaRelationship:=CiscoDevicePool.GUIDRelationship,
+                                   p_fieldDescription:="Device Pool guid"))
 
         '-- CommonDeviceConfigurationGuid
         m_DbFields.Add(New DBField(TableName, Fields.CommonDeviceConfigurationGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoCommonDeviceConfiguration.GUIDRelationship,
-                                   Description:="Common Device Configuration guid"))
+                       p_schemaRelationship:=CiscoCommonDeviceConfiguration.GUIDRelationship,
+                                   p_fieldDescription:="Common Device Configuration guid"))
 
         '-- SoftkeyTemplateGuid
         m_DbFields.Add(New DBField(TableName, Fields.SoftkeyTemplateGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoSoftKeyTemplate.GUIDRelationship,
-                                   Description:="Soft Key Template guid"))
+                       p_schemaRelationship:=CiscoSoftKeyTemplate.GUIDRelationship,
+                                   p_fieldDescription:="Soft Key Template guid"))
 
         '-- CommonPhoneProfileGuid
         m_DbFields.Add(New DBField(TableName, Fields.CommonPhoneProfileGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoCommonPhoneProfile.GUIDRelationship,
-                                   Description:="Common Phone Profile guid"))
+                       p_schemaRelationship:=CiscoCommonPhoneProfile.GUIDRelationship,
+                                   p_fieldDescription:="Common Phone Profile guid"))
 
         '--CallingSearchSpaceGuid
         m_DbFields.Add(New DBField(TableName, Fields.CallingSearchSpaceGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoCallingSearchSpace.GUIDRelationship("Calling Search Space"),
-                                   Description:="Calling Search Space guid"))
+                       p_schemaRelationship:=CiscoCallingSearchSpace.GUIDRelationship("Calling Search Space"),
+                                   p_fieldDescription:="Calling Search Space guid"))
 
         '--AARCallingSearchSpaceGuid
         m_DbFields.Add(New DBField(TableName, Fields.AARCallingSearchSpaceGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoCallingSearchSpace.GUIDRelationship("AAR Calling Search Space"),
-                                   Description:="AAR Calling Search Space guid"))
+                       p_schemaRelationship:=CiscoCallingSearchSpace.GUIDRelationship("AAR Calling Search Space"),
+                                   p_fieldDescription:="AAR Calling Search Space guid"))
 
         '--MediaResourceGroupListGuid 
         m_DbFields.Add(New DBField(TableName, Fields.MediaResourceGroupListGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoMediaResourceGroupList.GUIDRelationship,
-                                   Description:="Media Resource Group List guid"))
+                       p_schemaRelationship:=CiscoMediaResourceGroupList.GUIDRelationship,
+                                   p_fieldDescription:="Media Resource Group List guid"))
 
         '--UserHoldMohAudioSourceGuid
         m_DbFields.Add(New DBField(TableName, Fields.UserHoldMohAudioSourceGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoHoldMOHAudioSource.GUIDRelationship("User Hold MOH Audio Source"),
-                                   Description:="MOH Audio Source user guid"))
+                       p_schemaRelationship:=CiscoHoldMOHAudioSource.GUIDRelationship("User Hold MOH Audio Source"),
+                                   p_fieldDescription:="MOH Audio Source user guid"))
 
         '--NetworkHoldMohAudioSourceGuid
         m_DbFields.Add(New DBField(TableName, Fields.NetworkHoldMohAudioSourceGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoHoldMOHAudioSource.GUIDRelationship("Network Hold MOH Audio Source"),
-                                   Description:="MOH Audio Source Network guid"))
+                       p_schemaRelationship:=CiscoHoldMOHAudioSource.GUIDRelationship("Network Hold MOH Audio Source"),
+                                   p_fieldDescription:="MOH Audio Source Network guid"))
 
         '--LocationGuid
         m_DbFields.Add(New DBField(TableName, Fields.LocationGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoLocation.GUIDRelationship,
-                                   Description:="Cisco Location guid"))
+                       p_schemaRelationship:=CiscoLocation.GUIDRelationship,
+                                   p_fieldDescription:="Cisco Location guid"))
 
         '--AARGroupGuid 
         m_DbFields.Add(New DBField(TableName, Fields.AARGroupGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoAarGroup.GUIDRelationship,
-                                   Description:="AAR Group guid"))
+                       p_schemaRelationship:=CiscoAarGroup.GUIDRelationship,
+                                   p_fieldDescription:="AAR Group guid"))
 
         '--UserLocaleGuid 
         m_DbFields.Add(New DBField(TableName, Fields.UserLocaleGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoUserLocale.GUIDRelationship,
-                                   Description:="User Locale guid"))
+                       p_schemaRelationship:=CiscoUserLocale.GUIDRelationship,
+                                   p_fieldDescription:="User Locale guid"))
 
         '--NetworkLocaleGuid
         m_DbFields.Add(New DBField(TableName, Fields.NetworkLocaleGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoNetworkLocale.GUIDRelationship,
-                                   Description:="Network Locale guid"))
+                       p_schemaRelationship:=CiscoNetworkLocale.GUIDRelationship,
+                                   p_fieldDescription:="Network Locale guid"))
 
         '--Built_In_Bridge 
         m_DbFields.Add(New DBField(TableName, Fields.Built_In_Bridge.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefaultNone)),
-                                                      Description:="Built in Bridge value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefaultNone)),
+                                                      p_fieldDescription:="Built in Bridge value."))
 
         '--Privacy 
         m_DbFields.Add(New DBField(TableName, Fields.Privacy.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
-                                                      Description:="Privacy value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
+                                                      p_fieldDescription:="Privacy value."))
 
         '--Device_Mobility_Mode 
         m_DbFields.Add(New DBField(TableName, Fields.Device_Mobility_Mode.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefaultNotSelected)),
-                                                      Description:="Device Mobility Mode value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefaultNotSelected)),
+                                                      p_fieldDescription:="Device Mobility Mode value."))
 
         '--Owner 
         m_DbFields.Add(New DBField(TableName, Fields.Owner.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.UserAnonymous)),
-                                                      Description:="Owner value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.UserAnonymous)),
+                                                      p_fieldDescription:="Owner value."))
 
         '--OwnerUserIdGuid
         m_DbFields.Add(New DBField(TableName, Fields.OwnerUserIdGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoOwnerUserId.GUIDRelationship(Nothing),
-                                   Description:="Owner User ID guid"))
+                       p_schemaRelationship:=CiscoOwnerUserId.GUIDRelationship(Nothing),
+                                   p_fieldDescription:="Owner User ID guid"))
 
         '--Phone_Personalization 
         m_DbFields.Add(New DBField(TableName, Fields.Phone_Personalization.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabledDefaultNone)),
-                                                      Description:="Owner value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabledDefaultNone)),
+                                                      p_fieldDescription:="Owner value."))
 
         '--Services_Provisioning 
         m_DbFields.Add(New DBField(TableName, Fields.ServicesProvisioningGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoServicesProvisioning.GUIDRelationship,
-                                   Description:="Services Provisioning guid"))
+                       p_schemaRelationship:=CiscoServicesProvisioning.GUIDRelationship,
+                                   p_fieldDescription:="Services Provisioning guid"))
 
         '--Phone_Load_Name  
         m_DbFields.Add(New DBField(TableName, Fields.Phone_Load_Name.ToString, False, GetType(String), 128,
-             Description:="Phone Load Name in Cisco."))
+             p_fieldDescription:="Phone Load Name in Cisco."))
 
 
         '--SingleButtonBargeGuid
         m_DbFields.Add(New DBField(TableName, Fields.SingleButtonBargeGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoSingleButtonBarge.GUIDRelationship,
-                                   Description:="Single button barge guid"))
+                       p_schemaRelationship:=CiscoSingleButtonBarge.GUIDRelationship,
+                                   p_fieldDescription:="Single button barge guid"))
 
         '--Join_Across_Lines  
         m_DbFields.Add(New DBField(TableName, Fields.Join_Across_Lines.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
-                                                      Description:="Join across lines value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
+                                                      p_fieldDescription:="Join across lines value."))
 
 
         '--User_Trusted_Relay_Point 
         m_DbFields.Add(New DBField(TableName, Fields.User_Trusted_Relay_Point.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
-                                                      Description:="User_Trusted_Relay_Point."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
+                                                      p_fieldDescription:="User_Trusted_Relay_Point."))
 
         '--BLF_Audible_Alert_Setting_Phone_Idle   
         m_DbFields.Add(New DBField(TableName, Fields.BLF_Audible_Alert_Setting_Phone_Idle.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
-                                                      Description:="BLF_Audible_Alert_Setting_Phone_Idle value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
+                                                      p_fieldDescription:="BLF_Audible_Alert_Setting_Phone_Idle value."))
 
 
         '--BLF_Audible_Alert_Setting_Phone_Busy   
         m_DbFields.Add(New DBField(TableName, Fields.BLF_Audible_Alert_Setting_Phone_Busy.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
-                                                      Description:="BLF_Audible_Alert_Setting_Phone_Busy value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
+                                                      p_fieldDescription:="BLF_Audible_Alert_Setting_Phone_Busy value."))
 
         '--Always_Use_Prime_Line   
         m_DbFields.Add(New DBField(TableName, Fields.Always_Use_Prime_Line.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
-                                                      Description:="Always_Use_Prime_Line value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
+                                                      p_fieldDescription:="Always_Use_Prime_Line value."))
 
 
         '--Always_Use_Prime_Line_for_Voice_Message   
         m_DbFields.Add(New DBField(TableName, Fields.Always_Use_Prime_Line_for_Voice_Message.ToString, False, GetType(Byte),
-                                   DropdownManagerClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
-                                                      Description:="Always_Use_Prime_Line_for_Voice_Message value."))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault)),
+                                                      p_fieldDescription:="Always_Use_Prime_Line_for_Voice_Message value."))
 
 
         '-- GeolocationGuid 
         m_DbFields.Add(New DBField(TableName, Fields.GeolocationGuid.ToString, False, GetType(Guid),
-                       DropDownRelationship:=CiscoGeolocation.GUIDRelationship,
-                                   Description:="Geolocation guid"))
+                       p_schemaRelationship:=CiscoGeolocation.GUIDRelationship,
+                                   p_fieldDescription:="Geolocation guid"))
 
         '--Allow_Control_of_Device_from_CTI 
         m_DbFields.Add(New DBField(TableName, Fields.Allow_Control_of_Device_from_CTI.ToString, False, GetType(Boolean),
-                                   Description:="Allow_Control_of_Device_from_CTI in switch."))
+                                   p_fieldDescription:="Allow_Control_of_Device_from_CTI in switch."))
 
         '--Logged_Into_Hunt_Group 
         m_DbFields.Add(New DBField(TableName, Fields.Logged_Into_Hunt_Group.ToString, False, GetType(Boolean),
-                                   Description:="Logged_Into_Hunt_Group in switch."))
+                                   p_fieldDescription:="Logged_Into_Hunt_Group in switch."))
 
         '--Remote_Device 
         m_DbFields.Add(New DBField(TableName, Fields.Remote_Device.ToString, False, GetType(Boolean),
-                                   Description:="Remote_Device in switch."))
+                                   p_fieldDescription:="Remote_Device in switch."))
 
         '--Protected_Device 
         m_DbFields.Add(New DBField(TableName, Fields.Protected_Device.ToString, False, GetType(Boolean),
-                                   Description:="Protected Device in switch."))
+                                   p_fieldDescription:="Protected Device in switch."))
 
 
         '--Require_Off_Premise_Location 
         m_DbFields.Add(New DBField(TableName, Fields.Require_Off_Premise_Location.ToString, False, GetType(Boolean),
-                                   Description:="Require_Off_Premise_Location in switch."))
+                                   p_fieldDescription:="Require_Off_Premise_Location in switch."))
 
 
         ' This is the same instance now held in m_DbFields, so DBFields and the cache share it.

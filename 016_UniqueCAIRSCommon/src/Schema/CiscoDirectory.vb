@@ -37,12 +37,12 @@ Namespace Schema
 
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.UseGlobalValue, Description:="Relates to the switch that this directory number came from."))
-            m_DbFields.Add(New DBField(TableName, Fields.Directory_Number.ToString, True, GetType(String), 64, DbFieldDefault.UseGlobalValue, Description:="The directory number."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.UseGlobalValue, p_fieldDescription:="Relates to the switch that this directory number came from."))
+            m_DbFields.Add(New DBField(TableName, Fields.Directory_Number.ToString, True, GetType(String), 64, DbFieldDefault.UseGlobalValue, p_fieldDescription:="The directory number."))
             ' Created with False where the others use True, since a number with no assigned line
             ' has no LineGUID.
-            m_DbFields.Add(New DBField(TableName, Fields.CUCMLineGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.UseGlobalValue, Description:="The LineGUID from the related line in the Cisco Call Manager, if the number is assigned."))
-            m_DbFields.Add(New DBField(TableName, Fields.NumberPlanListingGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.UseGlobalValue, Description:="The NumberPlanListing Guid for the Directory Number being used in the NumberPlanListing table"), Fields.NumberPlanListingGuid.ToString, , Guid.Empty.ToString, GetType(Guid))
+            m_DbFields.Add(New DBField(TableName, Fields.CUCMLineGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.UseGlobalValue, p_fieldDescription:="The LineGUID from the related line in the Cisco Call Manager, if the number is assigned."))
+            m_DbFields.Add(New DBField(TableName, Fields.NumberPlanListingGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.UseGlobalValue, p_fieldDescription:="The NumberPlanListing Guid for the Directory Number being used in the NumberPlanListing table"), Fields.NumberPlanListingGuid.ToString, , Guid.Empty.ToString, GetType(Guid))
             Return m_DbFields
         End Function
 

@@ -123,7 +123,7 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.MlppIndicationGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.RuntimeRequired, CiscoMlppIndication.GUIDRelationship(), Nothing, , "MLPP Indication guid"))
 			m_DbFields.Add(New DBField(TableName, Fields.MlppPreemptionGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.RuntimeRequired, CiscoMlppPreemption.GUIDRelationship(), Nothing, , "MLPP Preemption guid"))
 			' Byte column whose allowed values come from the NoneFixedVariable dropdown.
-			m_DbFields.Add(New DBField(TableName, Fields.Confidential_Access_Mode.ToString, False, GetType(Byte), 0, DbFieldDefault.RuntimeRequired, Nothing, Nothing, , "Confidential Access Mode.", dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.NoneFixedVariable))))
+			m_DbFields.Add(New DBField(TableName, Fields.Confidential_Access_Mode.ToString, False, GetType(Byte), 0, DbFieldDefault.RuntimeRequired, Nothing, Nothing, , "Confidential Access Mode.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.NoneFixedVariable))))
 			m_DbFields.Add(New DBField(TableName, Fields.ConfidentialAccessLevelGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.RuntimeRequired, CiscoConfidentialAccessLevel.GUIDRelationship(), Nothing, , "Confidential Access Level in Cisco."))
 			Return m_DbFields
 

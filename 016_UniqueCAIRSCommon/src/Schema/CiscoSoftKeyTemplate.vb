@@ -29,11 +29,11 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, CiscoSoftKeyTemplate.Fields.GUID.ToString, True, GetType(Guid)))
             '   Key Fields -
             m_DbFields.Add(New DBField(TableName, CiscoSoftKeyTemplate.Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.FromParent _
-                                        , Description:="Relates to the switch that this relates to."))
+                                        , p_fieldDescription:="Relates to the switch that this relates to."))
 
             '   User Entered Fields- 
             m_DbFields.Add(New DBField(TableName, CiscoSoftKeyTemplate.Fields.Softkey_Template.ToString, True, GetType(String), 64, DbFieldDefault.FromParent, , , , _
-                                       Description:="Name for Standard Sets"))
+                                       "Name for Standard Sets"))
 
             Return m_DbFields
         End Function

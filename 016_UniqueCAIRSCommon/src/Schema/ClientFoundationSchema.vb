@@ -42,15 +42,15 @@ Private m_DbFields As DBFieldCollection
 Private Function GetFields() As DBFieldCollection
     m_DbFields = New DBFieldCollection
     m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.MetadataKey.ToString, True, GetType(String), MetadataKeyLength, DbFieldDefault.None, Description:="The key used to look up this metadata."))
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.SchemaKey.ToString, False, GetType(String), 255, DbFieldDefault.None, Description:="The schemakey of this metadata if it has one."))
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.LastRunDate.ToString, True, GetType(Date), DefaultValue:=DbFieldDefault.None, Description:="The last time this metadata was used."))
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.LastRunByUser.ToString, True, GetType(String), 255, DbFieldDefault.None, Description:="The last person to use this metadata."))
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.TotalTimesRunThisMonth.ToString, True, GetType(Integer), DefaultValue:=DbFieldDefault.None, Description:="The number of times this metadata has been used this month."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.MetadataKey.ToString, True, GetType(String), MetadataKeyLength, DbFieldDefault.None, p_fieldDescription:="The key used to look up this metadata."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.SchemaKey.ToString, False, GetType(String), 255, DbFieldDefault.None, p_fieldDescription:="The schemakey of this metadata if it has one."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.LastRunDate.ToString, True, GetType(Date), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The last time this metadata was used."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.LastRunByUser.ToString, True, GetType(String), 255, DbFieldDefault.None, p_fieldDescription:="The last person to use this metadata."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.TotalTimesRunThisMonth.ToString, True, GetType(Integer), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The number of times this metadata has been used this month."))
     ' Year is an Int16, which holds values up to 32767.
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.Year.ToString, True, GetType(Int16), DefaultValue:=DbFieldDefault.None, Description:="The year."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.Year.ToString, True, GetType(Int16), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The year."))
     ' Month is a Byte, which covers 0 to 255, so months 1 to 12 fit.
-    m_DbFields.Add(New Utilities.DBField(TableName, Fields.Month.ToString, True, GetType(Byte), DefaultValue:=DbFieldDefault.None, Description:="The month."))
+    m_DbFields.Add(New Utilities.DBField(TableName, Fields.Month.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The month."))
     Return m_DbFields
 End Function
 

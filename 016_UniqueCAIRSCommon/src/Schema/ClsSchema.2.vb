@@ -25,11 +25,11 @@ Namespace Schema
             ' The fixed sync fields go in first. Each column of the speed dial group view is then
             ' appended after them as a pair.
             m_DbFields = New DBFieldCollection From {
-                New DBField(TableName, SwitchSyncCommonFields.GUID.ToString, True, GetType(Guid), defaultValue:=DbFieldDefault.NewGUID),
-                New DBField(TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString, True, GetType(Guid), defaultValue:=DbFieldDefault.EmptyGUID),
-                New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), defaultValue:=DbFieldDefault.Integer, pDropDownManager:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))),
-                New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), defaultValue:=DbFieldDefault.EmptyGuid, pDropDownManager:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))),
-                New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(String), defaultValue:=DbFieldDefault.EmptyGuid)}
+                New DBField(TableName, SwitchSyncCommonFields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.NewGUID),
+                New DBField(TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.EmptyGUID),
+                New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.Integer, p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))),
+                New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.EmptyGuid, p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))),
+                New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(String), p_fieldDefaultValue:=DbFieldDefault.EmptyGuid)}
 
             ' For each view field, two columns are added: one under the view name and one with
             ' "_CAIRS" appended. For example, view field Name gives Name and Name_CAIRS. Both
@@ -52,21 +52,21 @@ Namespace Schema
                 End If
 
                 m_DbFields.Add(New DBField(TableName, tmpAddedFieldName, False, rFld.DataType,
-                                           pMaxLength:=rFld.MaxLength,
-                                           pFieldRelationship:=rFld.Relationship,
-                                           pFieldDescription:=rFld.FieldDescription,
-                                           pDropDownManager:=rFld.DropdownManager,
-                                           pCustomDropDown:=rFld.CustomDropDown, pSchemaRelateFilter:=rFld.SchemaRelateFilter))
+                                           rFld.MaxLength,
+                                           p_schemaRelationship:=rFld.Relationship,
+                                           p_fieldDescription:=rFld.FieldDescription,
+                                           p_dropdownClass:=rFld.DropdownManager,
+                                           p_customDropDown:=rFld.CustomDropDown, p_schemaRelationshipFilter:=rFld.SchemaRelateFilter))
 
                 ' This is the second copy of the same view field. It differs from the first only
                 ' by the _CAIRS suffix.
                 m_DbFields.Add(New DBField(TableName, tmpAddedFieldName & "_CAIRS", False, rFld.DataType,
-                           pMaxLength:=rFld.MaxLength,
-                           pFieldRelationship:=rFld.Relationship,
-                           pFieldDescription:=rFld.FieldDescription,
-                           pDropDownManager:=rFld.DropdownManager,
-                           pCustomDropDown:=rFld.CustomDropDown,
-                           pSchemaRelateFilter:=rFld.SchemaRelateFilter))
+                           rFld.MaxLength,
+                           p_schemaRelationship:=rFld.Relationship,
+                           p_fieldDescription:=rFld.FieldDescription,
+                           p_dropdownClass:=rFld.DropdownManager,
+                           p_customDropDown:=rFld.CustomDropDown,
+                           p_schemaRelationshipFilter:=rFld.SchemaRelateFilter))
             Next
             Return m_DbFields
         End Function
@@ -167,10 +167,10 @@ Namespace Schema
 
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection From {
-                New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), defaultValue:=DbFieldDefault.NewGUID),
-                New DBField(TableName, Fields.Name.ToString, True, GetType(String), pMaxLength:=50),  'Changed the longer names from switch API to accomodate
-                New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), pFieldRelationship:=View.SwitchListBySite.GUIDRelationship(Nothing)),
-                New DBField(TableName, Fields.Distribution_Type.ToString, False, GetType(String), pMaxLength:=25)}  'changed type to string cause it should be
+                New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.NewGUID),
+                New DBField(TableName, Fields.Name.ToString, True, GetType(String), 50),  'Changed the longer names from switch API to accomodate
+                New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), p_schemaRelationship:=View.SwitchListBySite.GUIDRelationship(Nothing)),
+                New DBField(TableName, Fields.Distribution_Type.ToString, False, GetType(String), 25)}  'changed type to string cause it should be
             Return m_DbFields
         End Function
 
@@ -299,18 +299,18 @@ Namespace Schema
             ' The configured device view is only used to get its qualified SwitchGUID column name
             ' for the filter.
             Dim rVwDev As New Unique.CAIRS.Common.View.ConfiguredSetDevice
-            m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), defaultValue:=DbFieldDefault.NewGUID))
-            m_DbFields.Add(New DBField(TableName, Fields.DirLineGUID.ToString, True, GetType(Guid), defaultValue:=DbFieldDefault.EmptyGUID))
+            m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.NewGUID))
+            m_DbFields.Add(New DBField(TableName, Fields.DirLineGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.EmptyGUID))
             ' The choice of ACD group is filtered on the device view's SwitchGUID column,
             ' qualified with its table name.
             Dim rFlt As New DBField.SchemaRelationshipFilter(New String() {rVwDev.Fn(View.ConfiguredSetDevice.Fields.SwitchGUID, True)})
             ' AcdGroupGUID takes its relationship from the group table, so it shows the group
             ' Name.
-            m_DbFields.Add(New DBField(TableName, Fields.AcdGroupGUID.ToString, True, GetType(Guid), pFieldRelationship:=AutomaticCallDistributionGroup.GUIDRelationship, pSchemaRelateFilter:=rFlt))
+            m_DbFields.Add(New DBField(TableName, Fields.AcdGroupGUID.ToString, True, GetType(Guid), p_schemaRelationship:=AutomaticCallDistributionGroup.GUIDRelationship, p_schemaRelationshipFilter:=rFlt))
             ' Position is not required and has no default.
             m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, False, GetType(Integer)))
             ' A new member is not primary unless set.
-            m_DbFields.Add(New DBField(TableName, Fields.Is_Primary.ToString, True, GetType(Boolean), defaultValue:=DbFieldDefault.GetFalse))
+            m_DbFields.Add(New DBField(TableName, Fields.Is_Primary.ToString, True, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.GetFalse))
             Return m_DbFields
         End Function
 

@@ -41,12 +41,12 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
       ' Holds the parent customer code's GUID. The link to BillingCustomerCode is only enforced by
       ' the foreign key added in CreateForeignKeyConstraints.
-      m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.AllowBlank, Nothing, Description:="Reference to the customer code that this email address relates to."))
+      m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Reference to the customer code that this email address relates to."))
       ' A Byte column, so every EmailType value behind this dropdown must fit in 0 to 255.
-      m_DbFields.Add(New DBField(TableName, Fields.Email_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.AllowBlank, Nothing, Description:="Designates what email type this address is for.", DropdownMgr:=DropdownManagerEmailTypes))
+      m_DbFields.Add(New DBField(TableName, Fields.Email_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Designates what email type this address is for.", p_dropdownClass:=DropdownManagerEmailTypes))
       ' A Byte column, so every EmailSendToTypes value must fit in 0 to 255.
-      m_DbFields.Add(New DBField(TableName, Fields.Send_To_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.AllowBlank, Nothing, Description:="Designates which type this email address is.", DropdownMgr:=DropdownManagerForSendToTypes))
-      m_DbFields.Add(New DBField(TableName, Fields.Email_Address.ToString, True, GetType(System.String), 255, DbFieldDefault.AllowBlank, Nothing, Description:="Email Address for outbound emails."))
+      m_DbFields.Add(New DBField(TableName, Fields.Send_To_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Designates which type this email address is.", p_dropdownClass:=DropdownManagerForSendToTypes))
+      m_DbFields.Add(New DBField(TableName, Fields.Email_Address.ToString, True, GetType(System.String), 255, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Email Address for outbound emails."))
       Return m_DbFields
     End Function
 

@@ -35,8 +35,8 @@ Public Class DirectoryAlternateName
 
         ' The key is required and gets a new GUID by default when no value is assigned.
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.NewID))
-        m_DbFields.Add(New DBField(TableName, Fields.DirectoryMainGUID.ToString, True, GetType(System.Guid), Description:="Identifies the Directory Main."))
-        m_DbFields.Add(New DBField(TableName, Fields.Alternate_Name.ToString, True, GetType(System.String), 50, Description:="Provides alternate names for the selected Directory Name."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryMainGUID.ToString, True, GetType(System.Guid), p_fieldDescription:="Identifies the Directory Main."))
+        m_DbFields.Add(New DBField(TableName, Fields.Alternate_Name.ToString, True, GetType(System.String), 50, p_fieldDescription:="Provides alternate names for the selected Directory Name."))
         Return m_DbFields
     End Function
 

@@ -34,7 +34,7 @@ Public Class DirectoryLineListings
         m_DbFields.Add(New DBField(TableName, Fields.DirectoryLineGUID.ToString, True, GetType(System.Guid)))
         ' SubscriberGUID is optional because deleting a subscriber sets it to null rather than
         ' removing the listing.
-        m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, False, GetType(Guid), Relationship:=SubscriberMain.GUIDRelationship(Nothing)))
+        m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, False, GetType(Guid), p_schemaRelationship:=SubscriberMain.GUIDRelationship(Nothing)))
         m_DbFields.Add(New DBField(TableName, Fields.Job_Description.ToString, False, GetType(System.String), 150))
         ' Published is a required byte whose choices come from DirectoryLine's publish status
         ' list.

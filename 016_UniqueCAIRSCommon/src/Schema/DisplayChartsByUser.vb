@@ -34,9 +34,9 @@ Namespace Schema
                 m_DbFields = New DBFieldCollection
 
                 m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.None))
-                m_DbFields.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Null, comment:="The user."))
-                m_DbFields.Add(New DBField(TableName, Fields.ChartKey.ToString, False, GetType(String), 0, DbFieldDefault.Null, comment:="The key of the saved chart."))
-                m_DbFields.Add(New DBField(TableName, Fields.MenuKey.ToString, False, GetType(String), 0, DbFieldDefault.Null, comment:="The menu key of the saved chart."))
+                m_DbFields.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Null, p_fieldDescription:="The user."))
+                m_DbFields.Add(New DBField(TableName, Fields.ChartKey.ToString, False, GetType(String), 0, DbFieldDefault.Null, p_fieldDescription:="The key of the saved chart."))
+                m_DbFields.Add(New DBField(TableName, Fields.MenuKey.ToString, False, GetType(String), 0, DbFieldDefault.Null, p_fieldDescription:="The menu key of the saved chart."))
                 Return m_DbFields
 
             End Function

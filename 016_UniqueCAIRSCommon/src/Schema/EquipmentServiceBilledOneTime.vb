@@ -342,29 +342,29 @@ Partial Public Class EquipmentServiceBilledOneTime
                                    Fields.OrganizationGUID.ToString, _
                                    False, _
                                    GetType(System.Guid), _
-                                   DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The organization that was related in account management when this record was billed."))
+                                   p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The organization that was related in account management when this record was billed."))
 
         m_DbFields.Add(New DBField(TableName, _
                                     Fields.EquipmentServiceAssignedItemGUID.ToString, _
                                     True, _
                                     GetType(System.Guid), _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="Identifies the Billed Assignment Item."))
+                                    p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                                    p_fieldDescription:="Identifies the Billed Assignment Item."))
         m_DbFields.Add(New DBField(TableName, _
                                     Fields.BilledHistoryGUID.ToString, _
                                     true, _
                                     GetType(System.Guid), _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="Identifies the Item Billed History."))
+                                    p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                                    p_fieldDescription:="Identifies the Item Billed History."))
         ' The charge columns use the ZeroIfEmpty default, while the snapshot text columns use
         ' Valid.
         m_DbFields.Add(New DBField(TableName, _
                                     Fields.One_Time_Charge.ToString, _
                                     True, _
                                     GetType(System.Decimal), _
-                                    DbFieldDefault:=DbFieldDefault.ZeroIfEmpty, _
-                                    DESCRIPTION:="Identifies the One Time Charge for the Item."))
+                                    p_fieldDefaultValue:=DbFieldDefault.ZeroIfEmpty, _
+                                    p_fieldDescription:="Identifies the One Time Charge for the Item."))
 
         ' Kept separate from One_Time_Charge, so the regular amount and the mission-funded amount
         ' are stored side by side.
@@ -372,16 +372,16 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     Fields.Mission_Funded_One_Time_Charge.ToString, _
                                     True, _
                                     GetType(System.Decimal), _
-                                    DbFieldDefault:=DbFieldDefault.ZeroIfEmpty, _
-                                    DESCRIPTION:="The one-time charge if this charge was mission funded."))
+                                    p_fieldDefaultValue:=DbFieldDefault.ZeroIfEmpty, _
+                                    p_fieldDescription:="The one-time charge if this charge was mission funded."))
 
         ' Stored as Boolean with ZeroIfEmpty, like the charge amounts above.
         m_DbFields.Add(New DBField(TableName, _
                                    Fields.Is_Automatic_Adjustment.ToString, _
                                    True, _
                                    GetType(Boolean), _
-                                   DbFieldDefault:=DbFieldDefault.ZeroIfEmpty, _
-                                    DESCRIPTION:="Indicates whether or not a charge is an automatic adjustment that was made by cairs.net."))
+                                   p_fieldDefaultValue:=DbFieldDefault.ZeroIfEmpty, _
+                                    p_fieldDescription:="Indicates whether or not a charge is an automatic adjustment that was made by cairs.net."))
 
         ' Snapshot columns copy their data type and length from the source table's column, so a
         ' value copied at billing time fits. Widening a source column widens the matching column
@@ -396,8 +396,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     Math.Max(eqmd.MaxLength, 255), _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The name of the equipment or service that was billed."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The name of the equipment or service that was billed."))
 
         ' No floor here: the width is exactly the source Description's length, so shrinking the
         ' source shrinks this column too.
@@ -407,8 +407,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The notes related to the equipment or service that was billed."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The notes related to the equipment or service that was billed."))
 
         eqmd = eqpFields(EquipmentServiceMain.Fields.Part_Name)
         ' Same floor rule with 100: a source length of 50 gives 100, and a source length of 150
@@ -418,8 +418,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     Math.Max(eqmd.MaxLength, 100), _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The part name related to the equipment or service that was billed."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The part name related to the equipment or service that was billed."))
 
 
         ' Type and service-flag columns copy their definitions from EquipmentServiceType rather
@@ -432,8 +432,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The type related to the equipment or service that was billed."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The type related to the equipment or service that was billed."))
 
         eqmd = eqtFields(EquipmentServiceType.Fields.Is_Service_Type)
         m_DbFields.Add(New DBField(TableName, _
@@ -441,8 +441,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="Indicates whether the item billed was an equipment or service record."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="Indicates whether the item billed was an equipment or service record."))
 
         ' Install_Date, Quantity and Location all copy their definitions from
         ' EquipmentServiceAssignedItem.
@@ -454,8 +454,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The date that the equipment or service was installed."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The date that the equipment or service was installed."))
 
         Dim siteFields As Site = New Site
 
@@ -467,8 +467,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The site that the name or number was installed in at the time of billing."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The site that the name or number was installed in at the time of billing."))
 
         eqmd = siteFields(Site.Fields.Site_Code)
         m_DbFields.Add(New DBField(TableName, _
@@ -476,8 +476,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The site code that the name or number was installed in at the time of billing."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The site code that the name or number was installed in at the time of billing."))
 
         ' Declared directly as Guid, not copied from Site, and no foreign key to Site is created
         ' in this class.
@@ -485,8 +485,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                            Fields.SiteGUID.ToString, _
                            False, _
                            GetType(Guid), _
-                           DbFieldDefault:=DbFieldDefault.Valid, _
-                            DESCRIPTION:="References the site currently in the system."))
+                           p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                            p_fieldDescription:="References the site currently in the system."))
 
         ' Serial_Number copies its definition from EquipmentServiceItem.
         Dim assEquipFields As EquipmentServiceItem = New EquipmentServiceItem
@@ -497,8 +497,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                    False, _
                                    eqmd.DataType, _
                                    eqmd.MaxLength, _
-                                   DbFieldDefault:=DbFieldDefault.Valid, _
-                                   DESCRIPTION:="The serial number of the equipment or service that was billed."))
+                                   DbFieldDefault.Valid, _
+                                   p_fieldDescription:="The serial number of the equipment or service that was billed."))
 
         ' Reuses the assigned-item schema instance created earlier for Install_Date.
         eqmd = assItemFields(EquipmentServiceAssignedItem.Fields.Quantity)
@@ -507,8 +507,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The number of items that were billed for."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The number of items that were billed for."))
 
         ' Both order number columns copy their definitions from WorkOrderMain.
         Dim wkFields As WorkOrderMain = New WorkOrderMain
@@ -519,8 +519,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The work order related to this item, if any."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The work order related to this item, if any."))
 
         eqmd = wkFields(WorkOrderMain.Fields.Alternate_Order_Number)
         m_DbFields.Add(New DBField(TableName, _
@@ -528,8 +528,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The alternate order related to this item, if any."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The alternate order related to this item, if any."))
 
         Dim buildingFields As Building = New Building
 
@@ -539,8 +539,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The building related to this item."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The building related to this item."))
 
         Dim orgFields As OrgData = New OrgData
 
@@ -552,16 +552,16 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     Math.Max(eqmd.MaxLength, 255), _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The organization related to this item."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The organization related to this item."))
         ' Declared as plain String with no length argument and not copied from OrgData, unlike the
         ' other organization columns.
         m_DbFields.Add(New DBField(TableName, _
                                    Fields.Organization_Path.ToString, _
                                    False, _
                                    GetType(String), _
-                                   DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The organization related to this item."))
+                                   p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The organization related to this item."))
 
         eqmd = orgFields(OrgData.Fields.Abbreviation)
         ' At least 255 long, and never shorter than OrgData's Abbreviation.
@@ -570,8 +570,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     Math.Max(eqmd.MaxLength, 255), _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The abbreviation for the related organization at the time of billing."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The abbreviation for the related organization at the time of billing."))
 
         ' Item_Number_or_Name and Item_Type copy their definitions from BilledAssignment.
         Dim baFields As BilledAssignment = New BilledAssignment
@@ -582,8 +582,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The set/circuit/order/trouble, etc that this item was installed under."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The set/circuit/order/trouble, etc that this item was installed under."))
 
         eqmd = baFields(BilledAssignment.Fields.Item_Type)
         ' Reuses the dropdown manager of BilledAssignment.Item_Type, so both columns share one
@@ -592,9 +592,9 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     Fields.Item_Type.ToString(), _
                                     False, _
                                     eqmd.DataType, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DROPDOWNMANAGER:=eqmd.DropdownManager, _
-                                    DESCRIPTION:="A numeric value that indicates the type of assignment, such as circuit, set, work order, etc."))
+                                    p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                                    p_dropdownClass:=eqmd.DropdownManager, _
+                                    p_fieldDescription:="A numeric value that indicates the type of assignment, such as circuit, set, work order, etc."))
 
         ' Only the data type is copied from EquipmentServiceMain's TypeOfServiceGUID; no length is
         ' passed.
@@ -603,14 +603,14 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     Fields.TypeOfServiceGUID.ToString, _
                                     False, _
                                     eqmd.DataType, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="Relates to the type of service for this charge."))
+                                    p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                                    p_fieldDescription:="Relates to the type of service for this charge."))
         Dim tosFields As TypeOfService = New TypeOfService
         m_DbFields.Add(New DBField(TableName, _
                                    Fields.Is_Charge_Reimbursable.ToString(), _
                                    False, _
                                    GetType(Boolean), _
-                                   DbFieldDefault:=DbFieldDefault.Valid))
+                                   p_fieldDefaultValue:=DbFieldDefault.Valid))
         ' The type of service ID keeps the value at billing time, sized from TypeOfService.
         eqmd = tosFields(TypeOfService.Fields.Type_of_Service_ID)
         m_DbFields.Add(New DBField(TableName, _
@@ -618,8 +618,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                    False, _
                                    eqmd.DataType, _
                                    eqmd.MaxLength, _
-                                   DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The type of service id at the time of billing."))
+                                   DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The type of service id at the time of billing."))
 
         Dim vendorFields As Vendor = New Vendor
 
@@ -629,8 +629,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The vendor of the equipment or service at the time of billing."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The vendor of the equipment or service at the time of billing."))
 
         eqmd = assItemFields(EquipmentServiceAssignedItem.Fields.Location)
         m_DbFields.Add(New DBField(TableName, _
@@ -638,8 +638,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     False, _
                                     eqmd.DataType, _
                                     eqmd.MaxLength, _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The location of the equipment or service at the time of billing."))
+                                    DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The location of the equipment or service at the time of billing."))
 
 
         ' Declared directly as Decimal with the Valid default, not ZeroIfEmpty like
@@ -648,8 +648,8 @@ Partial Public Class EquipmentServiceBilledOneTime
                                     Fields.Unit_Cost.ToString, _
                                     False, _
                                     GetType(Decimal), _
-                                    DbFieldDefault:=DbFieldDefault.Valid, _
-                                    DESCRIPTION:="The charge for one item."))
+                                    p_fieldDefaultValue:=DbFieldDefault.Valid, _
+                                    p_fieldDescription:="The charge for one item."))
 
 
         Return m_DbFields

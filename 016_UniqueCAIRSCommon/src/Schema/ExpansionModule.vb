@@ -54,11 +54,11 @@ Namespace Schema
             '//for cairs.net 2.0
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.NewGuid))
             m_DbFields.Add(New DBField(TableName, Fields.Expansion_Module.ToString, True, GetType(System.String), 25,
-                                       Description:=""))
+                                       p_fieldDescription:=""))
             ' Switch_Type is a Byte that defaults to zero. Its dropdown comes from
             ' Switch.DropdownManagerForSwitchType.
             m_DbFields.Add(New DBField(TableName, Fields.Switch_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.Zero,
-                                       Description:="", Definer:=Switch.DropdownManagerForSwitchType))
+                                       p_fieldDescription:="", p_dropdownClass:=Switch.DropdownManagerForSwitchType))
 
             Return m_DbFields
         End Function

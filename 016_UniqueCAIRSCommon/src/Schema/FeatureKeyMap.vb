@@ -52,7 +52,7 @@ Namespace Schema
 
             ' Switch_Type is stored as a Byte. The switch dropdown maps the stored number to a
             ' switch type.
-            Dim NewField As New Utilities.DBField(TableName, Fields.Switch_Type.ToString, False, GetType(Byte), fieldDefault:=Utilities.DbFieldDefault.Required)
+            Dim NewField As New Utilities.DBField(TableName, Fields.Switch_Type.ToString, False, GetType(Byte), p_fieldDefaultValue:=Utilities.DbFieldDefault.Required)
             NewField.DropdownManager = Switch.DropdownManagerForSwitchType()
             m_DbFields.Add(NewField)
 

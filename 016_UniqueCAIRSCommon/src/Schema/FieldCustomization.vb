@@ -53,24 +53,24 @@ Namespace Schema
 
     m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
     ' Required. Together with Table_Name it forms the unique key added in CreateTableConstraints.
-    m_DbFields.Add(New DBField(TableName, Fields.Original_Field_Name.ToString, True, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, description:="Provides the Original Field Name for Field Customization."))
-    m_DbFields.Add(New DBField(TableName, Fields.Table_Name.ToString, True, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, description:="Provides the Table Name for Field Customization."))
-    m_DbFields.Add(New DBField(TableName, Fields.Custom_Field_Name.ToString, False, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, description:="Provides the Custom Field Name for Field Customization."))
-    m_DbFields.Add(New DBField(TableName, Fields.Mask.ToString, False, GetType(String), 120, DbFieldDefault.AllowBlank, Nothing, description:="Provides the Mask for Field Customization."))
+    m_DbFields.Add(New DBField(TableName, Fields.Original_Field_Name.ToString, True, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Original Field Name for Field Customization."))
+    m_DbFields.Add(New DBField(TableName, Fields.Table_Name.ToString, True, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Table Name for Field Customization."))
+    m_DbFields.Add(New DBField(TableName, Fields.Custom_Field_Name.ToString, False, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Custom Field Name for Field Customization."))
+    m_DbFields.Add(New DBField(TableName, Fields.Mask.ToString, False, GetType(String), 120, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Mask for Field Customization."))
     ' Byte type, so the minimum length it can record is limited to 0 to 255.
-    m_DbFields.Add(New DBField(TableName, Fields.Minimum_Length.ToString, False, GetType(Byte), 0, DbFieldDefault.AllowBlank, Nothing, description:="Provides the Minimum Length for Field Customization."))
+    m_DbFields.Add(New DBField(TableName, Fields.Minimum_Length.ToString, False, GetType(Byte), 0, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Minimum Length for Field Customization."))
     ' Byte type, so the maximum length it can record is limited to 0 to 255, while the name
     ' columns allow 256 characters.
-    m_DbFields.Add(New DBField(TableName, Fields.Maximum_Length.ToString, False, GetType(Byte), Nothing, DbFieldDefault.AllowBlank, Nothing, description:="Provides the Maximum Length for Field Customization."))
+    m_DbFields.Add(New DBField(TableName, Fields.Maximum_Length.ToString, False, GetType(Byte), Nothing, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Maximum Length for Field Customization."))
     m_DbFields.Add(New DBField(TableName, Fields.Data_Type.ToString, False, GetType(String), 50, DbFieldDefault.AllowBlank, Nothing))
-    m_DbFields.Add(New DBField(TableName, Fields.Is_Drop_Down.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, description:="Allows the use of a Drop Down Menu for the Custom Field."))
-    m_DbFields.Add(New DBField(TableName, Fields.Is_Currency.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, description:="Provides a location for Currency information. "))
-    m_DbFields.Add(New DBField(TableName, Fields.Required_By_Admin.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, description:="Determines whether or not a field is required by the administrator."))
-    m_DbFields.Add(New DBField(TableName, Fields.Required_By_System.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, description:="Shows whether or not a field is required by the system."))
-    m_DbFields.Add(New DBField(TableName, Fields.Custom_Field_Help.ToString, False, GetType(String), Nothing, DbFieldDefault.AllowBlank, Nothing, description:="Provides Custom Field Help."))
+    m_DbFields.Add(New DBField(TableName, Fields.Is_Drop_Down.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, p_fieldDescription:="Allows the use of a Drop Down Menu for the Custom Field."))
+    m_DbFields.Add(New DBField(TableName, Fields.Is_Currency.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, p_fieldDescription:="Provides a location for Currency information. "))
+    m_DbFields.Add(New DBField(TableName, Fields.Required_By_Admin.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, p_fieldDescription:="Determines whether or not a field is required by the administrator."))
+    m_DbFields.Add(New DBField(TableName, Fields.Required_By_System.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.DefaultFalse, Nothing, p_fieldDescription:="Shows whether or not a field is required by the system."))
+    m_DbFields.Add(New DBField(TableName, Fields.Custom_Field_Help.ToString, False, GetType(String), Nothing, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides Custom Field Help."))
     ' Unlike the other Boolean flags, this one is declared with AllowBlank instead of
     ' DefaultFalse.
-    m_DbFields.Add(New DBField(TableName, Fields.Visible_In_SP.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.AllowBlank, Nothing, description:="If this field is checked, it will appear in SP."))
+    m_DbFields.Add(New DBField(TableName, Fields.Visible_In_SP.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="If this field is checked, it will appear in SP."))
     ' The version stamp column is added after the enum-named fields and is created through
     ' General.VersionStamp, not through the Fields enum.
     m_DbFields.Add(General.VersionStamp.CreateField(TableName))

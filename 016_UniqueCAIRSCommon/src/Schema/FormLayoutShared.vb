@@ -50,18 +50,18 @@ Partial Public Class FormLayoutShared : Implements IClsDatabaseSchema, IClsDataD
 
     m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
 
-    m_DbFields.Add(New DBField(TableName, Fields.FormLayoutKey.ToString, True, GetType(String), Length:=500,
-                               Default:=DbFieldDefault.String_Empty, CommentsKey:="The key used by the system to identify the form and layout configuration."))
+    m_DbFields.Add(New DBField(TableName, Fields.FormLayoutKey.ToString, True, GetType(String), 500,
+                               p_fieldDefaultValue:=DbFieldDefault.String_Empty, p_fieldDescription:="The key used by the system to identify the form and layout configuration."))
     ' Layout names are capped at 30 characters. They only need to be unique within one form layout
     ' key, as set in CreateTableConstraints.
-    m_DbFields.Add(New DBField(TableName, Fields.Layout_Name.ToString, True, GetType(String), Length:=30,
-                               Default:=DbFieldDefault.String_Empty, CommentsKey:="The name of the layout defined by the user who saved it."))
+    m_DbFields.Add(New DBField(TableName, Fields.Layout_Name.ToString, True, GetType(String), 30,
+                               p_fieldDefaultValue:=DbFieldDefault.String_Empty, p_fieldDescription:="The name of the layout defined by the user who saved it."))
 
     m_DbFields.Add(New DBField(TableName, Fields.Version.ToString, True, GetType(Integer),
-                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="The version of the form layout when this layout was saved."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="The version of the form layout when this layout was saved."))
 
     m_DbFields.Add(New DBField(TableName, Fields.Data.ToString, True, GetType(SqlTypes.SqlBinary),
-                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="Provides the raw data for the form layout."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="Provides the raw data for the form layout."))
 
     Return m_DbFields
   End Function

@@ -30,7 +30,7 @@ Namespace Schema
 			Dim db_NewField As DBField
 			db_NewField = New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid))
 			m_DbFields.Add(db_NewField)
-			db_NewField = New DBField(TableName, Fields.BillingAccountFundingGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault, descr:="")
+			db_NewField = New DBField(TableName, Fields.BillingAccountFundingGUID.ToString, True, GetType(Guid),,DbFieldDefault.NullDefault, p_fieldDescription:="")
 			m_DbFields.Add(db_NewField)
 
 			Return m_DbFields

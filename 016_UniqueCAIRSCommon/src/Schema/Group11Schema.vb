@@ -30,16 +30,16 @@ Namespace Schema
       m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid), 0))
       m_DbFields.Add(New DBField(Me.TableName, Fields.SetGUID.ToString, isNullable:=True, ReqType:=GetType(Guid), MaxLength:=0, dfdflt:=DbFieldDefault.DBNull, Description:="Identifies the Set."))
       ' Stored as Byte, so button numbers range from 0 to 255.
-      m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Number.ToString, True, GetType(Byte), 0, DbFieldDefault.DBNull, Description:="Provides the Button Number."))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Number.ToString, True, GetType(Byte), 0, DbFieldDefault.DBNull, p_fieldDescription:="Provides the Button Number."))
 
       Dim fld As DBField
-      fld = New DBField(Me.TableName, Fields.Button_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.DBNull, Description:="")
+      fld = New DBField(Me.TableName, Fields.Button_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.DBNull, p_fieldDescription:="")
       ' Button type values come from the dropdown defined for SetTypeButton.
       fld.DropdownManager = SetTypeButton.DropdownManagerForButtonType()
       m_DbFields.Add(fld)
       ' Channel defaults to zero, not null, so rows that never set a channel all carry 0 in the
       ' four-column unique key. Two such rows with the same set, number and type collide.
-      m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Channel.ToString, True, GetType(Byte), 0, DbFieldDefault.Zero, Description:="Provides the Button Channel for ISDN numbers."))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Channel.ToString, True, GetType(Byte), 0, DbFieldDefault.Zero, p_fieldDescription:="Provides the Button Channel for ISDN numbers."))
       Return m_DbFields
     End Function
 
@@ -221,12 +221,12 @@ Namespace Schema
     Private Function GetFields() As DBFieldCollection
       m_DbFields = New DBFieldCollection
       m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid), 0))
-      m_DbFields.Add(New DBField(Me.TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull, Description:=""))
-      m_DbFields.Add(New DBField(Me.TableName, Fields.Date_Of_Note.ToString, True, GetType(Date), 0, DbFieldDefault.DBNull, Description:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.DBNull, p_fieldDescription:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Date_Of_Note.ToString, True, GetType(Date), 0, DbFieldDefault.DBNull, p_fieldDescription:=""))
       ' Note_Text and Author are the only non-nullable columns in this table, and Author is stored
       ' as a Guid.
-      m_DbFields.Add(New DBField(Me.TableName, Fields.Note_Text.ToString, False, GetType(String), 0, DbFieldDefault.DBNull, Description:=""))
-      m_DbFields.Add(New DBField(Me.TableName, Fields.Author.ToString, False, GetType(Guid), 0, DbFieldDefault.DBNull, Description:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Note_Text.ToString, False, GetType(String), 0, DbFieldDefault.DBNull, p_fieldDescription:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Author.ToString, False, GetType(Guid), 0, DbFieldDefault.DBNull, p_fieldDescription:=""))
       Return m_DbFields
     End Function
 
@@ -355,8 +355,8 @@ Namespace Schema
                                  description:=""))
 
       ' Feature text is limited to 250 characters.
-      m_DbFields.Add(New DBField(Me.TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), 250, DbFieldDefault.DBNull, Description:=""))
-      m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchFeatureCodeGUID.ToString(), False, GetType(Guid), 0, DbFieldDefault.DBNull, SchemaRel:=SwitchFeatureCode.GUIDRelationship(Nothing), Description:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), 250, DbFieldDefault.DBNull, p_fieldDescription:=""))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchFeatureCodeGUID.ToString(), False, GetType(Guid), 0, DbFieldDefault.DBNull, SwitchFeatureCode.GUIDRelationship(Nothing), p_fieldDescription:=""))
       Return m_DbFields
     End Function
 

@@ -40,13 +40,13 @@ Namespace Schema
 
             ' This filters the intercom group relationship on ConfiguredSetDevice.SwitchGUID.
             Dim SRF As New DBField.SchemaRelationshipFilter({tblConfiguredSetDevice.Fn(tblConfiguredSetDevice.Fields.SwitchGUID, True)})
-            Dim fld As New DBField(TableName, Fields.IntercomGroupGUID.ToString, True, GetType(Guid), relationship:=IntercomGroup.GUIDRelationship, description:="Identifies the Intercom Group Member", SchemaRelateFilter:=SRF)
+            Dim fld As New DBField(TableName, Fields.IntercomGroupGUID.ToString, True, GetType(Guid), p_schemaRelationship:=IntercomGroup.GUIDRelationship, p_fieldDescription:="Identifies the Intercom Group Member", p_schemaRelationshipFilter:=SRF)
             m_DbFields.Add(fld)
             ' SetButtonGUID is required but has no relationship or description, unlike the same
             ' field in CallPickUpGroupMember.
-            m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString, True, GetType(Guid), description:=""))
+            m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString, True, GetType(Guid), p_fieldDescription:=""))
             ' The address is optional, up to 200 characters.
-            m_DbFields.Add(New DBField(TableName, Fields.Intercom_Address.ToString, False, GetType(String), MaxLength:=200, description:=""))
+            m_DbFields.Add(New DBField(TableName, Fields.Intercom_Address.ToString, False, GetType(String), 200, p_fieldDescription:=""))
             Return m_DbFields
 
         End Function

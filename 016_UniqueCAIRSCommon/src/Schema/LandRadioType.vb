@@ -32,7 +32,7 @@ Public Class LandRadioType
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.NewID))
-        m_DbFields.Add(New DBField(TableName, Fields.Radio_Type.ToString, True, GetType(System.String), 150, Description:="Identifies the type of land radio."))
+        m_DbFields.Add(New DBField(TableName, Fields.Radio_Type.ToString, True, GetType(System.String), 150, p_fieldDescription:="Identifies the type of land radio."))
 
         Return m_DbFields
     End Function

@@ -23,14 +23,14 @@ Partial Public Class MatchPattern
 	''' </summary>
 	Private Function GetFields() As DBFieldCollection
 		m_DbFields = New DBFieldCollection From {
-		New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.None),
-		New DBField(TableName, Fields.MatchSourceGUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The match source that this pattern relates to."),
-		New DBField(TableName, Fields.Pattern_Name.ToString, True, GetType(String), 255, DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The name of the match pattern."),
-		New DBField(TableName, Fields.Match_Pattern_Order.ToString, True, GetType(Int32), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The order in which the patterns are checked, lowest to highest."),
-		New DBField(TableName, Fields.Lines_Per_Record.ToString, False, GetType(Int16), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="If specified, the number of lines to match.  If left empty, the line count is determined dynamically based on the incoming data."),
-		New DBField(TableName, Fields.Destination_Table.ToString(), False, GetType(String), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The table where matched data will be saved.  Overrides the pattern source destination if specified."),
-		New DBField(TableName, Fields.Existing_Record_Action.ToString, True, GetType(Byte), DbFieldDefault:=DbFieldDefault.FalseValue, Description:="Determine what happens if the record to import already exists.  Overrides the match source value, unless default is specified.", Dropdown:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.ExistingRecordAction))),
-		New DBField(TableName, Fields.Processed_Record_Type.ToString, True, GetType(Byte), DbFieldDefault:=DbFieldDefault.FalseValue, Description:="Determine what type of record is being collected.  Standard or disjointed partial record.  Disjointed partial records are not saved to the database, but instead can be linked to other collected records.", Dropdown:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.ProcessedRecordType)))}
+		New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.None),
+		New DBField(TableName, Fields.MatchSourceGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="The match source that this pattern relates to."),
+		New DBField(TableName, Fields.Pattern_Name.ToString, True, GetType(String), 255, DbFieldDefault.EmptyString, p_fieldDescription:="The name of the match pattern."),
+		New DBField(TableName, Fields.Match_Pattern_Order.ToString, True, GetType(Int32), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="The order in which the patterns are checked, lowest to highest."),
+		New DBField(TableName, Fields.Lines_Per_Record.ToString, False, GetType(Int16), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="If specified, the number of lines to match.  If left empty, the line count is determined dynamically based on the incoming data."),
+		New DBField(TableName, Fields.Destination_Table.ToString(), False, GetType(String), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="The table where matched data will be saved.  Overrides the pattern source destination if specified."),
+		New DBField(TableName, Fields.Existing_Record_Action.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.FalseValue, p_fieldDescription:="Determine what happens if the record to import already exists.  Overrides the match source value, unless default is specified.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.ExistingRecordAction))),
+		New DBField(TableName, Fields.Processed_Record_Type.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.FalseValue, p_fieldDescription:="Determine what type of record is being collected.  Standard or disjointed partial record.  Disjointed partial records are not saved to the database, but instead can be linked to other collected records.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.ProcessedRecordType)))}
 		Return m_DbFields
 	End Function
 

@@ -30,11 +30,11 @@ Partial Public Class MatchPatternLine
 	''' </summary>
 	Private Function GetFields() As DBFieldCollection
 		m_DbFields = New DBFieldCollection From {
-		New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.None),
-		New DBField(TableName, Fields.MatchPatternGUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="Reference to the match pattern that this line id relates to."),
-		New DBField(TableName, Fields.Line_Identifier_Name.ToString, True, GetType(String), 50, DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The name of the line identifier."),
-		New DBField(TableName, Fields.Line_Number.ToString, False, GetType(Int16), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="If specified, the line number to check for matches.  If left blank, this line will match only based on the related line criteria and will not match without criteria.  Excluding the line can be useful in variable line records."),
-		New DBField(TableName, Fields.Line_Sort_Order.ToString, True, GetType(Int32), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The order in which the lines are displayed, lowest to highest.")}
+		New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.None),
+		New DBField(TableName, Fields.MatchPatternGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="Reference to the match pattern that this line id relates to."),
+		New DBField(TableName, Fields.Line_Identifier_Name.ToString, True, GetType(String), 50, DbFieldDefault.EmptyString, p_fieldDescription:="The name of the line identifier."),
+		New DBField(TableName, Fields.Line_Number.ToString, False, GetType(Int16), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="If specified, the line number to check for matches.  If left blank, this line will match only based on the related line criteria and will not match without criteria.  Excluding the line can be useful in variable line records."),
+		New DBField(TableName, Fields.Line_Sort_Order.ToString, True, GetType(Int32), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="The order in which the lines are displayed, lowest to highest.")}
 		Return m_DbFields
 	End Function
 

@@ -38,15 +38,15 @@ Partial Public Class MatchSource
 		' Destination_Table and Existing_Record_Action set source-wide values; MatchPattern has
 		' fields of the same names that override them per pattern.
 		m_DbFields = New DBFieldCollection From {
-		New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.None),
-		New DBField(TableName, Fields.Match_Source_Name.ToString, True, GetType(String), 200, DbFieldDefault.EmptyString, Description:="The name of the match source."),
-		New DBField(TableName, Fields.Match_Source_Disabled.ToString, True, GetType(Boolean), DbFieldDefault:=DbFieldDefault.FalseValue, Description:="If true, then data will not be collected for this match source."),
-		New DBField(TableName, Fields.Match_Source_Data_Format.ToString, True, GetType(Byte), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The type of incoming data, such as fixed position, delimited, xml, or other future data types.", Dropdown:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.SourceDataType))),
-		New DBField(TableName, Fields.Existing_Record_Action.ToString, True, GetType(Byte), DbFieldDefault:=DbFieldDefault.FalseValue, Description:="Determine what happens if the record to import already exists.", Dropdown:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.ExistingRecordAction))),
-		New DBField(TableName, Fields.Destination_Table.ToString, False, GetType(String), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The table where matched data will be saved.  Can be overridden at the individual pattern level."),
-		New DBField(TableName, Fields.Match_Delimiter.ToString, False, GetType(String), 100, DbFieldDefault:=DbFieldDefault.EmptyString, Description:="The delimiter character or sequence of characters.  This value is ignored if the match data type is not set as delimited."),
-		New DBField(TableName, Fields.Delimiter_Translation_Type.ToString(), True, GetType(Byte), DbFieldDefault:=DbFieldDefault.FalseValue, Description:="The translation type for the delimiter character or characters.  This value is ignored if the match data type is not set as delimited.  Default is Text if not specified.", Dropdown:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.TranslationType))),
-		New DBField(TableName, Fields.Match_Source_Description.ToString, False, GetType(String), DbFieldDefault:=DbFieldDefault.EmptyString, Description:="An optional description of the match source.")}
+		New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.None),
+		New DBField(TableName, Fields.Match_Source_Name.ToString, True, GetType(String), 200, DbFieldDefault.EmptyString, p_fieldDescription:="The name of the match source."),
+		New DBField(TableName, Fields.Match_Source_Disabled.ToString, True, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.FalseValue, p_fieldDescription:="If true, then data will not be collected for this match source."),
+		New DBField(TableName, Fields.Match_Source_Data_Format.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="The type of incoming data, such as fixed position, delimited, xml, or other future data types.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.SourceDataType))),
+		New DBField(TableName, Fields.Existing_Record_Action.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.FalseValue, p_fieldDescription:="Determine what happens if the record to import already exists.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.ExistingRecordAction))),
+		New DBField(TableName, Fields.Destination_Table.ToString, False, GetType(String), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="The table where matched data will be saved.  Can be overridden at the individual pattern level."),
+		New DBField(TableName, Fields.Match_Delimiter.ToString, False, GetType(String), 100, DbFieldDefault.EmptyString, p_fieldDescription:="The delimiter character or sequence of characters.  This value is ignored if the match data type is not set as delimited."),
+		New DBField(TableName, Fields.Delimiter_Translation_Type.ToString(), True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.FalseValue, p_fieldDescription:="The translation type for the delimiter character or characters.  This value is ignored if the match data type is not set as delimited.  Default is Text if not specified.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.MatchSource.TranslationType))),
+		New DBField(TableName, Fields.Match_Source_Description.ToString, False, GetType(String), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_fieldDescription:="An optional description of the match source.")}
 		Return m_DbFields
 	End Function
 

@@ -75,14 +75,14 @@ Namespace Schema
 			m_DbFields = New DBFieldCollection
 			With m_DbFields
 				' New rows get a fresh GUID through the NewGuid default.
-				.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.NewGuid))
+				.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.NewGuid))
 				' MenuKey is unique (see CreateTableConstraints), so each menu key has at most one
 				' customization row.
 				.Add(New DBField(TableName, Fields.MenuKey.ToString, True, GetType(System.String), 30))
-				.Add(New DBField(TableName, Fields.Custom_Menu_Name.ToString, False, GetType(String), Description:="Provides  a Custom Menu  Name for Custom Table.", Length:=80))
-				.Add(New DBField(TableName, Fields.Custom_Menu_Help.ToString, False, GetType(String), Description:="Provides Help for Menu Customization."))
-				.Add(New DBField(TableName, Fields.Visible.ToString, True, GetType(System.Boolean), Description:="Allows Visibility for Menu Customization."))
-				.Add(New DBField(TableName, Fields.DefaultValue.ToString, False, GetType(String), Description:="Provides a Default Value for Menu Customization.", Length:=80))
+				.Add(New DBField(TableName, Fields.Custom_Menu_Name.ToString, False, GetType(String), p_fieldDescription:="Provides  a Custom Menu  Name for Custom Table.", p_maxLength:=80))
+				.Add(New DBField(TableName, Fields.Custom_Menu_Help.ToString, False, GetType(String), p_fieldDescription:="Provides Help for Menu Customization."))
+				.Add(New DBField(TableName, Fields.Visible.ToString, True, GetType(System.Boolean), p_fieldDescription:="Allows Visibility for Menu Customization."))
+				.Add(New DBField(TableName, Fields.DefaultValue.ToString, False, GetType(String), p_fieldDescription:="Provides a Default Value for Menu Customization.", p_maxLength:=80))
 
 			End With
 

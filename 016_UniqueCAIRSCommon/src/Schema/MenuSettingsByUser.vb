@@ -32,15 +32,15 @@ Namespace Schema
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.None))
-        m_DbFields.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Null, comment:="The user."))
+        m_DbFields.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Null, p_fieldDescription:="The user."))
         ' Every flag below is a Boolean with DbFieldDefault.Null. A row can leave any setting
         ' without a value, so readers should expect DBNull as well as True or False.
-        m_DbFields.Add(New DBField(TableName, Fields.SystemMenusSelected.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, comment:="Show system menus."))
-        m_DbFields.Add(New DBField(TableName, Fields.FavoriteMenusSelected.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, comment:="Show favorite menus."))
-        m_DbFields.Add(New DBField(TableName, Fields.ShowMenuButtons.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, comment:="Show menu buttons."))
-        m_DbFields.Add(New DBField(TableName, Fields.ShowDark.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, comment:="Show dark ui."))
-        m_DbFields.Add(New DBField(TableName, Fields.ShowModern.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, comment:="Show modern ui."))
-        m_DbFields.Add(New DBField(TableName, Fields.CollapseMenus.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, comment:="Collapse Modern Menus."))
+        m_DbFields.Add(New DBField(TableName, Fields.SystemMenusSelected.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, p_fieldDescription:="Show system menus."))
+        m_DbFields.Add(New DBField(TableName, Fields.FavoriteMenusSelected.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, p_fieldDescription:="Show favorite menus."))
+        m_DbFields.Add(New DBField(TableName, Fields.ShowMenuButtons.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, p_fieldDescription:="Show menu buttons."))
+        m_DbFields.Add(New DBField(TableName, Fields.ShowDark.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, p_fieldDescription:="Show dark ui."))
+        m_DbFields.Add(New DBField(TableName, Fields.ShowModern.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, p_fieldDescription:="Show modern ui."))
+        m_DbFields.Add(New DBField(TableName, Fields.CollapseMenus.ToString, False, GetType(Boolean), 0, DbFieldDefault.Null, p_fieldDescription:="Collapse Modern Menus."))
 
         Return m_DbFields
     End Function

@@ -49,11 +49,11 @@ Namespace Schema
 
             Me.m_DbFields.Add(New DBField(Me.TableName, Schema.SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte),
                                     , DbFieldDefault.NoDefault,
-                                   DropdownManager:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
 
             Me.m_DbFields.Add(New DBField(Me.TableName, Schema.SwitchSyncCommonFields.Record_State.ToString, True, GetType(System.Byte),
                                           , DbFieldDefault.None,
-                                   DropdownManager:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
             Me.m_DbFields.Add(New DBField(Me.TableName, Schema.SwitchSyncCommonFields.Status.ToString, False, GetType(System.String)))
 
             Dim changeBasis = New NumberPlanMain
@@ -67,8 +67,8 @@ Namespace Schema
                 End If
                 ' Mirrored columns are all optional and get no default, whatever the source field
                 ' requires, so a staging row may leave any of them empty.
-                Me.m_DbFields.Add(New DBField(Me.TableName, nameInView, False, field.DataType, field.MaxLength, , field.Relationship, FieldDescription:=field.FieldDescription, DropdownManager:=field.DropdownManager, CustomDropDown:=field.CustomDropDown, SchemaRelateFilter:=field.SchemaRelateFilter))
-                Me.m_DbFields.Add(New DBField(Me.TableName, nameInView & "_CAIRS", False, field.DataType, field.MaxLength, , field.Relationship, FieldDescription:=field.FieldDescription, DropdownManager:=field.DropdownManager, CustomDropDown:=field.CustomDropDown, SchemaRelateFilter:=field.SchemaRelateFilter))
+                Me.m_DbFields.Add(New DBField(Me.TableName, nameInView, False, field.DataType, field.MaxLength, , field.Relationship, p_fieldDescription:=field.FieldDescription, p_dropdownClass:=field.DropdownManager, p_customDropDown:=field.CustomDropDown, p_schemaRelationshipFilter:=field.SchemaRelateFilter))
+                Me.m_DbFields.Add(New DBField(Me.TableName, nameInView & "_CAIRS", False, field.DataType, field.MaxLength, , field.Relationship, p_fieldDescription:=field.FieldDescription, p_dropdownClass:=field.DropdownManager, p_customDropDown:=field.CustomDropDown, p_schemaRelationshipFilter:=field.SchemaRelateFilter))
             Next
 
             Return Me.m_DbFields

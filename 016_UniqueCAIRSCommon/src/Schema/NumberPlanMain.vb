@@ -95,35 +95,35 @@ Namespace Schema
             Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Number_Plan_Name.ToString, True, GetType(System.String), 80, DbFieldDefault.None, Nothing, Nothing, 0, "Provides the name  of the selected Dialing Plan.", , , , ,))
 
             'needs dropdown
-            Dim dmvDialPlanType = New DBField(Me.TableName, Fields.Number_Plan_Type.ToString, True, GetType(System.Byte), FieldDescription:="Provides the Dial Plan Type for the selected Dial Plan.")
+            Dim dmvDialPlanType = New DBField(Me.TableName, Fields.Number_Plan_Type.ToString, True, GetType(System.Byte), p_fieldDescription:="Provides the Dial Plan Type for the selected Dial Plan.")
             ' The Byte column stores DialPlanType enum values and the dropdown shows their names.
             dmvDialPlanType.DropdownManager = NumberPlanMain.DropdownManagerForDialPlanType
             Me.m_DbFields.Add(dmvDialPlanType)
 
             ' Optional, so a plan can exist without a billing site; the foreign key is added in
             ' CreateForeignKeyConstraints.
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.PrimaryBillingSiteGUID.ToString, False, GetType(System.Guid), Relationship:=Site.GUIDRelationship("Primary Billing Site", False), FieldDescription:="The site that relates to this number plan for billing purposes."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Dial_Length.ToString, True, GetType(System.Byte), FieldDescription:="Field ported over from Cairs-32. Provides the length of recorded numbers identified in call information for the selected Dial Plan."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Country_Code.ToString, True, GetType(System.String), 4, FieldDescription:="Provides the telephone Country Codes for each country available."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Area_Code.ToString, False, GetType(System.String), 3, FieldDescription:=""))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Directory_Number_Mask.ToString, True, GetType(System.String), 40, FieldDescription:="Provides the Directory Number Mask for the selected Dial Plan Number."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.DSN_Exchange.ToString, False, GetType(System.String), 6, FieldDescription:="Provides the DSN exchange number for the location selected."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Months_Before_Reuse.ToString, True, GetType(System.Int32), FieldDescription:="Provides the Months Before Reuse for Telephone Numbers available for reassignment."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Official.ToString, True, GetType(System.Boolean), FieldDescription:="Defines whether the Dial Plan selected  is for Official or for Unofficial use."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Cairs_Prefix.ToString, False, GetType(System.String), 5, FieldDescription:="Prefix that needs to be added to the BaseDigits coming back from switch."))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Switch_Prefix.ToString, False, GetType(System.String), 5, FieldDescription:="Prefix that needs to be added to the BaseDigits going to switch."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.PrimaryBillingSiteGUID.ToString, False, GetType(System.Guid), p_schemaRelationship:=Site.GUIDRelationship("Primary Billing Site", False), p_fieldDescription:="The site that relates to this number plan for billing purposes."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Dial_Length.ToString, True, GetType(System.Byte), p_fieldDescription:="Field ported over from Cairs-32. Provides the length of recorded numbers identified in call information for the selected Dial Plan."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Country_Code.ToString, True, GetType(System.String), 4, p_fieldDescription:="Provides the telephone Country Codes for each country available."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Area_Code.ToString, False, GetType(System.String), 3, p_fieldDescription:=""))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Directory_Number_Mask.ToString, True, GetType(System.String), 40, p_fieldDescription:="Provides the Directory Number Mask for the selected Dial Plan Number."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.DSN_Exchange.ToString, False, GetType(System.String), 6, p_fieldDescription:="Provides the DSN exchange number for the location selected."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Months_Before_Reuse.ToString, True, GetType(System.Int32), p_fieldDescription:="Provides the Months Before Reuse for Telephone Numbers available for reassignment."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Official.ToString, True, GetType(System.Boolean), p_fieldDescription:="Defines whether the Dial Plan selected  is for Official or for Unofficial use."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Cairs_Prefix.ToString, False, GetType(System.String), 5, p_fieldDescription:="Prefix that needs to be added to the BaseDigits coming back from switch."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Switch_Prefix.ToString, False, GetType(System.String), 5, p_fieldDescription:="Prefix that needs to be added to the BaseDigits going to switch."))
 
             Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Base_Digits.ToString, False, GetType(System.Byte), , , , , , "Number of digits simlar in both Cairs and Switch"))
-            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Interface_911_Prefix.ToString, False, GetType(System.String), 5, FieldDescription:="Prefix that needs to be added to 911 Interface, for sites where the number length in Cairs is shorter than their 911 system."))
+            Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Interface_911_Prefix.ToString, False, GetType(System.String), 5, p_fieldDescription:="Prefix that needs to be added to 911 Interface, for sites where the number length in Cairs is shorter than their 911 system."))
 
             ' Required with no default, so every insert must supply a StandardDirectorySyncOption
             ' value; the dropdown keeps the wording of the column's former name.
             Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Link_Option.ToString, True, GetType(System.Byte),, DbFieldDefault.NoDefault,,,,
-                                          FieldDescription:="Determines if this number plan will sync with Standard Directory.",
-                                          DropdownManager:=DropdownManagerForStandardDirectorySyncOption))
+                                          "Determines if this number plan will sync with Standard Directory.",
+                                          p_dropdownClass:=DropdownManagerForStandardDirectorySyncOption))
 
             Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Prefix.ToString, False, GetType(System.String), 10, DbFieldDefault.None, Nothing, Nothing, 0,
-               FieldDescription:="Prefix that needs to be added to beginning of Standard Directory records that are generated for number plan listings.  The prefix is necessary when there are duplicate numbers from other number plans.  Standard Directory records must be fully qualified because duplicates are not allowed."))
+               "Prefix that needs to be added to beginning of Standard Directory records that are generated for number plan listings.  The prefix is necessary when there are duplicate numbers from other number plans.  Standard Directory records must be fully qualified because duplicates are not allowed."))
 
             Return Me.m_DbFields
         End Function

@@ -48,21 +48,21 @@ Partial Public Class OperatorDSN
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, Fields.DSN_Listing.ToString, True, GetType(String), 35, Note:="Identifies the DSN Name, Location, or Subscriber."))
-        m_DbFields.Add(New DBField(TableName, Fields.Keyword.ToString, False, GetType(String), 20, Note:="Keyword used by operators for directory assistance."))
-        m_DbFields.Add(New DBField(TableName, Fields.City.ToString, True, GetType(String), 35, Note:="The city at the location."))
-        m_DbFields.Add(New DBField(TableName, Fields.StateGUID.ToString, False, GetType(Guid), Relationship:=OperatorState.GUIDRelationship, Note:="A refererence to the location's state."))
+        m_DbFields.Add(New DBField(TableName, Fields.DSN_Listing.ToString, True, GetType(String), 35, p_fieldDescription:="Identifies the DSN Name, Location, or Subscriber."))
+        m_DbFields.Add(New DBField(TableName, Fields.Keyword.ToString, False, GetType(String), 20, p_fieldDescription:="Keyword used by operators for directory assistance."))
+        m_DbFields.Add(New DBField(TableName, Fields.City.ToString, True, GetType(String), 35, p_fieldDescription:="The city at the location."))
+        m_DbFields.Add(New DBField(TableName, Fields.StateGUID.ToString, False, GetType(Guid), p_schemaRelationship:=OperatorState.GUIDRelationship, p_fieldDescription:="A refererence to the location's state."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Commercial_Exchange.ToString, False, GetType(String), 10, Note:="The commercial area code and exchange for the location."))
-        m_DbFields.Add(New DBField(TableName, Fields.DSN_Telephone.ToString, True, GetType(String), 12, Note:="The DSN number for the location."))
-        m_DbFields.Add(New DBField(TableName, Fields.DSN_Operator_Number.ToString, False, GetType(String), 12, Note:="The DSN number to reach the operator at the location."))
-        m_DbFields.Add(New DBField(TableName, Fields.CountryGUID.ToString, False, GetType(Guid), Relationship:=OperatorCountry.GUIDRelationship, Note:="Reference to the location's country."))
-        m_DbFields.Add(New DBField(TableName, Fields.Is_4_Wire.ToString, True, GetType(Boolean), Note:="Determines whether or not a 4-wire DSN line is needed."))
-        m_DbFields.Add(New DBField(TableName, Fields.Publish_Listing.ToString, True, GetType(Boolean), Note:="Determines whether or not this listing should be published."))
-        m_DbFields.Add(New DBField(TableName, Fields.Protected_Record.ToString, True, GetType(Boolean), Note:="Determines whether or not this record should be protected from deletion."))
-        m_DbFields.Add(New DBField(TableName, Fields.Per_Minute_Rate.ToString, False, GetType(Decimal), Note:="Per-minute rate for calls originating or terminating at this location."))
-        m_DbFields.Add(New DBField(TableName, Fields.RegionGUID.ToString, False, GetType(Guid), Relationship:=OperatorRegion.GUIDRelationship, Note:="Reference to the location's region."))
-        m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), Note:="Additional notes."))
+        m_DbFields.Add(New DBField(TableName, Fields.Commercial_Exchange.ToString, False, GetType(String), 10, p_fieldDescription:="The commercial area code and exchange for the location."))
+        m_DbFields.Add(New DBField(TableName, Fields.DSN_Telephone.ToString, True, GetType(String), 12, p_fieldDescription:="The DSN number for the location."))
+        m_DbFields.Add(New DBField(TableName, Fields.DSN_Operator_Number.ToString, False, GetType(String), 12, p_fieldDescription:="The DSN number to reach the operator at the location."))
+        m_DbFields.Add(New DBField(TableName, Fields.CountryGUID.ToString, False, GetType(Guid), p_schemaRelationship:=OperatorCountry.GUIDRelationship, p_fieldDescription:="Reference to the location's country."))
+        m_DbFields.Add(New DBField(TableName, Fields.Is_4_Wire.ToString, True, GetType(Boolean), p_fieldDescription:="Determines whether or not a 4-wire DSN line is needed."))
+        m_DbFields.Add(New DBField(TableName, Fields.Publish_Listing.ToString, True, GetType(Boolean), p_fieldDescription:="Determines whether or not this listing should be published."))
+        m_DbFields.Add(New DBField(TableName, Fields.Protected_Record.ToString, True, GetType(Boolean), p_fieldDescription:="Determines whether or not this record should be protected from deletion."))
+        m_DbFields.Add(New DBField(TableName, Fields.Per_Minute_Rate.ToString, False, GetType(Decimal), p_fieldDescription:="Per-minute rate for calls originating or terminating at this location."))
+        m_DbFields.Add(New DBField(TableName, Fields.RegionGUID.ToString, False, GetType(Guid), p_schemaRelationship:=OperatorRegion.GUIDRelationship, p_fieldDescription:="Reference to the location's region."))
+        m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), p_fieldDescription:="Additional notes."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields

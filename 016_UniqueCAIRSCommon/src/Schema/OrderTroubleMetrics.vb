@@ -33,13 +33,13 @@ Public Class OrderTroubleMetrics
 		m_DbFields = New Unique.Utilities.DBFieldCollection
 		With m_DbFields
 			.Add(New Unique.Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.OrderTroubleGUID.ToString, True, GetType(Guid), Description:="Identifies the selected Order/Trouble."))
-            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Type.ToString, True, GetType([Byte]), Description:="Identifies the type of metric."))
+			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.OrderTroubleGUID.ToString, True, GetType(Guid), p_fieldDescription:="Identifies the selected Order/Trouble."))
+            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Type.ToString, True, GetType([Byte]), p_fieldDescription:="Identifies the type of metric."))
             ' Days, Hours and Minutes are Int64 and all three are required on every row.
-            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Days.ToString, True, GetType(Int64), Description:="Days that have passed since Order/Trouble has been opened"))
-            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Hours.ToString, True, GetType(Int64), Description:="Hours that have passed since Order/Trouble has been opened"))
-            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Minutes.ToString, True, GetType(Int64), Description:="Minutes that have passed since Order/Trouble has been opened"))
-            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.UserGUID.ToString, False, GetType(Guid), Description:="User of activity"))
+            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Days.ToString, True, GetType(Int64), p_fieldDescription:="Days that have passed since Order/Trouble has been opened"))
+            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Hours.ToString, True, GetType(Int64), p_fieldDescription:="Hours that have passed since Order/Trouble has been opened"))
+            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.Minutes.ToString, True, GetType(Int64), p_fieldDescription:="Minutes that have passed since Order/Trouble has been opened"))
+            .Add(New Unique.Utilities.DBField(TableName, OrderTroubleMetrics.Fields.UserGUID.ToString, False, GetType(Guid), p_fieldDescription:="User of activity"))
         End With
 		Return m_DbFields
 	End Function

@@ -32,15 +32,15 @@ Public Class OrderTroubleWorkCenterAssoc
 		m_DbFields = New Unique.Utilities.DBFieldCollection
 		With m_DbFields
 			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.GUID.ToString, True, GetType(Guid)))
-			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.OrderGUID.ToString, True, GetType(Guid), Description:="Identifies the selected Work Order."))
-			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.WorkFlowWorkCenterAssocGUID.ToString, True, GetType(Guid), Description:="Identifies the WorkCenter."))
+			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.OrderGUID.ToString, True, GetType(Guid), p_fieldDescription:="Identifies the selected Work Order."))
+			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.WorkFlowWorkCenterAssocGUID.ToString, True, GetType(Guid), p_fieldDescription:="Identifies the WorkCenter."))
 			' Stored as Byte, so WorkOrderMain.CurrentStatus values used here must stay within 0
 			' to 255.
-			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.CurrentStatus.ToString, True, GetType([Byte]), Description:="Provides information on the Current Status of the selected Work Order.", DropdownManagerClass:=New Unique.Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.WorkOrderMain.CurrentStatus))))
+			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.CurrentStatus.ToString, True, GetType([Byte]), p_fieldDescription:="Provides information on the Current Status of the selected Work Order.", p_dropdownClass:=New Unique.Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.WorkOrderMain.CurrentStatus))))
 			' AssignedUserGUID is optional because the user relation sets it to null instead of
 			' removing the row.
-			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.AssignedUserGUID.ToString, False, GetType(Guid), , , Schema.User.GUIDRelationship(Nothing), Description:="Identifies the User the selected Work Order was Sent To."))
-			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.IncludeInWorkFlow.ToString, False, GetType(Boolean), Description:="If work center is optional, indicated if it should be required or not."))
+			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.AssignedUserGUID.ToString, False, GetType(Guid), , , Schema.User.GUIDRelationship(Nothing), p_fieldDescription:="Identifies the User the selected Work Order was Sent To."))
+			.Add(New Unique.Utilities.DBField(TableName, OrderTroubleWorkCenterAssoc.Fields.IncludeInWorkFlow.ToString, False, GetType(Boolean), p_fieldDescription:="If work center is optional, indicated if it should be required or not."))
 		End With
 		Return m_DbFields
 	End Function

@@ -303,7 +303,7 @@ End Class
 
    Private Function GetFields() As DBFieldCollection
       m_DbFields = New DBFieldCollection
-      m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.Now_IfNotSpecified))
+      m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.Now_IfNotSpecified))
       m_DbFields.Add(New DBField(TableName, Fields.Subject.ToString, False, GetType(String), 250, , , , , "Subject of email"))
       m_DbFields.Add(New DBField(TableName, Fields.Message_Body.ToString, False, GetType(String), , , , , , "Body of email"))
       m_DbFields.Add(New DBField(TableName, Fields.Send_To.ToString, False, GetType(String), , , , , , "Email addresses to send to"))
@@ -478,7 +478,7 @@ End Class
 
    Private Function GetFields() As DBFieldCollection
       m_DbFields = New DBFieldCollection
-      m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.Now_IfNotSpecified))
+      m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.Now_IfNotSpecified))
       ' Uses EmailLogging.GUIDRelationship so this column is described as pointing at
       ' EmailLogging.GUID.
       m_DbFields.Add(New DBField(TableName, Fields.EmailLogGuid.ToString, True, GetType(Guid), , , EmailLogging.GUIDRelationship, , , "Link to EmailLogging table"))

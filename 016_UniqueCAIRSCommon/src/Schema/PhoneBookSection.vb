@@ -63,11 +63,11 @@ Partial Public Class PhoneBookSection
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(Guid), Relationship:=Site.GUIDRelationship(Nothing, False), Note:="Related site."))
-        m_DbFields.Add(New DBField(TableName, Fields.Phone_Book_Section_Code.ToString, True, GetType(String), 20, Note:="Section Code"))
-        m_DbFields.Add(New DBField(TableName, Fields.Phone_Book_Section_Name.ToString, True, GetType(String), 50, Note:="Section Name"))
-        m_DbFields.Add(New DBField(TableName, Fields.Sort_Order.ToString, True, GetType(Int32), Note:="The sort order for the sections."))
-        m_DbFields.Add(New DBField(TableName, Fields.New_Page.ToString, True, GetType(Boolean), Note:="Whether or not to start a new page for this section."))
+        m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(Guid), p_schemaRelationship:=Site.GUIDRelationship(Nothing, False), p_fieldDescription:="Related site."))
+        m_DbFields.Add(New DBField(TableName, Fields.Phone_Book_Section_Code.ToString, True, GetType(String), 20, p_fieldDescription:="Section Code"))
+        m_DbFields.Add(New DBField(TableName, Fields.Phone_Book_Section_Name.ToString, True, GetType(String), 50, p_fieldDescription:="Section Name"))
+        m_DbFields.Add(New DBField(TableName, Fields.Sort_Order.ToString, True, GetType(Int32), p_fieldDescription:="The sort order for the sections."))
+        m_DbFields.Add(New DBField(TableName, Fields.New_Page.ToString, True, GetType(Boolean), p_fieldDescription:="Whether or not to start a new page for this section."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields

@@ -48,7 +48,7 @@ Partial Public Class PortDetail
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.UniqueIdentify))
         ' Links to PortGroup through its GUID relationship. The switch-filtered custom dropdown
         ' replaces the plain relationship list.
-        Dim l_TheField As Unique.Utilities.DBField = New Unique.Utilities.DBField(Me.TableName, Fields.PortGroupGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.DefaultField, PortGroup.GUIDRelationship, FieldDescription:="Indentifies the Port Group.")
+        Dim l_TheField As Unique.Utilities.DBField = New Unique.Utilities.DBField(Me.TableName, Fields.PortGroupGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.DefaultField, PortGroup.GUIDRelationship, p_fieldDescription:="Indentifies the Port Group.")
         l_TheField.DropdownManager = New SwitchFilteredDropDownManager
         l_TheField.CustomDropDown = True
         m_DbFields.Add(l_TheField)

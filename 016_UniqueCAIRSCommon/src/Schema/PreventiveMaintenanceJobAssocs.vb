@@ -50,7 +50,7 @@ Partial Public Class PreventiveMaintenanceJobLandRadioAssoc
                 Fields.GUID.ToString(),
                 True,
                 GetType(Guid),
-                DbFieldDefault:=DbFieldDefault.GenerateNewGuid)
+                p_fieldDefaultValue:=DbFieldDefault.GenerateNewGuid)
         )
         m_DbFields.Add(
              New DBField(
@@ -58,7 +58,7 @@ Partial Public Class PreventiveMaintenanceJobLandRadioAssoc
                 Fields.PreventiveMaintenanceJobGUID.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the PreventiveMaintenanceJob table.")
+                p_fieldDescription:="Relates to the PreventiveMaintenanceJob table.")
         )
         m_DbFields.Add(
              New DBField(
@@ -66,7 +66,7 @@ Partial Public Class PreventiveMaintenanceJobLandRadioAssoc
                 Fields.LandRadioGuid.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the LandRadio table.")
+                p_fieldDescription:="Relates to the LandRadio table.")
         )
         Return m_DbFields
     End Function
@@ -174,7 +174,7 @@ Partial Public Class PreventiveMaintenanceJobAccountAssoc
                 Fields.GUID.ToString(),
                 True,
                 GetType(Guid),
-                DbFieldDefault:=DbFieldDefault.GenerateNewGuid)
+                p_fieldDefaultValue:=DbFieldDefault.GenerateNewGuid)
         )
         m_DbFields.Add(
              New DBField(
@@ -182,7 +182,7 @@ Partial Public Class PreventiveMaintenanceJobAccountAssoc
                 Fields.PreventiveMaintenanceJobGUID.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the PreventiveMaintenanceJob table.")
+                p_fieldDescription:="Relates to the PreventiveMaintenanceJob table.")
         )
         m_DbFields.Add(
              New DBField(
@@ -190,7 +190,7 @@ Partial Public Class PreventiveMaintenanceJobAccountAssoc
                 Fields.AccountGuid.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the BillingAccount table.")
+                p_fieldDescription:="Relates to the BillingAccount table.")
         )
         Return m_DbFields
     End Function
@@ -288,7 +288,7 @@ Partial Public Class PreventiveMaintenanceJobSetDeviceAssoc
                 Fields.GUID.ToString(),
                 True,
                 GetType(Guid),
-                DbFieldDefault:=DbFieldDefault.GenerateNewGuid)
+                p_fieldDefaultValue:=DbFieldDefault.GenerateNewGuid)
         )
         m_DbFields.Add(
              New DBField(
@@ -296,7 +296,7 @@ Partial Public Class PreventiveMaintenanceJobSetDeviceAssoc
                 Fields.PreventiveMaintenanceJobGUID.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the PreventiveMaintenanceJob table.")
+                p_fieldDescription:="Relates to the PreventiveMaintenanceJob table.")
         )
         m_DbFields.Add(
              New DBField(
@@ -304,7 +304,7 @@ Partial Public Class PreventiveMaintenanceJobSetDeviceAssoc
                 Fields.SetGuid.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the SetMain table.")
+                p_fieldDescription:="Relates to the SetMain table.")
         )
         Return m_DbFields
     End Function
@@ -402,7 +402,7 @@ Partial Public Class PreventiveMaintenanceJobSubscriberAssoc
                 Fields.GUID.ToString(),
                 True,
                 GetType(Guid),
-                DbFieldDefault:=DbFieldDefault.GenerateNewGuid)
+                p_fieldDefaultValue:=DbFieldDefault.GenerateNewGuid)
         )
         m_DbFields.Add(
              New DBField(
@@ -410,7 +410,7 @@ Partial Public Class PreventiveMaintenanceJobSubscriberAssoc
                 Fields.PreventiveMaintenanceJobGUID.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the PreventiveMaintenanceJob table.")
+                p_fieldDescription:="Relates to the PreventiveMaintenanceJob table.")
         )
         m_DbFields.Add(
              New DBField(
@@ -418,7 +418,7 @@ Partial Public Class PreventiveMaintenanceJobSubscriberAssoc
                 Fields.SubscriberGuid.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the Subscriber table.")
+                p_fieldDescription:="Relates to the Subscriber table.")
         )
         Return m_DbFields
     End Function
@@ -517,7 +517,7 @@ Partial Public Class PreventiveMaintenanceJobAuthCodeAssoc
                 Fields.GUID.ToString(),
                 True,
                 GetType(Guid),
-                DbFieldDefault:=DbFieldDefault.GenerateNewGuid)
+                p_fieldDefaultValue:=DbFieldDefault.GenerateNewGuid)
         )
         m_DbFields.Add(
              New DBField(
@@ -525,7 +525,7 @@ Partial Public Class PreventiveMaintenanceJobAuthCodeAssoc
                 Fields.PreventiveMaintenanceJobGUID.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the PreventiveMaintenanceJob table.")
+                p_fieldDescription:="Relates to the PreventiveMaintenanceJob table.")
         )
         m_DbFields.Add(
              New DBField(
@@ -533,7 +533,7 @@ Partial Public Class PreventiveMaintenanceJobAuthCodeAssoc
                 Fields.AuthorizationCodeGuid.ToString(),
                 True,
                 GetType(Guid),
-                Description:="Relates to the AuthorizationCode table.")
+                p_fieldDescription:="Relates to the AuthorizationCode table.")
         )
         Return m_DbFields
     End Function

@@ -81,52 +81,52 @@ Namespace Schema
 
             ' Links each row to its parent rate record. It is required, indexed and covered by the
             ' cascading relation.
-            m_DbFields.Add(New DBField(TableName, Fields.QTel5000MainGUID.ToString, True, GetType(Guid), 0, DBFieldDefault.Required, description:="Reference to the main QTEL 5000 rate pointer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.QTel5000MainGUID.ToString, True, GetType(Guid), 0, DBFieldDefault.Required, p_fieldDescription:="Reference to the main QTEL 5000 rate pointer record."))
             ' The rate fields below are kept as fixed-length strings, not numbers, so values stay
             ' in the text form they arrive in. Widths are 1 for flags, 2 for durations and line
             ' numbers, 3 for time-of-day table and carrier, 5 for rates, modifiers and surcharges,
             ' and 6 for the mileage upper limit.
-            m_DbFields.Add(New DBField(TableName, Fields.Customer_File_Identification.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Rate_Classification_and_End_of_Table_Flag.ToString, True, GetType(String), 1, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Rate_Table_Line_Number.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Time_of_Day_Table_Number.ToString, True, GetType(String), 3, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Number_of_Applicable_Units_or_Mileage_Band.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Upper_Limit_of_Mileage_Band.ToString, True, GetType(String), 6, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Evening_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Evening_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Evening_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Evening_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Evening_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Overtime_Period_Rate_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Rate_Period_Specific_Billing_Flag.ToString, True, GetType(String), 1, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Initial_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Overtime_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Evening_Night_and_Weekend_Initial_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
-            m_DbFields.Add(New DBField(TableName, Fields.Evening_Night_and_Weekend_Overtime_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, description:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Customer_File_Identification.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Rate_Classification_and_End_of_Table_Flag.ToString, True, GetType(String), 1, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Rate_Table_Line_Number.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Time_of_Day_Table_Number.ToString, True, GetType(String), 3, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Number_of_Applicable_Units_or_Mileage_Band.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Upper_Limit_of_Mileage_Band.ToString, True, GetType(String), 6, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Evening_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Evening_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Evening_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Evening_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Evening_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Night_or_Weekend_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Initial_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Initial_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Overtime_Period_Rate.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Overtime_Period_Duration.ToString, True, GetType(String), 2, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Late_Night_or_Weekend_Overtime_Period_Rate_Modifier.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Rate_Period_Specific_Billing_Flag.ToString, True, GetType(String), 1, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Initial_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Day_Rate_Overtime_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Evening_Night_and_Weekend_Initial_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Evening_Night_and_Weekend_Overtime_Period_Surcharge.ToString, True, GetType(String), 5, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
             ' Stored as a Byte rather than text. In the editor the value is chosen from the
             ' USAOriginJuristictionFlag enum through the dropdown manager.
-            m_DbFields.Add(New DBField(TableName, Fields.USA_Origin_Jurisdiction_Flag.ToString, False, GetType(Byte), 0, DBFieldDefault.Required, description:="Identifies the call juristiction destination if the call originated in the USA.", dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.QTel5000Classification.USAOriginJuristictionFlag))))
+            m_DbFields.Add(New DBField(TableName, Fields.USA_Origin_Jurisdiction_Flag.ToString, False, GetType(Byte), 0, DBFieldDefault.Required, p_fieldDescription:="Identifies the call juristiction destination if the call originated in the USA.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.QTel5000Classification.USAOriginJuristictionFlag))))
             ' Same layout as the USA flag, but the dropdown values come from
             ' CanadaOriginJuristictionFlag.
-            m_DbFields.Add(New DBField(TableName, Fields.Canada_Origin_Jurisdiction_Flag.ToString, False, GetType(Byte), 0, DBFieldDefault.Required, description:="Identifies the call juristiction destination if the call originated in Canada.", dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.QTel5000Classification.CanadaOriginJuristictionFlag))))
-            m_DbFields.Add(New DBField(TableName, Fields.Carrier_Abbreviation.ToString, True, GetType(String), 3, DBFieldDefault.Required, description:="Identification code for the customer record."))
+            m_DbFields.Add(New DBField(TableName, Fields.Canada_Origin_Jurisdiction_Flag.ToString, False, GetType(Byte), 0, DBFieldDefault.Required, p_fieldDescription:="Identifies the call juristiction destination if the call originated in Canada.", p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.QTel5000Classification.CanadaOriginJuristictionFlag))))
+            m_DbFields.Add(New DBField(TableName, Fields.Carrier_Abbreviation.ToString, True, GetType(String), 3, DBFieldDefault.Required, p_fieldDescription:="Identification code for the customer record."))
             ' Part of the composite unique key. Rows differing only by this date are successive
             ' versions of the same rate line.
-            m_DbFields.Add(New DBField(TableName, Fields.Effective_Date.ToString, True, GetType(Date), 0, DBFieldDefault.Required, description:="The date that the record is effective from.  The previous matching record is no longer effective starting on this date."))
+            m_DbFields.Add(New DBField(TableName, Fields.Effective_Date.ToString, True, GetType(Date), 0, DBFieldDefault.Required, p_fieldDescription:="The date that the record is effective from.  The previous matching record is no longer effective starting on this date."))
             Return m_DbFields
         End Function
 

@@ -48,13 +48,13 @@ Public Class QueryBuilderSearch
     Private m_DbFields As DBFieldCollection
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DefaultValue:=DbFieldDefault.None))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.ActionKey.ToString, True, GetType(String), 100, DbFieldDefault.None, Description:="Identifies which data in the system that the search is related to."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), defaultvalue:=DbFieldDefault.None, Description:="The user that created this search."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Search_Name.ToString, False, GetType(String), 50, DbFieldDefault.None, Description:="The name of the search."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.SearchText.ToString, True, GetType(String), DefaultValue:=DbFieldDefault.None, Description:="The search criteria for the search."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Last_Used_Date.ToString, True, GetType(Date), DefaultValue:=DbFieldDefault.None, Description:="The last date and time that this search was used."))
-        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Is_Saved.ToString, True, GetType(Boolean), DefaultValue:=DbFieldDefault.None, Description:="Whether or not the user wants this data to remain in the database permanently."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.None))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.ActionKey.ToString, True, GetType(String), 100, DbFieldDefault.None, p_fieldDescription:="Identifies which data in the system that the search is related to."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.UserGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The user that created this search."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Search_Name.ToString, False, GetType(String), 50, DbFieldDefault.None, p_fieldDescription:="The name of the search."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.SearchText.ToString, True, GetType(String), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The search criteria for the search."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Last_Used_Date.ToString, True, GetType(Date), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="The last date and time that this search was used."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.Is_Saved.ToString, True, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.None, p_fieldDescription:="Whether or not the user wants this data to remain in the database permanently."))
         Return m_DbFields
     End Function
 

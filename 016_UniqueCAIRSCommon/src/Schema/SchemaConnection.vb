@@ -45,16 +45,16 @@ Namespace Schema
 
             ' This field is required and defaults to an empty GUID. The foreign key in
             ' CreateForeignKeyConstraints ties it to a connection group.
-            m_DbFields.Add(New DBField(TableName, Fields.ConnectionGroupGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.Empty, ConnectionGroup.GUIDRelationship, Description:="Identifies the Connection."))
+            m_DbFields.Add(New DBField(TableName, Fields.ConnectionGroupGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.Empty, ConnectionGroup.GUIDRelationship, p_fieldDescription:="Identifies the Connection."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Path_Number.ToString, True, GetType(Int32), Description:="Provides a Path Number."))
-            m_DbFields.Add(New DBField(TableName, Fields.Path_Information.ToString, False, GetType(String), 30, Description:="Allows the User to enter custom information."))
-            m_DbFields.Add(New DBField(TableName, Fields.Reserved.ToString, True, GetType(Boolean), Description:="Provides information about the Connection Path - Reserved."))
-            m_DbFields.Add(New DBField(TableName, Fields.Working.ToString, True, GetType(Boolean), Description:="Provides information about the Connection Path - Working."))
-            m_DbFields.Add(New DBField(TableName, Fields.Protected.ToString, True, GetType(Boolean), Description:="Provides information about the Connection Path - Protected."))
-            m_DbFields.Add(New DBField(TableName, Fields.Loaded.ToString, True, GetType(Boolean), Description:="Provides information about the Connection Path - Loaded."))
-            m_DbFields.Add(New DBField(TableName, Fields.Path_Misc_1.ToString, False, GetType(String), 50, Description:="Allows the User to enter custom information."))
-            m_DbFields.Add(New DBField(TableName, Fields.Path_Misc_2.ToString, False, GetType(String), 50, Description:="Allows the User to enter custom information."))
+            m_DbFields.Add(New DBField(TableName, Fields.Path_Number.ToString, True, GetType(Int32), p_fieldDescription:="Provides a Path Number."))
+            m_DbFields.Add(New DBField(TableName, Fields.Path_Information.ToString, False, GetType(String), 30, p_fieldDescription:="Allows the User to enter custom information."))
+            m_DbFields.Add(New DBField(TableName, Fields.Reserved.ToString, True, GetType(Boolean), p_fieldDescription:="Provides information about the Connection Path - Reserved."))
+            m_DbFields.Add(New DBField(TableName, Fields.Working.ToString, True, GetType(Boolean), p_fieldDescription:="Provides information about the Connection Path - Working."))
+            m_DbFields.Add(New DBField(TableName, Fields.Protected.ToString, True, GetType(Boolean), p_fieldDescription:="Provides information about the Connection Path - Protected."))
+            m_DbFields.Add(New DBField(TableName, Fields.Loaded.ToString, True, GetType(Boolean), p_fieldDescription:="Provides information about the Connection Path - Loaded."))
+            m_DbFields.Add(New DBField(TableName, Fields.Path_Misc_1.ToString, False, GetType(String), 50, p_fieldDescription:="Allows the User to enter custom information."))
+            m_DbFields.Add(New DBField(TableName, Fields.Path_Misc_2.ToString, False, GetType(String), 50, p_fieldDescription:="Allows the User to enter custom information."))
             Return m_DbFields
         End Function
 
@@ -197,15 +197,15 @@ Namespace Schema
 
             ' This field is required and relates through ConnectionPath.GUIDRelationship, so the
             ' related row is shown by its path number and information.
-            m_DbFields.Add(New DBField(TableName, Fields.ConnectionPathGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.Empty, ConnectionPath.GUIDRelationship, Description:="Identifies the Connection Path."))
-            m_DbFields.Add(New DBField(TableName, Fields.TerminalGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.Empty, Terminal.GUIDRelationship, Description:="Identifies the Terminal."))
+            m_DbFields.Add(New DBField(TableName, Fields.ConnectionPathGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.Empty, ConnectionPath.GUIDRelationship, p_fieldDescription:="Identifies the Connection Path."))
+            m_DbFields.Add(New DBField(TableName, Fields.TerminalGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.Empty, Terminal.GUIDRelationship, p_fieldDescription:="Identifies the Terminal."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Binding_Post.ToString, False, GetType(Int32), Description:="Provides Information about the Binding Post."))
+            m_DbFields.Add(New DBField(TableName, Fields.Binding_Post.ToString, False, GetType(Int32), p_fieldDescription:="Provides Information about the Binding Post."))
             ' The frame is optional, defaults to an empty GUID, and passes no size.
-            m_DbFields.Add(New DBField(TableName, Fields.FrameGUID.ToString, False, GetType(Guid), , DbFieldDefault.Empty, TerminalFrame.GUIDRelationship(Nothing), Description:="Identifies the Frame."))
-            m_DbFields.Add(New DBField(TableName, Fields.Row_Number.ToString, False, GetType(Int16), Description:="Provides information about the Terminal - Row."))
-            m_DbFields.Add(New DBField(TableName, Fields.Block_Number.ToString, False, GetType(Int16), Description:="Provides information about the Terminal - Block."))
-            m_DbFields.Add(New DBField(TableName, Fields.Pin_Number.ToString, False, GetType(Int16), Description:="Provides information about the Terminal - Pin."))
+            m_DbFields.Add(New DBField(TableName, Fields.FrameGUID.ToString, False, GetType(Guid), , DbFieldDefault.Empty, TerminalFrame.GUIDRelationship(Nothing), p_fieldDescription:="Identifies the Frame."))
+            m_DbFields.Add(New DBField(TableName, Fields.Row_Number.ToString, False, GetType(Int16), p_fieldDescription:="Provides information about the Terminal - Row."))
+            m_DbFields.Add(New DBField(TableName, Fields.Block_Number.ToString, False, GetType(Int16), p_fieldDescription:="Provides information about the Terminal - Block."))
+            m_DbFields.Add(New DBField(TableName, Fields.Pin_Number.ToString, False, GetType(Int16), p_fieldDescription:="Provides information about the Terminal - Pin."))
 
             Return m_DbFields
         End Function

@@ -52,7 +52,7 @@ Namespace Schema
 
             ' SqlBinary holds the raw image bytes for the set type.
             m_DbFields.Add(New DBField(TableName, Fields.Set_Image.ToString, True, GetType(System.Data.SqlTypes.SqlBinary),
-                Description:="Provides Images of selected Set Types."))
+                p_fieldDescription:="Provides Images of selected Set Types."))
 
             Return m_DbFields
         End Function

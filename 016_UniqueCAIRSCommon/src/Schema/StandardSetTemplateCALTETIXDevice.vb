@@ -33,13 +33,13 @@ Namespace Schema
             ' Also assigns m_DbFields directly, so calling it again replaces the cached list.
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.NewGuid))
-            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Set_Type_Name.ToString, False, GetType(System.String), 255, description:="Identifies the Set Type."))
-            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Type.ToString, True, GetType(System.Int32), description:="The type of device, as defined in the CALTETIX API.", dropdownManager:=New DBField.EnumDropdownManagerClass(Of DeviceType)))
-            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_LAN_ID.ToString, False, GetType(System.String), 50, description:="The LAN ID."))
-            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Configured.ToString, True, GetType(System.Boolean), description:="Indicates whether or not the phone has been configured."))
-            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Software_Version.ToString, False, GetType(System.String), 50, description:="The software version of the phone."))
-            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Description.ToString, False, GetType(System.String), 50, description:="The software version of the phone."))
-            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.StandardSetTemplateGUID.ToString, True, GetType(System.Guid), description:="The related set template."))
+            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Set_Type_Name.ToString, False, GetType(System.String), 255, p_fieldDescription:="Identifies the Set Type."))
+            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Type.ToString, True, GetType(System.Int32), p_fieldDescription:="The type of device, as defined in the CALTETIX API.", p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of DeviceType)))
+            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_LAN_ID.ToString, False, GetType(System.String), 50, p_fieldDescription:="The LAN ID."))
+            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Configured.ToString, True, GetType(System.Boolean), p_fieldDescription:="Indicates whether or not the phone has been configured."))
+            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Software_Version.ToString, False, GetType(System.String), 50, p_fieldDescription:="The software version of the phone."))
+            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.CALTETIX_Device_Description.ToString, False, GetType(System.String), 50, p_fieldDescription:="The software version of the phone."))
+            m_DbFields.Add(New DBField(TableName, StandardSetTemplateCALTETIXDevice.Fields.StandardSetTemplateGUID.ToString, True, GetType(System.Guid), p_fieldDescription:="The related set template."))
             ' The version stamp field is added after all data fields.
             m_DbFields.Add(VersionStamp.CreateField(TableName))
             Return m_DbFields

@@ -30,50 +30,50 @@ Partial Public Class StandardSetTemplateCiscoPhoneProtocolSpecificInformationGro
 		' The default is blank rather than a new GUID, so the caller must supply the parent
 		' template's GUID before the constraints are met.
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.StandardSetTemplateCiscoPhoneGUID.ToString, True, GetType(Guid), 0, Utilities.DbFieldDefault.BlankField, _
-			Description:="The related set template."))
+			p_fieldDescription:="The related set template."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Packet_Capture_Mode.ToString, False, GetType(String), 64, _
-			Description:="Packet Capture Mode guid"))
+			p_fieldDescription:="Packet Capture Mode guid"))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Packet_Capture_Duration.ToString, False, GetType(String), 64, _
-			Description:="Packet Capture Duration in Cisco."))
+			p_fieldDescription:="Packet Capture Duration in Cisco."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.BLF_Presence_Group.ToString, False, GetType(String), 64, _
-			Description:="Presence group in Cisco."))
+			p_fieldDescription:="Presence group in Cisco."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sip_Dial_Rules.ToString, False, GetType(String), 64, _
-			Description:="SIP dial rules in Cisco."))
+			p_fieldDescription:="SIP dial rules in Cisco."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Mtp_Preferred_Originating_Codec.ToString, False, GetType(String), 64, _
-			Description:="Preferred Originating Codec in Cisco."))
+			p_fieldDescription:="Preferred Originating Codec in Cisco."))
 
 		' This field allows 100 characters, while the other text fields here allow 64.
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Device_Security_Profile.ToString, False, GetType(String), 100, _
-			Description:="Name for Standard Sets"))
+			p_fieldDescription:="Name for Standard Sets"))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Rerouting_Calling_Search_Space.ToString, False, GetType(String), 64, _
-			Description:="Calling search space for Rerouting"))
+			p_fieldDescription:="Calling search space for Rerouting"))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Subscribe_Calling_Search_Space.ToString, False, GetType(String), 64, _
-			Description:="Calling search space for Subscribe"))
+			p_fieldDescription:="Calling search space for Subscribe"))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sip_Profile.ToString, False, GetType(String), 64, _
-			Description:="SIP Profile in Cisco."))
+			p_fieldDescription:="SIP Profile in Cisco."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Digest_User.ToString, False, GetType(String), 64, _
-			Description:="Digest User in Cisco."))
+			p_fieldDescription:="Digest User in Cisco."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Media_Termination_Point_Required.ToString, False, GetType(Boolean), 0, _
-			Description:="Media_Termination_Point_Required in switch."))
+			p_fieldDescription:="Media_Termination_Point_Required in switch."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Unattended_Port.ToString, False, GetType(Boolean), 0, _
-			Description:="Unattended_Port in switch."))
+			p_fieldDescription:="Unattended_Port in switch."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.RFC2833_Disabled.ToString, False, GetType(Boolean), 0, _
-			Description:="RFC2833_Disabled in switch."))
+			p_fieldDescription:="RFC2833_Disabled in switch."))
 
 		m_DbFields.Add(New Utilities.DBField(TableName, Fields.Require_Dtmf_Reception.ToString, False, GetType(Boolean), 0, _
-			Description:="Require_Dtmf_Reception in switch."))
+			p_fieldDescription:="Require_Dtmf_Reception in switch."))
 
 	End Function
 

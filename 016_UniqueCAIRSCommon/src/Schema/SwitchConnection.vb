@@ -64,46 +64,46 @@ Namespace Schema
             With m_DbFields
                 ' Each row gets a new GUID by default, and CreateTableConstraints makes it unique.
                 .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), Nothing, DbFieldDefault.NewGuid))
-                .Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, Switch.GUIDRelationship(Nothing), Desc:="This identifies each record in the table."))
-                .Add(New DBField(TableName, Fields.ConnectionKeyGUID.ToString, True, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, SwitchConnectionKeyDefinition.GUIDRelationship(), Desc:="Identifies the Connection Key."))
-                .Add(New DBField(TableName, Fields.Switch_Computer_Name.ToString, False, GetType(String), 120, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Computer Name for the Switch Connection."))
-                .Add(New DBField(TableName, Fields.Switch_Instance_Number.ToString, False, GetType(Integer), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Switch Instance Number for multiple instances of the Switch Connection."))
+                .Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, Switch.GUIDRelationship(Nothing), p_fieldDescription:="This identifies each record in the table."))
+                .Add(New DBField(TableName, Fields.ConnectionKeyGUID.ToString, True, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, SwitchConnectionKeyDefinition.GUIDRelationship(), p_fieldDescription:="Identifies the Connection Key."))
+                .Add(New DBField(TableName, Fields.Switch_Computer_Name.ToString, False, GetType(String), 120, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Computer Name for the Switch Connection."))
+                .Add(New DBField(TableName, Fields.Switch_Instance_Number.ToString, False, GetType(Integer), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Switch Instance Number for multiple instances of the Switch Connection."))
                 ' The column is a Byte, so every value of the ConnectionType enum behind the
                 ' dropdown must fit in 0 to 255.
-                Dim ConnectionType As New DBField(TableName, Fields.Connection_Type.ToString, True, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="")
+                Dim ConnectionType As New DBField(TableName, Fields.Connection_Type.ToString, True, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="")
                 ConnectionType.DropdownManager = DropdownManagerForConnectionType()
                 .Add(ConnectionType)
-                .Add(New DBField(TableName, Fields.User_Name.ToString, True, GetType(String), 120, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the current User name for the Switch Connection."))
+                .Add(New DBField(TableName, Fields.User_Name.ToString, True, GetType(String), 120, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the current User name for the Switch Connection."))
                 ' The access code is stored as raw binary, not as a string like User_Name.
-                .Add(New DBField(TableName, Fields.Access_Code.ToString, False, GetType(System.Data.SqlTypes.SqlBinary), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Access Code for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.IP_Address.ToString, False, GetType(String), 40, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the IP Address Or Domain Name for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.IP_Port.ToString, False, GetType(String), 20, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the IP Port for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.Comm_Port.ToString, False, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Comm Port for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Access_Code.ToString, False, GetType(System.Data.SqlTypes.SqlBinary), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Access Code for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.IP_Address.ToString, False, GetType(String), 40, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the IP Address Or Domain Name for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.IP_Port.ToString, False, GetType(String), 20, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the IP Port for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Comm_Port.ToString, False, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Comm Port for the selected Switch Connection."))
                 ' Size 1 holds a single character, such as "8".
-                .Add(New DBField(TableName, Fields.Data_Bits.ToString, False, GetType(String), 1, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Data Bits for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.Parity.ToString, False, GetType(String), 5, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Parity for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Data_Bits.ToString, False, GetType(String), 1, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Data Bits for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Parity.ToString, False, GetType(String), 5, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Parity for the selected Switch Connection."))
                 ' Size 3 leaves room for a value like "1.5" as well as "1" or "2".
-                .Add(New DBField(TableName, Fields.Stop_Bits.ToString, False, GetType(String), 3, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Stop Bits of for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.Baud_Rate.ToString, False, GetType(Integer), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Baud Rate for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.Use_RTS.ToString, True, GetType(Boolean), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the RTS for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.Use_XOn_XOff.ToString, True, GetType(Boolean), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Use of On Or Off for the selected Switch Connection."))
-                .Add(New DBField(TableName, Fields.Connection_Priority.ToString, False, GetType(Integer), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Connection Priority for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Stop_Bits.ToString, False, GetType(String), 3, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Stop Bits of for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Baud_Rate.ToString, False, GetType(Integer), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Baud Rate for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Use_RTS.ToString, True, GetType(Boolean), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the RTS for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Use_XOn_XOff.ToString, True, GetType(Boolean), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Use of On Or Off for the selected Switch Connection."))
+                .Add(New DBField(TableName, Fields.Connection_Priority.ToString, False, GetType(Integer), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Connection Priority for the selected Switch Connection."))
                 ' This field and In_Use are built with DbFieldDefault.None and no description,
                 ' unlike the fields around them.
                 .Add(New DBField(TableName, Fields.Dedicated_SMA.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.None))
                 .Add(New DBField(TableName, Fields.In_Use.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.None))
-                .Add(New DBField(TableName, Fields.Client_IP_or_Host_Name.ToString, False, GetType(String), 100, DbFieldDefault.ValueNotSet, Nothing, Desc:="Client IP Or Host Name to be used in place of default IP Address"))
-                .Add(New DBField(TableName, Fields.PassthroughDeviceGUID.ToString, False, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, PassthroughDevice.GUIDRelationship(Nothing, False), Desc:="The Passthrough Device used for this switch connection"))
+                .Add(New DBField(TableName, Fields.Client_IP_or_Host_Name.ToString, False, GetType(String), 100, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Client IP Or Host Name to be used in place of default IP Address"))
+                .Add(New DBField(TableName, Fields.PassthroughDeviceGUID.ToString, False, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, PassthroughDevice.GUIDRelationship(Nothing, False), p_fieldDescription:="The Passthrough Device used for this switch connection"))
                 ' Stored as a Byte, so the enum values behind the dropdown must stay within 0 to
                 ' 255.
-                Dim SecurityProtocolType As New DBField(TableName, Fields.Security_Protocol_Type.ToString, False, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Specify Protocol Type for VOIP switches.")
+                Dim SecurityProtocolType As New DBField(TableName, Fields.Security_Protocol_Type.ToString, False, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Specify Protocol Type for VOIP switches.")
                 SecurityProtocolType.DropdownManager = DropdownManagerForSecurityProtocolType()
                 .Add(SecurityProtocolType)
                 ' Also a Byte, with its choices coming from the SshAuthenticationMethod enum.
-                Dim SSHAuthMethod As New DBField(TableName, Fields.SSH_Authentication_Method.ToString, False, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Determines Renci.SshNet authentication method.  Blank means KeyboardInteractiveAuthentication then Passwordauthentication.")
+                Dim SSHAuthMethod As New DBField(TableName, Fields.SSH_Authentication_Method.ToString, False, GetType(Byte), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Determines Renci.SshNet authentication method.  Blank means KeyboardInteractiveAuthentication then Passwordauthentication.")
                 SSHAuthMethod.DropdownManager = DropdownManagerForSshAuthenticationMethod()
                 .Add(SSHAuthMethod)
-                Dim FolderPathFromCES As New DBField(TableName, Fields.Folder_Path_from_CES.ToString, False, GetType(String), integSize:=0, Desc:="When transferring config files from CES to the switch, this is the root folder where the files need to be transferred.")
+                Dim FolderPathFromCES As New DBField(TableName, Fields.Folder_Path_from_CES.ToString, False, GetType(String), 0, p_fieldDescription:="When transferring config files from CES to the switch, this is the root folder where the files need to be transferred.")
                 .Add(FolderPathFromCES)
             End With
             Return m_DbFields

@@ -43,44 +43,44 @@ Partial Public Class SwitchConnectionSetting
         m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), SqlDataType:=Switch.GUIDRelationship(Nothing), Description:="This identifies each record in the table."))
         ' Stored as a Byte that holds a ConnectionPurpose value, so the dropdown and the column
         ' share one numbering.
-        Dim ConnectPurposeField As New DBField(TableName, Fields.Connection_Purpose.ToString, True, GetType(Byte), Description:="This identifies what the Connection Setting is for.")
+        Dim ConnectPurposeField As New DBField(TableName, Fields.Connection_Purpose.ToString, True, GetType(Byte), p_fieldDescription:="This identifies what the Connection Setting is for.")
         ConnectPurposeField.DropdownManager = DropdownManagerForConnectionPurpose()
         m_DbFields.Add(ConnectPurposeField)
 
         'Client_IP_or_Host_Name moved to the end of the table
         m_DbFields.Add(New DBField(TableName, Fields.ConnectionKeyGUID.ToString, True, GetType(System.Guid), SqlDataType:=SwitchConnectionKeyDefinition.GUIDRelationship(), Description:="Identifies the Connection Key."))
-        m_DbFields.Add(New DBField(TableName, Fields.Switch_Computer_Name.ToString, False, GetType(String), 120, Description:="Provides the Computer Name for the Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Switch_Instance_Number.ToString, False, GetType(Int32), 0, Description:="Provides the Switch Instance Number for multiple instances of the Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Switch_Computer_Name.ToString, False, GetType(String), 120, p_fieldDescription:="Provides the Computer Name for the Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Switch_Instance_Number.ToString, False, GetType(Int32), 0, p_fieldDescription:="Provides the Switch Instance Number for multiple instances of the Switch Connection."))
         ' Holds the ConnectionType ordinal, for example Telnet = 0, Serial = 1, ACDLink = 7.
-        Dim Connection_Type As New DBField(TableName, Fields.Connection_Type.ToString, True, GetType(Byte), Description:="")
+        Dim Connection_Type As New DBField(TableName, Fields.Connection_Type.ToString, True, GetType(Byte), p_fieldDescription:="")
         Connection_Type.DropdownManager = DropdownManagerForConnectionType()
         m_DbFields.Add(Connection_Type)
-        m_DbFields.Add(New DBField(TableName, Fields.User_Name.ToString, True, GetType(String), 120, Description:="Provides the current User name for the Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.User_Name.ToString, True, GetType(String), 120, p_fieldDescription:="Provides the current User name for the Switch Connection."))
         ' The access code is kept as binary rather than text.
-        m_DbFields.Add(New DBField(TableName, Fields.Access_Code.ToString, False, GetType(System.Data.SqlTypes.SqlBinary), Description:="Provides the Access Code for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.IP_Address.ToString, False, GetType(String), 40, Description:="Provides the IP Address for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.IP_Port.ToString, False, GetType(String), 20, Description:="Provides the IP Port for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Comm_Port.ToString, False, GetType(Byte), Description:="Provides the Comm Port for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Access_Code.ToString, False, GetType(System.Data.SqlTypes.SqlBinary), p_fieldDescription:="Provides the Access Code for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.IP_Address.ToString, False, GetType(String), 40, p_fieldDescription:="Provides the IP Address for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.IP_Port.ToString, False, GetType(String), 20, p_fieldDescription:="Provides the IP Port for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Comm_Port.ToString, False, GetType(Byte), p_fieldDescription:="Provides the Comm Port for the selected Switch Connection."))
         ' Serial settings are kept as short text. Data_Bits takes one character, Parity up to 5
         ' and Stop_Bits up to 3, so "1.5" fits.
-        m_DbFields.Add(New DBField(TableName, Fields.Data_Bits.ToString, False, GetType(String), 1, Description:="Provides the Data Bits for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Parity.ToString, False, GetType(String), 5, Description:="Provides the Parity for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Stop_Bits.ToString, False, GetType(String), 3, Description:="Provides the Stop Bits of for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Baud_Rate.ToString, False, GetType(Int32), 0, Description:="Provides the Baud Rate for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Use_RTS.ToString, True, GetType(Boolean), Description:="Provides the RTS for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Use_XOn_XOff.ToString, True, GetType(Boolean), Description:="Provides the Use of On or Off for the selected Switch Connection."))
-        m_DbFields.Add(New DBField(TableName, Fields.Call_Data_Collection_Directory.ToString, True, GetType(String), 120, Description:="The directory where new call data files from the switch can be found"))
+        m_DbFields.Add(New DBField(TableName, Fields.Data_Bits.ToString, False, GetType(String), 1, p_fieldDescription:="Provides the Data Bits for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Parity.ToString, False, GetType(String), 5, p_fieldDescription:="Provides the Parity for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Stop_Bits.ToString, False, GetType(String), 3, p_fieldDescription:="Provides the Stop Bits of for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Baud_Rate.ToString, False, GetType(Int32), 0, p_fieldDescription:="Provides the Baud Rate for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Use_RTS.ToString, True, GetType(Boolean), p_fieldDescription:="Provides the RTS for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Use_XOn_XOff.ToString, True, GetType(Boolean), p_fieldDescription:="Provides the Use of On or Off for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.Call_Data_Collection_Directory.ToString, True, GetType(String), 120, p_fieldDescription:="The directory where new call data files from the switch can be found"))
         ' Holds ASCII codes as text, for example "13,10" for CR then LF. The whole list must fit
         ' in 50 characters.
-        m_DbFields.Add(New DBField(TableName, Fields.End_Of_Line_Characters.ToString, True, GetType(String), 50, Description:="A comma delimited list of ASCII character numbers used as End of Line (EOL) values in the call record data"))
-        m_DbFields.Add(New DBField(TableName, Fields.Connection_Priority.ToString, False, GetType(Int32), 0, Description:="Provides the Connection Priority for the selected Switch Connection."))
+        m_DbFields.Add(New DBField(TableName, Fields.End_Of_Line_Characters.ToString, True, GetType(String), 50, p_fieldDescription:="A comma delimited list of ASCII character numbers used as End of Line (EOL) values in the call record data"))
+        m_DbFields.Add(New DBField(TableName, Fields.Connection_Priority.ToString, False, GetType(Int32), 0, p_fieldDescription:="Provides the Connection Priority for the selected Switch Connection."))
         ' Defaults to zero (False) when no value is given. In_Use and Passthrough_Device do the
         ' same.
-        m_DbFields.Add(New DBField(TableName, Fields.Dedicated_SMA.ToString, False, GetType(Boolean), , DbFieldDefault.Zero, Description:=""))
-        m_DbFields.Add(New DBField(TableName, Fields.In_Use.ToString, False, GetType(Boolean), , DbFieldDefault.Zero, Description:=""))
+        m_DbFields.Add(New DBField(TableName, Fields.Dedicated_SMA.ToString, False, GetType(Boolean), , DbFieldDefault.Zero, p_fieldDescription:=""))
+        m_DbFields.Add(New DBField(TableName, Fields.In_Use.ToString, False, GetType(Boolean), , DbFieldDefault.Zero, p_fieldDescription:=""))
         ' GetChanges maps the column Web_Service_Url onto this field's name.
-        m_DbFields.Add(New DBField(TableName, Fields.Client_IP_or_Host_Name.ToString, False, GetType(String), 100, Description:=""))
-        m_DbFields.Add(New DBField(TableName, Fields.Passthrough_Device.ToString, False, GetType(Boolean), , DbFieldDefault.Zero, Description:="Indicates that this is a Passthrough Hardware Device"))
+        m_DbFields.Add(New DBField(TableName, Fields.Client_IP_or_Host_Name.ToString, False, GetType(String), 100, p_fieldDescription:=""))
+        m_DbFields.Add(New DBField(TableName, Fields.Passthrough_Device.ToString, False, GetType(Boolean), , DbFieldDefault.Zero, p_fieldDescription:="Indicates that this is a Passthrough Hardware Device"))
 
         Return m_DbFields
     End Function

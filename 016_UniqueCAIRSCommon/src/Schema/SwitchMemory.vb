@@ -49,10 +49,10 @@ Namespace Schema
                 ' Only this column carries a relationship, and it is the one the foreign key and
                 ' the unique key below are built on.
                 .Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, Switch.GUIDRelationship(Nothing)))
-                .Add(New DBField(TableName, Fields.Data.ToString, True, GetType(String), integSize:=120, Desc:="Contains the Data for the Switch Memory."))
-                .Add(New DBField(TableName, Fields.Category.ToString, True, GetType(String), integSize:=120, Desc:="Provides the Category of information in the Switch Memory."))
-                .Add(New DBField(TableName, Fields.OrderGUID.ToString, False, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, Nothing, Desc:="Identifies the currently selected Order for the Switch Memory."))
-                .Add(New DBField(TableName, Fields.DateToForget.ToString, True, GetType(DateTime), 0, DbFieldDefault.ValueNotSet, Nothing, Desc:="Provides the Date And Time reference to forget items in the Switch Memory."))
+                .Add(New DBField(TableName, Fields.Data.ToString, True, GetType(String), 120, p_fieldDescription:="Contains the Data for the Switch Memory."))
+                .Add(New DBField(TableName, Fields.Category.ToString, True, GetType(String), 120, p_fieldDescription:="Provides the Category of information in the Switch Memory."))
+                .Add(New DBField(TableName, Fields.OrderGUID.ToString, False, GetType(System.Guid), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Identifies the currently selected Order for the Switch Memory."))
+                .Add(New DBField(TableName, Fields.DateToForget.ToString, True, GetType(DateTime), 0, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Provides the Date And Time reference to forget items in the Switch Memory."))
             End With
             Return m_DbFields
         End Function

@@ -82,8 +82,8 @@ Namespace Schema
             m_DbFields = New DBFieldCollection
             ' GUID has no default, unlike the two link columns below.
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.Zeros, SchemaRelationship:=NumberPlanMain.GUIDRelationship(), Description:=""))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.Zeros, SchemaRelationship:=Site.GUIDRelationship(Nothing, False), Description:=""))
+            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=NumberPlanMain.GUIDRelationship(), p_fieldDescription:=""))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Site.GUIDRelationship(Nothing, False), p_fieldDescription:=""))
             Return m_DbFields
         End Function
 
@@ -169,10 +169,10 @@ Namespace Schema
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
-            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.Zeros, SchemaRelationship:=Definitions.SwitchSettingDefinition.GUIDRelationship()))
-            m_DbFields.Add(New DBField(TableName, Fields.Setting_Type.ToString, True, GetType(System.Int32), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Provides the Setting Type for the specified Switch Global Setting."))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.Zeros, SchemaRelationship:=Switch.GUIDRelationship(Nothing), Description:="Identifies the Switch for the specified Switch Global Setting."))
-            m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Identifies the Initial Value for specified Switch Global Setting."))
+            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Definitions.SwitchSettingDefinition.GUIDRelationship()))
+            m_DbFields.Add(New DBField(TableName, Fields.Setting_Type.ToString, True, GetType(System.Int32), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides the Setting Type for the specified Switch Global Setting."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Switch.GUIDRelationship(Nothing), p_fieldDescription:="Identifies the Switch for the specified Switch Global Setting."))
+            m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Identifies the Initial Value for specified Switch Global Setting."))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -269,9 +269,9 @@ Namespace Schema
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
-            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.Zeros, SchemaRelationship:=Definitions.SwitchSettingDefinition.GUIDRelationship()))
-            m_DbFields.Add(New DBField(TableName, Fields.Setting_Type.ToString, True, GetType(System.Int32), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Provides the Setting Type for this Switch Common Setting."))
-            m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Provides the Initial Value for the Switch Common Setting."))
+            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Definitions.SwitchSettingDefinition.GUIDRelationship()))
+            m_DbFields.Add(New DBField(TableName, Fields.Setting_Type.ToString, True, GetType(System.Int32), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides the Setting Type for this Switch Common Setting."))
+            m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides the Initial Value for the Switch Common Setting."))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -377,12 +377,12 @@ Namespace Schema
 
             ' GUID has no default, so every port group row must supply its own key.
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Identifies the Switch."))
-            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.Zeros, SchemaRelationship:=Site.GUIDRelationship(Nothing, False), Description:="Identifies the Site."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Identifies the Switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Site.GUIDRelationship(Nothing, False), p_fieldDescription:="Identifies the Site."))
             ' Port group names are limited to 50 characters.
-            m_DbFields.Add(New DBField(TableName, Fields.Port_Group_Name.ToString, True, GetType(System.String), 50, DbFieldDefault:=DbFieldDefault.Zeros, Description:="Provides the Port Group Name."))
-            m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(System.String), DbFieldDefault:=DbFieldDefault.Zeros, Description:="Provides information about the Port Group - Description."))
-            m_DbFields.Add(New DBField(TableName, Fields.Port_Range_Mask.ToString, False, GetType(System.String), DbFieldDefault:=DbFieldDefault.Zeros, Description:="For managing port ranges.  This is the default mask used."))
+            m_DbFields.Add(New DBField(TableName, Fields.Port_Group_Name.ToString, True, GetType(System.String), 50, DbFieldDefault.Zeros, p_fieldDescription:="Provides the Port Group Name."))
+            m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(System.String), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides information about the Port Group - Description."))
+            m_DbFields.Add(New DBField(TableName, Fields.Port_Range_Mask.ToString, False, GetType(System.String), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="For managing port ranges.  This is the default mask used."))
 
             Return m_DbFields
         End Function

@@ -27,9 +27,9 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , False))
             m_DbFields.Add(New DBField(TableName, Fields.SwitchScriptActnAssocGUID.ToString, True, GetType(Guid), 0))
             m_DbFields.Add(New DBField(TableName, Fields.ScriptGUID.ToString, True, GetType(Guid), 0))
-            m_DbFields.Add(New DBField(TableName, Fields.Parameter_Name.ToString, True, GetType(String), Length:=255))
+            m_DbFields.Add(New DBField(TableName, Fields.Parameter_Name.ToString, True, GetType(String), 255))
             ' Related_Field is the only column here that may be null.
-            m_DbFields.Add(New DBField(TableName, Fields.Related_Field.ToString, NotNull:=False, t:=GetType(String), Length:=255))
+            m_DbFields.Add(New DBField(TableName, Fields.Related_Field.ToString, False, p_dataType:=GetType(String), p_maxLength:=255))
             Return m_DbFields
         End Function
 #Region " Create Database Objects "

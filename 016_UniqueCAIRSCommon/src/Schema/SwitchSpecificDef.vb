@@ -32,8 +32,8 @@ Partial Public Class SwitchSpecificDef
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.NewID))
         ' Required, and up to 150 characters. Only GUID is made unique, so these constraints do
         ' not reject repeated keys.
-        m_DbFields.Add(New DBField(TableName, Fields.MetadataKey.ToString, True, GetType(String), 150, Description:="The key used to look up this metadata."))
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchOption.ToString, True, GetType(String), 150, Description:=""))
+        m_DbFields.Add(New DBField(TableName, Fields.MetadataKey.ToString, True, GetType(String), 150, p_fieldDescription:="The key used to look up this metadata."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchOption.ToString, True, GetType(String), 150, p_fieldDescription:=""))
 
 
         Return m_DbFields

@@ -28,7 +28,7 @@ Namespace Schema
             m_DBFields = New DBFieldCollection
 
             ' GUID is the row key and is made unique in CreateTableConstraints.
-            m_DBFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, blnRequired:=True, p_Type:=GetType(Guid)))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, p_dataType:=GetType(Guid)))
             m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, blnRequired:=True, p_Type:=GetType(Guid), p_strAllowDBNullValueDesc:="Since this table can hold data for multiple switches, this field will be used to track specifically which switch this row of data pertains to"))
             ' SyncType uses the same Byte storage and EWSDSyncType dropdown as SwitchSyncLog_EWSD,
             ' so the two tables hold comparable values.

@@ -39,7 +39,7 @@ Namespace Schema
             ' caches the result.
             m_DBFields = New DBFieldCollection
 
-            m_DBFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, blnRequired:=True, p_Type:=GetType(Guid)))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, p_dataType:=GetType(Guid)))
             m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, blnRequired:=True, p_Type:=GetType(Guid), p_strAllowDBNullValueDesc:="Since this table can hold data for multiple switches, this field will be used to track specifically which switch this row of data pertains to"))
             m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchType.ToString, blnRequired:=True, p_Type:=GetType(Byte), p_strAllowDBNullValueDesc:="Provides the Switch Type."))
             ' SyncType is stored as a Byte, so the values of the EWSDSyncType enum offered in its

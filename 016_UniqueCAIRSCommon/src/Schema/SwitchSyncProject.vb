@@ -63,12 +63,12 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Comparison_Type.ToString, True, GetType(Byte), , _
                 DbFieldDefault.Empty, , , , _
                                        "Indicates whether or not to delete numbers that are in cairs.net, but not in the switch", _
-                                       dropdownManager:=New DBField.DropdownManagerClass(GetType(ComparisonType))))
+                                       p_dropdownClass:=New DBField.DropdownManagerClass(GetType(ComparisonType))))
             ' Stored as a Byte, so EndOfLineCharacters values must also fit in 0 to 255.
             m_DbFields.Add(New DBField(TableName, Fields.End_Of_Line_Characters.ToString, True, GetType(Byte), , _
                 DbFieldDefault.Empty, , , , _
                                        "Indicates whether or not to delete numbers that are in cairs.net, but not in the switch", _
-                                       dropdownManager:=New DBField.DropdownManagerClass(GetType(EndOfLineCharacters))))
+                                       p_dropdownClass:=New DBField.DropdownManagerClass(GetType(EndOfLineCharacters))))
             m_DbFields.Add(New DBField(TableName, Fields.Use_Advanced_Sync_Options.ToString, True, GetType(Boolean), , _
                 DbFieldDefault.Empty, , , , _
               "Turns on advanced sync options.  The sync options are chosen when a sync is run."))

@@ -35,15 +35,15 @@ Namespace Schema
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), default_value:=DbFieldDefault.MagicDefault, description:="Since this table can hold data for multiple EWSD switches, this field will be used to track specifically which switch this row of data pertains to"))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Since this table can hold data for multiple EWSD switches, this field will be used to track specifically which switch this row of data pertains to"))
             ' Rows are grouped by this value. True means In Sync, and both False and NULL mean Out
             ' of Sync, so a row that was never compared shows as out of sync.
-            m_DbFields.Add(New DBField(TableName, Fields.DataSame.ToString, False, GetType(Boolean), default_value:=DbFieldDefault.MagicDefault, description:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
-            m_DbFields.Add(New DBField(TableName, Fields.FKMName.ToString, True, GetType(String), 50, default_value:=DbFieldDefault.MagicDefault, description:="Name of the Feature Key Map this Feature belongs to"))
-            m_DbFields.Add(New DBField(TableName, Fields.ButtonNumber.ToString, True, GetType(Int16), default_value:=DbFieldDefault.MagicDefault, description:="This is the Button the Feature will be assigned to on the Feature Key map"))
-            m_DbFields.Add(New DBField(TableName, Fields.Feature_Name.ToString, True, GetType(String), 50, default_value:=DbFieldDefault.MagicDefault, description:="Name of the Feature we are assigning to the Feature Key Map "))
-            m_DbFields.Add(New DBField(TableName, Fields.Activator.ToString, False, GetType(Boolean), default_value:=DbFieldDefault.MagicDefault, description:="This field indicates if the Feature is an activator"))
-            m_DbFields.Add(New DBField(TableName, Fields.Indicator.ToString, False, GetType(Boolean), default_value:=DbFieldDefault.MagicDefault, description:="This field indicates if the Feature is an indicator"))
+            m_DbFields.Add(New DBField(TableName, Fields.DataSame.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
+            m_DbFields.Add(New DBField(TableName, Fields.FKMName.ToString, True, GetType(String), 50, DbFieldDefault.MagicDefault, p_fieldDescription:="Name of the Feature Key Map this Feature belongs to"))
+            m_DbFields.Add(New DBField(TableName, Fields.ButtonNumber.ToString, True, GetType(Int16), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This is the Button the Feature will be assigned to on the Feature Key map"))
+            m_DbFields.Add(New DBField(TableName, Fields.Feature_Name.ToString, True, GetType(String), 50, DbFieldDefault.MagicDefault, p_fieldDescription:="Name of the Feature we are assigning to the Feature Key Map "))
+            m_DbFields.Add(New DBField(TableName, Fields.Activator.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This field indicates if the Feature is an activator"))
+            m_DbFields.Add(New DBField(TableName, Fields.Indicator.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This field indicates if the Feature is an indicator"))
 
             Return m_DbFields
         End Function
@@ -159,15 +159,15 @@ Namespace Schema
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), default_value:=DbFieldDefault.MagicDefault, description:="Since this table can hold data for multiple EWSD switches, this field will be used to track specifically which switch this row of data pertains to"))
-            m_DbFields.Add(New DBField(TableName, Fields.DataSame.ToString, False, GetType(Boolean), default_value:=DbFieldDefault.MagicDefault, description:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Since this table can hold data for multiple EWSD switches, this field will be used to track specifically which switch this row of data pertains to"))
+            m_DbFields.Add(New DBField(TableName, Fields.DataSame.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
             ' Hunt group names longer than 5 characters will not fit this column.
-            m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Name.ToString, True, GetType(String), 5, default_value:=DbFieldDefault.MagicDefault, description:="Name of Hunt Group this Number is on."))
-            m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, True, GetType(Int32), default_value:=DbFieldDefault.MagicDefault, description:="Position of assigned number in the Hunt Group"))
-            m_DbFields.Add(New DBField(TableName, Fields.Directory_Number.ToString, True, GetType(String), 40, default_value:=DbFieldDefault.MagicDefault, description:="Main listed Number assigned to the Hunt Group"))
-            m_DbFields.Add(New DBField(TableName, Fields.Port_Name.ToString, True, GetType(String), 40, default_value:=DbFieldDefault.MagicDefault, description:="Port name for the main listed Number"))
+            m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Name.ToString, True, GetType(String), 5, DbFieldDefault.MagicDefault, p_fieldDescription:="Name of Hunt Group this Number is on."))
+            m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, True, GetType(Int32), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Position of assigned number in the Hunt Group"))
+            m_DbFields.Add(New DBField(TableName, Fields.Directory_Number.ToString, True, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Main listed Number assigned to the Hunt Group"))
+            m_DbFields.Add(New DBField(TableName, Fields.Port_Name.ToString, True, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Port name for the main listed Number"))
             ' No length is given here, unlike the other string columns.
-            m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), default_value:=DbFieldDefault.MagicDefault, description:="Tracks reasons why data is out of sync."))
+            m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Tracks reasons why data is out of sync."))
 
 
             Return m_DbFields
@@ -270,17 +270,17 @@ Namespace Schema
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), default_value:=DbFieldDefault.MagicDefault, description:="Since this table can hold data for multiple CS2100 switches, this field will be used to track specifically which switch this row of data pertains to"))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Since this table can hold data for multiple CS2100 switches, this field will be used to track specifically which switch this row of data pertains to"))
             ' NULL counts as Out of Sync, the same as False.
-            m_DbFields.Add(New DBField(TableName, Fields.DataSame.ToString, False, GetType(Boolean), default_value:=DbFieldDefault.MagicDefault, description:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
+            m_DbFields.Add(New DBField(TableName, Fields.DataSame.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
             ' A port can be present in the switch, in Cairs, or in both, so this name is the only
             ' field shared by every row.
-            m_DbFields.Add(New DBField(TableName, Fields.Port_Name.ToString, True, GetType(String), 40, default_value:=DbFieldDefault.MagicDefault, description:="This field holds the PORT name of PORTS either in the switch, in cairs, or both."))
+            m_DbFields.Add(New DBField(TableName, Fields.Port_Name.ToString, True, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="This field holds the PORT name of PORTS either in the switch, in cairs, or both."))
             ' The column stores the numeric value of a PortDetail.CardType member, and the
             ' dropdown draws its choices from that enum. Every member's value must fit in a Byte
             ' (0 to 255).
-            m_DbFields.Add(New DBField(TableName, Fields.Card_Type.ToString, False, GetType(Byte), default_value:=DbFieldDefault.MagicDefault, description:="This marks the card type of of the card this PORT is assigned to, whether it is Analog, Digital, IP, etc.") With {.DropdownManager = New DBField.DropdownManagerClass(GetType(PortDetail.CardType))})
-            m_DbFields.Add(New DBField(TableName, Fields.Card_Name.ToString, True, GetType(String), 50, default_value:=DbFieldDefault.MagicDefault, description:="This is the name of the card powering this PORT in the switch"))
+            m_DbFields.Add(New DBField(TableName, Fields.Card_Type.ToString, False, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This marks the card type of of the card this PORT is assigned to, whether it is Analog, Digital, IP, etc.") With {.DropdownManager = New DBField.DropdownManagerClass(GetType(PortDetail.CardType))})
+            m_DbFields.Add(New DBField(TableName, Fields.Card_Name.ToString, True, GetType(String), 50, DbFieldDefault.MagicDefault, p_fieldDescription:="This is the name of the card powering this PORT in the switch"))
 
             Return m_DbFields
         End Function

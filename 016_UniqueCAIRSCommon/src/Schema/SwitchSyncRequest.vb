@@ -45,24 +45,24 @@ Partial Public Class SwitchSyncRequest
 
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.AutoNumber))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.AutoNumber))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Request_Date_and_Time.ToString, True, GetType(Date), Description:="The date and time that the sync was requested."))
+        m_DbFields.Add(New DBField(TableName, Fields.Request_Date_and_Time.ToString, True, GetType(Date), p_fieldDescription:="The date and time that the sync was requested."))
         ' Null means the request runs on the next sync pass rather than at a set time.
-        m_DbFields.Add(New DBField(TableName, Fields.Schedule_Date_and_Time.ToString, False, GetType(Date), Description:="The date and time that this sync should run.  Set this value to null to run when CES next runs the sync process."))
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), RelatedTable:=Switch.GUIDRelationship(Nothing), Description:="The switch to sync."))
+        m_DbFields.Add(New DBField(TableName, Fields.Schedule_Date_and_Time.ToString, False, GetType(Date), p_fieldDescription:="The date and time that this sync should run.  Set this value to null to run when CES next runs the sync process."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), p_schemaRelationship:=Switch.GUIDRelationship(Nothing), p_fieldDescription:="The switch to sync."))
         ' SyncRecordGUID and SyncRecordTable work as a pair for a single-record sync. Both are
         ' optional, so a request may carry neither.
-        m_DbFields.Add(New DBField(TableName, Fields.SyncRecordGUID.ToString, False, GetType(Guid), Description:="If syncing a single record, this is the record to sync."))
+        m_DbFields.Add(New DBField(TableName, Fields.SyncRecordGUID.ToString, False, GetType(Guid), p_fieldDescription:="If syncing a single record, this is the record to sync."))
         m_DbFields.Add(New DBField(TableName, Fields.SyncRecordTable.ToString, False, intLength:=255, Description:="If syncing a single record, this is the table where the record is located."))
         ' Stays null until the sync starts. The SetNull rule in CreateForeignKeyConstraints clears
         ' it again if the history row is deleted.
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchSyncHistoryGUID.ToString, False, GetType(Guid), Description:="The sync history record that this request relates to. If the sync has not yet started, this value is null."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchSyncHistoryGUID.ToString, False, GetType(Guid), p_fieldDescription:="The sync history record that this request relates to. If the sync has not yet started, this value is null."))
         ' Defaults to False, so a request is kept after the sync unless it is flagged.
-        m_DbFields.Add(New DBField(TableName, Fields.Delete_Record_During_Sync.ToString, True, GetType(Boolean), DbFieldDefault:=DbFieldDefault.False, Description:="If true, then this record will be deleted during the switch sync process."))
+        m_DbFields.Add(New DBField(TableName, Fields.Delete_Record_During_Sync.ToString, True, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.False, p_fieldDescription:="If true, then this record will be deleted during the switch sync process."))
         ' Stored as a Byte, so every SyncRequestStatus value must fall within 0 to 255.
-        m_DbFields.Add(New DBField(TableName, Fields.Sync_Request_Status.ToString, True, GetType(Byte), DropdownEnum:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncRequest.SyncRequestStatus)), Description:="The status of this request."))
-        m_DbFields.Add(New DBField(TableName, Fields.RequestedByUserGUID.ToString, True, GetType(Guid), Description:="The user that requested the sync."))
+        m_DbFields.Add(New DBField(TableName, Fields.Sync_Request_Status.ToString, True, GetType(Byte), p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncRequest.SyncRequestStatus)), p_fieldDescription:="The status of this request."))
+        m_DbFields.Add(New DBField(TableName, Fields.RequestedByUserGUID.ToString, True, GetType(Guid), p_fieldDescription:="The user that requested the sync."))
 
 
         Return m_DbFields

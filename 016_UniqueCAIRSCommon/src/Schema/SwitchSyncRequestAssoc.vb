@@ -29,9 +29,9 @@ Partial Public Class SwitchSyncRequestAssoc
 
         ' Each row links one request to one data change. GUID is the row's own database-generated
         ' key.
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), DbFieldDefault:=DbFieldDefault.AutoNumber))
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchSyncRequestGUID.ToString, True, GetType(Guid), Description:="Reference to the Switch Sync Request scheduled for this data change."))
-        m_DbFields.Add(New DBField(TableName, Fields.SystemDataChangeGUID.ToString, True, GetType(Guid), Description:="Reference to a data change that this pending sync request relates to."))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.AutoNumber))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchSyncRequestGUID.ToString, True, GetType(Guid), p_fieldDescription:="Reference to the Switch Sync Request scheduled for this data change."))
+        m_DbFields.Add(New DBField(TableName, Fields.SystemDataChangeGUID.ToString, True, GetType(Guid), p_fieldDescription:="Reference to a data change that this pending sync request relates to."))
 
         Return m_DbFields
     End Function

@@ -34,19 +34,19 @@ Namespace Schema
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.GUID.ToString, True, GetType(Guid), Nothing, DbFieldDefault.None))
-            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.SwitchGUID.ToString, True, GetType(Guid), Nothing, DbFieldDefault.NowCreate, comments:="Since this table can hold data for multiple EWSD switches, this field will be used to track specifically which switch this row of data pertains to"))
-            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.DataSame.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.NowCreate, comments:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.SwitchGUID.ToString, True, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="Since this table can hold data for multiple EWSD switches, this field will be used to track specifically which switch this row of data pertains to"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.DataSame.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="This field marks the comparision of the data from cairs with the switch. If value is True the row will be placed in the In Sync grouping if value is False or NULL the row will be plcaed in Out of Sync "))
 
-            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Port_Name.ToString, True, GetType(String), 40, DbFieldDefault.NowCreate, comments:="This field holds the PORT name of PORTS either in the switch, in cairs, or both."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Port_Name.ToString, True, GetType(String), 40, DbFieldDefault.NowCreate, p_fieldDescription:="This field holds the PORT name of PORTS either in the switch, in cairs, or both."))
             Dim fld As DBField
             ' The dropdown is attached through the property after construction and lists the
             ' PortDetail.CardType values. The column is Byte, so only values from 0 to 255 fit.
-            fld = New DBField(TableName, SwitchSync_EWSD_Port.Fields.Card_Type.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, comments:="This marks the card type of of the card this PORT is assigned to, whether it is Analog, Digital, IP, etc.")
+            fld = New DBField(TableName, SwitchSync_EWSD_Port.Fields.Card_Type.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="This marks the card type of of the card this PORT is assigned to, whether it is Analog, Digital, IP, etc.")
             fld.DropdownManager = New DBField.DropdownManagerClass(GetType(PortDetail.CardType))
             m_DbFields.Add(fld)
-            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Card_Name.ToString, True, GetType(String), 50, DbFieldDefault.NowCreate, comments:="This is the name of the card powering this PORT in the switch"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Card_Name.ToString, True, GetType(String), 50, DbFieldDefault.NowCreate, p_fieldDescription:="This is the name of the card powering this PORT in the switch"))
             ' This column alone uses DbFieldDefault.NotSpecified instead of NowCreate.
-            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Multi_Mode_Service_Type.ToString, True, GetType(Byte), Nothing, DbFieldDefault.NotSpecified, comments:="If the card type is a multi-mode type, then this option can be used to limit the usage to analog or digital.", dropdownManager:=PortDetail.DropdownManagerForMultiModeServiceType()))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Multi_Mode_Service_Type.ToString, True, GetType(Byte), Nothing, DbFieldDefault.NotSpecified, p_fieldDescription:="If the card type is a multi-mode type, then this option can be used to limit the usage to analog or digital.", p_dropdownClass:=PortDetail.DropdownManagerForMultiModeServiceType()))
 
             Return m_DbFields
         End Function

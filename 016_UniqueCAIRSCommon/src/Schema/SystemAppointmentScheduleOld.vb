@@ -62,45 +62,45 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
     m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
 
     m_DbFields.Add(New DBField(TableName, Fields.Subject.ToString, True, GetType(String),
-                               Length:=100, Default:=DbFieldDefault.String_Empty, CommentsKey:="The subject of the appointment."))
+                               100, p_fieldDefaultValue:=DbFieldDefault.String_Empty, p_fieldDescription:="The subject of the appointment."))
     m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String),
-                               Length:=0, Default:=DbFieldDefault.String_Empty, CommentsKey:="Extra description for the appointment."))
+                               0, p_fieldDefaultValue:=DbFieldDefault.String_Empty, p_fieldDescription:="Extra description for the appointment."))
 
     m_DbFields.Add(New DBField(TableName, Fields.Original_Start_Date_And_Time.ToString, True, GetType(DateTime),
-                               Default:=DbFieldDefault.Unsupported_Date, CommentsKey:="The date and time that the appointment was originally set for."))
+                               p_fieldDefaultValue:=DbFieldDefault.Unsupported_Date, p_fieldDescription:="The date and time that the appointment was originally set for."))
     m_DbFields.Add(New DBField(TableName, Fields.Start_Date_And_Time.ToString, True, GetType(DateTime),
-                               Default:=DbFieldDefault.Unsupported_Date, CommentsKey:="The date and time of the appointment after any changes have been made to the appointment date or time."))
+                               p_fieldDefaultValue:=DbFieldDefault.Unsupported_Date, p_fieldDescription:="The date and time of the appointment after any changes have been made to the appointment date or time."))
 
     m_DbFields.Add(New DBField(TableName, Fields.End_Date_And_Time.ToString, True, GetType(DateTime),
-                               Default:=DbFieldDefault.Unsupported_Date, CommentsKey:="The date and time that the appointment should end."))
+                               p_fieldDefaultValue:=DbFieldDefault.Unsupported_Date, p_fieldDescription:="The date and time that the appointment should end."))
 
     m_DbFields.Add(New DBField(TableName, Fields.All_Day_Event.ToString, False, GetType(Boolean),
-                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="Determines whether or not this appointment is an all day event."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="Determines whether or not this appointment is an all day event."))
 
     ' Holds the name of an OwnerKey member chosen through DropdownOwner. Any member name longer
     ' than 50 characters would not fit.
-    m_DbFields.Add(New DBField(TableName, Fields.Owner_Key.ToString, True, GetType(String), Length:=50, Default:=DbFieldDefault.String_Empty,
-                               CustomDropdown:=(New DropdownOwner), CommentsKey:="Defines the system that owns."))
+    m_DbFields.Add(New DBField(TableName, Fields.Owner_Key.ToString, True, GetType(String), 50, p_fieldDefaultValue:=DbFieldDefault.String_Empty,
+                               p_customDropDown:=(New DropdownOwner), p_fieldDescription:="Defines the system that owns."))
 
     m_DbFields.Add(New DBField(TableName, Fields.Recurrence.ToString, False, GetType(SqlTypes.SqlBinary),
-                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="Keeps track of recurrence patterns for this appointment."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="Keeps track of recurrence patterns for this appointment."))
     m_DbFields.Add(New DBField(TableName, Fields.RecurrenceGUID.ToString, False, GetType(Guid),
-                               Default:=DbFieldDefault.String_Empty, CommentsKey:="A GUID value that represents the recurrence that this appointment relates to."))
+                               p_fieldDefaultValue:=DbFieldDefault.String_Empty, p_fieldDescription:="A GUID value that represents the recurrence that this appointment relates to."))
 
     m_DbFields.Add(New DBField(TableName, Fields.DataKeyGUID.ToString, False, GetType(Guid),
-                               Default:=DbFieldDefault.String_Empty, CommentsKey:="The record in cairs.net that this appointment relates to, if any."))
+                               p_fieldDefaultValue:=DbFieldDefault.String_Empty, p_fieldDescription:="The record in cairs.net that this appointment relates to, if any."))
 
     m_DbFields.Add(New DBField(TableName, Fields.Reminder_Enabled.ToString, False, GetType(Boolean),
-                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="Determines whether or not there is a reminder for this appointment."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="Determines whether or not there is a reminder for this appointment."))
 
     m_DbFields.Add(New DBField(TableName, Fields.Reminder_Interval.ToString, False, GetType(Integer),
-                               Default:=DbFieldDefault.Numeric_zero, CommentsKey:="The interval at which reminders are displayed."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="The interval at which reminders are displayed."))
 
     ' Reminder_Units keeps the integer value of a DisplayIntervalUnits member, picked from a
     ' dropdown built from that enum.
     Dim retVal As New DBField.DropdownManagerClass(GetType(DisplayIntervalUnits))
     m_DbFields.Add(New DBField(TableName, Fields.Reminder_Units.ToString, False, GetType(Integer),
-                               Default:=DbFieldDefault.Numeric_zero, CustomDropdown:=retVal, CommentsKey:="The time interval units related to the reminder display interval."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_customDropDown:=retVal, p_fieldDescription:="The time interval units related to the reminder display interval."))
 
     Return m_DbFields
   End Function

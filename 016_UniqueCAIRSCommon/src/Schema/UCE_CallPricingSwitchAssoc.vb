@@ -21,10 +21,10 @@ Partial Public Class UCE_CallPricingSwitchAssoc : Implements Unique.Utilities.IC
         m_DbFields = New Unique.Utilities.DBFieldCollection
 
         With m_DbFields
-            .Add(New Unique.Utilities.DBField(TableName, Fields.CallPricingGroupGUID.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Guid),
-                Description:="Name of the Exchange GUID."))
-            .Add(New Unique.Utilities.DBField(TableName, Fields.SwitchGUID.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Guid),
-                Description:="Name of the Siwtch GUID."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.CallPricingGroupGUID.ToString(), True, p_dataType:=GetType(Guid),
+                p_fieldDescription:="Name of the Exchange GUID."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.SwitchGUID.ToString(), True, p_dataType:=GetType(Guid),
+                p_fieldDescription:="Name of the Siwtch GUID."))
         End With
 
         Return m_DbFields

@@ -21,33 +21,33 @@ Partial Public Class UCE_CallTypePricing : Implements Unique.Utilities.IClsDataD
             ' Required, and DbFieldDefault.NewGuid fills it when no value is given.
             .Add(New Unique.Utilities.DBField(TableName, Fields.GUID.ToString(), True, GetType(Guid), , DbFieldDefault.NewGuid))
             ' Required, and it forms half of the unique pair with CallPricingGroupGUID.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.CallTypeGUID.ToString(), IsRequired:=True,
-                SystemTypeCode:=GetType(Guid), Relationship:=UCE_CallTypes.GUIDRelationship(),
-                Description:="Relationship to the call type that this pricing information applies to."))
-            .Add(New Utilities.DBField(TableName, Fields.CallPricingGroupGUID.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Guid), Relationship:=UCE_CallPricingGroup.GUIDRelationship,
-                Description:="GUID of related Call Pricing Group."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.CallTypeGUID.ToString(), True,
+                p_dataType:=GetType(Guid), p_schemaRelationship:=UCE_CallTypes.GUIDRelationship(),
+                p_fieldDescription:="Relationship to the call type that this pricing information applies to."))
+            .Add(New Utilities.DBField(TableName, Fields.CallPricingGroupGUID.ToString(), True, p_dataType:=GetType(Guid), p_schemaRelationship:=UCE_CallPricingGroup.GUIDRelationship,
+                p_fieldDescription:="GUID of related Call Pricing Group."))
             ' Periods are whole seconds stored as Integer. The costs are Single, which keeps about
             ' seven significant digits.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.First_Period.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Integer),
-                Description:="First period of call to be priced, in seconds."))
-            .Add(New Unique.Utilities.DBField(TableName, Fields.First_Cost.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Single),
-                Description:="Cost of first period."))
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Other_Period.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Integer),
-                Description:="Subsequent periods of call to be priced, in seconds."))
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Other_Cost.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Single),
-                Description:="Cost of subsequent periods."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.First_Period.ToString(), True, p_dataType:=GetType(Integer),
+                p_fieldDescription:="First period of call to be priced, in seconds."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.First_Cost.ToString(), True, p_dataType:=GetType(Single),
+                p_fieldDescription:="Cost of first period."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Other_Period.ToString(), True, p_dataType:=GetType(Integer),
+                p_fieldDescription:="Subsequent periods of call to be priced, in seconds."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Other_Cost.ToString(), True, p_dataType:=GetType(Single),
+                p_fieldDescription:="Cost of subsequent periods."))
             ' Byte, so Grace_Time and Adjustment can only hold 0 to 255.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Grace_Time.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Byte),
-                Description:="Grace time of call, Default = 15."))
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Adjustment.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Byte),
-                Description:="Adjustment of call, Default = 10."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Grace_Time.ToString(), True, p_dataType:=GetType(Byte),
+                p_fieldDescription:="Grace time of call, Default = 15."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Adjustment.ToString(), True, p_dataType:=GetType(Byte),
+                p_fieldDescription:="Adjustment of call, Default = 10."))
             ' Unlike the other GUIDs here, this is optional. The foreign key created below sets it
             ' to null when its dial codes group is deleted, so it must accept null.
             .Add(New Unique.Utilities.DBField(TableName, Fields.DialCodesGroupGUID.ToString(), SystemTypeCode:=GetType(Guid), Relationship:=UCE_DialCodesGroup.GUIDRelationship,
                 Description:="GUID of related Rate Table GUID."))
             ' Required, but DbFieldDefault.Zero supplies false when no value is given.
             .Add(New Unique.Utilities.DBField(TableName, Fields.Use_Zone_Billing.ToString(), True, GetType(Boolean), , DbFieldDefault.Zero,
-                Description:="Use pricing based off of Rate Table."))
+                p_fieldDescription:="Use pricing based off of Rate Table."))
         End With
         Return m_DbFields
     End Function

@@ -22,8 +22,8 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
             .Add(New Unique.Utilities.DBField(TableName, Fields.GUID.ToString(), True, GetType(Guid), , DbFieldDefault.NewGuid))
             ' Call_Type also has its own unique constraint, so no two call types can share an
             ' identifier. GUIDRelationship passes this field alongside GUID.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Call_Type.ToString(), IsRequired:=True, SystemTypeCode:=GetType(String), MaxLength:=255,
-                Description:="Call Type Identifier"))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Call_Type.ToString(), True, p_dataType:=GetType(String), p_maxLength:=255,
+                p_fieldDescription:="Call Type Identifier"))
             ' Not required, so a call type need not reference a type of service.
             .Add(New Unique.Utilities.DBField(TableName, Fields.TypeOfServiceGUID.ToString(), SystemTypeCode:=GetType(Guid), Relationship:=TypeOfService.GUIDRelationship,
                 Description:="Provides a reference to the Type of Service given for services provided."))

@@ -22,14 +22,14 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
             ' Positional arguments: True marks the field required, and DbFieldDefault.NewGuid
             ' supplies a new GUID when none is given.
             .Add(New Unique.Utilities.DBField(TableName, Fields.GUID.ToString(), True, GetType(Guid), , DbFieldDefault.NewGuid))
-            .Add(New Unique.Utilities.DBField(TableName, Fields.CallPricingGroupGUID.ToString(), True, GetType(Guid), Relationship:=UCE_CallPricingGroup.GUIDRelationship,
-                Description:="GUID of related Call Pricing Group."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.CallPricingGroupGUID.ToString(), True, GetType(Guid), p_schemaRelationship:=UCE_CallPricingGroup.GUIDRelationship,
+                p_fieldDescription:="GUID of related Call Pricing Group."))
             ' Unlike the other fields, this one passes no IsRequired argument.
             .Add(New Unique.Utilities.DBField(TableName, Fields.Conversion_Date.ToString(), , GetType(DateTime),
                 Description:="Provides the date the rate is set."))
             ' Stored as Double. By the description, a cost of 2.00 at rate 1.5 becomes 3.00.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Conversion_Rate.ToString(), IsRequired:=True, SystemTypeCode:=GetType(Double),
-                Description:="Provides the currency rate to multiply against the original cost."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Conversion_Rate.ToString(), True, p_dataType:=GetType(Double),
+                p_fieldDescription:="Provides the currency rate to multiply against the original cost."))
 
         End With
 

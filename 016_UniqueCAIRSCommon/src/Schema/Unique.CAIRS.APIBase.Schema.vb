@@ -58,19 +58,19 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Key))
 
             ' Has no default, so whatever inserts a contact must supply the parent report's GUID.
-            m_DbFields.Add(New DBField(TableName, Fields.StandardReportMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, description:="Relates to the Standared Report that this email is for"))
+            m_DbFields.Add(New DBField(TableName, Fields.StandardReportMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="Relates to the Standared Report that this email is for"))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Contact_First_Name.ToString, True, GetType(String), 500, description:="The first name of the person being contacted"))
-            m_DbFields.Add(New DBField(TableName, Fields.Contact_Last_Name.ToString, True, GetType(String), 500, description:="The last name of the person being contacted"))
-            m_DbFields.Add(New DBField(TableName, Fields.Contact_Primary_Number.ToString, True, GetType(String), 500, description:="The phone number of the person being contacted"))
-            m_DbFields.Add(New DBField(TableName, Fields.Email_Address.ToString, True, GetType(String), 500, description:="The email address of the person being contacted"))
-            m_DbFields.Add(New DBField(TableName, Fields.Contact_Alternate_Number.ToString, True, GetType(String), 500, description:="The alternate email address of the person being contacted"))
+            m_DbFields.Add(New DBField(TableName, Fields.Contact_First_Name.ToString, True, GetType(String), 500, p_fieldDescription:="The first name of the person being contacted"))
+            m_DbFields.Add(New DBField(TableName, Fields.Contact_Last_Name.ToString, True, GetType(String), 500, p_fieldDescription:="The last name of the person being contacted"))
+            m_DbFields.Add(New DBField(TableName, Fields.Contact_Primary_Number.ToString, True, GetType(String), 500, p_fieldDescription:="The phone number of the person being contacted"))
+            m_DbFields.Add(New DBField(TableName, Fields.Email_Address.ToString, True, GetType(String), 500, p_fieldDescription:="The email address of the person being contacted"))
+            m_DbFields.Add(New DBField(TableName, Fields.Contact_Alternate_Number.ToString, True, GetType(String), 500, p_fieldDescription:="The alternate email address of the person being contacted"))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_1.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_2.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_3.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_4.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_5.ToString, True, GetType(String), 500, description:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_1.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_2.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_3.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_4.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Email_Misc_5.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
 
             Return m_DbFields
         End Function
@@ -194,18 +194,18 @@ Namespace Schema
 
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Key))
 
-            m_DbFields.Add(New DBField(TableName, Fields.StandardReportMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, description:="Relates to the Standard Report that this search is for."))
+            m_DbFields.Add(New DBField(TableName, Fields.StandardReportMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="Relates to the Standard Report that this search is for."))
             ' The key, value and type are all required on insert. Only the Misc columns may be
             ' left empty.
-            m_DbFields.Add(New DBField(TableName, Fields.SearchFieldKey.ToString, True, GetType(String), 500, DbFieldDefault.SystemInsertsRequired, description:="Key for the search field."))
-            m_DbFields.Add(New DBField(TableName, Fields.SearchFieldValue.ToString, True, GetType(String), 500, DbFieldDefault.SystemInsertsRequired, description:="Value that is returned in response to the key."))
-            m_DbFields.Add(New DBField(TableName, Fields.SearchType.ToString, True, GetType(String), 500, DbFieldDefault.SystemInsertsRequired, description:="The type of search begin performed."))
+            m_DbFields.Add(New DBField(TableName, Fields.SearchFieldKey.ToString, True, GetType(String), 500, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="Key for the search field."))
+            m_DbFields.Add(New DBField(TableName, Fields.SearchFieldValue.ToString, True, GetType(String), 500, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="Value that is returned in response to the key."))
+            m_DbFields.Add(New DBField(TableName, Fields.SearchType.ToString, True, GetType(String), 500, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="The type of search begin performed."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_1.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_2.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_3.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_4.ToString, True, GetType(String), 500, description:="Misc Field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_5.ToString, True, GetType(String), 500, description:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_1.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_2.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_3.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_4.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Search_Misc_5.ToString, True, GetType(String), 500, p_fieldDescription:="Misc Field"))
 
             Return m_DbFields
         End Function
@@ -336,13 +336,13 @@ Namespace Schema
 
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Key))
 
-            m_DbFields.Add(New DBField(TableName, Fields.StandardReportMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, description:="Relates this process to it's standard report."))
+            m_DbFields.Add(New DBField(TableName, Fields.StandardReportMainGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="Relates this process to it's standard report."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.StandardReportScheduleGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, description:="Relates this process to it's schedule."))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Process_Date.ToString, True, GetType(DateTime), 0, DbFieldDefault.SystemInsertsRequired, description:="The start date for this process."))
+            m_DbFields.Add(New DBField(TableName, Fields.StandardReportScheduleGUID.ToString, True, GetType(Guid), 0, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="Relates this process to it's schedule."))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Process_Date.ToString, True, GetType(DateTime), 0, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="The start date for this process."))
             ' The Byte type and the enum dropdown must agree: the dropdown offers the
             ' StandardReportStatus members, and each member's number is what gets stored.
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Process_Status.ToString, True, GetType(Byte), 0, DbFieldDefault.SystemInsertsRequired, description:="The status of this process.", dropdownManager:=New DBField.EnumDropdownManagerClass(Of StandardReportStatus)))
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Report_Process_Status.ToString, True, GetType(Byte), 0, DbFieldDefault.SystemInsertsRequired, p_fieldDescription:="The status of this process.", p_dropdownClass:=New DBField.EnumDropdownManagerClass(Of StandardReportStatus)))
 
             Return m_DbFields
         End Function

@@ -87,12 +87,12 @@ Namespace Schema
 			m_DbFields = New DBFieldCollection
 			With m_DbFields
 				' New rows get a fresh GUID through the NewGuid default.
-				.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.NewGuid))
-				.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(System.Guid), SchemaRelationship:=UserLookup.GUIDRelationship(Nothing), Description:="Identifies The User for the User Activity Log."))
-				.Add(New DBField(TableName, Fields.ActionGUID.ToString, True, GetType(Guid), Description:="Provides an Action Key for the User Activity Log."))
-				.Add(New DBField(TableName, Fields.Activity_Date.ToString, True, GetType(Date), Description:="Provides an Activity Date and Time for each Record in the User Activity Log."))
-				.Add(New DBField(TableName, Fields.Source.ToString, True, GetType(String), Description:="Provides information about the Source for the User Activity Log."))
-				.Add(New DBField(TableName, Fields.WorkOrderNumber.ToString, False, GetType(String), Description:="Shows work order number if relevant."))
+				.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.NewGuid))
+				.Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(System.Guid), p_schemaRelationship:=UserLookup.GUIDRelationship(Nothing), p_fieldDescription:="Identifies The User for the User Activity Log."))
+				.Add(New DBField(TableName, Fields.ActionGUID.ToString, True, GetType(Guid), p_fieldDescription:="Provides an Action Key for the User Activity Log."))
+				.Add(New DBField(TableName, Fields.Activity_Date.ToString, True, GetType(Date), p_fieldDescription:="Provides an Activity Date and Time for each Record in the User Activity Log."))
+				.Add(New DBField(TableName, Fields.Source.ToString, True, GetType(String), p_fieldDescription:="Provides information about the Source for the User Activity Log."))
+				.Add(New DBField(TableName, Fields.WorkOrderNumber.ToString, False, GetType(String), p_fieldDescription:="Shows work order number if relevant."))
 			End With
 
 			Return m_DbFields

@@ -67,11 +67,11 @@ Namespace Schema
 			m_DbFields = New DBFieldCollection
 			With m_DbFields
 				' LogGUID takes an existing User_Activity_Log.GUID and has no default of its own.
-				.Add(New DBField(TableName, Fields.LogGUID.ToString, True, GetType(System.Guid), SchemaRelationship:=UserActivityLog.GUIDRelationship))
+				.Add(New DBField(TableName, Fields.LogGUID.ToString, True, GetType(System.Guid), p_schemaRelationship:=UserActivityLog.GUIDRelationship))
 				' Held as binary (SqlBinary). ModelStateSize is a separate required integer
 				' column.
-				.Add(New DBField(TableName, Fields.ModelStateHash.ToString, True, GetType(SqlBinary), Description:="Stores historical information regarding User Activity with a specified storage format."))
-				.Add(New DBField(TableName, Fields.ModelStateSize.ToString, True, GetType(Integer), Description:="Defines Model State Size which limits the amount of historical information stored."))
+				.Add(New DBField(TableName, Fields.ModelStateHash.ToString, True, GetType(SqlBinary), p_fieldDescription:="Stores historical information regarding User Activity with a specified storage format."))
+				.Add(New DBField(TableName, Fields.ModelStateSize.ToString, True, GetType(Integer), p_fieldDescription:="Defines Model State Size which limits the amount of historical information stored."))
 
 			End With
 

@@ -64,8 +64,8 @@ Namespace Schema
 			m_DbFields = New DBFieldCollection
 			With m_DbFields
 				' LogGUID takes an existing User_Activity_Log.GUID, so it has no NewGuid default.
-				.Add(New DBField(TableName, Fields.LogGUID.ToString, True, GetType(System.Guid), SchemaRelationship:=UserActivityLog.GUIDRelationship))
-				.Add(New DBField(TableName, Fields.RelatedGUID.ToString, True, GetType(System.Guid), Description:="Identifies Related GUID for the User Activity Log Related GUID Table."))
+				.Add(New DBField(TableName, Fields.LogGUID.ToString, True, GetType(System.Guid), p_schemaRelationship:=UserActivityLog.GUIDRelationship))
+				.Add(New DBField(TableName, Fields.RelatedGUID.ToString, True, GetType(System.Guid), p_fieldDescription:="Identifies Related GUID for the User Activity Log Related GUID Table."))
 			End With
 
 			Return m_DbFields

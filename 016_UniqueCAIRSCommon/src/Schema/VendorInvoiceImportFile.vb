@@ -19,32 +19,32 @@ Namespace Schema
          m_DbFields = New DBFieldCollection
 
          m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.None))
-         m_DbFields.Add(New DBField(TableName, Fields.VendorInvoiceGUID.ToString, True, GetType(System.Guid),,, Description:="The related vendor media import project group."))
-         m_DbFields.Add(New DBField(TableName, Fields.Local_File_Path.ToString, True, GetType(String),,, Description:="The path of the import file from the client PC that uploaded the file.  This path would not be valid from any other computer."))
+         m_DbFields.Add(New DBField(TableName, Fields.VendorInvoiceGUID.ToString, True, GetType(System.Guid),,, p_fieldDescription:="The related vendor media import project group."))
+         m_DbFields.Add(New DBField(TableName, Fields.Local_File_Path.ToString, True, GetType(String),,, p_fieldDescription:="The path of the import file from the client PC that uploaded the file.  This path would not be valid from any other computer."))
          ' File names are limited to 255 characters. The same limit applies to the temp table, so
          ' names copied between the two fit.
-         m_DbFields.Add(New DBField(TableName, Fields.File_Name.ToString, True, GetType(System.String), 255,, Description:="The name of the import file."))
-         Dim vendorMediaImportTemplateField As New DBField(TableName, Fields.VendorMediaImportTemplateGUID.ToString, False, GetType(System.Guid),,, VendorMediaImportTemplate.GUIDRelationship(), Description:="The vendor media import template to use when importing this file.")
+         m_DbFields.Add(New DBField(TableName, Fields.File_Name.ToString, True, GetType(System.String), 255,, p_fieldDescription:="The name of the import file."))
+         Dim vendorMediaImportTemplateField As New DBField(TableName, Fields.VendorMediaImportTemplateGUID.ToString, False, GetType(System.Guid),,, VendorMediaImportTemplate.GUIDRelationship(), p_fieldDescription:="The vendor media import template to use when importing this file.")
          ' The template dropdown is not built from an enum. It comes from a query in
          ' VendorMediaImportTemplateManager.
          vendorMediaImportTemplateField.DropdownManager = New VendorMediaImportTemplateManager
          m_DbFields.Add(vendorMediaImportTemplateField)
-         m_DbFields.Add(New DBField(TableName, Fields.Import_Date.ToString, False, GetType(System.DateTime),,, Description:="The date when the file got imported."))
+         m_DbFields.Add(New DBField(TableName, Fields.Import_Date.ToString, False, GetType(System.DateTime),,, p_fieldDescription:="The date when the file got imported."))
 
          Dim statusManager As New DBField.DropdownManagerClass(GetType(Global.Unique.DTO.Table.VendorInvoiceImportFile.Status))
 
          ' The dropdown is built from the Status enum, but the column is a Byte, so every stored
          ' status value must fit in 0 to 255.
-         m_DbFields.Add(New DBField(TableName, Fields.Status.ToString, False, GetType(Byte),,, Description:="The current import status for this file.",
-                                    DropdownManager:=statusManager))
-         m_DbFields.Add(New DBField(TableName, Fields.Record_Upload_Count.ToString, False, GetType(System.Int32),,, Description:="The number of records uploaded from this file."))
-         m_DbFields.Add(New DBField(TableName, Fields.Record_Import_Count.ToString, False, GetType(System.Int32),,, Description:="The number of records imported from this file."))
-         m_DbFields.Add(New DBField(TableName, Fields.Import_Fail_Count.ToString, False, GetType(System.Int32),,, Description:="The number of failed records imported from this file."))
-         m_DbFields.Add(New DBField(TableName, Fields.Estimated_Total_Cost.ToString, False, GetType(Decimal),,, Description:="The total charges for all records imported from this file."))
-         m_DbFields.Add(New DBField(TableName, Fields.Estimated_Foreign_Currency_Total_Cost.ToString, False, GetType(Decimal),,, Description:="The total charges for all records imported from this file as foreign currency."))
+         m_DbFields.Add(New DBField(TableName, Fields.Status.ToString, False, GetType(Byte),,, p_fieldDescription:="The current import status for this file.",
+                                    p_dropdownClass:=statusManager))
+         m_DbFields.Add(New DBField(TableName, Fields.Record_Upload_Count.ToString, False, GetType(System.Int32),,, p_fieldDescription:="The number of records uploaded from this file."))
+         m_DbFields.Add(New DBField(TableName, Fields.Record_Import_Count.ToString, False, GetType(System.Int32),,, p_fieldDescription:="The number of records imported from this file."))
+         m_DbFields.Add(New DBField(TableName, Fields.Import_Fail_Count.ToString, False, GetType(System.Int32),,, p_fieldDescription:="The number of failed records imported from this file."))
+         m_DbFields.Add(New DBField(TableName, Fields.Estimated_Total_Cost.ToString, False, GetType(Decimal),,, p_fieldDescription:="The total charges for all records imported from this file."))
+         m_DbFields.Add(New DBField(TableName, Fields.Estimated_Foreign_Currency_Total_Cost.ToString, False, GetType(Decimal),,, p_fieldDescription:="The total charges for all records imported from this file as foreign currency."))
          ' Defaults to zero (False) until the file has been copied to the CES folder.
-         m_DbFields.Add(New DBField(TableName, Fields.Uploaded_Import_File.ToString, True, GetType(Boolean),, DbFieldDefault.Zero, Description:="Tracks if import file was uploaded to CES folder after Client Loads file to LORVEBEX folder"))
-         m_DbFields.Add(New DBField(TableName, Fields.Mutual_Import_Path.ToString, False, GetType(String),,, Description:="Tracks the file and sub folder location the import file was uploaded to"))
+         m_DbFields.Add(New DBField(TableName, Fields.Uploaded_Import_File.ToString, True, GetType(Boolean),, DbFieldDefault.Zero, p_fieldDescription:="Tracks if import file was uploaded to CES folder after Client Loads file to LORVEBEX folder"))
+         m_DbFields.Add(New DBField(TableName, Fields.Mutual_Import_Path.ToString, False, GetType(String),,, p_fieldDescription:="Tracks the file and sub folder location the import file was uploaded to"))
          Return m_DbFields
       End Function
 
@@ -230,14 +230,14 @@ Namespace Schema
          m_DbFields = New DBFieldCollection
 
          m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.None))
-         m_DbFields.Add(New DBField(TableName, Fields.VendorInvoiceGUID.ToString, True, GetType(System.Guid),,, Description:="The related vendor media import project group."))
-         m_DbFields.Add(New DBField(TableName, Fields.File_Name.ToString, True, GetType(System.String), 255,, Description:="The name of the import file."))
-         m_DbFields.Add(New DBField(TableName, Fields.Mutual_Import_Path.ToString, False, GetType(String),,, Description:="Tracks the file and sub folder location the import file was uploaded to"))
+         m_DbFields.Add(New DBField(TableName, Fields.VendorInvoiceGUID.ToString, True, GetType(System.Guid),,, p_fieldDescription:="The related vendor media import project group."))
+         m_DbFields.Add(New DBField(TableName, Fields.File_Name.ToString, True, GetType(System.String), 255,, p_fieldDescription:="The name of the import file."))
+         m_DbFields.Add(New DBField(TableName, Fields.Mutual_Import_Path.ToString, False, GetType(String),,, p_fieldDescription:="Tracks the file and sub folder location the import file was uploaded to"))
          ' Holds the full file contents as binary, to be written to the server rather than read
          ' from a shared drive.
-         m_DbFields.Add(New DBField(TableName, Fields.File_Data.ToString, False, GetType(System.Data.SqlTypes.SqlBinary),,, Description:=""))
+         m_DbFields.Add(New DBField(TableName, Fields.File_Data.ToString, False, GetType(System.Data.SqlTypes.SqlBinary),,, p_fieldDescription:=""))
          ' Stored as Int32, so the recorded size tops out at 2,147,483,647 bytes, about 2 GB.
-         m_DbFields.Add(New DBField(TableName, Fields.File_Data_Size.ToString, False, GetType(System.Int32),,, Description:=""))
+         m_DbFields.Add(New DBField(TableName, Fields.File_Data_Size.ToString, False, GetType(System.Int32),,, p_fieldDescription:=""))
 
          Return m_DbFields
       End Function

@@ -46,21 +46,21 @@ Namespace Schema
                m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
                ' The relationship here ties VendorGUID to Vendor for lookups. The database foreign
                ' key itself is created separately in CreateForeignKeyConstraints.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorGUID.ToString, True, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbRelationship:=Vendor.GUIDRelationship, dbDescription:="The related vendor that the media is being imported for in this project."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_schemaRelationship:=Vendor.GUIDRelationship, p_fieldDescription:="The related vendor that the media is being imported for in this project."))
                ' Limited to 35 characters. GUIDRelationship shows this field whenever another
                ' table points at a project.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Import_Name.ToString, False, GetType(String), 35, dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The name of the media import project."))
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.ExchangeRateGUID.ToString, False, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbRelationship:=UCE_ExchangeRate.GUIDRelationship, dbDescription:="The currency exchange rate."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Import_Name.ToString, False, GetType(String), 35, Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The name of the media import project."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.ExchangeRateGUID.ToString, False, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_schemaRelationship:=UCE_ExchangeRate.GUIDRelationship, p_fieldDescription:="The currency exchange rate."))
 
                ' The dropdown lists the Month enum. The stored value is a Byte, so every value in
                ' that enum must fit 0 to 255.
                Dim dbDDM As New Utilities.DBField.DropdownManagerClass(GetType(Month))
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Month.ToString, True, GetType(Byte), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDropdownManager:=dbDDM, dbDescription:="The month that the data to import relates to."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Month.ToString, True, GetType(Byte), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_dropdownClass:=dbDDM, p_fieldDescription:="The month that the data to import relates to."))
                ' Four characters, which is enough for a year such as "2009".
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Fiscal_Year.ToString, True, GetType(String), 4, dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The fiscal year that the data to import relates to."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Fiscal_Year.ToString, True, GetType(String), 4, Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The fiscal year that the data to import relates to."))
                ' Optional. The description says an empty value falls back to the current date when
                ' importing.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Default_Install_Date.ToString, False, GetType(Date), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The date that imported data with no install date should be set to.  If not specified, the current date is used."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Default_Install_Date.ToString, False, GetType(Date), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The date that imported data with no install date should be set to.  If not specified, the current date is used."))
 
                Return m_DbFields
           End Function

@@ -27,11 +27,11 @@ Namespace Schema
                m_DbFields = New Unique.Utilities.DBFieldCollection
 
                m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorMediaImportTemplateGUID.ToString, True, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The related vendor media import template."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorMediaImportTemplateGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The related vendor media import template."))
                ' Points at the system's own call type, which is the target of the translation.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.CallTypeGUID.ToString, True, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbRelationship:=UCE_CallTypes.GUIDRelationship(Nothing), dbDescription:="The related call type in cairs.net"))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.CallTypeGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_schemaRelationship:=UCE_CallTypes.GUIDRelationship(Nothing), p_fieldDescription:="The related call type in cairs.net"))
                ' The call type name as it appears in the vendor file, up to 45 characters.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Imported_Call_Type.ToString, True, GetType(String), 45, dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The call type being imported."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Imported_Call_Type.ToString, True, GetType(String), 45, Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The call type being imported."))
 
                Return m_DbFields
           End Function

@@ -44,29 +44,29 @@ Namespace Schema
                m_DbFields = New Utilities.DBFieldCollection
 
                m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorMediaImportTemplateRowFilterGUID.ToString, True, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The filter that this alternate mapping relates to."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorMediaImportTemplateRowFilterGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The filter that this alternate mapping relates to."))
                ' Related under the label "Column_To_Map". The dropdown offers template columns
                ' through VendorMediaImportTemplateColumn.DropdownColumn.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorMediaImportTemplateColumnGUID.ToString, True, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbRelationship:=VendorMediaImportTemplateColumn.GUIDRelationship("Column_To_Map"), dbDescription:="The column that needs alternate mapping.", dbDropdownManager:=New VendorMediaImportTemplateColumn.DropdownColumn))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.VendorMediaImportTemplateColumnGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_schemaRelationship:=VendorMediaImportTemplateColumn.GUIDRelationship("Column_To_Map"), p_fieldDescription:="The column that needs alternate mapping.", p_dropdownClass:=New VendorMediaImportTemplateColumn.DropdownColumn))
                ' Up to 256 characters: the field in cairs.net that receives the mapped value.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Related_Column_Name.ToString, False, GetType(String), 256, dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The name of the field that will accept this import data in cairs.net."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Related_Column_Name.ToString, False, GetType(String), 256, Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The name of the field that will accept this import data in cairs.net."))
                ' Optional, up to 100 characters. It modifies the incoming value before it is
                ' stored.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Mask.ToString, False, GetType(String), 100, dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="Mask is used to modify the data coming from the import source."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.Mask.ToString, False, GetType(String), 100, Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="Mask is used to modify the data coming from the import source."))
 
                ' First link of the type, main and item chain. All three links are optional.
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceTypeGUID.ToString, False, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The equipment or service type that this column relates to, if any."))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceTypeGUID.ToString, False, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The equipment or service type that this column relates to, if any."))
 
                ' The choices for EquipmentServiceMainGUID are filtered by the value in
                ' EquipmentServiceTypeGUID on the same row. That makes the type the field to set
                ' first.
                Dim dbRelationshipFilter As New Utilities.DBField.SchemaRelationshipFilter(Utilities.DBField.SchemaRelationshipFilter.FilterType.Value, Fields.EquipmentServiceTypeGUID.ToString)
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceMainGUID.ToString, False, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The equipment or service that this column relates to, if any.", dbSchemaRelationshipFilter:=dbRelationshipFilter))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceMainGUID.ToString, False, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The equipment or service that this column relates to, if any.", p_schemaRelationshipFilter:=dbRelationshipFilter))
 
                ' The variable is reused, so this filter applies only to EquipmentServiceItemGUID,
                ' whose choices follow the selected EquipmentServiceMainGUID.
                dbRelationshipFilter = New Utilities.DBField.SchemaRelationshipFilter(Utilities.DBField.SchemaRelationshipFilter.FilterType.Value, Fields.EquipmentServiceMainGUID.ToString)
-               m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceItemGUID.ToString, False, GetType(Guid), dbDefault:=Utilities.DbFieldDefault.RelationshipInsert, dbDescription:="The equipment or service item that this column relates to, if any.", dbSchemaRelationshipFilter:=dbRelationshipFilter))
+               m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceItemGUID.ToString, False, GetType(Guid), p_fieldDefaultValue:=Utilities.DbFieldDefault.RelationshipInsert, p_fieldDescription:="The equipment or service item that this column relates to, if any.", p_schemaRelationshipFilter:=dbRelationshipFilter))
 
                Return m_DbFields
           End Function

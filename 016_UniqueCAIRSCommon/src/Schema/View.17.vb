@@ -509,10 +509,10 @@ Partial Public Class View
 
       'association set for new
       m_DbFields.Add(New DBField("TDMToVoipProjectMain", TDMToVoipProjectMain.Fields.Association_Set_for_New.ToString, View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_New.ToString,
-                                 GetType(Guid), TDMToVoipAssociationMain.GUIDRelationship(View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_New.ToString), Nothing, schemaRelationshipFilter:=filters))
+                                 GetType(Guid), TDMToVoipAssociationMain.GUIDRelationship(View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_New.ToString), Nothing, p_schemaRelationshipFilter:=filters))
       'association set for existing
       m_DbFields.Add(New DBField("TDMToVoipProjectMain", TDMToVoipProjectMain.Fields.Association_Set_for_Existing.ToString, View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_Existing.ToString,
-                                 GetType(Guid), TDMToVoipAssociationMain.GUIDRelationship(View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_Existing.ToString), Nothing, schemaRelationshipFilter:=filters))
+                                 GetType(Guid), TDMToVoipAssociationMain.GUIDRelationship(View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_Existing.ToString), Nothing, p_schemaRelationshipFilter:=filters))
       Return m_DbFields
     End Function
 

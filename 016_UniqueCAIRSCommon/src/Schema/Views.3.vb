@@ -670,22 +670,22 @@ Partial Public Class View
             ' Computed Decimal columns summed per invoice. These two take the cost expressions
             ' without the ReplaceFieldWithISNULL step used for Total_Cost. SQL SUM skips NULL
             ' rows, and it yields NULL for a group where every row is NULL.
-            dbFields.Add(New DBField("", OneTimeCostExpression(sch), Fields.Total_One_Time_Cost.ToString, GetType(Decimal), aggregation:=DBField.SqlAggregateType.Sum))
-            dbFields.Add(New DBField("", RecurringCostExpression(sch), Fields.Total_Recurring_Cost.ToString, GetType(Decimal), aggregation:=DBField.SqlAggregateType.Sum))
+            dbFields.Add(New DBField("", OneTimeCostExpression(sch), Fields.Total_One_Time_Cost.ToString, GetType(Decimal), p_sqlAggregateType:=DBField.SqlAggregateType.Sum))
+            dbFields.Add(New DBField("", RecurringCostExpression(sch), Fields.Total_Recurring_Cost.ToString, GetType(Decimal), p_sqlAggregateType:=DBField.SqlAggregateType.Sum))
 
             ' Each part goes through ReplaceFieldWithISNULL with "0" before the "+", because in
             ' SQL a NULL on either side of "+" makes the whole row value NULL. Example: one-time
             ' NULL and recurring 25.00 gives 0 + 25.00 = 25.00 for that row, not NULL.
-            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(OneTimeCostExpression(sch), "0") & "+" & ReplaceFieldWithISNULL(RecurringCostExpression(sch), "0"), Fields.Total_Cost.ToString, GetType(Decimal), aggregation:=DBField.SqlAggregateType.Sum))
+            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(OneTimeCostExpression(sch), "0") & "+" & ReplaceFieldWithISNULL(RecurringCostExpression(sch), "0"), Fields.Total_Cost.ToString, GetType(Decimal), p_sqlAggregateType:=DBField.SqlAggregateType.Sum))
 
 
 
 
             ' Here the foreign-currency parts get a "0" replacement. So each summed value, and the
             ' combined foreign total below, adds a NULL part as 0.
-            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(ForeignCostExpression(sch, True), "0"), Fields.Imported_Foreign_Currency_One_Time_Cost.ToString, GetType(Decimal), aggregation:=DBField.SqlAggregateType.Sum))
-            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(ForeignCostExpression(sch, False), "0"), Fields.Imported_Foreign_Currency_Recurring_Cost.ToString, GetType(Decimal), aggregation:=DBField.SqlAggregateType.Sum))
-            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(ForeignCostExpression(sch, True), "0") & "+" & ReplaceFieldWithISNULL(ForeignCostExpression(sch, False), "0"), Fields.Imported_Foreign_Total_Cost.ToString, GetType(Decimal), aggregation:=DBField.SqlAggregateType.Sum))
+            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(ForeignCostExpression(sch, True), "0"), Fields.Imported_Foreign_Currency_One_Time_Cost.ToString, GetType(Decimal), p_sqlAggregateType:=DBField.SqlAggregateType.Sum))
+            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(ForeignCostExpression(sch, False), "0"), Fields.Imported_Foreign_Currency_Recurring_Cost.ToString, GetType(Decimal), p_sqlAggregateType:=DBField.SqlAggregateType.Sum))
+            dbFields.Add(New DBField("", ReplaceFieldWithISNULL(ForeignCostExpression(sch, True), "0") & "+" & ReplaceFieldWithISNULL(ForeignCostExpression(sch, False), "0"), Fields.Imported_Foreign_Total_Cost.ToString, GetType(Decimal), p_sqlAggregateType:=DBField.SqlAggregateType.Sum))
             Return dbFields
         End Function
         ''' <summary>

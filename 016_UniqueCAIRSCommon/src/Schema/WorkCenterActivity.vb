@@ -44,14 +44,14 @@ Public Class WorkCenterActivity
 			' Each field is registered under its enum member name, which is the key DBFieldItem
 			' looks up. Renaming an enum member renames the key.
 			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.GUID.ToString, True, GetType(Guid)))
-			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.OrderTroubleWorkCenterAssocGUID.ToString, True, GetType(Guid), Description:="Identifies the Work Center."))
-			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.StartTime.ToString, True, GetType(Date), Description:="Time Stamp"))
+			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.OrderTroubleWorkCenterAssocGUID.ToString, True, GetType(Guid), p_fieldDescription:="Identifies the Work Center."))
+			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.StartTime.ToString, True, GetType(Date), p_fieldDescription:="Time Stamp"))
 			' StartStatus and EndStatus are stored as Byte, so any WorkOrderMain.CurrentStatus
 			' value used here must fit in 0 to 255.
-			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.StartStatus.ToString, True, GetType([Byte]), Description:="Provides information on the Current Status of the Work Center at the beginning of the time cycle.", DropdownManagerClass:=New Unique.Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.WorkOrderMain.CurrentStatus))))
-			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.EndTime.ToString, False, GetType(Date), Description:="Time Stamp"))
-			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.EndStatus.ToString, False, GetType([Byte]), Description:="Provides information on the Current Status of the Work Center at the end of the time cycle.", DropdownManagerClass:=New Unique.Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.WorkOrderMain.CurrentStatus))))
-			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.UserGUID.ToString, False, GetType(Guid), Description:="Identifies the User that changed the Status."))
+			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.StartStatus.ToString, True, GetType([Byte]), p_fieldDescription:="Provides information on the Current Status of the Work Center at the beginning of the time cycle.", p_dropdownClass:=New Unique.Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.WorkOrderMain.CurrentStatus))))
+			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.EndTime.ToString, False, GetType(Date), p_fieldDescription:="Time Stamp"))
+			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.EndStatus.ToString, False, GetType([Byte]), p_fieldDescription:="Provides information on the Current Status of the Work Center at the end of the time cycle.", p_dropdownClass:=New Unique.Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.WorkOrderMain.CurrentStatus))))
+			.Add(New Unique.Utilities.DBField(TableName, WorkCenterActivity.Fields.UserGUID.ToString, False, GetType(Guid), p_fieldDescription:="Identifies the User that changed the Status."))
 		End With
 		Return m_DbFields
 	End Function

@@ -34,12 +34,12 @@ Public Class WorkCenterMetrics
         With m_DbFields
             ' The unqualified Fields resolves to this class's own enum.
             .Add(New Unique.Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.OrderTroubleWorkCenterAssocGUID.ToString, True, GetType(Guid), Description:="Identifies the selected Work Center."))
-            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Type.ToString, True, GetType([Byte]), Description:="Identifies the type of metric."))
-            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Days.ToString, True, GetType(Int64), Description:="Days that have passed since Work Center has been opened"))
-            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Hours.ToString, True, GetType(Int64), Description:="Hours that have passed since Work Center has been opened"))
-            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Minutes.ToString, True, GetType(Int64), Description:="Minutes that have passed since Work Center has been opened"))
-            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.UserGUID.ToString, False, GetType(Guid), Description:="User of activity"))
+            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.OrderTroubleWorkCenterAssocGUID.ToString, True, GetType(Guid), p_fieldDescription:="Identifies the selected Work Center."))
+            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Type.ToString, True, GetType([Byte]), p_fieldDescription:="Identifies the type of metric."))
+            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Days.ToString, True, GetType(Int64), p_fieldDescription:="Days that have passed since Work Center has been opened"))
+            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Hours.ToString, True, GetType(Int64), p_fieldDescription:="Hours that have passed since Work Center has been opened"))
+            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.Minutes.ToString, True, GetType(Int64), p_fieldDescription:="Minutes that have passed since Work Center has been opened"))
+            .Add(New Unique.Utilities.DBField(TableName, WorkCenterMetrics.Fields.UserGUID.ToString, False, GetType(Guid), p_fieldDescription:="User of activity"))
         End With
         Return m_DbFields
     End Function

@@ -47,11 +47,11 @@ Public Class WorkFlowTemplateDataComponents
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-        m_DbFields.Add(New DBField(TableName, Fields.WorkFlowTemplateGUID.ToString, True, GetType(System.Guid), DbFieldDefault:=DbFieldDefault.ProgrammaticOnly, Description:="The work basket the this field is in."))
+        m_DbFields.Add(New DBField(TableName, Fields.WorkFlowTemplateGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.ProgrammaticOnly, p_fieldDescription:="The work basket the this field is in."))
         ' Stored as a Byte, so the values shown in the componentType dropdown must fit in the
         ' range 0 to 255.
-        m_DbFields.Add(New DBField(TableName, Fields.Data_Component.ToString, True, GetType(System.Byte), DbFieldDefault:=DbFieldDefault.ProgrammaticOnly, Description:="The component that is being included in the work basket.", DropDownManagerClass:=DropDownDataComponent()))
-        m_DbFields.Add(New DBField(TableName, Fields.Sort_Order.ToString, False, GetType(Short), DbFieldDefault:=DbFieldDefault.ProgrammaticOnly, Description:="The default order in which the components load within a work template."))
+        m_DbFields.Add(New DBField(TableName, Fields.Data_Component.ToString, True, GetType(System.Byte), p_fieldDefaultValue:=DbFieldDefault.ProgrammaticOnly, p_fieldDescription:="The component that is being included in the work basket.", p_dropdownClass:=DropDownDataComponent()))
+        m_DbFields.Add(New DBField(TableName, Fields.Sort_Order.ToString, False, GetType(Short), p_fieldDefaultValue:=DbFieldDefault.ProgrammaticOnly, p_fieldDescription:="The default order in which the components load within a work template."))
 
         Return m_DbFields
     End Function

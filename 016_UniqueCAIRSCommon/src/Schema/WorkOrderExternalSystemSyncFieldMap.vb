@@ -45,7 +45,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, ptKeytype:=GetType(Guid)))
         ' The only column marked not null. Every map row must belong to one sync main record.
         ' Unlike the columns after it, it is typed as Guid.
-        m_DbFields.Add(New DBField(TableName, Fields.WorkOrderExternalSystemSyncMainGUID.ToString, bnotnull:=True, ptKeytype:=GetType(System.Guid), dbDefaultValue:=DbFieldDefault.Empty_Foreign_GUID, ptRelationinfo:=WorkOrderExternalSystemSyncMain.GUIDRelationship("Orders and Troubles external system sync"), ptDescription:="Ties the field map values to the corresponding external system sync main record."))
+        m_DbFields.Add(New DBField(TableName, Fields.WorkOrderExternalSystemSyncMainGUID.ToString, True, p_dataType:=GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Empty_Foreign_GUID, p_schemaRelationship:=WorkOrderExternalSystemSyncMain.GUIDRelationship("Orders and Troubles external system sync"), p_fieldDescription:="Ties the field map values to the corresponding external system sync main record."))
         ' From here on, every column is nullable and typed as String. Each gets its own
         ' EmptyDropdown as its custom drop-down, even where a relationship to another table is
         ' declared.

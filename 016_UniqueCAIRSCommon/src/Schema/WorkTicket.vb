@@ -28,56 +28,56 @@ Partial Public Class WorkTicket
         ThisDBField = New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(System.Guid))
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Work_Ticket_Title.ToString, False, GetType(System.String), 255, DbFieldDefault.EmptyString, SqlAggregateType:=DBField.SqlAggregateType.None _
-                                  , FieldDescription:="A brief title describing the issue related to this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Work_Ticket_Title.ToString, False, GetType(System.String), 255, DbFieldDefault.EmptyString, p_sqlAggregateTypeInView:=DBField.SqlAggregateType.None _
+                                  , p_fieldDescription:="A brief title describing the issue related to this work ticket.")
         m_DbFields.Add(ThisDBField)
         ' Length 45. It is also the unique key and the display value in GUIDRelationship, so
         ' changing it affects both.
-        ThisDBField = New DBField(Me.TableName, Fields.Order_Number.ToString, True, GetType(System.String), 45, DbFieldDefault.EmptyString, SqlAggregateType:=DBField.SqlAggregateType.None _
-                                  , FieldDescription:="Defines the Order Number for the selected Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Order_Number.ToString, True, GetType(System.String), 45, DbFieldDefault.EmptyString, p_sqlAggregateTypeInView:=DBField.SqlAggregateType.None _
+                                  , p_fieldDescription:="Defines the Order Number for the selected Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
         ' The relationship is built with the name "Site" and False. The building filter above
         ' compares against this column.
-        ThisDBField = New DBField(Me.TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid), , DbFieldDefault.EmptyString, Site.GUIDRelationship("Site", False), FieldDescription:="Identifies the Site associated with the selected Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid), , DbFieldDefault.EmptyString, Site.GUIDRelationship("Site", False), p_fieldDescription:="Identifies the Site associated with the selected Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.WorkFlowGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkFlowMain.GUIDRelationship(), FieldDescription:="Identifies the Work Flow for the selected Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.WorkFlowGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkFlowMain.GUIDRelationship(), p_fieldDescription:="Identifies the Work Flow for the selected Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Description.ToString, False, GetType(System.String), , DbFieldDefault.EmptyString, FieldDescription:="Provides a Description for the selected Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Description.ToString, False, GetType(System.String), , DbFieldDefault.EmptyString, p_fieldDescription:="Provides a Description for the selected Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
         ' The relationship is named "Created_By", which keeps it apart from the other user and
         ' subscriber links on this table.
-        ThisDBField = New DBField(Me.TableName, Fields.CreatedByUserGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, UserLookup.GUIDRelationship("Created_By"), FieldDescription:="Identifies the User who created the Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.CreatedByUserGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, UserLookup.GUIDRelationship("Created_By"), p_fieldDescription:="Identifies the User who created the Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
         '30676---start---add created by subscriber
-        ThisDBField = New DBField(Me.TableName, Fields.CreatedBySubscriberGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, SubscriberMain.GUIDRelationship("Created_By_Subscriber"), FieldDescription:="Identifies the Subscriber who created the Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.CreatedBySubscriberGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, SubscriberMain.GUIDRelationship("Created_By_Subscriber"), p_fieldDescription:="Identifies the Subscriber who created the Work Ticket.")
         m_DbFields.Add(ThisDBField)
         '30676---end---add created by subscriber
 
-        ThisDBField = New DBField(Me.TableName, Fields.Open_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, FieldDescription:="Provides the date and time the selected Work Ticket was opened.")
+        ThisDBField = New DBField(Me.TableName, Fields.Open_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, p_fieldDescription:="Provides the date and time the selected Work Ticket was opened.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Close_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, FieldDescription:="Provides the date and time the selected Work Ticket was closed.")
+        ThisDBField = New DBField(Me.TableName, Fields.Close_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, p_fieldDescription:="Provides the date and time the selected Work Ticket was closed.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.System_Open_Date.ToString, True, GetType(System.DateTime), , DbFieldDefault.EmptyString, FieldDescription:="Provides the Date and Time the System opened the selected Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.System_Open_Date.ToString, True, GetType(System.DateTime), , DbFieldDefault.EmptyString, p_fieldDescription:="Provides the Date and Time the System opened the selected Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.System_Close_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, FieldDescription:="Provides the Date and time the System closed the selected Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.System_Close_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, p_fieldDescription:="Provides the Date and time the System closed the selected Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
         ' A Byte column, so every value the CurrentStatus dropdown offers must fit in 0 to 255.
-        ThisDBField = New DBField(Me.TableName, Fields.Current_Status.ToString, True, GetType(System.Byte), , DbFieldDefault.EmptyString, FieldDescription:="The status of this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Current_Status.ToString, True, GetType(System.Byte), , DbFieldDefault.EmptyString, p_fieldDescription:="The status of this work ticket.")
         ' The dropdown list comes from the CurrentStatus enum, so adding a status there adds it
         ' here.
         ThisDBField.DropdownManager = DropdownManagerForCurrentStatus()
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Current_Time_Frame.ToString, True, GetType(System.Byte), , DbFieldDefault.EmptyString, FieldDescription:="Provides the current location in the Time Frame for the selected Work Ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Current_Time_Frame.ToString, True, GetType(System.Byte), , DbFieldDefault.EmptyString, p_fieldDescription:="Provides the current location in the Time Frame for the selected Work Ticket.")
         m_DbFields.Add(ThisDBField)
 
         ' Building choices are filtered so that the building's site equals this ticket's SiteGUID.
@@ -89,63 +89,63 @@ Partial Public Class WorkTicket
         ThisDBField = New DBField(Me.TableName, Fields.BuildingGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, View.BuildingSiteView.GUIDRelationship(), , , "Identifies the Building", , , , SiteRelation)
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.SwitchGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, Switch.GUIDRelationship(), FieldDescription:="The switch related to this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.SwitchGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, Switch.GUIDRelationship(), p_fieldDescription:="The switch related to this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.OrganizationGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, OrgData.GUIDRelationship("Organization_Name"), FieldDescription:="The organization related to this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.OrganizationGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, OrgData.GUIDRelationship("Organization_Name"), p_fieldDescription:="The organization related to this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.SubscriberGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, SubscriberMain.GUIDRelationship(), FieldDescription:="The subscriber related to this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.SubscriberGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, SubscriberMain.GUIDRelationship(), p_fieldDescription:="The subscriber related to this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.AccountGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, BillingAccount.GUIDRelationship(), FieldDescription:="The account related to this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.AccountGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, BillingAccount.GUIDRelationship(), p_fieldDescription:="The account related to this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Estimated_Hours.ToString, False, GetType(System.Int32), , DbFieldDefault.EmptyString, FieldDescription:="The estimated number of hours to complete this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Estimated_Hours.ToString, False, GetType(System.Int32), , DbFieldDefault.EmptyString, p_fieldDescription:="The estimated number of hours to complete this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Estimated_Minimum_Hours.ToString, False, GetType(System.Int32), , DbFieldDefault.EmptyString, FieldDescription:="A minimum estimate of the number of hours to complete this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Estimated_Minimum_Hours.ToString, False, GetType(System.Int32), , DbFieldDefault.EmptyString, p_fieldDescription:="A minimum estimate of the number of hours to complete this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Estimated_Maximum_Hours.ToString, False, GetType(System.Int32), , DbFieldDefault.EmptyString, FieldDescription:="A maximum estimate of the number of hours to complete this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Estimated_Maximum_Hours.ToString, False, GetType(System.Int32), , DbFieldDefault.EmptyString, p_fieldDescription:="A maximum estimate of the number of hours to complete this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.SeverityGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkTicketSeverity.GUIDRelationship(), FieldDescription:="The related severity for this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.SeverityGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkTicketSeverity.GUIDRelationship(), p_fieldDescription:="The related severity for this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.CustomStatusGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkTicketCustomStatus.GUIDRelationship(), FieldDescription:="None")
+        ThisDBField = New DBField(Me.TableName, Fields.CustomStatusGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkTicketCustomStatus.GUIDRelationship(), p_fieldDescription:="None")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.CategoryGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkTicketCategory.GUIDRelationship(), FieldDescription:="The category that this work ticket is related to.")
+        ThisDBField = New DBField(Me.TableName, Fields.CategoryGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, WorkTicketCategory.GUIDRelationship(), p_fieldDescription:="The category that this work ticket is related to.")
         m_DbFields.Add(ThisDBField)
 
         ' Holds a number from another system, limited to 35 characters, and has no unique
         ' constraint, unlike Order_Number.
-        ThisDBField = New DBField(Me.TableName, Fields.Alternate_Order_Number.ToString, False, GetType(System.String), 35, DbFieldDefault.EmptyString, SqlAggregateType:=DBField.SqlAggregateType.None _
-                                  , FieldDescription:="An alternate order number that could be from another system.")
+        ThisDBField = New DBField(Me.TableName, Fields.Alternate_Order_Number.ToString, False, GetType(System.String), 35, DbFieldDefault.EmptyString, p_sqlAggregateTypeInView:=DBField.SqlAggregateType.None _
+                                  , p_fieldDescription:="An alternate order number that could be from another system.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Contact_Name.ToString, False, GetType(System.String), 50, DbFieldDefault.EmptyString, SqlAggregateType:=DBField.SqlAggregateType.None _
-                                  , FieldDescription:="The name of the person to contact about this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Contact_Name.ToString, False, GetType(System.String), 50, DbFieldDefault.EmptyString, p_sqlAggregateTypeInView:=DBField.SqlAggregateType.None _
+                                  , p_fieldDescription:="The name of the person to contact about this work ticket.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Contact_Phone.ToString, False, GetType(System.String), 50, DbFieldDefault.EmptyString, SqlAggregateType:=DBField.SqlAggregateType.None _
-                                  , FieldDescription:="The primary phone number of the person to contact about this work ticket.")
+        ThisDBField = New DBField(Me.TableName, Fields.Contact_Phone.ToString, False, GetType(System.String), 50, DbFieldDefault.EmptyString, p_sqlAggregateTypeInView:=DBField.SqlAggregateType.None _
+                                  , p_fieldDescription:="The primary phone number of the person to contact about this work ticket.")
         m_DbFields.Add(ThisDBField)
 
         ' Defaults to false, so a ticket counts as a work order unless it is marked as a trouble
         ' ticket.
-        ThisDBField = New DBField(Me.TableName, Fields.Is_Trouble_Ticket.ToString, True, GetType(System.Boolean), , DbFieldDefault.EmptyFalse, FieldDescription:="Separates work orders from trouble tickets.")
+        ThisDBField = New DBField(Me.TableName, Fields.Is_Trouble_Ticket.ToString, True, GetType(System.Boolean), , DbFieldDefault.EmptyFalse, p_fieldDescription:="Separates work orders from trouble tickets.")
         m_DbFields.Add(ThisDBField)
         ' Links to TCOMain, with a foreign key added in CreateForeignKeyConstraints and an index
         ' in CreateIndexes.
-        ThisDBField = New DBField(Me.TableName, Fields.TCOGuid.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, TCOMain.GUIDRelationship("TCO"), FieldDescription:="Filled when ticket is created from Web Portal.")
+        ThisDBField = New DBField(Me.TableName, Fields.TCOGuid.ToString, False, GetType(System.Guid), , DbFieldDefault.EmptyString, TCOMain.GUIDRelationship("TCO"), p_fieldDescription:="Filled when ticket is created from Web Portal.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Due_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, FieldDescription:="Provides target date for work ticket completion.")
+        ThisDBField = New DBField(Me.TableName, Fields.Due_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.EmptyString, p_fieldDescription:="Provides target date for work ticket completion.")
         m_DbFields.Add(ThisDBField)
 
-        ThisDBField = New DBField(Me.TableName, Fields.Portal_Request.ToString, False, GetType(System.String), , DbFieldDefault.EmptyString, FieldDescription:="Carry request info from subscriber portal.")
+        ThisDBField = New DBField(Me.TableName, Fields.Portal_Request.ToString, False, GetType(System.String), , DbFieldDefault.EmptyString, p_fieldDescription:="Carry request info from subscriber portal.")
         m_DbFields.Add(ThisDBField)
         Return m_DbFields
     End Function

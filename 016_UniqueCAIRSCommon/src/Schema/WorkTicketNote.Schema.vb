@@ -35,13 +35,13 @@ Namespace Schema
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             m_DbFields = New Unique.Utilities.DBFieldCollection()
             m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.GUID.ToString(), True, GetType(System.Guid)))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.WorkTicketGUID.ToString(), True, GetType(System.Guid), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="The work ticket related to this note."))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Date_Of_Note.ToString(), True, GetType(System.DateTime), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="The date that the note was created."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.WorkTicketGUID.ToString(), True, GetType(System.Guid), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="The work ticket related to this note."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Date_Of_Note.ToString(), True, GetType(System.DateTime), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="The date that the note was created."))
             ' Subject is declared with a length of 150, so longer subjects do not fit the column.
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Subject.ToString(), False, GetType(System.String), 150, FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="The subject of the note."))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Note_Text.ToString(), False, GetType(System.String), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="The text of the note."))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.CreatedByUserGUID.ToString(), False, GetType(System.Guid), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="The user who created this note.", Relationship:=UserLookup.GUIDRelationship(Nothing)))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.CreatedBySubscriberGUID.ToString(), False, GetType(System.Guid), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="The subscriber who created this note.", Relationship:=SubscriberMain.GUIDRelationship(Nothing)))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Subject.ToString(), False, GetType(System.String), 150, Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="The subject of the note."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Note_Text.ToString(), False, GetType(System.String), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="The text of the note."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.CreatedByUserGUID.ToString(), False, GetType(System.Guid), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="The user who created this note.", p_schemaRelationship:=UserLookup.GUIDRelationship(Nothing)))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.CreatedBySubscriberGUID.ToString(), False, GetType(System.Guid), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="The subscriber who created this note.", p_schemaRelationship:=SubscriberMain.GUIDRelationship(Nothing)))
             Return m_DbFields
         End Function
 

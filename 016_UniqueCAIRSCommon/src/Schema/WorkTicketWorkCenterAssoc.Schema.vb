@@ -36,26 +36,26 @@ Namespace Schema
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             m_DbFields = New Unique.Utilities.DBFieldCollection()
             m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.GUID.ToString(), True, GetType(System.Guid)))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.WorkTicketGUID.ToString(), True, GetType(System.Guid), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="Identifies the selected Work Order."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.WorkTicketGUID.ToString(), True, GetType(System.Guid), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="Identifies the selected Work Order."))
             ' Byte holds 0 to 255. A ticket that visits one work center in time frames 1 and 2
             ' needs two rows, one for each frame.
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Time_Frame.ToString(), True, GetType(Byte), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="Provides the current Time Frame information for the selected Work Order."))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.WorkCenterGUID.ToString(), True, GetType(System.Guid), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, Relationship:=WorkCenter.GUIDRelationship(), retDescription:="Identifies the Work Center associated with the selected Work Order."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Time_Frame.ToString(), True, GetType(Byte), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="Provides the current Time Frame information for the selected Work Order."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.WorkCenterGUID.ToString(), True, GetType(System.Guid), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_schemaRelationship:=WorkCenter.GUIDRelationship(), p_fieldDescription:="Identifies the Work Center associated with the selected Work Order."))
             ' The status choices come from WorkTicket's dropdown manager, so any change to that
             ' list also changes the values offered here.
-            Dim DropdownTest = New Unique.Utilities.DBField(Me.TableName, Fields.Current_Status.ToString(), True, GetType(Byte), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="The status of this work center within a work ticket.")
+            Dim DropdownTest = New Unique.Utilities.DBField(Me.TableName, Fields.Current_Status.ToString(), True, GetType(Byte), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="The status of this work center within a work ticket.")
             DropdownTest.DropdownManager = WorkTicket.DropdownManagerForCurrentStatus()
             m_DbFields.Add(DropdownTest)
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Notes.ToString(), False, GetType(String), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="Allows the Current User to input information regarding the selected Work Order."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Notes.ToString(), False, GetType(String), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="Allows the Current User to input information regarding the selected Work Order."))
             ' Orders the stops within one Time_Frame. As a Byte it is limited to 0 to 255.
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.PositionInTimeFrame.ToString(), True, GetType(Byte), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="Provides the current Position in Time Frame for the selected Work Order."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.PositionInTimeFrame.ToString(), True, GetType(Byte), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="Provides the current Position in Time Frame for the selected Work Order."))
             ' This field has a relationship to UserLookup, but CreateForeignKeyConstraints creates
             ' no key for it. It gets an index only.
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.SentToUserGUID.ToString(), False, GetType(System.Guid), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, Relationship:=UserLookup.GUIDRelationship(Nothing), retDescription:="Identifies the User the selected Work Order was Sent To."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.SentToUserGUID.ToString(), False, GetType(System.Guid), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_schemaRelationship:=UserLookup.GUIDRelationship(Nothing), p_fieldDescription:="Identifies the User the selected Work Order was Sent To."))
             ' With DefaultTrue, a new row is an optional stop unless something sets this field to
             ' False.
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Optional_Stop.ToString(), True, GetType(Boolean), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultTrue, retDescription:="Identifies this work center as one that does not need to be completed unless called directly into the Work Order"))
-            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Attention_Message.ToString(), False, GetType(String), FieldDefault:=Unique.Utilities.DbFieldDefault.DefaultValue, retDescription:="Special message when sending to user."))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Optional_Stop.ToString(), True, GetType(Boolean), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultTrue, p_fieldDescription:="Identifies this work center as one that does not need to be completed unless called directly into the Work Order"))
+            m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Attention_Message.ToString(), False, GetType(String), p_fieldDefaultValue:=Unique.Utilities.DbFieldDefault.DefaultValue, p_fieldDescription:="Special message when sending to user."))
             ' Visual Basic names are not case sensitive, so m_DBFields is the same member as
             ' m_DbFields.
             Return m_DBFields

@@ -97,24 +97,24 @@ Namespace Schema.ImportExternalDataViews
                 ' passes False.
                 retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.GUID.ToString, True, GetType(Guid)))
                 ' Unqualified GUIDRelationship resolves through the WorkOrderMain import.
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.WorkOrderGUID.ToString, True, GetType(Guid), relationship:=GUIDRelationship))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.WorkOrderGUID.ToString, True, GetType(Guid), p_schemaRelationship:=GUIDRelationship))
                 ' Columns are added in Enum order. A new Fields member needs its own Add line
                 ' here, because nothing generates it.
                 retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.SetMainGUID.ToString, False, GetType(Guid)))
                 retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.SetNumber.ToString, False, GetType(String)))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.DirectoryLineGUID.ToString, False, GetType(Guid), relationship:=DirectoryLine.GUIDRelationship))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.CircuitGUID.ToString, False, GetType(Guid), relationship:=Circuit.GUIDRelationship))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.DirectoryLineGUID.ToString, False, GetType(Guid), p_schemaRelationship:=DirectoryLine.GUIDRelationship))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.CircuitGUID.ToString, False, GetType(Guid), p_schemaRelationship:=Circuit.GUIDRelationship))
                 retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.CircuitName.ToString, False, GetType(String)))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.SubscriberGUID.ToString, False, GetType(Guid), relationship:=SubscriberMain.GUIDRelationship(Nothing)))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.BillingAccountGUID.ToString, False, GetType(Guid), relationship:=BillingAccount.GUIDRelationship(True, Nothing)))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.CellPhoneGUID.ToString, False, GetType(Guid), relationship:=CellPhoneMain.GUIDRelationship))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.SubscriberGUID.ToString, False, GetType(Guid), p_schemaRelationship:=SubscriberMain.GUIDRelationship(Nothing)))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.BillingAccountGUID.ToString, False, GetType(Guid), p_schemaRelationship:=BillingAccount.GUIDRelationship(True, Nothing)))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.CellPhoneGUID.ToString, False, GetType(Guid), p_schemaRelationship:=CellPhoneMain.GUIDRelationship))
                 retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.CellPhoneNumber.ToString, False, GetType(String)))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.AuthorizationCodeGUID.ToString, False, GetType(Guid), relationship:=AuthorizationCode.GUIDRelationship(Nothing)))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.GeneralTaskGUID.ToString, False, GetType(Guid), relationship:=GeneralTaskMain.GUIDRelationship))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.LandRadioGUID.ToString, False, GetType(Guid), relationship:=LandRadio.GUIDRelationship))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.HardwareGUID.ToString, False, GetType(Guid), relationship:=Hardware.GUIDRelationship))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.StandardSetDeviceGUID.ToString, False, GetType(Guid), relationship:=StandardSetDevice.GUIDRelationship()))
-                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.BulkImportProjectGUID.ToString, False, GetType(Guid), relationship:=BulkImportProject.GUIDRelationship()))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.AuthorizationCodeGUID.ToString, False, GetType(Guid), p_schemaRelationship:=AuthorizationCode.GUIDRelationship(Nothing)))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.GeneralTaskGUID.ToString, False, GetType(Guid), p_schemaRelationship:=GeneralTaskMain.GUIDRelationship))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.LandRadioGUID.ToString, False, GetType(Guid), p_schemaRelationship:=LandRadio.GUIDRelationship))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.HardwareGUID.ToString, False, GetType(Guid), p_schemaRelationship:=Hardware.GUIDRelationship))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.StandardSetDeviceGUID.ToString, False, GetType(Guid), p_schemaRelationship:=StandardSetDevice.GUIDRelationship()))
+                retFields.Add(New DBField(TableName, WorkOrderComponent.Fields.BulkImportProjectGUID.ToString, False, GetType(Guid), p_schemaRelationship:=BulkImportProject.GUIDRelationship()))
 
                 m_dbFields = retFields
                 Return m_dbFields

@@ -1,5 +1,4 @@
 using Unique.Framework.StandardDirectory.Model;
-using Unique.Framework.StandardDirectory.Model.Def;
 
 
 using System.Windows;

@@ -24,7 +24,7 @@ Namespace Global.Unique.WPFToolKit.WorkOrder
 #Region " Properties and Events "
 
         Public Event ZoomLevelChanged(ByVal sender As Object, ByVal e As IZoomLevelChangedEventArgs) Implements IWorkFlowView.ZoomLevelChanged
-        Private m_workflow As Model.WorkFlowMain
+        Private m_workflow As WorkFlowMain
 
         Public Class ZoomLevelChangedEventArgs
             Implements Unique.Framework.Orders.CustomBO.WorkFlow.MVP.IZoomLevelChangedEventArgs
