@@ -413,14 +413,31 @@ Public Class DBField
         dbSQLite = 4
     End Enum
     ''' <summary>
+    ''' Nullability passed as the required argument: AllowNull means not required.
+    ''' </summary>
+    Public Enum TypeNull
+        AllowNull = 0
+    End Enum
+    ''' <summary>
+    ''' The default of a column that relates to another table: none, the relationship supplies it.
+    ''' </summary>
+    Public Const RelationshipDefault As DbFieldDefault = DbFieldDefault.RelationshipInsert
+    ''' <summary>
     ''' Only Count, Max, Min and Sum wrap the column in SQL. None and GroupBy leave the column
     ''' expression bare.
     ''' </summary>
     Public Enum SqlAggregateType
         None = 0
-        ' The name some schema classes give None.
+        ' The names some schema classes give None.
         NotSpecified = None
+        NotSet = None
+        NoSet = None
+        NOT_SET = None
+        [Default] = None
         GroupBy = 1
+        ' The names some schema classes give GroupBy.
+        Group = GroupBy
+        Group_By = GroupBy
         Min = 2
         Max = 3
         Sum = 4

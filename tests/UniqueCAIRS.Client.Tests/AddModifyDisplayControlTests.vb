@@ -70,4 +70,18 @@ Public Class AddModifyDisplayControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AViewShowsTheRecordsItsFilterPicks()
+        Dim ds As DataSet = NewRecord()
+        ds.Tables(0).Rows.Add(Guid.NewGuid, "Acme", DBNull.Value)
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(ds, New DataView(ds.Tables(0)), 0)
+            Assert.Equal(2, amc.TheGrid.Rows.Count)
+
+            amc.DisplayView.RowFilter = "Name = 'Acme'"
+            Assert.Equal(1, amc.TheGrid.Rows.Count)
+            Assert.Equal("Acme", amc.PrimaryDataRow("Name"))
+        End Using
+    End Sub
+
 End Class

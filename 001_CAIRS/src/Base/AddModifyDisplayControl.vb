@@ -126,6 +126,7 @@ Partial Public Class AddModifyDisplayControl
     ''' <summary>The data row of the record (Nothing before a record was loaded).</summary>
     Public ReadOnly Property PrimaryDataRow As DataRow
         Get
+            If DisplayView IsNot Nothing AndAlso DisplayView.Table Is DisplayTable Then Return If(DisplayView.Count = 0, Nothing, DisplayView(0).Row)
             If DisplayTable Is Nothing OrElse DisplayTable.Rows.Count = 0 Then Return Nothing
             Return DisplayTable.Rows(0)
         End Get
@@ -289,6 +290,15 @@ Partial Public Class AddModifyDisplayControl
         Bind(ds, 0)
     End Sub
 
+    ''' <summary>Shows the rows of a view of the record table (its row filter picks the records shown).</summary>
+    Public Sub Initialize(ByVal ds As DataSet, ByVal view As DataView, ByVal tableIndex As Integer)
+        DisplayView = view
+        Bind(ds, tableIndex)
+    End Sub
+
+    ''' <summary>The view of the record table that the control shows; Nothing shows the whole table.</summary>
+    Public Property DisplayView As DataView
+
     Private Sub Bind(ByVal ds As DataSet, ByVal tableIndex As Integer)
         m_loading = True
         Try
@@ -300,7 +310,11 @@ Partial Public Class AddModifyDisplayControl
                 If LoadException IsNot Nothing Then m_grid.Text = LoadException.Message
                 Exit Sub
             End If
-            m_grid.DataSource = ds.Tables(tableIndex)
+            If DisplayView IsNot Nothing AndAlso DisplayView.Table Is ds.Tables(tableIndex) Then
+                m_grid.DataSource = DisplayView
+            Else
+                m_grid.DataSource = ds.Tables(tableIndex)
+            End If
             FormatColumns()
             SetCardView(m_showCardView)
             If ShowBannerCaption AndAlso Not String.IsNullOrEmpty(Caption) Then BannerLabelText = Caption

@@ -114,7 +114,7 @@ Namespace Schema
                 'NOTE: This is only for an export of info.  There is no loading into this view.
                 m_DbFields = New Unique.Utilities.DBFieldCollection
                 m_DbFields.Add(adHistoryView.ViewFieldItem(LatePaymentActionHistory.Fields.BillingAccountGUID), Fields.GUID.ToString, Utilities.DBField.SqlAggregateType.First)
-                m_DbFields.Add(adHistoryView.ViewFieldItem(LatePaymentActionHistory.Fields.Action_Date), Fields.Action_Date.ToString, Utilities.DBField.SqlAggregateType.Maximum)
+                m_DbFields.Add(adHistoryView.ViewFieldItem(LatePaymentActionHistory.Fields.Action_Date), Fields.Action_Date.ToString, Utilities.DBField.SqlAggregateType.Max)
                 Dim newField As Utilities.DBField = adHistoryView.AdditionalViewFieldItem(AccountLatePaymentHistory.AdditionalFields.Action)
                 ' The Action field is reused only for its name. It carries the computed bit, not
                 ' an action code, so it has no dropdown and is typed Boolean.

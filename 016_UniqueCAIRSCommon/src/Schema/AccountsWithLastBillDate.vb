@@ -82,7 +82,7 @@ Namespace Schema
 
                 ' Maximum makes this the latest bill-to date. For example, bills to 31 Jan and 28
                 ' Feb give 28 Feb.
-                m_DbFields.Add(adHistory(BilledHistory.Fields.Bill_To_Date), Fields.Last_Bill_To_Date.ToString, Utilities.DBField.SqlAggregateType.Maximum)
+                m_DbFields.Add(adHistory(BilledHistory.Fields.Bill_To_Date), Fields.Last_Bill_To_Date.ToString, Utilities.DBField.SqlAggregateType.Max)
 
                 Return m_DbFields
             End Function

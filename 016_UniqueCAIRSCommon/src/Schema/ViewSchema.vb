@@ -148,9 +148,9 @@ Partial Public Class View
             f.Add(sch.ConnectionType.Fn(Schema.ConnectionType.Fields.Connection_Type), Fields.Connection_Type.ToString())
             ' MIN and MAX over Path_Number give the lowest and highest path number in each grouped
             ' row as its start and end.
-            f.Add(New DBField(sch.ConnectionPath.TableName, sch.ConnectionPath.Fn(ConnectionPath.Fields.Path_Number), Fields.Start_Path_Number.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.MIN_))
+            f.Add(New DBField(sch.ConnectionPath.TableName, sch.ConnectionPath.Fn(ConnectionPath.Fields.Path_Number), Fields.Start_Path_Number.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.Min))
 
-            f.Add(New DBField(sch.ConnectionPath.TableName, sch.ConnectionPath.Fn(ConnectionPath.Fields.Path_Number), Fields.End_Path_Number.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.MAX_))
+            f.Add(New DBField(sch.ConnectionPath.TableName, sch.ConnectionPath.Fn(ConnectionPath.Fields.Path_Number), Fields.End_Path_Number.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.Max))
 
             f.Add(sch.Building.Fn(Building.Fields.Building_Name), Fields.Building_Name.ToString)
             f.Add(sch.BuildingType.Fn(BuildingType.Fields.Building_Type), Fields.Building_Type.ToString)
@@ -304,8 +304,8 @@ Partial Public Class View
             ' GroupBy on the group GUID, with MIN and MAX over Path_Number below, gives one row
             ' per connection group.
             m_DbFields.Add(New DBField(sch1.TableName, sch1.Fn(ConnectionGroup.Fields.GUID), Fields.GUID.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.GroupBy))
-            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.Start_Path.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.MIN_))
-            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.End_Path.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.MAX_))
+            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.Start_Path.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.Min))
+            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.End_Path.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.Max))
             Return m_DbFields
         End Function
 
