@@ -415,9 +415,9 @@ Public Class DBField
     ''' <summary>
     ''' Nullability passed as the required argument: AllowNull means not required.
     ''' </summary>
-    Public Enum TypeNull
-        AllowNull = 0
-    End Enum
+    Public Class TypeNull
+        Public Const AllowNull As Boolean = False
+    End Class
     ''' <summary>
     ''' The default of a column that relates to another table: none, the relationship supplies it.
     ''' </summary>

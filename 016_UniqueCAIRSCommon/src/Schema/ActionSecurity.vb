@@ -176,14 +176,14 @@ Namespace Schema
 						IsKeyField:=True, FieldType:=GetType(String),
 						FieldDefault:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(String.Empty, Fields.Action_Category.ToString,
-						FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						False, p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(String.Empty, Fields.Related_Group_Type.ToString,
-						FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						False, p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(TableOrViewName, Fields.Related_Action_Type.ToString,
-						FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						False, p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			Return m_DbFields
 		End Function
 	End Class

@@ -44,9 +44,9 @@ Namespace Schema
 			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.ReportTemplateName.ToString, IsKeyField:=True, FieldDefault:=DbFieldDefault.Hide, FieldType:=GetType(String),
 							  Length:=80,
 							  FieldDescription:="The name of the report."))
-			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.ReportHeading.ToString, , FieldType:=GetType(String),
-							  FieldDefault:=DbFieldDefault.Hide,
-							  FieldDescription:="The heading for the report.  This can be a multi-line heading."))
+			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.ReportHeading.ToString, False, GetType(String),
+							  p_fieldDefaultValue:=DbFieldDefault.Hide,
+							  p_fieldDescription:="The heading for the report.  This can be a multi-line heading."))
 
 			Return f
 		End Function
@@ -121,14 +121,14 @@ Namespace Schema
 		Protected Overridable Function GetFields() As DBFieldCollection
 			m_DbFields = New DBFieldCollection
 			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Code.ToString,
-										FieldType:=GetType(String),
-									   FieldDefault:=DbFieldDefault.Hide))
+										False, p_dataType:=GetType(String),
+									   p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Percentage.ToString,
-										FieldType:=GetType(Decimal),
-									   FieldDefault:=DbFieldDefault.Hide))
+										False, p_dataType:=GetType(Decimal),
+									   p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Total_Cost.ToString,
-										FieldType:=GetType(Integer),
-									   FieldDefault:=DbFieldDefault.Hide))
+										False, p_dataType:=GetType(Integer),
+									   p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Entrytype.ToString, IsKeyField:=True,
 									   FieldDefault:=DbFieldDefault.Hide, FieldType:=GetType(Byte)))
 
@@ -183,8 +183,8 @@ Namespace Schema
 			'Call Base Classes
 			m_DbFields = MyBase.GetFields
 			m_DbFields.Add(New DBField(TableOrViewName, AdditionalFields.Number_Of_Minutes.ToString,
-										FieldType:=GetType(Double),
-									   FieldDefault:=DbFieldDefault.Hide))
+										False, p_dataType:=GetType(Double),
+									   p_fieldDefaultValue:=DbFieldDefault.Hide))
 			Return m_DbFields
 		End Function
 

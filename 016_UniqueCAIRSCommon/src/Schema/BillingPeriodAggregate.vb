@@ -130,8 +130,8 @@ Partial Public Class BillingPeriodAggregate
         ' Required, and defaults to 0 (False) when the column is added.
         m_DbFields.Add(New DBField(Me.TableName, Fields.Validated.ToString, True, GetType(System.Boolean), , DbFieldDefault.Zero))
         ' The required flag is left out here, so DBField's own default for it applies.
-        m_DbFields.Add(New DBField(Me.TableName, Fields.SubscriberGUID.ToString, , GetType(System.Guid), , , , , , "Represents the subscriber that validated the record"))
-        m_DbFields.Add(New DBField(Me.TableName, Fields.Validated_Date.ToString, , GetType(System.DateTime), , , , , , "The data the record was validated"))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.SubscriberGUID.ToString, False, GetType(System.Guid), , , , , , "Represents the subscriber that validated the record"))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.Validated_Date.ToString, False, GetType(System.DateTime), , , , , , "The data the record was validated"))
         Return m_DbFields
     End Function
 

@@ -121,70 +121,70 @@ Namespace Schema
                 ' Required and stored as a Byte, so every ImportStatus value used in the dropdown
                 ' must lie in 0 to 255.
                 .Add(New DBField(TableName, Fields.Import_Status.ToString, True, GetType(Byte), , DbFieldDefault.NoDefault, , , , "Provides information about the import status of the current record.", , New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.BulkImportFile.ImportStatus))))
-                .Add(New DBField(TableName, Fields.Import_Process_Notes.ToString, , GetType(String), , DbFieldDefault.NoDefault, , , , "Notes related to the import of this record, including failure details, if any."))
+                .Add(New DBField(TableName, Fields.Import_Process_Notes.ToString, False, GetType(String), , DbFieldDefault.NoDefault, , , , "Notes related to the import of this record, including failure details, if any."))
                 ' Required, and at most 40 characters long.
                 .Add(New DBField(TableName, Fields.Telephone_Number.ToString, True, GetType(String), 40, DbFieldDefault.NoDefault, , , , "The telephone number for this cell phone."))
-                .Add(New DBField(TableName, Fields.SiteGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, Site.GUIDRelationship(Nothing, False), , , "The site related to this cell phone."))
-                .Add(New DBField(TableName, Fields.CellPhoneTypeGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, CellPhoneType.GUIDRelationship(), , , "A reference to the type of cell phone.", , , True))
-                .Add(New DBField(TableName, Fields.Sim_Number.ToString, , GetType(String), , DbFieldDefault.NoDefault, , , , "Number from SIM Card."))
-                .Add(New DBField(TableName, Fields.PIN_Number.ToString, , GetType(String), , DbFieldDefault.NoDefault, , , , "PIN Number for this phone."))
-                .Add(New DBField(TableName, Fields.Vendor.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, Vendor.GUIDRelationship(), , , "Reference to phone vendor.", , , True))
-                .Add(New DBField(TableName, Fields.Service_Provider.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, ServiceProvider.GUIDRelationship(), , , "The name of the cell phone service provider.", , , True))
+                .Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, Site.GUIDRelationship(Nothing, False), , , "The site related to this cell phone."))
+                .Add(New DBField(TableName, Fields.CellPhoneTypeGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, CellPhoneType.GUIDRelationship(), , , "A reference to the type of cell phone.", , , True))
+                .Add(New DBField(TableName, Fields.Sim_Number.ToString, False, GetType(String), , DbFieldDefault.NoDefault, , , , "Number from SIM Card."))
+                .Add(New DBField(TableName, Fields.PIN_Number.ToString, False, GetType(String), , DbFieldDefault.NoDefault, , , , "PIN Number for this phone."))
+                .Add(New DBField(TableName, Fields.Vendor.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, Vendor.GUIDRelationship(), , , "Reference to phone vendor.", , , True))
+                .Add(New DBField(TableName, Fields.Service_Provider.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, ServiceProvider.GUIDRelationship(), , , "The name of the cell phone service provider.", , , True))
                 ' Stored as a Byte, so the publish status values offered by the dropdown must lie
                 ' in 0 to 255.
-                .Add(New DBField(TableName, Fields.Publishing_Option.ToString, , GetType(Byte), , DbFieldDefault.NoDefault, , , , "The publishing option for this number.", , DirectoryLine.PublishStatusDropDown()))
+                .Add(New DBField(TableName, Fields.Publishing_Option.ToString, False, GetType(Byte), , DbFieldDefault.NoDefault, , , , "The publishing option for this number.", , DirectoryLine.PublishStatusDropDown()))
                 ' The dropdown receives this schema instance, so it can read the other columns of
                 ' the row.
-                .Add(New DBField(TableName, Fields.OrganizationGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, OrgData.GUIDRelationship("Organization_Name"), , , "The organization related to the imported record.", , New SetMain.DropdownOrganization(Me)))
-                .Add(New DBField(TableName, Fields.SubscriberGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, SubscriberMain.GUIDRelationship(Nothing), , , "The subscriber related to the imported record."))
+                .Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, OrgData.GUIDRelationship("Organization_Name"), , , "The organization related to the imported record.", , New SetMain.DropdownOrganization(Me)))
+                .Add(New DBField(TableName, Fields.SubscriberGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, SubscriberMain.GUIDRelationship(Nothing), , , "The subscriber related to the imported record."))
                 ' The dropdown reads OrganizationGUID and SiteGUID by column name, and the row
                 ' filter narrows choices by OrganizationGUID. Renaming either field means updating
                 ' these arguments too.
-                .Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, BillingCustomerCode.GUIDRelationship(), , , "The customer code reference related to the imported record.", , New CustomerCodeBilledAssignmentAssoc.CustomerCodeGUIDDropdown(Fields.OrganizationGUID.ToString, Fields.SiteGUID.ToString, Fields.CustomerCodeGUID.ToString), True, New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.FilterRow, {Fn(Fields.OrganizationGUID)})))
+                .Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, BillingCustomerCode.GUIDRelationship(), , , "The customer code reference related to the imported record.", , New CustomerCodeBilledAssignmentAssoc.CustomerCodeGUIDDropdown(Fields.OrganizationGUID.ToString, Fields.SiteGUID.ToString, Fields.CustomerCodeGUID.ToString), True, New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.FilterRow, {Fn(Fields.OrganizationGUID)})))
                 ' The dropdown receives this schema instance, so it can read the other columns of
                 ' the row.
-                .Add(New DBField(TableName, Fields.AccountGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, BillingAccount.GUIDRelationship(True, Nothing), , , "The account related to the imported record.", , New SetMain.DropdownAccountNumber(Me)))
+                .Add(New DBField(TableName, Fields.AccountGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, BillingAccount.GUIDRelationship(True, Nothing), , , "The account related to the imported record.", , New SetMain.DropdownAccountNumber(Me)))
                 ' Both billing dates are optional. The table itself does not check that the start
                 ' date comes before the end date.
-                .Add(New DBField(TableName, Fields.Billing_Start_Date.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "The date that the customer code or account starts being billed for charges related to the billed assignment."))
-                .Add(New DBField(TableName, Fields.Billing_End_Date.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "The date that the customer code or account stops being billed for charges related to the billed assignment."))
+                .Add(New DBField(TableName, Fields.Billing_Start_Date.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "The date that the customer code or account starts being billed for charges related to the billed assignment."))
+                .Add(New DBField(TableName, Fields.Billing_End_Date.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "The date that the customer code or account stops being billed for charges related to the billed assignment."))
                 ' Holds at most 50 characters.
-                .Add(New DBField(TableName, Fields.End_User.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "This is the name of the person who will be using this cellular device, probably to make calls or send text messages and maybe even read email. I don't really know, I guess you could put whatever you want here since it is just a text field."))
-                .Add(New DBField(TableName, Fields.Job_Title.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "The job title of the person that uses this cell phone."))
-                .Add(New DBField(TableName, Fields.Order_Number.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "Order number used to acquire this cell phone."))
-                .Add(New DBField(TableName, Fields.Purchase_Order_Number.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "Purchase Order Number for acquisition of this cell phone."))
-                .Add(New DBField(TableName, Fields.Cell_Phone_Install_Date.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "The install date of the cell phone.  This date was added in the 19200 release, and is filled out automatically when a new cell phone is created."))
+                .Add(New DBField(TableName, Fields.End_User.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "This is the name of the person who will be using this cellular device, probably to make calls or send text messages and maybe even read email. I don't really know, I guess you could put whatever you want here since it is just a text field."))
+                .Add(New DBField(TableName, Fields.Job_Title.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "The job title of the person that uses this cell phone."))
+                .Add(New DBField(TableName, Fields.Order_Number.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "Order number used to acquire this cell phone."))
+                .Add(New DBField(TableName, Fields.Purchase_Order_Number.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "Purchase Order Number for acquisition of this cell phone."))
+                .Add(New DBField(TableName, Fields.Cell_Phone_Install_Date.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "The install date of the cell phone.  This date was added in the 19200 release, and is filled out automatically when a new cell phone is created."))
                 ' Holds at most 255 characters. Tariff below has the same limit.
-                .Add(New DBField(TableName, Fields.Purchase_Tracking_Number.ToString, , GetType(String), 255, DbFieldDefault.NoDefault, , , , "The tracking number that relates to the purchase of the device."))
-                .Add(New DBField(TableName, Fields.Tariff.ToString, , GetType(String), 255, DbFieldDefault.NoDefault, , , , "The name for the taxes or duty to be paid as it relates to this charge. This could also be a calling plan that relates to this charge."))
+                .Add(New DBField(TableName, Fields.Purchase_Tracking_Number.ToString, False, GetType(String), 255, DbFieldDefault.NoDefault, , , , "The tracking number that relates to the purchase of the device."))
+                .Add(New DBField(TableName, Fields.Tariff.ToString, False, GetType(String), 255, DbFieldDefault.NoDefault, , , , "The name for the taxes or duty to be paid as it relates to this charge. This could also be a calling plan that relates to this charge."))
                 ' Every Cell_Misc column holds at most 50 characters.
-                .Add(New DBField(TableName, Fields.Cell_Misc_1.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_2.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_3.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_4.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_5.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_6.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_7.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_8.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_9.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_10.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_11.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_12.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_13.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_14.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Misc_15.ToString, , GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
-                .Add(New DBField(TableName, Fields.Cell_Date_1.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
-                .Add(New DBField(TableName, Fields.Cell_Date_2.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
-                .Add(New DBField(TableName, Fields.Cell_Date_3.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
-                .Add(New DBField(TableName, Fields.Cell_Date_4.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
-                .Add(New DBField(TableName, Fields.Cell_Date_5.ToString, , GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_1.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_2.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_3.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_4.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_5.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_6.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_7.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_8.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_9.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_10.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_11.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_12.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_13.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_14.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Misc_15.ToString, False, GetType(String), 50, DbFieldDefault.NoDefault, , , , "An extra field for user defined data."))
+                .Add(New DBField(TableName, Fields.Cell_Date_1.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
+                .Add(New DBField(TableName, Fields.Cell_Date_2.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
+                .Add(New DBField(TableName, Fields.Cell_Date_3.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
+                .Add(New DBField(TableName, Fields.Cell_Date_4.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
+                .Add(New DBField(TableName, Fields.Cell_Date_5.ToString, False, GetType(Date), , DbFieldDefault.NoDefault, , , , "An extra field for user defined dates."))
                 ' Required, because every staged row belongs to a project. Deleting the project
                 ' cascades to its rows.
                 .Add(New DBField(TableName, Fields.BulkImportProjectGUID.ToString, True, GetType(Guid), , DbFieldDefault.NoDefault, , , , "Reference to the Bulk import project."))
                 ' Left empty when the row did not come from a file.
-                .Add(New DBField(TableName, Fields.BulkImportFileGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, , , , "Optional reference to the import file that includes this record, if this data was imported from a file."))
+                .Add(New DBField(TableName, Fields.BulkImportFileGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, , , , "Optional reference to the import file that includes this record, if this data was imported from a file."))
                 ' Stays empty until this row has been imported successfully.
-                .Add(New DBField(TableName, Fields.ImportedRecordGUID.ToString, , GetType(Guid), , DbFieldDefault.NoDefault, , , , "Reference to the record that was created, if this record was imported successfully."))
+                .Add(New DBField(TableName, Fields.ImportedRecordGUID.ToString, False, GetType(Guid), , DbFieldDefault.NoDefault, , , , "Reference to the record that was created, if this record was imported successfully."))
             End With
             Return m_DbFields
         End Function

@@ -47,16 +47,16 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.Service_Provider.ToString, False, GetType(System.Guid), , , Schema.LineSpecificTables.ServiceProvider.GUIDRelationship, , , "The name of the cell phone service provider.", , , True))
       ' The value is stored as a Byte, and its choices come from
       ' DirectoryLine.PublishStatusDropDown rather than from a related table.
-      m_DbFields.Add(New DBField(TableName, Fields.Publishing_Option.ToString, , GetType(System.Byte), , , Nothing, , , "The publishing option for this number.", False, DirectoryLine.PublishStatusDropDown))
-      m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, , GetType(System.Guid), , , Schema.OrgData.GUIDRelationship, , , "The organization related to this cell phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.Publishing_Option.ToString, False, GetType(System.Byte), , , Nothing, , , "The publishing option for this number.", False, DirectoryLine.PublishStatusDropDown))
+      m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(System.Guid), , , Schema.OrgData.GUIDRelationship, , , "The organization related to this cell phone."))
       ' Subscriber choices are offered through SetMain.DropdownSubscriber rather than a plain list
       ' of the related table.
-      m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, , GetType(System.Guid), , , Schema.SubscriberMain.GUIDRelationship, , , "The subscriber related to this cell phone.", , New SetMain.DropdownSubscriber))
+      m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, False, GetType(System.Guid), , , Schema.SubscriberMain.GUIDRelationship, , , "The subscriber related to this cell phone.", , New SetMain.DropdownSubscriber))
       m_DbFields.Add(New DBField(TableName, Fields.End_User.ToString, , , 50, , , , , "This is the name of the person who will be using this cellular device, probably to make calls or send text messages and maybe even read email. I don't really know, I guess you could put whatever you want here since it is just a text field."))
       m_DbFields.Add(New DBField(TableName, Fields.Job_Title.ToString, , , 50, , , , , "The job title of the person that uses this cell phone."))
       m_DbFields.Add(New DBField(TableName, Fields.Order_Number.ToString, , , 50, , , , , "Order number used to acquire this cell phone."))
       m_DbFields.Add(New DBField(TableName, Fields.Purchase_Order_Number.ToString, , , 50, , , , , "Purchase Order Number for acquisition of this cell phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.Cell_Phone_Install_Date.ToString, , GetType(System.DateTime), , , , , , "The install date of the cell phone.  This date was added in the 19200 release, and is filled out automatically when a new cell phone is created."))
+      m_DbFields.Add(New DBField(TableName, Fields.Cell_Phone_Install_Date.ToString, False, GetType(System.DateTime), , , , , , "The install date of the cell phone.  This date was added in the 19200 release, and is filled out automatically when a new cell phone is created."))
       m_DbFields.Add(New DBField(TableName, Fields.Purchase_Tracking_Number.ToString, , , 255, , , , , "The tracking number that relates to the purchase of the device."))
       m_DbFields.Add(New DBField(TableName, Fields.Tariff.ToString, , , 255, , , , , "The name for the taxes or duty to be paid as it relates to this charge. This could also be a calling plan that relates to this charge."))
       m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_1.ToString, , , 50, , , , , "An extra field for user defined data."))
@@ -74,11 +74,11 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_13.ToString, , , 50, , , , , "An extra field for user defined data."))
       m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_14.ToString, , , 50, , , , , "An extra field for user defined data."))
       m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_15.ToString, , , 50, , , , , "An extra field for user defined data."))
-      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_1.ToString, , GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
-      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_2.ToString, , GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
-      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_3.ToString, , GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
-      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_4.ToString, , GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
-      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_5.ToString, , GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
+      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_1.ToString, False, GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
+      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_2.ToString, False, GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
+      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_3.ToString, False, GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
+      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_4.ToString, False, GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
+      m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_5.ToString, False, GetType(System.DateTime), , , , , , "An extra field for user defined dates."))
 
       Return m_DbFields
     End Function

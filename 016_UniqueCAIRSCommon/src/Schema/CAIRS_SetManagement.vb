@@ -29,10 +29,10 @@ Partial Public Class SetTypeBySwitchType
       ' it once.
       m_DbFields = New DBFieldCollection
       With m_DbFields
-         .Add(New DBField(TableName, Fields.GUID.ToString, , GetType(Guid)))
-         .Add(New DBField(TableName, Fields.SetTypeGUID.ToString, , GetType(Guid), , DbFieldDefault.DefaultZero, SetType.GUIDRelationship, , , , "Identifies the Set Type selected."))
+         .Add(New DBField(TableName, Fields.GUID.ToString, False, GetType(Guid)))
+         .Add(New DBField(TableName, Fields.SetTypeGUID.ToString, False, GetType(Guid), , DbFieldDefault.DefaultZero, SetType.GUIDRelationship, , , , "Identifies the Set Type selected."))
          ' A Byte holds 0 to 255, so every switch type used in the dropdown must fit that range.
-         Dim pSwitchType As New DBField(TableName, Fields.SwitchType.ToString, , GetType(Byte), , DbFieldDefault.DefaultZero, , , , , )
+         Dim pSwitchType As New DBField(TableName, Fields.SwitchType.ToString, False, GetType(Byte), , DbFieldDefault.DefaultZero, , , , , )
          pSwitchType.DropdownManager = DropdownManagerForSetTypeBySwitchType()
          .Add(pSwitchType)
          .Add(New DBField(TableName, Fields.Set_Protocol.ToString, False, GetType(String), 50)) 'v8.6- Field addition to keep track of what protocol (SNMP, TL1) the set was set up with.
@@ -40,7 +40,7 @@ Partial Public Class SetTypeBySwitchType
          .Add(New DBField(TableName, Fields.ExpansionModuleGUID.ToString, False, GetType(Guid), , , ExpansionModule.GUIDRelationship, , , "Reference to the expansion module for this switch type by set type.", , New ExpansionModule.DropdownExpansionModule)) 'v8.8
          ' Minus one is the default count for a new row, which keeps it apart from a real count of
          ' zero.
-         .Add(New DBField(TableName, Fields.Expansion_Module_Count.ToString, , GetType(Integer), , DbFieldDefault.DefaultNegativeOne))
+         .Add(New DBField(TableName, Fields.Expansion_Module_Count.ToString, False, GetType(Integer), , DbFieldDefault.DefaultNegativeOne))
 
 
          Return m_DbFields
@@ -197,12 +197,12 @@ Partial Public Class SetTypeGroupAllowedHardFeature
    Private Function GetFields() As DBFieldCollection
       m_DbFields = New DBFieldCollection
       With m_DbFields
-        .Add(New DBField(TableName, Fields.SetTypeBySwitchGUID.ToString, , GetType(Guid)))
-         .Add(New DBField(TableName, Fields.CodeGuid.ToString, , GetType(Guid), , DbFieldDefault.DefaultZero, , , , , "Identifies the Hard Feature."))
+        .Add(New DBField(TableName, Fields.SetTypeBySwitchGUID.ToString, False, GetType(Guid)))
+         .Add(New DBField(TableName, Fields.CodeGuid.ToString, False, GetType(Guid), , DbFieldDefault.DefaultZero, , , , , "Identifies the Hard Feature."))
          ' Both flags default to zero, so a newly allowed feature is neither an activator nor an
          ' indicator until one is set.
-         .Add(New DBField(TableName, Fields.Allow_As_Activator.ToString, , GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Hard Feature to act as an Activator."))
-         .Add(New DBField(TableName, Fields.Allow_As_Indicator.ToString, , GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Hard Feature to act as an Indicator."))
+         .Add(New DBField(TableName, Fields.Allow_As_Activator.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Hard Feature to act as an Activator."))
+         .Add(New DBField(TableName, Fields.Allow_As_Indicator.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Hard Feature to act as an Indicator."))
 
          Return m_DbFields
       End With
@@ -315,11 +315,11 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
    Private Function GetFields() As DBFieldCollection
       m_DbFields = New DBFieldCollection
       With m_DbFields
-    .Add(New DBField(TableName, Fields.SetTypeBySwitchGUID.ToString, , GetType(Guid)))
-         .Add(New DBField(TableName, Fields.CodeGuid.ToString, , GetType(Guid), , DbFieldDefault.DefaultZero, , , , , "Identifies the Soft Feature."))
+    .Add(New DBField(TableName, Fields.SetTypeBySwitchGUID.ToString, False, GetType(Guid)))
+         .Add(New DBField(TableName, Fields.CodeGuid.ToString, False, GetType(Guid), , DbFieldDefault.DefaultZero, , , , , "Identifies the Soft Feature."))
          ' Both flags default to zero, so a newly allowed soft feature starts with neither role.
-         .Add(New DBField(TableName, Fields.Allow_As_Activator.ToString, , GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Soft Feature to act as an Activator."))
-         .Add(New DBField(TableName, Fields.Allow_As_Indicator.ToString, , GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Soft Feature to act as an Indicator."))
+         .Add(New DBField(TableName, Fields.Allow_As_Activator.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Soft Feature to act as an Activator."))
+         .Add(New DBField(TableName, Fields.Allow_As_Indicator.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultZero, , , , , "Allows the Soft Feature to act as an Indicator."))
 
          Return m_DbFields
       End With

@@ -28,7 +28,7 @@ Namespace Schema
             ' The category name is flagged primary_field, capped at 50 characters, and made unique
             ' in CreateTableConstraints.
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Configuration_Package_Category.ToString, dType:=GetType(String), primary_field:=True, size_of_field:=50, Description:="Provides a method of creating custom categories for configuration packages."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sort_Order.ToString, dType:=GetType(Integer), Description:="Provides a method of sorting categories for configuration packages."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sort_Order.ToString, False, p_dataType:=GetType(Integer), p_fieldDescription:="Provides a method of sorting categories for configuration packages."))
             Return m_DbFields
         End Function
 

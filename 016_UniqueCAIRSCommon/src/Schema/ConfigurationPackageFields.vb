@@ -34,16 +34,16 @@ Namespace Schema
             fldName.DropdownManager = New FieldNameDropdown
             m_DbFields.Add(fldName)
 
-            m_DbFields.Add(New DBField(TableName, Fields.Custom_Field_Name.ToString, , GetType(String), 256, , , , , "The name for this field to display to the user."))
+            m_DbFields.Add(New DBField(TableName, Fields.Custom_Field_Name.ToString, False, GetType(String), 256, , , , , "The name for this field to display to the user."))
             Dim fld As New DBField(TableName, Fields.Availability.ToString, True, GetType(Byte), , , , , , "Setting that indicates if the field will be available when configuring the package from subscriber portal, or at a later time for review only.")
             ' Availability is stored as a Byte. Its dropdown choices come from the Availability
             ' enumeration.
             fld.DropdownManager = New DBField.DropdownManagerClass(GetType(Availability))
             m_DbFields.Add(fld)
-            m_DbFields.Add(New DBField(TableName, Fields.WorkFlowCustomFieldGUID.ToString, , GetType(Guid), , , , , , "If this field is related to a work flow custom field, then this is a reference to that field."))
-            m_DbFields.Add(New DBField(TableName, Fields.Textbox_Lines.ToString, , GetType(Byte), , , , , , "Number of lines a text box can be."))
-            m_DbFields.Add(New DBField(TableName, Fields.Required_Field.ToString, , GetType(Boolean), , , , , , "Is the field required; for all fields EXCEPT boolean fields."))
-            m_DbFields.Add(New DBField(TableName, Fields.Help_Text.ToString, , GetType(String), , , , , , "Help text for this custom field.  This shows up under the field name on the portal."))
+            m_DbFields.Add(New DBField(TableName, Fields.WorkFlowCustomFieldGUID.ToString, False, GetType(Guid), , , , , , "If this field is related to a work flow custom field, then this is a reference to that field."))
+            m_DbFields.Add(New DBField(TableName, Fields.Textbox_Lines.ToString, False, GetType(Byte), , , , , , "Number of lines a text box can be."))
+            m_DbFields.Add(New DBField(TableName, Fields.Required_Field.ToString, False, GetType(Boolean), , , , , , "Is the field required; for all fields EXCEPT boolean fields."))
+            m_DbFields.Add(New DBField(TableName, Fields.Help_Text.ToString, False, GetType(String), , , , , , "Help text for this custom field.  This shows up under the field name on the portal."))
             Return m_DbFields
         End Function
 

@@ -37,8 +37,8 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.PackageGUID.ToString, dType:=GetType(Guid), primary_field:=True, Description:="The package that this item is associated with"))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceMainGUID.ToString, dType:=GetType(Guid), primary_field:=True, Description:="The equipment or service that this item refers to.", AutoIncludeWithSelects:=True))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceItemGUID.ToString, dType:=GetType(Guid), Description:="If selected, this is the specific item within the billable cost that the inventory should come from.", AutoIncludeWithSelects:=True))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Quantity_Needed.ToString, dType:=GetType(Decimal), Description:="If selected, then this is the number of items needed by this package.  If not provided, one is assumed."))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sort_Position.ToString, dType:=GetType(Short), Description:="The order in which the items are sorted.  Items with lower sort numbers appear above items with higher sort numbers."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Quantity_Needed.ToString, False, p_dataType:=GetType(Decimal), p_fieldDescription:="If selected, then this is the number of items needed by this package.  If not provided, one is assumed."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sort_Position.ToString, False, p_dataType:=GetType(Short), p_fieldDescription:="The order in which the items are sorted.  Items with lower sort numbers appear above items with higher sort numbers."))
             Return m_DbFields
         End Function
 

@@ -35,7 +35,7 @@ Public Class SwitchCardNamesByType
     End Property
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, DefaultVersion:=DbFieldDefault.NoDefault, ThisFieldType:=GetType(Guid)))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_fieldDefaultValue:=DbFieldDefault.NoDefault, p_dataType:=GetType(Guid)))
 		' Switch_Type and Card_Type are Byte columns, so values run from 0 to 255.
 		m_DbFields.Add(New DBField(TableName, Fields.Switch_Type.ToString, True, GetType(Byte), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides a Switch Type."))
 		m_DbFields.Add(New DBField(TableName, Fields.Card_Type.ToString, True, GetType(Byte), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides a Card Type."))

@@ -39,7 +39,7 @@ Public Class SwitchHiPathCOSFeature
     End Property
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, DefaultVersion:=DbFieldDefault.NoDefault, ThisFieldType:=GetType(Guid)))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_fieldDefaultValue:=DbFieldDefault.NoDefault, p_dataType:=GetType(Guid)))
         ' Feature names are at most 30 characters and must be unique across the whole table, as
         ' set in CreateTableConstraints.
         m_DbFields.Add(New DBField(TableName, Fields.COS_Feature_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="The name of the COS feature."))

@@ -37,7 +37,7 @@ Public Class SwitchReports
     End Property
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, DefaultVersion:=DbFieldDefault.NoDefault, ThisFieldType:=GetType(Guid)))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_fieldDefaultValue:=DbFieldDefault.NoDefault, p_dataType:=GetType(Guid)))
 		m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Identifies the Switch."))
 		m_DbFields.Add(New DBField(TableName, Fields.Report_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:=""))
 		' Report_Date is the only column in these tables with a default, set to the current date

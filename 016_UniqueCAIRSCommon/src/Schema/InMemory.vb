@@ -40,10 +40,10 @@ Public Class InMemory
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             m_DbFields = New Unique.Utilities.DBFieldCollection
 
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.GUID.ToString, , GetType(System.Guid)))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Item_Number_or_Name.ToString, , GetType(String)))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Item_Type.ToString, , GetType(String)))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Error_Message.ToString, , GetType(String)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.GUID.ToString, False, GetType(System.Guid)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Item_Number_or_Name.ToString, False, GetType(String)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Item_Type.ToString, False, GetType(String)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Error_Message.ToString, False, GetType(String)))
 
             Return m_DbFields
         End Function
@@ -174,7 +174,7 @@ Public Class InMemory
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             m_DbFields = New Unique.Utilities.DBFieldCollection
 
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Charge_Category.ToString, , GetType(String)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Charge_Category.ToString, False, GetType(String)))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.One_Time_Charges.ToString, False, GetType(Decimal)))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Recurring_Charges.ToString, False, GetType(Decimal)))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Call_Charges.ToString, False, GetType(Decimal)))
@@ -244,8 +244,8 @@ Public Class InMemory
             m_DbFields = New Unique.Utilities.DBFieldCollection
 
             ' Int16 limits each count to 32767.
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Total_Rows.ToString, , GetType(Int16)))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Total_Columns.ToString, , GetType(Int16)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Total_Rows.ToString, False, GetType(Int16)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Total_Columns.ToString, False, GetType(Int16)))
 
             Return m_DbFields
         End Function
@@ -419,8 +419,8 @@ Public Class InMemory
             m_DbFields = New Unique.Utilities.DBFieldCollection
 
             ' Byte limits switch type codes to 0 through 255.
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.SwitchType.ToString, , GetType(Byte)))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Switch_Type_Name.ToString, , GetType(String)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.SwitchType.ToString, False, GetType(Byte)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Switch_Type_Name.ToString, False, GetType(String)))
 
             Return m_DbFields
         End Function
@@ -489,11 +489,11 @@ Public Class InMemory
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             m_DbFields = New Unique.Utilities.DBFieldCollection
 
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Port_Number.ToString, , GetType(String)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Port_Number.ToString, False, GetType(String)))
             ' Button_Number is Int16 while Port_Number is text, so port identifiers need not be
             ' numeric.
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Button_Number.ToString, , GetType(Int16)))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Feature_Name.ToString, , GetType(String)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Button_Number.ToString, False, GetType(Int16)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Feature_Name.ToString, False, GetType(String)))
 
             Return m_DbFields
         End Function
@@ -575,17 +575,17 @@ Public Class InMemory
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             m_DbFields = New Unique.Utilities.DBFieldCollection
 
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Help_Key.ToString, , GetType(String), , , , , , "Class name of the form"))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Help_Key.ToString, False, GetType(String), , , , , , "Class name of the form"))
             ' Content_Type is kept as plain text. ParseContentType turns it into the enum and maps
             ' unknown text to Other.
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Content_Type.ToString, , GetType(String), , , , , , "An optional description of the video.", , New DropDownContentType))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Title.ToString, , GetType(String), , , , , , "Title"))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.URL.ToString, , GetType(String), , , , , , "URL"))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Content_Type.ToString, False, GetType(String), , , , , , "An optional description of the video.", , New DropDownContentType))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Title.ToString, False, GetType(String), , , , , , "Title"))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.URL.ToString, False, GetType(String), , , , , , "URL"))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Description.ToString, False, GetType(String), , , , , , "An optional description of the link."))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Menu_Path.ToString, , GetType(String), , , , , , "Pipe separated form menu path"))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Menu_Path.ToString, False, GetType(String), , , , , , "Pipe separated form menu path"))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Note.ToString, False, GetType(String), , , , , , "Optional form caption, which helps to locate the particular XML entry in the text editor."))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Creation_Date.ToString, False, GetType(DateTime), , , , , , "The date on which the video was created."))
-            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Version.ToString, , GetType(String), , , , , , "Software version."))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Version.ToString, False, GetType(String), , , , , , "Software version."))
 
             Return m_DbFields
         End Function

@@ -64,21 +64,21 @@ Namespace Schema
             ' Up to 255 characters. Together with the job GUID, it must be unique per row.
             m_DbFields.Add(New DBField(TableName, Fields.Email_Address.ToString, True, GetType(String), 255, DbFieldDefault.None, Nothing, , , _
                                        "The email address of the person to contact when maintenance needs to start."))
-            m_DbFields.Add(New DBField(TableName, Fields.Contact_Primary_Number.ToString, , GetType(String), 50, DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Contact_Primary_Number.ToString, False, GetType(String), 50, DbFieldDefault.None, Nothing, , , _
                                        "The primary contact phone number of the person to be emailed."))
-            m_DbFields.Add(New DBField(TableName, Fields.Contact_Alternate_Number.ToString, , GetType(String), 50, DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Contact_Alternate_Number.ToString, False, GetType(String), 50, DbFieldDefault.None, Nothing, , , _
                                        "An alternate contact phone number of the person to be emailed."))
             ' Five spare 100-character columns with the same description. They differ only by the
             ' number in their names.
-            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_1.ToString, , GetType(String), 100, DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_1.ToString, False, GetType(String), 100, DbFieldDefault.None, Nothing, , , _
                                        "Extra information to track related to the person being contacted."))
-            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_2.ToString, , GetType(String), 100, DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_2.ToString, False, GetType(String), 100, DbFieldDefault.None, Nothing, , , _
                                        "Extra information to track related to the person being contacted."))
-            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_3.ToString, , GetType(String), 100, DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_3.ToString, False, GetType(String), 100, DbFieldDefault.None, Nothing, , , _
                                        "Extra information to track related to the person being contacted."))
-            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_4.ToString, , GetType(String), 100, DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_4.ToString, False, GetType(String), 100, DbFieldDefault.None, Nothing, , , _
                                        "Extra information to track related to the person being contacted."))
-            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_5.ToString, , GetType(String), 100, DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Preventive_Maintenance_Job_Email_Misc_5.ToString, False, GetType(String), 100, DbFieldDefault.None, Nothing, , , _
                                        "Extra information to track related to the person being contacted."))
             Return m_DbFields
         End Function

@@ -75,7 +75,7 @@ Namespace Schema
                                        "Used to limit which month a job should run.  This is useful for annual maintenance.", , New DBField.EnumDropdownManagerClass(Of MonthToRun)))
             ' By its description, a day past the end of the month means the last day, so 31 gives
             ' the 30th in April and the 28th or 29th in February.
-            m_DbFields.Add(New DBField(TableName, Fields.Scheduled_Day_of_Month.ToString, , GetType(Byte), , DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Scheduled_Day_of_Month.ToString, False, GetType(Byte), , DbFieldDefault.None, Nothing, , , _
                                        "Used to limit the job to run on a certain day of the month.  If the day of the month is past the last day for that month, then this job will be limited to the last day of that month.  If left blank, then this job will not be limited to a specific day of the month."))
             m_DbFields.Add(New DBField(TableName, Fields.Scheduled_Day_of_Week.ToString, True, GetType(Byte), , DbFieldDefault.None, Nothing, , , _
                                        "Used to limit which day of the week a job should run.", , New DBField.EnumDropdownManagerClass(Of DayOfWeekToRun)))
@@ -84,11 +84,11 @@ Namespace Schema
                                        "Used to limit which week in a month to run a job.", , New DBField.EnumDropdownManagerClass(Of WeekOfMonthToRun)))
             ' A Byte, so the count ranges from 0 to 255. By its description, a count of 1 gives
             ' every other day or week.
-            m_DbFields.Add(New DBField(TableName, Fields.Recurrence_Skip_Count.ToString, , GetType(Byte), , DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Recurrence_Skip_Count.ToString, False, GetType(Byte), , DbFieldDefault.None, Nothing, , , _
                                        "Indicates the number of times to skip this recurrence.  This is useful for scheduling a job every other day or every other week, for example."))
             m_DbFields.Add(New DBField(TableName, Fields.Initial_Start_Date.ToString, True, GetType(DateTime), , DbFieldDefault.None, Nothing, , , _
                                        "The date that the preventive maintenance job should start using this schedule."))
-            m_DbFields.Add(New DBField(TableName, Fields.End_By_Date.ToString, , GetType(DateTime), , DbFieldDefault.None, Nothing, , , _
+            m_DbFields.Add(New DBField(TableName, Fields.End_By_Date.ToString, False, GetType(DateTime), , DbFieldDefault.None, Nothing, , , _
                                        "The date that the preventive maintenance job should by discontinued by using this schedule."))
 
             Return m_DbFields

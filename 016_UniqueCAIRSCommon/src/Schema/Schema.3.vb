@@ -46,44 +46,44 @@ Namespace Schema
       m_DbFields = New DBFieldCollection
 
       m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
-      m_DbFields.Add(New DBField(TableName, Fields.CUCMGUID.ToString, , GetType(Guid), , , , , DBField.SqlAggregateType.NoSet, "The GUID of the phone in the CUCM database"))
+      m_DbFields.Add(New DBField(TableName, Fields.CUCMGUID.ToString, False, GetType(Guid), , , , , DBField.SqlAggregateType.NoSet, "The GUID of the phone in the CUCM database"))
 
       'THIS NEEDS TO STAY THE FIRST FK CONSTRAINT!!!!
       m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , , Switch.GUIDRelationship(Nothing), , , "The GUID for the Cisco Switch."))
 
-      m_DbFields.Add(New DBField(TableName, Fields.Device_Name.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Device name of the phone"))
-      m_DbFields.Add(New DBField(TableName, Fields.MAC_Address.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "MAC Address of the phone"))
+      m_DbFields.Add(New DBField(TableName, Fields.Device_Name.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Device name of the phone"))
+      m_DbFields.Add(New DBField(TableName, Fields.MAC_Address.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "MAC Address of the phone"))
 
-      m_DbFields.Add(New DBField(TableName, Fields.IP_Address.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "IP address of the phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.Protocol.ToString, , GetType(String), 32, , , , DBField.SqlAggregateType.NoSet, "Phone protocol in switch (SIP/SCCP/CTI Remote Device/etc.)"))
-      m_DbFields.Add(New DBField(TableName, Fields.Registration_Status.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Registration status from RIS service (eg. Registered, Unknown, Paritial Registered, Rejected, etc)."))
+      m_DbFields.Add(New DBField(TableName, Fields.IP_Address.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "IP address of the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.Protocol.ToString, False, GetType(String), 32, , , , DBField.SqlAggregateType.NoSet, "Phone protocol in switch (SIP/SCCP/CTI Remote Device/etc.)"))
+      m_DbFields.Add(New DBField(TableName, Fields.Registration_Status.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Registration status from RIS service (eg. Registered, Unknown, Paritial Registered, Rejected, etc)."))
 
       ' Model and template choices are filtered through SwitchGUID, so both lists depend on which
       ' switch the phone belongs to.
       Dim oSchFilter As New Unique.Utilities.DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.DependantFieldPlusProperties, {Me.Fn(Fields.SwitchGUID)})
 
-      m_DbFields.Add(New DBField(TableName, Fields.PhoneModelGUID.ToString, , GetType(System.Guid), , , CiscoPhoneModel.GUIDRelationship(Nothing), , , "The model of the phone", , , , oSchFilter))
-      m_DbFields.Add(New DBField(TableName, Fields.PhoneTemplateGUID.ToString, , GetType(System.Guid), , , CiscoPhoneTemplate.GUIDRelationship(Nothing), , , "The template of the phone", , , , oSchFilter))
+      m_DbFields.Add(New DBField(TableName, Fields.PhoneModelGUID.ToString, False, GetType(System.Guid), , , CiscoPhoneModel.GUIDRelationship(Nothing), , , "The model of the phone", , , , oSchFilter))
+      m_DbFields.Add(New DBField(TableName, Fields.PhoneTemplateGUID.ToString, False, GetType(System.Guid), , , CiscoPhoneTemplate.GUIDRelationship(Nothing), , , "The template of the phone", , , , oSchFilter))
 
 
 
-      m_DbFields.Add(New DBField(TableName, Fields.Device_Pool.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Device pool of the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.Device_Pool.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Device pool of the phone."))
 
-      m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, , GetType(Guid), , , Site.GUIDRelationship(Nothing, False), , , "Identifies the Site associated with the phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, , GetType(Guid), , , OrgData.GUIDRelationship(Nothing), , , "Identifies the Organization associated with the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(Guid), , , Site.GUIDRelationship(Nothing, False), , , "Identifies the Site associated with the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid), , , OrgData.GUIDRelationship(Nothing), , , "Identifies the Organization associated with the phone."))
 
-      m_DbFields.Add(New DBField(TableName, Fields.End_User.ToString, , GetType(String), , , , , DBField.SqlAggregateType.NoSet, "The user associated to the phone"))
-      m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Description of the phone"))
-      m_DbFields.Add(New DBField(TableName, Fields.Sync_Status.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Status of the Phone i.e new, in sync, Removed"))
-      m_DbFields.Add(New DBField(TableName, Fields.Status_Date.ToString, , GetType(DateTime), , , , , DBField.SqlAggregateType.NoSet, "Last time the status was updated, probably due to a sync"))
-      m_DbFields.Add(New DBField(TableName, Fields.Login_User_ID.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Registration Logged in User Name."))
-      m_DbFields.Add(New DBField(TableName, Fields.Device_Class.ToString, , GetType(Byte), , , , , DBField.SqlAggregateType.NoSet, "TkClass in switch Device table.  1 = phone (default and 9 times out of 10, this 1 will be the device type)", , New DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CiscoPhone.DeviceClass)()))
-      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_1.ToString, , GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_2.ToString, , GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.End_User.ToString, False, GetType(String), , , , , DBField.SqlAggregateType.NoSet, "The user associated to the phone"))
+      m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Description of the phone"))
+      m_DbFields.Add(New DBField(TableName, Fields.Sync_Status.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Status of the Phone i.e new, in sync, Removed"))
+      m_DbFields.Add(New DBField(TableName, Fields.Status_Date.ToString, False, GetType(DateTime), , , , , DBField.SqlAggregateType.NoSet, "Last time the status was updated, probably due to a sync"))
+      m_DbFields.Add(New DBField(TableName, Fields.Login_User_ID.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Registration Logged in User Name."))
+      m_DbFields.Add(New DBField(TableName, Fields.Device_Class.ToString, False, GetType(Byte), , , , , DBField.SqlAggregateType.NoSet, "TkClass in switch Device table.  1 = phone (default and 9 times out of 10, this 1 will be the device type)", , New DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CiscoPhone.DeviceClass)()))
+      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_1.ToString, False, GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_2.ToString, False, GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
 
-      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_3.ToString, , GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_4.ToString, , GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_5.ToString, , GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_3.ToString, False, GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_4.ToString, False, GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
+      m_DbFields.Add(New DBField(TableName, Fields.CUCM_Miscellaneous_5.ToString, False, GetType(String), 256, , , , DBField.SqlAggregateType.NoSet, "Miscellaneous information related to the phone."))
 
       ' Publishing starts at zero for new rows, and its values come from the
       ' DirectoryLine.Publish_Options enum.
@@ -93,7 +93,7 @@ Namespace Schema
 
       m_DbFields.Add(PublishField)
 
-      m_DbFields.Add(New DBField(TableName, Fields.GatewayMemberGuid.ToString, , GetType(System.Guid), , , CiscoGatewayMember.GUIDRelationship(), , , "The GUID for the CiscoGatewayMember."))
+      m_DbFields.Add(New DBField(TableName, Fields.GatewayMemberGuid.ToString, False, GetType(System.Guid), , , CiscoGatewayMember.GUIDRelationship(), , , "The GUID for the CiscoGatewayMember."))
 
       Return m_DbFields
     End Function
@@ -289,7 +289,7 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.CiscoPhoneGUID.ToString, True, GetType(Guid), , , , , , "Relates to the Cisco Phone that this directory number is installed on."))
       m_DbFields.Add(New DBField(TableName, Fields.CiscoDirectoryGUID.ToString, True, GetType(Guid), , , , , , "Relates to the directory number that is installed on this button."))
 
-      m_DbFields.Add(New DBField(TableName, Fields.Line_Registration_Status.ToString, , GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Lines registration status, (eg. Registered, Unregistered, Unknown, etc)."))
+      m_DbFields.Add(New DBField(TableName, Fields.Line_Registration_Status.ToString, False, GetType(String), 128, , , , DBField.SqlAggregateType.NoSet, "Lines registration status, (eg. Registered, Unregistered, Unknown, etc)."))
 
       ' Unassigned defaults to zero, which is False, for new buttons.
       m_DbFields.Add(New DBField(TableName, Fields.Unassigned.ToString, True, GetType(Boolean), , DbFieldDefault.Zero))

@@ -78,16 +78,16 @@ Public Class ServiceManagerLoggingOld
         m_DbFields = New Utilities.DBFieldCollection
         m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.GUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.NewGuid))
         m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Service_Action_Name.ToString, True, GetType(String), 250, , , , , "Name of service action being performed"))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Date_Last_Started.ToString, , GetType(Date), , , , , , "Date the action was last initiated"))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Date_Last_Completed.ToString, , GetType(Date), , , , , , "Date the action last completed successfully"))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Date_Last_Started.ToString, False, GetType(Date), , , , , , "Date the action was last initiated"))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Date_Last_Completed.ToString, False, GetType(Date), , , , , , "Date the action last completed successfully"))
         ' Built as a separate variable so the dropdown from DropdownManagerForStatusType can be
         ' attached. Other tables can call that shared function to show the same status list.
         Dim StatusField As New Utilities.DBField(TableOrViewName, Fields.Last_Status.ToString, True, GetType(Byte), , , , , , "")
         StatusField.DropdownManager = DropdownManagerForStatusType()
         m_DbFields.Add(StatusField)
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Start_Wait_Time_Sec.ToString, , GetType(Integer), , , , , , "How long a process will wait after service restart"))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Cycle_Period_Sec.ToString, , GetType(Integer), , , , , , "How ofter a process runs"))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Disabled.ToString, , GetType(Boolean), , , , , , "Process disabled or not"))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Start_Wait_Time_Sec.ToString, False, GetType(Integer), , , , , , "How long a process will wait after service restart"))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Cycle_Period_Sec.ToString, False, GetType(Integer), , , , , , "How ofter a process runs"))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Disabled.ToString, False, GetType(Boolean), , , , , , "Process disabled or not"))
         ' Stored as a Byte and shown through a dropdown bound to StartupType, so each stored
         ' number maps to a named option.
         m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Startup_Type.ToString, True, GetType(Byte), , Utilities.DbFieldDefault.DefaultValue, , , , "Determines how the startup frequency of a service is determined.", , New Utilities.DBField.DropdownManagerClass(GetType(StartupType))))
@@ -95,12 +95,12 @@ Public Class ServiceManagerLoggingOld
         m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Notification_Level.ToString, True, GetType(Byte), , Utilities.DbFieldDefault.DefaultValue, , , , "Determines how much feedback is provided during the execution of processes.", , New Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.ServiceManagerLogging.NotificationLevel))))
         ' These two are read as a pair. For example, Process_Current_Record 40 with
         ' Total_Records_To_Process 200 means 40 of 200 records, or 20%.
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Process_Current_Record.ToString, , GetType(Integer), , , , , , "If standard notification or higher is used, then this is the number of the current record being processed."))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Total_Records_To_Process.ToString, , GetType(Integer), , , , , , "If standard notification or higher is used, then this is the number of the total number of records being processed."))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Additional_Process_Information.ToString, , GetType(String), 1000, , , , , "If Detail Current notification or higher is used, then this is additional information about the current process.  For some processes, some additional information can be provided at a standard notification level."))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Once_A_Month_Date.ToString, , GetType(Date), , , , , , "Date used for processes which need a date that can be kept for more than ONE Cycle Period."))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Next_Run_Time_For_Process.ToString, , GetType(Date), , , , , , "The time the status for this process was last updated."))
-        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Status_Last_Updated.ToString, , GetType(Date), , , , , , "The time the status for this process was last updated."))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Process_Current_Record.ToString, False, GetType(Integer), , , , , , "If standard notification or higher is used, then this is the number of the current record being processed."))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Total_Records_To_Process.ToString, False, GetType(Integer), , , , , , "If standard notification or higher is used, then this is the number of the total number of records being processed."))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Additional_Process_Information.ToString, False, GetType(String), 1000, , , , , "If Detail Current notification or higher is used, then this is additional information about the current process.  For some processes, some additional information can be provided at a standard notification level."))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Once_A_Month_Date.ToString, False, GetType(Date), , , , , , "Date used for processes which need a date that can be kept for more than ONE Cycle Period."))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Next_Run_Time_For_Process.ToString, False, GetType(Date), , , , , , "The time the status for this process was last updated."))
+        m_DbFields.Add(New Utilities.DBField(TableOrViewName, Fields.Status_Last_Updated.ToString, False, GetType(Date), , , , , , "The time the status for this process was last updated."))
         Return m_DbFields
     End Function
     Public Shared Function DropdownManagerForStatusType() As Utilities.DBField.DropdownManagerClass

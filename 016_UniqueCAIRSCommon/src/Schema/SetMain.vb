@@ -109,73 +109,73 @@ Partial Public Class SetMain
         ' Set templates are filtered by this record's SwitchGUID.
         Dim relToSetType As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, Fn(Fields.SwitchGUID))
         relToSetType.SecondarySchemaRelationship = SetTemplate.GUIDRelationShip
-        m_DbFields.Add(New DBField(TableName, Fields.SetTemplateGUID.ToString, , GetType(System.Guid), , DbFieldDefault.KeyToList, SetTemplate.GUIDRelationShip, , , "Identifies the Set Template.",
+        m_DbFields.Add(New DBField(TableName, Fields.SetTemplateGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList, SetTemplate.GUIDRelationShip, , , "Identifies the Set Template.",
                                    , , , relToSetType))
         ' Set types are filtered by SwitchGUID, and the related list shows Set_Type_Name.
         Dim relToSetTypeBySwBasedOnSwitch As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, Fn(Fields.SwitchGUID))
         relToSetTypeBySwBasedOnSwitch.SecondarySchemaRelationship = SetType.GUIDRelationship("Set_Type_Name")
-        m_DbFields.Add(New DBField(TableName, Fields.SetTypeGUID.ToString, , GetType(System.Guid), , DbFieldDefault.KeyToList, View.SetTypeBySwitchGUID.GUIDRelationship, , , "Identifies the Set Type.",
+        m_DbFields.Add(New DBField(TableName, Fields.SetTypeGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList, View.SetTypeBySwitchGUID.GUIDRelationship, , , "Identifies the Set Type.",
                                    , , , relToSetTypeBySwBasedOnSwitch))
 
         ' EqualsAll ties the port list to both SiteGUID and SwitchGUID, so a port choice depends
         ' on both being set.
         Dim relToPortDetail As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.EqualsAll, Fn(Fields.SiteGUID), Fn(Fields.SwitchGUID))
         relToPortDetail.SecondarySchemaRelationship = PortDetail.GUIDRelationship
-        Dim field As New DBField(TableName, Fields.PortGUID.ToString, , GetType(System.Guid), , DbFieldDefault.KeyToList,
+        Dim field As New DBField(TableName, Fields.PortGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList,
                                                       View.PortBySiteAndSwitch.GUIDRelationship, , , "Identifies the Port.",
                                                      , , , relToPortDetail)
         'set the simple dropdown in the client only.  Server still loads the full dropdown unless we override Dir_data_guid in the core.  In some cases, loading the dropdown in set edits is huge
         field.UseSimpleDropdownInClient = True
         m_DbFields.Add(field)
 
-        m_DbFields.Add(New DBField(TableName, Fields.PortDescription.ToString(), , GetType(String), 100, , , , , "Old Port ID"))
+        m_DbFields.Add(New DBField(TableName, Fields.PortDescription.ToString(), False, GetType(String), 100, , , , , "Old Port ID"))
         '1/14/09 - All features are currently set with the same guid, so the new feature map entry with the switch guid should be found with the guid of any of the old feature map entries.
         Dim relToFKM As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, New List(Of DBField.FilterField) From {
             New DBField.FilterField With {.EditFieldName = Fn(Fields.SwitchGUID), .DropdownFieldName = FeatureKeyMap.Fields.RelatedSwitchGUID.ToString}})
         relToFKM.SecondarySchemaRelationship = FeatureKeyMap.GUIDRelationShip
         ' The filter pairs this record's SwitchGUID with the map's RelatedSwitchGUID column,
         ' because the two tables name that column differently.
-        Dim SchemaFeatureKeyMapGUID As New DBField(TableName, Fields.FeatureKeyMapGUID.ToString, , GetType(System.Guid), , DbFieldDefault.KeyToList,
+        Dim SchemaFeatureKeyMapGUID As New DBField(TableName, Fields.FeatureKeyMapGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList,
                                                     View.FeatureKeyMapBySwitch.GUIDRelationShip, , , , , , , relToFKM)
         m_DbFields.Add(SchemaFeatureKeyMapGUID)
 
-        m_DbFields.Add(New DBField(TableName, Fields.PendingScripts.ToString, , GetType(System.Data.SqlTypes.SqlBinary)))
+        m_DbFields.Add(New DBField(TableName, Fields.PendingScripts.ToString, False, GetType(System.Data.SqlTypes.SqlBinary)))
 
         ' replaces TroubleCodeCode and TroubleCodeSystem.
-        m_DbFields.Add(New DBField(TableName, Fields.Trouble_Restoration_Priority.ToString, , GetType(System.String), 50))
+        m_DbFields.Add(New DBField(TableName, Fields.Trouble_Restoration_Priority.ToString, False, GetType(System.String), 50))
 
         ' added for IP Phones
-        m_DbFields.Add(New DBField(TableName, Fields.IP_Address.ToString, , GetType(System.String), 128, , , , , "For IP Address for IP Phones"))
-        m_DbFields.Add(New DBField(TableName, Fields.MAC_Address.ToString, , GetType(System.String), 128, , , , , "For Mac_Address for IP Phones"))
+        m_DbFields.Add(New DBField(TableName, Fields.IP_Address.ToString, False, GetType(System.String), 128, , , , , "For IP Address for IP Phones"))
+        m_DbFields.Add(New DBField(TableName, Fields.MAC_Address.ToString, False, GetType(System.String), 128, , , , , "For Mac_Address for IP Phones"))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_1.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_2.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_3.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_4.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_5.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_6.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_7.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_8.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_9.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_10.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_11.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_12.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_13.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_14.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_15.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_16.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_17.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_18.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_19.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_20.ToString, , GetType(System.String), 255))
-        m_DbFields.Add(New DBField(TableName, Fields.Set_Name_In_Switch.ToString, , GetType(System.String), 50))
-        m_DbFields.Add(New DBField(TableName, Fields.Hybrid_Digital.ToString, , GetType(System.Boolean)))
-        m_DbFields.Add(New DBField(TableName, Fields.Primary_Number_Button.ToString, , GetType(Integer), , DbFieldDefault.MinusOne, , , , "Button assigned to primary DN for this set."))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_1.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_2.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_3.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_4.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_5.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_6.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_7.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_8.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_9.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_10.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_11.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_12.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_13.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_14.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_15.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_16.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_17.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_18.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_19.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_20.ToString, False, GetType(System.String), 255))
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Name_In_Switch.ToString, False, GetType(System.String), 50))
+        m_DbFields.Add(New DBField(TableName, Fields.Hybrid_Digital.ToString, False, GetType(System.Boolean)))
+        m_DbFields.Add(New DBField(TableName, Fields.Primary_Number_Button.ToString, False, GetType(Integer), , DbFieldDefault.MinusOne, , , , "Button assigned to primary DN for this set."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Coverage_Path_1.ToString(), , GetType(String), 50))
-        m_DbFields.Add(New DBField(TableName, Fields.Coverage_Path_2.ToString(), , GetType(String), 50))
+        m_DbFields.Add(New DBField(TableName, Fields.Coverage_Path_1.ToString(), False, GetType(String), 50))
+        m_DbFields.Add(New DBField(TableName, Fields.Coverage_Path_2.ToString(), False, GetType(String), 50))
 
-        m_DbFields.Add(New DBField(TableName, Fields.EmergencyResponseLocationGUID.ToString, , GetType(System.Guid), , DbFieldDefault.KeyToList, BuildingEmergencyResponseLocation.GUIDRelationship, , , "Reference to the Emergency Response Location related to this set."))
+        m_DbFields.Add(New DBField(TableName, Fields.EmergencyResponseLocationGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList, BuildingEmergencyResponseLocation.GUIDRelationship, , , "Reference to the Emergency Response Location related to this set."))
 
         Return m_DbFields
     End Function

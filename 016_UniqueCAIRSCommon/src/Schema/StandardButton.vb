@@ -46,7 +46,7 @@ Namespace Schema
 
             ' Optional and not unique. The index on device plus number does not stop two buttons
             ' on one device from having the same number.
-            m_DbFields.Add(New DBField(TableName, Fields.Button_Number.ToString,, GetType(Short), 0, DbFieldDefault.Use_flddefault, Nothing,,,
+            m_DbFields.Add(New DBField(TableName, Fields.Button_Number.ToString, False, GetType(Short), 0, DbFieldDefault.Use_flddefault, Nothing,,,
                                        "The button number, if any."))
 
             Const ButtonTypeTitle As String = "The type of button.  This field is required."
@@ -56,10 +56,10 @@ Namespace Schema
             clsButtonType.DropdownManager = SetTypeButton.DropdownManagerForButtonType
             m_DbFields.Add(clsButtonType)
 
-            m_DbFields.Add(New DBField(TableName, Fields.Button_Channel.ToString,, GetType(Integer), 0, DbFieldDefault.Use_flddefault, Nothing, Nothing,,
+            m_DbFields.Add(New DBField(TableName, Fields.Button_Channel.ToString, False, GetType(Integer), 0, DbFieldDefault.Use_flddefault, Nothing, Nothing,,
                                        "The button channel, if any.  This may be used for ISDN sets."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Expansion_Group_Number.ToString,, GetType(Integer), 0, DbFieldDefault.Use_flddefault, Nothing, Nothing,,
+            m_DbFields.Add(New DBField(TableName, Fields.Expansion_Group_Number.ToString, False, GetType(Integer), 0, DbFieldDefault.Use_flddefault, Nothing, Nothing,,
                            "Expansion Group Number, if this button is included in an expansion module (addon)."))
 
             ' Required. Each button belongs to exactly one set device.
@@ -67,7 +67,7 @@ Namespace Schema
                                        "The related set device."))
 
             'Put the directory listing at the end so that the other fields are more prominent
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.StandardDirectoryGUID.ToString,, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault,
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.StandardDirectoryGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault,
                                  StandardDirectory.GUIDRelationship,,, "The related directory listing, if any."))
 
             m_DbFields.Add(Definition.General.VersionStamp.CreateField(TableName))

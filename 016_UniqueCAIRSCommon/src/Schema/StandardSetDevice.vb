@@ -127,7 +127,7 @@ Namespace Schema
                                  "The switch related to this device.", , New Switch.DropdownManager))
             ' Optional. The filter limits template choices to templates whose switch matches this
             ' row's SwitchGUID.
-            m_DbFields.Add(New DBField(TableName, Fields.StandardSetTemplateGUID.ToString,, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault, StandardSetTemplate.GUIDRelationship,,,
+            m_DbFields.Add(New DBField(TableName, Fields.StandardSetTemplateGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault, StandardSetTemplate.GUIDRelationship,,,
                  "Optional set template reference, used to determine initial properties of the set device.", , New StandardSetTemplate.DropdownManager, True,
                  New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.MUST_MATCH_THIS_FIELD, Fields.SwitchGUID.ToString)))
 
@@ -141,20 +141,20 @@ Namespace Schema
                        "An automatically generated ID for this device."))
             ' Site and organisation are declared only as field relationships;
             ' CreateForeignKeyConstraints adds no constraint for them.
-            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString,, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault,
+            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault,
                                        Site.GUIDRelationship(, False), Nothing,,
                                        "Site where set device is located.  If the location is not known, this value is empty (null)."))
-            m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString,, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault, OrgData.GUIDRelationship))
+            m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault, OrgData.GUIDRelationship))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_1.ToString,, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_1.ToString, False, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
                                        "Miscellaneous field for standard set."))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_2.ToString,, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_2.ToString, False, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
                                        "Miscellaneous field for standard set."))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_3.ToString,, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_3.ToString, False, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
                                        "Miscellaneous field for standard set."))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_4.ToString,, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_4.ToString, False, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
                                        "Miscellaneous field for standard set."))
-            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_5.ToString,, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
+            m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Miscellaneous_5.ToString, False, GetType(String), 250, DbFieldDefault.Use_flddefault,, Nothing,,
                                        "Miscellaneous field for standard set."))
             m_DbFields.Add(Definition.General.VersionStamp.CreateField(TableName))
 

@@ -102,20 +102,20 @@ Namespace Schema
             ' Optional, so a subscriber may have no organization.
             m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid), , , OrgData.GUIDRelationship("Organization")))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Authorized.ToString, , GetType(Boolean), , , , , , "Is subscriber authorized to use Subscriber Portal?"))
-            m_DbFields.Add(New DBField(TableName, Fields.Disabled.ToString, , GetType(Boolean), , , , , , "Has the subscriber's account been disabled by the Administrator?"))
-            m_DbFields.Add(New DBField(TableName, Fields.Last_Name.ToString, , GetType(String), 50, , , , , "Provides the Last Name of the Subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.First_Name.ToString, , GetType(String), 50, , , , , "Provides the First Name of the Subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.Middle_Name.ToString, , GetType(String), 25, , , , , "Subscriber middle name"))
-            m_DbFields.Add(New DBField(TableName, Fields.Job_Description.ToString, , GetType(String), 80))
-            m_DbFields.Add(New DBField(TableName, Fields.Alt_Sub_Number.ToString, , GetType(String), 15, , , , , "Unique alternate identifier for subscriber."))
-            m_DbFields.Add(New DBField(TableName, Fields.Rank.ToString, , GetType(String), 25, , , , , "Provides the Rank of the Subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.Branch.ToString, , GetType(String), 20, , , , , "Provides the Branch of the Subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.Grade.ToString, , GetType(String), 10, , , , , "Provides the Grade of the Subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.Rate.ToString, , GetType(String), 5, , , , , "Provides the Rate of the Subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.Email_Address.ToString, , GetType(String), 75, , , , , "Provides the e-mail address of the subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.Authorized.ToString, False, GetType(Boolean), , , , , , "Is subscriber authorized to use Subscriber Portal?"))
+            m_DbFields.Add(New DBField(TableName, Fields.Disabled.ToString, False, GetType(Boolean), , , , , , "Has the subscriber's account been disabled by the Administrator?"))
+            m_DbFields.Add(New DBField(TableName, Fields.Last_Name.ToString, False, GetType(String), 50, , , , , "Provides the Last Name of the Subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.First_Name.ToString, False, GetType(String), 50, , , , , "Provides the First Name of the Subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.Middle_Name.ToString, False, GetType(String), 25, , , , , "Subscriber middle name"))
+            m_DbFields.Add(New DBField(TableName, Fields.Job_Description.ToString, False, GetType(String), 80))
+            m_DbFields.Add(New DBField(TableName, Fields.Alt_Sub_Number.ToString, False, GetType(String), 15, , , , , "Unique alternate identifier for subscriber."))
+            m_DbFields.Add(New DBField(TableName, Fields.Rank.ToString, False, GetType(String), 25, , , , , "Provides the Rank of the Subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.Branch.ToString, False, GetType(String), 20, , , , , "Provides the Branch of the Subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.Grade.ToString, False, GetType(String), 10, , , , , "Provides the Grade of the Subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.Rate.ToString, False, GetType(String), 5, , , , , "Provides the Rate of the Subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.Email_Address.ToString, False, GetType(String), 75, , , , , "Provides the e-mail address of the subscriber selected."))
 
-            Dim subscriberIdField = New DBField(TableName, Fields.Subscriber_Id.ToString, , GetType(String), 256, , , , , "Used to provide more info to user in subscriber dropdown")
+            Dim subscriberIdField = New DBField(TableName, Fields.Subscriber_Id.ToString, False, GetType(String), 256, , , , , "Used to provide more info to user in subscriber dropdown")
 
 
             ' Builds "First Middle Last (Email)" in SQL. CONCAT turns NULL parts into empty
@@ -128,20 +128,20 @@ Namespace Schema
             subscriberIdField.Formula = $"CONCAT({Fn(Fields.First_Name)}, ' ',{Fn(Fields.Middle_Name)}, ' ', {Fn(Fields.Last_Name)}, ' ', ISNULL('(' + {Fn(Fields.Email_Address)} +')', ISNULL('(' + {Fn(Fields.User_Name)} + ')', '')))"
             m_DbFields.Add(subscriberIdField)
 
-            m_DbFields.Add(New DBField(TableName, Fields.Contact_Phone_Number.ToString, , GetType(String), 30, , , , , "Provides the Contact Phone Number for the subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.ProfileGUID.ToString, , GetType(Guid), , , Profile.GUIDRelationship, , , "Identifies the Profile of the Subscriber selected."))
-            m_DbFields.Add(New DBField(TableName, Fields.User_Name.ToString, , GetType(String), 50, , , , , "Provides the User Name."))
+            m_DbFields.Add(New DBField(TableName, Fields.Contact_Phone_Number.ToString, False, GetType(String), 30, , , , , "Provides the Contact Phone Number for the subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.ProfileGUID.ToString, False, GetType(Guid), , , Profile.GUIDRelationship, , , "Identifies the Profile of the Subscriber selected."))
+            m_DbFields.Add(New DBField(TableName, Fields.User_Name.ToString, False, GetType(String), 50, , , , , "Provides the User Name."))
 
             Dim publishingOptionField = New DBField(TableName, Fields.Publishing_Option.ToString, True, GetType(Byte))
             publishingOptionField.DropdownManager = DropdownManagerForPublishingOptionType()
             m_DbFields.Add(publishingOptionField)
 
-            m_DbFields.Add(New DBField(TableName, Fields.Key_Word.ToString, , GetType(String), 50, , , , , "Indicates status of directory listing."))
+            m_DbFields.Add(New DBField(TableName, Fields.Key_Word.ToString, False, GetType(String), 50, , , , , "Indicates status of directory listing."))
 
 
             m_DbFields.Add(New DBField(TableName, Fields.DateAdded.ToString, True, GetType(Date), , , , , , "Date Subscriber added to database."))
-            m_DbFields.Add(New DBField(TableName, Fields.AddedFrom.ToString, , GetType(Byte), , , , , , "Source of information."))
-            m_DbFields.Add(New DBField(TableName, Fields.ActiveDirEntry.ToString, , GetType(Boolean), , , , , , "Sub has companion Active Directory Entry."))
+            m_DbFields.Add(New DBField(TableName, Fields.AddedFrom.ToString, False, GetType(Byte), , , , , , "Source of information."))
+            m_DbFields.Add(New DBField(TableName, Fields.ActiveDirEntry.ToString, False, GetType(Boolean), , , , , , "Sub has companion Active Directory Entry."))
 
             m_DbFields.Add(New DBField(TableName, Fields.CommandingOfficerGUID.ToString, False, GetType(Guid), , ,
                                       CommandingOfficer.GUIDRelationship, , , "Reference to the commanding officer for this subscriber."))
@@ -152,45 +152,45 @@ Namespace Schema
             accountTypeField.DropdownManager = DropdownManagerForAccountType()
             m_DbFields.Add(accountTypeField)
 
-            m_DbFields.Add(New DBField(TableName, Fields.Password.ToString, , GetType(String), _
+            m_DbFields.Add(New DBField(TableName, Fields.Password.ToString, False, GetType(String), _
                                                    250, , , , , "Encrypted password"))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Password_Reset.ToString, , GetType(Boolean), , , , , , "Does the user need to reset their password?"))
+            m_DbFields.Add(New DBField(TableName, Fields.Password_Reset.ToString, False, GetType(Boolean), , , , , , "Does the user need to reset their password?"))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Comments.ToString, , GetType(String), 250, , , , , "Comments field"))
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_1.ToString, , GetType(String), 150, , , , , "Miscellaneous field for users."))
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_2.ToString, , GetType(String), 150, , , , , "Miscellaneous field for users."))
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_3.ToString, , GetType(String), 150, , , , , "Miscellaneous field for users."))
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_4.ToString, , GetType(String), 150, , , , , "Miscellaneous field for users."))
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_5.ToString, , GetType(String), 150, , , , , "Miscellaneous field for users."))
+            m_DbFields.Add(New DBField(TableName, Fields.Comments.ToString, False, GetType(String), 250, , , , , "Comments field"))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_1.ToString, False, GetType(String), 150, , , , , "Miscellaneous field for users."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_2.ToString, False, GetType(String), 150, , , , , "Miscellaneous field for users."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_3.ToString, False, GetType(String), 150, , , , , "Miscellaneous field for users."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_4.ToString, False, GetType(String), 150, , , , , "Miscellaneous field for users."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Misc_5.ToString, False, GetType(String), 150, , , , , "Miscellaneous field for users."))
 
             ' Required flag whose zero default means False.
             m_DbFields.Add(New DBField(TableName, Fields.Is_Portal_Administrator.ToString, True, GetType(Boolean), , DbFieldDefault.Zero, , , , Nothing))
 
             m_DbFields.Add(New DBField(TableName, Fields.Portal_Request.ToString, True, GetType(Boolean), , DbFieldDefault.Zero, , , , Nothing))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Certificate_User_Name.ToString, , GetType(String), 255, , , , , "The CN from the subject field of the certificate."))
+            m_DbFields.Add(New DBField(TableName, Fields.Certificate_User_Name.ToString, False, GetType(String), 255, , , , , "The CN from the subject field of the certificate."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Certificate_Serial_Number.ToString, , GetType(String), 255, , , , , "The Serial Number field from the certificate."))
+            m_DbFields.Add(New DBField(TableName, Fields.Certificate_Serial_Number.ToString, False, GetType(String), 255, , , , , "The Serial Number field from the certificate."))
 
             ' The length of 10 matches the 10-digit identifier in the description.
-            m_DbFields.Add(New DBField(TableName, Fields.Certificate_EDIPI.ToString, , GetType(String), 10, , , , , "The Electronic Data Interchange Personal Identifier number.  This is the number that the DoD uses to uniquely identify users.  This number is the last 10 digits of the CN in the subject field of the users' certificate."))
+            m_DbFields.Add(New DBField(TableName, Fields.Certificate_EDIPI.ToString, False, GetType(String), 10, , , , , "The Electronic Data Interchange Personal Identifier number.  This is the number that the DoD uses to uniquely identify users.  This number is the last 10 digits of the CN in the subject field of the users' certificate."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.CertificateBytes.ToString, , GetType(SqlTypes.SqlBinary), , , , , , "The actual certificate.  This information can be compared to an incoming certificate to verify a match."))
+            m_DbFields.Add(New DBField(TableName, Fields.CertificateBytes.ToString, False, GetType(SqlTypes.SqlBinary), , , , , , "The actual certificate.  This information can be compared to an incoming certificate to verify a match."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Last_Login_Date.ToString, , GetType(Date), , , , , , "Provides The Time and Date of the last Login by the current user."))
+            m_DbFields.Add(New DBField(TableName, Fields.Last_Login_Date.ToString, False, GetType(Date), , , , , , "Provides The Time and Date of the last Login by the current user."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Last_Login_Location.ToString, , GetType(String), 100, , , , , "Provide the Last Login Location for the current user."))
+            m_DbFields.Add(New DBField(TableName, Fields.Last_Login_Location.ToString, False, GetType(String), 100, , , , , "Provide the Last Login Location for the current user."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_1.ToString, , GetType(Date), , , , , , "Miscellaneous field for subscribers."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_1.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_2.ToString, , GetType(Date), , , , , , "Miscellaneous field for subscribers."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_2.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_3.ToString, , GetType(Date), , , , , , "Miscellaneous field for subscribers."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_3.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_4.ToString, , GetType(Date), , , , , , "Miscellaneous field for subscribers."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_4.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_5.ToString, , GetType(Date), , , , , , "Miscellaneous field for subscribers."))
+            m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_5.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
 
             Return m_DbFields
 

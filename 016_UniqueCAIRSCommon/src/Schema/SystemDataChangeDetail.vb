@@ -71,9 +71,9 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.Original_Raw_Value_Before_Update.ToString, , , , , , , ,
 									   "Only for Updates.  Always empty for added and deleted records, " &
 									   "or for non-reference or GUID fields. The raw value of the field before an update occurred, without translation."))
-			m_DbFields.Add(New DBField(TableName, Fields.OldGUID.ToString, , GetType(Guid), , , , , ,
+			m_DbFields.Add(New DBField(TableName, Fields.OldGUID.ToString, False, GetType(Guid), , , , , ,
 									   "The old GUID value for this field, if the field is a GUID data type, and there is an old value."))
-			m_DbFields.Add(New DBField(TableName, Fields.NewGUID.ToString, , GetType(Guid), , , , , ,
+			m_DbFields.Add(New DBField(TableName, Fields.NewGUID.ToString, False, GetType(Guid), , , , , ,
 									   "The new GUID value for this field, if the field is a GUID data type, and there is a new value."))
 			Return m_DbFields
 		End Function

@@ -38,7 +38,7 @@ Namespace Schema
 									   "Date that this Metadata file was imported."))
 
 			' Import_Log is the only column in this table that is not required.
-			m_DbFields.Add(New DBField(TableName, Fields.Import_Log.ToString, , GetType(String), , , , , ,
+			m_DbFields.Add(New DBField(TableName, Fields.Import_Log.ToString, False, GetType(String), , , , , ,
 									   "Date that this Metadata file was imported."))
 			Return m_DbFields
 		End Function

@@ -24,26 +24,26 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.Forced))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.TaskGroupGUID.ToString, True, GetType(System.Guid), , DbFieldDefault.Runtime, , , , "GUID of the SystemTaskListGroups Table"))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Task_Name.ToString, True, GetType(System.String), 200, DbFieldDefault.Runtime))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Task_Number.ToString, , GetType(System.Int32), , DbFieldDefault.Runtime))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Status.ToString, , GetType(System.String), 50, DbFieldDefault.Runtime))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Priority.ToString, , GetType(System.String), 50, DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Task_Number.ToString, False, GetType(System.Int32), , DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Status.ToString, False, GetType(System.String), 50, DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Priority.ToString, False, GetType(System.String), 50, DbFieldDefault.Runtime))
             ' Completed and Is_Reported default to Null rather than false, so a new row carries no
             ' value until one is set.
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Completed.ToString, True, GetType(System.Boolean), , DbFieldDefault.Null))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Task_URL.ToString, , GetType(System.String), , DbFieldDefault.Runtime))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Task_Description.ToString, , GetType(System.String), 500, DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Task_URL.ToString, False, GetType(System.String), , DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Task_Description.ToString, False, GetType(System.String), 500, DbFieldDefault.Runtime))
 
             ' Both this column and Assigned_To reference users; only Assigned_To supplies its own
             ' label, "Assigned To".
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.UserGuid.ToString, , GetType(System.Guid), , DbFieldDefault.Runtime, UserLookup.GUIDRelationship(Nothing)))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Assigned_To.ToString, , GetType(System.Guid), , DbFieldDefault.Runtime, UserLookup.GUIDRelationship("Assigned To")))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.UserGuid.ToString, False, GetType(System.Guid), , DbFieldDefault.Runtime, UserLookup.GUIDRelationship(Nothing)))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Assigned_To.ToString, False, GetType(System.Guid), , DbFieldDefault.Runtime, UserLookup.GUIDRelationship("Assigned To")))
             ' Open_Date is the only date filled with the current date; the other dates are set at
             ' runtime.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Open_Date.ToString, , GetType(System.DateTime), , DbFieldDefault.CurrentDate))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Close_Date.ToString, , GetType(System.DateTime), , DbFieldDefault.Runtime))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Revision_Date.ToString, , GetType(System.DateTime), , DbFieldDefault.Runtime))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Due_Date.ToString, , GetType(System.DateTime), , DbFieldDefault.Runtime))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Is_Reported.ToString, , GetType(System.Boolean), , DbFieldDefault.Null))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Open_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.CurrentDate))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Close_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Revision_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Due_Date.ToString, False, GetType(System.DateTime), , DbFieldDefault.Runtime))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Is_Reported.ToString, False, GetType(System.Boolean), , DbFieldDefault.Null))
 
             Return m_DbFields
         End Function

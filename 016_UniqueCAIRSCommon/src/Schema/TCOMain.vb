@@ -32,13 +32,13 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Telephone_Control_Officer_Group.ToString, True, GetType(System.String), 50, DbFieldDefault.Runtime, Nothing, Nothing, , _
              "Provides Telephone Control Officer Name.  This is the name that is displayed when selecting a telephone control officer from a dropdown."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Job_Title.ToString, , GetType(System.String), 50, DbFieldDefault.Runtime, , , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Job_Title.ToString, False, GetType(System.String), 50, DbFieldDefault.Runtime, , , , _
                "Provides Subscriber Job Title."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.CommandingOfficerGUID.ToString, , GetType(System.Guid), , DbFieldDefault.Runtime, CommandingOfficer.GUIDRelationship(), , , _
+            m_DbFields.Add(New DBField(TableName, Fields.CommandingOfficerGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.Runtime, CommandingOfficer.GUIDRelationship(), , , _
                       "Reference to the commanding officer for this telephone control officer."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Control_Number_Qty_Requested.ToString, , GetType(System.Int32), , DbFieldDefault.Null, Nothing, Nothing, , _
+            m_DbFields.Add(New DBField(TableName, Fields.Control_Number_Qty_Requested.ToString, False, GetType(System.Int32), , DbFieldDefault.Null, Nothing, Nothing, , _
               "Monthly quantity of control numbers auto generated for TCO"))
             ' Limit_By_Organization defaults to false, while the other Limit_ flags default to
             ' Null and stay unset until assigned.
@@ -51,10 +51,10 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Limit_By_Account.ToString, True, GetType(System.Boolean), , DbFieldDefault.Null, Nothing, Nothing, , _
               "Determines how account access is limited for each TCO."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.VIP_TCO.ToString, , GetType(System.Boolean), , DbFieldDefault.Runtime, Nothing, Nothing, , _
+            m_DbFields.Add(New DBField(TableName, Fields.VIP_TCO.ToString, False, GetType(System.Boolean), , DbFieldDefault.Runtime, Nothing, Nothing, , _
               "Identify the ONE and only VIP TCO"))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Limit_By_CustomerCode.ToString, , GetType(System.Boolean), , DbFieldDefault.Null, , , , _
+            m_DbFields.Add(New DBField(TableName, Fields.Limit_By_CustomerCode.ToString, False, GetType(System.Boolean), , DbFieldDefault.Null, , , , _
                   "Determines if the TCO Group is limited by Customer Code."))
 
             Return m_DbFields

@@ -37,8 +37,8 @@ Partial Public Class UCECollectionMonitor
   Private Function GetFields() As DBFieldCollection
     m_DbFields = New DBFieldCollection
     With m_DbFields
-      .Add(New DBField(TableName, Fields.GUID.ToString, , GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Assigned))
-      .Add(New DBField(TableName, Fields.SwitchGUID.ToString, , GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Required))
+      .Add(New DBField(TableName, Fields.GUID.ToString, False, GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Assigned))
+      .Add(New DBField(TableName, Fields.SwitchGUID.ToString, False, GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Required))
       ' Start_Time and End_Time are text capped at 5 characters, which fits an "hh:mm" value such
       ' as "23:45".
       .Add(New DBField(TableName, Fields.Start_Time.ToString, False, GetType(String), 5, Unique.Utilities.DbFieldDefault.Required))

@@ -43,13 +43,13 @@ Partial Public Class UCEEvent
         m_DbFields = New DBFieldCollection
         With m_DbFields
             .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Assigned))
-            .Add(New DBField(TableName, Fields.SwitchGUID.ToString, , GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Required))
+            .Add(New DBField(TableName, Fields.SwitchGUID.ToString, False, GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Required))
             ' Message holds up to 1000 characters and Acknowledged_By up to 50. Both are required.
-            .Add(New DBField(TableName, Fields.Message.ToString, , GetType(String), 1000, Unique.Utilities.DbFieldDefault.Required))
-            .Add(New DBField(TableName, Fields.Message_Type.ToString, , GetType(Byte), , Unique.Utilities.DbFieldDefault.Required, , , , , False, GetUCEEventTypeDropdownManager()))
-            .Add(New DBField(TableName, Fields.Message_Date_Time.ToString, , GetType(DateTime), , Unique.Utilities.DbFieldDefault.Required))
-            .Add(New DBField(TableName, Fields.Acknowledged.ToString, , GetType(Boolean), , Unique.Utilities.DbFieldDefault.Required))
-            .Add(New DBField(TableName, Fields.Acknowledged_By.ToString, , GetType(String), 50, Unique.Utilities.DbFieldDefault.Required))
+            .Add(New DBField(TableName, Fields.Message.ToString, False, GetType(String), 1000, Unique.Utilities.DbFieldDefault.Required))
+            .Add(New DBField(TableName, Fields.Message_Type.ToString, False, GetType(Byte), , Unique.Utilities.DbFieldDefault.Required, , , , , False, GetUCEEventTypeDropdownManager()))
+            .Add(New DBField(TableName, Fields.Message_Date_Time.ToString, False, GetType(DateTime), , Unique.Utilities.DbFieldDefault.Required))
+            .Add(New DBField(TableName, Fields.Acknowledged.ToString, False, GetType(Boolean), , Unique.Utilities.DbFieldDefault.Required))
+            .Add(New DBField(TableName, Fields.Acknowledged_By.ToString, False, GetType(String), 50, Unique.Utilities.DbFieldDefault.Required))
         End With
         Return m_DbFields
     End Function

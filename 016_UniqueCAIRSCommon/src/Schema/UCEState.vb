@@ -40,10 +40,10 @@ Partial Public Class UCEState
     With m_DbFields
       ' SwitchGUID also carries the relationship supplied by Switch, in addition to the foreign
       ' key created below.
-      .Add(New DBField(TableName, Fields.SwitchGUID.ToString, , GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Required, CAIRS.Common.Schema.Switch.SwitchGUIDRelationship()))
-      .Add(New DBField(TableName, Fields.Last_Updated.ToString, , GetType(System.DateTime), , Unique.Utilities.DbFieldDefault.Required))
+      .Add(New DBField(TableName, Fields.SwitchGUID.ToString, False, GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Required, CAIRS.Common.Schema.Switch.SwitchGUIDRelationship()))
+      .Add(New DBField(TableName, Fields.Last_Updated.ToString, False, GetType(System.DateTime), , Unique.Utilities.DbFieldDefault.Required))
       ' Values for Current_Status are offered through a dropdown built from UCEStatus.
-      .Add(New DBField(TableName, Fields.Current_Status.ToString, , GetType(System.Byte), , Unique.Utilities.DbFieldDefault.Required, , , , , , GetUCEStateDropdownManager()))
+      .Add(New DBField(TableName, Fields.Current_Status.ToString, False, GetType(System.Byte), , Unique.Utilities.DbFieldDefault.Required, , , , , , GetUCEStateDropdownManager()))
       .Add(New DBField(TableName, Fields.Last_Collected.ToString, False, GetType(System.DateTime), , Unique.Utilities.DbFieldDefault.Required))
     End With
     Return m_DbFields

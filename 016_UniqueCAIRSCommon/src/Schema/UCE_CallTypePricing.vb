@@ -43,8 +43,8 @@ Partial Public Class UCE_CallTypePricing : Implements Unique.Utilities.IClsDataD
                 p_fieldDescription:="Adjustment of call, Default = 10."))
             ' Unlike the other GUIDs here, this is optional. The foreign key created below sets it
             ' to null when its dial codes group is deleted, so it must accept null.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.DialCodesGroupGUID.ToString(), SystemTypeCode:=GetType(Guid), Relationship:=UCE_DialCodesGroup.GUIDRelationship,
-                Description:="GUID of related Rate Table GUID."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.DialCodesGroupGUID.ToString(), False, p_dataType:=GetType(Guid), p_schemaRelationship:=UCE_DialCodesGroup.GUIDRelationship,
+                p_fieldDescription:="GUID of related Rate Table GUID."))
             ' Required, but DbFieldDefault.Zero supplies false when no value is given.
             .Add(New Unique.Utilities.DBField(TableName, Fields.Use_Zone_Billing.ToString(), True, GetType(Boolean), , DbFieldDefault.Zero,
                 p_fieldDescription:="Use pricing based off of Rate Table."))

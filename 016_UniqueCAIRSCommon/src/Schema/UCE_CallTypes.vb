@@ -25,14 +25,14 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
             .Add(New Unique.Utilities.DBField(TableName, Fields.Call_Type.ToString(), True, p_dataType:=GetType(String), p_maxLength:=255,
                 p_fieldDescription:="Call Type Identifier"))
             ' Not required, so a call type need not reference a type of service.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.TypeOfServiceGUID.ToString(), SystemTypeCode:=GetType(Guid), Relationship:=TypeOfService.GUIDRelationship,
-                Description:="Provides a reference to the Type of Service given for services provided."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.TypeOfServiceGUID.ToString(), False, p_dataType:=GetType(Guid), p_schemaRelationship:=TypeOfService.GUIDRelationship,
+                p_fieldDescription:="Provides a reference to the Type of Service given for services provided."))
 
 
             ' Not required. DbFieldDefault.Zero makes it false, so new call types are billed
             ' unless this is set.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Do_Not_Bill.ToString(), , GetType(Boolean), , DbFieldDefault.Zero,
-                Description:="Determines whether or not a call type is billed."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Do_Not_Bill.ToString(), False, GetType(Boolean), , DbFieldDefault.Zero,
+                p_fieldDescription:="Determines whether or not a call type is billed."))
 
         End With
 

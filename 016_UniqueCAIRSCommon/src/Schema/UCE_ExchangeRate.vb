@@ -25,8 +25,8 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
             .Add(New Unique.Utilities.DBField(TableName, Fields.CallPricingGroupGUID.ToString(), True, GetType(Guid), p_schemaRelationship:=UCE_CallPricingGroup.GUIDRelationship,
                 p_fieldDescription:="GUID of related Call Pricing Group."))
             ' Unlike the other fields, this one passes no IsRequired argument.
-            .Add(New Unique.Utilities.DBField(TableName, Fields.Conversion_Date.ToString(), , GetType(DateTime),
-                Description:="Provides the date the rate is set."))
+            .Add(New Unique.Utilities.DBField(TableName, Fields.Conversion_Date.ToString(), False, GetType(DateTime),
+                p_fieldDescription:="Provides the date the rate is set."))
             ' Stored as Double. By the description, a cost of 2.00 at rate 1.5 becomes 3.00.
             .Add(New Unique.Utilities.DBField(TableName, Fields.Conversion_Rate.ToString(), True, p_dataType:=GetType(Double),
                 p_fieldDescription:="Provides the currency rate to multiply against the original cost."))

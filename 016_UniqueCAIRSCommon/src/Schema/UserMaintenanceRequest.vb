@@ -50,8 +50,8 @@ Public Class UserMaintenanceRequest
         m_DbFields.Add(New DBField(TableName, Fields.RequestDateTime.ToString, True, GetType(System.DateTime), , , , , , "The date and time the maintenance operation was requested."))
         ' EmailSentDateTime and CompletedDateTime leave the third argument unset, unlike the other
         ' fields, because they are filled in only later.
-        m_DbFields.Add(New DBField(TableName, Fields.EmailSentDateTime.ToString, , GetType(System.DateTime), , , , , , "If an email is needed, then this is the date and time the email was sent."))
-        m_DbFields.Add(New DBField(TableName, Fields.CompletedDateTime.ToString, , GetType(System.DateTime), , , , , , "The date and time that the operation was successfully completed."))
+        m_DbFields.Add(New DBField(TableName, Fields.EmailSentDateTime.ToString, False, GetType(System.DateTime), , , , , , "If an email is needed, then this is the date and time the email was sent."))
+        m_DbFields.Add(New DBField(TableName, Fields.CompletedDateTime.ToString, False, GetType(System.DateTime), , , , , , "The date and time that the operation was successfully completed."))
         m_DbFields.Add(New DBField(TableName, Fields.MaintenanceOperationID.ToString, True, GetType(System.Int32), , , , , , "A number that identifies the maintenance operation requested."))
 
         Return m_DbFields

@@ -40,8 +40,8 @@ Partial Public Class Version
   Private Function GetFields() As DBFieldCollection
     m_DbFields = New DBFieldCollection
     With m_DbFields
-      .Add(New DBField(TableName, Fields.Version_Number.ToString, , GetType(String), 20, Unique.Utilities.DbFieldDefault.Required))
-      .Add(New DBField(TableName, Fields.Conversion_Date.ToString, , GetType(System.DateTime), , Unique.Utilities.DbFieldDefault.Required))
+      .Add(New DBField(TableName, Fields.Version_Number.ToString, False, GetType(String), 20, Unique.Utilities.DbFieldDefault.Required))
+      .Add(New DBField(TableName, Fields.Conversion_Date.ToString, False, GetType(System.DateTime), , Unique.Utilities.DbFieldDefault.Required))
       .Add(New DBField(TableName, Fields.Require_System_Init.ToString, False, GetType(Boolean), , Unique.Utilities.DbFieldDefault.Required, , , , "Indicates whether the system need to be initialized after updating through DB creator."))
     End With
     Return m_DbFields

@@ -28,9 +28,9 @@ Partial Public Class WorkOrderCategory
   Private Function GetFields() As DBFieldCollection
     m_DbFields = New DBFieldCollection
     With m_DbFields
-      .Add(New DBField(TableName, Fields.GUID.ToString, , GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Assigned))
+      .Add(New DBField(TableName, Fields.GUID.ToString, False, GetType(System.Guid), , Unique.Utilities.DbFieldDefault.Assigned))
       ' Category text is limited to 50 characters and is required.
-      .Add(New DBField(TableName, Fields.Work_Order_Category.ToString, , GetType(String), 50, Unique.Utilities.DbFieldDefault.Required, , , , "Provides a way to categorize work orders."))
+      .Add(New DBField(TableName, Fields.Work_Order_Category.ToString, False, GetType(String), 50, Unique.Utilities.DbFieldDefault.Required, , , , "Provides a way to categorize work orders."))
     End With
     Return m_DbFields
   End Function

@@ -42,7 +42,7 @@ Partial Public Class WorkOrderExternalSystemSyncFieldMap
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         ' Row key. Its uniqueness comes from CreateTableConstraints, not from this definition.
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, ptKeytype:=GetType(Guid)))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_dataType:=GetType(Guid)))
         ' The only column marked not null. Every map row must belong to one sync main record.
         ' Unlike the columns after it, it is typed as Guid.
         m_DbFields.Add(New DBField(TableName, Fields.WorkOrderExternalSystemSyncMainGUID.ToString, True, p_dataType:=GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Empty_Foreign_GUID, p_schemaRelationship:=WorkOrderExternalSystemSyncMain.GUIDRelationship("Orders and Troubles external system sync"), p_fieldDescription:="Ties the field map values to the corresponding external system sync main record."))
