@@ -92,9 +92,9 @@ Partial Public Class BilledAssignment
         m_DbFields.Add(New DBField(TableName, Delete_Date.ToString, False, GetType(DateTime),,
                            DbFieldDefault.NoDefault,,,,
                            "Provides the Date and Time of Deletion."))
-        m_DbFields.Add(New DBField(TableName, Last_Billed_Date.ToString, necessary:=False, type:=GetType(Date),
-                           Null2Value:=DbFieldDefault.NoDefault,
-                           description:="Provides the Last (most Recent) Billed Date and Time for the selected Item."))
+        m_DbFields.Add(New DBField(TableName, Last_Billed_Date.ToString, False, p_dataType:=GetType(Date),
+                           p_fieldDefaultValue:=DbFieldDefault.NoDefault,
+                           p_fieldDescription:="Provides the Last (most Recent) Billed Date and Time for the selected Item."))
 
         Return m_DbFields
 

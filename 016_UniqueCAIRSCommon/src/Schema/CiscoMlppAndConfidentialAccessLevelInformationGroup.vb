@@ -118,7 +118,7 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
 			' CiscoPhoneGuid is also unique in CreateTableConstraints, so each phone has at most
 			' one row in this table.
-			m_DbFields.Add(New DBField(TableName, Fields.CiscoPhoneGuid.ToString, True, GetType(Guid), nullReplace:=DbFieldDefault.RuntimeRequired, description:="CiscoPhone record guid"))
+			m_DbFields.Add(New DBField(TableName, Fields.CiscoPhoneGuid.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.RuntimeRequired, p_fieldDescription:="CiscoPhone record guid"))
 			m_DbFields.Add(New DBField(TableName, Fields.MlppDomainGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.RuntimeRequired, CiscoMlppDomain.GUIDRelationship(), Nothing, , "MLPP Domain guid"))
 			m_DbFields.Add(New DBField(TableName, Fields.MlppIndicationGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.RuntimeRequired, CiscoMlppIndication.GUIDRelationship(), Nothing, , "MLPP Indication guid"))
 			m_DbFields.Add(New DBField(TableName, Fields.MlppPreemptionGuid.ToString, False, GetType(Guid), 0, DbFieldDefault.RuntimeRequired, CiscoMlppPreemption.GUIDRelationship(), Nothing, , "MLPP Preemption guid"))

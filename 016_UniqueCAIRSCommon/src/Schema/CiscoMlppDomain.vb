@@ -87,9 +87,9 @@ Namespace Schema
             m_DbFields = New DBFieldCollection
 
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), nullReplace:=DbFieldDefault.RuntimeRequired, description:="Relates to the switch that this relates to."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.RuntimeRequired, p_fieldDescription:="Relates to the switch that this relates to."))
             ' Domain name, at most 64 characters and required at runtime.
-            m_DbFields.Add(New DBField(TableName, Fields.MLPP_Domain.ToString, True, GetType(String), 64, nullReplace:=DbFieldDefault.RuntimeRequired, description:="Name for Standard Sets"))
+            m_DbFields.Add(New DBField(TableName, Fields.MLPP_Domain.ToString, True, GetType(String), 64, DbFieldDefault.RuntimeRequired, p_fieldDescription:="Name for Standard Sets"))
 
 
             Return m_DbFields

@@ -80,7 +80,7 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
     ' Holds the name of an OwnerKey member chosen through DropdownOwner. Any member name longer
     ' than 50 characters would not fit.
     m_DbFields.Add(New DBField(TableName, Fields.Owner_Key.ToString, True, GetType(String), 50, p_fieldDefaultValue:=DbFieldDefault.String_Empty,
-                               p_customDropDown:=(New DropdownOwner), p_fieldDescription:="Defines the system that owns."))
+                               p_dropdownClass:=(New DropdownOwner), p_fieldDescription:="Defines the system that owns."))
 
     m_DbFields.Add(New DBField(TableName, Fields.Recurrence.ToString, False, GetType(SqlTypes.SqlBinary),
                                p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_fieldDescription:="Keeps track of recurrence patterns for this appointment."))
@@ -100,7 +100,7 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
     ' dropdown built from that enum.
     Dim retVal As New DBField.DropdownManagerClass(GetType(DisplayIntervalUnits))
     m_DbFields.Add(New DBField(TableName, Fields.Reminder_Units.ToString, False, GetType(Integer),
-                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_customDropDown:=retVal, p_fieldDescription:="The time interval units related to the reminder display interval."))
+                               p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_dropdownClass:=retVal, p_fieldDescription:="The time interval units related to the reminder display interval."))
 
     Return m_DbFields
   End Function
