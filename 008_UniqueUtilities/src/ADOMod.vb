@@ -39,6 +39,7 @@ Public Class ADOMod
         ClusteredIfPKAllowsIt = Primary_Key_Is_Clustered
         NONCLUSTERED_RELOAD = NonClustered
         NONCLUSTERED_LINK = Primary_NonClustered
+        Non_Clustered = NonClustered
     End Enum
 
     ''' <summary>

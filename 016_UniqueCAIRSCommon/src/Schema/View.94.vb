@@ -12,7 +12,7 @@ Partial Public Class View
     ''' Switch List view is only for add/update of Switch records
     ''' It is maintained for backwards compatibility
     ''' </summary>
-    Public Class SwitchList
+    Partial Public Class SwitchList
         Implements IClsDatabaseView, IClsDataDefinition
 
         ''' <summary>
@@ -395,7 +395,7 @@ Partial Public Class View
                 Return "SwitchConnectionView"
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String
+        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
                 Return ViewNameShared
             End Get

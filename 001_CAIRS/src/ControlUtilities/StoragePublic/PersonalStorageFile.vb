@@ -73,7 +73,7 @@ Namespace ControlUtilities.StoragePublic
             ' throws and lands in the second catch.
             Try
                 WinController.TransferControl(m)
-                versionNumberInDatabase = CType(m.HashTable("DataSet"), System.Data.DataSet).Tables(0).Rows(0).Item(ver.Fn(Unique.CAIRS.Common.Schema.Version.Fields.VersionNumber)).ToString()
+                versionNumberInDatabase = CType(m.HashTable("DataSet"), System.Data.DataSet).Tables(0).Rows(0).Item(ver.Fn(Unique.CAIRS.Common.Schema.Version.Fields.Version_Number)).ToString()
             Catch ex As Exception
 
             End Try
