@@ -504,7 +504,7 @@ Partial Public Class AddModifyDisplayControl
         m_hasChanges = False
     End Sub
 
-    ''' <summary>Loads the drop-down list of a field from the column's value list source (unless DontRetrieveDropDown names it).</summary>
+    ''' <summary>Loads the drop-down list of a field from the record's DataSet's drop-down table for it (unless DontRetrieveDropDown names it).</summary>
     Public Sub LoadDropDown(ByVal fieldName As String, ByVal forceReload As Boolean)
         If DontRetrieveDropDown IsNot Nothing AndAlso DontRetrieveDropDown.Contains(fieldName) Then Exit Sub
         Dim cell As UltraGridCell = GridCell(fieldName)
@@ -514,10 +514,8 @@ Partial Public Class AddModifyDisplayControl
         If before.Cancel Then Exit Sub
         Dim values As ValueList = TryCast(cell.Column.ValueList, ValueList)
         If values Is Nothing OrElse forceReload Then
-            values = New ValueList()
-            For Each value In DisplayTable.AsEnumerable().Select(Function(r) r(fieldName)).Where(Function(v) Not IsDBNull(v)).Distinct()
-                values.ValueListItems.Add(value, value.ToString())
-            Next
+            Dim tableName As String = Displays.DropDownTableName(fieldName)
+            values = Displays.BuildDropdownFromDataTable(If(m_displayData IsNot Nothing AndAlso m_displayData.Tables.Contains(tableName), m_displayData.Tables(tableName), Nothing))
             cell.Column.ValueList = values
         End If
         RaiseEvent AfterDropdownLoaded(Me, New AfterDropdownLoadedEventArgs(fieldName, values))

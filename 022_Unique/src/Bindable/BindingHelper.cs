@@ -54,7 +54,8 @@ namespace Unique.Bindable
         }
 
         /// <summary>
-        /// The caption for a property: its label, or the property name when it has none.
+        /// The caption for a property: the standard caption the caller gives (its label, or the
+        /// property name when it has none); nothing in the code holds captions customized per value.
         /// </summary>
         public static string ResolveCustomCaption(string standardName, object value)
         {
