@@ -87,7 +87,7 @@ Partial Public Class DataADOXSqlServer
 
             ' Ordinals are computed once. Every change row is read and written by these positions,
             ' not by column name.
-            m_dtChanges = Helpers.Utility.GetDataTableFromSchema(SchChanges) 'Table changes
+            m_dtChanges = Schema.Helpers.Utility.GetDataTableFromSchema(SchChanges) 'Table changes
             m_posTable = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Database_Table_Name)).Ordinal 'Table
             m_posSchemaTable = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Schema_Table_Name)).Ordinal 'Table
             m_posDbField = DtChanges.Columns(SchChanges.Fn(DataChange.Fields.Database_Field_Name)).Ordinal 'FieldName
@@ -715,7 +715,7 @@ Partial Public Class DataADOXSqlServer
                 col = Nothing
                 schClass = GetSchemaClassFromTableName(sTableName)
                 If schClass IsNot Nothing Then 'It should always be true unless the schema is changed and a column is removed from the schema
-                    dtSchema = Helpers.Utility.GetDataTableFromSchema(schClass)
+                    dtSchema = Schema.Helpers.Utility.GetDataTableFromSchema(schClass)
                     ' col is looked up by the new name for renames. A rename whose new name is
                     ' absent from the schema is skipped, though its constraints were already
                     ' removed.

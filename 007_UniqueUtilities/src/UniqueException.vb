@@ -19,4 +19,13 @@ Public Class UniqueException
     Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
         MyBase.New(info, context)
     End Sub
+
+    ''' <summary>
+    ''' The message shown to the user: the exception's own message, which is written for the user.
+    ''' </summary>
+    Public ReadOnly Property FriendlyMessage As String
+        Get
+            Return Message
+        End Get
+    End Property
 End Class

@@ -346,6 +346,16 @@ Public Class DBFieldCollection
         Return False
     End Function
 
+    ''' <summary>
+    ''' A new collection holding the same DBField instances, so adding or removing fields in one
+    ''' collection leaves the other as it is.
+    ''' </summary>
+    Function Clone() As DBFieldCollection
+        Dim copy As New DBFieldCollection
+        copy.AddRange(Me)
+        Return copy
+    End Function
+
 #End Region
 
 End Class

@@ -288,7 +288,7 @@ Public Class ADOMod
     ''' <param name="RelatedTableName"></param>
     ''' <param name="FieldToIndex"></param>
     ''' <param name="RelatedField"></param>
-    ''' <param name="DeleteRule"></param>
+    ''' <param name="DeleteRule">None when not given</param>
     ''' <param name="CustomName"></param>
     ''' <param name="UpdateRule"></param>
     ''' <remarks></remarks>
@@ -297,7 +297,7 @@ Public Class ADOMod
                                 ByVal RelatedTableName As String,
                                ByVal FieldToIndex As String,
                                ByVal RelatedField As String,
-                               ByVal DeleteRule As System.Data.Rule,
+                               Optional ByVal DeleteRule As System.Data.Rule = System.Data.Rule.None,
                            Optional ByVal CustomName As String = "",
                            Optional ByVal UpdateRule As System.Data.Rule = System.Data.Rule.Cascade)
         CreateForeignKeyMultipleKeys(DsMain, MainTableName, RelatedTableName, New String() {FieldToIndex}, New String() {RelatedField}, DeleteRule, CustomName, UpdateRule)
@@ -853,6 +853,14 @@ Public Class ADOMod
                     includeFirstTable, " FULL OUTER JOIN ", secondTableNewName)
     End Function
 
+
+    ''' <summary>
+    ''' The ON condition of a join: the qualified field, the operator and the other side as given,
+    ''' e.g. "PortDetail.PortGroupGUID = PortGroup.GUID".
+    ''' </summary>
+    Public Shared Function SQLJoin(ByVal qualifiedFieldName As String, ByVal [operator] As String, ByVal value As String) As String
+        Return qualifiedFieldName & " " & [operator] & " " & value
+    End Function
 
     Private Shared Function SQLJoin(
             ByVal firstTable As String, ByVal firstField As String,

@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class AccountByTCODirectAssoc
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

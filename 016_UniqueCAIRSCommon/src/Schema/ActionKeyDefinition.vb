@@ -135,7 +135,7 @@ Namespace Schema
 			' Delete and update rules default to Rule.None, so a caller that passes neither gets
 			' no cascade. UserActivityLog.CreateForeignKeyConstraints relies on these defaults.
 			Dim t_Schema As New ActionKeyDefinition()
-			CreateForeignKey(p_dsNew, p_TableToRelate, t_Schema.TableName, p_FieldToRelate, t_Schema.Fn(ActionKeyDefinition.Fields.GUID), [Delete]:=DeleteRule, Update:=UpdateRule)
+			CreateForeignKey(p_dsNew, p_TableToRelate, t_Schema.TableName, p_FieldToRelate, t_Schema.Fn(ActionKeyDefinition.Fields.GUID), DeleteRule:=DeleteRule, UpdateRule:=UpdateRule)
 		End Sub
 
 #End Region

@@ -1,7 +1,6 @@
 Option Explicit On
 
 Imports Unique.Utilities
-Imports Unique.Utilities.IClsDataDefinition
 Imports Unique.Meta.DBSchema
 Imports Unique.CAIRS.Common.Schema.Utility
 

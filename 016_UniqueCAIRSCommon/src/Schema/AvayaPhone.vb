@@ -1,6 +1,5 @@
 Option Explicit On
 
-Imports Unique.Utilities.IClsDataDefinition
 Imports Unique.Utilities
 Imports Unique.Meta.DBSchema
 Imports Unique.CAIRS.Common.Schema.Utility

@@ -96,6 +96,8 @@ Namespace Schema
             Individual_Subscriber
             Rentero
             Norraren
+            Unofficial = 0
+            Official = 1
         End Enum
 
         ''' <summary>
@@ -155,7 +157,7 @@ Namespace Schema
             m_DbFields.Add(New AppColumn(TableName, Fields.CurrencyExchangeRateTypeGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.notThisTypeWhenAddOrEdit, CurrencyExchangeRateType.GUIDRelationship, ,, "Relates to the currency exchange rate type that is applied to charges for this account when using Dynamic Billing."))
 
             'MetaData Info.
-            Dim dropdown As New AppColumn.DropdownManagerClass(GetType(DeliveryOption))
+            Dim dropdown As New AppColumn.DropdownManagerClass(GetType(DTO.Table.BillingAccount.DeliveryOption))
 
             Dim col As New AppColumn(TableName, Fields.Mail_Delivery_Preference.ToString, True, GetType(Byte), 0, DbFieldDefault.False, , , , "Preference for mail delivery.")
             col.DropdownManager = dropdown
@@ -215,7 +217,7 @@ Namespace Schema
             ' The index is keyed on Account_Type. It also includes GUID, number, charge flags and
             ' created date, so queries by type can read those columns from the index alone.
             Dim clusterArgs As New ADOMod.BuildIndexArgs With {.Table = dsNew.Tables(TableName)}
-            clusterArgs.ClusterOption = ADOMod.ClusterType.IS_RECOMMENDED
+            clusterArgs.ClusterOption = ADOMod.ClusterType.NonClustered
             clusterArgs.SetFieldsToIndex({Fn(Fields.Account_Type)})
             clusterArgs.SetAdditionalIncludeFieldsInIndex({Fn(Fields.GUID), Fn(Fields.Account_Number), Fn(Fields.Allow_Call_Charges), Fn(Fields.Allow_One_Time_Charges), Fn(Fields.Allow_Recurring_Charges), Fn(Fields.Created_Date)})
 
@@ -251,7 +253,7 @@ Namespace Schema
         ''' </summary>
         Friend Shared Sub RelateToBillingAccount(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String,
                                                  ByVal p_BillingAccountGUIDFieldToRelate As String,
-                                                 DeleteRule As Rule, UpdateRule As Rule)
+                                                 Optional DeleteRule As Rule = Rule.None, Optional UpdateRule As Rule = Rule.None)
             Dim SubscriberSchema As BillingAccount = New BillingAccount
             CreateForeignKey(p_dsNew, p_TableToRelate, SubscriberSchema.TableName, p_BillingAccountGUIDFieldToRelate, SubscriberSchema.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
@@ -344,7 +346,7 @@ Namespace Schema
                 ' below with TOP 1 in front.
                 Args.SelectFromClause = "SELECT " & selectFields
 
-                Dim searchGroup As New Search.Group(Search.SearchOperator.AND_JOIN)
+                Dim searchGroup As New Search.Group(Search.SearchOperator.[AND])
                 searchGroup.AddItemToSearch(New Search.Item(addressView.Fn(View.BillingAccountAddressView.Fields.BillingAccountGUID), "=", Account, DbType.Guid, "", Search.SimpleSqlFunctionType.NONE))
                 Args.SearchGroup = searchGroup
 
@@ -388,7 +390,7 @@ Namespace Schema
                                     ' match several rows in the view. TOP 1 adds it only once.
                                     Args.SelectFromClause = "SELECT TOP 1 " & selectFields
 
-                                    searchGroup = New Search.Group(Search.SearchOperator.AND_JOIN)
+                                    searchGroup = New Search.Group(Search.SearchOperator.[AND])
                                     searchGroup.AddItemToSearch(New Search.Item(addressView.Fn(View.BillingAccountAddressView.Fields.AddressGUID), "=", selectedAddressGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.NONE))
 
                                     Args.SearchGroup = searchGroup

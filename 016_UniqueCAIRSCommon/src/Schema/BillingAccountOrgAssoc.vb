@@ -143,5 +143,24 @@ Partial Public Class BillingAccountOrgAssoc
             Return Fn(Fields.BillingAccountGUID)
         End Get
     End Property
+
+    ''' <summary>
+    ''' Through the organization interface the record field is the other side of the link, the
+    ''' account.
+    ''' </summary>
+    Public ReadOnly Property RecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.RecordGuidFieldName
+        Get
+            Return Fn(Fields.BillingAccountGUID)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Through the account interface the record field is the organization.
+    ''' </summary>
+    Private ReadOnly Property AccountRecordGuidFieldName As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsAccountAssociationSchema.RecordGuidFieldName
+        Get
+            Return Fn(Fields.OrganizationGUID)
+        End Get
+    End Property
 End Class
 End Namespace

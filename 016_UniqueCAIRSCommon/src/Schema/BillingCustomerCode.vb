@@ -252,7 +252,7 @@ Namespace Schema
     ''' <summary>
     ''' Relates this table to another table that has a field equal to the customer code GUID.  Does not add a foreign key.
     ''' </summary>
-    Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, ByVal DeleteRule As Rule, ByVal UpdateRule As Rule)
+    Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.None)
       ' A shared member has no instance of its own, so a temporary one supplies TableName and Fn.
       Dim t As New BillingCustomerCode
       ' The relation runs from p_GUIDFieldToRelate on p_TableToRelate to this table's GUID, using

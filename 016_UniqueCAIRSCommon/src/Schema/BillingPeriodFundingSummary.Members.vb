@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingPeriodFundingSummary
+            Public Const ViewNameShared As String = "BillingPeriodFundingSummary"
+        End Class
+    End Class
+End Namespace

@@ -118,11 +118,11 @@ Namespace Schema
             End Get
         End Property
 
-        Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, ByVal DeleteRule As Rule, ByVal UpdateRule As Rule)
+        Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.None)
             Dim caller As New BuildingEmergencyResponseLocation
 
             ' The foreign key points from the given field in the other table to this table's GUID,
-            ' using the caller's delete and update rules.
+            ' using the caller's delete and update rules (None when not given).
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, caller.TableName, p_GUIDFieldToRelate, caller.Fn(BuildingEmergencyResponseLocation.Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub
 

@@ -6,6 +6,10 @@
 Namespace Schema
     Partial Class View
         Partial Class ConnectivityReportView
+            ' Aliases of the three copies of ConnectivityListView that the query joins.
+            Private Const CURRENT_CONNECTIVITY_LIST_VIEW As String = "CurrentConnectivityList"
+            Private Const PREVIOUS_CONNECTIVITY_LIST_VIEW As String = "PreviousConnectivityList"
+            Private Const NEXT_CONNECTIVITY_LIST_VIEW As String = "NextConnectivityList"
             Public Const ViewNameShared As String = "ConnectivityReportView"
             Private m_DbFields As DBFieldCollection
         End Class
@@ -35,6 +39,10 @@ Namespace Schema
         Partial Class BuildingTerminalConnectionPathRange
             Public Const ViewNameShared As String = "BuildingTerminalConnectionPathRange"
             Private m_DbFields As DBFieldCollection
+            ' The column names that Sub New reads once and the query text is formatted with.
+            Private GUID, BuildingGUID, TerminalGUID, ConnectionGroupGUID, ConnectionPathGUID, Site,
+                Building_Name, Building_Type, Terminal_Name, Terminal_Type, Connection_Name,
+                Connection_Type, Start_Path_Number, End_Path_Number, Path_Number As String
         End Class
     End Class
 End Namespace

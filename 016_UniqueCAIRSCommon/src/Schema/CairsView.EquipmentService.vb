@@ -267,7 +267,7 @@ Partial Public Class View
     ''' With includeViewName the name is qualified by ViewName; otherwise it is the bare column
     ''' name.
     ''' </summary>
-    Public ReadOnly Property Fn(ByVal whichField As View.EquipmentServiceAssignedItem.Fields, Optional ByVal includeViewName As Boolean = False) As String
+    Public ReadOnly Property Fn(ByVal whichField As EquipmentServiceAssignedItem.Fields, Optional ByVal includeViewName As Boolean = False) As String
       Get
         If includeViewName Then
           Return ViewName & "." & whichField.ToString

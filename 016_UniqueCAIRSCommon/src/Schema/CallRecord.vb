@@ -226,7 +226,7 @@ Partial Public Class CallRecord
         constraintInfo.SetFieldsToIndex(New String() {Fn(Fields.GUID)})
         ' A table has only one clustered index, and Call_Date already has it. The GUID constraint
         ' must therefore not ask for clustering.
-        constraintInfo.ClusteringOption = ADOMod.ClusterType.Unspecified
+        constraintInfo.ClusteringOption = ADOMod.ClusterType.NonClustered
 
         ADOMod.CreateUNIQUEConstraint(constraintInfo)
     End Sub

@@ -102,11 +102,11 @@ Namespace Schema
 
         Public Class QuerySchema
 
-            Public Main As New BillingCustomerCode.SchemaName
-            Public OrgAssoc As New CustomerCodeOrganizationAssoc.SchemaName
-            Public OrgData As New OrgData.SchemaName
-            Public SiteAssoc As New CustomerCodeSiteAssoc.SchemaName
-            Public SiteData As New Site.SchemaName
+            Public Main As New DTO.Table.BillingCustomerCode.SchemaName
+            Public OrgAssoc As New DTO.Table.CustomerCodeOrganizationAssoc.SchemaName
+            Public OrgData As New DTO.Table.OrgData.SchemaName
+            Public SiteAssoc As New DTO.Table.CustomerCodeSiteAssoc.SchemaName
+            Public SiteData As New DTO.Table.Site.SchemaName
             Public SitePath As New SiteInfoWithPath.SchemaName
         End Class
 

@@ -6,7 +6,11 @@
 Namespace Schema
     Partial Class View
         Partial Class CiscoAccountingView
-            Public Const ViewNameShared As String = "CiscoAccountingView"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "CiscoAccountingView"
+                End Get
+            End Property
         End Class
     End Class
 End Namespace

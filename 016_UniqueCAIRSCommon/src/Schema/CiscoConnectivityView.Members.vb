@@ -6,7 +6,11 @@
 Namespace Schema
     Partial Class View
         Partial Class CiscoConnectivityView
-            Public Const ViewNameShared As String = "CiscoConnectivityView"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "CiscoConnectivityView"
+                End Get
+            End Property
         End Class
     End Class
 End Namespace

@@ -34,7 +34,7 @@ Namespace Schema
                 Return result
             End Function
 
-            Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
+            Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     ' Built once on first access and then reused.
                     If m_DbFields Is Nothing Then

@@ -1,4 +1,4 @@
-' Gap file: the Fields / AdditionalFields enums that the classes of ConfigurationPackage.vb use and that none of
+' Gap file: the Fields / AdditionalFields enums (and the PackageType enum, with the DTO's values) that the classes of ConfigurationPackage.vb use and that none of
 ' their parts declares. Each member is a column name; the members and their order are the ones
 ' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
 ' that no caller names a member of holds None, as TerminalType.2.vb's does.
@@ -21,6 +21,18 @@ Namespace Schema
             File_Attachment_Note
             Description
             SortOrder
+        End Enum
+
+        ''' <summary>
+        ''' The kind of package, stored in Package_Type; the values of Unique.DTO.Table.ConfigurationPackage.PackageType.
+        ''' </summary>
+        Public Enum PackageType As Byte
+            Set_Device = 0
+            Circuit = 1
+            Authorization_Code = 2
+            Cell_Phone = 3
+            General_Task = 4
+            None = 5
         End Enum
     End Class
 End Namespace

@@ -15,7 +15,7 @@ Namespace Schema
             ''' Tags this view with the SetManagement action class. ConfiguredSetsLocation returns
             ''' the same tag.
             ''' </summary>
-            Public Overrides Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("SetManagement")
                 Return mp
@@ -47,7 +47,7 @@ Namespace Schema
             ''' Every field in ViewFields must come from SetMain, PrimaryNumberOnSet, OrgData or
             ''' PortDetail. A field taken from any other table needs a matching join added below.
             ''' </summary>
-            Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim ThisTable As SetMain = New SetMain
                     Dim PrimaryNumber As PrimaryNumberOnSet = New PrimaryNumberOnSet
@@ -185,7 +185,7 @@ Namespace Schema
             ''' <summary>
             ''' Same SetManagement action class as ConfiguredSets, so both views carry one tag.
             ''' </summary>
-            Public Overrides Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+            Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
                 Dim mp As New DBSchema.MetaSchemaProperties
                 mp.ActionClass.Add("SetManagement")

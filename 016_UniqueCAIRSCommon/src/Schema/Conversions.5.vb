@@ -287,8 +287,8 @@ Namespace Schema
             End Property
 
             Private Class QuerySchema
-                Public customerCodeNoticeMain As New Table.CustomerCodeNoticeMain.SchemaName
-                Public customerCodeNoticeBody As New Table.CustomerCodeNoticeBody.SchemaName
+                Public customerCodeNoticeMain As New DTO.Table.CustomerCodeNoticeMain.SchemaName
+                Public customerCodeNoticeBody As New DTO.Table.CustomerCodeNoticeBody.SchemaName
             End Class
         End Class
 #End Region

@@ -234,6 +234,12 @@ Namespace Schema
 		    Display_Option
 		    ReportTemplateName
 		End Enum
+		''' <summary>
+		''' The system a report template is for, stored in System_ID; the values of Unique.DTO.Table.CustomReportTemplateMain.SystemID.
+		''' </summary>
+		Public Enum SystemID As Short
+			Orders_And_Troubles = 0
+		End Enum
 	End Class
 
 End Namespace

@@ -287,7 +287,7 @@ Partial Public Class CustomerCodeBilledAssignmentAssoc
 
                 ' The organization dropdown settings decide which columns are selected and how the
                 ' display text is built. They are disposed when the field list is returned.
-                Using orgSetting As New Helpers.DAOCore.Organization.Dropdown
+                Using orgSetting As New Common.Helpers.DAOCore.Organization.Dropdown
                     Dim fieldList As New List(Of Unique.CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
                     fieldList.Add(Unique.CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateWithTable("OrgData", "GUID"))
 
@@ -326,7 +326,7 @@ Partial Public Class CustomerCodeBilledAssignmentAssoc
                     Return fieldList
                 End Using
             End Function
-            Private Function BuildPrimaryDisplayField(ByVal orgSetting As Helpers.DAOCore.Organization.Dropdown) As Unique.CoreBase.Root.DAOCore.DAODataCommand.ISelectField
+            Private Function BuildPrimaryDisplayField(ByVal orgSetting As Common.Helpers.DAOCore.Organization.Dropdown) As Unique.CoreBase.Root.DAOCore.DAODataCommand.ISelectField
 
                 'Optionally include the organization code
                 Dim returnValue As String = String.Empty

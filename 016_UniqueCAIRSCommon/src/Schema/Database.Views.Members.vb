@@ -38,6 +38,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class DirectoryNumberAssignedBySwitch
+            Implements IClsDatabaseView, IClsDataDefinition
             Public Const ViewNameShared As String = "DirectoryNumberAssignedBySwitch"
         End Class
     End Class

@@ -63,20 +63,20 @@ Namespace Schema
                     'Ensure setmain has a directory number. Begin building FROM clause
                     SelectColumns.Append(FROM &
                                           setMainView.TableName & INNERJOIN &
-                                          primaryBtnView.ViewName & Common.Util.ON &
+                                          primaryBtnView.ViewName & [ON] &
                                           setMainView.Fn(SetMain.Fields.GUID, True))
 
                     ' Now ensure there's a primary button set on the set (this essentially
                     ' puts the same restriction on this set# that the PrimaryBtnNumberOnConfSet
                     ' view places on directories)
-                    SelectColumns.Append(Util.EQUAL &
+                    SelectColumns.Append(EQUAL &
                                          primaryBtnView.Fn(PrimaryBtnNumberOnConfSet.Fields.SetGUID, True) &
                                          INNERJOIN &
-                                         setBtnView.TableName & Common.Util.ON &
+                                         setBtnView.TableName & [ON] &
                                          setMainView.Fn(SetMain.Fields.GUID, True) &
-                                         Util.EQUAL &
+                                         EQUAL &
                                          setBtnView.Fn(SetButton.Fields.SetGUID, True) &
-                                         Util.AND
+                                         [AND]
                                          )
 
                     ' This text continues the ON clause opened for SetButton, after the AND
@@ -85,11 +85,11 @@ Namespace Schema
                     ' mid-expression, so moving or splitting them breaks the SQL.
                     SelectColumns.Append(
                         primaryBtnView.Fn(PrimaryBtnNumberOnConfSet.Fields.Button_Number, True) &
-                        Util.EQUAL &
+                        EQUAL &
                         setBtnView.Fn(SetButton.Fields.Button_Number, True) &
-                        Util.AND &
+                        [AND] &
                         primaryBtnView.Fn(PrimaryBtnNumberOnConfSet.Fields.Button_Channel, True) &
-                        Util.EQUAL &
+                        EQUAL &
                         setBtnView.Fn(SetButton.Fields.Button_Channel, True)
                         )
 
@@ -97,22 +97,22 @@ Namespace Schema
                     ' DirectoryLine.SetButtonGUID, is the first text of the next append, so the
                     ' two must stay together and in this order.
                     SelectColumns.Append(INNERJOIN &
-                                          directoryLineView.TableName & Common.Util.ON &
+                                          directoryLineView.TableName & [ON] &
                                           setBtnView.Fn(SetButton.Fields.GUID, True) &
-                                          Util.EQUAL)
+                                          EQUAL)
 
 
                     ' End by including dir line listings so we can get dir numbers
                     SelectColumns.Append(directoryLineView.Fn(DirectoryLine.Fields.SetButtonGUID, True) &
                                         INNERJOIN &
-                                         confListingView.TableName & Util.ON
+                                         confListingView.TableName & [ON]
                                         )
 
                     ' Completes the ON clause for NumberPlanListing opened by the append above,
                     ' matching each directory line to the listing that holds its number. Because
                     ' this is an inner join, lines with no listing drop out.
                     SelectColumns.Append(directoryLineView.Fn(DirectoryLine.Fields.NumberPlanListingGUID, True) &
-                                         Util.EQUAL &
+                                         EQUAL &
                                          confListingView.Fn(NumberPlanListing.Fields.GUID, True)
                                         )
                     ' A left outer join, so a set whose PortGUID is null or matches no PortDetail
@@ -120,9 +120,9 @@ Namespace Schema
                     ' inner and removes rows that have no match.
                     SelectColumns.Append(" LEFT OUTER JOIN " &
                                         portDetailView.TableName &
-                                        Common.Util.ON &
+                                        [ON] &
                                         setMainView.Fn(SetMain.Fields.PortGUID, True) &
-                                        Common.Util.EQUAL &
+                                        EQUAL &
                                         portDetailView.Fn(PortDetail.Fields.GUID, True))
 
                     Return SelectColumns.ToString
@@ -274,7 +274,7 @@ Namespace Schema
                                           SetMain.TableName &
                                           INNERJOIN &
                                           SetButton.TableName &
-                                          Util.ON &
+                                          [ON] &
                                           SetMain.Fn(SetMain.Fields.GUID, True)
                                          )
 
@@ -285,16 +285,16 @@ Namespace Schema
 
                     SelectColumns.Append(INNERJOIN &
                                           DirectoryLine.TableName &
-                                          Util.ON &
+                                          [ON] &
                                           SetButton.Fn(SetButton.Fields.GUID, True) &
-                                          Util.EQUAL &
+                                          EQUAL &
                                           DirectoryLine.Fn(DirectoryLine.Fields.SetButtonGUID, True))
 
                     SelectColumns.Append(INNERJOIN &
                                           ConfListing.TableName &
-                                          Util.ON &
+                                          [ON] &
                                           DirectoryLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID, True) &
-                                          Util.EQUAL &
+                                          EQUAL &
                                           ConfListing.Fn(NumberPlanListing.Fields.GUID, True)
                                         )
 
@@ -420,8 +420,8 @@ Namespace Schema
                     ' No WHERE clause follows, so every directory line with a matching
                     ' NumberPlanListing row is included. Unlike PrimaryDirectoryLineListing, there
                     ' is no filter on PrimaryDirectoryLineListingGUID.
-                    sb.Append(DirectoryLine.TableName & INNERJOIN & confListing.TableName & Util.ON)
-                    sb.Append(DirectoryLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID, True) & Util.EQUAL & confListing.Fn(NumberPlanListing.Fields.GUID, True))
+                    sb.Append(DirectoryLine.TableName & INNERJOIN & confListing.TableName & [ON])
+                    sb.Append(DirectoryLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID, True) & EQUAL & confListing.Fn(NumberPlanListing.Fields.GUID, True))
                     Return sb.ToString
                 End Get
             End Property
@@ -568,7 +568,7 @@ Namespace Schema
                     Return whichField.ToString
                 End Get
             End Property
-            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.ViewFields
+            Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -622,7 +622,7 @@ Namespace Schema
                     Return m_DbFields.Item(whichField.ToString)
                 End Get
             End Property
-            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.ViewName
+            Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get

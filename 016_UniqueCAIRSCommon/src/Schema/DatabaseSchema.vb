@@ -252,7 +252,7 @@ Namespace Schema
         ''' The name is built from both table names, so renaming either table renames this one too.
         ''' With the name shown for GeneralTaskMain, it ends in "_IU_General_Task_Main".
         ''' </summary>
-        Public Const TblName = BilledAssignmentMain.TblName & "_IU_" & GeneralTaskMain.TblName
+        Public Const TblName = BilledAssignment.TblName & "_IU_" & GeneralTaskMain.TblName
 
         Enum Fields
             BilledAssignmentGUID

@@ -125,8 +125,8 @@ Namespace Schema
         Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, _
                                        ByVal p_TableToRelate As String, _
                                        ByVal p_GUIDFieldToRelate As String, _
-                                       ByVal DeleteRule As Rule, _
-                                       ByVal UpdateRule As Rule)
+                                       Optional ByVal DeleteRule As Rule = Rule.None, _
+                                       Optional ByVal UpdateRule As Rule = Rule.None)
             ' TableName and Fn are instance members, so this shared method needs an instance to
             ' reach them.
             Dim c As New EquipmentReportCategory

@@ -54,19 +54,19 @@ Partial Public Class EquipmentServiceBilledOneTime
     ''' Interface members map the generic charge names onto this table's columns; the charge amount
     ''' is One_Time_Charge.
     ''' </summary>
-    Public ReadOnly Property DbFieldCharge() As DBField
+    Public ReadOnly Property DbFieldCharge() As DBField Implements IBilledAssignmentItemChargeBase.DbFieldCharge
         Get
             Return DBFieldItem(Fields.One_Time_Charge)
         End Get
     End Property
 
-    Public ReadOnly Property DbFieldGuid() As DBField
+    Public ReadOnly Property DbFieldGuid() As DBField Implements IBilledAssignmentItemChargeBase.DbFieldGuid
         Get
             Return DBFieldItem(Fields.GUID)
         End Get
     End Property
 
-    Public ReadOnly Property FnGuid() As String
+    Public ReadOnly Property FnGuid() As String Implements IBilledAssignmentItemChargeBase.FnGuid
         Get
             Return Fn(Fields.GUID)
         End Get
@@ -75,7 +75,7 @@ Partial Public Class EquipmentServiceBilledOneTime
     ''' <summary>
     ''' Callers that ask for the charge amount receive One_Time_Charge.
     ''' </summary>
-    Public ReadOnly Property FnChargeAmount() As String
+    Public ReadOnly Property FnChargeAmount() As String Implements IBilledAssignmentItemChargeBase.FnChargeAmount
         Get
             Return Fn(Fields.One_Time_Charge)
         End Get
@@ -89,25 +89,25 @@ Partial Public Class EquipmentServiceBilledOneTime
             Return Fn(Fields.Mission_Funded_One_Time_Charge, includeTableInName)
         End Get
     End Property
-    Public ReadOnly Property FnBilledAssignmentItemGUID() As String
+    Public ReadOnly Property FnBilledAssignmentItemGUID() As String Implements IBilledAssignmentItemChargeBase.FnBilledAssignmentItemGUID
         Get
             Return Fn(Fields.EquipmentServiceAssignedItemGUID)
         End Get
     End Property
-    Public ReadOnly Property FnBilledHistoryGUID() As String
+    Public ReadOnly Property FnBilledHistoryGUID() As String Implements IBilledAssignmentItemChargeBase.FnBilledHistoryGUID
         Get
             Return Fn(Fields.BilledHistoryGUID)
         End Get
     End Property
 
 
-    Public ReadOnly Property DbFieldOrgGuid() As DBField
+    Public ReadOnly Property DbFieldOrgGuid() As DBField Implements IBilledAssignmentItemChargeBase.DbFieldOrgGuid
         Get
             Return DBFieldItem(Fields.OrganizationGUID)
         End Get
     End Property
 
-    Public ReadOnly Property FnOrgGUID() As String
+    Public ReadOnly Property FnOrgGUID() As String Implements IBilledAssignmentItemChargeBase.FnOrgGUID
         Get
             Return Fn(Fields.OrganizationGUID)
         End Get
@@ -129,7 +129,7 @@ Partial Public Class EquipmentServiceBilledOneTime
     Private Sub IBilledAssignmentItemChargeBase_RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, _
         ByVal p_GUIDFieldToRelate As String, _
         ByVal DeleteRule As Rule, _
-        ByVal UpdateRule As Rule)
+        ByVal UpdateRule As Rule) Implements IBilledAssignmentItemChargeBase.RelateToGUID
         Me.RelateToChargeGUID(p_dsNew, p_TableToRelate, p_GUIDFieldToRelate, DeleteRule, UpdateRule)
     End Sub
 

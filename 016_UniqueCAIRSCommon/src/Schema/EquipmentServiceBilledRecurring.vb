@@ -18,7 +18,7 @@ Partial Public Class EquipmentServiceBilledRecurring
 	Implements IBilledAssignmentItemEquipmentBase
 	Implements IClsChangedSchema
 
-	Public Function GetMetaProperties() As MetaSchemaProperties
+	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		Dim m As MetaSchemaProperties = New MetaSchemaProperties
 		m.ActionClass.Add("BillingAccount")
 		m.ActionClass.Add("BilledAssignmentAccount")
@@ -388,7 +388,7 @@ Partial Public Class EquipmentServiceBilledRecurring
 		End Get
 	End Property
 
-	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableName
+	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return Me.TblName
 		End Get
@@ -507,7 +507,7 @@ Partial Public Class EquipmentServiceBilledRecurring
 
 		Return m_DbFields
 	End Function
-	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DBFields
+	Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
 		Get
 			' The column list is built on first access and then reused. GetFields creates several
 			' other schema objects, so this cost is paid once per instance.
@@ -590,12 +590,12 @@ Partial Public Class EquipmentServiceBilledRecurring
 		Return Me.Fn(WhichField, True) & "=" & Value
 
 	End Function
-	Public ReadOnly Property VisibleToUser() As Boolean Implements IClsDataDefinition.VisibleToUser
+	Public ReadOnly Property VisibleToUser() As Boolean
 		Get
 			Return True
 		End Get
 	End Property
-	Public ReadOnly Property Description() As String Implements IClsDataDefinition.Description
+	Public ReadOnly Property Description() As String
 		Get
 			' Keep this text in step with the class summary; both describe the table.
 			Return "For each recurring charge billed, a record is added to this table to keep track " & _

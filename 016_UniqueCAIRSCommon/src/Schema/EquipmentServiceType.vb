@@ -154,6 +154,24 @@ Namespace Schema
             End Get
         End Property
 
+        ''' <summary>
+        ''' How the quantity of a type's items is managed, stored in InventoryPolicy; the values of Unique.DTO.Table.EquipmentServiceType.InventoryPolicy.
+        ''' </summary>
+        Public Enum InventoryPolicy As Byte
+            Do_Not_Track_Quantity = 0
+            Restrict_by_Total_Quantity = 1
+            Manage_Total_Quantity = 2
+        End Enum
+
+        ''' <summary>
+        ''' How an item of zero cost is billed; the values of Unique.DTO.Table.EquipmentServiceType.ZeroCostBillingPolicy.
+        ''' </summary>
+        Public Enum ZeroCostBillingPolicy As Byte
+            Do_Not_Bill = 0
+            Bill_as_One_Time_Charge = 1
+            Bill_as_Recurring_Charge = 2
+        End Enum
+
         Public Shared Function DropdownManagerForReturnPolicy() As DBField.DropdownManagerClass
             Return New DBField.DropdownManagerClass(GetType(EquipmentServiceMain.ReturnPolicy))
         End Function

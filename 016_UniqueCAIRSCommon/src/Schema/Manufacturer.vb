@@ -157,8 +157,8 @@ Namespace Schema
         Friend Shared Sub RelateToManufacturerGUID(ByVal p_dsNew As DataSet, _
                                                     ByVal p_TableToRelate As String, _
                                                     ByVal p_ManufacturerGUIDFieldToRelate As String, _
-                                                    ByVal DeleteRule As System.Data.Rule, _
-                                                    ByVal UpdateRule As System.Data.Rule)
+                                                    Optional ByVal DeleteRule As System.Data.Rule = System.Data.Rule.None, _
+                                                    Optional ByVal UpdateRule As System.Data.Rule = System.Data.Rule.None)
             ' TableName and Fn are instance members, so this shared method needs an instance to
             ' reach them.
             Dim dep As New Manufacturer

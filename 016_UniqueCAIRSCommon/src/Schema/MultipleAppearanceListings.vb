@@ -13,7 +13,7 @@ Namespace Schema
             ''' primary listing that at least one such line points at. Is_Primary_Appearance tells
             ''' the two apart.
             ''' </summary>
-            Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim ThisTable As SetMain = New SetMain
                     Dim PrimaryNumber As PrimaryNumberOnSet = New PrimaryNumberOnSet

@@ -151,7 +151,7 @@ Namespace Schema
 							 ByVal UpdateRule As Data.Rule)
 			' The instance is created only to read the table name and GUID column name.
 			Dim thisTable As New NetworkDeviceConnection
-			Utilities.CreateForeignKey(p_dsNew, p_TableToRelate, thisTable.TableName, p_GUIDFieldToRelate, thisTable.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
+			ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, thisTable.TableName, p_GUIDFieldToRelate, thisTable.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
 		End Sub
 
 	End Class

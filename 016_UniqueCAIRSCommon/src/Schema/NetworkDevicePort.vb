@@ -68,11 +68,11 @@ Namespace Schema
 		''' </summary>
 		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 			'Make GUID has no duplicate values
-			Utilities.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
+			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
 																			{Me.Fn(Fields.GUID)})
 
 			'Make device GUID + port number have no duplicate values
-			Utilities.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
+			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
 																			 {Me.Fn(Fields.NetworkDeviceGUID),
 																								 Me.Fn(Fields.Device_Port_Number)})
 		End Sub
@@ -200,7 +200,7 @@ Namespace Schema
 																	ByVal UpdateRule As Data.Rule)
 
 			Dim tempCollection As New NetworkDevicePort
-			Utilities.CreateForeignKey(p_dsNew, p_TableToRelate, tempCollection.TableName, p_GUIDFieldToRelate, tempCollection.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
+			ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, tempCollection.TableName, p_GUIDFieldToRelate, tempCollection.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
 
 		End Sub
 

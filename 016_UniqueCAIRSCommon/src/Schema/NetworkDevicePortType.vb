@@ -51,11 +51,11 @@ Namespace Schema
 		''' </summary>
 		Public Sub CreateTableConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 			'Make GUID has no duplicate values
-			Utilities.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
+			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
 																			{Me.Fn(Fields.GUID)})
 
 			'Make port type has no duplicates
-			Utilities.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
+			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(Me.TableName),
 																			 {Me.Fn(Fields.Network_Device_Port_Type)})
 
 		End Sub
@@ -120,7 +120,7 @@ Namespace Schema
 					 Optional ByVal customKeyName As String = "")
 
 			Dim schem As New NetworkDevicePortType
-			Utilities.CreateForeignKey(p_dsNew, p_TableToRelate, schem.TableName, p_GUIDFieldToRelate, schem.Fn(Fields.GUID), DeleteRule, customKeyName, UpdateRule)
+			ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, schem.TableName, p_GUIDFieldToRelate, schem.Fn(Fields.GUID), DeleteRule, customKeyName, UpdateRule)
 
 		End Sub
 

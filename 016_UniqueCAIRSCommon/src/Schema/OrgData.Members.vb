@@ -7,5 +7,8 @@ Namespace Schema
     Partial Class OrgData
         Public Const TblName As String = "OrgData"
         Private m_DbFields As DBFieldCollection
+        ' The organization's own TCO column, named as the constant's name gives it; GetChanges
+        ' lists it as deleted since the TCO groups moved to OrgTCOAssoc.
+        Private Const TCOGuidDelField As String = "TCOGuid"
     End Class
 End Namespace

@@ -161,11 +161,11 @@ Partial Public Class OrgData
     End Sub
 #End Region
     ''' <summary>
-    ''' Helper that other tables use to add a foreign key to OrgData.GUID. Updates cascade unless
-    ''' the caller passes another rule.
+    ''' Helper that other tables use to add a foreign key to OrgData.GUID. Updates cascade and
+    ''' deletes take no action unless the caller passes another rule.
     ''' </summary>
     Friend Shared Sub RelateToOrganizationGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, _
-                                               ByVal p_FieldToRelate As String, ByVal DeleteRule As Rule, Optional ByVal UpdateRule As Rule = Rule.Cascade)
+                                               ByVal p_FieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.Cascade)
 
         Dim clsOrg As New OrgData
         CreateForeignKey(p_dsNew, p_TableToRelate, clsOrg.TableName, p_FieldToRelate, clsOrg.Fn(OrgData.Fields.GUID), DeleteRule, "", UpdateRule)

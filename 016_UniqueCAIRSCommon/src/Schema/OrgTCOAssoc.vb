@@ -117,6 +117,24 @@ Namespace Schema
 				Return Fn(Fields.TCOGUID)
 			End Get
 		End Property
+		''' <summary>
+		''' Through the organization interface the record column is the other side of the link, the TCO group.
+		''' </summary>
+		Public ReadOnly Property RecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsOrganizationAssociationSchema.RecordGuidFieldName
+			Get
+				Return Fn(Fields.TCOGUID)
+			End Get
+		End Property
+
+		''' <summary>
+		''' Through the TCO interface the record column is the organization.
+		''' </summary>
+		Private ReadOnly Property TCORecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsTCOAssociationSchema.RecordGuidFieldName
+			Get
+				Return Fn(Fields.OrgGUID)
+			End Get
+		End Property
+
 		Public ReadOnly Property VisibleToUser() As Boolean
 			Get
 				Return True

@@ -2,7 +2,7 @@ Imports Unique.Meta
 Imports Unique.Meta.DBSchema
 Imports Unique.Utilities
 Imports System.Data.SqlTypes
-Imports Unique.CAIRS.Common.View
+Imports Unique.CAIRS.Common.Schema.View
 Namespace Schema
 	Partial Public Class PhoneBookSearchCriteria
 		Implements IClsDatabaseSchema, IClsDataDefinition

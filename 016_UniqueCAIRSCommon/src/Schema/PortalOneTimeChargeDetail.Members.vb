@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PortalOneTimeChargeDetail
+            Public Const ViewNameShared As String = "PortalOneTimeChargeDetail"
+        End Class
+    End Class
+End Namespace

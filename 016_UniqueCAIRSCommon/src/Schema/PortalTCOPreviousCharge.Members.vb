@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PortalTCOPreviousCharge
+            Public Const ViewNameShared As String = "PortalTCOPreviousCharge"
+        End Class
+    End Class
+End Namespace

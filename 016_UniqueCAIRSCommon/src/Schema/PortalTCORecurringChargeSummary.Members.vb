@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PortalTCORecurringChargeSummary
+            Public Const ViewNameShared As String = "PortalTCORecurringChargeSummary"
+        End Class
+    End Class
+End Namespace

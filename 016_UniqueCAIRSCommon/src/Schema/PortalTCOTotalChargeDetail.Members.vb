@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PortalTCOTotalChargeDetail
+            Public Const ViewNameShared As String = "PortalTCOTotalChargeDetail"
+        End Class
+    End Class
+End Namespace

@@ -5,24 +5,28 @@
 
 Namespace Schema
     Partial Class Profile
+        Public Const TblName As String = "Profile"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class ProfileMenuAssociation
+        Public Const TblName As String = "ProfileMenuAssoc"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class ProfileActionAssociation
+        Public Const TblName As String = "ProfileActionAssoc"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class ProfileSiteAssociation
+        Public Const TblName As String = "ProfileSiteAssoc"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

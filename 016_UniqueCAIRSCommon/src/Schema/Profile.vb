@@ -47,7 +47,7 @@ Namespace Schema
 
 		Public Overloads ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
-				Return MyBase.TblName
+				Return TblName
 			End Get
 		End Property
 
@@ -162,9 +162,9 @@ Namespace Schema
 		''' <summary>
 		''' This is Shared so the association tables can point their foreign keys at Profile.GUID
 		''' without holding a Profile instance. A temporary Profile is created only to read the
-		''' table and field names. UpdateRule defaults to Cascade.
+		''' table and field names. UpdateRule defaults to Cascade, DeleteRule to None.
 		''' </summary>
-		Friend Shared Sub RelateToProfileGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, ByVal DeleteRule As Rule, Optional ByVal UpdateRule As Rule = Rule.Cascade)
+		Friend Shared Sub RelateToProfileGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.Cascade)
 			Dim prof As New Profile
 			CreateForeignKey(p_dsNew, p_TableToRelate, prof.TableName, p_FieldToRelate, prof.Fn(Profile.Fields.GUID), DeleteRule, "", UpdateRule)
 		End Sub
@@ -249,7 +249,7 @@ Namespace Schema
 
 		Public Overloads ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
-				Return MyBase.TblName
+				Return TblName
 			End Get
 		End Property
 
@@ -367,7 +367,7 @@ Namespace Schema
 
 		Public Overloads ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 			Get
-				Return MyBase.TblName
+				Return TblName
 			End Get
 		End Property
 
@@ -562,6 +562,24 @@ Namespace Schema
 		Public ReadOnly Property SiteGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.SiteGuidFieldName
 			Get
 				Return Fields.SiteGUID.ToString
+			End Get
+		End Property
+
+		''' <summary>
+		''' Through the profile interface the record field is the other side of the link, the site.
+		''' </summary>
+		Public ReadOnly Property RecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsProfileAssociationSchema.RecordGuidFieldName
+			Get
+				Return Fields.SiteGUID.ToString
+			End Get
+		End Property
+
+		''' <summary>
+		''' Through the site interface the record field is the profile.
+		''' </summary>
+		Private ReadOnly Property SiteRecordGuidFieldName() As String Implements Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.RecordGuidFieldName
+			Get
+				Return Fields.ProfileGUID.ToString
 			End Get
 		End Property
 

@@ -117,9 +117,9 @@ Partial Public Class SPMenuManagement
     ''' Builds a new list on every call. The single entry names Show_Toll_Tickets_Menu_Item, which
     ''' is not a member of Fields.
     ''' </summary>
-    Public Function GetChanges() As System.Collections.Generic.List(Of Global.Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
-        Dim changesList As New List(Of Global.Utility.ChangeSchemaItem)
-        changesList.Add(New Global.Utility.ChangeSchemaItem("Show_Toll_Tickets_Menu_Item", #2011-08-11#))
+    Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
+        Dim changesList As New List(Of Utility.ChangeSchemaItem)
+        changesList.Add(New Utility.ChangeSchemaItem("Show_Toll_Tickets_Menu_Item", #2011-08-11#))
         Return changesList
     End Function
 

@@ -148,8 +148,8 @@ Namespace Schema
 			''' <summary>
 			''' Connectivity is joined in the select text, so it is listed as a dependency.
 			''' </summary>
-			Public Function DependentViews() As System.Collections.Generic.List(Of APIBase.DBSchema.IClsDatabaseView) Implements IClsDependentViews.DependentViews
-				Dim lst As New List(Of APIBase.DBSchema.IClsDatabaseView)
+			Public Function DependentViews() As System.Collections.Generic.List(Of IClsDatabaseView) Implements IClsDependentViews.DependentViews
+				Dim lst As New List(Of IClsDatabaseView)
 				lst.Add(New View.Connectivity)
 				Return lst
 			End Function

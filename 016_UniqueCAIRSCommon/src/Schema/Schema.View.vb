@@ -394,10 +394,8 @@ Namespace Schema
 		''' GlobalSearchSet
 		''' </summary>
 		''' <remarks></remarks>
-		Public Class GlobalSearchSet
+		Partial Public Class GlobalSearchSet
 			Implements IClsDatabaseView
-
-			Const ViewNameShared As String = "GlobalSearchSet"
 
 			Public Sub New()
 			End Sub

@@ -25,6 +25,21 @@ Namespace Schema
         Public Sub New(ByVal relatedSchema As Type)
             Me.RelatedSchema = relatedSchema
         End Sub
+
+        ''' <summary>
+        ''' A field whose dropdown comes from another schema filtered by one of the record's own fields,
+        ''' as a building picked from BuildingSiteView by the record's SiteGUID.
+        ''' </summary>
+        Public Sub New(ByVal relatedSchema As Type, ByVal dropdownSchema As Type, ByVal filterFieldName As String, ByVal limitDropdownResults As Boolean)
+            Me.New(relatedSchema)
+            Me.DropdownSchema = dropdownSchema
+            Me.FilterFieldName = filterFieldName
+            Me.LimitDropdownResults = limitDropdownResults
+        End Sub
+
+        Public ReadOnly Property DropdownSchema As Type
+        Public ReadOnly Property FilterFieldName As String
+        Public ReadOnly Property LimitDropdownResults As Boolean
     End Class
 
     ''' <summary>Whether a view's field names are set up from the members of its Fields enum.</summary>

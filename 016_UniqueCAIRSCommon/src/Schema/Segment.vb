@@ -22,7 +22,7 @@ Partial Public Class Segment
     ''' "Description" now go by Segment_Number and Segment_Description. The new names come from
     ''' Fields.ToString, so they must match the members added in GetFields.
     ''' </summary>
-    Public Function GetChanges() As System.Collections.Generic.List(Of ChangeSchemaItem) Implements IClsChangedSchema.GetChanges, IClsChangedSchema.GetChanges
+    Public Function GetChanges() As System.Collections.Generic.List(Of ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
         Dim cc As New List(Of ChangeSchemaItem)
         cc.Add(ChangeSchemaItem.DeletedField("BillingAccountGUID", New Date(2011, 12, 9)))
         cc.Add(ChangeSchemaItem.RenamedField("Number", Fields.Segment_Number.ToString, New Date(2022, 4, 14)))

@@ -130,7 +130,7 @@ Namespace Schema
             Return Fn(WhichField, True) & "=" & Value
         End Function
 
-        Friend Shared Sub RelateToServiceProviderGUID(p_dsNew As DataSet, p_TableToRelate As String, p_ServiceProviderGUIDFieldToRelate As String, DeleteRule As System.Data.Rule, UpdateRule As System.Data.Rule)
+        Friend Shared Sub RelateToServiceProviderGUID(p_dsNew As DataSet, p_TableToRelate As String, p_ServiceProviderGUIDFieldToRelate As String, Optional DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional UpdateRule As System.Data.Rule = System.Data.Rule.None)
             ' The method is Shared, so it makes a throwaway instance only to read the table name
             ' and the GUID column name.
             Dim TempSP As New Schema.ServiceProvider

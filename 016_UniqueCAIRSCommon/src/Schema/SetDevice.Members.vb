@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SetDevice
+            Public Const ViewNameShared As String = "SetDevice"
+        End Class
+    End Class
+End Namespace

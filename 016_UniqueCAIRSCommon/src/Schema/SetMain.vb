@@ -96,7 +96,7 @@ Partial Public Class SetMain
         m_DbFields.Add(New DBField(TableName, Fields.Set_Device_Identifier.ToString, True, GetType(System.String), 100, DbFieldDefault.CurrentGUID, , , , Nothing))
         ' The switch list is filtered by this record's SiteGUID, so it only narrows once a site is
         ' set.
-        Dim relJoinToSwitchBySite As DBField.SchemaRelationshipFilter = New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, Fn(Fields.SiteGUID))
+        Dim relJoinToSwitchBySite As DBField.SchemaRelationshipFilter = New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, Fn(Fields.SiteGUID))
         relJoinToSwitchBySite.SecondarySchemaRelationship = Switch.GUIDRelationship
         Dim SchemaSwitch As New DBField(TableName, Fields.SwitchGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList, SwitchListBySite.GUIDRelationship, , ,
                                         "Identifies the Switch.", , , , relJoinToSwitchBySite)
@@ -107,19 +107,19 @@ Partial Public Class SetMain
                                    SubscriberMain.GUIDRelationship, , , "Identifies the subscriber responsible for the selected set.", , New DropdownSubscriber))
         m_DbFields.Add(New DBField(TableName, Fields.TCOGuid.ToString, False, GetType(System.Guid), , , , , , "Identifies the TCO responsible for the selected set."))
         ' Set templates are filtered by this record's SwitchGUID.
-        Dim relToSetType As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, Fn(Fields.SwitchGUID))
+        Dim relToSetType As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, Fn(Fields.SwitchGUID))
         relToSetType.SecondarySchemaRelationship = SetTemplate.GUIDRelationShip
         m_DbFields.Add(New DBField(TableName, Fields.SetTemplateGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList, SetTemplate.GUIDRelationShip, , , "Identifies the Set Template.",
                                    , , , relToSetType))
         ' Set types are filtered by SwitchGUID, and the related list shows Set_Type_Name.
-        Dim relToSetTypeBySwBasedOnSwitch As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, Fn(Fields.SwitchGUID))
+        Dim relToSetTypeBySwBasedOnSwitch As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, Fn(Fields.SwitchGUID))
         relToSetTypeBySwBasedOnSwitch.SecondarySchemaRelationship = SetType.GUIDRelationship("Set_Type_Name")
         m_DbFields.Add(New DBField(TableName, Fields.SetTypeGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList, View.SetTypeBySwitchGUID.GUIDRelationship, , , "Identifies the Set Type.",
                                    , , , relToSetTypeBySwBasedOnSwitch))
 
-        ' EqualsAll ties the port list to both SiteGUID and SwitchGUID, so a port choice depends
+        ' AllFieldsRequired ties the port list to both SiteGUID and SwitchGUID, so a port choice depends
         ' on both being set.
-        Dim relToPortDetail As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.EqualsAll, Fn(Fields.SiteGUID), Fn(Fields.SwitchGUID))
+        Dim relToPortDetail As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsRequired, Fn(Fields.SiteGUID), Fn(Fields.SwitchGUID))
         relToPortDetail.SecondarySchemaRelationship = PortDetail.GUIDRelationship
         Dim field As New DBField(TableName, Fields.PortGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList,
                                                       View.PortBySiteAndSwitch.GUIDRelationship, , , "Identifies the Port.",
@@ -130,7 +130,7 @@ Partial Public Class SetMain
 
         m_DbFields.Add(New DBField(TableName, Fields.PortDescription.ToString(), False, GetType(String), 100, , , , , "Old Port ID"))
         '1/14/09 - All features are currently set with the same guid, so the new feature map entry with the switch guid should be found with the guid of any of the old feature map entries.
-        Dim relToFKM As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, New List(Of DBField.FilterField) From {
+        Dim relToFKM As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, New List(Of DBField.FilterField) From {
             New DBField.FilterField With {.EditFieldName = Fn(Fields.SwitchGUID), .DropdownFieldName = FeatureKeyMap.Fields.RelatedSwitchGUID.ToString}})
         relToFKM.SecondarySchemaRelationship = FeatureKeyMap.GUIDRelationShip
         ' The filter pairs this record's SwitchGUID with the map's RelatedSwitchGUID column,
@@ -879,7 +879,7 @@ Partial Public Class SetMain
             End If
 
             'first time, the switch type for the new switch is in the dictionary
-            If intSwitchType = SwitchType.General AndAlso dropArgs.ModelState.HashTable.Contains("SwitchType") Then
+            If intSwitchType = SwitchType.Unknown AndAlso dropArgs.ModelState.HashTable.Contains("SwitchType") Then
                 intSwitchType = CType(dropArgs.ModelState.HashTable("SwitchType"), SwitchType)
 
             End If
@@ -968,7 +968,7 @@ Partial Public Class SetMain
             ' With no switch at all, the list falls back to set types whose switch type is
             ' General, and Switch is not queried.
             If SearchGuid = Guid.Empty Then
-                switchTypeCurrent = SwitchType.General
+                switchTypeCurrent = SwitchType.Unknown
             Else
                 '***************************
                 'do search and get current switch type
@@ -986,7 +986,7 @@ Partial Public Class SetMain
                     switchTypeCurrent = CType(SwitchTable.Rows(0)(Switch.Fields.Switch_Type.ToString), SwitchType)
                 End If
                 'first time, the switch type for the new switch is in the dictionary
-                If switchTypeCurrent = SwitchType.General AndAlso dropArgs.ModelState.HashTable.Contains("SwitchType") Then
+                If switchTypeCurrent = SwitchType.Unknown AndAlso dropArgs.ModelState.HashTable.Contains("SwitchType") Then
                     switchTypeCurrent = CType(dropArgs.ModelState.HashTable("SwitchType"), SwitchType)
                 End If
             End If
@@ -1014,6 +1014,9 @@ Partial Public Class SetMain
 
     End Class
     Private Class SiteDropDownManger : Inherits DropdownManagerClass
+
+        ' The model-state key the speed dial group screen sets.
+        Private Const FilterForSpeedDial As String = "FilterForSpeedDial"
 
         Public Sub New()
             m_hasCustomDropdown = True

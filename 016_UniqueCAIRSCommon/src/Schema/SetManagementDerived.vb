@@ -37,7 +37,7 @@ Public Class SetManagementDerived
         ''' "DisplayDeviceProperties_2_5". MultiLineHuntPrimary adds "_1", giving
         ''' "DisplayDeviceProperties_2_5_1".
         ''' </summary>
-        Public Function DisplayKeyName(switchType As SwitchType, setType As SetType.CategoryType, configType As ConfigurationType) As String
+        Public Function DisplayKeyName(switchType As DTO.Table.Switch.SwitchType, setType As SetType.CategoryType, configType As ConfigurationType) As String
             Dim valueKey As String
 
             If configType = ConfigurationType.ConfiguredSet Then
@@ -79,7 +79,7 @@ Public Class SetManagementDerived
         ''' Uses the same key scheme as DeviceProperties.DisplayKeyName but with the
         ''' DisplayButtonProperties root, so button and device layouts never share a key.
         ''' </summary>
-        Public Function DisplayKeyName(switchType As SwitchType, setType As SetType.CategoryType, configType As ConfigurationType) As String
+        Public Function DisplayKeyName(switchType As DTO.Table.Switch.SwitchType, setType As SetType.CategoryType, configType As ConfigurationType) As String
             Dim valueKey As String
 
             If configType = ConfigurationType.ConfiguredSet Then

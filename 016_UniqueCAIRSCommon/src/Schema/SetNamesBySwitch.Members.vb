@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SetNamesBySwitch
+            Public Const ViewNameShared As String = "SetNamesBySwitch"
+        End Class
+    End Class
+End Namespace

@@ -60,9 +60,9 @@ Partial Public Class SetTemplate
         'Switch FKM Filters
         commonFilterFields.Add(New DBField.FilterField With {.EditFieldName = Fn(SetTemplate.Fields.SwitchGUID), .DropdownFieldName = FeatureKeyMap.Fields.RelatedSwitchGUID.ToString})
 
-        ' An ftIn filter pairs this row's SwitchGUID with FeatureKeyMap.RelatedSwitchGUID, so
+        ' The filter pairs this row's SwitchGUID with FeatureKeyMap.RelatedSwitchGUID, so
         ' FkmGUID choices are limited to key maps for the template's switch.
-        Dim FKMFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.ftIn, commonFilterFields)
+        Dim FKMFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, commonFilterFields)
         FKMFilter.SecondarySchemaRelationship = FeatureKeyMap.GUIDRelationShip
 
         ' The lookup comes from the FeatureKeyMapBySwitch view. The filter's secondary

@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SetTypeBySwitchGUID
+            Public Const ViewNameShared As String = "SetTypeBySwitchGUID"
+        End Class
+    End Class
+End Namespace

@@ -98,8 +98,8 @@ Partial Public Class SetType
 
 #Region " Relation Constraints "
     ''' <summary>
-    ''' Self-referencing key from Base_Set_Type to GUID. No rules are passed, so ADOMod's defaults
-    ''' apply.
+    ''' Self-referencing key from Base_Set_Type to GUID. Both rules are None, as in
+    ''' RelateToSetTypeGuid's defaults.
     ''' </summary>
     Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
@@ -111,7 +111,7 @@ Partial Public Class SetType
         ' Revisions:    Date            By      Reason
         '               July 16,2004
         '-----------------------------------------------------------------------------------------------
-        ADOMod.CreateForeignKey(dsNew, TableName, TableName, Fn(Fields.Base_Set_Type), Fn(Fields.GUID))
+        ADOMod.CreateForeignKey(dsNew, TableName, TableName, Fn(Fields.Base_Set_Type), Fn(Fields.GUID), System.Data.Rule.None, , System.Data.Rule.None)
 
     End Sub
 #End Region
@@ -217,6 +217,30 @@ Partial Public Class SetType
             Return "Identifies Set Types and Provides Set Type Categories."
         End Get
     End Property
+
+    ''' <summary>
+    ''' The stored Set_Category codes; the same values as Unique.DTO.Table.SetType.CategoryType.
+    ''' </summary>
+    Public Enum CategoryType As Byte
+        Analog = 0
+        Digital = 1
+        ISDN = 2
+        IP = 3
+        ISDNMultiLine = 4
+        AnalogEquipmentLine = 5
+        AnalogSIP = 6
+    End Enum
+
+    ''' <summary>
+    ''' The stored Set_Manufacturer codes; the same values as Unique.DTO.Table.SetType.SetManufacturer.
+    ''' </summary>
+    Public Enum SetManufacturer As Byte
+        NSN = 0
+        Avaya = 1
+        Nortel = 2
+        Lucent = 3
+        Cisco = 4
+    End Enum
 
 #Region "Dropdown Managers"
     Public Shared Function DropdownManagerForSetCategory() As Unique.Utilities.DBField.DropdownManagerClass

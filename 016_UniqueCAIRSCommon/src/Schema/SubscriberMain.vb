@@ -392,6 +392,8 @@ Namespace Schema
             System
             Subscriber
             Notification
+            Unofficial = 0
+            Official = 1
         End Enum
 
         Public Shared Function DropdownManagerForAccountType() As DBField.DropdownManagerClass

@@ -83,7 +83,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.NewGuid, , , , Nothing))
             m_DbFields.Add(New DBField(TableName, Fields.Switch_Name.ToString, True, GetType(String), 25, , , , , "Provides the Switch Name."))
             ' Restricts the software load relationship to the Switch_Type name only.
-            Dim switchFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.PermitNamesOnly,
+            Dim switchFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent,
                 {
                     Fields.Switch_Type.ToString
                 })
@@ -301,7 +301,7 @@ Namespace Schema
                 ' each column gets its own table name.
                 Dim dropdownTableName As String = Display.Properties.DropDownTableName(dropArgs.DataColumnForDropdown.ColumnName)
                 Dim definition = New DropdownTableStandard(dropdownTableName, GetType(String))
-                Dim dt = Utility.GetDataTableFromSchema(definition)
+                Dim dt = Helpers.Utility.GetDataTableFromSchema(definition)
                 Dim args = Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists
                 ' Sorting by Switch_Name lists the switches alphabetically in the dropdown.
                 Dim sortOnceFK As New Root.DAOCore.DAODataCommand.SortItem(Switch.Fields.Switch_Name.ToString())
@@ -314,7 +314,7 @@ Namespace Schema
                 args.SearchGroup.Items.Add(New Utilities.Search.Item(Switch.Fields.Switch_Type.ToString(), "=",
                         DTO.Table.Switch.SwitchType.Sonus_AS5400, DbType.Byte))
                 args.SearchGroup.Items.Add(New Utilities.Search.Item(Switch.Fields.Switch_Type.ToString(), "=",
-                        DTO.Table.Switch.SwitchType.Cisco_UnifiedCM, DbType.Byte))
+                        DTO.Table.Switch.SwitchType.Unified_Communications_Manager, DbType.Byte))
                 ' When no switch has one of these types, the loop adds nothing and the empty table
                 ' keeps its schema.
                 Dim results = Root.DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.Switch.DTOBasic).List(args)

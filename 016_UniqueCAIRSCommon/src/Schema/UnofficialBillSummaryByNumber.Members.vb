@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class UnofficialBillSummaryByNumber
+            Public Const ViewNameShared As String = "UnofficialBillSummaryByNumber"
+        End Class
+    End Class
+End Namespace

@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class UnofficialBillSummaryBySubscriber
+            Public Const ViewNameShared As String = "UnofficialBillSummaryBySubscriber"
+        End Class
+    End Class
+End Namespace

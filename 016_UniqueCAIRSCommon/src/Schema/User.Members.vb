@@ -7,5 +7,8 @@ Namespace Schema
     Partial Class User
         Public Const TblName As String = "User_Main"
         Private m_DbFields As DBFieldCollection
+        ' Length of User_Name and Operator_Number; UserLookup, the lookup copy of the user names,
+        ' gives User_Name 255.
+        Private Const LengthOfUserName As Integer = 255
     End Class
 End Namespace

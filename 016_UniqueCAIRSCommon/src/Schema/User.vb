@@ -135,15 +135,15 @@ Namespace Schema
             Return m_DbFields
         End Function
         Public Shared Function GetUCENotificationDropdownManager() As DBField.DropdownManagerClass
-            Dim output = New DBField.EnumDropdownManagerClass(Of UCENotificationType)
-            Dim customDropdown = New Generic.Dictionary(Of UCENotificationType, String)
+            Dim output = New DBField.EnumDropdownManagerClass(Of DTO.Table.User.UCENotificationType)
+            Dim customDropdown = New Generic.Dictionary(Of DTO.Table.User.UCENotificationType, String)
 
             ' These texts replace the enum names in the dropdown. Dictionary.Add throws if the
             ' same member is added twice.
-            customDropdown.Add(UCENotificationType.Never, "Don't notifiy of any events")
-            customDropdown.Add(UCENotificationType.All, "Notify all events (This is only recommended when you are troubleshooting UCE from cairs.net UCE Monitor")
-            customDropdown.Add(UCENotificationType.ErrorOrCritical, "Notify error and critical events from UCE")
-            customDropdown.Add(UCENotificationType.DownOrStopped, "Only notify when UCE is down or not collecting calls")
+            customDropdown.Add(DTO.Table.User.UCENotificationType.None, "Don't notifiy of any events")
+            customDropdown.Add(DTO.Table.User.UCENotificationType.Debug, "Notify all events (This is only recommended when you are troubleshooting UCE from cairs.net UCE Monitor")
+            customDropdown.Add(DTO.Table.User.UCENotificationType.Errors, "Notify error and critical events from UCE")
+            customDropdown.Add(DTO.Table.User.UCENotificationType.Critical, "Only notify when UCE is down or not collecting calls")
 
             output.Descriptions = customDropdown
 

@@ -167,7 +167,7 @@ Public Class UserLogin
 
 #End Region
 
-    Public Overrides ReadOnly Property VisibleToUser As Boolean
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return False
         End Get

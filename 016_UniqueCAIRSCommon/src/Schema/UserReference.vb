@@ -144,7 +144,7 @@ Public Class UserReference
         End Get
     End Property
 
-    Public Overrides ReadOnly Property VisibleToUser As Boolean
+    Public ReadOnly Property VisibleToUser As Boolean
         Get
             Return True
         End Get

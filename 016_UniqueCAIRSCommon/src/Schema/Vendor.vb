@@ -154,7 +154,7 @@ Namespace Schema
         ''' Links p_VendorGUIDFieldToRelate in p_TableToRelate to Vendor.GUID with the given delete
         ''' and update rules. Both tables must already be in p_dsNew.
         ''' </summary>
-        Friend Shared Sub RelateToVendorGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_VendorGUIDFieldToRelate As String, ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)
+        Friend Shared Sub RelateToVendorGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_VendorGUIDFieldToRelate As String, Optional ByVal DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional ByVal UpdateRule As System.Data.Rule = System.Data.Rule.None)
             ' TableName and Fn are instance members, so a Shared method needs a throwaway instance
             ' to reach them.
             Dim objOtherTable As New Vendor

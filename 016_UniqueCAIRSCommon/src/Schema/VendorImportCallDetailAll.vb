@@ -9,7 +9,7 @@ Namespace Schema
         ''' A view that combines imported call data from both
         ''' unbilled and billed vendor invoices.
         ''' </summary>
-        Partial Public Class VendorImportCallDetailAll : Inherits Unique.CoreMeta.IClsDatabaseView
+        Partial Public Class VendorImportCallDetailAll : Implements IClsDatabaseView
             Implements Unique.Utilities.IClsDataDefinition
 
             ''' <summary>

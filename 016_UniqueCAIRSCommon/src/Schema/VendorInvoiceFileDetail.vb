@@ -145,37 +145,6 @@ Partial Public Class View
         End Sub
 
         '---------------------------------------------------------------------------------------------------------------------------------
-        Private Function GetFields_Unbilled() As DBFieldCollection
-
-            Dim schema As New UnbilledSchema
-
-            Dim dbFields As New DBFieldCollection
-
-            dbFields.Add(schema.Invoice(VendorInvoice.Fields.GUID), Fields.GUID.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.GUID), Fields.VendorInvoiceImportFileGUID.ToString())
-            dbFields.Add(schema.Invoice(VendorInvoice.Fields.Invoice_Number), Fields.Invoice_Number.ToString())
-            dbFields.Add(schema.Invoice(VendorInvoice.Fields.Invoice_Date), Fields.Invoice_Date.ToString())
-            ' Unbilled invoices have no billing run. A NULL typed DateTime keeps this column
-            ' aligned with the run creation date of the billed half.
-            dbFields.Add(New DBField(String.Empty, "NULL", Fields.Billing_Run_Creation_Date.ToString(), GetType(System.DateTime)))
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Local_File_Path), Fields.Local_File_Path.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.File_Name), Fields.File_Name.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Template_Name), Fields.Template_Name.ToString())
-
-            ' The status is computed once, when the query text is built, and embedded as a
-            ' literal. Every unbilled row carries the same value.
-            dbFields.Add(New DBField(String.Empty, TranslateStatus(abandoned:=False, billed:=False, checked:=True, ignore:=False, imported:=True, posted:=True, vetted:=True).ToString(), Fields.Status.ToString, GetType(Byte)))
-
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Record_Upload_Count), Fields.Record_Upload_Count.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Record_Import_Count), Fields.Record_Import_Count.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Import_Fail_Count), Fields.Import_Fail_Count.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Estimated_Total_Cost), Fields.Estimated_Total_Cost.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Estimated_Foreign_Currency_Total_Cost), Fields.Estimated_Foreign_Currency_Total_Cost.ToString())
-            dbFields.Add(schema.File(VendorInvoiceImportFile.Fields.Import_Date), Fields.Import_Date.ToString())
-
-            Return dbFields
-        End Function
-
         '---------------------------------------------------------------------------------------------------------------------------------
         Private Sub CreateSelectFromUnbilled(str As System.Text.StringBuilder, databaseType As DBField.EnumDBType)
 

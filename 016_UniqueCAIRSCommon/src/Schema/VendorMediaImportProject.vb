@@ -77,7 +77,7 @@ Namespace Schema
           End Property
 
           Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
-               Utilities.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
+               ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
           End Sub
           Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
                ' Rule.None for both delete and update, so changes to a vendor are not carried down

@@ -50,8 +50,8 @@ Namespace Schema
                ' Allows only one translation per imported call type name within a template. The
                ' same name may appear again under another template. Several names may map to the
                ' same CallTypeGUID, because that column is not part of this constraint.
-               Utilities.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.VendorMediaImportTemplateGUID), Fn(Fields.Imported_Call_Type))
-               Utilities.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
+               ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.VendorMediaImportTemplateGUID), Fn(Fields.Imported_Call_Type))
+               ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
           End Sub
 
           Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints

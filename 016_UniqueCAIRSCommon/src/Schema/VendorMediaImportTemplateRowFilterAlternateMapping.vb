@@ -83,8 +83,8 @@ Namespace Schema
 
           Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
                ' Allows at most one alternate mapping per template column within a row filter.
-               Utilities.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.VendorMediaImportTemplateRowFilterGUID), Fn(Fields.VendorMediaImportTemplateColumnGUID))
-               Utilities.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
+               ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.VendorMediaImportTemplateRowFilterGUID), Fn(Fields.VendorMediaImportTemplateColumnGUID))
+               ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID))
           End Sub
 
           Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints

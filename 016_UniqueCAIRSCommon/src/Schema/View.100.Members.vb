@@ -6,7 +6,11 @@
 Namespace Schema
     Partial Class View
         Partial Class TerminalAppearanceUsage
-            Public Const ViewNameShared As String = "TerminalAppearanceUsage"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "TerminalAppearanceUsage"
+                End Get
+            End Property
         End Class
     End Class
 End Namespace
@@ -14,7 +18,11 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class TerminalConnectionList
-            Public Const ViewNameShared As String = "TerminalConnectionList"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "TerminalConnectionList"
+                End Get
+            End Property
         End Class
     End Class
 End Namespace
@@ -22,7 +30,11 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class TerminalFrameList
-            Public Const ViewNameShared As String = "TerminalFrameList"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "TerminalFrameList"
+                End Get
+            End Property
         End Class
     End Class
 End Namespace
@@ -30,7 +42,11 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class TerminalFrameUsage
-            Public Const ViewNameShared As String = "TerminalFrameUsage"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "TerminalFrameUsage"
+                End Get
+            End Property
         End Class
     End Class
 End Namespace

@@ -110,11 +110,6 @@ Partial Public Class View
             End Get
         End Property
 
-        Public ReadOnly Property ViewName As String
-            Get
-                Return ViewNameShared
-            End Get
-        End Property
     End Class
 #End Region
 #End Region

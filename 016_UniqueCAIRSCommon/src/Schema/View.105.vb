@@ -10,24 +10,6 @@ Partial Public Class View
         Implements IClsDatabaseView
         Implements IClsDataDefinition
 
-        Private Function GetFields() As DBFieldCollection
-            ' Two definitions for the table are defined and initialized here to keep the field definitions in sync
-            ' with the main field definitions table -shared.
-
-            Dim tWorkOrderActivity As New WorkOrderActivity
-            Dim tWorkOrderWorkCenterAssoc As New WorkOrderWorkCenterAssoc
-            Dim tWorkCenter As New WorkCenter
-
-            ' Each call replaces the cached collection with a fresh one.
-            m_DbFields = New DBFieldCollection
-
-            m_DbFields.Add(New DBField(tWorkOrderActivity.TableName, tWorkOrderActivity.Fn(WorkOrderActivity.Fields.OrderWorkCenterGUID), WorkOrderCenterName.Fields.OrderWorkCenterGUID.ToString, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(tWorkCenter.TableName, tWorkCenter.Fn(WorkCenter.Fields.Work_Center_Name), Fields.Work_Center_Name.ToString, GetType(String)))
-
-            Return m_DbFields
-
-        End Function
-
         Public ReadOnly Property ViewFieldItem(ByVal whichField As View.WorkOrderCenterName.Fields) As DBField
             Get
                 ' ViewFields fills the cache when it is empty, so this works before any other
@@ -58,7 +40,7 @@ Partial Public Class View
 
 #Region "Metadata Stuff (draft for now)"
 
-        Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 
             Dim p As New Meta.DBSchema.MetaSchemaProperties
 
@@ -74,7 +56,7 @@ Partial Public Class View
         ''' <summary>
         ''' The text is rebuilt on each read. Only the field part depends on databaseType.
         ''' </summary>
-        Public Overrides ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
                 ' Two definitions for the table are defined and initialized here to keep the field definitions in sync
                 ' with the main field definitions table -shared.
@@ -148,7 +130,7 @@ Partial Public Class View
             End Get
         End Property
 
-        Public Overrides ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
+        Public ReadOnly Property ViewFields() As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Fields are built once on first use and cached. GetFields also assigns m_DbFields
                 ' itself.
@@ -270,7 +252,7 @@ Partial Public Class View
 
 #Region "Metadata Stuff (draft for now)"
 
-        Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
+        Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
 
             Dim p As New Meta.DBSchema.MetaSchemaProperties
 

@@ -1363,15 +1363,6 @@ Partial Public Class View
 
 #Region " Query Schema "
 
-      ''' <summary>
-      ''' Funded programs joined to aggregates and runs through BillingFundedProgramAccountAssoc.
-      ''' </summary>
-      Private Class QuerySchema
-        Public billingFundedProgram As New BillingFundedProgram
-        Public billingPeriodAggregate As New BillingPeriodAggregate
-        Public billingPeriodRun As New BillingPeriodRun
-        Public Assoc As New BillingFundedProgramAccountAssoc
-      End Class
 
 #End Region
 
@@ -1381,10 +1372,6 @@ Partial Public Class View
         Implements IClsDatabaseView
 
 #Region " View Schema "
-      Private Class ViewSchema
-        Public CallRecord As New CallRecord
-        Public VendorInvoiceImportFile As New VendorInvoiceImportFile
-      End Class
 
 #End Region
 
@@ -1394,14 +1381,6 @@ Partial Public Class View
         Implements IClsDatabaseView
 
 #Region " View Schema "
-      Private Class ViewSchema
-        ''' <summary>
-        ''' CallCharge is a VendorInvoiceImportedCharge, totaled per import file.
-        ''' </summary>
-        Public CallCharge As New VendorInvoiceImportedCharge
-        Public VendorInvoiceImportFile As New VendorInvoiceImportFile
-
-      End Class
 
 #End Region
 

@@ -1123,7 +1123,7 @@ Partial Public Class View
         ''' resolve through the owning WorkProjectRMPendingApproval instance rather than through the
         ''' base class.
         ''' </summary>
-        Private Class RMPendingApprovalFields
+        Partial Friend Class RMPendingApprovalFields
             Inherits WorkProjectPendingApprovalFields
 
             ''' <summary>
@@ -1464,7 +1464,7 @@ Partial Public Class View
 
         ''' <summary>
         ''' Twenty members. Three of them are passed on in the constructor; the rest are used as
-        ''' declared. ERLBuildingTableAltName is Private and fixed at "ERLBuilding".
+        ''' declared. ERLBuildingTableAltName is Friend and fixed at "ERLBuilding".
         ''' </summary>
         Private Class QuerySchema
 
@@ -1587,7 +1587,7 @@ Partial Public Class View
             ''' Alt table string for ERL Building join
             ''' </summary>
             ''' <remarks></remarks>
-            Private ERLBuildingTableAltName As String = "ERLBuilding"
+            Friend ERLBuildingTableAltName As String = "ERLBuilding"
 
             ''' <summary>
             ''' Dummy field to provide reference throughout dependent views
@@ -1687,7 +1687,7 @@ Partial Public Class View
 #Region "Category Schema Definition"
 
         ''' <summary>
-        ''' Seventeen members plus the Private ERLBuildingTableAltName string. The constructor is
+        ''' Seventeen members plus the Friend ERLBuildingTableAltName string. The constructor is
         ''' placed last but still runs after all initializers.
         ''' </summary>
         Private Class QuerySchema
@@ -1808,7 +1808,7 @@ Partial Public Class View
             ''' Alt table string for ERL Building join
             ''' </summary>
             ''' <remarks></remarks>
-            Private ERLBuildingTableAltName As String = "ERLBuilding"
+            Friend ERLBuildingTableAltName As String = "ERLBuilding"
 
             Public Sub New()
 

@@ -607,18 +607,14 @@ Partial Public Class View
 
 #Region "Table/View Definitions"
 
-        Private Class ViewSchema
+        Private Partial Class ViewSchema
 
             ''' <summary>
             ''' The names of custom fields in this view. Each property returns a fixed column name
             ''' rather than one built from a schema field, so renaming a column means changing the
             ''' string here.
             ''' </summary>
-            Public Class CustomFieldDefClass
-                Public Sub New(sch As ViewSchema)
-
-                End Sub
-
+            Partial Public Class CustomFieldDefClass
                 Public ReadOnly Property TotalAdjustmentCredit As String
                     Get
                         Return "Total_Adjustment_Credit"

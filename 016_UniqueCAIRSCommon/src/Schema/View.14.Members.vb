@@ -34,3 +34,35 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardDirectoryCALTETIXSetList
+            Public Const ViewNameShared As String = "StandardDirectoryCALTETIXSetList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class StandardReportList
+            Public Const ViewNameShared As String = "StandardReportList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SystemMetadataFileHistory
+            Public Const ViewNameShared As String = "SystemMetadataFileHistory"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SystemMetadataMenuReportConfiguration
+            Public Const ViewNameShared As String = "SystemMetadataMenuReportConfiguration"
+        End Class
+    End Class
+End Namespace

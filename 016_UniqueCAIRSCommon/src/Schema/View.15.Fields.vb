@@ -38,3 +38,26 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SchemaPortalConfigurationPackageRelatedServices
+            Public Enum Fields
+                GUID
+                PackageGUID
+                Sort_Position
+                Package_Name
+                Vendor_Name
+                Equipment_Or_Service_Type
+                Equipment_or_Service_Name
+                Part_Name
+                Recurring_Cost
+                ES_Misc_1
+                ES_Misc_2
+                ES_Misc_3
+                ES_Misc_4
+                ES_Misc_5
+            End Enum
+        End Class
+    End Class
+End Namespace

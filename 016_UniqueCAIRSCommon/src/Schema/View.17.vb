@@ -42,11 +42,11 @@ Partial Public Class View
 
 
     ''' <summary>
-    ''' The function name doubles as the return variable, so the base meta properties are returned
+    ''' The function name doubles as the return variable, so new meta properties are returned
     ''' with the Switch action class added.
     ''' </summary>
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      GetMetaProperties = MyBase.GetMetaProperties()
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
 
@@ -56,7 +56,7 @@ Partial Public Class View
     ''' its switch is linked to. A switch linked to two sites yields two rows per group, and groups
     ''' on a switch with no site link do not appear at all.
     ''' </summary>
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+    ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim callPickupGroup As New CallPickUpGroup
         Dim switchSiteAssoc As New SwitchSiteAssociation
@@ -113,7 +113,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         ' The field list is built once and cached in m_DbFields. Later calls return the same
         ' collection.
@@ -188,8 +188,8 @@ Partial Public Class View
     Implements IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      GetMetaProperties = MyBase.GetMetaProperties()
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
 
@@ -222,7 +222,7 @@ Partial Public Class View
     ''' Sets are only listed if they have a button with a directory line and a number plan listing,
     ''' and if they have a site. Those joins are inner.
     ''' </summary>
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+    ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim sbSQL As New StringBuilder(1024)
         Dim schema As New QuerySchema
@@ -263,7 +263,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -305,8 +305,8 @@ Partial Public Class View
     Implements IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      GetMetaProperties = MyBase.GetMetaProperties()
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
 
@@ -341,7 +341,7 @@ Partial Public Class View
     ''' members still gives one row with empty member, button, number, set, site and port columns. A
     ''' group whose SwitchGUID has no Switch row is dropped.
     ''' </summary>
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+    ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim sbSQL As New StringBuilder(1024)
         Dim schema As New QuerySchema
@@ -379,7 +379,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then m_DbFields = GetFields()
         Return m_DbFields
@@ -422,8 +422,8 @@ Partial Public Class View
     Implements IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      GetMetaProperties = MyBase.GetMetaProperties()
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
 
@@ -445,7 +445,7 @@ Partial Public Class View
       End Get
     End Property
 
-    Overrides ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
+    ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
       Get
         Dim schemaPrincipal As New TDMToVoipProjectMain
         Dim schemaSecondary As New TDMToVoipAssociationMain
@@ -472,7 +472,7 @@ Partial Public Class View
     End Property
 
 
-    Public Overrides ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
+    Public ReadOnly Property ViewFields As DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
       Get
         If m_DbFields Is Nothing Then
           m_DbFields = GetFields()
@@ -535,8 +535,8 @@ Partial Public Class View
     Implements IClsDatabaseView
     Implements IClsDataDefinition
 
-    Public Overrides Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      GetMetaProperties = MyBase.GetMetaProperties()
+    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      GetMetaProperties = New Meta.DBSchema.MetaSchemaProperties
       GetMetaProperties.ActionClass.Add("Switch")
     End Function
 

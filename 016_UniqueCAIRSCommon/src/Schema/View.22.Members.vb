@@ -33,6 +33,18 @@ Namespace Schema
         Partial Class BillingPeriodFV50ByFunded
             Public Const ViewNameShared As String = "BillingPeriodFV50ByFunded"
             Private m_DbFields As DBFieldCollection
+
+            ' The report table this view totals, as BillingPeriodReportBase asks of its classes.
+            Public Overrides ReadOnly Property TableName As String
+                Get
+                    Return BillingPeriodFV50.TblName
+                End Get
+            End Property
+            Public Overrides ReadOnly Property ReportName As String
+                Get
+                    Return "FV50"
+                End Get
+            End Property
         End Class
     End Class
 End Namespace
@@ -41,6 +53,34 @@ Namespace Schema
     Partial Class View
         Partial Class BillingPeriodFB60ByFunded
             Public Const ViewNameShared As String = "BillingPeriodFB60ByFunded"
+            Private m_DbFields As DBFieldCollection
+
+            ' The report table this view totals, as BillingPeriodReportBase asks of its classes.
+            Public Overrides ReadOnly Property TableName As String
+                Get
+                    Return BillingPeriodFB60.TblName
+                End Get
+            End Property
+            Public Overrides ReadOnly Property ReportName As String
+                Get
+                    Return "FB60"
+                End Get
+            End Property
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingRunVendorCallNumberChargeTotalsAggregate
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingRunVendorCallTotalsAggregate
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

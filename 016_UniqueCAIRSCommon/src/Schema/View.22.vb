@@ -509,7 +509,6 @@ Namespace Schema
         ''' </summary>
         <MetaView(ObjectClass.BillingAccount, ObjectClass.BillingCustomerCode)>
         Public Class BillingPeriodCustomerCodeEmailStatus
-            Inherits Schema.View.BillingPeriodCustomerCodeView
             Implements IClsDatabaseView, IClsDataDefinition
 
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties

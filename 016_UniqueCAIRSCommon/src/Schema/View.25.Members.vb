@@ -8,6 +8,15 @@ Namespace Schema
         Partial Class CustomerCodeAccountOutstandingBalanceByNumberAndFiscalYear
             Public Const ViewNameShared As String = "CustomerCodeAccountOutstandingBalanceByNumberAndFiscalYear"
             Private m_DbFields As DBFieldCollection
+
+            ' The view pairs billed customer codes and accounts with the expected ones, so it
+            ' belongs to the account and customer code action classes.
+            Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+                Dim retVal As New Meta.DBSchema.MetaSchemaProperties
+                retVal.ActionClass.Add("BillingAccount")
+                retVal.ActionClass.Add("BillingCustomerCode")
+                Return retVal
+            End Function
         End Class
     End Class
 End Namespace

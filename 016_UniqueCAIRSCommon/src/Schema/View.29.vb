@@ -48,7 +48,7 @@ Partial Public Class View
                 .Add(ss(SubscriberMain.Fields.GUID))
                 ' A quoted constant, so every subscriber row carries the same category key. The
                 ' key text must not contain a single quote or the SQL literal breaks.
-                .Add(DBField.CreateStringExpressionDBField($"'{GlobalSearch.SearchCategoryDefinition.FnCategoryKey(GlobalSearch.SearchCategoryDefinition.CategoryKey.subscriber)}'", Fn(Fields.SolrCategory)))
+                .Add(DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.subscriber)}'", Fn(Fields.SolrCategory)))
                 .Add(ss(SubscriberMain.Fields.SiteGUID))
                 .Add(ss(SubscriberMain.Fields.OrganizationGUID))
                 .Add(ss(SubscriberMain.Fields.CommandingOfficerGUID))

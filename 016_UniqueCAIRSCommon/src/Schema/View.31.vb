@@ -14,7 +14,7 @@ Namespace Schema
                     .Add(tco(TCOMain.Fields.GUID))
                     ' The single quotes make the category key a SQL string literal, so every row
                     ' carries the same constant SolrCategory value instead of a column reference.
-                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{GlobalSearch.SearchCategoryDefinition.FnCategoryKey(GlobalSearch.SearchCategoryDefinition.CategoryKey.TCOGroup)}'", Fn(Fields.SolrCategory)))
+                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.TCOGroup)}'", Fn(Fields.SolrCategory)))
                     .Add(tco(TCOMain.Fields.Telephone_Control_Officer_Group), Fn(Fields.PrimarySearchField_Telephone_Control_Officer_Group), DBField.SqlAggregateType.None, Nothing, Nothing)
                     .Add(tco(TCOMain.Fields.Job_Title), Fn(Fields.SecondarySearchField_Job_Title), DBField.SqlAggregateType.None, Nothing, Nothing)
                     ' The table part is the apply alias SubscriberDenormalized, and the name is
@@ -139,7 +139,7 @@ Namespace Schema
                 With returnValue
                     .Add(rm(ResourceManagerMain.Fields.GUID))
                     ' Constant category column, quoted so SQL treats it as a literal.
-                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{GlobalSearch.SearchCategoryDefinition.FnCategoryKey(GlobalSearch.SearchCategoryDefinition.CategoryKey.RMGroup)}'", Fn(Fields.SolrCategory)))
+                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.RMGroup)}'", Fn(Fields.SolrCategory)))
                     .Add(rm(ResourceManagerMain.Fields.Resource_Manager), Fn(Fields.PrimarySearchField_Resource_Manager), DBField.SqlAggregateType.None, Nothing, Nothing)
                     .Add(rm(ResourceManagerMain.Fields.Job_Title), Fn(Fields.SecondarySearchField_Job_Title), DBField.SqlAggregateType.None, Nothing, Nothing)
                     .Add(New DBField(SubscriberDenormalized, Fn(Fields.SecondarySearchField_ConsolidatedSubscribers), Fn(Fields.SecondarySearchField_ConsolidatedSubscribers), GetType(String), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
@@ -249,7 +249,7 @@ Namespace Schema
                 With returnValue
                     .Add(sup(SupervisingManager.Fields.GUID))
                     ' Constant category column, quoted so SQL treats it as a literal.
-                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{GlobalSearch.SearchCategoryDefinition.FnCategoryKey(GlobalSearch.SearchCategoryDefinition.CategoryKey.SupervisingManagerGroup)}'", Fn(Fields.SolrCategory)))
+                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.SupervisingManagerGroup)}'", Fn(Fields.SolrCategory)))
                     ' Comes from the left-joined subscriber table, so it can be NULL for a manager
                     ' with no subscriber.
                     .Add(subMain(SubscriberMain.Fields.SiteGUID))
@@ -344,7 +344,7 @@ Namespace Schema
                 ' this field.
                 returnValue.Add(cp(CiscoPhone.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
                 ' Constant category column, quoted so SQL treats it as a literal.
-                returnValue.Add(Utilities.DBField.CreateStringExpressionDBField($"'{GlobalSearch.SearchCategoryDefinition.FnCategoryKey(GlobalSearch.SearchCategoryDefinition.CategoryKey.Cisco)}'", Fn(Fields.SolrCategory)))
+                returnValue.Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Cisco)}'", Fn(Fields.SolrCategory)))
                 returnValue.AddWithoutRelationship(cp(CiscoPhone.Fields.SwitchGUID), Fields.SwitchGUID.ToString, DBField.SqlAggregateType.None, Nothing)
                 returnValue.Add(sw(Switch.Fields.Switch_Name), Fields.SecondarySearchField_Switch_Name.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
                 returnValue.Add(cp(CiscoPhone.Fields.MAC_Address), Fields.PrimarySearchField_MAC_Address.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
@@ -462,7 +462,7 @@ Namespace Schema
                 ' The alias is the enum member's name, which is the key ViewFieldItem looks up.
                 returnValue.Add(schema.Directory(AS5300Phone.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
                 ' Constant category column, quoted so SQL treats it as a literal.
-                returnValue.Add(Utilities.DBField.CreateStringExpressionDBField($"'{GlobalSearch.SearchCategoryDefinition.FnCategoryKey(GlobalSearch.SearchCategoryDefinition.CategoryKey.AS5300)}'", Fn(Fields.SolrCategory)))
+                returnValue.Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.AS5300)}'", Fn(Fields.SolrCategory)))
                 returnValue.Add(schema.Directory(AS5300Phone.Fields.SwitchGUID), Fields.SwitchGUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
                 returnValue.Add(schema.Switch(Switch.Fields.Switch_Name), Fields.SecondarySearchField_Switch_Name.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
                 returnValue.Add(schema.Directory(AS5300Phone.Fields.User_Directory_Number), Fields.PrimarySearchField_User_Directory_Number.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)

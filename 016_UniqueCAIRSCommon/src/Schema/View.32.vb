@@ -395,11 +395,11 @@ Partial Public Class View
                 ' joined.
                 Dim exp As String = eqsb.Fn(EquipmentServiceBilledOneTime.Fields.Item_Type, True)
                 ' Only Equipment and FixedCost items pass; the type value is given as Byte.
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
                 ' SQL evaluates AND before OR, so a condition appended after this pair needs the
                 ' pair wrapped in parentheses. Otherwise it binds only to the second test.
                 stm.Append(ClsDatabaseView.OR)
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
 
                 Return stm.ToString
             End Get
@@ -503,11 +503,11 @@ Partial Public Class View
 
                 stm.Append(ClsDatabaseView.WHERE)
                 Dim exp As String = eqsb.Fn(EquipmentServiceBilledRecurring.Fields.Item_Type, True)
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
                 stm.Append(ClsDatabaseView.OR)
                 ' Same OR precedence rule as in the one-time view: parenthesize this pair before
                 ' adding an AND.
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
                 Return stm.ToString
             End Get
         End Property
@@ -612,9 +612,9 @@ Partial Public Class View
                 stm.Append(ClsDatabaseView.WHERE)
                 ' Qualified because the filter runs over two joined tables.
                 Dim exp As String = eqsb.Fn(EquipmentServiceBilledRecurring.Fields.Item_Type, True)
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
                 stm.Append(ClsDatabaseView.OR)
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
                 Return stm.ToString
             End Get
         End Property
@@ -734,9 +734,9 @@ Partial Public Class View
                 stm.Append(ClsDatabaseView.WHERE)
                 ' Qualified because the filter runs over two joined tables.
                 Dim exp As String = eqsb.Fn(EquipmentServiceBilledOneTime.Fields.Item_Type, True)
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.Equipment, GetType(Byte)))
                 stm.Append(ClsDatabaseView.OR)
-                stm.Append(ADOMod.SQLExpr(exp, "=", Unique.Cairs.APIBase.BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
+                stm.Append(ADOMod.SQLExpr(exp, "=", BilledAssignment.EnumBilledAssignmentType.FixedCost, GetType(Byte)))
 
                 Return stm.ToString
 

@@ -321,7 +321,7 @@ Partial Public Class View
         ''' Both views listed here are referenced in this view's FROM clause, so they must exist
         ''' before this view is created.
         ''' </summary>
-        Public Function DependentViews() As System.Collections.Generic.List(Of Unique.CoreBase.DataViews.IClsDatabaseView) Implements IClsDependentViews.DependentViews
+        Public Function DependentViews() As System.Collections.Generic.List(Of IClsDatabaseView) Implements IClsDependentViews.DependentViews
             Dim lst As New List(Of IClsDatabaseView)
             lst.Add(New View.AccountBalanceWithStanding)
             lst.Add(New View.BillingAccountOfficialByNumber)
@@ -552,7 +552,7 @@ Partial Public Class View
         ''' Only AccountBalanceWithStanding is listed. The other sources joined here, and
         ''' AccountStatusManagement used in the date subqueries, are tables.
         ''' </summary>
-        Public Function DependentViews() As System.Collections.Generic.List(Of Unique.CoreBase.DataViews.IClsDatabaseView) Implements IClsDependentViews.DependentViews
+        Public Function DependentViews() As System.Collections.Generic.List(Of IClsDatabaseView) Implements IClsDependentViews.DependentViews
             Dim lst As New List(Of IClsDatabaseView)
             lst.Add(New View.AccountBalanceWithStanding)
             Return lst

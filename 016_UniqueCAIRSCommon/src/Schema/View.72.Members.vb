@@ -6,6 +6,8 @@
 Namespace Schema
     Partial Class View
         Partial Class WorkTicketList
+            ' Alias of the second SubscriberMain join, the subscriber who created the ticket.
+            Private Const mc_tnSubscriberRenamed As String = "CreatedBySubscriber"
             Public Const ViewNameShared As String = "WorkTicketList"
             Private m_DbFields As DBFieldCollection
         End Class

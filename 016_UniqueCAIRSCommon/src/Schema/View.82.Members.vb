@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class SetsBySwitch
+            Public Const ViewNameShared As String = "SetsBySwitch"
+        End Class
+    End Class
+End Namespace

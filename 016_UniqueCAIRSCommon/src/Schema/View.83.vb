@@ -159,30 +159,6 @@ Namespace Schema
                 Channel
             End Enum
 
-            Public Class QuerySchema
-
-                Public DontInclude As SpecialFields
-                Public main As SetMain = New SetMain
-                Public dl As DirectoryLine = New DirectoryLine
-                Public dirProps As DirectoryLineProperties = New DirectoryLineProperties
-                Public cpu As CallPickUpGroupMember = New CallPickUpGroupMember
-                Public [int] As IntercomGroupMember = New IntercomGroupMember
-                Public acd As AutomaticCallDistributionMember = New AutomaticCallDistributionMember
-                Public schBFTNMergeView As BFTNMerge = New BFTNMerge
-                Public feats As SetButtonFeaturesDetailed = New SetButtonFeaturesDetailed
-                Public crossCon As CrossConnect = New CrossConnect
-                Public crossJack As CrossJack = New CrossJack
-                Public port As Port = New Port
-                Public portDetail As PortDetail = New PortDetail
-                Public assgn As Assignment = New Assignment
-                Public ts As Switch = New Switch
-                Public [switch] As Switch = New Switch
-                Public button As SetButton = New SetButton
-                Public setSwitch As SetTypeBySwitchType = New SetTypeBySwitchType
-                Public [extension] As PrimaryNumberOnSet = New PrimaryNumberOnSet
-
-            End Class
-
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim metaProps As New Meta.DBSchema.MetaSchemaProperties
                 metaProps.ActionClass.Add("SetManagement")

@@ -246,6 +246,38 @@ Partial Public Class View
             UIC_Org_Misc_1
             UIC_Org_Misc_2
             CageCode
+            ' The columns of the view as GetFields builds them.
+            Account_Number
+            Account_Status
+            Alt_Number
+            Billing_End_Date
+            Billing_Start_Date
+            Building_Description
+            Class_Of_Restriction_Name
+            Class_Of_Service_Name
+            DirectoryLineGUID
+            Directory_Misc_1
+            Directory_Misc_2
+            Directory_Misc_3
+            Directory_Misc_4
+            Directory_Misc_5
+            First_Name
+            Install_Date
+            IsMultiLineHuntMember
+            IsMultiLineHuntPrimary
+            IsSpeedDialGroup
+            Job_Description
+            Last_Name
+            Middle_Name
+            Official
+            Organization_Abbreviation
+            Organization_Description
+            Organization_Path
+            Set_Misc_1
+            Set_Misc_2
+            Set_Misc_3
+            Set_Misc_4
+            SwitchGUID
         End Enum
 
         Default Public ReadOnly Property Fn(WhichField As Fields, Optional IncludeTableInName As Boolean = False) As String

@@ -12,7 +12,7 @@ Partial Public Class View
 
     Partial Public Class DirectoryOfficial
         Implements IClsDatabaseView
-        Implements IClsDataDefinition(Of Fields)
+        Implements IClsDataDefinition
 
         Public ReadOnly Property ViewName As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
@@ -91,7 +91,7 @@ Partial Public Class View
 
     Partial Public Class DirectoryUnofficial
         Implements IClsDatabaseView
-        Implements IClsDataDefinition(Of Fields)
+        Implements IClsDataDefinition
 
         Public Sub New()
         End Sub

@@ -6,7 +6,11 @@
 Namespace Schema
     Partial Class View
         Partial Class SubscriberUnofficialDetail
-            Public Const ViewNameShared As String = "SubscriberUnofficialDetail"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "SubscriberUnofficialDetail"
+                End Get
+            End Property
             Private m_DbFields As DBFieldCollection
         End Class
     End Class
@@ -15,7 +19,11 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class SubscriberAccountCurrentView
-            Public Const ViewNameShared As String = "SubscriberAccountCurrentView"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "SubscriberAccountCurrentView"
+                End Get
+            End Property
             Private m_DbFields As DBFieldCollection
         End Class
     End Class
@@ -24,7 +32,11 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class SubscriberNotesView
-            Public Const ViewNameShared As String = "SubscriberNotesView"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "SubscriberNotesView"
+                End Get
+            End Property
             Private m_DbFields As DBFieldCollection
         End Class
     End Class
@@ -33,7 +45,11 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class SwitchFeaturesByPackageDetailed
-            Public Const ViewNameShared As String = "SwitchFeaturesByPackageDetailed"
+            Public Shared ReadOnly Property ViewNameShared As String
+                Get
+                    Return "SwitchFeaturesByPackageDetailed"
+                End Get
+            End Property
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

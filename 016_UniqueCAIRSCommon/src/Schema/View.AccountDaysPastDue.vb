@@ -10,7 +10,7 @@ Partial Public Class View
         Implements IClsDatabaseView, IClsDataDefinition
 
 #Region "Schema Classes"
-        Private Class ViewSchema
+        Private Partial Class ViewSchema
             Public Sub New()
             End Sub
             ''' <summary>
@@ -25,7 +25,7 @@ Partial Public Class View
             Public ReadOnly BillingAccountFunding As New BillingAccountFunding
             Public ReadOnly BilledHistory As New BilledHistory
 
-            Public Class CustomFieldDefClass
+            Partial Public Class CustomFieldDefClass
                 Public Sub New(pParentSchema As ViewSchema)
                     _parentSchema = pParentSchema
                 End Sub

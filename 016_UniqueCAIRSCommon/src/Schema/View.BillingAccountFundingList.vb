@@ -68,7 +68,7 @@ Namespace Schema
                     sb.Append(mySubscriber.Fn(SubscriberMain.Fields.First_Name, True))
                     sb.Append(" + ' ' + ")
                     sb.Append(mySubscriber.Fn(SubscriberMain.Fields.Last_Name, True))
-                    sb.Append(AS_)
+                    sb.Append([AS])
                     sb.Append(Fields.Subscriber.ToString)
 
                     'user name
@@ -78,7 +78,7 @@ Namespace Schema
                     sb.Append(MyUser.Fn(User.Fields.First_Name, True))
                     sb.Append(" + ' ' + ")
                     sb.Append(MyUser.Fn(User.Fields.Last_Name, True))
-                    sb.Append(AS_)
+                    sb.Append([AS])
                     sb.Append("[" & Fields.User_Name.ToString & "]")
 
                     'Date and Time
@@ -90,14 +90,14 @@ Namespace Schema
                     ' dbo.BillingAccountFunding.Received_Date, not through myFunding.Fn.
                     sb.Append(", CONVERT(varchar, dbo.BillingAccountFunding.Received_Date, 108) AS " & Fn(View.BillingAccountFundingList.Fields.Received_Time))
 
-                    sb.Append(FROM_)
+                    sb.Append([FROM])
                     ' Subscriber RIGHT JOIN assoc, then RIGHT JOIN the payment/account pair. Every
                     ' payment with a billing account is kept even with no subscriber. A payment
                     ' repeats once for each subscriber association its account has.
                     sb.Append(SQLRightOuterJoin(mySubscriber.TableName, mySubscriber.Fn(SubscriberMain.Fields.GUID), myBillingAccountSubscriberAssoc.TableName, myBillingAccountSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID), True))
-                    sb.Append(RIGHTOUTERJOIN_)
+                    sb.Append(RIGHTOUTERJOIN)
                     sb.Append(SQLInnerJoin(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.BillingAccountGUID), myBillingAccount.TableName, myBillingAccount.Fn(BillingAccount.Fields.GUID)))
-                    sb.Append(ON_)
+                    sb.Append([ON])
                     sb.Append(SQLCompareFieldExpr(myBillingAccountSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.BillingAccountGUID, True), myFunding.Fn(BillingAccountFunding.Fields.BillingAccountGUID, True)))
                     ' Type, location, method and user are left joins, so a payment missing any of
                     ' them keeps its row with NULL in that column.

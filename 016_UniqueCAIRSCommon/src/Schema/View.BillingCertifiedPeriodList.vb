@@ -95,7 +95,7 @@ Namespace Schema
                         .Append(CreateSelectClause(ViewFields, databaseType))
 
 
-                        .Append(FROM_)
+                        .Append([FROM])
                         ' The inner join drops bill history rows with no cycle plan. The left join
                         ' keeps bills with no certification row.
                         .Append(SQLInnerJoin(myBillHistory.TableName, myBillHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID), _
@@ -106,7 +106,7 @@ Namespace Schema
 
                         ' Only plans with Account_Type 1 are counted; the value is passed as a
                         ' Byte. WHERE has to come before GROUP BY.
-                        .Append(WHERE_)
+                        .Append([WHERE])
                         .Append(SQLExpr(myCyclePlan.Fn(BillingCyclePlan.Fields.Account_Type), "=", CByte(1), GetType(Byte)))
 
                         .Append(CreateGroupByClause(ViewFields, databaseType))

@@ -107,14 +107,14 @@ Partial Public Class View
         Private m_DbFields As DBFieldCollection
 
         ''' <summary>
-        ''' Returns the field name as given, or prefixed with ViewName and Schema.DOT when
+        ''' Returns the field name as given, or prefixed with ViewName and DOT when
         ''' includeViewName is True.
         ''' </summary>
         Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
             Get
 
                 If includeViewName Then
-                    Return ViewName & Schema.DOT & whichField.ToString
+                    Return ViewName & DOT & whichField.ToString
                 Else
                     Return whichField.ToString
                 End If

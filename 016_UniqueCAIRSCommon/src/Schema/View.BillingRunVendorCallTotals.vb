@@ -95,7 +95,7 @@ Partial Public Class View
             Get
 
                 If includeViewName Then
-                    Return ViewName & Schema.DOT & whichField.ToString
+                    Return ViewName & DOT & whichField.ToString
                 Else
                     Return whichField.ToString
                 End If

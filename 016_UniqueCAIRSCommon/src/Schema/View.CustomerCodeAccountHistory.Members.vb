@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CustomerCodeAccountHistory
+            Public Const ViewNameShared As String = "CustomerCodeAccountHistory"
+        End Class
+    End Class
+End Namespace

@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CustomerCodeActiveAccounts
+            Public Const ViewNameShared As String = "CustomerCodeActiveAccounts"
+        End Class
+    End Class
+End Namespace

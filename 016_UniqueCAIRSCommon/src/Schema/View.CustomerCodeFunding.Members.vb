@@ -10,3 +10,11 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CustomerCodeFunding
+            Public Const ViewNameShared As String = "CustomerCodeFunding"
+        End Class
+    End Class
+End Namespace

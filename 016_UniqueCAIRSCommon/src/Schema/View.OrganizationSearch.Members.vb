@@ -6,6 +6,8 @@
 Namespace Schema
     Partial Class View
         Partial Class OrganizationSearch
+            ' Alias of the OrgData self-join that reads the parent organisation.
+            Private Const mc_tnOrgRenamed As String = "ParentOrgData"
             Public Const ViewNameShared As String = "OrganizationSearch"
             Private m_DbFields As DBFieldCollection
         End Class

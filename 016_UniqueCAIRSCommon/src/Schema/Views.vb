@@ -12,7 +12,7 @@ Namespace Schema
 #Region "View Implementations"
 
 #Region " Global Search "
-        Public Class GlobalSearchSet
+        Partial Public Class GlobalSearchSet
             Implements IClsDatabaseView, IClsDataDefinition
 
 #Region " Schema Definition "

@@ -129,10 +129,10 @@ Namespace Schema
 			' Fn is called here while the collection is still being filled, so SiteGUID must
 			' already have been added above. Moving BuildingGUID or SwitchGUID ahead of SiteGUID
 			' would make the lookup fail.
-			m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, View.BuildingSiteView.GUIDRelationship(),,, "Identifies the Building", , ,
-																					   New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, {Fn(Fields.SiteGUID)}) With {.SecondarySchemaRelationship = Building.GUIDRelationship(True, Nothing)}))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, View.SwitchListBySite.GUIDRelationship(Nothing),,, "Identifies the Switch.", , ,
-                                                                                       New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equals, {Fn(Fields.SiteGUID)}) With {.SecondarySchemaRelationship = Switch.GUIDRelationship(Nothing)}))
+			m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, View.BuildingSiteView.GUIDRelationship(),,, "Identifies the Building", , , ,
+																					   New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Fn(Fields.SiteGUID)}) With {.SecondarySchemaRelationship = Building.GUIDRelationship(True, Nothing)}))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, View.SwitchListBySite.GUIDRelationship(Nothing),,, "Identifies the Switch.", , , ,
+                                                                                       New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Fn(Fields.SiteGUID)}) With {.SecondarySchemaRelationship = Switch.GUIDRelationship(Nothing)}))
             m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid), , DbFieldDefault.Other, OrgData.GUIDRelationship("Organization_Name"), , , "", , New SetMain.DropdownOrganization(Me)))
 
 			m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, False, GetType(Guid), , DbFieldDefault.Other, SubscriberMain.GUIDRelationship(Nothing), , , "The subscriber related to this work order.", , New SetMain.DropdownSubscriber))
@@ -141,7 +141,7 @@ Namespace Schema
 			' whose organization equals the order's organization or is empty.
 			m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, False, GetType(Guid), , DbFieldDefault.Other, BillingCustomerCode.GUIDRelationship(), , , "The customer code reference related to this order.", , _
 														New CustomerCodeBilledAssignmentAssoc.CustomerCodeGUIDDropdown(Fields.OrganizationGUID.ToString, Fields.SiteGUID.ToString, Fields.CustomerCodeGUID.ToString), True, _
-														New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.EqualsOrEmpty, {Fn(Fields.OrganizationGUID)})))
+														New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Fn(Fields.OrganizationGUID)})))
 			m_DbFields.Add(New DBField(TableName, Fields.AccountGUID.ToString, False, GetType(Guid), , DbFieldDefault.Other, BillingAccount.GUIDRelationship(True, Nothing), , , "The account related to this order.", , New SetMain.DropdownAccountNumber(Me)))
 			m_DbFields.Add(New DBField(TableName, Fields.Alternate_Order_Number.ToString, False, GetType(String), 35, DbFieldDefault.Other, , , , ""))
 			m_DbFields.Add(New DBField(TableName, Fields.Contact_Name.ToString, False, GetType(String), 50, DbFieldDefault.Other, , , , ""))

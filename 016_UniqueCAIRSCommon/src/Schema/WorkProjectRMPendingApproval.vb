@@ -82,12 +82,8 @@ Partial Public Class View
             End Get
         End Property
 
-        Friend Class RMPendingApprovalFields
+        Partial Friend Class RMPendingApprovalFields
             Inherits WorkProjectPendingApprovalFields
-
-            Public Sub New(view As WorkProjectRMPendingApproval)
-                MyBase.New(view)
-            End Sub
 
             ''' <summary>
             ''' Points the shared pending-approval logic at the column that holds the per-project
@@ -95,7 +91,7 @@ Partial Public Class View
             ''' </summary>
             Public Overrides ReadOnly Property CountFieldExpr As String
                 Get
-                    Return Me._view.Fn(WorkProjectRMPendingApprovalSource.Fields.Total_Pending_Resource_Approval)
+                    Return m_schRMPending.Fn(WorkProjectRMPendingApprovalSource.Fields.Total_Pending_Resource_Approval)
                 End Get
             End Property
 

@@ -54,6 +54,21 @@ namespace Unique.Utilities
             }
         }
 
+        /// <summary>
+        /// Rows per page of GenericPage.
+        /// </summary>
+        public const int PageSize = 50;
+
+        /// <summary>One page (numbered from 1) of the rows, PageSize rows to a page, with the total count.</summary>
+        public static Page<T> GenericPage<T>(int page, Sql sql, bool useExtendedTimeout)
+        {
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            {
+                if (useExtendedTimeout) db.CommandTimeout = DAOSettings.CommandTimeoutExtended;
+                return new Page<T>(db.Page<T>(page, PageSize, sql));
+            }
+        }
+
         /// <summary>The first row's value, or default(T) when there is none.</summary>
         public static T GenericFetchFirst<T>(Sql sql, bool useExtendedTimeout)
         {

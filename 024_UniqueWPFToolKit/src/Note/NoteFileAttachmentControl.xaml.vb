@@ -47,8 +47,8 @@ Namespace Note
         ''' note.
         ''' </summary>
         Private Function GetNoteFromSender(sender As Object) As NoteViewModel
-            Dim btn As Button
-            btn = CType(sender, Button)
+            Dim btn As System.Windows.Controls.Button
+            btn = CType(sender, System.Windows.Controls.Button)
             Dim obj As NoteViewModel
             obj = TryCast(btn.DataContext, NoteViewModel)
             Return obj
@@ -66,8 +66,8 @@ Namespace Note
         ''' Inside the item template the DataContext is the FileAttachmentModel, not the note.
         ''' </summary>
         Private Function GetAttachmentFromSender(sender As Object) As FileAttachmentModel
-            Dim btn As Button
-            btn = CType(sender, Button)
+            Dim btn As System.Windows.Controls.Button
+            btn = CType(sender, System.Windows.Controls.Button)
             Dim obj As FileAttachmentModel
             obj = TryCast(btn.DataContext, FileAttachmentModel)
             Return obj

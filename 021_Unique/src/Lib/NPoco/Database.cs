@@ -1,6 +1,7 @@
 // Unique.Lib.NPoco.Database: NPoco's Database, opened from a connection string and the name of an
 // ADO.NET provider as the callers give them.
 extern alias NPocoPackage;
+using System.Configuration;
 using System.Data.Common;
 
 namespace Unique.Lib.NPoco
@@ -9,6 +10,12 @@ namespace Unique.Lib.NPoco
     {
         public Database(string connectionString, string providerName)
             : this(connectionString, providerName, DbProviderFactories.GetFactory(providerName)) { }
+
+        /// <summary>Opened from a connection string of the configuration file by name; SQL Server when it names no provider.</summary>
+        public Database(string connectionStringName)
+            : this(ConfigurationManager.ConnectionStrings[connectionStringName].ConnectionString,
+                   string.IsNullOrEmpty(ConfigurationManager.ConnectionStrings[connectionStringName].ProviderName)
+                       ? "System.Data.SqlClient" : ConfigurationManager.ConnectionStrings[connectionStringName].ProviderName) { }
 
         private Database(string connectionString, string providerName, DbProviderFactory provider)
             : base(connectionString, NPocoPackage::NPoco.DatabaseType.Resolve(provider.GetType().Name, providerName), provider) { }

@@ -10,7 +10,7 @@ namespace Unique.Meta.Cache
     /// read from SystemMetadataMain (category DbSchema, with their custom fields) the first time
     /// they are asked for, unless they were set first (the client sets them from the server).
     /// </summary>
-    public class MetadataCache
+    public partial class MetadataCache
     {
         private static readonly object s_lock = new object();
         private static MetadataCache s_instance;

@@ -10,6 +10,7 @@ using Unique.Meta.SystemLibrary;
 using Unique.Utilities;
 using Newtonsoft.Json;
 using Unique.DTO.Table.FieldCustomization;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.Meta.DBSchema
 {

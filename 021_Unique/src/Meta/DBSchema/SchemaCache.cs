@@ -123,7 +123,7 @@ namespace Unique.Meta.DBSchema
         /// </summary>
         public void AddDeleteRefSearch(ICommandBuilder sqlBuilder)
         {
-            SearchGroup sg = new SearchGroup(SearchOperator.Or);
+            SearchGroup sg = new SearchGroup(SearchOperator.OR);
             int counter = 0;
             foreach (KeyValuePair<string, RootDefinition> kvp in m_dictSchema)
             {

@@ -18,6 +18,7 @@ using System.Data.SqlClient;
 using Unique.CoreBase;
 using System.Data;
 using Unique.CoreBase.Root;
+using DAOCore = Unique.CoreBase.Root.DAOCore;
 
 namespace Unique.Meta.DBTool
 {

@@ -133,6 +133,9 @@ namespace Unique.Meta.Def
         Datadictionary = DbSchema,
         FieldTranslation = Translation,
         SchemaMeta = SchemaDeleteRenameList,
+        SchemaObject = DbSchema,
+        Schema = DbSchema,
+        RelationshipObject = SchemaDeleteRenameList,
 
         Unknown = 255
     }

@@ -62,6 +62,11 @@ namespace Unique.DTO.Table.Switch
 		Tadiran							= 10,
 		AS5300							= 11,
 		CALTETIX_3C							= 12,
-        CALTETIX_UM8700                      = 13
+        CALTETIX_UM8700                      = 13,
+		// Named by 016 Schema.Switch (media gateway drop-down) and Schema.SetMain (feature key map);
+		// the first commit shows no stored value for them: the next free values.
+		MGC								= 14,
+		Sonus_AS5400					= 15,
+		Feature							= 16
 	}
 }

@@ -2,7 +2,6 @@ using System;
 using Unique.Utilities.BaseClass;
 using DAO = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using MODEL = Unique.Framework.AutoNumber.Model;
-using DTO = Unique.DTO.Table;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.Utilities;
 using Unique.Framework.ClassicBilling.CyclePlan.Model;
@@ -14,6 +13,7 @@ using Unique.Framework.Organizations.Data;
 
 namespace Unique.Framework.AutoNumber.Data
 {
+    using DTO = Unique.DTO.Table;
     /// <summary>
     /// Builds reference numbers from stored settings and a counter that is shared with peer
     /// components. It owns its data commands and releases them in DoDispose. It keeps the last
@@ -363,7 +363,10 @@ namespace Unique.Framework.AutoNumber.Data
             m_dbCommand.Parameters[m_posComponentOriginal].Value = componentType;
             m_dbCommand.Parameters[m_posComponent1].Value = componentType;
             m_dbCommand.Parameters[m_posComponent2].Value = componentType;
-            return Convert.ToInt32(DAOManager.ExecutionManager.ExecuteScalar(m_dbCommand));
+            // With no row for the component or a peer MAX gives NULL, which counts as 1 like a
+            // null increment.
+            object value = DAOManager.ExecutionManager.ExecuteScalar(m_dbCommand);
+            return value == null || value is DBNull ? 1 : Convert.ToInt32(value);
         }
 
     }

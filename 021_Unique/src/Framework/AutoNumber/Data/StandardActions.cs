@@ -1,9 +1,9 @@
 using MODEL = Unique.Framework.AutoNumber.Model;
-using DTO = Unique.DTO.Table;
 
 
 namespace Unique.Framework.AutoNumber.Data
 {
+    using DTO = Unique.DTO.Table;
     /// <summary>
     /// Static helpers that create and dispose a Generator on every call, so cached settings never
     /// carry over between calls.

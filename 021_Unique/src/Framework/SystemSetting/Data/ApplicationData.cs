@@ -9,7 +9,7 @@ namespace Unique.Framework.SystemSetting.Data
     /// What the client loads once at start-up and reads everywhere afterwards: the signed-in
     /// user's privileges, the system settings, the customizations and the cached metadata.
     /// </summary>
-    public static class ApplicationData
+    public static partial class ApplicationData
     {
         public static IPrivileges Privileges { get; set; }
         public static SettingManager Settings { get; set; }

@@ -74,6 +74,13 @@ namespace Unique.Lib.Model.Display
                 MarkLoaded();
             }
 
+            /// <summary>Inserts the record as a new row (with a new GUID when it has none), even when it was read from one.</summary>
+            public void Insert()
+            {
+                _loaded = false;
+                Save();
+            }
+
             /// <summary>Writes the record over its row by primary key: the columns set since it was read, or all of them.</summary>
             public void Update()
             {

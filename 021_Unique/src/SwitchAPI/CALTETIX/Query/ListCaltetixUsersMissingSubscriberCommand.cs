@@ -4,6 +4,8 @@ using System.Data;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table;
+using CALTETIXUser = Unique.DTO.Table.CALTETIXUser;
+using SubscriberMain = Unique.DTO.Table.SubscriberMain;
 
 namespace Unique.SwitchAPI.CALTETIX.Query
 {

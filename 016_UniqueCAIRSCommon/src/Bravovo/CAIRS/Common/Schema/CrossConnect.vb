@@ -58,7 +58,7 @@ Namespace Global.Unique.CAIRS.Common.Schema
 
             ' GUID is the parent column used by RelateToCrossConnectGUID, GUIDRelationship and the
             ' four-column key that CrossJack relies on.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), dbDefault:=DbFieldDefault.NewGUID))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.NewGUID))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.AssignmentGUID.ToString, False, GetType(System.Guid), , , Assignment.GUIDRelationship, , , "Identifies the Assignment."))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.BuildingGUID.ToString, True, GetType(System.Guid), , , Building.GUIDRelationship(False, "Assigned Building"), , , "Provides information about location - Identifies Building.", False, , True)) 'f7035 preventDeletingReferencedDropDownRecord
 
@@ -70,43 +70,43 @@ Namespace Global.Unique.CAIRS.Common.Schema
             ' The value is stored as a Byte, so every DedicatedPlant enum member used in the
             ' dropdown must fall within 0 to 255.
             Dim dedPlant_Fld = New Utilities.DBField(TableName, Fields.Dedicated_Plant.ToString, True, GetType(System.Byte),
-                                                     dbDefault:=DbFieldDefault.NoDefault,
-                                                     dbDescription:="Declares cross connect as removable, permanent with port, or permanent.")
+                                                     p_fieldDefaultValue:=DbFieldDefault.NoDefault,
+                                                     p_fieldDescription:="Declares cross connect as removable, permanent with port, or permanent.")
             dedPlant_Fld.DropdownManager = New Utilities.DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CrossConnect.DedicatedPlant)
             m_DbFields.Add(dedPlant_Fld)
 
             ' This column has its own index in CreateIndexes and a SetNull link to PortDetail, so
             ' removing a port clears this value and keeps the row.
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.DedicatedPortGUID.ToString, False, GetType(System.Guid),
-                                                 dbDefault:=DbFieldDefault.Variable,
-                                                 dbDescription:="Tracks the port related to a set device.  Used for dedicated plant."))
+                                                 p_fieldDefaultValue:=DbFieldDefault.Variable,
+                                                 p_fieldDescription:="Tracks the port related to a set device.  Used for dedicated plant."))
 
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Latitude.ToString, False, GetType(System.Double),
-                                                 dbDefault:=DbFieldDefault.Variable,
-                                                 dbDescription:="The latitude."))
+                                                 p_fieldDefaultValue:=DbFieldDefault.Variable,
+                                                 p_fieldDescription:="The latitude."))
 
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Longitude.ToString, False, GetType(System.Double),
-                                                 dbDefault:=DbFieldDefault.Variable,
-                                                 dbDescription:="The longitude."))
+                                                 p_fieldDefaultValue:=DbFieldDefault.Variable,
+                                                 p_fieldDescription:="The longitude."))
 
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Elevation.ToString, False, GetType(System.Double),
-                                                 dbDefault:=DbFieldDefault.Variable,
-                                                 dbDescription:="The elevation."))
+                                                 p_fieldDefaultValue:=DbFieldDefault.Variable,
+                                                 p_fieldDescription:="The elevation."))
 
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Connectivity_Misc_1.ToString, False, GetType(System.String),
-                                                 dbLen:=250,
-                                                 dbDefault:=DbFieldDefault.Variable,
-                                                 dbDescription:="Miscellaneous cross connect information."))
+                                                 p_maxLength:=250,
+                                                 p_fieldDefaultValue:=DbFieldDefault.Variable,
+                                                 p_fieldDescription:="Miscellaneous cross connect information."))
 
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Connectivity_Misc_2.ToString, False, GetType(System.String),
-                                                 dbLen:=250,
-                                                 dbDefault:=DbFieldDefault.Variable,
-                                                 dbDescription:="Miscellaneous cross connect information."))
+                                                 p_maxLength:=250,
+                                                 p_fieldDefaultValue:=DbFieldDefault.Variable,
+                                                 p_fieldDescription:="Miscellaneous cross connect information."))
 
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Connectivity_Misc_3.ToString, False, GetType(System.String),
-                                                 dbLen:=250,
-                                                 dbDefault:=DbFieldDefault.Variable,
-                                                 dbDescription:="Miscellaneous cross connect information."))
+                                                 p_maxLength:=250,
+                                                 p_fieldDefaultValue:=DbFieldDefault.Variable,
+                                                 p_fieldDescription:="Miscellaneous cross connect information."))
 
             ' The value is stored as a Byte, so IncludeIn911Options members must fall within 0 to
             ' 255.
@@ -114,8 +114,8 @@ Namespace Global.Unique.CAIRS.Common.Schema
                                       Fields.Include_In_911.ToString,
                                       True,
                                       GetType(System.Byte),
-                                      dbDefault:=DbFieldDefault.NoDefault,
-                                      dbDescription:="Allows user to define which connection information to use in case multiple cross connects are conneted to number.")
+                                      p_fieldDefaultValue:=DbFieldDefault.NoDefault,
+                                      p_fieldDescription:="Allows user to define which connection information to use in case multiple cross connects are conneted to number.")
             inc_911_Fld.DropdownManager = New Utilities.DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CrossConnect.IncludeIn911Options)
             m_DbFields.Add(inc_911_Fld)
 
@@ -158,12 +158,12 @@ Namespace Global.Unique.CAIRS.Common.Schema
         End Sub
 
         Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
-            CreateBRAVOVOConstraint(dsNew.Tables(TableName), Fn(Fields.GUID, False))
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID, False))
             ' The column set and order here match the parent columns in
             ' RelateToCrossConnectGUIDFloorAndRoom, so keep the two in step.
-            CreateBRAVOVOConstraint(dsNew.Tables(TableName), Fn(Fields.GUID, False), Fn(Fields.BuildingGUID, False), Fn(Fields.Floor, False), Fn(Fields.Room, False)) '105235
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID, False), Fn(Fields.BuildingGUID, False), Fn(Fields.Floor, False), Fn(Fields.Room, False)) '105235
 
-            CreateBRAVOVOConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.AssignmentGUID, False)}, False, Nothing)
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.AssignmentGUID, False)}, False, Nothing)
 
         End Sub
 
@@ -312,8 +312,8 @@ Namespace Global.Unique.CAIRS.Common.Schema
 
                 ' Returns the Assignment GUID and the Assignment Number (Table.Number)
                 ' for later lookup in the sub-query (Related query)
-                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Unique.CAIRS.Common.View.AssignmentList.Fields.GUID), Nothing, Tbl))
-                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Unique.CAIRS.Common.View.AssignmentList.Fields.Item_Number_or_Name), Nothing, Tbl))
+                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Unique.CAIRS.Common.Schema.View.AssignmentList.Fields.GUID), Nothing, Tbl))
+                FldList.Add(New QueryConstructor.FieldWrapper(Assign.Fn(Unique.CAIRS.Common.Schema.View.AssignmentList.Fields.Item_Number_or_Name), Nothing, Tbl))
 
 
                 Dim Qry As New QueryConstructor(FldList,
@@ -330,7 +330,7 @@ Namespace Global.Unique.CAIRS.Common.Schema
         ReadOnly Property FnGUIDField As String Implements IClsPrimaryRecordInExternalTable.FnGUIDField
             Get
                 Dim Assign As New View.AssignmentList
-                Return Assign.Fn(Unique.CAIRS.Common.View.AssignmentList.Fields.GUID)
+                Return Assign.Fn(Unique.CAIRS.Common.Schema.View.AssignmentList.Fields.GUID)
             End Get
         End Property
         ReadOnly Property GUIDTableName As String Implements IClsPrimaryRecordInExternalTable_ComplexDefinition.GUIDTableName

@@ -79,11 +79,11 @@ Namespace Global.Unique.CAIRS.Common.Schema
 
         Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 
-            CreateBRAVOVOConstraint(dsNew.Tables(TableName), Fn(Fields.CrossConnectGUID, False))
-            CreateBRAVOVOConstraint(dsNew.Tables(TableName), Fn(Fields.CrossConnectGUID, False), Fn(Fields.Floor, False), Fn(Fields.Room, False)) '105235
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.CrossConnectGUID, False))
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.CrossConnectGUID, False), Fn(Fields.Floor, False), Fn(Fields.Room, False)) '105235
 
             ' Covers the full location: building, floor, room and jack.
-            CreateBRAVOVOConstraint(dsNew.Tables(TableName), Fn(Fields.BuildingGUID, False), Fn(Fields.Floor, False), Fn(Fields.Room, False), Fn(Fields.Jack, False))
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.BuildingGUID, False), Fn(Fields.Floor, False), Fn(Fields.Room, False), Fn(Fields.Jack, False))
 
         End Sub
 

@@ -33,7 +33,7 @@ Namespace Global.Unique.CAIRS.Common.Schema
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New Utilities.DBFieldCollection
 
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), dbDefault:=DbFieldDefault.NewGUID))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.NewGUID))
 
             ' The link to CrossConnect uses its GUIDRelationship, which lists Floor as its extra
             ' field.
@@ -78,7 +78,7 @@ Namespace Global.Unique.CAIRS.Common.Schema
         ''' </summary>
         Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
 
-            CreateBRAVOVOConstraint(dsNew.Tables(TableName), Fn(Fields.GUID, False))
+            CreateUNIQUEConstraint(dsNew.Tables(TableName), Fn(Fields.GUID, False))
 
         End Sub
 

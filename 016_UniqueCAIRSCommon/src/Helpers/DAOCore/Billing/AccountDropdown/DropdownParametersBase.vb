@@ -18,7 +18,7 @@ Public MustInherit Class DropdownParametersBase
   Public Property OrgGuid As System.Guid Implements IDropdownParameters.OrgGuid
   Public Property SiteGuid As System.Guid Implements IDropdownParameters.SiteGuid
   Public Property SubscriberGuid As System.Guid Implements IDropdownParameters.SubscriberGuid
-  Public Property ChargeType As BilledAssignmentAccounts.ChargeType? Implements IDropdownParameters.ChargeType
+  Public Property ChargeType As DTO.Table.BilledAssignmentAccounts.ChargeType? Implements IDropdownParameters.ChargeType
   Public Property ShouldReturnEmptyDropdown As Boolean Implements IDropdownParameters.ShouldReturnEmptyDropdown
   Public Property DropdownTableName As String Implements IDropdownParameters.DropdownTableName
   Public Property DropdownFilterGuidHashSet As HashSet(Of Guid) Implements IDropdownParameters.DropdownFilterGuidHashSet

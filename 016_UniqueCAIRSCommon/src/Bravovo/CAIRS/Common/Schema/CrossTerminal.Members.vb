@@ -1,0 +1,9 @@
+' Gap file: members that CrossTerminal.vb uses and that none of its parts declares: the field collection its
+' GetFields fills, and the name of its table (the one Unique.DTO gives for the class).
+
+Namespace Global.Unique.CAIRS.Common.Schema
+    Partial Class CrossTerminal
+        Public Const TblName As String = "CrossTerminal"
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

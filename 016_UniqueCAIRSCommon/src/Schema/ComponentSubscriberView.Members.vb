@@ -1,0 +1,11 @@
+' Gap file: members that the classes of ComponentSubscriberView.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their view (the one Unique.DTO gives for
+' the class where it has it, otherwise the class's own name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class ComponentSubscriberView
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,44 @@
+using System;
+using Unique.Lib.NPoco;
+
+namespace Unique.Lib.Model.Display
+{
+    [Serializable]
+    [TableName("BillReportRecurringByOrganization")]
+    [ExplicitColumns]
+    [DisplayModel]
+    public class BillReportRecurringByOrganization : CairsDBRecord<BillReportRecurringByOrganization>
+    {
+        private System.Guid _BilledHistoryGUID;
+        [Column("BilledHistoryGUID")]
+        public System.Guid BilledHistoryGUID
+        {
+            get { return _BilledHistoryGUID; }
+            set { _BilledHistoryGUID = value; MarkColumnModified("BilledHistoryGUID"); }
+        }
+
+        private decimal? _Total_Recurring_Charge;
+        [Column("Total_Recurring_Charge")]
+        public decimal? Total_Recurring_Charge
+        {
+            get { return _Total_Recurring_Charge; }
+            set { _Total_Recurring_Charge = value; MarkColumnModified("Total_Recurring_Charge"); }
+        }
+
+        private System.Guid? _OrganizationGUID;
+        [Column("OrganizationGUID")]
+        public System.Guid? OrganizationGUID
+        {
+            get { return _OrganizationGUID; }
+            set { _OrganizationGUID = value; MarkColumnModified("OrganizationGUID"); }
+        }
+
+        private decimal? _Total_Mission_Funded_Recurring_Charge;
+        [Column("Total_Mission_Funded_Recurring_Charge")]
+        public decimal? Total_Mission_Funded_Recurring_Charge
+        {
+            get { return _Total_Mission_Funded_Recurring_Charge; }
+            set { _Total_Mission_Funded_Recurring_Charge = value; MarkColumnModified("Total_Mission_Funded_Recurring_Charge"); }
+        }
+    }
+}

@@ -1,0 +1,8 @@
+// Namespaces that using directives of Meta/Custom files name and that nothing in the solution
+// declares; the files use no type of them, so an empty declaration lets each directive stand.
+// Meta/Custom/Building/BuildingConnectionInfo.cs:
+namespace Unique.Lib.Model.Entity { }
+namespace Unique.Lib.Model.Meta { }
+// Meta/Custom/SetButtonLibrary.cs and SwitchInfoLibrary.cs:
+namespace Unique.Lib.Connections { }
+namespace Unique.Meta.Ops { }
