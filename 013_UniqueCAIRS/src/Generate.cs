@@ -4,7 +4,7 @@ using System.Data;
 using System.Linq;
 using System.Linq.Expressions;
 using Unique.CAIRS.Common.Schema;
-using Unique.CAIRS.Common.Schema.Utility;
+using static Unique.CAIRS.Common.Schema.Utility;
 using Unique.CAIRS.Menus;
 using Unique.Lib.Model.Display;
 using Unique.Meta.Action;
@@ -32,6 +32,15 @@ using AssociationDTOBasic = Unique.DTO.Table.SystemMetadataAssociation.DTOBasic;
 using BaseMetaData = Unique.Meta.BaseMetaData;
 using ViewDefinition = Unique.Meta.DBSchema.ViewDefinition;
 using TableDefinition = Unique.Meta.DBSchema.TableDefinition;
+using ClusterType = Unique.Utilities.ADOMod.ClusterType;
+using EnumIndexExtendedProperties = Unique.Utilities.ADOMod.EnumIndexExtendedProperties;
+using SystemRecordReference = Unique.CAIRS.Common.Schema.SystemRecordReference;
+using UserActivityLogFieldDetail = Unique.CAIRS.Common.Schema.UserActivityLogFieldDetail;
+using Note = Unique.CAIRS.Common.Schema.Note;
+using NoteCategory = Unique.CAIRS.Common.Schema.NoteCategory;
+using FileAttachments = Unique.CAIRS.Common.Schema.FileAttachments;
+using ActionReflector = Unique.CAIRS.Common.Actions.ActionReflector;
+using MetadataAssociationCategory = Unique.Meta.Def.SystemMetadataCategory;
 
 namespace Unique.CAIRS
 {
@@ -390,7 +399,7 @@ namespace Unique.CAIRS
             result.Table = new TableDefinition();
 
             // Update common properties and schema changes
-            UpdateCommonProperties(data, itemTable, result);
+            UpdateCommonProperties(data, (IClsDataDefinition)itemTable, result);
             // Schema changes are recorded before the dataset lookup, so a table that is not in the
             // dataset still has its properties and changes filled in on a result that is then
             // thrown away.
@@ -441,11 +450,11 @@ namespace Unique.CAIRS
                         // table becomes a clustered primary key and later ones become neither.
                         switch (ukCluster)
                         {
-                            case ClusterType.NOCLUSTER:
+                            case ClusterType.Primary_NonClustered:
                                 definition.IsPrimaryKey = true;
                                 definition.IsClustered = false;
                                 break;
-                            case ClusterType.CLUSTERED:
+                            case ClusterType.Clustered:
                                 definition.IsPrimaryKey = false;
                                 definition.IsClustered = true;
                                 break;
@@ -462,10 +471,10 @@ namespace Unique.CAIRS
                     {
                         var definition = new IndexDefinition();
 
-                        definition.IsClustered = (ukCluster == ClusterType.CLUSTERED);
+                        definition.IsClustered = (ukCluster == ClusterType.Clustered);
                         
                         // Update non-indexed field list
-                        var nonIdxFieldsObj = GetConstraintProperty(uk, EnumIndexExtendedProperties.NonIndexedFields);
+                        var nonIdxFieldsObj = GetConstraintProperty(uk, EnumIndexExtendedProperties.IncludeFields);
                         if (nonIdxFieldsObj != null)
                         {
                             var nonIdxFields = (string[])nonIdxFieldsObj;
@@ -560,7 +569,7 @@ namespace Unique.CAIRS
 
             var noteRecRefLink = new ForeignKeyDefinition();
             noteRecRefLink.ParentTableKey = noteTable.TableName;
-            noteRecRefLink.ParentFieldList.Add(noteTable.get_Fn(Note.Fields.RecordRef));
+            noteRecRefLink.ParentFieldList.Add(noteTable.get_Fn(Note.Fields.RelatedRecordGUID));
             noteRecRefLink.ChildTableKey = itemTable.TableName;
             noteRecRefLink.ChildFieldList.Add("GUID");
             noteRecRefLink.OneWayBinding = true;
@@ -570,7 +579,7 @@ namespace Unique.CAIRS
             // Add Attachment file record Ref table link
             var attachRecRefLink = new ForeignKeyDefinition();
             attachRecRefLink.ParentTableKey = attachmentFilesTable.TableName;
-            attachRecRefLink.ParentFieldList.Add(attachmentFilesTable.get_Fn(FileAttachments.Fields.RecordRef));
+            attachRecRefLink.ParentFieldList.Add(attachmentFilesTable.get_Fn(FileAttachments.Fields.RelatedRecordGUID));
             attachRecRefLink.ChildTableKey = itemTable.TableName;
             attachRecRefLink.ChildFieldList.Add("GUID");
             attachRecRefLink.OneWayBinding = true;
@@ -687,9 +696,9 @@ namespace Unique.CAIRS
 
         private static ClusterType GetADOClusterOption(UniqueConstraint ukConstraint)
         {
-            // Unboxes directly to ClusterType, so the Cluster extended property must be present
+            // Unboxes directly to ClusterType, so the ClusteringOption extended property must be present
             // and stored as that enum; a missing property throws NullReferenceException.
-            return (ClusterType) GetConstraintProperty(ukConstraint, EnumIndexExtendedProperties.Cluster);
+            return (ClusterType) GetConstraintProperty(ukConstraint, EnumIndexExtendedProperties.ClusteringOption);
         }
 
         /// <summary>
@@ -711,7 +720,7 @@ namespace Unique.CAIRS
             result.View = new ViewDefinition();
             UpdateCommonProperties(data, itemView, result);
 
-            result.View.QueryDefinition = itemView.get_CreateViewSelectQueryText();
+            result.View.QueryDefinition = itemView.get_CreateViewSelectQueryText(DBField.EnumDBType.SQLServer);
 
             // Add Relationship - Need to add all -1 related tables
             foreach (DBField itemField in itemView.ViewFields)
@@ -757,7 +766,7 @@ namespace Unique.CAIRS
         private static bool VerifySchemaExists(string schemaKey)
         {
             // Return if it doesn't exist
-            var otherItem = TableCreationManagement.GetDataDefinition(schemaKey);
+            var otherItem = Utility.GetDataDefinition(schemaKey);
             return otherItem != null;
         }
 
@@ -960,13 +969,13 @@ namespace Unique.CAIRS
         {
             switch (systemAction)
             {
-                case DataChange.SystemActions.RenameTable:
+                case DataChange.SystemActions.Rename_Table:
                     return SchemaChanges.RenameTable;
-                case DataChange.SystemActions.RenameField:
+                case DataChange.SystemActions.Rename:
                     return SchemaChanges.RenameField;
-                case DataChange.SystemActions.ChangeFieldDataTypeMaxLengths:
+                case DataChange.SystemActions.Alter_Field_Partial:
                     return SchemaChanges.ChangeFieldDataTypeMaxLengths;
-                case DataChange.SystemActions.DeleteField:
+                case DataChange.SystemActions.Delete:
                     return SchemaChanges.DeleteField;
                 case DataChange.SystemActions.AddField:
                     return SchemaChanges.AddNewField;
@@ -974,11 +983,11 @@ namespace Unique.CAIRS
                     return SchemaChanges.UpdateIndex;
                 case DataChange.SystemActions.ChangeIndex:
                     return SchemaChanges.ChangeIndex;
-                case DataChange.SystemActions.NoAction:
+                case DataChange.SystemActions.No_Action:
                     return SchemaChanges.NoAction;
-                case DataChange.SystemActions.DeleteMe:
+                case DataChange.SystemActions.Delete_Table:
                     return SchemaChanges.DeleteMe;
-                case DataChange.SystemActions.FieldNullabilityChange:
+                case DataChange.SystemActions.Alter_Field_Full:
                     return SchemaChanges.FieldNullabilityChange;
                 // System actions that are not mapped fall back to NoAction instead of throwing.
                 default:
@@ -1000,12 +1009,12 @@ namespace Unique.CAIRS
             
             // Read index information
             baseIndex.FileGroup = GetConstraintProperty(ukConstraint, EnumIndexExtendedProperties.FileGroup).ObjectToString();
-            // IgnoreNulls is the inverse of the IsPrimaryKey extended property, so non-primary
-            // indexes ignore nulls.
-            baseIndex.IgnoreNulls = !GetConstraintProperty(ukConstraint, EnumIndexExtendedProperties.IsPrimaryKey).TryBoolean();
+            // IgnoreNulls is the inverse of the IndexNulls extended property (ADOMod writes it for
+            // unique keys only), so non-unique indexes ignore nulls.
+            baseIndex.IgnoreNulls = !GetConstraintProperty(ukConstraint, EnumIndexExtendedProperties.IndexNulls).TryBoolean();
 
             // Set field structure 
-            var orderedIdxInfo = GetConstraintProperty(ukConstraint, EnumIndexExtendedProperties.OrderedIndex);
+            var orderedIdxInfo = GetConstraintProperty(ukConstraint, EnumIndexExtendedProperties.CustomIndexFieldList);
 
             // Without ordered-index information, fields keep column order with standard sorting;
             // otherwise each stored entry is parsed, and that entry may carry sort direction.

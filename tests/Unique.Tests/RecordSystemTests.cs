@@ -404,3 +404,74 @@ namespace Unique.Tests
         }
     }
 }
+
+namespace Unique.Tests
+{
+    using Unique.SwitchAPI.CALTETIX.Query;
+
+    public class FailedRecordQueryTests : IClassFixture<MetadataDatabase>
+    {
+        private readonly MetadataDatabase _db;
+
+        public FailedRecordQueryTests(MetadataDatabase db)
+        {
+            _db = db;
+            DAOSettings.OverrideConnectionString = db.ConnectionString;
+            MetadataDatabase.Execute(db.ConnectionString, @"IF OBJECT_ID('SystemDataChangeSyncError') IS NULL BEGIN
+                CREATE TABLE [SystemRecordReference] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [SchemaKey] nvarchar(255) NOT NULL);
+                CREATE TABLE [SystemDataChange] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [SystemRecordReferenceGUID] uniqueidentifier NOT NULL, [ChangeStatus] tinyint NOT NULL);
+                CREATE TABLE [SystemDataChangeSyncError] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [SystemDataChangeGUID] uniqueidentifier NOT NULL) END");
+        }
+
+        private Guid Record(string table, params byte[] failedChangeStatuses)
+        {
+            Guid record = Guid.NewGuid();
+            MetadataDatabase.Execute(_db.ConnectionString, $"INSERT INTO SystemRecordReference VALUES ('{record}', '{table}')");
+            foreach (byte status in failedChangeStatuses)
+            {
+                Guid change = Guid.NewGuid();
+                MetadataDatabase.Execute(_db.ConnectionString, $@"INSERT INTO SystemDataChange VALUES ('{change}', '{record}', {status});
+                    INSERT INTO SystemDataChangeSyncError VALUES ('{Guid.NewGuid()}', '{change}')");
+            }
+            return record;
+        }
+
+        [Fact]
+        public void ATablesRecordsWithASyncErrorOnAnUnsyncedChangeAreListedOnce()
+        {
+            Guid twice = Record("CALTETIXStation", 0, 1), synced = Record("CALTETIXStation", 2), clean = Record("CALTETIXStation"), otherTable = Record("CALTETIXUser", 1);
+
+            using (var query = new ListFailedRecordsByTable())
+            {
+                Assert.Equal(new[] { twice }, query.Load("CALTETIXStation"));
+            }
+        }
+    }
+}
+
+namespace Unique.Tests
+{
+    using System.Collections.Generic;
+    using Unique.DTO.Util;
+    using Unique.WorkOrder;
+
+    public class WorkOrderMetricsTests
+    {
+        [Fact]
+        public void AnActivityOverSeveralDaysCountsOnlyBusinessHoursSkippingDaysOff()
+        {
+            var hours = new Dictionary<string, TimeRange>
+            {
+                { "Monday", new TimeRange(800, 1700) }, { "Tuesday", new TimeRange(800, 1700) },
+                { "Wednesday", new TimeRange(800, 1700) }, { "Thursday", new TimeRange(800, 1700) },
+                { "Friday", new TimeRange(800, 1700) }, { "Saturday", new TimeRange(0, 0) }, { "Sunday", new TimeRange(0, 0) }
+            };
+            // Friday 15:00 to Tuesday 09:30, with Monday a day off: 2 h Friday, then 1 h 30 on Tuesday.
+            var activity = new WorkCenterActivity { StartTime = new DateTime(2024, 3, 1, 15, 0, 0), EndTime = new DateTime(2024, 3, 5, 9, 30, 0) };
+
+            var delta = Metrics.CalcTotalDeltaForActivity(activity, hours, new List<DateTime> { new DateTime(2024, 3, 4) });
+
+            Assert.Equal(TimeSpan.FromMinutes(210), delta);
+        }
+    }
+}

@@ -57,12 +57,6 @@ namespace UniqueCAIRSWPF.Tests
 
     public class AutoNumberGeneratorDatabaseTests : IClassFixture<AutoNumberDatabase>
     {
-        /// <summary>
-        /// The SQL Server stand-in has no ISNULL(nvarchar, int) yet (stubs/SqlServer/Setup.sql), which
-        /// the generator's increment query uses; remove the skip once it has.
-        /// </summary>
-        private const string StandInLacksIsNullTextInt = "The SQL Server stand-in lacks ISNULL(nvarchar, int).";
-
         private readonly AutoNumberDatabase _db;
 
         public AutoNumberGeneratorDatabaseTests(AutoNumberDatabase db)
@@ -71,7 +65,7 @@ namespace UniqueCAIRSWPF.Tests
             DAOSettings.OverrideConnectionString = db.ConnectionString;
         }
 
-        [Fact(Skip = StandInLacksIsNullTextInt)]
+        [Fact]
         public void NumbersFollowTheStoredMaskAndTheIncrementIsSharedWithLinkedComponents()
         {
             AutoNumberDatabase.Execute(_db.ConnectionString, @"INSERT INTO AutoNumberSchema VALUES (NEWID(), 4, 'AC-{INCYEAR:0000}', 1, '7', NULL, 1, 0);
@@ -84,7 +78,7 @@ namespace UniqueCAIRSWPF.Tests
             Assert.Equal("PD010", StandardActions.GenerateNumber(Component.Payment_Deposit_Number));
         }
 
-        [Fact(Skip = StandInLacksIsNullTextInt)]
+        [Fact]
         public void AComponentWithoutStoredSettingsGetsTheDefaultMaskAndIsSavedAfterItsFirstNumber()
         {
             Assert.False(StandardActions.IsAutoNumberEnabled(Component.General_Task));

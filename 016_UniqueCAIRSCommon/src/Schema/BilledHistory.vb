@@ -257,7 +257,7 @@ Partial Public Class BilledHistory
         Dim con As New BuildIndexArgs
         con.Table = dsNew.Tables(TableName)
         con.SetFieldsToIndex({Fn(BilledHistory.Fields.Billed_Date)})
-        con.ClusterOption = ADOMod.ClusterType.ClusterIndex
+        con.ClusterOption = ADOMod.ClusterType.Clustered
         ' A clustered index holds the table's rows, so this places the table's data in the Billing
         ' filegroup. That filegroup has to exist in the target database.
         con.FileGroup = "Billing"
@@ -267,7 +267,7 @@ Partial Public Class BilledHistory
         Dim ConU As New BuildConstraintArgs
         ConU.Table = dsNew.Tables(TableName)
         ConU.SetFieldsToIndex({Fn(BilledHistory.Fields.GUID)})
-        ConU.ClusteringOption = ADOMod.ClusterType.NonClusteredConstraint
+        ConU.ClusteringOption = ADOMod.ClusterType.Primary_NonClustered
         CreateUNIQUEConstraint(ConU)
 
     End Sub
@@ -286,7 +286,7 @@ Partial Public Class BilledHistory
 
         Dim oBA As New BuildIndexArgs
         oBA.Table = dsNew.Tables(TableName)
-        oBA.ClusterOption = ADOMod.ClusterType.NonclusteredIndex
+        oBA.ClusterOption = ADOMod.ClusterType.NonClustered
         oBA.SetFieldsToIndex({Fn(BilledHistory.Fields.BillingAccountGUID)})
         ' Bill_From_Date is included so that lookups by account that also read the period start
         ' can be served from this index alone.
@@ -299,7 +299,7 @@ Partial Public Class BilledHistory
 
         Dim oP As New BuildIndexArgs
         oP.Table = dsNew.Tables(TableName)
-        oP.ClusterOption = ADOMod.ClusterType.NonclusteredIndex
+        oP.ClusterOption = ADOMod.ClusterType.NonClustered
         ' This index on Bill_To_Date covers searches by period end.
         oP.SetFieldsToIndex({Fn(BilledHistory.Fields.Bill_To_Date)})
         oBA.SetAdditionalIncludeFieldsInIndex({Fn(BilledHistory.Fields.GUID), Fn(BilledHistory.Fields.BillingAccountGUID), Fn(BilledHistory.Fields.Non_Mission_Funded_OneTime_Charge), Fn(BilledHistory.Fields.Non_Mission_Funded_Recurring_Charge), Fn(BilledHistory.Fields.Non_Mission_Funded_Call_Charge)})

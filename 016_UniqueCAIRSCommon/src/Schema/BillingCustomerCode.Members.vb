@@ -5,6 +5,7 @@
 
 Namespace Schema
     Partial Class BillingCustomerCode
+        Public Const TblName As String = "BillingCustomerCode"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

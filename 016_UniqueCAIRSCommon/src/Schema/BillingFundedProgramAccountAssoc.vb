@@ -175,7 +175,7 @@ Namespace Schema
                 Dim dt As DataTable = CType(dropArgs.ModelState.HashTable.Item("DataTable"), DataTable)
 
                 ' No conditions are added to this group, so every billing account is listed.
-                Dim GrpAccounts As New Search.Group(Search.SearchOperator.And_)
+                Dim GrpAccounts As New Search.Group(Search.SearchOperator.[AND])
 
                 ' GUID must stay the first column, because ExcludeDropdownUsedData reads column 0
                 ' of the full data as the account Guid.

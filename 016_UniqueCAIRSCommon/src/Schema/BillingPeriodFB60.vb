@@ -110,14 +110,14 @@ Partial Public MustInherit Class BillingPeriodReportBase
         Dim args As New ADOMod.BuildIndexArgs
         args.Table = dsNew.Tables(TableName)
         args.SetFieldsToIndex(Fn(Fields.BillingRunGUID))
-        args.ClusterOption = ADOMod.ClusterType.On
+        args.ClusterOption = ADOMod.ClusterType.Clustered
         args.FileGroup = "Billing"
         ADOMod.CreateIndexNonUnique(args)
 
         Dim c As New ADOMod.BuildConstraintArgs
         c.Table = dsNew.Tables(TableName)
         c.SetFieldsToIndex(Fn(Fields.GUID))
-        c.ClusteringOption = ADOMod.ClusterType.Constraint
+        c.ClusteringOption = ADOMod.ClusterType.Primary_NonClustered
         ADOMod.CreateUNIQUEConstraint(c)
     End Sub
 

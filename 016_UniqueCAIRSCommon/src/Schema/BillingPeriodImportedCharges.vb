@@ -239,7 +239,7 @@ Namespace Schema
             ' The table must already be in dsNew under TableName; the DataTableCollection lookup
             ' returns Nothing for a name it does not hold.
             indexArgs.Table = dsNew.Tables(TableName)
-            indexArgs.ClusterOption = ClusterType.YesUseAsDefault
+            indexArgs.ClusterOption = ClusterType.Clustered
             ' The clustered key starts with BillingRunGUID, so the rows of one billing run are
             ' stored together and a read of a whole run scans one range. The index is non-unique
             ' because the same item can have many charges in one run, so this pair is not a row

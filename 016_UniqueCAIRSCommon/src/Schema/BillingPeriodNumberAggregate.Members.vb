@@ -5,6 +5,7 @@
 
 Namespace Schema
     Partial Class BillingPeriodNumberAggregate
+        Public Const TblName As String = "BillingPeriodNumberAggregate"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

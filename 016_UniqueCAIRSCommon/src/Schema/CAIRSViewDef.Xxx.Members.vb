@@ -46,3 +46,33 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BuildingTerminalConnectionPathHelper
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class QuerySchema
+                Public Site As Site
+                Public Building As Building
+                Public Terminal As Terminal
+                Public ConnectionGroup As ConnectionGroup
+                Public ConnectionPath As ConnectionPath
+                Public BuildingType As BuildingType
+                Public TerminalType As TerminalType
+                Public ConnectionType As ConnectionType
+                Public ConnectionMultiple As ConnectionMultiple
+            End Class
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BuildingTerminalConnectionPathRange
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class QuerySchema
+                Public BuildingTerminalConnectionPathHelper As BuildingTerminalConnectionPathHelper
+            End Class
+        End Class
+    End Class
+End Namespace

@@ -64,7 +64,7 @@ Public Class CALTETIXStation
         m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Port.ToString, True, GetType(System.Int32), , , , , , DBField.SqlAggregateType.None, "The port for this station."))
         ' One filter object keyed on SwitchGUID is shared by the profile, zone, pickup group and
         ' telephony area fields. All four lists are therefore tied to the row's switch.
-        Dim ProfileFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AsRelationship, Fn(Fields.SwitchGUID))
+        Dim ProfileFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, Fn(Fields.SwitchGUID))
         m_DbFields.Add(New DBField(TableName, Fields.CALTETIXProfileGUID.ToString, False, GetType(System.Guid), , , CALTETIXProfile.GUIDRelationship, , , DBField.SqlAggregateType.None, "The CALTETIX profile associated with this station.", , , , ProfileFilter))
         m_DbFields.Add(New DBField(TableName, Fields.CALTETIXZoneGUID.ToString, False, GetType(System.Guid), , , CALTETIXZone.GUIDRelationship, , , DBField.SqlAggregateType.None, "The CALTETIX zone associated with this station.", , , , ProfileFilter))
         m_DbFields.Add(New DBField(TableName, Fields.CALTETIXPickupGroupGUID.ToString, False, GetType(System.Guid), , , CALTETIXPickupGroup.GUIDRelationship, , , DBField.SqlAggregateType.None, "The CALTETIX pickup group, if any, that this station is a member of.", , , , ProfileFilter))

@@ -37,7 +37,7 @@ Namespace Schema
 
             ' This filter is built on this table's SwitchGUID column and attached to the address
             ' reference below, the same way CALTETIXUser does for profiles.
-            Dim AddressFieldSchema As New Utilities.DBField.SchemaRelationshipFilter(Utilities.DBField.SchemaRelationshipFilter.FilterType.AllMatch, {Fn(CALTETIXStationAddressAssoc.Fields.SwitchGUID)})
+            Dim AddressFieldSchema As New Utilities.DBField.SchemaRelationshipFilter(Utilities.DBField.SchemaRelationshipFilter.FilterType.AllFieldsRequired, {Fn(CALTETIXStationAddressAssoc.Fields.SwitchGUID)})
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIXAddressGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.NoDefault, CALTETIXAddress.GUIDRelationship, , , , , , , AddressFieldSchema))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIX_Station_Address_Is_Primary_Address.ToString, True, GetType(Boolean)))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIX_Station_Address_Is_Owner.ToString, True, GetType(Boolean)))

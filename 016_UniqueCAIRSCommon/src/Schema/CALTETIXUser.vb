@@ -58,9 +58,9 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIX_User_Phonetic_First_Name.ToString, True, GetType(String), 255))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIX_User_Phonetic_Last_Name.ToString, True, GetType(String), 255))
 
-            ' This filter is built on this table's SwitchGUID column with AllMatch and is attached
+            ' This filter is built on this table's SwitchGUID column and is attached
             ' to the profile reference on the next line.
-            Dim ProfileFieldSchema As New Utilities.DBField.SchemaRelationshipFilter(Utilities.DBField.SchemaRelationshipFilter.FilterType.AllMatch, {Fn(CALTETIXUser.Fields.SwitchGUID)})
+            Dim ProfileFieldSchema As New Utilities.DBField.SchemaRelationshipFilter(Utilities.DBField.SchemaRelationshipFilter.FilterType.AllFieldsRequired, {Fn(CALTETIXUser.Fields.SwitchGUID)})
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIXUserProfileGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.NoDefault, CALTETIXProfile.GUIDRelationship, , , , , , , ProfileFieldSchema))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIX_User_Administrator.ToString, True, GetType(Boolean)))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.CALTETIX_User_Licensed.ToString, False, GetType(Boolean)))

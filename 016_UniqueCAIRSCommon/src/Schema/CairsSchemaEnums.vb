@@ -184,12 +184,12 @@ Namespace Schema
             ' row's current site. Renaming that member changes what the filter looks for.
             m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString, False, GetType(Guid), , DbFieldDefault.SystemAssigned, Building.GUIDRelationship(True, Nothing), , , _
                                        "Building where this part of the sequence is located.  If the building is not known, or this location is not contained in a building, this value is empty (null).", , , ,
-                                       New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.RestrictToCurrentValueOfFields, {Fields.SiteGUID.ToString})))
+                                       New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Fields.SiteGUID.ToString})))
             ' This chains from BuildingGUID the same way, giving a site, then building, then
             ' terminal narrowing.
             m_DbFields.Add(New DBField(TableName, Fields.TerminalGUID.ToString, False, GetType(Guid), , DbFieldDefault.SystemAssigned, Terminal.GUIDRelationship(), , , _
                                        "Terminal where this part of the sequence is located.  If the terminal is not known, or this location is not contained in a terminal, this value is empty (null).", , , ,
-                                       New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.RestrictToCurrentValueOfFields, {Fields.BuildingGUID.ToString})))
+                                       New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Fields.BuildingGUID.ToString})))
             ' Latitude, longitude and elevation are nullable because the description allows them
             ' to come from the terminal or its building instead.
             m_DbFields.Add(New DBField(TableName, Fields.Latitude.ToString, False, GetType(Double), , DbFieldDefault.SystemAssigned, , , , _

@@ -12,6 +12,10 @@ End Namespace
 Namespace Schema
     Partial Class CallPickUpGroupMember
         Private m_DbFields As DBFieldCollection
+        ' ConfiguredSetDevice names a column's DBField as Fld(Fields.X), the same lookup as DBFieldItem.
+        Public Function Fld(ByVal whichField As Fields) As DBField
+            Return DBFieldItem(whichField)
+        End Function
     End Class
 End Namespace
 

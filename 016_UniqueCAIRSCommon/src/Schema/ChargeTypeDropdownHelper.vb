@@ -77,23 +77,23 @@ Namespace Schema
             End If
 
             ' CByte throws if the text is not a whole number from 0 to 255.
-            Dim selectedChargeType As BilledAssignmentAccounts.ChargeType = CType(CByte(chargeType), BilledAssignmentAccounts.ChargeType)
+            Dim selectedChargeType As DTO.Table.BilledAssignmentAccounts.ChargeType = CType(CByte(chargeType), DTO.Table.BilledAssignmentAccounts.ChargeType)
 
             ' All requires a code to allow every charge type, not just any one. For example, a
             ' code that allows call and one-time charges but not recurring charges is dropped.
-            If selectedChargeType = BilledAssignmentAccounts.ChargeType.All Then
+            If selectedChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then
                 dbCommand.Parameters(m_chargeTypeCall).Value = True
                 dbCommand.Parameters(m_chargeTypeOne).Value = True
                 dbCommand.Parameters(m_chargeTypeRecurring).Value = True
-            ElseIf selectedChargeType = BilledAssignmentAccounts.ChargeType.CallCharge Then
+            ElseIf selectedChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges Then
                 dbCommand.Parameters(m_chargeTypeCall).Value = True
                 dbCommand.Parameters(m_chargeTypeOne).Value = False
                 dbCommand.Parameters(m_chargeTypeRecurring).Value = False
-            ElseIf selectedChargeType = BilledAssignmentAccounts.ChargeType.OneTimeCharge Then
+            ElseIf selectedChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.One_Time_Charges Then
                 dbCommand.Parameters(m_chargeTypeCall).Value = False
                 dbCommand.Parameters(m_chargeTypeOne).Value = True
                 dbCommand.Parameters(m_chargeTypeRecurring).Value = False
-            ElseIf selectedChargeType = BilledAssignmentAccounts.ChargeType.RecurringCharge Then
+            ElseIf selectedChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges Then
                 dbCommand.Parameters(m_chargeTypeCall).Value = False
                 dbCommand.Parameters(m_chargeTypeOne).Value = False
                 dbCommand.Parameters(m_chargeTypeRecurring).Value = True
@@ -229,7 +229,7 @@ Namespace Schema
                         hsGuids.Add(rowGuid)
                     Next
 
-                    Dim searchGroup = New Group(SearchOperator.OrElse)
+                    Dim searchGroup = New Group(SearchOperator.Or)
                     Dim fnGuid As String = GetPrimaryTable() & ".GUID"
 
                     ' Each GUID becomes one OR condition on the primary table's GUID. For example,
@@ -240,7 +240,7 @@ Namespace Schema
 
                     sqlBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
                 Else
-                    Dim orgSearchGroup = New Group(SearchOperator.AndAlso)
+                    Dim orgSearchGroup = New Group(SearchOperator.And)
                     AddOrgGuidSearch(orgSearchGroup, hsIncludedTables)
                     AddSiteGuidSearch(orgSearchGroup, hsIncludedTables)
                     AddCustomerCodeGuidSearch(orgSearchGroup, hsIncludedTables)

@@ -583,7 +583,7 @@ Namespace Schema
 #End Region
 
   Protected Overrides Function CreateVersionStampField() As DBField
-   Return Unique.CAIRS.Common.Definition.General.VersionStamp.CreateField(TableName)
+   Return Definition.General.VersionStamp.CreateField(TableName)
   End Function
 
  End Class

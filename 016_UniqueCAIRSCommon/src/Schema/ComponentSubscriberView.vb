@@ -34,6 +34,19 @@ Namespace Schema
       End Sub
 
       ''' <summary>
+      ''' The tables the view reads: subscribers, their site and organization, and their control
+      ''' officer groups through TCOSubscribers. The constructor that creates them is in the
+      ''' Bravovo part of this class.
+      ''' </summary>
+      Private Class QuerySchema
+        Public Subscriber As SubscriberMain
+        Public Site As Site
+        Public Org As OrgData
+        Public Assoc As TCOSubscribers
+        Public TCO As TCOMain
+      End Class
+
+      ''' <summary>
       ''' Ties this view to the "Subscribers" action class.
       ''' </summary>
       Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties

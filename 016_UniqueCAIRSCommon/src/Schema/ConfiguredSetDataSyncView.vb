@@ -8,7 +8,7 @@ Namespace Schema
 
     Partial Public Class View
 
-        <Serializable(), System.Xml.Serialization.SoapType(System.Xml.Serialization.SoapTypeStyle.Element),
+        <Serializable(),
       TypeConverter(GetType(TypeConverterGeneric(Of ConfiguredSetDataSyncView))),
       DataObject(True)>
         Partial Public Class ConfiguredSetDataSyncView

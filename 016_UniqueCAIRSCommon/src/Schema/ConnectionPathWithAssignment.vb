@@ -10,6 +10,15 @@ Namespace Schema
         Partial Public Class ConnectionPathWithAssignment
             Implements IClsDataDefinition, IClsDatabaseView
 
+            ' The tables the query reads; its constructor (Bravovo\CAIRS\Common\Schema\View.vb)
+            ' creates them.
+            Partial Private Class QuerySchema
+                Public ConnectPath As ConnectionPath
+                Public AssignmentListByPath As AssignmentListByPath
+                Public CrossPath As CrossPath
+                Public CrossConnect As CrossConnect
+            End Class
+
             ''' <summary>
             ''' Files this view under the ConnectionGroup action class, as with the fill percentage
             ''' views.

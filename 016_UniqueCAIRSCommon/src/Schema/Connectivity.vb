@@ -121,7 +121,7 @@ Partial Public Class View
 
       ' The device dropdown is limited to the row's BuildingGUID, and null building values are
       ' left out of the filter.
-      NetworkDeviceGUIDdbField.SchemaRelateFilter = New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.UserFilter, {Fields.BuildingGUID.ToString})
+      NetworkDeviceGUIDdbField.SchemaRelateFilter = New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Fields.BuildingGUID.ToString})
       NetworkDeviceGUIDdbField.SchemaRelateFilter.ExcludeNullValues = True
       m_DbFields.Add(NetworkDeviceGUIDdbField)
 
@@ -131,7 +131,7 @@ Partial Public Class View
       dbfieldNetworkDevicePort.DropdownManager = New Schema.NetworkDevicePort.DropdownWithStatus
       ' Limited to the chosen NetworkDeviceGUID, so the choice narrows from building to device to
       ' port.
-      dbfieldNetworkDevicePort.SchemaRelateFilter = New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.UserFilter, {Fields.NetworkDeviceGUID.ToString})
+      dbfieldNetworkDevicePort.SchemaRelateFilter = New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Fields.NetworkDeviceGUID.ToString})
       m_DbFields.Add(dbfieldNetworkDevicePort)
 
 

@@ -11,3 +11,26 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectivityListView
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class TheSchema
+                Public ConnectionPath As ConnectionPath
+                Public ConnectionGroup As ConnectionGroup
+                Public CrossPath As CrossPath
+                Public CrossTerminal As CrossTerminal
+                Public CrossConnect As CrossConnect
+                Public CrossJack As CrossJack
+                Public Terminal As Terminal
+                Public Building As Building
+                Public Site As Site
+                Public ConnectionMultiple As ConnectionMultiple
+                Public TerminalFrame As TerminalFrame
+                Public InConnectionMultiple As ConnectionMultiple
+                Public InTerminalFrame As TerminalFrame
+            End Class
+        End Class
+    End Class
+End Namespace

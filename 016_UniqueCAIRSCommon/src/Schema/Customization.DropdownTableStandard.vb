@@ -45,6 +45,20 @@ Namespace Schema.Customization
             End Get
         End Property
 
+        ''' <summary>The name of the key column, as the Fn of a schema class gives a column name.</summary>
+        Public ReadOnly Property FnValueKey As String
+            Get
+                Return ValueKeyColumnName
+            End Get
+        End Property
+
+        ''' <summary>The name of the text column.</summary>
+        Public ReadOnly Property FnDataValue As String
+            Get
+                Return DataValueColumnName
+            End Get
+        End Property
+
         Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Return New DBSchema.MetaSchemaProperties
         End Function

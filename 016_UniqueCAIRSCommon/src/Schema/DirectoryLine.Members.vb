@@ -6,5 +6,9 @@
 Namespace Schema
     Partial Class DirectoryLine
         Public Const TblName As String = "DirectoryLine"
+        ' ConfiguredSetDevice names a column's DBField as Fld(Fields.X), the same lookup as DBFieldItem.
+        Public Function Fld(ByVal whichField As DirectoryLine.Fields) As DBField
+            Return DBFieldItem(whichField)
+        End Function
     End Class
 End Namespace

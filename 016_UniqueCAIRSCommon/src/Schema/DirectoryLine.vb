@@ -67,7 +67,7 @@ Namespace Schema
             ' of the primary one. The two names are the site and switch fields qualified with the
             ' view's table name. They are the fields the primary and secondary schemas share, so
             ' both must exist in each.
-            Dim NumberFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.SwapPrimaryForSecondaryInSelect, AddressOf UseSecondarySchemaRelateForMissingSwitchFiltered, _
+            Dim NumberFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, AddressOf UseSecondarySchemaRelateForMissingSwitchFiltered, _
                                                            New String() {sdc.Fn(View.ConfiguredSetDevice.Fields.SiteGUID, True), sdc.Fn(View.ConfiguredSetDevice.Fields.SwitchGUID, True)}) 'these are the 2 identical fields from the primary schema and secondary.. we have to pass in the primary
             ' This is the fallback relationship the filter swaps in, so a number can still be
             ' found by its GUID when the row has no switch.

@@ -6,5 +6,9 @@
 Namespace Schema
     Partial Class DirectoryLineProperties
         Public Const TblName As String = "DirectoryLineProperties"
+        ' ConfiguredSetDevice names a column's DBField as Fld(Fields.X), the same lookup as DBFieldItem.
+        Public Function Fld(ByVal whichField As Fields) As DBField
+            Return DBFieldItem(whichField)
+        End Function
     End Class
 End Namespace

@@ -55,7 +55,7 @@ Partial Public Class DirectoryLineProperties
 
         ' One filter shared by the COS, COR and speed dial fields. Each compares against the
         ' table-qualified SwitchGUID of the ConfiguredSetDevice view.
-        Dim flt As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.EqualTo, pdVoVpn.Fn(View.ConfiguredSetDevice.Fields.SwitchGUID, True))
+        Dim flt As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, pdVoVpn.Fn(View.ConfiguredSetDevice.Fields.SwitchGUID, True))
         Dim odbField As DBField
         odbField = New DBField(TableName, Fields.ClassOfServiceGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, SwitchClassOfService.GUIDRelationship, , , "Identifies the Class of Service for a selected Directory Line.", , , , flt)
         m_DbFields.Add(odbField)
@@ -437,7 +437,7 @@ Partial Public Class DirectoryLineProperties
             Display.Properties.IgnoreMultiColumn(dropArgs.DataColumnForDropdown) = True
 
 
-            Dim oGroup_FilterCOSBySwitchGuid As New Search.Group(Search.SearchOperator.NotSet)
+            Dim oGroup_FilterCOSBySwitchGuid As New Search.Group(Search.SearchOperator.[AND])
             oGroup_FilterCOSBySwitchGuid.AddItemToSearch(New Search.Item( _
                     Fields.SwitchGUID.ToString, _
                     "=", _
@@ -621,7 +621,7 @@ Partial Public Class DirectoryLineProperties
             Display.Properties.IgnoreMultiColumn(dropArgs.DataColumnForDropdown) = True
 
 
-            Dim oGroup_FilterCOSBySwitchGuid As New Search.Group(Search.SearchOperator.NotSet)
+            Dim oGroup_FilterCOSBySwitchGuid As New Search.Group(Search.SearchOperator.[AND])
             oGroup_FilterCOSBySwitchGuid.AddItemToSearch(New Search.Item( _
                     Fields.SwitchGUID.ToString, _
                     "=", _

@@ -266,7 +266,7 @@ Partial Public Class EquipmentServiceMain
             Dim nameFntypes As String = equTypeTbl.Fn(EquipmentServiceType.Fields.Equipment_Or_Service_Type, False)
             Dim servicetypeFntype As String = equTypeTbl.Fn(EquipmentServiceType.Fields.Is_Service_Type, False)
 
-            Dim srchgrp As New Group(SearchOperator.AND_)
+            Dim srchgrp As New Group(SearchOperator.[AND])
             ' Only types whose Is_Service_Type matches the edited item are offered, so an
             ' equipment item cannot be given a service type from this list.
             srchgrp.AddItemToSearch(New Item(servicetypeFntype, "=", blnIsServiceType, DbType.Boolean, ""))

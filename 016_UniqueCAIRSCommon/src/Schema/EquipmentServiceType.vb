@@ -137,9 +137,9 @@ Namespace Schema
 
         ''' <summary>
         ''' Creates a foreign key from the caller's column to this table's GUID, using the delete
-        ''' and update rules the caller supplies.
+        ''' and update rules the caller supplies (None when left out).
         ''' </summary>
-        Friend Shared Sub RelateToEquipmentServiceType(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_BillableCostTypeFieldToRelate As String, ByVal DeleteRule As Rule, ByVal UpdateRule As Rule)
+        Friend Shared Sub RelateToEquipmentServiceType(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_BillableCostTypeFieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.None)
             Dim temp As New EquipmentServiceType
             ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, temp.TableName, p_BillableCostTypeFieldToRelate, temp.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
         End Sub

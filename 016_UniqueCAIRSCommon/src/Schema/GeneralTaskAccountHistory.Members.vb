@@ -11,3 +11,23 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class GeneralTaskAccountHistory
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class ViewSchema
+                Public GeneralTaskMain As GeneralTaskMain
+                Public GeneralTaskType As GeneralTaskType
+                Public GeneralTaskStatus As GeneralTaskStatus
+                Public BilledAssignmentGeneralTaskAssoc As BilledAssignmentGeneralTaskAssoc
+                Public BilledAssignment As BilledAssignment
+                Public BilledAssignmentAccounts As BilledAssignmentAccounts
+                Public BillingAccount As BillingAccount
+                Public OrgData As OrgData
+                Public Site As Site
+                Public SubscriberMain As SubscriberMain
+            End Class
+        End Class
+    End Class
+End Namespace

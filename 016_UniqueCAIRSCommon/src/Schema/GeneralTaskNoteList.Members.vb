@@ -11,3 +11,20 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class GeneralTaskNoteList
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class QuerySchema
+                Public Main As GeneralTaskMain
+                Public Type As GeneralTaskType
+                Public Status As GeneralTaskStatus
+                Public NoteMain As Note
+                Public NoteCategory As NoteCategory
+                Public Site As Site
+                Public Org As OrgData
+            End Class
+        End Class
+    End Class
+End Namespace

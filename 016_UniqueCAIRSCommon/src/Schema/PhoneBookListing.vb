@@ -68,9 +68,9 @@ Partial Public Class PhoneBookListing
 			m_DbFields.Add(New Unique.Utilities.DBField(TableName, Fields.Personnel.ToString, False, GetType(System.String), 255, DbFieldDefault.SystemDefault, , , , "Personnel"))
 			m_DbFields.Add(New Unique.Utilities.DBField(TableName, Fields.Office_Symbol.ToString, False, GetType(System.String), 255, DbFieldDefault.SystemDefault, , , , "Office Symbol."))
 
-			' This is an Equal filter on SiteGUID, so the building choices are limited to rows
+			' This filter is on SiteGUID, so the building choices are limited to rows
 			' that match the listing's own site value.
-			Dim shRelFilt As New Unique.Utilities.DBField.SchemaRelationshipFilter(Unique.Utilities.DBField.SchemaRelationshipFilter.FilterType.Equal, New String() {Fn(Fields.SiteGUID)})
+			Dim shRelFilt As New Unique.Utilities.DBField.SchemaRelationshipFilter(Unique.Utilities.DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, New String() {Fn(Fields.SiteGUID)})
 
 			shRelFilt.SecondarySchemaRelationship = Building.GUIDRelationship(True, Nothing)
 

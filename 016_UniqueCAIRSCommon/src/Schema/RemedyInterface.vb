@@ -88,7 +88,7 @@ Namespace Schema
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Every WorkFlowGUID value must match an existing workflow row once this foreign key
             ' is in place.
-            WorkFlowMain.RelateToWorkFlowGUID(dsNew, TableName, Fn(Fields.WorkFlowGUID))
+            WorkFlowMain.RelateToWorkFlowGUID(dsNew, TableName, Fn(Fields.WorkFlowGUID), Rule.None, Rule.None)
         End Sub
         Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
             ' The index is non-unique, so two interfaces may share a name. Only GUID is kept
@@ -260,7 +260,7 @@ Namespace Schema
                 Dim DropDownTable As String = Display.Properties.DropDownTableName(dropArgs.DataColumnForDropdown.ColumnName)
                 Dim dt As New Schema.Utility.DropdownTableStandard(DropDownTable, GetType(String))
                 Dim sql As String = String.Format("SELECT [{0}], [{1}] FROM {2}", t.FnGUID(), t.FnWorkFlowName(), t.TableOrViewName)
-                Dim sg As New Utilities.Search.Group(Search.SearchOperator.AndSearch)
+                Dim sg As New Utilities.Search.Group(Search.SearchOperator.And)
                 ' Disabled workflows are excluded for every action key, not only for the list
                 ' request.
                 sg.AddItemToSearch(New Search.Item(WorkFlowMain.Fields.Disabled.ToString, "=", False, DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
@@ -325,7 +325,7 @@ Namespace Schema
                 Dim dt As New Schema.Utility.DropdownTableStandard(DropDownTable, GetType(String))
                 ' Shows Remedy_Service_Name, the same display field that GUIDRelationship uses.
                 Dim sql As String = String.Format("SELECT [{0}], [{1}] FROM {2}", t.FnGUID(), t.FnRemedyServiceName(), t.TableOrViewName)
-                Dim sg As New Utilities.Search.Group(Search.SearchOperator.AndSearch)
+                Dim sg As New Utilities.Search.Group(Search.SearchOperator.And)
                 ' Only the dropdown list request is narrowed to enabled Post_Remedy_Action
                 ' interfaces. Any other action key applies no filter, so every interface row is
                 ' returned.

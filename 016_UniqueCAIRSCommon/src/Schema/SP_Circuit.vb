@@ -1,4 +1,3 @@
-Imports Unique.DTO
 
 Namespace Schema
 

@@ -60,7 +60,7 @@ Namespace Schema
 
       ' Model and template choices are filtered through SwitchGUID, so both lists depend on which
       ' switch the phone belongs to.
-      Dim oSchFilter As New Unique.Utilities.DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.DependantFieldPlusProperties, {Me.Fn(Fields.SwitchGUID)})
+      Dim oSchFilter As New Unique.Utilities.DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, {Me.Fn(Fields.SwitchGUID)})
 
       m_DbFields.Add(New DBField(TableName, Fields.PhoneModelGUID.ToString, False, GetType(System.Guid), , , CiscoPhoneModel.GUIDRelationship(Nothing), , , "The model of the phone", , , , oSchFilter))
       m_DbFields.Add(New DBField(TableName, Fields.PhoneTemplateGUID.ToString, False, GetType(System.Guid), , , CiscoPhoneTemplate.GUIDRelationship(Nothing), , , "The template of the phone", , , , oSchFilter))

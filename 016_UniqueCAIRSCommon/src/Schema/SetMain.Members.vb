@@ -6,6 +6,10 @@
 Namespace Schema
     Partial Class SetMain
         Public Const TblName As String = "SetMain"
+        ' ConfiguredSetDevice names a column's DBField as Fld(Fields.X), the same lookup as DBFieldItem.
+        Public Function Fld(ByVal whichField As Fields) As DBField
+            Return DBFieldItem(whichField)
+        End Function
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

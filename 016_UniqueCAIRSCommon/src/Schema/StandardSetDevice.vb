@@ -129,7 +129,7 @@ Namespace Schema
             ' row's SwitchGUID.
             m_DbFields.Add(New DBField(TableName, Fields.StandardSetTemplateGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault, StandardSetTemplate.GUIDRelationship,,,
                  "Optional set template reference, used to determine initial properties of the set device.", , New StandardSetTemplate.DropdownManager, True,
-                 New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.MUST_MATCH_THIS_FIELD, Fields.SwitchGUID.ToString)))
+                 New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsRequired, Fields.SwitchGUID.ToString)))
 
             ' The set type is shown by its Set_Type_Name rather than by its GUID.
             m_DbFields.Add(New DBField(TableName, Fields.SetTypeGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.Use_flddefault, SetType.GUIDRelationship("Set_Type_Name"), Nothing,,

@@ -55,7 +55,7 @@ Namespace Schema
           ' The sync log's RequestID is matched against the request result's RequestGUID.
           sqlPart.Append(swsync.Fn(SwitchSyncLog_EWSD.Fields.RequestID, True))
           sqlPart.Append("=")
-          sqlPart.Append(swreq.Fn(DTO.Table.SwitchRequestReturnValue.Fields.RequestGUID, True))
+          sqlPart.Append(swreq.Fn(Table.SwitchRequestReturnValue.Fields.RequestGUID, True))
 
           Return sqlPart.ToString()
 
@@ -89,37 +89,37 @@ Namespace Schema
         Dim dbf As DBField
 
         '  GUID as GUID,
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.GUID), Fields.GUID.ToString, GetType(Guid))
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.GUID), Fields.GUID.ToString, GetType(Guid))
         m_DbFields.Add(dbf)
         ' SwitchGUID AS SwitchGUID,
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.SwitchGUID), Fields.SwitchGUID.ToString, GetType(Guid))
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.SwitchGUID), Fields.SwitchGUID.ToString, GetType(Guid))
         m_DbFields.Add(dbf)
         ' SyncType as SyncType,
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.SyncType), False, GetType(Byte), 0, DbFieldDefault.SystemEnumValue)
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.SyncType), False, GetType(Byte), 0, DbFieldDefault.SystemEnumValue)
         dbf.DropdownManager = New DBField.DropdownManagerClass(GetType(DataSync.EWSDSyncType))
         m_DbFields.Add(dbf)
 
         ' SyncStatus as SyncStatus,
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.SyncStatus), False, GetType(Byte), 0, DbFieldDefault.SystemEnumValue)
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.SyncStatus), False, GetType(Byte), 0, DbFieldDefault.SystemEnumValue)
         dbf.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchRequest.ProcessStatus))
         m_DbFields.Add(dbf)
         '        SyncDetails as SyncDetails ,
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.SyncDetails), Fields.SyncDetails.ToString, GetType(String))
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.SyncDetails), Fields.SyncDetails.ToString, GetType(String))
         m_DbFields.Add(dbf)
         '       NotificationMessage as NotificationMessage ,
-        dbf = New DBField(swr.TableName, swr.Fn(DTO.Table.SwitchRequestReturnValue.Fields.NotificationMessage), Fields.NotificationMessage.ToString, GetType(String))
+        dbf = New DBField(swr.TableName, swr.Fn(Table.SwitchRequestReturnValue.Fields.NotificationMessage), Fields.NotificationMessage.ToString, GetType(String))
         m_DbFields.Add(dbf)
         '       ErrorMesssage as ErrorMesssage ,
-        dbf = New DBField(swr.TableName, swr.Fn(DTO.Table.SwitchRequestReturnValue.Fields.ErrorMesssage), Fields.ErrorMesssage.ToString, GetType(String))
+        dbf = New DBField(swr.TableName, swr.Fn(Table.SwitchRequestReturnValue.Fields.ErrorMesssage), Fields.ErrorMesssage.ToString, GetType(String))
         m_DbFields.Add(dbf)
         '       Sync_Parameters as Sync_Parameters ,
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.Sync_Parameters), Fields.Sync_Parameters.ToString, GetType(String))
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.Sync_Parameters), Fields.Sync_Parameters.ToString, GetType(String))
         m_DbFields.Add(dbf)
         '        Date_Time as Date_Time,
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.Date_Time), Fields.Date_Time.ToString, GetType(DateTime))
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.Date_Time), Fields.Date_Time.ToString, GetType(DateTime))
         m_DbFields.Add(dbf)
         '        RecordsOutofSync AS RecordsOutofSync
-        dbf = New DBField(sset.TableName, sset.Fn(DTO.Table.SwitchSyncLog_EWSD.Fields.RecordsOutofSync), Fields.RecordsOutofSync.ToString, GetType(Integer))
+        dbf = New DBField(sset.TableName, sset.Fn(Table.SwitchSyncLog_EWSD.Fields.RecordsOutofSync), Fields.RecordsOutofSync.ToString, GetType(Integer))
         m_DbFields.Add(dbf)
 
         Return m_DbFields

@@ -6,23 +6,27 @@
 Namespace Schema
     Partial Class SwitchSyncHistory
         Public Const TblName As String = "SwitchSyncHistory"
+        Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class SwitchSyncHistoryChangeAssoc
         Public Const TblName As String = "SwitchSyncHistoryChangeAssoc"
+        Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class TDMToVoipAssociationMain
         Public Const TblName As String = "TDMToVoipAssociationMain"
+        Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
 
 Namespace Schema
     Partial Class TDMToVoipAssociationItems
         Public Const TblName As String = "TDMToVoipAssociationItems"
+        Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

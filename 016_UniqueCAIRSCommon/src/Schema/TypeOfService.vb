@@ -170,9 +170,9 @@ Partial Public Class TypeOfService
 
     ''' <summary>
     ''' Adds a foreign key from the caller's table and GUID field to this table's GUID, using the
-    ''' delete and update rules the caller passes.
+    ''' delete and update rules the caller passes (None when left out).
     ''' </summary>
-    Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, ByVal DeleteRule As Rule, ByVal UpdateRule As Rule)
+    Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.None)
         Dim instType As New TypeOfService()
 
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, instType.TableName, p_GUIDFieldToRelate, instType.Fn(Fields.GUID), DeleteRule, "", UpdateRule)

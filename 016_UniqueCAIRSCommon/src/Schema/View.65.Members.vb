@@ -20,3 +20,34 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class GeneralTaskOrderList
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class QuerySchema
+                Public Main As GeneralTaskMain
+                Public Type As GeneralTaskType
+                Public Status As GeneralTaskStatus
+                Public Site As Site
+                Public Org As OrgData
+                Public OrderMain As WorkOrderMain
+                Public OrderCategory As WorkOrderCategory
+                Public Related As WorkOrderRelatedRecords
+            End Class
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobList
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class ViewSchema
+                Public Main As PreventiveMaintenanceJobMain
+                Public Type As PreventiveMaintenanceJobType
+                Public Schedule As PreventiveMaintenanceJobSchedule
+            End Class
+        End Class
+    End Class
+End Namespace

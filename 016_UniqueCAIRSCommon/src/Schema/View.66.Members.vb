@@ -20,3 +20,15 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobCellPhones
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class QuerySchema
+                Public schCell As CellPhoneMain
+                Public schAssoc As PreventiveMaintenanceJobCellPhoneAssoc
+            End Class
+        End Class
+    End Class
+End Namespace

@@ -382,29 +382,23 @@ Partial Public Class View
             Return properties
         End Function
         Public Enum Fields
-            GUID
-            SourceSwitchGUID
-            SourceTrunkGroupName
-            SourceDSN
-            DestinationSwitchGUID
-            DestinationTrunkGroupName
-            DestinationDSN
+            SwitchGUID
+            ConnectionKeyGUID
+            Switch_Computer_Name
+            Connection_Type
+            User_Name
+            IP_Address
+            IP_Port
         End Enum
         Public Shared ReadOnly Property ViewNameShared() As String
             Get
                 Return "SwitchConnectionView"
             End Get
         End Property
-        Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
-            Get
-                Return ViewNameShared
-            End Get
-        End Property
-
         Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
             Get
-                ' There is no join here; every SwitchConnection row is listed, and the source and
-                ' destination switch GUIDs stay as raw keys.
+                ' There is no join here; every SwitchConnection row is listed, and its switch GUID
+                ' stays a raw key.
                 Dim clsSwitchConnectionTable As New SwitchConnection
                 Dim sqlBuffer As New System.Text.StringBuilder(1500)
 
@@ -436,20 +430,6 @@ Partial Public Class View
                 Return m_DbFields
             End Get
         End Property
-        Private Function GetFields() As DBFieldCollection
-            Dim tableFields As New SwitchConnection
-            m_DbFields = New DBFieldCollection
-            ' Each field is taken from the SwitchConnection table definition and named in the view
-            ' by the matching enum name.
-            m_DbFields.Add(tableFields(SwitchConnection.Fields.GUID), Fields.GUID.ToString)
-            m_DbFields.Add(tableFields(SwitchConnection.Fields.SourceSwitchGUID), Fields.SourceSwitchGUID.ToString)
-            m_DbFields.Add(tableFields(SwitchConnection.Fields.SourceTrunkGroupName), Fields.SourceTrunkGroupName.ToString)
-            m_DbFields.Add(tableFields(SwitchConnection.Fields.SourceDSN), Fields.SourceDSN.ToString)
-            m_DbFields.Add(tableFields(SwitchConnection.Fields.DestinationSwitchGUID), Fields.DestinationSwitchGUID.ToString)
-            m_DbFields.Add(tableFields(SwitchConnection.Fields.DestinationTrunkGroupName), Fields.DestinationTrunkGroupName.ToString)
-            m_DbFields.Add(tableFields(SwitchConnection.Fields.DestinationDSN), Fields.DestinationDSN.ToString)
-            Return m_DbFields
-        End Function
     End Class
 #End Region 'SwitchConnectionList
 

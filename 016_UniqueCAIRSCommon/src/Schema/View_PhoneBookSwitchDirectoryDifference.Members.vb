@@ -10,3 +10,27 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PhoneBookSwitchDirectoryDifference
+            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            Partial Class QuerySchema
+                Public PhoneBookListing As PhoneBookListing
+                Public Site As Site
+                Public DirectoryLine As DirectoryLine
+                Public SetMain As SetMain
+                Public NumberPlanListing As NumberPlanListing
+                Public CrossConnect As CrossConnect
+                Public SetButton As SetButton
+                Public Assignment As Assignment
+                Public FieldCustomization As FieldCustomization
+                Public DisplayCustomization As DisplayCustomization
+                Public Subscriber As SubscriberMain
+                Public OrganizationPath As OrgData
+                Public SitePath As SitePath
+                Public Building As Building
+            End Class
+        End Class
+    End Class
+End Namespace

@@ -81,7 +81,7 @@ Namespace Schema
                     ' list must hold at least one entry, because CROSS APPLY needs a query inside
                     ' the parentheses.
                     Dim GotOne As Boolean = False
-                    For Each applyField As IApplyField In applyFields
+                    For Each applyField As StandardApplyField In applyFields
                         If GotOne Then
                             QueryText.Append(UNIONALL)
                         End If
@@ -94,9 +94,9 @@ Namespace Schema
                 End Get
             End Property
 
-            Private Function GetApplyFields() As List(Of IApplyField)
+            Private Function GetApplyFields() As List(Of StandardApplyField)
                 Dim Schema As New QuerySchema
-                Dim applyFields As New List(Of IApplyField)
+                Dim applyFields As New List(Of StandardApplyField)
 
                 ' Each entry compares one phone book field with its switch-side source. Site,
                 ' organization and building entries pair a GUID column with a table or view and

@@ -396,7 +396,7 @@ Namespace Schema
                     ' what this column holds. The column is requested with its table qualifier
                     ' (True) because the user table also appears as PARENT_USER, and a bare name
                     ' could match either copy.
-                    .Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, objUser.Fn(User.Fields.UCE_Notifications, True), GetType(User.UCENotificationType)), _
+                    .Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, objUser.Fn(User.Fields.UCE_Notifications, True), GetType(DTO.Table.User.UCENotificationType)), _
                          Me.Fn(View.GlobalSearchUser.Fields.SecondarySearchField_UCE_Notifications)))
 
                     ' The field is picked by its position in User's field list, not by name, so

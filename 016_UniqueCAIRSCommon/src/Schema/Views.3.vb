@@ -632,31 +632,6 @@ Partial Public Class View
         Implements IClsDatabaseView
         Implements Unique.Utilities.IClsDataDefinition
 
-        ''' <summary>
-        ''' Holds one set of table objects for the invoice, import file, charge and equipment
-        ''' service tables. GetFields and the query text each create their own set.
-        ''' </summary>
-        Class ViewSchema
-            Public VendorInvoice As VendorInvoice
-            Public VendorInvoiceImportFile As VendorInvoiceImportFile
-            Public CallCharge As VendorInvoiceImportedCharge
-            Public EquipmentServiceAssignedItem As EquipmentServiceAssignedItem
-            Public EquipmentServiceFeature As EquipmentServiceFeature
-            Public EquipmentServiceOption As EquipmentServiceOption
-            Public EquipmentServiceMain As EquipmentServiceMain
-
-            Sub New()
-                VendorInvoice = New Schema.Table.VendorInvoice()
-                VendorInvoiceImportFile = New Schema.Table.VendorInvoiceImportFile
-                CallCharge = New Schema.Table.VendorInvoiceImportedCharge
-
-                EquipmentServiceAssignedItem = New Schema.Table.EquipmentServiceAssignedItem
-                EquipmentServiceMain = New Schema.Table.EquipmentServiceMain
-                EquipmentServiceFeature = New Schema.Table.EquipmentServiceFeature
-                EquipmentServiceOption = New Schema.Table.EquipmentServiceOption
-            End Sub
-        End Class
-
 
         Private Function GetFields() As DBFieldCollection
 
@@ -727,80 +702,9 @@ Partial Public Class View
             Imported_Foreign_Total_Cost
         End Enum
 
-        Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
-            Get
-                Dim retVal As String
-                If includeViewName Then
-                    retVal = ViewName & "." & whichField.ToString
-                Else
-                    retVal = whichField.ToString
-                End If
-                Return retVal
-            End Get
-        End Property
-
-        Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String
-            Get
-                Dim retVal As New System.Text.StringBuilder(1024)
-                retVal.Append(CreateSelectClause(ViewFields, databaseType))
-                retVal.Append(FROM)
-
-                Dim sch As New ViewSchema()
-
-                Dim sqlJoin As New Unique.CoreBase.Root.DAOCore.DAOSqlJoin(retVal)
-                ' Inner joins run from invoice to import file to charge. An invoice with no import
-                ' file, or with no imported charge, has no row in this view.
-                sqlJoin.AddInnerJoin(sch.VendorInvoice.TableName, sch.VendorInvoice.Fn(VendorInvoice.Fields.GUID), sch.VendorInvoiceImportFile.TableName, sch.VendorInvoiceImportFile.Fn(VendorInvoiceImportFile.Fields.VendorInvoiceGUID))
-
-                sqlJoin.AddInnerJoin(sch.VendorInvoiceImportFile.TableName, sch.VendorInvoiceImportFile.Fn(VendorInvoiceImportFile.Fields.GUID), sch.CallCharge.TableName, sch.CallCharge.Fn(VendorInvoiceImportedCharge.Fields.VendorImportFileGUID))
-
-                ' Inner joins run from assigned item through main, feature and option. A row that
-                ' lacks any link in this chain drops out of the totals.
-                sch.EquipmentServiceAssignedItem.JoinToEquipmentServiceMain(sqlJoin, DBField.SQLJoinTypes.InnerJoin)
-
-                sch.EquipmentServiceMain.JoinToEquipmentServiceFeature(sqlJoin, DBField.SQLJoinTypes.InnerJoin)
-                sch.EquipmentServiceFeature.JoinToEquipmentServiceOption(sqlJoin, DBField.SQLJoinTypes.InnerJoin)
-
-                ' The assigned item links to the charge by Imported_Call_Charge_GUID =
-                ' VendorImportChargeGUID. This is the only outer join in the view; every other
-                ' join here is inner.
-                sqlJoin.AddLeftOuterJoin(sch.EquipmentServiceAssignedItem(EquipmentServiceAssignedItem.Fields.Imported_Call_Charge_GUID), sch.CallCharge(VendorInvoiceImportedCharge.Fields.VendorImportChargeGUID))
-
-                ' The GROUP BY must come after all joins. It is built from the same ViewFields as
-                ' the SELECT, so the grouping column and the Sum columns stay in step.
-                retVal.Append(CreateGroupByClause(ViewFields, databaseType))
-
-                Return retVal.ToString
-            End Get
-        End Property
-
         Public Shared ReadOnly Property ViewNameShared() As String
             Get
                 Return "VendorInvoiceImportedChargeTotals"
-            End Get
-        End Property
-
-        Public ReadOnly Property ViewName() As String
-            Get
-                Return ViewNameShared
-            End Get
-        End Property
-
-        Public ReadOnly Property ViewFields() As DBFieldCollection
-            Get
-                If m_DbFields Is Nothing Then
-                    m_DbFields = GetFields()
-                End If
-                Return m_DbFields
-            End Get
-        End Property
-
-        Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
-            Get
-                If IsNothing(m_DbFields) Then
-                    m_DbFields = ViewFields
-                End If
-                Return m_DbFields(whichField.ToString)
             End Get
         End Property
 

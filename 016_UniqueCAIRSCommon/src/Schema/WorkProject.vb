@@ -110,7 +110,7 @@ Namespace Schema
 
 			' The building lookup is filtered by this row's SiteGUID value. SiteGUID is added
 			' above, so Fn(Fields.SiteGUID) can resolve here.
-			Dim BuildingFnkFilter1 As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.PrimaryFieldValue, New String() {Fn(Fields.SiteGUID)})
+			Dim BuildingFnkFilter1 As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, New String() {Fn(Fields.SiteGUID)})
 			BuildingFnkFilter1.SecondarySchemaRelationship = Building.GUIDRelationship(True)
 			m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString, False, GetType(System.Guid), , , View.BuildingSiteView.GUIDRelationship, , , "Identifies the Building", False, , False, BuildingFnkFilter1))
 

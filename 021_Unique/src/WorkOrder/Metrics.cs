@@ -10,7 +10,7 @@ using Unique.Lib.NPoco;
 using Unique.Meta;
 using Unique.Meta.RecordSystem;
 using Unique.Utilities;
-using static Unique.DTO.Table.WorkOrderMain;
+using Unique.DTO.Table.WorkOrderMain;
 
 namespace Unique.WorkOrder
 {

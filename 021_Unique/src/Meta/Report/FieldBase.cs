@@ -21,5 +21,12 @@ namespace Unique.Meta.Report
         public SingleSource Source { get; set; }
 
         public FieldDefinition Definition { get; set; }
+
+        /// <summary>
+        /// "Source.Field": the source's schema key and the field's name, the way a view's columns
+        /// are named when the database is read (MetaSync matches them).
+        /// </summary>
+        [JsonIgnore]
+        public string FullyQualifiedName => Source?.SchemaKey + "." + Definition?.Name;
     }
 }

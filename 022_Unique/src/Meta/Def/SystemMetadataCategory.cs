@@ -128,6 +128,13 @@ namespace Unique.Meta.Def
         Cairs7RecordLayout = 25,
 
         /// <summary>
+        /// Marks stored metadata rows that a version update keeps (the metadata import passes it
+        /// in its skip list, so the merge does not clean such rows up). The first commit shows no
+        /// value for it; 26 is the next free one.
+        /// </summary>
+        SkipOnVersionUpdate = 26,
+
+        /// <summary>
         /// Other names of the categories above.
         /// </summary>
         Datadictionary = DbSchema,

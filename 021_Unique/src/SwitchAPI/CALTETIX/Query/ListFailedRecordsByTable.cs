@@ -4,6 +4,9 @@ using System.Data;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.DBCore.BaseQuery;
 using Unique.DTO.Table;
+using SystemRecordReference = Unique.DTO.Table.SystemRecordReference;
+using SystemDataChange = Unique.DTO.Table.SystemDataChange;
+using SystemDataChangeSyncError = Unique.DTO.Table.SystemDataChangeSyncError;
 
 namespace Unique.SwitchAPI.CALTETIX.Query
 {

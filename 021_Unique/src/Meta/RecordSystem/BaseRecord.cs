@@ -1,6 +1,6 @@
 using System;
 
-namespace Unique.Meta.SystemLibrary
+namespace Unique.Meta.RecordSystem
 {
     /// <summary>
     /// Helpers shared by the record services.
@@ -17,6 +17,15 @@ namespace Unique.Meta.SystemLibrary
         {
             TimeSpan sinceEpoch = dateTime - UnixEpoch;
             return milliseconds ? (long)sinceEpoch.TotalMilliseconds : (long)sinceEpoch.TotalSeconds;
+        }
+
+        /// <summary>
+        /// The moment a Unix time in seconds (as text) stands for, without time zone shift: the
+        /// reverse of ConvertDateTimeToUnix in seconds.
+        /// </summary>
+        public static DateTime ConvertUnixToDateTime(string unixTime)
+        {
+            return UnixEpoch.AddSeconds(long.Parse(unixTime));
         }
     }
 }

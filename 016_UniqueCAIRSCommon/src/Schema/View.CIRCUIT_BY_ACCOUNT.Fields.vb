@@ -1,0 +1,17 @@
+' Gap file: the Fields enum of CircuitByActiveAccount.OuterApplySubQuery; the members are the columns
+' its GetFields (Bravovo\CAIRS\Common\Schema\View.vb) adds, which View.57.vb reads through DBFieldItem.
+
+Namespace Schema
+    Partial Class View
+        Partial Class CircuitByActiveAccount
+            Partial Class OuterApplySubQuery
+                Public Enum Fields
+                    Account_Number
+                    Organization_Name
+                    Billing_Start_Date
+                    Billing_End_Date
+                End Enum
+            End Class
+        End Class
+    End Class
+End Namespace
