@@ -52,7 +52,7 @@ Public Class FrmConfiguredItemAccountMenu
 
         ' With no account type, no extra search group is added and every assignment is listed.
         If m_accountType IsNot Nothing Then
-            Dim group As New Group(SearchOperator.AndOperator)
+            Dim group As New Group(SearchOperator.[AND])
             ' This AND group matches the view's AccountType column to the chosen type, compared as
             ' a byte.
             group.AddItemToSearch(New Item(Unique.CAIRS.Common.Schema.View.ConfiguredItemByAccount.Fields.AccountType.ToString, "=", m_accountType, DbType.Byte, "", SimpleSqlFunctionType.None))

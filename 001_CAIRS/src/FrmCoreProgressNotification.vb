@@ -258,7 +258,7 @@ Public Class FrmCoreProgressNotification
 	Private Sub btnCancelOrViewError_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancelOrViewError.Click
 		'If an exception has been specified then show this error form instead of booting the error up to CAIRS MDI.
 		If m_exception IsNot Nothing Then
-			Unique.CoreBase.View.DisplayMessage.ShowErrorForm(Me, m_exception, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
+			DisplayMessage.ShowErrorForm(Me, m_exception, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
 		ElseIf Me.m_coreActionGroup IsNot Nothing Then
 			' Disabled so a second click cannot repeat the cancel request.
 			Me.btnCancelOrViewError.Enabled = False

@@ -89,12 +89,12 @@ Public Class FrmCoreServiceMonitor
 
         End If
 
-        ' A missing status reads as zero; statuses other than Executing show their enum name.
+        ' A missing status reads as zero; statuses other than Processing show their enum name.
         Dim statusOption = CType(statusDTO.LastReportedStatus.GetValueOrDefault, ServiceManagerLogging.StatusOption?)
         Dim newText = String.Empty
 
         If statusOption Is Nothing Then
-        ElseIf statusOption.Value = ServiceManagerLogging.StatusOption.Executing Then
+        ElseIf statusOption.Value = ServiceManagerLogging.StatusOption.Processing Then
 
             newText = "Process Currently Executing"
 
@@ -107,7 +107,7 @@ Public Class FrmCoreServiceMonitor
     End Sub
 
     ''' <summary>
-    ''' The record line needs Executing and a nonzero current record; the bar also needs a positive
+    ''' The record line needs Processing and a nonzero current record; the bar also needs a positive
     ''' total.
     ''' </summary>
     Private Sub UpdateRecordCount(statusDTO As ServiceManagerStatus.DTOBasic)
@@ -119,7 +119,7 @@ Public Class FrmCoreServiceMonitor
 
             newText = String.Empty
 
-        ElseIf statusDTO.LastReportedStatus.GetValueOrDefault(0) <> ServiceManagerLogging.StatusOption.Executing Then
+        ElseIf statusDTO.LastReportedStatus.GetValueOrDefault(0) <> ServiceManagerLogging.StatusOption.Processing Then
 
             newText = String.Empty
 
@@ -161,7 +161,7 @@ Public Class FrmCoreServiceMonitor
 
             newText = String.Empty
 
-        ElseIf statusDTO.LastReportedStatus.GetValueOrDefault(0) <> ServiceManagerLogging.StatusOption.Executing Then
+        ElseIf statusDTO.LastReportedStatus.GetValueOrDefault(0) <> ServiceManagerLogging.StatusOption.Processing Then
 
             newText = String.Empty
 

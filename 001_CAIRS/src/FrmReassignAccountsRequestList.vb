@@ -84,7 +84,7 @@ Public Class FrmReassignAccountsRequestList
 
                 Dim ModState As New System.Collections.Generic.List(Of Unique.Utilities.UniqueModelStateItem)
 
-                Dim group As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AndOperator)
+                Dim group As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
                 ' The selection form is limited to assigned accounts whose ChangeType IS NULL.
                 group.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.ChangeType.ToString(), " IS ", DBNull.Value, DbType.Object, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
                 ModState.Add(Unique.Utilities.UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", group))

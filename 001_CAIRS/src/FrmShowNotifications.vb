@@ -36,7 +36,7 @@ Public Class FrmShowNotifications
         Return Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed("PreventiveMaintenanceClearNotification.UPDATE")
     End Function
     Private Function BuildClearPermissionErrorMessage() As String
-        Return "Your profile does not allow you to clear notifications.  You must have the following permission to clear notifications: " & Actions.ActionUtil.DeriveActionCaption("PreventiveMaintenanceClearNotification.UPDATE")
+        Return "Your profile does not allow you to clear notifications.  You must have the following permission to clear notifications: " & ActionItem.DeriveActionCaption("PreventiveMaintenanceClearNotification.UPDATE")
     End Function
     ''' <summary>
     ''' A load error shows a message and no window. An empty notification list shows nothing at all.

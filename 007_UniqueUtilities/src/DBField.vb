@@ -834,6 +834,10 @@ Public Class DBField
         End Set
     End Property
     Private m_DropdownManager As DBField.DropdownManagerClass
+    ''' <summary>
+    ''' Set where the field's value need not be one of its dropdown's items.
+    ''' </summary>
+    Public Property DropdownLooseBinding As Boolean
     Private m_customDropDown As Boolean
     Public Property CustomDropDown() As Boolean
         Get

@@ -361,7 +361,7 @@ Class SyncProjectSearchGroups
     End Function
 
     Private Function GetBaseGroup() As Group
-        Dim searchGrp As New Group(SearchOperator.AndOperator)
+        Dim searchGrp As New Group(SearchOperator.[AND])
         searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SwitchSyncProjectRecGuid.ToString(),
                                            "=", m_projectGuid, DbType.Guid))
 

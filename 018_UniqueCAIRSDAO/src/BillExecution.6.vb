@@ -209,7 +209,7 @@ Partial Class BillExecution
 
         Dim objDisplay As New DisplayBuilderHelper
         Dim msX As New Utilities.ModelState("BilledAssignmentItemOneTime.LIST.OneTimeBilledSummaryDetails")
-        Dim smSearchAssoc As New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+        Dim smSearchAssoc As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         smSearchAssoc.AddItemToSearch(New Utilities.Search.Item(schemaSource.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID, False), _
                                                                 "=", _
                                                                 helpDeliver.Values.BilledHistoryGUID, _
@@ -258,7 +258,7 @@ Partial Class BillExecution
 
         Dim objDisplay As New DisplayBuilderHelper
         Dim msX As New Utilities.ModelState("BilledAssignmentItemRecurring.LIST.RecurringBilledSummaryDetails")
-        Dim smSearchAssoc As New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+        Dim smSearchAssoc As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         smSearchAssoc.AddItemToSearch(New Utilities.Search.Item(schemaSource.Fn(Common.Schema.EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID, False), _
                                                                 "=", _
                                                                 helpDeliver.Values.BilledHistoryGUID, _
@@ -482,7 +482,7 @@ Partial Class BillExecution
         Dim maxDateAllowed = DeliverBill_GetOldestAllowedBillToDate(settings, accountType)
         processManager.UpdateMessage("Deleting bill folders for billing periods before " & maxDateAllowed.ToShortDateString, DTO.Table.ServiceManagerLogging.NotificationLevel.BILLING_SUMMARY)
         processManager.UpdateTotalRecordsToProcess(-1)
-        Dim smBills As New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+        Dim smBills As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' The comparison is strictly less than, so a bill whose BillToDate equals the cutoff is
         ' kept.
         smBills.AddItemToSearch(New Utilities.Search.Item(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.BillToDate), _

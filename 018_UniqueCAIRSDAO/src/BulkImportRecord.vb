@@ -147,7 +147,7 @@ Public Class BulkImportRecord
 
     Protected Overrides Sub DoSelect(ByVal p_modelState As ModelState)
 
-        Dim l_DTO As BulkImportProject.DTOBasic = ResolveImportProject(p_modelState)
+        Dim l_DTO As Unique.DTO.Table.BulkImportProject.DTOBasic = ResolveImportProject(p_modelState)
 
         ' Same import-type dispatch as DoList. Both must cover the same ImportType values.
         Select Case CType(l_DTO.ImportType, BulkImportProject.ImportType)
@@ -169,7 +169,7 @@ Public Class BulkImportRecord
     ''' <summary>
     ''' Work orders get only their own default values section.
     ''' </summary>
-    Private Sub DoSelect_WorkOrder(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoSelect_WorkOrder(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
         DoSelect_WorkOrderDefault(p_modelState)
     End Sub
 
@@ -191,7 +191,7 @@ Public Class BulkImportRecord
     ''' <summary>
     ''' Cell phone imports get their own defaults plus the accounting settings and defaults.
     ''' </summary>
-    Private Sub DoSelect_CellPhone(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoSelect_CellPhone(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
         DoSelect_CellPhoneDefault(p_modelState)
         DoSelect_AccountingSettings(p_modelState)
         DoSelect_AccountingDefault(p_modelState)
@@ -200,7 +200,7 @@ Public Class BulkImportRecord
     ''' <summary>
     ''' Circuits get the widest set of sections: defaults, facilities, location and accounting.
     ''' </summary>
-    Private Sub DoSelect_Circuit(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoSelect_Circuit(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
         DoSelect_CircuitDefault(p_modelState)
         DoSelect_FacilitiesSettings(p_modelState)
         DoSelect_LocationDefault(p_modelState)
@@ -209,7 +209,7 @@ Public Class BulkImportRecord
 
     End Sub
 
-    Private Sub DoSelect_Hardware(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoSelect_Hardware(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
         DoSelect_HardwareDefault(p_modelState)
         DoSelect_AccountingSettings(p_modelState)
         DoSelect_AccountingDefault(p_modelState)
@@ -218,7 +218,7 @@ Public Class BulkImportRecord
     ''' <summary>
     ''' Directory imports get facilities and location sections but no accounting sections.
     ''' </summary>
-    Private Sub DoSelect_StandardDirectory(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoSelect_StandardDirectory(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
         DoSelect_StandardDirectoryDefault(p_modelState)
         DoSelect_FacilitiesSettings(p_modelState)
         DoSelect_LocationDefault(p_modelState)
@@ -228,7 +228,7 @@ Public Class BulkImportRecord
     ''' Phone set imports add location and accounting sections to their defaults. The switch chosen
     ''' in these defaults drives which phone list DoList shows.
     ''' </summary>
-    Private Sub DoSelect_StandardSetImport(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoSelect_StandardSetImport(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
         DoSelect_StandardSetDefault(p_modelState)
         DoSelect_LocationDefault(p_modelState)
         DoSelect_AccountingSettings(p_modelState)
@@ -325,16 +325,16 @@ Public Class BulkImportRecord
 
 #Region "DoList"
 
-    Private Function ResolveImportProject(ByVal p_modelState As ModelState) As BulkImportProject.DTOBasic
+    Private Function ResolveImportProject(ByVal p_modelState As ModelState) As Unique.DTO.Table.BulkImportProject.DTOBasic
         ' DirectCast lets Nothing through but throws if the entry holds another type. A caller
         ' that already loaded the project can pass it in and skip the query below.
-        Dim l_project As BulkImportProject.DTOBasic = DirectCast(p_modelState.HashTable("BulkImportProject"), BulkImportProject.DTOBasic)
+        Dim l_project As Unique.DTO.Table.BulkImportProject.DTOBasic = DirectCast(p_modelState.HashTable("BulkImportProject"), Unique.DTO.Table.BulkImportProject.DTOBasic)
 
         If l_project Is Nothing Then
             ' Falls back to loading the project by the model's GUID when no project object was
             ' supplied.
             Dim l_guid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
-            l_project = DAODataCommand.CommonQuery(Of BulkImportProject.DTOBasic).TrySingle(l_guid)
+            l_project = DAODataCommand.CommonQuery(Of Unique.DTO.Table.BulkImportProject.DTOBasic).TrySingle(l_guid)
         End If
 
         ' Both the supplied entry and the lookup came up empty, so no import type is known and
@@ -349,7 +349,7 @@ Public Class BulkImportRecord
 
     Protected Overrides Sub DoList(ByVal p_modelState As ModelState)
 
-        Dim l_projectDTO As BulkImportProject.DTOBasic = ResolveImportProject(p_modelState)
+        Dim l_projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic = ResolveImportProject(p_modelState)
 
         ' A new ImportType value needs a case here and in DoSelect. Otherwise both throw
         ' EnumNotImplementedException, while NotSelected gives the user a plain message instead.
@@ -375,7 +375,7 @@ Public Class BulkImportRecord
 
     End Sub
 
-    Private Sub DoList_CellPhone(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoList_CellPhone(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
 
         Dim l_disp As New DK.BulkImportCellPhone.DisplayList
         ' The parent field name and the list class come from the same display list object, so the
@@ -390,7 +390,7 @@ Public Class BulkImportRecord
 
     End Sub
 
-    Private Sub DoList_WorkOrder(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoList_WorkOrder(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
 
         Dim l_disp As New DK.BulkImportWorkOrder.DisplayList
         m_settings.ParentGuidFieldName = l_disp.ParentGUIDFieldName
@@ -402,7 +402,7 @@ Public Class BulkImportRecord
     End Sub
 
 
-    Private Sub DoList_Circuit(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoList_Circuit(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
 
         Dim l_disp As New DK.BulkImportCircuit.DisplayList
         m_settings.ParentGuidFieldName = l_disp.ParentGUIDFieldName
@@ -413,7 +413,7 @@ Public Class BulkImportRecord
 
     End Sub
 
-    Private Sub DoList_Hardware(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoList_Hardware(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
 
         Dim l_disp As New DK.BulkImportHardware.DisplayList
         m_settings.ParentGuidFieldName = l_disp.ParentGUIDFieldName
@@ -424,12 +424,12 @@ Public Class BulkImportRecord
 
     End Sub
 
-    Private Function ResolveSwitchType(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic) As Switch.DTOBasic
+    Private Function ResolveSwitchType(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic) As Unique.DTO.Table.Switch.DTOBasic
 
         Dim l_importDefault As BulkImportProjectStandardSetDefault.DTOBasic = ResolveStandardSetDefault(p_modelState, projectDTO)
         ' The null-conditional passes Nothing as the key when the project has no standard-set
         ' default row, instead of failing on a null default.
-        Dim l_switch As Switch.DTOBasic = DAODataCommand.CommonQuery(Of Switch.DTOBasic).TrySingle(l_importDefault?.SwitchGUID)
+        Dim l_switch As Unique.DTO.Table.Switch.DTOBasic = DAODataCommand.CommonQuery(Of Unique.DTO.Table.Switch.DTOBasic).TrySingle(l_importDefault?.SwitchGUID)
 
         ' A missing default row and a default with no matching switch both end here with the same
         ' message.
@@ -444,7 +444,7 @@ Public Class BulkImportRecord
         Return l_switch
     End Function
 
-    Private Function ResolveStandardSetDefault(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic) As BulkImportProjectStandardSetDefault.DTOBasic
+    Private Function ResolveStandardSetDefault(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic) As BulkImportProjectStandardSetDefault.DTOBasic
 
         ' Unlike ResolveImportProject, TryCast turns an entry of the wrong type into Nothing, so
         ' it falls back to the query instead of throwing.
@@ -459,9 +459,9 @@ Public Class BulkImportRecord
 
     End Function
 
-    Private Sub DoList_StandardSetImport(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoList_StandardSetImport(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
 
-        Dim switchDTO As Switch.DTOBasic = ResolveSwitchType(p_modelState, projectDTO)
+        Dim switchDTO As Unique.DTO.Table.Switch.DTOBasic = ResolveSwitchType(p_modelState, projectDTO)
 
         Dim l_schemaObject As IBulkImportRecordStandardSet
         ' Only CISCO and CALTETIX3C switches have phone display lists. Every other type stops with a
@@ -490,7 +490,7 @@ Public Class BulkImportRecord
 
     End Sub
 
-    Private Sub DoList_StandardDirectory(ByVal p_modelState As ModelState, ByVal projectDTO As BulkImportProject.DTOBasic)
+    Private Sub DoList_StandardDirectory(ByVal p_modelState As ModelState, ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
 
         Dim l_disp As New DK.BulkImportStandardDirectory.DisplayList
         m_settings.ParentGuidFieldName = l_disp.ParentGUIDFieldName

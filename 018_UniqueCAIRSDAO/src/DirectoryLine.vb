@@ -550,7 +550,7 @@ Public Class DirectoryLine
     Public Sub GetDropDowns(ds As DataSet, switchGuid As Guid, p_modelState As ModelState)
         Dim dirLineSchema As New CAIRS.Common.Schema.DirectoryLine
         Dim dropDowns As New DropDowns(ds, dirLineSchema.TableName, m_UserPrivs, p_modelState)
-        Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+        Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         searchGroup.AmbiguousParentSearchGuid = switchGuid
 
         'create the dropdown based on the security(privilege) of the user

@@ -112,7 +112,7 @@ Public Class TollTicketMain
             groupByField = p_modelState.HashTable("Summary_GroupByField").ToString
             If groupByField = openDateField Then
 
-                Dim grpGeneral As New Group(Search.SearchOperator.AndOperator)
+                Dim grpGeneral As New Group(Search.SearchOperator.[AND])
                 Dim itm1 As New Item(openDateField, " IS NOT ", System.DBNull.Value, DbType.String)
                 grpGeneral.AddItemToSearch(itm1)
 
@@ -216,7 +216,7 @@ Public Class TollTicketMain
     Private Sub Do_CountReminders(p_modelState As ModelState)
 
         Dim schNotif As New Schema.ConferenceCallTicketDetail
-        Dim grpNotif As New Group(Search.SearchOperator.AndOperator)
+        Dim grpNotif As New Group(Search.SearchOperator.[AND])
         grpNotif.AddGroupToSearch(DoMyTollTicket_GetStandardSearch(schNotif))
 
         Dim grpClientCode As Group = DoList_GetClientCodeSearchGroup(p_modelState)
@@ -238,7 +238,7 @@ Public Class TollTicketMain
     ''' </summary>
     Private Function DoMyTollTicket_GetStandardSearch(schWorkOrderView As Schema.ConferenceCallTicketDetail) As Group
 
-        Dim results As New Group(Search.SearchOperator.AndOperator)
+        Dim results As New Group(Search.SearchOperator.[AND])
         results.AddItemToSearch(New Item(schWorkOrderView.Fn(Schema.ConferenceCallTicketDetail.Fields.OpenDateTime, False), ">=", Now, DbType.Date))
         results.AddItemToSearch(New Item(schWorkOrderView.Fn(Schema.ConferenceCallTicketDetail.Fields.OpenDateTime, False), "<=", DateAdd(DateInterval.Minute, 15, Now), DbType.Date))
 

@@ -208,8 +208,8 @@ Public Class VendorMediaImportTemplateColumns
         ' AND (availability EquipmentGUID IS NULL OR availability EquipmentGUID = itemGuid). An
         ' item shows only when no equipment holds it, or when it is held under the GUID read from
         ' the assigned BillableItemGUID key.
-        Dim groupAllItemsinEquipAndAvail As New Search.Group(SearchOperator.AndOperator)
-        Dim groupItemsADDIN As New Search.Group(SearchOperator.AndOperator)
+        Dim groupAllItemsinEquipAndAvail As New Search.Group(SearchOperator.[AND])
+        Dim groupItemsADDIN As New Search.Group(SearchOperator.[AND])
         groupItemsADDIN.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.EquipmentGUID), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
         groupItemsADDIN.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableTypeGUID), "=", billTypeGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
 
@@ -263,7 +263,7 @@ Public Class VendorMediaImportTemplateColumns
         End If
 
         'where clause pieces ... must be billing type and (equipguid in equipGuid or equipGuid 'null'   (actually we don't want to include items from equipment pool ... only those from this equipment)
-        Dim mainGroup As New Search.Group(Search.SearchOperator.AndOperator)
+        Dim mainGroup As New Search.Group(Search.SearchOperator.[AND])
         mainGroup.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.EquipmentGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
 
         Dim subgroup As New Search.Group(Search.SearchOperator.[OR])
@@ -517,7 +517,7 @@ Public Class VendorMediaImportTemplateColumns
                                                                     schBillCost.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), _
                                                                     schBillCost.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeName, False)}, _
                                                                  schBillCost.TableName, True)
-        Dim group As New Search.Group(Search.SearchOperator.AndOperator)
+        Dim group As New Search.Group(Search.SearchOperator.[AND])
         ' The only condition is EquipmentGUID = equipGuid, read from the model state.
         group.AddItemToSearch(New Item(schBillCost.Fn(EquipmentServiceMain.Fields.EquipmentGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
         cmdDrop.AddWhereClauseFromSearchGroup(group, True)

@@ -93,7 +93,7 @@ Public Class WorkFlowMain
     ''' </summary>
     Private Sub Do_List(ByVal p_modelState As ModelState)
         Dim o As New Common.Schema.WorkFlowMain
-        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.AndOperator)
+        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.[AND])
         Master.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowMain.Fields.Disabled), "<>", True, DbType.Boolean))
 
         DoList(p_modelState, Master, "WorkFlowMain.List", " ORDER BY " & o.Fn(Common.Schema.WorkFlowMain.Fields.WorkFlow_Name))
@@ -104,7 +104,7 @@ Public Class WorkFlowMain
     ''' </summary>
     Private Sub Do_TroubleList(ByVal p_modelState As ModelState)
         Dim o As New Common.Schema.WorkFlowMain
-        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.AndOperator)
+        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.[AND])
         Master.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowMain.Fields.Disabled), "<>", True, DbType.Boolean))
         Master.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowMain.Fields.IsTroubleWorkFlow), "=", True, DbType.Boolean))
         DoList(p_modelState, Master, "WorkFlowMain.List", " ORDER BY " & o.Fn(Common.Schema.WorkFlowMain.Fields.WorkFlow_Name))
@@ -116,7 +116,7 @@ Public Class WorkFlowMain
     ''' </summary>
     Private Sub Do_OrderList(ByVal p_modelState As ModelState)
         Dim o As New Common.Schema.WorkFlowMain
-        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.AndOperator)
+        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.[AND])
         Master.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowMain.Fields.Disabled), "<>", True, DbType.Boolean))
         Master.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowMain.Fields.IsTroubleWorkFlow), "=", False, DbType.Boolean))
         DoList(p_modelState, Master, "WorkFlowMain.List", " ORDER BY " & o.Fn(Common.Schema.WorkFlowMain.Fields.WorkFlow_Name))
@@ -247,7 +247,7 @@ Public Class WorkFlowMain
     Private Sub Do_DisabledList(ByVal p_modelState As ModelState)
         Dim dbhelper As New DisplayBuilderHelper
         Dim o As New Common.Schema.WorkFlowMain
-        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.AndOperator)
+        Dim Master As New Unique.Utilities.Search.Group(SearchOperator.[AND])
 
         Master.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowMain.Fields.Disabled), "=", True, DbType.Boolean))
         Dim ds As DataSet

@@ -99,7 +99,7 @@ Public Class WorkOrderProjectPackage
 		Dim packageGuid As Guid
 
 		workorderGuid = CType(p_modelState.HashTable("GUID"), Guid)
-		searchSimple = New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+		searchSimple = New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
 		searchSimple.AddItemToSearch(New Utilities.Search.Item(View.WorkPackageList.Fields.OrderGUID.ToString, "=", workorderGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 		' The caller's search is ANDed under the order filter, so it can only narrow results
 		' within this order.

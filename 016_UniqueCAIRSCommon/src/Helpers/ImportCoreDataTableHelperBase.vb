@@ -146,7 +146,7 @@ Namespace Helpers
         End Property
 
         Public Function GetCurrentRowDictionaryKey() As String Implements IImportCoreDataTableHelper.GetCurrentRowDictionaryKey
-            Return Utilities.GetMultiStringKeyForDictionary(Me.CurrentRow, Me.KeyFields, m_dictSeparator)
+            Return Utilities.ADOMod.GetMultiStringKeyForDictionary(Me.CurrentRow, Me.KeyFields, m_dictSeparator)
         End Function
 
         ''' <summary>
@@ -155,8 +155,8 @@ Namespace Helpers
         ''' set.
         ''' </summary>
         Public Sub InitializeDictionaries() Implements IImportCoreDataTableHelper.InitializeDictionaries
-            m_dictByGuid = Utilities.TransferDataTableToDictionary(m_dtData, m_dtData.Columns(m_posGUID).ColumnName)
-            m_dictByName = Utilities.TransferDataTableToDictionaryWithMultiStringKey(m_dtData, KeyFields, m_dictSeparator)
+            m_dictByGuid = Utilities.ADOMod.TransferDataTableToDictionary(m_dtData, m_dtData.Columns(m_posGUID).ColumnName)
+            m_dictByName = Utilities.ADOMod.TransferDataTableToDictionaryWithMultiStringKey(m_dtData, KeyFields, m_dictSeparator)
 
         End Sub
         Public Overridable Sub LoadAdditionalNamesDictionaries()

@@ -19,7 +19,7 @@ Partial Public Class View
 
                 Dim sc = New ViewSchema
                 Dim str As New Text.StringBuilder(1024)
-                str.Append(CreateSelectClause(ViewFields))
+                str.Append(CreateSelectClause(ViewFields, databaseType))
                 str.Append(FROM)
                 ' Starting from BillingAccount with left joins keeps accounts that have no
                 ' organization, with null organization columns. An account tied to several

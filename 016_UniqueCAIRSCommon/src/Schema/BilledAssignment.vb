@@ -25,7 +25,7 @@ Partial Public Class BilledAssignment
 
         returnObject.ActionClass.Add("BillingAccount")
         returnObject.ActionClass.Add("BilledAssignmentAccount")
-        returnObject.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Item_Number_or_Name))
+        returnObject.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.Item_Number_or_Name))
         AddCannotEditFields(returnObject.CanEditFields)
         returnObject.AllowNewFromReport = False
         Return returnObject
@@ -51,48 +51,48 @@ Partial Public Class BilledAssignment
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection()
 
-        m_DbFields.Add(New DBField(TableName, GUID.ToString, True, GetType(Guid),,
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid),,
                            DbFieldDefault.GetNewGuid))
         ' Optional link to another row of this same table, through the foreign key to
         ' BilledAssignment.GUID. Rows without a parent leave it null.
-        m_DbFields.Add(New DBField(TableName, ParentGUID.ToString, False, GetType(Guid),,
+        m_DbFields.Add(New DBField(TableName, Fields.ParentGUID.ToString, False, GetType(Guid),,
                            DbFieldDefault.NoDefault,,,,
                            ""))
-        m_DbFields.Add(New DBField(TableName, Item_Number_or_Name.ToString, False, GetType(String), 255,
+        m_DbFields.Add(New DBField(TableName, Fields.Item_Number_or_Name.ToString, False, GetType(String), 255,
                            DbFieldDefault.NoDefault,,,,
                            "Provides the Assignment Name."))
 
         ' Stored as a Byte, so every ItemType value must fit in 0 to 255. The dropdown lists the
         ' ItemType members.
-        Dim field2 As New DBField(TableName, Item_Type.ToString, False, GetType(Byte),,
+        Dim field2 As New DBField(TableName, Fields.Item_Type.ToString, False, GetType(Byte),,
                            DbFieldDefault.NoDefault,,,,
                            "Provides the Assignment Type.")
         field2.DropdownManager = New DBField.DropdownManagerClass(GetType(ItemType))
         m_DbFields.Add(field2)
 
-        m_DbFields.Add(New DBField(TableName, BuildingGUID.ToString, False,
+        m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString, False,
                                    GetType(Guid),,
                                    DbFieldDefault.NoDefault,,,,
                                    "Identifies the Building for the Assignment."))
 
-        m_DbFields.Add(New DBField(TableName, SiteGUID.ToString, False,
+        m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False,
                                    GetType(Guid),,
                                    DbFieldDefault.NoDefault,,,,
                                    "Identifies the Site for the Assignment."))
         ' Has a lookup relationship to BillingCustomerCode for display.
         ' CreateForeignKeyConstraints adds no foreign key for this column.
-        m_DbFields.Add(New DBField(TableName, CustomerCodeGUID.ToString, False,
+        m_DbFields.Add(New DBField(TableName, Fields.CustomerCodeGUID.ToString, False,
                                     GetType(Guid),,
                            DbFieldDefault.NoDefault, BillingCustomerCode.GUIDRelationship,,,
                            "Relates to the customer code responsible for the billing information in this assignment.", False))
         ' Install_Date is required. Delete_Date and Last_Billed_Date may stay null.
-        m_DbFields.Add(New DBField(TableName, Install_Date.ToString, True, GetType(Date),,
+        m_DbFields.Add(New DBField(TableName, Fields.Install_Date.ToString, True, GetType(Date),,
                            DbFieldDefault.NoDefault,,,,
                            "Provides the Date and Time of the Installation."))
-        m_DbFields.Add(New DBField(TableName, Delete_Date.ToString, False, GetType(DateTime),,
+        m_DbFields.Add(New DBField(TableName, Fields.Delete_Date.ToString, False, GetType(DateTime),,
                            DbFieldDefault.NoDefault,,,,
                            "Provides the Date and Time of Deletion."))
-        m_DbFields.Add(New DBField(TableName, Last_Billed_Date.ToString, False, p_dataType:=GetType(Date),
+        m_DbFields.Add(New DBField(TableName, Fields.Last_Billed_Date.ToString, False, p_dataType:=GetType(Date),
                            p_fieldDefaultValue:=DbFieldDefault.NoDefault,
                            p_fieldDescription:="Provides the Last (most Recent) Billed Date and Time for the selected Item."))
 
@@ -115,7 +115,7 @@ Partial Public Class BilledAssignment
         ' file group.
         constraintArgs.ClusteringOption = ClusterType.NonClustered
         constraintArgs.FileGroup = "Billing"
-        constraintArgs.SetFieldsToIndex({Fn(GUID)})
+        constraintArgs.SetFieldsToIndex({Fn(Fields.GUID)})
         CreateUNIQUEConstraint(constraintArgs)
 
     End Sub
@@ -123,22 +123,22 @@ Partial Public Class BilledAssignment
     Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
         ' The parent link passes no rules, so Rule.None applies to both. The building link passes
         ' SetNull and None.
-        RelateToBilledAssignmentGUID(dsNew, TableName, Fn(ParentGUID))
-        Site.RelateToSiteGuid(dsNew, TableName, Fn(SiteGUID))
-        Building.RelateToBuildingGUID(dsNew, TableName, Fn(BuildingGUID), System.Data.Rule.SetNull, System.Data.Rule.None)
+        RelateToBilledAssignmentGUID(dsNew, TableName, Fn(Fields.ParentGUID))
+        Site.RelateToSiteGuid(dsNew, TableName, Fn(Fields.SiteGUID))
+        Building.RelateToBuildingGUID(dsNew, TableName, Fn(Fields.BuildingGUID), System.Data.Rule.SetNull, System.Data.Rule.None)
     End Sub
 
     Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes
-        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Item_Number_or_Name)})
-        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(ParentGUID)})
-        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(SiteGUID)})
+        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Fields.Item_Number_or_Name)})
+        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Fields.ParentGUID)})
+        CreateIndexNonUnique(dsNew.Tables(TableName), {Fn(Fields.SiteGUID)})
         ' The index is keyed on Item_Type and includes GUID, ParentGUID, name, install and delete
         ' dates. A query that filters by type and reads only these columns is served from the
         ' index alone.
         Dim indexArgs As New ADOMod.BuildIndexArgs
         indexArgs.Table = dsNew.Tables(TblName)
-        indexArgs.SetFieldsToIndex({Fn(Item_Type)})
-        indexArgs.SetAdditionalIncludeFieldsInIndex({Fn(GUID), Fn(ParentGUID), Fn(Item_Number_or_Name), Fn(Install_Date), Fn(Delete_Date)})
+        indexArgs.SetFieldsToIndex({Fn(Fields.Item_Type)})
+        indexArgs.SetAdditionalIncludeFieldsInIndex({Fn(Fields.GUID), Fn(Fields.ParentGUID), Fn(Fields.Item_Number_or_Name), Fn(Fields.Install_Date), Fn(Fields.Delete_Date)})
         CreateIndexNonUnique(indexArgs)
     End Sub
 
@@ -226,15 +226,15 @@ Partial Public Class BilledAssignment
         Select Case itemType
             Case DTO.Table.BilledAssignment.ItemType.Circuit
                 Return New BilledAssignmentCircuitAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.NetworkDevice
+            Case DTO.Table.BilledAssignment.ItemType.Network_Device
                 Return New BilledAssignmentNetworkDeviceAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.CellPhone
+            Case DTO.Table.BilledAssignment.ItemType.Old_Cell_Phone
                 Return New BilledAssignmentCellPhoneAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.Segment
+            Case DTO.Table.BilledAssignment.ItemType.Circuit_Segment
                 Return New BilledAssignmentSegmentAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.GeneralTask
+            Case DTO.Table.BilledAssignment.ItemType.General_Task
                 Return New BilledAssignmentGeneralTaskAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.Orders
+            Case DTO.Table.BilledAssignment.ItemType.Order_or_Trouble
                 Return New BilledAssignmentOrderAssoc()
             Case DTO.Table.BilledAssignment.ItemType.Organization
                 Return New BilledAssignmentOrgAssoc()
@@ -242,13 +242,13 @@ Partial Public Class BilledAssignment
                 Return New BilledAssignmentSubscriberAssoc()
             Case DTO.Table.BilledAssignment.ItemType.SetMain
                 Return New BilledAssignmentSetMainAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.CustomerCode
+            Case DTO.Table.BilledAssignment.ItemType.Customer_Code
                 Return New BilledAssignmentCustomerCodeAssoc()
             Case DTO.Table.BilledAssignment.ItemType.Hardware
                 Return New BilledAssignmentHardwareAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.StandardSetDevice
+            Case DTO.Table.BilledAssignment.ItemType.Standard_Set_Device
                 Return New BilledAssignmentStandardSetDeviceAssoc()
-            Case DTO.Table.BilledAssignment.ItemType.BulkImportProject
+            Case DTO.Table.BilledAssignment.ItemType.Bulk_Import_Project
                 Return New BilledAssignmentBulkImportProjectAssoc()
             Case Else
                 Throw New InformationMessageException("The configured item type, " + itemType.ToString + ", does not have a related record.")
@@ -264,7 +264,7 @@ Partial Public Class BilledAssignment
         Select Case itemType
             Case DTO.Table.BilledAssignment.ItemType.Project
                 Return False
-            Case DTO.Table.BilledAssignment.ItemType.Orders
+            Case DTO.Table.BilledAssignment.ItemType.Order_or_Trouble
                 Return False
             Case DTO.Table.BilledAssignment.ItemType.Subscriber
                 Return False

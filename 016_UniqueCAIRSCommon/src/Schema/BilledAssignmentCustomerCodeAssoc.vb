@@ -130,7 +130,7 @@ Public Class BilledAssignmentCustomerCodeAssoc
         Get
             ' Each association class returns a different ItemType, and this value ties the table
             ' to customer code billing.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.CustomerCodeAssoc
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Customer_Code
         End Get
     End Property
 

@@ -131,7 +131,7 @@ Public Class BilledAssignmentPublicOrganizationAssoc
         Get
             ' Each association class returns a different ItemType, and this value ties the table
             ' to public organization billing.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.PublicOrganization
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Public_Organization
         End Get
     End Property
 

@@ -296,7 +296,7 @@ Partial Public Class BilledAssignmentSetButtonAssoc
     Public ReadOnly Property AssignmentType() As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
         Get
             ' This stays SetButton to match SetButtonGUID and the SetButton foreign key.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.SetButton
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Old_SetButton
         End Get
     End Property
 
@@ -579,7 +579,7 @@ Partial Public Class BilledAssignmentSegmentAssoc
     Public ReadOnly Property AssignmentType() As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
         Get
             ' This stays Segment to match SegmentGUID and the Segment foreign key.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.Segment
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Circuit_Segment
         End Get
     End Property
 

@@ -105,7 +105,7 @@ Partial Public Class BillingFundedProgram
     ''' Shared helper for tables that point at this one. A throwaway instance supplies the table
     ''' name and the GUID column name for the foreign key.
     ''' </summary>
-    Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, ByVal DeleteRule As Rule, ByVal UpdateRule As Rule)
+    Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.None)
         Dim oTempTbl As New BillingFundedProgram
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, oTempTbl.TableName, p_GUIDFieldToRelate, oTempTbl.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub

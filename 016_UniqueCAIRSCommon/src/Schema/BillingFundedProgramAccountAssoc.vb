@@ -119,7 +119,7 @@ Namespace Schema
         End Sub
 
         'USED FOR RELATIONSHIPS
-        Friend Shared Sub RelateToGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, DeleteRule As System.Data.Rule, UpdateRule As System.Data.Rule)
+        Friend Shared Sub RelateToGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_GUIDFieldToRelate As String, Optional DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional UpdateRule As System.Data.Rule = System.Data.Rule.None)
             ' A throwaway instance gives access to the instance members TableName and Fn from this
             ' shared method.
             With New BillingFundedProgramAccountAssoc

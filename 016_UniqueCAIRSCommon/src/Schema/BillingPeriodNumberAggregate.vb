@@ -55,7 +55,7 @@ Partial Public Class BillingPeriodNumberAggregate
     ' Stored as a Byte, so every BilledAssignment.ItemType value used here must fit in 0 to 255.
     m_DbFields.Add(New DBField(Me.TableName, Fields.Item_Type.ToString, False, GetType(Byte), 0, DbFieldDefault.NewOrNonNulls, Nothing, Nothing, Nothing,
                                "Provides the Assignment Type.") With {
-      .DropdownManager = New DBField.DropdownManagerClass(GetType(BilledAssignment.ItemType))
+      .DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.BilledAssignment.ItemType))
     })
     m_DbFields.Add(New DBField(Me.TableName, Fields.Call_Type.ToString, False, GetType(String), 100, DbFieldDefault.NewOrNonNulls, Nothing, Nothing, Nothing,
                                "The call type associated with this call."))

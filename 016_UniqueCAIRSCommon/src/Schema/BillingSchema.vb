@@ -33,30 +33,30 @@ Partial Public Class BillingGlobalInfo
 
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, IsKeyField:=True, _
-            FieldDataType:=GetType(System.Guid)))
-        m_DbFields.Add(New DBField(TableName, Fields.Contact.ToString, IsKeyField:=True, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Street.ToString, IsKeyField:=True, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.City.ToString, IsKeyField:=True, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.State_Province.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Zip_Postal.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=20, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Country_Region.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Contact_Number.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Web_Site.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Bill_Icon.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(System.Data.SqlTypes.SqlBinary), Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Bill_Notice_Title.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=50, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Certify_Notice_Text.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=2000, Default:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, required:=True, _
+            p_dataType:=GetType(System.Guid)))
+        m_DbFields.Add(New DBField(TableName, Fields.Contact.ToString, required:=True, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Street.ToString, required:=True, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.City.ToString, required:=True, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.State_Province.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Zip_Postal.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=20, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Country_Region.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Contact_Number.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Web_Site.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Bill_Icon.ToString, required:=False, _
+            p_dataType:=GetType(System.Data.SqlTypes.SqlBinary), p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Bill_Notice_Title.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Certify_Notice_Text.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=2000, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
 
         Return m_DbFields
     End Function
@@ -184,16 +184,16 @@ Partial Public Class BillingCertifiedBills
 
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, IsKeyField:=True, _
-            FieldDataType:=GetType(System.Guid)))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, required:=True, _
+            p_dataType:=GetType(System.Guid)))
         ' SchemaRel ties this column to the subscriber table's GUID. The matching constraint is
         ' created in CreateForeignKeyConstraints.
-        m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, IsKeyField:=True, _
-            FieldDataType:=GetType(System.Guid), Default:=DbFieldDefault.EmptyString, SchemaRel:=SubscriberMain.GUIDRelationship(Nothing)))
-        m_DbFields.Add(New DBField(TableName, Fields.Certified_Date.ToString, IsKeyField:=True, _
-            FieldDataType:=GetType(System.DateTime), FieldLength:=0, Default:=DbFieldDefault.EmptyString))
-        m_DbFields.Add(New DBField(TableName, Fields.Certification_Notes.ToString, IsKeyField:=False, _
-            FieldDataType:=GetType(String), FieldLength:=2000, Default:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, required:=True, _
+            p_dataType:=GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.EmptyString, p_schemaRelationship:=SubscriberMain.GUIDRelationship(Nothing)))
+        m_DbFields.Add(New DBField(TableName, Fields.Certified_Date.ToString, required:=True, _
+            p_dataType:=GetType(System.DateTime), p_maxLength:=0, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Certification_Notes.ToString, required:=False, _
+            p_dataType:=GetType(String), p_maxLength:=2000, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
 
         Return m_DbFields
     End Function

@@ -9,7 +9,7 @@ Partial Public Class SetTypeBySwitchType
    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
       With pSchemaProperties
-         .ActionClass.Add(Actions.Name.SetManagement)
+         .ActionClass.Add("SetManagement")
          ' Switch sync is told it needs the set type and switch type fields, which also form this
          ' table's unique key.
          .SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.SetTypeGUID))
@@ -182,7 +182,7 @@ Partial Public Class SetTypeGroupAllowedHardFeature
    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
       With pSchemaProperties
-         .ActionClass.Add(Actions.Name.SetManagement)
+         .ActionClass.Add("SetManagement")
          ' Switch sync needs the feature code for each allowed hard feature row.
          .SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.CodeGuid))
          Return pSchemaProperties
@@ -300,7 +300,7 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
    Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim pSchemaProperties As New Meta.DBSchema.MetaSchemaProperties
       With pSchemaProperties
-         .ActionClass.Add(Actions.Name.SetManagement)
+         .ActionClass.Add("SetManagement")
          ' Switch sync needs the feature code for each allowed soft feature row.
          .SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.CodeGuid))
          Return pSchemaProperties

@@ -97,8 +97,8 @@ Namespace Schema
 			' same SwitchGUID as this row, so choices never cross switches.
 			Dim pFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsRequired, New String() {Me.Fn(Fields.SwitchGUID)})
 
-			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIXAddressPreferredUserGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Parms, NewParm:=CALTETIXUser.GUIDRelationship, NewDefault:=Nothing, Description:=Nothing, NewUseSqlAggregate:=Nothing, NewIsSwitchIdentifier:=False, NewDropDownManagerClass:=Nothing, NewSelfRecursive:=False, NewFilter:=pFilter))
-			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIXAddressActiveProfileGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Parms, NewParm:=CALTETIXProfile.GUIDRelationship, NewDefault:=Nothing, Description:=Nothing, NewUseSqlAggregate:=Nothing, NewIsSwitchIdentifier:=False, NewDropDownManagerClass:=Nothing, NewSelfRecursive:=False, NewFilter:=pFilter))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIXAddressPreferredUserGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Parms, p_schemaRelationship:=CALTETIXUser.GUIDRelationship, p_schemaRelationshipFilter:=pFilter))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.CALTETIXAddressActiveProfileGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Parms, p_schemaRelationship:=CALTETIXProfile.GUIDRelationship, p_schemaRelationshipFilter:=pFilter))
 
 			Return m_DbFields
 		End Function

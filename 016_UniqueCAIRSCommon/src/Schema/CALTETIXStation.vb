@@ -58,17 +58,17 @@ Public Class CALTETIXStation
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
         ' No display relationship is passed for this GUID. The link to CALTETIXDevice comes only from
         ' the foreign key made in CreateForeignKeyConstraints.
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXDeviceGUID.ToString, True, GetType(System.Guid), , , , , , DBField.SqlAggregateType.None, "The CALTETIX device this station is assigned to."))
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), , , Switch.GUIDRelationship, , , DBField.SqlAggregateType.None, "Relates to the cairs.net switch record that this data was synced under."))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Station_Name.ToString, True, GetType(System.String), 200, , , , , DBField.SqlAggregateType.None, "The name of the station."))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Port.ToString, True, GetType(System.Int32), , , , , , DBField.SqlAggregateType.None, "The port for this station."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXDeviceGUID.ToString, True, GetType(System.Guid), , , , , DBField.SqlAggregateType.None, "The CALTETIX device this station is assigned to."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), , , Switch.GUIDRelationship, , DBField.SqlAggregateType.None, "Relates to the cairs.net switch record that this data was synced under."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Station_Name.ToString, True, GetType(System.String), 200, , , , DBField.SqlAggregateType.None, "The name of the station."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Port.ToString, True, GetType(System.Int32), , , , , DBField.SqlAggregateType.None, "The port for this station."))
         ' One filter object keyed on SwitchGUID is shared by the profile, zone, pickup group and
         ' telephony area fields. All four lists are therefore tied to the row's switch.
         Dim ProfileFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, Fn(Fields.SwitchGUID))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXProfileGUID.ToString, False, GetType(System.Guid), , , CALTETIXProfile.GUIDRelationship, , , DBField.SqlAggregateType.None, "The CALTETIX profile associated with this station.", , , , ProfileFilter))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXZoneGUID.ToString, False, GetType(System.Guid), , , CALTETIXZone.GUIDRelationship, , , DBField.SqlAggregateType.None, "The CALTETIX zone associated with this station.", , , , ProfileFilter))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXPickupGroupGUID.ToString, False, GetType(System.Guid), , , CALTETIXPickupGroup.GUIDRelationship, , , DBField.SqlAggregateType.None, "The CALTETIX pickup group, if any, that this station is a member of.", , , , ProfileFilter))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXTelephonyAreaGUID.ToString, False, GetType(System.Guid), , , CALTETIXTelephonyArea.GUIDRelationship, , , DBField.SqlAggregateType.None, "The CALTETIX telephony area associated with this station.", , , , ProfileFilter))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXProfileGUID.ToString, False, GetType(System.Guid), , , CALTETIXProfile.GUIDRelationship, , DBField.SqlAggregateType.None, "The CALTETIX profile associated with this station.", , , , ProfileFilter))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXZoneGUID.ToString, False, GetType(System.Guid), , , CALTETIXZone.GUIDRelationship, , DBField.SqlAggregateType.None, "The CALTETIX zone associated with this station.", , , , ProfileFilter))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXPickupGroupGUID.ToString, False, GetType(System.Guid), , , CALTETIXPickupGroup.GUIDRelationship, , DBField.SqlAggregateType.None, "The CALTETIX pickup group, if any, that this station is a member of.", , , , ProfileFilter))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXTelephonyAreaGUID.ToString, False, GetType(System.Guid), , , CALTETIXTelephonyArea.GUIDRelationship, , DBField.SqlAggregateType.None, "The CALTETIX telephony area associated with this station.", , , , ProfileFilter))
 
         ' These four flags are added with no length or description.
         m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Station_In_Service.ToString, True, GetType(System.Boolean)))

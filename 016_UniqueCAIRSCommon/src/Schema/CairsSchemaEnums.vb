@@ -392,7 +392,7 @@ Namespace Schema
         ''' </summary>
         Friend Shared Sub RelateToConnectionTypeGUID(p_dsNew As DataSet, p_TableToRelate As String, p_FieldToRelate As String)
             Dim dt As New ConnectionType
-            Unique.Utilities.CreateForeignKey(p_dsNew, p_TableToRelate, dt.TableName, p_FieldToRelate, dt.Fn(ConnectionType.Fields.GUID), Rule.None, "", Rule.None)
+            Unique.Utilities.ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, dt.TableName, p_FieldToRelate, dt.Fn(ConnectionType.Fields.GUID), Rule.None, "", Rule.None)
         End Sub
 
         ''' <summary>

@@ -99,76 +99,76 @@ Namespace Schema
 
             ' Limited to 40 characters. The same text must match call record extensions and billed
             ' assignment item numbers, so changing its format affects those links.
-            m_DbFields.Add(New DBField(TableName, Fields.Telephone_Number.ToString, True, GetType(System.String), 40, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.Telephone_Number.ToString, True, GetType(System.String), 40, DbFieldDefault.TextBox,
                                        , , , "The telephone number for this cell phone."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid),, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid),, DbFieldDefault.TextBox,
                 Schema.Site.GUIDRelationship, , , "The site related to this cell phone."))
-            m_DbFields.Add(New DBField(TableName, Fields.CellPhoneTypeGUID.ToString, True, GetType(System.Guid),, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.CellPhoneTypeGUID.ToString, True, GetType(System.Guid),, DbFieldDefault.TextBox,
                 CellPhoneType.GUIDRelationship, , , "A reference to the type of cell phone.", , , True))
-            m_DbFields.Add(New DBField(TableName, Fields.Sim_Number.ToString, False, GetType(String),, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.Sim_Number.ToString, False, GetType(String),, DbFieldDefault.TextBox,
                 , , , "Number from SIM Card."))
-            m_DbFields.Add(New DBField(TableName, Fields.PIN_Number.ToString, False, GetType(System.String),, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.PIN_Number.ToString, False, GetType(System.String),, DbFieldDefault.TextBox,
                 , , , "PIN Number for this phone."))
             ' Holds a vendor GUID despite the name having no GUID suffix. Service_Provider below
             ' follows the same pattern.
-            m_DbFields.Add(New DBField(TableName, Fields.Vendor.ToString, False, GetType(System.Guid),, DbDefault.TextBox, Schema.Vendor.GUIDRelationship, , , "Reference to phone vendor.", , , True))
+            m_DbFields.Add(New DBField(TableName, Fields.Vendor.ToString, False, GetType(System.Guid),, DbFieldDefault.TextBox, Schema.Vendor.GUIDRelationship, , , "Reference to phone vendor.", , , True))
 
 
-            m_DbFields.Add(New DBField(TableName, Fields.Service_Provider.ToString, False, GetType(System.Guid),, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.Service_Provider.ToString, False, GetType(System.Guid),, DbFieldDefault.TextBox,
                 ServiceProvider.GUIDRelationship, , , "The name of the cell phone service provider.", , , True))
             ' Stored as a Byte, so every publish status value offered by the dropdown must fall
             ' between 0 and 255.
-            m_DbFields.Add(New DBField(TableName, Fields.Publishing_Option.ToString, True, GetType(System.Byte),, DbDefault.TextBox, , , ,
+            m_DbFields.Add(New DBField(TableName, Fields.Publishing_Option.ToString, True, GetType(System.Byte),, DbFieldDefault.TextBox, , , ,
                 "The publishing option for this number.", , Schema.DirectoryLine.PublishStatusDropDown))
             m_DbFields.Add(New DBField(TableName, Fields.OrganizationGUID.ToString, False, GetType(System.Guid),,
-                DbDefault.TextBox, OrgData.GUIDRelationship, , , "The organization related to this cell phone."))
+                DbFieldDefault.TextBox, OrgData.GUIDRelationship, , , "The organization related to this cell phone."))
 
 
             ' Subscribers are chosen through the set management subscriber dropdown rather than
             ' typed in.
             m_DbFields.Add(New DBField(TableName, Fields.SubscriberGUID.ToString, False, GetType(System.Guid),,
-                DbDefault.TextBox, SubscriberMain.GUIDRelationship, , , "The subscriber related to this cell phone.", ,
+                DbFieldDefault.TextBox, SubscriberMain.GUIDRelationship, , , "The subscriber related to this cell phone.", ,
                 New SetMain.DropdownSubscriber))
-            m_DbFields.Add(New DBField(TableName, Fields.End_User.ToString, False, GetType(System.String), 50, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.End_User.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox,
                 , , , "This is the name of the person who will be using this cellular device, probably to make calls or send text messages and maybe even read email. " _
                 & "I don't really know, I guess you could put whatever you want here since it is just a text field."))
-            m_DbFields.Add(New DBField(TableName, Fields.Job_Title.ToString, False, GetType(System.String), 50, DbDefault.TextBox,
+            m_DbFields.Add(New DBField(TableName, Fields.Job_Title.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox,
                 , , , "The job title of the person that uses this cell phone."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Order_Number.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "Order number used to acquire this cell phone."))
+            m_DbFields.Add(New DBField(TableName, Fields.Order_Number.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "Order number used to acquire this cell phone."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Purchase_Order_Number.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "Purchase Order Number for acquisition of this cell phone."))
+            m_DbFields.Add(New DBField(TableName, Fields.Purchase_Order_Number.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "Purchase Order Number for acquisition of this cell phone."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Phone_Install_Date.ToString, False, GetType(System.DateTime),, DbDefault.TextBox, , , , "The install date of the cell phone.  This date was added in the 19200 release, and is filled out automatically when a new cell phone is created."))
-            m_DbFields.Add(New DBField(TableName, Fields.Purchase_Tracking_Number.ToString, False, GetType(System.String), 255, DbDefault.TextBox, , , , "The tracking number that relates to the purchase of the device."))
-            m_DbFields.Add(New DBField(TableName, Fields.Tariff.ToString, False, GetType(System.String), 255, DbDefault.TextBox, , , , "The name for the taxes or duty to be paid as it relates to this charge. This could also be a calling plan that relates to this charge."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Phone_Install_Date.ToString, False, GetType(System.DateTime),, DbFieldDefault.TextBox, , , , "The install date of the cell phone.  This date was added in the 19200 release, and is filled out automatically when a new cell phone is created."))
+            m_DbFields.Add(New DBField(TableName, Fields.Purchase_Tracking_Number.ToString, False, GetType(System.String), 255, DbFieldDefault.TextBox, , , , "The tracking number that relates to the purchase of the device."))
+            m_DbFields.Add(New DBField(TableName, Fields.Tariff.ToString, False, GetType(System.String), 255, DbFieldDefault.TextBox, , , , "The name for the taxes or duty to be paid as it relates to this charge. This could also be a calling plan that relates to this charge."))
 
             ' Columns Cell_Misc_1 through Cell_Misc_15 were renamed from User_Miscellaneous_1
             ' through User_Miscellaneous_15 in GetChanges. Each holds up to 50 characters.
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_1.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_2.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_3.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_4.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_5.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_6.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_7.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_8.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_9.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_10.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_11.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_12.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_13.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_14.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_15.ToString, False, GetType(System.String), 50, DbDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_1.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_2.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_3.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_4.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_5.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_6.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_7.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_8.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_9.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_10.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_11.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_12.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_13.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_14.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Misc_15.ToString, False, GetType(System.String), 50, DbFieldDefault.TextBox, , , , "An extra field for user defined data."))
 
             ' Columns Cell_Date_1 through Cell_Date_5 were renamed from User_Date_1 through
             ' User_Date_5 in GetChanges.
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_1.ToString, False, GetType(System.DateTime),, DbDefault.TextBox, , , , "An extra field for user defined dates."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_2.ToString, False, GetType(System.DateTime),, DbDefault.TextBox, , , , "An extra field for user defined dates."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_3.ToString, False, GetType(System.DateTime),, DbDefault.TextBox, , , , "An extra field for user defined dates."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_4.ToString, False, GetType(System.DateTime),, DbDefault.TextBox, , , , "An extra field for user defined dates."))
-            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_5.ToString, False, GetType(System.DateTime),, DbDefault.TextBox, , , , "An extra field for user defined dates."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_1.ToString, False, GetType(System.DateTime),, DbFieldDefault.TextBox, , , , "An extra field for user defined dates."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_2.ToString, False, GetType(System.DateTime),, DbFieldDefault.TextBox, , , , "An extra field for user defined dates."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_3.ToString, False, GetType(System.DateTime),, DbFieldDefault.TextBox, , , , "An extra field for user defined dates."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_4.ToString, False, GetType(System.DateTime),, DbFieldDefault.TextBox, , , , "An extra field for user defined dates."))
+            m_DbFields.Add(New DBField(TableName, Fields.Cell_Date_5.ToString, False, GetType(System.DateTime),, DbFieldDefault.TextBox, , , , "An extra field for user defined dates."))
 
             Return m_DbFields
         End Function

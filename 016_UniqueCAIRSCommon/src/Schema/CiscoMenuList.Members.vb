@@ -7,6 +7,7 @@ Namespace Schema
     Partial Class View
         Partial Class CiscoMenuList
             Public Const ViewNameShared As String = "CiscoMenuList"
+            Private m_DbFields As DBFieldCollection
         End Class
     End Class
 End Namespace

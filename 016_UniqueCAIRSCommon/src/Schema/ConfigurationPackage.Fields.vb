@@ -1,4 +1,4 @@
-' Gap file: the Fields / AdditionalFields enums (and the PackageType enum, with the DTO's values) that the classes of ConfigurationPackage.vb use and that none of
+' Gap file: the Fields / AdditionalFields enums (and the PackageType, PackageAction and SubscriberType enums, with the DTO's values) that the classes of ConfigurationPackage.vb use and that none of
 ' their parts declares. Each member is a column name; the members and their order are the ones
 ' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
 ' that no caller names a member of holds None, as TerminalType.2.vb's does.
@@ -33,6 +33,22 @@ Namespace Schema
             Cell_Phone = 3
             General_Task = 4
             None = 5
+        End Enum
+        ''' <summary>
+        ''' What a package does to a service, stored in Package_Action; the values of Unique.DTO.Table.ConfigurationPackage.PackageAction.
+        ''' </summary>
+        Public Enum PackageAction As Byte
+            New_Service = 0
+            Change_Existing_Service = 1
+            Disconnect_Service = 2
+        End Enum
+
+        ''' <summary>
+        ''' The subscriber type a package is limited to; the values of Unique.DTO.Table.ConfigurationPackage.SubscriberType.
+        ''' </summary>
+        Public Enum SubscriberType As Byte
+            Official = 0
+            Unofficial = 1
         End Enum
     End Class
 End Namespace

@@ -24,10 +24,10 @@ Namespace Schema
         Private Function GetFields() As Utilities.DBFieldCollection
             m_DbFields = New Utilities.DBFieldCollection
             ' A new GUID is supplied by default when none is given.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, dType:=GetType(Guid), primary_field:=True, defaultvalue:=Utilities.DbFieldDefault.GUID))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, p_dataType:=GetType(Guid), required:=True, p_fieldDefaultValue:=Utilities.DbFieldDefault.GUID))
             ' The category name is flagged primary_field, capped at 50 characters, and made unique
             ' in CreateTableConstraints.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Configuration_Package_Category.ToString, dType:=GetType(String), primary_field:=True, size_of_field:=50, Description:="Provides a method of creating custom categories for configuration packages."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Configuration_Package_Category.ToString, p_dataType:=GetType(String), required:=True, p_maxLength:=50, p_fieldDescription:="Provides a method of creating custom categories for configuration packages."))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sort_Order.ToString, False, p_dataType:=GetType(Integer), p_fieldDescription:="Provides a method of sorting categories for configuration packages."))
             Return m_DbFields
         End Function

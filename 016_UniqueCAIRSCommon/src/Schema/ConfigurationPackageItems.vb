@@ -33,10 +33,10 @@ Namespace Schema
             m_DbFields = New Utilities.DBFieldCollection
             ' GUID, PackageGUID and EquipmentServiceMainGUID are all flagged primary_field. GUID
             ' alone also gets a unique constraint in CreateTableConstraints.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, dType:=GetType(Guid), primary_field:=True))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.PackageGUID.ToString, dType:=GetType(Guid), primary_field:=True, Description:="The package that this item is associated with"))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceMainGUID.ToString, dType:=GetType(Guid), primary_field:=True, Description:="The equipment or service that this item refers to.", AutoIncludeWithSelects:=True))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceItemGUID.ToString, dType:=GetType(Guid), Description:="If selected, this is the specific item within the billable cost that the inventory should come from.", AutoIncludeWithSelects:=True))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, p_dataType:=GetType(Guid), required:=True))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.PackageGUID.ToString, p_dataType:=GetType(Guid), required:=True, p_fieldDescription:="The package that this item is associated with"))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceMainGUID.ToString, p_dataType:=GetType(Guid), required:=True, p_fieldDescription:="The equipment or service that this item refers to.", AutoIncludeWithSelects:=True))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentServiceItemGUID.ToString, required:=False, p_dataType:=GetType(Guid), p_fieldDescription:="If selected, this is the specific item within the billable cost that the inventory should come from.", AutoIncludeWithSelects:=True))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Quantity_Needed.ToString, False, p_dataType:=GetType(Decimal), p_fieldDescription:="If selected, then this is the number of items needed by this package.  If not provided, one is assumed."))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Sort_Position.ToString, False, p_dataType:=GetType(Short), p_fieldDescription:="The order in which the items are sorted.  Items with lower sort numbers appear above items with higher sort numbers."))
             Return m_DbFields

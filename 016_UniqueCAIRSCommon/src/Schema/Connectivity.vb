@@ -135,7 +135,7 @@ Partial Public Class View
       m_DbFields.Add(dbfieldNetworkDevicePort)
 
 
-      m_DbFields.Add(CrossConnect.Field(Schema.CrossConnect.Fields.Alternate_Location), Fields.Alternate_Location.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Alternate_Location), Fields.Alternate_Location.ToString)
       m_DbFields.Add(New DBField(Bldg.TableName, Bldg.Fn(Schema.Building.Fields.Directory_Building_Name), Fields.Directory_Building_Name.ToString, GetType(String)))
       m_DbFields.Add(New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Floor), Fields.Floor.ToString, GetType(String)))
       m_DbFields.Add(New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Room), Fields.Room.ToString, GetType(String)))
@@ -147,13 +147,13 @@ Partial Public Class View
       m_DbFields.Add(New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Connectivity_Misc_2), Fields.Connectivity_Misc_3.ToString, GetType(String)))
       ' Taken straight from CrossConnect with no default, unlike ConnectionPathWithAssignment,
       ' which turns a missing value into No_.
-      m_DbFields.Add(CrossConnect.Field(Schema.CrossConnect.Fields.Dedicated_Plant), Fields.Dedicated_Plant.ToString)
-      m_DbFields.Add(CrossConnect.Field(Schema.CrossConnect.Fields.DedicatedPortGUID), Fields.DedicatedPortGUID.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Dedicated_Plant), Fields.Dedicated_Plant.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.DedicatedPortGUID), Fields.DedicatedPortGUID.ToString)
 
-      m_DbFields.Add(CrossConnect.Field(Schema.CrossConnect.Fields.Latitude), Fields.Latitude.ToString)
-      m_DbFields.Add(CrossConnect.Field(Schema.CrossConnect.Fields.Longitude), Fields.Longitude.ToString)
-      m_DbFields.Add(CrossConnect.Field(Schema.CrossConnect.Fields.Elevation), Fields.Elevation.ToString)
-      m_DbFields.Add(assignmentSchema.Field(Schema.Assignment.Fields.Connection_Sequence), Fields.Connection_Sequence.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Latitude), Fields.Latitude.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Longitude), Fields.Longitude.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Elevation), Fields.Elevation.ToString)
+      m_DbFields.Add(assignmentSchema.DBFieldItem(Schema.Assignment.Fields.Connection_Sequence), Fields.Connection_Sequence.ToString)
       ' Stored as a Byte and shown through the IncludeIn911Options enum dropdown.
       Dim IncludeIn911Field = New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Include_In_911), Fields.Include_In_911.ToString, GetType(Byte))
       IncludeIn911Field.DropdownManager = New DBField.EnumDropdownManagerClass(Of DTO.Table.CrossConnect.IncludeIn911Options)

@@ -19,41 +19,41 @@ Partial Public Class View
 
             'Many fields may have conflicts, and I have decided to add wholesale a table entry rather than the field(s) itself.
 
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.GUID), Fields.GUID.ToString)
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.GUID), Fields.GUID.ToString)
             ' Each column is keyed by this view's Fields name rather than the source column's
             ' name, which keeps same-named columns from different tables apart.
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.AssignmentGUID), Fields.AssignmentGUID.ToString) 'CurrentConnectivityListedAssignmentGUID
-            _views.Add(_CCC.Site.Field(Site.Fields.Site), Fields.Cross_Site.ToString) 'SCT-35465
-            _views.Add(_CCC.Building.Field(Building.Fields.Building_Name), Fields.Building.ToString)
-            _views.Add(_CCC.Terminal.Field(Terminal.Fields.Terminal_Name), Fields.Terminal.ToString)
-            _views.Add(_CCC.ConnectionGroup.Field(ConnectionGroup.Fields.Connection_Name), Fields.Connection.ToString)
-            _views.Add(_CCC.ConnectionPath.Field(ConnectionPath.Fields.Path_Number), Fields.Path.ToString)
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.AssignmentGUID), Fields.AssignmentGUID.ToString) 'CurrentConnectivityListedAssignmentGUID
+            _views.Add(_CCC.Site.DBFieldItem(Site.Fields.Site), Fields.Cross_Site.ToString) 'SCT-35465
+            _views.Add(_CCC.Building.DBFieldItem(Building.Fields.Building_Name), Fields.Building.ToString)
+            _views.Add(_CCC.Terminal.DBFieldItem(Terminal.Fields.Terminal_Name), Fields.Terminal.ToString)
+            _views.Add(_CCC.ConnectionGroup.DBFieldItem(ConnectionGroup.Fields.Connection_Name), Fields.Connection.ToString)
+            _views.Add(_CCC.ConnectionPath.DBFieldItem(ConnectionPath.Fields.Path_Number), Fields.Path.ToString)
             _views.Add(_CCC.CrossPath.Field(CrossPath.Fields.PathUsageGUID), Fields.PathUsageGUID.ToString) 'SCT-34264
-            _views.Add(_CCC.CrossTerminal.Field(CrossTerminal.Fields.Position), Fields.Terminal_Position.ToString)
+            _views.Add(_CCC.CrossTerminal.DBFieldItem(CrossTerminal.Fields.Position), Fields.Terminal_Position.ToString)
             _views.Add(_CCC.CrossPath.Field(CrossPath.Fields.Position), Fields.Path_Position.ToString)
 
             'multiples 
-            _views.Add(_CCC.ConnectionMultiple.Field(ConnectionMultiple.Fields.Binding_Post), Fields.Binding_Post.ToString)
-            _views.Add(_CCC.TerminalFrame.Field(TerminalFrame.Fields.Frame_Name), Fields.Frame.ToString)
-            _views.Add(_CCC.ConnectionMultiple.Field(ConnectionMultiple.Fields.Row_Number), Fields.Row.ToString)
-            _views.Add(_CCC.ConnectionMultiple.Field(ConnectionMultiple.Fields.Block_Number), Fields.Block.ToString)
-            _views.Add(_CCC.ConnectionMultiple.Field(ConnectionMultiple.Fields.Pin_Number), Fields.Pin.ToString)
-            _views.Add(_CCC.InConnectionMultiple.Field(ConnectionMultiple.Fields.Binding_Post), Fields.In_Binding_Post.ToString)
-            _views.Add(_CCC.InTerminalFrame.Field(TerminalFrame.Fields.Frame_Name), Fields.In_Frame.ToString)
-            _views.Add(_CCC.InConnectionMultiple.Field(ConnectionMultiple.Fields.Row_Number), Fields.In_Row.ToString)
-            _views.Add(_CCC.InConnectionMultiple.Field(ConnectionMultiple.Fields.Block_Number), Fields.In_Block.ToString)
-            _views.Add(_CCC.InConnectionMultiple.Field(ConnectionMultiple.Fields.Pin_Number), Fields.In_Pin.ToString)
-            _views.Add(_CCC.Terminal.Field(Terminal.Fields.BuildingGUID), Fields.BuildingGUID.ToString)
-            _views.Add(_CCC.ConnectionPath.Field(ConnectionPath.Fields.ConnectionGroupGUID), Fields.ConnectionGUID.ToString)
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.Dedicated_Plant), Fields.DedicatedPlant.ToString)
+            _views.Add(_CCC.ConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Binding_Post), Fields.Binding_Post.ToString)
+            _views.Add(_CCC.TerminalFrame.DBFieldItem(TerminalFrame.Fields.Frame_Name), Fields.Frame.ToString)
+            _views.Add(_CCC.ConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Row_Number), Fields.Row.ToString)
+            _views.Add(_CCC.ConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Block_Number), Fields.Block.ToString)
+            _views.Add(_CCC.ConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Pin_Number), Fields.Pin.ToString)
+            _views.Add(_CCC.InConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Binding_Post), Fields.In_Binding_Post.ToString)
+            _views.Add(_CCC.InTerminalFrame.DBFieldItem(TerminalFrame.Fields.Frame_Name), Fields.In_Frame.ToString)
+            _views.Add(_CCC.InConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Row_Number), Fields.In_Row.ToString)
+            _views.Add(_CCC.InConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Block_Number), Fields.In_Block.ToString)
+            _views.Add(_CCC.InConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Pin_Number), Fields.In_Pin.ToString)
+            _views.Add(_CCC.Terminal.DBFieldItem(Terminal.Fields.BuildingGUID), Fields.BuildingGUID.ToString)
+            _views.Add(_CCC.ConnectionPath.DBFieldItem(ConnectionPath.Fields.ConnectionGroupGUID), Fields.ConnectionGUID.ToString)
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.Dedicated_Plant), Fields.DedicatedPlant.ToString)
             ' Fn without the view name returns just the enum member name, which is the same key
             ' the lines above build with ToString.
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.Floor), Fn(Fields.Floor))
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.Room), Fn(Fields.Room))
-            _views.Add(_CCC.CrossJack.Field(CrossJack.Fields.Jack), Fn(Fields.Jack))
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.Connectivity_Misc_1), Fn(Fields.Connectivity_Misc_1))
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.Connectivity_Misc_2), Fn(Fields.Connectivity_Misc_2))
-            _views.Add(_CCC.CrossConnect.Field(CrossConnect.Fields.Connectivity_Misc_3), Fn(Fields.Connectivity_Misc_3)) 'SCT-30403
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.Floor), Fn(Fields.Floor))
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.Room), Fn(Fields.Room))
+            _views.Add(_CCC.CrossJack.DBFieldItem(CrossJack.Fields.Jack), Fn(Fields.Jack))
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_1), Fn(Fields.Connectivity_Misc_1))
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_2), Fn(Fields.Connectivity_Misc_2))
+            _views.Add(_CCC.CrossConnect.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_3), Fn(Fields.Connectivity_Misc_3)) 'SCT-30403
 
             Return _views
         End Function

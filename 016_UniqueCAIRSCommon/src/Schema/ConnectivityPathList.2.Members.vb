@@ -6,6 +6,8 @@
 Namespace Schema
     Partial Class View
         Partial Class ConnectivityPathList
+            ' Alias of the second ConnectionMultiple join, the in-side multiple of the cross path.
+            Private Const mc_tnMultipleRenamed As String = "InConnectionMultiple"
             Public Const ViewNameShared As String = "ConnectivityPathList"
         End Class
     End Class

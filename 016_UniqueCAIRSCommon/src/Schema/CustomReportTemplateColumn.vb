@@ -48,20 +48,17 @@ Namespace Schema
 
       ' This is the parent template's GUID. CreateForeignKeyConstraints ties it to
       ' CustomReportTemplateMain.GUID with cascade rules.
-      Dim newCustomReportTemplateGUID As New DBField(TableName, Fields.CustomReportTemplateGUID.ToString, True, GetType(Guid))
-      newCustomReportTemplateGUID.DefaultValue = DbFieldDefault.DefaultForDataType
+      Dim newCustomReportTemplateGUID As New DBField(TableName, Fields.CustomReportTemplateGUID.ToString, True, GetType(Guid), , DbFieldDefault.DefaultForDataType)
       newCustomReportTemplateGUID.FieldDescription = "Relates to the custom report template that this column is from."
       m_DbFields.Add(newCustomReportTemplateGUID)
 
       ' The variable is named newRowIndex but defines Column_Index. Int16 limits a column index to
       ' at most 32767.
-      Dim newRowIndex As New DBField(TableName, Fields.Column_Index.ToString, True, GetType(Int16))
-      newRowIndex.DefaultValue = DbFieldDefault.DefaultForDataType
+      Dim newRowIndex As New DBField(TableName, Fields.Column_Index.ToString, True, GetType(Int16), , DbFieldDefault.DefaultForDataType)
       newRowIndex.FieldDescription = "The relative position of the column within the report."
       m_DbFields.Add(newRowIndex)
 
-      Dim newColumnWidth As New DBField(TableName, Fields.Column_Width.ToString, True, GetType(Integer))
-      newColumnWidth.DefaultValue = DbFieldDefault.DefaultForDataType
+      Dim newColumnWidth As New DBField(TableName, Fields.Column_Width.ToString, True, GetType(Integer), , DbFieldDefault.DefaultForDataType)
       newColumnWidth.FieldDescription = "The width of the column."
       m_DbFields.Add(newColumnWidth)
 

@@ -67,28 +67,24 @@ Namespace Schema
 
       ' This is the parent template's GUID. CreateForeignKeyConstraints ties it to
       ' CustomReportTemplateMain.GUID with cascade rules.
-      Dim newCustomReportTemplateGUID As New DBField(TableName, Fields.CustomReportTemplateGUID.ToString, True, GetType(Guid))
-      newCustomReportTemplateGUID.DefaultValue = DbFieldDefault.DefaultForDataType
+      Dim newCustomReportTemplateGUID As New DBField(TableName, Fields.CustomReportTemplateGUID.ToString, True, GetType(Guid), , DbFieldDefault.DefaultForDataType)
       newCustomReportTemplateGUID.FieldDescription = "The custom report template that this row is from."
       m_DbFields.Add(newCustomReportTemplateGUID)
 
       ' Int16 limits a row index to at most 32767.
-      Dim newRowIndex As New DBField(TableName, Fields.Row_Index.ToString, True, GetType(Int16))
-      newRowIndex.DefaultValue = DbFieldDefault.DefaultForDataType
+      Dim newRowIndex As New DBField(TableName, Fields.Row_Index.ToString, True, GetType(Int16), , DbFieldDefault.DefaultForDataType)
       newRowIndex.FieldDescription = "The index of the row within the report template."
       m_DbFields.Add(newRowIndex)
 
-      Dim newRowHeight As New DBField(TableName, Fields.Row_Height.ToString, True, GetType(Integer))
-      newRowHeight.DefaultValue = DbFieldDefault.DefaultForDataType
+      Dim newRowHeight As New DBField(TableName, Fields.Row_Height.ToString, True, GetType(Integer), , DbFieldDefault.DefaultForDataType)
       newRowHeight.FieldDescription = "The height of the row in the template."
       m_DbFields.Add(newRowHeight)
 
       ' The variable name still reflects the old Keep_With_Next_Row field, but the field it
       ' defines is Keep_With_Previous_Row, the target of the first GetChanges entry.
-      Dim newKeepWithNextRow As New DBField(TableName, Fields.Keep_With_Previous_Row.ToString, True, GetType(Boolean))
+      Dim newKeepWithNextRow As New DBField(TableName, Fields.Keep_With_Previous_Row.ToString, True, GetType(Boolean), , DbFieldDefault.NotDefined)
       ' The row's Boolean options use NotDefined, while the GUID, index and height fields use
       ' DefaultForDataType.
-      newKeepWithNextRow.DefaultValue = DbFieldDefault.NotDefined
       newKeepWithNextRow.FieldDescription = "If new rows are being created for multiple records, this setting causes the next row to be created as well so that the data on those rows is kept together."
       m_DbFields.Add(newKeepWithNextRow)
 
@@ -99,25 +95,21 @@ Namespace Schema
 
       ' The variable name follows the old SubTotal_Previous_Row name. The field it defines is
       ' Include_On_First_Page_Only.
-      Dim newSubTotalOnFirstPageOnly As New DBField(TableName, Fields.Include_On_First_Page_Only.ToString, True, GetType(Boolean))
-      newSubTotalOnFirstPageOnly.DefaultValue = DbFieldDefault.NotDefined
+      Dim newSubTotalOnFirstPageOnly As New DBField(TableName, Fields.Include_On_First_Page_Only.ToString, True, GetType(Boolean), , DbFieldDefault.NotDefined)
       newSubTotalOnFirstPageOnly.FieldDescription = "Determines if the data for this row should be a sub-total of the previous group of rows on the same page.  " & AggregatesOnLastRowDocumentation
       m_DbFields.Add(newSubTotalOnFirstPageOnly)
 
       ' The variable name follows the old Total_Previous_Row name. The field it defines is
       ' Include_On_Last_Page_Only.
-      Dim newGrandTotalOnLastPageOnly As New DBField(TableName, Fields.Include_On_Last_Page_Only.ToString, True, GetType(Boolean))
-      newGrandTotalOnLastPageOnly.DefaultValue = DbFieldDefault.NotDefined
+      Dim newGrandTotalOnLastPageOnly As New DBField(TableName, Fields.Include_On_Last_Page_Only.ToString, True, GetType(Boolean), , DbFieldDefault.NotDefined)
       newGrandTotalOnLastPageOnly.FieldDescription = "Determines if the data for this row should be a grand total of the previous row for the last page of the report.  " & AggregatesOnLastRowDocumentation
       m_DbFields.Add(newGrandTotalOnLastPageOnly)
 
-      Dim newAutomaticallyShrink As New DBField(TableName, Fields.Allow_Automatic_Shrinking.ToString, True, GetType(Boolean))
-      newAutomaticallyShrink.DefaultValue = DbFieldDefault.NotDefined
+      Dim newAutomaticallyShrink As New DBField(TableName, Fields.Allow_Automatic_Shrinking.ToString, True, GetType(Boolean), , DbFieldDefault.NotDefined)
       newAutomaticallyShrink.FieldDescription = "If a report grows longer as a result of new rows being created for multiple rows of data, then this option allows other rows to shrink in height so that the entire report only gets larger if there is no more space available in these automatically shrinking rows.  Rows containing data will not automatically shrink regardless of the value of this setting."
       m_DbFields.Add(newAutomaticallyShrink)
 
-      Dim newSkipIfNoData As New DBField(TableName, Fields.Skip_If_No_Data.ToString, True, GetType(Boolean))
-      newSkipIfNoData.DefaultValue = DbFieldDefault.NotDefined
+      Dim newSkipIfNoData As New DBField(TableName, Fields.Skip_If_No_Data.ToString, True, GetType(Boolean), , DbFieldDefault.NotDefined)
       newSkipIfNoData.FieldDescription = "If true, rows that have no data in them will not be generated."
       m_DbFields.Add(newSkipIfNoData)
 

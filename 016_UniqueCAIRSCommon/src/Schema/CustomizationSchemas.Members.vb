@@ -13,6 +13,9 @@ End Namespace
 Namespace Schema
     Partial Class FrameworkFieldCustomName
         Public Const TblName As String = "FrameworkFieldCustomName"
+        ' Width of the two name columns, as the hidden/read-only field tables size StandardFieldName.
+        Public Const StandardNameLengthConst As Integer = 150
+        Public StandardNameLength As Integer
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
@@ -20,6 +23,9 @@ End Namespace
 Namespace Schema
     Partial Class FrameworkDisplayHiddenFieldSystem
         Public Const TblName As String = "FrameworkDisplayHiddenFieldSystem"
+        ' Width of DisplayKey, as BaseDisplayCustomization sizes the same display key column.
+        Public Const DisplayKeyLengthConst As Integer = 100
+        Public DisplayKeyLength As Integer
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
@@ -27,6 +33,9 @@ End Namespace
 Namespace Schema
     Partial Class FrameworkDisplayHiddenFieldProfile
         Public Const TblName As String = "FrameworkDisplayHiddenFieldProfile"
+        ' Width of DisplayKey, as BaseDisplayCustomization sizes the same display key column.
+        Public Const DisplayKeyLengthConst As Integer = 100
+        Public DisplayKeyLength As Integer
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
@@ -34,6 +43,9 @@ End Namespace
 Namespace Schema
     Partial Class FrameworkDisplayHiddenFieldUser
         Public Const TblName As String = "FrameworkDisplayHiddenFieldUser"
+        ' Width of DisplayKey, as BaseDisplayCustomization sizes the same display key column.
+        Public Const DisplayKeyLengthConst As Integer = 100
+        Public DisplayKeyLength As Integer
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
@@ -41,6 +53,9 @@ End Namespace
 Namespace Schema
     Partial Class FrameworkDisplayReadOnlyFieldProfile
         Public Const TblName As String = "FrameworkDisplayReadOnlyFieldProfile"
+        ' Width of DisplayKey, as BaseDisplayCustomization sizes the same display key column.
+        Public Const DisplayKeyLengthConst As Integer = 100
+        Public DisplayKeyLength As Integer
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
@@ -48,6 +63,9 @@ End Namespace
 Namespace Schema
     Partial Class FrameworkDisplayReadOnlyFieldUser
         Public Const TblName As String = "FrameworkDisplayReadOnlyFieldUser"
+        ' Width of DisplayKey, as BaseDisplayCustomization sizes the same display key column.
+        Public Const DisplayKeyLengthConst As Integer = 100
+        Public DisplayKeyLength As Integer
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

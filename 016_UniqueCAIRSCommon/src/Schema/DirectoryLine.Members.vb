@@ -6,6 +6,15 @@
 Namespace Schema
     Partial Class DirectoryLine
         Public Const TblName As String = "DirectoryLine"
+        ' The publish options the schemas' drop-downs list for a directory line; the stored values
+        ' are the DTO's (Unique.DTO.Table.DirectoryLine.PublishOptions).
+        Public Enum Publish_Options As Byte
+            Published = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Published
+            Non_Published = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Non_Published
+            Classified = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Classified
+            Temporary = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Temporary
+            Alternate = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Alternate
+        End Enum
         ' ConfiguredSetDevice names a column's DBField as Fld(Fields.X), the same lookup as DBFieldItem.
         Public Function Fld(ByVal whichField As DirectoryLine.Fields) As DBField
             Return DBFieldItem(whichField)

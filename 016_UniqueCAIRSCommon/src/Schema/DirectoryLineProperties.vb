@@ -238,10 +238,10 @@ Partial Public Class DirectoryLineProperties
         SwitchClassOfRestriction.RelateToCORGuid(dsNew, TableName, Fn(Fields.ClassOfRestrictionVoiceGUID), Fn(Fields.SwitchGUID))
 
         ' Relate 1st switch speed dial group
-        SwitchSpeedDialGroup.RelateToSwitchSpeedDialGroupGuid(dsNew, TableName, Fn(Fields.SwitchSpeedDialGroup1GUID), relationShipName:="DirectorySpeedDial1")
+        SwitchSpeedDialGroup.RelateToSwitchSpeedDialGroupGuid(dsNew, TableName, Fn(Fields.SwitchSpeedDialGroup1GUID), customFKName:="DirectorySpeedDial1")
 
         ' Relate 2nd switch speed dial group
-        SwitchSpeedDialGroup.RelateToSwitchSpeedDialGroupGuid(dsNew, TableName, Fn(Fields.SwitchSpeedDialGroup2GUID), relationShipName:="DirectorySpeedDial2")
+        SwitchSpeedDialGroup.RelateToSwitchSpeedDialGroupGuid(dsNew, TableName, Fn(Fields.SwitchSpeedDialGroup2GUID), customFKName:="DirectorySpeedDial2")
 
     End Sub
 

@@ -28,7 +28,7 @@ Namespace Schema
     Private Function GetFields() As DBFieldCollection
       m_DbFields = New DBFieldCollection
       m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid), 0))
-      m_DbFields.Add(New DBField(Me.TableName, Fields.SetGUID.ToString, isNullable:=True, ReqType:=GetType(Guid), MaxLength:=0, dfdflt:=DbFieldDefault.DBNull, Description:="Identifies the Set."))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetGUID.ToString, required:=False, p_dataType:=GetType(Guid), p_maxLength:=0, p_fieldDefaultValue:=DbFieldDefault.DBNull, p_fieldDescription:="Identifies the Set."))
       ' Stored as Byte, so button numbers range from 0 to 255.
       m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Number.ToString, True, GetType(Byte), 0, DbFieldDefault.DBNull, p_fieldDescription:="Provides the Button Number."))
 
@@ -345,14 +345,14 @@ Namespace Schema
     Private Function GetFields() As DBFieldCollection
       m_DbFields = New DBFieldCollection
       m_DbFields.Add(New DBField(Me.TableName, Fields.SetButtonFeaturesGUID.ToString, True, GetType(Guid), 0))
-      m_DbFields.Add(New DBField(Me.TableName, Fields.SetButtonGUID.ToString, isNullable:=True, ReqType:=GetType(Guid), MaxLength:=0))
+      m_DbFields.Add(New DBField(Me.TableName, Fields.SetButtonGUID.ToString, required:=False, p_dataType:=GetType(Guid), p_maxLength:=0))
       m_DbFields.Add(New DBField(Me.TableName, Fields.SwitchFeatureGUID.ToString,
-                                 isNullable:=True,
-                                 ReqType:=GetType(Guid),
-                                 MaxLength:=0,
-                                 SchemaRel:=Site.GUIDRelationship(Nothing, False),
-                                 dfdflt:=DbFieldDefault.DBNull,
-                                 description:=""))
+                                 required:=False,
+                                 p_dataType:=GetType(Guid),
+                                 p_maxLength:=0,
+                                 p_schemaRelationship:=Site.GUIDRelationship(Nothing, False),
+                                 p_fieldDefaultValue:=DbFieldDefault.DBNull,
+                                 p_fieldDescription:=""))
 
       ' Feature text is limited to 250 characters.
       m_DbFields.Add(New DBField(Me.TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), 250, DbFieldDefault.DBNull, p_fieldDescription:=""))

@@ -351,8 +351,8 @@ Partial Public Class BilledAssignmentHardwareAssoc
 
     Public ReadOnly Property AssignmentType As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
         Get
-            ' Every assignment linked through this table is billed as the CPE item type.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.CPE
+            ' Every assignment linked through this table is billed as the Hardware item type.
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Hardware
         End Get
     End Property
 

@@ -5,7 +5,7 @@
 
 Namespace Schema
     Partial Class Interface411
-        Public Const TblName As String = "Interface411"
+        Public Const TblName As String = "Template411"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

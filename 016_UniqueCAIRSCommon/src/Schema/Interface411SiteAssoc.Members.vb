@@ -5,7 +5,7 @@
 
 Namespace Schema
     Partial Class Interface411SiteAssoc
-        Public Const TblName As String = "Interface411SiteAssoc"
+        Public Const TblName As String = "Template411_SiteAssoc"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

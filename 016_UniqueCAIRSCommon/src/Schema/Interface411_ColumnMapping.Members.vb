@@ -5,7 +5,7 @@
 
 Namespace Schema
     Partial Class Interface411_ColumnMapping
-        Public Const TblName As String = "Interface411_ColumnMapping"
+        Public Const TblName As String = "Template411_ColumnMapping"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

@@ -17,8 +17,8 @@ Partial Public Class SetButtonBFTN
         Dim returnObject = New DBSchema.MetaSchemaProperties
 
         returnObject.ActionClass.Add("SetManagement")
-        returnObject.SwitchSyncProps.FieldsNeededBySync.Add(Fn(SetButtonGUID))
-        returnObject.SwitchSyncProps.FieldsNeededBySync.Add(Fn(BFTN))
+        returnObject.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.SetButtonGUID))
+        returnObject.SwitchSyncProps.FieldsNeededBySync.Add(Fn(Fields.BFTN))
         Return returnObject
     End Function
 
@@ -33,11 +33,11 @@ Partial Public Class SetButtonBFTN
 
         ' Required, with no default. Each row must be given its set button's GUID, which is also
         ' the foreign key to SetButton.
-        m_DbFields.Add(New DBField(TableName, SetButtonGUID.ToString,
+        m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString,
                                             True, GetType(Guid),,
                                             DbFieldDefault.NoDefault))
         ' A BFTN holds at most 15 characters.
-        m_DbFields.Add(New DBField(TableName, BFTN.ToString,
+        m_DbFields.Add(New DBField(TableName, Fields.BFTN.ToString,
                                             True, GetType(String), 15, DbFieldDefault.NoDefault))
         Return m_DbFields
 
@@ -69,7 +69,7 @@ Partial Public Class SetButtonBFTN
         ' A button cannot hold the same BFTN twice. The constraint is placed in the "Sets" file
         ' group.
         Dim constraintArgs As New ADOMod.BuildConstraintArgs With {.Table = dsNew.Tables(TableName)}
-        constraintArgs.SetFieldsToIndex({Fn(SetButtonGUID), Fn(BFTN)})
+        constraintArgs.SetFieldsToIndex({Fn(Fields.SetButtonGUID), Fn(Fields.BFTN)})
         constraintArgs.FileGroup = "Sets"
         CreateUNIQUEConstraint(constraintArgs)
 
@@ -77,7 +77,7 @@ Partial Public Class SetButtonBFTN
     End Sub
 
     Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
-        SetButton.RelateToSetButtonGuid(dsNew, TableName, Fn(SetButtonGUID))
+        SetButton.RelateToSetButtonGuid(dsNew, TableName, Fn(Fields.SetButtonGUID))
 
     End Sub
 

@@ -16,3 +16,9 @@ Namespace Schema
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class StandardSetTemplateButtonFeature
+        Private m_DbFields As DBFieldCollection
+    End Class
+End Namespace

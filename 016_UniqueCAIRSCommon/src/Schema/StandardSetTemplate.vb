@@ -164,7 +164,7 @@ Namespace Schema
                 ' hands back a table with the dropdown's columns and no rows.
                 Dim filterTableName = Display.Properties.DropDownTableName(dropArgs.DataColumnForDropdown.ColumnName)
                 Dim util As New Helpers.Utility.DropdownTableStandard(filterTableName, GetType(String))
-                Dim dt = Utility.GetDataTableFromSchema(util, False, False)
+                Dim dt = Helpers.Utility.GetDataTableFromSchema(util, False, False)
 
                 ' NewWithLists gives the order and search lists that are filled in below.
                 Dim args As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists

@@ -363,7 +363,7 @@ Namespace Schema
                 End If
 
                 Dim tbl As New SwitchClassOfRestriction
-                Dim sg As New Search.Group(Search.SearchOperator.AndOpr)
+                Dim sg As New Search.Group(Search.SearchOperator.[AND])
                 ' Debug.Assert only fires in debug builds. Release builds continue to the branch
                 ' below.
                 Debug.Assert(lstSwitchID.Count > 0, "How is it possible that we somehow have no GUID to search against for dropdowns!")
@@ -373,21 +373,21 @@ Namespace Schema
                     sg.AddItemToSearch(New Search.Item(tbl.Fn(SwitchClassOfRestriction.Fields.SwitchGUID), "=", switchGuid, DbType.Guid))
                 Else
                     'use the search items from the list to specify a choice of switchID's
-                    Dim sgSwitches As New Search.Group(Search.SearchOperator.OrOpr)
+                    Dim sgSwitches As New Search.Group(Search.SearchOperator.[OR])
                     ' Example: switches A and B give (SwitchGUID = A OR SwitchGUID = B), which is
                     ' ANDed into sg.
                     For Each sw As Guid In lstSwitchID
-                        sgSwitches.AddItemToSearch(New Search.SearchItem(tbl.Fn(SwitchClassOfRestriction.Fields.SwitchGUID), Search.Operative.Equals, sw, DbType.Guid))
+                        sgSwitches.AddItemToSearch(New Search.SearchItem(tbl.Fn(SwitchClassOfRestriction.Fields.SwitchGUID), Search.Operative.Equal, sw, DbType.Guid))
                     Next
                     sg.AddGroupToSearch(sgSwitches)
                 End If
 
                 ' Find any COR matching the specified GUID from the NameGUID field, add them to the search
                 If lstCorGUID.Count > 0 Then
-                    Dim sgCORNames As New Search.Group(Search.SearchOperator.OrOpr)
+                    Dim sgCORNames As New Search.Group(Search.SearchOperator.[OR])
 
                     For Each strAccCode As Guid In lstCorGUID
-                        If strAccCode <> Guid.Empty Then sgCORNames.AddItemToSearch(New Search.SearchItem(tbl.Fn(SwitchClassOfRestriction.Fields.NameGuid), Search.Operative.Equals, strAccCode, DbType.Guid))
+                        If strAccCode <> Guid.Empty Then sgCORNames.AddItemToSearch(New Search.SearchItem(tbl.Fn(SwitchClassOfRestriction.Fields.NameGuid), Search.Operative.Equal, strAccCode, DbType.Guid))
                     Next
                     If sgCORNames.HasItems Then sg.AddGroupToSearch(sgCORNames)
                 End If

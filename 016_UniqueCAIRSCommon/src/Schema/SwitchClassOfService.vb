@@ -194,7 +194,7 @@ Namespace Schema
 				End If
 
 				Dim cos As New SwitchClassOfService
-				Dim searchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Search.SearchOperator.op_AND)
+				Dim searchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Search.SearchOperator.[AND])
 				' If no source gave a switch, the query still runs, filtering SwitchGUID on
 				' Guid.Empty.
 				searchGroup.AddItemToSearch(New Search.Item(cos.Fn(SwitchClassOfService.Fields.SwitchGUID), "=", CObj(switchGuid), DbType.Guid, "", Search.SimpleSqlFunctionType.None))

@@ -40,7 +40,7 @@ Partial Public Class SwitchConnectionSetting
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.NewID))
         ' Links each setting to its switch. CreateForeignKeyConstraints cascades switch updates
         ' and deletes onto these rows.
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), SqlDataType:=Switch.GUIDRelationship(Nothing), Description:="This identifies each record in the table."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_schemaRelationship:=Switch.GUIDRelationship(Nothing), p_fieldDescription:="This identifies each record in the table."))
         ' Stored as a Byte that holds a ConnectionPurpose value, so the dropdown and the column
         ' share one numbering.
         Dim ConnectPurposeField As New DBField(TableName, Fields.Connection_Purpose.ToString, True, GetType(Byte), p_fieldDescription:="This identifies what the Connection Setting is for.")
@@ -48,7 +48,7 @@ Partial Public Class SwitchConnectionSetting
         m_DbFields.Add(ConnectPurposeField)
 
         'Client_IP_or_Host_Name moved to the end of the table
-        m_DbFields.Add(New DBField(TableName, Fields.ConnectionKeyGUID.ToString, True, GetType(System.Guid), SqlDataType:=SwitchConnectionKeyDefinition.GUIDRelationship(), Description:="Identifies the Connection Key."))
+        m_DbFields.Add(New DBField(TableName, Fields.ConnectionKeyGUID.ToString, True, GetType(System.Guid), p_schemaRelationship:=SwitchConnectionKeyDefinition.GUIDRelationship(), p_fieldDescription:="Identifies the Connection Key."))
         m_DbFields.Add(New DBField(TableName, Fields.Switch_Computer_Name.ToString, False, GetType(String), 120, p_fieldDescription:="Provides the Computer Name for the Switch Connection."))
         m_DbFields.Add(New DBField(TableName, Fields.Switch_Instance_Number.ToString, False, GetType(Int32), 0, p_fieldDescription:="Provides the Switch Instance Number for multiple instances of the Switch Connection."))
         ' Holds the ConnectionType ordinal, for example Telnet = 0, Serial = 1, ACDLink = 7.

@@ -169,7 +169,7 @@ Namespace Schema
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
-            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Definitions.SwitchSettingDefinition.GUIDRelationship()))
+            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=SwitchSettingDefinition.GUIDRelationship()))
             m_DbFields.Add(New DBField(TableName, Fields.Setting_Type.ToString, True, GetType(System.Int32), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides the Setting Type for the specified Switch Global Setting."))
             m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Switch.GUIDRelationship(Nothing), p_fieldDescription:="Identifies the Switch for the specified Switch Global Setting."))
             m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Identifies the Initial Value for specified Switch Global Setting."))
@@ -188,7 +188,7 @@ Namespace Schema
 
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
-            Definitions.SwitchSettingDefinition.RelateToSettingGUID(dsNew, TableName, Fn(Fields.SettingGUID), Rule.Cascade, Rule.Cascade)
+            SwitchSettingDefinition.RelateToSettingGUID(dsNew, TableName, Fn(Fields.SettingGUID), Rule.Cascade, Rule.Cascade)
             ' Only the first rule cascades here; the second is Rule.None, unlike the association
             ' table, where both cascade.
             Switch.RelateToGroupGUID(dsNew, TableName, Fn(Fields.SwitchGUID), Rule.Cascade, Rule.None)
@@ -269,7 +269,7 @@ Namespace Schema
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
-            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Definitions.SwitchSettingDefinition.GUIDRelationship()))
+            m_DbFields.Add(New DBField(TableName, Fields.SettingGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=SwitchSettingDefinition.GUIDRelationship()))
             m_DbFields.Add(New DBField(TableName, Fields.Setting_Type.ToString, True, GetType(System.Int32), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides the Setting Type for this Switch Common Setting."))
             m_DbFields.Add(New DBField(TableName, Fields.Initial_Value.ToString, False, GetType(System.String), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides the Initial Value for the Switch Common Setting."))
             Return m_DbFields
@@ -288,7 +288,7 @@ Namespace Schema
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
             ' Common settings depend only on the setting definition; both rules cascade from it.
-            Definitions.SwitchSettingDefinition.RelateToSettingGUID(dsNew, TableName, Fn(Fields.SettingGUID), Rule.Cascade, Rule.Cascade)
+            SwitchSettingDefinition.RelateToSettingGUID(dsNew, TableName, Fn(Fields.SettingGUID), Rule.Cascade, Rule.Cascade)
         End Sub
 
         Public Sub CreateIndexes(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateIndexes

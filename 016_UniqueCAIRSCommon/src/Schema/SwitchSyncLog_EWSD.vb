@@ -40,26 +40,26 @@ Namespace Schema
             m_DBFields = New DBFieldCollection
 
             m_DBFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, p_dataType:=GetType(Guid)))
-            m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, blnRequired:=True, p_Type:=GetType(Guid), p_strAllowDBNullValueDesc:="Since this table can hold data for multiple switches, this field will be used to track specifically which switch this row of data pertains to"))
-            m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchType.ToString, blnRequired:=True, p_Type:=GetType(Byte), p_strAllowDBNullValueDesc:="Provides the Switch Type."))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, required:=True, p_dataType:=GetType(Guid), p_fieldDescription:="Since this table can hold data for multiple switches, this field will be used to track specifically which switch this row of data pertains to"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchType.ToString, required:=True, p_dataType:=GetType(Byte), p_fieldDescription:="Provides the Switch Type."))
             ' SyncType is stored as a Byte, so the values of the EWSDSyncType enum offered in its
             ' dropdown must fit in 0 to 255.
-            Dim f = New DBField(Me.TableName, Fields.SyncType.ToString, blnRequired:=True, p_Type:=GetType(Byte), p_strAllowDBNullValueDesc:="The Sync Type enum value based off of the Switch Type is recorded here")
+            Dim f = New DBField(Me.TableName, Fields.SyncType.ToString, required:=True, p_dataType:=GetType(Byte), p_fieldDescription:="The Sync Type enum value based off of the Switch Type is recorded here")
             f.DropdownManager = New DBField.DropdownManagerClass(GetType(DataSync.EWSDSyncType))
             m_DBFields.Add(f)
-            m_DBFields.Add(New DBField(Me.TableName, Fields.RequestID.ToString, blnRequired:=False, p_Type:=GetType(Guid), p_strAllowDBNullValueDesc:="The Request GUID that was created in WOPR for the Get Sync request"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.RequestID.ToString, required:=False, p_dataType:=GetType(Guid), p_fieldDescription:="The Request GUID that was created in WOPR for the Get Sync request"))
             ' SyncStatus is stored as an Integer, while its dropdown lists the values of
             ' SwitchSyncStatus.
-            Dim g = New DBField(Me.TableName, Fields.SyncStatus.ToString, blnRequired:=False, p_Type:=GetType(Integer), p_strAllowDBNullValueDesc:="This is the status of the Request GUID based off the enum Unique.DTO.Table.SwitchRequest.ProcessStatus")
+            Dim g = New DBField(Me.TableName, Fields.SyncStatus.ToString, required:=False, p_dataType:=GetType(Integer), p_fieldDescription:="This is the status of the Request GUID based off the enum Unique.DTO.Table.SwitchRequest.ProcessStatus")
             g.DropdownManager = New DBField.DropdownManagerClass(GetType(SwitchSyncLog_EWSD.SwitchSyncStatus))
             m_DBFields.Add(g)
-            m_DBFields.Add(New DBField(Me.TableName, Fields.SyncDetails.ToString, blnRequired:=False, p_Type:=GetType(String), p_strAllowDBNullValueDesc:="If the request fails this field will populate with an error msg on the failure"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.SyncDetails.ToString, required:=False, p_dataType:=GetType(String), p_fieldDescription:="If the request fails this field will populate with an error msg on the failure"))
             ' Date_Time is required but has a server date/time default, so an insert may leave it
             ' out.
-            m_DBFields.Add(New DBField(Me.TableName, Fields.Date_Time.ToString, blnRequired:=True, p_Type:=GetType(Date), p_strAllowDBNullValueDesc:="Provides the Date and Time.", p_DbFieldDefault:=DbFieldDefault.ServerDateTimeAsDateSQL))
-            m_DBFields.Add(New DBField(Me.TableName, Fields.RecordsOutofSync.ToString, blnRequired:=False, p_Type:=GetType(Integer), p_strAllowDBNullValueDesc:="Tally of Out of Sync records for the respective Data Syncs"))
-            m_DBFields.Add(New DBField(Me.TableName, Fields.SyncProjectGUID.ToString, blnRequired:=False, p_Type:=GetType(Guid), p_strAllowDBNullValueDesc:="The data sync project this log member is related to"))
-            m_DBFields.Add(New DBField(Me.TableName, Fields.Sync_Parameters.ToString, blnRequired:=False, p_Type:=GetType(String), p_strAllowDBNullValueDesc:="Optional parameter sent to Switch."))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.Date_Time.ToString, required:=True, p_dataType:=GetType(Date), p_fieldDescription:="Provides the Date and Time.", p_fieldDefaultValue:=DbFieldDefault.ServerDateTimeAsDateSQL))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.RecordsOutofSync.ToString, required:=False, p_dataType:=GetType(Integer), p_fieldDescription:="Tally of Out of Sync records for the respective Data Syncs"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.SyncProjectGUID.ToString, required:=False, p_dataType:=GetType(Guid), p_fieldDescription:="The data sync project this log member is related to"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.Sync_Parameters.ToString, required:=False, p_dataType:=GetType(String), p_fieldDescription:="Optional parameter sent to Switch."))
             Return m_DBFields
         End Function
 

@@ -54,7 +54,7 @@ Partial Public Class SwitchSyncRequest
         ' SyncRecordGUID and SyncRecordTable work as a pair for a single-record sync. Both are
         ' optional, so a request may carry neither.
         m_DbFields.Add(New DBField(TableName, Fields.SyncRecordGUID.ToString, False, GetType(Guid), p_fieldDescription:="If syncing a single record, this is the record to sync."))
-        m_DbFields.Add(New DBField(TableName, Fields.SyncRecordTable.ToString, False, intLength:=255, Description:="If syncing a single record, this is the table where the record is located."))
+        m_DbFields.Add(New DBField(TableName, Fields.SyncRecordTable.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="If syncing a single record, this is the table where the record is located."))
         ' Stays null until the sync starts. The SetNull rule in CreateForeignKeyConstraints clears
         ' it again if the history row is deleted.
         m_DbFields.Add(New DBField(TableName, Fields.SwitchSyncHistoryGUID.ToString, False, GetType(Guid), p_fieldDescription:="The sync history record that this request relates to. If the sync has not yet started, this value is null."))

@@ -41,21 +41,21 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Pilot_Member.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Caption:="Identifies the Pilot Member."))
+        m_DbFields.Add(New DBField(TableName, Fields.Pilot_Member.ToString, True, GetType(Guid), , DbFieldDefault.Blank, p_fieldDescription:="Identifies the Pilot Member."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Switch.SwitchGUIDRelationship(), Caption:="Identifies the Switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Switch.SwitchGUIDRelationship(), p_fieldDescription:="Identifies the Switch."))
 
         ' Hunt_Group_Name, Hunt_Group_Type and Ring_Type are sized 35 and CXGroup is sized 15.
         ' Description passes no size.
-        m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Name.ToString, True, GetType(String), 35, DbFieldDefault.Blank, Caption:="Provides the Hunt Group Name for the selected Hunt Group."))
+        m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Name.ToString, True, GetType(String), 35, DbFieldDefault.Blank, p_fieldDescription:="Provides the Hunt Group Name for the selected Hunt Group."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Type.ToString, False, GetType(String), 35, DbFieldDefault.Blank, Caption:="Provides the group type for the selected Hunt Group."))
+        m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Type.ToString, False, GetType(String), 35, DbFieldDefault.Blank, p_fieldDescription:="Provides the group type for the selected Hunt Group."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), , DbFieldDefault.Blank, Caption:="Provides a description for the selected Switch Hunt Group."))
+        m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), , DbFieldDefault.Blank, p_fieldDescription:="Provides a description for the selected Switch Hunt Group."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.CXGroup.ToString, False, GetType(String), 15, DbFieldDefault.Blank, Caption:="Provides information regarding the CX Group."))
+        m_DbFields.Add(New DBField(TableName, Fields.CXGroup.ToString, False, GetType(String), 15, DbFieldDefault.Blank, p_fieldDescription:="Provides information regarding the CX Group."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Ring_Type.ToString, False, GetType(String), 35, DbFieldDefault.Blank, Caption:="Provides information regarding the Ring Type."))
+        m_DbFields.Add(New DBField(TableName, Fields.Ring_Type.ToString, False, GetType(String), 35, DbFieldDefault.Blank, p_fieldDescription:="Provides information regarding the Ring Type."))
 
         Return m_DbFields
     End Function
@@ -173,11 +173,11 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         ' column name shared by several tables.
         Dim oJoin As New DBField.SchemaRelationshipFilter(Nothing, New String() {oHunt.Fn(SetMain.Fields.SwitchGUID, True)})
 
-        m_DbFields.Add(New DBField(TableName, Fields.DirectoryHuntGroupGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, SwitchHuntGroup.GUIDRelationship, Caption:="Identifies the Switch Hunt Group.", SchemaRelationshipFilter:=oJoin))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryHuntGroupGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, SwitchHuntGroup.GUIDRelationship, p_fieldDescription:="Identifies the Switch Hunt Group.", p_schemaRelationshipFilter:=oJoin))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Member.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Caption:="Identifies the Member for the selected Hunt Group Member."))
+        m_DbFields.Add(New DBField(TableName, Fields.Member.ToString, True, GetType(Guid), , DbFieldDefault.Blank, p_fieldDescription:="Identifies the Member for the selected Hunt Group Member."))
 
-        m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, True, GetType(Integer), , DbFieldDefault.Blank, Caption:="Provides the Position of the selected Hunt Group Member."))
+        m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, True, GetType(Integer), , DbFieldDefault.Blank, p_fieldDescription:="Provides the Position of the selected Hunt Group Member."))
         Return m_DbFields
     End Function
 

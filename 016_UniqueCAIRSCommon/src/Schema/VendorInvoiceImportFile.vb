@@ -152,7 +152,7 @@ Namespace Schema
          Return New DBField.SchemaRelationship(tmpClass, Fields.GUID.ToString, Fields.Local_File_Path.ToString)
       End Function
 
-      Friend Shared Sub RelateToGuid(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_RelatedGuidFieldName As String, ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)
+      Friend Shared Sub RelateToGuid(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_RelatedGuidFieldName As String, Optional ByVal DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional ByVal UpdateRule As System.Data.Rule = System.Data.Rule.None)
          Dim tmpClass As New VendorInvoiceImportFile
          ' The empty string is passed between the delete and update rules, and callers choose both
          ' rules.
@@ -327,28 +327,28 @@ Namespace Schema
          m_DbFields = New DBFieldCollection
 
          m_DbFields.Add(New DBField(
-            tableName:=Me.TableName,
-            fieldName:=Fields.VendorInvoiceImportFileGUID.ToString,
-            allowNulls:=True,
-            fieldType:=GetType(System.Guid),
-            size:=0,
-            Description:="The related vendor media import file the filters are related to."))
+            p_tableName:=Me.TableName,
+            p_permName:=Fields.VendorInvoiceImportFileGUID.ToString,
+            required:=False,
+            p_dataType:=GetType(System.Guid),
+            p_maxLength:=0,
+            p_fieldDescription:="The related vendor media import file the filters are related to."))
 
          ' Tells which kind of filter AssociatedGUID refers to: Site, Switch or CallType.
          m_DbFields.Add(New DBField(
-            tableName:=Me.TableName,
-            fieldName:=Fields.FilterType.ToString,
-            allowNulls:=True,
-            fieldType:=GetType(Byte),
-            size:=0,
-            Description:="The Site, Switch, or CallType designation for the related associated GUID."))
+            p_tableName:=Me.TableName,
+            p_permName:=Fields.FilterType.ToString,
+            required:=False,
+            p_dataType:=GetType(Byte),
+            p_maxLength:=0,
+            p_fieldDescription:="The Site, Switch, or CallType designation for the related associated GUID."))
          m_DbFields.Add(New DBField(
-             tableName:=Me.TableName,
-             fieldName:=Fields.AssociatedGUID.ToString,
-             allowNulls:=True,
-             fieldType:=GetType(System.Guid),
-             size:=0,
-             Description:="GUID of the specific filters."))
+             p_tableName:=Me.TableName,
+             p_permName:=Fields.AssociatedGUID.ToString,
+             required:=False,
+             p_dataType:=GetType(System.Guid),
+             p_maxLength:=0,
+             p_fieldDescription:="GUID of the specific filters."))
 
 
          Return m_DbFields

@@ -193,7 +193,7 @@ Namespace Schema
                     vendorMediaImportTemplateGUID = DirectCast(dropArgs.ModelState.HashTable("GUID"), Guid)
                 End If
 
-                Dim searchGroup = New Group(SearchOperator.None)
+                Dim searchGroup = New Group(SearchOperator.[AND])
                 searchGroup.AddItemToSearch(New Item(vendorMediaImportTemplateGUIDFieldName, "=", vendorMediaImportTemplateGUID, DbType.Guid))
                 FillTableArgs.SearchGroup = searchGroup
 

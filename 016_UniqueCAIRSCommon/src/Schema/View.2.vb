@@ -477,24 +477,24 @@ Partial Public Class View
             Dim schema As New ViewSchema
             m_DbFields = New DBFieldCollection
 
-            m_DbFields.Add(schema.WorkActivity.Fn(WorkOrderActivity.Fields.GUID), Fields.GUID.ToString())
-            m_DbFields.Add(schema.WorkActivity.Fn(WorkOrderActivity.Fields.OrderGUID), Fields.OrderGUID.ToString())
-            m_DbFields.Add(schema.WorkActivity.Fn(WorkOrderActivity.Fields.Activity_Date), Fields.Activity_Date.ToString())
-            m_DbFields.Add(schema.WorkActivity.Fn(WorkOrderActivity.Fields.Activity_Note), Fields.Activity_Note.ToString())
+            m_DbFields.Add(schema.WorkActivity.DBFieldItem(WorkOrderActivity.Fields.GUID), Fields.GUID.ToString())
+            m_DbFields.Add(schema.WorkActivity.DBFieldItem(WorkOrderActivity.Fields.OrderGUID), Fields.OrderGUID.ToString())
+            m_DbFields.Add(schema.WorkActivity.DBFieldItem(WorkOrderActivity.Fields.Activity_Date), Fields.Activity_Date.ToString())
+            m_DbFields.Add(schema.WorkActivity.DBFieldItem(WorkOrderActivity.Fields.Activity_Note), Fields.Activity_Note.ToString())
 
-            m_DbFields.Add(schema.UserLookup.Fn(UserLookup.Fields.User_Name), Fields.User_Name.ToString())
-            m_DbFields.Add(schema.UserLookup.Fn(UserLookup.Fields.First_Name), Fields.User_First_Name.ToString())
-            m_DbFields.Add(schema.UserLookup.Fn(UserLookup.Fields.Last_Name), Fields.User_Last_Name.ToString())
-            m_DbFields.Add(schema.UserLookup.Fn(UserLookup.Fields.User_Job_Title), Fields.User_Job_Title.ToString())
+            m_DbFields.Add(schema.UserLookup.DBFieldItem(UserLookup.Fields.User_Name), Fields.User_Name.ToString())
+            m_DbFields.Add(schema.UserLookup.DBFieldItem(UserLookup.Fields.First_Name), Fields.User_First_Name.ToString())
+            m_DbFields.Add(schema.UserLookup.DBFieldItem(UserLookup.Fields.Last_Name), Fields.User_Last_Name.ToString())
+            m_DbFields.Add(schema.UserLookup.DBFieldItem(UserLookup.Fields.User_Job_Title), Fields.User_Job_Title.ToString())
 
             ' The raw status column and its enum-derived text are both exposed, under different
             ' view names.
-            m_DbFields.Add(schema.WorkActivity.Fn(WorkOrderActivity.Fields.Order_Status), Fields.Order_Status_Value.ToString())
+            m_DbFields.Add(schema.WorkActivity.DBFieldItem(WorkOrderActivity.Fields.Order_Status), Fields.Order_Status_Value.ToString())
             ' The text is built from the WorkOrderMain.CurrentStatus enum type.
             m_DbFields.Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, schema.WorkActivity.Fn(WorkOrderActivity.Fields.Order_Status), GetType(WorkOrderMain.CurrentStatus)), Fn(Fields.Order_Status)))
 
-            m_DbFields.Add(schema.WorkCenter.Fn(WorkCenter.Fields.Work_Center_Name), Fields.Work_Center_Name.ToString())
-            m_DbFields.Add(schema.WorkActivity.Fn(WorkOrderActivity.Fields.Work_Center_Status), Fields.Work_Center_Status_Value.ToString())
+            m_DbFields.Add(schema.WorkCenter.DBFieldItem(WorkCenter.Fields.Work_Center_Name), Fields.Work_Center_Name.ToString())
+            m_DbFields.Add(schema.WorkActivity.DBFieldItem(WorkOrderActivity.Fields.Work_Center_Status), Fields.Work_Center_Status_Value.ToString())
             ' Work-center status is also translated with WorkOrderMain.CurrentStatus, not with a
             ' work-center enum.
             m_DbFields.Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, schema.WorkActivity.Fn(WorkOrderActivity.Fields.Work_Center_Status), GetType(WorkOrderMain.CurrentStatus)), Fn(Fields.Work_Center_Status)))

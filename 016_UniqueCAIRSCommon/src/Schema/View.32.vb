@@ -22,12 +22,12 @@ Partial Public Class View
             ' one-time table and is rewritten to the recurring table in the second branch.
             ret.Add(item.DBFieldItem(EquipmentServiceBilledOneTime.Fields.EquipmentServiceAssignedItemGUID), Fields.EquipmentServiceAssignedItemGUID.ToString)
             ret.Add(bao.DBFieldItem(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString)
-            ret.Add(bh.Item(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
-            ret.Add(bh.Item(BilledHistory.Fields.Bill_To_Date), Fields.Bill_To_Date.ToString)
+            ret.Add(bh.DBFieldItem(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
+            ret.Add(bh.DBFieldItem(BilledHistory.Fields.Bill_To_Date), Fields.Bill_To_Date.ToString)
             ret.Add(item.DBFieldItem(EquipmentServiceBilledOneTime.Fields.One_Time_Charge), Fields.Billed_One_Time_Charge.ToString)
             'This will be changed in seperate SQL script as Attrbute was removed from the table
             ret.Add(reoriginal.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Recurring_Charge), Fields.Billed_Recurring_Charge.ToString)
-            ret.Add(bh.Item(BilledHistory.Fields.Fiscal_Year), Fields.Fiscal_Year.ToString)
+            ret.Add(bh.DBFieldItem(BilledHistory.Fields.Fiscal_Year), Fields.Fiscal_Year.ToString)
             Return ret
         End Function
 

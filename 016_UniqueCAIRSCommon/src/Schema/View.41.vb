@@ -49,31 +49,31 @@ Namespace Schema
                 Dim lObjFields As New Utilities.DBFieldCollection
 
                 With sch
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.GUID), Fields.GUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.GUID), Fields.GUID.ToString)
 
                     ' The billed row's link to the imported charge it came from is exposed under
                     ' the view's CallChargeGUID name.
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.OriginalCallChargeGUID), Fields.CallChargeGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.VendorImportFileGUID), Fields.VendorImportFileGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Invoice_Number), Fields.Invoice_Number.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Invoice_Date), Fields.Invoice_Date.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Name), Fields.Vendor_Name.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Customer_Number), Fields.Customer_Number.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.OriginalCallChargeGUID), Fields.CallChargeGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.VendorImportFileGUID), Fields.VendorImportFileGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Invoice_Number), Fields.Invoice_Number.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Invoice_Date), Fields.Invoice_Date.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Name), Fields.Vendor_Name.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Customer_Number), Fields.Customer_Number.ToString)
 
                     'Directory_Number
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Item_Number_or_Name), Fields.Item_Number_or_Name.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Item_Number_or_Name), Fields.Item_Number_or_Name.ToString)
                     'Commercial Number
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Commercial_Number), Fields.Commercial_Number.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Commercial_Number), Fields.Commercial_Number.ToString)
 
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Call_Type), Fields.Call_Type.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Tariff), Fields.Tariff.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Call_Type), Fields.Call_Type.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Tariff), Fields.Tariff.ToString)
 
                     'Event or Connect_Date Date and Time
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Charge_Date_and_Time), Fields.Charge_Date_and_Time.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Charge_Date_and_Time), Fields.Charge_Date_and_Time.ToString)
                     'Total_Cost
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Cost), Fields.Cost.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Cost), Fields.Cost.ToString)
                     'Foreign_Currency_Cost
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Foreign_Currency_Cost), Fields.Foreign_Currency_Cost.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Foreign_Currency_Cost), Fields.Foreign_Currency_Cost.ToString)
 
                     ' File_Name comes from the billing import file table. It depends on the import
                     ' file join in CreateSelectFromBilled.
@@ -81,50 +81,50 @@ Namespace Schema
 
                     ' These three columns come from the run and billing period tables. They depend
                     ' on those two joins in CreateSelectFromBilled.
-                    lObjFields.Add(.Run.Item(BillingPeriodRun.Fields.Creation_Date), Fields.Billing_Run_Creation_Date.ToString)
-                    lObjFields.Add(.BillPeriod.Item(BillingPeriod.Fields.Billing_Start_Date), Fields.Billing_Start_Date.ToString)
-                    lObjFields.Add(.BillPeriod.Item(BillingPeriod.Fields.Billing_End_Date), Fields.Billing_End_Date.ToString)
+                    lObjFields.Add(.Run.DBFieldItem(BillingPeriodRun.Fields.Creation_Date), Fields.Billing_Run_Creation_Date.ToString)
+                    lObjFields.Add(.BillPeriod.DBFieldItem(BillingPeriod.Fields.Billing_Start_Date), Fields.Billing_Start_Date.ToString)
+                    lObjFields.Add(.BillPeriod.DBFieldItem(BillingPeriod.Fields.Billing_End_Date), Fields.Billing_End_Date.ToString)
 
 
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Site), Fields.Site.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Account_Number), Fields.Account_Number.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Organization_Name), Fields.Organization_Name.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Organization_Path), Fields.Organization_Path.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Subscriber_Name), Fields.Subscriber_Name.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Customer_Code), Fields.Customer_Code.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Funded_Program), Fields.Funded_Program.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Is_Mission_Funded), Fields.Is_Mission_Funded.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Type_of_Service_ID), Fields.Type_of_Service_ID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Site), Fields.Site.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Account_Number), Fields.Account_Number.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Organization_Name), Fields.Organization_Name.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Organization_Path), Fields.Organization_Path.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Subscriber_Name), Fields.Subscriber_Name.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Customer_Code), Fields.Customer_Code.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Funded_Program), Fields.Funded_Program.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Is_Mission_Funded), Fields.Is_Mission_Funded.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Type_of_Service_ID), Fields.Type_of_Service_ID.ToString)
 
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.ChargeType), Fields.ChargeType.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Equipment_Name), Fields.Equipment_Name.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Equipment_Name), Fields.Vendor_Equipment_Name.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.ChargeType), Fields.ChargeType.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Equipment_Name), Fields.Equipment_Name.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Equipment_Name), Fields.Vendor_Equipment_Name.ToString)
 
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Quantity), Fields.Quantity.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Quantity), Fields.Quantity.ToString)
 
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.BillingRunGUID), Fields.BillingRunGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.BillingRunGUID), Fields.BillingRunGUID.ToString)
                     ' The billed table's BillingFundedProgramGUID is renamed to the view's
                     ' FundedProgramGUID column.
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.BillingFundedProgramGUID), Fields.FundedProgramGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.OrganizationGUID), Fields.OrganizationGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.SiteGUID), Fields.SiteGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.CustomerCodeGUID), Fields.CustomerCodeGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.TypeOfServiceGUID), Fields.TypeOfServiceGUID.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.VendorGUID), Fields.VendorGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.BillingFundedProgramGUID), Fields.FundedProgramGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.OrganizationGUID), Fields.OrganizationGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.SiteGUID), Fields.SiteGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.CustomerCodeGUID), Fields.CustomerCodeGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.TypeOfServiceGUID), Fields.TypeOfServiceGUID.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.VendorGUID), Fields.VendorGUID.ToString)
 
                     'Miscellaneous Fields:
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_1), Fields.Vendor_Charge_Miscellaneous_1.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_2), Fields.Vendor_Charge_Miscellaneous_2.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_3), Fields.Vendor_Charge_Miscellaneous_3.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_4), Fields.Vendor_Charge_Miscellaneous_4.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_5), Fields.Vendor_Charge_Miscellaneous_5.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_6), Fields.Vendor_Charge_Miscellaneous_6.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_7), Fields.Vendor_Charge_Miscellaneous_7.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_8), Fields.Vendor_Charge_Miscellaneous_8.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_9), Fields.Vendor_Charge_Miscellaneous_9.ToString)
-                    lObjFields.Add(.BPICallNumberCharges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_10), Fields.Vendor_Charge_Miscellaneous_10.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_1), Fields.Vendor_Charge_Miscellaneous_1.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_2), Fields.Vendor_Charge_Miscellaneous_2.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_3), Fields.Vendor_Charge_Miscellaneous_3.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_4), Fields.Vendor_Charge_Miscellaneous_4.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_5), Fields.Vendor_Charge_Miscellaneous_5.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_6), Fields.Vendor_Charge_Miscellaneous_6.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_7), Fields.Vendor_Charge_Miscellaneous_7.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_8), Fields.Vendor_Charge_Miscellaneous_8.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_9), Fields.Vendor_Charge_Miscellaneous_9.ToString)
+                    lObjFields.Add(.BPICallNumberCharges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_10), Fields.Vendor_Charge_Miscellaneous_10.ToString)
 
                 End With
                 Return lObjFields

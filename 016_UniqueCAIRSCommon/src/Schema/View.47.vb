@@ -44,24 +44,24 @@ Partial Public Class View
             Dim tblBilledAssignment As BilledAssignment = New BilledAssignment()
 
             Dim retval As DBFieldCollection = New DBFieldCollection()
-            retval.Add(tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.GUID), Fields.GUID.ToString)
+            retval.Add(tblEquipmentServiceAssignedItem.DBFieldItem(EquipmentServiceAssignedItem.Fields.GUID), Fields.GUID.ToString)
             ' The view exposes BilledAssignment.Item_Number_or_Name under the name
             ' Directory_Number.
-            retval.Add(tblBilledAssignment.Fn(BilledAssignment.Fields.Item_Number_or_Name), Fields.Directory_Number.ToString)
-            retval.Add(tblEquipmentServiceType.Fn(EquipmentServiceType.Fields.Equipment_Or_Service_Type), Fields.Equipment_Or_Service_Type.ToString)
-            retval.Add(tblEquipmentServiceMain.Fn(EquipmentServiceMain.Fields.Equipment_or_Service_Name), Fields.Equipment_Or_Service_Name.ToString)
-            retval.Add(tblEquipmentServiceMain.Fn(EquipmentServiceMain.Fields.Vendor_Equipment_Name), Fields.Vendor_Equipment_Name.ToString)
-            retval.Add(tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.Install_Date), Fields.Install_Date.ToString)
-            retval.Add(tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.Delete_Date), Fields.Delete_Date.ToString)
-            retval.Add(tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.Quantity), Fields.Quantity.ToString)
-            retval.Add(tblEquipmentServiceMain.Fn(EquipmentServiceMain.Fields.One_Time_Cost), Fields.One_Time_Cost.ToString)
-            retval.Add(tblEquipmentServiceItem.Fn(EquipmentServiceItem.Fields.Serial_Number), Fields.Serial_Number.ToString)
+            retval.Add(tblBilledAssignment.DBFieldItem(BilledAssignment.Fields.Item_Number_or_Name), Fields.Directory_Number.ToString)
+            retval.Add(tblEquipmentServiceType.DBFieldItem(EquipmentServiceType.Fields.Equipment_Or_Service_Type), Fields.Equipment_Or_Service_Type.ToString)
+            retval.Add(tblEquipmentServiceMain.DBFieldItem(EquipmentServiceMain.Fields.Equipment_or_Service_Name), Fields.Equipment_Or_Service_Name.ToString)
+            retval.Add(tblEquipmentServiceMain.DBFieldItem(EquipmentServiceMain.Fields.Vendor_Equipment_Name), Fields.Vendor_Equipment_Name.ToString)
+            retval.Add(tblEquipmentServiceAssignedItem.DBFieldItem(EquipmentServiceAssignedItem.Fields.Install_Date), Fields.Install_Date.ToString)
+            retval.Add(tblEquipmentServiceAssignedItem.DBFieldItem(EquipmentServiceAssignedItem.Fields.Delete_Date), Fields.Delete_Date.ToString)
+            retval.Add(tblEquipmentServiceAssignedItem.DBFieldItem(EquipmentServiceAssignedItem.Fields.Quantity), Fields.Quantity.ToString)
+            retval.Add(tblEquipmentServiceMain.DBFieldItem(EquipmentServiceMain.Fields.One_Time_Cost), Fields.One_Time_Cost.ToString)
+            retval.Add(tblEquipmentServiceItem.DBFieldItem(EquipmentServiceItem.Fields.Serial_Number), Fields.Serial_Number.ToString)
             ' Amount_Billed comes from the left-joined one-time billing table, so it is null for
             ' assigned items with no one-time billing row.
             retval.Add(tblEquipmentServiceBilledOneTime.DBFieldItem(EquipmentServiceBilledOneTime.Fields.One_Time_Charge), Fields.Amount_Billed.ToString)
-            retval.Add(tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGUID), Fields.VendorMediaImportProjectGUID.ToString)
-            retval.Add(tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjFileGUID), Fields.VendorMediaImportProjectFileGUID.ToString)
-            retval.Add(tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjGroupGUID), Fields.VendorMediaImportProjectGroupGUID.ToString)
+            retval.Add(tblEquipmentServiceAssignedItem.DBFieldItem(EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGUID), Fields.VendorMediaImportProjectGUID.ToString)
+            retval.Add(tblEquipmentServiceAssignedItem.DBFieldItem(EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjFileGUID), Fields.VendorMediaImportProjectFileGUID.ToString)
+            retval.Add(tblEquipmentServiceAssignedItem.DBFieldItem(EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjGroupGUID), Fields.VendorMediaImportProjectGroupGUID.ToString)
             Return retval
 
         End Function

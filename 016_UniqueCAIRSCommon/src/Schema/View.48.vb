@@ -39,13 +39,13 @@ Namespace Schema
 
                 ' Every plain column here is marked GroupBy. Because both GUIDs are grouped, there
                 ' is one output row per item, or one per main record that has no items.
-                returnValue.Add(tblSch.Cost.Item(EquipmentServiceMain.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Item.Item(EquipmentServiceItem.Fields.GUID), Fields.EquipmentServiceItemGUID.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Cost.Item(EquipmentServiceMain.Fields.Equipment_or_Service_Name), Fields.Equipment_Name.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Site.Item(Site.Fields.Site), Fields.Site.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Type.Item(EquipmentServiceType.Fields.Is_Service_Type), Fields.Is_Service_Type.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Type.Item(EquipmentServiceType.Fields.Inventory_Policy), Fields.Inventory_Policy.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Item.Item(EquipmentServiceItem.Fields.Total_Quantity_Available), Fields.Total_Quantity_Available.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Cost.DBFieldItem(EquipmentServiceMain.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Item.DBFieldItem(EquipmentServiceItem.Fields.GUID), Fields.EquipmentServiceItemGUID.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Cost.DBFieldItem(EquipmentServiceMain.Fields.Equipment_or_Service_Name), Fields.Equipment_Name.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Site.DBFieldItem(Site.Fields.Site), Fields.Site.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Type.DBFieldItem(EquipmentServiceType.Fields.Is_Service_Type), Fields.Is_Service_Type.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Type.DBFieldItem(EquipmentServiceType.Fields.Inventory_Policy), Fields.Inventory_Policy.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Item.DBFieldItem(EquipmentServiceItem.Fields.Total_Quantity_Available), Fields.Total_Quantity_Available.ToString, DBField.SqlAggregateType.GroupBy)
 
                 ' This expression carries its own aggregates, so it is added without an aggregate
                 ' type. The cost fields below are wrapped in Sum instead.
@@ -205,17 +205,17 @@ Namespace Schema
                 ' Column names are taken from EquipmentServiceSummaryList.Fields, so both summary
                 ' views expose the same names. Fn and ViewFieldItem here also take that
                 ' enumeration.
-                returnValue.Add(tblSch.Cost.Item(EquipmentServiceMain.Fields.GUID), EquipmentServiceSummaryList.Fields.GUID.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Item.Item(EquipmentServiceItem.Fields.GUID), EquipmentServiceSummaryList.Fields.EquipmentServiceItemGUID.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Cost.Item(EquipmentServiceMain.Fields.Equipment_or_Service_Name), EquipmentServiceSummaryList.Fields.Equipment_Name.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Site.Item(Site.Fields.Site), EquipmentServiceSummaryList.Fields.Site.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Type.Item(EquipmentServiceType.Fields.Is_Service_Type), EquipmentServiceSummaryList.Fields.Is_Service_Type.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Type.Item(EquipmentServiceType.Fields.Inventory_Policy), EquipmentServiceSummaryList.Fields.Inventory_Policy.ToString, DBField.SqlAggregateType.GroupBy)
-                returnValue.Add(tblSch.Item.Item(EquipmentServiceItem.Fields.Total_Quantity_Available), EquipmentServiceSummaryList.Fields.Total_Quantity_Available.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Cost.DBFieldItem(EquipmentServiceMain.Fields.GUID), EquipmentServiceSummaryList.Fields.GUID.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Item.DBFieldItem(EquipmentServiceItem.Fields.GUID), EquipmentServiceSummaryList.Fields.EquipmentServiceItemGUID.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Cost.DBFieldItem(EquipmentServiceMain.Fields.Equipment_or_Service_Name), EquipmentServiceSummaryList.Fields.Equipment_Name.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Site.DBFieldItem(Site.Fields.Site), EquipmentServiceSummaryList.Fields.Site.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Type.DBFieldItem(EquipmentServiceType.Fields.Is_Service_Type), EquipmentServiceSummaryList.Fields.Is_Service_Type.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Type.DBFieldItem(EquipmentServiceType.Fields.Inventory_Policy), EquipmentServiceSummaryList.Fields.Inventory_Policy.ToString, DBField.SqlAggregateType.GroupBy)
+                returnValue.Add(tblSch.Item.DBFieldItem(EquipmentServiceItem.Fields.Total_Quantity_Available), EquipmentServiceSummaryList.Fields.Total_Quantity_Available.ToString, DBField.SqlAggregateType.GroupBy)
 
                 ' Unlike the non-dynamic summary, Total_Used here is a plain sum of assignment
                 ' quantities under every inventory policy.
-                returnValue.Add(tblSch.Assigned.Item(EquipmentServiceAssignedItem.Fields.Quantity), EquipmentServiceSummaryList.Fields.Total_Used.ToString, DBField.SqlAggregateType.Sum, "1")
+                returnValue.Add(tblSch.Assigned.DBFieldItem(EquipmentServiceAssignedItem.Fields.Quantity), EquipmentServiceSummaryList.Fields.Total_Used.ToString, DBField.SqlAggregateType.Sum, "1")
 
                 Dim sql As String = SqlForCost(tblSch.Assigned.Fn(EquipmentServiceAssignedItem.Fields.Adjusted_One_Time_Cost, True),
                                  tblSch.PricingHistory.Fn(EquipmentServicePricingHistory.Fields.One_Time_Cost, True),
@@ -380,21 +380,21 @@ Namespace Schema
                 m_DbFields = New DBFieldCollection
 
 
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.GUID), Fields.GUID.ToString)
-                m_DbFields.Add(tblType.Item(EquipmentServiceType.Fields.Equipment_Or_Service_Type), Fields.Billable_Cost_Type_Name.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Equipment_or_Service_Name), Fields.Equipment_Name.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.One_Time_Cost), Fields.One_Time_Cost.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Recurring_Cost), Fields.Recurring_Cost.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Part_Number), Fields.Part_Number.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Part_Name), Fields.Part_Name.ToString)
-                m_DbFields.Add(tblItem.Item(EquipmentServiceItem.Fields.Serial_Number), Fields.Serial_Number.ToString)
-                m_DbFields.Add(tblSite.Item(Site.Fields.Site), Fields.Site.ToString)
-                m_DbFields.Add(tblSite.Item(Site.Fields.GUID), Fields.SiteGUID.ToString)
-                m_DbFields.Add(tblWarehouse.Item(Warehouse.Fields.Warehouse_Name), Fields.Warehouse.ToString)
-                m_DbFields.Add(tblType.Item(EquipmentServiceType.Fields.Is_Service_Type), Fields.Is_Service_Type.ToString)
-                m_DbFields.Add(tblItem.Item(EquipmentServiceItem.Fields.Item_Status), Fields.Item_Status.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Vendor_Import_Charge_Billing_Policy), Fields.Vendor_Import_Charge_Billing_Policy.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.System_Charge_Billing_Policy), Fields.System_Charge_Billing_Policy.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.GUID), Fields.GUID.ToString)
+                m_DbFields.Add(tblType.DBFieldItem(EquipmentServiceType.Fields.Equipment_Or_Service_Type), Fields.Billable_Cost_Type_Name.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Equipment_or_Service_Name), Fields.Equipment_Name.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.One_Time_Cost), Fields.One_Time_Cost.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Recurring_Cost), Fields.Recurring_Cost.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Part_Number), Fields.Part_Number.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Part_Name), Fields.Part_Name.ToString)
+                m_DbFields.Add(tblItem.DBFieldItem(EquipmentServiceItem.Fields.Serial_Number), Fields.Serial_Number.ToString)
+                m_DbFields.Add(tblSite.DBFieldItem(Site.Fields.Site), Fields.Site.ToString)
+                m_DbFields.Add(tblSite.DBFieldItem(Site.Fields.GUID), Fields.SiteGUID.ToString)
+                m_DbFields.Add(tblWarehouse.DBFieldItem(Warehouse.Fields.Warehouse_Name), Fields.Warehouse.ToString)
+                m_DbFields.Add(tblType.DBFieldItem(EquipmentServiceType.Fields.Is_Service_Type), Fields.Is_Service_Type.ToString)
+                m_DbFields.Add(tblItem.DBFieldItem(EquipmentServiceItem.Fields.Item_Status), Fields.Item_Status.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Vendor_Import_Charge_Billing_Policy), Fields.Vendor_Import_Charge_Billing_Policy.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.System_Charge_Billing_Policy), Fields.System_Charge_Billing_Policy.ToString)
 
                 Return m_DbFields
 
@@ -510,21 +510,21 @@ Namespace Schema
 
                 ' Column names come from EquipmentServiceFlatList.Fields, so this view exposes the
                 ' same names as the flat list.
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.GUID), EquipmentServiceFlatList.Fields.GUID.ToString)
-                m_DbFields.Add(tblType.Item(EquipmentServiceType.Fields.Equipment_Or_Service_Type), EquipmentServiceFlatList.Fields.Billable_Cost_Type_Name.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Equipment_or_Service_Name), EquipmentServiceFlatList.Fields.Equipment_Name.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.One_Time_Cost), EquipmentServiceFlatList.Fields.One_Time_Cost.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Recurring_Cost), EquipmentServiceFlatList.Fields.Recurring_Cost.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Part_Number), EquipmentServiceFlatList.Fields.Part_Number.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Part_Name), EquipmentServiceFlatList.Fields.Part_Name.ToString)
-                m_DbFields.Add(tblItem.Item(EquipmentServiceItem.Fields.Serial_Number), EquipmentServiceFlatList.Fields.Serial_Number.ToString)
-                m_DbFields.Add(tblSite.Item(Site.Fields.Site), EquipmentServiceFlatList.Fields.Site.ToString)
-                m_DbFields.Add(tblSite.Item(Site.Fields.GUID), EquipmentServiceFlatList.Fields.SiteGUID.ToString)
-                m_DbFields.Add(tblWarehouse.Item(Warehouse.Fields.Warehouse_Name), EquipmentServiceFlatList.Fields.Warehouse.ToString)
-                m_DbFields.Add(tblType.Item(EquipmentServiceType.Fields.Is_Service_Type), EquipmentServiceFlatList.Fields.Is_Service_Type.ToString)
-                m_DbFields.Add(tblItem.Item(EquipmentServiceItem.Fields.Item_Status), EquipmentServiceFlatList.Fields.Item_Status.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.Vendor_Import_Charge_Billing_Policy), EquipmentServiceFlatList.Fields.Vendor_Import_Charge_Billing_Policy.ToString)
-                m_DbFields.Add(tblSch.Item(EquipmentServiceMain.Fields.System_Charge_Billing_Policy), EquipmentServiceFlatList.Fields.System_Charge_Billing_Policy.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.GUID), EquipmentServiceFlatList.Fields.GUID.ToString)
+                m_DbFields.Add(tblType.DBFieldItem(EquipmentServiceType.Fields.Equipment_Or_Service_Type), EquipmentServiceFlatList.Fields.Billable_Cost_Type_Name.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Equipment_or_Service_Name), EquipmentServiceFlatList.Fields.Equipment_Name.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.One_Time_Cost), EquipmentServiceFlatList.Fields.One_Time_Cost.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Recurring_Cost), EquipmentServiceFlatList.Fields.Recurring_Cost.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Part_Number), EquipmentServiceFlatList.Fields.Part_Number.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Part_Name), EquipmentServiceFlatList.Fields.Part_Name.ToString)
+                m_DbFields.Add(tblItem.DBFieldItem(EquipmentServiceItem.Fields.Serial_Number), EquipmentServiceFlatList.Fields.Serial_Number.ToString)
+                m_DbFields.Add(tblSite.DBFieldItem(Site.Fields.Site), EquipmentServiceFlatList.Fields.Site.ToString)
+                m_DbFields.Add(tblSite.DBFieldItem(Site.Fields.GUID), EquipmentServiceFlatList.Fields.SiteGUID.ToString)
+                m_DbFields.Add(tblWarehouse.DBFieldItem(Warehouse.Fields.Warehouse_Name), EquipmentServiceFlatList.Fields.Warehouse.ToString)
+                m_DbFields.Add(tblType.DBFieldItem(EquipmentServiceType.Fields.Is_Service_Type), EquipmentServiceFlatList.Fields.Is_Service_Type.ToString)
+                m_DbFields.Add(tblItem.DBFieldItem(EquipmentServiceItem.Fields.Item_Status), EquipmentServiceFlatList.Fields.Item_Status.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.Vendor_Import_Charge_Billing_Policy), EquipmentServiceFlatList.Fields.Vendor_Import_Charge_Billing_Policy.ToString)
+                m_DbFields.Add(tblSch.DBFieldItem(EquipmentServiceMain.Fields.System_Charge_Billing_Policy), EquipmentServiceFlatList.Fields.System_Charge_Billing_Policy.ToString)
 
                 Return m_DbFields
             End Function

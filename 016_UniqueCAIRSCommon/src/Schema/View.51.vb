@@ -336,7 +336,7 @@ Partial Public Class View
             ' the same order. A column added or moved here must be added or moved there too, so
             ' rows from the two views line up column for column.
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.GUID), BilledAssnGeneralDrop.Fields.BillingAccountGUID.ToString)
-            m_DbFields.Add(billSiteObj.Item(BillingAccountSiteAssoc.Fields.SiteGUID), BilledAssnGeneralDrop.Fields.SiteGUID.ToString)
+            m_DbFields.Add(billSiteObj.DBFieldItem(BillingAccountSiteAssoc.Fields.SiteGUID), BilledAssnGeneralDrop.Fields.SiteGUID.ToString)
             m_DbFields.Add(fullObj.ViewFieldItem(BillingAccountFullOrgAssoc.Fields.OrganizationGUID), BilledAssnGeneralDrop.Fields.OrganizationGUID.ToString)
             ' This account-only view has no subscriber, so a typed null fills the column. That
             ' keeps the name, position and SQL type of the column in line with the unofficial
@@ -344,7 +344,7 @@ Partial Public Class View
             m_DbFields.Add(New Utilities.DBField(String.Empty, "CAST(NULL AS UNIQUEIDENTIFIER)", BilledAssnGeneralDrop.Fields.SubscriberGUID.ToString, GetType(Guid)))
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Account_Number), BilledAssnGeneralDrop.Fields.Account_Number.ToString)
             m_DbFields.Add(New Utilities.DBField(String.Empty, "CAST(NULL AS NTEXT)", BilledAssnGeneralDrop.Fields.Subscriber_Name.ToString, GetType(Guid)))
-            m_DbFields.Add(orgObj.Item(OrgData.Fields.Organization_Name), BilledAssnGeneralDrop.Fields.Organization.ToString)
+            m_DbFields.Add(orgObj.DBFieldItem(OrgData.Fields.Organization_Name), BilledAssnGeneralDrop.Fields.Organization.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_Call_Charges), BilledAssnGeneralDrop.Fields.Allow_Call_Charges.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_One_Time_Charges), BilledAssnGeneralDrop.Fields.Allow_One_Time_Charges.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_Recurring_Charges), BilledAssnGeneralDrop.Fields.Allow_Recurring_Charges.ToString)
@@ -494,14 +494,14 @@ Partial Public Class View
             ' outer join. Site, organization and subscriber come from the subscriber side and may
             ' be null.
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.GUID), BilledAssnGeneralDrop.Fields.BillingAccountGUID.ToString)
-            m_DbFields.Add(subsObj.Item(SubscriberMain.Fields.SiteGUID), BilledAssnGeneralDrop.Fields.SiteGUID.ToString)
-            m_DbFields.Add(subsObj.Item(SubscriberMain.Fields.OrganizationGUID), BilledAssnGeneralDrop.Fields.OrganizationGUID.ToString)
-            m_DbFields.Add(bilObj.Item(BillingAccountSubscriberAssoc.Fields.SubscriberGUID), BilledAssnGeneralDrop.Fields.SubscriberGUID.ToString)
+            m_DbFields.Add(subsObj.DBFieldItem(SubscriberMain.Fields.SiteGUID), BilledAssnGeneralDrop.Fields.SiteGUID.ToString)
+            m_DbFields.Add(subsObj.DBFieldItem(SubscriberMain.Fields.OrganizationGUID), BilledAssnGeneralDrop.Fields.OrganizationGUID.ToString)
+            m_DbFields.Add(bilObj.DBFieldItem(BillingAccountSubscriberAssoc.Fields.SubscriberGUID), BilledAssnGeneralDrop.Fields.SubscriberGUID.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Account_Number), BilledAssnGeneralDrop.Fields.Account_Number.ToString)
             ' Placeholder with an empty table and source. It only fixes the column's place and
             ' name in the list, because the select loop writes the name expression in its place.
             m_DbFields.Add(New Utilities.DBField(String.Empty, String.Empty, Fields.Subscriber_Name.ToString, GetType(String)))
-            m_DbFields.Add(orgObj.Item(OrgData.Fields.Organization_Name), BilledAssnGeneralDrop.Fields.Organization.ToString)
+            m_DbFields.Add(orgObj.DBFieldItem(OrgData.Fields.Organization_Name), BilledAssnGeneralDrop.Fields.Organization.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_Call_Charges), BilledAssnGeneralDrop.Fields.Allow_Call_Charges.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_One_Time_Charges), BilledAssnGeneralDrop.Fields.Allow_One_Time_Charges.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_Recurring_Charges), BilledAssnGeneralDrop.Fields.Allow_Recurring_Charges.ToString)

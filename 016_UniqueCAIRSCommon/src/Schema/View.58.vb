@@ -35,62 +35,62 @@ Namespace Schema
 
                     ' This field is the only one added without an output name. It must stay first,
                     ' index 0, for the cross-tab pivot lookup.
-                    .Add(_s.Circuit.Fld(Circuit.Fields.GUID))                         ' So it can be retrieved from the cross-tab pivot (0)
+                    .Add(_s.Circuit.DBFieldItem(Circuit.Fields.GUID))                         ' So it can be retrieved from the cross-tab pivot (0)
 
-                    .Add(_s.CircuitType.Fld(CircuitType.Fields.Circuit_Type), _
+                    .Add(_s.CircuitType.DBFieldItem(CircuitType.Fields.Circuit_Type), _
                          CircuitConnectivity.AdditionalFields.Circuit_Type.ToString)
 
-                    .Add(_s.Site.Fld(Site.Fields.Site), _
+                    .Add(_s.Site.DBFieldItem(Site.Fields.Site), _
                          CircuitConnectivity.AdditionalFields.Site.ToString)
 
-                    .Add(_s.OrgData.Fld(OrgData.Fields.Organization_Name), _
+                    .Add(_s.OrgData.DBFieldItem(OrgData.Fields.Organization_Name), _
                          CircuitConnectivity.AdditionalFields.Organization_Name.ToString)
 
-                    .Add(_s.Building.Fld(Building.Fields.Building_Name), _
+                    .Add(_s.Building.DBFieldItem(Building.Fields.Building_Name), _
                          CircuitConnectivity.AdditionalFields.Building_Name.ToString)
 
-                    .Add(_s.Building.Fld(Building.Fields.Directory_Building_Name), _
+                    .Add(_s.Building.DBFieldItem(Building.Fields.Directory_Building_Name), _
                          CircuitConnectivity.AdditionalFields.Directory_Building_Name.ToString)
 
-                    .Add(_s.CrossMain.Fld(CrossConnect.Fields.Floor), _
+                    .Add(_s.CrossMain.DBFieldItem(CrossConnect.Fields.Floor), _
                          CircuitConnectivity.AdditionalFields.Floor.ToString)
 
-                    .Add(_s.CrossMain.Fld(CrossConnect.Fields.Room), _
+                    .Add(_s.CrossMain.DBFieldItem(CrossConnect.Fields.Room), _
                          CircuitConnectivity.AdditionalFields.Room.ToString)
 
                     ' Jack and the later cross connect columns come from left outer joins, so any
                     ' of them may be null for a circuit.
-                    .Add(_s.CrossJack.Fld(CrossJack.Fields.Jack), _
+                    .Add(_s.CrossJack.DBFieldItem(CrossJack.Fields.Jack), _
                          CircuitConnectivity.AdditionalFields.Jack.ToString, True)
 
-                    .Add(_s.CrossMain.Fld(CrossConnect.Fields.Connectivity_Misc_1), _
+                    .Add(_s.CrossMain.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_1), _
                          CircuitConnectivity.AdditionalFields.Connectivity_Misc_1.ToString, True)
 
-                    .Add(_s.CrossMain.Fld(CrossConnect.Fields.Connectivity_Misc_2), _
+                    .Add(_s.CrossMain.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_2), _
                          CircuitConnectivity.AdditionalFields.Connectivity_Misc_2.ToString, True)
 
-                    .Add(_s.CrossMain.Fld(CrossConnect.Fields.Connectivity_Misc_3), _
+                    .Add(_s.CrossMain.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_3), _
                          CircuitConnectivity.AdditionalFields.Connectivity_Misc_3.ToString, True)
 
                     ' The cross building corresponds to the terminal's building
-                    .Add(DBFieldNewTable(_s.Building.Fld(Building.Fields.Building_Name), _
+                    .Add(DBFieldNewTable(_s.Building.DBFieldItem(Building.Fields.Building_Name), _
                                          _s.AltNameCrossBuilding, _
                                          CircuitConnectivity.AdditionalFields.Cross_Building.ToString))
                     ' TT 8792
-                    .Add(DBFieldNewTable(_s.Building.Fld(Building.Fields.Directory_Building_Name), _
+                    .Add(DBFieldNewTable(_s.Building.DBFieldItem(Building.Fields.Directory_Building_Name), _
                                          _s.AltNameCrossBuilding, _
                                          CircuitConnectivity.AdditionalFields.Cross_Directory_Building_Name.ToString))
 
-                    .Add(_s.Terminal.Fld(Terminal.Fields.Terminal_Name), _
+                    .Add(_s.Terminal.DBFieldItem(Terminal.Fields.Terminal_Name), _
                          CircuitConnectivity.AdditionalFields.Cross_Terminal.ToString, True)
 
-                    .Add(_s.Cable.Fld(ConnectionGroup.Fields.Connection_Name), _
+                    .Add(_s.Cable.DBFieldItem(ConnectionGroup.Fields.Connection_Name), _
                          CircuitConnectivity.AdditionalFields.Cross_Connection.ToString, True)
 
-                    .Add(_s.Pair.Fld(ConnectionPath.Fields.Path_Number), _
+                    .Add(_s.Pair.DBFieldItem(ConnectionPath.Fields.Path_Number), _
                          CircuitConnectivity.AdditionalFields.Cross_Path_Number.ToString, True)
 
-                    .Add(_s.CrossTerminal.Fld(CrossTerminal.Fields.Position), _
+                    .Add(_s.CrossTerminal.DBFieldItem(CrossTerminal.Fields.Position), _
                          CircuitConnectivity.AdditionalFields.Terminal_Position.ToString, True)
 
                     .Add(_s.CrossPath.Fld(CrossPath.Fields.Position), _
@@ -380,38 +380,38 @@ Namespace Schema
 
                 With m_DbFields
 
-                    .Add(_cid.Fld(CrossImportDetail.Fields.GUID), View.ConnectivityImportDetail.Fields.GUID.ToString)
-                    .Add(_cid.Fld(CrossImportDetail.Fields.CrossConnectGUID), View.ConnectivityImportDetail.Fields.CrossConnectGUID.ToString)
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.GUID), View.ConnectivityImportDetail.Fields.GUID.ToString)
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.CrossConnectGUID), View.ConnectivityImportDetail.Fields.CrossConnectGUID.ToString)
 
-                    .Add(_site.Fld(Site.Fields.Site), _
+                    .Add(_site.DBFieldItem(Site.Fields.Site), _
                               Fn(ConnectivityImportDetail.Fields.Cross_Site))
-                    .Add(_b.Fld(Building.Fields.Building_Name), _
+                    .Add(_b.DBFieldItem(Building.Fields.Building_Name), _
                               Fn(ConnectivityImportDetail.Fields.Building_Name))
 
-                    .Add(_t.Fld(Terminal.Fields.Terminal_Name), _
+                    .Add(_t.DBFieldItem(Terminal.Fields.Terminal_Name), _
                               Fn(ConnectivityImportDetail.Fields.Terminal_Name))
-                    .Add(_cg.Fld(ConnectionGroup.Fields.Connection_Name), _
+                    .Add(_cg.DBFieldItem(ConnectionGroup.Fields.Connection_Name), _
                               Fn(ConnectivityImportDetail.Fields.Connection_Name))
-                    .Add(_cp.Fld(ConnectionPath.Fields.Path_Number), _
+                    .Add(_cp.DBFieldItem(ConnectionPath.Fields.Path_Number), _
                               Fn(ConnectivityImportDetail.Fields.Path_Number))
-                    .Add(_cid.Fld(CrossImportDetail.Fields.ConnectionPathGUID), _
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.ConnectionPathGUID), _
                               Fn(ConnectivityImportDetail.Fields.ConnectionPathGUID))
 
-                    .Add(_cid.Fld(CrossImportDetail.Fields.Channel_Number), _
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.Channel_Number), _
                               Fn(ConnectivityImportDetail.Fields.Channel_Number))
 
-                    .Add(_cid.Fld(CrossImportDetail.Fields.PathUsageGUID), _
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.PathUsageGUID), _
                        Fn(ConnectivityImportDetail.Fields.PathUsageGUID))
 
                     ' TT 12262
-                    .Add(_cid.Fld(CrossImportDetail.Fields.Import_Status), View.ConnectivityImportDetail.Fields.Import_Status.ToString, 0)
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.Import_Status), View.ConnectivityImportDetail.Fields.Import_Status.ToString, 0)
 
-                    .Add(_cid.Fld(CrossImportDetail.Fields.Import_Notes), View.ConnectivityImportDetail.Fields.Import_Notes.ToString)
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.Import_Notes), View.ConnectivityImportDetail.Fields.Import_Notes.ToString)
 
                     ' TT 11726
-                    .Add(_cid.Fld(CrossImportDetail.Fields.Terminal_Position), _
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.Terminal_Position), _
                            Fn(ConnectivityImportDetail.Fields.Terminal_Position))
-                    .Add(_cid.Fld(CrossImportDetail.Fields.Path_Position), _
+                    .Add(_cid.DBFieldItem(CrossImportDetail.Fields.Path_Position), _
                            Fn(ConnectivityImportDetail.Fields.Path_Position))
 
 
@@ -586,10 +586,10 @@ Namespace Schema
                 m_DbFields = New DBFieldCollection
                 With m_DbFields
 
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.GUID), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.GUID), _
                               Fn(ConnectivityImportRawDetail.Fields.GUID))
 
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.CrossConnectGUID), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.CrossConnectGUID), _
                               Fn(ConnectivityImportRawDetail.Fields.CrossConnectGUID))
                     .Add(_circuit.ViewFieldItem(View.AssignmentListByType.Fields.Circuit_Name), _
                              Fn(ConnectivityImportRawDetail.Fields.Circuit_Name))
@@ -605,42 +605,42 @@ Namespace Schema
                     ' This field is built by hand on the AltSiteTable alias, so its type is given
                     ' directly as String rather than taken from the Site field.
                     .Add(New DBField(AltSiteTable, _site.Fn(Site.Fields.Site), Fn(ConnectivityImportRawDetail.Fields.Assigned_Site), GetType(String)))
-                    .Add(_building.Fld(Building.Fields.Building_Name), _
+                    .Add(_building.DBFieldItem(Building.Fields.Building_Name), _
                               Fn(ConnectivityImportRawDetail.Fields.Assigned_Building))
 
-                    .Add(_crossConnect.Fld(CrossConnect.Fields.Floor), _
+                    .Add(_crossConnect.DBFieldItem(CrossConnect.Fields.Floor), _
                               Fn(ConnectivityImportRawDetail.Fields.Floor))
-                    .Add(_crossConnect.Fld(CrossConnect.Fields.Room), _
+                    .Add(_crossConnect.DBFieldItem(CrossConnect.Fields.Room), _
                               Fn(ConnectivityImportRawDetail.Fields.Room))
 
 
-                    .Add(_crossJack.Fld(CrossJack.Fields.Jack), _
+                    .Add(_crossJack.DBFieldItem(CrossJack.Fields.Jack), _
                          Fn(ConnectivityImportRawDetail.Fields.Jack))
 
                     'Replace with values from cross connect.
-                    .Add(_crossConnect.Fld(CrossConnect.Fields.Connectivity_Misc_1), _
+                    .Add(_crossConnect.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_1), _
                          Fn(ConnectivityImportRawDetail.Fields.Connectivity_Misc_1))
-                    .Add(_crossConnect.Fld(CrossConnect.Fields.Connectivity_Misc_2), _
+                    .Add(_crossConnect.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_2), _
                          Fn(ConnectivityImportRawDetail.Fields.Connectivity_Misc_2))
-                    .Add(_crossConnect.Fld(CrossConnect.Fields.Connectivity_Misc_3), _
+                    .Add(_crossConnect.DBFieldItem(CrossConnect.Fields.Connectivity_Misc_3), _
                          Fn(ConnectivityImportRawDetail.Fields.Connectivity_Misc_3))
-                    .Add(_site.Fld(Site.Fields.Site), _
+                    .Add(_site.DBFieldItem(Site.Fields.Site), _
                               Fn(ConnectivityImportRawDetail.Fields.Cross_Site))
                     ' Building, terminal, connection, path number and positions come from the raw
                     ' import row as entered. Assigned_Building and Floor/Room come from the
                     ' resolved cross connect, so the two can differ on the same row.
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Building_Name), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Building_Name), _
                               Fn(ConnectivityImportRawDetail.Fields.Building_Name))
 
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Terminal_Name), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Terminal_Name), _
                               Fn(ConnectivityImportRawDetail.Fields.Terminal_Name))
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Terminal_Position), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Terminal_Position), _
                               Fn(ConnectivityImportRawDetail.Fields.Terminal_Position))
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Connection_Name), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Connection_Name), _
                               Fn(ConnectivityImportRawDetail.Fields.Connection_Name))
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Connection_Path_Number), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Connection_Path_Number), _
                               Fn(ConnectivityImportRawDetail.Fields.Path_Number))
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Path_Position), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Path_Position), _
                               Fn(ConnectivityImportRawDetail.Fields.Path_Position))
 
                     ' TT 12262
@@ -648,9 +648,9 @@ Namespace Schema
                               Fn(ConnectivityImportRawDetail.Fields.Path_Usage))
 
 
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Import_Status), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Import_Status), _
                               Fn(ConnectivityImportRawDetail.Fields.Import_Status))
-                    .Add(_crossImportRaw.Fld(CrossImportRawDetail.Fields.Import_Notes), _
+                    .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.Import_Notes), _
                               Fn(ConnectivityImportRawDetail.Fields.Import_Notes))
                 End With
                 Return m_DbFields

@@ -27,10 +27,10 @@ Namespace Schema
 				m_DbFields = nt.DBFields
 
 				Dim nt2 As New NumberPlanSwitchAssociation
-				Dim f As DBField = nt2.Field(NumberPlanSwitchAssociation.Fields.SwitchGUID)
+				Dim f As DBField = nt2.DBFieldItem(NumberPlanSwitchAssociation.Fields.SwitchGUID)
 				' The listing's SwitchGUID is removed first so the view keeps a single column
 				' under that name.
-				m_DbFields.Remove(nt.Field(NumberPlanListing.Fields.SwitchGUID))
+				m_DbFields.Remove(nt.DBFieldItem(NumberPlanListing.Fields.SwitchGUID))
 				' The association field takes the listing's column name, so callers see the same
 				' column name while the value comes from the association table.
 				f.NameInView = nt.Fn(NumberPlanListing.Fields.SwitchGUID, False)
@@ -143,25 +143,25 @@ Namespace Schema
 
 
 				nt = New NumberPlanListing
-				db = nt.Field(NumberPlanListing.Fields.NumberPlanGUID)
+				db = nt.DBFieldItem(NumberPlanListing.Fields.NumberPlanGUID)
 				db.NameInView = Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.NumberPlanGUID.ToString
 				m_DbFields.Add(db)
 
-				db = nt.Field(NumberPlanListing.Fields.Directory_Number)
+				db = nt.DBFieldItem(NumberPlanListing.Fields.Directory_Number)
 				db.NameInView = Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Directory_Number.ToString
 				m_DbFields.Add(db)
 
-				db = nt.Field(NumberPlanListing.Fields.SwitchGUID)
+				db = nt.DBFieldItem(NumberPlanListing.Fields.SwitchGUID)
 				db.NameInView = Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.SwitchGUID.ToString
 				m_DbFields.Add(db)
 
 				Dim sb As New SetButton
-				db = sb.Field(SetButton.Fields.SetGUID)
+				db = sb.DBFieldItem(SetButton.Fields.SetGUID)
 				db.NameInView = Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.SetGUID.ToString
 				m_DbFields.Add(db)
 
 				Dim s As New Site
-				db = s.Field(Site.Fields.Site)
+				db = s.DBFieldItem(Site.Fields.Site)
 				db.NameInView = Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Site.ToString
 				m_DbFields.Add(db)
 
@@ -268,14 +268,14 @@ Namespace Schema
 				Dim db As DBField
 
 				nt = New NumberPlanSiteAssociation
-				db = nt.Field(NumberPlanSiteAssociation.Fields.SiteGUID)
+				db = nt.DBFieldItem(NumberPlanSiteAssociation.Fields.SiteGUID)
 				db.NameInView = View.NumberPlanBySiteAndSwitch.AdditionalFields.SiteGUID.ToString
 				' These relationships link the added GUID columns to the Site and Switch tables.
 				db.Relationship = Site.GUIDRelationship()
 				m_DbFields.Add(db)
 
 				Dim nts As New NumberPlanSwitchAssociation
-				db = nts.Field(NumberPlanSwitchAssociation.Fields.SwitchGUID)
+				db = nts.DBFieldItem(NumberPlanSwitchAssociation.Fields.SwitchGUID)
 				db.NameInView = View.NumberPlanBySiteAndSwitch.AdditionalFields.SwitchGUID.ToString
 				db.Relationship = Switch.GUIDRelationship
 				m_DbFields.Add(db)

@@ -96,105 +96,105 @@ Namespace Schema
                 With fullSchema
 
                     'Base the output on the GENERAL TASK MAIN
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.GUID), Fn(GeneralTaskOrderList.Fields.GUID))
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Task_Name), Fn(GeneralTaskOrderList.Fields.Task_Name))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.GUID), Fn(GeneralTaskOrderList.Fields.GUID))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Task_Name), Fn(GeneralTaskOrderList.Fields.Task_Name))
                     'Add the SITE GUID column without a database relationship so it doesn't autojoin to SITE DATABASE
-                    retFields.AddWithoutRelationship(.Main.Item(GeneralTaskMain.Fields.SiteGUID), Fn(GeneralTaskOrderList.Fields.SiteGUID))
+                    retFields.AddWithoutRelationship(.Main.DBFieldItem(GeneralTaskMain.Fields.SiteGUID), Fn(GeneralTaskOrderList.Fields.SiteGUID))
 
                     'Join in the SITE table so that the SITE name can be loaded
-                    retFields.Add(fullSchema.Site.Item(Site.Fields.Site), Fn(GeneralTaskOrderList.Fields.Site))
+                    retFields.Add(fullSchema.Site.DBFieldItem(Site.Fields.Site), Fn(GeneralTaskOrderList.Fields.Site))
 
                     'Join in the Related Records table to load related ORDERS OR TROUBLES
-                    retFields.Add(fullSchema.OrderMain.Item(WorkOrderMain.Fields.Order_Number), Fn(GeneralTaskOrderList.Fields.Order_or_Ticket))
+                    retFields.Add(fullSchema.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Number), Fn(GeneralTaskOrderList.Fields.Order_or_Ticket))
                     'Join in the Orders Main table to get the related to order/trouble data
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Alternate_Order_Number), Fn(GeneralTaskOrderList.Fields.Alternate_Order_Number))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Alternate_Order_Number), Fn(GeneralTaskOrderList.Fields.Alternate_Order_Number))
                     ' Orders and trouble tickets both come from WorkOrderMain, and Order_or_Ticket
                     ' holds Order_Number for either one. This flag is the only column that tells
                     ' them apart. All order columns are null when the task has no related record.
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.IsTroubleTicket), Fn(GeneralTaskOrderList.Fields.Is_Trouble_Ticket))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Open_Date), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Open_Date))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Due_Date), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Due_Date))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Close_Date), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Close_Date))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.IsTroubleTicket), Fn(GeneralTaskOrderList.Fields.Is_Trouble_Ticket))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Open_Date), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Open_Date))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Due_Date), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Due_Date))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Close_Date), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Close_Date))
 
                     'Join in the Order Category table so that the ORDER category name can be loaded
-                    retFields.Add(.OrderCategory.Item(WorkOrderCategory.Fields.Work_Order_Category), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Category))
+                    retFields.Add(.OrderCategory.DBFieldItem(WorkOrderCategory.Fields.Work_Order_Category), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Category))
                     ' This column carries the subscriber GUID value itself, under the view name
                     ' Order_Trouble_Portal_Request.
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Portal_Request))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Description), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Description))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Portal_Request))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Description), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Description))
 
                     'Add the custom ORDER fields into the view
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_1), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_1))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_1), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_1))
                     ' These custom order columns are null for tasks with no related order, because
                     ' of the left outer joins.
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_2), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_2))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_3), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_3))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_4), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_4))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_5), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_5))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_6), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_6))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_7), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_7))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_8), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_8))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_9), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_9))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_10), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_10))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_11), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_11))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_12), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_12))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_13), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_13))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_14), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_14))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_15), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_15))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_16), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_16))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_17), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_17))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_18), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_18))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_19), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_19))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_20), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_20))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_21), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_21))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_22), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_22))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_23), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_23))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_24), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_24))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_25), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_25))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_26), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_26))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_27), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_27))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_28), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_28))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_29), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_29))
-                    retFields.Add(.OrderMain.Item(WorkOrderMain.Fields.Order_Trouble_Misc_30), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_30))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_2), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_2))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_3), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_3))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_4), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_4))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_5), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_5))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_6), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_6))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_7), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_7))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_8), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_8))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_9), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_9))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_10), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_10))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_11), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_11))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_12), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_12))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_13), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_13))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_14), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_14))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_15), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_15))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_16), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_16))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_17), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_17))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_18), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_18))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_19), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_19))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_20), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_20))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_21), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_21))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_22), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_22))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_23), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_23))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_24), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_24))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_25), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_25))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_26), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_26))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_27), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_27))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_28), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_28))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_29), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_29))
+                    retFields.Add(.OrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Trouble_Misc_30), Fn(GeneralTaskOrderList.Fields.Order_Trouble_Misc_30))
 
 
                     'Add the PRIORITY NUMBER and SUBJECT fields from the GENERAL TASK Main table.
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Priority_Number), Fn(GeneralTaskOrderList.Fields.Priority_Number))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Priority_Number), Fn(GeneralTaskOrderList.Fields.Priority_Number))
                     ' Priority and subject come from the task itself, not from the related order.
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Task_Subject), Fn(GeneralTaskOrderList.Fields.Task_Subject))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Task_Subject), Fn(GeneralTaskOrderList.Fields.Task_Subject))
 
                     'Join in the OPEN, DUE and CLOSE dates from the GENERAL TASK Main table.
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Open_Date), Fn(GeneralTaskOrderList.Fields.Open_Date))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Open_Date), Fn(GeneralTaskOrderList.Fields.Open_Date))
                     ' These task dates are separate from the Order_Trouble open, due and close
                     ' dates above, which come from the related order.
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Due_Date), Fn(GeneralTaskOrderList.Fields.Due_Date))
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Close_Date), Fn(GeneralTaskOrderList.Fields.Close_Date))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Due_Date), Fn(GeneralTaskOrderList.Fields.Due_Date))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Close_Date), Fn(GeneralTaskOrderList.Fields.Close_Date))
 
                     'Join in the Task Type table so that the TASK type name can be loaded
-                    retFields.Add(fullSchema.Type.Item(GeneralTaskType.Fields.General_Task_Type), Fn(GeneralTaskOrderList.Fields.General_Task_Type))
+                    retFields.Add(fullSchema.Type.DBFieldItem(GeneralTaskType.Fields.General_Task_Type), Fn(GeneralTaskOrderList.Fields.General_Task_Type))
                     'Join in the Task Status table so that the TASK status name can be loaded
-                    retFields.Add(fullSchema.Status.Item(GeneralTaskStatus.Fields.General_Task_Status), Fn(GeneralTaskOrderList.Fields.General_Task_Status))
+                    retFields.Add(fullSchema.Status.DBFieldItem(GeneralTaskStatus.Fields.General_Task_Status), Fn(GeneralTaskOrderList.Fields.General_Task_Status))
                     'Join in the Estimated Hours field from the TASK MAIN
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Estimated_Hours_To_Complete), Fn(GeneralTaskOrderList.Fields.Estimated_Hours_To_Complete))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Estimated_Hours_To_Complete), Fn(GeneralTaskOrderList.Fields.Estimated_Hours_To_Complete))
                     'Join in the Estimated Days field from the TASK MAIN
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Estimated_Days_To_Complete), Fn(GeneralTaskOrderList.Fields.Estimated_Days_To_Complete))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Estimated_Days_To_Complete), Fn(GeneralTaskOrderList.Fields.Estimated_Days_To_Complete))
                     'Join in the Company/Bureau? organization name table so that the company/bureau ? name can be loaded
-                    retFields.Add(fullSchema.Org.Item(OrgData.Fields.Organization_Name), Fn(GeneralTaskOrderList.Fields.Organization_Name))
+                    retFields.Add(fullSchema.Org.DBFieldItem(OrgData.Fields.Organization_Name), Fn(GeneralTaskOrderList.Fields.Organization_Name))
 
                     ' The task side exposes five custom fields, while the order side above exposes
                     ' thirty.
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.General_Task_Misc_1), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_1))
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.General_Task_Misc_2), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_2))
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.General_Task_Misc_3), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_3))
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.General_Task_Misc_4), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_4))
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.General_Task_Misc_5), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_5))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_1), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_1))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_2), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_2))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_3), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_3))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_4), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_4))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_5), Fn(GeneralTaskOrderList.Fields.General_Task_Misc_5))
 
                     'Add the TASK Description to view after the TASK NAME since TASK NAME and DESCRIPTION are LINKED fields
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Task_Description), Fn(GeneralTaskOrderList.Fields.Task_Description))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Task_Description), Fn(GeneralTaskOrderList.Fields.Task_Description))
 
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Vendor_Award_Date), Fn(GeneralTaskOrderList.Fields.Vendor_Award_Date))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Vendor_Award_Date), Fn(GeneralTaskOrderList.Fields.Vendor_Award_Date))
 
-                    retFields.Add(.Main.Item(GeneralTaskMain.Fields.Delivery_Date), Fn(GeneralTaskOrderList.Fields.Delivery_Date))
+                    retFields.Add(.Main.DBFieldItem(GeneralTaskMain.Fields.Delivery_Date), Fn(GeneralTaskOrderList.Fields.Delivery_Date))
 
 
                 End With
@@ -276,26 +276,26 @@ Namespace Schema
                 With mFullSchema
                     ' Fields.X.ToString gives the same name as Fn(X) without the view prefix.
                     ' ViewFieldItem depends on that match.
-                    mFieldsReturn.Add(.Main.Item(PreventiveMaintenanceJobMain.Fields.GUID), Fields.GUID.ToString)
-                    mFieldsReturn.Add(.Main.Item(PreventiveMaintenanceJobMain.Fields.Preventive_Maintenance_Job_Name), Fields.Preventive_Maintenance_Job_Name.ToString)
+                    mFieldsReturn.Add(.Main.DBFieldItem(PreventiveMaintenanceJobMain.Fields.GUID), Fields.GUID.ToString)
+                    mFieldsReturn.Add(.Main.DBFieldItem(PreventiveMaintenanceJobMain.Fields.Preventive_Maintenance_Job_Name), Fields.Preventive_Maintenance_Job_Name.ToString)
                     'Join in the PREVENTIVE MAINTENANCE JOB TYPE Table so that the JOB TYPE name can be loaded
-                    mFieldsReturn.Add(.Type.Item(PreventiveMaintenanceJobType.Fields.Preventive_Maintenance_Job_Type), Fields.Preventive_Maintenance_Job_Type.ToString)
+                    mFieldsReturn.Add(.Type.DBFieldItem(PreventiveMaintenanceJobType.Fields.Preventive_Maintenance_Job_Type), Fields.Preventive_Maintenance_Job_Type.ToString)
 
                     'Add the additional MAIN PreventiveMaintenanceJobMain table fields for this view
-                    mFieldsReturn.Add(.Main.Item(PreventiveMaintenanceJobMain.Fields.Preventive_Maintenance_Job_Description), Fields.Preventive_Maintenance_Job_Description.ToString)
+                    mFieldsReturn.Add(.Main.DBFieldItem(PreventiveMaintenanceJobMain.Fields.Preventive_Maintenance_Job_Description), Fields.Preventive_Maintenance_Job_Description.ToString)
                     ' These three job options are read straight from the main job row.
-                    mFieldsReturn.Add(.Main.Item(PreventiveMaintenanceJobMain.Fields.Start_Order_or_Trouble_For_Job), Fields.Start_Order_or_Trouble_For_Job.ToString)
-                    mFieldsReturn.Add(.Main.Item(PreventiveMaintenanceJobMain.Fields.Send_Email_For_Job), Fields.Send_Email_For_Job.ToString)
-                    mFieldsReturn.Add(.Main.Item(PreventiveMaintenanceJobMain.Fields.Show_Notification_For_Job), Fields.Show_Notification_For_Job.ToString)
+                    mFieldsReturn.Add(.Main.DBFieldItem(PreventiveMaintenanceJobMain.Fields.Start_Order_or_Trouble_For_Job), Fields.Start_Order_or_Trouble_For_Job.ToString)
+                    mFieldsReturn.Add(.Main.DBFieldItem(PreventiveMaintenanceJobMain.Fields.Send_Email_For_Job), Fields.Send_Email_For_Job.ToString)
+                    mFieldsReturn.Add(.Main.DBFieldItem(PreventiveMaintenanceJobMain.Fields.Show_Notification_For_Job), Fields.Show_Notification_For_Job.ToString)
 
                     'Add the SCHEDULE fields into the view
-                    mFieldsReturn.Add(.Schedule.Item(PreventiveMaintenanceJobSchedule.Fields.Initial_Start_Date), Fields.Initial_Start_Date.ToString)
+                    mFieldsReturn.Add(.Schedule.DBFieldItem(PreventiveMaintenanceJobSchedule.Fields.Initial_Start_Date), Fields.Initial_Start_Date.ToString)
                     ' Month, day of month, day of week and start time all come from the
                     ' left-joined schedule row, so they are null for a job with no schedule.
-                    mFieldsReturn.Add(.Schedule.Item(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Month), Fields.Scheduled_Month.ToString)
-                    mFieldsReturn.Add(.Schedule.Item(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Day_of_Month), Fields.Scheduled_Day_of_Month.ToString)
-                    mFieldsReturn.Add(.Schedule.Item(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Day_of_Week), Fields.Scheduled_Day_of_Week.ToString)
-                    mFieldsReturn.Add(.Schedule.Item(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Start_Time), Fields.Scheduled_Start_Time.ToString)
+                    mFieldsReturn.Add(.Schedule.DBFieldItem(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Month), Fields.Scheduled_Month.ToString)
+                    mFieldsReturn.Add(.Schedule.DBFieldItem(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Day_of_Month), Fields.Scheduled_Day_of_Month.ToString)
+                    mFieldsReturn.Add(.Schedule.DBFieldItem(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Day_of_Week), Fields.Scheduled_Day_of_Week.ToString)
+                    mFieldsReturn.Add(.Schedule.DBFieldItem(PreventiveMaintenanceJobSchedule.Fields.Scheduled_Start_Time), Fields.Scheduled_Start_Time.ToString)
                 End With
                 ' A new collection is built on each call. ViewFields keeps the first one it gets.
                 Return mFieldsReturn

@@ -138,18 +138,18 @@ Namespace Schema
                 ' list from scratch.
                 m_DbFields = New DBFieldCollection
                 With m_DbFields
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.GUID))
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.TCOGuid))
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.Order_Number))
-                    .Add(_WorkOrderRelatedRecords.Item(WorkOrderRelatedRecords.Fields.RecordGUID))
-                    .Add(_WorkOrderRelatedRecords.Item(WorkOrderRelatedRecords.Fields.ComponentType))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.GUID))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.TCOGuid))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Number))
+                    .Add(_WorkOrderRelatedRecords.DBFieldItem(WorkOrderRelatedRecords.Fields.RecordGUID))
+                    .Add(_WorkOrderRelatedRecords.DBFieldItem(WorkOrderRelatedRecords.Fields.ComponentType))
                     .Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, _WorkOrderMain.Fn(WorkOrderMain.Fields.Current_Status, True), GetType(WorkOrderMain.CurrentStatus)), Me.Fn(Fields.Current_Status)))
                     ' ComponentType comes from the left-joined related-records table, so it is
                     ' NULL for tickets that have no related record. "General" is passed here,
                     ' while Current_Status above passes no label.
                     .Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, _WorkOrderRelatedRecords.Fn(WorkOrderRelatedRecords.Fields.ComponentType, True), GetType(Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType), "General"), Me.Fn(Fields.ComponentTypeName)))
 
-                    .Add(_WorkOrderRelatedRecords.Item(WorkOrderRelatedRecords.Fields.Component_Number_or_Name))
+                    .Add(_WorkOrderRelatedRecords.DBFieldItem(WorkOrderRelatedRecords.Fields.Component_Number_or_Name))
                     ' The view's own Open_Date name is used unqualified, so it must match exactly
                     ' one column across the joined tables. CONVERT style 100 gives the month as a
                     ' name, then the day, the year and a 12-hour time with AM/PM.
@@ -158,22 +158,22 @@ Namespace Schema
                     .Add(_FormattedOpenDate)
                     ' The raw Open_Date is kept next to its formatted text so callers can still
                     ' sort and filter on the real date.
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.Open_Date))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Open_Date))
                     oStr = "CONVERT(varchar," & Me.Fn(Fields.Close_Date) & ", 100)"
                     Dim _FormattedCloseDate As New DBField(String.Empty, oStr, Me.Fn(Fields.FormattedCloseDate), GetType(String))
                     .Add(_FormattedCloseDate)
 
                     ' The raw Close_Date is kept for the same reason.
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.Close_Date))
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.Portal_Request))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Close_Date))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Portal_Request))
 
 
-                    .Add(_WorkFlowMain.Item(WorkFlowMain.Fields.WorkFlow_Name))
+                    .Add(_WorkFlowMain.DBFieldItem(WorkFlowMain.Fields.WorkFlow_Name))
 
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.Contact_Name))
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.Contact_Phone))
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.AccountGUID))
-                    .Add(_WorkOrderMain.Item(WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Contact_Name))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Contact_Phone))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.AccountGUID))
+                    .Add(_WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID))
 
                 End With
                 Return m_DbFields

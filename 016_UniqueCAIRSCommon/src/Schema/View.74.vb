@@ -149,7 +149,7 @@ Namespace Schema
 
                 Dim sch As DBField
                 Dim schPKGC As New ConfigurationPackageCategory
-                sch = schPKGC.Item(ConfigurationPackageCategory.Fields.Configuration_Package_Category)
+                sch = schPKGC.DBFieldItem(ConfigurationPackageCategory.Fields.Configuration_Package_Category)
                 ' The field is renamed to the AdditionalFields member name.
                 ' AdditionalViewFieldItem and FnAdditional use that name as their key.
                 sch.NameInView = View.ConfigurationPackageWoSiteOrgList.AdditionalFields.Configuration_Package_Category.ToString
@@ -337,7 +337,7 @@ Namespace Schema
 
 
                 'On 11/16/2010 JIRA CT-902 Add Allow_Cost_Adjustment to list of fields
-                SCH = schEqpMainType.Item(EquipmentServiceType.Fields.Allow_Cost_Adjustment)
+                SCH = schEqpMainType.DBFieldItem(EquipmentServiceType.Fields.Allow_Cost_Adjustment)
                 SCH.NameInView = View.ConfigurationPackageItemList.AdditionalFields.Allow_Cost_Adjustment.ToString
                 ' Each Insert(0, ...) puts its field in front of the ones added before it, so
                 ' these fields end up in the reverse of the order written here. The resulting
@@ -348,22 +348,22 @@ Namespace Schema
                 m_DbFields.Insert(0, SCH)
 
                 'On 11/16/2010 JIRA CT-902 Add Is_Service_Type to the list of fields.
-                SCH = schEqpMainType.Item(EquipmentServiceType.Fields.Is_Service_Type)
+                SCH = schEqpMainType.DBFieldItem(EquipmentServiceType.Fields.Is_Service_Type)
                 SCH.NameInView = View.ConfigurationPackageItemList.AdditionalFields.Is_Service_Type.ToString
                 m_DbFields.Insert(0, SCH)
 
                 'On 12/20/2010 JIRA CT-906 Add Inventory Policy to list of fields.
-                SCH = schEqpMainType.Item(EquipmentServiceType.Fields.Inventory_Policy)
+                SCH = schEqpMainType.DBFieldItem(EquipmentServiceType.Fields.Inventory_Policy)
                 SCH.NameInView = View.ConfigurationPackageItemList.AdditionalFields.Inventory_Policy.ToString
                 m_DbFields.Insert(0, SCH)
 
                 'add the name field to the beginning of the list.
-                SCH = schEqpMain.Item(EquipmentServiceMain.Fields.Equipment_or_Service_Name)
+                SCH = schEqpMain.DBFieldItem(EquipmentServiceMain.Fields.Equipment_or_Service_Name)
                 SCH.NameInView = View.ConfigurationPackageItemList.AdditionalFields.Equipment_Name.ToString
                 m_DbFields.Insert(0, SCH)
 
                 'add BillableCostType to the view. This is used for display purposes only. 7/22/2010
-                SCH = schEqpMain.Item(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID)
+                SCH = schEqpMain.DBFieldItem(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID)
                 ' This is the same column as the main's EquipmentServiceTypeGUID, exposed a second
                 ' time under the BillableCostTypeGUID name and related to EquipmentServiceType.
                 SCH.NameInView = View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString
@@ -371,17 +371,17 @@ Namespace Schema
                 m_DbFields.Insert(0, SCH)
 
                 'On 9/18/2012 JIRA CT-2547 Add One_Time_Cost and Recurring_Cost to the view. Both are used for display purposes only.
-                SCH = schEqpMain.Item(EquipmentServiceMain.Fields.One_Time_Cost)
+                SCH = schEqpMain.DBFieldItem(EquipmentServiceMain.Fields.One_Time_Cost)
                 SCH.NameInView = View.ConfigurationPackageItemList.AdditionalFields.One_Time_Cost.ToString
                 m_DbFields.Insert(0, SCH)
                 'On 9/18/2012 JIRA CT-2547 Add One_Time_Cost and Recurring_Cost to the view. Both are used for display purposes only.
-                SCH = schEqpMain.Item(EquipmentServiceMain.Fields.Recurring_Cost)
+                SCH = schEqpMain.DBFieldItem(EquipmentServiceMain.Fields.Recurring_Cost)
                 SCH.NameInView = View.ConfigurationPackageItemList.AdditionalFields.Recurring_Cost.ToString
                 m_DbFields.Insert(0, SCH)
 
                 'add GUID of the part name to add item link and navigation. This is used for display purposes only.
                 Dim schNew As New EquipmentServiceMain
-                SCH = schNew.Item(EquipmentServiceMain.Fields.GUID)
+                SCH = schNew.DBFieldItem(EquipmentServiceMain.Fields.GUID)
                 ' This is the main's own GUID under the PartNameGUID name. Through the inner join
                 ' in the select query it always equals the package item's
                 ' EquipmentServiceMainGUID.
@@ -390,7 +390,7 @@ Namespace Schema
                 m_DbFields.Add(SCH)
 
                 'add site guid for building link. This is used for display purposes only. 
-                SCH = schSvcItem.Item(EquipmentServiceItem.Fields.SiteGUID)
+                SCH = schSvcItem.DBFieldItem(EquipmentServiceItem.Fields.SiteGUID)
                 ' SiteGUID comes from the inventory item reached through the left outer join. It
                 ' is NULL when the package item has no EquipmentServiceItemGUID or that GUID
                 ' matches no item.
@@ -672,9 +672,9 @@ Namespace Schema
 
                 m_DbFields = New DBFieldCollection
 
-                m_DbFields.Add(schEqpSItem.Item(EquipmentServiceItem.Fields.GUID), View.PackageBillableItemDropdown.Fields.GUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
-                m_DbFields.Add(schEqpSItem.Item(EquipmentServiceItem.Fields.Serial_Number), View.PackageBillableItemDropdown.Fields.Serial_Number.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
-                m_DbFields.Add(schPkgItem.Item(ConfigurationPackageItems.Fields.PackageGUID), View.PackageBillableItemDropdown.Fields.PackageGUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
+                m_DbFields.Add(schEqpSItem.DBFieldItem(EquipmentServiceItem.Fields.GUID), View.PackageBillableItemDropdown.Fields.GUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
+                m_DbFields.Add(schEqpSItem.DBFieldItem(EquipmentServiceItem.Fields.Serial_Number), View.PackageBillableItemDropdown.Fields.Serial_Number.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
+                m_DbFields.Add(schPkgItem.DBFieldItem(ConfigurationPackageItems.Fields.PackageGUID), View.PackageBillableItemDropdown.Fields.PackageGUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
 
                 Return m_DbFields
             End Function
@@ -842,27 +842,27 @@ Namespace Schema
                 ' The query is grouped, so every column other than the two totals is wrapped in
                 ' MAX. Package columns hold the same value on every row of a package, so MAX
                 ' returns that package's own value.
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.GUID), View.PackageOrderSelectionList.Fields.GUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Package_Name), View.PackageOrderSelectionList.Fields.Package_Name.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Description), View.PackageOrderSelectionList.Fields.Description.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Limit_By_Site), View.PackageOrderSelectionList.Fields.Limit_By_Site.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Limit_By_Organization), View.PackageOrderSelectionList.Fields.Limit_By_Organization.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Limit_By_Subscriber_Type), View.PackageOrderSelectionList.Fields.Limit_By_Subscriber_Type.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Package_Type), View.PackageOrderSelectionList.Fields.Package_Type.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Package_Action), View.PackageOrderSelectionList.Fields.Package_Action.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.GUID), View.PackageOrderSelectionList.Fields.GUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Package_Name), View.PackageOrderSelectionList.Fields.Package_Name.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Description), View.PackageOrderSelectionList.Fields.Description.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Site), View.PackageOrderSelectionList.Fields.Limit_By_Site.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Organization), View.PackageOrderSelectionList.Fields.Limit_By_Organization.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Subscriber_Type), View.PackageOrderSelectionList.Fields.Limit_By_Subscriber_Type.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Package_Type), View.PackageOrderSelectionList.Fields.Package_Type.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Package_Action), View.PackageOrderSelectionList.Fields.Package_Action.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 ' The SQL for this column is the hand-written SUM(One_Time_Cost * Quantity_Needed)
                 ' in the select query. This entry supplies the column name and marks it as summed.
                 ' The alias in the query uses the same enum name, so renaming the enum member
                 ' keeps the two matched.
-                m_DbFields.Add(schEqpMain.Item(EquipmentServiceMain.Fields.One_Time_Cost), View.PackageOrderSelectionList.Fields.Total_One_Time_Cost.ToString, Unique.Utilities.DBField.SqlAggregateType.Sum, Nothing, Nothing)
-                m_DbFields.Add(schEqpMain.Item(EquipmentServiceMain.Fields.Recurring_Cost), View.PackageOrderSelectionList.Fields.Total_Recurring_Cost.ToString, Unique.Utilities.DBField.SqlAggregateType.Sum, Nothing, Nothing)
-                m_DbFields.Add(schPSA.Item(ConfigurationPackageSiteAssoc.Fields.SiteGUID), View.PackageOrderSelectionList.Fields.SiteGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPOA.Item(ConfigurationPackageOrgAssoc.Fields.OrganizationGUID), View.PackageOrderSelectionList.Fields.OrganizationGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.Is_Private), View.PackageOrderSelectionList.Fields.Is_Private.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schEqpMain.DBFieldItem(EquipmentServiceMain.Fields.One_Time_Cost), View.PackageOrderSelectionList.Fields.Total_One_Time_Cost.ToString, Unique.Utilities.DBField.SqlAggregateType.Sum, Nothing, Nothing)
+                m_DbFields.Add(schEqpMain.DBFieldItem(EquipmentServiceMain.Fields.Recurring_Cost), View.PackageOrderSelectionList.Fields.Total_Recurring_Cost.ToString, Unique.Utilities.DBField.SqlAggregateType.Sum, Nothing, Nothing)
+                m_DbFields.Add(schPSA.DBFieldItem(ConfigurationPackageSiteAssoc.Fields.SiteGUID), View.PackageOrderSelectionList.Fields.SiteGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPOA.DBFieldItem(ConfigurationPackageOrgAssoc.Fields.OrganizationGUID), View.PackageOrderSelectionList.Fields.OrganizationGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Is_Private), View.PackageOrderSelectionList.Fields.Is_Private.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 'On 9/12/2011 JIRA CT-636 Add PackageCategoryGUID field to the view to be used in inner join with ConfigurationPackageCategory table.
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.PackageCategoryGUID), View.PackageOrderSelectionList.Fields.PackageCategoryGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.PackageCategoryGUID), View.PackageOrderSelectionList.Fields.PackageCategoryGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 'On 1/29/2012 JIRA CT-1405 Add sort order field to get the sort order of the package.
-                m_DbFields.Add(schPkgList.Item(ConfigurationPackage.Fields.SortOrder), View.PackageOrderSelectionList.Fields.SortOrder.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.SortOrder), View.PackageOrderSelectionList.Fields.SortOrder.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
 
                 Return m_DbFields
             End Function

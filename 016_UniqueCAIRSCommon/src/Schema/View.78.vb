@@ -130,29 +130,29 @@ Namespace Schema
                 ' GetFields writes the cache field itself as well as returning it, so calling it
                 ' again throws away any earlier collection.
                 m_DbFields = New DBFieldCollection
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.GUID), Fields.GUID.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Order_Number), Fields.Order_Number.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Close_Date), Fields.Close_date.ToString)
-                m_DbFields.Add(OrgData.Item(OrgData.Fields.Organization_Name), Fields.Organization.ToString)
-                m_DbFields.Add(Site.Item(Site.Fields.Site), Fields.Site.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.GUID), Fields.GUID.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Order_Number), Fields.Order_Number.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Close_Date), Fields.Close_date.ToString)
+                m_DbFields.Add(OrgData.DBFieldItem(OrgData.Fields.Organization_Name), Fields.Organization.ToString)
+                m_DbFields.Add(Site.DBFieldItem(Site.Fields.Site), Fields.Site.ToString)
                 ' Status is mapped to the raw Current_Status column here. The select text above
                 ' replaces it with the CASE expression, so the view returns the status name rather
                 ' than its number.
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Current_Status), Fields.Status.ToString)
-                m_DbFields.Add(SubscriberMain.Item(SubscriberMain.Fields.User_Name), Fields.Reported_By.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Open_Date), Fields.Open_Date.ToString)
-                m_DbFields.Add(Building.Item(Building.Fields.Building_Name), Fields.Building.ToString)
-                m_DbFields.Add(WorkFlowMain.Item(WorkFlowMain.Fields.WorkFlow_Name), Fields.WorkFlow_Name.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Description), Fields.Trouble_Description.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.TCOGuid), Fields.TCOGuid.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Contact_Name), Fields.Contact_Name.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Contact_Phone), Fields.Contact_Phone.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Portal_Request), Fields.Portal_Request.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.SiteGUID), Fields.SiteGUID.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.OrganizationGUID), Fields.OrgGUID.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.AccountGUID), Fields.BillingAccountGUID.ToString)
-                m_DbFields.Add(WorkOrderMain.Item(WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID), Fields.PortalCreatedByUserGUID.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Current_Status), Fields.Status.ToString)
+                m_DbFields.Add(SubscriberMain.DBFieldItem(SubscriberMain.Fields.User_Name), Fields.Reported_By.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Open_Date), Fields.Open_Date.ToString)
+                m_DbFields.Add(Building.DBFieldItem(Building.Fields.Building_Name), Fields.Building.ToString)
+                m_DbFields.Add(WorkFlowMain.DBFieldItem(WorkFlowMain.Fields.WorkFlow_Name), Fields.WorkFlow_Name.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Description), Fields.Trouble_Description.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.TCOGuid), Fields.TCOGuid.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Contact_Name), Fields.Contact_Name.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Contact_Phone), Fields.Contact_Phone.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Portal_Request), Fields.Portal_Request.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.SiteGUID), Fields.SiteGUID.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.OrganizationGUID), Fields.OrgGUID.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.AccountGUID), Fields.BillingAccountGUID.ToString)
+                m_DbFields.Add(WorkOrderMain.DBFieldItem(WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID), Fields.PortalCreatedByUserGUID.ToString)
 
 
                 Return m_DbFields
@@ -288,10 +288,10 @@ Namespace Schema
                 privateFields.Add(New DBField(String.Empty, String.Empty, Fields.To_Date.ToString, GetType(String)))
                 ' These columns come from BilledHistory and TCOSubscribers, so the FROM written by
                 ' CreateFromClause has to bring in both tables.
-                privateFields.Add(BilledHistory.Item(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
+                privateFields.Add(BilledHistory.DBFieldItem(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
                 ' SubscriberGUID is carried in each portal view so rows can be filtered down to
                 ' one subscriber.
-                privateFields.Add(TCOSubscribers.Item(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+                privateFields.Add(TCOSubscribers.DBFieldItem(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
                 Return privateFields
             End Function
 
@@ -375,13 +375,13 @@ Namespace Schema
                 Dim BilledHistory As New BilledHistory
                 Dim BillingAccount As New BillingAccount
                 Dim TCOSubscribers As New TCOSubscribers
-                privateFields.Add(BilledHistory.Item(BilledHistory.Fields.GUID), Fields.BilledHistoryGUID.ToString)
+                privateFields.Add(BilledHistory.DBFieldItem(BilledHistory.Fields.GUID), Fields.BilledHistoryGUID.ToString)
                 ' The account number comes through BillingAccount.DBFieldItem rather than Item,
                 ' and is published as AccountNumber.
                 privateFields.Add(BillingAccount.DBFieldItem(BillingAccount.Fields.Account_Number), Fields.AccountNumber.ToString)
-                privateFields.Add(TCOSubscribers.Item(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
-                privateFields.Add(BilledHistory.Item(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
-                privateFields.Add(BilledHistory.Item(BilledHistory.Fields.Bill_To_Date), Fields.Bill_To_Date.ToString)
+                privateFields.Add(TCOSubscribers.DBFieldItem(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+                privateFields.Add(BilledHistory.DBFieldItem(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
+                privateFields.Add(BilledHistory.DBFieldItem(BilledHistory.Fields.Bill_To_Date), Fields.Bill_To_Date.ToString)
 
 
                 Return privateFields
@@ -470,8 +470,8 @@ Namespace Schema
                 Dim TCOSubscribers As New TCOSubscribers
                 ' The view carries only fiscal year and subscriber, giving the list of years a
                 ' subscriber can pick from.
-                privateFields.Add(BilledHistory.Item(BilledHistory.Fields.Fiscal_Year), Fields.Fiscal_Year.ToString)
-                privateFields.Add(TCOSubscribers.Item(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+                privateFields.Add(BilledHistory.DBFieldItem(BilledHistory.Fields.Fiscal_Year), Fields.Fiscal_Year.ToString)
+                privateFields.Add(TCOSubscribers.DBFieldItem(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
                 Return privateFields
             End Function
 
@@ -556,15 +556,15 @@ Namespace Schema
                 Dim BilledHistory As New BilledHistory
                 Dim TCOSubscribers As New TCOSubscribers
                 Dim BillingAccountFunding As New BillingAccountFunding
-                privateFields.Add(BillingAccountFunding.Item(BillingAccountFunding.Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString)
-                privateFields.Add(BillingAccountFunding.Item(BillingAccountFunding.Fields.Received_Date), Fields.Received_Date.ToString)
+                privateFields.Add(BillingAccountFunding.DBFieldItem(BillingAccountFunding.Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString)
+                privateFields.Add(BillingAccountFunding.DBFieldItem(BillingAccountFunding.Fields.Received_Date), Fields.Received_Date.ToString)
                 ' Net_Payment is published under the name Amount_Received, so callers use the
                 ' view's name, not the table's.
-                privateFields.Add(BillingAccountFunding.Item(BillingAccountFunding.Fields.Net_Payment), Fields.Amount_Received.ToString)
+                privateFields.Add(BillingAccountFunding.DBFieldItem(BillingAccountFunding.Fields.Net_Payment), Fields.Amount_Received.ToString)
                 ' Bill_From_Date ties each payment to the start of the billing period it was
                 ' recorded against.
-                privateFields.Add(BilledHistory.Item(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
-                privateFields.Add(TCOSubscribers.Item(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+                privateFields.Add(BilledHistory.DBFieldItem(BilledHistory.Fields.Bill_From_Date), Fields.Bill_From_Date.ToString)
+                privateFields.Add(TCOSubscribers.DBFieldItem(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
                 Return privateFields
             End Function
 
@@ -659,18 +659,18 @@ Namespace Schema
                 Dim TCOSubscribers As New TCOSubscribers
                 Dim BillingAccountFunding As New BillingAccountFunding
                 Dim BillingAccountFundingType As New BillingAccountFundingType
-                privateFields.Add(BillingAccountFunding.Item(BillingAccountFunding.Fields.GUID), Fields.GUID.ToString)
+                privateFields.Add(BillingAccountFunding.DBFieldItem(BillingAccountFunding.Fields.GUID), Fields.GUID.ToString)
                 ' Account_Number comes from BillingAccount, so the shared FROM must include
                 ' BillingAccount alongside the funding joins added here.
                 privateFields.Add(BillingAccount.DBFieldItem(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString)
-                privateFields.Add(BillingAccountFundingType.Item(BillingAccountFundingType.Fields.Payment_or_Funding_Type), Fields.Payment_Type.ToString)
-                privateFields.Add(BillingAccountFunding.Item(BillingAccountFunding.Fields.Received_Date), Fields.Received_Date.ToString)
-                privateFields.Add(BillingAccountFunding.Item(BillingAccountFunding.Fields.Net_Payment), Fields.Amount_Received.ToString)
-                privateFields.Add(BillingAccountFunding.Item(BillingAccountFunding.Fields.Check_Number), Fields.Check_Number.ToString)
-                privateFields.Add(TCOSubscribers.Item(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
+                privateFields.Add(BillingAccountFundingType.DBFieldItem(BillingAccountFundingType.Fields.Payment_or_Funding_Type), Fields.Payment_Type.ToString)
+                privateFields.Add(BillingAccountFunding.DBFieldItem(BillingAccountFunding.Fields.Received_Date), Fields.Received_Date.ToString)
+                privateFields.Add(BillingAccountFunding.DBFieldItem(BillingAccountFunding.Fields.Net_Payment), Fields.Amount_Received.ToString)
+                privateFields.Add(BillingAccountFunding.DBFieldItem(BillingAccountFunding.Fields.Check_Number), Fields.Check_Number.ToString)
+                privateFields.Add(TCOSubscribers.DBFieldItem(TCOSubscribers.Fields.SubscriberGUID), Fields.SubscriberGUID.ToString)
                 ' The fiscal year shown is the billing period's, taken through the payment's
                 ' BilledHistoryGUID, not a year worked out from Received_Date.
-                privateFields.Add(BilledHistory.Item(BilledHistory.Fields.Fiscal_Year), Fields.Fiscal_Year.ToString)
+                privateFields.Add(BilledHistory.DBFieldItem(BilledHistory.Fields.Fiscal_Year), Fields.Fiscal_Year.ToString)
                 Return privateFields
             End Function
 

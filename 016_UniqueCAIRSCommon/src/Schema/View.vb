@@ -219,19 +219,19 @@ Partial Public Class View
 			Dim siteSchema As New Site
 
 			Dim newFields As New Utilities.DBFieldCollection
-			newFields.Add(siteSchema.Fld(Site.Fields.Site), Fields.Site.ToString)
-			newFields.Add(orgSchema.Fld(OrgData.Fields.Organization_Name), Fields.Organization.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.GUID), Fields.GUID.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.BilledHistoryGUID), Fields.BilledHistoryGUID.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.SiteGUID), Fields.SiteGUID.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.OrgGUID), Fields.OrgGUID.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Directory_Number), Fields.Directory_Number.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Call_Type), Fields.Call_Type.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.TypeOfServiceGUID), Fields.TypeOfServiceGUID.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Total_Cost), Fields.Total_Cost.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Call_Count), Fields.Call_Count.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Total_Minutes), Fields.Total_Minutes.ToString)
-			newFields.Add(billSchema.Fld(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Mission_Funded_Cost), Fields.Mission_Funded_Cost.ToString)
+			newFields.Add(siteSchema.DBFieldItem(Site.Fields.Site), Fields.Site.ToString)
+			newFields.Add(orgSchema.DBFieldItem(OrgData.Fields.Organization_Name), Fields.Organization.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.GUID), Fields.GUID.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.BilledHistoryGUID), Fields.BilledHistoryGUID.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.SiteGUID), Fields.SiteGUID.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.OrgGUID), Fields.OrgGUID.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Directory_Number), Fields.Directory_Number.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Call_Type), Fields.Call_Type.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.TypeOfServiceGUID), Fields.TypeOfServiceGUID.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Total_Cost), Fields.Total_Cost.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Call_Count), Fields.Call_Count.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Total_Minutes), Fields.Total_Minutes.ToString)
+			newFields.Add(billSchema.DBFieldItem(BilledAssignmentCallsBySiteOrganizationAndExtension.Fields.Mission_Funded_Cost), Fields.Mission_Funded_Cost.ToString)
 			Return newFields
 		End Function
 	End Class
@@ -315,9 +315,9 @@ Partial Public Class View
 			' Assigns m_DbFields directly as well as returning it, so callers storing the result
 			' get the same instance.
 			m_DbFields = New Utilities.DBFieldCollection
-			m_DbFields.Add(schema.UserLookup.Fld(UserLookup.Fields.GUID), Fields.GUID.ToString)
-			m_DbFields.Add(schema.UserLookup.Fld(UserLookup.Fields.Email_Address), Fields.Email_Address.ToString)
-			m_DbFields.Add(schema.UserLookup.Fld(UserLookup.Fields.User_Name), Fields.User_Name.ToString)
+			m_DbFields.Add(schema.UserLookup.DBFieldItem(UserLookup.Fields.GUID), Fields.GUID.ToString)
+			m_DbFields.Add(schema.UserLookup.DBFieldItem(UserLookup.Fields.Email_Address), Fields.Email_Address.ToString)
+			m_DbFields.Add(schema.UserLookup.DBFieldItem(UserLookup.Fields.User_Name), Fields.User_Name.ToString)
 			Return m_DbFields
 		End Function
 

@@ -100,26 +100,26 @@ Partial Public Class View
             Dim dbfc As New DBFieldCollection
             ' The second argument is the view column name, taken from the enum member name.
             ' ViewFieldItem looks columns up by that same name, so the two must stay equal.
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.GUID), OrganizationPathWithAccountAssoc.Fields.GUID.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Organization_Name), OrganizationPathWithAccountAssoc.Fields.Organization_Name.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Organization_Path), OrganizationPathWithAccountAssoc.Fields.Organization_Path.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Abbreviation), OrganizationPathWithAccountAssoc.Fields.Abbreviation.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Code), OrganizationPathWithAccountAssoc.Fields.Code.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.GUID), OrganizationPathWithAccountAssoc.Fields.GUID.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Organization_Name), OrganizationPathWithAccountAssoc.Fields.Organization_Name.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Organization_Path), OrganizationPathWithAccountAssoc.Fields.Organization_Path.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Abbreviation), OrganizationPathWithAccountAssoc.Fields.Abbreviation.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Code), OrganizationPathWithAccountAssoc.Fields.Code.ToString)
             ' Account_Number and Telephone_Control_Officer_Group come through left outer joins, so
             ' they are null for organizations without those links.
             dbfc.Add(sourceTables.BillingAccount.DBFieldItem(BillingAccount.Fields.Account_Number), OrganizationPathWithAccountAssoc.Fields.Account_Number.ToString)
-            dbfc.Add(sourceTables.TCO.Item(TCOMain.Fields.Telephone_Control_Officer_Group), OrganizationPathWithAccountAssoc.Fields.Telephone_Control_Officer_Group.ToString)
+            dbfc.Add(sourceTables.TCO.DBFieldItem(TCOMain.Fields.Telephone_Control_Officer_Group), OrganizationPathWithAccountAssoc.Fields.Telephone_Control_Officer_Group.ToString)
             ' The view column named Organization_Level carries the level's name, not the numeric
             ' level stored on the organization row.
-            dbfc.Add(sourceTables.Level.Item(OrgLevel.Fields.LevelName), OrganizationPathWithAccountAssoc.Fields.Organization_Level.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Sort_Position), OrganizationPathWithAccountAssoc.Fields.Sort_Position.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Org_Misc_1), OrganizationPathWithAccountAssoc.Fields.Org_Misc_1.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Org_Misc_2), OrganizationPathWithAccountAssoc.Fields.Org_Misc_2.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Org_Misc_3), OrganizationPathWithAccountAssoc.Fields.Org_Misc_3.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Org_Misc_4), OrganizationPathWithAccountAssoc.Fields.Org_Misc_4.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Org_Misc_5), OrganizationPathWithAccountAssoc.Fields.Org_Misc_5.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Billing_Rollup), OrganizationPathWithAccountAssoc.Fields.Billing_Rollup.ToString)
-            dbfc.Add(sourceTables.OrgData.Item(OrgData.Fields.Inactive), OrganizationPathWithAccountAssoc.Fields.Inactive.ToString)
+            dbfc.Add(sourceTables.Level.DBFieldItem(OrgLevel.Fields.LevelName), OrganizationPathWithAccountAssoc.Fields.Organization_Level.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Sort_Position), OrganizationPathWithAccountAssoc.Fields.Sort_Position.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Org_Misc_1), OrganizationPathWithAccountAssoc.Fields.Org_Misc_1.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Org_Misc_2), OrganizationPathWithAccountAssoc.Fields.Org_Misc_2.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Org_Misc_3), OrganizationPathWithAccountAssoc.Fields.Org_Misc_3.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Org_Misc_4), OrganizationPathWithAccountAssoc.Fields.Org_Misc_4.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Org_Misc_5), OrganizationPathWithAccountAssoc.Fields.Org_Misc_5.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Billing_Rollup), OrganizationPathWithAccountAssoc.Fields.Billing_Rollup.ToString)
+            dbfc.Add(sourceTables.OrgData.DBFieldItem(OrgData.Fields.Inactive), OrganizationPathWithAccountAssoc.Fields.Inactive.ToString)
             Return dbfc
         End Function
 

@@ -142,25 +142,25 @@ Partial Public Class View
         Private Function GetFields() As DBFieldCollection
             Dim sch = New QuerySchema()
             Dim f = New DBFieldCollection()
-            f.Add(sch.ConnectionGroup.Fn(ConnectionGroup.Fields.GUID), Fields.GUID.ToString())
-            f.Add(sch.Site.Fn(Site.Fields.Site), Fields.Primary_Site.ToString())
-            f.Add(sch.ConnectionGroup.Fn(ConnectionGroup.Fields.Connection_Name), Fields.Connection_Name.ToString())
-            f.Add(sch.ConnectionType.Fn(Schema.ConnectionType.Fields.Connection_Type), Fields.Connection_Type.ToString())
+            f.Add(sch.ConnectionGroup.DBFieldItem(ConnectionGroup.Fields.GUID), Fields.GUID.ToString())
+            f.Add(sch.Site.DBFieldItem(Site.Fields.Site), Fields.Primary_Site.ToString())
+            f.Add(sch.ConnectionGroup.DBFieldItem(ConnectionGroup.Fields.Connection_Name), Fields.Connection_Name.ToString())
+            f.Add(sch.ConnectionType.DBFieldItem(Schema.ConnectionType.Fields.Connection_Type), Fields.Connection_Type.ToString())
             ' MIN and MAX over Path_Number give the lowest and highest path number in each grouped
             ' row as its start and end.
             f.Add(New DBField(sch.ConnectionPath.TableName, sch.ConnectionPath.Fn(ConnectionPath.Fields.Path_Number), Fields.Start_Path_Number.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.Min))
 
             f.Add(New DBField(sch.ConnectionPath.TableName, sch.ConnectionPath.Fn(ConnectionPath.Fields.Path_Number), Fields.End_Path_Number.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.Max))
 
-            f.Add(sch.Building.Fn(Building.Fields.Building_Name), Fields.Building_Name.ToString)
-            f.Add(sch.BuildingType.Fn(BuildingType.Fields.Building_Type), Fields.Building_Type.ToString)
-            f.Add(sch.Terminal.Fn(Terminal.Fields.Terminal_Name), Fields.Terminal_Name.ToString)
-            f.Add(sch.TerminalType.Fn(Schema.TerminalType.Fields.Terminal_Type), Fields.Terminal_Type.ToString)
+            f.Add(sch.Building.DBFieldItem(Building.Fields.Building_Name), Fields.Building_Name.ToString)
+            f.Add(sch.BuildingType.DBFieldItem(BuildingType.Fields.Building_Type), Fields.Building_Type.ToString)
+            f.Add(sch.Terminal.DBFieldItem(Terminal.Fields.Terminal_Name), Fields.Terminal_Name.ToString)
+            f.Add(sch.TerminalType.DBFieldItem(Schema.TerminalType.Fields.Terminal_Type), Fields.Terminal_Type.ToString)
 
             'Field to calculate total connection paths for connection group
-            f.AddWithoutRelationship(sch.ConnectionGroup.Fn(ConnectionGroup.Fields.SiteGUID), Fields.SiteGUID.ToString)
-            f.AddWithoutRelationship(sch.ConnectionMultiple.Fn(Schema.ConnectionMultiple.Fields.TerminalGUID), Fields.TerminalGUID.ToString)
-            f.AddWithoutRelationship(sch.Terminal.Fn(Schema.Terminal.Fields.BuildingGUID), Fields.BuildingGUID.ToString)
+            f.AddWithoutRelationship(sch.ConnectionGroup.DBFieldItem(ConnectionGroup.Fields.SiteGUID), Fields.SiteGUID.ToString)
+            f.AddWithoutRelationship(sch.ConnectionMultiple.DBFieldItem(Schema.ConnectionMultiple.Fields.TerminalGUID), Fields.TerminalGUID.ToString)
+            f.AddWithoutRelationship(sch.Terminal.DBFieldItem(Schema.Terminal.Fields.BuildingGUID), Fields.BuildingGUID.ToString)
 
             ' An empty table name marks these as computed expressions rather than table columns.
             ' Their SQL comes from the shared GetField_ functions.

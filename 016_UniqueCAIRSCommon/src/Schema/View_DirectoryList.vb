@@ -84,8 +84,8 @@ Namespace Schema
                 m_DbFields.Add(New DBField(AL.ViewName, AL.Fn(AccountLastStatus.Fields.Status), Fields.Account_Status.ToString, GetType(Byte), Nothing, Nothing, New DBField.DropdownManagerClass(GetType(BillingAccount.Status))))
                 ' This uses the Add overload that takes only a column name and an alias, not a
                 ' DBField built with a table and type like the other entries.
-                m_DbFields.Add(BAA.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date), Fields.Billing_Start_Date.ToString)
-                m_DbFields.Add(BAA.Fn(BilledAssignmentAccounts.Fields.Billing_End_Date), Fields.Billing_End_Date.ToString)
+                m_DbFields.Add(BAA.DBFieldItem(BilledAssignmentAccounts.Fields.Billing_Start_Date), Fields.Billing_Start_Date.ToString)
+                m_DbFields.Add(BAA.DBFieldItem(BilledAssignmentAccounts.Fields.Billing_End_Date), Fields.Billing_End_Date.ToString)
 
 
                 m_DbFields.Add(New DBField(BLDG.TableName, BLDG.Fn(Schema.Building.Fields.Building_Name), Fields.Building.ToString, GetType(String)))

@@ -164,9 +164,9 @@ Partial Public Class Warehouse
     ''' </summary>
     Friend Shared Function GUIDRelationship() As Utilities.DBField.SchemaRelationship
         Dim Def As New Warehouse
-        Return New Utilities.DBField.SchemaRelationship(DefClass:=Def, _
-                                                        FieldPermName:=Fields.GUID.ToString, _
-                                                        DescFieldsNames:={Fields.Warehouse_Name.ToString})
+        Return New Utilities.DBField.SchemaRelationship(Def, _
+                                                        Fields.GUID.ToString, _
+                                                        {Fields.Warehouse_Name.ToString})
 
     End Function
 

@@ -82,7 +82,7 @@ Partial Public Class WorkTicket
 
         ' Building choices are filtered so that the building's site equals this ticket's SiteGUID.
         ' SiteGUID must therefore be defined and set before a building can be picked.
-        Dim SiteRelation As New Unique.Utilities.DBField.SchemaRelationshipFilter(Unique.Utilities.DBField.SchemaRelationshipFilter.FilterType.Equals, Me.Fn(WorkTicket.Fields.SiteGUID))
+        Dim SiteRelation As New Unique.Utilities.DBField.SchemaRelationshipFilter(Unique.Utilities.DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent, Me.Fn(WorkTicket.Fields.SiteGUID))
         SiteRelation.SecondarySchemaRelationship = Building.GUIDRelationship()
         ' The positional arguments here differ from the named ones used elsewhere. "Identifies the
         ' Building" fills the description slot, and SiteRelation is the last argument.

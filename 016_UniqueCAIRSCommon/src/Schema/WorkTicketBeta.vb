@@ -451,7 +451,7 @@ Namespace Schema
         End Property
 
         Friend Shared Sub RelateToGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_relatedGUIDFieldName As String,
-                                 ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)
+                                 Optional ByVal DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional ByVal UpdateRule As System.Data.Rule = System.Data.Rule.None)
             ' An instance is created only to read TableName and Fn, because both are instance
             ' members and this method is Shared.
             Dim tRecord As WorkTicketSeverity = New WorkTicketSeverity
@@ -601,7 +601,7 @@ Namespace Schema
         ''' a primary key field in a table.
         ''' </summary>
         Friend Shared Sub RelateToGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_relatedGUIDFieldName As String,
-                                 ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)
+                                 Optional ByVal DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional ByVal UpdateRule As System.Data.Rule = System.Data.Rule.None)
             ' An instance is created only to read TableName and Fn from a Shared method.
             Dim tRecord As WorkTicketCustomStatus = New WorkTicketCustomStatus
 
@@ -746,7 +746,7 @@ Namespace Schema
         ''' a primary key field in a table.
         ''' </summary>
         Friend Shared Sub RelateToGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_relatedGUIDFieldName As String,
-                                 ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)
+                                 Optional ByVal DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional ByVal UpdateRule As System.Data.Rule = System.Data.Rule.None)
             ' An instance is created only to read TableName and Fn from a Shared method.
             Dim tRecord As WorkTicketCategory = New WorkTicketCategory
 

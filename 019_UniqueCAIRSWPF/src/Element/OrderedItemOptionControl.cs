@@ -112,6 +112,14 @@ namespace Unique.CAIRS.WPF.Element
                 list.RemoveAt(from);
                 list.Insert(to, DraggedItem);
             }
+
+            /// <summary>
+            /// The same move for a typed list (callers may name the item type).
+            /// </summary>
+            public void CompleteDrop<T>(System.Collections.ObjectModel.ObservableCollection<T> list)
+            {
+                CompleteDrop((IList)list);
+            }
         }
     }
 }

@@ -20,7 +20,7 @@ namespace Unique.Meta.Action
         public string DeleteKey { get; set; }
         public string UpdateKey { get; set; }
 
-        /// <summary>No action class names bulk keys yet; an empty key is skipped by its readers.</summary>
+        /// <summary>Bulk action keys: IActionBasic gives none, so they stay empty (readers skip empty keys).</summary>
         public string UpdateBulkKey { get; set; }
         public string DeleteBulkKey { get; set; }
         public string InsertBulkKey { get; set; }

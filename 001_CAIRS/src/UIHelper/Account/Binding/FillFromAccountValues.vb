@@ -29,13 +29,13 @@ Namespace UIHelper.Account.Binding
         ''' </summary>
         Public Function GetEquipmentChargeType(ByVal includeAllChargeTypes As Boolean) As BilledAssignmentAccounts.ChargeType?
             If IncludeAllEquipmentCharges(includeAllChargeTypes) Then
-                Return BilledAssignmentAccounts.ChargeType.AllCharges
+                Return BilledAssignmentAccounts.ChargeType.All_Charges
             ElseIf includeAllChargeTypes AndAlso IncludeCalls Then
-                Return BilledAssignmentAccounts.ChargeType.Calls
+                Return BilledAssignmentAccounts.ChargeType.Call_Charges
             ElseIf IncludeOneTime Then
-                Return BilledAssignmentAccounts.ChargeType.OneTime
+                Return BilledAssignmentAccounts.ChargeType.One_Time_Charges
             ElseIf IncludeRecurring Then
-                Return BilledAssignmentAccounts.ChargeType.Recurring
+                Return BilledAssignmentAccounts.ChargeType.Recurring_Charges
             Else
                 Return Nothing
             End If

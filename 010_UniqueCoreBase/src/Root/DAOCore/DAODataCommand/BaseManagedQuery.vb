@@ -21,6 +21,10 @@ Namespace Root.DAOCore.DAODataCommand
             MyClass.New(ArgsBaseDataCommand.NewWithDefaultManager(), p_queryInfo)
         End Sub
 
+        Public Sub New(e As ArgsBaseDataCommand)
+            MyBase.New(e)
+        End Sub
+
         Public Sub New(e As ArgsBaseDataCommand, p_queryInfo As ArgsBaseQueryInfo)
             MyBase.New(e, p_queryInfo)
         End Sub

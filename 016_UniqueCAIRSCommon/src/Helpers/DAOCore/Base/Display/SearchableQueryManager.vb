@@ -247,9 +247,9 @@ Namespace Helpers.DAOCore.Base.Display
           If grp.HasItems Then
             Dim kwd As Unique.Utilities.Search.Keyword
             If bAddedItems Then
-              kwd = Search.Keyword.AndOperator
+              kwd = Search.Keyword.AndKeyword
             Else
-              kwd = Search.Keyword.WhereClause
+              kwd = Search.Keyword.WhereKeyword
             End If
             sqlBuilder.AddSearchClauseFromSearchGroup(grp, kwd)
           End If

@@ -139,7 +139,7 @@ Namespace Helpers.DAOCore.Base.Display
       ''' <remarks></remarks>
       Public Function GetGroupBySearch() As Unique.Utilities.Search.Group Implements ISearchableSummary.GetGroupBySearch
         ' Conditions are joined with AND. With no group-by fields the group stays empty.
-        Dim grp As New Unique.Utilities.Search.Group(SearchOperator.AndOperator)
+        Dim grp As New Unique.Utilities.Search.Group(SearchOperator.[AND])
         For Each s As ISelectField In Me.UserGroupByList
           ' A group-by field with no model-state entry adds no condition, so the filter covers
           ' only the fields that have values.

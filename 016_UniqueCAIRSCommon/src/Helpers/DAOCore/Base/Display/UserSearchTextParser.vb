@@ -26,7 +26,7 @@ Namespace Helpers.DAOCore.Base.Display
             If dsDropDowns Is Nothing Then
                 dsDropDowns = New DataSet
             End If
-            Dim mainSearchGroup As New Unique.Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+            Dim mainSearchGroup As New Unique.Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
             ' Captions are rewritten before SearchColumnList is built, so both the parser and the
             ' caption match in BuildItem see the replaced text.
             If Not (captionReplacementList Is Nothing) Then
@@ -191,12 +191,12 @@ Namespace Helpers.DAOCore.Base.Display
                     dataValueSearchGroup.AddItemToSearch(New Search.Item(originalField.ColumnName, "=", Guid.NewGuid, DbType.Guid, ""))
                 ElseIf originalField.DataType Is GetType(String) Then
                     ' No value can equal both "A" and "B", so this AND group matches nothing.
-                    dataValueSearchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+                    dataValueSearchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
                     dataValueSearchGroup.AddItemToSearch(New Search.Item(originalField.ColumnName, "=", "A", DbType.String, ""))
                     dataValueSearchGroup.AddItemToSearch(New Search.Item(originalField.ColumnName, "=", "B", DbType.String, ""))
                 Else
                     'integer
-                    dataValueSearchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOperator)
+                    dataValueSearchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
                     dataValueSearchGroup.AddItemToSearch(New Search.Item(originalField.ColumnName, "=", 0, DbType.Int32, ""))
                     dataValueSearchGroup.AddItemToSearch(New Search.Item(originalField.ColumnName, "=", 1, DbType.Int32, ""))
                 End If

@@ -11,7 +11,7 @@ Public Class ChargeTypeHelper
     ''' False.
     ''' </summary>
     Public Function IsChargeTypeCovered(dtoChargeType As Byte, checkType As BilledAssignmentAccounts.ChargeType) As Boolean
-        If dtoChargeType = BilledAssignmentAccounts.ChargeType.All Then
+        If dtoChargeType = BilledAssignmentAccounts.ChargeType.All_Charges Then
             Return True
         ElseIf dtoChargeType = checkType Then
             Return True
