@@ -31,7 +31,7 @@ Partial Public Class AccountStatusManagement
         ' CreateForeignKeyConstraints.
         m_DbFields.Add(New DBField(TableName, Fields.BillingAccountGUID.ToString(), True, GetType(Guid), 0, DbFieldDefault.USERDEFINED, , , , "Reference to the billing account."))
 
-        Dim statusDropdown As New DBField.DropdownManagerClass(GetType(BillingAccount.Status))
+        Dim statusDropdown As New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status))
         ' Stored as a Byte, so every BillingAccount.Status value offered in the dropdown must fit
         ' in the range 0–255.
         m_DbFields.Add(New DBField(TableName, Fields.Status.ToString(), True, GetType(Byte), 0, DbFieldDefault.USERDEFINED, , , , "The account status that will be applied at the effective date.", False, statusDropdown))

@@ -6,5 +6,6 @@
 Namespace Schema
     Partial Class BilledAssignmentCallsBySiteOrganizationAndExtension
         Public Const TblName As String = "BilledAssignmentCallsBySiteOrganizationAndExtension"
+        Private m_fieldDef As CallSummaryBySiteOrganizationAndExtension
     End Class
 End Namespace

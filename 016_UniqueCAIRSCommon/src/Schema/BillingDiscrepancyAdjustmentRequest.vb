@@ -57,7 +57,7 @@ Partial Public Class BillingDiscrepancyAdjustmentRequest
         ' of Fields, and they must fit in a Byte. This field passes DbFieldDefault.Empty, while
         ' the other non-key fields pass no default.
         Fld = New DBField(TableName, Fields.Last_Status.ToString, True, GetType(Byte), , DbFieldDefault.Empty, , , , "The last status reported by CES.", , _
-                                New DBField.DropdownManagerClass(GetType(BillingDiscrepancyAdjustmentRequest.Status)))
+                                New DBField.DropdownManagerClass(GetType(DTO.Table.BillingDiscrepancyAdjustmentRequest.Status)))
         m_DbFields.Add(Fld)
         Return m_DbFields
     End Function

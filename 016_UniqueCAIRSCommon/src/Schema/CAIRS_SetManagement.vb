@@ -140,7 +140,7 @@ Partial Public Class SetTypeBySwitchType
       Dim v = New CAIRS.Common.View.SetNamesBySwitch()
       ' The relationship is built on the view so that a set is shown by its type name rather than
       ' by its GUID.
-      Dim pSchemaRelationship = New DBField.SchemaRelationship(v, SetTypeBySwitchType.Fields.GUID.ToString, New String() {v(CAIRS.Common.View.SetNamesBySwitch.Fields.Set_Type_Name)}) 'v8.4 Needs to map to the name of the set (returned by the view)
+      Dim pSchemaRelationship = New DBField.SchemaRelationship(v, SetTypeBySwitchType.Fields.GUID.ToString, New String() {v(CAIRS.Common.Schema.View.SetNamesBySwitch.Fields.Set_Type_Name)}) 'v8.4 Needs to map to the name of the set (returned by the view)
       Return pSchemaRelationship
    End Function
 

@@ -301,7 +301,7 @@ Namespace Schema
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             ' The view is needed only to supply the table-qualified SwitchGUID name for the filter
             ' below.
-            Dim tblConfiguredSetDevice As New Unique.CAIRS.Common.View.ConfiguredSetDevice
+            Dim tblConfiguredSetDevice As New Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice
 
 
             m_DbFields = New DBFieldCollection
@@ -477,8 +477,8 @@ Namespace Schema
 
             ' Both states are stored as Byte, so only values 0 to 255 fit. Their dropdown lists
             ' come from the SwitchSyncProject enums.
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(String)))
 
             Dim groupMember As New CallPickUpGroupMember

@@ -27,8 +27,8 @@ Namespace Schema
             m_DbFields = New DBFieldCollection From {
                 New DBField(TableName, SwitchSyncCommonFields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.NewGUID),
                 New DBField(TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.EmptyGUID),
-                New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.Integer, p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))),
-                New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.EmptyGuid, p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))),
+                New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.Integer, p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))),
+                New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.EmptyGuid, p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))),
                 New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(String), p_fieldDefaultValue:=DbFieldDefault.EmptyGuid)}
 
             ' For each view field, two columns are added: one under the view name and one with
@@ -298,7 +298,7 @@ Namespace Schema
 
             ' The configured device view is only used to get its qualified SwitchGUID column name
             ' for the filter.
-            Dim rVwDev As New Unique.CAIRS.Common.View.ConfiguredSetDevice
+            Dim rVwDev As New Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.NewGUID))
             m_DbFields.Add(New DBField(TableName, Fields.DirLineGUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.EmptyGUID))
             ' The choice of ACD group is filtered on the device view's SwitchGUID column,

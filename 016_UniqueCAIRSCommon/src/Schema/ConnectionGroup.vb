@@ -189,7 +189,7 @@ Partial Public Class ConnectionGroup
             Dim obj As New ConnectionGroup
             Return New DBField.SchemaRelationship(obj, Fields.GUID.ToString, New String() {Fields.Connection_Name.ToString})
         Else
-            Return Unique.CAIRS.Common.View.ConnectionGroupSiteView.GUIDRelationship()
+            Return Unique.CAIRS.Common.Schema.View.ConnectionGroupSiteView.GUIDRelationship()
         End If
     End Function
 

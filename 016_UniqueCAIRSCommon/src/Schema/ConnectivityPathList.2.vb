@@ -446,7 +446,9 @@ Partial Public Class View
       ''' The actual text representation of the minimum path (GUID) connected to the minimum terminal (guid)
       ''' </summary>
       Connection_Name
-
+      GUID
+      First_Connection_Name
+      First_Path_Number
     End Enum
 
     Public Sub New()

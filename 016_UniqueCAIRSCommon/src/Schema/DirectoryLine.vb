@@ -132,7 +132,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.Directory_Misc_10.ToString, False, GetType(String), 255))
             m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.Call_Appearance_Number.ToString, False, GetType(Byte), , DbFieldDefault.UseParentLookup, , , , ))
             ' This status is stored as a Byte, with its choices taken from the Status enum.
-            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.Active_Or_Suspended.ToString, False, GetType(Byte), , DbFieldDefault.UseParentLookup, , , , "", , New DBField.DropdownManagerClass(GetType(DirectoryLine.Status))))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.Active_Or_Suspended.ToString, False, GetType(Byte), , DbFieldDefault.UseParentLookup, , , , "", , New DBField.DropdownManagerClass(GetType(DTO.Table.DirectoryLine.Status))))
 
 
             Return m_DbFields

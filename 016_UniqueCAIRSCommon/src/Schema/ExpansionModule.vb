@@ -117,7 +117,7 @@ Namespace Schema
                 Dim enumType As Type
                 Dim swtField As String
 
-                enumType = GetType(SwitchType)
+                enumType = GetType(DTO.Table.Switch.SwitchType)
                 swtField = expMod.Fn(Fields.Switch_Type)
                 ' Turns the byte column into text from the SwitchType enum, keeping the column
                 ' name and passing "(Unknown)" as the fallback text.

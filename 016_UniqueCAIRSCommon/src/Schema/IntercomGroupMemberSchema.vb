@@ -33,7 +33,7 @@ Namespace Schema
         End Property
         Private Function GetFields() As Unique.Utilities.DBFieldCollection
             ' The view supplies only the table-qualified SwitchGUID name for the filter below.
-            Dim tblConfiguredSetDevice As New Unique.CAIRS.Common.View.ConfiguredSetDevice
+            Dim tblConfiguredSetDevice As New Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice
 
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))

@@ -107,7 +107,7 @@ Namespace Schema
     ''' </summary>
     Friend Shared Sub RelateToNoticeGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, Optional ByVal deleteAction As Rule = Rule.None, Optional ByVal updateAction As Rule = Rule.None)
       Dim Relation As New LatePaymentNoticeMain
-      ADOMod.CreateForeignKey(Datas:=p_dsNew, Table:=p_TableToRelate, ForeignTable:=Relation.TableName, Field:=p_FieldToRelate, ForeignField:=Relation.Fn(LatePaymentNoticeMain.Fields.GUID), DeleteAction:=deleteAction, UpdateAction:=updateAction)
+      ADOMod.CreateForeignKey(DsMain:=p_dsNew, MainTableName:=p_TableToRelate, RelatedTableName:=Relation.TableName, FieldToIndex:=p_FieldToRelate, RelatedField:=Relation.Fn(LatePaymentNoticeMain.Fields.GUID), DeleteRule:=deleteAction, UpdateRule:=updateAction)
     End Sub
     ''' <summary>
     ''' Builds the lookup for fields that reference this table: the stored value is GUID and the
@@ -115,7 +115,7 @@ Namespace Schema
     ''' </summary>
     Shared Function GUIDRelationship(Optional ByVal customCaption As String = Nothing) As DBField.SchemaRelationship
       Dim NoticeMain As New LatePaymentNoticeMain
-      Dim rel As New Unique.Utilities.DBField.SchemaRelationship(objTableDef:=NoticeMain, FieldNameLiteral:=LatePaymentNoticeMain.Fields.GUID.ToString, DisplayFields:=New String() {LatePaymentNoticeMain.Fields.Notice_Name.ToString})
+      Dim rel As New Unique.Utilities.DBField.SchemaRelationship(p_RelatedSchema:=NoticeMain, p_RelatedGUIDField:=LatePaymentNoticeMain.Fields.GUID.ToString, p_LookupFields:=New String() {LatePaymentNoticeMain.Fields.Notice_Name.ToString})
       ' The caption is set as passed, so it is Nothing when the argument is omitted;
       ' LatePaymentActions passes one only for CommanderNoticeGUID.
       rel.CustomTranslatedFieldName = customCaption

@@ -11,11 +11,11 @@ Partial Public Class View
     ''' not inactive. The apply is outer, so a charge with no such account keeps its row with a
     ''' NULL BillingAccountGUID.
     ''' </summary>
-    Friend Class MatchingCustomerAccount
+    Public Class MatchingCustomerAccount
 
         Public ReadOnly Sch As New QuerySchema
 
-        Friend Class QuerySchema
+        Public Class QuerySchema
             Public ReadOnly BillingAccount As New Unique.DTO.Table.BillingAccount.SchemaName
             Public ReadOnly CustomerCodeAccountAssoc As New Unique.DTO.Table.CustomerCodeAccountAssoc.SchemaName
             Public ReadOnly BillingCustomerCode As New Unique.DTO.Table.BillingCustomerCode.SchemaName
@@ -27,7 +27,7 @@ Partial Public Class View
         ''' <summary>
         ''' The columns of the apply as the outer query names them.
         ''' </summary>
-        Friend Class ApplyResult
+        Public Class ApplyResult
             Public ReadOnly Property ApplyName As String = "MATCHACCOUNT"
 
             Public Function FnBillingAccountGUID(Optional includeApplyName As Boolean = True) As String

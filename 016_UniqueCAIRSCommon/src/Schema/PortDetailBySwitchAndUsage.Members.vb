@@ -6,6 +6,10 @@
 Namespace Schema
     Partial Class View
         Partial Class PortDetailBySwitchAndUsage
+            ' Aliases of the summary columns that the port summary query computes (not view columns).
+            Private Const PortPrefixFieldName As String = "Port_Prefix"
+            Private Const TotalAvailableFieldName As String = "Total_Available"
+            Private Const TotalAvailablePercentFieldName As String = "Total_Available_Percent"
             Public Const ViewNameShared As String = "PortDetailBySwitchAndUsage"
         End Class
     End Class

@@ -339,7 +339,7 @@ Partial Public Class SetMain
     ''' </summary>
     Public ReadOnly Property FnExternalPrimaryRecordField() As String Implements IClsPrimaryRecordInExternalTable.FnExternalPrimaryRecordField
         Get
-            Return New PrimaryNumberOnSet().Fn(PrimaryNumberOnSet.Fields.Directory_Number)
+            Return New View.PrimaryNumberOnSet().Fn(View.PrimaryNumberOnSet.Fields.Directory_Number)
         End Get
     End Property
 
@@ -349,15 +349,15 @@ Partial Public Class SetMain
     ''' </summary>
     Public ReadOnly Property PrimaryRecordFieldLookupQuery As QueryConstructor Implements IClsPrimaryRecordInExternalTable.PrimaryRecordFieldLookupQuery
         Get
-            Dim externalQueryTable = New PrimaryNumberOnSet
+            Dim externalQueryTable = New View.PrimaryNumberOnSet
             Dim schSet = Me
 
             Dim fieldWrappers = New List(Of QueryConstructor.FieldWrapper)
             fieldWrappers.Add(New QueryConstructor.FieldWrapper(schSet.Fn(SetMain.Fields.GUID), schSet.TableName, Nothing, Nothing))
-            fieldWrappers.Add(New QueryConstructor.FieldWrapper(externalQueryTable.Fn(PrimaryNumberOnSet.Fields.Directory_Number), Nothing, Nothing, Nothing))
+            fieldWrappers.Add(New QueryConstructor.FieldWrapper(externalQueryTable.Fn(View.PrimaryNumberOnSet.Fields.Directory_Number), Nothing, Nothing, Nothing))
 
             Dim joins = New List(Of QueryConstructor.JoinWrapper)
-            joins.Add(New QueryConstructor.JoinWrapper(QueryConstructor.JoinWrapper.JoinTypeEnum.LEFT_OUTER_JOIN, New QueryConstructor.TableWrapper(externalQueryTable.ViewName, Nothing), New QueryConstructor.FieldWrapper(schSet.Fn(SetMain.Fields.GUID), schSet.TableName, Nothing, Nothing), New QueryConstructor.FieldWrapper(externalQueryTable.Fn(PrimaryNumberOnSet.Fields.GUID), externalQueryTable.ViewName, Nothing, Nothing), "="))
+            joins.Add(New QueryConstructor.JoinWrapper(QueryConstructor.JoinWrapper.JoinTypeEnum.LEFT_OUTER_JOIN, New QueryConstructor.TableWrapper(externalQueryTable.ViewName, Nothing), New QueryConstructor.FieldWrapper(schSet.Fn(SetMain.Fields.GUID), schSet.TableName, Nothing, Nothing), New QueryConstructor.FieldWrapper(externalQueryTable.Fn(View.PrimaryNumberOnSet.Fields.GUID), externalQueryTable.ViewName, Nothing, Nothing), "="))
 
 
             Dim constructor = New QueryConstructor(fieldWrappers, New QueryConstructor.TableWrapper(schSet.TableName, Nothing), joins, Nothing, Nothing, Nothing, Nothing, Nothing)

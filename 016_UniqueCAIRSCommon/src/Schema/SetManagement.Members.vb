@@ -14,6 +14,8 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class SetManagementList
+            ' Alias of the derived billing table the view joins; the SQL text names it literally.
+            Private Const TempView As String = "TempView"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

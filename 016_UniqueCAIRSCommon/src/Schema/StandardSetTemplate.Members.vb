@@ -19,6 +19,7 @@ End Namespace
 
 Namespace Schema
     Partial Class StandardSetTemplateButtonFeature
+        Public Const TblName As String = "StandardSetTemplateButtonFeature"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

@@ -197,7 +197,7 @@ Namespace Schema
 
         Public Shared Function DropdownManagerForWorkOrderRuntimeType() As Utilities.DBField.DropdownManagerClass
             ' Shared so a dropdown can be built without creating a table instance.
-            Return New Utilities.DBField.DropdownManagerClass(GetType(SwitchScriptTableAssoc.WorkOrderRuntime))
+            Return New Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.SwitchScriptTableAssoc.WorkOrderRuntime))
         End Function
         Public Enum Fields
             GUID

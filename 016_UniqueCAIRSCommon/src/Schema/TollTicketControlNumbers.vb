@@ -40,7 +40,7 @@ Partial Public Class TollTicketControlNumbers
         dbf = m_DbFields.add(TableName, Fields.Status.ToString, , GetType(Byte),,,, DBField.SqlAggregateType.Min)
         ' The dropdown choices are built from the Status enum, so adding a member changes what
         ' users can pick.
-        dbf.DropdownManager = New DBField.DropdownManagerClass(GetType(Status))
+        dbf.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.TollTicketControlNumbers.Status))
         ' The TCO relationship is field metadata only; CreateForeignKeyConstraints adds no key for
         ' it.
         m_DbFields.add(TableName, Fields.TCOGuid.ToString, False, GetType(Guid), , , TCOMain.GUIDRelationship("TCO"))

@@ -121,14 +121,14 @@ Namespace Schema
         ''' new manager.
         ''' </summary>
         Public Shared Function DropdownManagerForTicketType() As Unique.Utilities.DBField.DropdownManagerClass
-            Return New Unique.Utilities.DBField.DropdownManagerClass(GetType(Type))
+            Return New Unique.Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.TollTicketMain.Type))
         End Function
 
         ''' <summary>
         ''' Same as above for ticket status, built from the Status enum.
         ''' </summary>
         Public Shared Function DropdownManagerForTicketStatus() As Unique.Utilities.DBField.DropdownManagerClass
-            Return New Unique.Utilities.DBField.DropdownManagerClass(GetType(Status))
+            Return New Unique.Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.TollTicketMain.Status))
 
         End Function
         ''' <summary>

@@ -69,6 +69,18 @@ namespace Unique.Utilities
             }
         }
 
+        /// <summary>
+        /// Runs one DAO command on the caller's connection (and so inside its transaction); returns
+        /// the rows affected.
+        /// </summary>
+        public static int RunSingleDAOQuery(Unique.CoreBase.Root.DAOCore.IConnectionManager cnx, Unique.CoreBase.Root.DAOCore.ICommandBuilder query)
+        {
+            using (var cmd = query.BuildDbCommand(true))
+            {
+                return cnx.ExecutionManager.ExecuteNonQuery(cmd);
+            }
+        }
+
         /// <summary>The first row's value, or default(T) when there is none.</summary>
         public static T GenericFetchFirst<T>(Sql sql, bool useExtendedTimeout)
         {

@@ -16,6 +16,14 @@ Namespace Root.DAOCore
             m_sqlBuilder = sqlBuilder
         End Sub
 
+        ''' <summary>
+        ''' Writes the joins into a command builder's SQL text instead of a StringBuilder.
+        ''' </summary>
+        Private m_commandBuilder As ICommandBuilder
+        Public Sub New(ByVal commandBuilder As ICommandBuilder)
+            m_commandBuilder = commandBuilder
+        End Sub
+
         Public Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False)
             AddJoin(" INNER JOIN ", firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, useNoLock)
         End Sub
@@ -33,6 +41,7 @@ Namespace Root.DAOCore
         End Sub
 
         Private Sub AddJoin(ByVal joinKeyword As String, ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, ByVal includeFirstTable As Boolean, ByVal secondTableNewName As String, ByVal useNoLock As Boolean)
+            If m_commandBuilder IsNot Nothing Then m_sqlBuilder = New StringBuilder
             If includeFirstTable Then
                 m_sqlBuilder.Append(firstTable)
                 If useNoLock Then m_sqlBuilder.Append(" WITH (NOLOCK)")
@@ -54,6 +63,7 @@ Namespace Root.DAOCore
             m_sqlBuilder.Append(QualifyField(firstTable, firstField))
             m_sqlBuilder.Append(" = ")
             m_sqlBuilder.Append(QualifyField(secondName, secondField))
+            If m_commandBuilder IsNot Nothing Then m_commandBuilder.AppendRaw(m_sqlBuilder.ToString)
         End Sub
 
         Private Shared Function QualifyField(ByVal tableName As String, ByVal fieldName As String) As String

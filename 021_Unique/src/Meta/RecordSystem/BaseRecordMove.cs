@@ -16,7 +16,7 @@ namespace Unique.Meta.RecordSystem
     using Unique.Meta.BaseRule;
     using Unique.Meta.Cache;
     using Unique.Utilities;
-    using Unique.Meta.DataChange;
+    using DeleteStatus = Unique.DTO.Table.DeleteRef.DeleteStatus;
 
     #endregion
 

@@ -1,0 +1,10 @@
+' Gap file: CAIRSActionClassProperties, the action classes whose names the global search views
+' (GlobalSearchBuilding, GlobalSearchOrganization, GlobalSearchSite), LandRadioSimpleList and
+' CiscoGatewayEndpointAndDomain add to their metadata's ActionClass list.
+Namespace Schema
+    Public Enum CAIRSActionClassProperties
+        CiscoPhone
+        GlobalSearch
+        LandRadio
+    End Enum
+End Namespace

@@ -1,0 +1,5 @@
+// Namespaces that using directives of Meta/RecordSystem files name and that nothing in the solution
+// declares; the files use no type of them, so an empty declaration lets each directive stand.
+// Meta/RecordSystem/BaseRecordMove.cs:
+namespace Unique.Cairs.LogDataChange.Model { }
+namespace Unique.Framework.Logging.AutoExceptionReport { }
