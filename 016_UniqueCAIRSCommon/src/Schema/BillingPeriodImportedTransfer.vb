@@ -110,7 +110,7 @@ Partial Public Class BillingPeriodImportedTransfer
         Dim indexArgs As New ADOMod.BuildIndexArgs()
 
         indexArgs.Table = dsNew.Tables(TableName)
-        indexArgs.ClusterOption = ADOMod.ClusterType.CLUSTERINDEX
+        indexArgs.ClusterOption = ADOMod.ClusterType.Clustered
         ' Clustered on OriginalChargeGUID plus Item_Number_or_Name and left non-unique. Rebilled
         ' records share the original GUID, per that field's description, so duplicates are
         ' expected.

@@ -137,7 +137,7 @@ Partial Public Class SetTypeBySwitchType
       ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, New SetTypeBySwitchType().TableName, p_SetTypeBySwitchTypeGUIDFieldToRelate, New SetTypeBySwitchType().Fn(Fields.GUID), deleteRule, "", updateRule)
    End Sub
    Friend Shared Function SetGUIDRelationship() As DBField.SchemaRelationship
-      Dim v = New CAIRS.Common.View.SetNamesBySwitch()
+      Dim v = New CAIRS.Common.Schema.View.SetNamesBySwitch()
       ' The relationship is built on the view so that a set is shown by its type name rather than
       ' by its GUID.
       Dim pSchemaRelationship = New DBField.SchemaRelationship(v, SetTypeBySwitchType.Fields.GUID.ToString, New String() {v(CAIRS.Common.Schema.View.SetNamesBySwitch.Fields.Set_Type_Name)}) 'v8.4 Needs to map to the name of the set (returned by the view)

@@ -145,7 +145,7 @@ Partial Public Class EquipmentServiceItem
   End Property
 
   Public Shared Function DropdownManagerForItemStatusType() As DropdownManagerClass
-    Return New DropdownManagerClass(GetType(ItemStatus))
+    Return New DropdownManagerClass(GetType(DTO.Table.EquipmentServiceItem.ItemStatus))
   End Function
 
   Public ReadOnly Property FnDropdownSerialNumberGuid() As String

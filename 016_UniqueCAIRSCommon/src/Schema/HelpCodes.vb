@@ -497,7 +497,7 @@ Namespace Schema
         ''' stored values must stay within 0 to 255.
         ''' </summary>
         Friend Shared Function GetImportStatusDropdown() As Unique.Utilities.DBField.DropdownManagerClass
-            Return New Utilities.DBField.DropdownManagerClass(GetType(ImportStatus))
+            Return New Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.CrossImportRawDetail.ImportStatus))
         End Function
         Public Enum Fields
             GUID

@@ -115,7 +115,7 @@ Namespace Schema
     ''' </summary>
     Shared Function GUIDRelationship(Optional ByVal customCaption As String = Nothing) As DBField.SchemaRelationship
       Dim NoticeMain As New LatePaymentNoticeMain
-      Dim rel As New Unique.Utilities.DBField.SchemaRelationship(p_RelatedSchema:=NoticeMain, p_RelatedGUIDField:=LatePaymentNoticeMain.Fields.GUID.ToString, p_LookupFields:=New String() {LatePaymentNoticeMain.Fields.Notice_Name.ToString})
+      Dim rel As New Unique.Utilities.DBField.SchemaRelationship(NoticeMain, LatePaymentNoticeMain.Fields.GUID.ToString, New String() {LatePaymentNoticeMain.Fields.Notice_Name.ToString})
       ' The caption is set as passed, so it is Nothing when the argument is omitted;
       ' LatePaymentActions passes one only for CommanderNoticeGUID.
       rel.CustomTranslatedFieldName = customCaption

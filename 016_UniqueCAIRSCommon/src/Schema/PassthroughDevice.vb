@@ -69,7 +69,7 @@ Namespace Schema
         End Function
 
         Public Shared Function DropdownManagerForPTDeviceType() As DropdownManagerClass
-            Return New DropdownManagerClass(GetType(PTDeviceType))
+            Return New DropdownManagerClass(GetType(DTO.Table.PassthroughDevice.PTDeviceType))
         End Function
 
 

@@ -123,7 +123,7 @@ Partial Public Class SwitchSettingDefinition
     ''' A new manager is created on every call, built from the SettingType enumeration.
     ''' </summary>
     Public Shared Function DropdownManagerForSettingType() As DBField.DropdownManagerClass
-        Return New DBField.DropdownManagerClass(GetType(SettingType))
+        Return New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSettingDefinition.SettingType))
     End Function
 
     ''' <summary>

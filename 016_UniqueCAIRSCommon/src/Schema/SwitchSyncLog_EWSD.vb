@@ -51,7 +51,7 @@ Namespace Schema
             ' SyncStatus is stored as an Integer, while its dropdown lists the values of
             ' SwitchSyncStatus.
             Dim g = New DBField(Me.TableName, Fields.SyncStatus.ToString, required:=False, p_dataType:=GetType(Integer), p_fieldDescription:="This is the status of the Request GUID based off the enum Unique.DTO.Table.SwitchRequest.ProcessStatus")
-            g.DropdownManager = New DBField.DropdownManagerClass(GetType(SwitchSyncLog_EWSD.SwitchSyncStatus))
+            g.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncLogEWSD.SwitchSyncStatus))
             m_DBFields.Add(g)
             m_DBFields.Add(New DBField(Me.TableName, Fields.SyncDetails.ToString, required:=False, p_dataType:=GetType(String), p_fieldDescription:="If the request fails this field will populate with an error msg on the failure"))
             ' Date_Time is required but has a server date/time default, so an insert may leave it

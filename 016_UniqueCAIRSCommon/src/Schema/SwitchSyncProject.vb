@@ -63,12 +63,12 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Comparison_Type.ToString, True, GetType(Byte), , _
                 DbFieldDefault.Empty, , , , _
                                        "Indicates whether or not to delete numbers that are in cairs.net, but not in the switch", _
-                                       p_dropdownClass:=New DBField.DropdownManagerClass(GetType(ComparisonType))))
+                                       p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.ComparisonType))))
             ' Stored as a Byte, so EndOfLineCharacters values must also fit in 0 to 255.
             m_DbFields.Add(New DBField(TableName, Fields.End_Of_Line_Characters.ToString, True, GetType(Byte), , _
                 DbFieldDefault.Empty, , , , _
                                        "Indicates whether or not to delete numbers that are in cairs.net, but not in the switch", _
-                                       p_dropdownClass:=New DBField.DropdownManagerClass(GetType(EndOfLineCharacters))))
+                                       p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.EndOfLineCharacters))))
             m_DbFields.Add(New DBField(TableName, Fields.Use_Advanced_Sync_Options.ToString, True, GetType(Boolean), , _
                 DbFieldDefault.Empty, , , , _
               "Turns on advanced sync options.  The sync options are chosen when a sync is run."))
@@ -123,7 +123,7 @@ Namespace Schema
                 ' All three conditions are ANDed. Only public scripts of this switch type are
                 ' offered whose category contains "Report" anywhere, so "Daily Report Export"
                 ' matches.
-                Dim srchGrp As New Search.Group(Search.SearchOperator.AND_OPERATOR)
+                Dim srchGrp As New Search.Group(Search.SearchOperator.[AND])
                 srchGrp.AddItemToSearch(New Item(SwitchScriptMain.Fields.SwitchType.ToString, "=", swType, DbType.Int32))
                 srchGrp.AddItemToSearch(New Item(SwitchScriptMain.Fields.Script_Category.ToString, " LIKE ", "%Report%", DbType.String))
                 srchGrp.AddItemToSearch(New Item(SwitchScriptMain.Fields.IsPublic.ToString, "=", True, DbType.Boolean))
@@ -188,7 +188,7 @@ Namespace Schema
             End Get
         End Property
         Public Shared Function DropdownManagerForSyncAction() As DBField.DropdownManagerClass
-            Dim ddm As New DBField.DropdownManagerClass(GetType(SwitchSyncAction))
+            Dim ddm As New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncAction))
             ' Setting an empty exclusion list offers every SwitchSyncAction value.
             ddm.LstEnumExcludedValues = New List(Of Object)
             Return ddm

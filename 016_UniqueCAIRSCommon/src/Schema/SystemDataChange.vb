@@ -118,7 +118,7 @@ Namespace Schema
       ' built before the GUID constraint.
       With indexArgs
         .SetFieldsToIndex(Fn(SystemDataChange.Fields.ActivityDateTime))
-        .ClusterOption = ADOMod.ClusterType.AutoDerived
+        .ClusterOption = ADOMod.ClusterType.Clustered
         .FileGroup = "UserLogs"
       End With
       ADOMod.CreateIndexNonUnique(indexArgs)
@@ -130,7 +130,7 @@ Namespace Schema
         .SetFieldsToIndex(Fn(Fields.GUID))
         ' The GUID key is kept non-clustered, because a table can hold only one clustered index
         ' and ActivityDateTime already takes it.
-        .ClusteringOption = ADOMod.ClusterType.DoNotCluster
+        .ClusteringOption = ADOMod.ClusterType.NonClustered
       End With
       ADOMod.CreateUNIQUEConstraint(constraintArgs)
 

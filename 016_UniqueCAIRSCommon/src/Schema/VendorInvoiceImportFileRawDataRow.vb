@@ -41,7 +41,7 @@ Namespace Schema
          m_DbFields.Add(New DBField(TableName, Fields.Row_Data.ToString, False, GetType(String), 0, DbFieldDefault.DBFIELD_REQUIRED, , , , "The raw data of a imported row."))
          ' Stored as a Byte, so every ProcessStatus value must fit in 0 to 255; new rows take the
          ' default status.
-         m_DbFields.Add(New DBField(TableName, Fields.Process_Status.ToString, True, GetType(System.Byte), 0, DbFieldDefault.DBFIELD_DEFAULT_VALUE, , , , "The status of this row in the import process.", , New DBField.EnumDropdownManagerClass(Of ProcessStatus)))
+         m_DbFields.Add(New DBField(TableName, Fields.Process_Status.ToString, True, GetType(System.Byte), 0, DbFieldDefault.DBFIELD_DEFAULT_VALUE, , , , "The status of this row in the import process.", , New DBField.EnumDropdownManagerClass(Of DTO.Table.VendorInvoiceImportFileRawDataRow.ProcessStatus)))
          m_DbFields.Add(New DBField(TableName, Fields.Failure_Information_Message.ToString, False, GetType(String), 0, DbFieldDefault.DBFIELD_REQUIRED, , , , "Information related to a failed row import."))
 
          Return m_DbFields

@@ -25,9 +25,9 @@ Partial Public Class View
         Private Function GetFields() As DBFieldCollection
             Dim q As New QuerySchema
             Dim retFields = New DBFieldCollection()
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.GUID),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.GUID),
                           Fields.GUID.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Creation_Date),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Creation_Date),
                          Fields.Creation_Date.ToString)
             ' Billing_Run_Type is built from the BillingRunType enum and declared as String. The
             ' view therefore shows text rather than the stored number, and adding or renaming enum
@@ -35,55 +35,55 @@ Partial Public Class View
             retFields.Add(New DBField(String.Empty,
                                      ADOMod.CreateViewFieldFromEnum(String.Empty, q.BillingRun.Fn(BillingPeriodRun.Fields.Billing_Run_Type),
                                                                         GetType(DTO.Table.BillingPeriodRun.BillingRunType)), Fields.Billing_Run_Type.ToString, GetType(String)))
-            retFields.Add(q.BillingPeriod(DTO.Table.BillingPeriod.Fields.Billing_Start_Date),
+            retFields.Add(q.BillingPeriod(Schema.BillingPeriod.Fields.Billing_Start_Date),
                            Fields.Billing_Start_Date.ToString)
-            retFields.Add(q.BillingPeriod(DTO.Table.BillingPeriod.Fields.Billing_End_Date),
+            retFields.Add(q.BillingPeriod(Schema.BillingPeriod.Fields.Billing_End_Date),
                           Fields.Billing_End_Date.ToString)
-            retFields.Add(q.FiscalYear(DTO.Table.BillingFiscalYear.Fields.Fiscal_Year_Name),
+            retFields.Add(q.FiscalYear(Schema.BillingFiscalYear.Fields.Fiscal_Year_Name),
                           Fields.Fiscal_Year_Name.ToString)
-            retFields.Add(q.Invoice(DTO.Table.BillingPeriodInvoice.Fields.Invoice_Number),
+            retFields.Add(q.Invoice(Schema.BillingPeriodInvoice.Fields.Invoice_Number),
                           Fields.Invoice_Number.ToString)
-            retFields.Add(q.Invoice(DTO.Table.BillingPeriodInvoice.Fields.Vendor_Name),
+            retFields.Add(q.Invoice(Schema.BillingPeriodInvoice.Fields.Vendor_Name),
                           Fields.Vendor_Name.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Completion_Date),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Completion_Date),
                           Fields.Completion_Date.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Commit_Date),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Commit_Date),
                           Fields.Commit_Date.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Release_Date),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Release_Date),
                           Fields.Release_Date.ToString)
             ' The run's Finalize_Date column is published under the view column Available_Date.
             ' Screens that read Available_Date get the finalize date.
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Finalize_Date),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Finalize_Date),
                          Fields.Available_Date.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Effective_Date_For_Exchange_Rate),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Effective_Date_For_Exchange_Rate),
                           Fields.Effective_Date_For_Exchange_Rate.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Exchange_Rate_Applied_Date),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Exchange_Rate_Applied_Date),
                           Fields.Exchange_Rate_Applied_Date.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Bill_To_Default_Account),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Bill_To_Default_Account),
                            Fields.Bill_To_Default_Account.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.BillingRunHasErrors),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.BillingRunHasErrors),
                           Fields.BillingRunHasErrors.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_1),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_1),
                           Fields.Billing_Run_Misc_1.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_2),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_2),
                          Fields.Billing_Run_Misc_2.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_3),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_3),
                          Fields.Billing_Run_Misc_3.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_4),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_4),
                          Fields.Billing_Run_Misc_4.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_5),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_5),
                          Fields.Billing_Run_Misc_5.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_6),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_6),
                          Fields.Billing_Run_Misc_6.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_7),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_7),
                          Fields.Billing_Run_Misc_7.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_8),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_8),
                          Fields.Billing_Run_Misc_8.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_9),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_9),
                         Fields.Billing_Run_Misc_9.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Billing_Run_Misc_10),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Billing_Run_Misc_10),
                         Fields.Billing_Run_Misc_10.ToString)
-            retFields.Add(q.BillingRun(DTO.Table.BillingPeriodRun.Fields.Global_Report_Process_Date),
+            retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Global_Report_Process_Date),
                        Fields.Global_Report_Process_Date.ToString)
             Return retFields
 
@@ -105,14 +105,14 @@ Partial Public Class View
 
                 'Billing Run
                 d.AddInnerJoin(q.BillingRun.TableName, q.BillingRun.Fn(BillingPeriodRun.Fields.BillingPeriodGUID),
-                                q.BillingPeriod.TableName, q.BillingPeriod.Fn(DTO.Table.BillingPeriod.Fields.GUID), True)
+                                q.BillingPeriod.TableName, q.BillingPeriod.Fn(Schema.BillingPeriod.Fields.GUID), True)
                 ' FiscalYear
-                d.AddLeftOuterJoin(q.BillingPeriod.TableName, q.BillingPeriod.Fn(DTO.Table.BillingPeriod.Fields.FiscalYearGUID),
-                                    q.FiscalYear.TableName, q.FiscalYear.Fn(DTO.Table.BillingFiscalYear.Fields.GUID))
+                d.AddLeftOuterJoin(q.BillingPeriod.TableName, q.BillingPeriod.Fn(Schema.BillingPeriod.Fields.FiscalYearGUID),
+                                    q.FiscalYear.TableName, q.FiscalYear.Fn(Schema.BillingFiscalYear.Fields.GUID))
 
                 'Invoice
                 d.AddLeftOuterJoin(q.BillingRun.TableName, q.BillingRun.Fn(BillingPeriodRun.Fields.VendorInvoiceGUID),
-                                  q.Invoice.TableName, q.Invoice.Fn(DTO.Table.BillingPeriodInvoice.Fields.GUID))
+                                  q.Invoice.TableName, q.Invoice.Fn(Schema.BillingPeriodInvoice.Fields.GUID))
 
                 Return sbStatement.ToString
 
@@ -431,27 +431,27 @@ Partial Public Class View
             Dim q As New QuerySchema
             Dim retFields = New DBFieldCollection()
 
-            retFields.Add(q.Charge(DTO.Table.BillingPeriodImportedCalls.Fields.BillingAccountGUID),
+            retFields.Add(q.Charge(Schema.BillingPeriodImportedCalls.Fields.BillingAccountGUID),
                           Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.None)
 
 
             ' The call's Extension is published as Item_Number_or_Name.
-            retFields.Add(q.Charge(DTO.Table.BillingPeriodImportedCalls.Fields.Extension),
+            retFields.Add(q.Charge(Schema.BillingPeriodImportedCalls.Fields.Extension),
                Fields.Item_Number_or_Name.ToString, DBField.SqlAggregateType.None)
 
-            retFields.Add(q.Fiscal(DTO.Table.BillingFiscalYear.Fields.Fiscal_Year_Name),
+            retFields.Add(q.Fiscal(Schema.BillingFiscalYear.Fields.Fiscal_Year_Name),
                                   Fields.Fiscal_Year_Name.ToString, DBField.SqlAggregateType.None)
-            retFields.Add(q.Period(DTO.Table.BillingPeriod.Fields.Billing_Start_Date),
+            retFields.Add(q.Period(Schema.BillingPeriod.Fields.Billing_Start_Date),
                                  Fields.Billing_Start_Date.ToString, DBField.SqlAggregateType.None)
-            retFields.Add(q.Period(DTO.Table.BillingPeriod.Fields.Billing_End_Date),
+            retFields.Add(q.Period(Schema.BillingPeriod.Fields.Billing_End_Date),
                           Fields.Billing_End_Date.ToString, DBField.SqlAggregateType.None)
             retFields.Add(New DBField(
                         q.Charge.TableName,
-                       q.Charge.Fn(DTO.Table.BillingPeriodImportedCalls.Fields.GUID),
+                       q.Charge.Fn(Schema.BillingPeriodImportedCalls.Fields.GUID),
                          Fields.Total_Calls.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.Count))
             ' Cost is summed per group. For example, two calls costing 1.50 and 2.25 on the same
             ' account, extension and period give Total_Calls 2 and Total_Cost 3.75.
-            retFields.Add(q.Charge(DTO.Table.BillingPeriodImportedCalls.Fields.Cost),
+            retFields.Add(q.Charge(Schema.BillingPeriodImportedCalls.Fields.Cost),
                          Fields.Total_Cost.ToString, DBField.SqlAggregateType.Sum)
 
 
@@ -467,22 +467,22 @@ Partial Public Class View
                 Dim d = New Unique.CoreBase.Root.DAOCore.DAOSqlJoin(sbStatement)
 
                 'Inner join
-                d.AddInnerJoin(q.Charge.TableName, q.Charge.Fn(DTO.Table.BillingPeriodImportedCalls.Fields.BillingRunGUID),
+                d.AddInnerJoin(q.Charge.TableName, q.Charge.Fn(Schema.BillingPeriodImportedCalls.Fields.BillingRunGUID),
                                q.Run.TableName, q.Run.Fn(BillingPeriodRun.Fields.GUID), True)
 
                 d.AddInnerJoin(q.Run.TableName, q.Run.Fn(BillingPeriodRun.Fields.BillingPeriodGUID),
-                               q.Period.TableName, q.Period.Fn(DTO.Table.BillingPeriod.Fields.GUID))
+                               q.Period.TableName, q.Period.Fn(Schema.BillingPeriod.Fields.GUID))
 
 
-                d.AddInnerJoin(q.Period.TableName, q.Period.Fn(DTO.Table.BillingPeriod.Fields.FiscalYearGUID),
-                               q.Fiscal.TableName, q.Fiscal.Fn(DTO.Table.BillingFiscalYear.Fields.GUID))
+                d.AddInnerJoin(q.Period.TableName, q.Period.Fn(Schema.BillingPeriod.Fields.FiscalYearGUID),
+                               q.Fiscal.TableName, q.Fiscal.Fn(Schema.BillingFiscalYear.Fields.GUID))
 
 
                 sbStatement.Append(WHERE)
                 ' A billed reject is one whose account is the fiscal year's default account.
                 ' Charges billed to any other account are left out.
-                sbStatement.Append(ADOMod.SQLCompareFieldExpr(q.Charge.Fn(DTO.Table.BillingPeriodImportedCalls.Fields.BillingAccountGUID),
-                                                            q.Fiscal.Fn(DTO.Table.BillingFiscalYear.Fields.DefaultAccountGUID)))
+                sbStatement.Append(ADOMod.SQLCompareFieldExpr(q.Charge.Fn(Schema.BillingPeriodImportedCalls.Fields.BillingAccountGUID),
+                                                            q.Fiscal.Fn(Schema.BillingFiscalYear.Fields.DefaultAccountGUID)))
 
                 ' The count and the sum are the aggregated fields. Rows are grouped by account,
                 ' extension, fiscal year name and the period's start and end dates.
@@ -571,25 +571,25 @@ Partial Public Class View
         Private Function GetFields() As DBFieldCollection
             Dim q As New QuerySchema
             Dim retFields = New DBFieldCollection()
-            retFields.Add(q.Charge(DTO.Table.BillingPeriodImportedCharges.Fields.BillingAccountGUID),
+            retFields.Add(q.Charge(Schema.BillingPeriodImportedCharges.Fields.BillingAccountGUID),
                           Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.None)
             ' The charge's Item_Number_or_Name is published as Directory_Number, the reverse of
             ' the naming in the billed call view.
-            retFields.Add(q.Charge(DTO.Table.BillingPeriodImportedCharges.Fields.Item_Number_or_Name),
+            retFields.Add(q.Charge(Schema.BillingPeriodImportedCharges.Fields.Item_Number_or_Name),
              Fields.Directory_Number.ToString, DBField.SqlAggregateType.None)
 
-            retFields.Add(q.Fiscal(DTO.Table.BillingFiscalYear.Fields.Fiscal_Year_Name),
+            retFields.Add(q.Fiscal(Schema.BillingFiscalYear.Fields.Fiscal_Year_Name),
                                   Fields.Fiscal_Year_Name.ToString, DBField.SqlAggregateType.None)
-            retFields.Add(q.Period(DTO.Table.BillingPeriod.Fields.Billing_Start_Date),
+            retFields.Add(q.Period(Schema.BillingPeriod.Fields.Billing_Start_Date),
                                  Fields.Billing_Start_Date.ToString, DBField.SqlAggregateType.None)
-            retFields.Add(q.Period(DTO.Table.BillingPeriod.Fields.Billing_End_Date),
+            retFields.Add(q.Period(Schema.BillingPeriod.Fields.Billing_End_Date),
                           Fields.Billing_End_Date.ToString, DBField.SqlAggregateType.None)
             retFields.Add(New DBField(
                        q.Charge.TableName,
-                       q.Charge.Fn(DTO.Table.BillingPeriodImportedCharges.Fields.GUID),
+                       q.Charge.Fn(Schema.BillingPeriodImportedCharges.Fields.GUID),
                          Fields.Total_Call_Charges.ToString, GetType(Integer), Nothing, DBField.SqlAggregateType.Count))
             ' Cost is summed per group alongside the count of charges in Total_Call_Charges.
-            retFields.Add(q.Charge(DTO.Table.BillingPeriodImportedCharges.Fields.Cost),
+            retFields.Add(q.Charge(Schema.BillingPeriodImportedCharges.Fields.Cost),
                          Fields.Total_Cost.ToString, DBField.SqlAggregateType.Sum)
 
 
@@ -610,11 +610,11 @@ Partial Public Class View
                                q.Run.TableName, q.Run.Fn(BillingPeriodRun.Fields.GUID), True)
 
                 d.AddInnerJoin(q.Run.TableName, q.Run.Fn(BillingPeriodRun.Fields.BillingPeriodGUID),
-                               q.Period.TableName, q.Period.Fn(DTO.Table.BillingPeriod.Fields.GUID))
+                               q.Period.TableName, q.Period.Fn(Schema.BillingPeriod.Fields.GUID))
 
 
-                d.AddInnerJoin(q.Period.TableName, q.Period.Fn(DTO.Table.BillingPeriod.Fields.FiscalYearGUID),
-                               q.Fiscal.TableName, q.Fiscal.Fn(DTO.Table.BillingFiscalYear.Fields.GUID))
+                d.AddInnerJoin(q.Period.TableName, q.Period.Fn(Schema.BillingPeriod.Fields.FiscalYearGUID),
+                               q.Fiscal.TableName, q.Fiscal.Fn(Schema.BillingFiscalYear.Fields.GUID))
 
                 sbStatement.Append(WHERE)
                 ' A billed reject is one whose account is the fiscal year's default account.

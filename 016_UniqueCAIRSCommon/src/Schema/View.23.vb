@@ -17,6 +17,7 @@ Namespace Schema
 				Activity_Date
 				Log_Message
 				BillingRunGUID
+				BillingPeriodGUID
 			End Enum
 			Public ReadOnly Property ViewFields As DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
 				Get

@@ -77,7 +77,7 @@ Namespace Schema
 
                     ' File_Name comes from the billing import file table. It depends on the import
                     ' file join in CreateSelectFromBilled.
-                    lObjFields.Add(.BPIImportFile.Item(BillingPeriodInvoiceImportFile.Fields.File_Name), Fields.File_Name.ToString)
+                    lObjFields.Add(.BPIImportFile.DBFieldItem(BillingPeriodInvoiceImportFile.Fields.File_Name), Fields.File_Name.ToString)
 
                     ' These three columns come from the run and billing period tables. They depend
                     ' on those two joins in CreateSelectFromBilled.

@@ -54,7 +54,7 @@ Namespace Schema
                     ' Without it the select list would end in a dangling comma, and anything
                     ' placed between the loop and this line must supply its own separator.
                     sql.Append(eqim.TableName & ".*")
-                    sql.Append(Me.FROM)
+                    sql.Append(FROM)
                     ' Inner joins: an assigned item is listed only if its item, main record and
                     ' type rows all exist.
                     sql.Append(Utilities.ADOMod.SQLInnerJoin(eqt.TableName, eqt.Fn(EquipmentServiceType.Fields.GUID, False), eqm.TableName, eqm.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), True, Nothing, False))

@@ -248,7 +248,7 @@ Namespace Schema
                     Dim sqlCriteria As New Text.StringBuilder(1500)
 
                     sqlCriteria.Append(CreateSelectClause(Me.ViewFields, databaseType))
-                    sqlCriteria.Append(Me.FROM)
+                    sqlCriteria.Append(FROM)
 
                     Dim sqlJoin As New DAOSqlJoin(sqlCriteria)
                     ' All joins branch from the account table and are outer joins, so accounts

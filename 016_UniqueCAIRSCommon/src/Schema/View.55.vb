@@ -71,7 +71,7 @@ Partial Public Class View
             m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, Fields.Status.ToString, True, GetType([Byte]), 0, DbFieldDefault.UseDefault, Nothing, Nothing, DBField.SqlAggregateType.None, "The account status that will be applied at the effective date.", False, dm1, False))
             m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, t_ASM.Fn(AccountStatusManagement.Fields.Date_Requested), Fields.Date_Requested.ToString, GetType(Date)))
             m_DbFields.Add(New Utilities.DBField(t_ASCT.TableName, t_ASCT.Fn(AccountStatusChangeType.Fields.Status_Change_Type), Fields.Account_Status_Change_Type.ToString, GetType(String)))
-            m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, t_ASM.Fn(AccountStatusManagement.Fields.Date_Applied), Fields.Date_Applied.ToString, GetType([Date])))
+            m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, t_ASM.Fn(AccountStatusManagement.Fields.Date_Applied), Fields.Date_Applied.ToString, GetType(Date)))
             m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, t_ASM.Fn(AccountStatusManagement.Fields.Note), Fields.Note.ToString, GetType(String)))
             Return m_DbFields
 

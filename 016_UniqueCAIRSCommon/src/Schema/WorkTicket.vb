@@ -308,7 +308,7 @@ Partial Public Class WorkTicket
 
     Public Shared Function DropdownManagerForCurrentStatus() As DBField.DropdownManagerClass
         ' A new manager is built on each call, so callers do not share one instance.
-        Return New DBField.DropdownManagerClass(GetType(CurrentStatus))
+        Return New DBField.DropdownManagerClass(GetType(DTO.Table.WorkTicket.CurrentStatus))
     End Function
     Public Enum Fields
         GUID
