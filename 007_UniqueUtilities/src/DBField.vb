@@ -562,6 +562,40 @@ Public Class DBField
 
 
     ''' <summary>
+    ''' Same as the backwards compatible constructor, typed as String.
+    ''' </summary>
+    Public Sub New(ByVal tableNameInDatabase As String, ByVal fieldNameInDatabase As String, ByVal fieldNameInView As String)
+        Me.New(tableNameInDatabase, fieldNameInDatabase, fieldNameInView, GetType(String))
+    End Sub
+
+    ''' <summary>
+    ''' A new field for a view, copied from the schema's field named by whichField (its table,
+    ''' name, type, length, default, description and case rule). The copy takes no relationship
+    ''' or dropdown: callers give those with SetLookupInfo or DropdownManager. A given max length
+    ''' or default replaces the schema field's.
+    ''' </summary>
+    Public Sub New(ByVal p_schema As IClsDataDefinition, ByVal whichField As [Enum], Optional ByVal p_maxLength As Integer? = Nothing, Optional ByVal p_fieldDefaultValue As DbFieldDefault? = Nothing)
+        Dim source As DBField = p_schema.DataFields.Item(whichField.ToString)
+        If source Is Nothing Then Throw New ArgumentException("The field " & whichField.ToString & " is not in " & p_schema.TableOrViewName & ".", NameOf(whichField))
+        Me.m_TableName = source.m_TableName
+        Me.m_PermName = source.m_PermName
+        Me.m_IsRequired = source.m_IsRequired
+        Me.m_DataType = source.m_DataType
+        Me.m_MaxLength = If(p_maxLength.HasValue, p_maxLength.Value, source.m_MaxLength)
+        Me.m_FieldDefaultValue = If(p_fieldDefaultValue.HasValue, p_fieldDefaultValue.Value, source.m_FieldDefaultValue)
+        Me.m_fieldDescription = source.m_fieldDescription
+        Me.m_caseSensitive = source.m_caseSensitive
+        Me.m_includeTableNameWhenBuildingTextForDbView = True
+    End Sub
+
+    ''' <summary>
+    ''' Links the field to the record it points at (the lookup a view shows for a GUID column).
+    ''' </summary>
+    Public Sub SetLookupInfo(ByVal p_schemaRelationship As SchemaRelationship)
+        Me.m_schemaRelationship = p_schemaRelationship
+    End Sub
+
+    ''' <summary>
     ''' Returns the SQL text of a column default for the given engine.
     ''' </summary>
     Public Shared Function DbDefaultText(ByVal dbType As EnumDBType, ByVal fieldDefault As DbFieldDefault) As String

@@ -36,6 +36,36 @@ Namespace Schema
 			New_Row_Per_Record = 2
 		End Enum
 
+		''' <summary>
+		''' The report information a cell of Data_Category 254 shows, stored in Special_Data_Value; the
+		''' values ReportRowGroup.GetDataIfAvailable_GetReportMetadata (017) reads.
+		''' </summary>
+		Public Enum SpecialReportInformationFields As Byte
+			None = 0
+			Page_Number = 1
+			Report_Date = 2
+			Report_Time = 3
+			Report_Date_And_Time = 4
+		End Enum
+
+		Partial Public MustInherit Class DropdownDataCellField(Of ValueKeyDataType)
+			Protected m_schDropdown As Utility.DropdownTableStandard
+			Protected m_dtDropdown As DataTable
+		End Class
+
+		Partial Public Class DropdownDataCategoryBase
+			Private m_systemID As CustomReportTemplateMain.SystemID?
+		End Class
+
+		Partial Public Class DropdownSpecialDataValueBase
+			Private m_systemID As CustomReportTemplateMain.SystemID?
+			Private m_dataCategory As Byte?
+		End Class
+
+		Partial Public Class DropdownRelatedFieldDataBase
+			Private m_relatedTableData As String
+		End Class
+
 	End Class
 
 End Namespace

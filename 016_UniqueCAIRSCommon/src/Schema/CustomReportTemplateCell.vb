@@ -148,7 +148,7 @@ Partial Public Class CustomReportTemplateCell
 	''' Shared base for the cell dropdowns. ValueKeyDataType is the type of each row's key: Byte for
 	''' the data category and special value lists, String for the related table and field lists.
 	''' </summary>
-	Public MustInherit Class DropdownDataCellField(Of ValueKeyDataType)
+	Partial Public MustInherit Class DropdownDataCellField(Of ValueKeyDataType)
 		Inherits DBField.DropdownManagerClass
 
 		Public Sub New()

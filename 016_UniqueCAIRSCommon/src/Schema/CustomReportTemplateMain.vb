@@ -60,35 +60,30 @@ Namespace Schema
 
 			' Field names come from the Fields enum names. DBFieldItem looks fields up by those
 			' same names, so the two must stay in step.
-			Dim this_field_Name As New DBField(TableName, Fields.Report_Template_Name.ToString, True, GetType(String), 50)
-			this_field_Name.DefaultValue = DbFieldDefault.DefaultForDataType
+			Dim this_field_Name As New DBField(TableName, Fields.Report_Template_Name.ToString, True, GetType(String), 50, DbFieldDefault.DefaultForDataType)
 			this_field_Name.FieldDescription = "The name of the report template."
 			m_DbFields.Add(this_field_Name)
 
-			Dim newDesc As DBField = New DBField(TableName, Fields.Description.ToString, False, GetType(String), 255)
-			newDesc.DefaultValue = DbFieldDefault.DefaultForDataType
+			Dim newDesc As DBField = New DBField(TableName, Fields.Description.ToString, False, GetType(String), 255, DbFieldDefault.DefaultForDataType)
 			newDesc.FieldDescription = "A brief description of the report template."
 			m_DbFields.Add(newDesc)
 
 			' Int16 system IDs are picked from the SystemID dropdown. Together with
 			' Report_Template_Name this forms the unique pair set in CreateTableConstraints.
-			Dim newSystemID As New DBField(TableName, Fields.System_ID.ToString, True, GetType(Int16))
-			newSystemID.DefaultValue = DbFieldDefault.DefaultForDataType
+			Dim newSystemID As New DBField(TableName, Fields.System_ID.ToString, True, GetType(Int16), , DbFieldDefault.DefaultForDataType)
 			newSystemID.FieldDescription = "The system within cairs.net that the report template is for."
 			newSystemID.DropdownManager = New DBField.DropdownManagerClass(GetType(SystemID))
 			m_DbFields.Add(newSystemID)
 
-			Dim newSpc As DBField = New DBField(TableName, Fields.Page_Report_When_Out_Of_Space.ToString, True, GetType(Boolean))
+			Dim newSpc As DBField = New DBField(TableName, Fields.Page_Report_When_Out_Of_Space.ToString, True, GetType(Boolean), , DbFieldDefault.DbDefault)
 			' Unlike the other fields here, this one takes its default from the database
 			' (DbDefault) rather than from the data type.
-			newSpc.DefaultValue = DbFieldDefault.DbDefault
 			newSpc.FieldDescription = "If there is no more space to shrink rows, then a new page will be generated below the current page within the current sheet.  The current grid size is assumed to be one page so if the grid page size is not correct, then paging will not be accurate."
 			m_DbFields.Add(newSpc)
 
 			' This field is not required. It is stored as a Byte and chosen from the cell-level
 			' DataFillBehavior enum, so that enum's values are what get stored here.
-			Dim newTopLevelFillBehavior As DBField = New DBField(TableName, Fields.Top_Level_Data_Fill_Behavior.ToString, False, GetType(Byte))
-			newTopLevelFillBehavior.DefaultValue = DbFieldDefault.DefaultForDataType
+			Dim newTopLevelFillBehavior As DBField = New DBField(TableName, Fields.Top_Level_Data_Fill_Behavior.ToString, False, GetType(Byte), , DbFieldDefault.DefaultForDataType)
 			newTopLevelFillBehavior.FieldDescription = "Determines how data gets filled into the report for the primary data for this report."
 			newTopLevelFillBehavior.DropdownManager = New DBField.DropdownManagerClass(GetType(Unique.CAIRS.Common.Schema.CustomReportTemplateCell.DataFillBehavior))
 			' Loose binding is set only on this dropdown, not on the System_ID dropdown.

@@ -50,58 +50,58 @@ Partial Public Class View
 				 "								>= {14})", _
 				 tableSeqs.CallRecord.TableName, _
 				 tableSeqs.BilledAssignment.TableName, _
-				 tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.Table.VendorImportedCallRecord.Fields.Extension, True), _
-				 tableSeqs.BilledAssignment.Fn(Unique.CAIRS.Common.Schema.Table.BilledAssignment.Fields.Item_Number_or_Name, True), _
-				 tableSeqs.BilledAssignment.Fn(Unique.CAIRS.Common.Schema.Table.BilledAssignment.Fields.Item_Type, True), _
+				 tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.VendorImportedCallRecord.Fields.Extension, True), _
+				 tableSeqs.BilledAssignment.Fn(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Item_Number_or_Name, True), _
+				 tableSeqs.BilledAssignment.Fn(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Item_Type, True), _
 				 CByte(12), _
 				 tableSeqs.Assoc.TableName, _
-				 tableSeqs.BilledAssignment.Fn(Unique.CAIRS.Common.Schema.Table.BilledAssignment.Fields.GUID, True), _
-				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.BilledAssignmentGUID, True), _
-				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date, True), _
-				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date, True), _
-				 tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.Table.VendorImportedCallRecord.Fields.Call_Date_and_Time, True), _
-				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date, True), _
-				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date, True), _
-				 tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.Table.VendorImportedCallRecord.Fields.Call_Date_and_Time, True) _
+				 tableSeqs.BilledAssignment.Fn(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.GUID, True), _
+				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.BilledAssignmentGUID, True), _
+				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date, True), _
+				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date, True), _
+				 tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.VendorImportedCallRecord.Fields.Call_Date_and_Time, True), _
+				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date, True), _
+				 tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date, True), _
+				 tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.VendorImportedCallRecord.Fields.Call_Date_and_Time, True) _
 				 )
 			 )
 
 
 			'join, Left Outer Join, z.CustomerCode, z.CustomerCodeBilledAssignmentAssoc, z.CustomerCodeGUID, z.BillingCustomerCode, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.CustomerCodeGUID), _
-			tableSeqs.CustomerCode.TableName, tableSeqs.CustomerCode.Fn(Unique.CAIRS.Common.Schema.Table.BillingCustomerCode.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.CustomerCodeGUID), _
+			tableSeqs.CustomerCode.TableName, tableSeqs.CustomerCode.Fn(Unique.CAIRS.Common.Schema.BillingCustomerCode.Fields.GUID))
 
 			'join, Left Outer Join, z.CustomerCodeBilledAssignmentAssoc, z.SiteGUID, z.Site, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.SiteGUID), _
-			tableSeqs.Site.TableName, tableSeqs.Site.Fn(Unique.CAIRS.Common.Schema.Table.Site.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.SiteGUID), _
+			tableSeqs.Site.TableName, tableSeqs.Site.Fn(Unique.CAIRS.Common.Schema.Site.Fields.GUID))
 
 			'join, Left Outer Join, z.CustomerCodeBilledAssignmentAssoc, z.SubscriberMain, z.SubscriberGUID, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.SubscriberGUID), _
-			tableSeqs.SubscriberMain.TableName, tableSeqs.SubscriberMain.Fn(Unique.CAIRS.Common.Schema.Table.SubscriberMain.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.SubscriberGUID), _
+			tableSeqs.SubscriberMain.TableName, tableSeqs.SubscriberMain.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.GUID))
 
 			'join, Left Outer Join, z.CustomerCodeBilledAssignmentAssoc, z.OrganizationGUID, z.OrgData, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.Table.CustomerCodeBilledAssignmentAssoc.Fields.OrganizationGUID), _
-			tableSeqs.OrganizationPath.TableName, tableSeqs.OrganizationPath.Fn(Unique.CAIRS.Common.Schema.Table.OrgData.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.Assoc.TableName, tableSeqs.Assoc.Fn(Unique.CAIRS.Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.OrganizationGUID), _
+			tableSeqs.OrganizationPath.TableName, tableSeqs.OrganizationPath.Fn(Unique.CAIRS.Common.Schema.OrgData.Fields.GUID))
 
 			'join, Left Outer Join, z.VendorImportedCallRecord, z.VendorInvoiceFileGUID, z.VendorInvoiceImportFile, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.CallRecord.TableName, tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.Table.VendorImportedCallRecord.Fields.VendorInvoiceFileGUID), _
-			tableSeqs.File.TableName, tableSeqs.File.Fn(Unique.CAIRS.Common.Schema.Table.VendorInvoiceImportFile.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.CallRecord.TableName, tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.VendorImportedCallRecord.Fields.VendorInvoiceFileGUID), _
+			tableSeqs.File.TableName, tableSeqs.File.Fn(Unique.CAIRS.Common.Schema.VendorInvoiceImportFile.Fields.GUID))
 
 			'join, Left Outer Join, z.VendorInvoiceImportFile, z.VendorInvoiceGUID, z.VendorInvoice, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.File.TableName, tableSeqs.File.Fn(Unique.CAIRS.Common.Schema.Table.VendorInvoiceImportFile.Fields.VendorInvoiceGUID), _
-			tableSeqs.Invoice.TableName, tableSeqs.Invoice.Fn(Unique.CAIRS.Common.Schema.Table.VendorInvoice.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.File.TableName, tableSeqs.File.Fn(Unique.CAIRS.Common.Schema.VendorInvoiceImportFile.Fields.VendorInvoiceGUID), _
+			tableSeqs.Invoice.TableName, tableSeqs.Invoice.Fn(Unique.CAIRS.Common.Schema.VendorInvoice.Fields.GUID))
 
 			'join, Left Outer Join, z.VendorInvoice, z.VendorGUID, z.Vendor, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.Invoice.TableName, tableSeqs.Invoice.Fn(Unique.CAIRS.Common.Schema.Table.VendorInvoice.Fields.VendorGUID), _
-			tableSeqs.Vendor.TableName, tableSeqs.Vendor.Fn(Unique.CAIRS.Common.Schema.Table.Vendor.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.Invoice.TableName, tableSeqs.Invoice.Fn(Unique.CAIRS.Common.Schema.VendorInvoice.Fields.VendorGUID), _
+			tableSeqs.Vendor.TableName, tableSeqs.Vendor.Fn(Unique.CAIRS.Common.Schema.Vendor.Fields.GUID))
 
 			'join, Left Outer Join, z.VendorImportedCallRecord, z.CurrencyExchangeRateDetailGUID, z.CurrencyExchangeRateDetail, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.CallRecord.TableName, tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.Table.VendorImportedCallRecord.Fields.CurrencyExchangeRateDetailGUID), _
-			tableSeqs.ExchangeRateDetail.TableName, tableSeqs.ExchangeRateDetail.Fn(Unique.CAIRS.Common.Schema.Table.CurrencyExchangeRateDetail.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.CallRecord.TableName, tableSeqs.CallRecord.Fn(Unique.CAIRS.Common.Schema.VendorImportedCallRecord.Fields.CurrencyExchangeRateDetailGUID), _
+			tableSeqs.ExchangeRateDetail.TableName, tableSeqs.ExchangeRateDetail.Fn(Unique.CAIRS.Common.Schema.CurrencyExchangeRateDetail.Fields.GUID))
 
 			'join, Left Outer Join, z.CurrencyExchangeRateDetail, z.CurrencyExchangeRateMainGUID, z.CurrencyExchangeRateMain, z.GUID, False
-			j.AddLeftOuterJoin(tableSeqs.ExchangeRateDetail.TableName, tableSeqs.ExchangeRateDetail.Fn(Unique.CAIRS.Common.Schema.Table.CurrencyExchangeRateDetail.Fields.CurrencyExchangeRateMainGUID), _
-			tableSeqs.ExchangeRateMain.TableName, tableSeqs.ExchangeRateMain.Fn(Unique.CAIRS.Common.Schema.Table.CurrencyExchangeRateMain.Fields.GUID))
+			j.AddLeftOuterJoin(tableSeqs.ExchangeRateDetail.TableName, tableSeqs.ExchangeRateDetail.Fn(Unique.CAIRS.Common.Schema.CurrencyExchangeRateDetail.Fields.CurrencyExchangeRateMainGUID), _
+			tableSeqs.ExchangeRateMain.TableName, tableSeqs.ExchangeRateMain.Fn(Unique.CAIRS.Common.Schema.CurrencyExchangeRateMain.Fields.GUID))
 
 			' The filter must come last because it appends the WHERE clause after all the joins.
 			CreateView_AddSearch(tableSeqs, str)
@@ -115,7 +115,7 @@ Partial Public Class View
 		Friend Shared Sub CreateView_AddSearch(ByVal sch As QuerySchema, ByVal str As StringBuilder)
 
 			str.Append(WHERE)
-			str.Append(String.Format("{0} IS NULL", sch.CallRecord.Fn(Schema.Table.VendorImportedCallRecord.Fields.BillingRunGUID, True)))
+			str.Append(String.Format("{0} IS NULL", sch.CallRecord.Fn(Schema.VendorImportedCallRecord.Fields.BillingRunGUID, True)))
 		End Sub
 
 		''' <summary>
@@ -143,17 +143,17 @@ Partial Public Class View
                          {11} = {12}",
 				 tableSeqs.ExchangeRateDetail.TableName,
 				 tableSeqs.ExchangeRateMain.TableName,
-				 tableSeqs.ExchangeRateDetail.Fn(Unique.CAIRS.Common.Schema.Table.CurrencyExchangeRateDetail.Fields.CurrencyExchangeRateMainGUID, True),
-				 tableSeqs.ExchangeRateMain.Fn(Unique.CAIRS.Common.Schema.Table.CurrencyExchangeRateMain.Fields.GUID, True),
+				 tableSeqs.ExchangeRateDetail.Fn(Unique.CAIRS.Common.Schema.CurrencyExchangeRateDetail.Fields.CurrencyExchangeRateMainGUID, True),
+				 tableSeqs.ExchangeRateMain.Fn(Unique.CAIRS.Common.Schema.CurrencyExchangeRateMain.Fields.GUID, True),
 				 tableSeqs.BPICalls.TableName,
 				 tableSeqs.Run.TableName,
-				 tableSeqs.BPICalls.Fn(Unique.CAIRS.Common.Schema.Table.BillingPeriodImportedCalls.Fields.BillingRunGUID, True),
-				 tableSeqs.Run.Fn(Unique.CAIRS.Common.Schema.Table.BillingPeriodRun.Fields.GUID, True),
+				 tableSeqs.BPICalls.Fn(Unique.CAIRS.Common.Schema.BillingPeriodImportedCalls.Fields.BillingRunGUID, True),
+				 tableSeqs.Run.Fn(Unique.CAIRS.Common.Schema.BillingPeriodRun.Fields.GUID, True),
 				 tableSeqs.BPIImportFile.TableName,
-				 tableSeqs.BPICalls.Fn(Unique.CAIRS.Common.Schema.Table.BillingPeriodImportedCalls.Fields.VendorImportFileGUID, True),
-				 tableSeqs.BPIImportFile.Fn(Unique.CAIRS.Common.Schema.Table.BillingPeriodInvoiceImportFile.Fields.GUID, True),
-				tableSeqs.ExchangeRateMain.Fn(Unique.CAIRS.Common.Schema.Table.CurrencyExchangeRateMain.Fields.GUID, True),
-				tableSeqs.BPICalls.Fn(Unique.CAIRS.Common.Schema.Table.BillingPeriodImportedCalls.Fields.CurrencyExchangeRateMainGUID, True))
+				 tableSeqs.BPICalls.Fn(Unique.CAIRS.Common.Schema.BillingPeriodImportedCalls.Fields.VendorImportFileGUID, True),
+				 tableSeqs.BPIImportFile.Fn(Unique.CAIRS.Common.Schema.BillingPeriodInvoiceImportFile.Fields.GUID, True),
+				tableSeqs.ExchangeRateMain.Fn(Unique.CAIRS.Common.Schema.CurrencyExchangeRateMain.Fields.GUID, True),
+				tableSeqs.BPICalls.Fn(Unique.CAIRS.Common.Schema.BillingPeriodImportedCalls.Fields.CurrencyExchangeRateMainGUID, True))
 			)
 		End Sub
 

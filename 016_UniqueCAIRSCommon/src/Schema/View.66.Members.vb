@@ -26,8 +26,6 @@ Namespace Schema
         Partial Class PreventiveMaintenanceJobCellPhones
             ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
             Partial Class QuerySchema
-                Public schCell As CellPhoneMain
-                Public schAssoc As PreventiveMaintenanceJobCellPhoneAssoc
             End Class
         End Class
     End Class

@@ -60,22 +60,22 @@ Namespace Schema
 
       Private Function GetFields() As DBFieldCollection
         Dim v As New FundedProgramByAccount.ViewSchema
-        Dim fields As New DBFieldCollection
+        Dim fieldList As New DBFieldCollection
 
         ' Each key is the enum member's name. ViewFieldItem finds a column by whichField.ToString,
         ' so renaming an enum member without changing its key here breaks that lookup.
-        fields.Add(v.Funded(BillingFundedProgram.Fields.GUID), Fields.GUID.ToString)
-        fields.Add(v.Funded(BillingFundedProgram.Fields.Funded_Program), Fields.Funded_Program.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Allotment), Fields.Allotment.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Available_Allotment), Fields.Available_Allotment.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funding_Updated_Date), Fields.Funding_Updated_Date.ToString)
-        fields.Add(v.Billing.DBFieldItem(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funds_Center), Fields.Funds_Center.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund), Fields.Fund.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Functional_Area), Fields.Functional_Area.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund_Status_Information), Fields.Fund_Status_Information.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Additional_Fund_Information), Fields.Additional_Fund_Information.ToString)
-        Return fields
+        fieldList.Add(v.Funded(BillingFundedProgram.Fields.GUID), Fields.GUID.ToString)
+        fieldList.Add(v.Funded(BillingFundedProgram.Fields.Funded_Program), Fields.Funded_Program.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Allotment), Fields.Allotment.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Available_Allotment), Fields.Available_Allotment.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funding_Updated_Date), Fields.Funding_Updated_Date.ToString)
+        fieldList.Add(v.Billing.DBFieldItem(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funds_Center), Fields.Funds_Center.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund), Fields.Fund.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Functional_Area), Fields.Functional_Area.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund_Status_Information), Fields.Fund_Status_Information.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Additional_Fund_Information), Fields.Additional_Fund_Information.ToString)
+        Return fieldList
       End Function
 
       ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
@@ -168,24 +168,24 @@ Namespace Schema
 
       Private Function GetFields() As DBFieldCollection
         Dim v As New BillingFundedAccountYear.ViewSchema
-        Dim fields As New DBFieldCollection
+        Dim fieldList As New DBFieldCollection
 
         ' Every column except Fiscal_Year_Name comes from the association table. GUID is therefore
         ' the association row's key, not a funded program's or account's.
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.GUID), Fields.GUID.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.FundedProgramGUID), Fields.FundedProgramGUID.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funds_Center), Fields.Funds_Center.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund), Fields.Fund.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Functional_Area), Fields.Functional_Area.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund_Status_Information), Fields.Fund_Status_Information.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Additional_Fund_Information), Fields.Additional_Fund_Information.ToString)
-        fields.Add(v.Year(BillingFiscalYear.Fields.Fiscal_Year_Name), Fields.Fiscal_Year_Name.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Distribution_FA), Fields.Distribution_FA.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Allotment), Fields.Allotment.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Available_Allotment), Fields.Available_Allotment.ToString)
-        fields.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funding_Updated_Date), Fields.Funding_Updated_Date.ToString)
-        Return fields
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.GUID), Fields.GUID.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.FundedProgramGUID), Fields.FundedProgramGUID.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funds_Center), Fields.Funds_Center.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund), Fields.Fund.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Functional_Area), Fields.Functional_Area.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Fund_Status_Information), Fields.Fund_Status_Information.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Additional_Fund_Information), Fields.Additional_Fund_Information.ToString)
+        fieldList.Add(v.Year(BillingFiscalYear.Fields.Fiscal_Year_Name), Fields.Fiscal_Year_Name.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Distribution_FA), Fields.Distribution_FA.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Allotment), Fields.Allotment.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Available_Allotment), Fields.Available_Allotment.ToString)
+        fieldList.Add(v.Assoc(BillingFundedProgramAccountAssoc.Fields.Funding_Updated_Date), Fields.Funding_Updated_Date.ToString)
+        Return fieldList
       End Function
 
       ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
@@ -267,35 +267,35 @@ Namespace Schema
 
       Private Function GetFields() As DBFieldCollection
         Dim v As New AS5300MenuList.ViewSchema
-        Dim fields As New DBFieldCollection
+        Dim fieldList As New DBFieldCollection
 
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.GUID), Fields.GUID.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.SwitchGUID), Fields.SwitchGUID.ToString)
-        fields.Add(v.Switch.DbField(Switch.Fields.Switch_Name), Fields.Switch_Name.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.OrganizationGUID), Fields.OrganizationGUID.ToString)
-        fields.Add(v.OrganizationPath.DbField(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString)
-        fields.Add(v.OrganizationPath.DbField(OrgData.Fields.Organization_Path), Fields.Organization_Path.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.User_Directory_Number), Fields.User_Directory_Number.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.GUID), Fields.GUID.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.SwitchGUID), Fields.SwitchGUID.ToString)
+        fieldList.Add(v.Switch.DBFieldItem(Switch.Fields.Switch_Name), Fields.Switch_Name.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.OrganizationGUID), Fields.OrganizationGUID.ToString)
+        fieldList.Add(v.OrganizationPath.DBFieldItem(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString)
+        fieldList.Add(v.OrganizationPath.DBFieldItem(OrgData.Fields.Organization_Path), Fields.Organization_Path.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.User_Directory_Number), Fields.User_Directory_Number.ToString)
         ' The view key NumberPlan differs from the source column Number_Plan_Name. Callers must
         ' use Fields.NumberPlan, not the table's field name.
-        fields.Add(v.NPM.DbField(NumberPlanMain.Fields.Number_Plan_Name), Fields.NumberPlan.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.First_Name), Fields.First_Name.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.Last_Name), Fields.Last_Name.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.EMail_Address), Fields.EMail_Address.ToString)
+        fieldList.Add(v.NPM.DBFieldItem(NumberPlanMain.Fields.Number_Plan_Name), Fields.NumberPlan.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.First_Name), Fields.First_Name.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.Last_Name), Fields.Last_Name.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.EMail_Address), Fields.EMail_Address.ToString)
         ' Domain and Type go through AddWithoutRelationship, unlike every other column here. Keep
         ' that call if these lines are moved or copied.
-        fields.AddWithoutRelationship(v.Directory.DbField(AS5300Phone.Fields.Domain), Fields.Domain.ToString)
-        fields.AddWithoutRelationship(v.Directory.DbField(AS5300Phone.Fields.Type), Fields.Type.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.AS5300_Port), Fields.AS5300_Port.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.AS5300_Call_Pickup_Group), Fields.AS5300_Call_Pickup_Group.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.AS5300_Misc_1), Fields.AS5300_Misc_1.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.AS5300_Misc_2), Fields.AS5300_Misc_2.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.AS5300_Misc_3), Fields.AS5300_Misc_3.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.AS5300_Misc_4), Fields.AS5300_Misc_4.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.AS5300_Misc_5), Fields.AS5300_Misc_5.ToString)
-        fields.Add(v.Directory.DbField(AS5300Phone.Fields.Publishing), Fields.Publishing.ToString)
+        fieldList.AddWithoutRelationship(v.Directory.DBFieldItem(AS5300Phone.Fields.Domain), Fields.Domain.ToString)
+        fieldList.AddWithoutRelationship(v.Directory.DBFieldItem(AS5300Phone.Fields.Type), Fields.Type.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.AS5300_Port), Fields.AS5300_Port.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.AS5300_Call_Pickup_Group), Fields.AS5300_Call_Pickup_Group.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.AS5300_Misc_1), Fields.AS5300_Misc_1.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.AS5300_Misc_2), Fields.AS5300_Misc_2.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.AS5300_Misc_3), Fields.AS5300_Misc_3.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.AS5300_Misc_4), Fields.AS5300_Misc_4.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.AS5300_Misc_5), Fields.AS5300_Misc_5.ToString)
+        fieldList.Add(v.Directory.DBFieldItem(AS5300Phone.Fields.Publishing), Fields.Publishing.ToString)
 
-        Return fields
+        Return fieldList
       End Function
 
       ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
@@ -394,27 +394,27 @@ Namespace Schema
 
       Private Function GetFields() As DBFieldCollection
         Dim v As New AS5300ConnectivityView.ViewSchema
-        Dim fields As New DBFieldCollection
+        Dim fieldList As New DBFieldCollection
 
-        fields.Add(v.AS5300Phone(AS5300Phone.Fields.GUID), Fields.GUID.ToString)
+        fieldList.Add(v.AS5300Phone(AS5300Phone.Fields.GUID), Fields.GUID.ToString)
         ' The phone's User_Directory_Number is exposed under the key Directory_Number. Lookups
         ' through ViewFieldItem or Fn use that key.
-        fields.Add(v.AS5300Phone(AS5300Phone.Fields.User_Directory_Number), Fields.Directory_Number.ToString)
-        fields.Add(v.Building(Building.Fields.Building_Name), Fields.Building_Name.ToString)
-        fields.Add(v.Building(Building.Fields.Directory_Building_Name), Fields.Directory_Building_Name.ToString)
-        fields.Add(v.CrossConnect(CrossConnect.Fields.Alternate_Location), Fields.Alternate_Location.ToString)
-        fields.Add(v.CrossConnect(CrossConnect.Fields.Floor), Fields.Floor.ToString)
-        fields.Add(v.CrossConnect(CrossConnect.Fields.Room), Fields.Room.ToString)
-        fields.Add(v.CrossJack(CrossJack.Fields.Jack), Fields.Jack.ToString)
-        fields.Add(v.CrossConnect(CrossConnect.Fields.Connectivity_Misc_1), Fields.Connectivity_Misc_1.ToString)
-        fields.Add(v.CrossConnect(CrossConnect.Fields.Connectivity_Misc_2), Fields.Connectivity_Misc_2.ToString)
-        fields.Add(v.CrossConnect(CrossConnect.Fields.Connectivity_Misc_3), Fields.Connectivity_Misc_3.ToString)
-        fields.Add(v.AS5300Phone(AS5300Phone.Fields.Domain), Fields.Domain.ToString)
-        fields.Add(v.AS5300Phone(AS5300Phone.Fields.Type), Fields.Type.ToString)
-        fields.Add(v.AS5300Phone(AS5300Phone.Fields.First_Name), Fields.First_Name.ToString)
-        fields.Add(v.AS5300Phone(AS5300Phone.Fields.Last_Name), Fields.Last_Name.ToString)
-        fields.Add(v.Switch(Meta.Switch.Fields.Switch_Name), Fields.Switch_Name.ToString)
-        Return fields
+        fieldList.Add(v.AS5300Phone(AS5300Phone.Fields.User_Directory_Number), Fields.Directory_Number.ToString)
+        fieldList.Add(v.Building(Building.Fields.Building_Name), Fields.Building_Name.ToString)
+        fieldList.Add(v.Building(Building.Fields.Directory_Building_Name), Fields.Directory_Building_Name.ToString)
+        fieldList.Add(v.CrossConnect(CrossConnect.Fields.Alternate_Location), Fields.Alternate_Location.ToString)
+        fieldList.Add(v.CrossConnect(CrossConnect.Fields.Floor), Fields.Floor.ToString)
+        fieldList.Add(v.CrossConnect(CrossConnect.Fields.Room), Fields.Room.ToString)
+        fieldList.Add(v.CrossJack(CrossJack.Fields.Jack), Fields.Jack.ToString)
+        fieldList.Add(v.CrossConnect(CrossConnect.Fields.Connectivity_Misc_1), Fields.Connectivity_Misc_1.ToString)
+        fieldList.Add(v.CrossConnect(CrossConnect.Fields.Connectivity_Misc_2), Fields.Connectivity_Misc_2.ToString)
+        fieldList.Add(v.CrossConnect(CrossConnect.Fields.Connectivity_Misc_3), Fields.Connectivity_Misc_3.ToString)
+        fieldList.Add(v.AS5300Phone(AS5300Phone.Fields.Domain), Fields.Domain.ToString)
+        fieldList.Add(v.AS5300Phone(AS5300Phone.Fields.Type), Fields.Type.ToString)
+        fieldList.Add(v.AS5300Phone(AS5300Phone.Fields.First_Name), Fields.First_Name.ToString)
+        fieldList.Add(v.AS5300Phone(AS5300Phone.Fields.Last_Name), Fields.Last_Name.ToString)
+        fieldList.Add(v.Switch(Switch.Fields.Switch_Name), Fields.Switch_Name.ToString)
+        Return fieldList
       End Function
 
       ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText

@@ -16,8 +16,6 @@ Namespace Schema
         Partial Class PhoneBookSwitchDirectoryDifference
             ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
             Partial Class QuerySchema
-                Public PhoneBookListing As PhoneBookListing
-                Public Site As Site
                 Public DirectoryLine As DirectoryLine
                 Public SetMain As SetMain
                 Public NumberPlanListing As NumberPlanListing

@@ -7,6 +7,14 @@ Namespace Schema
     Partial Class WorkFlowCustomField
         Public Const TblName As String = "WorkFlowCustomField"
         Private m_DbFields As DBFieldCollection
+
+        ''' <summary>The custom field's type, stored in Field_Type; the values of Unique.DTO.Table.WorkFlowCustomField.Type.</summary>
+        Public Enum Type As Byte
+            YesNo = 0
+            Text = 1
+            EntryDate = 2
+            Dropdown = 3
+        End Enum
     End Class
 End Namespace
 

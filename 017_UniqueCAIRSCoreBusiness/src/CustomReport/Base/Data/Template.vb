@@ -102,7 +102,7 @@ Public Class Template
 
   Private Sub InitializeTemplateDesignerData_DoRows(dtTemplate As DataTable)
     Dim rowHelper As New Common.Helpers.Table.CustomReport.Row(RawData.DtRow)
-    Dim rowManager As Row.RowPropertyManager = Row.ExtendedPropertyManager.CreatePropertyManagerForTable(dtTemplate)
+    Dim rowManager As Common.Def.UIConcepts.Grid.Row.RowPropertyManager = Common.Def.UIConcepts.Grid.Row.ExtendedPropertyManager.CreatePropertyManagerForTable(dtTemplate)
     Dim guidColumn As DataColumn = dtTemplate.Columns("GUID")
     For Each rowDR As DataRow In rowHelper.Table.Rows
       If rowDR.RowState = DataRowState.Deleted Then Continue For
@@ -124,7 +124,7 @@ Public Class Template
 
   Private Sub InitializeTemplateDesignerData_DoCells(dtTemplate As DataTable)
     Dim cellLookup As CellLookupManager = RawData.GetCellLookupManager
-    Dim manager As Cell.CellPropertyManager = Cell.ExtendedPropertyManager.CreatePropertyManagerForTable(dtTemplate)
+    Dim manager As Common.Def.UIConcepts.Grid.Cell.CellPropertyManager = Common.Def.UIConcepts.Grid.Cell.ExtendedPropertyManager.CreatePropertyManagerForTable(dtTemplate)
 
     'Simply loop through the rows and columns to add all of the cell data.
     Dim rowHelper As New Common.Helpers.Table.CustomReport.Row(RawData.DtRow)
@@ -150,7 +150,7 @@ Public Class Template
                                                                       gridCellManager As CellPropertyManager)
 
     Dim lookupCell As Common.Helpers.Table.CustomReport.Cell.FieldValueClass = cellLookup.CellValue(rowValues.RowIndex, colValues.ColumnIndex)
-    Dim gridCell As Cell.SingleCellProperties = gridCellManager.NewCell(rowValues.RowIndex, colValues.ColumnIndex)
+    Dim gridCell As Common.Def.UIConcepts.Grid.Cell.SingleCellProperties = gridCellManager.NewCell(rowValues.RowIndex, colValues.ColumnIndex)
     gridCell.CellText = lookupCell.CellText
     gridCell.RightEdge.BorderStyle = lookupCell.RightBorderStyle
     ' The border colour is always black; only the style comes from the stored cell.
@@ -181,7 +181,7 @@ Public Class Template
   End Sub
 
   Private Sub InitializeTemplateDesignerData_DoCells_UpdateSingleCell_SetDataText(lookupCell As Common.Helpers.Table.CustomReport.Cell.FieldValueClass,
-                                                                                  singleCell As Cell.SingleCellProperties)
+                                                                                  singleCell As Common.Def.UIConcepts.Grid.Cell.SingleCellProperties)
     ' The link text shows only when the link is complete. Related data needs both table and field,
     ' a workflow custom field needs a non-empty GUID, and other categories need a special value
     ' other than None.
@@ -223,7 +223,7 @@ Public Class Template
     RaiseEvent TemplateDataSourceChanged(Me, e)
   End Sub
 
-  Public ReadOnly Property RowPropertyManager As Row.RowPropertyManager
+  Public ReadOnly Property RowPropertyManager As Common.Def.UIConcepts.Grid.Row.RowPropertyManager
     Get
       ' Creates a manager over the current table on each call, so it follows rebuilds.
       Dim rowManager As New Row.ExtendedPropertyManager(m_dtTemplateDesigner)

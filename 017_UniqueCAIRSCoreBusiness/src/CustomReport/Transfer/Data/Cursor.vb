@@ -290,7 +290,7 @@ Namespace CustomReport.Transfer.Data
           Dim cursorColumn As CursorColumn = CType(col, CursorColumn)
 
           'CHECK IF CELL IS AN AGGREGATE
-          If (cursorColumn.DataAggregateOption = Common.Schema.CustomReportTemplateCell.DataAggregateOption.Group) Then
+          If (cursorColumn.DataAggregateOption = Common.Schema.CustomReportTemplateCell.DataAggregateOption.Group_By) Then
             'DO A MATCH
             If (StringManip.ObjectToString(matchRow(cursorColumn)) <> StringManip.ObjectToString(reportRow(cursorColumn))) Then
               isMatchingRowFound = False
@@ -359,7 +359,7 @@ Namespace CustomReport.Transfer.Data
       'NEED TO DO THE AGGREGATION TYPE, BASED ON OPTION SELECTED FOR DISPLAY
       Select Case cursorColumn.DataAggregateOption
 
-        Case Common.Schema.CustomReportTemplateCell.DataAggregateOption.Group
+        Case Common.Schema.CustomReportTemplateCell.DataAggregateOption.Group_By
           'i'm not sure why we do anything
 
         Case Common.Schema.CustomReportTemplateCell.DataAggregateOption.Count
@@ -379,7 +379,7 @@ Namespace CustomReport.Transfer.Data
         Case Common.Schema.CustomReportTemplateCell.DataAggregateOption.Maximum
           BuildCursorTableData_DoAggregation_ProcessColumn_DoMaximum(cursorColumn, rowToUpdate, updateSource)
 
-        Case Common.Schema.CustomReportTemplateCell.DataAggregateOption.CombineInCell
+        Case Common.Schema.CustomReportTemplateCell.DataAggregateOption.Combine_In_Cell
           BuildCursorTableData_DoAggregation_ProcessColumn_DoCombineInCell(cursorColumn, rowToUpdate, updateSource)
 
         ' None never reaches this point during a fill, because IsAggregated is true only when

@@ -213,7 +213,7 @@ Namespace Def.UIConcepts.Grid.Cell
         End Property
 
 
-        Protected Sub AddCell(rowGUID As System.Guid, colGUID As System.Guid, cellValue As ItemType)
+        Protected Overloads Sub AddCell(rowGUID As System.Guid, colGUID As System.Guid, cellValue As ItemType)
             Dim dict As Dictionary(Of System.Guid, ItemType) = GetCellsInRow(rowGUID)
             ' Throws ArgumentException if this row and column Guid pair already holds a cell.
             dict.Add(colGUID, cellValue)
