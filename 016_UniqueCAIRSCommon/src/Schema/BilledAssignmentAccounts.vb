@@ -208,7 +208,7 @@ Namespace Schema
         Dim BilledAssign As New BilledAssignment
         Dim q As New QueryConstructor
         Utility.SetPrimaryRecordQuery_DefaultProperties(q, Me, True, True)
-        q.JoinList = New List(Of JoinWrapper)
+        q.JoinList = New List(Of QueryConstructor.JoinWrapper)
         ' This is an inner join, so an entry whose BilledAssignmentGUID matches no assignment
         ' returns no row.
         q.JoinList.Add(New QueryConstructor.JoinWrapper(QueryConstructor.JoinWrapper.JoinTypeEnum.INNER_JOIN,

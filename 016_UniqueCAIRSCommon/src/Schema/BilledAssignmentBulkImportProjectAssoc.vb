@@ -146,7 +146,7 @@ Partial Public Class BilledAssignmentBulkImportProjectAssoc
 
     Public ReadOnly Property AssignmentType() As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
         Get
-            Return Unique.DTO.Table.BilledAssignment.ItemType.BulkImportProject
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Bulk_Import_Project
         End Get
     End Property
 

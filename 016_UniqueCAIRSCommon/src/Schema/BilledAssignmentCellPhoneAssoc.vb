@@ -96,7 +96,7 @@ Partial Public Class BilledAssignmentCellPhoneAssoc
 
 	Public ReadOnly Property AssignmentType As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
 		Get
-			Return Unique.DTO.Table.BilledAssignment.ItemType.CellPhone
+			Return Unique.DTO.Table.BilledAssignment.ItemType.Old_Cell_Phone
 		End Get
 	End Property
 

@@ -59,7 +59,7 @@ Public Class BilledAssignmentCustomerCodeAssoc
         Dim args As New ADOMod.BuildConstraintArgs
         ' dsNew must already contain a table named TableName.
         args.Table = dsNew.Tables(TableName)
-        args.ClusteringOption = ADOMod.ClusterType.None
+        args.ClusteringOption = ADOMod.ClusterType.NonClustered
         args.FileGroup = "Billing"
         ' Non-clustered unique constraint in the Billing file group, so a customer code is billed
         ' through at most one assignment.

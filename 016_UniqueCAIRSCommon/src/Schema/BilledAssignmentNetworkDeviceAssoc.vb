@@ -133,7 +133,7 @@ Partial Public Class BilledAssignmentNetworkDeviceAssoc
 
     Public ReadOnly Property AssignmentType() As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
         Get
-            Return Unique.DTO.Table.BilledAssignment.ItemType.NetworkDevice
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Network_Device
         End Get
     End Property
 

@@ -59,7 +59,7 @@ Public Class BilledAssignmentPublicOrganizationAssoc
         Dim args As New ADOMod.BuildConstraintArgs
         ' dsNew must already contain a table named TableName.
         args.Table = dsNew.Tables(TableName)
-        args.ClusteringOption = ADOMod.ClusterType.None
+        args.ClusteringOption = ADOMod.ClusterType.NonClustered
         args.FileGroup = "Billing"
         ' Non-clustered unique constraint in the Billing file group, so an organization is billed
         ' through at most one assignment.

@@ -131,7 +131,7 @@ Partial Public Class BilledAssignmentStandardSetDeviceAssoc
 
     Public ReadOnly Property AssignmentType() As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
         Get
-            Return Unique.DTO.Table.BilledAssignment.ItemType.StandardSetDevice
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Standard_Set_Device
         End Get
     End Property
 

@@ -57,7 +57,7 @@ Public Class BilledAssignmentSubscriberAssoc
         Dim args As New ADOMod.BuildConstraintArgs
         ' dsNew must already contain a table named TableName.
         args.Table = dsNew.Tables(TableName)
-        args.ClusteringOption = ADOMod.ClusterType.None
+        args.ClusteringOption = ADOMod.ClusterType.NonClustered
         args.FileGroup = "Billing"
         ' Non-clustered unique constraint in the Billing file group, so a subscriber is billed
         ' through at most one assignment.
@@ -132,7 +132,7 @@ Public Class BilledAssignmentSubscriberAssoc
         Get
             ' Each association class returns a different ItemType, and this value ties the table
             ' to subscriber billing.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.SubscriberAccountAssoc
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Subscriber
         End Get
     End Property
 

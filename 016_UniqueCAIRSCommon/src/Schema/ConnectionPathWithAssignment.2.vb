@@ -130,10 +130,10 @@ Partial Public Class View
       Dim sch = New QuerySchema
 
       Dim fieldList = New DBFieldCollection
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.GUID), Fields.GUID.ToString)
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.ConnectionGroupGUID), Fields.ConnectionGroupGUID.ToString)
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.Path_Number), Fields.Path_Number.ToString)
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.Path_Information), Fields.Path_Information.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.GUID), Fields.GUID.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.ConnectionGroupGUID), Fields.ConnectionGroupGUID.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.Path_Number), Fields.Path_Number.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.Path_Information), Fields.Path_Information.ToString)
 
       ' These three come from AssignmentListByPath and are NULL for a path with no assignment.
       fieldList.Add(sch.AssignmentListByPath.ViewFieldItem(View.AssignmentListByPath.Fields.Port), Fields.Port.ToString)
@@ -142,13 +142,13 @@ Partial Public Class View
 
       fieldList.Add(New DBField(String.Empty, CreateIsConnected(sch), ConnectionPathWithAssignment.Fields.Is_Connected.ToString, GetType(Boolean)))
       fieldList.Add(New DBField(String.Empty, CreateDedicatedPlantField(sch), ConnectionPathWithAssignment.Fields.Dedicated_Plant.ToString, GetType(Byte), , , New DBField.EnumDropdownManagerClass(Of DTO.Table.CrossConnect.DedicatedPlant)))
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.Reserved), Fields.Reserved.ToString)
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.Working), Fields.Working.ToString)
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.[Protected]), Fields.[Protected].ToString)
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.Loaded), Fields.Loaded.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.Reserved), Fields.Reserved.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.Working), Fields.Working.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.[Protected]), Fields.[Protected].ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.Loaded), Fields.Loaded.ToString)
 
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.Path_Misc_1), Fields.Path_Misc_1.ToString)
-      fieldList.Add(sch.ConnectPath.Field(Schema.ConnectionPath.Fields.Path_Misc_2), Fields.Path_Misc_2.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.Path_Misc_1), Fields.Path_Misc_1.ToString)
+      fieldList.Add(sch.ConnectPath.DBFieldItem(Schema.ConnectionPath.Fields.Path_Misc_2), Fields.Path_Misc_2.ToString)
 
       Return fieldList
     End Function

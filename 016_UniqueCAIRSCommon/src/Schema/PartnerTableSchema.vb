@@ -23,8 +23,8 @@ Namespace Schema
       <Meta.DBSchema("Description", "Description field")> Description
    End Enum
 
-   Public Function GetMetaProperties() As Meta.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      Dim p_MetaProperties As New Meta.MetaSchemaProperties
+   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      Dim p_MetaProperties As New Meta.DBSchema.MetaSchemaProperties
       With p_MetaProperties
          .ActionClass.Add("Import")
       End With
@@ -160,8 +160,8 @@ End Class
       <Meta.DBSchema("Description", "Order in which this record is inserted within an import session. Undo operation is done based on this order")> RecordOrder
    End Enum
 
-   Public Function GetMetaProperties() As Meta.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      Dim p_MetaProperties As New Meta.MetaSchemaProperties
+   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      Dim p_MetaProperties As New Meta.DBSchema.MetaSchemaProperties
       With p_MetaProperties
          .ActionClass.Add("Import")
       End With
@@ -287,8 +287,8 @@ End Class
       <Meta.DBSchema("Description", "Email addresses failed to resend to")> Failed_To_Resend_To
    End Enum
 
-   Public Function GetMetaProperties() As Meta.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      Dim p_MetaProperties As New Meta.MetaSchemaProperties
+   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      Dim p_MetaProperties As New Meta.DBSchema.MetaSchemaProperties
       With p_MetaProperties
          .ActionClass.Add("SystemSettings")
       End With
@@ -328,7 +328,7 @@ End Class
    ''' instance.
    ''' </summary>
    Public Shared Function DropdownManagerForResendStatusType() As DBField.DropdownManagerClass
-      Return New DBField.DropdownManagerClass(GetType(Email_Resend_Status))
+      Return New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.EmailLogging.EmailResendStatus))
    End Function
 
    ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -462,8 +462,8 @@ End Class
       <Meta.DBSchema("Description", "File Size")> File_Size
    End Enum
 
-   Public Function GetMetaProperties() As Meta.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
-      Dim p_MetaProperties As New Meta.MetaSchemaProperties
+   Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
+      Dim p_MetaProperties As New Meta.DBSchema.MetaSchemaProperties
       With p_MetaProperties
          .ActionClass.Add("SystemSettings")
       End With

@@ -68,7 +68,7 @@ Namespace Schema
                 props.ActionClass.Add("ActiveCalls")
                 Return props
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(Optional databaseType As Utilities.DBField.EnumDBType = Utilities.DBField.EnumDBType.Undefined) _
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) _
             As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim cr As New CallRecord
@@ -166,7 +166,7 @@ Namespace Schema
                 props.ActionClass.Add("ActiveCalls")
                 Return props
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(Optional databaseType As Utilities.DBField.EnumDBType = Utilities.DBField.EnumDBType.Undefined) _
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As Utilities.DBField.EnumDBType) _
             As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim cr As New CallRecordArchive
@@ -305,7 +305,7 @@ Namespace Schema
                 props.ActionClass.Add("ActiveCalls")
                 Return props
             End Function
-            Public ReadOnly Property CreateViewSelectQueryText(Optional databaseType As DBField.EnumDBType = DBField.EnumDBType.Undefined) _
+            Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) _
             As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim cr As New CallRecordArchive

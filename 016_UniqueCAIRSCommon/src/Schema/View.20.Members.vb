@@ -16,6 +16,10 @@ Namespace Schema
     Partial Class View
         Partial Class FundedProgramDynamicBillingSummaryBase
             Private m_DbFields As DBFieldCollection
+            ' Aliases of the two CROSS APPLY subqueries: the account-level one is the literal TOTALS the
+            ' grand-total apply filters on; the grand-total one only has to differ from it.
+            Private Const mc_CrossTotal As String = "TOTALS"
+            Private Const mc_CrossGrandTotal As String = "GRANDTOTALS"
         End Class
     End Class
 End Namespace
