@@ -281,6 +281,40 @@ Public Class DBField
             EitherOrFieldsPresent = 2
             EitherOrFieldsRequired = 3
             Custom_Use_Only = 4
+            ' The names the schema classes give AllFieldsPresent: each narrows the lookup to the
+            ' rows whose listed fields equal the values those fields hold on the edited row.
+            [And] = AllFieldsPresent
+            AsRelationship = AllFieldsPresent
+            conditiononfieldsinselectedrow = AllFieldsPresent
+            Equal = AllFieldsPresent
+            [Equals] = AllFieldsPresent
+            EqualsValues = AllFieldsPresent
+            EqualValues = AllFieldsPresent
+            FilterByOtherFields = AllFieldsPresent
+            FilterMyTableFieldsWithTheseViewFields = AllFieldsPresent
+            FilterRow = AllFieldsPresent
+            GreaterThanEqualTo = AllFieldsPresent
+            IncludeOnly = AllFieldsPresent
+            IncludeTheseRecords = AllFieldsPresent
+            InFields = AllFieldsPresent
+            IsEqualToValueInField = AllFieldsPresent
+            IsIn = AllFieldsPresent
+            IsNull = AllFieldsPresent
+            LimitedByField = AllFieldsPresent
+            LooseFilter = AllFieldsPresent
+            MatchFieldValues = AllFieldsPresent
+            MatchList = AllFieldsPresent
+            ParentDependent = AllFieldsPresent
+            PrimaryRelationship = AllFieldsPresent
+            RelatedBulkImportOrgGUID = AllFieldsPresent
+            Secondary = AllFieldsPresent
+            SiteReconciliation = AllFieldsPresent
+            Standard = AllFieldsPresent
+            UseLikeSearch = AllFieldsPresent
+            Value = AllFieldsPresent
+            Values = AllFieldsPresent
+            ' The name a schema class gives AllFieldsRequired.
+            RequireField = AllFieldsRequired
         End Enum
 
         Public Sub New(ByVal ParamArray parentFields() As String)
@@ -423,7 +457,7 @@ Public Class DBField
     ''' </summary>
     Public Const RelationshipDefault As DbFieldDefault = DbFieldDefault.RelationshipInsert
     ''' <summary>
-    ''' Only Count, Max, Min and Sum wrap the column in SQL. None and GroupBy leave the column
+    ''' Count, Max, Min, Sum, CountAll, CountDistinct and DecimalSum wrap the column in SQL. None, GroupBy and Split leave the column
     ''' expression bare.
     ''' </summary>
     Public Enum SqlAggregateType
@@ -442,6 +476,24 @@ Public Class DBField
         Max = 3
         Sum = 4
         Count = 5
+        ' Names some views give GroupBy: their columns are selected bare and listed in the GROUP
+        ' BY (the views that use them group by nothing else).
+        First = GroupBy
+        FieldToMins = GroupBy
+        ' A name a view gives None: the column is selected bare and no GROUP BY is written.
+        ANY_VALUE = None
+        ''' <summary>
+        ''' Selected bare like None and kept out of the GROUP BY: the view writes the column's
+        ''' value itself (a CASE or SUM expression) or selects from a query already grouped.
+        ''' </summary>
+        Split = 6
+        ''' <summary>COUNT(ALL column): the rows whose column is not NULL.</summary>
+        CountAll = 7
+        ''' <summary>COUNT(DISTINCT column): each value once, however many joined rows carry it.</summary>
+        CountDistinct = 8
+        distinctCount = CountDistinct
+        ''' <summary>The sum taken as a decimal: SUM(CAST(column AS DECIMAL(19, 4))).</summary>
+        DecimalSum = 9
     End Enum
 #End Region
 
@@ -485,6 +537,15 @@ Public Class DBField
             Case SqlAggregateType.Count, SqlAggregateType.Max, SqlAggregateType.Min, SqlAggregateType.Sum
                 strLeadingClause = SqlAggregateTypeValue.ToString() & "("
                 strClosingClause = ")"
+            Case SqlAggregateType.CountAll
+                strLeadingClause = "Count(ALL "
+                strClosingClause = ")"
+            Case SqlAggregateType.CountDistinct
+                strLeadingClause = "Count(DISTINCT "
+                strClosingClause = ")"
+            Case SqlAggregateType.DecimalSum
+                strLeadingClause = "Sum(CAST("
+                strClosingClause = " AS DECIMAL(19, 4)))"
         End Select  'Note:  No else condition needed
         strAppend.Append(strLeadingClause)
         'Support SQL Aggregate operators
@@ -527,15 +588,15 @@ Public Class DBField
         End Set
     End Property
     ''' <summary>
-    ''' Takes every setting. Unset optional values give no default, no relationship, no
-    ''' aggregate, case-insensitive and a max length of 0.
+    ''' Takes every setting. Unset optional values give a field that is not required, a String
+    ''' column, no default, no relationship, no aggregate, case-insensitive and a max length of 0.
     ''' </summary>
-    Public Sub New(ByVal p_tableName As String, ByVal p_permName As String, ByVal required As Boolean, ByVal p_dataType As Type, Optional ByVal p_maxLength As Integer = 0, Optional ByVal p_fieldDefaultValue As DbFieldDefault = DbFieldDefault.OmitFieldDefault, Optional ByVal p_schemaRelationship As SchemaRelationship = Nothing, Optional ByVal p_nameInView As String = Nothing, Optional ByVal p_sqlAggregateTypeInView As SqlAggregateType = SqlAggregateType.None, Optional p_fieldDescription As String = Nothing, Optional p_caseSensitive As Boolean = False, Optional p_dropdownClass As DropdownManagerClass = Nothing, Optional p_customDropDown As Boolean = False, Optional p_schemaRelationshipFilter As SchemaRelationshipFilter = Nothing, Optional p_insertActionKey As DropDownInsertInfo = Nothing)
+    Public Sub New(ByVal p_tableName As String, ByVal p_permName As String, Optional ByVal required As Boolean = False, Optional ByVal p_dataType As Type = Nothing, Optional ByVal p_maxLength As Integer = 0, Optional ByVal p_fieldDefaultValue As DbFieldDefault = DbFieldDefault.OmitFieldDefault, Optional ByVal p_schemaRelationship As SchemaRelationship = Nothing, Optional ByVal p_nameInView As String = Nothing, Optional ByVal p_sqlAggregateTypeInView As SqlAggregateType = SqlAggregateType.None, Optional p_fieldDescription As String = Nothing, Optional p_caseSensitive As Boolean = False, Optional p_dropdownClass As DropdownManagerClass = Nothing, Optional p_customDropDown As Boolean = False, Optional p_schemaRelationshipFilter As SchemaRelationshipFilter = Nothing, Optional p_insertActionKey As DropDownInsertInfo = Nothing, Optional bLogChanges As Boolean = False, Optional AutoIncludeWithSelects As Boolean = False, Optional bVisibleWithNoProspectMin As Boolean = False)
 
         Me.m_TableName = p_tableName
         Me.m_PermName = p_permName
         Me.m_IsRequired = required
-        Me.m_DataType = p_dataType
+        Me.m_DataType = If(p_dataType, GetType(String))
         Me.m_MaxLength = p_maxLength
         Me.m_FieldDefaultValue = p_fieldDefaultValue
         Me.m_nameInView = p_nameInView
@@ -547,8 +608,32 @@ Public Class DBField
         Me.m_customDropDown = p_customDropDown
         Me.m_schemaRelateFilter = p_schemaRelationshipFilter
         Me.m_insertActionKey = p_insertActionKey
+        Me.LogChanges = bLogChanges
+        Me.AutoIncludeWithSelects = AutoIncludeWithSelects
+        Me.VisibleWithNoProspectMin = bVisibleWithNoProspectMin
         ' New fields are table-qualified in view SQL by default.
         Me.m_includeTableNameWhenBuildingTextForDbView = True
+    End Sub
+
+    ''' <summary>
+    ''' Set where changes to this column are to be recorded in the change history.
+    ''' </summary>
+    Public Property LogChanges As Boolean
+    ''' <summary>
+    ''' Set where the column belongs in every select of its table, even when not asked for.
+    ''' </summary>
+    Public Property AutoIncludeWithSelects As Boolean
+    ''' <summary>
+    ''' Set where the column stays visible when no prospect minimum applies to its record.
+    ''' </summary>
+    Public Property VisibleWithNoProspectMin As Boolean
+
+    ''' <summary>
+    ''' A field that is never required and has no default, view name or aggregate, as the search
+    ''' criteria tables declare theirs: type, length, lookup, description, dropdown and filter.
+    ''' </summary>
+    Public Sub New(ByVal p_tableName As String, ByVal p_permName As String, ByVal p_dataType As Type, Optional ByVal p_maxLength As Integer = 0, Optional ByVal p_schemaRelationship As SchemaRelationship = Nothing, Optional ByVal p_fieldDescription As String = Nothing, Optional ByVal p_dropdownClass As DropdownManagerClass = Nothing, Optional ByVal p_customDropDown As Boolean = False, Optional ByVal p_schemaRelationshipFilter As SchemaRelationshipFilter = Nothing)
+        Me.New(p_tableName, p_permName, False, p_dataType, p_maxLength, DbFieldDefault.OmitFieldDefault, p_schemaRelationship, Nothing, SqlAggregateType.None, p_fieldDescription, False, p_dropdownClass, p_customDropDown, p_schemaRelationshipFilter)
     End Sub
 
     ''' <summary>

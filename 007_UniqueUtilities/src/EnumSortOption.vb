@@ -8,4 +8,5 @@ Public Enum EnumSortOption
     ValuesAlphabetically = Alphabetical
     KeysNumericalOrder = Numerical
     ByDescription = Alphabetical
+    Use_enum_display_name = Alphabetical
 End Enum

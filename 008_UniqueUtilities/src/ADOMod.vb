@@ -40,6 +40,16 @@ Public Class ADOMod
         NONCLUSTERED_RELOAD = NonClustered
         NONCLUSTERED_LINK = Primary_NonClustered
         Non_Clustered = NonClustered
+        Cluster = Clustered_NonPrimary
+        NonCluster = NonClustered
+        Nonclusterd = NonClustered
+        ' Non-clustered constraints in the schema classes that name no clustering.
+        None = NonClustered
+        ' The default: the primary key takes the clustered index when the table allows it.
+        NotSpecified = Primary_Key_Is_Clustered
+        Optional_Use_IdentityGUID = Primary_Key_Is_Clustered
+        UseClusteredOption = Primary_Key_Is_Clustered
+        ClusterEachIndex = Primary_Key_Is_Clustered
     End Enum
 
     ''' <summary>
@@ -104,6 +114,14 @@ Public Class ADOMod
 
         Function ReturnSqlTopStatement(recordCount As Integer) As String
     End Interface
+
+    ''' <summary>
+    ''' An instance to hold in a With block. Every member is Shared, so the instance only gives the
+    ''' block a target: With ADOMod.GetADOMod : .CreateUNIQUEConstraint(...) : End With.
+    ''' </summary>
+    Public Shared Function GetADOMod() As ADOMod
+        Return New ADOMod()
+    End Function
 
     Public Shared ReadOnly Property [SELECT] As String
         Get
@@ -714,7 +732,7 @@ Public Class ADOMod
 
     Public Shared Function CreateViewFieldDateAsString(
             ByVal fieldName As String,
-            ByVal AsFieldName As String,
+            Optional ByVal AsFieldName As String = "",
             Optional ByVal stringLength As Byte = 25,
             Optional ByVal style As Byte = 7,
             Optional includeSubStringFunction As Boolean = False,
@@ -1025,6 +1043,14 @@ Public Class ADOMod
         sbAppend.Append(myDelim)
         Return sbAppend.ToString()
 
+    End Function
+
+    ''' <summary>
+    ''' The field, the operator and the value text as given, e.g. "Notes", " IS NOT ", "NULL" gives
+    ''' Notes IS NOT NULL. The value is not quoted.
+    ''' </summary>
+    Public Shared Function SQLExpr(ByVal fieldName As String, ByVal comparisonOperator As String, ByVal value As String) As String
+        Return fieldName & comparisonOperator & value
     End Function
 
     Public Shared Function SQLExpr(ByVal FieldName As String,

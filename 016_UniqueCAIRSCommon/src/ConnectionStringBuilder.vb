@@ -1,3 +1,5 @@
+Imports System.Windows.Forms
+
 ''' <summary>
 ''' Builds a SQL Server connection string from the fields, remembers servers and databases, and
 ''' raises Cancel, OK and Test.

@@ -106,7 +106,7 @@ Public Class ImportMetaDataIntoSPReportTables
             ' ImportMetaDataForReportDetail must run before ImportMetaDataForReportDetailTables,
             ' because the table rows are keyed by the GUID that GetReportDetailGUID reads back
             ' from the ReportDetail row just inserted.
-            For Each report In reportList
+            For Each report As String In reportList
                 ImportMetaDataForReportDetail(report, db)
                 ImportMetaDataForReportDetailTables(report, db)
             Next

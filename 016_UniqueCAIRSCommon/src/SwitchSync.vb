@@ -57,7 +57,7 @@ arrySSLstRunList = ScriptModelState.HashTable.Item("ListOfRunList")
             ' Only rows named ReportType, DumpRange, Hours and Minutes are filled; every other
             ' parameter row keeps its existing value.
             If rowRunList.Item("Parameter_Name").ToString = "ReportType" Then
-                If switchType = CairsEnums.SwitchSwitchType.EWSD.Value Then
+                If switchType = DTO.Table.Switch.SwitchType.EWSD Then
                     ' syncType is a Byte compared with a string, so the string is converted
                     ' and the comparison is numeric, e.g. 102 maps to SDNDAT and 104 to
                     ' TIMESYNC.
@@ -76,7 +76,7 @@ arrySSLstRunList = ScriptModelState.HashTable.Item("ListOfRunList")
                         ' and the request is still built.
                         EventLogWriter.WriteToEventLog("Sync Type" & syncType & "not supported for EWSD data sync.", EventLogEntryType.Information)
                     End If
-                ElseIf switchType = CairsEnums.SwitchSwitchType.CS2100.Value Or switchType = CairsEnums.SwitchSwitchType.Avaya.Value Then
+                ElseIf switchType = DTO.Table.Switch.SwitchType.CS2100 Or switchType = DTO.Table.Switch.SwitchType.Avaya Then
                     If syncType = "0" Then
                         rowRunList.Item(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField.ToString) = "LNINV"
                     Else
@@ -94,11 +94,11 @@ arrySSLstRunList = ScriptModelState.HashTable.Item("ListOfRunList")
             ElseIf rowRunList.Item("Parameter_Name").ToString = "Hours" Then
                 ' Hours and Minutes are filled only for an EWSD time sync (104); otherwise
                 ' those rows keep their old values.
-                If switchType = CairsEnums.SwitchSwitchType.EWSD.Value And syncType = "104" Then
+                If switchType = DTO.Table.Switch.SwitchType.EWSD And syncType = "104" Then
                     rowRunList.Item(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField.ToString) = hourTime
                 End If
             ElseIf rowRunList.Item("Parameter_Name").ToString = "Minutes" Then
-                If switchType = CairsEnums.SwitchSwitchType.EWSD.Value And syncType = "104" Then
+                If switchType = DTO.Table.Switch.SwitchType.EWSD And syncType = "104" Then
                     rowRunList.Item(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField.ToString) = minuteTime
                 End If
             End If

@@ -372,7 +372,7 @@ Public Class VendorMediaHelper
 		' Flat and fixed-width templates share one comparison. An unknown media type throws, and
 		' MediaFileMatchesTemplate turns that into no match.
 		Select Case templateHelper.MediaType
-			Case Unique.DTO.Table.VendorMediaImportTemplate.MediaType.Flat_File
+			Case Unique.DTO.Table.VendorMediaImportTemplate.MediaType.Delimited_File
 				Return MediaFileMatchesTemplate_CompareHeader_FlatFile(fileInfo, templateHelper)
 			Case Unique.DTO.Table.VendorMediaImportTemplate.MediaType.CSV
 				Return MediaFileMatchesTemplate_CompareHeader_CSVFile(fileInfo, templateHelper)
@@ -573,7 +573,7 @@ Public Class VendorMediaHelper
 
 		' Media types other than these four build no preview.
 		Select Case mediaType
-			Case DTO.Table.VendorMediaImportTemplate.MediaType.Flat_File, DTO.Table.VendorMediaImportTemplate.MediaType.Fixed_Width
+			Case DTO.Table.VendorMediaImportTemplate.MediaType.Delimited_File, DTO.Table.VendorMediaImportTemplate.MediaType.Fixed_Width
 				Me.InitializeDataPreviews_DoWork_FlatFile(previewRowCount)
 			Case DTO.Table.VendorMediaImportTemplate.MediaType.CSV
 				Me.InitializeDataPreviews_DoWork_CSVFile(Me.m_previewData, previewRowCount)

@@ -168,6 +168,12 @@ namespace Infragistics.Win.UltraWinGrid
 
     public partial class RowsCollection
     {
+        /// <summary>Expands every row; the grid has rows of band 0 only, so there are no child rows to recurse into.</summary>
+        public void ExpandAll(bool recursive)
+        {
+            foreach (UltraGridRow row in this) row.ExpandAll();
+        }
+
         /// <summary>The rows of the given type in the bands from lowestBand to highestBand; the grid has data rows of band 0 only, and no group-by rows.</summary>
         public IEnumerable<UltraGridRow> GetRowEnumerator(GridRowType rowTypes, UltraGridBand lowestBand, UltraGridBand highestBand)
         {

@@ -287,6 +287,11 @@ Public Class SearchCategoryDefinition
         Action
         View
         General_Task
+        Bill_To_Account
+        Ship_To_Account
+        ClientOnlinePartnerOnline
+        Release
+        Glossary
     End Enum
 
     Public Shared Function FnCategoryKey(val As CategoryKey) As String

@@ -39,6 +39,9 @@ Namespace Solr
             CALTETIX = 28
             StandardDirectory = 29
             Avaya = 30
+            COSIT = 31
+            ReleaseNotes = 32
+            Glossary = 33
         End Enum
 
         Public Enum Fields

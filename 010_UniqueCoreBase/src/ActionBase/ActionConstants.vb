@@ -80,6 +80,9 @@ Public Enum Execute
     NotSet
     Allow
     Deny
+    Table
+    AddAndSearch
+    Retrieve
 End Enum
 
 ''' <summary>

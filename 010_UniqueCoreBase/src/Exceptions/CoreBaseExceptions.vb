@@ -117,4 +117,41 @@ Namespace Exceptions
         Public ReadOnly Property ActionKey As String
     End Class
 
+    ''' <summary>
+    ''' Raised when stored data breaks a rule it must keep, e.g. overlapping account management
+    ''' periods; the inner exception holds the rule's own error.
+    ''' </summary>
+    <Serializable()>
+    Public Class InvalidDataException
+        Inherits WelbeNexException
+
+        Public Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
+
+        Public Sub New(ByVal message As String, ByVal innerException As Exception)
+            MyBase.New(message, innerException)
+        End Sub
+
+        Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Raised when a setting forbids what was asked, e.g. starting a process set as disabled.
+    ''' </summary>
+    <Serializable()>
+    Public Class ConfigurationException
+        Inherits WelbeNexException
+
+        Public Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
+
+        Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+        End Sub
+    End Class
+
 End Namespace

@@ -94,6 +94,7 @@ Partial Public Class AssignedInventoryReportFuture
         Return tHash
     End Function
 
+    Private m_displayList As Display.Keys.AssignedInventoryReportFuture.DisplayList
     Public ReadOnly Property DisplayList() As Display.Keys.AssignedInventoryReportFuture.DisplayList
         Get
             ' Created on the first read, with the same instance returned afterwards.

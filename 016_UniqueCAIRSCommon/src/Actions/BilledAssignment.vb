@@ -101,6 +101,7 @@ Partial Public Class BilledAssignment
         Return tHash
     End Function
 
+    Private m_displayList As Display.Keys.BilledAssignment.DisplayList
     Public ReadOnly Property DisplayList() As Display.Keys.BilledAssignment.DisplayList
         Get
             ' Created on the first read, with the same instance returned afterwards.

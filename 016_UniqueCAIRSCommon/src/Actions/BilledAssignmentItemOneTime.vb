@@ -84,6 +84,7 @@ Namespace Actions
             Return tHash
         End Function
 
+        Private m_displayList As Display.Keys.BilledAssignmentItemOneTime.DisplayList
         Public ReadOnly Property DisplayList() As Display.Keys.BilledAssignmentItemOneTime.DisplayList
             Get
                 ' Created on the first read and reused after that.

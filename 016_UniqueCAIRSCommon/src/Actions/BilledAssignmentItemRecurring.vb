@@ -84,6 +84,7 @@ Namespace Actions
             Return tHash
         End Function
 
+        Private m_displayList As Display.Keys.BilledAssignmentItemRecurring.DisplayList
         Public ReadOnly Property DisplayList() As Display.Keys.BilledAssignmentItemRecurring.DisplayList
             Get
                 ' Created on the first read and reused after that.

@@ -101,6 +101,7 @@ Partial Public Class BillingReportTemplate
 
 #Region "Display Lists"
 
+    Private m_displayInsertUpdate As Display.Keys.BillingReportTemplate.DisplayInsertUpdate
     Public ReadOnly Property DisplayInsertUpdate As Display.Keys.BillingReportTemplate.DisplayInsertUpdate
         Get
             ' Created on first read and reused for later reads on this object.

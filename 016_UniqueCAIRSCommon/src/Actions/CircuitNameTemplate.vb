@@ -76,6 +76,7 @@ Namespace Actions
         ''' The display key list is created on first read, and the same instance is returned
         ''' afterwards.
         ''' </summary>
+        Private m_displayList As Display.Keys.CircuitNameTemplate.DisplayList
         Public ReadOnly Property DisplayList() As Display.Keys.CircuitNameTemplate.DisplayList
             Get
                 ' Creating it only when empty keeps repeated reads from replacing the instance

@@ -73,7 +73,7 @@ Public Class ConfigurationPackageCategory
         AddBasicActionsToHashTable(ht, Me, includeSubActions)
         If includeSubActions Then
             ' The by-site select is registered only when sub-actions are requested.
-            CAIRS.Common.Actions.AddActionToHashTable(ht, Me.SelectPublicPackageCategoryBySite, New Execute() {Execute.Client, Execute.Server, Execute.Service})
+            CAIRS.Common.Actions.AddBasic.AddActionToHashTable(ht, Me.SelectPublicPackageCategoryBySite, New Execute() {Execute.Client, Execute.Server, Execute.Service})
         End If
         Return ht
     End Function

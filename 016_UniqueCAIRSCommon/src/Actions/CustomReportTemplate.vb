@@ -96,6 +96,7 @@ Partial Public Class CustomReportTemplate
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.CustomReportTemplate.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.CustomReportTemplate.DisplayList
         Get
             ' Both display properties create their object on first read and then reuse it. Each
@@ -107,6 +108,7 @@ Partial Public Class CustomReportTemplate
         End Get
     End Property
 
+    Private m_displayInsertUpdate As Display.Keys.CustomReportTemplate.DisplayInsertUpdate
     Public ReadOnly Property DisplayInsertUpdate As Display.Keys.CustomReportTemplate.DisplayInsertUpdate
         Get
             If (m_displayInsertUpdate Is Nothing) Then

@@ -87,6 +87,7 @@ Partial Public Class NumberPlanAlternateRange
   ''' The display list type has the same name as this class, so it needs its full Display.Keys path;
   ''' otherwise the name would refer to this class.
   ''' </summary>
+  Private m_displayList As Unique.CAIRS.Common.Display.Keys.NumberPlanAlternateRange.DisplayList
   Public ReadOnly Property DisplayList As Unique.CAIRS.Common.Display.Keys.NumberPlanAlternateRange.DisplayList
     Get
       ' The display keys are created on first read, and the same object is returned afterward.

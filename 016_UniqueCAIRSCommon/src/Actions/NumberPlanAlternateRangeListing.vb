@@ -88,6 +88,7 @@ Partial Public Class NumberPlanAlternateRangeListing
     ''' The display list type has the same name as this class, so it needs its full Display.Keys
     ''' path; otherwise the name would refer to this class.
     ''' </summary>
+    Private m_displayList As Unique.CAIRS.Common.Display.Keys.NumberPlanAlternateRangeListing.DisplayList
     Public ReadOnly Property DisplayList As Unique.CAIRS.Common.Display.Keys.NumberPlanAlternateRangeListing.DisplayList
         Get
             ' The display keys are created on first read, and the same object is returned

@@ -89,6 +89,7 @@ Partial Public Class PreventiveMaintenanceJob
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.PreventiveMaintenanceJob.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.PreventiveMaintenanceJob.DisplayList
         Get
             ' Created on first read and kept in m_displayList, so later reads return the same

@@ -93,6 +93,7 @@ Partial Public Class PreventiveMaintenanceJobEmail
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.PreventiveMaintenanceJobEmail.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.PreventiveMaintenanceJobEmail.DisplayList
         Get
             ' The first read creates the display list, and every later read on this instance

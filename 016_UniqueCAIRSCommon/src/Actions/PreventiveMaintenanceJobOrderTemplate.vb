@@ -90,6 +90,7 @@ Partial Public Class PreventiveMaintenanceJobOrderTemplate
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.PreventiveMaintenanceJobOrderTemplate.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.PreventiveMaintenanceJobOrderTemplate.DisplayList
         Get
             ' The getter assigns m_displayList only while it is Nothing, so later reads reuse the

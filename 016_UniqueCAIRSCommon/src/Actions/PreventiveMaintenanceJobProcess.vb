@@ -101,6 +101,7 @@ Partial Public Class PreventiveMaintenanceJobProcess
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.PreventiveMaintenanceJobProcess.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.PreventiveMaintenanceJobProcess.DisplayList
         Get
             ' Created on first read and reused by later reads on the same instance.

@@ -89,6 +89,7 @@ Partial Public Class PreventiveMaintenanceJobSchedule
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.PreventiveMaintenanceJobSchedule.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.PreventiveMaintenanceJobSchedule.DisplayList
         Get
             ' The display list is built once on first access and then returned as is to every

@@ -91,6 +91,7 @@ Partial Public Class PreventiveMaintenanceJobType
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.PreventiveMaintenanceJobType.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.PreventiveMaintenanceJobType.DisplayList
         Get
             ' Created once per instance on first read and reused. It is the job-type display list,

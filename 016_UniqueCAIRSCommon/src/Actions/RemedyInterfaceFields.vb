@@ -96,6 +96,7 @@ Partial Public Class RemedyInterfaceFields
 
 #Region "Display Lists"
 
+    Private m_displayList As Display.Keys.RemedyInterfaceFields.DisplayList
     Public ReadOnly Property DisplayList As Display.Keys.RemedyInterfaceFields.DisplayList
         Get
             ' Created on first read, after which the same instance is returned.

@@ -93,6 +93,7 @@ Partial Public Class ReportTemplate
     ''' This group exposes its insert/update display keys. The instance is created on first read and
     ''' reused.
     ''' </summary>
+    Private m_displayInsertUpdate As Display.Keys.ReportTemplate.DisplayInsertUpdate
     Public ReadOnly Property DisplayInsertUpdate As Display.Keys.ReportTemplate.DisplayInsertUpdate
         Get
             If (m_displayInsertUpdate Is Nothing) Then

@@ -106,21 +106,21 @@ Public Class SwitchScript
       ' Every entry in this method passes the same three CRUD values in the same order: None,
       ' Execute, Retrieve. Other groups in this file pass other orders, so copy a line only
       ' together with its values.
-      AddActionToHashTable(tmpHashTable, List, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(tmpHashTable, Update, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(tmpHashTable, InsertBegin, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(tmpHashTable, [Select], CRUD.None, CRUD.Execute, CRUD.Retrieve)
+      AddActionToHashTable(tmpHashTable, List, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(tmpHashTable, Update, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(tmpHashTable, InsertBegin, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(tmpHashTable, [Select], Execute.None, Execute.Retrieve)
 
       If (includeSubActions) Then
-         AddActionToHashTable(tmpHashTable, SwitchTypeList, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, ScriptAssocUpdate, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, GetParameters, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, GetScriptList, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, CheckWorkCenter, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, GetScriptGUID, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, GetListForExport, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, ImportScripts, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-         AddActionToHashTable(tmpHashTable, GetEmptyDatasetForImport, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+         AddActionToHashTable(tmpHashTable, SwitchTypeList, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, ScriptAssocUpdate, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, GetParameters, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, GetScriptList, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, CheckWorkCenter, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, GetScriptGUID, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, GetListForExport, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, ImportScripts, Execute.None, Execute.Retrieve)
+         AddActionToHashTable(tmpHashTable, GetEmptyDatasetForImport, Execute.None, Execute.Retrieve)
       End If
 
       Return tmpHashTable
@@ -207,10 +207,10 @@ Public Class SwitchScriptCode
    Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements ActionBase.IActionClass.GetAllActions
       Dim tmpHashTable As New Hashtable
 
-      AddActionToHashTable(tmpHashTable, List, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(tmpHashTable, InsertBegin, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+      AddActionToHashTable(tmpHashTable, List, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(tmpHashTable, InsertBegin, Execute.None, Execute.Retrieve)
       If includeSubActions Then
-         AddActionToHashTable(tmpHashTable, ListForExport, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+         AddActionToHashTable(tmpHashTable, ListForExport, Execute.None, Execute.Retrieve)
       Else
          ' Uses the two-argument form, so no CRUD values are passed for the update key, unlike the
          ' entries above.
@@ -287,10 +287,10 @@ Public Class SwitchScriptParameter
    Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements ActionBase.IActionClass.GetAllActions
       Dim tmpHashTable As New Hashtable
 
-      AddActionToHashTable(tmpHashTable, List, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(tmpHashTable, InsertBegin, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+      AddActionToHashTable(tmpHashTable, List, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(tmpHashTable, InsertBegin, Execute.None, Execute.Retrieve)
       If includeSubActions Then
-         AddActionToHashTable(tmpHashTable, ListForExport, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+         AddActionToHashTable(tmpHashTable, ListForExport, Execute.None, Execute.Retrieve)
       Else
          AddActionToHashTable(tmpHashTable, UpdateKey)
       End If
@@ -364,10 +364,10 @@ Public Class SwitchScriptRelease
    Public Function GetAllActions(includeSubActions As Boolean) As Hashtable Implements ActionBase.IActionClass.GetAllActions
       Dim tmpHashTable As New Hashtable
 
-      AddActionToHashTable(tmpHashTable, List, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(tmpHashTable, InsertBegin, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+      AddActionToHashTable(tmpHashTable, List, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(tmpHashTable, InsertBegin, Execute.None, Execute.Retrieve)
       If includeSubActions Then
-         AddActionToHashTable(tmpHashTable, ListForExport, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+         AddActionToHashTable(tmpHashTable, ListForExport, Execute.None, Execute.Retrieve)
       Else
          AddActionToHashTable(tmpHashTable, UpdateKey)
       End If
@@ -721,10 +721,10 @@ Public Class SwitchSyncProject
    Private Sub GetSubActions(ByVal hstActions As Hashtable)
       ' This line passes Execute first and None second, the reverse of the three lines below it.
       ' Swapping positions changes what is passed for this key.
-      AddActionToHashTable(hstActions, GetScriptDropDownForSwitch, CRUD.Execute, CRUD.None, CRUD.Retrieve)
-      AddActionToHashTable(hstActions, ListAdvancedParameters, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(hstActions, UpdateAdvancedParameters, CRUD.None, CRUD.Execute, CRUD.Retrieve)
-      AddActionToHashTable(hstActions, UpdateAdvancedDefaults, CRUD.None, CRUD.Execute, CRUD.Retrieve)
+      AddActionToHashTable(hstActions, GetScriptDropDownForSwitch, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(hstActions, ListAdvancedParameters, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(hstActions, UpdateAdvancedParameters, Execute.None, Execute.Retrieve)
+      AddActionToHashTable(hstActions, UpdateAdvancedDefaults, Execute.None, Execute.Retrieve)
    End Sub
 
 End Class
@@ -1013,8 +1013,8 @@ Public Class PortDetailDataSync
       If includeSubActions Then
          ' These two pass Execute, Retrieve, None. That differs from the None, Execute, Retrieve
          ' order used for the SwitchScript sub-actions.
-         AddActionToHashTable(tmpHashTable, GetStatusCounts, CRUD.Execute, CRUD.Retrieve, CRUD.None)
-         AddActionToHashTable(tmpHashTable, SetGoodRecordsToInProcess, CRUD.Execute, CRUD.Retrieve, CRUD.None)
+         AddActionToHashTable(tmpHashTable, GetStatusCounts, Execute.Retrieve, Execute.None)
+         AddActionToHashTable(tmpHashTable, SetGoodRecordsToInProcess, Execute.Retrieve, Execute.None)
       End If
 
       Return tmpHashTable
@@ -1093,8 +1093,8 @@ Public Class NumberPlanListingDataSync
 
       If includeSubActions Then
          ' Same CRUD order as the port detail sub-actions: Execute, Retrieve, None.
-         AddActionToHashTable(tmpHashTable, GetStatusCounts, CRUD.Execute, CRUD.Retrieve, CRUD.None)
-         AddActionToHashTable(tmpHashTable, SetGoodRecordsToInProcess, CRUD.Execute, CRUD.Retrieve, CRUD.None)
+         AddActionToHashTable(tmpHashTable, GetStatusCounts, Execute.Retrieve, Execute.None)
+         AddActionToHashTable(tmpHashTable, SetGoodRecordsToInProcess, Execute.Retrieve, Execute.None)
       End If
 
       Return tmpHashTable
@@ -1173,8 +1173,8 @@ Public Class NumberPlanDataSync
 
       If includeSubActions Then
          ' Same CRUD order as the other two sync groups: Execute, Retrieve, None.
-         AddActionToHashTable(tmpHashTable, GetStatusCounts, CRUD.Execute, CRUD.Retrieve, CRUD.None)
-         AddActionToHashTable(tmpHashTable, SetGoodRecordsToInProcess, CRUD.Execute, CRUD.Retrieve, CRUD.None)
+         AddActionToHashTable(tmpHashTable, GetStatusCounts, Execute.Retrieve, Execute.None)
+         AddActionToHashTable(tmpHashTable, SetGoodRecordsToInProcess, Execute.Retrieve, Execute.None)
       End If
 
       Return tmpHashTable

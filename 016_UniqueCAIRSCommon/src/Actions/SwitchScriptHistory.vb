@@ -77,6 +77,7 @@ Partial Public Class SwitchScriptHistory
     ''' <summary>
     ''' Created on first read. Every later read returns that same instance.
     ''' </summary>
+    Private m_displayListDetail As Display.Keys.SwitchScriptHistory.DisplayListDetail
     Public ReadOnly Property DisplayListDetail() As Display.Keys.SwitchScriptHistory.DisplayListDetail
         Get
             If m_displayListDetail Is Nothing Then

@@ -93,9 +93,9 @@ Namespace Actions
             AddBasic.AddBasicActionsToHashTable(hstActions, Me, includeSubActions)
 
             If includeSubActions Then
-                AddActionToHashTable(hstActions, ListSummary, Execute, Table, AddAndSearch)
-                AddActionToHashTable(hstActions, CountReminders, [Execute], Table, AddAndSearch)
-                AddActionToHashTable(hstActions, ListReminder, Execute, Table, AddAndSearch)
+                AddActionToHashTable(hstActions, ListSummary, Execute.Table, Execute.AddAndSearch)
+                AddActionToHashTable(hstActions, CountReminders, Execute.Table, Execute.AddAndSearch)
+                AddActionToHashTable(hstActions, ListReminder, Execute.Table, Execute.AddAndSearch)
             End If
 
             Return hstActions

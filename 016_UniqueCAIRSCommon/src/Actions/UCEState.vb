@@ -78,7 +78,7 @@ Namespace Actions
             ' UceHasErrors is registered only when sub-actions are requested. With False, only the
             ' basic keys are returned.
             If includeSubActions Then
-                AddActionToHashTable(hstActions, UceHasErrors, Execute, Table, AddAndSearch)
+                AddActionToHashTable(hstActions, UceHasErrors, Execute.Table, Execute.AddAndSearch)
             End If
 
             Return hstActions

@@ -135,6 +135,7 @@ Partial Public Class UFSummaryProject
         Return tHash
     End Function
 
+    Private m_displayList As Display.Keys.UFSummaryProject.DisplayList
     Public ReadOnly Property DisplayList() As Display.Keys.UFSummaryProject.DisplayList
         Get
             ' Created on the first read, after which the same instance is returned.

@@ -99,11 +99,11 @@ Namespace Actions
         ''' by this class.
         ''' </summary>
         Private Sub GetAllActions_SubActions(ByVal hstActions As Hashtable)
-            AddActionToHashTable(hstActions, ListTemplateByVendorDropDown, Execute, Table, AddAndSearch)
-            AddActionToHashTable(hstActions, EnableDisableTheTemplate, Execute, Table, AddAndSearch)
-            AddActionToHashTable(hstActions, ListTemplateDisabled, Execute, Table, AddAndSearch)
-            AddActionToHashTable(hstActions, Copy, Execute, Table, AddAndSearch)
-            AddActionToHashTable(hstActions, ListCountActiveCalls, Execute, Table, AddAndSearch)
+            AddActionToHashTable(hstActions, ListTemplateByVendorDropDown, Execute.Table, Execute.AddAndSearch)
+            AddActionToHashTable(hstActions, EnableDisableTheTemplate, Execute.Table, Execute.AddAndSearch)
+            AddActionToHashTable(hstActions, ListTemplateDisabled, Execute.Table, Execute.AddAndSearch)
+            AddActionToHashTable(hstActions, Copy, Execute.Table, Execute.AddAndSearch)
+            AddActionToHashTable(hstActions, ListCountActiveCalls, Execute.Table, Execute.AddAndSearch)
         End Sub
 
         Private m_displayList As Unique.CAIRS.Common.Display.Keys.VendorMediaImportTemplate.DisplayList

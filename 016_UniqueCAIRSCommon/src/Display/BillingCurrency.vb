@@ -20,7 +20,7 @@ Partial Public Class Keys
             ''' so saved currencies are read-only there.
             ''' </summary>
             Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
-                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateMain.__GuidField.Enum_NameInView, Schema.BaseDisplayCustomization.IsReadonly.Editable)
+                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateMain.Fields.GUID.ToString(), Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
             Public Overrides ReadOnly Property OrderByFields As String()
@@ -47,7 +47,7 @@ Partial Public Class Keys
                 End Get
             End Property
             Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
-                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateMain.__GuidField.Enum_NameInView, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
+                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateMain.Fields.GUID.ToString(), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
             End Sub
             ''' <summary>
             ''' An empty parent field makes this a top-level list of all billing currencies. It is

@@ -1,3 +1,5 @@
+Imports Unique.CAIRS.Common.Display.Interfaces
+
 Namespace Display
 Partial Public Class Keys
     ''' <summary>

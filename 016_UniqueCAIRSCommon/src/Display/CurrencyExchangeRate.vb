@@ -16,7 +16,7 @@ Partial Public Class Keys
             End Property
 
             Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
-                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateMain.__GuidField.Enum_NameInView, Schema.BaseDisplayCustomization.IsReadonly.Editable)
+                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateMain.Fields.GUID.ToString(), Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
 
             ''' <summary>
@@ -48,7 +48,7 @@ Partial Public Class Keys
             Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
                 ' Existing rates are read-only in this general list. The by-currency list below
                 ' leaves them editable.
-                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateDetail.__GuidField.Enum_NameInView, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
+                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateDetail.Fields.GUID.ToString(), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
             End Sub
             Public Overrides ReadOnly Property ParentGUIDFieldName() As String
                 Get
@@ -81,7 +81,7 @@ Partial Public Class Keys
             Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
                 ' Rows stay editable here because this list always sits under a single billing
                 ' currency.
-                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateDetail.__GuidField.Enum_NameInView, Schema.BaseDisplayCustomization.IsReadonly.Editable)
+                Fill_SkipGuidField(displaySchema, displayKey, Schema.CurrencyExchangeRateDetail.Fields.GUID.ToString(), Schema.BaseDisplayCustomization.IsReadonly.Editable)
             End Sub
             ''' <summary>
             ''' Links each rate to its CurrencyExchangeRateMain record, so only that currency's

@@ -16,11 +16,11 @@ Partial Public Class Keys
                 With SchemaRef.DBFields
                     ' Both key columns stay in the table but are hidden, and cannot be changed
                     ' once a record exists.
-                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.Item(Schema.Interface411_ColumnMapping.Fields.GUID), DisplayCustomization.IsReadonly.ForExistingRecords, SchemaRef.TableName, DisplayCustomization.Visibility.FalseValue)
-                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.Item(Schema.Interface411_ColumnMapping.Fields.Interface411GUID), DisplayCustomization.IsReadonly.ForExistingRecords, SchemaRef.TableName, DisplayCustomization.Visibility.FalseValue)
-                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.Item(Schema.Interface411_ColumnMapping.Fields.Sort_Index), DisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, DisplayCustomization.Visibility.TrueValue)
-                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.Item(Schema.Interface411_ColumnMapping.Fields.Table_Name), DisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, DisplayCustomization.Visibility.TrueValue)
-                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.Item(Schema.Interface411_ColumnMapping.Fields.Field_Name), DisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, DisplayCustomization.Visibility.TrueValue)
+                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.DBFieldItem(Schema.Interface411_ColumnMapping.Fields.GUID), DisplayCustomization.IsReadonly.ForExistingRecords, SchemaRef.TableName, DisplayCustomization.Visibility.FalseValue)
+                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.DBFieldItem(Schema.Interface411_ColumnMapping.Fields.Interface411GUID), DisplayCustomization.IsReadonly.ForExistingRecords, SchemaRef.TableName, DisplayCustomization.Visibility.FalseValue)
+                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.DBFieldItem(Schema.Interface411_ColumnMapping.Fields.Sort_Index), DisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, DisplayCustomization.Visibility.TrueValue)
+                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.DBFieldItem(Schema.Interface411_ColumnMapping.Fields.Table_Name), DisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, DisplayCustomization.Visibility.TrueValue)
+                    Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.DBFieldItem(Schema.Interface411_ColumnMapping.Fields.Field_Name), DisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, DisplayCustomization.Visibility.TrueValue)
                 End With
                 ' The display table takes the schema's table name, set after its columns are
                 ' filled.

@@ -58,6 +58,16 @@ Namespace Display
                 OrgField = p_orgGUIDField
                 LimitByOrganization = True
             End Sub
+            ''' <summary>
+            ''' As SetLimitBySite and SetLimitByOrg, with the field named by its member of the source
+            ''' schema's Fields enum; SourceSchema must be set first.
+            ''' </summary>
+            Public Sub SetLimitBySite(p_siteGUIDField As [Enum], Optional p_IncludeNullSiteInLimit As Boolean = False, Optional p_shouldLoadSiteDropdown As Boolean = True)
+                SetLimitBySite(SourceSchema.DataFields.Item(p_siteGUIDField.ToString()), p_IncludeNullSiteInLimit, p_shouldLoadSiteDropdown)
+            End Sub
+            Public Sub SetLimitByOrg(p_orgGUIDField As [Enum])
+                SetLimitByOrg(SourceSchema.DataFields.Item(p_orgGUIDField.ToString()))
+            End Sub
             Public Sub SetLimitByAccount(p_accountGUIDField As Unique.Utilities.DBField)
                 AccountField = p_accountGUIDField
                 LimitByAccount = True

@@ -153,7 +153,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property ParentGUIDFieldName() As String
           Get
-            Return SchemaRef.Fn(Of PhoneBookListing)(PhoneBookListing.Fields.StandardDirectoryGUID)
+            Return SchemaRef.Fn(Of PhoneBookListing)(Schema.PhoneBookListing.Fields.StandardDirectoryGUID)
           End Get
         End Property
 
@@ -161,7 +161,7 @@ Namespace Display
           Get
             ' Sort_Order comes first and Telephone_Number only breaks ties. Entries with
             ' Sort_Order 1, 1 and 2 show the two 1s in number order, ahead of the 2.
-            Return New String() {SchemaRef.Fn(Of PhoneBookListing)(PhoneBookListing.Fields.Sort_Order), SchemaRef.Fn(Of PhoneBookListing)(PhoneBookListing.Fields.Telephone_Number)}
+            Return New String() {SchemaRef.Fn(Of PhoneBookListing)(Schema.PhoneBookListing.Fields.Sort_Order), SchemaRef.Fn(Of PhoneBookListing)(Schema.PhoneBookListing.Fields.Telephone_Number)}
           End Get
         End Property
 
@@ -778,7 +778,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property OrderByFields() As String()
           Get
-            Return New String() {SchemaRef(Of View.TdmToVoipProjectToSwitch)(View.TdmToVoipProjectToSwitch.Fields.Project_Name)}
+            Return New String() {SchemaRef.Fn(Of View.TdmToVoipProjectToSwitch)(View.TdmToVoipProjectToSwitch.Fields.Project_Name)}
           End Get
         End Property
 

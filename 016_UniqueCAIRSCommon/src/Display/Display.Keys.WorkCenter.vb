@@ -24,8 +24,8 @@ Namespace Display
           ' The GUID column is the only field made read-only and hidden; every other WorkCenter
           ' field stays editable and visible.
           Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, fld, _
-              FillReadOnlyBooleanToEnum(fld.PermName = Schema.WorkCenter.Columns.GUID), tWorkCenter.TableName, _
-              FillVisibleBooleanToEnum(fld.PermName <> Schema.WorkCenter.Columns.GUID))
+              FillReadOnlyBooleanToEnum(fld.PermName = Schema.WorkCenter.Fields.GUID.ToString), tWorkCenter.TableName, _
+              FillVisibleBooleanToEnum(fld.PermName <> Schema.WorkCenter.Fields.GUID.ToString))
 
         Next
 

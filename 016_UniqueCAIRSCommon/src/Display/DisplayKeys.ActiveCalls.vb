@@ -71,7 +71,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.ListMissingUnbilledAuthorizations
+            Return ListMissingUnbilledAuthorizations
           End Get
         End Property
         Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -119,7 +119,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.ListMissingUnbilledCallRecordAccounts
+            Return ListMissingUnbilledCallRecordAccounts
           End Get
         End Property
         Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -155,7 +155,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.ListMissingUnbilledCallRecordAccountsDetails
+            Return ListMissingUnbilledCallRecordAccountsDetails
           End Get
         End Property
         Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -165,7 +165,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property OrderByFields As String()
           Get
-            Return New String() {SchemaRef.Fn(CallRecord.Fields.Call_Date)}
+            Return New String() {SchemaRef.Fn(Schema.CallRecord.Fields.Call_Date)}
           End Get
         End Property
         Public Overrides ReadOnly Property SkipFillSchema As Boolean
@@ -187,7 +187,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.ListForBillReport
+            Return ListForBillReport
           End Get
         End Property
         Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -261,7 +261,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.ListForImportProject
+            Return ListForImportProject
           End Get
         End Property
         Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -275,15 +275,15 @@ Namespace Display
 
           ' Fields are looked up through the SchemaRef indexer on the table, not ViewFieldItem as
           ' in the view-based lists.
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Call_Date), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Duration), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Minutes), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Call_Date), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Duration), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Minutes), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Extension), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Called_Number), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Call_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Extension), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Called_Number), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Call_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Cost), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Cost), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
           'Visibility is handled within the Schema (SchemaColumn_*) entries in XML so skip generic visibilty settings for now.
 
@@ -294,13 +294,13 @@ Namespace Display
           Get
             ' Rows are matched on the import project key, so every call record imported under the
             ' project is listed.
-            Return SchemaRef.Fn(CallRecord.Fields.VendorMediaImportProjectGUID)
+            Return SchemaRef.Fn(Schema.CallRecord.Fields.VendorMediaImportProjectGUID)
           End Get
         End Property
         Public Overrides ReadOnly Property OrderByFields As String()
           Get
             ' Newest calls first. Extension orders calls that share a date.
-            Return New String() {SchemaRef.Fn(CallRecord.Fields.Call_Date) & " DESC", SchemaRef.Fn(CallRecord.Fields.Extension)}
+            Return New String() {SchemaRef.Fn(Schema.CallRecord.Fields.Call_Date) & " DESC", SchemaRef.Fn(Schema.CallRecord.Fields.Extension)}
           End Get
         End Property
         Public Overrides ReadOnly Property SkipFillSchema As Boolean
@@ -321,7 +321,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.ListForImportProjectGroup
+            Return ListForImportProjectGroup
           End Get
         End Property
         Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -331,15 +331,15 @@ Namespace Display
           Dim DBFields = displaySchema.SourceSchema.DataFields
           Dim TableName = SchemaRef.TableName
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Call_Date), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Duration), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Minutes), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Call_Date), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Duration), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Minutes), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Extension), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Called_Number), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Call_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Extension), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Called_Number), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Call_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Cost), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Cost), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
           'Visibility is handled within the Schema (SchemaColumn_*) entries in XML so skip generic visibilty settings for now.
 
@@ -350,12 +350,12 @@ Namespace Display
           Get
             ' Rows are matched on the group key, so the list covers every call record in the
             ' import project group.
-            Return SchemaRef.Fn(CallRecord.Fields.VendorMediaImportPrjGroupGUID) 'NOT ImportPGMbr_GUID!
+            Return SchemaRef.Fn(Schema.CallRecord.Fields.VendorMediaImportPrjGroupGUID) 'NOT ImportPGMbr_GUID!
           End Get
         End Property
         Public Overrides ReadOnly Property OrderByFields As String()
           Get
-            Return New String() {SchemaRef.Fn(CallRecord.Fields.Call_Date) & " DESC", SchemaRef.Fn(CallRecord.Fields.Extension)}
+            Return New String() {SchemaRef.Fn(Schema.CallRecord.Fields.Call_Date) & " DESC", SchemaRef.Fn(Schema.CallRecord.Fields.Extension)}
           End Get
         End Property
         Public Overrides ReadOnly Property SkipFillSchema As Boolean
@@ -377,7 +377,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.ListForImportProject
+            Return ListForImportProject
           End Get
         End Property
         Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -387,15 +387,15 @@ Namespace Display
           Dim DBFields = displaySchema.SourceSchema.DataFields
           Dim TableName = SchemaRef.TableName
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Call_Date), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Duration), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Minutes), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Call_Date), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Duration), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Minutes), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Extension), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Called_Number), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Call_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Extension), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Called_Number), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Call_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
-          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(CallRecord.Fields.Cost), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
+          Display.Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.CallRecord.Fields.Cost), BaseDisplayCustomization.IsReadonly.ForExistingRecords, TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
           'Visibility is handled within the Schema (SchemaColumn_*) entries in XML so skip generic visibilty settings for now.
 
@@ -406,12 +406,12 @@ Namespace Display
           Get
             ' Rows are matched on the import file key, so this list is narrower than the project
             ' or group lists.
-            Return SchemaRef.Fn(CallRecord.Fields.VendorMediaImportPrjFileGUID)
+            Return SchemaRef.Fn(Schema.CallRecord.Fields.VendorMediaImportPrjFileGUID)
           End Get
         End Property
         Public Overrides ReadOnly Property OrderByFields As String()
           Get
-            Return New String() {SchemaRef.Fn(CallRecord.Fields.Call_Date) & " DESC", SchemaRef.Fn(CallRecord.Fields.Extension)}
+            Return New String() {SchemaRef.Fn(Schema.CallRecord.Fields.Call_Date) & " DESC", SchemaRef.Fn(Schema.CallRecord.Fields.Extension)}
           End Get
         End Property
         Public Overrides ReadOnly Property SkipFillSchema As Boolean
@@ -432,7 +432,7 @@ Namespace Display
         End Sub
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.ListSP
+            Return ListSP
           End Get
         End Property
 

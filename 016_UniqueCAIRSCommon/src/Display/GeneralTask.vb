@@ -94,7 +94,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.GeneralTask.List.WithAccount
+            Return Keys.GeneralTask.ListWithAccount
           End Get
         End Property
 
@@ -138,7 +138,7 @@ Namespace Display
           Get
             ' This is the same key as the base class, so the two lists are told apart only by
             ' their parent filter.
-            Return Keys.GeneralTask.List.WithAccount
+            Return Keys.GeneralTask.ListWithAccount
           End Get
         End Property
 
@@ -158,7 +158,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.WorkOrderSelect
+            Return WorkOrderSelect
           End Get
         End Property
 
@@ -354,7 +354,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey() As String
           Get
-            Return Keys.MenuList
+            Return MenuList
           End Get
         End Property
 

@@ -635,8 +635,8 @@ Namespace Display
                 ' can be edited.
                 For Each fld As DBField In tempRecord.ViewFields
                     Fill__SingleField(displayschema.DisplayTable, displayKey, fld, _
-                    FillReadOnlyBooleanToEnum(fld.PermName = BillingAccountAddressView.Fields.GUID), tempRecord.ViewName, _
-                    FillVisibleBooleanToEnum(fld.PermName <> BillingAccountAddressView.Fields.GUID))
+                    FillReadOnlyBooleanToEnum(fld.PermName = Unique.CoreBase.DataModelKey.Record.GUID), tempRecord.ViewName, _
+                    FillVisibleBooleanToEnum(fld.PermName <> Unique.CoreBase.DataModelKey.Record.GUID))
                 Next
                 displayschema.DisplayTable.TableName = tempRecord.ViewName
             End Sub
@@ -761,16 +761,16 @@ Namespace Display
                 displaySchema.SourceSchema = tempRecord
                 ' Every list field uses ForExistingRecords rather than Editable. GUID is added but
                 ' hidden, so the row keeps its key without showing it.
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.GUID), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.FalseValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.User_GUID), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.Is_Archive), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.Archive_Date), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.Number_Of_Records), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.Call_Type), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.From_Date), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.To_Date), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.Elapsed_Time), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.Item(Cairs.Common.Schema.ArchiveHistory.Fields.Status), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.GUID), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.FalseValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.User_GUID), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.Is_Archive), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.Archive_Date), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.Number_Of_Records), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.Call_Type), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.From_Date), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.To_Date), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.Elapsed_Time), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, tempRecord.DBFieldItem(Cairs.Common.Schema.ArchiveHistory.Fields.Status), ForExistingRecords, tempRecord.TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
                 displaySchema.DisplayTable.TableName = tempRecord.TableName
             End Sub

@@ -94,7 +94,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListRelatedSet
+                    Return ListRelatedSet
                 End Get
             End Property
 
@@ -138,7 +138,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListCiscoSet
+                    Return ListCiscoSet
                 End Get
             End Property
 

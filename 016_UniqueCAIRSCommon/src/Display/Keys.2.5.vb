@@ -83,7 +83,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListDetails
+                    Return ListDetails
                 End Get
             End Property
 
@@ -190,7 +190,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListDetails
+                    Return ListDetails
                 End Get
             End Property
 

@@ -336,7 +336,7 @@ Namespace Display
           Get
             ' Number is an AdditionalFields entry rather than a schema field, so its name comes
             ' from fnAdditional, not fn.
-            Return {m_Schema.fnAdditional(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Number)}
+            Return {m_Schema.fnAdditional(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Directory_Number)}
           End Get
         End Property
 
@@ -384,7 +384,7 @@ Namespace Display
                 blnReadOnly = True
               ' These names mix fnAdditional entries with DirectoryLine fields; each is compared
               ' against the field's PermName.
-              Case schemaList.fnAdditional(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Number), _
+              Case schemaList.fnAdditional(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Directory_Number), _
                     schemaList.fn(Schema.DirectoryLine.Fields.Call_Appearance_Number), _
                     schemaList.fn(Schema.DirectoryLine.Fields.Active_Or_Suspended), _
                     schemaList.fn(Schema.DirectoryLine.Fields.Publishing)
@@ -412,7 +412,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property OrderByFields() As String()
           Get
-            Return {m_Schema.fnAdditional(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Number)}
+            Return {m_Schema.fnAdditional(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Directory_Number)}
           End Get
         End Property
 

@@ -365,12 +365,12 @@ Namespace Display
                 Dim impProj As New Schema.ImportProject
                 ' The GUID column is added but hidden. The other five columns are visible, and all
                 ' six are read-only for existing records.
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj.GUID, IsReadonly.ForExistingRecords, impProj.TableName, Visibility.FalseValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj.ProjectName, IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj.Action, IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj.Description, IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj.ConnString, IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj.Query, IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj(Schema.ImportProject.Fields.GUID), IsReadonly.ForExistingRecords, impProj.TableName, Visibility.FalseValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj(Schema.ImportProject.Fields.ProjectName), IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj(Schema.ImportProject.Fields.[Action]), IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj(Schema.ImportProject.Fields.Description), IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj(Schema.ImportProject.Fields.ConnString), IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, impProj(Schema.ImportProject.Fields.Query), IsReadonly.ForExistingRecords, impProj.TableName, Visibility.TrueValue)
 
                 ' The display table is named after the same ImportProject table passed for each
                 ' field.
@@ -453,11 +453,11 @@ Namespace Display
                 ' GUID and ImportProjGUID are added but hidden. DestField, SrcField and
                 ' DefaultValue are the visible columns, and all five are read-only for existing
                 ' records.
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.GUID, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.ImportProjGUID, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.DestField, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.SrcField, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.DefaultValue, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportFieldAssoc.Fields.GUID), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportFieldAssoc.Fields.ImportProjGUID), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportFieldAssoc.Fields.DestField), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportFieldAssoc.Fields.SrcField), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportFieldAssoc.Fields.DefaultValue), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
                 ' The display table takes the ImportFieldAssoc table name used for every field
                 ' above.
                 displaySchema.DisplayTable.TableName = FieldAssoc.TableName
@@ -536,10 +536,10 @@ Namespace Display
                 ' This list matches the field-association list but has no DefaultValue column.
                 ' GUID and ImportProjGUID are hidden, DestField and SrcField are visible, and all
                 ' are read-only for existing records.
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.GUID, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.ImportProjGUID, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.DestField, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
-                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc.SrcField, IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportDependencyAssoc.Fields.GUID), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportDependencyAssoc.Fields.ImportProjGUID), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.FalseValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportDependencyAssoc.Fields.DestField), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
+                Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, FieldAssoc(Schema.ImportDependencyAssoc.Fields.SrcField), IsReadonly.ForExistingRecords, FieldAssoc.TableName, Visibility.TrueValue)
                 ' The display table takes the ImportDependencyAssoc table name used for every
                 ' field above.
                 displaySchema.DisplayTable.TableName = FieldAssoc.TableName

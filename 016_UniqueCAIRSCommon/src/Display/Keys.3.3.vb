@@ -100,7 +100,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListBills
+                    Return ListBills
                 End Get
             End Property
 
@@ -131,7 +131,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListFailedAccountsForBillCycle
+                    Return ListFailedAccountsForBillCycle
                 End Get
             End Property
 

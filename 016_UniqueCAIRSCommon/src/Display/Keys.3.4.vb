@@ -29,7 +29,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property OrderByFields() As String()
           Get
-            Return {m_Schema.fn(SwitchFeature.Fields.Feature_Name)}
+            Return {m_Schema.fn(Schema.SwitchFeature.Fields.Feature_Name)}
           End Get
         End Property
         Public Overrides ReadOnly Property SkipFillSchema() As Boolean
@@ -66,7 +66,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property OrderByFields() As String()
           Get
-            Return {m_Schema.fn(SwitchFeature.Fields.Feature_Name)}
+            Return {m_Schema.fn(Schema.SwitchFeature.Fields.Feature_Name)}
           End Get
         End Property
 

@@ -290,7 +290,7 @@ Partial Public Class Keys
                 ' is looked up through the view's Field mapping, not written out as a literal.
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, f,
                          BaseDisplayCustomization.IsReadonly.ForExistingRecords,
-                         viewSchema.ViewName, FillVisibleBooleanToEnum((f.PermName <> "GUID") AndAlso (f.PermName <> viewSchema.Field(View.ConfiguredSets.Fields.SubscriberGUID))))
+                         viewSchema.ViewName, FillVisibleBooleanToEnum((f.PermName <> "GUID") AndAlso (f.PermName <> viewSchema.Fn(Schema.View.ConfiguredSets.Fields.SubscriberGUID))))
             Next
             displaySchema.DisplayTable.TableName = viewSchema.ViewName
         End Sub

@@ -196,7 +196,7 @@ Namespace Display
                     ' ForExistingRecords is passed here, whereas the reminder list passes
                     ' Editable. That value is the only difference between how the two lists call
                     ' Fill_SkipGuidField.
-                    Keys.Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
+                    Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
                 End Sub
 
                 Public Overrides ReadOnly Property ParentGUIDFieldName() As String
@@ -533,7 +533,7 @@ Namespace Display
 
                     ' Editable here, while DisplaySuggestedIndexes.DisplayList passes
                     ' ForExistingRecords to the same call.
-                    Keys.Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
+                    Fill_SkipGuidField(displaySchema, displayKey, Schema.BaseDisplayCustomization.IsReadonly.Editable)
 
                 End Sub
                 Public Overrides ReadOnly Property ParentGUIDFieldName() As String

@@ -24,7 +24,6 @@ Namespace Display
                 ' instance below is used only to look up field descriptors and the view name.
                 displaySchema.SourceSchema = New PortGroupBySiteAndSwitch
                 With New PortGroupBySiteAndSwitch
-                    With .ViewFields
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(PortGroupBySiteAndSwitch.Fields.GUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(PortGroupBySiteAndSwitch.Fields.Port_Group_Name), BaseDisplayCustomization.IsReadonly.Editable, .ViewName, BaseDisplayCustomization.Visibility.TrueValue)
                         ' SwitchGUID is hidden and fixed once the record exists, while SiteGUID
@@ -32,7 +31,6 @@ Namespace Display
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(PortGroupBySiteAndSwitch.Fields.SwitchGUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(PortGroupBySiteAndSwitch.Fields.Description), BaseDisplayCustomization.IsReadonly.Editable, .ViewName, BaseDisplayCustomization.Visibility.TrueValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(PortGroupBySiteAndSwitch.Fields.SiteGUID), BaseDisplayCustomization.IsReadonly.Editable, .ViewName, BaseDisplayCustomization.Visibility.TrueValue)
-                    End With
                     ' Only the port group layout asks for distinct rows. No other layout in this
                     ' file sets this flag.
                     displaySchema.UseDistinctKeyword = True
@@ -115,13 +113,13 @@ Namespace Display
                 displaySchema.SourceSchema = New Schema.PortDetail
                 With New Schema.PortDetail
                     With .DBFields
-                        For Each item As Unique.Utilities.DBField In .DBFields
+                        For Each item As Unique.Utilities.DBField In .All
                             ' Every schema field goes on the screen, so a field added to the
                             ' schema appears here without further change. GUID is the only field
                             ' hidden and locked once the record exists. IIf evaluates both
                             ' branches and returns Object, and the value is converted back to the
                             ' parameter type at the call.
-                            Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, item, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.IsReadonly.ForExistingRecords, BaseDisplayCustomization.IsReadonly.Editable), .TableName, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.Visibility.FalseValue, BaseDisplayCustomization.Visibility.TrueValue))
+                            Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, item, IIf(item.PermName = Unique.CoreBase.DataModelKey.Record.GUID, BaseDisplayCustomization.IsReadonly.ForExistingRecords, BaseDisplayCustomization.IsReadonly.Editable), .TableName, IIf(item.PermName = Unique.CoreBase.DataModelKey.Record.GUID, BaseDisplayCustomization.Visibility.FalseValue, BaseDisplayCustomization.Visibility.TrueValue))
                         Next
                     End With
                     displaySchema.DisplayTable.TableName = .TableName
@@ -214,14 +212,12 @@ Namespace Display
                 ByVal displayKey As String)
                 displaySchema.SourceSchema = New View.PortAssignedBySwitchAndSite
                 With New View.PortAssignedBySwitchAndSite
-                    With .ViewFields
                         For Each item As Unique.Utilities.DBField In .ViewFields
                             ' Every view field is placed, with the same rule as the port detail
                             ' edit screen: GUID hidden and locked for existing records, everything
                             ' else visible and editable.
-                            Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, item, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.IsReadonly.ForExistingRecords, BaseDisplayCustomization.IsReadonly.Editable), .ViewName, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.Visibility.FalseValue, BaseDisplayCustomization.Visibility.TrueValue))
+                            Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, item, IIf(item.PermName = Unique.CoreBase.DataModelKey.Record.GUID, BaseDisplayCustomization.IsReadonly.ForExistingRecords, BaseDisplayCustomization.IsReadonly.Editable), .ViewName, IIf(item.PermName = Unique.CoreBase.DataModelKey.Record.GUID, BaseDisplayCustomization.Visibility.FalseValue, BaseDisplayCustomization.Visibility.TrueValue))
                         Next
-                    End With
                     displaySchema.DisplayTable.TableName = .ViewName
                 End With
             End Sub
@@ -234,7 +230,6 @@ Namespace Display
                                                            ByVal displayKey As String)
                 displaySchema.SourceSchema = New View.PortAssignedBySwitchAndSite
                 With New View.PortAssignedBySwitchAndSite
-                    With .ViewFields
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAssignedBySwitchAndSite.Fields.GUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAssignedBySwitchAndSite.Fields.PortGroupGUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAssignedBySwitchAndSite.Fields.Port_Name), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.TrueValue)
@@ -242,7 +237,6 @@ Namespace Display
                         ' Bad is the one field left editable on this list. Every other column is
                         ' locked once the record exists.
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAssignedBySwitchAndSite.Fields.Bad), BaseDisplayCustomization.IsReadonly.Editable, .ViewName, BaseDisplayCustomization.Visibility.TrueValue)
-                    End With
                     displaySchema.DisplayTable.TableName = .ViewName
                 End With
             End Sub
@@ -306,13 +300,11 @@ Namespace Display
               ByVal displayKey As String)
                 displaySchema.SourceSchema = New View.PortAvailableBySwitchAndSite
                 With New View.PortAvailableBySwitchAndSite
-                    With .ViewFields
                         For Each item As Unique.Utilities.DBField In .ViewFields
                             ' Same per-field rule as the other edit screens: only GUID is hidden
                             ' and locked for existing records.
-                            Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, item, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.IsReadonly.ForExistingRecords, BaseDisplayCustomization.IsReadonly.Editable), .ViewName, IIf(item.PermName = BaseDBField.Fields.GUID, BaseDisplayCustomization.Visibility.FalseValue, BaseDisplayCustomization.Visibility.TrueValue))
+                            Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, item, IIf(item.PermName = Unique.CoreBase.DataModelKey.Record.GUID, BaseDisplayCustomization.IsReadonly.ForExistingRecords, BaseDisplayCustomization.IsReadonly.Editable), .ViewName, IIf(item.PermName = Unique.CoreBase.DataModelKey.Record.GUID, BaseDisplayCustomization.Visibility.FalseValue, BaseDisplayCustomization.Visibility.TrueValue))
                         Next
-                    End With
                     displaySchema.DisplayTable.TableName = .ViewName
                 End With
             End Sub
@@ -325,7 +317,6 @@ Namespace Display
                 ' come from the same view class as the instance below.
                 displaySchema.SourceSchema = New View.PortAvailBySwitchAndSite_Unrsrv
                 With New View.PortAvailBySwitchAndSite_Unrsrv
-                    With .ViewFields
                         ' Every field in the tree is locked for existing records, including Bad.
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAvailBySwitchAndSite_Unrsrv.Fields.GUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAvailBySwitchAndSite_Unrsrv.Fields.PortGroupGUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
@@ -342,7 +333,6 @@ Namespace Display
                         ' Unlike the plain list, the tree shows SiteGUID and also shows Notes,
                         ' Channel, Multi_Mode_Service_Type and Reusable. SwitchGUID stays hidden.
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAvailBySwitchAndSite_Unrsrv.Fields.SiteGUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.TrueValue)
-                    End With
                     displaySchema.DisplayTable.TableName = .ViewName
                 End With
             End Sub
@@ -356,7 +346,6 @@ Namespace Display
                             ByVal displayKey As String)
                 displaySchema.SourceSchema = New View.PortAvailableBySwitchAndSite
                 With New View.PortAvailableBySwitchAndSite
-                    With .ViewFields
                         ' Keys and filter columns are loaded so rows can be identified and
                         ' grouped, but only descriptive port fields and Bad are visible.
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAvailableBySwitchAndSite.Fields.GUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
@@ -371,7 +360,6 @@ Namespace Display
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAvailableBySwitchAndSite.Fields.SiteGUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAvailableBySwitchAndSite.Fields.Multi_Mode_Service_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
                         Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(View.PortAvailableBySwitchAndSite.Fields.Reusable), BaseDisplayCustomization.IsReadonly.ForExistingRecords, .ViewName, BaseDisplayCustomization.Visibility.FalseValue)
-                    End With
                     displaySchema.DisplayTable.TableName = .ViewName
                 End With
             End Sub

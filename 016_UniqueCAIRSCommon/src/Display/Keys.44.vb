@@ -154,24 +154,24 @@ Namespace Display
       ''' list in which some columns can be edited.
       ''' </summary>
       Private Sub Fill_SwitchSync_CairsPortInfo_List(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
-        Dim ss As New PortDetail
+        Dim ss As New Schema.PortDetail
         displaySchema.SourceSchema = ss
         Dim dbfc = ss.DBFields
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.GUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.FalseValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.GUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.FalseValue)
         ' Stored ports are tied to a port group through PortGroupGUID, not to a switch through
         ' SwitchGUID as in the switch-side lists. This list also has no DataSame column.
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.PortGroupGUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.FalseValue)
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.Port_Name), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.Card_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.Card_Name), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.PortGroupGUID), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.FalseValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.Port_Name), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.Card_Type), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.Card_Name), BaseDisplayCustomization.IsReadonly.ForExistingRecords, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
         ' Start_Option, Bad and Multi_Mode_Service_Type are the only editable columns in this
         ' list. Every column above them is read-only for existing records.
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.Start_Option), BaseDisplayCustomization.IsReadonly.Editable, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.Bad), BaseDisplayCustomization.IsReadonly.Editable, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.Start_Option), BaseDisplayCustomization.IsReadonly.Editable, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.Bad), BaseDisplayCustomization.IsReadonly.Editable, ss.TableName, BaseDisplayCustomization.Visibility.TrueValue)
         ' This column is editable but hidden, so it stays in the table as an editable field that
         ' the user never sees as a column.
-        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(PortDetail.Fields.Multi_Mode_Service_Type), BaseDisplayCustomization.IsReadonly.Editable, ss.TableName, BaseDisplayCustomization.Visibility.FalseValue)
+        Fill__SingleField(displaySchema.DisplayTable, displayKey, ss(Schema.PortDetail.Fields.Multi_Mode_Service_Type), BaseDisplayCustomization.IsReadonly.Editable, ss.TableName, BaseDisplayCustomization.Visibility.FalseValue)
         displaySchema.DisplayTable.TableName = ss.TableName
       End Sub
     End Class

@@ -25,40 +25,40 @@ Namespace Display
 
                     ' Table columns pass both the Fields name and the matching DBFields entry. The
                     ' view-based lists further down pass a single ViewFieldItem instead.
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.GUID, .GUID, ALWAYS, setDevice.TableName, DS.FALSE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.SwitchGUID, .SwitchGUID, ALWAYS, setDevice.TableName, DS.FALSE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.GUID), ALWAYS, setDevice.TableName, DS.FALSE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.SwitchGUID), ALWAYS, setDevice.TableName, DS.FALSE_VAL)
                     ' Internal keys such as GUID, SwitchGUID, SetTypeGUID and SetMainGUID are
                     ' hidden, and so is DataSame.
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.DataSame, .DataSame, ALWAYS, setDevice.TableName, DS.FALSE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Port_Name, .Port_Name, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Set_Category, .Set_Category, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Directory_Number, .Directory_Number, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.SetTypeGUID, .SetTypeGUID, ALWAYS, setDevice.TableName, DS.FALSE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.SetMainGUID, .SetMainGUID, ALWAYS, setDevice.TableName, DS.FALSE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Set_Name_In_Switch, .Set_Name_In_Switch, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Button_Number, .Button_Number, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Call_Appearance_Number, .Call_Appearance_Number, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Manufacturer_Feature_Name, .Manufacturer_Feature_Name, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.DataSame), ALWAYS, setDevice.TableName, DS.FALSE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Port_Name), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Set_Category), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Directory_Number), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.SetTypeGUID), ALWAYS, setDevice.TableName, DS.FALSE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.SetMainGUID), ALWAYS, setDevice.TableName, DS.FALSE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Set_Name_In_Switch), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Button_Number), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Call_Appearance_Number), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Manufacturer_Feature_Name), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
                     ' The line class, access and restriction GUID columns stay visible here,
                     ' unlike the key GUIDs above. The matching set-device view shows LCC_Access
                     ' and LCC_Restriction in these places instead.
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.LineClassCodeGUID, .LineClassCodeGUID, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.LCCAccessGUID, .LCCAccessGUID, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.LCCRestrictionGUID, .LCCRestrictionGUID, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.DataLineClassCodeGUID, .DataLineClassCodeGUID, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.DataLCCAccessGUID, .DataLCCAccessGUID, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.DataLCCRestrictionGUID, .DataLCCRestrictionGUID, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.FKMName, .FKMName, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Call_Pickup_Group, .Call_Pickup_Group, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Intercom_Group, .Intercom_Group, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.CXGRP, .CXGRP, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.RAX, .RAX, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Ring_Type, .Ring_Type, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.LineClassCodeGUID), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.LCCAccessGUID), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.LCCRestrictionGUID), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.DataLineClassCodeGUID), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.DataLCCAccessGUID), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.DataLCCRestrictionGUID), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.FKMName), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Call_Pickup_Group), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Intercom_Group), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.CXGRP), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.RAX), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Ring_Type), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
                     ' Set_Manufacturer and Status are hidden. Notes is visible and is the last
                     ' column in this list.
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Set_Manufacturer, .Set_Manufacturer, ALWAYS, setDevice.TableName, DS.FALSE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Status, .Status, ALWAYS, setDevice.TableName, DS.FALSE_VAL)
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice.Fields.Notes, .Notes, ALWAYS, setDevice.TableName, DS.TRUE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Set_Manufacturer), ALWAYS, setDevice.TableName, DS.FALSE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Status), ALWAYS, setDevice.TableName, DS.FALSE_VAL)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, setDevice(setDevice.Fields.Notes), ALWAYS, setDevice.TableName, DS.TRUE_VAL)
 
                 End With
 
@@ -79,7 +79,7 @@ Namespace Display
                 Dim setDevice = New Schema.View.SwitchSyncNSetDeviceList
                 displaySchema.SourceSchema = setDevice
 
-                With setDevice.ViewFields
+                With setDevice
 
                     ' DirectoryLineGUID, NumberPlanListingGUID, SwitchGUID, SetGUID and
                     ' SetTypeGUID are hidden. SiteGUID, PrimaryDirectoryLineListingGUID and
@@ -139,7 +139,7 @@ Namespace Display
                 Dim fkmView = New Schema.View.FkmFeatureManufacturer()
                 displaySchema.SourceSchema = fkmView
 
-                With fkmView.ViewFields
+                With fkmView
 
                     Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(Schema.View.FkmFeatureManufacturer.Fields.Switch_Type), ALWAYS, fkmView.ViewName, DS.TRUE_VAL)
                     Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, .ViewFieldItem(Schema.View.FkmFeatureManufacturer.Fields.Feature_Name), ALWAYS, fkmView.ViewName, DS.TRUE_VAL)

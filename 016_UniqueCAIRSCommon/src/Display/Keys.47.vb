@@ -323,7 +323,7 @@ Namespace Display
             End Property
 
             Public Overrides Sub FillDisplaySchema(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
-                Dim schemaObj As sc.IClsDatabaseSchema = New sc.SwitchSyncScriptArgs()
+                Dim schemaObj As New sc.SwitchSyncScriptArgs()
                 Fill_SwitchSyncArgs(displaySchema, displayKey, schemaObj)
                 ' SourceSchema is set only after the loop, so while the fields are being filled it
                 ' still holds whatever the caller passed in. The fields come from schemaObj, which
@@ -345,7 +345,7 @@ Namespace Display
             ''' The display key is never checked, so List, InsertUpdate and any other key produce
             ''' the same layout.
             ''' </summary>
-            Private Sub Fill_SwitchSyncArgs(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String, schemaObj As sc.IClsDatabaseSchema)
+            Private Sub Fill_SwitchSyncArgs(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String, schemaObj As sc.SwitchSyncScriptArgs)
                 For Each dbField As du.DBField In schemaObj.DBFields
                     ' Default_Value is the only field that stays editable even on existing
                     ' records, and it is always visible.

@@ -477,8 +477,8 @@ Namespace Display
             Private Sub Fill_UserActivityLogModelState_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
                 Dim schemaObject As New Schema.UserActivityLogModelState()
                 Dim col As DBFieldCollection = schemaObject.DBFields
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.Item(Schema.UserActivityLogModelState.Fields.LogGUID), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.FalseValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.Item(Schema.UserActivityLogModelState.Fields.ModelStateHash), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.DBFieldItem(Schema.UserActivityLogModelState.Fields.LogGUID), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.FalseValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.DBFieldItem(Schema.UserActivityLogModelState.Fields.ModelStateHash), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
                 displaySchema.DisplayTable.TableName = schemaObject.TableName
             End Sub
@@ -548,8 +548,8 @@ Namespace Display
             Private Sub Fill_UserActivityLogRelatedGuid_InsertUpdate(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
                 Dim schemaObject As New Schema.UserActivityLogRelatedGUID()
                 Dim col As DBFieldCollection = schemaObject.DBFields
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.Item(Schema.UserActivityLogRelatedGUID.Fields.LogGUID), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.FalseValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.Item(Schema.UserActivityLogRelatedGUID.Fields.RelatedGUID), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.DBFieldItem(Schema.UserActivityLogRelatedGUID.Fields.LogGUID), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.FalseValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaObject.DBFieldItem(Schema.UserActivityLogRelatedGUID.Fields.RelatedGUID), IsReadonly.ForExistingRecords, schemaObject.TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
                 displaySchema.DisplayTable.TableName = schemaObject.TableName
             End Sub

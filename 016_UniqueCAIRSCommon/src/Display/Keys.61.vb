@@ -60,7 +60,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.ListLogs
+                        Return ListLogs
                     End Get
                 End Property
 
@@ -258,7 +258,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.ListSetDevice
+                        Return ListSetDevice
                     End Get
                 End Property
 
@@ -305,7 +305,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.ListCiscoPhone
+                        Return ListCiscoPhone
                     End Get
                 End Property
 
@@ -368,7 +368,7 @@ Namespace Display
 
                     ' Properties is added as editable but with Visibility.FalseValue, so it is
                     ' part of the edit layout without being shown.
-                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.Item(Schema.BulkChangeProject.Fields.Properties), Schema.BaseDisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
+                    Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef.DBFieldItem(Schema.BulkChangeProject.Fields.Properties), Schema.BaseDisplayCustomization.IsReadonly.Editable, SchemaRef.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
                 End Sub
                 ''' <summary>
                 ''' Returns the same list that the base Fill passes, so the excluded fields and the
@@ -514,7 +514,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.SelectForWorkOrder
+                        Return SelectForWorkOrder
                     End Get
                 End Property
 

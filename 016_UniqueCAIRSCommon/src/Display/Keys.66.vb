@@ -52,7 +52,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListEquipmentSerivcesView
+                    Return ListEquipmentSerivcesView
                 End Get
             End Property
 

@@ -38,7 +38,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.ListByAccount
+                        Return ListByAccount
                     End Get
                 End Property
 
@@ -125,7 +125,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return Keys.ListWithYear
+                        Return ListWithYear
                     End Get
                 End Property
 
@@ -575,7 +575,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.ListByAccount
+                        Return ListByAccount
                     End Get
                 End Property
 
@@ -842,7 +842,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.ListByFunded
+                        Return ListByFunded
                     End Get
                 End Property
 
@@ -946,7 +946,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.ListByFunded
+                        Return ListByFunded
                     End Get
                 End Property
 

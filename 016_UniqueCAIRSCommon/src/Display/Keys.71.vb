@@ -79,7 +79,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -127,7 +127,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.ListByDynamic
+                        Return ListByDynamic
                     End Get
                 End Property
 
@@ -176,7 +176,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -206,7 +206,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -262,7 +262,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -289,7 +289,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -332,7 +332,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -361,7 +361,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -404,7 +404,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -433,7 +433,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -476,7 +476,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -505,7 +505,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -548,7 +548,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -585,7 +585,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -622,7 +622,7 @@ Namespace Display
                     Get
                         ' This layout reads from the BillingAccountByAuthCode view rather than the
                         ' AuthorizationCode table, under its own ListByBillingAccount key.
-                        Return DisplayItemBase.ListByBillingAccount
+                        Return ListByBillingAccount
                     End Get
                 End Property
 
@@ -658,7 +658,7 @@ Namespace Display
                     Get
                         ' This layout reads from the SubscriberBillingAuthCodeView view under the
                         ' ListBySubscriber key, and its fields stay editable.
-                        Return DisplayItemBase.ListBySubscriber
+                        Return ListBySubscriber
                     End Get
                 End Property
 
@@ -691,7 +691,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.WorkOrderSelect
+                        Return WorkOrderSelect
                     End Get
                 End Property
 
@@ -733,7 +733,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -778,7 +778,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -834,7 +834,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.WorkOrderSelect
+                        Return WorkOrderSelect
                     End Get
                 End Property
 
@@ -874,7 +874,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -901,7 +901,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 
@@ -944,7 +944,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -983,7 +983,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
 
@@ -1019,7 +1019,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return DisplayItemBase.List
+                        Return List
                     End Get
                 End Property
 

@@ -20,7 +20,7 @@ Namespace Display
           Dim contentsHiddenReadOnlyForExisting = CustomListFieldOptions.NewHiddenReadOnlyForExisting
           Dim contentsReadOnlyForExisting = CustomListFieldOptions.NewReadOnlyForExisting
           Dim contentsEditable = CustomListFieldOptions.NewEditable
-          Dim fields As New Generic.Dictionary(Of String, CustomListFieldOptions)
+          Dim fields As New Dictionary(Of String, CustomListFieldOptions)
           ' Switch, domain and type are fixed once the phone exists, and the other listed fields
           ' stay editable. Every key must be unique, because Dictionary.Add throws on a duplicate.
           fields.Add(Fn(Schema.AS5300Phone.Fields.SwitchGUID), contentsReadOnlyForExisting)
@@ -236,7 +236,7 @@ Namespace Display
           End Get
         End Property
         Public Overrides Sub Fill(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
-          Dim override As New Generic.Dictionary(Of String, CustomListFieldOptions)
+          Dim override As New Dictionary(Of String, CustomListFieldOptions)
           ' Parent and site level can be set when a site is created but are read-only afterwards.
           ' Once a site is saved, its position under its parent cannot be changed from this
           ' screen.
@@ -586,7 +586,7 @@ Namespace Display
           End Get
         End Property
         Public Overrides Sub Fill(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
-          Dim extend As New Generic.Dictionary(Of String, CustomListFieldOptions)
+          Dim extend As New Dictionary(Of String, CustomListFieldOptions)
           extend.Add(Fn(Schema.SPMenuManagementGlobal.Fields.MenuKey), CustomListFieldOptions.NewReadOnlyForExisting)
           Fill_CustomList(displaySchema, displayKey, CustomListFieldOptions.NewEditable, extend)
         End Sub
@@ -634,7 +634,7 @@ Namespace Display
 
           Dim contentsExcluded = CustomListFieldOptions.NewExcluded
           Dim contentsReadOnlyForExisting = CustomListFieldOptions.NewReadOnlyForExisting
-          Dim fields As New Generic.Dictionary(Of String, CustomListFieldOptions)
+          Dim fields As New Dictionary(Of String, CustomListFieldOptions)
           fields.Add(Fn(Schema.SubscriberMain.Fields.First_Name), contentsReadOnlyForExisting)
           fields.Add(Fn(Schema.SubscriberMain.Fields.Last_Name), contentsReadOnlyForExisting)
           fields.Add(Fn(Schema.SubscriberMain.Fields.Email_Address), contentsReadOnlyForExisting)

@@ -303,7 +303,7 @@ Namespace Display
                     Dim customFieldSettings As New Generic.Dictionary(Of String, DisplayItemBase.CustomListFieldOptions)
                     Dim custoptInvis As CustomListFieldOptions = _
                     New CustomListFieldOptions(Schema.BaseDisplayCustomization.Visibility.FalseValue, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
-                    customFieldSettings.Add(SchemaRef.FN(ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time), custoptInvis)
+                    customFieldSettings.Add(SchemaRef.FN(Schema.ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time), custoptInvis)
                     Fill_CustomList(displaySchema, displayKey, _
                             Schema.BaseDisplayCustomization.Visibility.TrueValue, _
                             IsReadonly.Editable, _
@@ -315,7 +315,7 @@ Namespace Display
                 ''' </summary>
                 Public Overrides ReadOnly Property OrderByFields() As String()
                     Get
-                        Return New String() {SchemaRef.FN(ConferenceCallParticipantAssignment.Fields.Connect_Date_Time)}
+                        Return New String() {SchemaRef.FN(Schema.ConferenceCallParticipantAssignment.Fields.Connect_Date_Time)}
                     End Get
                 End Property
 
@@ -350,7 +350,7 @@ Namespace Display
                         New CustomListFieldOptions(Schema.BaseDisplayCustomization.Visibility.FalseValue, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords)
                     ' The UTC twin is hidden while Connect_Date_Time stays visible and drives
                     ' OrderByFields.
-                    customFieldSettings.Add(SchemaRef.FN(ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time), custoptInvis)
+                    customFieldSettings.Add(SchemaRef.FN(Schema.ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time), custoptInvis)
                     ' Every Guid-typed field gets CustomListFieldOptions.NewHidden().
                     ' Dictionary.Add throws on a duplicate name, so the UTC field added above must
                     ' not be one that this call adds again.
@@ -370,7 +370,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property OrderByFields() As String()
                     Get
-                        Return New String() {SchemaRef.FN(ConferenceCallParticipantAssignment.Fields.Connect_Date_Time)}
+                        Return New String() {SchemaRef.FN(Schema.ConferenceCallParticipantAssignment.Fields.Connect_Date_Time)}
                     End Get
                 End Property
 
@@ -512,7 +512,7 @@ Namespace Display
                         ' expression rather than a bare field name. For a field named
                         ' Message_Date_Time it reads "Message_Date_Time DESC ", which puts the
                         ' newest message first.
-                        Return New String() {String.Concat(SchemaRef.FN(UCEEvent.Fields.Message_Date_Time), " DESC ")}
+                        Return New String() {String.Concat(SchemaRef.FN(Schema.UCEEvent.Fields.Message_Date_Time), " DESC ")}
                     End Get
                 End Property
 
@@ -551,9 +551,9 @@ Namespace Display
                         ' Only the GUID and SwitchGUID columns are hidden. They are compared by
                         ' their view name, so a renamed view column would no longer match and
                         ' would show like any other field.
-                        If f.NameInView = SchemaRef.FN(UCEEvent.Fields.GUID) OrElse f.NameInView = SchemaRef.FN(UCEEvent.Fields.SwitchGUID) Then
+                        If f.NameInView = SchemaRef.FN(Schema.UCEEvent.Fields.GUID) OrElse f.NameInView = SchemaRef.FN(Schema.UCEEvent.Fields.SwitchGUID) Then
                             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, f, IsReadonly.ForExistingRecords, SchemaRef.TableName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
-                        ElseIf f.NameInView = SchemaRef.FN(UCEEvent.Fields.Acknowledged) Then
+                        ElseIf f.NameInView = SchemaRef.FN(Schema.UCEEvent.Fields.Acknowledged) Then
                             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, f, IsReadonly.Editable, SchemaRef.TableName, Schema.BaseDisplayCustomization.Visibility.TrueValue)
                         Else
                             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, f, IsReadonly.ForExistingRecords, SchemaRef.TableName, Schema.BaseDisplayCustomization.Visibility.TrueValue)
@@ -568,7 +568,7 @@ Namespace Display
                 ''' </summary>
                 Public Overrides ReadOnly Property ParentGUIDFieldName() As String
                     Get
-                        Return SchemaRef.FN(UCEEvent.Fields.SwitchGUID)
+                        Return SchemaRef.FN(Schema.UCEEvent.Fields.SwitchGUID)
                     End Get
                 End Property
 
@@ -576,7 +576,7 @@ Namespace Display
                     Get
                         ' This list sorts on the same field with no direction given, while the
                         ' insert/update display asks for DESC.
-                        Return New String() {SchemaRef.FN(UCEEvent.Fields.Message_Date_Time)}
+                        Return New String() {SchemaRef.FN(Schema.UCEEvent.Fields.Message_Date_Time)}
                     End Get
                 End Property
 
@@ -729,7 +729,7 @@ Namespace Display
                 Public Overrides ReadOnly Property ParentGUIDFieldName() As String
                     Get
                         ' The monitor list is filtered by switch through SwitchGUID.
-                        Return SchemaRef.FN(UCECollectionMonitor.Fields.SwitchGUID)
+                        Return SchemaRef.FN(Schema.UCECollectionMonitor.Fields.SwitchGUID)
                     End Get
                 End Property
 
@@ -1103,7 +1103,7 @@ Namespace Display
                 ''' </summary>
                 Public Overrides ReadOnly Property DisplayKey() As String
                     Get
-                        Return Keys.ListDetail
+                        Return ListDetail
                     End Get
                 End Property
 

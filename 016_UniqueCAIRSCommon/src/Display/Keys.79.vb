@@ -480,16 +480,16 @@ Partial Public Class Keys
                 Dim __options As New Dictionary(Of String, CustomListFieldOptions)
 
                 Dim _editable As CustomListFieldOptions = CustomListFieldOptions.NewEditable
-                __options.Add(SchemaRef.Fn(AutoNumberSchema.Fields.Enabled, False), _editable)
-                __options.Add(SchemaRef.Fn(AutoNumberSchema.Fields.ResetIncrementValue, False), _editable)
-                __options.Add(SchemaRef.Fn(AutoNumberSchema.Fields.UseFiscalYear, False), _editable)
+                __options.Add(SchemaRef.Fn(Schema.AutoNumberSchema.Fields.Enabled, False), _editable)
+                __options.Add(SchemaRef.Fn(Schema.AutoNumberSchema.Fields.ResetIncrementValue, False), _editable)
+                __options.Add(SchemaRef.Fn(Schema.AutoNumberSchema.Fields.UseFiscalYear, False), _editable)
                 MyBase.Fill_CustomList(displaySchema, displayKey, CustomListFieldOptions.NewReadOnlyForExisting, __options)
             End Sub
 
             Public Overrides ReadOnly Property OrderByFields As String()
                 Get
                     ' The edit screen sorts by GUID, while DisplayList sorts by Component.
-                    Return New String() {SchemaRef.Fn(AutoNumberSchema.Fields.GUID, False)}
+                    Return New String() {SchemaRef.Fn(Schema.AutoNumberSchema.Fields.GUID, False)}
                 End Get
             End Property
 
@@ -530,7 +530,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property OrderByFields As String()
                 Get
-                    Return New String() {SchemaRef.Fn(AutoNumberSchema.Fields.Component, False)}
+                    Return New String() {SchemaRef.Fn(Schema.AutoNumberSchema.Fields.Component, False)}
                 End Get
             End Property
 
@@ -1112,6 +1112,596 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
                     Return InsertUpdate
+                End Get
+            End Property
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplate.Fields.Template_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportTemplate DisplayList (VendorMediaImportTemplate) "
+
+        ''' <summary>
+        ''' This is the list of import templates, using the same Editable fill and Template_Name
+        ''' sort key as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplate)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplate.Fields.Template_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+    End Class
+#End Region
+
+#Region " VendorMediaImportTemplateMenu DisplayClass (VendorMediaImportTemplate) "
+    Partial Public Class VendorMediaImportTemplateMenu
+        Inherits Interfaces.DisplayClassBase
+
+#Region " VendorMediaImportTemplateMenu DisplayInsertUpdate (VendorMediaImportTemplate) "
+
+        ''' <summary>
+        ''' This is the edit screen for the import templates as listed from the template menu.
+        ''' </summary>
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplate)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplate.Fields.Template_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportTemplateMenu DisplayList (VendorMediaImportTemplate) "
+
+        ''' <summary>
+        ''' This is the list of the import templates as listed from the template menu, using the same Editable fill and sort as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplate)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplate.Fields.Template_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+    End Class
+#End Region
+
+#Region " VendorMediaImportTemplateColumns DisplayClass (VendorMediaImportTemplateColumn) "
+    Partial Public Class VendorMediaImportTemplateColumns
+        Inherits Interfaces.DisplayClassBase
+
+#Region " VendorMediaImportTemplateColumns DisplayInsertUpdate (VendorMediaImportTemplateColumn) "
+
+        ''' <summary>
+        ''' This is the edit screen for the columns of one import template, in file column order.
+        ''' </summary>
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateColumn)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateColumn.Fields.VendorMediaImportTemplateGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateColumn.Fields.Import_Column_Index, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportTemplateColumns DisplayList (VendorMediaImportTemplateColumn) "
+
+        ''' <summary>
+        ''' This is the list of the columns of one import template, in file column order, using the same Editable fill and sort as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateColumn)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateColumn.Fields.VendorMediaImportTemplateGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateColumn.Fields.Import_Column_Index, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+    End Class
+#End Region
+
+#Region " VendorMediaImportTemplateRowFilter DisplayClass (VendorMediaImportTemplateRowFilter) "
+    Partial Public Class VendorMediaImportTemplateRowFilter
+        Inherits Interfaces.DisplayClassBase
+
+#Region " VendorMediaImportTemplateRowFilter DisplayInsertUpdate (VendorMediaImportTemplateRowFilter) "
+
+        ''' <summary>
+        ''' This is the edit screen for the row filters of one template column, in the order they run.
+        ''' </summary>
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateRowFilter)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateRowFilter.Fields.VendorMediaImportTemplateColumnGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateRowFilter.Fields.Order_Of_Execution, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportTemplateRowFilter DisplayList (VendorMediaImportTemplateRowFilter) "
+
+        ''' <summary>
+        ''' This is the list of the row filters of one template column, in the order they run, using the same Editable fill and sort as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateRowFilter)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateRowFilter.Fields.VendorMediaImportTemplateColumnGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateRowFilter.Fields.Order_Of_Execution, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+    End Class
+#End Region
+
+#Region " VendorMediaImportTemplateRowFilterAlternateMapping DisplayClass (VendorMediaImportTemplateRowFilterAlternateMapping) "
+    Partial Public Class VendorMediaImportTemplateRowFilterAlternateMapping
+        Inherits Interfaces.DisplayClassBase
+
+#Region " VendorMediaImportTemplateRowFilterAlternateMapping DisplayInsertUpdate (VendorMediaImportTemplateRowFilterAlternateMapping) "
+
+        ''' <summary>
+        ''' This is the edit screen for the alternate column mappings of one row filter.
+        ''' </summary>
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateRowFilterAlternateMapping)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.VendorMediaImportTemplateRowFilterGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.Related_Column_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportTemplateRowFilterAlternateMapping DisplayList (VendorMediaImportTemplateRowFilterAlternateMapping) "
+
+        ''' <summary>
+        ''' This is the list of the alternate column mappings of one row filter, using the same Editable fill and sort as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateRowFilterAlternateMapping)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.VendorMediaImportTemplateRowFilterGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.Related_Column_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+    End Class
+#End Region
+
+#Region " VendorMediaImportTemplateCallTypes DisplayClass (VendorMediaImportTemplateCallType) "
+    Partial Public Class VendorMediaImportTemplateCallTypes
+        Inherits Interfaces.DisplayClassBase
+
+#Region " VendorMediaImportTemplateCallTypes DisplayInsertUpdate (VendorMediaImportTemplateCallType) "
+
+        ''' <summary>
+        ''' This is the edit screen for the imported call types of one import template.
+        ''' </summary>
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateCallType)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateCallType.Fields.VendorMediaImportTemplateGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateCallType.Fields.Imported_Call_Type, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportTemplateCallTypes DisplayList (VendorMediaImportTemplateCallType) "
+
+        ''' <summary>
+        ''' This is the list of the imported call types of one import template, using the same Editable fill and sort as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportTemplateCallType)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportTemplateCallType.Fields.VendorMediaImportTemplateGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportTemplateCallType.Fields.Imported_Call_Type, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+    End Class
+#End Region
+
+#Region " VendorMediaImportProject DisplayClass (VendorMediaImportProject) "
+    Partial Public Class VendorMediaImportProject
+        Inherits Interfaces.DisplayClassBase
+
+#Region " VendorMediaImportProject DisplayInsertUpdate (VendorMediaImportProject) "
+
+        ''' <summary>
+        ''' This is the edit screen for the import projects, newest fiscal year and month first.
+        ''' </summary>
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportProject)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportProject.Fields.Fiscal_Year, False) & " DESC", m_schema.Fn(Schema.VendorMediaImportProject.Fields.Month, False) & " DESC", m_schema.Fn(Schema.VendorMediaImportProject.Fields.Import_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportProject DisplayList (VendorMediaImportProject) "
+
+        ''' <summary>
+        ''' This is the list of the import projects, newest fiscal year and month first, using the same Editable fill and sort as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportProject)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportProject.Fields.Fiscal_Year, False) & " DESC", m_schema.Fn(Schema.VendorMediaImportProject.Fields.Month, False) & " DESC", m_schema.Fn(Schema.VendorMediaImportProject.Fields.Import_Name, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+    End Class
+#End Region
+
+#Region " VendorMediaImportProjectGroup DisplayClass (VendorMediaImportProjectGroup) "
+    Partial Public Class VendorMediaImportProjectGroup
+        Inherits Interfaces.DisplayClassBase
+
+#Region " VendorMediaImportProjectGroup DisplayInsertUpdate (VendorMediaImportProjectGroup) "
+
+        ''' <summary>
+        ''' This is the edit screen for the template groups of one import project.
+        ''' </summary>
+        Public Class DisplayInsertUpdate
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportProjectGroup)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportProjectGroup.Fields.VendorMediaImportProjectGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportProjectGroup.Fields.VendorMediaImportTemplateGUID, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
+                End Get
+            End Property
+        End Class
+#End Region
+
+#Region " VendorMediaImportProjectGroup DisplayList (VendorMediaImportProjectGroup) "
+
+        ''' <summary>
+        ''' This is the list of the template groups of one import project, using the same Editable fill and sort as the edit screen.
+        ''' </summary>
+        Public Class DisplayList
+            Inherits Interfaces.DisplayItemBase(Of Schema.VendorMediaImportProjectGroup)
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return List
+                End Get
+            End Property
+
+            Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
+                Me.Fill_SkipGuidField(displaySchema, displayKey, BaseDisplayCustomization.IsReadonly.Editable)
+            End Sub
+
+            Public Overrides ReadOnly Property ParentGUIDFieldName As String
+                Get
+                    Return m_schema.Fn(Schema.VendorMediaImportProjectGroup.Fields.VendorMediaImportProjectGUID, False)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property OrderByFields As String()
+                Get
+                    Return New String() {m_schema.Fn(Schema.VendorMediaImportProjectGroup.Fields.VendorMediaImportTemplateGUID, False)}
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SkipFillSchema As Boolean
+                Get
+                    Return False
                 End Get
             End Property
         End Class

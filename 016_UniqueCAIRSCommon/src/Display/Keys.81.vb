@@ -298,7 +298,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.MenuList
+            Return MenuList
           End Get
         End Property
 
@@ -477,21 +477,21 @@ Namespace Display
           ' columns get the NewEditable options passed in the call below.
           Dim customListFieldOptions As CustomListFieldOptions = CustomListFieldOptions.NewHidden
           Dim customFieldMap As New Dictionary(Of String, CustomListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.WorkFlowGUID, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Order_Number, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Alternate_Order_Number, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Due_Date, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Description, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Portal_Request, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Created_By_User_GUID, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Open_Date, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.System_Open_Date, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Close_Date, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.System_Close_Date, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Current_Status, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.Current_Time_Frame, False), customListFieldOptions)
-          customFieldMap.Add(SchemaRef.Fn(WorkOrderMain.Fields.IsTroubleTicket, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.WorkFlowGUID, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Order_Number, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Alternate_Order_Number, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Due_Date, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Description, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Portal_Request, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Created_By_User_GUID, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Portal_Created_By_Subscriber_GUID, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Open_Date, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.System_Open_Date, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Close_Date, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.System_Close_Date, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Current_Status, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.Current_Time_Frame, False), customListFieldOptions)
+          customFieldMap.Add(SchemaRef.Fn(Schema.WorkOrderMain.Fields.IsTroubleTicket, False), customListFieldOptions)
           Me.Fill_CustomList(
               displaySchema,
               displayKey,
@@ -502,7 +502,7 @@ Namespace Display
         Public Overrides ReadOnly Property OrderByFields As String()
           Get
             ' GUID gives a fixed order for both the order and trouble forms.
-            Return {SchemaRef.Fn(WorkOrderMain.Fields.GUID, False)}
+            Return {SchemaRef.Fn(Schema.WorkOrderMain.Fields.GUID, False)}
           End Get
         End Property
 
@@ -527,7 +527,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdateOrder
+            Return InsertUpdateOrder
           End Get
         End Property
 
@@ -546,7 +546,7 @@ Namespace Display
 
         Public Overrides ReadOnly Property DisplayKey As String
           Get
-            Return Keys.InsertUpdateTrouble
+            Return InsertUpdateTrouble
           End Get
         End Property
 

@@ -18,7 +18,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BilledHistory)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 ''' <summary>

@@ -17,7 +17,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BillingFiscalYear)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 ''' <summary>
@@ -49,7 +49,7 @@ Namespace Display
                 ''' </summary>
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -81,7 +81,7 @@ Namespace Display
                     Get
                         ' The ListClassic key lets this table-based list exist beside the
                         ' view-based DisplayList, which uses the List key.
-                        Return KDisplay.ListClassic
+                        Return ListClassic
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)

@@ -25,7 +25,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of View.TCOSubscriberByAccount)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -66,7 +66,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of View.BilledInventoryDetail)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, displayKey As String)

@@ -24,7 +24,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BillingAccountSubscriberAssoc)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)

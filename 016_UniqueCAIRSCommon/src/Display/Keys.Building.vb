@@ -25,7 +25,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.Building)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -85,7 +85,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of View.BuildingDisplayList)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(ByVal displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -122,7 +122,7 @@ Namespace Display
                     Get
                         ' This returns the same InsertUpdate key as DisplayInsertUpdate,
                         ' although it is built on the BuildingTerminalFrameList view.
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -152,7 +152,7 @@ Namespace Display
                     Get
                         ' This also uses the InsertUpdate key, over the BuildingCableService
                         ' view, and its SkipFillSchema returns True.
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -178,7 +178,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of View.BuildingTerminalConnectionPathRange)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -216,7 +216,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BuildingType)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -238,7 +238,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BuildingType)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -280,7 +280,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BuildingEmergencyResponseLocation)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -303,7 +303,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BuildingEmergencyResponseLocation)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -340,7 +340,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of View.BuildingEmergencyResponseLocationList)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -378,7 +378,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.AttachFileType)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -401,7 +401,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.AttachFileType)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)

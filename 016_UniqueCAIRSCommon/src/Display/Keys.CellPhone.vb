@@ -47,7 +47,7 @@ Namespace Display
 
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.InsertUpdate
+                        Return InsertUpdate
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
@@ -77,7 +77,7 @@ Namespace Display
                     Get
                         ' Work order selection reads the CellPhoneList view, not CellPhoneMain
                         ' as the edit form does.
-                        Return KDisplay.WorkOrderSelect
+                        Return WorkOrderSelect
                     End Get
                 End Property
             End Class

@@ -20,7 +20,7 @@ Namespace Display
                 Inherits DisplayItemBase(Of Schema.BillingAccount)
                 Public Overrides ReadOnly Property DisplayKey As String
                     Get
-                        Return KDisplay.List
+                        Return List
                     End Get
                 End Property
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)

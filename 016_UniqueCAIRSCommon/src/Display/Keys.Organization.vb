@@ -134,7 +134,7 @@ Namespace Display
 
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get
-						Return Keys.Search
+						Return Search
 					End Get
 				End Property
 
@@ -219,7 +219,7 @@ Namespace Display
 
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get
-						Return Keys.ListByAccount
+						Return ListByAccount
 					End Get
 				End Property
 

@@ -89,7 +89,7 @@ Namespace Display
 
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get
-						Return Keys.ListForTree
+						Return ListForTree
 					End Get
 				End Property
 
@@ -126,7 +126,7 @@ Namespace Display
 
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get
-						Return Keys.InsertUpdateSubOrg
+						Return InsertUpdateSubOrg
 					End Get
 				End Property
 

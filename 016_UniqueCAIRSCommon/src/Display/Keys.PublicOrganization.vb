@@ -86,7 +86,7 @@ Namespace Display
 				''' </summary>
 				Public Overrides ReadOnly Property DisplayKey As String
 					Get
-						Return Keys.ListByAccount
+						Return ListByAccount
 					End Get
 				End Property
 

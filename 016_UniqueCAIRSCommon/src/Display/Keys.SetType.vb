@@ -47,13 +47,13 @@ Partial Public Class Keys
 			' All three use ForExistingRecords for their read-only setting.
 			With schemaInfo
 				field = Schema.SetType.Fields.GUID
-				Fill__SingleField(displaySchema.DisplayTable, displayKey, .Item(field), _
+				Fill__SingleField(displaySchema.DisplayTable, displayKey, .DBFieldItem(field), _
 				BaseDisplayCustomization.IsReadonly.ForExistingRecords, .TableName, BaseDisplayCustomization.Visibility.FalseValue)
 				field = Schema.SetType.Fields.Set_Category
-				Fill__SingleField(displaySchema.DisplayTable, displayKey, .Item(field), _
+				Fill__SingleField(displaySchema.DisplayTable, displayKey, .DBFieldItem(field), _
 				 BaseDisplayCustomization.IsReadonly.ForExistingRecords, .TableName, BaseDisplayCustomization.Visibility.TrueValue)
 				field = Schema.SetType.Fields.Set_Type_Name
-				Fill__SingleField(displaySchema.DisplayTable, displayKey, .Item(field), _
+				Fill__SingleField(displaySchema.DisplayTable, displayKey, .DBFieldItem(field), _
 				 BaseDisplayCustomization.IsReadonly.ForExistingRecords, .TableName, BaseDisplayCustomization.Visibility.TrueValue)
 				displaySchema.DisplayTable.TableName = .TableName
 			End With
@@ -263,22 +263,22 @@ Partial Public Class Keys
 			' The columns are added one by one, so their order is the display order. The two GUID
 			' columns are hidden and read-only for existing records. The other four are visible
 			' and editable.
-			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.Item(Schema.SetTypeVirtualButton.Fields.GUID), _
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.DBFieldItem(Schema.SetTypeVirtualButton.Fields.GUID), _
 			BaseDisplayCustomization.IsReadonly.ForExistingRecords, schemaInfo.TableName, _
 			BaseDisplayCustomization.Visibility.FalseValue)
-			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.Item(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID), _
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.DBFieldItem(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID), _
 			BaseDisplayCustomization.IsReadonly.ForExistingRecords, schemaInfo.TableName, _
 			BaseDisplayCustomization.Visibility.FalseValue)
-			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.Item(Schema.SetTypeVirtualButton.Fields.Button_Type), _
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.DBFieldItem(Schema.SetTypeVirtualButton.Fields.Button_Type), _
 			BaseDisplayCustomization.IsReadonly.Editable, schemaInfo.TableName, _
 			BaseDisplayCustomization.Visibility.TrueValue)
-			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.Item(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number), _
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.DBFieldItem(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number), _
 			BaseDisplayCustomization.IsReadonly.Editable, schemaInfo.TableName, _
 			BaseDisplayCustomization.Visibility.TrueValue)
-			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.Item(Schema.SetTypeVirtualButton.Fields.Group_Number), _
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.DBFieldItem(Schema.SetTypeVirtualButton.Fields.Group_Number), _
 			BaseDisplayCustomization.IsReadonly.Editable, schemaInfo.TableName, _
 			BaseDisplayCustomization.Visibility.TrueValue)
-			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.Item(Schema.SetTypeVirtualButton.Fields.SetTypeButtonGUID), _
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaInfo.DBFieldItem(Schema.SetTypeVirtualButton.Fields.SetTypeButtonGUID), _
 			BaseDisplayCustomization.IsReadonly.Editable, schemaInfo.TableName, _
 			BaseDisplayCustomization.Visibility.TrueValue)
 			displaySchema.DisplayTable.TableName = schemaInfo.TableName

@@ -96,7 +96,7 @@ Partial Public Class Keys
                 displaySchema.LimitBySite = True
                 ' Site limiting uses SiteGUID, which the loop above keeps in the display table as
                 ' a hidden column.
-                displaySchema.SiteField = SchemaRef(Of Schema.WorkTicket).ViewFieldItem(Schema.WorkTicket.Fields.SiteGUID)
+                displaySchema.SiteField = SchemaRef(Of Schema.WorkTicket).DBFieldItem(Schema.WorkTicket.Fields.SiteGUID)
             End Sub
 
 			''' <summary>
@@ -135,7 +135,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey As String
                 Get
-                    Return Keys.ListEditByGroup
+                    Return ListEditByGroup
                 End Get
             End Property
 

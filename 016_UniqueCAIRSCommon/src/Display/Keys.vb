@@ -9,7 +9,7 @@ Partial Public Class Keys
     ''' Keeps the enum form for callers and hands booleans to Fill__SingleFieldOld, which builds the
     ''' row.
     ''' </summary>
-    Private Shared Sub Fill__SingleField(ByVal displaySchema As DataTable, ByVal displayKey As String, ByVal fld As Unique.Utilities.DBField, ByVal readOnlyValue As BaseDisplayCustomization.IsReadonly, ByVal tableName As String, Optional ByVal visibility As BaseDisplayCustomization.Visibility = BaseDisplayCustomization.Visibility.TrueValue)
+    Private Shared Sub Fill__SingleField(ByVal displaySchema As DataTable, ByVal displayKey As String, ByVal fld As Unique.Utilities.DBField, Optional ByVal readOnlyValue As BaseDisplayCustomization.IsReadonly = BaseDisplayCustomization.IsReadonly.Editable, Optional ByVal tableName As String = "", Optional ByVal visibility As BaseDisplayCustomization.Visibility = BaseDisplayCustomization.Visibility.TrueValue)
         ' Only ForExistingRecords is stored as read-only and only TrueValue as visible. Any other
         ' IsReadonly value is stored as editable, and any other Visibility value as hidden.
         Fill__SingleFieldOld(displaySchema, displayKey, fld, readOnlyValue = BaseDisplayCustomization.IsReadonly.ForExistingRecords, tableName, visibility = BaseDisplayCustomization.Visibility.TrueValue)

@@ -29,26 +29,26 @@ Partial Public Class Keys
                         Case Schema.View.SetManagementList.Fields.IsMultiLineHuntMember.ToString,
                              Schema.View.SetManagementList.Fields.IsMultiLineHuntPrimary.ToString,
                              Schema.View.SetManagementList.Fields.IsSpeedDialGroup.ToString,
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_1, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_2, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_3, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_4, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_5, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_6, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_7, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_8, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_9, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_10, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_11, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_12, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_13, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_14, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_15, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_16, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_17, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_18, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_19, False),
-                             tSchema.ViewField(Schema.View.SetManagementList.Fields.Set_Misc_20, False)
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_1, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_2, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_3, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_4, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_5, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_6, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_7, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_8, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_9, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_10, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_11, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_12, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_13, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_14, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_15, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_16, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_17, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_18, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_19, False),
+                             tSchema.Fn(Schema.View.SetManagementList.Fields.Set_Misc_20, False)
                             'Hide new fields.
                             Keys.Fill__SingleField(displaySchema.DisplayTable, displayKey, tField, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, tSchema.ViewName, Schema.BaseDisplayCustomization.Visibility.FalseValue)
 
@@ -81,7 +81,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property OrderByFields() As String()
                 Get
                     ' The list is sorted by Number.
-                    Return New String() {Me.SchemaRef.ViewField(Schema.View.SetManagementList.Fields.Number, False)}
+                    Return New String() {Me.SchemaRef.Fn(Schema.View.SetManagementList.Fields.Number, False)}
                 End Get
             End Property
 
@@ -98,7 +98,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.Select
+                    Return [Select]
                 End Get
             End Property
 
@@ -126,7 +126,7 @@ Partial Public Class Keys
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return Keys.WorkOrderSelect
+                    Return WorkOrderSelect
                 End Get
             End Property
 
@@ -146,7 +146,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property OrderByFields() As String()
                 Get
                     ' Work orders are sorted by primary number.
-                    Return New String() {Me.SchemaRef.ViewField(Schema.View.SetManagementList.Fields.Primary_Number, False)}
+                    Return New String() {Me.SchemaRef.Fn(Schema.View.SetManagementList.Fields.Primary_Number, False)}
                 End Get
             End Property
 

@@ -15,7 +15,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' Each portal view returns its own named key rather than the shared Keys.List.
-                    Return Keys.ListPortalCell
+                    Return ListPortalCell
                 End Get
             End Property
 
@@ -64,7 +64,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' This uses its own key, ListPortalDSNPhone, for the DSN phone view.
-                    Return Keys.ListPortalDSNPhone
+                    Return ListPortalDSNPhone
                 End Get
             End Property
 
@@ -112,7 +112,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
                     ' This uses its own key, ListPortalCircuit, for the circuit view.
-                    Return Keys.ListPortalCircuit
+                    Return ListPortalCircuit
                 End Get
             End Property
 

@@ -9,6 +9,12 @@ Partial Public Class Keys
         Partial Public Class DisplayInsertUpdate
             Inherits Interfaces.DisplayItemBase(Of Schema.View.VendorMediaImportProjectGroupList)
 
+            Public Overrides ReadOnly Property DisplayKey As String
+                Get
+                    Return InsertUpdate
+                End Get
+            End Property
+
             ''' <summary>Display the Key</summary>
             ''' <param name="displaySchema">~</param>
             ''' <param name="displayKey">~</param>

@@ -28,7 +28,7 @@ Namespace GlobalSearch
     Private Property EntitiesAffectedByActionLookup As New Dictionary(Of String, List(Of SolrConstants.Entity))
 
     Public Sub New()
-      ' The base constructor has already run, so Me.Item(categoryKey) can be read. Every lookup
+      ' The base constructor has already run, so Me.Category(categoryKey) can be read. Every lookup
       ' query depends on this setup being complete.
       Call Me.DoAddProjectSpecificData()
     End Sub
@@ -47,60 +47,60 @@ Namespace GlobalSearch
                              Me.GetAffectedByActionList(New Building, New BuildingType, New BuildingType))
       Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Organization, "Organization.LIST", _
                              Me.GetAffectedByActionList(New Organization, New BillingAccount, New TCOMain, New CommandingOfficer, New ResourceManager))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.ConnectionGroup, "ConnectionGroup.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Connection, "ConnectionGroup.LIST", _
                              Me.GetAffectedByActionList(New ConnectionGroup, New ConnectionType, New Site))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.SetMain, "SetMain.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Set_Device, "SetMain.LIST", _
                              Me.GetAffectedByActionList(New SetMain, New ConfiguredSetDevice, New Site, New Switch, New Organization, New Subscribers, New TCOMain, New SetTemplate, New SetType, New FeatureKeyMap, New ConfiguredSetDevice))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.GeneralTask, "GeneralTask.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.General_Task, "GeneralTask.LIST", _
                              Me.GetAffectedByActionList(New GeneralTask))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.CellPhone, "CellPhone.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Cell_Phone, "CellPhone.LIST", _
                        Me.GetAffectedByActionList(New CellPhone, New Site, New CellPhoneType, New Organization, New Subscribers))
       Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Circuit, "Circuit.LIST", _
                              Me.GetAffectedByActionList(New Circuit, New CircuitType, New Site, New Organization, New Subscribers, New TCOMain))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Subscribers, "Subscribers.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Subscriber, "Subscribers.LIST", _
                             Me.GetAffectedByActionListReplaceDeleteByUpdate(Me.GetAffectedByActionList(New Subscribers, New Site, New Organization, New CommandingOfficer, New TCOMain, New Profiles)))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.WorkOrderMain, "WorkOrderMain.LIST", _
-                             Me.GetAffectedByActionListReplaceDeleteByUpdate(Me.GetAffectedByActionList(New WorkOrder, New Site, New WorkFlow, New Users, New Building, New Switch, New Organization, New Subscribers, New BillingAccount, New WorkOrderCategory, New TCOMain)))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.WorkOrder, "WorkOrderMain.LIST", _
-                               Me.GetAffectedByActionList(New WorkOrder, New Site, New WorkFlow, New Users, New Building, New Switch, New Organization, New Subscribers, New BillingAccount, New WorkOrderCategory, New TCOMain))
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Work_Order, "WorkOrderMain.LIST", _
+                             Me.GetAffectedByActionListReplaceDeleteByUpdate(Me.GetAffectedByActionList(New Actions.WorkOrder, New Site, New WorkFlow, New Users, New Building, New Switch, New Organization, New Subscribers, New BillingAccount, New WorkOrderCategory, New TCOMain)))
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Trouble_Ticket, "WorkOrderMain.LIST", _
+                               Me.GetAffectedByActionList(New Actions.WorkOrder, New Site, New WorkFlow, New Users, New Building, New Switch, New Organization, New Subscribers, New BillingAccount, New WorkOrderCategory, New TCOMain))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.EquipmentServiceMain, "EquipmentServiceMain.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Equipment, "EquipmentServiceMain.LIST", _
                              Me.GetAffectedByActionList(New EquipmentServiceMain, New EquipmentServiceType, New Vendor, New ServiceProvider, _
                                                         New Manufacturer, New TypeOfService, New EquipmentReportCategory))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Manufacturer, "EquipmentServiceMain.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Service, "EquipmentServiceMain.LIST", _
                              Me.GetAffectedByActionList(New EquipmentServiceMain, New EquipmentServiceType, New Vendor, New ServiceProvider, _
                                                         New Manufacturer, New TypeOfService, New EquipmentReportCategory))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.BillingAccount, "BillingAccount.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Official_Account, "BillingAccount.LIST", _
                              Me.GetAffectedByActionList(New BillingAccount, New Address, New BillingAccountCategory))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.InventoryManagement, "BillingAccount.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Unofficial_Account, "BillingAccount.LIST", _
                              Me.GetAffectedByActionList(New BillingAccount, New Address, New BillingAccountCategory))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.AuthorizationCodes, "AuthorizationCodes.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Authorization_Code, "AuthorizationCodes.LIST", _
                              Me.GetAffectedByActionList(New AuthorizationCodes, New Switch, New BillingAccount, New Organization, New Subscribers, _
                                                         New ClassOfServiceName, New ClassOfRestrictionName, New SwitchClassOfService, New SwitchClassOfRestriction))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Profiles, "Profiles.LIST", Me.GetAffectedByActionList(New Profiles))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Users, "Users.LIST", Me.GetAffectedByActionList(New Users, New Subscribers, New ResourceManager))
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Profile, "Profiles.LIST", Me.GetAffectedByActionList(New Profiles))
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.User, "Users.LIST", Me.GetAffectedByActionList(New Users, New Subscribers, New ResourceManager))
 
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.PhoneBookListing, "PhoneBookListing.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Phone_Book, "PhoneBookListing.LIST", _
                              Me.GetAffectedByActionList(New PhoneBookListing, New Site, New Building, New Organization, New PhoneBookSection))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.TCOMain, "TCOMain.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Telephone_Control_Officer_Group, "TCOMain.LIST", _
                              Me.GetAffectedByActionList(New TCOMain, New Subscribers, New Site))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.ResourceManager, "ResourceManager.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Resource_Manager_Group, "ResourceManager.LIST", _
                              Me.GetAffectedByActionList(New ResourceManager, New Subscribers, New Site))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.SupervisingManager, "SupervisingManager.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Supervising_Manager, "SupervisingManager.LIST", _
                              Me.GetAffectedByActionList(New SupervisingManager, New Subscribers, New Site))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.CiscoPhone, "CiscoPhone.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Cisco, "CiscoPhone.LIST", _
                              Me.GetAffectedByActionList(New CiscoPhone, New Switch))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.AS5300Phone, "AS5300Phone.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.AS5300, "AS5300Phone.LIST", _
                              Me.GetAffectedByActionList(New AS5300Phone, New Switch))
       Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Switch, "Switch.LIST", _
                              Me.GetAffectedByActionList(New Switch, New Site))
-      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.OperatorDSN, "Switch.LIST", _
+      Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.DSN_Directory, "Switch.LIST", _
                              Me.GetAffectedByActionList(New OperatorDSN))
     End Sub
 
@@ -109,11 +109,11 @@ Namespace GlobalSearch
                                ByVal affectedByActionKeys As IEnumerable(Of AffectedByAction))
       ' A later call for the same category would replace ProjectData, but the index entries from
       ' the earlier call would stay.
-      Me.Item(categoryKey).ProjectData = New CairsNetProjectData With {.ActionKey = actionKey, _
+      Me.Category(categoryKey).ProjectData = New CairsNetProjectData With {.ActionKey = actionKey, _
                                                                        .AffectedByActions = affectedByActionKeys}
       ' The entity that gets refreshed is the category's EntityKey, not anything derived from the
       ' action.
-      Call Me.DoIndexAffectedByActions(Me.Item(categoryKey).EntityKey, affectedByActionKeys)
+      Call Me.DoIndexAffectedByActions(Me.Category(categoryKey).EntityKey, affectedByActionKeys)
     End Sub
 
     Private Sub DoIndexAffectedByActions(ByVal entityKey As SolrConstants.Entity,
@@ -145,7 +145,7 @@ Namespace GlobalSearch
     Private Function GetAffectedByActionList(ByVal ParamArray affectedByActions() As ActionBase.IActionBasic) As List(Of AffectedByAction)
       Dim lstAffectedByActions As New List(Of AffectedByAction)
       Call Me.AddAffectedByActionsToList(lstAffectedByActions,
-                                         AffectedByAction.AffectedByActionType.Delete,
+                                         GlobalSearch.AffectedByAction.AffectedByActionType.Delete,
                                          affectedByActions)
       Return lstAffectedByActions
     End Function
@@ -157,7 +157,7 @@ Namespace GlobalSearch
     Private Function GetAffectedByActionListReplaceDeleteByUpdate(ByRef lstAffectedByActions As List(Of AffectedByAction),
                                                                   ByVal ParamArray affectedByActions() As ActionBase.IActionBasic) As List(Of AffectedByAction)
       Call Me.AddAffectedByActionsToList(lstAffectedByActions,
-                                         AffectedByAction.AffectedByActionType.Update,
+                                         GlobalSearch.AffectedByAction.AffectedByActionType.Update,
                                          affectedByActions)
       Return lstAffectedByActions
     End Function
@@ -171,9 +171,9 @@ Namespace GlobalSearch
                                            ByVal ParamArray affectedByActions() As ActionBase.IActionBasic)
       For Each affectedByActionLoop As ActionBase.IActionBasic In affectedByActions
         lstAffectedByActions.Add(New AffectedByAction() With {.ActionKey = affectedByActionLoop.InsertKey,
-                                                              .ActionType = AffectedByAction.AffectedByActionType.Insert})
+                                                              .ActionType = GlobalSearch.AffectedByAction.AffectedByActionType.Insert})
         lstAffectedByActions.Add(New AffectedByAction() With {.ActionKey = affectedByActionLoop.UpdateKey,
-                                                              .ActionType = AffectedByAction.AffectedByActionType.Update})
+                                                              .ActionType = GlobalSearch.AffectedByAction.AffectedByActionType.Update})
         lstAffectedByActions.Add(New AffectedByAction() With {.ActionKey = affectedByActionLoop.DeleteKey,
                                                               .ActionType = deleteActionType})
       Next
@@ -195,7 +195,7 @@ Namespace GlobalSearch
         Else
           ' The category must have been set up in DoAddProjectSpecificData, because its
           ' ProjectData.ActionKey is read here.
-          Dim searchCategoryLoop As SearchCategory(Of C, CairsNetProjectData) = MyBase.Item(categoryKey)
+          Dim searchCategoryLoop As SearchCategory(Of C, CairsNetProjectData) = MyBase.Category(categoryKey)
           ' Access needs both the action privilege and the category's menu item. Either one alone
           ' returns False.
           Return (usrPriv.ActionAllowed(searchCategoryLoop.ProjectData.ActionKey) AndAlso _

@@ -22,47 +22,47 @@ Public Class SearchCategoryHelper(Of C, P)
     ''' cannot be constructed.
     ''' </summary>
     Private Sub DoBuildDictionary()
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Sites, Utilities.Solr.SolrConstants.Entity.Sites, View.GlobalSearchSite.Fields.PrimarySearchField_Site.ToString, GetType(View.GlobalSearchSite), "Sites")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Buildings, Utilities.Solr.SolrConstants.Entity.Buildings, View.GlobalSearchBuilding.Fields.PrimarySearchField_Building_Name.ToString, GetType(View.GlobalSearchBuilding), "Buildings")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Organizations, Utilities.Solr.SolrConstants.Entity.Organizations, View.GlobalSearchOrganization.Fields.PrimarySearchField_Organization_Name.ToString, GetType(View.GlobalSearchOrganization), "Organizations")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Connections, Utilities.Solr.SolrConstants.Entity.Connections, View.GlobalSearchConnection.Fields.PrimarySearchField_Connection_Name.ToString, GetType(View.GlobalSearchConnection), "Connections")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Sets, Utilities.Solr.SolrConstants.Entity.Sets, View.GlobalSearchSet.Fields.PrimarySearchField_Directory_Number.ToString, GetType(View.GlobalSearchSet), "Configured Sets")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.CellPhones, Utilities.Solr.SolrConstants.Entity.CellPhones, View.GlobalSearchCellPhone.Fields.PrimarySearchField_Telephone_Number.ToString, GetType(View.GlobalSearchCellPhone), "Cell Phone")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Site, Utilities.Solr.SolrConstants.Entity.Site, View.GlobalSearchSite.Fields.PrimarySearchField_Site.ToString, GetType(View.GlobalSearchSite), "Sites")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Building, Utilities.Solr.SolrConstants.Entity.Building, View.GlobalSearchBuilding.Fields.PrimarySearchField_Building_Name.ToString, GetType(View.GlobalSearchBuilding), "Buildings")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Organization, Utilities.Solr.SolrConstants.Entity.OrgData, View.GlobalSearchOrganization.Fields.PrimarySearchField_Organization_Name.ToString, GetType(View.GlobalSearchOrganization), "Organizations")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Connection, Utilities.Solr.SolrConstants.Entity.ConnectionGroup, View.GlobalSearchConnection.Fields.PrimarySearchField_Connection_Name.ToString, GetType(View.GlobalSearchConnection), "Connections")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Set_Device, Utilities.Solr.SolrConstants.Entity.[Set], View.GlobalSearchSet.Fields.PrimarySearchField_Directory_Number.ToString, GetType(View.GlobalSearchSet), "Configured Sets")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Cell_Phone, Utilities.Solr.SolrConstants.Entity.CellPhoneMain, View.GlobalSearchCellPhone.Fields.PrimarySearchField_Telephone_Number.ToString, GetType(View.GlobalSearchCellPhone), "Cell Phone")
 
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.GeneralTasks, Utilities.Solr.SolrConstants.Entity.Tasks, View.GlobalSearchGeneralTask.Fields.PrimarySearchField_Task_Name.ToString, GetType(View.GlobalSearchGeneralTask), "GeneralTask")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.General_Task, Utilities.Solr.SolrConstants.Entity.GeneralTask, View.GlobalSearchGeneralTask.Fields.PrimarySearchField_Task_Name.ToString, GetType(View.GlobalSearchGeneralTask), "GeneralTask")
 
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Circuits, Utilities.Solr.SolrConstants.Entity.Circuits, View.GlobalSearchCircuit.Fields.PrimarySearchField_Circuit_Name.ToString, GetType(View.GlobalSearchCircuit), "Circuits")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Subscribers, Utilities.Solr.SolrConstants.Entity.Subscribers, View.GlobalSearchSubscriber.Fields.PrimarySearchField_Subscriber_Name.ToString, GetType(View.GlobalSearchSubscriber), "Subscribers")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Circuit, Utilities.Solr.SolrConstants.Entity.Circuit, View.GlobalSearchCircuit.Fields.PrimarySearchField_Circuit_Name.ToString, GetType(View.GlobalSearchCircuit), "Circuits")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Subscriber, Utilities.Solr.SolrConstants.Entity.SubscriberMain, View.GlobalSearchSubscriber.Fields.PrimarySearchField_Subscriber_Name.ToString, GetType(View.GlobalSearchSubscriber), "Subscribers")
         ' Orders and Troubles share the Orders entity, the work-order schema and the primary
         ' field. Only the category key and the menu keys tell them apart. The additional menu keys
         ' send each order list page to this same category.
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Orders, Utilities.Solr.SolrConstants.Entity.Orders, View.GlobalSearchWorkOrder.Fields.PrimarySearchField_Order_Number.ToString, GetType(View.GlobalSearchWorkOrder), "Orders", additionalMenuKeys:={"MyWorkCenterOrders", "MyOrders", "MyCreatedOrders", "HeldOrders", "AllOrders", "OrderHistory"})
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Troubles, Utilities.Solr.SolrConstants.Entity.Orders, View.GlobalSearchWorkOrder.Fields.PrimarySearchField_Order_Number.ToString, GetType(View.GlobalSearchWorkOrder), "Troubles", additionalMenuKeys:={"MyWorkCenterTroubles", "MyTroubles", "MyCreatedTroubles", "HeldTroubles", "AllTroubles", "TroubleHistory"})
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Work_Order, Utilities.Solr.SolrConstants.Entity.WorkOrderMain, View.GlobalSearchWorkOrder.Fields.PrimarySearchField_Order_Number.ToString, GetType(View.GlobalSearchWorkOrder), "Orders", additionalMenuKeys:={"MyWorkCenterOrders", "MyOrders", "MyCreatedOrders", "HeldOrders", "AllOrders", "OrderHistory"})
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Trouble_Ticket, Utilities.Solr.SolrConstants.Entity.WorkOrderMain, View.GlobalSearchWorkOrder.Fields.PrimarySearchField_Order_Number.ToString, GetType(View.GlobalSearchWorkOrder), "Troubles", additionalMenuKeys:={"MyWorkCenterTroubles", "MyTroubles", "MyCreatedTroubles", "HeldTroubles", "AllTroubles", "TroubleHistory"})
 
         ' Equipment and Services share the Equipments entity and the billable-cost schema,
         ' differing only in category and menu key.
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Equipment, Utilities.Solr.SolrConstants.Entity.Equipments, View.GlobalSearchBillableCost.Fields.PrimarySearchField_Equipment_Name.ToString, GetType(View.GlobalSearchBillableCost), "Equipment")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Services, Utilities.Solr.SolrConstants.Entity.Equipments, View.GlobalSearchBillableCost.Fields.PrimarySearchField_Equipment_Name.ToString, GetType(View.GlobalSearchBillableCost), "Services")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Equipment, Utilities.Solr.SolrConstants.Entity.BillableCost, View.GlobalSearchBillableCost.Fields.PrimarySearchField_Equipment_Name.ToString, GetType(View.GlobalSearchBillableCost), "Equipment")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Service, Utilities.Solr.SolrConstants.Entity.BillableCost, View.GlobalSearchBillableCost.Fields.PrimarySearchField_Equipment_Name.ToString, GetType(View.GlobalSearchBillableCost), "Services")
         ' Official and Unofficial accounts likewise share the Accounts entity and schema.
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.OfficialAccounts, Utilities.Solr.SolrConstants.Entity.Accounts, View.GlobalSearchBillingAccount.Fields.PrimarySearchField_Account_Number.ToString, GetType(View.GlobalSearchBillingAccount), "Official Accounts")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.UnofficialAccounts, Utilities.Solr.SolrConstants.Entity.Accounts, View.GlobalSearchBillingAccount.Fields.PrimarySearchField_Account_Number.ToString, GetType(View.GlobalSearchBillingAccount), "Unofficial Accounts")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Official_Account, Utilities.Solr.SolrConstants.Entity.BillingAccount, View.GlobalSearchBillingAccount.Fields.PrimarySearchField_Account_Number.ToString, GetType(View.GlobalSearchBillingAccount), "Official Accounts")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Unofficial_Account, Utilities.Solr.SolrConstants.Entity.BillingAccount, View.GlobalSearchBillingAccount.Fields.PrimarySearchField_Account_Number.ToString, GetType(View.GlobalSearchBillingAccount), "Unofficial Accounts")
 
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.AuthorizationCodes, Utilities.Solr.SolrConstants.Entity.AuthorizationCodes, View.GlobalSearchAuthorizationCode.Fields.PrimarySearchField_Authorization_Code.ToString, GetType(View.GlobalSearchAuthorizationCode), "Authorization Codes")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Authorization_Code, Utilities.Solr.SolrConstants.Entity.AuthorizationCode, View.GlobalSearchAuthorizationCode.Fields.PrimarySearchField_Authorization_Code.ToString, GetType(View.GlobalSearchAuthorizationCode), "Authorization Codes")
 
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Profiles, Utilities.Solr.SolrConstants.Entity.Profiles, View.GlobalSearchProfile.Fields.PrimarySearchField_Profile_Name.ToString, GetType(View.GlobalSearchProfile), "Profiles")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Users, Utilities.Solr.SolrConstants.Entity.Users, View.GlobalSearchUser.Fields.PrimarySearchField_User_Name.ToString, GetType(View.GlobalSearchUser), "Users")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Profile, Utilities.Solr.SolrConstants.Entity.Profile, View.GlobalSearchProfile.Fields.PrimarySearchField_Profile_Name.ToString, GetType(View.GlobalSearchProfile), "Profiles")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.User, Utilities.Solr.SolrConstants.Entity.User, View.GlobalSearchUser.Fields.PrimarySearchField_User_Name.ToString, GetType(View.GlobalSearchUser), "Users")
 
         ' These three categories have no primary field or schema type and all use the menu key
         ' "cairs". They can only be reached by CategoryKey.
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.ClientOnlinePartnerOnline, Utilities.Solr.SolrConstants.Entity.COSIT, Nothing, Nothing, "cairs")
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Release, Utilities.Solr.SolrConstants.Entity.ReleaseNotes, Nothing, Nothing, "cairs")
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Glossary, Utilities.Solr.SolrConstants.Entity.Glossary, Nothing, Nothing, "cairs")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.PhoneBook, Utilities.Solr.SolrConstants.Entity.PhoneBook, View.GlobalSearchPhoneBook.Fields.PrimarySearchField_Telephone_Number.ToString, GetType(View.GlobalSearchPhoneBook), "PhoneBook")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Phone_Book, Utilities.Solr.SolrConstants.Entity.PhoneBook, View.GlobalSearchPhoneBook.Fields.PrimarySearchField_Telephone_Number.ToString, GetType(View.GlobalSearchPhoneBook), "PhoneBook")
 
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.TCOGroups, Utilities.Solr.SolrConstants.Entity.TCOGroups, View.GlobalSearchTCOGroup.Fields.PrimarySearchField_Telephone_Control_Officer_Group.ToString, GetType(View.GlobalSearchTCOGroup), "Telephone Control Officer Group")
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.RMGroups, Utilities.Solr.SolrConstants.Entity.RMGroups, View.GlobalSearchRMGroup.Fields.PrimarySearchField_Resource_Manager.ToString, GetType(View.GlobalSearchRMGroup), "Resource Manager Group")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Telephone_Control_Officer_Group, Utilities.Solr.SolrConstants.Entity.Telephone_Control_Officer_Group, View.GlobalSearchTCOGroup.Fields.PrimarySearchField_Telephone_Control_Officer_Group.ToString, GetType(View.GlobalSearchTCOGroup), "Telephone Control Officer Group")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Resource_Manager_Group, Utilities.Solr.SolrConstants.Entity.Resource_Manager_Group, View.GlobalSearchRMGroup.Fields.PrimarySearchField_Resource_Manager.ToString, GetType(View.GlobalSearchRMGroup), "Resource Manager Group")
 
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.SupervisingManagers, Utilities.Solr.SolrConstants.Entity.SupervisingManagers, View.GlobalSearchSupervisingManager.Fields.PrimarySearchField_Supervising_Manager_Name.ToString, GetType(View.GlobalSearchSupervisingManager), "Supervising Managers")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Supervising_Manager, Utilities.Solr.SolrConstants.Entity.Supervising_Manager, View.GlobalSearchSupervisingManager.Fields.PrimarySearchField_Supervising_Manager_Name.ToString, GetType(View.GlobalSearchSupervisingManager), "Supervising Managers")
 
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Cisco, Utilities.Solr.SolrConstants.Entity.Cisco, View.GlobalSearchCisco.Fields.PrimarySearchField_MAC_Address.ToString, GetType(View.GlobalSearchCisco), "Cisco Phones")
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.AS5300, Utilities.Solr.SolrConstants.Entity.AS5300, View.GlobalSearchAS5300.Fields.PrimarySearchField_User_Directory_Number.ToString, GetType(View.GlobalSearchAS5300), "AS5300 Phones")
@@ -70,9 +70,9 @@ Public Class SearchCategoryHelper(Of C, P)
         ' Switches and DSNDirectory also have no primary field or schema type, but they are
         ' registered by menu key. A menu lookup can therefore return a category whose SchemaType
         ' is Nothing.
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Switches, Utilities.Solr.SolrConstants.Entity.Switches, Nothing, Nothing, "Switches")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Switch, Utilities.Solr.SolrConstants.Entity.Switch, Nothing, Nothing, "Switches")
 
-        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.DSNDirectory, Utilities.Solr.SolrConstants.Entity.DSNDirectory, Nothing, Nothing, "DSNDirectory")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.DSN_Directory, Utilities.Solr.SolrConstants.Entity.DSN_Directory, Nothing, Nothing, "DSNDirectory")
     End Sub
 
     Private Sub AddItemToDictionary(categoryKey As Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey, entityKey As Utilities.Solr.SolrConstants.Entity, primaryFld As String, schemaType As Type, mnuKey As String, Optional caption As String = Nothing, Optional additionalMenuKeys As String() = Nothing)

@@ -39,9 +39,9 @@ Namespace Helpers
 
             ' Uses the enum names themselves as column names, so the table's columns must carry
             ' exactly those names.
-            Me.m_posGUID = Me.GetColumnPosition(BaseReportTemplate.Fields.GUID.ToString)
-            Me.m_posReportName = Me.GetColumnPosition(BaseReportTemplate.Fields.ReportName.ToString)
-            Me.m_posHeadingText = Me.GetColumnPosition(BaseReportTemplate.Fields.ReportHeading.ToString)
+            Me.m_posGUID = Me.GetColumnPosition(DTO.Table.BaseReportTemplate.Fields.GUID.ToString)
+            Me.m_posReportName = Me.GetColumnPosition(DTO.Table.BaseReportTemplate.Fields.Report_Name.ToString)
+            Me.m_posHeadingText = Me.GetColumnPosition(DTO.Table.BaseReportTemplate.Fields.Heading_Text.ToString)
 
         End Sub
 

@@ -154,9 +154,9 @@ Namespace Helpers
 
         Protected Overrides Sub AfterTableInitialized()
             With Me.SchemaRef
-                Me.m_posSummaryInformation = Me.GetColumnPosition(.Fn(Unique.DTO.Table.BaseReportSummary.Fields.SummaryInformation, False))
-                Me.m_posCurrencyValue = Me.GetColumnPosition(.Fn(Unique.DTO.Table.BaseReportSummary.Fields.CurrencyValue, False))
-                Me.m_posTotalCount = Me.GetColumnPosition(.Fn(Unique.DTO.Table.BaseReportSummary.Fields.TotalCount, False))
+                Me.m_posSummaryInformation = Me.GetColumnPosition(.Fn(Unique.DTO.Table.BaseReportSummary.Fields.Summary_Information, False))
+                Me.m_posCurrencyValue = Me.GetColumnPosition(.Fn(Unique.DTO.Table.BaseReportSummary.Fields.Currency_Value, False))
+                Me.m_posTotalCount = Me.GetColumnPosition(.Fn(Unique.DTO.Table.BaseReportSummary.Fields.Total_Count, False))
                 ' m_posIsSubTotal holds the position of the RowType column.
                 Me.m_posIsSubTotal = Me.GetColumnPosition(.Fn(Unique.DTO.Table.BaseReportSummary.Fields.RowType, False))
             End With

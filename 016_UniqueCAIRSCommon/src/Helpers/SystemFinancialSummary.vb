@@ -6,6 +6,22 @@ Namespace Helpers
 	Partial Public Class SystemFinancialSummary
 		Inherits TableHelperBase(Of View.UFFinancialSummary)
 
+		''' <summary>
+		''' Column ordinals resolved in AfterTableInitialized.
+		''' </summary>
+		Private m_posSiteCode As Integer
+		Private m_posAccountNumber As Integer
+		Private m_posOrganizationGUID As Integer
+		Private m_posOrgAbbreviation As Integer
+		Private m_posTypeOfServiceID As Integer
+		Private m_posCharge As Integer
+		Private m_posBillToDate As Integer
+		Private m_posDescription As Integer
+		Private m_posFiscalYear As Integer
+		Private m_posMissionFundedCost As Integer
+		Private m_posInvoiceNumber As Integer
+		Private m_posFundingType As Integer
+
 #Region " Constructors "
 
 		''' <summary>

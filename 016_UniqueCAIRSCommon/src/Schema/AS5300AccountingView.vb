@@ -112,6 +112,7 @@ Partial Public Class View
                 Return ViewNameShared
             End Get
         End Property
+        Private m_DbFields As Utilities.DBFieldCollection
         ''' <summary>
         ''' Collection of fields in this view. This is being used by the DAO object to create the DataTable for this bean.
         ''' </summary>

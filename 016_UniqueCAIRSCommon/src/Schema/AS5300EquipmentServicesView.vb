@@ -110,6 +110,7 @@ Partial Public Class View
                 Return ViewNameShared
             End Get
         End Property
+        Private m_DbFields As Utilities.DBFieldCollection
         Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 ' Built once on first use and reused on later calls.

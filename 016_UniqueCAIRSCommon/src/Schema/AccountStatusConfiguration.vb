@@ -21,7 +21,7 @@ Partial Public Class AccountStatusConfiguration
         ''' <summary>
         ''' The account status that causes the action to be performed.
         ''' </summary>
-        <ShowInGridView(, , ), DropdownManager(GetType(BillingAccount.Status))>
+        <ShowInGridView(, , ), DropdownManager(GetType(DTO.Table.BillingAccount.Status))>
         Account_Status
 
         ''' <summary>
@@ -57,7 +57,7 @@ Partial Public Class AccountStatusConfiguration
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGUID))
-        Dim dropStatus As New DBField.DropdownManagerClass(GetType(BillingAccount.Status))
+        Dim dropStatus As New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status))
         ' Stored as Byte, so BillingAccount.Status values must fit 0 to 255; the dropdown shows
         ' the enum names.
         m_DbFields.Add(New DBField(TableName, Fields.Account_Status.ToString, True, GetType(Byte), , , , , , "The account status that causes the action to be performed.", , dropStatus))

@@ -33,7 +33,7 @@ Partial Public Class View
             ' The status column is retyped as Byte and given a dropdown over BillingAccount.Status
             ' values before it is added.
             Dim dmStatus = t_AsMgt(AccountStatusManagement.Fields.Status)
-            Dim dm1 = New DBField.DropdownManagerClass(GetType(BillingAccount.Status))
+            Dim dm1 = New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status))
             dmStatus.DataType = GetType([Byte])
             dmStatus.DropdownManager = dm1
             m_DbFields.Add(
@@ -106,6 +106,7 @@ Partial Public Class View
             End Get
         End Property
 
+        Private m_DbFields As Utilities.DBFieldCollection
         Public ReadOnly Property ViewFields() As Utilities.DBFieldCollection Implements IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
             Get
                 If m_DbFields Is Nothing Then

@@ -70,19 +70,19 @@ Namespace Schema
 		Private Function GetFields() As DBFieldCollection
 			m_DbFields = New DBFieldCollection
 			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Action_Group_Name.ToString,
-						IsKeyField:=True,
-						FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						required:=True,
+						p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Full_Menu_Path_and_Name.ToString,
-						IsKeyField:=True, FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						required:=True, p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Related_Group_Type.ToString,
-						IsKeyField:=True, FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						required:=True, p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			' This key field is typed Short, unlike the other three, which are String.
 			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Related_Object_Type.ToString,
-						IsKeyField:=True, FieldType:=GetType(Short),
-						FieldDefault:=DbFieldDefault.Hide))
+						required:=True, p_dataType:=GetType(Short),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			' READ ONLY
 			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanView.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.CanAdd.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.Hide))
@@ -169,12 +169,12 @@ Namespace Schema
 		Private Function GetFields() As DBFieldCollection
 			m_DbFields = New DBFieldCollection
 			m_DbFields.Add(New DBField(String.Empty, Fields.Full_Menu_Path_and_Name.ToString,
-						IsKeyField:=True,
-						FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						required:=True,
+						p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(String.Empty, Fields.Action_Group_Name.ToString,
-						IsKeyField:=True, FieldType:=GetType(String),
-						FieldDefault:=DbFieldDefault.Hide))
+						required:=True, p_dataType:=GetType(String),
+						p_fieldDefaultValue:=DbFieldDefault.Hide))
 			m_DbFields.Add(New DBField(String.Empty, Fields.Action_Category.ToString,
 						False, p_dataType:=GetType(String),
 						p_fieldDefaultValue:=DbFieldDefault.Hide))

@@ -70,6 +70,15 @@ Namespace Schema
             Enable_Email_Notifications
         End Enum
 
+        ''' <summary>
+        ''' How the data is sent to the E911 server, stored as a Byte in Push_Mode: over a serial
+        ''' connection or over IP (E911_Server_IP_Address and Push_Port).
+        ''' </summary>
+        Public Enum PushMode As Byte
+            Serial
+            IP
+        End Enum
+
 
         ''' <summary>
         ''' Shared so the same PushMode dropdown can be built without an AliFileTransfer instance.

@@ -5,7 +5,7 @@
 
 Namespace Schema
     Partial Class AliFileTransferLog
-        Public Const TblName As String = "AliFileTransferLog"
+        Private TblName As String
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

@@ -160,5 +160,15 @@ Partial Public Class ApplicationSecuritySettings
         Require_Different_Password_than_Previous_Count
         Use_Password_Restriction_List
     End Enum
+
+    ''' <summary>
+    ''' Stored in Security_Configuration_Option: Standard applies the standard password and login
+    ''' settings automatically; Custom keeps the values the administrator enters in the other
+    ''' columns.
+    ''' </summary>
+    Public Enum StandardSecuritySettings As Byte
+        Standard
+        Custom
+    End Enum
 End Class
 End Namespace

@@ -32,6 +32,9 @@ Public MustInherit Class BaseDisplayCustomization
         FalseValue = False
         TrueValue = True
         Default_Hidden = 2
+        ' The names some display lists give the Boolean pair.
+        TRUE_VAL = TrueValue
+        FALSE_VAL = FalseValue
     End Enum
 
     ''' <summary>
@@ -40,6 +43,8 @@ Public MustInherit Class BaseDisplayCustomization
     Public Enum IsReadonly
         Editable = 0
         ForExistingRecords = -1
+        ' The name a display list gives a column that is never edited there.
+        ALWAYS = ForExistingRecords
     End Enum
 
     Public MustOverride ReadOnly Property HasReadOnlyField() As Boolean

@@ -71,7 +71,7 @@ Namespace Schema
     End Function
 
     Public Function DropdownManagerForTextAndDataOutputOption() As DBField.DropdownManagerClass
-      Return New DBField.DropdownManagerClass(GetType(TextAndDataOutputOption))
+      Return New DBField.DropdownManagerClass(GetType(Global.Unique.DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption))
     End Function
 
     Public MustOverride Function DropdownManagerForElementType() As DBField.DropdownManagerClass

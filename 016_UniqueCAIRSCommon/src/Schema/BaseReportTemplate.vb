@@ -35,16 +35,16 @@ Namespace Schema
 		End Function
 		''' <summary>
 		''' Uses the derived TableOrViewName, so every field is tagged with the concrete table.
-		''' ReportTemplateId and ReportTemplateName together form the key.
+		''' GUID and Report_Name together form the key.
 		''' </summary>
 		Protected Overridable Function GetFields() As DBFieldCollection
 			Dim f As New DBFieldCollection
 
-			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.ReportTemplateId.ToString, IsKeyField:=True, FieldType:=GetType(System.Guid)))
-			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.ReportTemplateName.ToString, IsKeyField:=True, FieldDefault:=DbFieldDefault.Hide, FieldType:=GetType(String),
-							  Length:=80,
-							  FieldDescription:="The name of the report."))
-			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.ReportHeading.ToString, False, GetType(String),
+			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.GUID.ToString, required:=True, p_dataType:=GetType(System.Guid)))
+			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.Report_Name.ToString, required:=True, p_fieldDefaultValue:=DbFieldDefault.Hide, p_dataType:=GetType(String),
+							  p_maxLength:=80,
+							  p_fieldDescription:="The name of the report."))
+			f.Add(New DBField(TableOrViewName, Table.BaseReportTemplate.Fields.Heading_Text.ToString, False, GetType(String),
 							  p_fieldDefaultValue:=DbFieldDefault.Hide,
 							  p_fieldDescription:="The heading for the report.  This can be a multi-line heading."))
 
@@ -61,8 +61,8 @@ Namespace Schema
 				Dim strFN As String
 				strFN = WhichField.ToString
 				' The name comes straight from the enum, not from DataFields. With table "X",
-				' Fn(ReportHeading, True) gives "X.ReportHeading"; without the flag it gives just
-				' "ReportHeading".
+				' Fn(Heading_Text, True) gives "X.Heading_Text"; without the flag it gives just
+				' "Heading_Text".
 				If IncludeTableInName Then strFN = TableOrViewName & "." & strFN
 				Return strFN
 			End Get
@@ -75,7 +75,7 @@ Namespace Schema
 		Public Function SQLJoin(ByVal WhichField As Table.BaseReportTemplate.Fields, [Operator] As String, Value As String) As String
 			' Value is appended as given with no quoting, so it must already be a valid SQL
 			' expression. With table "X" and Value "T.Id", the result is
-			' "X.ReportTemplateId=T.Id".
+			' "X.GUID=T.Id".
 			Return Fn(WhichField, True) & "=" & Value
 		End Function
 		Protected Function DropDownReportDetails() As DropdownManagerClass
@@ -120,17 +120,17 @@ Namespace Schema
 		''' </summary>
 		Protected Overridable Function GetFields() As DBFieldCollection
 			m_DbFields = New DBFieldCollection
-			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Code.ToString,
+			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Summary_Information.ToString,
 										False, p_dataType:=GetType(String),
 									   p_fieldDefaultValue:=DbFieldDefault.Hide))
-			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Percentage.ToString,
+			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Currency_Value.ToString,
 										False, p_dataType:=GetType(Decimal),
 									   p_fieldDefaultValue:=DbFieldDefault.Hide))
-			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Total_Cost.ToString,
+			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Total_Count.ToString,
 										False, p_dataType:=GetType(Integer),
 									   p_fieldDefaultValue:=DbFieldDefault.Hide))
-			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.Entrytype.ToString, IsKeyField:=True,
-									   FieldDefault:=DbFieldDefault.Hide, FieldType:=GetType(Byte)))
+			m_DbFields.Add(New DBField(TableOrViewName, Table.BaseReportSummary.Fields.RowType.ToString, required:=True,
+									   p_fieldDefaultValue:=DbFieldDefault.Hide, p_dataType:=GetType(Byte)))
 
 			Return m_DbFields
 		End Function

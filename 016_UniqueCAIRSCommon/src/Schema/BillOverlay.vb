@@ -154,12 +154,12 @@ Partial Public Class BillOverlay
 
         ' The Element_Type dropdown lists the ElementType enum. The column is a Smallint, so every
         ' member value must fit in a Short.
-        Dim elementDropdown As New DBField.DropdownManagerClass(GetType(ElementType))
+        Dim elementDropdown As New DBField.DropdownManagerClass(GetType(DTO.Table.BillOverlay.ElementType))
         Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Element_Type.ToString, True, GetType(Short), , , , , , "Determines what is going to be added to the bill.", False, elementDropdown))
 
         ' The Page_Range column is a Byte, so every PageRange member value must lie between 0 and
         ' 255.
-        Dim DropDownPageRange As New DBField.DropdownManagerClass(GetType(PageRange))
+        Dim DropDownPageRange As New DBField.DropdownManagerClass(GetType(DTO.Table.BillOverlay.PageRange))
         Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Page_Range.ToString, True, GetType(Byte), , , , , , "Determines which pages the element will be added to.", False, DropDownPageRange))
 
         ' Positions are in points, so 72 is one inch. A Left_Position of 36 puts the element half

@@ -136,7 +136,7 @@ Public Class BilledAssignmentBACAssoc
         Get
             ' Each association class returns a different ItemType, and this value ties the table
             ' to billing-account billing.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.BACAssoc
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Billing_Account
         End Get
     End Property
 

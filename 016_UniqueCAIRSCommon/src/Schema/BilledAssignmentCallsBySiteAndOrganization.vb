@@ -88,6 +88,7 @@ Namespace Schema
             End Get
         End Property
 
+        Private m_fieldDef As CallSummaryBySiteAndOrganization
         Public Overrides ReadOnly Property FieldDef As CallSummaryFieldDefinition
             Get
                 ' Created on first access and reused afterwards.

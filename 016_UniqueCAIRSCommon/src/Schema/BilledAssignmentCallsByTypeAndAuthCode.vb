@@ -107,6 +107,7 @@ Namespace Schema
         End Property
 
 
+        Private m_fieldDef As CallSummaryByTypeAndAuthCodeFields
         Public Overrides ReadOnly Property FieldDef As CallSummaryFieldDefinition
             Get
                 ' Created on first access and kept for later calls.
@@ -237,6 +238,10 @@ Namespace Schema
             GUID
             Call_Type
             Authorization_Code
+            Cost
+            Call_Count
+            Total_Minutes
+            Mission_Funded_Cost
         End Enum
     End Class
 

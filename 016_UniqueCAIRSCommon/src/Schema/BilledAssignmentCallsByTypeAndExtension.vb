@@ -111,6 +111,7 @@ Namespace Schema
         End Property
 
 
+        Private m_fieldDef As CallSummaryByTypeAndExtensionFields
         Public Overrides ReadOnly Property FieldDef As CallSummaryFieldDefinition
             Get
                 ' Built on first use and reused on later calls.

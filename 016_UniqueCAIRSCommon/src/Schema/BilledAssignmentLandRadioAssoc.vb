@@ -94,7 +94,7 @@ Partial Public Class BilledAssignmentLandRadioAssoc
 	Public ReadOnly Property AssignmentType() As Unique.DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
 		Get
 			' Marks these links as radio assignments for billing.
-			Return Unique.DTO.Table.BilledAssignment.ItemType.Radio
+			Return Unique.DTO.Table.BilledAssignment.ItemType.Land_Radio
 		End Get
 	End Property
 	Public ReadOnly Property VisibleToUser() As Boolean

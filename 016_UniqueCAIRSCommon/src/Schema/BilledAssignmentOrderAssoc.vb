@@ -137,7 +137,7 @@ Public Class BilledAssignmentOrderAssoc
         Get
             ' Each association class returns a different ItemType, and this value ties the table
             ' to work order billing.
-            Return Unique.DTO.Table.BilledAssignment.ItemType.OrderAssoc
+            Return Unique.DTO.Table.BilledAssignment.ItemType.Order_or_Trouble
         End Get
     End Property
 

@@ -176,6 +176,11 @@ Partial Public Class BilledHistory
         Total_Call_Charge
     End Enum
 
+
+    ''' <summary>Column name of the computed (always empty) found-bill-file column; see FnFakeFoundBillFile.</summary>
+    Private Const FN_FOUND_BILL_FILE As String = "Found_Bill_File"
+    ''' <summary>File name of the billing report PDF written into each bill folder; the bill delivery screen looks for files ending in it.</summary>
+    Private Const BILLING_REPORT_PDF_FILE_NAME As String = "Billing Report.PDF"
     ''' <summary>
     ''' This is the fake found bill file used for determining last month's deferred charges.  This file isn't actually placed on the file system.
     ''' </summary>

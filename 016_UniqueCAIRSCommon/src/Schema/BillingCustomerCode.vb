@@ -57,7 +57,7 @@ Namespace Schema
 
     Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
-        Return clsDatabase.ClsTables.BillingCustomerCode.TblName
+        Return TblName
       End Get
     End Property
 

@@ -25,10 +25,11 @@ Namespace Schema
     End Enum
 
 #Region "Table Definition"
+    Public Const TblName As String = "BillingCustomerCodeSyncRequest"
 
     Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
       Get
-        Return clsDatabase.ClsTables.BillingCustomerCodeSyncRequest.TblName
+        Return TblName
       End Get
     End Property
 

@@ -173,7 +173,7 @@ Partial Public Class BillingPeriodAggregate_Details
         'Then, Verify the constraints and create it if it does not exist.
         'Important Note: This schema element needs to be installed into the cSchema class and include in the TableDefinitionList() property for the constraints to be applied and verified.
 
-        BillingPeriodRun.RelateToGUID(dsNew, TableName, Fn(Fields.BillingRunGUID))
+        BillingPeriodRun.RelateToGUID(dsNew, TableName, Fn(Fields.BillingRunGUID), Rule.None, Rule.None)
     End Sub
 
     Public Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes

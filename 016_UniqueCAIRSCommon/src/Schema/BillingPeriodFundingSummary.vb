@@ -136,7 +136,7 @@ Partial Public Class View
 
         Public ReadOnly Property ViewName() As String Implements IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
             Get
-                Return Unique.CAIRS.Common.Schema.View.ViewNameShared
+                Return ViewNameShared
             End Get
         End Property
 

@@ -28,7 +28,7 @@ Partial Public Class BillingReportTemplate
 
 	Protected Function DropDownReportSelection() As DBField.DropdownManagerClass
 
-		Dim X As New DBField.DropdownManagerClass(GetType(ReportSelection))
+		Dim X As New DBField.DropdownManagerClass(GetType(DTO.Table.BillingReportTemplate.ReportSelection))
 		' An empty exclusion list leaves every ReportSelection value selectable.
 		X.LstEnumExcludedValues = New List(Of Object)
 		Return X
@@ -36,13 +36,13 @@ Partial Public Class BillingReportTemplate
 	End Function
 
 	Protected Function DropDownOrganizationLimitScope() As DBField.DropdownManagerClass
-		Return New DBField.DropdownManagerClass(GetType(OrgLimitScope))
+		Return New DBField.DropdownManagerClass(GetType(DTO.Table.BillingReportTemplate.OrgLimitScope))
 
 	End Function
 	''' <summary>''' Legacy Support ''' </summary>
 	Private Function DropdownYesNoBoth() As DBField.DropdownManagerClass
 
-		Return New DBField.DropdownManagerClass(GetType(YesNoBoth))
+		Return New DBField.DropdownManagerClass(GetType(DTO.Table.BillingReportTemplate.YesNoBoth))
 
 	End Function
 
@@ -109,9 +109,9 @@ Partial Public Class BillingReportTemplate
 		'********************************************************************************
 		' FIELDS TO BE SET BY USER
 		'********************************************************************************
-		ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Me(Fields.GUID, False)})
+		ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(DTO.Table.BaseReportTemplate.Fields.GUID, False)})
 		' Template base names must be unique across this table.
-		ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Me(Fields.ReportTemplateBaseName, False)})
+		ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(DTO.Table.BaseReportTemplate.Fields.Report_Name, False)})
 
 	End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class BillingReportTemplate
 		Dim X As New ReportTemplate
 		' The foreign key targets the GUID column of the ReportTemplate table, not this class's
 		' table.
-		ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, X.TableName, p_FieldToRelate, X(Fields.GUID, False), DeleteRule, "", UpdateRule)
+		ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, X.TableName, p_FieldToRelate, X.Fn(DTO.Table.BaseReportTemplate.Fields.GUID, False), DeleteRule, "", UpdateRule)
 
 	End Sub
 

@@ -119,7 +119,7 @@ Public Class BulkImportBase_CrossConnect
         Dim tmpND As New NetworkDevice
         ' Length and description come from the NetworkDevice schema, so this column follows any
         ' change made there.
-        m_DbFields.Add(New DBField(TableName, Fields.Network_Device_Identifier.ToString, False, GetType(String), tmpND(NetworkDevice.Fields.Network_Device_Identifier).MaxLength, DbFieldDefault.None, Nothing, Nothing, DBField.SqlAggregateType.None, tmpND(NetworkDevice.Fields.Network_Device_Identifier).Description, False, Nothing, False, Nothing, Nothing))
+        m_DbFields.Add(New DBField(TableName, Fields.Network_Device_Identifier.ToString, False, GetType(String), tmpND(NetworkDevice.Fields.Network_Device_Identifier).MaxLength, DbFieldDefault.None, Nothing, Nothing, DBField.SqlAggregateType.None, tmpND(NetworkDevice.Fields.Network_Device_Identifier).FieldDescription, False, Nothing, False, Nothing, Nothing))
 
         ' Integer columns get a length of 0, unlike the string columns.
         m_DbFields.Add(New DBField(TableName, Fields.Network_Device_Port.ToString, False, GetType(Integer), 0, DbFieldDefault.None, Nothing, Nothing, DBField.SqlAggregateType.None, "If specified, the port of the network device that connects this record to the network.", False, Nothing, False, Nothing, Nothing))
@@ -204,9 +204,9 @@ Public Class BulkImportBase_CrossConnect
 
         ' At most one of these flags is True, so the position, near-end and percentage column sets
         ' never show together.
-        Dim tpPosition As Boolean = preference = DTO.Table.BulkImportProjectFacilitiesSettings.ConnectivityImportOption.PositionBased
-        Dim tpPercentage As Boolean = preference = DTO.Table.BulkImportProjectFacilitiesSettings.ConnectivityImportOption.PercentageBased
-        Dim tpNearEnd As Boolean = preference = DTO.Table.BulkImportProjectFacilitiesSettings.ConnectivityImportOption.NearEnd
+        Dim tpPosition As Boolean = preference = DTO.Table.BulkImportProjectFacilitiesSettings.ConnectivityImportOption.By_Position
+        Dim tpPercentage As Boolean = preference = DTO.Table.BulkImportProjectFacilitiesSettings.ConnectivityImportOption.Flat_Single_Row
+        Dim tpNearEnd As Boolean = preference = DTO.Table.BulkImportProjectFacilitiesSettings.ConnectivityImportOption.Cross_From_Cross_To
 
         ' The position columns are shown only for the position-based option.
         result(Fields.Terminal_Position.ToString) = tpPosition

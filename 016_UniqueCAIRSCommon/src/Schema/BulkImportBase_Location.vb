@@ -24,7 +24,7 @@ Namespace Schema
             ' The filter includes only the relationship through the field named by fnSiteGuid. The
             ' building-site view is the second link of that relationship.
             Dim filter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.IncludeOnly, New String() {fnSiteGuid})
-            filter.SecondarySchemaRelationship = BuildingSiteView.GUIDRelationship()
+            filter.SecondarySchemaRelationship = View.BuildingSiteView.GUIDRelationship()
             m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString(), False, GetType(Guid), 0, DbFieldDefault._Sys, View.BuildingSiteView.GUIDRelationship(),, DBField.SqlAggregateType.None, "Reference to Building",,,, filter))
 
             Dim jackSchema As New CrossJack

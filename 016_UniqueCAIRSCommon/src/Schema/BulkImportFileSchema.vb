@@ -80,7 +80,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.Import_Project_Identifier.ToString, True, GetType(String), 255, DbFieldDefault.ValueGiven, , , , "A unique identifier for this Bulk Import project."))
             ' Stored as Int16, so ImportType values must lie between -32768 and 32767; the
             ' drop-down lists them sorted by description.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Import_Type.ToString, True, GetType(Int16), , DbFieldDefault.UseDefaultForType, , , , "The type of import.", , New DBField.EnumDropdownManagerClass(Of DTO.Table.BulkImportProject.ImportType) With {.EnumDropDownSort = EnumSortOption.Description}))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Import_Type.ToString, True, GetType(Int16), , DbFieldDefault.UseDefaultForType, , , , "The type of import.", , New DBField.EnumDropdownManagerClass(Of DTO.Table.BulkImportProject.ImportType) With {.EnumDropDownSort = EnumSortOption.ByDescription}))
 
             ' Stored as Byte, so ExistingRecordAction values must lie between 0 and 255.
             m_DbFields.Add(New DBField(Me.TableName, Fields.Existing_Record_Action.ToString, True, GetType(Byte), , DbFieldDefault.UseDefaultForType, , , , "Determines the action taken when an imported record already exists.", , New DBField.EnumDropdownManagerClass(Of DTO.Table.BulkImportProject.ExistingRecordAction)))

@@ -40,11 +40,11 @@ Namespace Schema
       ' rules in CreateForeignKeyConstraints.
       m_DbFields.Add(New DBField(TableName, Fields.BulkImportProjectGUID.ToString, True, GetType(System.Guid), , , , , , "Reference to the parent import project."))
       m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(System.Guid), , , Schema.Site.GUIDRelationship, , , "The site related to this cell phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.CellPhoneTypeGUID.ToString, False, GetType(System.Guid), , , Schema.LineSpecificTables.CellPhoneType.GUIDRelationship, , , "A reference to the type of cell phone.", , , True))
+      m_DbFields.Add(New DBField(TableName, Fields.CellPhoneTypeGUID.ToString, False, GetType(System.Guid), , , Schema.CellPhoneType.GUIDRelationship, , , "A reference to the type of cell phone.", , , True))
       m_DbFields.Add(New DBField(TableName, Fields.Sim_Number.ToString, , , , , , , , "Number from SIM Card."))
       m_DbFields.Add(New DBField(TableName, Fields.PIN_Number.ToString, , , , , , , , "PIN Number for this phone."))
-      m_DbFields.Add(New DBField(TableName, Fields.Vendor.ToString, False, GetType(System.Guid), , , Schema.LineSpecificTables.Vendor.GUIDRelationship, , , "Reference to phone vendor.", , , True))
-      m_DbFields.Add(New DBField(TableName, Fields.Service_Provider.ToString, False, GetType(System.Guid), , , Schema.LineSpecificTables.ServiceProvider.GUIDRelationship, , , "The name of the cell phone service provider.", , , True))
+      m_DbFields.Add(New DBField(TableName, Fields.Vendor.ToString, False, GetType(System.Guid), , , Schema.Vendor.GUIDRelationship, , , "Reference to phone vendor.", , , True))
+      m_DbFields.Add(New DBField(TableName, Fields.Service_Provider.ToString, False, GetType(System.Guid), , , Schema.ServiceProvider.GUIDRelationship, , , "The name of the cell phone service provider.", , , True))
       ' The value is stored as a Byte, and its choices come from
       ' DirectoryLine.PublishStatusDropDown rather than from a related table.
       m_DbFields.Add(New DBField(TableName, Fields.Publishing_Option.ToString, False, GetType(System.Byte), , , Nothing, , , "The publishing option for this number.", False, DirectoryLine.PublishStatusDropDown))

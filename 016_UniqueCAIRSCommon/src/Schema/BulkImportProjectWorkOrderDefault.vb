@@ -82,7 +82,7 @@ Namespace Schema
          ' The Switch choice is narrowed by SiteGUID in the same way as Building, using Switch as
          ' the secondary relationship.
          m_DbFields.Add(New DBField(TblName, Fields.SwitchGUID.ToString, False, GetType(Guid), , , View.SwitchListBySite.GUIDRelationship, , ,
-                                    "Identifies the Switch.", , , , New DBField.SchemaRelationshipFilter(, {FnSiteGUID}) With {.SecondarySchemaRelationship = Switch.GUIDRelationship}))
+                                    "Identifies the Switch.", , , , New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Secondary, {FnSiteGUID}) With {.SecondarySchemaRelationship = Switch.GUIDRelationship}))
          m_DbFields.Add(New DBField(TblName, Fields.OrganizationGUID.ToString, False, GetType(Guid), , , Common.Schema.OrgData.GUIDRelationship("Organization_Name"), , , "Default organization", False, New Common.Schema.SetMain.DropdownOrganization(Me)))
          m_DbFields.Add(New DBField(TblName, Fields.SubscriberGUID.ToString, False, GetType(Guid), , , SubscriberMain.GUIDRelationship, , , "The subscriber related to this work order.", False, New Common.Schema.SetMain.DropdownSubscriber))
          ' The customer code dropdown is given the organization, site and customer code column

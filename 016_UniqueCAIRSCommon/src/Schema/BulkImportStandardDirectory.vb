@@ -58,20 +58,20 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid)))
             ' The status is stored as a Byte and edited through the ImportStatus dropdown, so
             ' every status value must fit in 0 to 255.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Import_Status.ToString, True, GetType(Byte), , DbFieldDefault.Force,,,,, "Provides information about the import status of the current record.", False, New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.BulkImportFile.ImportStatus))))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Import_Process_Notes.ToString, GetType(String), , DbFieldDefault.Force,,,,, "Notes related to the import of this record, including failure details, if any."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Import_Status.ToString, True, GetType(Byte), , DbFieldDefault.Force,,,, "Provides information about the import status of the current record.", False, New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.BulkImportFile.ImportStatus))))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Import_Process_Notes.ToString, False, GetType(String), , DbFieldDefault.Force,,,, "Notes related to the import of this record, including failure details, if any."))
             ' Up to 255 characters. The default table's miscellaneous fields allow 250.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Number.ToString, GetType(String), 255, DbFieldDefault.Force,,,,, "The standard directory number to assign to the specified button of the imported standard set for this import record.  The number plan listing related to the standard directory number will be assigned to the specified button on the CALTETIX Station, if there is a number plan listing associated with the standard directory number provided."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.SiteGUID.ToString, GetType(Guid), , DbFieldDefault.Force, Site.GUIDRelationship,, , , "Reference to Site."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.OrganizationGUID.ToString, GetType(Guid), , DbFieldDefault.Force, OrgData.GUIDRelationship(OrgData.Fields.Organization_Name.ToString),, , , "The organization related to the imported record.", , New [DropdownOrganization](Me)))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.SubscriberGUID.ToString, GetType(Guid), , DbFieldDefault.Force, SubscriberMain.GUIDRelationship,, , , "The subscriber related to the imported record."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Number.ToString, False, GetType(String), 255, DbFieldDefault.Force,,,, "The standard directory number to assign to the specified button of the imported standard set for this import record.  The number plan listing related to the standard directory number will be assigned to the specified button on the CALTETIX Station, if there is a number plan listing associated with the standard directory number provided."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.SiteGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force, Site.GUIDRelationship,, , "Reference to Site."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force, OrgData.GUIDRelationship(OrgData.Fields.Organization_Name.ToString),, , "The organization related to the imported record.", , New [DropdownOrganization](Me)))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.SubscriberGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force, SubscriberMain.GUIDRelationship,, , "The subscriber related to the imported record."))
             ' The customer code dropdown is built from the organization, site and customer code
             ' field names, and the relationship filter narrows it using the OrganizationGUID field
             ' name. Renaming either enum member changes what the filter and dropdown point at.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.CustomerCodeGUID.ToString, GetType(Guid), , DbFieldDefault.Force, BillingCustomerCode.GUIDRelationship, , , , "The customer code reference related to the imported record.", , New CustomerCodeBilledAssignmentAssoc.CustomerCodeGUIDDropdown(Fields.OrganizationGUID.ToString, Fields.SiteGUID.ToString, Fields.CustomerCodeGUID.ToString), True, New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.IncludeTheseRecords, New String() {Fn(Fields.OrganizationGUID)})))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.AccountGUID.ToString, GetType(Guid), , DbFieldDefault.Force, BillingAccount.GUIDRelationship(True),, , , "The account related to the imported record.", , New [DropdownAccountNumber](Me)))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Billing_Start_Date.ToString, GetType(Date), , DbFieldDefault.Force,,,,, "The date that the customer code or account starts being billed for charges related to the billed assignment."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Billing_End_Date.ToString, GetType(Date), , DbFieldDefault.Force,,,,, "The date that the customer code or account stops being billed for charges related to the billed assignment."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.CustomerCodeGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force, BillingCustomerCode.GUIDRelationship, , , "The customer code reference related to the imported record.", , New CustomerCodeBilledAssignmentAssoc.CustomerCodeGUIDDropdown(Fields.OrganizationGUID.ToString, Fields.SiteGUID.ToString, Fields.CustomerCodeGUID.ToString), True, New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.IncludeTheseRecords, New String() {Fn(Fields.OrganizationGUID)})))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.AccountGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force, BillingAccount.GUIDRelationship(True),, , "The account related to the imported record.", , New [DropdownAccountNumber](Me)))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Billing_Start_Date.ToString, False, GetType(Date), , DbFieldDefault.Force,,,, "The date that the customer code or account starts being billed for charges related to the billed assignment."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Billing_End_Date.ToString, False, GetType(Date), , DbFieldDefault.Force,,,, "The date that the customer code or account stops being billed for charges related to the billed assignment."))
 
             Dim BulkImportBaseCrossConnect As New BulkImportBase_CrossConnect
             ' m_DbFields is already assigned at this point, so DBFields returns the collection
@@ -80,14 +80,14 @@ Namespace Schema
             ' between Billing_End_Date and BulkImportProjectGUID in collection order.
             BulkImportBaseCrossConnect.AddDbFields(DBFields, TableName, Fn(Fields.SiteGUID))
 
-            m_DbFields.Add(New DBField(Me.TableName, Fields.BulkImportProjectGUID.ToString, True, GetType(Guid), , DbFieldDefault.Force,,,,, "Reference to the bulk import project."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.BulkImportProjectGUID.ToString, True, GetType(Guid), , DbFieldDefault.Force,,,, "Reference to the bulk import project."))
             ' Left empty when the record did not come from a file.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.BulkImportFileGUID.ToString, GetType(Guid), , DbFieldDefault.Force,,,,, "Optional reference to the import file that includes this record, if this data was imported from a file."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.BulkImportFileGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force,,,, "Optional reference to the import file that includes this record, if this data was imported from a file."))
             ' Set only once the record has imported successfully; otherwise empty.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.ImportedRecordGUID.ToString, GetType(Guid), , DbFieldDefault.Force,,,,, "Reference to the standard set record that was created, if this record was imported successfully."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.ImportedRecordGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force,,,, "Reference to the standard set record that was created, if this record was imported successfully."))
             ' Set together with the imported record on success. Lookups by this key are backed by
             ' the index in CreateIndexes.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.SystemDataChangeGUID.ToString, GetType(Guid), , DbFieldDefault.Force,,,,, "Reference to the data change record that was created, if this record was imported successfully.  The data change reference can be used by the system to determine if the imported set was also provisioned in the switch."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.SystemDataChangeGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force,,,, "Reference to the data change record that was created, if this record was imported successfully.  The data change reference can be used by the system to determine if the imported set was also provisioned in the switch."))
 
             Return Me.m_DbFields
         End Function
@@ -282,17 +282,17 @@ Namespace Schema
 
             ' One GUID per defaults row, kept unique by CreateTableConstraints.
             m_DbFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid)))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.BulkImportProjectGUID.ToString, True, GetType(Guid), , DbFieldDefault.Force,,,,, "Reference to the parent import project."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.BulkImportProjectGUID.ToString, True, GetType(Guid), , DbFieldDefault.Force,,,, "Reference to the parent import project."))
             ' This site also serves as the default location when a number has several appearances
             ' or is unassigned.
-            m_DbFields.Add(New DBField(Me.TableName, Fields.SiteGUID.ToString, GetType(Guid), , DbFieldDefault.Force, Site.GUIDRelationship,, , , "Site where the directory listing is located, or the default location if there are multiple appearances, or the number is unassigned."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.OrganizationGUID.ToString, GetType(Guid), , DbFieldDefault.Force, OrgData.GUIDRelationship))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.SiteGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force, Site.GUIDRelationship,, , "Site where the directory listing is located, or the default location if there are multiple appearances, or the number is unassigned."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.OrganizationGUID.ToString, False, GetType(Guid), , DbFieldDefault.Force, OrgData.GUIDRelationship))
 
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_1.ToString, GetType(String), 250, DbFieldDefault.Force,,,,, "Miscellaneous field for standard directory."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_2.ToString, GetType(String), 250, DbFieldDefault.Force,,,,, "Miscellaneous field for standard directory."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_3.ToString, GetType(String), 250, DbFieldDefault.Force,,,,, "Miscellaneous field for standard directory."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_4.ToString, GetType(String), 250, DbFieldDefault.Force,,,,, "Miscellaneous field for standard directory."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_5.ToString, GetType(String), 250, DbFieldDefault.Force,,,,, "Miscellaneous field for standard directory."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_1.ToString, False, GetType(String), 250, DbFieldDefault.Force,,,, "Miscellaneous field for standard directory."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_2.ToString, False, GetType(String), 250, DbFieldDefault.Force,,,, "Miscellaneous field for standard directory."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_3.ToString, False, GetType(String), 250, DbFieldDefault.Force,,,, "Miscellaneous field for standard directory."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_4.ToString, False, GetType(String), 250, DbFieldDefault.Force,,,, "Miscellaneous field for standard directory."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Standard_Directory_Miscellaneous_5.ToString, False, GetType(String), 250, DbFieldDefault.Force,,,, "Miscellaneous field for standard directory."))
 
             Return Me.m_DbFields
         End Function

@@ -6,5 +6,9 @@ Namespace Schema
         CiscoPhone
         GlobalSearch
         LandRadio
+        ConfigurationPackage
+        Subscribers
+        BillingAccount
+        Organization
     End Enum
 End Namespace

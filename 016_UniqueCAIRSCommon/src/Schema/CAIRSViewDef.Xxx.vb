@@ -362,9 +362,9 @@ Namespace Schema
                     ' Building is the root table. Each later join must start from a table already
                     ' joined, so the order of these calls matters. Every join is left outer, so
                     ' missing terminals, multiples, paths or groups yield nulls and never drop the
-                    ' building. Only the first call passes includeComma.
+                    ' building. Only the first call passes includeFirstTable.
                     Dim sqlJoin As New Root.DAOCore.DAOSqlJoin(oSQL)
-                    sqlJoin.AddLeftOuterJoin(oQS.Building.TableName, oQS.Building.Fn(Building.Fields.SiteGUID), oQS.Site.TableName, oQS.Site.Fn(Site.Fields.GUID), includeComma:=True)
+                    sqlJoin.AddLeftOuterJoin(oQS.Building.TableName, oQS.Building.Fn(Building.Fields.SiteGUID), oQS.Site.TableName, oQS.Site.Fn(Site.Fields.GUID), includeFirstTable:=True)
                     sqlJoin.AddLeftOuterJoin(oQS.Building.TableName, oQS.Building.Fn(Building.Fields.BuildingTypeGUID), oQS.BuildingType.TableName, oQS.BuildingType.Fn(BuildingType.Fields.GUID))
                     sqlJoin.AddLeftOuterJoin(oQS.Building.TableName, oQS.Building.Fn(Building.Fields.GUID), oQS.Terminal.TableName, oQS.Terminal.Fn(Terminal.Fields.BuildingGUID))
                     sqlJoin.AddLeftOuterJoin(oQS.Terminal.TableName, oQS.Terminal.Fn(Terminal.Fields.TerminalTypeGUID), oQS.TerminalType.TableName, oQS.TerminalType.Fn(TerminalType.Fields.GUID))

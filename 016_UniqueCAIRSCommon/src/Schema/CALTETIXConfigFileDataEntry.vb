@@ -238,7 +238,7 @@ Namespace Schema
                 Return tblData
             End Function
             Private Sub CustomDropdown_AddTable(cmdCustomName As Framework.FieldCustomization.Data.ResolveFieldCustomizationCommand, dictSorted As SortedDictionary(Of String, DBField), sch As IClsDatabaseSchema)
-                For Each oField As DBField In sch.DBFields
+                For Each oField As DBField In DirectCast(sch, IClsDataDefinition).DataFields
                     ' Every Guid-typed field is skipped, not just the row key, so GUID references
                     ' to other tables are left out too.
                     If oField.DataType Is GetType(System.Guid) Then Continue For 'Skip the GUID field for this table
@@ -248,7 +248,7 @@ Namespace Schema
             Private Sub CustomDropdown_AddField(cmdCustomName As Framework.FieldCustomization.Data.ResolveFieldCustomizationCommand, dictSorted As SortedDictionary(Of String, DBField), sch As IClsDatabaseSchema, fieldItem As DBField)
                 ' This overwrites CustomName on the passed field object itself, not on a copy.
                 fieldItem.CustomName = cmdCustomName.LoadCaption(fieldItem.TableName, fieldItem.PermName)
-                dictSorted.Add(sch.TableName & "-" & fieldItem.CustomName & ":" & fieldItem.PermName, fieldItem)
+                dictSorted.Add(DirectCast(sch, IClsDataDefinition).TableOrViewName & "-" & fieldItem.CustomName & ":" & fieldItem.PermName, fieldItem)
             End Sub
         End Class
         Public Enum Fields

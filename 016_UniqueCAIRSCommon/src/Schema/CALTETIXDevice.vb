@@ -57,20 +57,20 @@ Public Class CALTETIXDevice
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection()
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), , , Switch.GUIDRelationship, , , DBField.SqlAggregateType.None, "Relates to the cairs.net switch record that this data was synced under."))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXSetTypeGUID.ToString, False, GetType(System.Guid), , , CALTETIXSetTypeOrUserAgent.GUIDRelationship, , , DBField.SqlAggregateType.None, "Identifies the Set Type.  In version 9.1 of the CALTETIX 3C and later, this field is required and should be marked as 'Required by Administrator in cairs'."))
-        m_DbFields.Add(New DBField(TableName, Fields.MAC_Address.ToString, True, GetType(System.String), 128, , , , , DBField.SqlAggregateType.None, "The MAC Address of the phone."))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Name.ToString, True, GetType(System.String), 200, , , , , DBField.SqlAggregateType.None, "The name of the device."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), , , Switch.GUIDRelationship, , DBField.SqlAggregateType.None, "Relates to the cairs.net switch record that this data was synced under."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXSetTypeGUID.ToString, False, GetType(System.Guid), , , CALTETIXSetTypeOrUserAgent.GUIDRelationship, , DBField.SqlAggregateType.None, "Identifies the Set Type.  In version 9.1 of the CALTETIX 3C and later, this field is required and should be marked as 'Required by Administrator in cairs'."))
+        m_DbFields.Add(New DBField(TableName, Fields.MAC_Address.ToString, True, GetType(System.String), 128, , , , DBField.SqlAggregateType.None, "The MAC Address of the phone."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Name.ToString, True, GetType(System.String), 200, , , , DBField.SqlAggregateType.None, "The name of the device."))
         ' The value is stored as an Int32, and the drop-down is built from the DeviceType enum.
         ' Stored numbers therefore only mean something while they match that enum's values.
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Type.ToString, True, GetType(System.Int32), , , , , , DBField.SqlAggregateType.None, "The type of device, as defined in the CALTETIX API.", , New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.DeviceType)))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Type.ToString, True, GetType(System.Int32), , , , , DBField.SqlAggregateType.None, "The type of device, as defined in the CALTETIX API.", , New DBField.EnumDropdownManagerClass(Of Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.DeviceType)))
         ' The LAN relationship is filtered on this row's SwitchGUID, so LAN choices are tied to
         ' the switch the device was synced under.
         Dim lanFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.AsRelationship, Fn(Fields.SwitchGUID))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXLanGUID.ToString, False, GetType(System.Guid), , , CALTETIXLan.GUIDRelationship, , , DBField.SqlAggregateType.None, "Reference to the LAN ID.", , , , lanFilter))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Configured.ToString, True, GetType(System.Boolean), , , , , , DBField.SqlAggregateType.None, "Indicates whether or not the phone has been configured."))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Software_Version.ToString, False, GetType(System.String), 50, , , , , DBField.SqlAggregateType.None, "The software version of the phone."))
-        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Description.ToString, False, GetType(System.String), 50, , , , , DBField.SqlAggregateType.None, "The software version of the phone."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIXLanGUID.ToString, False, GetType(System.Guid), , , CALTETIXLan.GUIDRelationship, , DBField.SqlAggregateType.None, "Reference to the LAN ID.", , , , lanFilter))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Configured.ToString, True, GetType(System.Boolean), , , , , DBField.SqlAggregateType.None, "Indicates whether or not the phone has been configured."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Software_Version.ToString, False, GetType(System.String), 50, , , , DBField.SqlAggregateType.None, "The software version of the phone."))
+        m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Device_Description.ToString, False, GetType(System.String), 50, , , , DBField.SqlAggregateType.None, "The software version of the phone."))
         Return m_DbFields
     End Function
 

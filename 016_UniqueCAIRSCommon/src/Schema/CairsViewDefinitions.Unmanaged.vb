@@ -32,7 +32,7 @@ Namespace Schema
                     sSQL.Append(FROM)
                     sSQL.Append(Utilities.ADOMod.SQLLeftOuterJoin(_NumberPlanListing.TableName, _NumberPlanListing.Fn(NumberPlanListing.Fields.GUID), _DirectoryLine.TableName, _DirectoryLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID)))
                     sSQL.Append(WHERE)
-                    sSQL.Append(_DirectoryLine.Fn(DirectoryLine.Fields.GUID, includeTableName:=True))
+                    sSQL.Append(_DirectoryLine.Fn(DirectoryLine.Fields.GUID, IncludeTableInName:=True))
                     sSQL.Append(" IS NULL")
 
                     Return sSQL.ToString

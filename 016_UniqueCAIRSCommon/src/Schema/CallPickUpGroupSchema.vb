@@ -271,7 +271,7 @@ Namespace Schema
                 ' Only the SetButtonGUID column is handled. Any other column gets Nothing.
                 Select Case colName
                     Case CallPickUpGroupMember.Fields.SetButtonGUID.ToString
-                        tblToSearch = DirectoryNumberAssigned.Table
+                        tblToSearch = View.DirectoryNumberAssigned.ViewNameShared
                         tblValue = DirectoryLine.Fields.SetButtonGUID.ToString
                         tblDesc = NumberPlanListing.Fields.Directory_Number.ToString
                         ' This keeps only rows whose PrimaryDirectoryLineListingGUID is null. The

@@ -86,15 +86,15 @@ Partial Public Class CallRecordBilledByAccount
     Dim rtn As New DBFieldCollection
     ' Fields marked NONE become GROUP BY columns. Totals are therefore split by account,
     ' extension, site, Year_Month and billed fiscal year.
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.BACGUID), CallRecordBilledByAccount.Fields.BACGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Extension), CallRecordBilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.Site.Item(Site.Fields.GUID), CallRecordBilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.Site.Item(Site.Fields.Site), CallRecordBilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.BACGUID), CallRecordBilledByAccount.Fields.BACGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Extension), CallRecordBilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.Site.DBFieldItem(Site.Fields.GUID), CallRecordBilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.Site.DBFieldItem(Site.Fields.Site), CallRecordBilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
     ' SQL COUNT(column) skips nulls, so a call with a null Call_Date is not counted.
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Call_Date), CallRecordBilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Cost), CallRecordBilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Year_Month), CallRecordBilledByAccount.Fields.Year_Month.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.BilledHistory.Item(BilledHistory.Fields.Fiscal_Year), CallRecordBilledByAccount.Fields.Billed_Fiscal_Year.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Call_Date), CallRecordBilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Cost), CallRecordBilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Year_Month), CallRecordBilledByAccount.Fields.Year_Month.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.BilledHistory.DBFieldItem(BilledHistory.Fields.Fiscal_Year), CallRecordBilledByAccount.Fields.Billed_Fiscal_Year.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
     Return rtn
   End Function
 

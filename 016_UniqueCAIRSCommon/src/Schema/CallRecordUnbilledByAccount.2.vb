@@ -61,14 +61,14 @@ Partial Public Class CallRecordUnbilledByAccount
     Dim rtn As New DBFieldCollection
     ' There is no fiscal year column here, because unbilled calls have no BilledHistory row to
     ' take it from.
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.BACGUID), CallRecordUnbilledByAccount.Fields.BACGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Extension), CallRecordUnbilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.Site.Item(Site.Fields.GUID), CallRecordUnbilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.Site.Item(Site.Fields.Site), CallRecordUnbilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.BACGUID), CallRecordUnbilledByAccount.Fields.BACGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Extension), CallRecordUnbilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.Site.DBFieldItem(Site.Fields.GUID), CallRecordUnbilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.Site.DBFieldItem(Site.Fields.Site), CallRecordUnbilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
     ' COUNT(Call_Date) skips calls whose Call_Date is null.
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Call_Date), CallRecordUnbilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Cost), CallRecordUnbilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Year_Month), CallRecordUnbilledByAccount.Fields.Year_Month.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Call_Date), CallRecordUnbilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Cost), CallRecordUnbilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Year_Month), CallRecordUnbilledByAccount.Fields.Year_Month.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
     Return rtn
   End Function
 

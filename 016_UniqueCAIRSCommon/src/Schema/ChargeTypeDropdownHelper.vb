@@ -126,7 +126,7 @@ Namespace Schema
             End Sub
 
             Protected Sub Initialize()
-                Dim sch As New CustomerCodeBilledAssignmentAssoc.SchemaName
+                Dim sch As New DTO.Table.CustomerCodeBilledAssignmentAssoc.SchemaName
                 ' Takes the organization, site, customer code and charge type field names from the
                 ' billed assignment association schema.
                 Initialize(sch.FnOrganizationGUID(False), sch.FnSiteGUID(False), sch.FnCustomerCodeGUID(False))

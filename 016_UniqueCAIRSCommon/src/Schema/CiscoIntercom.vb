@@ -185,6 +185,8 @@ Namespace Schema
 
     End Property
 
+    Public Const TblName As String = "CiscoIntercom"
+
     Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 
       Get
@@ -355,6 +357,8 @@ Namespace Schema
 
     End Property
 
+    Public Const TblName As String = "CiscoBlfDirectedCallPark"
+
     Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 
       Get
@@ -506,6 +510,8 @@ Namespace Schema
       End Get
 
     End Property
+
+    Public Const TblName As String = "CiscoSpeedDialBlf"
 
     Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 

@@ -33,6 +33,11 @@ Partial Public Class IntercomGroupsBySet
 		''' </summary>
 		''' <remarks></remarks>
 		Intercom_Group_Name
+		' Columns of the GetFields in Schema.6.vb (names as in Unique.DTO.View.IntercomGroupsBySet).
+		GUID
+		Button_Number
+		Intercom_Name
+		Intercom_Address
 	End Enum
 
 	Public Sub New()

@@ -34,7 +34,7 @@ Namespace Schema
             ' For each view field, two columns are added: one under the view name and one with
             ' "_CAIRS" appended. For example, view field Name gives Name and Name_CAIRS. Both
             ' copies keep the view field's type, length, relationship, dropdown and filter.
-            Dim rVw As New Unique.CAIRS.Common.View.SwitchSpeedDialGroupView
+            Dim rVw As New Unique.CAIRS.Common.Schema.View.SwitchSpeedDialGroupView
             ' This instance is only used for its TableName, which renames the view's GUID column
             ' below.
             Dim rRcd As New SwitchSpeedDialGroupMember

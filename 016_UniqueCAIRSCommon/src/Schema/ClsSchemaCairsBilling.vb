@@ -180,6 +180,10 @@ Namespace Schema
 
 
 #End Region
+        ''' <summary>Column name of the computed account folder column (bill delivery lists); see FnFakeAccountFolderName.</summary>
+        Private Const FN_ACCOUNT_FOLDER_NAME As String = "Account_Folder_Name"
+        ''' <summary>Put between an account folder's root name and its number when the root name is taken, e.g. "1001 ~ 3".</summary>
+        Public Const AccountFolderDelimiter As String = " ~ "
         ''' <summary>
         ''' Returns the FN_ACCOUNT_FOLDER_NAME constant. Unlike Fn, it does not look up an entry in
         ''' DBFields.
@@ -352,6 +356,8 @@ Namespace Schema
         End Property
 
 
+        ''' <summary>Column name of the computed bill folder column (bill delivery lists); see FnFakeBillFolderName.</summary>
+        Private Const FN_BILL_FOLDER_NAME As String = "Bill_Folder_Name"
 #End Region
         ''' <summary>
         ''' Returns the FN_BILL_FOLDER_NAME constant. Unlike Fn, it does not look up an entry in
@@ -425,7 +431,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.Check_Number.ToString, False, GetType(String), 30, DbFieldDefault.SYSTEM, Nothing, Nothing, DBField.SqlAggregateType.NONE, "Check number"))
             ' Stored as a Byte, so every CheckStatus value must fit in 0 to 255. The dropdown
             ' shows the CheckStatus members in place of the raw number.
-            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.Check_Status.ToString, False, GetType(Byte), 0, DbFieldDefault.SYSTEM, Nothing, Nothing, DBField.SqlAggregateType.NONE, "Determines if a check is good, bad, or if a bad check has been resolved.", , New DBField.DropdownManagerClass(GetType(CheckStatus))))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.Check_Status.ToString, False, GetType(Byte), 0, DbFieldDefault.SYSTEM, Nothing, Nothing, DBField.SqlAggregateType.NONE, "Determines if a check is good, bad, or if a bad check has been resolved.", , New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccountFunding.CheckStatus))))
 
             m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.Fiscal_Year.ToString, False, GetType(Integer), 0, DbFieldDefault.SYSTEM, Nothing, Nothing, DBField.SqlAggregateType.NONE, "The fiscal year the payment/deposit was made."))
 

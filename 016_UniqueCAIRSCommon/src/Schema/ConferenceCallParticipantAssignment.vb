@@ -38,7 +38,7 @@ Partial Public Class ConferenceCallParticipantAssignment
         ' Ties each assignment to a ConferenceCallTicketDetail row through that table's GUID
         ' relationship, shown under the name "Conference Call GUID".
         m_DbFields.Add(New DBField(TableName, Fields.Conference_Call_Detail_GUID.ToString, True, GetType(Guid), , 2, ConferenceCallTicketDetail.GUIDRelationship("Conference Call GUID")))
-        m_DbFields.Add(New DBField(TableName, Fields.ParticipantGUID.ToString, False, GetType(Guid), , 2))
+        m_DbFields.Add(New DBField(TableName, Fields.ParticipantGUID.ToString, False, GetType(Guid), , DbFieldDefault.None))
         m_DbFields.Add(New DBField(TableName, Fields.Not_Available.ToString, False,GetType(Boolean), 0, 2))
         m_DbFields.Add(New DBField(TableName, Fields.No_Answer.ToString, False,GetType(Boolean), 0, 2))
         ' Participant_Name (100) and Participant_Phone_Number (50) have the same lengths as Name
@@ -48,7 +48,7 @@ Partial Public Class ConferenceCallParticipantAssignment
         m_DbFields.Add(New DBField(TableName, Fields.Participant_Phone_Number.ToString, False, GetType(String), 50, 2))
         m_DbFields.Add(New DBField(TableName, Fields.Connect_Date_Time.ToString, False, GetType(DateTime), 0, 2))
         m_DbFields.Add(New DBField(TableName, Fields.UTC_Connect_Date_Time.ToString, False, GetType(DateTime),0,2))
-        m_DbFields.Add(New DBField(TableName, Fields.CallRecordGUID.ToString, False, GetType(Guid), , 2))
+        m_DbFields.Add(New DBField(TableName, Fields.CallRecordGUID.ToString, False, GetType(Guid), , DbFieldDefault.None))
         Return m_DbFields
     End Function
 

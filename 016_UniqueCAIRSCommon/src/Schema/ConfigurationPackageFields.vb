@@ -38,7 +38,7 @@ Namespace Schema
             Dim fld As New DBField(TableName, Fields.Availability.ToString, True, GetType(Byte), , , , , , "Setting that indicates if the field will be available when configuring the package from subscriber portal, or at a later time for review only.")
             ' Availability is stored as a Byte. Its dropdown choices come from the Availability
             ' enumeration.
-            fld.DropdownManager = New DBField.DropdownManagerClass(GetType(Availability))
+            fld.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.ConfigurationPackageFields.Availability))
             m_DbFields.Add(fld)
             m_DbFields.Add(New DBField(TableName, Fields.WorkFlowCustomFieldGUID.ToString, False, GetType(Guid), , , , , , "If this field is related to a work flow custom field, then this is a reference to that field."))
             m_DbFields.Add(New DBField(TableName, Fields.Textbox_Lines.ToString, False, GetType(Byte), , , , , , "Number of lines a text box can be."))
@@ -234,7 +234,7 @@ Namespace Schema
                 Dim lst As List(Of String) = GetAllPackageDisplayKeysAsList()
                 Dim dic As New Dictionary(Of String, String)
                 For Each displayKey As String In lst
-                    Dim keyTableName As String = GetTableNameFromDisplayKey(displayKey)
+                    Dim keyTableName As String = Display.Utilities.GetTableNameFromDisplayKey(displayKey)
                     If keyTableName = String.Empty Then
                         Continue For
                     End If

@@ -29,10 +29,10 @@ Namespace Schema
         Private Function GetFields() As Utilities.DBFieldCollection
             m_DbFields = New Utilities.DBFieldCollection
             ' A new GUID is supplied by default when none is given.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, dType:=GetType(Guid), primary_field:=True, defaultvalue:=Utilities.DbFieldDefault.GUID))
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.PackageGUID.ToString, dType:=GetType(Guid), primary_field:=True, Description:="The Configuration Package that this set template relates to."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, p_dataType:=GetType(Guid), required:=True, p_fieldDefaultValue:=Utilities.DbFieldDefault.GUID))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.PackageGUID.ToString, p_dataType:=GetType(Guid), required:=True, p_fieldDescription:="The Configuration Package that this set template relates to."))
             ' The drop-down for this field comes from SetTemplate's GUID relationship.
-            m_DbFields.Add(New Utilities.DBField(TableName, Fields.SetTemplateGUID.ToString, dType:=GetType(Guid), primary_field:=True, Description:="The set template related to this Configuration Package.", DropDownManager:=SetTemplate.GUIDRelationShip))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.SetTemplateGUID.ToString, p_dataType:=GetType(Guid), required:=True, p_fieldDescription:="The set template related to this Configuration Package.", p_schemaRelationship:=SetTemplate.GUIDRelationShip))
             Return m_DbFields
         End Function
 

@@ -146,8 +146,8 @@ Namespace Schema
                 .Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString, True, GetType(System.Guid)))
                 ' Both state columns are stored as Byte. Their values come from
                 ' SyncRecordProcessingState and SwitchSyncRecordState.
-                .Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), 0, DbFieldDefault.CurrentState_Or_Default, , , , , , New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
-                .Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), 0, , , , , , , New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+                .Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), 0, DbFieldDefault.CurrentState_Or_Default, , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
+                .Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), 0, , , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
                 .Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(String)))
 
                 Dim oV As New View.ConfiguredSetButtonDetails

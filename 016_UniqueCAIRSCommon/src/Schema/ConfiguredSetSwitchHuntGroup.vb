@@ -13,7 +13,7 @@ Namespace Schema
         ''' switch. A set with several such lines appears once per line.
         ''' </summary>
         <Serializable(),
-         System.Xml.Serialization.SoapType(System.Xml.Serialization.SoapTypeStyle.Element),
+         System.Xml.Serialization.SoapType(),
          TypeConverter(GetType(TypeConverterGeneric(Of ConfiguredSetSwitchHuntGroup))),
          DataObject(True)>
         Public Class ConfiguredSetSwitchHuntGroup

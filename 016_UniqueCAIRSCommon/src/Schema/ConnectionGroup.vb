@@ -185,7 +185,7 @@ Partial Public Class ConnectionGroup
     Friend Shared Function GUIDRelationship() As DBField.SchemaRelationship
         ' Under GenerateMode the relationship is built on this table with Connection_Name as the
         ' shown column; otherwise it comes from ConnectionGroupSiteView instead.
-        If GenerateMode Then
+        If MetaVariable.GenerateMode Then
             Dim obj As New ConnectionGroup
             Return New DBField.SchemaRelationship(obj, Fields.GUID.ToString, New String() {Fields.Connection_Name.ToString})
         Else

@@ -115,10 +115,10 @@ Partial Public Class View
     End Function
 
     ''' <summary>
-    ''' A path with no matching cross-connect gets DedicatedPlant.No_ instead of NULL.
+    ''' A path with no matching cross-connect gets DedicatedPlant.Not_Dedicated instead of NULL.
     ''' </summary>
     Private Function CreateDedicatedPlantField(sch As QuerySchema) As String
-      Return "IsNull(" & sch.CrossConnect.Fn(CrossConnect.Fields.Dedicated_Plant, True) & ", " & DTO.Table.CrossConnect.DedicatedPlant.No_ & ")"
+      Return "IsNull(" & sch.CrossConnect.Fn(CrossConnect.Fields.Dedicated_Plant, True) & ", " & DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated & ")"
     End Function
 
 

@@ -25,7 +25,7 @@ Namespace Schema
             ''' </summary>
             Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim out As New DBSchema.MetaSchemaProperties
-                out.ActionClass.Add(DBSchemaValues.Common.ActionClasses.ConnectionGroup)
+                out.ActionClass.Add(Constants.DBSchemaValues.Common.ActionClasses.ConnectionGroup)
 
                 Return out
             End Function

@@ -28,9 +28,9 @@ Partial Public Class View
             _views.Add(_CCC.Terminal.DBFieldItem(Terminal.Fields.Terminal_Name), Fields.Terminal.ToString)
             _views.Add(_CCC.ConnectionGroup.DBFieldItem(ConnectionGroup.Fields.Connection_Name), Fields.Connection.ToString)
             _views.Add(_CCC.ConnectionPath.DBFieldItem(ConnectionPath.Fields.Path_Number), Fields.Path.ToString)
-            _views.Add(_CCC.CrossPath.Field(CrossPath.Fields.PathUsageGUID), Fields.PathUsageGUID.ToString) 'SCT-34264
+            _views.Add(_CCC.CrossPath.DBFieldItem(CrossPath.Fields.PathUsageGUID), Fields.PathUsageGUID.ToString) 'SCT-34264
             _views.Add(_CCC.CrossTerminal.DBFieldItem(CrossTerminal.Fields.Position), Fields.Terminal_Position.ToString)
-            _views.Add(_CCC.CrossPath.Field(CrossPath.Fields.Position), Fields.Path_Position.ToString)
+            _views.Add(_CCC.CrossPath.DBFieldItem(CrossPath.Fields.Position), Fields.Path_Position.ToString)
 
             'multiples 
             _views.Add(_CCC.ConnectionMultiple.DBFieldItem(ConnectionMultiple.Fields.Binding_Post), Fields.Binding_Post.ToString)

@@ -32,15 +32,15 @@ Partial Public Class ControlNumberBillingAssoc
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
 
-        m_DbFields.add(TableName, Fields.GUID.ToString, , GetType(Guid))
+        m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, , GetType(Guid)))
 
         ' TCOGUID passes False as the third argument, where the other fields leave it at its
         ' default, and its relationship is labelled "TCO".
-        m_DbFields.add(TableName, Fields.TCOGUID.ToString, False, GetType(Guid), , , TCOMain.GUIDRelationship("TCO"))
-        m_DbFields.add(TableName, Fields.OrgGUID.ToString, , GetType(Guid), , , OrgData.GUIDRelationship(Nothing))
+        m_DbFields.Add(New DBField(TableName, Fields.TCOGUID.ToString, False, GetType(Guid), , , TCOMain.GUIDRelationship("TCO")))
+        m_DbFields.Add(New DBField(TableName, Fields.OrgGUID.ToString, , GetType(Guid), , , OrgData.GUIDRelationship(Nothing)))
         ' BACGUID uses the same BillingAccount relationship as the supervising manager account
         ' link.
-        m_DbFields.add(TableName, Fields.BACGUID.ToString, , GetType(Guid), , , BillingAccount.GUIDRelationship(True, Nothing))
+        m_DbFields.Add(New DBField(TableName, Fields.BACGUID.ToString, , GetType(Guid), , , BillingAccount.GUIDRelationship(True, Nothing)))
 
 
         Return m_DbFields

@@ -9,6 +9,7 @@ Imports Unique.CAIRS.Common.Search
 Imports Unique.Meta
 Imports Unique.CAIRS.Common.ReportParameter
 Imports Unique.CAIRS.Common.DataTransfer
+Imports BilledAssignmentItemTypes = Unique.DTO.Table.BilledAssignment.ItemType
 
 Namespace Schema
 
@@ -90,7 +91,7 @@ Namespace Schema
                 basAssignmentSql &= schAss.Fn(BilledAssignmentOrgAssoc.Fields.OrganizationGUID, True) & " = " & schOrg.Fn(OrgData.Fields.GUID, True)
                 ' CByte turns the enum member into its numeric value, which is written into the
                 ' SQL as a literal.
-                basAssignmentSql &= " WHERE " & schBAS.Fn(BilledAssignment.Fields.Item_Type, True) & " = " & CByte(BilledAssignmentItemTypes.OrganizationTotal) & " And "
+                basAssignmentSql &= " WHERE " & schBAS.Fn(BilledAssignment.Fields.Item_Type, True) & " = " & CByte(BilledAssignmentItemTypes.Organization) & " And "
                 ' Assignments of top-level organizations are excluded, because their organization
                 ' has no parent to link to.
                 basAssignmentSql &= schBAS.Fn(BilledAssignment.Fields.ParentGUID, True) & " IS NULL AND " & schOrg.Fn(OrgData.Fields.ParentGUID, True) & " IS NOT NULL"
@@ -449,7 +450,7 @@ Namespace Schema
                 Dim phoneNumb As New View.SetManagementList()
                 Dim sql As New Text.StringBuilder
                 Dim phoneNumberColumn As String = "Phone_Number"
-                Dim phoneNumber = phoneNumb.Fn(Unique.CAIRS.common.View.SetManagementList.Fields.Number)
+                Dim phoneNumber = phoneNumb.Fn(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.Number)
 
 
                 sql.Append("UPDATE ").Append(basAssRels.TableName).Append(" SET ")
@@ -464,7 +465,7 @@ Namespace Schema
                 sql.Append(" INNER JOIN ").Append(phoneNumb.ViewName).Append(" ON ")
                 sql.Append(basAssRels.Fn(WorkOrderRelatedRecords.Fields.RecordGUID, True))
                 sql.Append(" = ")
-                sql.Append(phoneNumb.Fn(Unique.CAIRS.common.View.SetManagementList.Fields.GUID, True))
+                sql.Append(phoneNumb.Fn(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.GUID, True))
 
 
                 sql.Append(" WHERE ")
@@ -627,6 +628,8 @@ Namespace Schema
             Inherits BaseConvertData
 
             Private m_convertTransaction As SqlTransaction
+            Private schBAS As BilledAssignment
+            Private schBASTaskAssoc As BilledAssignmentGeneralTaskAssoc
 
             ''' <summary>
             ''' The update SQL reads table and column names from schBAS and schBASTaskAssoc, so they
@@ -689,7 +692,7 @@ Namespace Schema
                 Dim sql As String
 
                 sql = "UPDATE " & schBAS.TableName
-                sql &= " SET " & schBAS.Fn(BilledAssignment.Fields.Item_Type) & " = " & CByte(BilledAssignmentItemTypes.GeneralTask).ToString
+                sql &= " SET " & schBAS.Fn(BilledAssignment.Fields.Item_Type) & " = " & CByte(BilledAssignmentItemTypes.General_Task).ToString
                 ' A GUID listed several times in the association table still updates its
                 ' assignment only once.
                 sql &= " WHERE " & schBAS.Fn(BilledAssignment.Fields.GUID) & " IN ("
@@ -734,7 +737,7 @@ Namespace Schema
                 ' This step builds its own manager from the connection string and does not use
                 ' params.DBConnection. It holds no transaction of this class.
                 Dim m = CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager([params].ConnectionStringSQL)
-                Dim repair As New Helpers.DAOCore.Repair.Billing.FixBillingCyclePlanReferenceInBilledHistory(m)
+                Dim repair As New Common.Helpers.DAOCore.Repair.Billing.FixBillingCyclePlanReferenceInBilledHistory(m)
                 repair.RunRepair([params].Progress)
             End Sub
 
@@ -768,7 +771,7 @@ Namespace Schema
 
             Public Overrides Sub RunConversion(ByVal [params] As IConvertDataParams)
                 Dim m = CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager([params].ConnectionStringSQL)
-                Dim repair As New Helpers.DAOCore.Repair.Billing.AddPreviousStatementBalanceToBilledHistory(m)
+                Dim repair As New Common.Helpers.DAOCore.Repair.Billing.AddPreviousStatementBalanceToBilledHistory(m)
                 repair.RunRepair([params].Progress)
             End Sub
 
@@ -810,7 +813,7 @@ Namespace Schema
 
             Public Overrides Sub RunConversion(ByVal [params] As IConvertDataParams)
                 Dim m = CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager([params].ConnectionStringSQL)
-                Dim repair As New Helpers.DAOCore.Repair.Billing.UpdateVendorMediaImportGroupGUID(m)
+                Dim repair As New Common.Helpers.DAOCore.Repair.Billing.UpdateVendorMediaImportGroupGUID(m)
                 ' Call records are repaired before billed assignment items, and both calls report
                 ' to the same progress object.
                 repair.RunRepairCallRecord([params].Progress)
@@ -892,7 +895,7 @@ Namespace Schema
 
             Public Overrides Sub RunConversion(ByVal [params] As IConvertDataParams)
                 Dim m = CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager([params].ConnectionStringSQL)
-                Dim repair As New Helpers.DAOCore.Repair.Billing.UpdateHistoricalEquipmentInfo(m)
+                Dim repair As New Common.Helpers.DAOCore.Repair.Billing.UpdateHistoricalEquipmentInfo(m)
                 repair.RunRepair([params].Progress)
             End Sub
 

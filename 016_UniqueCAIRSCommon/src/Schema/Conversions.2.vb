@@ -18,7 +18,7 @@ Namespace Schema
             Inherits BaseConvertData
 
             ''' <summary>
-            ''' Points each set-button feature at a code in the pri category, found through that
+            ''' Points each set-button feature at a code in the Key category, found through that
             ''' feature's codes on a software load that is assigned to a switch. Rows with no such
             ''' code keep their current SwitchFeatureCodeGUID because of the EXISTS guard below.
             ''' </summary>
@@ -53,7 +53,7 @@ Namespace Schema
                     ' Only set-button feature rows that have a set button qualify.
                     .AddInnerJoin(schSetButtonFeatures.TableName, schSetButtonFeatures.Fn(SetButtonFeatures.Fields.SetButtonGUID), schSetButton.TableName, schSetButton.Fn(SetButton.Fields.GUID))
                     .AddWhereClause()
-                    .AddRawSQLText(schSwitchFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_Category) & " = " & CByte(SwitchFeatureCode.FeatureCategory.pri))
+                    .AddRawSQLText(schSwitchFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_Category) & " = " & CByte(DTO.Table.SwitchFeatureCode.FeatureCategory.Key))
                     .AddAndClause()
                     ' Ties the subquery to the outer row being updated. Without it every row would
                     ' get the same code.
@@ -74,7 +74,7 @@ Namespace Schema
                     .AddInnerJoin(schSwitchFeature.TableName, schSwitchFeature.Fn(SwitchFeature.Fields.GUID), schSetButtonFeatures.TableName, schSetButtonFeatures.Fn(SetButtonFeatures.Fields.SwitchFeatureGUID), False, innerSetButtonFeatureTableName)
                     .AddInnerJoin(schSetButtonFeatures.TableName, schSetButtonFeatures.Fn(SetButtonFeatures.Fields.SetButtonGUID), schSetButton.TableName, schSetButton.Fn(SetButton.Fields.GUID))
                     .AddWhereClause()
-                    .AddRawSQLText(schSwitchFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_Category) & " = " & CByte(SwitchFeatureCode.FeatureCategory.pri))
+                    .AddRawSQLText(schSwitchFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_Category) & " = " & CByte(DTO.Table.SwitchFeatureCode.FeatureCategory.Key))
                     .AddAndClause()
                     .AddRawSQLText(schSetButtonFeatures.Fn(SetButtonFeatures.Fields.SetButtonFeaturesGUID) & " = " & innerSetButtonFeatureTableName & "." & schSetButtonFeatures.Fn(SetButtonFeatures.Fields.SetButtonFeaturesGUID))
                     .AddRawSQLText(")")

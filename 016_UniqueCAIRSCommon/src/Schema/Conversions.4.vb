@@ -396,14 +396,14 @@ Partial Public Class Conversions
                 ' Only assignments that have a BilledAssignmentLandRadioAssoc row are changed,
                 ' because the JOIN in the FROM clause limits the UPDATE target to them. An
                 ' assignment with several association rows is still updated once.
-                .AddSQLSetExpression(ba.Fn(BilledAssignment.Fields.Item_Type, False), "=", BilledAssignment.ItemType.LandRadio_Item, DbType.Byte)
+                .AddSQLSetExpression(ba.Fn(BilledAssignment.Fields.Item_Type, False), "=", DTO.Table.BilledAssignment.ItemType.Land_Radio, DbType.Byte)
                 .AddFromClause()
                 .AddRawSQLText(ba.TableName)
                 .AddRawSQLText(String.Format(" JOIN {0} ON {1} = {2}", bar.TableName, ba.Fn(BilledAssignment.Fields.GUID, True), bar.Fn(BilledAssignmentLandRadioAssoc.Fields.BilledAssignmentGUID, True)))
                 .AddWhereClause()
                 ' Rows already set are left out, so a repeated run reports 0 and the count covers
                 ' only rows that were actually corrected.
-                .AddSQLExpression(ba.Fn(BilledAssignment.Fields.Item_Type, False), "!=", BilledAssignment.ItemType.LandRadio_Item, DbType.Byte)
+                .AddSQLExpression(ba.Fn(BilledAssignment.Fields.Item_Type, False), "!=", DTO.Table.BilledAssignment.ItemType.Land_Radio, DbType.Byte)
             End With
 
             Using cmd As System.Data.Common.DbCommand = cb.BuildDbCommand(True)
@@ -505,7 +505,7 @@ Partial Public Class Conversions
                                 qs.nps.Fn(NumberPlanSwitchAssociation.Fields.SwitchGUID, True),
                                 qs.s.Fn(Switch.Fields.GUID, True),
                                 qs.s.Fn(Switch.Fields.Switch_Type, True),
-                                CInt(Switch.SwitchType.Cisco_Call_Manager_6_1),
+                                CInt(DTO.Table.Switch.SwitchType.Unified_Communications_Manager),
                                 qs.cd.Fn(CiscoDirectory.Fields.GUID, True),
                                 qs.cd.Fn(CiscoDirectory.Fields.GUID, False)
                             ))

@@ -88,10 +88,10 @@ Namespace Schema
                 Dim cmdBuilder As ICommandBuilder = args.DAOManager.CreateCommandBuilder()
                 cmdBuilder.AddUpdateClause()
                 cmdBuilder.AddRawSQLText(VendorMediaImportTemplateSchema.TableName)
-                cmdBuilder.AddSQLSetExpression(VendorMediaImportTemplateSchema.FnCell_Phone_Import, "=", False)
+                cmdBuilder.AddSQLSetExpression(VendorMediaImportTemplateSchema.Fn(Table.VendorMediaImportTemplate.Fields.Cell_Phone_Import), "=", False, DbType.Boolean)
                 cmdBuilder.AddWhereClause()
                 ' The null branch matters because "!= True" alone never matches a null in SQL.
-                cmdBuilder.AddSQLValueOrNullExpression(VendorMediaImportTemplateSchema.FnCell_Phone_Import, "!=", True)
+                cmdBuilder.AddSQLValueOrNullExpression(VendorMediaImportTemplateSchema.Fn(Table.VendorMediaImportTemplate.Fields.Cell_Phone_Import), "!=", True, DbType.Boolean)
 
                 Using sqlCmd As DbCommand = cmdBuilder.BuildDbCommand
                     args.DAOManager.ExecutionManager.ExecuteNonQuery(sqlCmd)
@@ -104,9 +104,9 @@ Namespace Schema
                 Dim cmdBuilder As ICommandBuilder = args.DAOManager.CreateCommandBuilder()
                 cmdBuilder.AddUpdateClause()
                 cmdBuilder.AddRawSQLText(VendorMediaImportTemplateSchema.TableName)
-                cmdBuilder.AddSQLSetExpression(VendorMediaImportTemplateSchema.FnDisabled, "=", False)
+                cmdBuilder.AddSQLSetExpression(VendorMediaImportTemplateSchema.Fn(Table.VendorMediaImportTemplate.Fields.Disabled), "=", False, DbType.Boolean)
                 cmdBuilder.AddWhereClause()
-                cmdBuilder.AddSQLValueOrNullExpression(VendorMediaImportTemplateSchema.FnDisabled, "!=", True)
+                cmdBuilder.AddSQLValueOrNullExpression(VendorMediaImportTemplateSchema.Fn(Table.VendorMediaImportTemplate.Fields.Disabled), "!=", True, DbType.Boolean)
 
                 Using sqlCmd As DbCommand = cmdBuilder.BuildDbCommand
                     args.DAOManager.ExecutionManager.ExecuteNonQuery(sqlCmd)
@@ -504,7 +504,7 @@ Namespace Schema
                 Dim qCommand As ICommandBuilder = daoManager.CreateCommandBuilder()
                 qCommand.AddSelectClause()
                 qCommand.AddTopClause(1)
-                qCommand.AddRawSQLText(SchBackup.FnGUID)
+                qCommand.AddRawSQLText(SchBackup.Fn(Table.BilledAssignmentAccounts.Fields.GUID))
                 qCommand.AddFromClause()
                 qCommand.AddRawSQLText(SchBackup.TableName)
 
@@ -520,8 +520,8 @@ Namespace Schema
             Private Function GetCallChargeToRemoveSearch() As Group
                 Dim grp As New Group
                 ' Enum values are cast to Byte to match the column's DbType.Byte parameter.
-                grp.AddItemToSearch(New Item(SchAccount.FnChargeType, "=", CType(ChargeType.Call_Charge, Byte), DbType.Byte))
-                grp.AddItemToSearch(New Item(SchBillAssn.FnItem_Type, "<>", CType(ItemType.CallCharge, Byte), DbType.Byte))
+                grp.AddItemToSearch(New Item(SchAccount.Fn(Table.BilledAssignmentAccounts.Fields.ChargeType), "=", CType(DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges, Byte), DbType.Byte))
+                grp.AddItemToSearch(New Item(SchBillAssn.Fn(Table.BilledAssignment.Fields.Item_Type), "<>", CType(DTO.Table.BilledAssignment.ItemType.CallCharge, Byte), DbType.Byte))
 
                 Return grp
             End Function
@@ -536,7 +536,7 @@ Namespace Schema
                 qCommand.AddSelectAllFromTable(SchAccount.TableName)
                 ' The join brings in the billed assignment's item type, which the search group
                 ' filters on.
-                qCommand.AddInnerJoin(SchAccount.TableName, SchAccount.FnBilledAssignmentGUID, SchBillAssn.TableName, SchBillAssn.FnGUID)
+                qCommand.AddInnerJoin(SchAccount.TableName, SchAccount.Fn(Table.BilledAssignmentAccounts.Fields.BilledAssignmentGUID), SchBillAssn.TableName, SchBillAssn.Fn(Table.BilledAssignment.Fields.GUID))
                 qCommand.AddWhereClauseFromSearchGroup(GetCallChargeToRemoveSearch)
 
                 Using qSqlCmd As DbCommand = qCommand.BuildDbCommand
@@ -553,14 +553,14 @@ Namespace Schema
                 qCommand.AddRawSQLText("DELETE FROM ")
                 qCommand.AddRawSQLText(SchAccount.TableName)
                 qCommand.AddWhereClause()
-                qCommand.AddRawSQLText(SchAccount.FnGUID())
+                qCommand.AddRawSQLText(SchAccount.Fn(Table.BilledAssignmentAccounts.Fields.GUID))
                 qCommand.AddRawSQLText(" IN (")
                 qCommand.AddSelectClause()
-                qCommand.AddRawSQLText(SchBackup.FnGUID)
+                qCommand.AddRawSQLText(SchBackup.Fn(Table.BilledAssignmentAccounts.Fields.GUID))
                 qCommand.AddFromClause()
                 ' The filter is checked through the backup row's billed assignment, so the
                 ' subquery yields only GUIDs that were copied for this reason.
-                qCommand.AddInnerJoin(SchBackup.TableName, SchBackup.FnBilledAssignmentGUID, SchBillAssn.TableName, SchBillAssn.FnGUID)
+                qCommand.AddInnerJoin(SchBackup.TableName, SchBackup.Fn(Table.BilledAssignmentAccounts.Fields.BilledAssignmentGUID), SchBillAssn.TableName, SchBillAssn.Fn(Table.BilledAssignment.Fields.GUID))
                 qCommand.AddWhereClauseFromSearchGroup(GetCallChargeToRemoveSearch)
                 qCommand.AddRawSQLText(")")
 
@@ -619,23 +619,23 @@ Namespace Schema
                 cmd.AddRawSQLText("INSERT INTO ")
                 cmd.AddRawSQLText(Sch.CustomDropdownField.TableName)
                 cmd.AddRawSQLText("(")
-                cmd.AddRawSQLText(Sch.CustomDropdownField.FnField_Name)
+                cmd.AddRawSQLText(Sch.CustomDropdownField.Fn(Table.CustomDropdownField.Fields.Field_Name))
                 cmd.AddRawSQLText(") ")
                 cmd.AddSelectClause()
                 ' DISTINCT adds each name once even when the old table has many rows for it.
                 cmd.AddRawSQLText("DISTINCT ")
-                cmd.AddRawSQLText(Sch.CustomDropdownMain.FnField_Name)
+                cmd.AddRawSQLText(Sch.CustomDropdownMain.Fn(Table.CustomDropdownMain.Fields.Field_Name))
                 cmd.AddFromClause()
                 cmd.AddRawSQLText(Sch.CustomDropdownMain.TableName)
                 cmd.AddWhereClause()
-                cmd.AddRawSQLText(Sch.CustomDropdownMain.FnField_Name)
+                cmd.AddRawSQLText(Sch.CustomDropdownMain.Fn(Table.CustomDropdownMain.Fields.Field_Name))
                 ' Names already in the field table are skipped, so a rerun inserts nothing new. If
                 ' the field table holds a null name, NOT IN matches nothing and no field is
                 ' copied.
                 cmd.AddRawSQLText(" NOT IN ")
                 cmd.AddRawSQLText("(")
                 cmd.AddSelectClause()
-                cmd.AddRawSQLText(Sch.CustomDropdownField.FnField_Name)
+                cmd.AddRawSQLText(Sch.CustomDropdownField.Fn(Table.CustomDropdownField.Fields.Field_Name))
                 cmd.AddFromClause()
                 cmd.AddRawSQLText(Sch.CustomDropdownField.TableName)
                 cmd.AddRawSQLText(")")

@@ -227,21 +227,21 @@ Namespace Schema
 
                 cmdBuilder.AddUpdateClause()
 
-                cmdBuilder.AddRawSQLText(sch.TableName)
+                cmdBuilder.AddRawSQLText(sch.TableOrViewName)
 
                 cmdBuilder.AddSetClause()
 
-                ' The SET list copies the current charge into sch(False) and zeroes ChargeAmount
+                ' The SET list copies the current charge into FnMissionFundedChargeAmount and zeroes ChargeAmount
                 ' in one statement. SQL Server evaluates every right-hand side against the row as
                 ' it was before the update, so the copied value is the old charge. For example, a
                 ' charge of 125.00 is copied and ChargeAmount becomes 0.
-                cmdBuilder.AddCompareFieldExpression(sch(False), "=", sch.FnChargeAmount)
+                cmdBuilder.AddCompareFieldExpression(sch.FnMissionFundedChargeAmount(False), "=", sch.FnChargeAmount)
 
                 cmdBuilder.AddCommaToSQLText()
 
                 cmdBuilder.AddSQLExpression(sch.FnChargeAmount, "=", 0, DbType.Decimal)
 
-                ' Only reimbursable rows qualify, and only while sch(False) is still 0 and the
+                ' Only reimbursable rows qualify, and only while the mission funded charge is still 0 and the
                 ' charge is not yet 0. After one run the charge is 0, so a second run changes
                 ' nothing. A row that already had a zero charge is never touched.
                 cmdBuilder.AddWhereClause()
@@ -250,7 +250,7 @@ Namespace Schema
 
                 cmdBuilder.AddAndClause()
 
-                cmdBuilder.AddSQLExpression(sch(False), "=", 0, DbType.Decimal)
+                cmdBuilder.AddSQLExpression(sch.FnMissionFundedChargeAmount(False), "=", 0, DbType.Decimal)
 
                 cmdBuilder.AddAndClause()
 

@@ -21,7 +21,7 @@ Namespace Schema
             ' string, not through the open params.DBConnection that the billed-assignment steps
             ' use.
             Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-            Dim fix911NenaStatus As Helpers.DAOCore.Repair.Nena911.Fix911NenaStatus = _
+            Dim fix911NenaStatus As Common.Helpers.DAOCore.Repair.Nena911.Fix911NenaStatus = _
                 New Common.Helpers.DAOCore.Repair.Nena911.Fix911NenaStatus(daoManager)
             ' The repair routine does all the work of this step; progress reporting is handed
             ' straight to it.
@@ -65,7 +65,7 @@ Namespace Schema
          Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
 
             Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-            Dim connectivityOrder As Helpers.DAOCore.Repair.Connectivity.FixConnectivityOrder = _
+            Dim connectivityOrder As Common.Helpers.DAOCore.Repair.Connectivity.FixConnectivityOrder = _
                 New Common.Helpers.DAOCore.Repair.Connectivity.FixConnectivityOrder(daoManager)
             connectivityOrder.RunRepair(params.Progress)
          End Sub
@@ -110,7 +110,7 @@ Namespace Schema
          Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
 
             Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-            Dim updateCallRecordPriceFlag As Helpers.DAOCore.Repair.CallRecord.UpdateIsPricedFlag = _
+            Dim updateCallRecordPriceFlag As Common.Helpers.DAOCore.Repair.CallRecord.UpdateIsPricedFlag = _
                 New Common.Helpers.DAOCore.Repair.CallRecord.UpdateIsPricedFlag(daoManager)
             updateCallRecordPriceFlag.RunRepair(params.Progress)
          End Sub
@@ -152,7 +152,7 @@ Namespace Schema
          Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
 
             Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-            Dim convertToCallAccounting As Helpers.DAOCore.Repair.Billing.ConvertToCallNumber.Conversion = _
+            Dim convertToCallAccounting As Common.Helpers.DAOCore.Repair.Billing.ConvertToCallNumber.Conversion = _
                 New Common.Helpers.DAOCore.Repair.Billing.ConvertToCallNumber.Conversion(daoManager)
             convertToCallAccounting.RunRepair(params.Progress)
          End Sub
@@ -194,7 +194,7 @@ Namespace Schema
          Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
 
             Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-            Dim deleteInvalidDirTeleBilledAssignments As Helpers.DAOCore.Repair.BilledAssignment.DeleteDuplicateDirectoryLineTelephoneBilledAssignmentRecords = _
+            Dim deleteInvalidDirTeleBilledAssignments As Common.Helpers.DAOCore.Repair.BilledAssignment.DeleteDuplicateDirectoryLineTelephoneBilledAssignmentRecords = _
                 New Common.Helpers.DAOCore.Repair.BilledAssignment.DeleteDuplicateDirectoryLineTelephoneBilledAssignmentRecords(daoManager)
             deleteInvalidDirTeleBilledAssignments.RunRepair(params.Progress)
          End Sub
@@ -242,7 +242,7 @@ Namespace Schema
          Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
 
             Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-            Dim updateManageIndividualItemQuantity As Helpers.DAOCore.Repair.Inventory.UpdateInventoryPolicyRelatedQuantityValues = _
+            Dim updateManageIndividualItemQuantity As Common.Helpers.DAOCore.Repair.Inventory.UpdateInventoryPolicyRelatedQuantityValues = _
                 New Common.Helpers.DAOCore.Repair.Inventory.UpdateInventoryPolicyRelatedQuantityValues(daoManager)
             updateManageIndividualItemQuantity.RunRepair(params.Progress)
          End Sub
@@ -284,7 +284,7 @@ Namespace Schema
          Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
 
             Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-            Dim updateDefaultSettings As Helpers.DAOCore.Repair.Settings.UpdateSystemDefaultSettings = _
+            Dim updateDefaultSettings As Common.Helpers.DAOCore.Repair.Settings.UpdateSystemDefaultSettings = _
                 New Common.Helpers.DAOCore.Repair.Settings.UpdateSystemDefaultSettings(daoManager)
             updateDefaultSettings.RunRepair(params.Progress)
          End Sub
@@ -312,6 +312,8 @@ Namespace Schema
 
       Partial Public Class ConvertBilledAssignmentCallsByExtension
          Inherits BaseConvertData
+         Private schBASCExt As BilledAssignmentCallsByExtension
+         Private schCallRecord As CallRecord
 
          Private fldGUID As String
          Private fldHistory_GUID As String
@@ -524,6 +526,8 @@ Namespace Schema
 
       Partial Public Class ConvertBilledAssignmentCallsByType
          Inherits BaseConvertData
+         Private schBASCType As BilledAssignmentCallsByType
+         Private schCallRecord As CallRecord
 
          Private fldGUID As String
          Private fldHistory_GUID As String
@@ -721,6 +725,9 @@ Namespace Schema
 
       Partial Public Class ConvertBilledAssignmentCallsByTypeAndExtension
          Inherits BaseConvertData
+         Private schBASCExt As BilledAssignmentCallsByExtension
+         Private schBASExtType As BilledAssignmentCallsByTypeAndExtension
+         Private schCallRecord As CallRecord
 
          Private fldGUID As String
          Private fldHistory_GUID As String
@@ -904,6 +911,7 @@ Namespace Schema
 
       Partial Public Class ConvertBillingCyclePlanFix
          Inherits BaseConvertData
+         Private schBCPlan As BillingCyclePlan
 
          Private m_convertTransaction As SqlClient.SqlTransaction
          Private fldBCPGuid As String

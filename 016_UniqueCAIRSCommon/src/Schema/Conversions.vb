@@ -656,9 +656,9 @@ Namespace Schema
                 ' dates set since the previous run.
                 cmdBuilder.AddSQLSetExpression("Delete_Date", "=", DBNull.Value, DbType.Date)
                 cmdBuilder.AddWhereClause()
-                ' Item_Type is compared as a Byte parameter, so ItemType.Numbers must fit in 0 to
+                ' Item_Type is compared as a Byte parameter, so ItemType.Number must fit in 0 to
                 ' 255.
-                cmdBuilder.AddSQLExpression("Item_Type", "=", DTO.Table.BilledAssignment.ItemType.Numbers, DbType.Byte)
+                cmdBuilder.AddSQLExpression("Item_Type", "=", DTO.Table.BilledAssignment.ItemType.Number, DbType.Byte)
 
                 Using cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
                     daoManager.ExecutionManager.ExecuteNonQuery(cmd)

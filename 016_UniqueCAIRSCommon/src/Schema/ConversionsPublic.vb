@@ -5,6 +5,7 @@ Imports Unique.CAIRS.Common.WorkOrders
 Imports Unique.CAIRS.Common.Schema.ConversionsPublic
 Imports Unique.CoreBase.CRecord
 Imports Unique.Cairs.DB.WorkOrderView
+Imports WorkOrderDataField = Unique.CAIRS.Common.Schema.View.WorkOrderDataField
 
 Namespace Schema
     Public Class ConversionsPublic
@@ -49,7 +50,7 @@ Namespace Schema
             End Property
 
             Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
-                Dim cTick As WorkTicket_View = New WorkTicket_View
+                Dim cTick As WorkTicket = New WorkTicket
                 Dim cWo As WorkOrderMain = New WorkOrderMain
                 ' AddNewCustomField is Shared and takes no connection, so it reads the connection
                 ' string from here. This must be set before ConvertWorkFields runs.
@@ -74,7 +75,7 @@ Namespace Schema
             End Sub
 
             Private Shared Sub ConvertWorkOrders(ByRef cTran As SqlClient.SqlTransaction, ByRef dbConn As SqlClient.SqlConnection)
-                Dim cTick As WorkTicket_View = New WorkTicket_View
+                Dim cTick As WorkTicket = New WorkTicket
                 Dim cWo As WorkOrderMain = New WorkOrderMain
                 Dim Errors As Integer = 0
                 Dim connDupe As SqlClient.SqlConnection = New SqlClient.SqlConnection(dbConn.ConnectionString)
@@ -106,34 +107,34 @@ Namespace Schema
             End Sub
 
             Private Shared Function InsertNewTicketRow(ByVal drOrder As DataRow, ByVal cTran As SqlClient.SqlTransaction, ByVal dbConn As SqlClient.SqlConnection) As Boolean
-                Dim cTick As WorkTicket_View = New WorkTicket_View
+                Dim cTick As WorkTicket = New WorkTicket
                 Dim cWo As WorkOrderMain = New WorkOrderMain
                 Dim InsertSQL As String = "INSERT INTO " & _
                     cTick.TableName & "(" & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.GUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.AccountGUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Alternate_Order_Number) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.BuildingGUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Close_Date) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Contact_Name) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Contact_Phone) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.CreatedByUserGUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Current_Status) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Current_Time_Frame) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Description) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Due_Date) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Is_Trouble_Ticket) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Open_Date) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Order_Number) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.OrganizationGUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.Portal_Request) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.SiteGUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.SubscriberGUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.SwitchGUID) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.System_Close_Date) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.System_Open_Date) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.TCOGuid) & "," & _
-                    cTick.Fn(Cairs.DB.WorkOrderView.WorkTicket_View.Fields.WorkFlowGUID) & ")" & _
+                    cTick.Fn(WorkTicket.Fields.GUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.AccountGUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Alternate_Order_Number) & "," & _
+                    cTick.Fn(WorkTicket.Fields.BuildingGUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Close_Date) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Contact_Name) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Contact_Phone) & "," & _
+                    cTick.Fn(WorkTicket.Fields.CreatedByUserGUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Current_Status) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Current_Time_Frame) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Description) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Due_Date) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Is_Trouble_Ticket) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Open_Date) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Order_Number) & "," & _
+                    cTick.Fn(WorkTicket.Fields.OrganizationGUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.Portal_Request) & "," & _
+                    cTick.Fn(WorkTicket.Fields.SiteGUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.SubscriberGUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.SwitchGUID) & "," & _
+                    cTick.Fn(WorkTicket.Fields.System_Close_Date) & "," & _
+                    cTick.Fn(WorkTicket.Fields.System_Open_Date) & "," & _
+                    cTick.Fn(WorkTicket.Fields.TCOGuid) & "," & _
+                    cTick.Fn(WorkTicket.Fields.WorkFlowGUID) & ")" & _
                     " VALUES (" & _
                     ConvHelper.GUIDConvert(drOrder(cWo.Fn(workOrderMain.Fields.GUID))) & "," & _
                     ConvHelper.GUIDConvert(drOrder(cWo.Fn(workOrderMain.Fields.AccountGUID))) & ",'" & _
@@ -393,7 +394,7 @@ Namespace Schema
                 ' name is passed as a parameter.
                 Dim iSQL As String = "INSERT INTO " & cField.TableName & "(" & cField.Fn(WorkFlowCustomField.Fields.GUID) & "," & cField.Fn(WorkFlowCustomField.Fields.Group_Name) _
                                 & "," & cField.Fn(WorkFlowCustomField.Fields.Field_Name) & "," & cField.Fn(WorkFlowCustomField.Fields.Field_Type) & ") VALUES ( " & _
-                                ConvHelper.GUIDConvert(newGuid) & ",'Conversion',@FieldName," & CType(BusObjBases.FieldType.occString, Byte) & ")"
+                                ConvHelper.GUIDConvert(newGuid) & ",'Conversion',@FieldName," & CType(WorkFlowCustomField.Type.Text, Byte) & ")"
 
                 ' This insert runs on its own connection, outside the conversion transaction. New
                 ' custom field definitions stay in place even if the conversion later rolls back.

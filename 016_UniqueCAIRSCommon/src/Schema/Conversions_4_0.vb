@@ -16,7 +16,7 @@ Partial Public Class Conversions
 
         Public Overrides ReadOnly Property RunBeforeSetting() As IClsConvertData.RunBeforeOption
             Get
-                Return RunBeforeOption.AfterTableAndViewCreation
+                Return IClsConvertData.RunBeforeOption.AfterTableAndViewCreation
             End Get
         End Property
 
@@ -251,7 +251,7 @@ Partial Public Class Conversions
 
         Public Overrides ReadOnly Property RunBeforeSetting() As IClsConvertData.RunBeforeOption
             Get
-                Return RunBeforeOption.AfterDiscrepancyChanges
+                Return IClsConvertData.RunBeforeOption.AfterDiscrepancyChanges
             End Get
         End Property
 
@@ -402,7 +402,7 @@ Partial Public Class Conversions
 
         Public Overrides ReadOnly Property RunBeforeSetting() As IClsConvertData.RunBeforeOption
             Get
-                Return RunBeforeOption.AfterTableAndViewCreation
+                Return IClsConvertData.RunBeforeOption.AfterTableAndViewCreation
             End Get
         End Property
 
@@ -504,7 +504,7 @@ Partial Public Class Conversions
 
         Public Overrides ReadOnly Property RunBeforeSetting() As IClsConvertData.RunBeforeOption
             Get
-                Return RunBeforeOption.AfterTableAndViewCreation
+                Return IClsConvertData.RunBeforeOption.AfterTableAndViewCreation
             End Get
         End Property
 

@@ -42,6 +42,17 @@ Partial Public Class View
             [Billing_Sequence]
             [Billing_Start_Date]
             [Billing_End_Date]
+            Item_Number_or_Name
+            Item_Type
+            SubscriberGUID
+            OrganizationGUID
+            CustomerCodeGUID
+            BilledAssignmentGUID
+            Configured_Customer_Code_Miscellaneous_1
+            Configured_Customer_Code_Miscellaneous_2
+            Configured_Customer_Code_Miscellaneous_3
+            Configured_Customer_Code_Miscellaneous_4
+            Configured_Customer_Code_Miscellaneous_5
         End Enum
 
     End Class

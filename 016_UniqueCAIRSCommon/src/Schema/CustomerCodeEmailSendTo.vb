@@ -151,4 +151,14 @@ Namespace Schema
 #End Region
 
   End Class
+
+  ''' <summary>
+  ''' How an address of CustomerCodeEmailSendTo receives an email (stored as a Byte in
+  ''' Send_To_Type): in the To line, as a copy (CC) or as a blind copy (BCC).
+  ''' </summary>
+  Public Enum EmailSendToTypes As Byte
+    sent_to
+    CC
+    BCC
+  End Enum
 End Namespace

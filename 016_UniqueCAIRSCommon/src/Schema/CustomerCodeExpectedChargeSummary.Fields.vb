@@ -67,17 +67,17 @@ Namespace Schema
 
             Private Function GetFields() As DBFieldCollection
                 Dim sch As New QuerySchema
-                Dim fields As New DBFieldCollection
+                Dim fieldList As New DBFieldCollection
                 For Each key As Fields In KeyFields
                     Dim detailField As CustomerCodeExpectedChargeDetail.Fields = CType([Enum].Parse(GetType(CustomerCodeExpectedChargeDetail.Fields), key.ToString()), CustomerCodeExpectedChargeDetail.Fields)
                     Dim keyType As Type = If(key = Fields.GUID OrElse key = Fields.FiscalYearGUID, GetType(Guid), GetType(String))
-                    fields.Add(New DBField(sch.Detail.ViewName, sch.Detail.Fn(detailField), key.ToString(), keyType))
+                    fieldList.Add(New DBField(sch.Detail.ViewName, sch.Detail.Fn(detailField), key.ToString(), keyType))
                 Next
                 For Each month As Fields In MonthFields
-                    fields.Add(New DBField(sch.PivotTable, month.ToString(), month.ToString(), GetType(Decimal)))
+                    fieldList.Add(New DBField(sch.PivotTable, month.ToString(), month.ToString(), GetType(Decimal)))
                 Next
-                fields.Add(New DBField(String.Empty, TotalExpression(sch), Fields.Total.ToString(), GetType(Decimal)))
-                Return fields
+                fieldList.Add(New DBField(String.Empty, TotalExpression(sch), Fields.Total.ToString(), GetType(Decimal)))
+                Return fieldList
             End Function
 
             ''' <summary>The sum of the month columns, a month without amounts counting as zero.</summary>

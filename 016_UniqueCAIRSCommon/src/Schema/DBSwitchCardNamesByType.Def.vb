@@ -37,9 +37,9 @@ Public Class SwitchCardNamesByType
         m_DbFields = New DBFieldCollection
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_fieldDefaultValue:=DbFieldDefault.NoDefault, p_dataType:=GetType(Guid)))
 		' Switch_Type and Card_Type are Byte columns, so values run from 0 to 255.
-		m_DbFields.Add(New DBField(TableName, Fields.Switch_Type.ToString, True, GetType(Byte), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides a Switch Type."))
-		m_DbFields.Add(New DBField(TableName, Fields.Card_Type.ToString, True, GetType(Byte), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides a Card Type."))
-		m_DbFields.Add(New DBField(TableName, Fields.Card_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides a Card Name."))
+		m_DbFields.Add(New DBField(TableName, Fields.Switch_Type.ToString, True, GetType(Byte), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Provides a Switch Type."))
+		m_DbFields.Add(New DBField(TableName, Fields.Card_Type.ToString, True, GetType(Byte), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Provides a Card Type."))
+		m_DbFields.Add(New DBField(TableName, Fields.Card_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Provides a Card Name."))
 		Return m_DbFields
     End Function
     ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields

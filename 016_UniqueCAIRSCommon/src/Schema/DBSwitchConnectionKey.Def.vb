@@ -40,8 +40,8 @@ Public Class SwitchConnectionKeyDefinition
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_fieldDefaultValue:=DbFieldDefault.NoDefault, p_dataType:=GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, Fields.Connection_Key.ToString, True, GetType(String), 25, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides the Connection Key for the Switch Connection Key Definition."))
-		m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, True, GetType(String), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Provides the Description for the Switch Connection Key Definition."))
+        m_DbFields.Add(New DBField(TableName, Fields.Connection_Key.ToString, True, GetType(String), 25, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Provides the Connection Key for the Switch Connection Key Definition."))
+		m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, True, GetType(String), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Provides the Description for the Switch Connection Key Definition."))
 		Return m_DbFields
     End Function
     ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields

@@ -42,15 +42,15 @@ Public Class SwitchHiPathCOSFeature
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_fieldDefaultValue:=DbFieldDefault.NoDefault, p_dataType:=GetType(Guid)))
         ' Feature names are at most 30 characters and must be unique across the whole table, as
         ' set in CreateTableConstraints.
-        m_DbFields.Add(New DBField(TableName, Fields.COS_Feature_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="The name of the COS feature."))
+        m_DbFields.Add(New DBField(TableName, Fields.COS_Feature_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="The name of the COS feature."))
         ' The add and delete code columns take no length argument, unlike the name.
-        m_DbFields.Add(New DBField(TableName, Fields.Add_Feature_Code.ToString, True, GetType(String), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="The code snippet for adding this feature through WOPR."))
-        m_DbFields.Add(New DBField(TableName, Fields.Delete_Feature_Code.ToString, True, GetType(String), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="The code snippet for deleting this feature through WOPR."))
+        m_DbFields.Add(New DBField(TableName, Fields.Add_Feature_Code.ToString, True, GetType(String), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="The code snippet for adding this feature through WOPR."))
+        m_DbFields.Add(New DBField(TableName, Fields.Delete_Feature_Code.ToString, True, GetType(String), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="The code snippet for deleting this feature through WOPR."))
         ' Voice, Fax and Data are independent required flags, so one feature may be marked for
         ' more than one kind.
-        m_DbFields.Add(New DBField(TableName, Fields.Voice.ToString, True, GetType(Boolean), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Whether or not this feature is a voice feature."))
-        m_DbFields.Add(New DBField(TableName, Fields.Fax.ToString, True, GetType(Boolean), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Whether or not this feature is a fax feature."))
-        m_DbFields.Add(New DBField(TableName, Fields.Data.ToString, True, GetType(Boolean), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Whether or not this feature is a data feature."))
+        m_DbFields.Add(New DBField(TableName, Fields.Voice.ToString, True, GetType(Boolean), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Whether or not this feature is a voice feature."))
+        m_DbFields.Add(New DBField(TableName, Fields.Fax.ToString, True, GetType(Boolean), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Whether or not this feature is a fax feature."))
+        m_DbFields.Add(New DBField(TableName, Fields.Data.ToString, True, GetType(Boolean), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Whether or not this feature is a data feature."))
         Return m_DbFields
     End Function
     ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields

@@ -38,15 +38,15 @@ Public Class SwitchReports
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, False, p_fieldDefaultValue:=DbFieldDefault.NoDefault, p_dataType:=GetType(Guid)))
-		m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:="Identifies the Switch."))
-		m_DbFields.Add(New DBField(TableName, Fields.Report_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:=""))
+		m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:="Identifies the Switch."))
+		m_DbFields.Add(New DBField(TableName, Fields.Report_Name.ToString, True, GetType(String), 30, DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:=""))
 		' Report_Date is the only column in these tables with a default, set to the current date
 		' when no value is given.
-		m_DbFields.Add(New DBField(TableName, Fields.Report_Date.ToString, True, GetType(Date), , DbFieldDefault.CurrentDate, bLogChanges:=True, Description:=""))
+		m_DbFields.Add(New DBField(TableName, Fields.Report_Date.ToString, True, GetType(Date), , DbFieldDefault.CurrentDate, bLogChanges:=True, p_fieldDescription:=""))
 		' Report_Data and Report_Data_Size are the only columns that pass False as the third
 		' argument. Report_Data_Size is an Integer, so it cannot exceed 2,147,483,647.
-		m_DbFields.Add(New DBField(TableName, Fields.Report_Data.ToString, False, GetType(System.Data.SqlTypes.SqlBinary), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:=""))
-		m_DbFields.Add(New DBField(TableName, Fields.Report_Data_Size.ToString, False, GetType(Integer), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, Description:=""))
+		m_DbFields.Add(New DBField(TableName, Fields.Report_Data.ToString, False, GetType(System.Data.SqlTypes.SqlBinary), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:=""))
+		m_DbFields.Add(New DBField(TableName, Fields.Report_Data_Size.ToString, False, GetType(Integer), , DbFieldDefault.NoDefaultRequired, bLogChanges:=True, p_fieldDescription:=""))
 		Return m_DbFields
     End Function
     ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields

@@ -6,7 +6,12 @@
 Namespace Schema
     Partial Class View
         Partial Class PrimaryNumberOnSet
-            Public Const ViewNameShared As String = "PrimaryNumberOnSet"
+            ''' <summary>Set by SetSharedVariables, which the constructor runs.</summary>
+            Public Shared ViewNameShared As String
+
+            Private Shared Sub SetSharedVariables()
+                ViewNameShared = "PrimaryNumberOnSet"
+            End Sub
         End Class
     End Class
 End Namespace
@@ -14,7 +19,12 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class PrimaryDirectoryLineListing
-            Public Const ViewNameShared As String = "PrimaryDirectoryLineListing"
+            ''' <summary>Set by SetSharedVariables, which the constructor runs.</summary>
+            Public Shared ViewNameShared As String
+
+            Private Shared Sub SetSharedVariables()
+                ViewNameShared = "PrimaryDirectoryLineListing"
+            End Sub
         End Class
     End Class
 End Namespace
@@ -22,7 +32,12 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class PrimaryDirectoryLineNumber
-            Public Const ViewNameShared As String = "PrimaryDirectoryLineNumber"
+            ''' <summary>Set by SetSharedVariables, which the constructor runs.</summary>
+            Public Shared ViewNameShared As String
+
+            Private Shared Sub SetSharedVariables()
+                ViewNameShared = "PrimaryDirectoryLineNumber"
+            End Sub
         End Class
     End Class
 End Namespace
@@ -39,7 +54,12 @@ Namespace Schema
     Partial Class View
         Partial Class DirectoryNumberAssignedBySwitch
             Implements IClsDatabaseView, IClsDataDefinition
-            Public Const ViewNameShared As String = "DirectoryNumberAssignedBySwitch"
+            ''' <summary>Set by SetSharedVariables, which the constructor runs.</summary>
+            Public Shared ViewNameShared As String
+
+            Private Shared Sub SetSharedVariables()
+                ViewNameShared = "DirectoryNumberAssignedBySwitch"
+            End Sub
         End Class
     End Class
 End Namespace

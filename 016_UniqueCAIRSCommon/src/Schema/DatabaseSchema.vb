@@ -142,8 +142,8 @@ Namespace Schema
         ''' SiteGUID is the only one of these marked as required in GetFields.
         ''' </summary>
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
-            GeneralTaskType.RelateToGUID(dsNew, Me.TableName, Me.Fn(Fields.TaskTypeGUID))
-            GeneralTaskStatus.RelateToGUID(dsNew, Me.TableName, Me.Fn(Fields.TaskStatusGUID))
+            GeneralTaskType.RelateToGUID(dsNew, Me.TableName, Me.Fn(Fields.TaskTypeGUID), Rule.None, Rule.None)
+            GeneralTaskStatus.RelateToGUID(dsNew, Me.TableName, Me.Fn(Fields.TaskStatusGUID), Rule.None, Rule.None)
             OrgData.RelateToOrganizationGUID(dsNew, Me.TableName, Me.Fn(Fields.OrganizationGUID))
             SubscriberMain.RelateToSubscriberMainGuid(dsNew, Me.TableName, Me.Fn(Fields.SubscriberGUID))
             Site.RelateToSiteGuid(dsNew, Me.TableName, Me.Fn(Fields.SiteGUID))
@@ -276,7 +276,7 @@ Namespace Schema
         ''' </summary>
         ReadOnly Property AssignmentType As DTO.Table.BilledAssignment.ItemType Implements IClsBilledAssignmentAssociationSchema.AssignmentType
             Get
-                Return DTO.Table.BilledAssignment.ItemType.GeneralTask
+                Return DTO.Table.BilledAssignment.ItemType.General_Task
             End Get
         End Property
 

@@ -37,9 +37,9 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, 0))
 			' MetaFileImportGUID is optional, so a script row can exist without a parent import.
 			m_DbFields.Add(New DBField(TableName, Fields.MetaFileImportGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.AppHardCoded, Nothing, Nothing, 0, "This is the SystemMetadataFileImport.Guid value to link to the parent import"))
-			' Status and Query_Type are stored as Byte. Every value in QueryStatus and QueryType
+			' Status and Query_Type are stored as Byte. Every value in SyntaxStatus and QueryType
 			' must fit in 0 to 255 to be saved and shown in the dropdown.
-			m_DbFields.Add(New DBField(TableName, Fields.Status.ToString, True, gettype(Byte), 0, DbFieldDefault.AppHardCoded, Nothing, Nothing, 0, "Query status.", False, New DBField.DropdownManagerClass(GetType(QueryStatus))))
+			m_DbFields.Add(New DBField(TableName, Fields.Status.ToString, True, gettype(Byte), 0, DbFieldDefault.AppHardCoded, Nothing, Nothing, 0, "Query status.", False, New DBField.DropdownManagerClass(GetType(SyntaxStatus))))
 			m_DbFields.Add(New DBField(TableName, Fields.Query_Type.ToString, True, gettype(Byte), 0, DbFieldDefault.AppHardCoded, Nothing, Nothing, 0, "Type of query syntax.", False, New DBField.DropdownManagerClass(GetType(QueryType))))
 			' Instance is a Byte, so no more than 256 distinct run instances can be recorded.
 			m_DbFields.Add(New DBField(TableName, Fields.Instance.ToString, True, gettype(Byte), 0, DbFieldDefault.AppHardCoded, Nothing, Nothing, 0, "Since the dbtool sometimes requires a rerun, this indicates the run instance."))

@@ -239,7 +239,7 @@ Namespace Schema
 
         Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim metaProp As New MetaSchemaProperties
-            metaProp.ActionClass.Add(WorkOrder.TblName)
+            metaProp.ActionClass.Add("WorkOrder")
             Return metaProp
         End Function
 

@@ -127,9 +127,9 @@ Namespace Schema
 
                     ' The enum values are concatenated as their underlying numbers. Any other
                     ' account type, or no billing account, gives NULL.
-                    Results.Append(", CASE WHEN " & Ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & BillingAccount.AccountTypeEnum.Unofficial & " THEN 'Unofficial' ")
+                    Results.Append(", CASE WHEN " & Ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & BillingAccount.Account_Type.Unofficial & " THEN 'Unofficial' ")
 
-                    Results.Append(" WHEN " & Ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & BillingAccount.AccountTypeEnum.Official & " THEN 'Official' ")
+                    Results.Append(" WHEN " & Ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & BillingAccount.Account_Type.Official & " THEN 'Official' ")
 
                     Results.Append("ELSE NULL END AS " & DirectoryList.Fields.Official.ToString)
 

@@ -86,8 +86,8 @@ Namespace Schema
 
                         ' The WHERE clause keeps only Unofficial accounts, so every returned row
                         ' carries 'Unofficial' here. Any other account type maps to NULL.
-                        .Append(", CASE WHEN " + blAccount.Fn(BillingAccount.Fields.Account_Type, True) + EQUAL + CStr(BillingAccount.AccountTypeEnum.Unofficial) + " THEN 'Unofficial' ")
-                        .Append(" WHEN " + blAccount.Fn(BillingAccount.Fields.Account_Type, True) + EQUAL + CStr(BillingAccount.AccountTypeEnum.Official) + " THEN 'Official' ")
+                        .Append(", CASE WHEN " + blAccount.Fn(BillingAccount.Fields.Account_Type, True) + EQUAL + CStr(BillingAccount.Account_Type.Unofficial) + " THEN 'Unofficial' ")
+                        .Append(" WHEN " + blAccount.Fn(BillingAccount.Fields.Account_Type, True) + EQUAL + CStr(BillingAccount.Account_Type.Official) + " THEN 'Official' ")
                         .Append("ELSE NULL END AS " + DirectoryUnofficial.Fields.Official.ToString())
 
                         .Append(FROM)
@@ -182,7 +182,7 @@ Namespace Schema
                         .Append(SQLLeftOuterJoin(blAccount.TableName, blAccount.Fn(BillingAccount.Fields.GUID, False), lastStatus.ViewName, lastStatus.Fn(AccountLastStatus.Fields.GUID, False), False, Nothing))
                         ' Compares against the numeric value of the enum, matching the CASE
                         ' expression above.
-                        .Append(WHERE & blAccount.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & CByte(BillingAccount.AccountTypeEnum.Unofficial).ToString())
+                        .Append(WHERE & blAccount.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & CByte(BillingAccount.Account_Type.Unofficial).ToString())
                         ' Keeps only lines that carry no PrimaryDirectoryLineListingGUID.
                         .Append([AND] & dirLine.Fn(DirectoryLine.Fields.PrimaryDirectoryLineListingGUID, True) & " IS NULL")
                         Return .ToString()

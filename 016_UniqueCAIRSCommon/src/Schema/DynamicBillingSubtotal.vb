@@ -63,10 +63,10 @@ Namespace Schema
             ''' the mapping.
             ''' </summary>
             Private Function CreateBillingActionTypeFieldDef(sch As DynamicBillingSubtotal.ViewSchema) As String
-                Return ADOMod.CreateViewFieldFromEnum(String.Empty, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Billing_Action_Type, True), GetType(BillingPeriodAggregate.BillingActionType))
+                Return ADOMod.CreateViewFieldFromEnum(String.Empty, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Billing_Action_Type, True), GetType(DTO.Table.BillingPeriodAggregate.BillingActionType))
             End Function
             Private Function CreateCostTypeFieldDef(sch As DynamicBillingSubtotal.ViewSchema) As String
-                Return ADOMod.CreateViewFieldFromEnum(String.Empty, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Cost_Type, True), GetType(BillingPeriodAggregate.CostType))
+                Return ADOMod.CreateViewFieldFromEnum(String.Empty, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Cost_Type, True), GetType(DTO.Table.BillingPeriodAggregate.CostType))
             End Function
 #End Region
 

@@ -33,14 +33,14 @@ Partial Public Class EquipmentServiceBilledOneTime
     ''' </summary>
     Public Function GetChanges() As Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges
         Dim retVal As Generic.List(Of Utility.ChangeSchemaItem) = New Generic.List(Of Utility.ChangeSchemaItem)
-        retVal.Add(Utility.ChangeSchemaItem.DeletedField("Equipment_Or_Service_Notes", DateAdded:=#10/27/2011#))
-        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Order_or_Ticket_Number", Fields.Order_or_Trouble_Number.ToString, DateAdded:=#10/27/2011#))
-        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Name_or_Number", Fields.Item_Number_or_Name.ToString, DateAdded:=#10/27/2011#))
+        retVal.Add(Utility.ChangeSchemaItem.DeletedField("Equipment_Or_Service_Notes", #10/27/2011#))
+        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Order_or_Ticket_Number", Fields.Order_or_Trouble_Number.ToString, #10/27/2011#))
+        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Name_or_Number", Fields.Item_Number_or_Name.ToString, #10/27/2011#))
         ' Two old names map to the same current column, Item_Number_or_Name. A database that still
         ' has either old name ends up with the current one. Both entries target Fields.ToString,
         ' so renaming that enum member moves the target of both.
-        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Item_Name_or_Number", Fields.Item_Number_or_Name.ToString, DateAdded:=#4/18/2012#))
-        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Assignment_Type", Fields.Item_Type.ToString, DateAdded:=#10/27/2011#))
+        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Item_Name_or_Number", Fields.Item_Number_or_Name.ToString, #4/18/2012#))
+        retVal.Add(Utility.ChangeSchemaItem.RenamedField("Assignment_Type", Fields.Item_Type.ToString, #10/27/2011#))
         retVal.Add(Utility.ChangeSchemaItem.DeletedField("BillingAccountGUID", #12/13/2011#))
 
         ' The old column name is renamed to EquipmentServiceAssignedItemGUID.

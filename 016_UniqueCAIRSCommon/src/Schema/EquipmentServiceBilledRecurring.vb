@@ -388,6 +388,8 @@ Partial Public Class EquipmentServiceBilledRecurring
 		End Get
 	End Property
 
+	Public Const TblName As String = "EquipmentServiceBilledRecurring"
+
 	Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName
 		Get
 			Return Me.TblName

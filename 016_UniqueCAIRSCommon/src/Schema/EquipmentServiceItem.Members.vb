@@ -6,6 +6,8 @@
 Namespace Schema
     Partial Class EquipmentServiceItem
         Public Const TblName As String = "EquipmentServiceItem"
+        ''' <summary>Name this object type is registered under in action-class lists (views joining it add it); the same as TblName.</summary>
+        Public Const ObjectGuidId As String = TblName
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

@@ -6,5 +6,7 @@
 Namespace Schema
     Partial Class EquipmentServiceMain
         Public Const TblName As String = "EquipmentServiceMain"
+        ''' <summary>Name this object type is registered under in action-class lists (views joining it add it); the same as TblName.</summary>
+        Public Const ObjectGuidId As String = TblName
     End Class
 End Namespace

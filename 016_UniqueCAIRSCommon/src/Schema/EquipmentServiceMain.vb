@@ -42,6 +42,11 @@ Partial Public Class EquipmentServiceMain
 	End Property
 
     ''' <summary>
+    ''' Length of Vendor_Equipment_Name; the imported charge tables hold the same 200 characters, so
+    ''' an imported vendor equipment name always fits.
+    ''' </summary>
+    Public Const FieldLengthVendorEquipmentName As Integer = 200
+    ''' <summary>
     ''' Filled only through DBFields; GetFields always replaces it with a new collection, so call
     ''' GetFields only where a rebuild is wanted.
     ''' </summary>

@@ -173,7 +173,7 @@ Namespace Schema
         End Enum
 
         Public Shared Function DropdownManagerForReturnPolicy() As DBField.DropdownManagerClass
-            Return New DBField.DropdownManagerClass(GetType(EquipmentServiceMain.ReturnPolicy))
+            Return New DBField.DropdownManagerClass(GetType(DTO.Table.EquipmentServiceMain.ReturnPolicy))
         End Function
         Public Shared Function DropdownManagerForInventoryPolicy() As DBField.DropdownManagerClass
             Return New DropdownInventoryPolicy

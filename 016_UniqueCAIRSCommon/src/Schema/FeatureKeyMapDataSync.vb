@@ -33,8 +33,8 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString, True, GetType(System.Guid), 0, Utilities.DbFieldDefault.Required,,,,,,,,,))
             ' Processing_State and Record_State are Bytes. Their dropdowns map them to the
             ' SwitchSyncProject enums.
-            m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte), 0, Utilities.DbFieldDefault.DefaultValue,,,,, False, New Utilities.DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState)),,,))
-            m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.Record_State.ToString(), True, GetType(Byte), 0, Utilities.DbFieldDefault.Required, , , , , False, New Utilities.DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+            m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte), 0, Utilities.DbFieldDefault.DefaultValue,,,,, False, New Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState)),,,))
+            m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.Record_State.ToString(), True, GetType(Byte), 0, Utilities.DbFieldDefault.Required, , , , , False, New Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
 
             'Probably not neccessary.
             m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.Status.ToString(), False, GetType(String), 0, Utilities.DbFieldDefault.Required, , , , , False))

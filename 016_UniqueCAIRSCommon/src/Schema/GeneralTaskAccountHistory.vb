@@ -30,9 +30,9 @@ Namespace Schema
                     selectClause.Append(FROM)
                     Dim schema As New ViewSchema
                     Dim sqlJoin As New DAOSqlJoin(selectClause)
-                    ' Only this first join passes asPrimaryTableInJoin; the later joins hang off
+                    ' Only this first join passes includeFirstTable; the later joins hang off
                     ' GeneralTaskMain or a table already joined.
-                    sqlJoin.AddLeftOuterJoin(schema.GeneralTaskMain.TableName, schema.GeneralTaskMain.Fn(GeneralTaskMain.Fields.TaskTypeGUID), schema.GeneralTaskType.TableName, schema.GeneralTaskType.Fn(GeneralTaskType.Fields.GUID), asPrimaryTableInJoin:=True)
+                    sqlJoin.AddLeftOuterJoin(schema.GeneralTaskMain.TableName, schema.GeneralTaskMain.Fn(GeneralTaskMain.Fields.TaskTypeGUID), schema.GeneralTaskType.TableName, schema.GeneralTaskType.Fn(GeneralTaskType.Fields.GUID), includeFirstTable:=True)
                     sqlJoin.AddLeftOuterJoin(schema.GeneralTaskMain.TableName, schema.GeneralTaskMain.Fn(GeneralTaskMain.Fields.TaskStatusGUID), schema.GeneralTaskStatus.TableName, schema.GeneralTaskStatus.Fn(GeneralTaskStatus.Fields.GUID))
                     sqlJoin.AddLeftOuterJoin(schema.GeneralTaskMain.TableName, schema.GeneralTaskMain.Fn(GeneralTaskMain.Fields.OrganizationGUID), schema.OrgData.TableName, schema.OrgData.Fn(OrgData.Fields.GUID))
                     sqlJoin.AddLeftOuterJoin(schema.GeneralTaskMain.TableName, schema.GeneralTaskMain.Fn(GeneralTaskMain.Fields.SiteGUID), schema.Site.TableName, schema.Site.Fn(Site.Fields.GUID))

@@ -59,7 +59,7 @@ Partial Public Class View
         ''' generated select refers to a table missing from its FROM clause and the SQL fails.
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
-            Dim fields As New DBFieldCollection
+            Dim fieldList As New DBFieldCollection
             Dim es As New EquipmentServiceMain()
             Dim est As New EquipmentServiceType
             Dim v As New Vendor
@@ -68,14 +68,14 @@ Partial Public Class View
             Dim tos As New TypeOfService
             Dim trc As New EquipmentReportCategory
 
-            With fields
+            With fieldList
                 .Add(es.DBFieldItem(EquipmentServiceMain.Fields.GUID))
-                ' An Is_Service_Type of 1 gives the Service_Type category key. Any other value,
-                ' including 0 and NULL, falls to ELSE and gives Equipment_Type.
+                ' An Is_Service_Type of 1 gives the Service category key. Any other value,
+                ' including 0 and NULL, falls to ELSE and gives Equipment.
                 .Add(DBField.CreateStringExpressionDBField(
                      String.Format("CASE {0} WHEN 1 THEN '{1}' ELSE '{2}' END", est.Fn(CommonSchema.EquipmentServiceType.Fields.Is_Service_Type),
-                     SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Service_Type),
-                        SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Equipment_Type)),
+                     SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Service),
+                        SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Equipment)),
                      Fn(Fields.SolrCategory)))
                 ' The foreign-key GUIDs are added without an enum name, so they keep their table
                 ' column names.
@@ -126,7 +126,7 @@ Partial Public Class View
 
             End With
 
-            Return fields
+            Return fieldList
         End Function
 
         ''' <summary>
@@ -146,7 +146,7 @@ Partial Public Class View
 
                 Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder(1024)
                 sb.Append(View.CreateSelectClause(ViewFields, databaseType))
-                sb.Append(ADOMod.SQLFrom)
+                sb.Append(ADOMod.FROM)
                 sb.Append(ADOMod.SQLInnerJoin(es.TableName, es.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID), est.TableName, est.Fn(EquipmentServiceType.Fields.GUID), True))
                 sb.Append(ADOMod.SQLLeftOuterJoin(es.TableName, es.Fn(EquipmentServiceMain.Fields.VendorGUID), v.TableName, v.Fn(Vendor.Fields.GUID)))
                 sb.Append(ADOMod.SQLLeftOuterJoin(es.TableName, es.Fn(EquipmentServiceMain.Fields.ServiceProviderGUID), sp.TableName, sp.Fn(ServiceProvider.Fields.GUID)))

@@ -46,12 +46,12 @@ Partial Public Class View
         ''' CreateViewSelectQueryText.
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
-            Dim fields As New DBFieldCollection
+            Dim flds As New DBFieldCollection
             Dim acc As New BillingAccount
             Dim Addr As New Address
             Dim cat As New BillingAccountCategory
 
-            With fields
+            With flds
                 .Add(acc.DBFieldItem(BillingAccount.Fields.GUID))
                 ' An Account_Type of 1 gives the Bill_To_Account category key. Every other value,
                 ' including NULL, gives Ship_To_Account.
@@ -67,10 +67,10 @@ Partial Public Class View
                 ' so a change to that enum affects both columns.
                 .Add(DBField.CreateStringExpressionDBField(
                      ADOMod.CreateViewFieldFromEnum(String.Empty, acc.Fn(BillingAccount.Fields.Mail_Delivery_Preference, True),
-                                                    GetType(BillingAccount.DeliveryOption)), Fn(Fields.SecondarySearchField_Mail_Delivery_Preference)))
+                                                    GetType(DTO.Table.BillingAccount.DeliveryOption)), Fn(Fields.SecondarySearchField_Mail_Delivery_Preference)))
                 .Add(DBField.CreateStringExpressionDBField(
                      ADOMod.CreateViewFieldFromEnum(String.Empty, acc.Fn(BillingAccount.Fields.EMail_Delivery_Preference, True),
-                                                    GetType(BillingAccount.DeliveryOption)), Fn(Fields.SecondarySearchField_EMail_Delivery_Preference)))
+                                                    GetType(DTO.Table.BillingAccount.DeliveryOption)), Fn(Fields.SecondarySearchField_EMail_Delivery_Preference)))
                 .Add(acc.DBFieldItem(BillingAccount.Fields.Acct_Misc_01), Fn(Fields.SecondarySearchField_User_Miscellaneous_1))
                 .Add(acc.DBFieldItem(BillingAccount.Fields.Acct_Misc_02), Fn(Fields.SecondarySearchField_User_Miscellaneous_2))
 
@@ -88,7 +88,7 @@ Partial Public Class View
                 .Add(cat.DBFieldItem(BillingAccountCategory.Fields.Category), Fn(Fields.SecondarySearchField_Category))
             End With
 
-            Return fields
+            Return flds
         End Function
 
         ''' <summary>
@@ -103,7 +103,7 @@ Partial Public Class View
 
                 Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder(1024)
                 sb.Append(View.CreateSelectClause(ViewFields, databaseType))
-                sb.Append(ADOMod.SQLFrom)
+                sb.Append(ADOMod.FROM)
                 sb.Append(ADOMod.SQLLeftOuterJoin(acc.TableName, acc.Fn(BillingAccount.Fields.BillingAddressGUID), Addr.TableName, Addr.Fn(Address.Fields.GUID), True))
                 sb.Append(ADOMod.SQLLeftOuterJoin(acc.TableName, acc.Fn(BillingAccount.Fields.CategoryGUID), cat.TableName, cat.Fn(BillingAccountCategory.Fields.GUID)))
 

@@ -95,6 +95,39 @@ Partial Public Class View
             'FW : US 4222 : Remedy Work Order - -Facet on ProjectName under Attributes in GlobalSearch
             'FW:CWN-31220: Settings as field Not Searchable as this is secondary field and care is taken to avoid searching through any property other than Sarch field
             SecondarySearchField_Project_Name
+            ' Columns of the GetFields in View.29.vb that the members above do not name.
+            PrimarySearchField_Order_Number
+            SecondarySearchField_Description
+            SecondarySearchField_Current_Status
+            SecondarySearchField_Alternate_Order_Number
+            SecondarySearchField_Contact_Name
+            SecondarySearchField_Contact_Phone
+            DateSearchField_Open_Date
+            DateSearchField_System_Open_Date
+            DateSearchField_System_Close_Date
+            DateSearchField_Due_Date
+            SecondarySearchField_Portal_Request
+            SecondarySearchField_Order_Trouble_Misc_1
+            SecondarySearchField_Order_Trouble_Misc_2
+            SecondarySearchField_Order_Trouble_Misc_3
+            SecondarySearchField_Order_Trouble_Misc_4
+            SecondarySearchField_Order_Trouble_Misc_5
+            SecondarySearchField_Order_Trouble_Misc_6
+            SecondarySearchField_Order_Trouble_Misc_7
+            SecondarySearchField_Order_Trouble_Misc_8
+            SecondarySearchField_Order_Trouble_Misc_9
+            SecondarySearchField_Order_Trouble_Misc_10
+            SecondarySearchField_Site
+            SecondarySearchField_WorkFlow_Name
+            SecondarySearchField_Created_By_User
+            SecondarySearchField_Building_Name
+            SecondarySearchField_Switch_Name
+            SecondarySearchField_Organization_Name
+            SecondarySearchField_Last_Name
+            SecondarySearchField_First_Name
+            SecondarySearchField_Account_Number
+            SecondarySearchField_Work_Order_Category
+            SecondarySearchField_Telephone_Control_Officer_Group
         End Enum
 
         ''' <summary>
@@ -119,7 +152,7 @@ Partial Public Class View
                 Dim Note As New Note()
                 Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder(1024)
                 sb.Append(View.CreateSelectClause(ViewFields, databaseType))
-                sb.Append(ADOMod.SQLFrom)
+                sb.Append(ADOMod.FROM)
                 ' This is the only inner join in this query, so it decides which work orders are
                 ' indexed.
                 sb.Append(ADOMod.SQLInnerJoin(WO.TableName, WO.Fn(WorkOrderMain.Fields.SiteGUID), Site.TableName, Site.Fn(Site.Fields.GUID), True))
@@ -148,7 +181,7 @@ Partial Public Class View
                 sb.Append(Note.Fn(CommonSchema.Note.Fields.NoteText))
                 sb.Append(" AS 'data()' FROM ")
                 sb.Append(Note.TableName)
-                sb.Append(ADOMod.SQLWhere)
+                sb.Append(WHERE)
                 ' Both sides are qualified so the subquery is tied to the current outer work order
                 ' row rather than to a column of the Note table.
                 sb.Append(Note.Fn(CommonSchema.Note.Fields.RelatedRecordGUID, True))
@@ -161,7 +194,7 @@ Partial Public Class View
                 ' SecondarySearchField_WorkOrderNotes if that member is renamed.
                 sb.Append(Fn(View.GlobalSearchWorkOrder.Fields.SecondarySearchField_WorkOrderNotes))
                 sb.Append(") AS ")
-                sb.Append(ADOMod.SQLWorkOrderNotes)
+                sb.Append(WrkNts)
                 Return sb.ToString
             End Get
         End Property

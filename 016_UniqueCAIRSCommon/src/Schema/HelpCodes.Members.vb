@@ -6,6 +6,8 @@
 Namespace Schema
     Partial Class CoreFieldName
         Public Const TblName As String = "CoreFieldName"
+        ''' <summary>Length of Standard_Name and Custom_Name: that of the other field-name columns (256).</summary>
+        Public Const DisplayNameMaxLength As Integer = 256
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

@@ -32,8 +32,8 @@ Namespace Schema
             ' Processing_State is stored as a Byte, defaults to zero and takes its list from
             ' SyncRecordProcessingState. Record_State uses SwitchSyncRecordState but has no
             ' default.
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte),, DbFieldDefault.Zero, Nothing,, DBField.SqlAggregateType.None,,, New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(System.Byte),,, Nothing,, DBField.SqlAggregateType.None,,, New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte),, DbFieldDefault.Zero, Nothing,, DBField.SqlAggregateType.None,,, New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(System.Byte),,, Nothing,, DBField.SqlAggregateType.None,,, New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(System.String)))
             Dim newObj As New SwitchHuntGroupMember
             For Each fld In newObj.DBFields

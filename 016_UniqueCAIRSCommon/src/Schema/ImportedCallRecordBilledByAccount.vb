@@ -84,18 +84,18 @@ Partial Public Class ImportedCallRecordBilledByAccount
     Dim rtn As New DBFieldCollection
     ' s.CallRecord here is the imported-calls table. Site and SiteGUID come from that row itself,
     ' not from a Site join.
-    rtn.Add(s.CallRecord.Item(BillingPeriodImportedCalls.Fields.BillingAccountGUID), ImportedCallRecordBilledByAccount.Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(BillingPeriodImportedCalls.Fields.Extension), ImportedCallRecordBilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(BillingPeriodImportedCalls.Fields.SiteGUID), ImportedCallRecordBilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(BillingPeriodImportedCalls.Fields.Site), ImportedCallRecordBilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(BillingPeriodImportedCalls.Fields.BillingAccountGUID), ImportedCallRecordBilledByAccount.Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(BillingPeriodImportedCalls.Fields.Extension), ImportedCallRecordBilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(BillingPeriodImportedCalls.Fields.SiteGUID), ImportedCallRecordBilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(BillingPeriodImportedCalls.Fields.Site), ImportedCallRecordBilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
     ' COUNT(Call_Date_and_Time) skips rows whose timestamp is null.
-    rtn.Add(s.CallRecord.Item(BillingPeriodImportedCalls.Fields.Call_Date_and_Time), ImportedCallRecordBilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(BillingPeriodImportedCalls.Fields.Cost), ImportedCallRecordBilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(BillingPeriodImportedCalls.Fields.Call_Date_and_Time), ImportedCallRecordBilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(BillingPeriodImportedCalls.Fields.Cost), ImportedCallRecordBilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
     ' Period start, end and fiscal year name are grouping columns. Calls from different billing
     ' periods therefore total separately.
-    rtn.Add(s.BillingPeriod.Item(BillingPeriod.Fields.Billing_Start_Date), ImportedCallRecordBilledByAccount.Fields.Billing_Start_Date.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.BillingPeriod.Item(BillingPeriod.Fields.Billing_End_Date), ImportedCallRecordBilledByAccount.Fields.Billing_End_Date.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.FiscalYear.Item(BillingFiscalYear.Fields.Fiscal_Year_Name), ImportedCallRecordBilledByAccount.Fields.Billed_Fiscal_Year.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.BillingPeriod.DBFieldItem(BillingPeriod.Fields.Billing_Start_Date), ImportedCallRecordBilledByAccount.Fields.Billing_Start_Date.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.BillingPeriod.DBFieldItem(BillingPeriod.Fields.Billing_End_Date), ImportedCallRecordBilledByAccount.Fields.Billing_End_Date.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.FiscalYear.DBFieldItem(BillingFiscalYear.Fields.Fiscal_Year_Name), ImportedCallRecordBilledByAccount.Fields.Billed_Fiscal_Year.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
     Return rtn
   End Function
 

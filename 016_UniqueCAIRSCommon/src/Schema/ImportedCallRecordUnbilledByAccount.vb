@@ -83,13 +83,13 @@ Partial Public Class ImportedCallRecordUnbilledByAccount
     Dim rtn As New DBFieldCollection
     ' The fields come from CallRecord and Site, giving the same columns as
     ' CallRecordUnbilledByAccount. The View. qualifier names the same enum as the other lines.
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.BACGUID), View.ImportedCallRecordUnbilledByAccount.Fields.BACGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Extension), ImportedCallRecordUnbilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.Site.Item(Site.Fields.GUID), ImportedCallRecordUnbilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.Site.Item(Site.Fields.Site), ImportedCallRecordUnbilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Call_Date), ImportedCallRecordUnbilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Cost), ImportedCallRecordUnbilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
-    rtn.Add(s.CallRecord.Item(CallRecord.Fields.Year_Month), ImportedCallRecordUnbilledByAccount.Fields.Year_Month.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.BACGUID), View.ImportedCallRecordUnbilledByAccount.Fields.BACGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Extension), ImportedCallRecordUnbilledByAccount.Fields.Extension.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.Site.DBFieldItem(Site.Fields.GUID), ImportedCallRecordUnbilledByAccount.Fields.SiteGUID.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.Site.DBFieldItem(Site.Fields.Site), ImportedCallRecordUnbilledByAccount.Fields.Site.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Call_Date), ImportedCallRecordUnbilledByAccount.Fields.Total_Calls.ToString, DBField.SqlAggregateType.COUNT, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Cost), ImportedCallRecordUnbilledByAccount.Fields.Total_Cost.ToString, DBField.SqlAggregateType.SUM, Nothing, Nothing)
+    rtn.Add(s.CallRecord.DBFieldItem(CallRecord.Fields.Year_Month), ImportedCallRecordUnbilledByAccount.Fields.Year_Month.ToString, DBField.SqlAggregateType.NONE, Nothing, Nothing)
     Return rtn
   End Function
 
@@ -107,7 +107,7 @@ Partial Public Class ImportedCallRecordUnbilledByAccount
         s.Site.TableName, s.Site.Fn(Site.Fields.GUID, False), _
         True, Nothing, False _
       )
-      sb.Append(Me.WHERE)
+      sb.Append(WHERE)
       ' The parentheses group the two unbilled tests. This keeps them together if the clause is
       ' ever extended with an OR.
       sb.Append("(")
@@ -115,7 +115,7 @@ Partial Public Class ImportedCallRecordUnbilledByAccount
       sb.Append([AND])
       sb.Append(SQLExpr(s.CallRecord.Fn(CallRecord.Fields.BillingRunGUID, False), " IS ", DBNull.Value, GetType(System.Guid)))
       sb.Append(")")
-      sb.Append(Me.AND)
+      sb.Append([AND])
       ' A non-null VendorMediaImportPrjFileGUID marks a call as imported. Together with the
       ' unbilled tests, these rows are a subset of those in CallRecordUnbilledByAccount.
       sb.Append(SQLExpr(s.CallRecord.Fn(CallRecord.Fields.VendorMediaImportPrjFileGUID, False), " IS NOT ", DBNull.Value, GetType(System.Guid)))

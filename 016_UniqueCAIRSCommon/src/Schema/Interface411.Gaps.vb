@@ -10,6 +10,7 @@ Namespace Schema
 			FIXED_WIDTH = 0
 			TAB = 1
 			XML = 2
+			CSV = 3
 		End Enum
 
 	End Class

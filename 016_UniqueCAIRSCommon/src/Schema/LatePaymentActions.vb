@@ -184,7 +184,7 @@ Namespace Schema
     ''' </summary>
     Friend Shared Sub RelateToGuid(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional ByVal UpdateRule As Rule = Rule.None)
       Dim Relation As New LatePaymentActions
-      ADOMod.CreateForeignKey(Datas:=p_dsNew, Table:=p_TableToRelate, ForeignTable:=Relation.TableName, Field:=p_FieldToRelate, ForeignField:=Relation.Fn(LatePaymentActions.Fields.GUID), DeleteAction:=DeleteRule, UpdateAction:=UpdateRule)
+      ADOMod.CreateForeignKey(DsMain:=p_dsNew, MainTableName:=p_TableToRelate, RelatedTableName:=Relation.TableName, FieldToIndex:=p_FieldToRelate, RelatedField:=Relation.Fn(LatePaymentActions.Fields.GUID), DeleteRule:=DeleteRule, UpdateRule:=UpdateRule)
     End Sub
   End Class ' LatePaymentActions
 End Namespace ' Unique.CAIRS.Common.Schema

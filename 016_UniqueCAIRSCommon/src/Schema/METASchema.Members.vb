@@ -7,6 +7,16 @@ Namespace Schema
     Partial Class WorkProjectRMApproval
         Public Const TblName As String = "WorkProjectRMApproval"
         Private m_DbFields As DBFieldCollection
+        ' The Resource Manager's answer stored in Approval_Status; the stored values are the DTO's
+        ' (Unique.DTO.Table.WorkProjectApproval.ApprovalStatus), the type its drop-down lists.
+        Public Enum ApprovalStatus As Byte
+            Pending = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Pending
+            Approved = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Approved
+            Rejected = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Rejected
+            Preapproved = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Preapproved
+            Cancelled = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Cancelled
+            Waiting_For_TCO_Approval = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Waiting_For_TCO_Approval
+        End Enum
     End Class
 End Namespace
 

@@ -46,7 +46,7 @@ Namespace Schema
             ' The status is stored as a Byte. Its dropdown choices come from the
             ' WorkProjectRMApproval.ApprovalStatus enum, so stored values must match that enum's
             ' values.
-            m_DbFields.Add(New DBField(TableName, Fields.Approval_Status.ToString, True, GetType(Byte), , DbFieldDefault.None, , , , "Indicates whether or not the Resource Manager approved the package.") With {.DropdownManager = New DBField.DropdownManagerClass(GetType(WorkProjectRMApproval.ApprovalStatus))})
+            m_DbFields.Add(New DBField(TableName, Fields.Approval_Status.ToString, True, GetType(Byte), , DbFieldDefault.None, , , , "Indicates whether or not the Resource Manager approved the package.") With {.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.WorkProjectApproval.ApprovalStatus))})
             m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), , DbFieldDefault.None, , , , "Notes that a TCO has included, such as why a project was rejected, or special information for order writers."))
             Return m_DbFields
         End Function

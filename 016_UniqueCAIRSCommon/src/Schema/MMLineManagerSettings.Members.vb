@@ -4,6 +4,14 @@
 ' table the other schema classes' foreign keys to User.Fields.GUID name).
 
 Namespace Schema
+    ''' <summary>
+    ''' The SettingKey column of the one-row setting tables MMLocalSetting and MMEnterpriseSetting,
+    ''' which always holds "Local" or "Enterprise": Length is the column size, that of the longer key.
+    ''' </summary>
+    Public Class SettingKey
+        Public Const Length As Integer = 10
+    End Class
+
     Partial Class MMLocalSetting
         Public Const TblName As String = "MMLocalSetting"
         Private m_DbFields As DBFieldCollection

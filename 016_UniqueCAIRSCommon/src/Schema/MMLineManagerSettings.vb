@@ -130,7 +130,7 @@ Namespace Schema
 			' The value is stored as a Byte and edited through a dropdown over ResetTimePeriod, so
 			' every ResetTimePeriod value saved here must lie between 0 and 255.
 			m_DbFields.Add(New DBField(TableName, MMEnterpriseSetting.Fields.Default_Reset_Time_Period.ToString _
-					, True, GetType(Byte), , DbFieldDefault._DefaultValueToEmptyValue, , , , "Determines how often the minutes for a PIN will be reset.", , New DBField.DropdownManagerClass(GetType(ResetTimePeriod))))
+					, True, GetType(Byte), , DbFieldDefault._DefaultValueToEmptyValue, , , , "Determines how often the minutes for a PIN will be reset.", , New DBField.DropdownManagerClass(GetType(DataSync.RecurrenceInterval))))
 			' Int16 caps this at 32,767 minutes, which is about 546 hours per reset period.
 			m_DbFields.Add(New DBField(TableName, MMEnterpriseSetting.Fields.Default_Minutes_per_Reset_Period.ToString _
 					, True, GetType(Int16), , DbFieldDefault._DefaultValueToEmptyValue, , , , "The default number of minutes that a PIN is allowed to use in the established time period."))

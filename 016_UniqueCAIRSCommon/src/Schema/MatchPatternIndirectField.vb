@@ -37,7 +37,7 @@ Namespace Schema
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
       Dim ActionClasses As New Meta.DBSchema.MetaSchemaProperties
-      ActionClasses.ActionClass.Add(Meta.ConvertMetaName(GetType(clsMatchSource).Name))
+      ActionClasses.ActionClass.Add(Actions.MatchSource.ClassName)
       Return ActionClasses
     End Function
 
@@ -189,7 +189,7 @@ Namespace Schema
       Dim ActionClasses As New Meta.DBSchema.MetaSchemaProperties
       ' This is the same action class as MatchPatternIndirectField, so both tables register under
       ' clsMatchSource.
-      ActionClasses.ActionClass.Add(Meta.ConvertMetaName(GetType(clsMatchSource).Name))
+      ActionClasses.ActionClass.Add(Actions.MatchSource.ClassName)
       Return ActionClasses
     End Function
 

@@ -8,7 +8,7 @@ Namespace Schema
 
     Partial Public Class View
         <Serializable(),
-         System.Xml.Serialization.SoapType(System.Xml.Serialization.SoapTypeStyle.Element),
+         System.Xml.Serialization.SoapType(),
          TypeConverter(GetType(TypeConverterGeneric(Of MinAndMaxBtnNumberPerSetPerSwitch))),
          DataObject(True)>
         Partial Public Class MinAndMaxBtnNumberPerSetPerSwitch

@@ -22,6 +22,12 @@ Partial Public Class View
 			Date_Called
 			Item_Duration_57_8094
 			IsBilled
+			' Columns of the GetFields in MissingUnbilledCallRecordAccounts.vb (names as in Unique.DTO.View.MissingUnbilledCallRecordAccounts).
+			Extension
+			Site
+			Total_Calls
+			Total_Cost
+			Year_Month
 		End Enum
 
 		Public ReadOnly Property ViewFieldItem(whichField As Fields) As DBField

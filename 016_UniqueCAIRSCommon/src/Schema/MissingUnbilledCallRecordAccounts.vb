@@ -49,7 +49,7 @@ Namespace Schema
                     AddOuterSelectFromClause(SB, databaseType)
                     CreateInnerQuery(SB)
                     AddOuterWhereClause(SB)
-                    AddOuterGroupBy(SB)
+                    AddOuterGroupBy(SB, databaseType)
 
                     Return SB.ToString
                 End Get
@@ -86,11 +86,11 @@ Namespace Schema
 
             End Sub
 
-            Private Sub AddOuterGroupBy(str As StringBuilder)
+            Private Sub AddOuterGroupBy(str As StringBuilder, databaseType As DBField.EnumDBType)
                 '***********************************************
                 ' make sure all fields are present to define virtual columns
                 '***********************************************
-                str.Append(CreateGroupByClause(ViewFields))
+                str.Append(CreateGroupByClause(ViewFields, databaseType))
             End Sub
 
 
@@ -170,7 +170,7 @@ Namespace Schema
                 str.Append("  AND  ")
                 ' Only assignments of the Account item type count.
                 str.Append(ADOMod.SqlCompareFieldExpr(bar.Fn(BilledAssignment.Fields.Item_Type, True), _
-                                                      CStr(BilledAssignment.ItemTypeEnum.Account), _
+                                                      CStr(CByte(DTO.Table.BilledAssignment.ItemType.Billing_Account)), _
                                                       False, "="))
                 ' The parenthesis groups the end-date test so that its OR does not bind to the
                 ' earlier ANDs. A NULL end date is open-ended, so any call on or after the start
@@ -196,6 +196,9 @@ Namespace Schema
             End Property
 
             Private m_DbFields As Utilities.DBFieldCollection
+
+            ''' <summary>Alias of the OUTER APPLY query; AddOuterWhereClause names it as InnerQuery.</summary>
+            Private Const mc_innerQueryName As String = "InnerQuery"
 
         End Class
 

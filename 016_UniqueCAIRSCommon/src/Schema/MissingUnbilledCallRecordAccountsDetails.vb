@@ -158,7 +158,7 @@ Partial Public Class View
 
 			str.Append("  AND  ")
 
-			str.Append(SQLCompareFieldExpr(bilAssign.Fn(BilledAssignment.Fields.Item_Type, True), CStr(CByte(ItemTypes.BesData)), False, "="))
+			str.Append(SQLCompareFieldExpr(bilAssign.Fn(BilledAssignment.Fields.Item_Type, True), CStr(CByte(DTO.Table.BilledAssignment.ItemType.Billing_Account)), False, "="))
 
 
 			str.Append("  AND  (")
@@ -223,6 +223,9 @@ Partial Public Class View
 			Return list
 
 		End Function
+
+		''' <summary>Alias of the OUTER APPLY query; AddOuterWhereClause names it as InnerQuery.</summary>
+		Private Const mc_innerQueryName As String = "InnerQuery"
 	End Class
 End Class
 End Namespace

@@ -49,11 +49,11 @@ Namespace Schema
 
             Me.m_DbFields.Add(New DBField(Me.TableName, Schema.SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte),
                                     , DbFieldDefault.NoDefault,
-                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
 
             Me.m_DbFields.Add(New DBField(Me.TableName, Schema.SwitchSyncCommonFields.Record_State.ToString, True, GetType(System.Byte),
                                           , DbFieldDefault.None,
-                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+                                   p_dropdownClass:=New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
             Me.m_DbFields.Add(New DBField(Me.TableName, Schema.SwitchSyncCommonFields.Status.ToString, False, GetType(System.String)))
 
             Dim changeBasis = New NumberPlanMain

@@ -7,5 +7,12 @@ Namespace Schema
     Partial Class NumberPlanListing
         Public Const TblName As String = "NumberPlanListing"
         Private m_DbFields As DBFieldCollection
+        ' The kinds of dial plan number that Number_Type holds; the stored values are the DTO's
+        ' (Unique.DTO.Table.NumberPlanListing.NumberType).
+        Public Enum NumberType As Byte
+            DID = Global.Unique.DTO.Table.NumberPlanListing.NumberType.DID
+            NonDID = Global.Unique.DTO.Table.NumberPlanListing.NumberType.NonDID
+            Reserved = Global.Unique.DTO.Table.NumberPlanListing.NumberType.Reserved
+        End Enum
     End Class
 End Namespace

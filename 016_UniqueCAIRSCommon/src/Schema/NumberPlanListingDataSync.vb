@@ -45,8 +45,8 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString(), True, GetType(Guid)))
             ' Processing_State is given a default value, but Record_State is not, so inserts must
             ' always supply Record_State.
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString(), True, GetType(Byte), , DbFieldDefault.DefaultValue, , , , , , New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
-            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString(), True, GetType(Byte), , DbFieldDefault.NotSpecified, , , , , , New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString(), True, GetType(Byte), , DbFieldDefault.DefaultValue, , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString(), True, GetType(Byte), , DbFieldDefault.NotSpecified, , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Status.ToString(), False, GetType(String)))
 
             ' Built from a new NumberPlanListing instance, so the staging columns always follow

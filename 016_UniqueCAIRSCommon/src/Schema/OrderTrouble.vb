@@ -19,6 +19,8 @@ Namespace Schema
     Friend Class DropdownAccountNumber
       Inherits DropdownManagerClass
 
+      Private m_schAccountUser As IClsAccountUserSchema
+
       Public Sub New(p_schAccountUser As IClsAccountUserSchema)
         m_schAccountUser = p_schAccountUser
         m_hasCustomDropdown = True
@@ -172,6 +174,8 @@ Namespace Schema
     Friend Class DropdownOrganization
       Inherits DropdownManagerClass
 
+      Private m_schAccountUser As IClsAccountUserSchema
+
       Public Sub New(p_schAccountUser As IClsAccountUserSchema)
         m_schAccountUser = p_schAccountUser
         m_hasCustomDropdown = True
@@ -308,7 +312,7 @@ Namespace Schema
       ' view. The Building relationship is the secondary lookup.
       m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString, False, GetType(Guid),,,
                                  View.BuildingSiteView.GUIDRelationship(),,,
-                               "Identifies the Building",,,
+                               "Identifies the Building",,,,
                                     New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.GreaterThanEqualTo, Fn(Fields.SiteGUID)) With
                                 { _
                                     .SecondarySchemaRelationship = Building.GUIDRelationship(True)
@@ -317,7 +321,7 @@ Namespace Schema
 
       m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, False, GetType(Guid),,,
                                  View.SwitchListBySite.GUIDRelationship(),,,
-                               "Identifies the Switch.",,,
+                               "Identifies the Switch.",,,,
                                     New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.GreaterThanEqualTo, Fn(Fields.SiteGUID)) With
                                 { _
                                     .SecondarySchemaRelationship = Switch.GUIDRelationship
@@ -380,7 +384,7 @@ Namespace Schema
       SubscriberMain.RelateToSubscriberMainGuid(dsNew, TableName, Fn(Fields.SubscriberGUID))
       BillingAccount.RelateToBillingAccount(dsNew, TableName, Fn(Fields.AccountGUID))
       BillingCustomerCode.RelateToGUID(dsNew, TableName, Fn(Fields.CustomerCodeGUID))
-      WorkOrderCategory.RelateToGUID(dsNew, TableName, Fn(Fields.WorkOrderCategoryGUID))
+      WorkOrderCategory.RelateToGUID(dsNew, TableName, Fn(Fields.WorkOrderCategoryGUID), Rule.None, Rule.None)
       Switch.RelateToGroupGUID(dsNew, TableName, Fn(Fields.SwitchGUID))
     End Sub
 
@@ -472,7 +476,7 @@ Namespace Schema
     ''' Can be used for setting a Dropdown Manager on a field.  Current Status
     ''' </summary>
     Shared Function DropdownManagerForCurrentStatus() As DBField.DropdownManagerClass
-      Return New DBField.DropdownManagerClass(GetType(CurrentStatus))
+      Return New DBField.DropdownManagerClass(GetType(DTO.Table.WorkOrderMain.CurrentStatus))
     End Function
 
 #Region " Account User "

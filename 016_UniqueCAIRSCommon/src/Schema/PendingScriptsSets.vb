@@ -12,7 +12,7 @@ Namespace Schema
         ''' site, switch and organisation names.
         ''' </summary>
         <Serializable(),
-         System.Xml.Serialization.SoapType(System.Xml.Serialization.SoapTypeStyle.Element),
+         System.Xml.Serialization.SoapType(),
          TypeConverter(GetType(TypeConverterGeneric(Of PendingScriptsSets))),
          DataObject(True)>
         Public Class PendingScriptsSets

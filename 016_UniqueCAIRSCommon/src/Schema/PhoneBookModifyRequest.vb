@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports Unique.DTO.Table.PhoneBookModifyRequest
+Imports Unique.CAIRS.Common.Schema.PhoneBookModifyRequest.Fields
 Imports Unique.Utilities
 Imports Unique.Utilities.ADOMod
 Imports Unique.Utilities.ListMod
@@ -152,6 +153,12 @@ Partial Public Class PhoneBookModifyRequest
         Primary_Number
         GUID
         Directory_Number
+        ' Columns GetFields adds after these (names as in Unique.DTO.Table.PhoneBookModifyRequest.SchemaDef).
+        OrganizationGUID
+        SiteGUID
+        BuildingGUID
+        Room
+        Job_Description
     End Enum
 End Class 'PhoneBookModifyRequest
 End Namespace

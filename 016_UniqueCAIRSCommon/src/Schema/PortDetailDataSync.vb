@@ -27,8 +27,8 @@ Partial Public Class PortDetailDataSync
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.GUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.UniqueIdentify))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.DefaultField))
         ' Processing_State allows null, while Record_State below uses the default setting.
-        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte), 0, DbFieldDefault.AllowNull, , , , , , New Unique.Utilities.DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
-        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(System.Byte), 0, DbFieldDefault.DefaultField, , , , , , New Unique.Utilities.DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte), 0, DbFieldDefault.AllowNull, , , , , , New Unique.Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(System.Byte), 0, DbFieldDefault.DefaultField, , , , , , New Unique.Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(System.String), 0, DbFieldDefault.DefaultField))
 
         ' add in the port detail database fields, but call them by the name in the View so the CAIRS values are right next to the Port Detail values

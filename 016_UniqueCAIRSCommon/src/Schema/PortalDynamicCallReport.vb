@@ -11,6 +11,24 @@ Namespace Schema
             Public Enum Fields
                 Name
                 Tare_Weight
+                GUID
+                CustomerCodeGUID
+                Customer_Code
+                Subscriber
+                SubscriberGUID
+                OrgGUID
+                Organization_Name
+                SiteGUID
+                Site
+                Call_Date
+                Extension
+                Call_Type
+                Country
+                State
+                City
+                Called_Number
+                Cost
+                Duration
             End Enum
 
             ''' <summary>
@@ -291,6 +309,29 @@ Namespace Schema
                 Building
                 Room
                 UnrestrictedMonth
+                GUID
+                BACGUID
+                Account_Number
+                Subscriber
+                SubscriberGUID
+                OrgGUID
+                Organization
+                SiteGUID
+                Site
+                Site_Code
+                SwitchGUID
+                Number
+                Country
+                State
+                City
+                Called_Number
+                Switch
+                Trunk
+                Foreign_Currency
+                Call_Duration
+                Billed
+                Date_Called
+                Bill_To_Date
 
             End Enum
 

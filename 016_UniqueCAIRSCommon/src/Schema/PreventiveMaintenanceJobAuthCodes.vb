@@ -43,33 +43,33 @@ Namespace Schema
 				'---------------------------------
 				' assoc
 				'---------------------------------
-				coll.Add(  schema.schAssoc.Item(PreventiveMaintenanceJobAuthCodeAssoc.Fields.AuthorizationCodeGuid ), Fields.GUID.ToString)
-				coll.Add( schema.schAssoc.Item(PreventiveMaintenanceJobAuthCodeAssoc.Fields.PreventiveMaintenanceJobGUID ), Fields.PreventiveMaintenanceJobGUID.ToString)
-				coll.Add(schema.schOrg.Item(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString)
-				coll.Add( schema.schSwitch.Item( Switch.Fields.Switch_Name ), Fields.Switch_Name.ToString)
+				coll.Add(  schema.schAssoc.DBFieldItem(PreventiveMaintenanceJobAuthCodeAssoc.Fields.AuthorizationCodeGuid ), Fields.GUID.ToString)
+				coll.Add( schema.schAssoc.DBFieldItem(PreventiveMaintenanceJobAuthCodeAssoc.Fields.PreventiveMaintenanceJobGUID ), Fields.PreventiveMaintenanceJobGUID.ToString)
+				coll.Add(schema.schOrg.DBFieldItem(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString)
+				coll.Add( schema.schSwitch.DBFieldItem( Switch.Fields.Switch_Name ), Fields.Switch_Name.ToString)
 				' Source names differ from view names here: class of service and restriction names
 				' become ClassOfService and ClassOfRestriction, and the switch-level values become
 				' SwitchCOS and SwitchCOR.
-				coll.Add(schema.schCOS.Item(ClassOfServiceName.Fields.Class_Of_Service_Name), Fields.ClassOfService.ToString)
-				coll.Add(schema.schCOR.Item(ClassOfRestrictionName.Fields.Class_Of_Restriction_Name), Fields.ClassOfRestriction.ToString)
-				coll.Add(schema.schSwitchCOS.Item(SwitchClassOfService.Fields.Class_Of_Service), Fields.SwitchCOS.ToString)
-				coll.Add(schema.schSwitchCOR.Item(SwitchClassOfRestriction.Fields.Class_Of_Restriction), Fields.SwitchCOR.ToString)
+				coll.Add(schema.schCOS.DBFieldItem(ClassOfServiceName.Fields.Class_Of_Service_Name), Fields.ClassOfService.ToString)
+				coll.Add(schema.schCOR.DBFieldItem(ClassOfRestrictionName.Fields.Class_Of_Restriction_Name), Fields.ClassOfRestriction.ToString)
+				coll.Add(schema.schSwitchCOS.DBFieldItem(SwitchClassOfService.Fields.Class_Of_Service), Fields.SwitchCOS.ToString)
+				coll.Add(schema.schSwitchCOR.DBFieldItem(SwitchClassOfRestriction.Fields.Class_Of_Restriction), Fields.SwitchCOR.ToString)
 
 				coll.Add( schema.schAcc.DBFieldItem( BillingAccount.Fields.Account_Number ), Fields.BillingAccount.ToString)
-				coll.Add(schema.schSub.Item(SubscriberMain.Fields.First_Name), Fields.First_Name.ToString)
-				coll.Add( schema.schSub.Item(SubscriberMain.Fields.Last_Name), Fields.Last_Name.ToString)
+				coll.Add(schema.schSub.DBFieldItem(SubscriberMain.Fields.First_Name), Fields.First_Name.ToString)
+				coll.Add( schema.schSub.DBFieldItem(SubscriberMain.Fields.Last_Name), Fields.Last_Name.ToString)
 			
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Authorization_Code), Fields.Authorization_Code.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Months_Before_Reuse), Fields.Months_Before_Reuse.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Authorization_Code), Fields.Authorization_Code.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Months_Before_Reuse), Fields.Months_Before_Reuse.ToString)
 
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Expiration_Date ), Fields.Expiration_Date.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Miscellaneous_1), Fields.Miscellaneous_1.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Miscellaneous_2), Fields.Miscellaneous_2.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Miscellaneous_3), Fields.Miscellaneous_3.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Miscellaneous_4), Fields.Miscellaneous_4.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Miscellaneous_5), Fields.Miscellaneous_5.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Sent_To_Switch), Fields.Sent_To_Switch.ToString)
-				coll.Add( schema.schAuth.Item(AuthorizationCode.Fields.Withdraw_From_Switch), Fields.Withdraw_From_Switch.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Expiration_Date ), Fields.Expiration_Date.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Miscellaneous_1), Fields.Miscellaneous_1.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Miscellaneous_2), Fields.Miscellaneous_2.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Miscellaneous_3), Fields.Miscellaneous_3.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Miscellaneous_4), Fields.Miscellaneous_4.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Miscellaneous_5), Fields.Miscellaneous_5.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Sent_To_Switch), Fields.Sent_To_Switch.ToString)
+				coll.Add( schema.schAuth.DBFieldItem(AuthorizationCode.Fields.Withdraw_From_Switch), Fields.Withdraw_From_Switch.ToString)
 				Return coll
 				
 			End Function

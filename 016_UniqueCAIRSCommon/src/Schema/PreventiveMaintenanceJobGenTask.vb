@@ -53,35 +53,35 @@ Namespace Schema
 				'---------------------------------
 				' assoc
 				'---------------------------------
-				coll.Add(schema.schAssoc.Item(PreventiveMaintenanceJobGeneralTaskAssoc.Fields.GeneralTaskGuid), Fields.GUID.ToString)
-				coll.Add(schema.schAssoc.Item(PreventiveMaintenanceJobGeneralTaskAssoc.Fields.PreventiveMaintenanceJobGUID), Fields.PreventiveMaintenanceJobGUID.ToString)
-				coll.Add(schema.schSite.Item(Site.Fields.Site), Fields.Site.ToString)
+				coll.Add(schema.schAssoc.DBFieldItem(PreventiveMaintenanceJobGeneralTaskAssoc.Fields.GeneralTaskGuid), Fields.GUID.ToString)
+				coll.Add(schema.schAssoc.DBFieldItem(PreventiveMaintenanceJobGeneralTaskAssoc.Fields.PreventiveMaintenanceJobGUID), Fields.PreventiveMaintenanceJobGUID.ToString)
+				coll.Add(schema.schSite.DBFieldItem(Site.Fields.Site), Fields.Site.ToString)
 
-				coll.Add(schema.schOrg.Item(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString)
+				coll.Add(schema.schOrg.DBFieldItem(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString)
 
-				coll.Add(schema.schType.Item(GeneralTaskType.Fields.General_Task_Type), Fields.TaskType.ToString)
-				coll.Add(schema.schStatus.Item(GeneralTaskStatus.Fields.General_Task_Status), Fields.TaskStatus.ToString)
+				coll.Add(schema.schType.DBFieldItem(GeneralTaskType.Fields.General_Task_Type), Fields.TaskType.ToString)
+				coll.Add(schema.schStatus.DBFieldItem(GeneralTaskStatus.Fields.General_Task_Status), Fields.TaskStatus.ToString)
 
-				coll.Add(schema.schSub.Item(SubscriberMain.Fields.First_Name), Fields.First_Name.ToString)
-				coll.Add(schema.schSub.Item(SubscriberMain.Fields.Last_Name), Fields.Last_Name.ToString)
+				coll.Add(schema.schSub.DBFieldItem(SubscriberMain.Fields.First_Name), Fields.First_Name.ToString)
+				coll.Add(schema.schSub.DBFieldItem(SubscriberMain.Fields.Last_Name), Fields.Last_Name.ToString)
 
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Task_Name), Fields.Task_Name.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Priority_Number), Fields.Priority_Number.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Task_Subject), Fields.Task_Subject.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Open_Date), Fields.Open_Date.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Due_Date), Fields.Due_Date.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Close_Date), Fields.Close_Date.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Estimated_Hours_To_Complete), Fields.Estimated_Hours_To_Complete.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Estimated_Days_To_Complete), Fields.Estimated_Days_To_Complete.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Task_Name), Fields.Task_Name.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Priority_Number), Fields.Priority_Number.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Task_Subject), Fields.Task_Subject.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Open_Date), Fields.Open_Date.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Due_Date), Fields.Due_Date.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Close_Date), Fields.Close_Date.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Estimated_Hours_To_Complete), Fields.Estimated_Hours_To_Complete.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Estimated_Days_To_Complete), Fields.Estimated_Days_To_Complete.ToString)
 
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.General_Task_Misc_1), Fields.General_Task_Misc_1.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.General_Task_Misc_2), Fields.General_Task_Misc_2.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.General_Task_Misc_3), Fields.General_Task_Misc_3.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.General_Task_Misc_4), Fields.General_Task_Misc_4.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.General_Task_Misc_5), Fields.General_Task_Misc_5.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Task_Description), Fields.Task_Description.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Vendor_Award_Date), Fields.Vendor_Award_Date.ToString)
-				coll.Add(schema.schTask.Item(GeneralTaskMain.Fields.Delivery_Date), Fields.Delivery_Date.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_1), Fields.General_Task_Misc_1.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_2), Fields.General_Task_Misc_2.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_3), Fields.General_Task_Misc_3.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_4), Fields.General_Task_Misc_4.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.General_Task_Misc_5), Fields.General_Task_Misc_5.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Task_Description), Fields.Task_Description.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Vendor_Award_Date), Fields.Vendor_Award_Date.ToString)
+				coll.Add(schema.schTask.DBFieldItem(GeneralTaskMain.Fields.Delivery_Date), Fields.Delivery_Date.ToString)
 				Return coll
 
 			End Function

@@ -54,13 +54,13 @@ Namespace Schema
                     ' Assoc links a public organization to billed assignments.
                     ' BilledAssignmentAccounts then supplies the organization, account and site
                     ' keys.
-                    sqlJoin.AddLeftOuterJoin(Schema.PublicOrganization.TableName, Schema.PublicOrganization.Fn(DTO.Table.PublicOrganization.Fields.GUID), Schema.Assoc.TableName, Schema.Assoc.Fn(BilledAssignmentPublicOrganizationAssoc.Fields.PublicOrganizationGUID), True)
+                    sqlJoin.AddLeftOuterJoin(Schema.PublicOrganization.TableName, Schema.PublicOrganization.Fn(PublicOrganization.Fields.GUID), Schema.Assoc.TableName, Schema.Assoc.Fn(BilledAssignmentPublicOrganizationAssoc.Fields.PublicOrganizationGUID), True)
                     sqlJoin.AddLeftOuterJoin(Schema.Assoc.TableName, Schema.Assoc.Fn(BilledAssignmentPublicOrganizationAssoc.Fields.BilledAssignmentGUID), Schema.BilledAssignmentAccounts.TableName, Schema.BilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID), False)
                     ' Organization, billing account and site each join from
                     ' BilledAssignmentAccounts, so a missing one nulls only its own columns.
                     sqlJoin.AddLeftOuterJoin(Schema.BilledAssignmentAccounts.TableName, Schema.BilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.OrganizationGUID), Schema.OrgData.TableName, Schema.OrgData.Fn(OrgData.Fields.GUID), False)
                     sqlJoin.AddLeftOuterJoin(Schema.BilledAssignmentAccounts.TableName, Schema.BilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.BillingAccountGUID), Schema.BillingAccount.TableName, Schema.BillingAccount.Fn(BillingAccount.Fields.GUID), False)
-                    sqlJoin.AddLeftOuterJoin(Schema.BilledAssignmentAccounts.TableName, Schema.BilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.SiteGUID), Schema.Site.TableName, Schema.Site.Fn(DTO.Table.Site.Fields.GUID), False)
+                    sqlJoin.AddLeftOuterJoin(Schema.BilledAssignmentAccounts.TableName, Schema.BilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.SiteGUID), Schema.Site.TableName, Schema.Site.Fn(Site.Fields.GUID), False)
                     Return SQLText.ToString()
                 End Get
             End Property

@@ -273,10 +273,10 @@ Namespace Schema
                         ' Trouble_Ticket interfaces list only trouble workflows. Any other action
                         ' type adds no filter, so all enabled workflows are listed.
                         Select Case remedy_interface.ActionType
-                            Case DTO.Table.RemedyInterface.ActionType.Work_Order
+                            Case DTO.Table.RemedyInterface.ActionType.Add_New_Order_From_Remedy
                                 istroublewf = False
                                 sg.AddItemToSearch(New Search.Item(WorkFlowMain.Fields.IsTroubleWorkFlow.ToString, "=", istroublewf, DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
-                            Case DTO.Table.RemedyInterface.ActionType.Trouble_Ticket
+                            Case DTO.Table.RemedyInterface.ActionType.Add_New_Trouble_From_Remedy
                                 istroublewf = True
                                 sg.AddItemToSearch(New Search.Item(WorkFlowMain.Fields.IsTroubleWorkFlow.ToString, "=", istroublewf, DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
                         End Select

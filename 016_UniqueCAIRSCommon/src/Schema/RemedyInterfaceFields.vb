@@ -17,7 +17,7 @@ Partial Public Class RemedyInterfaceFields : Implements IClsDatabaseSchema
 
     Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim _metaProps As New MetaSchemaProperties
-        MetaSchemaProperties.AddActionClass(_metaProps, TblName)
+        _metaProps.ActionClass.Add(TblName)
         Return _metaProps
     End Function
 
@@ -244,7 +244,7 @@ Partial Public Class RemedyInterfaceFields : Implements IClsDatabaseSchema
             ' This overwrites CustomName on the field object itself with the resolved caption.
             fieldItem.CustomName = cmdCustomName.LoadCaption(fieldItem.TableName, fieldItem.PermName)
 
-            dictSorted.Add(sch.TableName & "-" & fieldItem.CustomName & ":" & fieldItem.PermName, fieldItem)
+            dictSorted.Add(CType(sch, IClsDataDefinition).TableOrViewName & "-" & fieldItem.CustomName & ":" & fieldItem.PermName, fieldItem)
         End Sub
     End Class
     ''' <summary>

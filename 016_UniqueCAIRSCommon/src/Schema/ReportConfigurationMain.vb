@@ -127,7 +127,7 @@ Partial Public Class ReportConfigurationMain
         Dim SystemCategoryDropdown As New DBField.DropdownManagerClass(GetType(SystemCategory))
         ' The list is sorted by name rather than by value. With the current members both orders
         ' give Finance, then Workforce.
-        SystemCategoryDropdown.EnumDropDownSort = Unique.Utilities.EnumSortOption.Alphabetically
+        SystemCategoryDropdown.EnumDropDownSort = Unique.Utilities.EnumSortOption.Alphabetical
         Return SystemCategoryDropdown
     End Function
 

@@ -15,7 +15,7 @@ Namespace Schema
 	''' Information about the report such as it's name and description.
 	''' </summary>
 	''' <remarks></remarks>
-	Partial Public Class ReportTemplate : Inherits Unique.DTO.Table.BaseReportTemplate
+	Partial Public Class ReportTemplate : Inherits BaseReportTemplate
 		Implements IClsDatabaseSchema
 		Implements IClsChangedSchema
 
@@ -42,9 +42,15 @@ Namespace Schema
 			changes.Add(New Utility.ChangeSchemaItem("Sort_Order", #12/30/2009#))
 			Return changes
 		End Function
-		Public NotOverridable Overrides ReadOnly Property TableName() As String
+		Public ReadOnly Property TableName() As String
 			Get
 				Return TblName
+			End Get
+		End Property
+
+		Public NotOverridable Overrides ReadOnly Property TableOrViewName() As String
+			Get
+				Return TableName
 			End Get
 		End Property
 
@@ -65,18 +71,24 @@ Namespace Schema
 			Return m_DbFields
 		End Function
 
-		Public NotOverridable Overrides ReadOnly Property DBFields() As DBFieldCollection
+		Public ReadOnly Property DBFields() As DBFieldCollection
 			Get
 				If m_DbFields Is Nothing Then m_DbFields = GetFields()
 				Return m_DbFields
 			End Get
 		End Property
 
+		Public NotOverridable Overrides ReadOnly Property DataFields() As DBFieldCollection
+			Get
+				Return DBFields
+			End Get
+		End Property
+
 		Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
-			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(Fields.GUID)})
+			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {Fn(DTO.Table.BaseReportTemplate.Fields.GUID)})
 			' A report name must be unique only within one menu and primary action. The same
 			' Report_Name may repeat under another MenuKey or PrimaryActionKey.
-			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {FnAdditional(AdditionalFields.MenuKey), FnAdditional(AdditionalFields.PrimaryActionKey), Fn(Fields.Report_Name)})
+			ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), New String() {FnAdditional(AdditionalFields.MenuKey), FnAdditional(AdditionalFields.PrimaryActionKey), Fn(DTO.Table.BaseReportTemplate.Fields.Report_Name)})
 		End Sub
 
 		Public Sub CreateForeignKeyConstraints(dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
@@ -128,7 +140,7 @@ Namespace Schema
 		''' </summary>
 		Friend Shared Sub RelateToGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, ByVal DeleteRule As Rule, ByVal UpdateRule As Rule)
 			Dim tbl As New Schema.ReportTemplate
-			ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, tbl.TableName, p_FieldToRelate, tbl.Fn(Schema.ReportTemplate.Fields.GUID), DeleteRule, "", UpdateRule)
+			ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, tbl.TableName, p_FieldToRelate, tbl.Fn(DTO.Table.BaseReportTemplate.Fields.GUID), DeleteRule, "", UpdateRule)
 		End Sub
 		''' <summary>
 		''' Fields that point here are given Report_Name alongside GUID.

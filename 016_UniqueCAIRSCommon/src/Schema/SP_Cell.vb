@@ -16,7 +16,7 @@ Namespace Schema
 
 			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim m As New DBSchema.MetaSchemaProperties
-				m.ActionClass.Add(MetaConst.ActionClass.Subscribers.ToString)
+				m.ActionClass.Add(Actions.Subscribers.ClassName)
 				Return m
 			End Function
 

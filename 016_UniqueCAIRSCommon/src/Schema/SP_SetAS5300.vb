@@ -21,7 +21,7 @@ Namespace Schema
 			''' </summary>
 			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim m As New DBSchema.MetaSchemaProperties
-				m.ActionClass.Add(MetaConst.ActionClass.Subscribers.ToString)
+				m.ActionClass.Add(Actions.Subscribers.ClassName)
 				Return m
 			End Function
 
@@ -104,7 +104,7 @@ Namespace Schema
 					' matching billed assignment. That makes the left join above act as an inner
 					' join.
 					q.Append(WHERE)
-					q.Append(schemaBILAssign.FnItemType(True) & " = '" & Unique.DTO.Table.BilledAssignment.EnumItemType.PhoneSystem_Trunk & "'")
+					q.Append(schemaBILAssign.FnItemType(True) & " = '" & Unique.DTO.Table.BilledAssignment.ItemType.PhoneSystem_Trunk & "'")
 					Return q.ToString
 
 				End Get

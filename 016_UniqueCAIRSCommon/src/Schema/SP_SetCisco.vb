@@ -22,7 +22,7 @@ Namespace Schema
 			''' </summary>
 			Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
 				Dim m As New DBSchema.MetaSchemaProperties
-				m.ActionClass.Add(MetaConst.ActionClass.Subscribers.ToString)
+				m.ActionClass.Add(Actions.Subscribers.ClassName)
 				Return m
 			End Function
 

@@ -46,16 +46,16 @@ Namespace Schema
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Port.ToString, False, GetType(Integer), , DbFieldDefault.NullIfUnassigned, , , , , "The port for this station."))
-            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Profile_Name.ToString, False, GetType(String), 200, DbFieldDefault.NullIfUnassigned, , , , , "The name of the profile associated with the station information on this template."))
-            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Zone_Name.ToString, False, GetType(String), 200, DbFieldDefault.NullIfUnassigned, , , , , "The name of the zone."))
+            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Port.ToString, False, GetType(Integer), , DbFieldDefault.NullIfUnassigned, , , , "The port for this station."))
+            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Profile_Name.ToString, False, GetType(String), 200, DbFieldDefault.NullIfUnassigned, , , , "The name of the profile associated with the station information on this template."))
+            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Zone_Name.ToString, False, GetType(String), 200, DbFieldDefault.NullIfUnassigned, , , , "The name of the zone."))
             m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Pickup_Group_Name.ToString, False, GetType(String), 200, DbFieldDefault.NullIfUnassigned))
-            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Telephony_Area_Name.ToString, False, GetType(String), 200, , , , , , "Relates the CALTETIX Telephony Area Name."))
+            m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Telephony_Area_Name.ToString, False, GetType(String), 200, , , , , "Relates the CALTETIX Telephony Area Name."))
             m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Station_In_Service.ToString, True, GetType(Boolean)))
             m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Station_Drop_Loop_Current.ToString, True, GetType(Boolean)))
             m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Station_Stutter_Dial_Tone.ToString, True, GetType(Boolean)))
             m_DbFields.Add(New DBField(TableName, Fields.CALTETIX_Station_Hot_Desk_Enabled.ToString, True, GetType(Boolean)))
-            m_DbFields.Add(New DBField(TableName, Fields.StandardSetTemplateGUID.ToString, True, GetType(Guid), , , , , , , "The related set template."))
+            m_DbFields.Add(New DBField(TableName, Fields.StandardSetTemplateGUID.ToString, True, GetType(Guid), , , , , , "The related set template."))
             ' The version stamp column is appended after the enum fields and has no Fields member,
             ' so Fn and DBFieldItem cannot reach it.
             m_DbFields.Add(Definition.General.VersionStamp.CreateField(TableName))
@@ -199,28 +199,28 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , , Switch.GUIDRelationship(), , , , "Needed to link cairs.net to the UM8700 through a switch record."))
             ' Stored as a string of up to 10 characters so that leading zeros survive, for example
             ' "0042" on a system with a mailbox length of 4.
-            m_DbFields.Add(New DBField(TableName, Fields.Mailbox_Number.ToString, True, GetType(String), 10, , , , , , "Relates to MBID in the UM8700 Voicemail System.  API Description:  Mailboxes must be of the system mailbox length, with leading zeros if necessary. Use CXMailboxDefaults to determine the system mailbox length (returned as MailboxIDLength). System mailbox length is always between 2 and 10 digits."))
+            m_DbFields.Add(New DBField(TableName, Fields.Mailbox_Number.ToString, True, GetType(String), 10, , , , , "Relates to MBID in the UM8700 Voicemail System.  API Description:  Mailboxes must be of the system mailbox length, with leading zeros if necessary. Use CXMailboxDefaults to determine the system mailbox length (returned as MailboxIDLength). System mailbox length is always between 2 and 10 digits."))
             ' Stored as a Byte and offered through a dropdown built from the MailboxType enum, so
             ' the enum values must fit in 0 to 255.
-            m_DbFields.Add(New DBField(TableName, Fields.Mailbox_Type.ToString, True, GetType(Byte), , , , , , , "Relates to MBType in the UM8700 Voicemail System.  API Description:  The mailbox type.", , New Utilities.DBField.EnumDropdownManagerClass(Of DTO.Table.UM8700Mailbox.MailboxType)))
-            m_DbFields.Add(New DBField(TableName, Fields.Display_Name.ToString, False, GetType(String), 45, , , , , , "Relates to DisplayName in the UM8700 Voicemail System.  API Description:  The display name associated with the mailbox. Can be up to 45 characters."))
-            m_DbFields.Add(New DBField(TableName, Fields.First_Name.ToString, False, GetType(String), 25, , , , , , "Relates to FirstName in the UM8700 Voicemail System.  API Description:  The first name associated with the mailbox. Can be up to 25 characters."))
-            m_DbFields.Add(New DBField(TableName, Fields.Middle_Name.ToString, False, GetType(String), 25, , , , , , "Relates to MiddleName in the UM8700 Voicemail System.  API Description:  The middle name associated with the mailbox. Can be up to 25 characters."))
-            m_DbFields.Add(New DBField(TableName, Fields.Last_Name.ToString, False, GetType(String), 25, , , , , , "Relates to LastName in the UM8700 Voicemail System.  API Description:  The last name associated with the mailbox. Can be up to 25 characters."))
-            m_DbFields.Add(New DBField(TableName, Fields.Allow_ICA.ToString, True, GetType(Boolean), , , , , , , "Relates to AllowICA in the UM8700 Voicemail System.  API Description:  Whether the subscriber has ICA or WPM message access enabled."))
+            m_DbFields.Add(New DBField(TableName, Fields.Mailbox_Type.ToString, True, GetType(Byte), , , , , , "Relates to MBType in the UM8700 Voicemail System.  API Description:  The mailbox type.", , New Utilities.DBField.EnumDropdownManagerClass(Of DTO.Table.UM8700Mailbox.MailboxType)))
+            m_DbFields.Add(New DBField(TableName, Fields.Display_Name.ToString, False, GetType(String), 45, , , , , "Relates to DisplayName in the UM8700 Voicemail System.  API Description:  The display name associated with the mailbox. Can be up to 45 characters."))
+            m_DbFields.Add(New DBField(TableName, Fields.First_Name.ToString, False, GetType(String), 25, , , , , "Relates to FirstName in the UM8700 Voicemail System.  API Description:  The first name associated with the mailbox. Can be up to 25 characters."))
+            m_DbFields.Add(New DBField(TableName, Fields.Middle_Name.ToString, False, GetType(String), 25, , , , , "Relates to MiddleName in the UM8700 Voicemail System.  API Description:  The middle name associated with the mailbox. Can be up to 25 characters."))
+            m_DbFields.Add(New DBField(TableName, Fields.Last_Name.ToString, False, GetType(String), 25, , , , , "Relates to LastName in the UM8700 Voicemail System.  API Description:  The last name associated with the mailbox. Can be up to 25 characters."))
+            m_DbFields.Add(New DBField(TableName, Fields.Allow_ICA.ToString, True, GetType(Boolean), , , , , , "Relates to AllowICA in the UM8700 Voicemail System.  API Description:  Whether the subscriber has ICA or WPM message access enabled."))
             ' Null stands for the system default prompt language, not for a missing value.
-            m_DbFields.Add(New DBField(TableName, Fields.UM8700PromptLanguageGUID.ToString, False, GetType(Guid), , , , , , , "Relates to PromptLangID in the UM8700 Voicemail System.  (If null, the system default of 255 will be used).
+            m_DbFields.Add(New DBField(TableName, Fields.UM8700PromptLanguageGUID.ToString, False, GetType(Guid), , , , , , "Relates to PromptLangID in the UM8700 Voicemail System.  (If null, the system default of 255 will be used).
                     API Description:  Identifies the prompt language.  This is a read-only field. The value of this field is derived from the LanguagePackID field. 
                     A default value of 255 specifies that the system default Prompt Language is used."))
-            m_DbFields.Add(New DBField(TableName, Fields.Sponsor_Mailbox_Number.ToString, False, GetType(String), 10, , , , , , "Relates to SponsorMBID in the UM8700 Voicemail System.  API Description:  The mailbox number of the sponsor mailbox."))
-            m_DbFields.Add(New DBField(TableName, Fields.UM8700SwitchSectionGUID.ToString, False, GetType(Guid), , , , , , , "Relates to SwitchSectionID in the UM8700 Voicemail System.  API Description:  The ID of the Switch Section to which this mailbox is associated."))
-            m_DbFields.Add(New DBField(TableName, Fields.TTS_Name_Alias.ToString, False, GetType(String), 45, , , , , , "Relates to TTSNameAlias in the UM8700 Voicemail System.  API Description:  Text to speech name. Can be up to 45 characters."))
+            m_DbFields.Add(New DBField(TableName, Fields.Sponsor_Mailbox_Number.ToString, False, GetType(String), 10, , , , , "Relates to SponsorMBID in the UM8700 Voicemail System.  API Description:  The mailbox number of the sponsor mailbox."))
+            m_DbFields.Add(New DBField(TableName, Fields.UM8700SwitchSectionGUID.ToString, False, GetType(Guid), , , , , , "Relates to SwitchSectionID in the UM8700 Voicemail System.  API Description:  The ID of the Switch Section to which this mailbox is associated."))
+            m_DbFields.Add(New DBField(TableName, Fields.TTS_Name_Alias.ToString, False, GetType(String), 45, , , , , "Relates to TTSNameAlias in the UM8700 Voicemail System.  API Description:  Text to speech name. Can be up to 45 characters."))
             ' UseDefault lets the column take its default when no value is assigned, while every
             ' other required flag here must be given a value.
-            m_DbFields.Add(New DBField(TableName, Fields.Include_In_Voicemail_Directory.ToString, True, GetType(Boolean), , Utilities.DbFieldDefault.UseDefault, , , , , "Relates to VMDir in the UM8700 Voicemail System.  API Description:  When set, Subscriber is listed in the voice mail directory."))
-            m_DbFields.Add(New DBField(TableName, Fields.Was_Propagated.ToString, True, GetType(Boolean), , , , , , , "Relates to WasPropagated in the UM8700 Voicemail System.  API Description:  Whether the mailbox was propagated from a remote correspondent. This only applies to Subscriber and Distribution List mailboxes."))
-            m_DbFields.Add(New DBField(TableName, Fields.Propagate.ToString, True, GetType(Boolean), , , , , , , "Relates to Propagate in the UM8700 Voicemail System.  API Description:  When set, mailbox is propagated to the network directory. This only applies to Subscriber and Distribution List mailboxes."))
-            m_DbFields.Add(New DBField(TableName, Fields.UM8700LanguagePackGUID.ToString, False, GetType(Guid), , , , , , , "Relates to LanguagePackID in the UM8700 Voicemail System.  API Description:  Identifies the language pack that is to be used for this mailbox."))
+            m_DbFields.Add(New DBField(TableName, Fields.Include_In_Voicemail_Directory.ToString, True, GetType(Boolean), , Utilities.DbFieldDefault.UseDefault, , , , "Relates to VMDir in the UM8700 Voicemail System.  API Description:  When set, Subscriber is listed in the voice mail directory."))
+            m_DbFields.Add(New DBField(TableName, Fields.Was_Propagated.ToString, True, GetType(Boolean), , , , , , "Relates to WasPropagated in the UM8700 Voicemail System.  API Description:  Whether the mailbox was propagated from a remote correspondent. This only applies to Subscriber and Distribution List mailboxes."))
+            m_DbFields.Add(New DBField(TableName, Fields.Propagate.ToString, True, GetType(Boolean), , , , , , "Relates to Propagate in the UM8700 Voicemail System.  API Description:  When set, mailbox is propagated to the network directory. This only applies to Subscriber and Distribution List mailboxes."))
+            m_DbFields.Add(New DBField(TableName, Fields.UM8700LanguagePackGUID.ToString, False, GetType(Guid), , , , , , "Relates to LanguagePackID in the UM8700 Voicemail System.  API Description:  Identifies the language pack that is to be used for this mailbox."))
 
             Return m_DbFields
         End Function

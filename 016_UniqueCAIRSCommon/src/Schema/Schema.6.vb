@@ -383,7 +383,7 @@ Namespace Schema
 					' The number plan comes from the model state's hash table. If ModelState is
 					' Nothing, the null-conditional makes the whole lookup Nothing, and that is
 					' what ObjectToGuid receives.
-					Dim numberPlanGuid As Guid = ObjectToGuid(dropArgs.ModelState?.HashTable.Item(View.StandardDirectorySingleRecord.Fields.NumberPlanGUID.ToString))
+					Dim numberPlanGuid As Guid = GuidHelper.ObjectToGuid(dropArgs.ModelState?.HashTable.Item(View.StandardDirectorySingleRecord.Fields.NumberPlanGUID.ToString))
 					Dim separateGUID As Guid = Guid.Empty
 					Dim dropdownTable As DataTable = dropArgs?.DataColumnForDropdown?.Table
 					' With no plan in the model state, the listing already held in the dropdown's
@@ -394,7 +394,7 @@ Namespace Schema
 						' Only row 0 is read; any further rows in that table are ignored.
 						If IsDataTableWithRows(dropdownTable) Then
 							Dim dr As DataRow = dropdownTable.Rows(0)
-							separateGUID = ObjectToGuid(dr.Item(View.StandardDirectorySingleRecord.Fields.NumberPlanListingGUID.ToString))
+							separateGUID = GuidHelper.ObjectToGuid(dr.Item(View.StandardDirectorySingleRecord.Fields.NumberPlanListingGUID.ToString))
 						End If
 					End If
 
@@ -420,7 +420,7 @@ Namespace Schema
 
 					' Status is a computed expression with no source column, so it needs its own
 					' alias, unlike the CreateMatching columns around it.
-					fieldList.Add(DAODataCommand.SelectField.Create(CreateStatusFieldSql(sch), alias:="Status"))
+					fieldList.Add(DAODataCommand.SelectField.Create(CreateStatusFieldSql(sch), p_nameAs:="Status"))
 					fieldList.Add(DAODataCommand.SelectField.CreateMatching(sch.Button.FnButtonNumber))
 					fieldList.Add(DAODataCommand.SelectField.CreateMatching(sch.Button.FnIsPrimary))
 					fieldList.Add(DAODataCommand.SelectField.CreateMatching(sch.SetDevice.FnSetDeviceIdentifier))
@@ -511,7 +511,7 @@ Namespace Schema
 
 					' The computed list has no source column, so it is returned under the alias
 					' "Sites".
-					fieldList.Add(DAODataCommand.SelectField.Create(sqlExpression:=sitesMultipleButtons, alias:="Sites"))
+					fieldList.Add(DAODataCommand.SelectField.Create(p_fieldExpression:=sitesMultipleButtons, p_nameAs:="Sites"))
 
 					' Same pattern as the site list, for the switch names linked to the plan. The
 					' start position 2 has to stay in step with the one-character "," literal, or
@@ -529,7 +529,7 @@ Namespace Schema
 	, 2, 10000)"
 
 					' Returned under the alias "Switches" for the same reason.
-					fieldList.Add(DAODataCommand.SelectField.Create(sqlExpression:=switchesMultipleButtons, alias:="Switches"))
+					fieldList.Add(DAODataCommand.SelectField.Create(p_fieldExpression:=switchesMultipleButtons, p_nameAs:="Switches"))
 
 					bldMeta.AddFieldsForSelectClause(fieldList)
 					bldMeta.AddFromClause()

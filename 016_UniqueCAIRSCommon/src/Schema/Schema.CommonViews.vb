@@ -477,7 +477,7 @@ Partial Public Class View
             ' TollTicketControlNumbers.Status, so stored values must fit in 0 to 255 and match
             ' that enum.
             Dim dt As New DBField(schTicketControlnum.TableName, schTicketControlnum.Fn(TollTicketControlNumbers.Fields.Status, False), Fields.Status.ToString, GetType(Byte))
-            dt.DropdownManager = New DBField.DropdownManagerClass(GetType(TollTicketControlNumbers.Status))
+            dt.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.TollTicketControlNumbers.Status))
             dbf.Add(dt)
 
             ' TCOGuid carries a relationship to TCO so it can be resolved to its TCO record.

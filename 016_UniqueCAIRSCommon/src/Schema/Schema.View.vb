@@ -68,7 +68,7 @@ Namespace Schema
 					' The category key is wrapped in single quotes so it becomes a SQL string
 					' literal. Every row of this view carries the same constant value in the
 					' SolrCategory column.
-					.Add(DBField.CreateStringExpressionDBField($"'{SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.OrganizationCmd)}'", Fn(Fields.SolrCategory)))
+					.Add(DBField.CreateStringExpressionDBField($"'{SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Organization)}'", Fn(Fields.SolrCategory)))
 					' Aliased to TCOGuid so that it does not collide with the organization's own
 					' GUID column.
 					.Add(TCO(TCOMain.Fields.GUID), Fn(Fields.TCOGuid))
@@ -167,7 +167,7 @@ Namespace Schema
 			Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
 				Get
 					If (includeViewName) Then
-						Return Schema.View.Prefix(ViewNameShared, whichField.ToString)
+						Return ADOMod.SQLCombineTableAndFieldName(ViewNameShared, whichField.ToString)
 					Else
 						Return whichField.ToString
 					End If
@@ -305,7 +305,7 @@ Namespace Schema
 			Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
 				Get
 					If (includeViewName) Then
-						Return Schema.View.Prefix(ViewNameShared, whichField.ToString)
+						Return ADOMod.SQLCombineTableAndFieldName(ViewNameShared, whichField.ToString)
 					Else
 						Return whichField.ToString
 					End If

@@ -36,35 +36,35 @@ Namespace Schema
                 Dim qs As New View.SchemaPortalDynamicDetail.QuerySchema
                 Dim dbFields As DBFieldCollection = New DBFieldCollection
 
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.Item_Number_or_Name))
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.Call_Type))
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.Cost))
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Charge_Date_and_Time), Fields.Date_and_Time.ToString)
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.Item_Number_or_Name))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.Call_Type))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.Cost))
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Charge_Date_and_Time), Fields.Date_and_Time.ToString)
 
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.Called_Number))
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.Country))
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.State))
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.City))
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.Duration_In_Seconds))
-                dbFields.Add(qs.Transfer.Item(BillingPeriodImportedTransfer.Fields.Data_Usage_In_KB))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.Called_Number))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.Country))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.State))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.City))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.Duration_In_Seconds))
+                dbFields.Add(qs.Transfer.DBFieldItem(BillingPeriodImportedTransfer.Fields.Data_Usage_In_KB))
 
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_1), Fields.Vendor_Miscellaneous_1.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_2), Fields.Vendor_Miscellaneous_2.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_3), Fields.Vendor_Miscellaneous_3.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_4), Fields.Vendor_Miscellaneous_4.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_5), Fields.Vendor_Miscellaneous_5.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_6), Fields.Vendor_Miscellaneous_6.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_7), Fields.Vendor_Miscellaneous_7.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_8), Fields.Vendor_Miscellaneous_8.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_9), Fields.Vendor_Miscellaneous_9.ToString)
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_10), Fields.Vendor_Miscellaneous_10.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_1), Fields.Vendor_Miscellaneous_1.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_2), Fields.Vendor_Miscellaneous_2.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_3), Fields.Vendor_Miscellaneous_3.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_4), Fields.Vendor_Miscellaneous_4.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_5), Fields.Vendor_Miscellaneous_5.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_6), Fields.Vendor_Miscellaneous_6.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_7), Fields.Vendor_Miscellaneous_7.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_8), Fields.Vendor_Miscellaneous_8.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_9), Fields.Vendor_Miscellaneous_9.ToString)
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Charge_Miscellaneous_10), Fields.Vendor_Miscellaneous_10.ToString)
 
-                dbFields.Add(qs.Run.Item(BillingPeriodRun.Fields.BillingPeriodGUID))
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.CustomerCodeGUID))
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Customer_Code))
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Vendor_Name))
-                dbFields.Add(qs.Charges.Item(BillingPeriodImportedCharges.Fields.Invoice_Date))
-                dbFields.Add(qs.Run.Item(BillingPeriodRun.Fields.Release_Date))
+                dbFields.Add(qs.Run.DBFieldItem(BillingPeriodRun.Fields.BillingPeriodGUID))
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.CustomerCodeGUID))
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Customer_Code))
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Vendor_Name))
+                dbFields.Add(qs.Charges.DBFieldItem(BillingPeriodImportedCharges.Fields.Invoice_Date))
+                dbFields.Add(qs.Run.DBFieldItem(BillingPeriodRun.Fields.Release_Date))
                 Return dbFields
             End Function
 
@@ -120,7 +120,7 @@ Namespace Schema
                     queryStatement.Append(String.Format(" FROM {0} ", qs.CallDetail.ViewName))
                     ' UNION ALL keeps every row from both views, including identical ones. It
                     ' skips the duplicate removal a plain UNION would do.
-                    queryStatement.Append(Root.BASE.DataAccessLayerDAO.UNIONALL) '======================================================= SECOND UNION'
+                    queryStatement.Append(UNIONALL) '======================================================= SECOND UNION'
                     queryStatement.Append(String.Format("SELECT {0},", qs.Detail.Fn(View.PortalDynamicChargeDetail.Fields.Item_Number_or_Name, True)))
                     ' Repeated so a NULL call type also reads 'Unknown' on this side. Aliases here
                     ' do not rename the result, but each expression must stay in the same position

@@ -12,7 +12,7 @@ Namespace Schema
             Dim props As New DBSchema.MetaSchemaProperties
 
             ' This registers the table under the EquipmentServiceMain module class.
-            props.ActionClass.Add(SchemaRelationship.ModuleClass.EquipmentServiceMain.ToString)
+            props.ActionClass.Add(Actions.EquipmentServiceMain.ClassName)
 
             Return props
         End Function

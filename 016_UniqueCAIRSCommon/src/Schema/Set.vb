@@ -171,6 +171,13 @@ Namespace Schema
 
     Partial Public Class SetButtonProposed
         Inherits SetButtonBase
+        Private m_schClassCode As SetClassCodeBase
+        Private m_schDevice As SetDeviceBase
+        Private m_schFeatureGroup As SetFeatureGroupBase
+        Private m_schInstall As SetInstallationBase
+        Private m_schLine As SetDirectoryLineBase
+        Private m_schMain As SetMainBase
+        Private m_schOwner As SetOwnershipBase
 
         Public Sub New()
             InitializeRelatedSchema()

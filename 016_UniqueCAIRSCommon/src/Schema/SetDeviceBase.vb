@@ -27,6 +27,9 @@ Namespace Schema
         Public MustOverride ReadOnly Property Description As String
         Protected MustOverride Function CreateVersionStampField() As DBField
 
+        ''' <summary>Table the set device family is named after (SetDevice; SetDeviceProposed derives from it), as the other set tables' Category.</summary>
+        Protected Const BaseTableName As String = "SetDevice"
+
         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim Props As New Unique.Meta.DBSchema.MetaSchemaProperties
             Props.ActionClass.Add("Switch")

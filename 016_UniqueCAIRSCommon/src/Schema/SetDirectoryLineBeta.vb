@@ -171,6 +171,7 @@ Namespace Schema
 
     Partial Public Class SetDirectoryLineProposed
         Inherits SetDirectoryLineBase
+        Private m_schExtraFieldGroup As SetManagementCustomFieldGroupProposed
 
         Public Sub New()
             'Setup lookup instantiations here because this table references other classes, and the other classes may not be initialized yet.
@@ -349,6 +350,7 @@ Namespace Schema
 
     Partial Public Class SetDirectoryLineAlternateNameProposed
         Inherits SetDirectoryLineAlternateNameBase
+        Private m_schLine As SetDirectoryLineBase
 
         Public Sub New()
             'Setup lookup instantiations here because this table references other classes, and the other classes may not be initialized yet.

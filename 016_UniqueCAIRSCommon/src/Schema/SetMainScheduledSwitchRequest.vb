@@ -22,7 +22,7 @@ Namespace Schema
         Dim rp As New MetaSchemaProperties
 
         ' Classifies this view under the Switch action class.
-        rp.ActionClass.Add(NameOf(Action.DataRow.EnumActionClass.Switch))
+        rp.ActionClass.Add(Actions.Switch.ClassName)
 
         Return rp
       End Function

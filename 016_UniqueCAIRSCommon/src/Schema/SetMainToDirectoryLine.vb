@@ -1,5 +1,6 @@
 Imports Unique.Utilities
 Imports Unique.Meta
+Imports SQLSchema = Unique.CAIRS.Common.Schema
 
 Namespace Schema
 Partial Public Class View

@@ -58,7 +58,7 @@ Namespace Schema
 
             ' Stored as a Byte and edited through a dropdown over FieldLocation, so every value of
             ' that enum must fit in 0 to 255.
-            m_DbFields.Add(New Unique.Utilities.DBField(TableName, SetManagementCustomFieldDefinition.Fields.Field_Location.ToString, True, GetType(Byte), , , , , , "Where the field record will be attached to on a set.", , New DBField.DropdownManagerClass(GetType(Unique.CAIRS.Common.Schema.SetManagementCustomFieldDefinition.FieldLocation))))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableName, SetManagementCustomFieldDefinition.Fields.Field_Location.ToString, True, GetType(Byte), , , , , , "Where the field record will be attached to on a set.", , New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.SetManagementCustomFieldDefinition.FieldLocation))))
 
             ' Byte column offered through the SwitchType enum dropdown. The same 0 to 255 limit
             ' applies to that enum.

@@ -18,6 +18,7 @@ Partial Public Class View
 			Set_Type_Name
 			SwitchType
 			SetType
+			SetBySwitchGUID
 		End Enum
 #End Region
 

@@ -229,6 +229,7 @@ Partial Public Class SetType
         ISDNMultiLine = 4
         AnalogEquipmentLine = 5
         AnalogSIP = 6
+        SIP = 7
     End Enum
 
     ''' <summary>

@@ -55,16 +55,16 @@ Public Class StandardFeature
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         With m_DbFields
-            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
-            .Add(New DBField(TableName, Fields.StandardSetDeviceGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "The set device that this button is related to."))
+            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.System))
+            .Add(New DBField(TableName, Fields.StandardSetDeviceGUID.ToString, True, GetType(Guid), , DbFieldDefault.Default, , , , "The set device that this button is related to."))
             ' This field is optional. A null button GUID marks a feature of the whole device
             ' rather than of one button.
-            .Add(New DBField(TableName, Fields.StandardButtonGUID.ToString, False, GetType(Guid), , Utility.DbFieldDefault.Default, StandardButton.GUIDRelationship, , , "The standard button that this feature relates to.  If this is a device feature, the button guid will be null."))
-            .Add(New DBField(TableName, Fields.SwitchFeatureCodeGUID.ToString, False, GetType(Guid), , Utility.DbFieldDefault.Default, SwitchFeatureCode.GUIDRelationship(Nothing), , , "Feature Reference - Relates to the specific implementation of a feature for the switch type that relates to the currently selected switch."))
-            .Add(New DBField(TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), , Utility.DbFieldDefault.Default, , , , "The exact text from the switch, which describes this feature, if any."))
+            .Add(New DBField(TableName, Fields.StandardButtonGUID.ToString, False, GetType(Guid), , DbFieldDefault.Default, StandardButton.GUIDRelationship, , , "The standard button that this feature relates to.  If this is a device feature, the button guid will be null."))
+            .Add(New DBField(TableName, Fields.SwitchFeatureCodeGUID.ToString, False, GetType(Guid), , DbFieldDefault.Default, SwitchFeatureCode.GUIDRelationship(Nothing), , , "Feature Reference - Relates to the specific implementation of a feature for the switch type that relates to the currently selected switch."))
+            .Add(New DBField(TableName, Fields.Switch_Feature_Text.ToString, False, GetType(String), , DbFieldDefault.Default, , , , "The exact text from the switch, which describes this feature, if any."))
             ' Position is optional. The field description says features without a position display
             ' ahead of positioned ones.
-            .Add(New DBField(TableName, Fields.Feature_Position.ToString, False, GetType(Integer), , Utility.DbFieldDefault.Default, , , , "The position of the feature if in a list of multiple features.  Features with no position will be displayed first."))
+            .Add(New DBField(TableName, Fields.Feature_Position.ToString, False, GetType(Integer), , DbFieldDefault.Default, , , , "The position of the feature if in a list of multiple features.  Features with no position will be displayed first."))
         End With
         Return m_DbFields
     End Function

@@ -78,13 +78,13 @@ Public Class StandardFeatureParameter
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         With m_DbFields
-            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
+            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.System))
 
-            .Add(New DBField(TableName, Fields.StandardFeatureGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, StandardFeature.GUIDRelationship, , , "Relates to the standard button feature."))
-            .Add(New DBField(TableName, Fields.SwitchFeatureCodeCustomFieldGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, SwitchFeatureCodeCustomField.GUIDRelationship, , , "Relates to the custom field for the related feature."))
+            .Add(New DBField(TableName, Fields.StandardFeatureGUID.ToString, True, GetType(Guid), , DbFieldDefault.Default, StandardFeature.GUIDRelationship, , , "Relates to the standard button feature."))
+            .Add(New DBField(TableName, Fields.SwitchFeatureCodeCustomFieldGUID.ToString, True, GetType(Guid), , DbFieldDefault.Default, SwitchFeatureCodeCustomField.GUIDRelationship, , , "Relates to the custom field for the related feature."))
             ' The setting value is optional. When present, the custom relationship ties it to the
             ' custom field's value list.
-            .Add(New DBField(TableName, Fields.Feature_Setting_Value.ToString, False, GetType(String), , Utility.DbFieldDefault.Default, , , , "The setting value for the feature custom field."))
+            .Add(New DBField(TableName, Fields.Feature_Setting_Value.ToString, False, GetType(String), , DbFieldDefault.Default, , , , "The setting value for the feature custom field."))
         End With
         Return m_DbFields
     End Function

@@ -163,7 +163,7 @@ Namespace Schema
                 ' The table is built from the schema before any query, so every early return still
                 ' hands back a table with the dropdown's columns and no rows.
                 Dim filterTableName = Display.Properties.DropDownTableName(dropArgs.DataColumnForDropdown.ColumnName)
-                Dim util As New Helpers.Utility.DropdownTableStandard(filterTableName, GetType(String))
+                Dim util As New Utility.DropdownTableStandard(filterTableName, GetType(String))
                 Dim dt = Helpers.Utility.GetDataTableFromSchema(util, False, False)
 
                 ' NewWithLists gives the order and search lists that are filled in below.

@@ -1,4 +1,4 @@
-Imports Unique.CAIRS.Common.Definition.General
+Imports Unique.CAIRS.Common.Schema.Definition.General
 Imports Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase
 Imports Unique.Utilities
 Imports System.Data

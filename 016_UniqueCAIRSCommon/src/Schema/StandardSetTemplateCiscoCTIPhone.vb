@@ -45,7 +45,7 @@ Public Class StandardSetTemplateCiscoCtiPhone
         m_DbFields.Add(New DBField(TableName, Fields.User_Hold_MOH_Audio_Source.ToString, DBField.TypeNull.AllowNull, GetType(String), 64, , , , , "Name for Standard Sets"))
         ' Stored as a Byte, with choices taken from the OnOffDefault enum rather than a plain
         ' flag.
-        m_DbFields.Add(New DBField(TableName, Fields.Use_Trusted_Relay_Point.ToString, DBField.TypeNull.AllowNull, GetType(Byte), , , , , , "Use_Trusted_Relay_Point value.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.OnOffDefault))))
+        m_DbFields.Add(New DBField(TableName, Fields.Use_Trusted_Relay_Point.ToString, DBField.TypeNull.AllowNull, GetType(Byte), , , , , , "Use_Trusted_Relay_Point value.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.OnOffDefault))))
         m_DbFields.Add(New DBField(TableName, Fields.Calling_Party_Transformation_Calling_Search_Space.ToString, DBField.TypeNull.AllowNull, GetType(String), 64, , , , , "Name for Standard Sets"))
         m_DbFields.Add(New DBField(TableName, Fields.GeoLocation.ToString, DBField.TypeNull.AllowNull, GetType(String), 64, , , , , "Name for Standard Sets"))
         m_DbFields.Add(New DBField(TableName, Fields.Use_Device_Pool_Calling_Party_Transformation_CSS.ToString, DBField.TypeNull.AllowNull, GetType(Boolean), , , , , , "Use_Device_Pool_Calling_Party_Transformation_CSS in switch."))

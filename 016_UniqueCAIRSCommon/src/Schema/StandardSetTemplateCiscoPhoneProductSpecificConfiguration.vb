@@ -55,17 +55,17 @@ Partial Public Class StandardSetTemplateCiscoPhoneProductSpecificConfiguration
 			' Columns of type Byte store the selected value of the dropdown type attached to them,
 			' so the values in that dropdown type must fit in 0 to 255.
 			.Add(New DBField(TableName, Fields.PC_Port.ToString, False, _
-			  GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "PC port.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+			  GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "PC port.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
 			.Add(New DBField(TableName, Fields.Settings_Access.ToString, False, _
-			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Settings access.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabledRestricted))))
+			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Settings access.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabledRestricted))))
 			.Add(New DBField(TableName, Fields.Gratuitous_Arp.ToString, False, _
-			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Gratuitous ARP.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Gratuitous ARP.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
 			.Add(New DBField(TableName, Fields.PC_Voice_Vlan_Access.ToString, False, _
-			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "PC Voice VLAN Access.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "PC Voice VLAN Access.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
 			.Add(New DBField(TableName, Fields.Auto_Line_Select.ToString, False, _
-			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Auto line select.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Auto line select.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
 			.Add(New DBField(TableName, Fields.Web_Access.ToString, False, _
-			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "web access.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "web access.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
 			' The number after the type is the column size, so a value longer than 70 characters
 			' will not fit here.
 			.Add(New DBField(TableName, Fields.Days_Display_Not_Active.ToString, False, _
@@ -79,15 +79,15 @@ Partial Public Class StandardSetTemplateCiscoPhoneProductSpecificConfiguration
 			.Add(New DBField(TableName, Fields.Display_Idle_Timeout.ToString, False, _
 			 GetType(String), 16, DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Display Idle Timeout."))
 			.Add(New DBField(TableName, Fields.Span_To_Pc_Port.ToString, False, _
-			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Span to PC Port.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+			 GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Span to PC Port.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
 			.Add(New DBField(TableName, Fields.Logging_Display.ToString, False, _
-			GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Logging Display.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabledPcControlled))))
+			GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Logging Display.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabledPcControlled))))
             ' Server names and addresses get up to 128 characters, as do the IPv6 servers, the
             ' LLDP asset ID and the customer support field.
             .Add(New DBField(TableName, Fields.Load_Server.ToString, False, _
              GetType(String), 128, DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Load Server."))
             .Add(New DBField(TableName, Fields.Recording_Tone.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Recording Tone.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Recording Tone.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             ' The recording tone volumes and duration are kept as text of up to 16 characters
             ' each.
             .Add(New DBField(TableName, Fields.Recording_Tone_Local_Volume.ToString, False, _
@@ -97,68 +97,68 @@ Partial Public Class StandardSetTemplateCiscoPhoneProductSpecificConfiguration
             .Add(New DBField(TableName, Fields.Recording_Tone_Duration.ToString, False, _
              GetType(String), 16, DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Recording Tone Duration."))
             .Add(New DBField(TableName, Fields.Display_On_When_Incoming_Call.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Display on when incoming call.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Display on when incoming call.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.RTCP.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , , "RTCP.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , , "RTCP.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             ' The softkey timer is kept as text of up to 64 characters.
             .Add(New DBField(TableName, Fields.More_Softkey_Timer.ToString, False, _
              GetType(String), 64, DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "More Softkey Timer."))
             .Add(New DBField(TableName, Fields.Auto_Call_Select.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Auto Call Select.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Auto Call Select.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Log_Server.ToString, False, _
              GetType(String), 128, DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Log Server."))
             .Add(New DBField(TableName, Fields.Advertise_G722_Codec.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Advertise G.722 codec.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabledUseSystemDefault))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Advertise G.722 codec.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabledUseSystemDefault))))
             .Add(New DBField(TableName, Fields.Wideband_Headset_UI_Control.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Headset UI Control.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Headset UI Control.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Wideband_Handset_UI_Control.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Handset UI Control.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Handset UI Control.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Wideband_Headset.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Headset.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Headset.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Wideband_Handset.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Handset.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabledUsePhoneDefault))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Wideband Handset.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabledUsePhoneDefault))))
             .Add(New DBField(TableName, Fields.Peer_Firmware_Sharing.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Peer Firmware Sharing.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Peer Firmware Sharing.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Cisco_Discovery_Protocol_Switch_Port.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Cisco Discovery Protocol (CDP): Switch Port.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Cisco Discovery Protocol (CDP): Switch Port.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Cisco_Discovery_Protocol_PC_Port.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Cisco Discovery Protocol (CDP): PC Port.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Cisco Discovery Protocol (CDP): PC Port.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Link_Layer_Discovery_Protocol_Switch_Port.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Link Layer Discovery Protocol Switch Port.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Link Layer Discovery Protocol Switch Port.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Link_Layer_Discovery_Protocol_PC_Port.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Link Layer Discovery Protocol PC Port.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Link Layer Discovery Protocol PC Port.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.LLDP_Asset_ID.ToString, False, _
              GetType(String), 128, DbFieldDefault.Zero, , , 0, "LLDP Asset ID."))
             ' Unlike the on/off columns, this one uses its own set of power priority choices, so
             ' the byte holds one of those values.
             .Add(New DBField(TableName, Fields.LLDP_Power_Priority.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "LLDP Power Priority", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.UnknownLowHighCritical))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "LLDP Power Priority", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.UnknownLowHighCritical))))
             .Add(New DBField(TableName, Fields.IPv6_Load_Server.ToString, False, _
              GetType(String), 128, DbFieldDefault.Zero, , , 0, "IPv6 Load Server."))
             .Add(New DBField(TableName, Fields.IPv6_Log_Server.ToString, False, _
              GetType(String), 128, DbFieldDefault.Zero, , , 0, "IPv6 Log Server."))
             .Add(New DBField(TableName, Fields.Authentication_802dot1x.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "802.1x Authentication.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabledUserControlled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "802.1x Authentication.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabledUserControlled))))
             ' The connection-failure setting offers normal or delayed detection rather than
             ' enabled or disabled.
             .Add(New DBField(TableName, Fields.Detect_Unified_CM_Connection_Failure.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Detect Unified CM Connection Failure.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.NormalDelayed))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Detect Unified CM Connection Failure.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.NormalDelayed))))
             ' Minimum ring volume and headset sidetone level each take their choices from their
             ' own dropdown type.
             .Add(New DBField(TableName, Fields.Minimum_Ring_Volume.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Minimum Ring Volume.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.RingVolume))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Minimum Ring Volume.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.RingVolume))))
             .Add(New DBField(TableName, Fields.Headset_Sidetone_Level.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Headset sidetone level.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.SidetoneLevel))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Headset sidetone level.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.SidetoneLevel))))
             .Add(New DBField(TableName, Fields.HTTPS_Server.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "HTTPS Server.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.HTTPSServer))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "HTTPS Server.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.HTTPSServer))))
             .Add(New DBField(TableName, Fields.Switch_Port_Remote_Configuration.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Switch port remote configuration.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.PortRemoteConfiguration))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Switch port remote configuration.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.PortRemoteConfiguration))))
             .Add(New DBField(TableName, Fields.SSH_Access.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "SSH Access.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "SSH Access.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Login_Access.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Login Access.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Login Access.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.SRTCP_80bit.ToString, False, _
-             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "80-bit SRTCP.", , New DBField.DropdownManagerClass(GetType(CiscoPhone.StaticDropdowns.EnabledDisabled))))
+             GetType(Byte), , DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "80-bit SRTCP.", , New DBField.DropdownManagerClass(GetType(DTO.Table.CiscoPhone.StaticDropdowns.EnabledDisabled))))
             .Add(New DBField(TableName, Fields.Customer_Support_Use.ToString, False, _
              GetType(String), 128, DbFieldDefault.Zero, , , DBField.SqlAggregateType.None, "Customer Support Use."))
         End With

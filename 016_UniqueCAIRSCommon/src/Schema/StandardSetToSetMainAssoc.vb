@@ -41,9 +41,9 @@ Public Class StandardSetToSetMainAssoc
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
         With m_DbFields
-            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.System))
-            .Add(New DBField(TableName, Fields.StandardSetGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "Foreign key referencing the standard set device record"))
-            .Add(New DBField(TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), , Utility.DbFieldDefault.Default, , , , "Foreign key referencing the set main record"))
+            .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.System))
+            .Add(New DBField(TableName, Fields.StandardSetGUID.ToString, True, GetType(Guid), , DbFieldDefault.Default, , , , "Foreign key referencing the standard set device record"))
+            .Add(New DBField(TableName, Fields.SetMainGUID.ToString, True, GetType(Guid), , DbFieldDefault.Default, , , , "Foreign key referencing the set main record"))
         End With
         Return m_DbFields
     End Function

@@ -28,14 +28,14 @@ Partial Public Class SupervisingManagerCustomerCodeAssoc
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
 
-        m_DbFields.add(TableName, Fields.GUID.ToString, , GetType(Guid))
+        m_DbFields.AddItem(New DBField(TableName, Fields.GUID.ToString, , GetType(Guid)))
 
-        m_DbFields.add(TableName, Fields.SupervisingManagerGUID.ToString, , GetType(Guid),,,,,,, "Relates to the TCO.")
-        m_DbFields.add(TableName, Fields.CustomerCodeGUID.ToString, 
+        m_DbFields.AddItem(New DBField(TableName, Fields.SupervisingManagerGUID.ToString, , GetType(Guid), p_fieldDescription:="Relates to the TCO."))
+        m_DbFields.AddItem(New DBField(TableName, Fields.CustomerCodeGUID.ToString, 
                        , 
                        GetType(Guid), 
                        ,,BillingCustomerCode.GUIDRelationship(), 
-                       ,,, , "Relates to the customer code.")
+                       p_fieldDescription:="Relates to the customer code."))
 
         Return m_DbFields
     End Function

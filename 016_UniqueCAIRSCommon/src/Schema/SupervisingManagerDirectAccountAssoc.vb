@@ -44,12 +44,12 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
 
-        m_DbFields.add(TableName, Fields.GUID.ToString, , GetType(Guid))
-        m_DbFields.add(TableName, Fields.SupervisingManagerGUID.ToString, , GetType(Guid),,,,,,, "Reference to the Supervising Manager that an account is being related to.")
+        m_DbFields.AddItem(New DBField(TableName, Fields.GUID.ToString, , GetType(Guid)))
+        m_DbFields.AddItem(New DBField(TableName, Fields.SupervisingManagerGUID.ToString, , GetType(Guid), p_fieldDescription:="Reference to the Supervising Manager that an account is being related to."))
         ' AccountGUID carries a relationship to BillingAccount, so the field resolves to a billing
         ' account record.
-        m_DbFields.add(TableName, Fields.AccountGUID.ToString, , GetType(Guid),,,
-                       BillingAccount.GUIDRelationship(True, Nothing),,,,,, "Reference to the account that this supervising manager has permission to view.")
+        m_DbFields.AddItem(New DBField(TableName, Fields.AccountGUID.ToString, , GetType(Guid),,,
+                       BillingAccount.GUIDRelationship(True, Nothing), p_fieldDescription:="Reference to the account that this supervising manager has permission to view."))
 
         Return m_DbFields
     End Function

@@ -148,6 +148,7 @@ Namespace Schema
 
     Public Class SwitchAutomaticCallDistributionGroupProposed
         Inherits SwitchAutomaticCallDistributionGroupBase
+        Private m_schLine As SetDirectoryLineBase
         ''' <summary>
         ''' The directory-line schema is set in the constructor, because member tables reach it
         ''' through SchemaDirectoryLine to build their own foreign key.

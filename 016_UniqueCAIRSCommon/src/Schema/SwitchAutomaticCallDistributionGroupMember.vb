@@ -145,6 +145,7 @@ Namespace Schema
 
     Public Class SwitchAutomaticCallDistributionGroupMemberProposed
         Inherits SwitchAutomaticCallDistributionGroupMemberBase
+        Private m_schLine As SwitchAutomaticCallDistributionGroupBase
         ''' <summary>
         ''' The group schema must be set here, because SchemaHuntGroup returns m_schLine and both
         ''' foreign keys depend on it.

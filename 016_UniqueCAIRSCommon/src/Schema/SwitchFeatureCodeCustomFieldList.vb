@@ -40,9 +40,9 @@ Partial Public Class SwitchFeatureCodeCustomFieldList
         ' Value holds at most 30 characters, while Display_Value allows 255, so a longer label
         ' belongs in Display_Value.
         m_DbFields.Add(New DBField(TableName, Fields.Value.ToString, True, GetType(String), 30, DbFieldDefault.None, Nothing, Nothing, DBField.SqlAggregateType.None, "Provides the Value for the Code Field.", True))
-        m_DbFields.Add(New DBField(TableName, Fields.Display_Value.ToString, False, intLength:=255, Description:="If a value has a related Display Value, then the display value will be shown instead of the value in standard set features."))
+        m_DbFields.Add(New DBField(TableName, Fields.Display_Value.ToString, False, p_maxLength:=255, p_fieldDescription:="If a value has a related Display Value, then the display value will be shown instead of the value in standard set features."))
         m_DbFields.Add(New DBField(TableName, Fields.Preferred_Sort_Order.ToString, False, GetType(Integer), p_fieldDescription:="An optional numeric value indicating the preferred order that this value will appear relative to other values in the related dropdown list."))
-        m_DbFields.Add(New DBField(TableName, Fields.Help.ToString, False, Description:="Provides Help Information."))
+        m_DbFields.Add(New DBField(TableName, Fields.Help.ToString, False, p_fieldDescription:="Provides Help Information."))
 
         Return m_DbFields
     End Function

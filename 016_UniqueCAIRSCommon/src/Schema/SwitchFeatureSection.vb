@@ -34,8 +34,8 @@ Partial Public Class SwitchFeatureSection
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), p_fieldDefaultValue:=DbFieldDefault.AutoNumber))
         ' The name is required. Manufacturer_Section_Identifier is optional because a section need
         ' not exist in the switch.
-        m_DbFields.Add(New DBField(TableName, Fields.Switch_Feature_Section_Name.ToString, True, Description:="The name of the group, as it appears in Standard Set Features"))
-        m_DbFields.Add(New DBField(TableName, Fields.Manufacturer_Section_Identifier.ToString, False, Description:="The identifier for this group in the switch, if any."))
+        m_DbFields.Add(New DBField(TableName, Fields.Switch_Feature_Section_Name.ToString, True, p_fieldDescription:="The name of the group, as it appears in Standard Set Features"))
+        m_DbFields.Add(New DBField(TableName, Fields.Manufacturer_Section_Identifier.ToString, False, p_fieldDescription:="The identifier for this group in the switch, if any."))
 
         Return m_DbFields
     End Function

@@ -27,8 +27,8 @@ Partial Public Class SwitchHiPathCOSFeatureAssociation
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewID))
-        m_DbFields.Add(New DBField(TableName, Fields.COSGUID.ToString, True, GetType(Guid), SqlDataType:=SwitchClassOfService.GUIDRelationship(""), Description:="Relates to the switch class of service record."))
-        m_DbFields.Add(New DBField(TableName, Fields.COSFeatureGUID.ToString, True, GetType(Guid), SqlDataType:=SwitchHiPathCOSFeature.GUIDRelationship(), Description:="Relates to the COS Feature record."))
+        m_DbFields.Add(New DBField(TableName, Fields.COSGUID.ToString, True, GetType(Guid), p_schemaRelationship:=SwitchClassOfService.GUIDRelationship(""), p_fieldDescription:="Relates to the switch class of service record."))
+        m_DbFields.Add(New DBField(TableName, Fields.COSFeatureGUID.ToString, True, GetType(Guid), p_schemaRelationship:=SwitchHiPathCOSFeature.GUIDRelationship(), p_fieldDescription:="Relates to the COS Feature record."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields() As DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields

@@ -44,8 +44,8 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.SyncProjectGUID.ToString, True, GetType(Guid)))
       ' Processing_State and Record_State are stored as bytes. Their dropdowns come from the sync
       ' enums, and new rows get a default job state.
-      m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), , DbFieldDefault.NewRecordJobState, , , , , , New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SyncRecordProcessingState))))
-      m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), , , , , , , , New DBField.DropdownManagerClass(GetType(SwitchSyncProject.SwitchSyncRecordState))))
+      m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(Byte), , DbFieldDefault.NewRecordJobState, , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
+      m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(Byte), , , , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
       m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(String)))
 
       ' Each field of the member layout is copied twice, once for the switch value and once with a

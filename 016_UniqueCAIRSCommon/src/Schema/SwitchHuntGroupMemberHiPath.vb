@@ -209,7 +209,7 @@ Namespace Schema
                     End If
                 End If
                 ' The filter keeps only lines whose SwitchGUID equals the resolved switch.
-                Dim sg As New Utilities.Search.Group(Utilities.Search.SearchOperator.AndOp)
+                Dim sg As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
                 sg.AddItemToSearch(New Utilities.Search.Item("SwitchGUID", "=", theSwitchGuid, DbType.Guid))
                 strSql = String.Format("SELECT DISTINCT [{0}], [{1}] FROM {2}", theKeyColumns, theValueColumns, fkTableToUse)
                 Dim args As New DBField.DropdownManagerClass.FillTableArgs With {.SearchGroup = sg, .SelectFromClause = strSql}

@@ -4,6 +4,7 @@ Namespace Schema
 
 Partial Public Class SwitchHuntGroupMemberProposed
     Inherits SwitchHuntGroupMemberBase
+    Private m_schLine As SwitchHuntGroupBase
 
     Public Overrides ReadOnly Property TableName As String
         Get

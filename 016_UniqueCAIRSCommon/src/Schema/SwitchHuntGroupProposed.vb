@@ -3,6 +3,7 @@ Imports Unique.Utilities
 Namespace Schema
 Partial Public Class SwitchHuntGroupProposed
     Inherits SwitchHuntGroupBase
+    Private m_schLine As SetDirectoryLineBase
 
     Public Overrides ReadOnly Property TableName As String
         Get

@@ -6,6 +6,7 @@ Namespace Schema
 ''' </summary>
 Partial Public Class SwitchIntercomGroupMemberProposed
 	Inherits SwitchIntercomGroupMemberBase
+	Private m_schLine As SwitchIntercomGroupBase
 
 	''' <summary>
 	''' The related schema is set here so SchemaIntercomGroup never returns Nothing once an instance

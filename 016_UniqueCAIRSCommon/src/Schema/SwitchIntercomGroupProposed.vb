@@ -6,6 +6,7 @@ Namespace Schema
 ''' </summary>
 Partial Public Class SwitchIntercomGroupProposed
 	Inherits SwitchIntercomGroupBase
+	Private m_schLine As SetDirectoryLineBase
 
 	''' <summary>
 	''' The related schema is set here so SchemaDirectoryLine never returns Nothing once an instance

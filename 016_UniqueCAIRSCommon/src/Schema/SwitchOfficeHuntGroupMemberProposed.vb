@@ -6,6 +6,7 @@ Namespace Schema
 ''' </summary>
 Partial Public Class SwitchOfficeHuntGroupMemberProposed
 	Inherits SwitchOfficeHuntGroupMemberBase
+	Private m_schLine As SwitchOfficeHuntGroupBase
 
 	''' <summary>
 	''' The related schema is set here so SchemaHuntGroup never returns Nothing once an instance

@@ -3,6 +3,7 @@ Imports Unique.Utilities
 Namespace Schema
 Partial Public Class SwitchOfficeHuntGroupProposed
     Inherits SwitchOfficeHuntGroupBase
+    Private m_schLine As SetDirectoryLineBase
 
     Public Overrides ReadOnly Property TableName As String
         Get

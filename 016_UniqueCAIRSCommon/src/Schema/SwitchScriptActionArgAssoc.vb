@@ -24,7 +24,7 @@ Namespace Schema
         End Property
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
-            m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , False))
+            m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NEWID))
             m_DbFields.Add(New DBField(TableName, Fields.SwitchScriptActnAssocGUID.ToString, True, GetType(Guid), 0))
             m_DbFields.Add(New DBField(TableName, Fields.ScriptGUID.ToString, True, GetType(Guid), 0))
             m_DbFields.Add(New DBField(TableName, Fields.Parameter_Name.ToString, True, GetType(String), 255))

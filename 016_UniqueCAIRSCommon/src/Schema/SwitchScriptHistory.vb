@@ -21,7 +21,7 @@ Namespace Schema
       Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
         Dim rp As New MetaSchemaProperties
 
-        rp.ActionClass.Add(NameOf(Action.DataRow.EnumActionClass.Switch))
+        rp.ActionClass.Add(Actions.Switch.ClassName)
 
         Return rp
       End Function

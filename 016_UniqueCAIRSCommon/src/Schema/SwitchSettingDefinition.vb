@@ -164,6 +164,14 @@ Partial Public Class SwitchSettingDefinition
             Return dt
         End Function
     End Class
+    ''' <summary>
+    ''' The Switch_Type value a setting definition group is stored under. Global_Settings is 0
+    ''' (no particular switch type): those definitions apply to every switch.
+    ''' </summary>
+    Public Enum EnumSWITCH_SettingGroup As Byte
+        Global_Settings = 0
+    End Enum
+
     Public Enum Fields
         GUID
         Setting_Type

@@ -176,7 +176,7 @@ Public Class SwitchSpeedDialGroupProposed
     End Get
   End Property
   Protected Overrides Function CreateVersionStampField() As DBField
-    Return Unique.Cairs.Common.Definition.General.VersionStamp.CreateField(TableName)
+    Return Unique.Cairs.Common.Schema.Definition.General.VersionStamp.CreateField(TableName)
   End Function
 End Class
 

@@ -150,6 +150,7 @@ Namespace Schema
 
     Public Class SwitchSpeedDialGroupMemberProposed
         Inherits SwitchSpeedDialGroupMemberBase
+        Private m_schLine As SwitchSpeedDialGroupBase
         ''' <summary>
         ''' The related group schema is set in the constructor, because the foreign-key step reads
         ''' it through SchemaSpeedDialGroup.

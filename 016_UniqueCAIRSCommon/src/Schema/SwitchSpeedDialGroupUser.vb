@@ -147,6 +147,7 @@ Namespace Schema
 
     Public Class SwitchSpeedDialGroupUserProposed
         Inherits SwitchSpeedDialGroupUserBase
+        Private m_schLine As SwitchSpeedDialGroupBase
         ''' <summary>
         ''' The related group schema must be set here, because SchemaSpeedDialGroup returns
         ''' m_schLine and the foreign-key step dereferences it.

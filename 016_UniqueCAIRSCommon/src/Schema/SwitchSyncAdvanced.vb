@@ -204,6 +204,9 @@ Namespace Schema
         Public Class DropdownAdvancedSyncOptions
             Inherits DBField.DropdownManagerClass
 
+            ''' <summary>Name of the column CustomDropdown adds for each option's description.</summary>
+            Public Const DESCRIPTION_COLUMN As String = "Description"
+
             Public Sub New()
                 ' Marks this manager as supplying its own list through CustomDropdown.
                 m_hasCustomDropdown = True

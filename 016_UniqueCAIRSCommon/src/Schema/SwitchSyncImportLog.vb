@@ -29,19 +29,19 @@ Namespace Schema
 
             ' GUID is the row key and is made unique in CreateTableConstraints.
             m_DBFields.Add(New DBField(Me.TableName, Fields.GUID.ToString, True, p_dataType:=GetType(Guid)))
-            m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, blnRequired:=True, p_Type:=GetType(Guid), p_strAllowDBNullValueDesc:="Since this table can hold data for multiple switches, this field will be used to track specifically which switch this row of data pertains to"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.SwitchGUID.ToString, required:=True, p_dataType:=GetType(Guid), p_fieldDescription:="Since this table can hold data for multiple switches, this field will be used to track specifically which switch this row of data pertains to"))
             ' SyncType uses the same Byte storage and EWSDSyncType dropdown as SwitchSyncLog_EWSD,
             ' so the two tables hold comparable values.
-            Dim fSyncType = New DBField(Me.TableName, Fields.SyncType.ToString, blnRequired:=True, p_Type:=GetType(Byte), p_strAllowDBNullValueDesc:="The Sync Type enum value based off of the Switch Type is recorded here")
+            Dim fSyncType = New DBField(Me.TableName, Fields.SyncType.ToString, required:=True, p_dataType:=GetType(Byte), p_fieldDescription:="The Sync Type enum value based off of the Switch Type is recorded here")
             fSyncType.DropdownManager = New DBField.DropdownManagerClass(GetType(DataSync.EWSDSyncType))
             m_DBFields.Add(fSyncType)
             ' Unlike the other log table, Date_Time has no default here. Every insert must supply
             ' the import time.
-            m_DBFields.Add(New DBField(Me.TableName, Fields.Date_Time.ToString, blnRequired:=True, p_Type:=GetType(Date), p_strAllowDBNullValueDesc:="Thie field hold the Date and time of import"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.Date_Time.ToString, required:=True, p_dataType:=GetType(Date), p_fieldDescription:="Thie field hold the Date and time of import"))
             ' The user name is required, so each import row must record who ran it.
-            m_DBFields.Add(New DBField(Me.TableName, Fields.User_Name.ToString, blnRequired:=True, p_Type:=GetType(String), p_strAllowDBNullValueDesc:="Provides the Name of the current user."))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.User_Name.ToString, required:=True, p_dataType:=GetType(String), p_fieldDescription:="Provides the Name of the current user."))
             ' DataImported is optional, so an import row may carry no data text.
-            m_DBFields.Add(New DBField(Me.TableName, Fields.DataImported.ToString, blnRequired:=False, p_Type:=GetType(String), p_strAllowDBNullValueDesc:="This field holds all the data that was imported in this Sync"))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.DataImported.ToString, required:=False, p_dataType:=GetType(String), p_fieldDescription:="This field holds all the data that was imported in this Sync"))
 
             Return m_DBFields
         End Function

@@ -127,7 +127,7 @@ Partial Public Class SwitchSyncScriptArgs
 
             ' All three conditions must hold; LIKE with %Report% matches the word anywhere in the
             ' category.
-            Dim searchGroup As New Search.Group(Search.SearchOperator.AND_)
+            Dim searchGroup As New Search.Group(Search.SearchOperator.AND)
             searchGroup.AddItemToSearch(New Search.Item(SwitchScriptMain.Fields.SwitchType.ToString, "=", switchType, DbType.Int32))
             searchGroup.AddItemToSearch(New Search.Item(SwitchScriptMain.Fields.Script_Category.ToString, " LIKE ", "%Report%", DbType.String))
 

@@ -17,6 +17,31 @@ Namespace Schema
         FeatureKeyBitMap
         ClassOfServiceFeature
         SwitchName
+        ' Columns of the GetFields in View.109.vb, named after the view columns it adds.
+        DirectoryLineGUID
+        NumberPlanListingGUID
+        SiteGUID
+        SwitchGUID
+        Port_Name
+        Directory_Number
+        PrimaryDirectoryLineListingGUID
+        SetGUID
+        SetTypeGUID
+        SetTemplateGUID
+        Set_Name_In_Switch
+        Card_Type
+        Button_Number
+        Feature_Name
+        Manufacturer_Feature_Name
+        Switch_Feature_Text
+        Category
+        Line_Class_Code
+        FKMName
+        CallPickUp_GroupName
+        Intercom_GroupName
+        Intercom_Address
+        CXGRP
+        RAX
       End Enum
 
       Public Sub New()

@@ -45,11 +45,11 @@ Partial Public Class SwitchHotLineIndex : Implements IClsDatabaseSchema, IClsDat
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
 
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Switch.GUIDRelationship(Nothing), Caption:="Switch GUID"))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Switch.GUIDRelationship(Nothing)) With {.CustomName = "Switch GUID"})
 
-        m_DbFields.Add(New DBField(TableName, Fields.HotLineIndex.ToString, True, GetType(Integer), , DbFieldDefault.Blank, Caption:="Hotline Index Number for Switch"))
+        m_DbFields.Add(New DBField(TableName, Fields.HotLineIndex.ToString, True, GetType(Integer), , DbFieldDefault.Blank) With {.CustomName = "Hotline Index Number for Switch"})
 
-        m_DbFields.Add(New DBField(TableName, Fields.DestinationNumber.ToString, True, GetType(Double), , DbFieldDefault.Blank, Caption:="Hotline Destination Number"))
+        m_DbFields.Add(New DBField(TableName, Fields.DestinationNumber.ToString, True, GetType(Double), , DbFieldDefault.Blank) With {.CustomName = "Hotline Destination Number"})
         Return m_DbFields
     End Function
 
@@ -144,11 +144,11 @@ Partial Public Class SwitchWarmLineIndex : Implements IClsDatabaseSchema, IClsDa
 
         m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
 
-        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Switch.GUIDRelationship(Nothing), Caption:="Switch GUID"))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , DbFieldDefault.Blank, Switch.GUIDRelationship(Nothing)) With {.CustomName = "Switch GUID"})
 
-        m_DbFields.Add(New DBField(TableName, Fields.WarmLineIndex.ToString, True, GetType(Integer), , DbFieldDefault.Blank, Caption:="SwitchWarmLine Index"))
+        m_DbFields.Add(New DBField(TableName, Fields.WarmLineIndex.ToString, True, GetType(Integer), , DbFieldDefault.Blank) With {.CustomName = "SwitchWarmLine Index"})
 
-        m_DbFields.Add(New DBField(TableName, Fields.DestinationNumber.ToString, True, GetType(Double), , DbFieldDefault.Blank, Caption:="Switch WarmLine Destination Number"))
+        m_DbFields.Add(New DBField(TableName, Fields.DestinationNumber.ToString, True, GetType(Double), , DbFieldDefault.Blank) With {.CustomName = "Switch WarmLine Destination Number"})
         Return m_DbFields
     End Function
 

@@ -98,7 +98,7 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
 
     ' Reminder_Units keeps the integer value of a DisplayIntervalUnits member, picked from a
     ' dropdown built from that enum.
-    Dim retVal As New DBField.DropdownManagerClass(GetType(DisplayIntervalUnits))
+    Dim retVal As New DBField.DropdownManagerClass(GetType(DTO.Table.SystemAppointmentScheduleOld.DisplayIntervalUnits))
     m_DbFields.Add(New DBField(TableName, Fields.Reminder_Units.ToString, False, GetType(Integer),
                                p_fieldDefaultValue:=DbFieldDefault.Numeric_zero, p_dropdownClass:=retVal, p_fieldDescription:="The time interval units related to the reminder display interval."))
 

@@ -17,7 +17,7 @@ Namespace Schema
                 .ActionClass.Add(NameOf(SystemMetadataMain))
                 ' Registered with both the metadata and the Users action classes, because each row
                 ' links a profile to a metadata entry.
-                .ActionClass.Add(NameOf(Users))
+                .ActionClass.Add(Actions.Users.ClassName)
             End With
             Return objProperties
         End Function

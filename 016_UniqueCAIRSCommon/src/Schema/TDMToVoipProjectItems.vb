@@ -127,5 +127,17 @@ Partial Public Class TDMToVoipProjectItems
         Delete_TDM_Record
         Select_Item
     End Enum
+
+    ''' <summary>
+    ''' The Conversion_Status codes: 0 (the column default) for an item not converted yet, then the
+    ''' codes the TDM to VoIP loader stores: 1 converted, 2 error preventing conversion, 3 converted
+    ''' with warnings.
+    ''' </summary>
+    Public Enum ConversionProcessingState As Byte
+        Not_Converted = 0
+        Converted = 1
+        Error_Preventing_Conversion = 2
+        Converted_with_Warnings = 3
+    End Enum
 End Class
 End Namespace

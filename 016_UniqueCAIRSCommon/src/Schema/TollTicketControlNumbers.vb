@@ -31,22 +31,22 @@ Partial Public Class TollTicketControlNumbers
     Private Function GetFields() As DBFieldCollection
         m_DbFields = New DBFieldCollection
 
-        m_DbFields.add(TableName, Fields.GUID.ToString, , GetType(Guid))
+        m_DbFields.AddItem(New DBField(TableName, Fields.GUID.ToString, , GetType(Guid)))
         ' Control numbers are strings of at most 50 characters.
-        m_DbFields.add(TableName, Fields.Control_Number.ToString, , GetType(String), 50)
+        m_DbFields.AddItem(New DBField(TableName, Fields.Control_Number.ToString, , GetType(String), 50))
         Dim dbf as DBField
         ' Status is stored as a Byte, so its values must stay within 0–255. The field aggregates
         ' with Min.
-        dbf = m_DbFields.add(TableName, Fields.Status.ToString, , GetType(Byte),,,, DBField.SqlAggregateType.Min)
+        dbf = m_DbFields.AddItem(New DBField(TableName, Fields.Status.ToString, , GetType(Byte), p_sqlAggregateTypeInView:=DBField.SqlAggregateType.Min))
         ' The dropdown choices are built from the Status enum, so adding a member changes what
         ' users can pick.
         dbf.DropdownManager = New DBField.DropdownManagerClass(GetType(DTO.Table.TollTicketControlNumbers.Status))
         ' The TCO relationship is field metadata only; CreateForeignKeyConstraints adds no key for
         ' it.
-        m_DbFields.add(TableName, Fields.TCOGuid.ToString, False, GetType(Guid), , , TCOMain.GUIDRelationship("TCO"))
+        m_DbFields.AddItem(New DBField(TableName, Fields.TCOGuid.ToString, False, GetType(Guid), , , TCOMain.GUIDRelationship("TCO")))
         
 
-        m_DbFields.add(TableName, Fields.Date_Stamp_For_Delete_In_13_Months.ToString, , GetType(DateTime))
+        m_DbFields.AddItem(New DBField(TableName, Fields.Date_Stamp_For_Delete_In_13_Months.ToString, , GetType(DateTime)))
 
 
         Return m_DbFields

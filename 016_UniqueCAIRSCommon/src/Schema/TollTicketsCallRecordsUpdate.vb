@@ -32,12 +32,12 @@ Namespace Schema
                 ' The dropdown lists CallRecordUpdatedStatus. Stored values must fit a Byte
                 ' (0–255) and match one of that enum's values.
                 Dim df As New Unique.Utilities.DBField(TableName, Fields.Call_Record_Update_Status.ToString, True, GetType(Byte), , Unique.Utilities.DbFieldDefault.Zero)
-                df.DropdownManager = New Unique.Utilities.DBField.DropdownManagerClass(GetType(CallRecordUpdatedStatus))
+                df.DropdownManager = New Unique.Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus))
                 .Add(df)
                 ' The ticket type dropdown here is built from TollTicketType, not from the shared
                 ' TollTicketMain.DropdownManagerForTicketType factory.
                 Dim tickettype As New Unique.Utilities.DBField(TableName, Fields.Toll_Ticket_Type.ToString, True, GetType(Byte), , Unique.Utilities.DbFieldDefault.Zero)
-                tickettype.DropdownManager = New Unique.Utilities.DBField.DropdownManagerClass(GetType(TollTicketType))
+                tickettype.DropdownManager = New Unique.Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.TollTicketsCallRecordsUpdate.TollTicketType))
                 .Add(tickettype)
             End With
             Return m_DbFields

@@ -108,8 +108,8 @@ Partial Public Class View
                 sb2.Append(") IS NULL THEN 'false' ELSE 'true' END AS " & View.DirectoryOfficial.Fields.IsSpeedDialGroup.ToString)
 
                 ' Any account type other than the two listed gives NULL.
-                sb2.Append(", CASE WHEN " & ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & View.Utilities.OfficialStatus.Unofficial & " THEN 'Unofficial' ")
-                sb2.Append(" WHEN " & ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & View.Utilities.OfficialStatus.Official & " THEN 'Official' ")
+                sb2.Append(", CASE WHEN " & ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & DTO.Table.BillingAccount.AccountType.Unofficial & " THEN 'Unofficial' ")
+                sb2.Append(" WHEN " & ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & DTO.Table.BillingAccount.AccountType.Official & " THEN 'Official' ")
                 sb2.Append("ELSE NULL END AS " & View.DirectoryOfficial.Fields.Official.ToString)
 
                 '***********Table JOINs
@@ -155,7 +155,7 @@ Partial Public Class View
                 sb2.Append(ADOMod.SQLLeftOuterJoin(blAccounts.TableName, blAccounts.Fn(BilledAssignmentAccounts.Fields.BillingAccountGUID, False), ba.TableName, ba.Fn(BillingAccount.Fields.GUID, False), False, Nothing))
                 sb2.Append(ADOMod.SQLLeftOuterJoin(ba.TableName, ba.Fn(BillingAccount.Fields.GUID, False), als.ViewName, als.Fn(View.AccountLastStatus.Fields.GUID, False), False, Nothing))
                 'lastly, we only want lines with official billing accounts.
-                sb2.Append(WHERE & ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & View.Utilities.OfficialStatus.Official.ToString)
+                sb2.Append(WHERE & ba.Fn(BillingAccount.Fields.Account_Type, True) & EQUAL & CByte(DTO.Table.BillingAccount.AccountType.Official).ToString)
 
                 'restrict to only lines listed in the main directory, thereby excluding all secondary listings 
                 sb2.Append([AND] & dln.Fn(DirectoryLine.Fields.PrimaryDirectoryLineListingGUID, True) & " IS NULL")

@@ -73,7 +73,7 @@ Partial Public Class View
             Dim fieldCollection As New DBFieldCollection
             'This is a hack because the staus is currently stored as a byte in the database but should be stored as long and referenced back to account status managemnt 12/15/2008.
 
-            Dim dropDownStatus As New DBField.DropdownManagerClass(GetType(BillingAccount.Status))
+            Dim dropDownStatus As New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status))
             ' Each source schema is passed through this before any of its fields are added below.
             Utility.UpdateDbFieldsToReferenceCurrentTable(New IClsDataDefinition() {billingHistorySchm})
 
@@ -100,7 +100,7 @@ Partial Public Class View
 
             ' Built as a Byte field with a dropdown over BillingAccount.Status, so the stored
             ' number is shown as the enum member name.
-            fieldCollection.Add(New DBField(acctBalAndPendingPayments.ViewName, acctBalAndPendingPayments.Fn(AccountDaysPastDue.Fields.Status), Fields.Current_Status.ToString, GetType(Byte), , , dropdownSetting:=dropDownStatus))
+            fieldCollection.Add(New DBField(acctBalAndPendingPayments.ViewName, acctBalAndPendingPayments.Fn(AccountDaysPastDue.Fields.Status), Fields.Current_Status.ToString, GetType(Byte), , , p_dropdownClass:=dropDownStatus))
 
             ' Taken from BillingAccountFutureStatus through a left join, so both future columns
             ' are NULL when the account has no pending request.

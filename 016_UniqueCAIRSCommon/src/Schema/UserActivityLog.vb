@@ -150,7 +150,7 @@ Namespace Schema
 			' Deleting a log row, or changing its GUID, cascades to every table related through
 			' this call, such as the related-GUID and model-state tables.
 			Dim t_Schema As New UserActivityLog
-			CreateForeignKey(p_dsNew, p_TableToRelate, t_Schema.TableName, p_FieldToRelate, t_Schema.Fn(UserActivityLog.Fields.GUID), [Delete]:=Rule.Cascade, Update:=Rule.Cascade)
+			CreateForeignKey(p_dsNew, p_TableToRelate, t_Schema.TableName, p_FieldToRelate, t_Schema.Fn(UserActivityLog.Fields.GUID), DeleteRule:=Rule.Cascade, UpdateRule:=Rule.Cascade)
 		End Sub
 
 		''' <summary>

@@ -49,7 +49,7 @@ Namespace Schema
 
 			' Status is stored as a Byte and its dropdown comes from the Status enum, so every
 			' enum value must fit in 0 to 255.
-			m_DbFields.Add(New DBField(TableName, Fields.Status.ToString, True, GetType(Byte), , DbFieldDefault.Blank, , , , "The status of this user.  Based on an enum.", , New DBField.EnumDropdownManagerClass(Of Status)))
+			m_DbFields.Add(New DBField(TableName, Fields.Status.ToString, True, GetType(Byte), , DbFieldDefault.Blank, , , , "The status of this user.  Based on an enum.", , New DBField.EnumDropdownManagerClass(Of DTO.Table.UserCertificate.UserStatus)))
 
 			m_DbFields.Add(New DBField(TableName, Fields.CertificateBytes.ToString, True, GetType(SqlTypes.SqlBinary), , DbFieldDefault.Blank,,,, "The actual certificate.  This information can be compared to an incoming certificate to verify a match."))
 

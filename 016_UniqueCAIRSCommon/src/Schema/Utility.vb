@@ -56,6 +56,14 @@ Namespace Schema
 
 
     ''' <summary>
+    ''' An empty DataTable with a column for each field of the schema; the same table as
+    ''' Helpers.Utility.GetDataTableFromSchema, which builds it.
+    ''' </summary>
+    Public Shared Function GetDataTableFromSchema(ByVal schema As IClsDataDefinition, Optional ByVal ignoreFieldLengths As Boolean = False, Optional ByVal skipCalculatedFields As Boolean = False) As DataTable
+      Return Helpers.Utility.GetDataTableFromSchema(schema, ignoreFieldLengths, skipCalculatedFields)
+    End Function
+
+    ''' <summary>
     ''' Adds each Source field whose NameInView is not already in Destination. Fields already
     ''' present are kept as they are and never overwritten.
     ''' </summary>

@@ -50,7 +50,7 @@ Namespace Schema
             m_DbFields.Add(New Unique.Utilities.DBField(TableName, Fields.Import_Date.ToString, False, GetType(DateTime), , Utilities.DbFieldDefault.DefaultEmptyString, , , , "The date when the file got imported.", ))
             ' Dropdown entries come from the Status enum. The column is a Byte, so only Status
             ' values from 0 to 255 can be stored.
-            Dim drpdwnStatus As New Utilities.DBField.DropdownManagerClass(GetType(Status))
+            Dim drpdwnStatus As New Utilities.DBField.DropdownManagerClass(GetType(DTO.Table.VendorMediaImportProjectFile.Status))
             m_DbFields.Add(New Unique.Utilities.DBField(TableName, Fields.Status.ToString, False, GetType(Byte), , Utilities.DbFieldDefault.DefaultEmptyKey, , , , "The current import status for this file.", , drpdwnStatus))
             ' The three counts and Total_Cost default to zero rather than empty, so an unprocessed
             ' file reads as zero. Nothing in this schema ties the imported and failed counts to

@@ -17,9 +17,9 @@ Partial Public Class View
     Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim returnValue = New DBSchema.MetaSchemaProperties
 
-      returnValue.ActionClass.Add(Vendor.ClassName)
-      returnValue.ActionClass.Add(VendorInvoice.ClassName)
-      returnValue.ActionClass.Add(BillingAccount.ClassName)
+      returnValue.ActionClass.Add(Actions.Vendor.ClassName)
+      returnValue.ActionClass.Add(Actions.VendorInvoice.ClassName)
+      returnValue.ActionClass.Add(Actions.BillingAccount.ClassName)
 
       Return returnValue
     End Function

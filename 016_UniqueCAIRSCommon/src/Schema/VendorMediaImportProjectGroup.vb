@@ -227,7 +227,7 @@ Namespace Schema
 
                 ' read current status from db
                 Dim schBillingAccountCurrentStatus As New Schema.View.BillingAccountCurrentStatus
-                Dim srcGroupOrg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And_Search)
+                Dim srcGroupOrg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND)
                 ' The account GUID is supplied through the search group, not written into the
                 ' SELECT text.
                 srcGroupOrg.AddItemToSearch(New Unique.Utilities.Search.Item(schBillingAccountCurrentStatus.Fn(View.BillingAccountCurrentStatus.Fields.GUID), "=", p_acctGUID, DbType.Guid))

@@ -11,15 +11,18 @@ Partial Public Class View
   Partial Public Class VendorMediaImportTemplateList
     Implements IClsDatabaseView, Unique.Utilities.IClsDataDefinition
 
+    ''' <summary>Alias of the second copy of the template column table (the alternate mapping's target column).</summary>
+    Private Const TempColName As String = "TempCol"
+
     ''' <summary>
     ''' The same three action classes are used as in the other vendor media import views.
     ''' </summary>
     Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
       Dim returnValue = New DBSchema.MetaSchemaProperties
 
-      returnValue.ActionClass.Add(Vendor.ClassName)
-      returnValue.ActionClass.Add(VendorInvoice.ClassName)
-      returnValue.ActionClass.Add(BillingAccount.ClassName)
+      returnValue.ActionClass.Add(Actions.Vendor.ClassName)
+      returnValue.ActionClass.Add(Actions.VendorInvoice.ClassName)
+      returnValue.ActionClass.Add(Actions.BillingAccount.ClassName)
 
       Return returnValue
     End Function

@@ -512,7 +512,7 @@ Namespace Schema
                     Dim oItem As New TollTicketControlNumbers
                     Dim bHasCommas As Boolean
                     Dim oField As DBField
-                    Dim eVal As TollTicketControlNumbers.Status
+                    Dim eVal As DTO.Table.TollTicketControlNumbers.Status
                     ' The counter starts at 0 on every call and is only advanced inside the Status
                     ' branch.
                     Dim iCount As Integer
@@ -530,7 +530,7 @@ Namespace Schema
                             ' the Status members being numbered 0, 1, 2 and so on. For example,
                             ' three members A, B and C give "when 0 then 'A' when 1 then 'B' when
                             ' 2 then 'C'".
-                            For Each eVal In [Enum].GetValues(GetType(TollTicketControlNumbers.Status))
+                            For Each eVal In [Enum].GetValues(GetType(DTO.Table.TollTicketControlNumbers.Status))
                                 ret.Append(" when ")
                                 ret.Append(iCount.ToString)
                                 ret.Append(" then '")

@@ -61,7 +61,7 @@ Namespace Schema
                     Dim _SwitchFeatureCode As New SwitchFeatureCode
                     Dim _Unique_CAIRS_Common_Schema_View_SwitchSyncNSetMain As New View.SwitchSyncNSetMain
                     Dim _IntercomGroup As New IntercomGroup, _IntercomGroupMember As New IntercomGroupMember
-                    Dim _Switch As New Unique.CAIRS.Common.Switch
+                    Dim _Switch As New Unique.CAIRS.Common.Schema.Switch
                     Dim _field As DBField
                     Dim _start As Boolean
                     ' 1500 is only the starting capacity; the builder grows if the query runs

@@ -209,7 +209,7 @@ Partial Public Class View
                 q.Append(WHERE)
                 q.Append(oFeatureCode.Fn(SwitchFeatureCode.Fields.Feature_Category, True))
                 q.Append(EQUAL)
-                q.Append(SwitchFeatureCode.EnumFeatureCategory.KeyFeature)
+                q.Append(DTO.Table.SwitchFeatureCode.FeatureCategory.Key)
                 Return q.ToString
             End Get
         End Property

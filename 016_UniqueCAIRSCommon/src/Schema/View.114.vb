@@ -321,7 +321,7 @@ Partial Public Class View
                     & osch.Fn(ConnectionGroupSiteView.Fields.Site) _
                     & View.FROM & osch.ViewName
 
-                Dim Search2 As New Search.Group(Search.SearchOperator.IsAnd)
+                Dim Search2 As New Search.Group(Search.SearchOperator.[AND])
                 Search2.AddItemToSearch(New Search.Item(osch.Fn(ConnectionGroupSiteView.Fields.SiteGUID), "=", siteguid, DbType.Guid))
                 argsa.SearchGroup = Search2
 
@@ -368,7 +368,7 @@ Partial Public Class View
                             If templist.Count > 0 Then
 
                                 Dim tempCG As New ConnectionGroup
-                                Dim sortedCG As New Search.Group(Search.SearchOperator.IsAnd)
+                                Dim sortedCG As New Search.Group(Search.SearchOperator.[AND])
                                 Dim cgSearchParam2 = New Search.Item(tempCG.Fn(ConnectionGroup.Fields.GUID), "=", Guid.Empty, DbType.Guid)
                                 sortedCG.AddItemToSearch(cgSearchParam2)
 

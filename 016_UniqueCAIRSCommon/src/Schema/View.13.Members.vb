@@ -8,6 +8,11 @@ Namespace Schema
         Partial Class StandardSetPrimaryNumber
             Public Const ViewNameShared As String = "StandardSetPrimaryNumber"
             Private m_DbFields As DBFieldCollection
+            ' Aliases of the two OUTER APPLY tables of the query text: the primary button with its
+            ' directory and listing, and the first assignment's location. GetFields points those
+            ' tables' fields at the same names.
+            Private Const mc_OuterQueryButton As String = "OuterQueryButton"
+            Private Const mc_OuterQueryCross As String = "OuterQueryCross"
         End Class
     End Class
 End Namespace

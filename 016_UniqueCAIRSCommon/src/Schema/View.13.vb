@@ -352,7 +352,7 @@ Partial Public Class View
                 oJoins.AddLeftOuterJoin(pm.CiscoPhone.TableName, pm.CiscoPhone.Fn(CiscoPhone.Fields.PhoneModelGUID), pm.CiscoPhoneModel.TableName, pm.CiscoPhoneModel.Fn(CiscoPhoneModel.Fields.GUID))
                 strSQL.Append([WHERE])
                 ' Only switches of the Cisco type pass; the enum value is compared as a Byte.
-                strSQL.Append(ADOMod.SQLExpr(pm.Switch.Fn(Switch.Fields.Switch_Type, True), "=", CByte(Switch.EnumSwitchType.Cisco), GetType(Byte)))
+                strSQL.Append(ADOMod.SQLExpr(pm.Switch.Fn(Switch.Fields.Switch_Type, True), "=", CByte(DTO.Table.Switch.SwitchType.Unified_Communications_Manager), GetType(Byte)))
                 Return strSQL.ToString
             End Get
         End Property
@@ -656,7 +656,7 @@ Partial Public Class View
 
                 strSQL.Append([WHERE])
                 ' Only switches of the CALTETIX type pass; the enum value is compared as a Byte.
-                strSQL.Append(ADOMod.SQLExpr(sch.Switch.Fn(Switch.Fields.Switch_Type, True), "=", CByte(Switch.EnumSwitchType.CALTETIX), GetType(Byte)))
+                strSQL.Append(ADOMod.SQLExpr(sch.Switch.Fn(Switch.Fields.Switch_Type, True), "=", CByte(DTO.Table.Switch.SwitchType.CALTETIX_3C), GetType(Byte)))
                 Return strSQL.ToString
             End Get
         End Property

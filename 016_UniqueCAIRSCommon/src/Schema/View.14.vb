@@ -52,7 +52,7 @@ Namespace Schema
 
 					' Joins are appended right after FROM, so they must follow the select clause
 					' in the builder.
-					sb.Append(Me.FROM)
+					sb.Append([FROM])
 					Dim schema As New ViewSchema
 
 					Dim dao As New Unique.CoreBase.Root.DAOCore.DAOSqlJoin(sb)
@@ -257,9 +257,9 @@ WHERE {15} = {16}
 												  schema.MainChild,
 												  schema.SystemMetadataMain.Fn(SystemMetadataMain.Fields.MetadataKey),
 												  schema.SystemMetadataAssociation.Fn(SystemMetadataAssociation.Fields.ParentCategory),
-												  CByte(CategoryRelationship.Relationship.Menu_Report).ToString(),
+												  CByte(Unique.Meta.Def.SystemMetadataCategory.Menu).ToString(),
 												  schema.SystemMetadataAssociation.Fn(SystemMetadataAssociation.Fields.ChildCategory),
-												  CByte(AssociationGroup.Document).ToString())
+												  CByte(Unique.Meta.Def.SystemMetadataCategory.Report).ToString())
 
 				End Get
 
@@ -364,7 +364,7 @@ WHERE {15} = {16}
 
 					sb.Append(View.CreateSelectClause(Me.ViewFields, databaseType))
 
-					sb.Append(Me.FROM)
+					sb.Append([FROM])
 
 					Dim dao As New Unique.CoreBase.Root.DAOCore.DAOSqlJoin(sb)
 
@@ -534,7 +534,7 @@ WHERE {15} = {16}
 
 					sb.Append(View.CreateSelectClause(Me.ViewFields, databaseType))
 
-					sb.Append(Me.FROM)
+					sb.Append([FROM])
 					Dim schema As New ViewSchema
 					Dim dao As New Unique.CoreBase.Root.DAOCore.DAOSqlJoin(sb)
 

@@ -68,7 +68,7 @@ Namespace Schema
                     ' CHARGES perspective
                     queryStatement.Append(WHERE & qs.Transfer.Fn(BillingPeriodImportedTransfer.Fields.OriginalChargeGUID) & " IS NULL ")
                     ' invoice run has been released
-                    queryStatement.Append(Root.BASE.DataAccessLayerDAO.AND & qs.Run.Fn(BillingPeriodRun.Fields.Release_Date) & " IS NOT NULL ")
+                    queryStatement.Append([AND] & qs.Run.Fn(BillingPeriodRun.Fields.Release_Date) & " IS NOT NULL ")
 
 
                     Return queryStatement.ToString

@@ -83,25 +83,25 @@ Partial Public Class View
         CreateViewQuery.Append(INNERJOIN)
         CreateViewQuery.Append(site.TableName)
         CreateViewQuery.Append([ON])
-        CreateViewQuery.Append(switchSiteAssoc.CreateFullFieldName(SwitchSiteAssociation.Fields.SiteGUID))
+        CreateViewQuery.Append(switchSiteAssoc.Fn(SwitchSiteAssociation.Fields.SiteGUID, True))
         CreateViewQuery.Append("=")
-        CreateViewQuery.Append(site.CreateFullFieldName(Site.Fields.GUID))
+        CreateViewQuery.Append(site.Fn(Site.Fields.GUID, True))
         CreateViewQuery.Append(INNERJOIN)
         CreateViewQuery.Append(callPickupGroup.TableName)
         CreateViewQuery.Append([ON])
         ' The group is joined by switch, not by site. Every group on the switch is therefore
         ' paired with every site of that switch.
-        CreateViewQuery.Append(switchSiteAssoc.CreateFullFieldName(SwitchSiteAssociation.Fields.SwitchGUID))
+        CreateViewQuery.Append(switchSiteAssoc.Fn(SwitchSiteAssociation.Fields.SwitchGUID, True))
         CreateViewQuery.Append("=")
-        CreateViewQuery.Append(callPickupGroup.CreateFullFieldName(CallPickUpGroup.Fields.SwitchGUID))
+        CreateViewQuery.Append(callPickupGroup.Fn(CallPickUpGroup.Fields.SwitchGUID, True))
         CreateViewQuery.Append(INNERJOIN)
         CreateViewQuery.Append(switch.TableName)
         CreateViewQuery.Append([ON])
         ' The switch is joined through the group's SwitchGUID. Because of the join above, this is
         ' the same value as the association's SwitchGUID.
-        CreateViewQuery.Append(callPickupGroup.CreateFullFieldName(CallPickUpGroup.Fields.SwitchGUID))
+        CreateViewQuery.Append(callPickupGroup.Fn(CallPickUpGroup.Fields.SwitchGUID, True))
         CreateViewQuery.Append("=")
-        CreateViewQuery.Append(switch.CreateFullFieldName(Switch.Fields.GUID))
+        CreateViewQuery.Append(switch.Fn(Switch.Fields.GUID, True))
 
         Return CreateViewQuery.ToString
       End Get

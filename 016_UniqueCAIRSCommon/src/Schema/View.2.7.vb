@@ -24,7 +24,7 @@ Namespace Schema
             Public Overrides ReadOnly Property RelatedDisplayKey() As String
                 Get
                     ' Display key for the total quantity available list.
-                    Return ResourceKeys.EquipmentAndServiceSafetyStock.List.TotalQuantityAvailable
+                    Return Display.Keys.EquipmentAndServiceSafetyStock.ListTotalQuantityAvailable
                 End Get
             End Property
         End Class

@@ -501,7 +501,7 @@ Partial Public Class View
 
             m_DbFields.Add(New DBField(schema.WorkActivity.TableName, schema.WorkActivity.Fn(WorkOrderActivity.Fields.Component_Name, False), Fields.Component_Name.ToString(), GetType(String)))
             ' The source code is translated with the WorkOrderActivity.LogSource enum.
-            m_DbFields.Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, schema.WorkActivity.Fn(WorkOrderActivity.Fields.SrcCode), GetType(WorkOrderActivity.LogSource)), Fn(View.WorkOrderActivityView.Fields.SrcCode)))
+            m_DbFields.Add(DBField.CreateStringExpressionDBField(ADOMod.CreateViewFieldFromEnum(String.Empty, schema.WorkActivity.Fn(WorkOrderActivity.Fields.SrcCode), GetType(DTO.Table.WorkOrderActivity.LogSource)), Fn(View.WorkOrderActivityView.Fields.SrcCode)))
             m_DbFields.Add(New DBField(schema.WorkActivity.TableName, schema.WorkActivity.Fn(WorkOrderActivity.Fields.UserGUID, False), Fields.UserGUID.ToString(), GetType(Guid)))
             m_DbFields.Add(New DBField(schema.WorkActivity.TableName, schema.WorkActivity.Fn(WorkOrderActivity.Fields.OrderWorkCenterGUID, False), Fields.OrderWorkCenterGUID.ToString(), GetType(Guid)))
 
@@ -566,6 +566,7 @@ Partial Public Class View
             SchHistory = New BilledHistory
         End Sub
 
+        Private m_schHistory As BilledHistory
         Public Property SchHistory As BilledHistory
             Get
                 Return m_schHistory

@@ -17,6 +17,10 @@ Namespace Schema
         Partial Class BillingRunInsufficientFundsDetails
             Public Const ViewNameShared As String = "BillingRunInsufficientFundsDetails"
             Private m_DbFields As DBFieldCollection
+            ' Aliases of the two copies of BillingPeriodRun that the query text joins: Run1 is the run
+            ' whose rows are listed, Run2 a later committed run of the same period.
+            Private Const Run1 As String = "Run1"
+            Private Const Run2 As String = "Run2"
         End Class
     End Class
 End Namespace

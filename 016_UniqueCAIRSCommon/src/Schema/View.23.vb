@@ -34,7 +34,7 @@ Namespace Schema
 			End Property
 			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
-					Return View.ViewNameShared
+					Return ViewNameShared
 				End Get
 			End Property
 			Public ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String
@@ -161,7 +161,7 @@ Namespace Schema
 			End Property
 			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
-					Return View.ViewNameShared
+					Return ViewNameShared
 				End Get
 			End Property
 			Public ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String
@@ -242,7 +242,7 @@ Namespace Schema
 			End Property
 			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
-					Return View.ViewNameShared
+					Return ViewNameShared
 				End Get
 			End Property
 			Public ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String
@@ -429,7 +429,7 @@ Namespace Schema
 			End Property
 			Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
 				Get
-					Return View.ViewNameShared
+					Return ViewNameShared
 				End Get
 			End Property
 			Public ReadOnly Property Fn(whichField As Fields, Optional includeViewName As Boolean = False) As String

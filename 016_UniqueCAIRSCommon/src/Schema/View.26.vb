@@ -9,6 +9,16 @@ Partial Public Class View
             Pending_Account_Foreign_Currency_Charges 'Vendor First Header . Sum(CallRecord.Foreign_Currency_Cost)
 
             Pending_Funded_Program_Charges 'Funding Program Length Header  . Sum(CallRecord.Cost)
+            GUID
+            Account_Number
+            BillingAccountGUID
+            Funds_Center
+            Fund
+            Functional_Area
+            Funded_Program
+            Additional_Fund_Information
+            Available_Allotment
+            Remaining_Balance
         End Enum
 
 #Region " Provider Methods "

@@ -20,14 +20,14 @@ Partial Public Class View
             ' Entries with one value keep the field's own name.
             Dim fc As New Utilities.DBFieldCollection() From {
                  c(CellPhoneMain.Fields.GUID),
-                 Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.CellPhone)}'", Fn(Fields.SolrCategory)),
+                 Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Cell_Phone)}'", Fn(Fields.SolrCategory)),
                  {c(CellPhoneMain.Fields.Telephone_Number), Fn(Fields.PrimarySearchField_Telephone_Number)},
                  c(CellPhoneMain.Fields.SiteGUID),
                  c(CellPhoneMain.Fields.CellPhoneTypeGUID),
                  {c(CellPhoneMain.Fields.Sim_Number), Fn(Fields.SecondarySearchField_Sim_Number)},
                  c(CellPhoneMain.Fields.Vendor),
                  c(CellPhoneMain.Fields.Service_Provider),
-                    New Utilities.DBField(String.Empty, Utilities.ADOMod.CreateViewFieldFromEnum(ptrTableName:=String.Empty, fn:=c.Fn(CellPhoneMain.Fields.Publishing_Option, True), DBEnumType:=GetType(DirectoryLine.Publish_Options)), Fn(Fields.SecondarySearchField_Publishing_Option), GetType(String)),
+                    New Utilities.DBField(String.Empty, Utilities.ADOMod.CreateViewFieldFromEnum(nameInView:=String.Empty, compareField:=c.Fn(CellPhoneMain.Fields.Publishing_Option, True), enumType:=GetType(DirectoryLine.Publish_Options)), Fn(Fields.SecondarySearchField_Publishing_Option), GetType(String)),
                  c(CellPhoneMain.Fields.OrganizationGUID),
                  c(CellPhoneMain.Fields.SubscriberGUID),
                  {c(CellPhoneMain.Fields.Job_Title), Fn(Fields.SecondarySearchField_Job_Title)},
@@ -86,22 +86,22 @@ Partial Public Class View
                 ' to a table the joins below bring in.
                 sb.Append(CreateSelectClause(ViewFields, databaseType))
                 sb.Append(FROM)
-                ' Only this opening join passes addParentheses:=True. Each later join is appended
+                ' Only this opening join passes includeFirstTable:=True. Each later join is appended
                 ' straight after the text it produces, so keep this call first when adding or
                 ' reordering joins.
                 With c
-                    sb.Append(Utilities.ADOMod.SQLInnerJoin(LeftTable:=.TableName, _
-                                          LeftFN:=.Fn(CellPhoneMain.Fields.SiteGUID), _
-                                          RightTable:=s.TableName, _
-                                          RightFN:=s.Fn(Site.Fields.GUID), _
-                                          addParentheses:=True))
+                    sb.Append(Utilities.ADOMod.SQLInnerJoin(firstTable:=.TableName, _
+                                          firstField:=.Fn(CellPhoneMain.Fields.SiteGUID), _
+                                          secondTable:=s.TableName, _
+                                          secondField:=s.Fn(Site.Fields.GUID), _
+                                          includeFirstTable:=True))
                 End With
                 ' Both joins so far are inner joins, so a phone with no matching Site row or no
                 ' matching CellPhoneType row drops out of the view and out of the search.
-                sb.Append(Utilities.ADOMod.SQLInnerJoin(LeftTable:=c.TableName, _
-                                      LeftFN:=c.Fn(CellPhoneMain.Fields.CellPhoneTypeGUID), _
-                                      RightTable:=o.TableName, _
-                                      RightFN:=o.Fn(CellPhoneType.Fields.GUID)))
+                sb.Append(Utilities.ADOMod.SQLInnerJoin(firstTable:=c.TableName, _
+                                      firstField:=c.Fn(CellPhoneMain.Fields.CellPhoneTypeGUID), _
+                                      secondTable:=o.TableName, _
+                                      secondField:=o.Fn(CellPhoneType.Fields.GUID)))
 
                 ' The remaining joins are left outer joins, so a phone with no organization,
                 ' subscriber, vendor or provider still appears. The joined name columns are then
@@ -229,7 +229,7 @@ Partial Public Class View
             Dim c As New GeneralTaskMain With {.DBTableOwnership = 0}
             Dim fc As New Utilities.DBFieldCollection() From {
                 c(GeneralTaskMain.Fields.GUID),
-                Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.GeneralTask)}'", Fn(Fields.SolrCategory)),
+                Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.General_Task)}'", Fn(Fields.SolrCategory)),
                 {c(GeneralTaskMain.Fields.Task_Name), Fn(Fields.PrimarySearchField_Task_Name)}
 }
             Return fc
@@ -391,18 +391,18 @@ Partial Public Class View
                 Dim sb As New Text.StringBuilder(1024)
                 sb.Append(CreateSelectClause(ViewFields, databaseType))
                 sb.Append(FROM)
-                ' This opening join passes addParentheses:=True, and the next join is appended
+                ' This opening join passes includeFirstTable:=True, and the next join is appended
                 ' after it. Circuits need both a matching CircuitType and a matching Site row, or
                 ' they drop out of the view.
-                sb.Append(Utilities.ADOMod.SQLInnerJoin(LeftTable:=c.TableName, _
-                                           LeftFN:=c.Fn(Circuit.Fields.CircuitTypeGUID), _
-                                           RightTable:=t.TableName, _
-                                           RightFN:=t.Fn(CircuitType.Fields.GUID), _
-                                           addParentheses:=True))
-                sb.Append(Utilities.ADOMod.SQLInnerJoin(LeftTable:=c.TableName, _
-                                                       LeftFN:=c.Fn(Circuit.Fields.SiteGUID), _
-                                                       RightTable:=s.TableName, _
-                                                       RightFN:=s.Fn(Site.Fields.GUID)))
+                sb.Append(Utilities.ADOMod.SQLInnerJoin(firstTable:=c.TableName, _
+                                           firstField:=c.Fn(Circuit.Fields.CircuitTypeGUID), _
+                                           secondTable:=t.TableName, _
+                                           secondField:=t.Fn(CircuitType.Fields.GUID), _
+                                           includeFirstTable:=True))
+                sb.Append(Utilities.ADOMod.SQLInnerJoin(firstTable:=c.TableName, _
+                                                       firstField:=c.Fn(Circuit.Fields.SiteGUID), _
+                                                       secondTable:=s.TableName, _
+                                                       secondField:=s.Fn(Site.Fields.GUID)))
 
                 ' Organization, subscriber and control-officer group are optional. A circuit
                 ' without them stays in the view, and their columns are null.

@@ -11,3 +11,23 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class GlobalSearchSubscriber
+            ''' <summary>
+            ''' Alias of the OUTER APPLY table that joins a subscriber's notes; GetFields reads the
+            ''' notes column from it and CreateViewSelectQueryText names the table with it.
+            ''' </summary>
+            Private Const SubNts As String = "SubNts"
+        End Class
+
+        Partial Class GlobalSearchWorkOrder
+            ''' <summary>
+            ''' Alias of the OUTER APPLY table that joins a work order's notes; GetFields reads the
+            ''' notes column from it, so the query text must give the table this name.
+            ''' </summary>
+            Private Const WrkNts As String = "WrkNts"
+        End Class
+    End Class
+End Namespace

@@ -309,7 +309,7 @@ Partial Public Class View
                 ' ticket key, and any other value, including 0 and NULL, gives the work order key.
                 .Add(
                     DBField.CreateStringExpressionDBField(
-                        $"CASE {wo.Fn(WorkOrderMain.Fields.IsTroubleTicket)} WHEN 1 THEN '{SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.TroubleTicket)}' ELSE '{SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.WorkOrder)}' END", SolrConstants.Fn(SolrConstants.Fields.Solr_Category)))
+                        $"CASE {wo.Fn(WorkOrderMain.Fields.IsTroubleTicket)} WHEN 1 THEN '{SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Trouble_Ticket)}' ELSE '{SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Work_Order)}' END", SolrConstants.Fn(SolrConstants.Fields.SolrCategory)))
                 .Add(wo(WorkOrderMain.Fields.SiteGUID))
                 .Add(wo(WorkOrderMain.Fields.WorkFlowGUID))
                 .Add(wo(WorkOrderMain.Fields.Created_By_User_GUID))

@@ -5,6 +5,9 @@ Namespace Schema
         Partial Public Class GlobalSearchTCOGroup
             Implements IClsDatabaseView
             Implements IClsDataDefinition
+            ' Alias of the OUTER APPLY table that joins the subscribers into one string; GetFields
+            ' reads SecondarySearchField_ConsolidatedSubscribers from it.
+            Private Const SubscriberDenormalized As String = "SubscriberDenormalized"
             Private Function GetFields() As Unique.Utilities.DBFieldCollection
                 Dim tco As New TCOMain
                 Dim subs As New TCOSubscribers
@@ -14,7 +17,7 @@ Namespace Schema
                     .Add(tco(TCOMain.Fields.GUID))
                     ' The single quotes make the category key a SQL string literal, so every row
                     ' carries the same constant SolrCategory value instead of a column reference.
-                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.TCOGroup)}'", Fn(Fields.SolrCategory)))
+                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Telephone_Control_Officer_Group)}'", Fn(Fields.SolrCategory)))
                     .Add(tco(TCOMain.Fields.Telephone_Control_Officer_Group), Fn(Fields.PrimarySearchField_Telephone_Control_Officer_Group), DBField.SqlAggregateType.None, Nothing, Nothing)
                     .Add(tco(TCOMain.Fields.Job_Title), Fn(Fields.SecondarySearchField_Job_Title), DBField.SqlAggregateType.None, Nothing, Nothing)
                     ' The table part is the apply alias SubscriberDenormalized, and the name is
@@ -125,6 +128,9 @@ Namespace Schema
         Partial Public Class GlobalSearchRMGroup
             Implements IClsDatabaseView
             Implements IClsDataDefinition
+            ' Alias of the OUTER APPLY table that joins the subscribers into one string; GetFields
+            ' reads SecondarySearchField_ConsolidatedSubscribers from it.
+            Private Const SubscriberDenormalized As String = "SubscriberDenormalized"
             Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim properties As New Unique.Meta.DBSchema.MetaSchemaProperties
                 properties.ActionClass.Add("GlobalSearch")
@@ -139,7 +145,7 @@ Namespace Schema
                 With returnValue
                     .Add(rm(ResourceManagerMain.Fields.GUID))
                     ' Constant category column, quoted so SQL treats it as a literal.
-                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.RMGroup)}'", Fn(Fields.SolrCategory)))
+                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Resource_Manager_Group)}'", Fn(Fields.SolrCategory)))
                     .Add(rm(ResourceManagerMain.Fields.Resource_Manager), Fn(Fields.PrimarySearchField_Resource_Manager), DBField.SqlAggregateType.None, Nothing, Nothing)
                     .Add(rm(ResourceManagerMain.Fields.Job_Title), Fn(Fields.SecondarySearchField_Job_Title), DBField.SqlAggregateType.None, Nothing, Nothing)
                     .Add(New DBField(SubscriberDenormalized, Fn(Fields.SecondarySearchField_ConsolidatedSubscribers), Fn(Fields.SecondarySearchField_ConsolidatedSubscribers), GetType(String), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
@@ -249,7 +255,7 @@ Namespace Schema
                 With returnValue
                     .Add(sup(SupervisingManager.Fields.GUID))
                     ' Constant category column, quoted so SQL treats it as a literal.
-                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.SupervisingManagerGroup)}'", Fn(Fields.SolrCategory)))
+                    .Add(Utilities.DBField.CreateStringExpressionDBField($"'{Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Supervising_Manager)}'", Fn(Fields.SolrCategory)))
                     ' Comes from the left-joined subscriber table, so it can be NULL for a manager
                     ' with no subscriber.
                     .Add(subMain(SubscriberMain.Fields.SiteGUID))
@@ -321,6 +327,9 @@ Namespace Schema
         Partial Public Class GlobalSearchCisco
             Implements IClsDatabaseView
             Implements IClsDataDefinition
+            ' Alias of the OUTER APPLY table that joins the phone's directory numbers; GetFields
+            ' reads SecondarySearchField_Directory_Numbers from it.
+            Private Const DirNos As String = "DirNos"
 
 
             Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties

@@ -259,7 +259,7 @@ Partial Public Class View
                 ' The branches split on Item_Type: this one takes every assignment not of type
                 ' WorkOrderNumber, the second only that type. An assignment whose Item_Type is
                 ' NULL passes neither test and appears in no row.
-                stm.Append(BilledAssignment.EnumBilledAssignmentType.WorkOrderNumber)
+                stm.Append(DTO.Table.BilledAssignment.ItemType.Order_or_Trouble)
 
 
                 'Union All for Assigned Items to work orders.
@@ -305,7 +305,7 @@ Partial Public Class View
                 ' Qualified with the alias, as both aliased tables are in scope.
                 stm.Append(TnBilledAssignment & "." & ba.Fn(BilledAssignment.Fields.Item_Type))
                 stm.Append(ClsDatabaseView.EQUAL)
-                stm.Append(BilledAssignment.EnumBilledAssignmentType.WorkOrderNumber)
+                stm.Append(DTO.Table.BilledAssignment.ItemType.Order_or_Trouble)
                 Return stm.ToString
             End Get
         End Property
@@ -755,6 +755,7 @@ Partial Public Class View
             BilledHistoryGUID
             BillingAccountGUID
             OrganizationGUID
+            One_Time_Charge
         End Enum
 
         Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String

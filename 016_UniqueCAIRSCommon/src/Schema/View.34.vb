@@ -69,11 +69,11 @@ Namespace Schema
 			End Function
 
 			Private Function CreateItemTypeText() As String
-				Return ADOMod.CreateViewFieldFromEnum(String.Empty, BilledAssignment.Fields.Item_Type.ToString, GetType(BilledAssignment.ItemType), Nothing)
+				Return ADOMod.CreateViewFieldFromEnum(String.Empty, BilledAssignment.Fields.Item_Type.ToString, GetType(DTO.Table.BilledAssignment.ItemType), Nothing)
 			End Function
 
 			Private Function CreateChargeTypeText(schBilledAssn As BilledAssignment) As String
-				Return ADOMod.CreateViewFieldFromEnum(String.Empty, BilledAssignmentAccounts.Fields.ChargeType.ToString, GetType(BilledAssignmentAccounts.ChargeType), Nothing)
+				Return ADOMod.CreateViewFieldFromEnum(String.Empty, BilledAssignmentAccounts.Fields.ChargeType.ToString, GetType(DTO.Table.BilledAssignmentAccounts.ChargeType), Nothing)
 			End Function
 
 			Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
@@ -115,9 +115,9 @@ Namespace Schema
 					' Item_Type is compared as a number. Both inactive states are excluded, and
 					' every other item type is kept. A new inactive state added to the enum would
 					' need its own clause here.
-					sbSql.Append(ADOMod.SQLExpr(schema.BilledAssn.Fn(BilledAssignment.Fields.Item_Type), "<>", CByte(BilledAssignment.ItemType.Inactive_User), GetType(Integer)))
+					sbSql.Append(ADOMod.SQLExpr(schema.BilledAssn.Fn(BilledAssignment.Fields.Item_Type), "<>", CByte(DTO.Table.BilledAssignment.ItemType.Inactive_User), GetType(Integer)))
 					sbSql.Append([AND])
-					sbSql.Append(ADOMod.SQLExpr(schema.BilledAssn.Fn(BilledAssignment.Fields.Item_Type), "<>", CByte(BilledAssignment.ItemType.Inactive_Item), GetType(Integer)))
+					sbSql.Append(ADOMod.SQLExpr(schema.BilledAssn.Fn(BilledAssignment.Fields.Item_Type), "<>", CByte(DTO.Table.BilledAssignment.ItemType.Inactive_Item), GetType(Integer)))
 
 					Return sbSql.ToString
 				End Get

@@ -421,7 +421,7 @@ Partial Public Class View
                 sql.Append(WHERE)
                 ' Only phone-number accounts are kept. The type is compared as a Byte value, so
                 ' the enum must keep its numeric value in step with the stored Account_Type.
-                sql.Append(ADOMod.SQLExpr(tblAccount.Fn(BillingAccount.Fields.Account_Type, True), OP_EQ, CByte(BillingAccount.AccountType.PhoneNumber).ToString(), GetType(Byte)))
+                sql.Append(ADOMod.SQLExpr(tblAccount.Fn(BillingAccount.Fields.Account_Type, True), [EQUAL], CByte(DTO.Table.BillingAccount.AccountType.Unofficial).ToString(), GetType(Byte)))
 
                 Return sql.ToString
             End Get

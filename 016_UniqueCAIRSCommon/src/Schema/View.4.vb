@@ -68,7 +68,7 @@ Namespace Schema
                     sbQuery.Append(EQUAL)
                     ' The enum is cast to Byte so the numeric value, not the member name, is
                     ' written into the SQL text.
-                    sbQuery.Append(CByte(WorkCenter.CurrentState.Active))
+                    sbQuery.Append(CByte(DTO.Table.WorkOrderMain.CurrentStatus.Open))
                     sbQuery.Append(") AND (")
                     sbQuery.Append(s.WorkOrderCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.Optional_Stop, True))
                     ' Rows with a NULL Optional_Stop are excluded as well, since NULL = 0 is not

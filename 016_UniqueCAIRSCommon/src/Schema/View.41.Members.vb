@@ -7,6 +7,11 @@ Namespace Schema
     Partial Class View
         Partial Class VendorInvoiceImportedChargeDetailAll
             Public Const ViewNameShared As String = "VendorInvoiceImportedChargeDetailAll"
+            ' The action classes of the view, which its GetMetaProperties and that of its outer
+            ' apply subquery list.
+            Friend Const Action_Vendor As String = "Vendor"
+            Friend Const Action_VendorInvoice As String = "VendorInvoice"
+            Friend Const Action_Account As String = "BillingAccount"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

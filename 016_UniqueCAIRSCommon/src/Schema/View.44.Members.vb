@@ -7,6 +7,10 @@ Namespace Schema
     Partial Class View
         Partial Class BaseEquipmentAndServicesBelowSafetyStockLevel
             Private m_DbFields As DBFieldCollection
+            ' Aliases of the middle derived table (items with their type and stock per location) and of
+            ' the inner OUTER APPLY table (stock summed per warehouse and site) of the query text.
+            Private Const mc_middleQueryName As String = "MiddleQuery"
+            Private Const mc_innerQueryName As String = "InnerQuery"
         End Class
     End Class
 End Namespace

@@ -119,12 +119,12 @@ Namespace Schema
                     daoJoin.AddInnerJoin(sch.Type.TableName, sch.Type.Fn(EquipmentServiceType.Fields.GUID),
                         sch.Cost.TableName, sch.Cost.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID), True)
                     daoJoin.AddLeftOuterJoin(sch.Cost.TableName, sch.Cost.Fn(EquipmentServiceMain.Fields.GUID),
-                                             sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.EquipmentServiceMainGUID), qualifyWithParenthesis:=False)
+                                             sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.EquipmentServiceMainGUID), includeFirstTable:=False)
                     daoJoin.AddLeftOuterJoin(sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.GUID),
-                                            sch.Assigned.TableName, sch.Assigned.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID), qualifyWithParenthesis:=False)
+                                            sch.Assigned.TableName, sch.Assigned.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID), includeFirstTable:=False)
 
                     daoJoin.AddLeftOuterJoin(sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.SiteGUID),
-                            sch.Site.TableName, sch.Site.Fn(Site.Fields.GUID), qualifyWithParenthesis:=False)
+                            sch.Site.TableName, sch.Site.Fn(Site.Fields.GUID), includeFirstTable:=False)
 
                     ' GROUP BY is appended only after the last join so that it closes the
                     ' statement.
@@ -274,12 +274,12 @@ Namespace Schema
                     daoJoin.AddInnerJoin(sch.Type.TableName, sch.Type.Fn(EquipmentServiceType.Fields.GUID),
                         sch.Cost.TableName, sch.Cost.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID), True)
                     daoJoin.AddLeftOuterJoin(sch.Cost.TableName, sch.Cost.Fn(EquipmentServiceMain.Fields.GUID),
-                                             sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.EquipmentServiceMainGUID), qualifyWithParenthesis:=False)
+                                             sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.EquipmentServiceMainGUID), includeFirstTable:=False)
                     daoJoin.AddLeftOuterJoin(sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.GUID),
-                                            sch.Assigned.TableName, sch.Assigned.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID), qualifyWithParenthesis:=False)
+                                            sch.Assigned.TableName, sch.Assigned.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID), includeFirstTable:=False)
 
                     daoJoin.AddLeftOuterJoin(sch.Item.TableName, sch.Item.Fn(EquipmentServiceItem.Fields.SiteGUID),
-                            sch.Site.TableName, sch.Site.Fn(Site.Fields.GUID), qualifyWithParenthesis:=False)
+                            sch.Site.TableName, sch.Site.Fn(Site.Fields.GUID), includeFirstTable:=False)
 
                     ' OUTER APPLY takes, for each main record, the one price-history row with the
                     ' latest Cost_Start_Date whose BillableCostGUID matches the main GUID. OUTER

@@ -157,6 +157,13 @@ Namespace Schema
 
           Public Enum Fields
               IsAssigned
+              GUID
+              ScriptAssocGUID
+              SwitchType
+              Script_Category
+              Script_Name
+              WorkOrderRunTime
+              RunFromWorkCenterGUID
           End Enum
       End Class
    End Class

@@ -21,7 +21,7 @@ Namespace Schema
         retval.Add(New DBField(sch.TableOrViewName, sch.FnBilledAssignmentItemGUID, Fields.EquipmentServiceAssignedItemGUID.ToString, GetType(Guid)))
         retval.Add(New DBField(sch.TableOrViewName, sch.FnBilledHistoryGUID, Fields.BilledHistoryGUID.ToString, GetType(Guid)))
         retval.Add(New DBField(sch.TableOrViewName, sch.FnChargeAmount, Fields.NonMissionFundedCharge.ToString, GetType(Decimal)))
-        retval.Add(New DBField(sch.TableOrViewName, sch.FnIsMissionFunded, Fields.MissionFundedCharge.ToString, GetType(Decimal)))
+        retval.Add(New DBField(sch.TableOrViewName, sch.FnMissionFundedChargeAmount, Fields.MissionFundedCharge.ToString, GetType(Decimal)))
         retval.Add(New DBField(sch.TableOrViewName, sch.FnIsAutomaticAdjustment, Fields.Is_Automatic_Adjustment.ToString, GetType(Boolean)))
         retval.Add(New DBField(sch.TableOrViewName, sch.FnEquipmentName, Fields.Equipment_or_Service_Name.ToString, GetType(String)))
         retval.Add(New DBField(sch.TableOrViewName, sch.FnEquipmentDescription, Fields.Equipment_or_Service_Description.ToString, GetType(String)))

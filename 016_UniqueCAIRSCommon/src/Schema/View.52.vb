@@ -87,7 +87,7 @@ Partial Public Class View
                 strSQL.Append(WHERE)
                 ' Only billed items of the Assignment category are included. The category value is
                 ' compared as a Byte.
-                strSQL.Append(ADOMod.SQLExpr(schBilledAssign.Fn(BilledAssignment.Fields.Item_Type), "=", CType(CairsMod.Enum_Billing_Category.Assignment, Byte).ToString(), GetType(Byte)))
+                strSQL.Append(ADOMod.SQLExpr(schBilledAssign.Fn(BilledAssignment.Fields.Item_Type), "=", CType(DTO.Table.BilledAssignment.ItemType.Number, Byte).ToString(), GetType(Byte)))
 
                 strSQL.Append([AND])
                 ' The parentheses are needed because AND binds tighter than OR. Without them,
@@ -95,10 +95,10 @@ Partial Public Class View
                 strSQL.Append("(")
                 ' Only MainService and MainAndFeature charge types are synced. All other charge
                 ' types are left out.
-                Dim strExp As String = ADOMod.SQLExpr(schBilledAccounts.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(CairsMod.Enum_Charge_Type.MainService), GetType(Byte))
+                Dim strExp As String = ADOMod.SQLExpr(schBilledAccounts.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges), GetType(Byte))
                 strSQL.Append(strExp)
                 strSQL.Append([OR])
-                strExp = ADOMod.SQLExpr(schBilledAccounts.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(CairsMod.Enum_Charge_Type.MainAndFeature), GetType(Byte))
+                strExp = ADOMod.SQLExpr(schBilledAccounts.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges), GetType(Byte))
                 strSQL.Append(strExp)
                 strSQL.Append(")")
 

@@ -8,6 +8,14 @@ Namespace Schema
         Partial Class AccountBalanceWithStanding
             Public Const ViewNameShared As String = "AccountBalanceWithStanding"
             Private m_DbFields As DBFieldCollection
+            ' The standing that Account_Standing holds and its drop-down lists; the stored values are
+            ' the DTO's (Unique.DTO.Table.AccountBalanceWithStanding.Standing).
+            Public Enum Standing As Byte
+                Current = Global.Unique.DTO.Table.AccountBalanceWithStanding.Standing.Current
+                Overdue = Global.Unique.DTO.Table.AccountBalanceWithStanding.Standing.Overdue
+                In_Paycheckage = Global.Unique.DTO.Table.AccountBalanceWithStanding.Standing.In_Paycheckage
+                No_Subscriber = Global.Unique.DTO.Table.AccountBalanceWithStanding.Standing.No_Subscriber
+            End Enum
         End Class
     End Class
 End Namespace

@@ -171,7 +171,7 @@ Partial Public Class View
                 ' Status.
                 ADO.CreateViewFieldFromEnum(sb, standingField.NameInView, Me.FnStanding(AccountBalanceWithStanding.AdditionalFields.Account_Standing, False), GetType(AccountBalanceWithStanding.Standing), "(unknown)")
                 sb.Append(",")
-                ADO.CreateViewFieldFromEnum(sb, statusField.NameInView, Me.Fn(AccountDaysPastDue.Fields.Status, False), GetType(BillingAccount.Status), "(unknown)")
+                ADO.CreateViewFieldFromEnum(sb, statusField.NameInView, Me.Fn(AccountDaysPastDue.Fields.Status, False), GetType(DTO.Table.BillingAccount.Status), "(unknown)")
                 sb.Append(FROM)
                 ' This is an inner join on GUID, so an account appears only if it exists in both
                 ' AccountBalanceWithStanding and BillingAccountOfficialByNumber.
@@ -370,7 +370,7 @@ Partial Public Class View
                 ' no joined table may expose a column with either name.
                 ADO.CreateViewFieldFromEnum(sb, standingField.NameInView, Me.FnStanding(AccountBalanceWithStanding.AdditionalFields.Account_Standing, False), GetType(AccountBalanceWithStanding.Standing), "(unknown)")
                 sb.Append(",")
-                ADO.CreateViewFieldFromEnum(sb, statusField.NameInView, Me.Fn(AccountDaysPastDue.Fields.Status, False), GetType(BillingAccount.Status), "(unknown)")
+                ADO.CreateViewFieldFromEnum(sb, statusField.NameInView, Me.Fn(AccountDaysPastDue.Fields.Status, False), GetType(DTO.Table.BillingAccount.Status), "(unknown)")
                 sb.Append(FROM)
                 ' These are left outer joins. An account with no subscriber association still
                 ' appears, with NULL SubscriberGUID and name columns. An account with several

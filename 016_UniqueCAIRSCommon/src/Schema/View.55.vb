@@ -67,7 +67,7 @@ Partial Public Class View
             m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, t_ASM.Fn(AccountStatusManagement.Fields.AccountStatusChangeTypeGUID), Fields.AccountStatusChangeTypeGUID.ToString, GetType(System.Guid)))
             ' Status goes through the full DBField constructor rather than Fn so it can carry a
             ' Byte type, a dropdown over BillingAccount.Status values and its own description.
-            Dim dm1 = New DBField.DropdownManagerClass(GetType(BillingAccount.Status))
+            Dim dm1 = New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status))
             m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, Fields.Status.ToString, True, GetType([Byte]), 0, DbFieldDefault.UseDefault, Nothing, Nothing, DBField.SqlAggregateType.None, "The account status that will be applied at the effective date.", False, dm1, False))
             m_DbFields.Add(New Utilities.DBField(t_ASM.TableName, t_ASM.Fn(AccountStatusManagement.Fields.Date_Requested), Fields.Date_Requested.ToString, GetType(Date)))
             m_DbFields.Add(New Utilities.DBField(t_ASCT.TableName, t_ASCT.Fn(AccountStatusChangeType.Fields.Status_Change_Type), Fields.Account_Status_Change_Type.ToString, GetType(String)))

@@ -279,6 +279,40 @@ Partial Public Class View
             BilledAt
             Caller_Records_Website_User
             Building_Number
+            ' Columns of the call report that GetFields (PortalCallReport.vb) builds; names as in Unique.DTO.View.CallRecordList.
+            Account_Number
+            Subscriber
+            Organization
+            Org_Code
+            Site
+            Site_Code
+            Call_Date
+            Call_Time
+            Extension
+            Commercial_Number
+            Auth_Code
+            Country
+            State
+            City
+            Called_Number
+            Switch
+            Trunk
+            Cost
+            Mission_Funded_Cost
+            Foreign_Currency
+            Duration
+            Call_Duration
+            Minutes
+            Billed
+            VendorMediaImportProjectGUID
+            VendorMediaImportPrjFileGUID
+            VendorMediaImportPrjGroupGUID
+            Year_Month
+            IsBilled
+            Date_Called
+            Bill_To_Date
+            Organization_Path
+            Is_Priced
         End Enum
         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnObject As New Meta.DBSchema.MetaSchemaProperties

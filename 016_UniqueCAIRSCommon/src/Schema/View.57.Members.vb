@@ -15,6 +15,9 @@ Namespace Schema
     Partial Class View
         Partial Class CircuitByActiveAccount
             Public Const ViewNameShared As String = "CircuitByActiveAccount"
+            ' The action class of the view, which its GetMetaProperties and that of its outer apply
+            ' subquery list.
+            Friend Const Action_Circuit As String = "Circuit"
         End Class
     End Class
 End Namespace

@@ -25,6 +25,9 @@ Namespace Schema
     Partial Class View
         Partial Class ConnectivityImportRawDetail
             Public Const ViewNameShared As String = "ConnectivityImportRawDetail"
+            ' Alias of the second copy of Site that the query joins for the assigned site; the
+            ' Assigned_Site field is read from it.
+            Private Const AltSiteTable As String = "AltSiteTable"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

@@ -93,7 +93,7 @@ Namespace Schema
                     .Add(_s.CrossTerminal.DBFieldItem(CrossTerminal.Fields.Position), _
                          CircuitConnectivity.AdditionalFields.Terminal_Position.ToString, True)
 
-                    .Add(_s.CrossPath.Fld(CrossPath.Fields.Position), _
+                    .Add(_s.CrossPath.DBFieldItem(CrossPath.Fields.Position), _
                          CircuitConnectivity.AdditionalFields.Path_Position.ToString, True)
 
                 End With
@@ -644,7 +644,7 @@ Namespace Schema
                               Fn(ConnectivityImportRawDetail.Fields.Path_Position))
 
                     ' TT 12262
-                    .Add(_pathusage.Fld(PathUsage.Fields.Path_Usage), _
+                    .Add(_pathusage.DBFieldItem(PathUsage.Fields.Path_Usage), _
                               Fn(ConnectivityImportRawDetail.Fields.Path_Usage))
 
 

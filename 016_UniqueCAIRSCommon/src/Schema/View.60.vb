@@ -421,8 +421,8 @@ Namespace Schema
 					Dim dnd As New DirectoryLineProperties
 					Dim nt As New NumberPlanListing
 					Dim b As New DirectoryLine
-					Dim sb As New Dto.Table.SetButton
-					Dim s As New Dto.Table.SetMain
+					Dim sb As New Table.SetButton
+					Dim s As New Table.SetMain
 					Dim nta As New NumberPlanSwitchAssociation
 					Dim nm As New NumberPlanMain
 					Dim st As New SetType

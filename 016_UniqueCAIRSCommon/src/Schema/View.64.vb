@@ -140,7 +140,7 @@ Namespace Schema
             Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim retVal As New MetaSchemaProperties
                 ' Ties this view to the Organization action class.
-                retVal.ActionClass.Add(ActionObject.ActionClasses.Organization.ToString)
+                retVal.ActionClass.Add(CAIRSActionClassProperties.Organization.ToString)
                 Return retVal
             End Function
 
@@ -238,7 +238,7 @@ Namespace Schema
             Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
                 Dim retVal As New MetaSchemaProperties
                 ' Ties this view to the Organization action class.
-                retVal.ActionClass.Add(ActionObject.ActionClasses.Organization.ToString)
+                retVal.ActionClass.Add(CAIRSActionClassProperties.Organization.ToString)
                 Return retVal
             End Function
 
@@ -345,7 +345,7 @@ Namespace Schema
             Public Function GetMetaProperties() As MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
                 Dim retVal As New MetaSchemaProperties
                 ' Ties this view to the Organization action class.
-                retVal.ActionClass.Add(ActionObject.ActionClasses.Organization.ToString)
+                retVal.ActionClass.Add(CAIRSActionClassProperties.Organization.ToString)
                 Return retVal
             End Function
 

@@ -20,3 +20,21 @@ Namespace Schema
         End Class
     End Class
 End Namespace
+
+Namespace Schema
+    ''' <summary>
+    ''' The kinds of set an asset list draws from. SP_AllSets writes the value into its DeviceType
+    ''' column to tell which set view (SP_SetAS5300, SP_SetCisco or SP_SetDevice) each row came
+    ''' from; the view casts it to TINYINT, so the values stay within 0 to 255.
+    ''' </summary>
+    Public NotInheritable Class Asset
+        Private Sub New()
+        End Sub
+
+        Public Enum AssetItemType As Byte
+            AS5300
+            Cisco
+            Device
+        End Enum
+    End Class
+End Namespace

@@ -458,6 +458,15 @@ Partial Public Class View
             ''' SetMain.Set_Name_In_Switch
             ''' </summary>
             Set_Name_In_Switch
+            DirectoryLineGUID
+            NumberPlanGUID
+            NumberPlanListingGUID
+            Directory_Number
+            Directory_Building_Name
+            User_Name
+            First_Name
+            Last_Name
+            Change_Type
         End Enum
 
         Public Function GetMetaProperties() As DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties

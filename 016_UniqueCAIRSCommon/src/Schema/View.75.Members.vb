@@ -8,6 +8,14 @@ Namespace Schema
         Partial Class WorkPackageList
             Public Const ViewNameShared As String = "WorkPackageList"
             Private m_DbFields As DBFieldCollection
+            ' The package's Resource_Approval_Status as the approval totals count it: the CASE of
+            ' CreateViewSelectQueryText_CreateApprovalStatusField gives Preapproved when no
+            ' approval is needed, and the RM approval row's own Approved or Rejected otherwise.
+            Public Enum RMApprovalStatus As Byte
+                NotNeeded = WorkProjectRMApproval.ApprovalStatus.Preapproved
+                Sent = WorkProjectRMApproval.ApprovalStatus.Approved
+                Declined = WorkProjectRMApproval.ApprovalStatus.Rejected
+            End Enum
         End Class
     End Class
 End Namespace

@@ -399,7 +399,7 @@ Partial Public Class View
                 ' value is narrowed with CByte and written into the SQL as a bare numeric literal,
                 ' so the stored ComponentType values must use the same numbering as
                 ' ObjectClass.enumActionComponentType.
-                stringBuilder.Append(String.Format("= {0}", CByte(ObjectClass.enumActionComponentType.Circuit)))
+                stringBuilder.Append(String.Format("= {0}", CByte(Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Circuit)))
 
                 Return stringBuilder.ToString
             End Get

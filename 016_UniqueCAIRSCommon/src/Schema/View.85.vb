@@ -128,7 +128,7 @@ Partial Public Class View
             m_DbFields.Add(New DBField(DL.TableName, DL.Fn(DirectoryLine.Fields.GUID), Fields.DirectoryLineGUID.ToString, GetType(Guid)))
             ' As with Publishing, the stored Byte must match a value of DirectoryLine.Status for
             ' the dropdown to show a name.
-            m_DbFields.Add(New DBField(DL.TableName, DL.Fn(DirectoryLine.Fields.Active_Or_Suspended), Fields.Active_Or_Suspended.ToString, GetType(Byte), Nothing, Nothing, New DBField.DropdownManagerClass(GetType(DirectoryLine.Status))))
+            m_DbFields.Add(New DBField(DL.TableName, DL.Fn(DirectoryLine.Fields.Active_Or_Suspended), Fields.Active_Or_Suspended.ToString, GetType(Byte), Nothing, Nothing, New DBField.DropdownManagerClass(GetType(DTO.Table.DirectoryLine.Status))))
 
             ' The column name here is the enum member's own text rather than a SetMain.Fn lookup,
             ' so the Set table's column must literally be named Set_Misc_1 through Set_Misc_4.

@@ -55,7 +55,7 @@ Partial Public Class View
                 New DBField(tempDl.TableName, tempDl.Fn(DirectoryLine.Fields.Personnel), Fields.Personnel.ToString, GetType(String)),
                 New DBField(tempDl.TableName, tempDl.Fn(DirectoryLine.Fields.Job_Description), Fields.Job_Description.ToString, GetType(String)),
                 New DBField(tempBA.TableName, tempBA.Fn(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString, GetType(String)),
-                New DBField(tempStatus.ViewName, tempStatus.Fn(View.AccountLastStatus.Fields.Status), Fields.Account_Status.ToString, GetType(Byte), Nothing, 0, New DBField.DropdownManagerClass(GetType(BillingAccount.Status))),
+                New DBField(tempStatus.ViewName, tempStatus.Fn(View.AccountLastStatus.Fields.Status), Fields.Account_Status.ToString, GetType(Byte), Nothing, 0, New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status))),
                 {tempBAA(BilledAssignmentAccounts.Fields.Billing_Start_Date), Fields.Billing_Start_Date.ToString},
                 {tempBAA(BilledAssignmentAccounts.Fields.Billing_End_Date), Fields.Billing_End_Date.ToString},
                 New DBField(tempDl.TableName, tempDl.Fn(DirectoryLine.Fields.Office_Symbol), Fields.Office_Symbol.ToString, GetType(String)),

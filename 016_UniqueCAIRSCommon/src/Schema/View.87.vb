@@ -32,6 +32,7 @@ Partial Public Class View
             Gbe_Prohibited_FeatureKey
             Gbe_Prohibited_FeatureKey_Name
             Gbe_Prohibited_Feature_Key_Common_Name
+            Primary_Number
         End Enum
 
         Public ReadOnly Property ViewFieldItemAdditionalFields(ByVal whichField As AdditionalFields) As DBField

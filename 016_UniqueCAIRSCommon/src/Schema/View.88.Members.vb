@@ -7,6 +7,9 @@ Namespace Schema
     Partial Class View
         Partial Class CellPhoneList
             Public Const ViewNameShared As String = "CellPhoneList"
+            ' Alias of the derived table of open billed assignments that the query text joins on
+            ' the telephone number; GetFields reads the account columns from it.
+            Private Const TempView As String = "TempView"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

@@ -100,8 +100,8 @@ Partial Public Class View
 
         Public Function GetMetaProperties() As MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
             Dim re As New MetaSchemaProperties
-            re.ActionClass.Add(ActionClass.Subscribers.ToString)
-            re.ActionClass.Add(ActionClass.BillingAccount.ToString)
+            re.ActionClass.Add(CAIRSActionClassProperties.Subscribers.ToString)
+            re.ActionClass.Add(CAIRSActionClassProperties.BillingAccount.ToString)
             Return re
         End Function
 

@@ -26,6 +26,9 @@ Namespace Schema
                 Button_Number
                 Hunt_Group
                 Intercom_Address
+                Number
+                Forward_Number
+                Office_Hunt_Name
             End Enum
 
 #Region "DBField functions"
@@ -678,6 +681,10 @@ Namespace Schema
                 ParamGUID
                 Value
                 SwitchName
+                RequestGUID
+                Parameter_Name
+                Parameter_Value
+                SortOrder
             End Enum
 
 #Region "Define  Database Creation Query"

@@ -15,6 +15,10 @@ Namespace Schema
     Partial Class View
         Partial Class TerminalAppearanceList
             Public Const ViewNameShared As String = "TerminalAppearanceList"
+            ' Aliases of the two copies of CrossPath the query joins: the path leaving the appearance
+            ' (on MultipleGUID) and the path entering it (on InMultipleGUID).
+            Friend Const mc_OutCrossPathTable As String = "OutCrossPath"
+            Friend Const mc_InCrossPathTable As String = "InCrossPath"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

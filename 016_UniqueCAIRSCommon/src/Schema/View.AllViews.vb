@@ -748,7 +748,7 @@ Namespace Schema
                     ' CByte turns the enum into its numeric value, so the SQL compares against a
                     ' number rather than the enum name. The embedded line break and spaces only
                     ' lay out the generated text.
-                    sb.Append(String.Format(" ({0} IS NOT NULL " & vbCrLf & "                            AND {1} = {2}) ", sch.schUserCert.Fn(UserCertificate.Fields.GUID, True), sch.schUserCert.Fn(UserCertificate.Fields.User_Status, True), CByte(UserCertificate.User_StatusValues.Active)))
+                    sb.Append(String.Format(" ({0} IS NOT NULL " & vbCrLf & "                            AND {1} = {2}) ", sch.schUserCert.Fn(UserCertificate.Fields.GUID, True), sch.schUserCert.Fn(UserCertificate.Fields.User_Status, True), CByte(UserCertificate.UserStatus.Enabled)))
 
 
                     Return sb.ToString

@@ -34,6 +34,8 @@ Partial Public Class View
     Private Const [NOTBLANK] As String = "!=''"
 	Private Const [OUTERAPPLY] As String = " OUTER APPLY "
 	Private Const [CROSSAPPLY] As String = " CROSS APPLY "
+	' The literal zero, e.g. the fallback of an ISNULL around an amount.
+	Private Const [ZERO] As String = "0"
 
 #End Region
 
@@ -68,9 +70,10 @@ Partial Public Class View
 
 	''' <summary>
 	''' A field is left out if its NameInView is in fieldsToExclude or its TableName equals
-	''' tableToExclude. Fields keep the order of viewFields.
+	''' tableToExclude, or, with isExcludeDeleteDate, if its column is Delete_Date. Fields keep
+	''' the order of viewFields.
 	''' </summary>
-	Friend Shared Function CreateSelectClause(ByVal viewFields As Utilities.DBFieldCollection, ByVal databaseType As Utilities.DBField.EnumDBType, Optional ByVal fieldsToExclude As Utilities.DBFieldCollection = Nothing, Optional ByVal tableToExclude As String = Nothing, Optional ByVal includeDistinctClause As Boolean = False, Optional ByVal includeHundredPercentClause As Boolean = False, Optional ByVal top As Integer? = Nothing) As String
+	Friend Shared Function CreateSelectClause(ByVal viewFields As Utilities.DBFieldCollection, Optional ByVal databaseType As Utilities.DBField.EnumDBType = Utilities.DBField.EnumDBType.SQLServer, Optional ByVal fieldsToExclude As Utilities.DBFieldCollection = Nothing, Optional ByVal tableToExclude As String = Nothing, Optional ByVal includeDistinctClause As Boolean = False, Optional ByVal includeHundredPercentClause As Boolean = False, Optional ByVal top As Integer? = Nothing, Optional ByVal isExcludeDeleteDate As Boolean = False) As String
 		Dim str As New System.Text.StringBuilder(1024)
 		str.Append("SELECT ")
 		' DISTINCT must come before TOP. For example, top = 50 with distinct gives "SELECT
@@ -90,7 +93,7 @@ Partial Public Class View
 		Dim addComma As Boolean
 		For Each fld As Utilities.DBField In viewFields
 			If fieldsToExclude Is Nothing OrElse Not fieldsToExclude.Contains(fld.NameInView) Then
-				If tableToExclude Is Nothing OrElse fld.TableName <> tableToExclude Then
+				If (tableToExclude Is Nothing OrElse fld.TableName <> tableToExclude) AndAlso Not (isExcludeDeleteDate AndAlso (fld.PermName = "Delete_Date" OrElse fld.NameInView = "Delete_Date")) Then
 					If addComma Then
 						str.Append(",")
 					End If
@@ -304,7 +307,7 @@ Partial Public Class View
 				joinString3.AddInnerJoin(schema.UserLookup.TableName, schema.UserLookup.Fn(UserLookup.Fields.GUID), schema.UserCertificate.TableName, schema.UserCertificate.Fn(UserCertificate.Fields.GUID))
 				strBuilder.Append([WHERE])
 				' The status is compared as the integer value of the enum, not its name.
-				strBuilder.Append(String.Format(" {0} = {1}", schema.UserCertificate.Fn(UserCertificate.Fields.User_Status, True), CType(UserCertificate.EnumUserStatus.Active, Integer)))
+				strBuilder.Append(String.Format(" {0} = {1}", schema.UserCertificate.Fn(UserCertificate.Fields.User_Status, True), CType(UserCertificate.UserStatus.Enabled, Integer)))
 
 				Return strBuilder.ToString
 			End Get

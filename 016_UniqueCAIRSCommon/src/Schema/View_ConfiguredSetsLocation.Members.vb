@@ -8,6 +8,9 @@ Namespace Schema
         Partial Class ConfiguredSetsLocation
             Public Const ViewNameShared As String = "ConfiguredSetsLocation"
             Private m_DbFields As DBFieldCollection
+            ' Alias of the OUTER APPLY table that gives First_Connection and First_Pair; GetFields
+            ' reads those two columns from it.
+            Private Const mc_ApplySubQueryName As String = "ApplySubQuery"
         End Class
     End Class
 End Namespace

@@ -243,6 +243,7 @@ Partial Public Class View
 
         Enum AdditionalFields
             TCOGuidResolved
+            Subscriber_Name
         End Enum
 
 

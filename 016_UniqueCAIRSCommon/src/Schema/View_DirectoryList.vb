@@ -81,7 +81,7 @@ Namespace Schema
                 m_DbFields.Add(New DBField(BA.TableName, BA.Fn(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString, GetType(String)))
                 ' Account status comes from the AccountLastStatus view. The Byte value is shown
                 ' through the BillingAccount.Status enum.
-                m_DbFields.Add(New DBField(AL.ViewName, AL.Fn(AccountLastStatus.Fields.Status), Fields.Account_Status.ToString, GetType(Byte), Nothing, Nothing, New DBField.DropdownManagerClass(GetType(BillingAccount.Status))))
+                m_DbFields.Add(New DBField(AL.ViewName, AL.Fn(AccountLastStatus.Fields.Status), Fields.Account_Status.ToString, GetType(Byte), Nothing, Nothing, New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status))))
                 ' This uses the Add overload that takes only a column name and an alias, not a
                 ' DBField built with a table and type like the other entries.
                 m_DbFields.Add(BAA.DBFieldItem(BilledAssignmentAccounts.Fields.Billing_Start_Date), Fields.Billing_Start_Date.ToString)

@@ -234,7 +234,7 @@ Namespace Schema
                     objAccountLastStatus.Fn(View.AccountLastStatus.Fields.Status, False),
                     View.DirectoryUnofficial.Fields.Account_Status.ToString,
                     GetType(Byte), Nothing, Nothing,
-                    New DBField.DropdownManagerClass(GetType(BillingAccount.Status)),
+                    New DBField.DropdownManagerClass(GetType(DTO.Table.BillingAccount.Status)),
                     False, Nothing, Nothing
                 ))
 

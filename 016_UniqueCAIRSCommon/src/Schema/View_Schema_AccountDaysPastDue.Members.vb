@@ -17,6 +17,31 @@ Namespace Schema
         Partial Class AccountDaysPastDue
             Public Const ViewNameShared As String = "AccountDaysPastDue"
             Private m_DbFields As DBFieldCollection
+
+            ' The query builders ask the schema itself for the apply-result and billed-history
+            ' alias names; CustomFieldDefClass (the Fields member) builds them.
+            Partial Class ViewSchema
+                Default Public ReadOnly Property ApplyResultName(sch As IClsDataDefinition) As String
+                    Get
+                        Return Fields(sch)
+                    End Get
+                End Property
+                Default Public ReadOnly Property ApplyResultName(tableName As String) As String
+                    Get
+                        Return Fields(tableName)
+                    End Get
+                End Property
+                Public ReadOnly Property OuterBilledHistoryName As String
+                    Get
+                        Return Fields.OuterBilledHistoryName
+                    End Get
+                End Property
+                Public ReadOnly Property InnerBilledHistoryName As String
+                    Get
+                        Return Fields.InnerBilledHistoryName
+                    End Get
+                End Property
+            End Class
         End Class
     End Class
 End Namespace

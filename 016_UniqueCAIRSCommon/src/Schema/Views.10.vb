@@ -19,6 +19,7 @@ Partial Public Class View
             ''' </summary>
             ConfSetButtonType = SetButton.Fields.Program_Key_Type_
             Appearance_Type                     ' single, multiple primary, multiple secondary
+            NumberPlanListingGUID               ' from the directory line; GetFields adds it after the set button fields
         End Enum
 
         Private Function GetFields() As Utilities.DBFieldCollection

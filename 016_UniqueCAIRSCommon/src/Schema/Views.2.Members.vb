@@ -23,6 +23,9 @@ Namespace Schema
     Partial Class View
         Partial Class GlobalSearchUser
             Public Const ViewNameShared As String = "GlobalSearchUser"
+            ' Alias of the second copy of the user table, joined for the parent user; the parent
+            ' user's fields are read from it.
+            Private Const PARENT_USER As String = "PARENT_USER"
         End Class
     End Class
 End Namespace

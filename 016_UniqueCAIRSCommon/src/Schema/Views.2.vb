@@ -33,7 +33,7 @@ Namespace Schema
                     ' The category is a quoted constant, not a column, so every row of this view
                     ' carries the same key. That key is what tells authorization codes apart from
                     ' profiles, users and listings once their rows are indexed together.
-                    .Add(DBField.CreateStringExpressionDBField(String.Format("'{0}'", Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.AuthorizationCode)), Me.Fn(View.GlobalSearchAuthorizationCode.Fields.SolrCategory)))
+                    .Add(DBField.CreateStringExpressionDBField(String.Format("'{0}'", Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Authorization_Code)), Me.Fn(View.GlobalSearchAuthorizationCode.Fields.SolrCategory)))
                     ' These key columns are added without an alias, so each keeps the name its
                     ' source field supplies rather than a Fields member name.
                     .Add(objAuthorizationCode.DBFieldItem(AuthorizationCode.Fields.SwitchGUID))
@@ -545,7 +545,7 @@ Namespace Schema
                 Dim fields As New DBFieldCollection
                 With fields
                     .Add(phoneBook.DBFieldItem(PhoneBookListing.Fields.GUID), Fn(View.GlobalSearchPhoneBook.Fields.GUID))
-                    .Add(DBField.CreateStringExpressionDBField(String.Format("'{0}'", Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.PhoneBook)), Me.Fn(View.GlobalSearchPhoneBook.Fields.SolrCategory)))
+                    .Add(DBField.CreateStringExpressionDBField(String.Format("'{0}'", Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Phone_Book)), Me.Fn(View.GlobalSearchPhoneBook.Fields.SolrCategory)))
 
                     ' The four key columns are added without an alias and keep their source names;
                     ' their join targets are in CreateViewSelectQueryText.

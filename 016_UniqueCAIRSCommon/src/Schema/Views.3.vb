@@ -400,8 +400,8 @@ Partial Public Class View
             Public CallRecord As CallRecord
 
             Sub New()
-                VendorInvoiceImportFile = New Schema.Table.VendorInvoiceImportFile
-                CallRecord = New Schema.Table.CallRecord
+                VendorInvoiceImportFile = New Table.VendorInvoiceImportFile
+                CallRecord = New Table.CallRecord
             End Sub
         End Class
 
@@ -525,8 +525,8 @@ Partial Public Class View
             Public CallCharge As VendorInvoiceImportedCharge
 
             Sub New()
-                VendorInvoiceImportFile = New Schema.Table.VendorInvoiceImportFile
-                CallCharge = New Schema.Table.VendorInvoiceImportedCharge
+                VendorInvoiceImportFile = New Table.VendorInvoiceImportFile
+                CallCharge = New Table.VendorInvoiceImportedCharge
             End Sub
         End Class
 

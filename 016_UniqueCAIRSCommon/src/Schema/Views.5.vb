@@ -48,27 +48,27 @@ Partial Public Class View
 
                 ' inside the select statement of "sub"
                 sSQL.Append(String.Format("Select {0}.{1},{2}.{3},{4}.{5}, ",
-                            schBilledAssignment.TableName, schBilledAssignment.Item_Number_or_Name.ColumnNameAsString,
-                            schBillingCode.TableName, schBillingCode.Customer_Code.ColumnNameAsString,
-                            schCustCodeAssoc.TableName, schCustCodeAssoc.CustomerCodeGUID.ColumnNameAsString))
+                            schBilledAssignment.TableName, schBilledAssignment.Fn(BilledAssignment.Fields.Item_Number_or_Name),
+                            schBillingCode.TableName, schBillingCode.Fn(BillingCustomerCode.Fields.Customer_Code),
+                            schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.CustomerCodeGUID)))
 
                 ' The subquery must keep exposing Item_Number_or_Name, Customer_Code,
                 ' CustomerCodeGUID, Start_Date and End_Date under these names. The outer ON clause
                 ' and the "sub" fields in GetFields select them by name.
                 sSQL.Append(String.Format("{0}.{1}, {2}.{3}, {4}.{5} ",
-                            schCustCodeAssoc.TableName, schCustCodeAssoc.Billing_Start_Date.ColumnNameAsString,
-                            schCustCodeAssoc.TableName, schCustCodeAssoc.Billing_End_Date.ColumnNameAsString,
-                            schCustCodeAssoc.TableName, schCustCodeAssoc.ChargeType.ColumnNameAsString))
+                            schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date),
+                            schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date),
+                            schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.ChargeType)))
 
                 ' A missing start date becomes 01/01/2000, which reads as the same day whether the
                 ' server parses it month-first or day-first. Calls dated before it never match an
                 ' open-start row.
                 sSQL.Append(String.Format(", Case When {0} is null Then '01/01/2000' Else {1} End as Start_Date ",
-                            schCustCodeAssoc.Billing_Start_Date.ColumnNameAsString, schCustCodeAssoc.Billing_Start_Date.ColumnNameAsString))
+                            schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date), schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date)))
                 ' A missing end date becomes GETDATE(), evaluated when the query runs. Calls dated
                 ' later than that moment do not match an open-end row.
                 sSQL.Append(String.Format(", Case When {0} is null Then GETDATE() Else {1} End as End_Date ",
-                            schCustCodeAssoc.Billing_End_Date.ColumnNameAsString, schCustCodeAssoc.Billing_End_Date.ColumnNameAsString))
+                            schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date), schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date)))
 
                 sSQL.Append(String.Format("From {0} ",
                             schBilledAssignment.TableName))
@@ -77,46 +77,46 @@ Partial Public Class View
                 ' code.
                 sSQL.Append(String.Format("Join {0} on {1}.{2}={3}.{4} ",
                             schCustCodeAssoc.TableName,
-                            schBilledAssignment.TableName, schBilledAssignment.GUID.ColumnNameAsString,
-                            schCustCodeAssoc.TableName, schCustCodeAssoc.BilledAssignmentGUID.ColumnNameAsString))
+                            schBilledAssignment.TableName, schBilledAssignment.Fn(BilledAssignment.Fields.GUID),
+                            schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.BilledAssignmentGUID)))
 
                 sSQL.Append(String.Format("Join {0} on {1}.{2}={3}.{4} ",
                             schBillingCode.TableName,
-                            schCustCodeAssoc.TableName, schCustCodeAssoc.CustomerCodeGUID.ColumnNameAsString,
-                            schBillingCode.TableName, schBillingCode.GUID.ColumnNameAsString))
+                            schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.CustomerCodeGUID),
+                            schBillingCode.TableName, schBillingCode.Fn(BillingCustomerCode.Fields.GUID)))
 
                 sSQL.Append(String.Format("Where {0}.{1}=12  ",
-                            schBilledAssignment.TableName, schBilledAssignment.Item_Type.ColumnNameAsString))
+                            schBilledAssignment.TableName, schBilledAssignment.Fn(BilledAssignment.Fields.Item_Type)))
 
                 ' The parentheses keep the OR inside the AND. The final ")) sub" closes the group
                 ' and the "JOIN (" opened above and names the derived table "sub", which the ON
                 ' clause and GetFields both refer to.
                 sSQL.Append(String.Format("and ({0}.{1}=0 or {2}.{3}=3)) sub ",
-                            schCustCodeAssoc.TableName, schCustCodeAssoc.ChargeType.ColumnNameAsString, schCustCodeAssoc.TableName, schCustCodeAssoc.ChargeType.ColumnNameAsString))
+                            schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.ChargeType), schCustCodeAssoc.TableName, schCustCodeAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.ChargeType)))
 
                 ' Inner join, so a call with no matching assignment for its extension on its date
                 ' is dropped. A call that matches several rows (for example two codes both valid
                 ' that day) appears once per match. BETWEEN includes both ends.
                 sSQL.Append(String.Format("on {0}.{1}=sub.Item_Number_or_Name and {2}.{3} between sub.Start_Date and sub.End_Date ",
-                            schCallRecord.TableName, schCallRecord.Extension.ColumnNameAsString,
-                            schCallRecord.TableName, schCallRecord.Call_Date.ColumnNameAsString))
+                            schCallRecord.TableName, schCallRecord.Fn(CallRecord.Fields.Extension),
+                            schCallRecord.TableName, schCallRecord.Fn(CallRecord.Fields.Call_Date)))
 
                 ' Subscriber main, Site, OrgData
                 sSQL.Append(String.Format("left join {0} on {1}.GUID = {2}.{3} ",
                             schSubscriber.TableName,
                             schSubscriber.TableName,
-                            schCallRecord.TableName, schCallRecord.SubscriberGUID.ColumnNameAsString))
+                            schCallRecord.TableName, schCallRecord.Fn(CallRecord.Fields.SubscriberGUID)))
 
                 sSQL.Append(String.Format("left join {0} on {1}.GUID = {2}.{3} ",
                             schSite.TableName,
                             schSite.TableName,
-                            schCallRecord.TableName, schCallRecord.SiteGUID.ColumnNameAsString))
+                            schCallRecord.TableName, schCallRecord.Fn(CallRecord.Fields.SiteGUID)))
 
                 ' This is the last clause, so it has no trailing space.
                 sSQL.Append(String.Format("left join {0} on {1}.GUID = {2}.{3}",
                             schOrgData.TableName,
                             schOrgData.TableName,
-                            schCallRecord.TableName, schCallRecord.OrgGUID.ColumnNameAsString))
+                            schCallRecord.TableName, schCallRecord.Fn(CallRecord.Fields.OrgGUID)))
 
                 Return sSQL.ToString
             End Get

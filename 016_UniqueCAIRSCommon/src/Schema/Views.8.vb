@@ -443,7 +443,7 @@ Partial Public Class View
         Implements IClsDatabaseView, IClsDataDefinition
         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim strClasses As New MetaSchemaProperties
-            strClasses.ActionClass.Add(ActionClass.ConfigurationPackage.ToString)
+            strClasses.ActionClass.Add(CAIRSActionClassProperties.ConfigurationPackage.ToString)
             strClasses.ActionClass.Add("WorkOrder")
             Return strClasses
         End Function

@@ -74,11 +74,11 @@ Partial Public Class View
             m_DbFields.Add(objSetManagement.ViewFieldItem(SetManagement.Fields.LineClassCodeGUID), SetManagementList.Fields.LineClassCodeGUID.ToString)
 
             'From Lookup table:
-            m_DbFields.Add(objSwitchCOS.ViewFieldItem(SwitchClassOfService.Fields.Class_Of_Service), SetManagementList.Fields.Class_Of_Service.ToString)
+            m_DbFields.Add(objSwitchCOS.DBFieldItem(SwitchClassOfService.Fields.Class_Of_Service), SetManagementList.Fields.Class_Of_Service.ToString)
             ' The COS and COR names come from the name lookup views.
-            m_DbFields.Add(objCOS.ViewFieldItem(ClassOfServiceName.Fields.Class_Of_Service_Name), SetManagementList.Fields.Class_Of_Service_Name.ToString)
-            m_DbFields.Add(objSwitchCOR.ViewFieldItem(SwitchClassOfRestriction.Fields.Class_Of_Restriction), SetManagementList.Fields.Class_Of_Restriction.ToString)
-            m_DbFields.Add(objCOR.ViewFieldItem(ClassOfRestrictionName.Fields.Class_Of_Restriction_Name), SetManagementList.Fields.Class_Of_Restriction_Name.ToString)
+            m_DbFields.Add(objCOS.DBFieldItem(ClassOfServiceName.Fields.Class_Of_Service_Name), SetManagementList.Fields.Class_Of_Service_Name.ToString)
+            m_DbFields.Add(objSwitchCOR.DBFieldItem(SwitchClassOfRestriction.Fields.Class_Of_Restriction), SetManagementList.Fields.Class_Of_Restriction.ToString)
+            m_DbFields.Add(objCOR.DBFieldItem(ClassOfRestrictionName.Fields.Class_Of_Restriction_Name), SetManagementList.Fields.Class_Of_Restriction_Name.ToString)
 
             ' The GUID keys behind those lookups are carried from SetManagement.
             m_DbFields.Add(objSetManagement.ViewFieldItem(SetManagement.Fields.SwitchClassOfServiceGUID), SetManagementList.Fields.SwitchClassOfServiceGUID.ToString)
@@ -112,7 +112,7 @@ Partial Public Class View
             m_DbFields.Add(New Unique.Utilities.DBField(objSetManagement.ViewName, objSetManagement.Fn(SetManagement.Fields.TCOGuidResolved), SetManagementList.Fields.TCOGuidResolved.ToString, GetType(Guid)))
             ' The group name comes from TCOMain. The key used with it, TCOGuidResolved, is
             ' declared above as a Guid column of SetManagement.
-            m_DbFields.Add(objTCOMain.ViewFieldItem(TCOMain.Fields.Telephone_Control_Officer_Group), SetManagementList.Fields.Telephone_Control_Officer_Group.ToString)
+            m_DbFields.Add(objTCOMain.DBFieldItem(TCOMain.Fields.Telephone_Control_Officer_Group), SetManagementList.Fields.Telephone_Control_Officer_Group.ToString)
 
 
             '' For Billing Info

@@ -17,6 +17,10 @@ Namespace Schema
 
 #Region " Schema Definition "
             Public Const ViewNameShared As String = "GlobalSearchSet"
+            ' Aliases of the two OUTER APPLY tables of the query text: the directory numbers of the
+            ' set's multiple appearances and its button features; GetFields reads their columns.
+            Private Const BtnApns As String = "BtnApns"
+            Private Const BtnFts As String = "BtnFts"
             ''' <summary>
             ''' Each member name becomes a column alias through Fn. Renaming a member renames the
             ''' view column and changes the key that ViewFieldItem looks up.
@@ -116,7 +120,7 @@ Namespace Schema
                 With retFields
                     .Add(sm(SetMain.Fields.GUID))
                     ' A quoted literal, so every row carries the category key for Sets.
-                    .Add(DBField.CreateStringExpressionDBField(String.Format("'{0}'", SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Sets)), Fn(Fields.SolrCategory)))
+                    .Add(DBField.CreateStringExpressionDBField(String.Format("'{0}'", SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Set_Device)), Fn(Fields.SolrCategory)))
                     ' These GUID columns are added without an alias and keep their source column
                     ' names.
                     .Add(sm(SetMain.Fields.SiteGUID)) 'this should only be used for populating the global search only, not used in the sets advanced search

@@ -6,6 +6,9 @@
 Namespace Schema
     Partial Class View
         Partial Class WorkOrderCustomFieldView
+            ' Alias of the WorkOrderField subquery (non-component fields that hold a value) that the
+            ' query joins; Custom_Field_Name is read from it.
+            Private Const mc_subQueryName As String = "WorkOrderFieldSubQuery"
             Public Const ViewNameShared As String = "WorkOrderCustomFieldView"
             Private m_DbFields As DBFieldCollection
         End Class

@@ -15,6 +15,7 @@ Namespace Schema
                 Description
                 Status
                 Current_Time_Frame
+                Switch_Name
             End Enum
         End Class
     End Class

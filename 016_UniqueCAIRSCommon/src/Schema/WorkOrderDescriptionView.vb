@@ -89,6 +89,7 @@ Namespace Schema
                 Dim mainTable As New WorkOrderMain
                 Dim siteTable As New Site
                 Dim buildingTable As New Building
+                Dim switchTable As New Switch
                 m_DbFields = New DBFieldCollection()
 
                 m_DbFields.Add(New DBField(mainTable.TableName, mainTable.Fn(WorkOrderMain.Fields.GUID), WorkOrderDescriptionView.Fields.GUID.ToString(), GetType(Guid)))
@@ -102,6 +103,8 @@ Namespace Schema
                 ' Status and time frame are typed Byte, so they hold 0 to 255.
                 m_DbFields.Add(New DBField(mainTable.TableName, mainTable.Fn(WorkOrderMain.Fields.Current_Status), WorkOrderDescriptionView.Fields.Status.ToString(), GetType(Byte)))
                 m_DbFields.Add(New DBField(mainTable.TableName, mainTable.Fn(WorkOrderMain.Fields.Current_Time_Frame), WorkOrderDescriptionView.Fields.Current_Time_Frame.ToString(), GetType(Byte)))
+                ' The switch joined in CreateViewSelectQueryText is shown by its name.
+                m_DbFields.Add(New DBField(switchTable.TableName, switchTable.Fn(Switch.Fields.Switch_Name), WorkOrderDescriptionView.Fields.Switch_Name.ToString(), GetType(String)))
 
                 Return m_DbFields
             End Function

@@ -265,7 +265,7 @@ Namespace Schema
                 ' The first column is the WorkCenter GUID stored in the field. The second column,
                 ' aliased DataVALUE, is the label.
                 lstSelect.Add(DAODataCommand.SelectField.CreateWithTable( _
-                  wc.TableName, wc.Fn(WorkCenter.Fields.GUID), SQLAggregateFunction.NotSet))
+                  wc.TableName, wc.Fn(WorkCenter.Fields.GUID), SQLAggregateFunction.None))
 
                 'concatenate name and time frame, e.g. QA (30)
                 Dim dataValueBuilder As New Text.StringBuilder
@@ -276,7 +276,7 @@ Namespace Schema
                 ' full. For example, name QA with time frame 30 gives "QA (30)".
                 dataValueBuilder.Append(" AS NVarChar(3)) + ')'")
                 lstSelect.Add(DAODataCommand.SelectField.Create( _
-                   dataValueBuilder.ToString(), "DataVALUE", SQLAggregateFunction.NotSet))
+                   dataValueBuilder.ToString(), "DataVALUE", SQLAggregateFunction.None))
 
                 Dim builder As ICommandBuilder = daoManager.CreateCommandBuilder()
                 builder.AddSelectClause()

@@ -6,5 +6,13 @@
 Namespace Schema
     Partial Class WorkProject
         Public Const TblName As String = "WorkProject"
+        ' A project's overall approval from its packages' RM approvals; the stored values are the
+        ' DTO's (Unique.DTO.Table.WorkProject.ProjectApprovalStatus).
+        Public Enum ProjectApprovalStatus As Byte
+            Pending = Global.Unique.DTO.Table.WorkProject.ProjectApprovalStatus.Pending_Review
+            Approved = Global.Unique.DTO.Table.WorkProject.ProjectApprovalStatus.Approved
+            Rejected = Global.Unique.DTO.Table.WorkProject.ProjectApprovalStatus.Rejected
+            PartiallyApproved = Global.Unique.DTO.Table.WorkProject.ProjectApprovalStatus.Partially_Approved
+        End Enum
     End Class
 End Namespace

@@ -17,6 +17,12 @@ Namespace Schema
             Position_In_Work_Flow
         End Enum
 
+        ''' <summary>
+        ''' Maximum length of the Value column, the same as the Value column of WorkOrderField,
+        ''' which holds the work order's copy of the same custom field values.
+        ''' </summary>
+        Public Const FieldLengthValue As Integer = 80
+
         ' Schema Definition Part One
         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim RetVal As New Unique.Meta.DBSchema.MetaSchemaProperties()

@@ -6,7 +6,12 @@
 Namespace Schema
     Partial Class View
         Partial Class DirectoryNumberBySwitchAndSiteCondensed
-            Public Const ViewNameShared As String = "DirectoryNumberBySwitchAndSiteCondensed"
+            ''' <summary>Set by SetSharedVariables, which the constructor runs.</summary>
+            Public Shared ViewNameShared As String
+
+            Private Shared Sub SetSharedVariables()
+                ViewNameShared = "DirectoryNumberBySwitchAndSiteCondensed"
+            End Sub
         End Class
     End Class
 End Namespace

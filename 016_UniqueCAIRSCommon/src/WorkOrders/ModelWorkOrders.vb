@@ -4,6 +4,7 @@ Namespace WorkOrders
 	<Serializable()>
 	Partial Public Class ModelWorkOrder
 		Private m_ID As Guid
+		Private m_status As WorkOrderMain.CurrentStatus
 		Private m_DueDate As DateTime
 		Private m_StartDate As DateTime
 		Private m_WorkOrderNum As String

@@ -64,6 +64,9 @@ Namespace Root.DAOCore
             Return LstElement.Count - 1
         End Function
 
+		Public Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object) As Integer? Implements ICommandBuilderBase.AddSQLExpression
+			Return AddSQLExpression(fieldName, [operator], parameterValue, Utilities.Search.DBTypeConverter.ConvertToDbType(parameterValue.GetType()))
+		End Function
 		Public Function AddSQLExpression(ByVal searchItem As Utilities.Search.Item) As Integer? Implements ICommandBuilderBase.AddSQLExpression
             Dim element As ISQLElement = New SQLSearchItemElement(searchItem)
             FinalizeThenAddElement(element)
@@ -225,7 +228,7 @@ Namespace Root.DAOCore
             AddRawSQLText(" SET ")
         End Sub
 
-        Public Sub AddTopClause(ByVal count As Integer) Implements ICommandBuilderBase.AddTopClause
+        Public Sub AddTopClause(Optional ByVal count As Integer = 1) Implements ICommandBuilderBase.AddTopClause
             AddRawSQLText(" TOP (")
             AddRawSQLText(count.ToString)
             AddRawSQLText(") ")

@@ -107,7 +107,7 @@ Friend Class DAOCommandBuilder
         ' The join helper is built over the new builder so join text lands in the same query.
         m_sqlHelper = New DAOSqlHelper(m_sqlBuilder)
     End Sub
-    Public Sub AddRawSQLText(ByVal sqlText As String) Implements ICommandBuilderBase.AddRawSQLText
+    Public Sub AddRawSQLText(ByVal sqlText As String) Implements ICommandBuilderBase.AddRawSQLText, ICommandBuilder.Add
         m_sqlBuilder.Append(sqlText)
     End Sub
     Public Sub AddLineFeed() Implements ICommandBuilderBase.AddLineFeed
@@ -258,6 +258,9 @@ Friend Class DAOCommandBuilder
             Return paramPosition
         End If
 
+    End Function
+    Public Function AddSQLExpression(ByVal fieldName As String, ByVal operator_ As String, ByVal parameterValue As Object) As Integer? Implements ICommandBuilderBase.AddSQLExpression
+        Return AddSQLExpression(fieldName, operator_, parameterValue, DBTypeConverter.ConvertToDbType(parameterValue.GetType()))
     End Function
     Public Function AddSQLExpression(searchItem As Search.Item) As Integer? Implements ICommandBuilderBase.AddSQLExpression
         ' Only a value whose exact runtime type is BOCommandBuilder is treated as a subquery;
@@ -506,7 +509,7 @@ Friend Class DAOCommandBuilder
     Public Sub AddSetClause() Implements ICommandBuilderBase.AddSetClause
         AddRawSQLText(" SET ")
     End Sub
-    Public Sub AddTopClause(count As Integer) Implements ICommandBuilderBase.AddTopClause
+    Public Sub AddTopClause(Optional count As Integer = 1) Implements ICommandBuilderBase.AddTopClause
         AddRawSQLText(" TOP (")
         AddRawSQLText(count.ToString)
         AddRawSQLText(") ")

@@ -17,6 +17,10 @@ Namespace Root.DAOCore
         Sub Reset()
 
         Sub CreateRawSQLText(ByVal sqlText As String)
+        ''' <summary>
+        ''' Appends the text as it is, like AddRawSQLText: a table or field name, a keyword.
+        ''' </summary>
+        Sub Add(ByVal sqlText As String)
 
         ''' <summary>
         ''' resetAfterBuild defaults to True, so pass False to build the same text and parameters

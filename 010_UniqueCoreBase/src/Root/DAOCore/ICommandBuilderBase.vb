@@ -25,6 +25,11 @@ Namespace Root.DAOCore
         Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object, ByVal parameterDataType As System.Data.DbType) As Integer?
         Function AddSQLExpression(ByVal searchItem As Item) As Integer?
         ''' <summary>
+        ''' The parameter's DbType follows the value's type (DBTypeConverter.ConvertToDbType): an
+        ''' enum value gives its underlying integer type, a Guid gives Guid.
+        ''' </summary>
+        Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object) As Integer?
+        ''' <summary>
         ''' This variant takes a value that may also be null. AddSQLNullExpression covers a field
         ''' compared against null with no value.
         ''' </summary>
@@ -79,7 +84,10 @@ Namespace Root.DAOCore
         Sub AddCrossApplyClause()
         Sub AddOuterApplyClause()
         Sub AddSetClause()
-        Sub AddTopClause(ByVal count As Integer)
+        ''' <summary>
+        ''' With no count the clause is TOP (1).
+        ''' </summary>
+        Sub AddTopClause(Optional ByVal count As Integer = 1)
         Sub AddUpdateClause()
         Sub AddPivotClause()
         Sub AddHavingClause()

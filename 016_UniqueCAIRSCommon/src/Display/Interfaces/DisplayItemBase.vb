@@ -38,6 +38,12 @@ Namespace Display.Interfaces
         ''' parent field follows ShowParentGUIDField. Everything else is visible with isReadonly (Editable when omitted).
         ''' </summary>
         Protected Sub Fill_SkipGuidField(displaySchema As Defaults.DisplaySchemaData, displayKey As String, Optional isReadonly As Schema.BaseDisplayCustomization.IsReadonly = Schema.BaseDisplayCustomization.IsReadonly.Editable)
+            Fill_SkipGuidField(displaySchema, displayKey, "GUID", isReadonly)
+        End Sub
+        ''' <summary>
+        ''' As above, with the key field named by guidFieldName instead of "GUID".
+        ''' </summary>
+        Protected Sub Fill_SkipGuidField(displaySchema As Defaults.DisplaySchemaData, displayKey As String, guidFieldName As String, isReadonly As Schema.BaseDisplayCustomization.IsReadonly)
             Fill__SetRequiredValues(displaySchema, displayKey)
             Dim tableOrViewName = displaySchema.SourceSchema.TableOrViewName
             With displaySchema
@@ -47,7 +53,7 @@ Namespace Display.Interfaces
                     ' Select Case takes the first match. If ParentGUIDFieldName returns "GUID" or
                     ' "VersionStamp", the earlier case wins and ShowParentGUIDField is ignored.
                     Select Case fld.NameInView
-                        Case "GUID"
+                        Case guidFieldName
                             '' GUID Field always is set to not show and not be editable
                             isVisible = Schema.BaseDisplayCustomization.Visibility.FalseValue
                             isReadOnlyControl = Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords
@@ -76,7 +82,7 @@ Namespace Display.Interfaces
         ''' Guid fields with no relationship are hidden as well, so Guid fields that are listed
         ''' relationships stay visible.
         ''' </summary>
-        Protected Sub Fill_SkipGuidWithoutRelationship(displaySchema As Defaults.DisplaySchemaData, displayKey As String, isReadonly As Schema.BaseDisplayCustomization.IsReadonly)
+        Protected Sub Fill_SkipGuidWithoutRelationship(displaySchema As Defaults.DisplaySchemaData, displayKey As String, Optional isReadonly As Schema.BaseDisplayCustomization.IsReadonly = Schema.BaseDisplayCustomization.IsReadonly.Editable)
             Fill__SetRequiredValues(displaySchema, displayKey)
             Dim tableOrViewName = displaySchema.SourceSchema.TableOrViewName
             With displaySchema
@@ -383,7 +389,7 @@ Namespace Display.Interfaces
 
             displaySchema.SkipFillSchema = Me.SkipFillSchema
         End Sub
-        Protected Sub Fill_SkipGuidDataType(displaySchema As Defaults.DisplaySchemaData, displayKey As String, isReadonly As Schema.BaseDisplayCustomization.IsReadonly)
+        Protected Sub Fill_SkipGuidDataType(displaySchema As Defaults.DisplaySchemaData, displayKey As String, Optional isReadonly As Schema.BaseDisplayCustomization.IsReadonly = Schema.BaseDisplayCustomization.IsReadonly.Editable)
             Fill__SetRequiredValues(displaySchema, displayKey)
             Dim tableOrViewName = displaySchema.SourceSchema.TableOrViewName
             With displaySchema
@@ -569,7 +575,7 @@ Namespace Display.Interfaces
             Return Me.AutoFillFields_AllowOnlyDataType(GetType(String))
         End Function
 
-        Public Sub AutoFillFields_AddMissingFields(lstFill As Dictionary(Of String, AutoFillField), fillOption As AutoFillField.FillOption)
+        Public Sub AutoFillFields_AddMissingFields(lstFill As Dictionary(Of String, AutoFillField), Optional fillOption As AutoFillField.FillOption = AutoFillField.FillOption.Always)
             For Each fld In Me.GetSchema.DataFields
                 ' GUID is never added, and entries already in lstFill are kept. Call this after
                 ' setting explicit options, so they are not replaced.

@@ -97,11 +97,26 @@ Public MustInherit Class DisplayItemBase(Of S As {New, IClsDataDefinition})
     Public Sub New()
     End Sub
 
-    Public ReadOnly Property SchemaRef() As S
-        Get
-            Return m_schema
-        End Get
-    End Property
+    Public Function SchemaRef() As S
+        Return m_schema
+    End Function
+
+    Private m_otherSchemas As Dictionary(Of Type, IClsDataDefinition)
+
+    ''' <summary>
+    ''' The schema object of type T: this item's own schema when it is a T, otherwise a T built on
+    ''' first use and kept for this item.
+    ''' </summary>
+    Public Function SchemaRef(Of T As {New, IClsDataDefinition})() As T
+        If TypeOf m_schema Is T Then Return DirectCast(DirectCast(m_schema, Object), T)
+        If m_otherSchemas Is Nothing Then m_otherSchemas = New Dictionary(Of Type, IClsDataDefinition)
+        Dim other As IClsDataDefinition = Nothing
+        If Not m_otherSchemas.TryGetValue(GetType(T), other) Then
+            other = New T()
+            m_otherSchemas.Add(GetType(T), other)
+        End If
+        Return DirectCast(other, T)
+    End Function
     Public Overrides ReadOnly Property GetSchema() As IClsDataDefinition
         Get
             Return m_schema

@@ -7,6 +7,8 @@ Namespace Helpers.Billing
 	''' </summary>
 	Partial Public Class BillReportChargeBase
 		Inherits TableHelperGenericBase(Of View.BillReportChargeSummaryBase)
+		Private m_pos As FieldPositionClass
+		Private m_values As FieldValueClass
 
 #Region " Constructors "
 
@@ -68,6 +70,11 @@ Namespace Helpers.Billing
 		''' <remarks></remarks>
 		Partial Public Class FieldPositionClass
 			Inherits PositionBase(Of BillReportChargeBase)
+			Private m_posAssignmentName As Integer
+			Private m_posBilledHistoryGUID As Integer
+			Private m_posCharge As Integer
+			Private m_posMissionCharge As Integer
+			Private m_posOrgGUID As Integer
 
 			Friend Sub New(p_parent As BillReportChargeBase)
 				MyBase.New(p_parent)
@@ -125,6 +132,8 @@ Namespace Helpers.Billing
 		''' </summary>
 		''' <remarks>This should keep us from depending on DataTable columns as strings to access values in a DataRow.  This should aid in more stable data access between the different layers</remarks>
 		Partial Public Class FieldValueClass
+			Private m_drCurrent As DataRow
+			Private m_pos As FieldPositionClass
 			Friend Sub New(p_pos As FieldPositionClass, p_drCurrent As DataRow)
 				m_pos = p_pos
 				m_drCurrent = p_drCurrent

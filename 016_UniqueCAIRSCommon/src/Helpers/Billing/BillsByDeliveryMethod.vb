@@ -354,21 +354,21 @@ Namespace Helpers.Billing
         End Set
       End Property
       ''' <summary>MailDeliveryPreference Field for BillsByDeliveryMethod.</summary>
-      Public Property MailDeliveryPreference As BillingAccount.DeliveryOption
+      Public Property MailDeliveryPreference As Unique.DTO.Table.BillingAccount.DeliveryOption
         Get
-          Return CType(m_drCurrent(m_pos.PosMailDeliveryPreference), BillingAccount.DeliveryOption)
+          Return CType(m_drCurrent(m_pos.PosMailDeliveryPreference), Unique.DTO.Table.BillingAccount.DeliveryOption)
         End Get
-        Set(value As BillingAccount.DeliveryOption)
+        Set(value As Unique.DTO.Table.BillingAccount.DeliveryOption)
           ' Stored as a Byte, like AccountType, so the same 0 to 255 range applies.
           m_drCurrent(m_pos.PosMailDeliveryPreference) = CByte(value)
         End Set
       End Property
       ''' <summary>EMailDeliveryPreference Field for BillsByDeliveryMethod.</summary>
-      Public Property EMailDeliveryPreference As BillingAccount.DeliveryOption
+      Public Property EMailDeliveryPreference As Unique.DTO.Table.BillingAccount.DeliveryOption
         Get
-          Return CType(m_drCurrent(m_pos.PosEMailDeliveryPreference), BillingAccount.DeliveryOption)
+          Return CType(m_drCurrent(m_pos.PosEMailDeliveryPreference), Unique.DTO.Table.BillingAccount.DeliveryOption)
         End Get
-        Set(value As BillingAccount.DeliveryOption)
+        Set(value As Unique.DTO.Table.BillingAccount.DeliveryOption)
           m_drCurrent(m_pos.PosEMailDeliveryPreference) = CByte(value)
         End Set
       End Property
@@ -494,7 +494,7 @@ Namespace Helpers.Billing
       ''' <summary>
       ''' Delivery Option by Delivery Method
       ''' </summary>
-      Public ReadOnly Property DeliveryPreference(ByVal deliveryMethod As BillingAccount.DeliveryMethod) As BillingAccount.DeliveryOption
+      Public ReadOnly Property DeliveryPreference(ByVal deliveryMethod As BillingAccount.DeliveryMethod) As Unique.DTO.Table.BillingAccount.DeliveryOption
         Get
           ' Chooses which stored preference applies to the given delivery method.
           Select Case deliveryMethod
@@ -504,7 +504,7 @@ Namespace Helpers.Billing
               Return EMailDeliveryPreference
             Case BillingAccount.DeliveryMethod.Copy_Only
               ' Copies ignore both stored preferences and always report Entire_Bill.
-              Return BillingAccount.DeliveryOption.Entire_Bill
+              Return Unique.DTO.Table.BillingAccount.DeliveryOption.Entire_Bill
           End Select
           ' Reached for any value not listed above, including numbers cast to the enum that match
           ' no member. For those, ToString shows the raw number.

@@ -32,7 +32,7 @@ Namespace Helpers.Billing
             If (m_summaryHelper.PosCurrencyValue = exCol.DataIndex) AndAlso Not dr.IsNull(exCol.DataIndex) Then
                 m_summaryHelper.CurrentRow = dr
 
-                If (m_summaryHelper.RowType = Unique.DTO.Table.BaseReportSummary.RowType.Normal) Then
+                If (m_summaryHelper.RowType = Unique.DTO.Table.BaseReportSummary.RowType.Standard) Then
                     ' Two decimals, with a leading zero and no parentheses for negatives. For
                     ' example, 0.5 becomes 0.50 with the currency symbol. Row types other than
                     ' these three get no extra cell.

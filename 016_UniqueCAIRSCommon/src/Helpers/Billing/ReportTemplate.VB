@@ -1,11 +1,30 @@
 Imports Unique.CAIRS.Common.Schema.BillingReportTemplate
 Imports UniqueDateTime = Unique.DateAndTimeLib.DateHelper
 Imports Unique.DTO.Table
+Imports ReportSelection = Unique.DTO.Table.BillingReportTemplate.ReportSelection
 Imports Unique.CAIRS.Common.Schema
 
 Namespace Helpers.Billing
 Partial Public Class ReportTemplate
     Inherits BaseReport(Of Unique.CAIRS.Common.Schema.BillingReportTemplate)
+    Private m_posAccountCategoryGUID As Integer
+    Private m_posBilledHistoryGUID As Integer
+    Private m_posBillingAccountGUID As Integer
+    Private m_posEndBillingEndDate As Integer
+    Private m_posExcludeOfficial As Integer
+    Private m_posExcludeUnofficial As Integer
+    Private m_posExcludeZeroCost As Integer
+    Private m_posFiscalYear As Integer
+    Private m_posMissionFunded As Integer
+    Private m_posOrganizationGUID As Integer
+    Private m_posOrganizationLimitScope As Integer
+    Private m_posPortalGenerationOption As Integer
+    Private m_posReportDetail As Integer
+    Private m_posReportSelection As Integer
+    Private m_posShowSeparateCallTypes As Integer
+    Private m_posShowSeparateVendorCharges As Integer
+    Private m_posStartBillingEndDate As Integer
+    Private m_posTCOGuid As Integer
 
     Public Property QueryAccountGuidDirect() As Boolean
 
@@ -45,15 +64,15 @@ Partial Public Class ReportTemplate
 
 #Region "Properties"
 
-    Public Property ReportSelection() As Unique.CAIRS.Common.Schema.BillingReportTemplate.ReportSelection
+    Public Property ReportSelection() As Unique.DTO.Table.BillingReportTemplate.ReportSelection
         Get
             If m_drCurrent.IsNull(m_posReportSelection) Then
-                Return Unique.CAIRS.Common.Schema.BillingReportTemplate.ReportSelection.Charge_Summary
+                Return Unique.DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary
             Else
-                Return CType(m_drCurrent(m_posReportSelection), Unique.CAIRS.Common.Schema.BillingReportTemplate.ReportSelection)
+                Return CType(m_drCurrent(m_posReportSelection), Unique.DTO.Table.BillingReportTemplate.ReportSelection)
             End If
         End Get
-        Set(ByVal value As Unique.CAIRS.Common.Schema.BillingReportTemplate.ReportSelection)
+        Set(ByVal value As Unique.DTO.Table.BillingReportTemplate.ReportSelection)
             m_drCurrent(m_posReportSelection) = value
         End Set
     End Property
@@ -166,15 +185,15 @@ Partial Public Class ReportTemplate
     ''' <summary>     
     ''' '''<para >Set from cairs_Portal_Generation_Option</para>     
     ''' </summary>     
-    Public Property PortalGenerationOption() As BaseReportTemplate.ExportFileType
+    Public Property PortalGenerationOption() As Unique.DTO.Table.BaseReportTemplate.ExportFileType
         Get
             If m_drCurrent.IsNull(m_posPortalGenerationOption) Then
-                Return BaseReportTemplate.ExportFileType.XLS
+                Return Unique.DTO.Table.BaseReportTemplate.ExportFileType.XLS
             Else
-                Return CType(CByte(m_drCurrent(m_posPortalGenerationOption)), BaseReportTemplate.ExportFileType)
+                Return CType(CByte(m_drCurrent(m_posPortalGenerationOption)), Unique.DTO.Table.BaseReportTemplate.ExportFileType)
             End If
         End Get
-        Set(ByVal value As BaseReportTemplate.ExportFileType)
+        Set(ByVal value As Unique.DTO.Table.BaseReportTemplate.ExportFileType)
             m_drCurrent(m_posPortalGenerationOption) = CByte(value)
         End Set
     End Property
@@ -210,29 +229,29 @@ Partial Public Class ReportTemplate
         End Set
     End Property
 
-    Public Property OrganizationLimitScope() As Unique.CAIRS.Common.Schema.BillingReportTemplate.OrgLimitScope
+    Public Property OrganizationLimitScope() As Unique.DTO.Table.BillingReportTemplate.OrgLimitScope
         Get
             If m_drCurrent.IsNull(m_posOrganizationLimitScope) Then
-                Return Unique.CAIRS.Common.Schema.BillingReportTemplate.OrgLimitScope.For_Account_Only
+                Return Unique.DTO.Table.BillingReportTemplate.OrgLimitScope.For_Account_Only
             Else
-                Return CType(CByte(m_drCurrent(m_posOrganizationLimitScope)), Unique.CAIRS.Common.Schema.BillingReportTemplate.OrgLimitScope)
+                Return CType(CByte(m_drCurrent(m_posOrganizationLimitScope)), Unique.DTO.Table.BillingReportTemplate.OrgLimitScope)
             End If
         End Get
-        Set(ByVal value As Unique.CAIRS.Common.Schema.BillingReportTemplate.OrgLimitScope)
+        Set(ByVal value As Unique.DTO.Table.BillingReportTemplate.OrgLimitScope)
             m_drCurrent(m_posOrganizationLimitScope) = CByte(value)
         End Set
     End Property
 
 
-    Public Property ReportDetail() As BaseReportTemplate.ReportDetail
+    Public Property ReportDetail() As Unique.DTO.Table.BaseReportTemplate.ReportDetail
         Get
             If m_drCurrent.IsNull(m_posReportDetail) Then
-                Return BaseReportTemplate.ReportDetail.Detail_And_Total
+                Return Unique.DTO.Table.BaseReportTemplate.ReportDetail.Detail_And_Total
             Else
-                Return CType(m_drCurrent(m_posReportDetail), BaseReportTemplate.ReportDetail)
+                Return CType(m_drCurrent(m_posReportDetail), Unique.DTO.Table.BaseReportTemplate.ReportDetail)
             End If
         End Get
-        Set(ByVal value As BaseReportTemplate.ReportDetail)
+        Set(ByVal value As Unique.DTO.Table.BaseReportTemplate.ReportDetail)
             m_drCurrent(m_posReportDetail) = value
         End Set
     End Property
@@ -243,7 +262,7 @@ Partial Public Class ReportTemplate
         Get
             Select Case ReportDetail
                 'Is both used by Detail query 
-                Case BaseReportTemplate.ReportDetail.Detail_And_Total, BaseReportTemplate.ReportDetail.Detail_Only
+                Case Unique.DTO.Table.BaseReportTemplate.ReportDetail.Detail_And_Total, Unique.DTO.Table.BaseReportTemplate.ReportDetail.Detail_Only
                     Return True
                 Case Else
                     Return False
@@ -257,7 +276,7 @@ Partial Public Class ReportTemplate
         Get
             Select Case ReportDetail
                 'Both used for aggregate fields in summary 
-                Case BaseReportTemplate.ReportDetail.Detail_And_Total, BaseReportTemplate.ReportDetail.Total_Only
+                Case Unique.DTO.Table.BaseReportTemplate.ReportDetail.Detail_And_Total, Unique.DTO.Table.BaseReportTemplate.ReportDetail.Total_Only
                     Return True
                 Case Else
                     Return False
@@ -266,15 +285,15 @@ Partial Public Class ReportTemplate
     End Property
 
 
-    Public Property MissionFunded() As Unique.CAIRS.Common.Schema.BillingReportTemplate.YesNoBoth
+    Public Property MissionFunded() As Unique.DTO.Table.BillingReportTemplate.YesNoBoth
         Get
             If m_drCurrent.IsNull(m_posMissionFunded) Then
-                Return Unique.CAIRS.Common.Schema.BillingReportTemplate.YesNoBoth.Both
+                Return Unique.DTO.Table.BillingReportTemplate.YesNoBoth.Both
             Else
-                Return CType(CByte(m_drCurrent(m_posMissionFunded)), Unique.CAIRS.Common.Schema.BillingReportTemplate.YesNoBoth)
+                Return CType(CByte(m_drCurrent(m_posMissionFunded)), Unique.DTO.Table.BillingReportTemplate.YesNoBoth)
             End If
         End Get
-        Set(ByVal value As Unique.CAIRS.Common.Schema.BillingReportTemplate.YesNoBoth)
+        Set(ByVal value As Unique.DTO.Table.BillingReportTemplate.YesNoBoth)
             m_drCurrent(m_posMissionFunded) = CByte(value)
         End Set
     End Property
@@ -349,6 +368,33 @@ Partial Public Class ReportTemplate
         Public ReadOnly Property FnTotalStatementCount() As String
             Get
                 Return "Total_Statements"
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Column of the organization's name in the organization reports (detail data).
+        ''' </summary>
+        Public ReadOnly Property FnOrgName() As String
+            Get
+                Return "Organization_Name"
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Hidden lookup column of the organization a row of the organization reports stands for.
+        ''' </summary>
+        Public ReadOnly Property FnOrgGUID() As String
+            Get
+                Return "OrganizationGUID"
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Column of the extension (directory number) or the assignment name a charge is summarized by.
+        ''' </summary>
+        Public ReadOnly Property FnChargeDetailNameOrNumber() As String
+            Get
+                Return "Charge_Detail_Name_Or_Number"
             End Get
         End Property
         ''' <summary>
@@ -468,8 +514,8 @@ Partial Public Class ReportTemplate
     ''' </summary> 
     Public ReadOnly Property PortalIncludeXLS() As Boolean
         Get
-            Return PortalGenerationOption = Unique.DTO.Table.BaseReportTemplate.ExportFileType.Data_Only OrElse _
-                PortalGenerationOption = Unique.DTO.Table.BaseReportTemplate.ExportFileType.Data_And_Formatting
+            Return PortalGenerationOption = Unique.DTO.Table.BaseReportTemplate.ExportFileType.XLS OrElse _
+                PortalGenerationOption = Unique.DTO.Table.BaseReportTemplate.ExportFileType.Both_XLS_and_PDF
         End Get
     End Property
     ''' <summary>
@@ -478,7 +524,7 @@ Partial Public Class ReportTemplate
     Public ReadOnly Property PortalIncludePDF() As Boolean
         Get
             Return PortalGenerationOption = Unique.DTO.Table.BaseReportTemplate.ExportFileType.PDF OrElse _
-                PortalGenerationOption = Unique.DTO.Table.BaseReportTemplate.ExportFileType.Data_And_Formatting
+                PortalGenerationOption = Unique.DTO.Table.BaseReportTemplate.ExportFileType.Both_XLS_and_PDF
         End Get
     End Property
 #End Region

@@ -7,7 +7,9 @@ Namespace Helpers.Billing
 		Inherits TableHelperBase(Of View.BillReportOneTimeByVendor)
 
 #Region " Table Positions "
-
+		Private m_posBilledHistoryGUID As Integer
+		Private m_posTotalOneTimeCharge As Integer
+		Private m_posVendorName As Integer
 
 #End Region
 
@@ -102,7 +104,9 @@ Namespace Helpers.Billing
 		Inherits TableHelperBase(Of View.BillReportRecurringByVendor)
 
 #Region " Table Positions "
-
+		Private m_posBilledHistoryGUID As Integer
+		Private m_posTotalRecurringCharge As Integer
+		Private m_posVendorName As Integer
 #End Region
 
 #Region " Constructors "

@@ -244,6 +244,8 @@ End Class
 Partial Public Class SwitchFeatureCodeCustomField
     Inherits ImportCoreDataTableHelperBase(Of CAIRS.Common.Schema.SwitchFeatureCodeCustomField)
 
+    Private switchFeatureCodeHelperObj As SwitchFeatureCode
+
     Public Sub New(ByVal dsMain As DataSet)
         MyBase.New(dsMain)
         ' A separate SwitchFeatureCode helper over the same DataSet, kept so the parent code's

@@ -115,7 +115,7 @@ Public Class SwitchSettingDefinition
         Get
             ' Unlike Enum.GetName, converting with CType and then ToString gives the number as
             ' text for a value with no SettingType member.
-            Return CType(CurrentRow.Item(SchemaRef.Fn(CAIRS.Common.Schema.SwitchSettingDefinition.Fields.Setting_Type)), CAIRS.Common.Schema.SwitchSettingDefinition.SettingType).ToString
+            Return CType(CurrentRow.Item(SchemaRef.Fn(CAIRS.Common.Schema.SwitchSettingDefinition.Fields.Setting_Type)), Unique.DTO.Table.SwitchSettingDefinition.SettingType).ToString
         End Get
     End Property
 End Class

@@ -8,6 +8,8 @@ Namespace Helpers.SetDevice
     ''' <remarks></remarks>
     Partial Public Class DirectoryLineProps
         Inherits TableHelperBase(Of Unique.CAIRS.Common.Schema.DirectoryLineProperties)
+        Private m_pos As FieldPositionClass
+        Private m_values As FieldValueClass
 
 #Region "Constructors"
 
@@ -144,6 +146,55 @@ Namespace Helpers.SetDevice
 
         Partial Public Class FieldPositionClass
             Inherits TableHelperGenericBase(Of Unique.Utilities.IClsDataDefinition).PositionBase(Of DirectoryLineProps)
+            Private m_posAST As Integer
+            Private m_posCICMUser As Integer
+            Private m_posCORNameGUID As Integer
+            Private m_posCOSNameGUID As Integer
+            Private m_posCXGRP As Integer
+            Private m_posClassOfRestrictionDataGUID As Integer
+            Private m_posClassOfRestrictionGUID As Integer
+            Private m_posClassOfRestrictionVoiceGUID As Integer
+            Private m_posClassOfServiceDataGUID As Integer
+            Private m_posClassOfServiceGUID As Integer
+            Private m_posClassOfServiceVoiceGUID As Integer
+            Private m_posCustomerGroup As Integer
+            Private m_posCustomerSubGroup As Integer
+            Private m_posDES As Integer
+            Private m_posDataLineClassCodeGUID As Integer
+            Private m_posEnterprise As Integer
+            Private m_posFDN As Integer
+            Private m_posFeaturePackageGUID As Integer
+            Private m_posGUID As Integer
+            Private m_posHunt As Integer
+            Private m_posIAPG As Integer
+            Private m_posILNATT As Integer
+            Private m_posKeyDialToneFeature As Integer
+            Private m_posLHK As Integer
+            Private m_posLNRS As Integer
+            Private m_posLPK As Integer
+            Private m_posLineClassCodeGUID As Integer
+            Private m_posPassword As Integer
+            Private m_posPortGUID As Integer
+            Private m_posProfile As Integer
+            Private m_posRAX As Integer
+            Private m_posRCO As Integer
+            Private m_posRingType As Integer
+            Private m_posSIPClientType As Integer
+            Private m_posSIPDN As Integer
+            Private m_posSIPEPName As Integer
+            Private m_posSIPGroupDN As Integer
+            Private m_posSIPGroupType As Integer
+            Private m_posSIPLocation As Integer
+            Private m_posSIPPackage As Integer
+            Private m_posSIPSubDomain As Integer
+            Private m_posSIPTimeZone As Integer
+            Private m_posSIPURI As Integer
+            Private m_posSIPVMGName As Integer
+            Private m_posSwitchGUID As Integer
+            Private m_posSwitchHuntGroup As Integer
+            Private m_posSwitchSpeedDialGroup1GUID As Integer
+            Private m_posSwitchSpeedDialGroup2GUID As Integer
+            Private m_posZone As Integer
 
 #Region "Constructor"
             ''' <summary>
@@ -471,6 +522,8 @@ Namespace Helpers.SetDevice
         End Class
 
         Partial Public Class FieldValueClass
+            Private m_drCurrent As DataRow
+            Private m_pos As FieldPositionClass
 #Region "Constructors"
             ''' <summary>
             ''' Only references are kept; nothing is copied. Every setter writes straight into

@@ -14,6 +14,8 @@ Namespace Helpers.Table
         ''' </summary>
         Partial Public Class Account
             Inherits TableHelperBase(Of Schema.BillingAccount)
+            Private m_pos As FieldPositionClass
+            Private m_values As FieldValueClass
 
             ''' <summary>
             ''' Creates a new instance and associates a data table.
@@ -125,6 +127,21 @@ Namespace Helpers.Table
             ''' </summary>
             Partial Public Class FieldPositionClass
                 Inherits PositionBase(Of Account)
+                Private m_posAccountNumber As Integer
+                Private m_posAccountType As Integer
+                Private m_posBillingAddressGUID As Integer
+                Private m_posCallCharges As Integer
+                Private m_posCategoryGUID As Integer
+                Private m_posCreatedDate As Integer
+                Private m_posEMailDeliveryPreference As Integer
+                Private m_posExcludeFromFinancialSummary As Integer
+                Private m_posGUID As Integer
+                Private m_posMailDeliveryPreference As Integer
+                Private m_posMissionFunded As Integer
+                Private m_posOneTimeCharges As Integer
+                Private m_posRecurringCharges As Integer
+                Private m_posUserMiscellaneous1 As Integer
+                Private m_posUserMiscellaneous2 As Integer
 
                 Friend Sub New(ByVal p_parent As Account)
                     MyBase.New(p_parent)
@@ -235,6 +252,8 @@ Namespace Helpers.Table
             End Class
 
             Partial Public Class FieldValueClass
+                Private m_drCurrent As DataRow
+                Private m_pos As FieldPositionClass
                 ''' <summary>
                 ''' No copy of p_drCurrent is made; every read and write goes to that row.
                 ''' </summary>
@@ -343,22 +362,22 @@ Namespace Helpers.Table
                         Me.m_drCurrent(Me.m_pos.PosMissionFunded) = value
                     End Set
                 End Property
-                Public Property MailDeliveryPreference() As Schema.BillingAccount.DeliveryOption
+                Public Property MailDeliveryPreference() As Unique.DTO.Table.BillingAccount.DeliveryOption
                     Get
                         ' Read as a Byte and converted, like AccountType. Numbers outside the
                         ' DeliveryOption members give unnamed values.
-                        Return CType(CType(Me.m_drCurrent(Me.m_pos.PosMailDeliveryPreference), Byte), Schema.BillingAccount.DeliveryOption)
+                        Return CType(CType(Me.m_drCurrent(Me.m_pos.PosMailDeliveryPreference), Byte), Unique.DTO.Table.BillingAccount.DeliveryOption)
                     End Get
-                    Set(ByVal value As Schema.BillingAccount.DeliveryOption)
+                    Set(ByVal value As Unique.DTO.Table.BillingAccount.DeliveryOption)
                         Me.m_drCurrent(Me.m_pos.PosMailDeliveryPreference) = value
                     End Set
                 End Property
-                Public Property EMailDeliveryPreference() As Schema.BillingAccount.DeliveryOption
+                Public Property EMailDeliveryPreference() As Unique.DTO.Table.BillingAccount.DeliveryOption
                     Get
                         ' Read as a Byte and converted, like AccountType.
-                        Return CType(CType(Me.m_drCurrent(Me.m_pos.PosEMailDeliveryPreference), Byte), Schema.BillingAccount.DeliveryOption)
+                        Return CType(CType(Me.m_drCurrent(Me.m_pos.PosEMailDeliveryPreference), Byte), Unique.DTO.Table.BillingAccount.DeliveryOption)
                     End Get
-                    Set(ByVal value As Schema.BillingAccount.DeliveryOption)
+                    Set(ByVal value As Unique.DTO.Table.BillingAccount.DeliveryOption)
                         ' CByte throws an OverflowException for enum values above 255.
                         Me.m_drCurrent(Me.m_pos.PosEMailDeliveryPreference) = CByte(value)
                     End Set
@@ -437,6 +456,8 @@ Namespace Helpers.Table
         ''' </summary>
         Partial Public Class Main
             Inherits TableHelperBase(Of Schema.CellPhoneMain)
+            Private m_pos As FieldPositionClass
+            Private m_values As FieldValueClass
 
             ''' <summary>
             ''' Creates a new instance and associates a data table.
@@ -529,6 +550,20 @@ Namespace Helpers.Table
             ''' </summary>
             Partial Public Class FieldPositionClass
                 Inherits PositionBase(Of Main)
+                Private m_posCellPhoneTypeGUID As Integer
+                Private m_posGUID As Integer
+                Private m_posJobTitle As Integer
+                Private m_posOrderNumber As Integer
+                Private m_posOrganizationGUID As Integer
+                Private m_posPINNumber As Integer
+                Private m_posPublishingOption As Integer
+                Private m_posPurchaseOrderNumber As Integer
+                Private m_posServiceProvider As Integer
+                Private m_posSimNumber As Integer
+                Private m_posSiteGUID As Integer
+                Private m_posSubscriberGUID As Integer
+                Private m_posTelephoneNumber As Integer
+                Private m_posVendor As Integer
 
                 Friend Sub New(ByVal p_parent As Main)
                     MyBase.New(p_parent)
@@ -632,6 +667,8 @@ Namespace Helpers.Table
             End Class
 
             Partial Public Class FieldValueClass
+                Private m_drCurrent As DataRow
+                Private m_pos As FieldPositionClass
                 Friend Sub New(ByVal p_pos As FieldPositionClass, ByVal p_drCurrent As DataRow)
                     Me.m_pos = p_pos
                     Me.m_drCurrent = p_drCurrent
@@ -827,6 +864,8 @@ Namespace Helpers.Table
         ''' </summary>
         Partial Public Class Main
             Inherits TableHelperBase(Of Schema.Circuit)
+            Private m_pos As FieldPositionClass
+            Private m_values As FieldValueClass
 
             ''' <summary>
             ''' Creates a new instance and associates a data table.
@@ -906,6 +945,7 @@ Namespace Helpers.Table
             ''' </summary>
             Partial Public Class FieldPositionClass
                 Inherits PositionBase(Of Main)
+                Private m_posGUID As Integer
 
                 Friend Sub New(ByVal p_parent As Main)
                     MyBase.New(p_parent)
@@ -931,6 +971,8 @@ Namespace Helpers.Table
             End Class
 
             Partial Public Class FieldValueClass
+                Private m_drCurrent As DataRow
+                Private m_pos As FieldPositionClass
                 Friend Sub New(ByVal p_pos As FieldPositionClass, ByVal p_drCurrent As DataRow)
                     Me.m_pos = p_pos
                     Me.m_drCurrent = p_drCurrent

@@ -8,6 +8,10 @@ Namespace Helpers.WorkFlow
 ''' </summary>
 Partial Public Class CustomFieldDefinition
     Inherits TableHelperBase(Of CAIRS.Common.Schema.WorkFlowCustomField)
+    Private m_posFieldName As Integer
+    Private m_posFieldType As Integer
+    Private m_posGroupName As Integer
+    Private m_posGuid As Integer
 
     Public Sub New(ByVal p_schWorkFlowCustomField As CAIRS.Common.Schema.WorkFlowCustomField, ByVal dtWorkFlowCustomField As DataTable)
         MyBase.New(p_schWorkFlowCustomField, dtWorkFlowCustomField)

@@ -7,6 +7,17 @@ Namespace Helpers.WorkTicket
 ''' </summary>
 Partial Public Class Field
     Inherits TableHelperBase(Of CAIRS.Common.Schema.WorkTicketField)
+    Private m_posGuid As Integer
+    Private m_posPositionInWorkFlow As Integer
+    Private m_posRequired As Integer
+    Private m_posValue As Integer
+    Private m_posWorkFlowCustomFieldGUID As Integer
+    Private m_posWorkTicketGUID As Integer
+    Private m_posWorkTicketWorkCenterGUID As Integer
+    ''' <summary>
+    ''' Rows by GUID, built on the first lookup.
+    ''' </summary>
+    Private m_dictFields As Dictionary(Of Guid, DataRow)
 
     Public Sub New(ByVal p_schWorkTicketField As CAIRS.Common.Schema.WorkTicketField, ByVal dtWorkTicketField As DataTable)
         MyBase.New(p_schWorkTicketField, dtWorkTicketField)

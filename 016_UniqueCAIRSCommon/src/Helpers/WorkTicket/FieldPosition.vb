@@ -6,6 +6,10 @@ Namespace Helpers.WorkTicket
 ''' </summary>
 Partial Public Class FieldPosition
     Inherits TableHelperBase(Of CAIRS.Common.Schema.WorkTicketFieldPosition)
+    Private m_posFieldPosition As Integer
+    Private m_posGuid As Integer
+    Private m_posTicketFieldGuid As Integer
+    Private m_posTicketWorkCenterGuid As Integer
 
     Public Sub New(ByVal p_schTicketFieldPosition As CAIRS.Common.Schema.WorkTicketFieldPosition, ByVal dtTicketFieldPosition As DataTable)
         MyBase.New(p_schTicketFieldPosition, dtTicketFieldPosition)

@@ -6,6 +6,16 @@ Imports Unique.Utilities
 Namespace Helpers.WorkTicket
 Partial Public Class WorkCenterAssoc
     Inherits TableHelperBase(Of Unique.CAIRS.Common.Schema.WorkTicketWorkCenterAssoc)
+    Private m_posAttentionMessage As Integer
+    Private m_posCurrentStatus As Integer
+    Private m_posGuid As Integer
+    Private m_posNotes As Integer
+    Private m_posOptionalStop As Integer
+    Private m_posPositionInTimeFrame As Integer
+    Private m_posSentToUserGUID As Integer
+    Private m_posTimeFrame As Integer
+    Private m_posWorkCenterGUID As Integer
+    Private m_posWorkTicketGUID As Integer
 
 #Region "Constructors"
 
@@ -87,13 +97,13 @@ Partial Public Class WorkCenterAssoc
         End Set
     End Property
 
-    Public Property CurrentStatus() As Schema.WorkTicket.CurrentStatus
+    Public Property CurrentStatus() As DTO.Table.WorkTicket.CurrentStatus
         Get
             ' The stored Byte is converted to the enum on read. The setter writes CByte, so the
             ' column always holds a Byte and never the enum itself.
             Return m_drCurrent(m_posCurrentStatus)
         End Get
-        Set(ByVal Value As Schema.WorkTicket.CurrentStatus)
+        Set(ByVal Value As DTO.Table.WorkTicket.CurrentStatus)
             m_drCurrent(m_posCurrentStatus) = CByte(Value)
         End Set
     End Property

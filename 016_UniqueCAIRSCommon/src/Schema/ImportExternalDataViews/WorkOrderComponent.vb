@@ -8,7 +8,7 @@ Option Strict On
 
 #Region "Imports"
 
-Imports Unique.CAIRS.Common.Schema.ImportExternalDataViews.WorkOrderMain
+Imports Unique.CAIRS.Common.Schema.WorkOrderMain
 Imports Unique.Meta
 Imports Unique.Meta.DBSchema
 Imports Unique.Utilities

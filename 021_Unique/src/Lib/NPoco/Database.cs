@@ -17,6 +17,9 @@ namespace Unique.Lib.NPoco
                    string.IsNullOrEmpty(ConfigurationManager.ConnectionStrings[connectionStringName].ProviderName)
                        ? "System.Data.SqlClient" : ConfigurationManager.ConnectionStrings[connectionStringName].ProviderName) { }
 
+        /// <summary>Over a connection the caller has opened.</summary>
+        public Database(DbConnection connection) : base(connection) { }
+
         private Database(string connectionString, string providerName, DbProviderFactory provider)
             : base(connectionString, NPocoPackage::NPoco.DatabaseType.Resolve(provider.GetType().Name, providerName), provider) { }
     }

@@ -17,6 +17,9 @@ Namespace Helpers.DAOCore.Billing
     ''' <remarks></remarks>
     Partial Public Class AccountManagementData
 
+        Private m_helpAccount As Unique.CAIRS.Common.Helpers.Table.BilledAssignment.Account
+        Private m_lstAccounts As List(Of Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount)
+
         ''' <summary>
         ''' The account list is read from the helper once, here; every method in this class works on
         ''' that list.
@@ -52,7 +55,7 @@ Namespace Helpers.DAOCore.Billing
             For Each be As Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount In m_lstAccounts
                 ' Records of charge type All match every requested charge type; any other type
                 ' must equal chargeType exactly.
-                If be.ChargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All AndAlso Not (be.ChargeType = chargeType) Then
+                If be.ChargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges AndAlso Not (be.ChargeType = chargeType) Then
                     ' ignore this record because of the charge type specified.
                 Else
                     ' One matching record is enough to stop the whole-period fallback below.
@@ -153,7 +156,7 @@ Namespace Helpers.DAOCore.Billing
                 End If
                 ' Uses the same charge type rule as BuildMissingAccountPeriods: All matches any
                 ' requested type.
-                If aaAccount.ChargeType <> DTO.Table.BilledAssignmentAccounts.ChargeType.All AndAlso aaAccount.ChargeType <> chargeType Then
+                If aaAccount.ChargeType <> DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges AndAlso aaAccount.ChargeType <> chargeType Then
                     Continue For
                 End If
                 ' Records are merged only when the reference GUIDs match and RangeManager judges

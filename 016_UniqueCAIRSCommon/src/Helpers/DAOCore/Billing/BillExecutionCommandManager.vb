@@ -34,6 +34,13 @@ Partial Public Class BillExecutionCommandManager
     Private m_cmdLastRecurringDate As BaseGetLastChargeDateForRecurringItemByAccountAndFiscalYear
     Private m_cmdHasBilled As VerifyBilledAssignmentItemOneTimeHasBilled
     Private m_cmdGetEquipmentBillingInfo As GetEquipmentBillingInfoFromAssignedItemGUID
+    Private m_cmdAccountInfo As LoadAccountManagementForAssignment
+    Private m_cmdOrgLookup As Organization.PathLoader
+    Private m_cmdSiteLookup As Site.SiteLoader
+    Private m_cmdInsertRecurringCharge As InsertRecurringCharge
+    Private m_cmdInsertOneTimeCharge As InsertOneTimeCharge
+    Private m_cmdTypeOfService As TypeOfServiceAllRecordLoader
+    Private m_cmdAccountTypeOfServiceOverride As BillingAccountEquipmentServiceReimbursableAssociationAllRecordLoader
     ''' <summary>
     ''' The only command built without the shared BaseDataCommandArgs, and AfterConnectionSet never
     ''' assigns its ConnectionManager.
@@ -117,14 +124,14 @@ Partial Public Class BillExecutionCommandManager
     ''' CmdGetFirstBilledRecurringChargeByItemAccountAndFY setter, this does not assign
     ''' Me.ConnectionManager to the new command. Only a later AfterConnectionSet call does that.
     ''' </summary>
-    Public Sub SetAccountType(accountType As BillingAccount.Account_Type)
+    Public Sub SetAccountType(accountType As Schema.BillingAccount.Account_Type)
         ' Disposes any command left by an earlier call, so repeated calls do not pile up open
         ' commands.
         ObjectHelper.DisposeExistingObject(m_cmdLastRecurringDate)
         ' Cleared first so that if a constructor below throws, the field holds Nothing rather than
         ' an already disposed command.
         m_cmdLastRecurringDate = Nothing
-        If accountType = BillingAccount.Account_Type.Official Then
+        If accountType = Schema.BillingAccount.Account_Type.Official Then
             m_cmdLastRecurringDate = New OfficialAccountGetLastChargeDateForRecurringItemAndFiscalYear(Me.BaseDataCommandArgs)
         Else
             m_cmdLastRecurringDate = New UnOfficialAccountGetLastChargeDateForRecurringItemIgnoreFiscalYear(Me.BaseDataCommandArgs)

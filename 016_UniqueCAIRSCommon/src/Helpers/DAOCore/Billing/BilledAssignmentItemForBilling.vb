@@ -13,11 +13,11 @@ Namespace Helpers.DAOCore.Billing
 		Public Property InstallDate As DateTime Implements IEquipmentServiceAssignedItemForBilling.InstallDate
 		Public Property DeleteDate As Date? Implements IEquipmentServiceAssignedItemForBilling.DeleteDate
 
-		Public Property Quantity As Decimal
+		Public Property Quantity As Decimal Implements IEquipmentServiceAssignedItemForBilling.Quantity
 		Public Property BillableCostTypeGuid As Guid
 		Public Property TypeOfServiceGuid As Guid
-		Public Property OneTimeCost As Decimal
-		Public Property RecurringCost As Decimal
+		Public Property OneTimeCost As Decimal Implements IEquipmentServiceAssignedItemForBilling.OneTimeCost
+		Public Property RecurringCost As Decimal Implements IEquipmentServiceAssignedItemForBilling.RecurringCost
 		Public Property BilledAssignmentGuid As Guid
 		Public Property ZeroCostBillingPolicy As EquipmentServiceType.ZeroCostBillingPolicy
 		Public Property ImportedChargeBillingPolicy As EquipmentServiceType.ImportedChargeBillingPolicy

@@ -54,7 +54,7 @@ Public Class BilledAssignmentLoadSingleRecord
             ex.Data.Add("GUID", billedAssnGuid)
             Throw ex
         Else
-            Dim mds = New BilledAssignment.Main(dt)
+            Dim mds = New Helpers.Table.BilledAssignment.Main(dt)
             mds.SetCurrentRowToFirstRow(True)
             Return mds.Values
         End If

@@ -36,7 +36,7 @@ Namespace Helpers.DAOCore.Billing
 		''' handled types. It never throws for an unknown type.
 		''' </summary>
 		Public Overloads Function LoadBuildingName(billedAssignmentGuid As Guid) As String
-			Dim itemType As Table.BilledAssignment.ItemType? = m_cmdBilledAssignmentLoadItemType.LoadItemType(billedAssignmentGuid)
+			Dim itemType As DTO.Table.BilledAssignment.ItemType? = m_cmdBilledAssignmentLoadItemType.LoadItemType(billedAssignmentGuid)
 
             ' The item type is Nothing when no type was found for this GUID. Returning here keeps
             ' itemType.Value from being read on an empty nullable.
@@ -47,11 +47,11 @@ Namespace Helpers.DAOCore.Billing
             ' Each item type has its own building-name command. A new ItemType value falls into
             ' Case Else and yields an empty string until a branch is added here.
             Select Case itemType.Value
-                Case Table.BilledAssignment.ItemType.MainItem
+                Case DTO.Table.BilledAssignment.ItemType.SetMain
                     Return CmdLoadBuildingNameBySetMainBilledAssignmentGuid.LoadBuildingName(billedAssignmentGuid)
-                Case Table.BilledAssignment.ItemType.Circuit
+                Case DTO.Table.BilledAssignment.ItemType.Circuit
                     Return CmdLoadBuildingNameByCircuitBilledAssignmentGuid.LoadBuildingName(billedAssignmentGuid)
-                Case Table.BilledAssignment.ItemType.Segment
+                Case DTO.Table.BilledAssignment.ItemType.Circuit_Segment
                     Return CmdLoadBuildingNameBySegmentBilledAssignmentGuid.LoadBuildingName(billedAssignmentGuid)
                 Case Else
                     Return String.Empty
@@ -118,6 +118,7 @@ Namespace Helpers.DAOCore.Billing
             End Get
         End Property
 
+        Private m_cmdBilledAssignmentLoadItemType As BilledAssignmentLoadItemType
         Private m_cmdLoadBuildingNameBySetMainBilledAssignmentGuid As LoadBuildingNameBySetMainBilledAssignmentGuid
 		Private m_cmdLoadBuildingNameBySegmentBilledAssignmentGuid As LoadBuildingNameBySegmentBilledAssignmentGuid
         Private m_cmdLoadBuildingNameByCircuitBilledAssignmentGuid As LoadBuildingNameByCircuitBilledAssignmentGuid

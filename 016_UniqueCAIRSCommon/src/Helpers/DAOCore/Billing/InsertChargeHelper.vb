@@ -42,7 +42,7 @@ Namespace Helpers.DAOCore.Billing
             ' Both charge columns are always registered. SetParameters puts the amount in exactly
             ' one of them and zero in the other.
             Pos.Charge = sqlBuilder.AddField(sch.FnChargeAmount, 0, DbType.Decimal)
-            Pos.MissionFundedCharge = sqlBuilder.AddField(sch.FnMissionFundedCharge, 0, DbType.Decimal)
+            Pos.MissionFundedCharge = sqlBuilder.AddField(sch.FnMissionFundedChargeAmount, 0, DbType.Decimal)
 
             Pos.GUID = sqlBuilder.AddField(sch.FnGuid, Guid.Empty, DbType.Guid)
             Pos.OrganizationGUID = sqlBuilder.AddField(sch.FnOrgGUID, Guid.Empty, DbType.Guid)

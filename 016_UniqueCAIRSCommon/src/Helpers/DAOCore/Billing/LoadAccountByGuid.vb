@@ -24,6 +24,7 @@ Namespace Helpers.DAOCore.Billing
         Private m_cmdForAccount As GetDirectAccountGuidByBilledAssignmentForBillingAccount
         Private m_cmdForSubscriber As GetDirectAccountGuidByBilledAssignmentForSubscriber
         Private m_cmdForOrder As GetDirectAccountGuidByBilledAssignmentForOrder
+        Private m_cmdLoadAccount As LoadBillingAccountByGuid
 
         ''' <summary>
         ''' Every constructor ends with InitProperties, so the child commands exist before
@@ -99,11 +100,11 @@ Namespace Helpers.DAOCore.Billing
 
             Select Case itemType
 
-                Case DTO.Table.BilledAssignment.ItemType.Account
+                Case DTO.Table.BilledAssignment.ItemType.Billing_Account
                     acctGuid = Me.m_cmdForAccount.LoadAccountGuid(billedAssnGuid)
                 Case DTO.Table.BilledAssignment.ItemType.Subscriber
                     acctGuid = Me.m_cmdForSubscriber.LoadAccountGuid(billedAssnGuid)
-                Case DTO.Table.BilledAssignment.ItemType.Order
+                Case DTO.Table.BilledAssignment.ItemType.Order_or_Trouble
                     acctGuid = Me.m_cmdForOrder.LoadAccountGuid(billedAssnGuid)
                 Case Else
                     Throw New ApplicationException(itemType.ToString & " is not a type that supports direct account association.")

@@ -41,7 +41,7 @@ Namespace Helpers.DAOCore.Billing
         ''' </summary>
         Public Function LoadAccounts(ByVal billedAssnGuid As Guid) As AccountManagementData
             Dim dt As DataTable = LoadTable(billedAssnGuid)
-            Dim acct As BilledAssignment.Account = New BilledAssignment.Account(Sch, dt)
+            Dim acct As Helpers.Table.BilledAssignment.Account = New Helpers.Table.BilledAssignment.Account(Sch, dt)
             Dim result As AccountManagementData = New AccountManagementData(acct)
             Return result
         End Function
@@ -98,7 +98,7 @@ Namespace Helpers.DAOCore.Billing
             sqlBuilder.AddSQLExpression(Sch.Fn(EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID), "=", Guid.Empty, DbType.Guid)
 
             Dim sortItemList As List(Of SortItem) = New List(Of SortItem)
-            sortItemList.Add(New SortItem(Sch.Fn(EquipmentServiceAssignedItem.Fields.Install_Date), SortItem.SortDirection.DESC))
+            sortItemList.Add(New SortItem(Sch.Fn(EquipmentServiceAssignedItem.Fields.Install_Date), SortItem.SortDirection.Descending))
             sqlBuilder.AddOrderByFromSortList(sortItemList)
 
         End Sub
@@ -142,7 +142,7 @@ Namespace Helpers.DAOCore.Billing
             sqlBuilder.AddSQLExpression(Sch.Fn(EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID), "=", Guid.Empty, DbType.Guid)
 
             Dim sortItemList As List(Of SortItem) = New List(Of SortItem)
-            sortItemList.Add(New SortItem(Sch.Fn(EquipmentServiceAssignedItem.Fields.Install_Date), SortItem.SortDirection.DESC))
+            sortItemList.Add(New SortItem(Sch.Fn(EquipmentServiceAssignedItem.Fields.Install_Date), SortItem.SortDirection.Descending))
             sqlBuilder.AddOrderByFromSortList(sortItemList)
 
         End Sub
@@ -198,7 +198,7 @@ Namespace Helpers.DAOCore.Billing
             End If
 
             Dim sortItemList As List(Of SortItem) = New List(Of SortItem)
-            sortItemList.Add(New SortItem(Sch.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date), SortItem.SortDirection.DESC))
+            sortItemList.Add(New SortItem(Sch.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date), SortItem.SortDirection.Descending))
             sqlBuilder.AddOrderByFromSortList(sortItemList)
 
         End Sub

@@ -44,7 +44,7 @@ Namespace Helpers.DAOCore.Billing
             m_dbCommand.Parameters(1).Value = billingAccountGuid
             ' Fills directly instead of through LoadTable because this query takes two keys.
             Dim dt As DataTable = DAOManager.FillManager.FillDataTable(m_dbCommand, Sch.TableName, False, False)
-            Dim acct As BilledAssignment.Account = New BilledAssignment.Account(Sch, dt)
+            Dim acct As Helpers.Table.BilledAssignment.Account = New Helpers.Table.BilledAssignment.Account(Sch, dt)
             Dim result As AccountManagementData = New AccountManagementData(acct)
             Return result
         End Function

@@ -199,7 +199,7 @@ Public Class StandardActions
     Private Shared Function GetDefaultNewStatusDTO(ByVal serviceGuid As System.Guid) As Unique.DTO.Table.ServiceManagerStatus.DTOBasic
         Dim dto As New Unique.DTO.Table.ServiceManagerStatus.DTOBasic
         dto.ServiceManagerGUID = serviceGuid
-        dto.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Idle
+        dto.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Not_Yet_Initialized
         dto.StatusLastUpdatedDate = DateTime.Now
         Return dto
     End Function
@@ -375,10 +375,10 @@ Public Class StandardActions
 
         ModServ.Status.DateLastCompleted = DateTime.Now()
         If Not p_modelState.Exception Is Nothing Then
-            ModServ.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Error
+            ModServ.Status.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Failed
         Else
             ModServ.Status.DateLastCompleted = DateTime.Now()
-            ModServ.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Success
+            ModServ.Status.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Completed
         End If
         StandardActions.UpdateStatusRecord(ModServ)
         StandardActions.UpdateLastReportedStatusAndDate(ModServ)
@@ -386,4 +386,48 @@ Public Class StandardActions
     End Sub
 
 End Class
+    ''' <summary>
+    ''' Loads the service manager configuration row of one service by its Service_Action_Name.
+    ''' </summary>
+    Public Class GetServiceByName
+        Inherits BaseManagedQuery(Of Unique.DTO.Table.ServiceManagerConfiguration.DTOBasic)
+
+        Private m_posServiceName As Integer
+
+        Public Sub New()
+            MyBase.New()
+            MyBase.InitCommand()
+        End Sub
+
+        Public Sub New(ByVal e As ArgsBaseDataCommand)
+            MyBase.New(e)
+            MyBase.InitCommand()
+        End Sub
+
+        Protected Overrides Sub ConfigureBuilder(ByVal sqlBuilder As Unique.CoreBase.Root.DAOCore.ICommandBuilder)
+            sqlBuilder.AddSelectAllFromTable(TableOrViewName())
+            sqlBuilder.AddWhereClause()
+            ' The empty name is a placeholder; each load sets the parameter.
+            m_posServiceName = sqlBuilder.AddSQLExpression(Unique.DTO.Table.ServiceManagerConfiguration.SchemaDef.FdServiceActionName, "=", String.Empty, DbType.String).Value
+        End Sub
+
+        ''' <summary>
+        ''' Returns False and leaves dtoConfig unchanged when no service has this name.
+        ''' </summary>
+        Public Function TryLoadService(ByVal serviceName As String, ByRef dtoConfig As Unique.DTO.Table.ServiceManagerConfiguration.DTOBasic) As Boolean
+            m_dbCommand.Parameters(m_posServiceName).Value = serviceName
+            Return MyBase.TryLoadFirst(dtoConfig)
+        End Function
+
+        ''' <summary>
+        ''' Throws when no service has this name.
+        ''' </summary>
+        Public Function ForceLoadService(ByVal serviceName As String) As Unique.DTO.Table.ServiceManagerConfiguration.DTOBasic
+            Dim dtoConfig As Unique.DTO.Table.ServiceManagerConfiguration.DTOBasic = GetNullDTO()
+            If Not TryLoadService(serviceName, dtoConfig) Then
+                Throw New ApplicationException("The service manager record, " & serviceName & ", does not exist.")
+            End If
+            Return dtoConfig
+        End Function
+    End Class
 End Namespace

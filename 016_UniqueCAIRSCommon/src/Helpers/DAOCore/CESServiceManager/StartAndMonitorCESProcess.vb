@@ -94,7 +94,7 @@ Public Class StartAndMonitorCESProcess
         ProcessModelState.HashTable(KeyModel.RunTimeGuid) = System.Guid.NewGuid
         ProcessModelState.HashTable("ServiceManagerProcessesName") = ServiceName
         Dim fakeServiceModel As ModelService = StandardActions.LoadServiceByName(ServiceName)
-        fakeServiceModel.Status.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Executing
+        fakeServiceModel.Status.LastReportedStatus = Unique.DTO.Table.ServiceManagerLogging.StatusOption.Processing
         StandardActions.UpdateLastReportedStatusAndDate(fakeServiceModel)
     End Sub
 

@@ -70,7 +70,7 @@ Public Class SelectNumberGUIDBySwitchNumber
     ''' With an empty prefix the number is returned unchanged.
     ''' </summary>
     Public Function TranslateNumber(ByVal switchGUID As Guid, ByVal number As String) As String
-        Dim switchDTO As Switch.DTOBasic = GetSwitchDTO(switchGUID)
+        Dim switchDTO As DTO.Table.Switch.DTOBasic = GetSwitchDTO(switchGUID)
         ' AndAlso means StartsWith only runs when a prefix exists. In that case number must not be
         ' Nothing.
         If (Not String.IsNullOrEmpty(switchDTO.StandardDirectoryPrefix)) AndAlso number.StartsWith(switchDTO.StandardDirectoryPrefix) Then
@@ -89,14 +89,14 @@ Public Class SelectNumberGUIDBySwitchNumber
     ''' One-entry cache of the last switch read. Alternating between two switches reloads on every
     ''' call, and a prefix changed after loading is not seen by this instance.
     ''' </summary>
-    Private m_lastSwitchDTO As Switch.DTOBasic
-    Private Function GetSwitchDTO(ByVal switchGUID As Guid) As Switch.DTOBasic
+    Private m_lastSwitchDTO As DTO.Table.Switch.DTOBasic
+    Private Function GetSwitchDTO(ByVal switchGUID As Guid) As DTO.Table.Switch.DTOBasic
         If m_lastSwitchDTO IsNot Nothing Then
             If m_lastSwitchDTO.GUID = switchGUID Then
                 Return m_lastSwitchDTO
             End If
         End If
-        m_lastSwitchDTO = CommonQuery(Of Switch.DTOBasic).Single(switchGUID)
+        m_lastSwitchDTO = CommonQuery(Of DTO.Table.Switch.DTOBasic).Single(switchGUID)
         Return m_lastSwitchDTO
     End Function
 

@@ -38,7 +38,7 @@ Namespace Helpers.DAOCore.Base.Display
             Me.NameAs = selectField.NameAs
         End Sub
 
-        Public Property Round() As Boolean
+        Public Property Round() As Boolean Implements ISelectField.Round
             Get
                 Return m_Round
             End Get
@@ -47,7 +47,7 @@ Namespace Helpers.DAOCore.Base.Display
             End Set
         End Property
 
-        Public Property Customization() As IFieldCustomizationProperties
+        Public Property Customization() As IFieldCustomizationProperties Implements IDisplayField.Customization
             Get
                 Return m_Customization
             End Get
@@ -74,7 +74,7 @@ Namespace Helpers.DAOCore.Base.Display
             End Set
         End Property
 
-        Public Property SystemReadOnly() As BaseDisplayCustomization.IsReadonly
+        Public Property SystemReadOnly() As BaseDisplayCustomization.IsReadonly Implements IDisplayField.SystemReadOnly
             Get
                 Return m_SystemReadOnly
             End Get
@@ -92,7 +92,7 @@ Namespace Helpers.DAOCore.Base.Display
             End Set
         End Property
 
-        Public Property SystemVisibility() As BaseDisplayCustomization.Visibility
+        Public Property SystemVisibility() As BaseDisplayCustomization.Visibility Implements IDisplayField.SystemVisibility
             Get
                 Return m_SystemVisibility
             End Get
@@ -100,7 +100,7 @@ Namespace Helpers.DAOCore.Base.Display
                 m_SystemVisibility = value
             End Set
         End Property
-        Public Property SecurityVisible() As Boolean
+        Public Property SecurityVisible() As Boolean Implements IDisplayField.SecurityVisible
             Get
                 ' System visibility FalseValue always hides the field, even over an explicit
                 ' security value. With nothing explicit, the field is visible only when
@@ -113,12 +113,12 @@ Namespace Helpers.DAOCore.Base.Display
                 m_securityVisible = value
             End Set
         End Property
-        Public ReadOnly Property HasSecurityVisible() As Boolean
+        Public ReadOnly Property HasSecurityVisible() As Boolean Implements IDisplayField.HasSecurityVisible
             Get
                 Return m_securityVisible.HasValue
             End Get
         End Property
-        Public Property UserVisible() As Boolean
+        Public Property UserVisible() As Boolean Implements IDisplayField.UserVisible
             Get
                 ' A field with no user setting counts as visible.
                 Return m_UserVisible.GetValueOrDefault(True)
@@ -132,12 +132,12 @@ Namespace Helpers.DAOCore.Base.Display
                 Return m_UserVisible.HasValue
             End Get
         End Property
-        Public ReadOnly Property HasSecurityReadOnly() As Boolean
+        Public ReadOnly Property HasSecurityReadOnly() As Boolean Implements IDisplayField.HasSecurityReadOnly
             Get
                 Return m_securityReadOnly.HasValue
             End Get
         End Property
-        Public Property SecurityReadOnly() As BaseDisplayCustomization.IsReadonly
+        Public Property SecurityReadOnly() As BaseDisplayCustomization.IsReadonly Implements IDisplayField.SecurityReadOnly
             Get
                 ' ForExistingRecords from the system always wins; otherwise the explicit security
                 ' value is used, and with neither the field is Editable.
@@ -162,7 +162,7 @@ Namespace Helpers.DAOCore.Base.Display
             Return copy
         End Function
 
-        Public Property SystemDataType() As System.Type
+        Public Property SystemDataType() As System.Type Implements IDisplayField.SystemDataType
             Get
                 Return m_systemDataType
             End Get
@@ -194,7 +194,7 @@ Namespace Helpers.DAOCore.Base.Display
             End Set
         End Property
 
-        Public Property AggregateType() As SQLAggregateFunction Implements DAODataCommand.IFunkyField.AggregateType
+        Public Property AggregateType() As SQLAggregateFunction Implements DAODataCommand.ISelectField.AggregateType
             Get
                 Return m_AggregateType
             End Get
@@ -213,7 +213,7 @@ Namespace Helpers.DAOCore.Base.Display
             Return dct
         End Function
 
-        Public ReadOnly Property VisibleResolved As Boolean
+        Public ReadOnly Property VisibleResolved As Boolean Implements IDisplayField.VisibleResolved
             Get
                 If Not SecurityVisible Then Return False
                 If Not UserVisible Then Return False
@@ -234,7 +234,7 @@ Namespace Helpers.DAOCore.Base.Display
             End Set
         End Property
 
-        Public Function CreateFromNameAsForOuterQuery() As ISelectField
+        Public Function CreateFromNameAsForOuterQuery() As ISelectField Implements ISelectField.CreateFromNameAsForOuterQuery
             ' Customization is not cloned here, so the new field shares it with this one. Example:
             ' innerQueryTableName "q" and NameAs "Total" give FieldExpression "q.Total" in the
             ' overload below.
@@ -244,7 +244,7 @@ Namespace Helpers.DAOCore.Base.Display
             Return field
         End Function
 
-        Public Function CreateFromNameAsForOuterQuery(innerQueryTableName As String) As ISelectField
+        Public Function CreateFromNameAsForOuterQuery(innerQueryTableName As String) As ISelectField Implements ISelectField.CreateFromNameAsForOuterQuery
             Dim field As DisplayField = DirectCast(Me.MemberwiseClone, DisplayField)
             field.FieldExpression = innerQueryTableName & "." & Me.NameAs
             field.NameAs = Me.NameAs
@@ -333,6 +333,10 @@ Namespace Helpers.DAOCore.Base.Display
         Inherits Root.DAOCore.DAODataCommand.BaseCommandManager
 
         Private m_props As DynamicProperties
+        Private m_cmdDefaultDisplay As CoreCmdDefaultDisplay
+        Private m_cmdProfileGroup As CoreCmdProfileDisplayGroup
+        Private m_cmdProfileField As CoreCmdProfileDisplayField
+        Private m_cmdUserDisplay As CoreCmdUserDisplay
 
         Public Sub New()
             Me.InitCommands()

@@ -157,13 +157,25 @@ Namespace Helpers.DAOCore.Log
 		''' </summary>
 		Private m_helperDAO As IDAOManager
 
+		Private m_schService As Schema.ServiceManagerConfiguration
+		Private m_schProgress As Schema.ServiceManagerStatus
+
+		''' <summary>
+		''' commands that write the progress columns of the service record
+		''' </summary>
+		Private m_dCmdUpdateRecord As ServiceLogUpdateCurrentRecord
+		Private m_dCmdUpdateTotal As ServiceLogUpdateTotalRecords
+		Private m_dCmdUpdateMessage As ServiceLogUpdateMessage
+		Private m_dCmdUpdateStatus As UpdateServiceLastReportedStatus
+		Private m_dCmdUpdateLastStatusDate As UpdateServiceLastUpdatedDate
+
 		''' <summary>
 		''' initialize the Service Log database
 		''' </summary>
 		''' <param name="p_modelState">modelState object used to retrieve service identifying data</param>
 		''' <param name="totalRecords">total number of records to be processed</param>
 		''' <param name="p_resetServiceLogs">reset indicator</param>
-		Public Sub New(ByVal p_modelState As Utilities.ModelState, ByVal totalRecords As Integer?, Optional ByVal p_resetServiceLogs As Boolean = True)
+		Public Sub New(ByVal p_modelState As Utilities.ModelState, Optional ByVal totalRecords As Integer? = Nothing, Optional ByVal p_resetServiceLogs As Boolean = True)
 			' The parameterless constructor first sets its defaults. Initialize then replaces
 			' them, and it logs failures instead of throwing.
 			Me.New()
@@ -315,7 +327,7 @@ Namespace Helpers.DAOCore.Log
 
 				' Prevent updates in ServiceLogCurrentProcess unless forced when the minimum level is set
 				' Every record can cause minor slowdown to performance if updated solely for the purpose of logging.
-				If updateForMinimal = False AndAlso Me.NotificationLevel = ServiceManagerLogging.NotificationLevel.[Default] Then Exit Sub
+				If updateForMinimal = False AndAlso Me.NotificationLevel = ServiceManagerLogging.NotificationLevel.Minimal Then Exit Sub
 
 				m_dCmdUpdateRecord.UpdateCurrentRecord(m_dtoConfig.GUID, m_recordNumber)
 			Catch ex As Exception

@@ -239,7 +239,7 @@ Namespace Helpers.DAOCore.Organization
 			Else
 				Using dao As New DAODataCommand.StandardLoadSingle(Of DTO.Table.SubscriberMain.DTOBasic)
 					Dim subDTO As DTO.Table.SubscriberMain.DTOBasic = dao.TryLoadDataByGuid(subscriberGuid)
-					If (subDTO IsNot Nothing) AndAlso (subDTO.AccountType = Common.Helpers.Utility.EnumObjects.AccountTypeEnum.Unofficial) AndAlso (subDTO.OrganizationGUID.GetValueOrDefault <> Guid.Empty) Then
+					If (subDTO IsNot Nothing) AndAlso (subDTO.AccountType = DTO.Table.SubscriberMain.AccountType.Unofficial) AndAlso (subDTO.OrganizationGUID.GetValueOrDefault <> Guid.Empty) Then
 						Return subDTO
 					End If
 				End Using

@@ -7,6 +7,7 @@ Namespace Helpers.DTOBasic.Billing
 ''' </summary>
 Public Class BilledAssignmentAccount
     Implements IBilledAssignmentAccount
+    Implements IBillingRange(Of BilledAssignmentAccount)
 
 #Region " Constructors "
 
@@ -31,9 +32,9 @@ Public Class BilledAssignmentAccount
 
     Public Property BillingAccountGUID() As Guid Implements IBilledAssignmentAccount.BillingAccountGUID
 
-    Public Property BillingStartDate() As Date Implements IBilledAssignmentAccount.BillingStartDate
+    Public Property BillingStartDate() As Date Implements IBilledAssignmentAccount.BillingStartDate, CoreBase.DateRange.IDateRange.StartDate
 
-    Public Property BillingEndDate() As Date? Implements IBilledAssignmentAccount.BillingEndDate
+    Public Property BillingEndDate() As Date? Implements IBilledAssignmentAccount.BillingEndDate, CoreBase.DateRange.IDateRange.EndDate
 
     Public Property IsAutomaticAdjustment As Boolean?
 
@@ -88,7 +89,7 @@ Public Class BilledAssignmentAccount
     ''' MemberwiseClone is a shallow copy. The Guid, Date and nullable properties are copied by
     ''' value.
     ''' </summary>
-    Public Function Copy() As BilledAssignmentAccount
+    Public Function Copy() As BilledAssignmentAccount Implements CoreBase.DateRange.IDateRange(Of BilledAssignmentAccount).Copy
         Return DirectCast(Me.MemberwiseClone, BilledAssignmentAccount)
     End Function
 

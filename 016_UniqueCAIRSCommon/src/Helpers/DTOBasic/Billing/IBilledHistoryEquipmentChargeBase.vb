@@ -36,5 +36,17 @@ Namespace Helpers.DTOBasic.Billing
     Property Location As String
     Property IsAutomaticAdjustment As Boolean
 
+    ''' <summary>
+    ''' The charge record's own key; InsertChargeHelper.SetParameters gives it a new GUID.
+    ''' </summary>
+    Property GUID As Guid
+    Property OrganizationGUID As Guid
+    Property OrganizationName As String
+    Property OrganizationPath As String
+    Property OrganizationAbbreviation As String
+    Property SiteGUID As Guid
+    Property SiteName As String
+    Property SiteCode As String
+
  End Interface
 End Namespace

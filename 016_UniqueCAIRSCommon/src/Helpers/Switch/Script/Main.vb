@@ -358,15 +358,15 @@ Namespace Helpers.Switch.Script
             End Set
          End Property
 
-         Public Property RoutingConfiguration() As Schema.SwitchScriptMain.RoutingConfiguration?
+         Public Property RoutingConfiguration() As Byte?
             Get
                If m_drCurrent.IsNull(m_pos.PosRoutingConfiguration) Then
                   Return Nothing
                Else
-                  Return CType(m_drCurrent(m_pos.PosRoutingConfiguration), Schema.SwitchScriptMain.RoutingConfiguration)
+                  Return CType(m_drCurrent(m_pos.PosRoutingConfiguration), Byte)
                End If
             End Get
-            Set(value As Schema.SwitchScriptMain.RoutingConfiguration?)
+            Set(value As Byte?)
                If value.HasValue Then
                   ' Stored as Byte. On read, the boxed value is converted straight to the enum,
                   ' without the CByte step used by the columns above.

@@ -96,11 +96,11 @@ Namespace Helpers.SwitchSync.Parser
             Using pMemoryStream As New MemoryStream(args.Report.ReportData)
                 Select Case args.SyncAction
 
-                    Case Schema.SwitchSyncProject.SwitchSyncAction.Configured_Sets
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Configured_Sets
                         Return ParseSETReport(pMemoryStream)
-                    Case Schema.SwitchSyncProject.SwitchSyncAction.Port
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Port
                         Return ParseListConfigStatReport(pMemoryStream)
-                    Case Schema.SwitchSyncProject.SwitchSyncAction.Call_Pick_Up
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Call_Pick_Up
                         Return ParseCPUreport(pMemoryStream)
                     Case Else
                         ' Only these three sync actions are handled; any other throws instead of

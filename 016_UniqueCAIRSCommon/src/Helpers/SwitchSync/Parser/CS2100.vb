@@ -37,13 +37,13 @@ Namespace Helpers.SwitchSync.Parser
 
                 Select Case args.SyncAction
                     ' These three actions share the header-driven column parser.
-                    Case SwitchSyncProject.SwitchSyncAction.Port, SwitchSyncProject.SwitchSyncAction.Number_Plan, SwitchSyncProject.SwitchSyncAction.Hunt_Group_Members
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Port, DTO.Table.SwitchSyncProject.SwitchSyncAction.Number_Plan, DTO.Table.SwitchSyncProject.SwitchSyncAction.Hunt_Group_Members
                         Dim returnTable As DataTable = ParseCS2100Table(contentReader)
                         Return returnTable
-                    Case SwitchSyncProject.SwitchSyncAction.Configured_Sets
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Configured_Sets
                         Dim returnTable As DataTable = ParseQCUSTReport(contentReader)
                         Return returnTable
-                    Case SwitchSyncProject.SwitchSyncAction.Number_Plan_Listing
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Number_Plan_Listing
                         Dim returnTable As DataTable = ParseNumberPlanListingReport(contentReader)
                         Return returnTable
                     Case Else

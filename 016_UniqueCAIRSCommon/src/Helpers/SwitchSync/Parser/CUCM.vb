@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common.Schema.Utility
-Imports Unique.CAIRS.Common.Schema.SwitchSyncProject
+Imports Unique.DTO.Table.SwitchSyncProject
 Imports System.Text.RegularExpressions
 
 Namespace Helpers.SwitchSync.Parser

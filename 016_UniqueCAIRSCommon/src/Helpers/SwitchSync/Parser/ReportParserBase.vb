@@ -4,12 +4,12 @@ Imports Unique.DTO.Table
 Namespace Helpers.SwitchSync.Parser
     <Serializable()> _
     Public Class SwitchReportData
-        Public Report As SwitchReports.DTOBasic
-        Public [Switch] As [Switch].DTOBasic
-        Public SoftwareLoad As SwitchSoftwareLoad.DTOBasic
+        Public Report As DTO.Table.SwitchReports.DTOBasic
+        Public [Switch] As DTO.Table.Switch.DTOBasic
+        Public SoftwareLoad As DTO.Table.SwitchSoftwareLoad.DTOBasic
         Public SyncLogGuid As Guid
 
-        Public ReadOnly Property SyncAction As SwitchSyncProject.SwitchSyncAction
+        Public ReadOnly Property SyncAction As DTO.Table.SwitchSyncProject.SwitchSyncAction
             Get
                 ' ReportName must hold a whole number that matches a SwitchSyncAction value. CInt
                 ' throws on non-numeric text, and a Nothing Report throws before the conversion.
@@ -20,7 +20,7 @@ Namespace Helpers.SwitchSync.Parser
         ''' <summary>
         ''' Line endings default to CRLF unless the caller sets another value.
         ''' </summary>
-        Public EOL As SwitchSyncProject.EndOfLineCharacters = SwitchSyncProject.EndOfLineCharacters.CRLF
+        Public EOL As DTO.Table.SwitchSyncProject.EndOfLineCharacters = DTO.Table.SwitchSyncProject.EndOfLineCharacters.CRLF
     End Class
 
 #Region " Events "
@@ -187,19 +187,19 @@ Namespace Helpers.SwitchSync.Parser
     Public Class Factory
         Public Shared Function GetSwitchReportParser(switchType As Integer) As IReportParser
             ' The integer is cast without range checks. Unknown values reach Case Else and throw.
-            Return GetSwitchReportParser(CType(switchType, [Switch].SwitchType))
+            Return GetSwitchReportParser(CType(switchType, DTO.Table.Switch.SwitchType))
         End Function
-        Public Shared Function GetSwitchReportParser(ByVal switchType As [Switch].SwitchType) As IReportParser
+        Public Shared Function GetSwitchReportParser(ByVal switchType As DTO.Table.Switch.SwitchType) As IReportParser
 
             ' Each call returns a new parser, so progress counters start fresh per parser.
             Select Case switchType
-                Case [Switch].SwitchType.EWSD, [Switch].SwitchType.GTD5EAX
+                Case DTO.Table.Switch.SwitchType.EWSD, DTO.Table.Switch.SwitchType.GTD5EAX
                     Return New CS2100
-                Case [Switch].SwitchType.Meridian
+                Case DTO.Table.Switch.SwitchType.CS1000_M1
                     Return New CS1000
-                Case [Switch].SwitchType.AvayaCM, [Switch].SwitchType.Octel
+                Case DTO.Table.Switch.SwitchType.Avaya, DTO.Table.Switch.SwitchType.Octel
                     Return New Avaya
-                Case [Switch].SwitchType.Call_Manager
+                Case DTO.Table.Switch.SwitchType.Unified_Communications_Manager
                     Return New CUCM
                 Case Else
                     Throw New InvalidOperationException("Parsing is not available for this switch type: " & switchType.ToString)

@@ -2,6 +2,8 @@ Imports System.Data
 
 Namespace Helpers.Table.BilledAssignment
 	Partial Public Class Item : Inherits TableHelperBase(Of Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem)
+		Private m_pos As FieldPositionClass
+		Private m_values As FieldValueClass
 	
 		''' <summary>
 		''' The row must not be Nothing. The helper binds to the row's own Table.
@@ -87,6 +89,21 @@ Namespace Helpers.Table.BilledAssignment
 
 
 		Partial Public Class FieldPositionClass : Inherits TableHelperGenericBase(Of Unique.Utilities.IClsDataDefinition).PositionBase(Of Item)
+			Private m_posAdjustedOneTimeCost As Integer
+			Private m_posAdjustedRecurringCost As Integer
+			Private m_posBillableItemGUID As Integer
+			Private m_posBilledAssignmentGUID As Integer
+			Private m_posDeleteDate As Integer
+			Private m_posGUID As Integer
+			Private m_posInstallDate As Integer
+			Private m_posLocation As Integer
+			Private m_posNotes As Integer
+			Private m_posQuantity As Integer
+			Private m_posVendorMediaImportPrjFileGUID As Integer
+			Private m_posVendorMediaImportPrjGroupGUID As Integer
+			Private m_posVendorMediaImportProjectGUID As Integer
+			Private m_posWorkOrderGUID As Integer
+			Private m_posWorkPackageGUID As Integer
 
 			Friend Sub New(ByVal p_parent As Item)
 
@@ -198,6 +215,8 @@ Namespace Helpers.Table.BilledAssignment
 		End Class
 
 		Partial Public Class FieldValueClass
+			Private m_drCurrent As DataRow
+			Private m_pos As FieldPositionClass
 
 			Friend Sub New(ByVal p_pos As FieldPositionClass, ByVal p_drCurrent As DataRow)
 				m_pos = p_pos

@@ -703,13 +703,13 @@ Public Class BillableItemAssignedList
       End Set
     End Property
 
-    Public Property ReturnPolicy As Schema.EquipmentServiceMain.ReturnPolicy
+    Public Property ReturnPolicy As Unique.DTO.Table.EquipmentServiceMain.ReturnPolicy
       Get
         ' The column holds a Byte. The value is unboxed to Byte before the enum conversion, and
         ' DBNull fails the first cast.
-        Return CType(CType(m_drCurrent(m_pos.PosReturnPolicy), Byte), Schema.EquipmentServiceMain.ReturnPolicy)
+        Return CType(CType(m_drCurrent(m_pos.PosReturnPolicy), Byte), Unique.DTO.Table.EquipmentServiceMain.ReturnPolicy)
       End Get
-      Set(value As Schema.EquipmentServiceMain.ReturnPolicy)
+      Set(value As Unique.DTO.Table.EquipmentServiceMain.ReturnPolicy)
         m_drCurrent(m_pos.PosReturnPolicy) = CType(value, Byte)
       End Set
     End Property

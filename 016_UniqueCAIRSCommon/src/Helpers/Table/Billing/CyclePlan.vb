@@ -2,6 +2,8 @@ Imports System.Data
 
 Namespace Helpers.Table.Billing
 	Partial Public Class CyclePlan : Inherits TableHelperBase(Of Unique.CAIRS.Common.Schema.BillingCyclePlan)
+		Private m_pos As FieldPositionClass
+		Private m_values As FieldValueClass
 	
 		''' <summary>
 		''' The row must not be Nothing. The helper binds to the row's own Table.
@@ -79,6 +81,13 @@ Namespace Helpers.Table.Billing
 
 
 		Partial Public Class FieldPositionClass : Inherits TableHelperGenericBase(Of Unique.Utilities.IClsDataDefinition).PositionBase(Of CyclePlan)
+			Private m_posAccountType As Integer
+			Private m_posBillingDate As Integer
+			Private m_posDueDate As Integer
+			Private m_posFromDate As Integer
+			Private m_posGUID As Integer
+			Private m_posSequence As Integer
+			Private m_posToDate As Integer
 
 			Friend Sub New(ByVal p_parent As CyclePlan)
 
@@ -139,6 +148,8 @@ Namespace Helpers.Table.Billing
 		End Class
 
 		Partial Public Class FieldValueClass
+			Private m_drCurrent As DataRow
+			Private m_pos As FieldPositionClass
 
 			Friend Sub New(ByVal p_pos As FieldPositionClass, ByVal p_drCurrent As DataRow)
 				m_pos = p_pos

@@ -9,6 +9,8 @@ Namespace Helpers.Table.Circuit
 
     Partial Public Class Segment
         Inherits TableHelperBase(Of Schema.Segment)
+        Private m_pos As FieldPositionClass
+        Private m_values As FieldValueClass
 
 #Region "Constructors"
 
@@ -105,6 +107,20 @@ Namespace Helpers.Table.Circuit
 
         Partial Public Class FieldPositionClass
             Inherits PositionBase(Of Segment)
+            Private m_posBandwidth As Integer
+            Private m_posCircuitGUID As Integer
+            Private m_posDescription As Integer
+            Private m_posGUID As Integer
+            Private m_posLocalCircuitID As Integer
+            Private m_posNumber As Integer
+            Private m_posOrganizationGUID As Integer
+            Private m_posSegmentMiscellaneous1 As Integer
+            Private m_posSegmentMiscellaneous2 As Integer
+            Private m_posSegmentMiscellaneous3 As Integer
+            Private m_posSegmentMiscellaneous4 As Integer
+            Private m_posSegmentMiscellaneous5 As Integer
+            Private m_posSubscriberGUID As Integer
+            Private m_posTCOGuid As Integer
 
             Friend Sub New(ByVal p_parent As Segment)
                 MyBase.New(p_parent)
@@ -217,6 +233,8 @@ Namespace Helpers.Table.Circuit
 #Region "Row Class"
 
         Partial Public Class FieldValueClass
+            Private m_drCurrent As DataRow
+            Private m_pos As FieldPositionClass
             ''' <summary>
             ''' The accessor keeps a reference to the row, not a copy, so every setter writes
             ''' straight into that DataRow.

@@ -184,14 +184,14 @@ Namespace Helpers.Table.NumberPlan
                 End Set
             End Property
 
-            Public Property NumberType() As Schema.NumberPlanListing.NumberType
+            Public Property NumberType() As Unique.DTO.Table.NumberPlanListing.NumberType
                 Get
                     ' There is no null check, so the column must always hold a value that converts
                     ' to the enum.
-                    Return CType(m_drCurrent.Item(m_pos.PosNumberType), Schema.NumberPlanListing.NumberType)
+                    Return CType(m_drCurrent.Item(m_pos.PosNumberType), Unique.DTO.Table.NumberPlanListing.NumberType)
                 End Get
 
-                Set(value As Schema.NumberPlanListing.NumberType)
+                Set(value As Unique.DTO.Table.NumberPlanListing.NumberType)
                     m_drCurrent.Item(m_pos.PosNumberType) = value
 
                 End Set

@@ -316,28 +316,28 @@ Namespace Helpers.Table.TollTicket
                 End Set
             End Property
 
-            Public Property TicketType() As Unique.CAIRS.Common.Schema.TollTicketMain.Type
+            Public Property TicketType() As Unique.DTO.Table.TollTicketMain.Type
                 Get
                     ' A null column reads as Initial. Nothing is written back, so the row stays
                     ' null until the setter is used.
-                    If m_drCurrent.IsNull(m_pos.PosTicketType) Then Return Schema.TollTicketMain.Type.Initial
-                    Return CType(m_drCurrent(m_pos.PosTicketType), Unique.CAIRS.Common.Schema.TollTicketMain.Type)
+                    If m_drCurrent.IsNull(m_pos.PosTicketType) Then Return Unique.DTO.Table.TollTicketMain.Type.Initial
+                    Return CType(m_drCurrent(m_pos.PosTicketType), Unique.DTO.Table.TollTicketMain.Type)
                 End Get
-                Set(ByVal value As Unique.CAIRS.Common.Schema.TollTicketMain.Type)
+                Set(ByVal value As Unique.DTO.Table.TollTicketMain.Type)
                     ' The column holds a byte. An enum value outside 0 to 255 makes CByte throw
                     ' OverflowException.
                     m_drCurrent(m_pos.PosTicketType) = CByte(value)
                 End Set
             End Property
 
-            Public Property TicketStatus() As Unique.CAIRS.Common.Schema.TollTicketMain.Status
+            Public Property TicketStatus() As Unique.DTO.Table.TollTicketMain.Status
                 Get
                     ' A null status reads as Active but stays null in the row. A stored Active and
                     ' a null therefore look the same to callers.
-                    If m_drCurrent.IsNull(m_pos.PosTicketStatus) Then Return Schema.TollTicketMain.Status.Active
-                    Return CType(m_drCurrent(m_pos.PosTicketStatus), Unique.CAIRS.Common.Schema.TollTicketMain.Status)
+                    If m_drCurrent.IsNull(m_pos.PosTicketStatus) Then Return Unique.DTO.Table.TollTicketMain.Status.Active
+                    Return CType(m_drCurrent(m_pos.PosTicketStatus), Unique.DTO.Table.TollTicketMain.Status)
                 End Get
-                Set(ByVal value As Unique.CAIRS.Common.Schema.TollTicketMain.Status)
+                Set(ByVal value As Unique.DTO.Table.TollTicketMain.Status)
                     ' As with TicketType, values outside the byte range throw on CByte.
                     m_drCurrent(m_pos.PosTicketStatus) = CByte(value)
                 End Set

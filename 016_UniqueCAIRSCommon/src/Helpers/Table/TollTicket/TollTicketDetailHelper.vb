@@ -723,16 +723,16 @@ Namespace Helpers.Table.TollTicket
                 End Set
             End Property
 
-            Public Property ParticipantsCallRecordStatus() As Schema.ConferenceCallTicketDetail.ParticipantsCallRecordStatus
+            Public Property ParticipantsCallRecordStatus() As Unique.DTO.Table.ConferenceCallTicketDetail.ParticipantsCallRecordStatus
                 Get
                     ' A null status reads as Incomplete without writing it back, so a stored
                     ' Incomplete and a null look the same.
-                    If (m_drCurrent.IsNull(m_pos.PosParticipantsCallRecordStatus)) Then Return Schema.ConferenceCallTicketDetail.ParticipantsCallRecordStatus.Incomplete
+                    If (m_drCurrent.IsNull(m_pos.PosParticipantsCallRecordStatus)) Then Return Unique.DTO.Table.ConferenceCallTicketDetail.ParticipantsCallRecordStatus.Incomplete
                     ' The stored byte is converted to the enum without checking that the value is
                     ' defined.
-                    Return CType(m_drCurrent(m_pos.PosParticipantsCallRecordStatus), Schema.ConferenceCallTicketDetail.ParticipantsCallRecordStatus)
+                    Return CType(m_drCurrent(m_pos.PosParticipantsCallRecordStatus), Unique.DTO.Table.ConferenceCallTicketDetail.ParticipantsCallRecordStatus)
                 End Get
-                Set(ByVal value As Schema.ConferenceCallTicketDetail.ParticipantsCallRecordStatus)
+                Set(ByVal value As Unique.DTO.Table.ConferenceCallTicketDetail.ParticipantsCallRecordStatus)
                     ' CByte throws OverflowException for enum values outside 0 to 255.
                     m_drCurrent(m_pos.PosParticipantsCallRecordStatus) = CByte(value)
                 End Set

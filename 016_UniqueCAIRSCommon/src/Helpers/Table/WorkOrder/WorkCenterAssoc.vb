@@ -247,7 +247,7 @@ Namespace Helpers.Table.WorkOrder
                 Get
                     ' CByte accepts any numeric column value, and values outside 0 to 255
                     ' overflow. The setter writes a Byte, not the enum.
-                    Return DirectCast(CByte(m_drCurrent.Item(m_pos.PosCurrentStatus)), CurrentStatus)
+                    Return CType(CByte(m_drCurrent.Item(m_pos.PosCurrentStatus)), CurrentStatus)
                 End Get
                 Set(ByVal Value As CurrentStatus)
                     m_drCurrent.Item(m_pos.PosCurrentStatus) = CByte(Value)

@@ -41,5 +41,13 @@ namespace Unique.DTO.Table.ActionSecurity
         Allow_Update = 102,
         Allow_Add = 103,
         Allow_Delete = 104,
+        Full_Menu_Path_and_Name = 105,
+        Related_Group_Type = 106,
+        Related_Object_Type = 107,
+        CanView = 108,
+        CanAdd = 109,
+        CanEdit = 110,
+        CanDelete = 111,
+        CanExport = 112,
     }
 }

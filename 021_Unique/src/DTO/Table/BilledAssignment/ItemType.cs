@@ -1,7 +1,7 @@
 namespace Unique.DTO.Table.BilledAssignment
 {
 	/// <summary>
-	/// Codes 0 to 19 run without gaps. Undefined takes 255, the byte maximum, so sequential
+	/// Codes 0 to 30 run without gaps. Undefined takes 255, the byte maximum, so sequential
 	/// additions never reach it.
 	/// </summary>
 	public enum ItemType : byte
@@ -26,6 +26,17 @@ namespace Unique.DTO.Table.BilledAssignment
 		Network_Device = 17,
 		Standard_Set_Device = 18,
 		Bulk_Import_Project = 19,
+		SetMain = 20,
+		Project = 21,
+		CallNumber = 22,
+		CallCharge = 23,
+		Inactive_User = 24,
+		Inactive_Item = 25,
+		Task = 26,
+		FiscalYearBudgetVersion = 27,
+		MilitaryPay = 28,
+		PreparationReserves = 29,
+		WorkOrderChildRoot = 30,
 		Undefined = 255, // Under condition that it was deleted, but needs a base value
 	}
 }

@@ -11,7 +11,15 @@ namespace Unique.DTO.Table.BilledAssignmentAccounts
 		All_Charges = 0,
 		Recurring_Charges = 1,
 		One_Time_Charges = 2,
-		Call_Charges = 3
+		Call_Charges = 3,
+		CCA_Equip = 4,
+		Both = 5,
+		Abuse = 6,
+		Repair = 7,
+		ReimbursableVersionCharge = 8,
+		MissionFundedVersionCharge = 9,
+		DirectoryLineCharge = 10,
+		Billing = 11
 	}
 
 	/// <summary>

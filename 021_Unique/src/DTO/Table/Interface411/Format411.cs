@@ -8,5 +8,6 @@ namespace Unique.DTO.Table.Interface411
 		FIXED_WIDTH = 0,
 		TAB = 1,
 		XML = 2,
+		CSV = 3,
 	}
 }

@@ -11,5 +11,8 @@ namespace Unique.DTO.Table.ServiceManagerLogging
 		Daily							= 2,
 		Weekly							= 3,
 		Monthly							= 4,
+		Automatic						= 5,
+		AutomaticDelayed				= 6,
+		Starts_At_Login					= 7,
 	}
 }

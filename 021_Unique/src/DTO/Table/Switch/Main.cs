@@ -67,6 +67,8 @@ namespace Unique.DTO.Table.Switch
 		// the first commit shows no stored value for them: the next free values.
 		MGC								= 14,
 		Sonus_AS5400					= 15,
-		Feature							= 16
+		Feature							= 16,
+		GTD5EAX							= 17,
+		Octel							= 18
 	}
 }

@@ -28,6 +28,7 @@ namespace Unique.DTO.Table.SwitchSyncProject
 		Switch_Speed_Dial				= 6,
 		Switch_Hunt_Group_Members		= 7,
 		Run_Script_Only					= 8,
+		Call_Pick_Up					= 9,
 	}
 
 	public enum SyncRecordProcessingState : byte

@@ -28,6 +28,7 @@ namespace Unique.DTO.Table.Template911
 	public enum NENAStatus : byte
 	{
 		I						= 0,
-		C						= 1
+		C						= 1,
+		None					= 2
 	}
 }

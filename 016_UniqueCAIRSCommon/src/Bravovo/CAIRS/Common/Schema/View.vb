@@ -22,10 +22,10 @@ Namespace Global.Unique.CAIRS.Common.Schema
                     Dim fields As New DBFieldCollection
                     Dim sch As New CircuitViewSchemaHelper
 
-                    fields.Add(sch.Account.DBFieldItem(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString())
-                    fields.Add(sch.OrgData(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString())
-                    fields.Add(sch.AcctManagement(BilledAssignmentAccounts.Fields.Billing_Start_Date), Fields.Billing_Start_Date.ToString())
-                    fields.Add(sch.AcctManagement(BilledAssignmentAccounts.Fields.Billing_End_Date), Fields.Billing_End_Date.ToString())
+                    fields.Add(sch.Account.DBFieldItem(BillingAccount.Fields.Account_Number), OuterApplySubQuery.Fields.Account_Number.ToString())
+                    fields.Add(sch.OrgData(OrgData.Fields.Organization_Name), OuterApplySubQuery.Fields.Organization_Name.ToString())
+                    fields.Add(sch.AcctManagement(BilledAssignmentAccounts.Fields.Billing_Start_Date), OuterApplySubQuery.Fields.Billing_Start_Date.ToString())
+                    fields.Add(sch.AcctManagement(BilledAssignmentAccounts.Fields.Billing_End_Date), OuterApplySubQuery.Fields.Billing_End_Date.ToString())
 
                     Return fields
 
@@ -89,7 +89,7 @@ Namespace Global.Unique.CAIRS.Common.Schema
                     ' is converted to Byte so it compares as a byte value.
                     str.Append(SQLExpr(chargeTypeField, "=", CByte(GetSpecificChargeType()), GetType(Byte)))
                     str.Append([OR])
-                    str.Append(SQLExpr(chargeTypeField, "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Both), GetType(Byte)))
+                    str.Append(SQLExpr(chargeTypeField, "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges), GetType(Byte)))
                     str.Append(")")
 
                     str.Append([AND])
@@ -121,10 +121,10 @@ Namespace Global.Unique.CAIRS.Common.Schema
                 ''' </summary>
                 Private Function GetSpecificChargeType() As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType
                     If IsViewForRecurring Then
-                        Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring
+                        Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges
                     End If
 
-                    Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.NonRecurring
+                    Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.One_Time_Charges
                 End Function
 
             End Class

@@ -7,6 +7,26 @@ Namespace Helpers.DAOCore.Base.Display
 	Public Interface IDisplayField
 		Inherits CoreBase.Root.DAOCore.DAODataCommand.ISelectField
 		Function Clone() As IDisplayField
+		''' <summary>
+		''' The caption and the table and field names its translation is looked up under.
+		''' </summary>
+		Property Customization() As IFieldCustomizationProperties
+		Property SystemDataType() As System.Type
+		Property SystemVisibility() As Schema.BaseDisplayCustomization.Visibility
+		Property SystemReadOnly() As Schema.BaseDisplayCustomization.IsReadonly
+		Property UserVisible() As Boolean
+		''' <summary>
+		''' False when the system, security or the user hides the field.
+		''' </summary>
+		ReadOnly Property VisibleResolved() As Boolean
+		''' <summary>
+		''' The visibility and read-only state that security gives the field, and whether security
+		''' set them at all.
+		''' </summary>
+		Property SecurityVisible() As Boolean
+		ReadOnly Property HasSecurityVisible() As Boolean
+		Property SecurityReadOnly() As Schema.BaseDisplayCustomization.IsReadonly
+		ReadOnly Property HasSecurityReadOnly() As Boolean
 	End Interface
 
 	''' <summary>
@@ -92,6 +112,9 @@ Namespace Helpers.DAOCore.Billing
 		Property InstallDate() As DateTime
 		Property DeleteDate() As Nullable(Of DateTime)
 		Property VendorMediaImportPrjFileGUID() As Guid
+		Property Quantity() As Decimal
+		Property OneTimeCost() As Decimal
+		Property RecurringCost() As Decimal
 	End Interface
 
 End Namespace

@@ -33,7 +33,7 @@ Namespace Helpers.DAOCore.Base.Display
                 ReplaceSearchListValues(schemaDataTable, captionReplacementList)
             End If
 
-            Dim schemaList As New SearchColumnList(schemaDataTable)
+            Dim schemaList As New Unique.CAIRS.Common.SearchManagerHelper.SearchColumnList(schemaDataTable)
             Dim userSearchGroup As Group = Common.Display.Utilities.ParseSearchTextFromUser(searchText, schemaList)
             ' Top-level items go in first, then nested groups. FillAllGroups recurses, so the
             ' output nests the same way the parsed text does.

@@ -82,11 +82,11 @@ Public Class LoadDropdown
         Case BilledAssignmentAccounts.ChargeType.Both
           hasOneTimeCharges = True
           hasRecurringCharges = True
-        Case BilledAssignmentAccounts.ChargeType.CallCharges
+        Case BilledAssignmentAccounts.ChargeType.Call_Charges
           hasCallCharges = True
-        Case BilledAssignmentAccounts.ChargeType.OneTimeCharges
+        Case BilledAssignmentAccounts.ChargeType.One_Time_Charges
           hasOneTimeCharges = True
-        Case BilledAssignmentAccounts.ChargeType.RecurringCharges
+        Case BilledAssignmentAccounts.ChargeType.Recurring_Charges
           hasRecurringCharges = True
       End Select
       If hasOneTimeCharges Then

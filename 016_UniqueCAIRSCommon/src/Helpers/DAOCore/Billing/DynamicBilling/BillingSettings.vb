@@ -68,7 +68,7 @@ Public Class BillingSettings
             If DefaultDiscrepancyAccountGUID.HasValue AndAlso UseFundedProgram Then
 
                 Using query As New StandardLoadByRelatedGuid(Of BillingFundedProgramAccountAssoc.DTOBasic)()
-                    query.SearchGuidFieldName = BillingFundedProgramAccountAssoc.FieldNames.BillingAccountGUID
+                    query.SearchGuidFieldName = BillingFundedProgramAccountAssoc.SchemaDef.FdBillingAccountGUID
                     Dim dto As BillingFundedProgramAccountAssoc.DTOBasic = query.GetNullDTO()
 
                     ' Only the first association found for the account is used. If none is found,
@@ -103,7 +103,7 @@ Public Class BillingSettings
     Public Function GetDefaultAccountGUIDByChargeType(chargeType As BilledAssignmentAccounts.ChargeType) As Guid?
         ' Every charge type resolves to the default call account.
         Select Case chargeType
-            Case BilledAssignmentAccounts.ChargeType.OneTime
+            Case BilledAssignmentAccounts.ChargeType.One_Time_Charges
                 Return DefaultCallAccountGUID
             Case Else
                 Return DefaultCallAccountGUID

@@ -48,7 +48,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
         ''' </summary>
         Private Function GetMaxLastBilledDate() As DateTime?
 
-            Using dao = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager()
+            Dim dao = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager()
 
                 Dim builder = dao.CreateCommandBuilder
 
@@ -56,7 +56,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
 
                 Dim fieldList As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
 
-                fieldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(tbl.Fn(Schema.BilledHistory.Fields.Completion_Time), Utilities.SQLAggregateFunction.MAXIMUM))
+                fieldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(tbl.Fn(Schema.BilledHistory.Fields.Completion_Time), Utilities.SQLAggregateFunction.MAX))
 
                 builder.AddSelectFromTableWithFieldList(fieldList,
                                                         tbl.TableName)
@@ -70,7 +70,6 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
 
                 End Using
 
-            End Using
 
         End Function
 
@@ -81,7 +80,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
         ''' </summary>
         Private Function GetMaxTransferDate() As DateTime?
 
-            Using dao = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager()
+            Dim dao = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager()
 
                 Dim builder = dao.CreateCommandBuilder
 
@@ -89,7 +88,7 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
 
                 Dim fieldList As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
 
-                fieldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(tbl.Fn(Schema.BillingFundedProgramNegativeBalanceTransfer.Fields.Date_of_Transfer), Utilities.SQLAggregateFunction.MAXIMUM))
+                fieldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(tbl.Fn(Schema.BillingFundedProgramNegativeBalanceTransfer.Fields.Date_of_Transfer), Utilities.SQLAggregateFunction.MAX))
 
                 builder.AddSelectFromTableWithFieldList(fieldList,
                                                         tbl.TableName)
@@ -103,7 +102,6 @@ Namespace Helpers.DAOCore.Billing.FundedProgram
 
                 End Using
 
-            End Using
 
         End Function
 

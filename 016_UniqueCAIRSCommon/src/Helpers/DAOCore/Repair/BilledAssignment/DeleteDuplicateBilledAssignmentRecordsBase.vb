@@ -18,7 +18,7 @@ Namespace Helpers.DAOCore.Repair.BilledAssignment
         ''' </summary>
         Public Sub New(p_daoManager As IDAOManager)
             m_daoManager = p_daoManager
-            m_schBilledAssignment = New BilledAssignment()
+            m_schBilledAssignment = New Schema.BilledAssignment()
             New_Initialize()
         End Sub
 
@@ -82,6 +82,7 @@ Namespace Helpers.DAOCore.Repair.BilledAssignment
         End Property
 
         Private m_daoManager As IDAOManager
+        Protected m_schBilledAssignment As Schema.BilledAssignment
         Protected m_progress As IProgressMessage
         ''' <summary>
         ''' Summary lines keep accumulating for the life of the instance. Nothing here clears them

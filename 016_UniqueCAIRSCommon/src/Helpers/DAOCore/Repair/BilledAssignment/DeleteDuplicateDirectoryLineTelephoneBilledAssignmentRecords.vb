@@ -9,6 +9,10 @@ Namespace Helpers.DAOCore.Repair.BilledAssignment
     Public Class DeleteDuplicateDirectoryLineTelephoneBilledAssignmentRecords
         Inherits DeleteDuplicateBilledAssignmentRecordsBase
 
+      Private m_schBilledAssignmentSetMainAssoc As Schema.BilledAssignmentSetMainAssoc
+      Private m_schBilledAssignmentAccounts As Schema.BilledAssignmentAccounts
+      Private m_schBilledAssignmentItem As Schema.EquipmentServiceAssignedItem
+
       Sub New(ByVal p_daoManager As IDAOManager)
          MyBase.New(p_daoManager)
       End Sub
@@ -68,7 +72,7 @@ Namespace Helpers.DAOCore.Repair.BilledAssignment
             .AddFromClause()
             .AddInnerJoin(m_schBilledAssignment.TableName, m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID, False), m_schBilledAssignmentSetMainAssoc.TableName, m_schBilledAssignmentSetMainAssoc.Fn(BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID, False), True, Nothing, False)
             .AddWhereClause()
-            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", CType(DTO.Table.BilledAssignment.ItemType.DirectoryLine, Byte), DbType.Byte)
+            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", CType(DTO.Table.BilledAssignment.ItemType.Old_DirectoryLine, Byte), DbType.Byte)
             .AddRawSQLText(")")
          End With
 
@@ -88,7 +92,7 @@ Namespace Helpers.DAOCore.Repair.BilledAssignment
             .AddRawSQLText("DELETE FROM ")
             .AddRawSQLText(m_schBilledAssignment.TableName)
             .AddWhereClause()
-            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", DTO.Table.BilledAssignment.ItemType.DirectoryLine, DbType.Byte)
+            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", DTO.Table.BilledAssignment.ItemType.Old_DirectoryLine, DbType.Byte)
          End With
 
          ExecuteQueryAndUpdateResult(bldr, "Successfully deleted {0} Directory Line records in Billed Assignment table.", Nothing)
@@ -138,7 +142,7 @@ Namespace Helpers.DAOCore.Repair.BilledAssignment
             .AddRawSQLText(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.ParentGUID, False))
             .AddRawSQLText("=NULL ")
             .AddWhereClause()
-            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", DTO.Table.BilledAssignment.ItemType.Telephone, DbType.Byte)
+            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", DTO.Table.BilledAssignment.ItemType.Old_Telephone, DbType.Byte)
             .AddRawSQLText(" AND (")
             .AddRawSQLText(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.ParentGUID, False))
             .AddRawSQLText(" IS NOT NULL)")
@@ -225,7 +229,7 @@ Namespace Helpers.DAOCore.Repair.BilledAssignment
             .AddRawSQLText(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name, True))
             .AddRawSQLText("))")
             .AddRawSQLText(" AND (")
-            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", DTO.Table.BilledAssignment.ItemType.Telephone, DbType.Byte)
+            .AddSQLExpression(m_schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, True), "=", DTO.Table.BilledAssignment.ItemType.Old_Telephone, DbType.Byte)
             .AddRawSQLText("))")
          End With
 

@@ -97,7 +97,7 @@ Namespace Helpers.DAOCore.Repair.Billing
 
             Public Function UpdateAll() As Integer
                 Dim loastCyclePlan As New CyclePlanLoader(DAOManager)
-                Dim helper As BillingCyclePlan = loastCyclePlan.Load(ConnectionManager)
+                Dim helper As Helpers.Utility.Billing.BillingCyclePlan = loastCyclePlan.Load(ConnectionManager)
 
                 ' Official accounts are processed first, then unofficial ones. Each type is looped
                 ' to completion separately, and the two counts are added together.
@@ -111,15 +111,15 @@ Namespace Helpers.DAOCore.Repair.Billing
             ''' Works in batches of at most MaxRecords rows. Each update fills in the plan, which
             ''' takes that row out of the NULL set, so the next listing returns the next rows.
             ''' </summary>
-            Private Function UpdateAllByType(accountType As BillingAccount.Account_Type, planHelper As BillingCyclePlan) As Integer
+            Private Function UpdateAllByType(accountType As BillingAccount.Account_Type, planHelper As Helpers.Utility.Billing.BillingCyclePlan) As Integer
                 Dim intTotalUpdated As Integer = 0
                 Do
                     Dim lst As IEnumerable(Of DTO.Table.BilledHistory.DTOBasic) = CmdList.ListTopRows(accountType)
                     Dim intCountPerLoop As Integer = 0
-                    For Each dto In lst
-                        Dim info = planHelper.GetBillCyclePlanGUIDFromBillEndDate(dto.BillToDate, accountType)
-                        dto.BillingCyclePlanGUID = info.GUID
-                        intCountPerLoop += CmdUpdate.Update(dto)
+                    For Each dtoHistory In lst
+                        Dim info = planHelper.GetBillCyclePlanGUIDFromBillEndDate(dtoHistory.BillToDate, accountType)
+                        dtoHistory.BillingCyclePlanGUID = info.GUID
+                        intCountPerLoop += CmdUpdate.Update(dtoHistory)
                     Next
                     intTotalUpdated += intCountPerLoop
                     ' The loop ends after the first pass that updates fewer than MaxRecords rows.

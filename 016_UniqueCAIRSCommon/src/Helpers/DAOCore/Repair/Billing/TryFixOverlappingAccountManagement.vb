@@ -49,7 +49,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             ObjValidate = New AccountManagementValidation(Of BilledAssignmentAccount)
             Dim argsListQuery As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
             argsListQuery.OrderByDefaultList.Add(
-                New DAODataCommand.SortItem(BilledAssignment.Fields.Item_Number_or_Name.ToString()))
+                New DAODataCommand.SortItem(Schema.BilledAssignment.Fields.Item_Number_or_Name.ToString()))
 
             CmdAllBilledAssnGuid = New BilledAssignmentGuidAllRecords(BaseDataCommandArgs.DAOManager)
             CmdLoadAccounts = New LoadAccountManagementForAssignment(BaseDataCommandArgs)
@@ -150,7 +150,7 @@ Namespace Helpers.DAOCore.Repair.Billing
 
                 ' This row is added for every item that could not be fixed. It is also added for
                 ' fixed items when the mode reports all errors.
-                Dim basicInfo = CmdLoadAssignment.w(billedAssnGuid)
+                Dim basicInfo = CmdLoadAssignment.LoadRecord(billedAssnGuid)
                 errorTable.NewRow()
                 errorTable.Values.GUID = billedAssnGuid
                 errorTable.Values.ItemNumberOrName = basicInfo.AssignmentName
@@ -401,7 +401,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             Try
                 ValidateAccountData(accountData)
             Catch ex As Exception
-                Dim basicInfo = CmdLoadAssignment.w(billedAssnGuid)
+                Dim basicInfo = CmdLoadAssignment.LoadRecord(billedAssnGuid)
                 Throw New CoreBase.Exceptions.InvalidDataException(
                     "Account management data is not valid for item, " &
                     basicInfo.AssignmentName & ".  Type of item = " & basicInfo.AssignmentType.ToString() & ".  ", ex)
@@ -494,4 +494,67 @@ Namespace Helpers.DAOCore.Repair.Billing
 
     End Class
 
+End Namespace
+
+Namespace Helpers.Utility.Billing
+    ''' <summary>
+    ''' Checks the account management records of one billed assignment. Each record must end on or
+    ''' after its start, and two records whose charge types meet (the same type, or one of them for
+    ''' all charges) must not cover the same day. The first problem found is thrown.
+    ''' </summary>
+    Public Class AccountManagementValidation(Of T As DTO.Table.BilledAssignmentAccounts.IBilledAssignmentAccount)
+
+        Public Sub ValidateData(ByVal lstAccounts As IEnumerable(Of T))
+            Dim lstChecked As New List(Of T)
+            For Each acct As T In lstAccounts
+                ' Rows deleted from a table are no longer part of the account range.
+                Dim deleteable = TryCast(acct, Helpers.DTOBasic.Generic.IDeleteable)
+                If deleteable IsNot Nothing AndAlso deleteable.IsDeleted Then Continue For
+
+                If acct.BillingEndDate.HasValue AndAlso acct.BillingEndDate.Value < acct.BillingStartDate Then
+                    Throw New ApplicationException("The billing end date, " & acct.BillingEndDate.Value.ToShortDateString() &
+                                                   ", is before the billing start date, " & acct.BillingStartDate.ToShortDateString() & ".")
+                End If
+
+                For Each other As T In lstChecked
+                    If Not ChargeTypesMeet(acct, other) Then Continue For
+                    If RangesOverlap(acct, other) Then
+                        Throw New ApplicationException("Account ranges overlap:  the range starting " & other.BillingStartDate.ToShortDateString() &
+                                                       DescribeEnd(other) & " and the range starting " & acct.BillingStartDate.ToShortDateString() &
+                                                       DescribeEnd(acct) & " both apply to " & DescribeChargeTypes(acct, other) & ".")
+                    End If
+                Next
+                lstChecked.Add(acct)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' A record for all charges meets every other record.
+        ''' </summary>
+        Private Shared Function ChargeTypesMeet(ByVal first As T, ByVal second As T) As Boolean
+            If first.ChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then Return True
+            If second.ChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then Return True
+            Return first.ChargeType = second.ChargeType
+        End Function
+
+        ''' <summary>
+        ''' A missing end date leaves the range open. Dates are inclusive, so a range ending on the
+        ''' day the next one starts overlaps it.
+        ''' </summary>
+        Private Shared Function RangesOverlap(ByVal first As T, ByVal second As T) As Boolean
+            Dim firstEnd As Date = first.BillingEndDate.GetValueOrDefault(Date.MaxValue)
+            Dim secondEnd As Date = second.BillingEndDate.GetValueOrDefault(Date.MaxValue)
+            Return first.BillingStartDate <= secondEnd AndAlso second.BillingStartDate <= firstEnd
+        End Function
+
+        Private Shared Function DescribeEnd(ByVal acct As T) As String
+            If acct.BillingEndDate.HasValue Then Return " and ending " & acct.BillingEndDate.Value.ToShortDateString()
+            Return " with no end date"
+        End Function
+
+        Private Shared Function DescribeChargeTypes(ByVal first As T, ByVal second As T) As String
+            If first.ChargeType = second.ChargeType Then Return first.ChargeType.ToString()
+            Return first.ChargeType.ToString() & " and " & second.ChargeType.ToString()
+        End Function
+    End Class
 End Namespace

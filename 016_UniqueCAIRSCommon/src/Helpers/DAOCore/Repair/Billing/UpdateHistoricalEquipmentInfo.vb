@@ -99,7 +99,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             Dim schBillingAccount As New BillingAccount
             Dim cmdBuilder As ICommandBuilder = cnx.CreateCommandBuilder
             cmdBuilder.AddRawSQLText("UPDATE ")
-            cmdBuilder.AddRawSQLText(schType.TableName)
+            cmdBuilder.AddRawSQLText(schType.TableOrViewName)
             cmdBuilder.AddSetClause()
             cmdBuilder.AddCompareFieldExpression(schType.FnEquipmentName(True), "=", BuildCombinedTableAndField("CurrentData", schInfo.FnEquipName))
             cmdBuilder.AddCommaToSQLText()
@@ -164,9 +164,9 @@ Namespace Helpers.DAOCore.Repair.Billing
             ' These inner joins update only charge rows that link to a billed history row and,
             ' through it, to a billing account. The account join is also needed for the
             ' Mission_Funded test above.
-            cmdBuilder.AddInnerJoin(schType.TableName, schType.FnBilledHistoryGUID, schBill.TableName, schBill.Fn(CAIRS.Common.Schema.BilledHistory.Fields.GUID, False), True, Nothing, False)
+            cmdBuilder.AddInnerJoin(schType.TableOrViewName, schType.FnBilledHistoryGUID, schBill.TableName, schBill.Fn(CAIRS.Common.Schema.BilledHistory.Fields.GUID, False), True, Nothing, False)
             cmdBuilder.AddInnerJoin(schBill.TableName, schBill.Fn(CAIRS.Common.Schema.BilledHistory.Fields.BillingAccountGUID, False), schBillingAccount.TableName, schBillingAccount.Fn(CAIRS.Common.Schema.BillingAccount.Fields.GUID, False), False, Nothing, False)
-            cmdBuilder.AddLeftOuterJoin(schType.TableName, schType.FnOrgGUID, schInfo.SchOrgInfo.TableName, schInfo.SchOrgInfo.Fn(CAIRS.Common.Schema.OrgData.Fields.GUID, False), False, Nothing, False)
+            cmdBuilder.AddLeftOuterJoin(schType.TableOrViewName, schType.FnOrgGUID, schInfo.SchOrgInfo.TableName, schInfo.SchOrgInfo.Fn(CAIRS.Common.Schema.OrgData.Fields.GUID, False), False, Nothing, False)
             ' CROSS APPLY drops any charge row for which the subquery returns nothing. An item
             ' with no current assignment data is therefore left untouched.
             cmdBuilder.AddCrossApplyClause()
@@ -175,7 +175,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             cmdBuilder.AddWhereClause()
             ' This correlates the subquery to the outer charge row by its assigned item GUID. The
             ' outer column is table-qualified so it is not resolved against the subquery's tables.
-            cmdBuilder.AddCompareFieldExpression(BuildCombinedTableAndField(schType.TableName, schType.FnBilledAssignmentItemGUID), "=", schInfo.SchAssigned.Fn(CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.GUID, True))
+            cmdBuilder.AddCompareFieldExpression(BuildCombinedTableAndField(schType.TableOrViewName, schType.FnBilledAssignmentItemGUID), "=", schInfo.SchAssigned.Fn(CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.GUID, True))
             '} AS CurrentData
             cmdBuilder.AddRawSQLText(") AS ")
             cmdBuilder.AddRawSQLText("CurrentData")
@@ -195,10 +195,10 @@ Namespace Helpers.DAOCore.Repair.Billing
                     ' wider columns. Any other failure is wrapped with the original exception as
                     ' the inner exception.
                     If ex.Message.Contains("truncated") Then
-                        Throw New System.Data.DataException("A field in the table, " & schType.TableName & " is not large enough because a field in a related table is larger than the length defined by cairs.net.  One of the fields in this table needs to be increased in length and DBCreator needs to be run again.")
+                        Throw New System.Data.DataException("A field in the table, " & schType.TableOrViewName & " is not large enough because a field in a related table is larger than the length defined by cairs.net.  One of the fields in this table needs to be increased in length and DBCreator needs to be run again.")
                     End If
 
-                    Throw New System.Data.DataException("Failed to perform conversion on table, " & schType.TableName, ex)
+                    Throw New System.Data.DataException("Failed to perform conversion on table, " & schType.TableOrViewName, ex)
                 End Try
             End Using
         End Function

@@ -42,7 +42,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             Using cnx As IConnectionManager = DAOManager.CreateConnectionManager()
                 cnx.OpenConnection()
                 Dim cyclePlanLoader As New CyclePlanLoader(DAOManager)
-                Dim helper As BillingCyclePlan = cyclePlanLoader.Load(cnx)
+                Dim helper As Helpers.Utility.Billing.BillingCyclePlan = cyclePlanLoader.Load(cnx)
                 Dim schCallRecord As New Schema.CallRecord
                 Dim schVendorMediaImportFile As New VendorMediaImportProjectFile
                 Using dCmdUpdate As DbCommand = CreateCommandUpdateCallRecord(schCallRecord, cnx)
@@ -129,7 +129,7 @@ Namespace Helpers.DAOCore.Repair.Billing
             Using cnx As IConnectionManager = DAOManager.CreateConnectionManager()
                 cnx.OpenConnection()
                 Dim cyclePlanLoader As New CyclePlanLoader(DAOManager)
-                Dim helper As BillingCyclePlan = cyclePlanLoader.Load(cnx)
+                Dim helper As Helpers.Utility.Billing.BillingCyclePlan = cyclePlanLoader.Load(cnx)
                 Dim schBASItem As New EquipmentServiceAssignedItem
                 Dim schVendorMediaImportFile As New VendorMediaImportProjectFile
                 Using dCmdUpdate As DbCommand = CreateCommandUpdateBilledAssignItem(schBASItem, cnx)

@@ -85,9 +85,9 @@ Namespace Helpers.DAOCore.Repair.Nena911
             .AddRawSQLText(m_dtTemplate911.TableName)
             ' The code is cast to Byte but bound as DbType.String, so the column receives its
             ' digits as text.
-            .AddSQLSetExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "=", CType(DTO.Table.Template911.NENAStatus.Initialize, Byte), DbType.String)
+            .AddSQLSetExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "=", CType(DTO.Table.Template911.NENAStatus.I, Byte), DbType.String)
             .AddWhereClause()
-            .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "=", DTO.Table.Template911.NENAStatus.Initialize.ToString, DbType.String)
+            .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "=", DTO.Table.Template911.NENAStatus.I.ToString, DbType.String)
          End With
          Return builder.BuildDbCommand(True)
       End Function
@@ -101,9 +101,9 @@ Namespace Helpers.DAOCore.Repair.Nena911
             .AddSQLSetExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "=", CType(DTO.Table.Template911.NENAStatus.None, Byte), DbType.String)
             .AddWhereClause()
             ' A NULL status makes every <> comparison unknown, so NULL rows are never updated.
-            .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", DTO.Table.Template911.NENAStatus.Initialize.ToString, DbType.String)
+            .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", DTO.Table.Template911.NENAStatus.I.ToString, DbType.String)
             .AddRawSQLText(" AND ")
-            .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", CType(DTO.Table.Template911.NENAStatus.Initialize, Byte), DbType.String)
+            .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", CType(DTO.Table.Template911.NENAStatus.I, Byte), DbType.String)
             .AddRawSQLText(" AND ")
             .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", CType(DTO.Table.Template911.NENAStatus.None, Byte), DbType.String)
 

@@ -20,10 +20,10 @@ Namespace Helpers.DAOCore.Repair.Settings
         ''' </summary>
         Private Shared Sub AddDefaultFKMFieldCustomization(cnx As IConnectionManager)
             Dim rval As Object = Nothing
-            Dim customizationTable As New FieldCustomization
+            Dim customizationTable As New Schema.FieldCustomization
 
             Dim builderExists = cnx.CreateCommandBuilder
-            builderExists.AddRawSQLText("SELECT Original_Field_Name FROM " & customizationTable.TableName & " WHERE " & customizationTable.Fn(FieldCustomization.Fields.Original_Field_Name) & " = 'SwitchGUID' AND " & customizationTable.Fn(FieldCustomization.Fields.Table_Name) & " = 'FeatureKeyMap'")
+            builderExists.AddRawSQLText("SELECT Original_Field_Name FROM " & customizationTable.TableName & " WHERE " & customizationTable.Fn(Schema.FieldCustomization.Fields.Original_Field_Name) & " = 'SwitchGUID' AND " & customizationTable.Fn(Schema.FieldCustomization.Fields.Table_Name) & " = 'FeatureKeyMap'")
 
             Dim isNeeded As Boolean
             ' Only the presence of rows matters. The reader is disposed before the insert runs on
@@ -34,7 +34,7 @@ Namespace Helpers.DAOCore.Repair.Settings
 
             If isNeeded Then
                 Dim builderCreate = cnx.CreateCommandBuilder
-                builderCreate.AddRawSQLText("INSERT INTO " & customizationTable.TableName & " (" & customizationTable.Fn(FieldCustomization.Fields.Original_Field_Name) & ", " & customizationTable.Fn(FieldCustomization.Fields.Table_Name) & ", " & customizationTable.Fn(FieldCustomization.Fields.Custom_Field_Name) & ", " & customizationTable.Fn(FieldCustomization.Fields.Data_Type) & ") VALUES ('SwitchGUID', 'FeatureKeyMap', '" & Replace(Schema.Switch.Fields.Switch_Name.ToString, "_", " ") & "', 'System.Guid')")
+                builderCreate.AddRawSQLText("INSERT INTO " & customizationTable.TableName & " (" & customizationTable.Fn(Schema.FieldCustomization.Fields.Original_Field_Name) & ", " & customizationTable.Fn(Schema.FieldCustomization.Fields.Table_Name) & ", " & customizationTable.Fn(Schema.FieldCustomization.Fields.Custom_Field_Name) & ", " & customizationTable.Fn(Schema.FieldCustomization.Fields.Data_Type) & ") VALUES ('SwitchGUID', 'FeatureKeyMap', '" & Replace(Schema.Switch.Fields.Switch_Name.ToString, "_", " ") & "', 'System.Guid')")
                 Using cmd = builderCreate.BuildDbCommand(True)
                     cnx.ExecutionManager.ExecuteNonQuery(cmd)
                 End Using

@@ -6,6 +6,7 @@ Imports Unique.CAIRS.Common.Helpers.DAOCore.Setting.System
 Imports Unique.CAIRS.Common.Helpers.Table.Settings
 Imports Unique.CAIRS.Common.Helpers.Table.Settings.ServiceManagerConfiguration
 Imports Unique.CAIRS.Common.Schema
+Imports Unique.CAIRS.Common.SysSettings
 Imports Unique.CoreBase.Root.DAOCore
 Imports Unique.DTO.Table
 Imports Unique.DTO.Table.ServiceManagerLogging
@@ -117,7 +118,7 @@ Namespace Helpers.DAOCore.Repair.Settings
 			Private Sub New(p_cnx As IConnectionManager)
 				m_cnx = p_cnx
 				Using buildExistingSettings As New LoadAllSettings(m_cnx)
-					m_allSettings = buildExistingSettings.GetAllSettings
+					m_allSettings = buildExistingSettings.LoadAll
 				End Using
 			End Sub
 
@@ -867,13 +868,13 @@ Namespace Helpers.DAOCore.Repair.Settings
 								ElseIf componentType = DTO.Table.AutoNumberSchema.Component.eReportTemplate Then
 									settingValue = "D=yyyy;D=MM;D=dd;I_M=00000"
 
-								ElseIf settingName = DTO.Table.AutoNumberSchema.Component.TollTicket.ToString Then
+								ElseIf settingName = DTO.Table.AutoNumberSchema.Component.Toll_Ticket_Control_Number.ToString Then
 									' The mask is copied from the system setting only when the
 									' auto number row is created. Changing "Control Number Mask"
 									' later does not touch an existing TollTicket row.
 									settingValue = settingLoader.GetValue("Control Number Mask")
 
-								ElseIf settingName = DTO.Table.AutoNumberSchema.Component.VIP_TollTicket.ToString Then
+								ElseIf settingName = DTO.Table.AutoNumberSchema.Component.VIP_Toll_Ticket_Control_Number.ToString Then
 									' Same rule for the VIP mask: it is copied once, at creation.
 									settingValue = settingLoader.GetValue("VIP Control Number Mask")
 

@@ -113,9 +113,9 @@ Public Class VendorInvoiceActiveCalls
                                                  schemaCallRecord.FnBilledHistoryGUID(True))
         ' An empty list adds nothing, leaving that dimension unfiltered. Filters of different
         ' kinds are combined with AND.
-        fromClause += ListCountActiveCalls_WHEREFiltersGUID(DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.SiteGUID, siteCollection)
-        fromClause += ListCountActiveCalls_WHEREFiltersGUID(DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.SwitchGUID, switchCollection)
-        fromClause += ListCountActiveCalls_WHEREFiltersGUID(DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.CallTypeGUID, callTypeCollection)
+        fromClause += ListCountActiveCalls_WHEREFiltersGUID(DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.Site, siteCollection)
+        fromClause += ListCountActiveCalls_WHEREFiltersGUID(DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.Switch, switchCollection)
+        fromClause += ListCountActiveCalls_WHEREFiltersGUID(DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.CallType, callTypeCollection)
 
         Return fromClause
     End Function
@@ -130,7 +130,7 @@ Public Class VendorInvoiceActiveCalls
         Dim schemaCallRecord As New DTO.Table.CallRecord.SchemaName
         Dim schemaCallTypes As New DTO.Table.UCECallTypes.SchemaName
         Select Case filterType
-            Case DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.SiteGUID
+            Case DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.Site
                 For Each filterGuid As Guid In filterItems
                     If (isFirstAdd) Then
                         sqlString = String.Format(" AND ({0} = '{1}'", schemaCallRecord.FnSiteGUID(True), filterGuid)
@@ -139,7 +139,7 @@ Public Class VendorInvoiceActiveCalls
                     End If
                     isFirstAdd = False
                 Next
-            Case DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.SwitchGUID
+            Case DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.Switch
                 For Each filterGuid As Guid In filterItems
                     If (isFirstAdd) Then
                         sqlString = String.Format(" AND ({0} = '{1}'", schemaCallRecord.FnSwitchGUID(True), filterGuid)
@@ -148,7 +148,7 @@ Public Class VendorInvoiceActiveCalls
                     End If
                     isFirstAdd = False
                 Next
-            Case DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.CallTypeGUID
+            Case DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.CallType
                 For Each filterGuid As Guid In filterItems
                     If (isFirstAdd) Then
                         ' Call types are filtered on the joined call type table's GUID, not on the

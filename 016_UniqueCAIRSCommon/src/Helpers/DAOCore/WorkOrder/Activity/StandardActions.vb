@@ -39,7 +39,7 @@ Namespace Helpers.DAOCore.WorkOrder.Activity
 
 		Public Sub LogWorkOrderActivity(ByVal workOrderGuid As Guid, ByVal message As String)
 			' Without a source, entries are logged as LogSource.Unknown.
-			LogWorkOrderActivity(workOrderGuid, message, LogSource.Unknown)
+			LogWorkOrderActivity(workOrderGuid, message, LogSource.General)
 		End Sub
 
 		Public Sub LogWorkOrderActivity(ByVal workOrderGuid As Guid, ByVal message As String, ByVal logSource As LogSource)

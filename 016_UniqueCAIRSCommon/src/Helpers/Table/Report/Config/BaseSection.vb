@@ -304,15 +304,15 @@ Namespace Helpers.Table.Report.Config
                 End Set
             End Property
 
-            Public Property TextAndDataOutputOption() As Schema.BaseReportConfigurationSection.TextAndDataOutputOption
+            Public Property TextAndDataOutputOption() As Unique.DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption
                 Get
                     ' A null column reads as Text_Space_Data. The setter always stores a Byte, so
                     ' writing that value back replaces DBNull with its number.
                     If m_drCurrent.IsNull(m_pos.PosTextAndDataOutputOption) Then Return _
-                        Schema.BaseReportConfigurationSection.TextAndDataOutputOption.Text_Space_Data
-                    Return CType(m_drCurrent(m_pos.PosTextAndDataOutputOption), Schema.BaseReportConfigurationSection.TextAndDataOutputOption)
+                        Unique.DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption.Text_Space_Data
+                    Return CType(m_drCurrent(m_pos.PosTextAndDataOutputOption), Unique.DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption)
                 End Get
-                Set(ByVal value As Schema.BaseReportConfigurationSection.TextAndDataOutputOption)
+                Set(ByVal value As Unique.DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption)
                     m_drCurrent(m_pos.PosTextAndDataOutputOption) = CByte(value)
                 End Set
             End Property

@@ -1,5 +1,5 @@
 Imports Unique.CAIRS.Common.Schema
-Imports Unique.CAIRS.Common.Schema.BillingFundedProgramImportTemplateMain.ImportType
+Imports Unique.DTO.Table.BillingFundedProgramImportTemplateMain.ImportType
 Imports Unique.CAIRS.Common.Schema.Utility
 Imports Unique.CAIRS.Common.Display
 Imports Unique.Utilities

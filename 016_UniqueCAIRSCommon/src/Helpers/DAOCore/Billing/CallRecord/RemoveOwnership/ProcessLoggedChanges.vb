@@ -31,7 +31,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.RemoveOwnership
 
     Private Sub ProcessChanges(ByVal props As Sync.CallUpdateProperties)
       Dim billedAssn As Unique.DTO.Table.BilledAssignment.DTOBasic
-      props.UpdateProgressMessage("Removing old call ownership.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+      props.UpdateProgressMessage("Removing old call ownership.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
       ' Each logged change clears ownership for one extension over its review period, and its log
       ' entry is then deleted.
@@ -50,7 +50,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.RemoveOwnership
         ' picked up again on the next run.
         CmdDeleteLogRecord.Delete(item)
       Next
-      props.UpdateProgressMessage("Old call ownership removed.  " & props.TotalUpdated.ToString & " calls updated.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+      props.UpdateProgressMessage("Old call ownership removed.  " & props.TotalUpdated.ToString & " calls updated.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
       ' Resets the progress total once the pass is complete.
       props.UpdateProgressTotal(0)
     End Sub
@@ -58,7 +58,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.RemoveOwnership
     Private Function LoadCallOwnershipChangeList(ByVal props As Sync.CallUpdateProperties) As IEnumerable(Of _
                                                                               Unique.DTO.Table.
                                                                               BilledAssignmentAccountChange.DTOBasic)
-      props.UpdateProgressMessage("Loading logged changes.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Warning)
+      props.UpdateProgressMessage("Loading logged changes.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
 
       Dim queryInfo As ArgsBaseQueryInfo = ArgsBaseQueryInfo.NewWithLists()
       ' Only log entries with LogActionType 1 are processed.

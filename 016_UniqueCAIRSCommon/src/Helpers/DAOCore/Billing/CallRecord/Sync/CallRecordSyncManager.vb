@@ -103,7 +103,9 @@ Public Class Manager
     Private Sub PreInitializeManageDefaultCallAccount(props As CallUpdateProperties)
 
         TransactionGUID = Guid.Empty
-        DefaultCallAccountGUID = Framework.GUIDSetting.Data.StandardActions.LoadSettingValue("DefaultCallAccount").GetValueOrDefault(Guid.Empty)
+        Using settingLoader As New Framework.GUIDSetting.Data.LoadByKey
+            DefaultCallAccountGUID = settingLoader.LoadSettingValue("DefaultCallAccount").GetValueOrDefault(Guid.Empty)
+        End Using
         If DefaultCallAccountGUID = Guid.Empty Then
             Return
         End If
@@ -135,11 +137,11 @@ Public Class Manager
         Dim cb = generalDaoManager.CreateCommandBuilder()
 
         cb.AddRawSQLText("INSERT INTO ")
-        cb.AddRawSQLText(DBTableNames.CallUpdateLog)
+        cb.AddRawSQLText(CallUpdateLog.SchemaDef.TableOrViewName)
         cb.AddRawSQLText("(")
         cb.AddRawSQLText("GUID")
         cb.AddCommaToSQLText()
-        cb.AddRawSQLText(CallUpdateLog.FieldNames.TransactionGUID)
+        cb.AddRawSQLText(CallUpdateLog.SchemaDef.FdTransactionGUID)
         cb.AddRawSQLText(")")
         cb.AddSelectClause()
 
@@ -149,10 +151,10 @@ Public Class Manager
         ' The transaction GUID goes into the SQL text as a literal, so every inserted row carries
         ' the same value.
         cb.AddRawSQLText(TransactionGUID.ToString())
-        cb.AddRawSQLText("' as " & CallUpdateLog.FieldNames.TransactionGUID)
+        cb.AddRawSQLText("' as " & CallUpdateLog.SchemaDef.FdTransactionGUID)
 
         cb.AddFromClause()
-        cb.AddRawSQLText(DBTableNames.CallRecord)
+        cb.AddRawSQLText(Schema.CallRecord.TblName)
 
         cb.AddWhereClause()
         ' NULL and False are both treated as not updated.
@@ -176,7 +178,7 @@ Public Class Manager
 
         cb.AddRawSQLText("DELETE ")
         cb.AddFromClause()
-        cb.AddRawSQLText(DBTableNames.CallUpdateLog)
+        cb.AddRawSQLText(CallUpdateLog.SchemaDef.TableOrViewName)
 
         Using cmd = cb.BuildDbCommand()
             Return generalDaoManager.ExecutionManager.ExecuteNonQuery(cmd)
@@ -212,7 +214,7 @@ Public Class Manager
         Dim cb = generalDaoManager.CreateCommandBuilder()
 
         cb.AddRawSQLText("UPDATE ")
-        cb.AddRawSQLText(DBTableNames.CallRecord)
+        cb.AddRawSQLText(Schema.CallRecord.TblName)
         cb.AddSetClause()
 
         cb.AddSQLExpression("BACGUID", "=", DefaultCallAccountGUID, DbType.Guid)
@@ -221,10 +223,10 @@ Public Class Manager
         cb.AddSQLExpression("Extension_Updated", "=", True, DbType.Boolean)
 
         cb.AddFromClause()
-        cb.AddInnerJoin(CallUpdateLog.ThisTableName, CallUpdateLog.FieldNames.GUID, "CallRecord", "GUID", True)
+        cb.AddInnerJoin(CallUpdateLog.SchemaDef.TableOrViewName, CallUpdateLog.SchemaDef.FdGUID, "CallRecord", "GUID", True)
         cb.AddWhereClause()
         ' Limits the update to log rows from this run's snapshot.
-        cb.AddSQLExpression(CallUpdateLog.FieldNames.TransactionGUID, "=", TransactionGUID, DbType.Guid)
+        cb.AddSQLExpression(CallUpdateLog.SchemaDef.FdTransactionGUID, "=", TransactionGUID, DbType.Guid)
         cb.AddAndClause()
         cb.AddRawSQLText("(")
         cb.AddSQLNullExpression("Extension_Updated", " IS ")
@@ -244,7 +246,7 @@ Public Class Manager
     Private Function GetUpdateMissingBillingSubscriberFromDirectoryLine(props As CallUpdateProperties) As Boolean
         Using loader As New Setting.System.LoadValueByName()
             Dim opt As Boolean = loader.GetValueAsBoolean("Update_Missing_Billing_Subscriber_From_DirectoryLine", False)
-            props.UpdateProgressMessage("Checked setting. Update missing billing subscriber from directory line option is " + opt.ToString(), DTO.Table.ServiceManagerLogging.NotificationLevel.Details)
+            props.UpdateProgressMessage("Checked setting. Update missing billing subscriber from directory line option is " + opt.ToString(), DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
             Return opt
         End Using
 
@@ -363,7 +365,7 @@ Friend Class CallUpdateProperties
         Using loader As New Setting.System.LoadValueByName()
             ' A missing setting counts as False.
             Dim opt As Boolean = loader.GetValueAsBoolean(settingName, False)
-            UpdateProgressMessage("Checked setting.  " + settingName + " option is " + opt.ToString(), DTO.Table.ServiceManagerLogging.NotificationLevel.Details)
+            UpdateProgressMessage("Checked setting.  " + settingName + " option is " + opt.ToString(), DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
             Return opt
         End Using
     End Function

@@ -23,6 +23,27 @@ Partial Friend MustInherit Class UpdateBilledAssignmentAccountsBase
         End Set
     End Property
 
+    Private m_props As CallUpdateProperties
+
+    ''' <summary>
+    ''' Names the process in the progress messages.
+    ''' </summary>
+    Protected MustOverride Function GetProcessName() As String
+
+    ''' <summary>
+    ''' Writes the subquery that ConfigureBuilder_AddApplyClause wraps in the CROSS APPLY.
+    ''' </summary>
+    Protected MustOverride Sub ConfigureBuilder_CreateSelectForCrossApply(ByVal sqlBuilder As Unique.CoreBase.Root.DAOCore.ICommandBuilder)
+
+    Protected MustOverride ReadOnly Property SchemaSetMain As Schema.SetMain
+
+    ''' <summary>
+    ''' Alias given to the CROSS APPLY subquery.
+    ''' </summary>
+    Protected MustOverride ReadOnly Property CrossApplyTableName As String
+
+    Protected MustOverride ReadOnly Property FnSubscriberGUID(ByVal IncludeCrossApplyTableName As Boolean) As String
+
     ''' <summary>
     ''' Runs the single UPDATE built by ConfigureBuilder. The connection manager is created with
     ''' both a connection and a transaction.
@@ -105,6 +126,8 @@ Partial Friend MustInherit Class UpdateBilledAssignmentSubscriberBase
     Protected Sub New(ByVal props As CallUpdateProperties)
         MyBase.New(props)
     End Sub
+
+    Private m_setMain As Schema.SetMain
 
     ''' <summary>
     ''' Each call appends the next clause of one statement: UPDATE/SET, FROM, CROSS APPLY, WHERE.

@@ -17,7 +17,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
             Using proc = New UpdateCallsAuthCodeToNULL(props)
                 Try
                     proc.UpdateCalls()
-                    proc.Properties.UpdateProgressMessage(proc.GetProcessName() & " process updated " & proc.Properties.TotalUpdated & " records.", CallUpdateProperties.ProgressLogItem.NotificationLevel.Normal)
+                    proc.Properties.UpdateProgressMessage(proc.GetProcessName() & " process updated " & proc.Properties.TotalUpdated & " records.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
                 Catch ex As Exception
                     proc.Properties.UpdateProgressMessage(proc.GetProcessName() & " did not update all records.  " & proc.Properties.TotalUpdated & " records were updated before the following error occurred:  " & ex.Message & ".  This could be due to a locking conflict in the database.")
                 End Try

@@ -33,6 +33,11 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
         Private m_props As CallUpdateProperties
 
         ''' <summary>
+        ''' Rows changed by one UPDATE statement (TOP); UpdateCalls repeats until a batch is smaller.
+        ''' </summary>
+        Protected Const mc_BlockSize As Integer = 500
+
+        ''' <summary>
         ''' The SQL depends on this flag (apply type, WHERE, Extension_Updated value). Setting it
         ''' disposes the command and builds a new one, so set it before UpdateCalls.
         ''' </summary>
@@ -107,7 +112,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
 
             Using setting = New LoadValueByName()
                 Dim UsePrimaryBillingSiteInNumberPlanForCallRecordUpdate As Boolean = setting.GetValueAsBoolean("Use Primary Billing Site in Number Plan for Call Record Update", False)
-                Properties.UpdateProgressMessage("Checked setting. Use Primary Billing Site in Number Plan for Call Record Update option is " + UsePrimaryBillingSiteInNumberPlanForCallRecordUpdate.ToString(), CallUpdateProperties.ProgressLogItem.NotificationLevel.Detailed)
+                Properties.UpdateProgressMessage("Checked setting. Use Primary Billing Site in Number Plan for Call Record Update option is " + UsePrimaryBillingSiteInNumberPlanForCallRecordUpdate.ToString(), DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
                 m_UsePrimaryBillingSiteInNumberPlanForCallRecordUpdate = UsePrimaryBillingSiteInNumberPlanForCallRecordUpdate
             End Using
             Return m_UsePrimaryBillingSiteInNumberPlanForCallRecordUpdate.Value

@@ -3,6 +3,8 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
 Partial Friend Class UpdateCallsByBilledAssignmentFromCallNumber
     Inherits UpdateCallsForExtensionBase
 
+    Private m_schAccount As Schema.View.BilledAssignmentGetAccountForCallSync
+
     ''' <summary>
     ''' Private; use DoUpdate.
     ''' </summary>

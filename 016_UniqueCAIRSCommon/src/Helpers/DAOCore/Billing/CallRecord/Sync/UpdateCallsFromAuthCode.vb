@@ -76,7 +76,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
                 .AddFromClause()
                 .Add(SchAccount.TableOrViewName)
                 .AddWhereClause()
-                .AddCompareFieldExpression(SchAccount.FnOrgCodeUsableValue, "=", Sch.Fn(Schema.CallRecord.Fields.Auth_Code))
+                .AddCompareFieldExpression(SchAccount.FnNumber, "=", Sch.Fn(Schema.CallRecord.Fields.Auth_Code))
             End With
         End Sub
 

@@ -53,7 +53,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
                 .AddFromClause()
                 .Add(SchAccount.TableOrViewName)
                 .AddWhereClause()
-                .AddCompareFieldExpression(SchAccount.FnOrgCodeUsableValue, "=", Sch.Fn(Schema.CallRecord.Fields.Extension))
+                .AddCompareFieldExpression(SchAccount.FnNumber, "=", Sch.Fn(Schema.CallRecord.Fields.Extension))
             End With
         End Sub
 
@@ -68,6 +68,11 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
             End Get
         End Property
         Private m_schAccount As IUpdateCalls
+
+        ''' <summary>
+        ''' Creates the account listing whose rows give each call its owner.
+        ''' </summary>
+        Protected MustOverride Function CreateAccountSchema() As IUpdateCalls
     End Class
 
     Friend Class UpdateCallsFromDirectoryLine

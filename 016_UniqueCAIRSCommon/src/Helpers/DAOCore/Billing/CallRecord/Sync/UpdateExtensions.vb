@@ -21,7 +21,7 @@ Namespace Helpers.DAOCore.Billing.CallRecord.Sync
             Using updater As UpdateExtensions = New UpdateExtensions(props)
                 Try
                     updater.UpdateCalls()
-                    updater.Properties.UpdateProgressMessage(updater.GetProcessName() & " process updated " & updater.Properties.TotalUpdated & " records.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+                    updater.Properties.UpdateProgressMessage(updater.GetProcessName() & " process updated " & updater.Properties.TotalUpdated & " records.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
                 Catch ex As Exception
                     updater.Properties.UpdateProgressMessage(updater.GetProcessName() & " did not update all records.  " & updater.Properties.TotalUpdated & " records were updated before the following error occurred:  " & ex.Message & ".  This could be due to a locking conflict in the database.")
                 End Try

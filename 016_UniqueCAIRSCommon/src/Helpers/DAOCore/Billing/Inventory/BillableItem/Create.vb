@@ -63,7 +63,7 @@ Namespace Helpers.DAOCore.Billing.Inventory.BillableItem
 			sqlBuilder.AddField(Sch.Fn(EquipmentServiceItem.Fields.SiteGUID), Guid.Empty, DbType.Guid)
 
 			' Item_Status
-			sqlBuilder.AddField(Sch.Fn(EquipmentServiceItem.Fields.Item_Status), CByte(ItemStatus.Available), DbType.Byte)
+			sqlBuilder.AddField(Sch.Fn(EquipmentServiceItem.Fields.Item_Status), CByte(DTO.Table.EquipmentServiceItem.ItemStatus.Existing), DbType.Byte)
 
 			' Total_Quantity_Available
 			sqlBuilder.AddField(Sch.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available), 0, DbType.Decimal)

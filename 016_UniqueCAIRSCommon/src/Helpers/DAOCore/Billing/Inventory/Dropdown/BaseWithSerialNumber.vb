@@ -9,6 +9,16 @@ Namespace Helpers.DAOCore.Billing.Inventory.Dropdown
 ''' number, quantity and warehouse name.
 ''' </summary>
 Public MustInherit Class BaseWithSerialNumber : Inherits BaseBillableCostOnly
+    ''' <summary>
+    ''' Alias of the item row joined to the main record, and alias of the OUTER APPLY subquery.
+    ''' </summary>
+    Protected Const mc_FinalBillableItemTableName As String = "FinalBillableItem"
+    Protected Const mc_ApplyTableName As String = "AvailableSerialNumber"
+
+    Protected m_schType As EquipmentServiceType
+    Protected m_schItem As EquipmentServiceItem
+    Protected m_schWarehouse As Warehouse
+
     Public Sub New(ByVal useDynamicBilling As Boolean)
         MyBase.New(useDynamicBilling)
     End Sub
@@ -124,7 +134,7 @@ Public MustInherit Class BaseWithSerialNumber : Inherits BaseBillableCostOnly
         sqlBuilder.AddRawSQLText(".")
         sqlBuilder.AddSQLExpression(m_schItem.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available), ">", 0, DbType.Decimal)
         sqlBuilder.AddOrClause()
-        sqlBuilder.AddSQLExpression(m_schType.Fn(EquipmentServiceType.Fields.Inventory_Policy, True), "<>", CByte(EquipmentServiceType.InventoryPolicies.Controlled), DbType.Byte)
+        sqlBuilder.AddSQLExpression(m_schType.Fn(EquipmentServiceType.Fields.Inventory_Policy, True), "<>", CByte(EquipmentServiceType.InventoryPolicy.Restrict_by_Total_Quantity), DbType.Byte)
         sqlBuilder.AddRawSQLText(")")
     End Sub
 
@@ -170,7 +180,7 @@ Public MustInherit Class BaseWithSerialNumber : Inherits BaseBillableCostOnly
         ' This repeats the outer empty-stock rule inside the apply, with the two conditions
         ' swapped. Keep both in step if the rule changes.
         sqlBuilder.AddRawSQLText("(")
-        sqlBuilder.AddSQLExpression(m_schType.Fn(EquipmentServiceType.Fields.Inventory_Policy, True), "<>", CByte(EquipmentServiceType.InventoryPolicies.Controlled), DbType.Byte)
+        sqlBuilder.AddSQLExpression(m_schType.Fn(EquipmentServiceType.Fields.Inventory_Policy, True), "<>", CByte(EquipmentServiceType.InventoryPolicy.Restrict_by_Total_Quantity), DbType.Byte)
         sqlBuilder.AddOrClause()
         sqlBuilder.AddSQLExpression(m_schItem.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available), ">", 0, DbType.Decimal)
         sqlBuilder.AddRawSQLText(")")
@@ -187,7 +197,7 @@ Public MustInherit Class BaseWithSerialNumber : Inherits BaseBillableCostOnly
         ' Types that are NotControlled get a NULL quantity. For example, NotControlled with 5 in
         ' stock gives NULL, and Controlled with 5 gives 5. The enum is joined into the SQL with
         ' "&", which writes its numeric value; using ToString would write its name instead.
-        Dim casedQuantityField = SelectField.Create("CASE " & m_schType.Fn(EquipmentServiceType.Fields.Inventory_Policy, True) & " WHEN " & EquipmentServiceType.InventoryPolicies.NotControlled & " THEN " & "NULL" & " ELSE " & m_schItem.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available, True) & " END ", m_schItem.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available))
+        Dim casedQuantityField = SelectField.Create("CASE " & m_schType.Fn(EquipmentServiceType.Fields.Inventory_Policy, True) & " WHEN " & EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity & " THEN " & "NULL" & " ELSE " & m_schItem.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available, True) & " END ", m_schItem.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available))
         ' Grouping uses the plain column, not the CASE expression.
         casedQuantityField.GroupByExpression = totalQuantityAvailableFld
         lstFields.Add(casedQuantityField)

@@ -51,7 +51,7 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
         Private Sub InitProperties()
             ' Assigned before InitCommand so the schema already exists when the command is
             ' prepared.
-            m_schAll = New SchemaInfo(ItemType.DirectoryLine)
+            m_schAll = New SchemaInfo(ItemType.Old_DirectoryLine)
             InitCommand()
         End Sub
 #End Region
@@ -62,7 +62,7 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
             ' The assignment name comes from the number-plan listing's directory number, not from
             ' Item_Number_or_Name.
             fields.Add(SelectField.Create(fnNumberplan, m_schAll.FnAssignmentName))
-            fields.Add(SelectField.Create(m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Install_Date), m_schAll.FnInstallDate))
+            fields.Add(SelectField.Create(m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Install_Date), m_schAll.FnInstallDate))
 			fields.Add(SelectField.Create(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), m_schAll.FnChargeType))
 			fields.Add(SelectField.Create(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.SiteGUID), m_schAll.FnAcctSiteGuid))
             fields.Add(SelectField.Create(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.SubscriberGUID), m_schAll.FnSubscriberGuid))
@@ -89,14 +89,14 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
             sqlBuilder.AddInnerJoin(m_schAll.SchAccountManagement.TableName,
                                     m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID),
                                     m_schAll.SchBilledAssignment.TableName,
-                                    m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.GUID),
-                                    isPrimaryJoin:=True)
+                                    m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID),
+                                    includeFirstTable:=True)
 
             ' Inner joins drop any billed assignment that has no set, button, directory line or
             ' number-plan listing. A set with several directory lines returns the same billing row
             ' once per line.
             sqlBuilder.AddInnerJoin(m_schAll.SchBilledAssignment.TableName,
-                                    m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.GUID),
+                                    m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID),
                                     sbma.TableName,
                                     sbma.Fn(BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID))
 
@@ -125,25 +125,25 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
             ' The parentheses keep the OR inside, so the AND on item type applies to both
             ' charge-type tests.
             sqlBuilder.AddRawSQLText("(")
-            sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All), DbType.Byte)
+            sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges), DbType.Byte)
             sqlBuilder.AddOrClause()
-            sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All), DbType.Byte)
+            sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges), DbType.Byte)
             sqlBuilder.AddRawSQLText(")")
 			sqlBuilder.AddAndClause()
-			sqlBuilder.AddSQLExpression(m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Item_Type), "=", CInt(Unique.DTO.Table.BilledAssignment.ItemType.DirectoryLine), DbType.Byte)
+			sqlBuilder.AddSQLExpression(m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type), "=", CInt(Unique.DTO.Table.BilledAssignment.ItemType.Old_DirectoryLine), DbType.Byte)
 
             '	order by Item_Number_or_Name, case when directory number matches then 0 else 1 end, ba.billing_start_date desc
             Dim sortList As New List(Of SortItem)
             ' Sorting by name first groups all rows of one assignment together.
-            sortList.Add(New SortItem(m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Item_Number_or_Name)))
+            sortList.Add(New SortItem(m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)))
             Dim sortby As New StringBuilder("CASE ")
             sortby.Append(fnNumberplan)
             sortby.Append(" WHEN ")
-            sortby.Append(m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Item_Number_or_Name))
+            sortby.Append(m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name))
             sortby.Append(" THEN 0 ELSE 1 END")
             sortList.Add(New SortItem(sortby.ToString))
             ' Newest billing period first, after the name match.
-            sortList.Add(New SortItem(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date), SortItem.SortDirection.Desc))
+            sortList.Add(New SortItem(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date), SortItem.SortDirection.Descending))
             sqlBuilder.AddOrderByFromSortList(sortList)
         End Sub
 
@@ -156,8 +156,8 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
 		Public Function ExecuteReader(chargeType As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType) As BillInfoByDirectoryLineReader
             ' Debug.Assert only fires in debug builds, so the throw below enforces the same rule
             ' in release builds too.
-            Debug.Assert(chargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All, "All charges charge type not supported in this context.")
-            If chargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All Then Throw New ApplicationException("All charges charge type not supported in this context.")
+            Debug.Assert(chargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges, "All charges charge type not supported in this context.")
+            If chargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then Throw New ApplicationException("All charges charge type not supported in this context.")
             ' Parameters(0) is expected to be the first charge-type comparison added in
             ' ConfigureBuilder. Adding a parameter before it would shift this index.
             m_dbCommand.Parameters(0).Value = CByte(chargeType)

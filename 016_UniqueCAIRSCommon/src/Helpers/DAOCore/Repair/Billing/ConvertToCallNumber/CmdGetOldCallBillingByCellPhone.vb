@@ -46,7 +46,7 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
         Private Sub InitProperties()
             ' Assigned before InitCommand so the schema already exists when the command is
             ' prepared.
-            m_schAll = New SchemaInfo(ItemType.CellPhone)
+            m_schAll = New SchemaInfo(ItemType.Old_Cell_Phone)
             InitCommand()
         End Sub
 #End Region
@@ -56,10 +56,10 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
             Dim fields As New List(Of ISelectField)
             ' Despite its name, this variable holds Item_Number_or_Name, because cell phones have
             ' no number-plan listing. The assignment name is therefore the stored name.
-            Dim fnNumberplan As String = m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Item_Number_or_Name)
+            Dim fnNumberplan As String = m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)
             fields.Add(SelectField.Create(fnNumberplan, m_schAll.FnAssignmentName))
-            Dim fnItemNoOrName As String = m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Item_Number_or_Name)
-            fields.Add(SelectField.Create(m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Install_Date), m_schAll.FnInstallDate))
+            Dim fnItemNoOrName As String = m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)
+            fields.Add(SelectField.Create(m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Install_Date), m_schAll.FnInstallDate))
 			fields.Add(SelectField.Create(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), m_schAll.FnChargeType))
             fields.Add(SelectField.Create(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.SiteGUID), m_schAll.FnAcctSiteGuid))
             fields.Add(SelectField.Create(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.SubscriberGUID), m_schAll.FnSubscriberGuid))
@@ -74,27 +74,27 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
 			' Only the billed assignment and its accounts are joined. An assignment without an
 			' account row is dropped.
 			sqlBuilder.AddInnerJoin(m_schAll.SchBilledAssignment.TableName,
-									m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.GUID),
+									m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID),
 									m_schAll.SchAccountManagement.TableName,
 									m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID),
-									isPrimaryJoin:=True)
+									includeFirstTable:=True)
 			'where	(ba1.ChargeType=@p0 or ba1.ChargeType=0) and ba2.Item_Type=10
 			sqlBuilder.AddWhereClause()
 			' The parentheses keep the OR inside, so the AND on item type applies to both
 			' charge-type tests.
 			sqlBuilder.AddRawSQLText("(")
-			sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All), DbType.Byte)
+			sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges), DbType.Byte)
 			sqlBuilder.AddOrClause()
-			sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All), DbType.Byte)
+			sqlBuilder.AddSQLExpression(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.ChargeType), "=", CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges), DbType.Byte)
 			sqlBuilder.AddRawSQLText(")")
 			sqlBuilder.AddAndClause()
-			sqlBuilder.AddSQLExpression(m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Item_Type), "=", CInt(Unique.DTO.Table.BilledAssignment.ItemType.CellPhone), DbType.Byte)
+			sqlBuilder.AddSQLExpression(m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type), "=", CInt(Unique.DTO.Table.BilledAssignment.ItemType.Old_Cell_Phone), DbType.Byte)
             '	order by Item_Number_or_Name, ba.billing_start_date desc
             Dim sortList As New List(Of SortItem)
             ' Rows of one cell phone stay together, with the newest billing period first within
             ' each name.
-            sortList.Add(New SortItem(m_schAll.SchBilledAssignment.Fn(BilledAssignment.Fields.Item_Number_or_Name)))
-            sortList.Add(New SortItem(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date), SortItem.SortDirection.Desc))
+            sortList.Add(New SortItem(m_schAll.SchBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)))
+            sortList.Add(New SortItem(m_schAll.SchAccountManagement.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date), SortItem.SortDirection.Descending))
             sqlBuilder.AddOrderByFromSortList(sortList)
         End Sub
 
@@ -107,8 +107,8 @@ Namespace Helpers.DAOCore.Repair.Billing.ConvertToCallNumber
 		Public Function ExecuteReader(chargeType As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType) As BillInfoByDirectoryLineReader
 			' Debug.Assert only fires in debug builds, so the throw below enforces the same rule
 			' in release builds too.
-			Debug.Assert(chargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All, "All charges charge type not supported in this context.")
-			If chargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All Then Throw New ApplicationException("All charges charge type not supported in this context.")
+			Debug.Assert(chargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges, "All charges charge type not supported in this context.")
+			If chargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then Throw New ApplicationException("All charges charge type not supported in this context.")
 			' Parameters(0) is expected to be the first charge-type comparison added in
 			' ConfigureBuilder.
 			m_dbCommand.Parameters(0).Value = CByte(chargeType)

@@ -1,4 +1,4 @@
-Imports Unique.CAIRS.Common.Schema.EquipmentReportCategory
+Imports IncludedData = Unique.DTO.Table.EquipmentReportCategory.IncludedData
 Imports Unique.CoreBase.Exceptions
 Imports Unique.CoreBase.Root.DAOCore.DAODataCommand
 Imports System.Data

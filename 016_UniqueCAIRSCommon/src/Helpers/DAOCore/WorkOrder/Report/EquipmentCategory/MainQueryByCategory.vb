@@ -21,6 +21,8 @@ Partial Friend Class MainQueryByCategory
 		Info = New MainQuerySchema()
 	End Sub
 
+	Private m_info As MainQuerySchema
+
 	Private Property Info() As MainQuerySchema
 		Get
 			Return m_info
@@ -127,8 +129,8 @@ Partial Friend Class MainQueryByCategory
 		If p_includeTableName Then statusField.FieldExpression = CreateViewFieldFromEnum(String.Empty, fieldName, GetType(WorkOrderMain.CurrentStatus), "(Unknown)")
 		lstSelect.Add(statusField)
 
-		lstSelect.Add(BuildDisplayField(Info.SchSite.Fn(Site.Fields.Site, p_includeTableName), Info.SchSite, GetType(String)))
-		lstSelect.Add(BuildDisplayField(Info.SchBuilding.Fn(Building.Fields.Building_Name, p_includeTableName), Info.SchBuilding, GetType(String)))
+		lstSelect.Add(BuildDisplayField(Info.SchSite.Fn(Schema.Site.Fields.Site, p_includeTableName), Info.SchSite, GetType(String)))
+		lstSelect.Add(BuildDisplayField(Info.SchBuilding.Fn(Schema.Building.Fields.Building_Name, p_includeTableName), Info.SchBuilding, GetType(String)))
 
 		Dim orgNameDef As IDisplayField = BuildDisplayField(Info.SchOrg.Fn(OrgData.Fields.Organization_Name, p_includeTableName), Info.SchOrg, GetType(String))
 		' Overrides the table-based translation source that BuildDisplayField set.
@@ -169,7 +171,7 @@ Partial Friend Class MainQueryByCategory
 		' other joins are left outer, so a missing organization, account, building or workflow
 		' leaves those columns null and keeps the order.
 		sqlBuilder.AddRawSQLText(SQLInnerJoin(Info.SchWorkOrder.TableName, Info.SchWorkOrder.Fn(WorkOrderMain.Fields.SiteGUID), _
-													 Info.SchSite.TableName, Info.SchSite.Fn(Site.Fields.GUID), True))
+													 Info.SchSite.TableName, Info.SchSite.Fn(Schema.Site.Fields.GUID), True))
 
 		sqlBuilder.AddRawSQLText(SQLLeftOuterJoin(Info.SchWorkOrder.TableName, Info.SchWorkOrder.Fn(WorkOrderMain.Fields.OrganizationGUID), _
 									 Info.SchOrg.TableName, Info.SchOrg.Fn(OrgData.Fields.GUID)))
@@ -178,7 +180,7 @@ Partial Friend Class MainQueryByCategory
 									Info.SchBillingAccount.TableName, Info.SchBillingAccount.Fn(BillingAccount.Fields.GUID)))
 
 		sqlBuilder.AddRawSQLText(SQLLeftOuterJoin(Info.SchWorkOrder.TableName, Info.SchWorkOrder.Fn(WorkOrderMain.Fields.BuildingGUID), _
-											 Info.SchBuilding.TableName, Info.SchBuilding.Fn(Building.Fields.GUID)))
+											 Info.SchBuilding.TableName, Info.SchBuilding.Fn(Schema.Building.Fields.GUID)))
 
 		sqlBuilder.AddRawSQLText(SQLLeftOuterJoin(Info.SchWorkOrder.TableName, Info.SchWorkOrder.Fn(WorkOrderMain.Fields.WorkFlowGUID), _
 											 Info.SchWorkFlow.TableName, Info.SchWorkFlow.Fn(WorkFlowMain.Fields.GUID)))

@@ -127,7 +127,7 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 
 		Private Function AddSearchCriteria(ByVal sqlBuilder As ICommandBuilder, ByVal tableAlias As String) As Boolean Implements ISearchableQuery.AddSearchCriteria
 			Dim strSearch_SearchText = StringManip.ObjectToString(m_modelState.HashTable("SearchController_SearchText"))
-			Dim myGroup = New Group(SearchOperator.None)
+			Dim myGroup = New Group(SearchOperator.AND)
 			m_privs.AddLimitBySiteIfApplicable(myGroup, tableAlias, m_mainQuery.FnSiteGuid)
 			m_privs.AddLimitByOrgIfApplicable(myGroup, tableAlias, m_mainQuery.FnOrgGuid)
 
@@ -353,13 +353,13 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 		Private m_schOrderAssoc As Schema.BilledAssignmentOrderAssoc
 		Private m_schEquipType As Schema.EquipmentServiceType
 		Private m_SchAssignment As Schema.BilledAssignment
-		Private m_includeData As Schema.EquipmentReportCategory.IncludedData
+		Private m_includeData As DTO.Table.EquipmentReportCategory.IncludedData
 
-		Public Property IncludeData As Schema.EquipmentReportCategory.IncludedData
+		Public Property IncludeData As DTO.Table.EquipmentReportCategory.IncludedData
 			Get
 				Return m_includeData
 			End Get
-			Private Set(value As Schema.EquipmentReportCategory.IncludedData)
+			Private Set(value As DTO.Table.EquipmentReportCategory.IncludedData)
 				m_includeData = value
 			End Set
 		End Property
@@ -372,7 +372,7 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 			' exists. E.g. quantity 3, no adjustment and cost 10 gives 30; with adjustment 8 it
 			' gives 24.
 			Select Case IncludeData
-				Case Schema.EquipmentReportCategory.IncludedData.All
+				Case DTO.Table.EquipmentReportCategory.IncludedData.All
 					PivotFieldName = m_schCost.Fn(Schema.EquipmentServiceMain.Fields.One_Time_Cost) & "_Total"
 					Dim pivotAdjField = m_schBASItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.Adjusted_One_Time_Cost)
 
@@ -380,7 +380,7 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 								  "CASE WHEN " & pivotAdjField & " IS NULL THEN ISNULL(" & m_schCost.Fn(Schema.EquipmentServiceMain.Fields.One_Time_Cost) & ",0)" &
 									  " ELSE " & pivotAdjField &
 								  " END AS " & PivotFieldName
-				Case Schema.EquipmentReportCategory.IncludedData.Charges_Only
+				Case DTO.Table.EquipmentReportCategory.IncludedData.One_Time_Cost_Only
 					' Same expression as All; only the alias differs, with a "Total_" prefix here
 					' against a "_Total" suffix above.
 					PivotFieldName = "Total_" & m_schCost.Fn(Schema.EquipmentServiceMain.Fields.One_Time_Cost)
@@ -390,7 +390,7 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 								  "CASE WHEN " & pivotAdjField & " IS NULL THEN ISNULL(" & m_schCost.Fn(Schema.EquipmentServiceMain.Fields.One_Time_Cost) & ",0)" &
 									  " ELSE " & pivotAdjField &
 								  " END AS " & PivotFieldName
-				Case Schema.EquipmentReportCategory.IncludedData.Quantity_Only
+				Case DTO.Table.EquipmentReportCategory.IncludedData.Quantity_Only
 					PivotFieldName = pivotField
 					PivotSelect = PivotFieldName
 				Case Else
@@ -401,7 +401,7 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 
 		End Sub
 
-		Public Sub New(ByVal p_includeData As Schema.EquipmentReportCategory.IncludedData)
+		Public Sub New(ByVal p_includeData As DTO.Table.EquipmentReportCategory.IncludedData)
 			' IncludeData must be set and InitSchema must run before SetProperties, which reads
 			' the cost and assigned-item schemas.
 			InitSchema()
@@ -480,6 +480,10 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 		Public GUID As Guid
 		Public ReportCategory As String
 		Public TranslatedName As String
+		''' <summary>
+		''' Cost or quantity; a stored All row is split into one value of each.
+		''' </summary>
+		Public IncludedData As DTO.Table.EquipmentReportCategory.IncludedData
 
 		Public Function GetTranslatedReportCategoryName() As String
 			Dim myCharArray = ReportCategory.ToCharArray

@@ -28,12 +28,12 @@ Partial Friend Class SubQueryByCategory
 	''' skipped sub-query.
 	''' </summary>
 	Public Sub BuildParentQueryFields(ByVal lstSelect As List(Of IDisplayField))
-		BuildParentQueryFields(lstSelect, EquipmentReportCategory.IncludedData.NonCapitalized)
-		BuildParentQueryFields(lstSelect, EquipmentReportCategory.IncludedData.Capitalized)
+		BuildParentQueryFields(lstSelect, DTO.Table.EquipmentReportCategory.IncludedData.One_Time_Cost_Only)
+		BuildParentQueryFields(lstSelect, DTO.Table.EquipmentReportCategory.IncludedData.Quantity_Only)
 		lstSelect.Add(BuildParentQueryTotalCostField())
 	End Sub
 
-	Private Sub BuildParentQueryFields(ByVal lstSelect As List(Of IDisplayField), ByVal includedData As EquipmentReportCategory.IncludedData)
+	Private Sub BuildParentQueryFields(ByVal lstSelect As List(Of IDisplayField), ByVal includedData As DTO.Table.EquipmentReportCategory.IncludedData)
 		ThrowErrorIfIncludeAll(includedData)
 
 		Dim values As List(Of EquipmentReportCategoryValue) = CmdCategory.GetValuesToInclude(includedData)
@@ -56,13 +56,13 @@ Partial Friend Class SubQueryByCategory
 	Private ReadOnly Property FnOneTimeCostTotal() As String
 		Get
 			' The pivot field name of the All info doubles as the total column's name.
-			Dim subQryInfo As New SubQueryInfo(EquipmentReportCategory.IncludedData.All)
-			Return subQryInfo.PivotFieldName()
+			Dim subQryInfo As New SubQueryInfo(DTO.Table.EquipmentReportCategory.IncludedData.All)
+			Return subQryInfo.PivotFieldName
 		End Get
 	End Property
 
 	Private Function SubQueryTotalCostName() As String
-		Return SubQueryName(EquipmentReportCategory.IncludedData.All)
+		Return SubQueryName(DTO.Table.EquipmentReportCategory.IncludedData.All)
 	End Function
 	Private Function BuildDisplayField(ByVal fieldName As String, ByVal translatedName As String, ByVal dataType As Type) As IDisplayField
 		Dim displayField As IDisplayField = New DisplayField()
@@ -80,6 +80,8 @@ Partial Friend Class SubQueryByCategory
 
 #Region "Construction"
 
+	Private m_mainQuery As MainQueryByCategory
+
 	Private Property MainQuery() As MainQueryByCategory
 		Get
 			Return m_mainQuery
@@ -93,7 +95,7 @@ Partial Friend Class SubQueryByCategory
 	''' The alias comes from the enum member name: Capitalized gives "CapitalizedQuery" and All
 	''' gives "AllQuery". Renaming a member renames the alias the parent columns refer to.
 	''' </summary>
-	Private ReadOnly Property SubQueryName(ByVal includeData As EquipmentReportCategory.IncludedData) As String
+	Private ReadOnly Property SubQueryName(ByVal includeData As DTO.Table.EquipmentReportCategory.IncludedData) As String
 		Get
 			Return String.Concat(includeData.ToString(), "Query")
 		End Get
@@ -108,8 +110,8 @@ Partial Friend Class SubQueryByCategory
 	''' </summary>
 	Public Sub BuildSubQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder)
 		'Process Categories first so they will appear first in the lstSelect
-		BuildSubQuery(sqlBuilder, EquipmentReportCategory.IncludedData.NonCapitalized)
-		BuildSubQuery(sqlBuilder, EquipmentReportCategory.IncludedData.Capitalized)
+		BuildSubQuery(sqlBuilder, DTO.Table.EquipmentReportCategory.IncludedData.One_Time_Cost_Only)
+		BuildSubQuery(sqlBuilder, DTO.Table.EquipmentReportCategory.IncludedData.Quantity_Only)
 		BuildOneTimeCostQuery(sqlBuilder)
 	End Sub
 
@@ -123,11 +125,11 @@ Partial Friend Class SubQueryByCategory
 		selectField.AggregateType = Utilities.SQLAggregateFunction.SUM
 		BuildSubQuery_PreQuery(sqlBuilder, selectField)
 
-		BuildSubQuery_MasterQuery(sqlBuilder, EquipmentReportCategory.IncludedData.All)
-		BuildSubQuery_PostQuery(sqlBuilder, EquipmentReportCategory.IncludedData.All)
+		BuildSubQuery_MasterQuery(sqlBuilder, DTO.Table.EquipmentReportCategory.IncludedData.All)
+		BuildSubQuery_PostQuery(sqlBuilder, DTO.Table.EquipmentReportCategory.IncludedData.All)
 
 	End Sub
-	Private Sub BuildSubQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal includedData As EquipmentReportCategory.IncludedData)
+	Private Sub BuildSubQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal includedData As DTO.Table.EquipmentReportCategory.IncludedData)
 		ThrowErrorIfIncludeAll(includedData)
 
 		Dim values As List(Of EquipmentReportCategoryValue) = CmdCategory.GetValuesToInclude(includedData)
@@ -144,8 +146,8 @@ Partial Friend Class SubQueryByCategory
 	''' <summary>
 	''' All has no category values to pivot on. It is only valid through BuildOneTimeCostQuery.
 	''' </summary>
-	Private Sub ThrowErrorIfIncludeAll(ByVal includedData As EquipmentReportCategory.IncludedData)
-		If includedData = EquipmentReportCategory.IncludedData.All Then
+	Private Sub ThrowErrorIfIncludeAll(ByVal includedData As DTO.Table.EquipmentReportCategory.IncludedData)
+		If includedData = DTO.Table.EquipmentReportCategory.IncludedData.All Then
 			Throw New ArgumentException("All condition may not be used in this context.  Failed to generate sub-query")
 		End If
 	End Sub
@@ -153,7 +155,7 @@ Partial Friend Class SubQueryByCategory
 #Region "Pre/Post"
 	Private Sub BuildSubQuery_PreQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder)
 		' SELECT * exposes the order GUID plus one column per pivoted category.
-		BuildSubQuery_PreQuery(sqlBuilder, SelectField.Create("*"))
+		BuildSubQuery_PreQuery(sqlBuilder, SelectField.CreateMatching("*"))
 	End Sub
 
 	Private Sub BuildSubQuery_PreQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal selectField As ISelectField)
@@ -170,7 +172,7 @@ Partial Friend Class SubQueryByCategory
 		sqlBuilder.AddLineFeed()
 	End Sub
 
-	Private Sub BuildSubQuery_PostQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal includeData As EquipmentReportCategory.IncludedData)
+	Private Sub BuildSubQuery_PostQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal includeData As DTO.Table.EquipmentReportCategory.IncludedData)
 		sqlBuilder.AddRawSQLText(") AS ")
 		sqlBuilder.AddRawSQLText(SubQueryName(includeData))
 		sqlBuilder.AddLineFeed()
@@ -180,7 +182,7 @@ Partial Friend Class SubQueryByCategory
 #End Region
 
 #Region "Master"
-	Private Sub BuildSubQuery_MasterQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal p_includeData As EquipmentReportCategory.IncludedData)
+	Private Sub BuildSubQuery_MasterQuery(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal p_includeData As DTO.Table.EquipmentReportCategory.IncludedData)
 		Dim info As New SubQueryInfo(p_includeData)
 
 		sqlBuilder.AddRawSQLText("(")
@@ -201,7 +203,7 @@ Partial Friend Class SubQueryByCategory
 #Region "Select"
 	Private Sub BuildSubQuery_MasterQuery_Select(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal info As SubQueryInfo)
 		sqlBuilder.AddSelectClause()
-		If info.IncludeData = EquipmentReportCategory.IncludedData.All Then
+		If info.IncludeData = DTO.Table.EquipmentReportCategory.IncludedData.All Then
 			sqlBuilder.AddRawSQLText(info.PivotSelect)
 		Else
 			'If another table is joined to pull in a order number field, the GUID of the work order stored in the association table WorkOrderGUIDs must be used
@@ -265,7 +267,7 @@ Partial Friend Class SubQueryByCategory
 #Region "Pivot"
 	Private Sub BuildSubQuery_MasterQuery_Pivot(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal info As SubQueryInfo)
 		sqlBuilder.AddLineFeed()
-		If info.IncludeData = EquipmentReportCategory.IncludedData.All Then
+		If info.IncludeData = DTO.Table.EquipmentReportCategory.IncludedData.All Then
 			'Do nothing.   We already have the aggregate values.
 		Else
 			'now that we have what we need.   Lets turn it back into a singular dimension.
@@ -275,7 +277,7 @@ Partial Friend Class SubQueryByCategory
 
 			'NOTE: Some SQL parsers (well MS Access) will include the Field Name.
 			'CCPro/LKG does not allow this format and so we add additionally as a select field.
-			sqlBuilder.AddAggregateFieldWithoutRename(info.PivotFieldName(), Utilities.SQLAggregateFunction.SUM)
+			sqlBuilder.AddAggregateFieldWithoutRename(info.PivotFieldName, Utilities.SQLAggregateFunction.SUM)
 			' PIVOT groups by the remaining source column, the order GUID, and yields one row per
 			' order. Rows whose category is not in the IN list are dropped.
 			sqlBuilder.AddRawSQLText(" FOR ")

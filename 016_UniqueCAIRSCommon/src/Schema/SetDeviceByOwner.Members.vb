@@ -1,0 +1,11 @@
+' Gap file: members that the class of SetDeviceByOwner.vb uses and that none of its parts declares: the
+' field collection its GetFields fills, and the name of its view (the one Unique.DTO gives for it).
+
+Namespace Schema
+    Partial Class View
+        Partial Class SetDeviceByOwner
+            Public Const SharedViewName As String = "SetDeviceByOwner"
+            Private m_viewFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

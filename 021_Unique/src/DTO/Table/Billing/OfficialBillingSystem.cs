@@ -1,0 +1,11 @@
+namespace Unique.DTO.Table.Billing
+{
+	/// <summary>
+	/// The billing systems the "Official Billing System" setting names.
+	/// </summary>
+	public enum OfficialBillingSystem : byte
+	{
+		Classic = 0,
+		Dynamic = 1,
+	}
+}
