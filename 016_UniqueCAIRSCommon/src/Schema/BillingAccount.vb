@@ -98,6 +98,7 @@ Namespace Schema
             Norraren
             Unofficial = 0
             Official = 1
+            Phone = 7
         End Enum
 
         ''' <summary>

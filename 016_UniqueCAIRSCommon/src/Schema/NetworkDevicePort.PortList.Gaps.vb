@@ -4,7 +4,6 @@
 Imports Unique.CoreBase.Root.DAOCore
 Imports Unique.CoreBase.Root.DAOCore.DAODataCommand
 Imports Unique.Utilities.DTO.Reflection
-Imports PortSchema = Unique.CAIRS.Common.Schema.NetworkDevicePort
 
 Namespace Global.Unique.Framework.NetworkDevice
 
@@ -39,19 +38,19 @@ Namespace Global.Unique.Framework.NetworkDevice
         End Sub
 
         Protected Overrides Sub ConfigureBuilder(ByVal sqlBuilder As ICommandBuilder)
-            Dim port As New PortSchema
+            Dim port As New Unique.DTO.Table.NetworkDevicePort.SchemaName
             Dim cross As New Unique.DTO.Table.CrossNetworkDevicePort.SchemaName
 
             sqlBuilder.AddSelectClause()
-            sqlBuilder.AddRawSQLText(String.Join(", ", port.Fn(PortSchema.Fields.GUID, True), port.Fn(PortSchema.Fields.Device_Port_Number, True), cross.FnCrossConnectGUID(True)))
+            sqlBuilder.AddRawSQLText(String.Join(", ", port.FnGUID(True), port.FnDevicePortNumber(True), cross.FnCrossConnectGUID(True)))
             sqlBuilder.AddFromClause()
-            sqlBuilder.AddLeftOuterJoin(port.TableName, port.Fn(PortSchema.Fields.GUID), cross.TableOrViewName(), cross.FnNetworkDevicePortGUID(), True)
+            sqlBuilder.AddLeftOuterJoin(port.TableOrViewName(), port.FnGUID(), cross.TableOrViewName(), cross.FnNetworkDevicePortGUID(), True)
             sqlBuilder.AddWhereClause()
-            m_posDevice = sqlBuilder.AddSQLExpression(port.Fn(PortSchema.Fields.NetworkDeviceGUID, True), "=", Guid.Empty, DbType.Guid).Value
+            m_posDevice = sqlBuilder.AddSQLExpression(port.FnNetworkDeviceGUID(True), "=", Guid.Empty, DbType.Guid).Value
             sqlBuilder.AddAndClause()
-            m_posMode = sqlBuilder.AddSQLExpression(port.Fn(PortSchema.Fields.Device_Port_Mode, True), "=", CByte(0), DbType.Byte).Value
+            m_posMode = sqlBuilder.AddSQLExpression(port.FnDevicePortMode(True), "=", CByte(0), DbType.Byte).Value
             sqlBuilder.AddOrderByClause()
-            sqlBuilder.AddRawSQLText(port.Fn(PortSchema.Fields.Device_Port_Number, True))
+            sqlBuilder.AddRawSQLText(port.FnDevicePortNumber(True))
         End Sub
 
         ''' <summary>Runs the query for the device and the mode given.</summary>

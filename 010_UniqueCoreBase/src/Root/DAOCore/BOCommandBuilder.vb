@@ -65,7 +65,7 @@ Namespace Root.DAOCore
         End Function
 
 		Public Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object) As Integer? Implements ICommandBuilderBase.AddSQLExpression
-			Return AddSQLExpression(fieldName, [operator], parameterValue, Utilities.Search.DBTypeConverter.ConvertToDbType(parameterValue.GetType()))
+			Return AddSQLExpression(fieldName, [operator], parameterValue, If(parameterValue Is Nothing, DbType.Object, Utilities.Search.DBTypeConverter.ConvertToDbType(parameterValue.GetType())))
 		End Function
 		Public Function AddSQLExpression(ByVal searchItem As Utilities.Search.Item) As Integer? Implements ICommandBuilderBase.AddSQLExpression
             Dim element As ISQLElement = New SQLSearchItemElement(searchItem)

@@ -260,7 +260,7 @@ Friend Class DAOCommandBuilder
 
     End Function
     Public Function AddSQLExpression(ByVal fieldName As String, ByVal operator_ As String, ByVal parameterValue As Object) As Integer? Implements ICommandBuilderBase.AddSQLExpression
-        Return AddSQLExpression(fieldName, operator_, parameterValue, DBTypeConverter.ConvertToDbType(parameterValue.GetType()))
+        Return AddSQLExpression(fieldName, operator_, parameterValue, If(parameterValue Is Nothing, DbType.Object, DBTypeConverter.ConvertToDbType(parameterValue.GetType())))
     End Function
     Public Function AddSQLExpression(searchItem As Search.Item) As Integer? Implements ICommandBuilderBase.AddSQLExpression
         ' Only a value whose exact runtime type is BOCommandBuilder is treated as a subquery;

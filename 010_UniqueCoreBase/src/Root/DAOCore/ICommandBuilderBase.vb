@@ -26,7 +26,8 @@ Namespace Root.DAOCore
         Function AddSQLExpression(ByVal searchItem As Item) As Integer?
         ''' <summary>
         ''' The parameter's DbType follows the value's type (DBTypeConverter.ConvertToDbType): an
-        ''' enum value gives its underlying integer type, a Guid gives Guid.
+        ''' enum value gives its underlying integer type, a Guid gives Guid; Nothing and DBNull give
+        ''' Object.
         ''' </summary>
         Function AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object) As Integer?
         ''' <summary>

@@ -1,7 +1,7 @@
 namespace Unique.DTO.Table.BilledAssignment
 {
 	/// <summary>
-	/// Codes 0 to 30 run without gaps. Undefined takes 255, the byte maximum, so sequential
+	/// Codes 0 to 31 run without gaps. Undefined takes 255, the byte maximum, so sequential
 	/// additions never reach it.
 	/// </summary>
 	public enum ItemType : byte
@@ -37,6 +37,7 @@ namespace Unique.DTO.Table.BilledAssignment
 		MilitaryPay = 28,
 		PreparationReserves = 29,
 		WorkOrderChildRoot = 30,
+		PhoneSystem_Trunk = 31,
 		Undefined = 255, // Under condition that it was deleted, but needs a base value
 	}
 }

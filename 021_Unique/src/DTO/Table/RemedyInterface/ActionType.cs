@@ -25,6 +25,10 @@ namespace Unique.DTO.Table.RemedyInterface
 		/// <summary>
 		/// The action type Remedy Action determines that the action retrieved from BMC Remedy is to take some real action on a Unique SafeAccess trouble ticket, which is in an outage state, the value of which Unique SafeAccess must set accordingly.
 		/// </summary>
-		Remedy_Action = 4
+		Remedy_Action = 4,
+		/// <summary>
+		/// An action sent to Remedy after a CAIRS record is posted.
+		/// </summary>
+		Post_Remedy_Action = 5
 	}
 }

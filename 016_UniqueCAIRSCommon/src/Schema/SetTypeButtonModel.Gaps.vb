@@ -1,0 +1,47 @@
+' Gap file: Unique.Framework.Switches.Model.SetTypeButtonModel, the list of set type button types
+' that Schema/SetTypeVirtualButton.vb offers for virtual buttons.
+Imports System.Text.RegularExpressions
+Imports Unique.DTO.Table.SetTypeButton
+
+Namespace Global.Unique.Framework.Switches.Model
+
+    ''' <summary>
+    ''' One set type button type (Unique.DTO.Table.SetTypeButton.ButtonType) with its display caption
+    ''' and whether a set type may hold more than one button of it. Only the group navigation
+    ''' buttons (Previous...Group, Next...Group, PreviousDisplayButton, NextDisplayButton) are single
+    ''' per set; every other type may repeat and so may be used as a virtual button.
+    ''' </summary>
+    Public Class SetTypeButtonModel
+
+        Private Shared ReadOnly s_list As List(Of SetTypeButtonModel) = BuildList()
+
+        Private Sub New(ByVal p_buttonType As ButtonType)
+            ButtonType = p_buttonType
+            Dim name As String = p_buttonType.ToString()
+            ' "CiscoSpeedDialBlf" is shown as "Cisco Speed Dial Blf".
+            Caption = Regex.Replace(name, "(?<=[a-z])(?=[A-Z])", " ")
+            VirtualAllowed = Not (name.StartsWith("Previous") OrElse name.StartsWith("Next"))
+        End Sub
+
+        Public ReadOnly Property ButtonType As ButtonType
+        Public ReadOnly Property Caption As String
+        Public ReadOnly Property VirtualAllowed As Boolean
+
+        ''' <summary>Every button type, in the order of their codes.</summary>
+        Public Shared ReadOnly Property List As IReadOnlyList(Of SetTypeButtonModel)
+            Get
+                Return s_list
+            End Get
+        End Property
+
+        Private Shared Function BuildList() As List(Of SetTypeButtonModel)
+            Dim result As New List(Of SetTypeButtonModel)
+            For Each value As ButtonType In [Enum].GetValues(GetType(ButtonType))
+                result.Add(New SetTypeButtonModel(value))
+            Next
+            Return result
+        End Function
+
+    End Class
+
+End Namespace
