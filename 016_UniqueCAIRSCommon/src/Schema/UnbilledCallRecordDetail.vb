@@ -111,7 +111,7 @@ Partial Public Class View
 				sbSelectQuery.Append(WHERE)
 				' The filter tests Item_Type on the unaliased BilledAssignment table, not on
 				' BilledAssignmentParent.
-				sbSelectQuery.Append(bilAssign.Fn(BilledAssignment.Fields.Item_Type, True) & EQUAL & CByte(ItemTypes.parent))
+				sbSelectQuery.Append(bilAssign.Fn(BilledAssignment.Fields.Item_Type, True) & EQUAL & CByte(DTO.Table.BilledAssignment.ItemType.SetMain))
 
 				Return sbSelectQuery.ToString()
 			End Get
