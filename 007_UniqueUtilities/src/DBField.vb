@@ -591,7 +591,7 @@ Public Class DBField
     ''' Takes every setting. Unset optional values give a field that is not required, a String
     ''' column, no default, no relationship, no aggregate, case-insensitive and a max length of 0.
     ''' </summary>
-    Public Sub New(ByVal p_tableName As String, ByVal p_permName As String, Optional ByVal required As Boolean = False, Optional ByVal p_dataType As Type = Nothing, Optional ByVal p_maxLength As Integer = 0, Optional ByVal p_fieldDefaultValue As DbFieldDefault = DbFieldDefault.OmitFieldDefault, Optional ByVal p_schemaRelationship As SchemaRelationship = Nothing, Optional ByVal p_nameInView As String = Nothing, Optional ByVal p_sqlAggregateTypeInView As SqlAggregateType = SqlAggregateType.None, Optional p_fieldDescription As String = Nothing, Optional p_caseSensitive As Boolean = False, Optional p_dropdownClass As DropdownManagerClass = Nothing, Optional p_customDropDown As Boolean = False, Optional p_schemaRelationshipFilter As SchemaRelationshipFilter = Nothing, Optional p_insertActionKey As DropDownInsertInfo = Nothing, Optional bLogChanges As Boolean = False, Optional AutoIncludeWithSelects As Boolean = False, Optional bVisibleWithNoProspectMin As Boolean = False)
+    Public Sub New(ByVal p_tableName As String, ByVal p_permName As String, Optional ByVal required As Boolean = False, Optional ByVal p_dataType As Type = Nothing, Optional ByVal p_maxLength As Integer = 0, Optional ByVal p_fieldDefaultValue As DbFieldDefault = DbFieldDefault.OmitFieldDefault, Optional ByVal p_schemaRelationship As SchemaRelationship = Nothing, Optional ByVal p_nameInView As String = Nothing, Optional ByVal p_sqlAggregateTypeInView As SqlAggregateType = SqlAggregateType.None, Optional p_fieldDescription As String = Nothing, Optional p_caseSensitive As Boolean = False, Optional p_dropdownClass As DropdownManagerClass = Nothing, Optional p_customDropDown As Boolean = False, Optional p_schemaRelationshipFilter As SchemaRelationshipFilter = Nothing, Optional p_insertActionKey As DropDownInsertInfo = Nothing, Optional bLogChanges As Boolean = False, Optional AutoIncludeWithSelects As Boolean = False, Optional bVisibleWithNoProspectMin As Boolean = False, Optional ValueGroup As ValueGroupEnum = ValueGroupEnum.Allowed)
 
         Me.m_TableName = p_tableName
         Me.m_PermName = p_permName
@@ -611,9 +611,24 @@ Public Class DBField
         Me.LogChanges = bLogChanges
         Me.AutoIncludeWithSelects = AutoIncludeWithSelects
         Me.VisibleWithNoProspectMin = bVisibleWithNoProspectMin
+        Me.ValueGroup = ValueGroup
         ' New fields are table-qualified in view SQL by default.
         Me.m_includeTableNameWhenBuildingTextForDbView = True
     End Sub
+
+    ''' <summary>
+    ''' Whether the records may be grouped by the column's values. Key columns (a GUID) are marked
+    ''' NotAllowed.
+    ''' </summary>
+    Public Enum ValueGroupEnum
+        Allowed = 0
+        NotAllowed = 1
+    End Enum
+
+    ''' <summary>
+    ''' Whether the records may be grouped by this column's values.
+    ''' </summary>
+    Public Property ValueGroup As ValueGroupEnum
 
     ''' <summary>
     ''' Set where changes to this column are to be recorded in the change history.
@@ -627,6 +642,10 @@ Public Class DBField
     ''' Set where the column stays visible when no prospect minimum applies to its record.
     ''' </summary>
     Public Property VisibleWithNoProspectMin As Boolean
+    ''' <summary>
+    ''' Set by view fields whose column shows a control (e.g. a switch dropdown) of the view.
+    ''' </summary>
+    Public Property VisibleControlField As Boolean
 
     ''' <summary>
     ''' A field that is never required and has no default, view name or aggregate, as the search

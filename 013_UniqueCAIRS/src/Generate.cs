@@ -17,6 +17,7 @@ using Unique.Meta.Report;
 using Unique.Meta.Security;
 using Unique.Meta.Util;
 using Unique.Utilities;
+using Unique.Meta.Custom;
 using Unique.Utilities.Progress;
 using Unique.CoreBase.ActionBase;
 using Unique.Framework.MetaAssoc;

@@ -657,7 +657,7 @@ Imports Unique.Utilities
         Return GenericLimitByAddSearch(SiteIDList, tableName, fnSiteGUID, includeNullInSearch)
     End Function
 
-    Public Sub AddLimitBySiteIfApplicable(ByVal masterSearch As Utilities.Search.Group, ByVal tableName As String, ByVal fnSiteGUID As String)
+    Public Sub AddLimitBySiteIfApplicable(ByVal masterSearch As Utilities.Search.Group, ByVal tableName As String, ByVal fnSiteGUID As String) Implements CommonBase.Interfaces.IPrivileges.AddLimitBySiteIfApplicable
         If Not IsLimitedBySite Then Exit Sub
         ' Passing False means an empty site list still produces the Guid.Empty match, so HasItems
         ' is True and a limited user always gets a site filter.
@@ -687,7 +687,7 @@ Imports Unique.Utilities
         Return GenericLimitByAddSearch(OrgIDList, tableName, fnOrgGUID, False)
     End Function
 
-    Public Sub AddLimitByOrgIfApplicable(ByVal masterSearch As Utilities.Search.Group, ByVal tableName As String, ByVal fnOrgGUID As String)
+    Public Sub AddLimitByOrgIfApplicable(ByVal masterSearch As Utilities.Search.Group, ByVal tableName As String, ByVal fnOrgGUID As String) Implements CommonBase.Interfaces.IPrivileges.AddLimitByOrgIfApplicable
         If Not IsLimitedByOrg Then Exit Sub
         Dim grpLimitBy As Utilities.Search.Group = LimitByOrgAddSearch(tableName, fnOrgGUID)
         If grpLimitBy.HasItems Then
@@ -729,7 +729,7 @@ Imports Unique.Utilities
     ''' Returns the first profile, in ProfileList order, that appears in lstProfileGuid. When none
     ''' match, the function falls through and returns Guid.Empty.
     ''' </summary>
-    Public Function GetMatchingProfileGuid(lstProfileGuid As List(Of Guid)) As Guid
+    Public Function GetMatchingProfileGuid(lstProfileGuid As List(Of Guid)) As Guid Implements CommonBase.Interfaces.IPrivileges.GetMatchingProfileGuid
         For Each privProfile As Framework.Security.Model.ProfilePrivileges In ProfileList
             If lstProfileGuid.Contains(privProfile.ProfileGUID) Then
                 Return privProfile.ProfileGUID

@@ -44,12 +44,18 @@ Namespace Display
 
             Public LimitBySiteThroughAssociation As Boolean = False
 
+            ''' <summary>Set with the site limit by callers that ask for it; read by nothing yet.</summary>
+            Public Property ReloadAfterRefreshCache As Boolean
+            Public Property IsPhoneBookSubquery As Boolean
+
             ''' <summary>
             ''' The dropdown flag is stored inverted. With the defaults, null sites are excluded and
             ''' the site dropdown is loaded.
             ''' </summary>
-            Public Sub SetLimitBySite(p_siteGUIDField As Unique.Utilities.DBField, Optional p_IncludeNullSiteInLimit As Boolean = False, Optional p_shouldLoadSiteDropdown As Boolean = True)
+            Public Sub SetLimitBySite(p_siteGUIDField As Unique.Utilities.DBField, Optional p_IncludeNullSiteInLimit As Boolean = False, Optional p_shouldLoadSiteDropdown As Boolean = True, Optional localReloadAfterRefreshCache As Boolean = False, Optional bolIsPhoneBookSubquery As Boolean = False)
                 SiteField = p_siteGUIDField
+                ReloadAfterRefreshCache = localReloadAfterRefreshCache
+                IsPhoneBookSubquery = bolIsPhoneBookSubquery
                 LimitBySite = True
                 IncludeNullSiteInLimit = p_IncludeNullSiteInLimit
                 SkipLoadSiteDropdown = Not p_shouldLoadSiteDropdown
@@ -62,8 +68,8 @@ Namespace Display
             ''' As SetLimitBySite and SetLimitByOrg, with the field named by its member of the source
             ''' schema's Fields enum; SourceSchema must be set first.
             ''' </summary>
-            Public Sub SetLimitBySite(p_siteGUIDField As [Enum], Optional p_IncludeNullSiteInLimit As Boolean = False, Optional p_shouldLoadSiteDropdown As Boolean = True)
-                SetLimitBySite(SourceSchema.DataFields.Item(p_siteGUIDField.ToString()), p_IncludeNullSiteInLimit, p_shouldLoadSiteDropdown)
+            Public Sub SetLimitBySite(p_siteGUIDField As [Enum], Optional p_IncludeNullSiteInLimit As Boolean = False, Optional p_shouldLoadSiteDropdown As Boolean = True, Optional localReloadAfterRefreshCache As Boolean = False, Optional bolIsPhoneBookSubquery As Boolean = False)
+                SetLimitBySite(SourceSchema.DataFields.Item(p_siteGUIDField.ToString()), p_IncludeNullSiteInLimit, p_shouldLoadSiteDropdown, localReloadAfterRefreshCache, bolIsPhoneBookSubquery)
             End Sub
             Public Sub SetLimitByOrg(p_orgGUIDField As [Enum])
                 SetLimitByOrg(SourceSchema.DataFields.Item(p_orgGUIDField.ToString()))

@@ -141,6 +141,16 @@ Partial Public Class BillingReportTemplate
 			Return (DBFields.Item(WhichField.ToString))
 		End Get
 	End Property
+	''' <summary>
+	''' The column name of a ReportTemplate.Fields member, with this table's name and a dot in
+	''' front when IncludeTableInName is set. The billing report template display sorts by it.
+	''' </summary>
+	Default Public ReadOnly Property AdditionalDBFieldItem(ByVal WhichField As ReportTemplate.Fields, ByVal IncludeTableInName As Boolean) As String
+		Get
+			If IncludeTableInName Then Return TableName & "." & WhichField.ToString
+			Return WhichField.ToString
+		End Get
+	End Property
 	Public ReadOnly Property FnAdditional(ByVal WhichField As AdditionalFields, Optional ByVal IncludeTableInName As Boolean = False) As String
 		Get
 			' The column name here is the enum member name itself, not a DBField PermName. The

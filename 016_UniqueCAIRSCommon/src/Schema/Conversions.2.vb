@@ -188,7 +188,7 @@ Namespace Schema
                 ' The repair gets its own SQL Server DAO manager built from the conversion's
                 ' connection string.
                 Dim newDAOman = CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-                Dim convertToCall = New Unique.Framework.ClassicBilling.Repair.ConvertToCallNumberBilling(newDAOman, False)
+                Dim convertToCall = New Global.Unique.CAIRS.Common.Helpers.DAOCore.Repair.Billing.ConvertToCallNumber.Conversion(newDAOman)
                 ' Progress is passed through so the repair reports on the caller's progress
                 ' object.
                 convertToCall.RunRepair(params.Progress)

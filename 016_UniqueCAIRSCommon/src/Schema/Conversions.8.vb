@@ -115,7 +115,7 @@ Namespace Schema
                 sqlstring &= " FROM " & schBAS.TableName
                 ' Only rows of type Assignment are selected. CStr writes the enum's numeric value
                 ' into the SQL text, not its name.
-                sqlstring &= " WHERE " & Me.fldBAS_Type & " = " & CStr(Billing.Repair.Billing.Enums.BilledAssignmentType.Assignment)
+                sqlstring &= " WHERE " & Me.fldBAS_Type & " = " & CStr(DTO.Table.BilledAssignment.ItemType.Number)
 
                 sqlSelectCommand = New SqlClient.SqlCommand(sqlstring, dbConn)
 
@@ -472,7 +472,7 @@ Namespace Schema
 
             Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
                 Dim daoman As Root.DAOCore.IDAOManager = DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
-                Dim sch As New Nena.SwitchSyncProject
+                Dim sch As New SwitchSyncProject
                 Dim cmdbuilder As ICommandBuilder = daoman.CreateCommandBuilder
 
                 cmdbuilder.AddUpdateClause()

@@ -8,6 +8,9 @@ Namespace Schema
         Public Enum Fields
             GUID
             Report_Name
+            Report_File_Name
+            Report_Directory
+            Report_Template_Name
         End Enum
     End Class
 End Namespace

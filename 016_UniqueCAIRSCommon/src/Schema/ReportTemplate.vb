@@ -107,6 +107,16 @@ Namespace Schema
 			End Get
 		End Property
 		''' <summary>
+		''' The column name of a Fields member, with the table name and a dot in front when
+		''' IncludeTableInName is set. The report template displays list and sort by it.
+		''' </summary>
+		Default ReadOnly Property AdditionalDBFieldItem(ByVal WhichField As Fields, ByVal IncludeTableInName As Boolean) As String
+			Get
+				If IncludeTableInName Then Return TableName & "." & WhichField.ToString
+				Return WhichField.ToString
+			End Get
+		End Property
+		''' <summary>
 		''' Counterpart of Fn for AdditionalFields. With IncludeTableInName it returns the table
 		''' name, a dot, then the member name.
 		''' </summary>

@@ -124,5 +124,13 @@ Partial Public Class SwitchSoftwareLoad
         SSLSWGUID
         SoftwareLoad
     End Enum
+
+    ''' <summary>
+    ''' Software load names of the 2100 switch type, as stored in Software_Load; the report parser
+    ''' compares the switch's load against their ToString.
+    ''' </summary>
+    Public Enum Nortel2100
+        TwoK_Load16
+    End Enum
 End Class
 End Namespace

@@ -25,7 +25,12 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
 #End Region
 
 #Region " Public Enums and Constants "
-
+  ''' <summary>
+  ''' The systems that can own an appointment; Owner_Key holds the member name.
+  ''' </summary>
+  Enum OwnerKey
+    Switch_Sync
+  End Enum
 #End Region
 
 #Region " Fields Enum "

@@ -54,6 +54,17 @@ Namespace Schema
       End Try
     End Sub
 
+    ''' <summary>
+    ''' Arguments come in schema and alias pairs, e.g. (SubTotal, "Sub", Run, "RunSub"). Each
+    ''' schema's fields are pointed at its alias the way UpdateDbFieldsToReferenceCurrentTable
+    ''' does with an alternate table name, so view SQL names them as alias.column.
+    ''' </summary>
+    Public Shared Sub SetDbAliasNames(ByVal ParamArray schemaAliasPairs As Object())
+      For i As Integer = 0 To schemaAliasPairs.Length - 2 Step 2
+        UpdateDbFieldsToReferenceCurrentTable(DirectCast(schemaAliasPairs(i), IClsDataDefinition), DirectCast(schemaAliasPairs(i + 1), String))
+      Next
+    End Sub
+
 
     ''' <summary>
     ''' An empty DataTable with a column for each field of the schema; the same table as

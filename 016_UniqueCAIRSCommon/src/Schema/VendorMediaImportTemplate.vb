@@ -93,12 +93,12 @@ Public Class VendorMediaImportTemplate
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.CalculatedTax)
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.ComponentSubAccount)
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.ComponentCircuit)
-        dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.Account)
+        dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.Billing_Account)
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.ComponentCell)
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.ComponentTax)
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.Call)
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.TaxForGrouping)
-        dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.Cell)
+        dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.Old_Cell_Phone)
         dbf.LstEnumExcludedValues.Add(DTO.Table.BilledAssignment.ItemType.NoItem)
         ' Stored as a Byte holding a BilledAssignment.ItemType value, so every allowed member must
         ' fit in 0 to 255. Left null, no item type is created.

@@ -1025,7 +1025,7 @@ Partial Public Class View
                 srchGroup.AddItemToSearch(New Item(schFeatCode.Fields.Switch_Type.ToString(), "=", cSwitchType, DbType.Int32))
 
                 'Create a search item for the feature category
-                srchGroup.AddItemToSearch(New Item(schFeatCode.Fields.Feature_Category.ToString(), "=", SwitchFeatureCode.FeatureCategory.User_Feature, DbType.Int32))
+                srchGroup.AddItemToSearch(New Item(schFeatCode.Fields.Feature_Category.ToString(), "=", DTO.Table.SwitchFeatureCode.FeatureCategory.User_Feature, DbType.Int32))
 
 
                 ' Only schema names go into this text; cSwitchType and the feature category travel

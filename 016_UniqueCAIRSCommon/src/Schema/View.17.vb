@@ -503,9 +503,9 @@ Partial Public Class View
       ' The From switch uses the TDM switch dropdown and the To switch uses the VoIP switch
       ' dropdown. Swapping the customizations would offer the wrong switch list for each side.
       m_DbFields.Add(New DBField("TDMToVoipAssociationMain", TDMToVoipAssociationMain.Fields.From_SwitchGuid.ToString, View.TdmToVoipProjectToSwitch.Fields.From_SwitchGuid.ToString, GetType(Guid),
-                                 Switch.GUIDRelationship("Switch Converting From"), Nothing, New Customization.TdmSwitchDropdown, visibleControlField:=True))
+                                 Switch.GUIDRelationship("Switch Converting From"), Nothing, New Customization.TdmSwitchDropdown) With {.VisibleControlField = True})
       m_DbFields.Add(New DBField("TDMToVoipAssociationMain", TDMToVoipAssociationMain.Fields.To_SwitchGuid.ToString, View.TdmToVoipProjectToSwitch.Fields.To_SwitchGuid.ToString, GetType(Guid),
-                                 Switch.GUIDRelationship("Switch Converting To"), Nothing, New Customization.VoipSwitchDropdown, visibleControlField:=True))
+                                 Switch.GUIDRelationship("Switch Converting To"), Nothing, New Customization.VoipSwitchDropdown) With {.VisibleControlField = True})
 
       'association set for new
       m_DbFields.Add(New DBField("TDMToVoipProjectMain", TDMToVoipProjectMain.Fields.Association_Set_for_New.ToString, View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_New.ToString,

@@ -142,6 +142,14 @@ Partial Public Class View
                 End If
             End Get
         End Property
+        ''' <summary>
+        ''' The Category value the view keeps. The Category column holds the feature code's
+        ''' category (Unique.DTO.Table.SwitchFeatureCode.FeatureCategory); Feature is its
+        ''' User_Feature.
+        ''' </summary>
+        Public Enum ServiceCategory As Byte
+            Feature = CByte(DTO.Table.SwitchFeatureCode.FeatureCategory.User_Feature)
+        End Enum
         Public Enum Fields
             FkmGUID
             GUID

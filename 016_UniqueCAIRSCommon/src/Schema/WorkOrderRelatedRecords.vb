@@ -435,6 +435,12 @@ Namespace Schema
 		    AddressLine2
 		    AddressLine3
 		End Enum
+		''' <summary>
+		''' The kinds of external work order / trouble ticket system, stored as a Byte in System_Type.
+		''' </summary>
+		Public Enum WorkOrderExternalSystemType As Byte
+			Remedy = 0
+		End Enum
 	End Class
 
 End Namespace

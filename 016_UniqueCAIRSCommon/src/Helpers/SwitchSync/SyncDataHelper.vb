@@ -145,22 +145,22 @@ Public Class SyncDataHelper
                         ByVal dtoProject As SwitchSyncProject.DTOBasic)
         ' Switch types not listed fall through and are allowed.
         Select Case dtoProject.SwitchType
-            Case SwitchType.AS_5300
+            Case DTO.Table.Switch.SwitchType.AS5300
                 Throw New System.ApplicationException( _
                      "Live syncs cannot be performed for AS5300 switch types " & _
                      "from this area.")
 
-            Case SwitchType.Unified_Communications_Manager
+            Case DTO.Table.Switch.SwitchType.Unified_Communications_Manager
                 Throw New System.ApplicationException( _
                      "Live syncs cannot be performed for " & _
                      "Unified Communications Manager switch types from this area.")
 
-            Case SwitchType.CALTETIX
+            Case DTO.Table.Switch.SwitchType.CALTETIX_3C, DTO.Table.Switch.SwitchType.CALTETIX_UM8700
                 Throw New System.ApplicationException( _
                      "Live syncs cannot be performed for " & _
                      "CALTETIX switch types from this area.")
 
-            Case SwitchType.Empty
+            Case DTO.Table.Switch.SwitchType.Unknown
                 Throw New System.ApplicationException( _
                      "Unknown switch type cannot be synced.")
 

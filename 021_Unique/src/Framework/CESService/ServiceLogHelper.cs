@@ -9,20 +9,33 @@ namespace Unique.Framework.CESService
 {
     /// <summary>
     /// Progress log of a CES service process. The service is the one named in the model state
-    /// ("ServiceManagerProcessesName"); a message goes to its status row (Additional_Process_Information)
-    /// when the service's configured notification level reaches the message's minimum level. With no
-    /// such service or status row, messages are dropped.
+    /// ("ServiceManagerProcessesName") or by its process name (Service_Action_Name); a message goes to
+    /// its status row (Additional_Process_Information) when the service's configured notification
+    /// level reaches the message's minimum level. With no such service or status row, messages are
+    /// dropped.
     /// </summary>
-    public class ServiceLogHelper
+    public class ServiceLogHelper : IDisposable
     {
         private readonly DTOServiceConfig m_config;
 
+        /// <summary>
+        /// The status set by UpdateProcessStatus that UpdateServiceLogDetail has not written yet.
+        /// </summary>
+        private StatusOption? m_pendingStatus;
+
         public ServiceLogHelper(Utilities.ModelState p_modelState)
+            : this(p_modelState?.HashTable["ServiceManagerProcessesName"]?.ToString())
         {
-            string serviceName = p_modelState?.HashTable["ServiceManagerProcessesName"]?.ToString();
-            if (!string.IsNullOrEmpty(serviceName))
+        }
+
+        /// <summary>
+        /// The service whose Service_Action_Name is processName.
+        /// </summary>
+        public ServiceLogHelper(string processName)
+        {
+            if (!string.IsNullOrEmpty(processName))
             {
-                m_config = CommonQuery<DTOServiceConfig>.List(serviceName, DTO.Table.ServiceManagerConfiguration.SchemaDef.FdServiceActionName).FirstOrDefault();
+                m_config = CommonQuery<DTOServiceConfig>.List(processName, DTO.Table.ServiceManagerConfiguration.SchemaDef.FdServiceActionName).FirstOrDefault();
             }
         }
 
@@ -30,12 +43,53 @@ namespace Unique.Framework.CESService
         {
             if (m_config == null || (NotificationLevel)m_config.NotificationLevel < minimumLevel)
                 return;
-            var status = CommonQuery<DTOServiceStatus>.List(m_config.GUID, "ServiceManagerGUID").FirstOrDefault();
+            var status = LoadStatus();
             if (status == null)
                 return;
             status.AdditionalProcessInformation = additionalInformation;
             status.StatusLastUpdatedDate = DateTime.Now;
             CommonTableQuery<DTOServiceStatus>.Update(status);
+        }
+
+        /// <summary>
+        /// Sets the process status (Last_Reported_Status) that the next UpdateServiceLogDetail, or
+        /// the disposal of this helper, writes to the service's status row.
+        /// </summary>
+        public void UpdateProcessStatus(StatusOption newStatus)
+        {
+            m_pendingStatus = newStatus;
+        }
+
+        /// <summary>
+        /// Writes the status row's detail: the status set by UpdateProcessStatus, if any, and the
+        /// time of the update (Status_Last_Updated_Date). Database errors reach the caller.
+        /// </summary>
+        public void UpdateServiceLogDetail()
+        {
+            var status = LoadStatus();
+            if (status == null)
+                return;
+            if (m_pendingStatus.HasValue)
+                status.LastReportedStatus = (byte)m_pendingStatus.Value;
+            status.StatusLastUpdatedDate = DateTime.Now;
+            CommonTableQuery<DTOServiceStatus>.Update(status);
+            m_pendingStatus = null;
+        }
+
+        /// <summary>
+        /// Writes a status that was set but not yet written.
+        /// </summary>
+        public void Dispose()
+        {
+            if (m_pendingStatus.HasValue)
+                UpdateServiceLogDetail();
+        }
+
+        private DTOServiceStatus LoadStatus()
+        {
+            if (m_config == null)
+                return null;
+            return CommonQuery<DTOServiceStatus>.List(m_config.GUID, DTO.Table.ServiceManagerStatus.SchemaDef.FdServiceManagerGUID).FirstOrDefault();
         }
     }
 }

@@ -22,5 +22,29 @@ namespace Unique.Lib.NPoco
 
         private Database(string connectionString, string providerName, DbProviderFactory provider)
             : base(connectionString, NPocoPackage::NPoco.DatabaseType.Resolve(provider.GetType().Name, providerName), provider) { }
+
+        /// <summary>On SQL Server by a connection string, writing the SQL of the given version.</summary>
+        public Database(string connectionString, Unique.Lib.NPoco.DatabaseType databaseType)
+            : base(connectionString, ToNPoco(databaseType), DbProviderFactories.GetFactory(SqlServerProviderName)) { }
+
+        private const string SqlServerProviderName = "System.Data.SqlClient";
+
+        private static NPocoPackage::NPoco.DatabaseType ToNPoco(Unique.Lib.NPoco.DatabaseType databaseType)
+        {
+            switch (databaseType)
+            {
+                case Unique.Lib.NPoco.DatabaseType.SqlServer2008:
+                    return new NPocoPackage::NPoco.DatabaseTypes.SqlServer2008DatabaseType();
+                default:
+                    return new NPocoPackage::NPoco.DatabaseTypes.SqlServer2012DatabaseType();
+            }
+        }
+    }
+
+    /// <summary>The SQL Server versions a Database can write its SQL for.</summary>
+    public enum DatabaseType
+    {
+        SqlServer2008,
+        SqlServer2012
     }
 }

@@ -13,10 +13,8 @@ namespace Unique.Meta.Custom
     using Unique.DTO;
     using Unique.DTO.Table;
     using Unique.RecordServices;
-    using Unique.Log;
     using Unique.Utilities;
     using Unique.SPInvoker;
-    using Unique.Log.DTO;
 
     using Newtonsoft.Json;
     using System.Reflection.Emit;

@@ -37,7 +37,7 @@ namespace Unique.Meta.Custom
                 originalRecord.ProfileName = "Copy of " + originalRecord.ProfileName;
 
                 //ensure no profile name conflicts 
-                Profile_Main record = CairsSqlServerDB.Record<Profile_Main>.SingleOrDefault(" WHERE Profile_Name = @0 ", originalRecord.ProfileName);
+                Lib.Model.Display.Profile_Main record = CairsSqlServerDB.Record<Lib.Model.Display.Profile_Main>.SingleOrDefault(" WHERE Profile_Name = @0 ", originalRecord.ProfileName);
                 if (record != null)
                 {
                     args.Message = "The profile name, " + originalRecord.ProfileName + " is already in use.  Please rename that profile before making another copy.";
@@ -169,7 +169,7 @@ namespace Unique.Meta.Custom
             CairsSqlServerDB.Record<ProfileAdministrator>.Delete(" WHERE ProfileGUID = @0 ", copyGuid);
             CairsSqlServerDB.Record<ProfileSwitchAssoc>.Delete(" WHERE ProfileGUID = @0 ", copyGuid);
 
-            CairsSqlServerDB.Record<Profile_Main>.Delete(" WHERE GUID = @0 ", copyGuid);
+            CairsSqlServerDB.Record<Lib.Model.Display.Profile_Main>.Delete(" WHERE GUID = @0 ", copyGuid);
         }
 
         /// <summary>

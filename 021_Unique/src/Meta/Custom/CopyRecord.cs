@@ -2,7 +2,6 @@ using Unique.DTO.Table;
 using Unique.Framework.Security.Model;
 using Unique.Lib.Model.Display;
 using Unique.Meta.Package.Data;
-using Unique.Reflection;
 using Unique.Utilities;
 
 namespace Unique.Meta.Custom

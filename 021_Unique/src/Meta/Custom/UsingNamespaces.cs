@@ -6,3 +6,8 @@ namespace Unique.Lib.Model.Meta { }
 // Meta/Custom/SetButtonLibrary.cs and SwitchInfoLibrary.cs:
 namespace Unique.Lib.Connections { }
 namespace Unique.Meta.Ops { }
+// Meta/Custom/BaseCustom.cs:
+namespace Unique.DataAccess { }
+namespace Unique.spResultSet { }
+namespace Unique.RecordServices { }
+namespace Unique.SPInvoker { }

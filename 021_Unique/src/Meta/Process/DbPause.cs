@@ -1,4 +1,5 @@
 using Unique.DTO.Table;
+using ServiceManagerLogging = Unique.DTO.Table.ServiceManagerLogging;
 using Unique.Framework.CESService;
 using Unique.Framework.Logging;
 using System;

@@ -47,7 +47,7 @@ namespace Unique.Meta.RecordSystem
         /// RecordLibrary reports the missing permissions.
         /// </summary>
         public static DeleteInfo GetRecordMoveDetails(Guid recordGUID, string recordType, UserPrivileges userPrivs,
-                                                                bool isARestoreOperation, string bulkDeleteGuid = "")
+                                                                bool isARestoreOperation = false, string bulkDeleteGuid = "")
         {
             var move = new RecordMoveDetails(recordGUID, recordType, userPrivs, isARestoreOperation, bulkDeleteGuid);
             return move.GetRecordMoveDetails();

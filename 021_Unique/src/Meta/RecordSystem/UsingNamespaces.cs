@@ -3,3 +3,5 @@
 // Meta/RecordSystem/BaseRecordMove.cs:
 namespace Unique.Cairs.LogDataChange.Model { }
 namespace Unique.Framework.Logging.AutoExceptionReport { }
+// Meta/RecordSystem/RecordMoveDetails.cs:
+namespace Unique.DAL { }

@@ -135,6 +135,12 @@ namespace Unique.Meta.Def
         SkipOnVersionUpdate = 26,
 
         /// <summary>
+        /// MetadataCategory of the ad hoc display reports (the upgrade removes its SPBillingDetail
+        /// and SPCallCharges rows). No value is shown for it anywhere; 27 is the next free one.
+        /// </summary>
+        AdHocDisplayReports = 27,
+
+        /// <summary>
         /// Other names of the categories above.
         /// </summary>
         Datadictionary = DbSchema,

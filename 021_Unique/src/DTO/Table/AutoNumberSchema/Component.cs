@@ -23,6 +23,13 @@ namespace Unique.DTO.Table.AutoNumberSchema
 		VIP_Toll_Ticket_Control_Number,
 		Toll_Ticket_IDNumber,
 		General_Task,
-		Equipment_Service_ID
+		Equipment_Service_ID,
+		/// <summary>
+		/// Appended (14 to 16) for the auto numbers the default settings create: report templates,
+		/// CLFI equipment names and equipment names.
+		/// </summary>
+		eReportTemplate,
+		clfiEquipmentName,
+		Equipment_Name
 	}
 }

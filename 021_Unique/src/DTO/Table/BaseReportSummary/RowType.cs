@@ -8,5 +8,6 @@ namespace Unique.DTO.Table.BaseReportSummary
 		Standard = 0,
 		SubTotal = 1,
 		Bold = 2,
+		Total = 3,
 	}
 }

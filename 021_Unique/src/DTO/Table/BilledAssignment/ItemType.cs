@@ -1,7 +1,7 @@
 namespace Unique.DTO.Table.BilledAssignment
 {
 	/// <summary>
-	/// Codes 0 to 31 run without gaps. Undefined takes 255, the byte maximum, so sequential
+	/// Codes 0 to 59 run without gaps. Undefined takes 255, the byte maximum, so sequential
 	/// additions never reach it.
 	/// </summary>
 	public enum ItemType : byte
@@ -38,6 +38,34 @@ namespace Unique.DTO.Table.BilledAssignment
 		PreparationReserves = 29,
 		WorkOrderChildRoot = 30,
 		PhoneSystem_Trunk = 31,
+		TelecomDirectory = 32,
+		TFGeneric = 33,
+		Equipment = 34,
+		FixedCost = 35,
+		Tax = 36,
+		SubAccount = 37,
+		CalculatedTax = 38,
+		ComponentSubAccount = 39,
+		ComponentCircuit = 40,
+		ComponentCell = 41,
+		ComponentTax = 42,
+		Call = 43,
+		TaxForGrouping = 44,
+		NoItem = 45,
+		CostUnitGroup = 46,
+		BAEmployeeGeneric = 47,
+		BAMiscellaneousAdjustment = 48,
+		BAEnhancedDirectCosts = 49,
+		EnhancedCharge = 50,
+		BAEnhancedTax = 51,
+		BAEnhancedTaxFee = 52,
+		BAEmployeeAssociations = 53,
+		BAInHouseLabor = 54,
+		BAEndpointAction = 55,
+		BASimpleActionTracking = 56,
+		Camera = 57,
+		VorNDir = 58,
+		ConnectCharge = 59,
 		Undefined = 255, // Under condition that it was deleted, but needs a base value
 	}
 }

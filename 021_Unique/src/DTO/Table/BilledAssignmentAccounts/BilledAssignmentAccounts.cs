@@ -19,7 +19,10 @@ namespace Unique.DTO.Table.BilledAssignmentAccounts
 		ReimbursableVersionCharge = 8,
 		MissionFundedVersionCharge = 9,
 		DirectoryLineCharge = 10,
-		Billing = 11
+		Billing = 11,
+		DataUsageCharge = 12,
+		DataUsage = 13,
+		BilledCharge = 14
 	}
 
 	/// <summary>

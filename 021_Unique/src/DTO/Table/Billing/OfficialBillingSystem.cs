@@ -7,5 +7,6 @@ namespace Unique.DTO.Table.Billing
 	{
 		Classic = 0,
 		Dynamic = 1,
+		Hybrid = 2,
 	}
 }

@@ -8,5 +8,12 @@ namespace Unique.DTO.Table.CrossConnect
 		Not_Dedicated = 0,
 		Dedicated_With_Port = 1,
 		Dedicated_Without_Port = 2,
+		/// <summary>
+		/// The choices of the "Dedicated Plant Default Value" setting (stored by name): no default,
+		/// dedicated, not dedicated. Appended with the next free values.
+		/// </summary>
+		Unassigned = 3,
+		Yes = 4,
+		No = 5,
 	}
 }

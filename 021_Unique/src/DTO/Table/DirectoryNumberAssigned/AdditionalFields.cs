@@ -20,6 +20,8 @@ namespace Unique.DTO.Table.DirectoryNumberAssigned
 		Directory_Number, // Inherited from NumberPlanListing
 		SetGUID,
 		SwitchGUID,
-		Site
+		Site,
+		Derived_Admin_Status,
+		DVT_Reservation_Date
 	}
 }

@@ -1,13 +1,16 @@
 namespace Unique.DTO.Table.ServiceManagerLogging
 {
 	/// <summary>
-	/// Detail rises from Minimal (0) to Diagnostic (3), so a numeric comparison ranks levels.
+	/// Detail rises from None (0) to Diagnostic (4), so a numeric comparison ranks levels. None is
+	/// below Minimal: a service set to None writes no progress, and a message whose minimum level is
+	/// None (failures) is written at every level.
 	/// </summary>
 	public enum NotificationLevel : byte
 	{
-		Minimal				= 0,
-		Standard			= 1,
-		Detailed			= 2,
-		Diagnostic			= 3,
+		None				= 0,
+		Minimal				= 1,
+		Standard			= 2,
+		Detailed			= 3,
+		Diagnostic			= 4,
 	}
 }

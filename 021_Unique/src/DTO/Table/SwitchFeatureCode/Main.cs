@@ -19,5 +19,6 @@ namespace Unique.DTO.Table.SwitchFeatureCode
 		ISDN						= 2,
 		IP							= 3,
 		Key							= 4,
+		User_Feature				= 5,
 	}
 }

@@ -16,6 +16,21 @@ namespace Unique.DTO.Table.SwitchSyncLog
 		Sync_Cancelled				= 7,
 		Setup_Not_Complete			= 8,
 		Waiting_for_Compare			= 9,
-		Cancellation_Requested		= 10
+		Cancellation_Requested		= 10,
+
+		// Names the sync helpers of 016 (SyncDataHelper) use for the same codes.
+		Successful					= Completed,
+		WaitingForScript			= Not_Executed,
+		Executing					= Script_In_Process,
+		StartingProcess				= Sync_In_Progress,
+		Unsuccessful				= Sync_Failed,
+		NotSetup					= Setup_Not_Complete,
+		ReadyToImportData			= Waiting_for_Compare,
+		Cancelling					= Cancellation_Requested,
+
+		// Statuses that only those helpers name.
+		Paused						= 11,
+		ManuallyUpdatedStatus		= 12,
+		ScheduledScriptReadyToBeRun	= 13
 	}
 }

@@ -9,7 +9,10 @@ namespace Unique.DTO.Table.VendorMediaImportTemplate
 		Vendor_Call_Import				= 4,
 		Vendor_Recurring_Charge_Import	= 5,
 		Vendor_One_Time_Charge_Import	= 6,
-		Vendor_Call_Charge_Import		= 7
+		Vendor_Call_Charge_Import		= 7,
+		DataUsageCharge					= 8,
+		DataUsageCallCost				= 9,
+		BilledCharge					= 10
 	}
 
 	public enum MediaType : byte

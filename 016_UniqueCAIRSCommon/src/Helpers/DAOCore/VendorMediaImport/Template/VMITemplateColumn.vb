@@ -178,7 +178,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
 
                 Select Case SearchType
 
-                    Case Search.SearchTypes.SearchType.BeginsWith
+                    Case Search.SearchTypes.SearchType.Begins_With
                         ' StartsWith(String) compares by current culture, while Contains and
                         ' Equals are ordinal and case-sensitive.
                         Return value.StartsWith(RowFilter.Value)
@@ -187,21 +187,21 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
 
                         Return value.Contains(RowFilter.Value)
 
-                    Case Search.SearchTypes.SearchType.Equals
+                    Case Search.SearchTypes.SearchType.Equal_To
 
                         Return value.Equals(RowFilter.Value)
 
-                    Case Search.SearchTypes.SearchType.GreaterThan
+                    Case Search.SearchTypes.SearchType.Greater_Than
 
                         ' CDbl parses by current culture, so a value such as "1,5" can read
                         ' differently on another locale.
                         Return CDbl(value) > CDbl(RowFilter.Value)
 
-                    Case Search.SearchTypes.SearchType.LessThan
+                    Case Search.SearchTypes.SearchType.Less_Than
 
                         Return CDbl(value) < CDbl(RowFilter.Value)
 
-                    Case Search.SearchTypes.SearchType.IsEmpty
+                    Case Search.SearchTypes.SearchType.Is_Empty
 
                         ' A cell holding only spaces does not count as empty.
                         Return value.Equals(String.Empty)
@@ -213,11 +213,11 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
                         ' returns False even when the first test already failed.
                         Return (CDbl(value) > CDbl(RowFilter.Value) And CDbl(value) < CDbl(RowFilter.EndValue))
 
-                    Case Search.SearchTypes.SearchType.DoesNotContain
+                    Case Search.SearchTypes.SearchType.Not_Contains
 
                         Return Not value.Contains(RowFilter.Value)
 
-                    Case Search.SearchTypes.SearchType.NotEquals
+                    Case Search.SearchTypes.SearchType.Not_Equal
 
                         Return Not value.Equals(RowFilter.Value)
 

@@ -33,13 +33,13 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
                 ' Only these four import types load call-type mappings. For every other type,
                 ' CallTypes and DefaultCallType stay Nothing.
                 Select Case manager.Template.ImportType
-                    Case DTO.Table.VendorMediaImportTemplate.ImportType.DirectBilling
+                    Case DTO.Table.VendorMediaImportTemplate.ImportType.Call_Import
                         useCallTypes = True
-                    Case DTO.Table.VendorMediaImportTemplate.ImportType.RegionalDirectory
+                    Case DTO.Table.VendorMediaImportTemplate.ImportType.Vendor_Call_Import
                         useCallTypes = True
-                    Case DTO.Table.VendorMediaImportTemplate.ImportType.StateDirectory
+                    Case DTO.Table.VendorMediaImportTemplate.ImportType.Charges_Import
                         useCallTypes = True
-                    Case DTO.Table.VendorMediaImportTemplate.ImportType.UsageSchedule
+                    Case DTO.Table.VendorMediaImportTemplate.ImportType.BilledCharge
                         useCallTypes = True
                     Case Else
                         useCallTypes = False
@@ -100,8 +100,8 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
                 ' selected.
                 Return String.Empty
             Else
-                Using cmdLoad As New StandardLoadSingle(Of VendorMediaImportDelimeter.DTOBasic)
-                    Dim delimiter As VendorMediaImportDelimeter.DTOBasic = cmdLoad.ForceLoadDataByGuid(delimiterGuid.Value)
+                Using cmdLoad As New StandardLoadSingle(Of DTO.Table.VendorMediaImportDelimeter.DTOBasic)
+                    Dim delimiter As DTO.Table.VendorMediaImportDelimeter.DTOBasic = cmdLoad.ForceLoadDataByGuid(delimiterGuid.Value)
                     Return delimiter.Value
                 End Using
             End If
@@ -118,7 +118,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
         Public Sub ValidateTemplateSettings()
             TemplateValidationHelper.Validate(Me.Template)
             ' Only the Excel media type is checked for a delimiter here.
-            If Me.MediaType = DTO.Table.VendorMediaImportTemplate.MediaType.Excel Then
+            If Me.MediaType = DTO.Table.VendorMediaImportTemplate.MediaType.XLSX Then
                 If Me.Delimiter = String.Empty Then
                     Throw New UniqueException("The import template requires a delimiter, but there is no delimiter selected.  Template name = " & Me.Template.TemplateName)
                 End If
@@ -181,14 +181,14 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
                 cmdInsertTemplates.Insert(Me.Template)
             End Using
 
-            Using cmdInsertColumns As New StandardInsert(Of VendorMediaImportTemplateColumn.DTOBasic),
-                  cmdInsertFilters As New StandardInsert(Of VendorMediaImportTemplateRowFilter.DTOBasic)
+            Using cmdInsertColumns As New StandardInsert(Of DTO.Table.VendorMediaImportTemplateColumn.DTOBasic),
+                  cmdInsertFilters As New StandardInsert(Of DTO.Table.VendorMediaImportTemplateRowFilter.DTOBasic)
                 For Each templateColumn In Me.Columns
                     templateColumn.Column.GUID = Guid.NewGuid
                     templateColumn.Column.VendorMediaImportTemplateGUID = Me.Template.GUID
                     cmdInsertColumns.Insert(templateColumn.Column)
 
-                    For Each filter In templateColumn.RowFilters
+                    For Each filter As VMITemplateRowFilter In templateColumn.RowFilters
                         filter.RowFilter.GUID = Guid.NewGuid
                         ' Uses the column GUID assigned earlier in this same iteration.
                         filter.RowFilter.VendorMediaImportTemplateColumnGUID = templateColumn.Column.GUID
@@ -199,7 +199,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
 
             ' Nothing for import types that do not use call types. An empty list inserts no rows.
             If Me.CallTypes IsNot Nothing Then
-                Using cmdInsertCallTypes As New StandardInsert(Of VendorMediaImportTemplateCallType.DTOBasic)
+                Using cmdInsertCallTypes As New StandardInsert(Of DTO.Table.VendorMediaImportTemplateCallType.DTOBasic)
                     For Each callType In Me.CallTypes
                         ' VMICallType keeps only the imported text and the call type GUID, so each
                         ' mapping row is built fresh.
@@ -229,12 +229,12 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
         End Sub
         Friend Shared Function LoadAll(ByVal templateGuid As Guid, ByVal cmdUCECallType As StandardLoadSingle(Of UCECallTypes.DTOBasic)) As List(Of VMICallType)
             Dim result As New List(Of VMICallType)
-            Dim list As List(Of VendorMediaImportTemplateCallType.DTOBasic)
-            Using cmdLoadCallTypes As New StandardLoadByRelatedGuid(Of VendorMediaImportTemplateCallType.DTOBasic)
-                cmdLoadCallTypes.SearchGuidFieldName = NameOf(VendorMediaImportTemplateCallType.DTOBasic.VendorMediaImportTemplateGUID)
+            Dim list As List(Of DTO.Table.VendorMediaImportTemplateCallType.DTOBasic)
+            Using cmdLoadCallTypes As New StandardLoadByRelatedGuid(Of DTO.Table.VendorMediaImportTemplateCallType.DTOBasic)
+                cmdLoadCallTypes.SearchGuidFieldName = NameOf(DTO.Table.VendorMediaImportTemplateCallType.DTOBasic.VendorMediaImportTemplateGUID)
                 list = cmdLoadCallTypes.LoadAll(templateGuid)
 
-                For Each dto In list
+                For Each dto As DTO.Table.VendorMediaImportTemplateCallType.DTOBasic In list
                     Dim callType As New VMICallType
                     ' Runs one extra lookup per mapping to get the system call type name.
                     Dim ucecallType As UCECallTypes.DTOBasic = cmdUCECallType.ForceLoadDataByGuid(dto.CallTypeGUID)

@@ -20,7 +20,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
             Select Case itemType
                 Case ItemType.Circuit
                     retval = New CreateCircuitItemType
-                Case ItemType.Order_Trouble
+                Case ItemType.Order_or_Trouble
                     retval = New CreateOrderTroubleItemType
                 Case ItemType.General_Task
                     retval = New CreateGeneralTaskItemType

@@ -62,7 +62,7 @@ Public Class ImportBilledAssignmentHelper
             matchingItem.SiteGUID = Me.InvoiceAndFileInfo.TemplateManager.Template.DefaultSiteGUID.Value
             matchingItem.ChargeType = 0
 
-            CustomerCodeBilledAssignmentAssoc.DTOBasic.Insert(matchingItem)
+            CmdAssocInsert.Insert(matchingItem)
         End If
     End Sub
 

@@ -10,17 +10,17 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
             Dim vmiTemplate = p_invoiceAndFile.TemplateManager
             Dim separator = DataSeparationManager.GetSeparationManager(vmiTemplate)
             Select Case vmiTemplate.ImportType
-                Case DTO.Table.VendorMediaImportTemplate.ImportType.CallRecord
+                Case DTO.Table.VendorMediaImportTemplate.ImportType.Call_Import
                     Return New CallRecordImport(vmiTemplate, p_invoiceAndFile)
-                Case DTO.Table.VendorMediaImportTemplate.ImportType.EquipmentServiceRecurring
+                Case DTO.Table.VendorMediaImportTemplate.ImportType.Vendor_Recurring_Charge_Import
                     ' True marks recurring charges and False one-time charges. This flag sets the
                     ' install and delete dates and the cost column each row fills.
                     Return New EquipmentAndServiceImport(vmiTemplate, p_invoiceAndFile, True)
-                Case DTO.Table.VendorMediaImportTemplate.ImportType.EquipmentServiceOneTime
+                Case DTO.Table.VendorMediaImportTemplate.ImportType.Vendor_One_Time_Charge_Import
                     Return New EquipmentAndServiceImport(vmiTemplate, p_invoiceAndFile, False)
-                Case DTO.Table.VendorMediaImportTemplate.ImportType.CallCharge
-                    Return New CallChargeByNumberImportManager(vmiTemplate, p_invoiceAndFile, DTO.Table.BilledAssignmentAccounts.ChargeType.CallCharge)
-                Case DTO.Table.VendorMediaImportTemplate.ImportType.VendorCallCost
+                Case DTO.Table.VendorMediaImportTemplate.ImportType.Charges_Import
+                    Return New CallChargeByNumberImportManager(vmiTemplate, p_invoiceAndFile, DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges)
+                Case DTO.Table.VendorMediaImportTemplate.ImportType.Vendor_Call_Import
                     Return New VendorCallImport(vmiTemplate, p_invoiceAndFile)
                 Case DTO.Table.VendorMediaImportTemplate.ImportType.DataUsageCharge
                     Return New CallChargeByNumberImportManager(vmiTemplate, p_invoiceAndFile, DTO.Table.BilledAssignmentAccounts.ChargeType.DataUsageCharge)
@@ -112,7 +112,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                     End If
                     For Each item In Lst
                         ' Only Active items are used. The first one found is cached and returned.
-                        If item.ItemStatus <> Unique.DTO.Table.EquipmentServiceItem.ItemStatus.Active Then
+                        If item.ItemStatus <> Unique.DTO.Table.EquipmentServiceItem.ItemStatus.Existing Then
                             Continue For
                         End If
                         BillableCostSiteGUIDBillableItemDict.Add(BillableCostGUID.ToString + SiteGUID.ToString, item)
@@ -545,7 +545,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                         Case "Order_Number"
                             newRow.Item("Item_Number_or_Name") = sImportValue
                             ' An order or ticket number marks the row as a trouble ticket charge.
-                            newRow.Item("Item_Type") = Unique.DTO.Table.BilledAssignment.ItemType.TroubleTicket
+                            newRow.Item("Item_Type") = Unique.DTO.Table.BilledAssignment.ItemType.Order_or_Trouble
                             newRow(fileColumn.Column.RelatedColumnName) = sImportValue
                         Case Else
                             newRow(fileColumn.Column.RelatedColumnName) = sImportValue
@@ -678,7 +678,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                 ' Only call charges and billed charges get a mapped call type. Data usage rows
                 ' leave Call_Type unset.
                 Select Case Me.m_ChargeType
-                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.CallCharge, DTO.Table.BilledAssignmentAccounts.ChargeType.BilledCharge
+                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges, DTO.Table.BilledAssignmentAccounts.ChargeType.BilledCharge
                         drNewRecord.Item("Call_Type") = Me.ProcessCallType(importedCallType)
                 End Select
 
@@ -1459,7 +1459,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                         ' for recurring imports.
                         newRow.Item("Install_Date") = Me.InstallDate
                         newRow.Item("Delete_Date") = Me.DeleteDate
-                    Case DTO.Table.TypeOfService.ImportChargeTypeOverride.ForceRecurring
+                    Case DTO.Table.TypeOfService.ImportChargeTypeOverride.Always_Import_as_Recurring
                         If rowData.Cost IsNot Nothing Then
                             newRow(FnRecurringCost) = rowData.Cost.Value
                             newRow(FnOneTimeCost) = 0
@@ -1467,7 +1467,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
 
                         newRow.Item("Install_Date") = Me.InstallDate
                         newRow.Item("Delete_Date") = Me.RecurringDeleteDate
-                    Case DTO.Table.TypeOfService.ImportChargeTypeOverride.ForceOneTime
+                    Case DTO.Table.TypeOfService.ImportChargeTypeOverride.Always_Import_as_One__Time
                         If rowData.Cost IsNot Nothing Then
                             newRow(FnOneTimeCost) = rowData.Cost.Value
                             newRow(FnRecurringCost) = 0
@@ -1531,7 +1531,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                 For Each billed In allBilledAssn
                     If CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.Camera, False) Then
                         Return billed.GUID
-                    ElseIf CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.EquipmentOrService, False) Then
+                    ElseIf CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.Equipment, False) Then
                         Return billed.GUID
                     End If
                 Next
@@ -1539,7 +1539,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                 For Each billed In allBilledAssn
                     If CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.Camera, True) Then
                         Return billed.GUID
-                    ElseIf CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.EquipmentOrService, True) Then
+                    ElseIf CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.Equipment, True) Then
                         Return billed.GUID
                     End If
                 Next
@@ -1591,7 +1591,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                     For Each billed In allBilledAssn
                         ' Only an active trouble ticket assignment matches here. Deleted ones are
                         ' never used.
-                        If Me.CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.TroubleTicket, False) Then
+                        If Me.CheckItemTypeRecord(billed, Unique.DTO.Table.BilledAssignment.ItemType.Order_or_Trouble, False) Then
                             Return billed.GUID
                         End If
                     Next
@@ -1672,7 +1672,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                 If myBillableCostInfo.BillableItem Is Nothing Then
                     ' With InventoryPolicy None a new billable item is created for every row that
                     ' has no fixed item.
-                    If myBillableCostInfo.InventoryPolicy = Unique.DTO.Table.EquipmentServiceType.InventoryPolicy.None Then
+                    If myBillableCostInfo.InventoryPolicy = Unique.DTO.Table.EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
                         Me.CreateNewBillableItem(myBillableCostInfo, siteGUID)
                     Else
                         myBillableCostInfo.BillableItem = Me.CmdBillableItem.LoadBillableItem(myBillableCostInfo.BillableCost.GUID, siteGUID)
@@ -1680,7 +1680,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                         If myBillableCostInfo.BillableItem Is Nothing Then
                             Me.CreateNewBillableItem(myBillableCostInfo, siteGUID)
                         Else
-                            If myBillableCostInfo.InventoryPolicy = Unique.DTO.Table.EquipmentServiceType.InventoryPolicy.Specific Then
+                            If myBillableCostInfo.InventoryPolicy = Unique.DTO.Table.EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity Then
                                 ' A Specific policy draws down stock and writes it at once. For
                                 ' example, 5 available with Quantity 2 leaves 3, and a null
                                 ' availability counts as 0, giving -2. Items taken from the fixed
@@ -1708,14 +1708,14 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                 ' The inventory number is generated from the new item's GUID, the cost name and
                 ' the property and serial values the new DTO starts with.
                 Dim ain As New Framework.AutoNumber.Data.Generator
-                Dim parse As New Framework.AutoNumber.Model.ParseArgs(DTO.Table.AutoNumberSchema.Component.Inventory)
+                Dim parse As New Framework.AutoNumber.Model.ParseArgs(DTO.Table.AutoNumberSchema.Component.Equipment_Service_ID)
                 parse.EquipItemGUID = item.GUID
                 parse.EquipmentServiceName = relatedCostInfo.BillableCost.EquipmentorServiceName
                 parse.EquipmentPropertyIdentifier = item.PropertyIdentifier
                 parse.EquipmentSerialNumber = item.SerialNumber
                 item.EquipmentorServiceID = ain.GenerateNumber(parse)
 
-                item.ItemStatus = DTO.Table.EquipmentServiceItem.ItemStatus.Active
+                item.ItemStatus = DTO.Table.EquipmentServiceItem.ItemStatus.Existing
                 item.TotalQuantityAvailable = Decimal.Zero
 
                 Me.CmdNewItem.Insert(item)

@@ -105,7 +105,7 @@ Public Class InvoiceFileImport
             ' This text is kept in a field because ManageRecordIncrementActions repeats it in its
             ' failed-records message.
             m_currentProgressInfo = "Importing file " & countFile.ToString & " of " & totalFileCount & ":  " & file.FileName
-            Me.Progress.UpdateMessage(m_currentProgressInfo, DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            Me.Progress.UpdateMessage(m_currentProgressInfo, DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             ImportSingleFile(file)
         Next
     End Sub
@@ -122,26 +122,26 @@ Public Class InvoiceFileImport
         ' from the shared folder.
         Dim rawFileFailures As Boolean = False
 
-        If file.Status = DTO.Table.VendorInvoiceImportFile.Status.UploadFailure Then
+        If file.Status = DTO.Table.VendorInvoiceImportFile.Status.Ready_To_Import_Failures Then
             rawFileFailures = True
         End If
 
         ' The status is saved as Processing before any work starts. The selection query picks only
         ' Loaded and UploadFailure, so a file left in Processing by a crash is not picked up
         ' again.
-        Me.UpdateFileWithNewStatus(file, DTO.Table.VendorInvoiceImportFile.Status.Processing)
+        Me.UpdateFileWithNewStatus(file, DTO.Table.VendorInvoiceImportFile.Status.Importing)
 
         Try
 
             ' Any exception from processing is logged and the file is marked Failure but not
             ' rethrown, so the loop goes on to the next file.
             Me.ProcessSingleFile(file, rawFileFailures)
-            Me.UpdateFileWithNewStatus(file, DTO.Table.VendorInvoiceImportFile.Status.Imported)
+            Me.UpdateFileWithNewStatus(file, DTO.Table.VendorInvoiceImportFile.Status.Completed)
         Catch ex As Exception
 
             Progress.UpdateFailureMessage(ex, "ImportSingleFile_DoImport", "Could not import the file, " & file.FileName)
 
-            Me.UpdateFileWithNewStatus(file, DTO.Table.VendorInvoiceImportFile.Status.Failure)
+            Me.UpdateFileWithNewStatus(file, DTO.Table.VendorInvoiceImportFile.Status.Failed)
         End Try
 
         ' The temp copy is deleted after both success and failure, so a failed file's data in the
@@ -184,11 +184,11 @@ Public Class InvoiceFileImport
 
         Dim vmifileArgs As ArgsBaseQueryInfo = ArgsBaseQueryInfo.NewWithLists()
 
-        vmifileArgs.SearchGroup = New Utilities.Search.SearchGroup(SearchOperator.OpOR)
+        vmifileArgs.SearchGroup = New Utilities.Search.SearchGroup(SearchOperator.OR)
         ' The search group is OR, so a file matches on either status.
-        vmifileArgs.SearchGroup.AddItemToSearch(New Utilities.Search.Item("Status", "=", CByte(DTO.Table.VendorInvoiceImportFile.Status.Loaded),
+        vmifileArgs.SearchGroup.AddItemToSearch(New Utilities.Search.Item("Status", "=", CByte(DTO.Table.VendorInvoiceImportFile.Status.Ready_For_CES_Process),
                                                 DbType.Byte, "", SimpleSqlFunctionType.NONE))
-        vmifileArgs.SearchGroup.AddItemToSearch(New Utilities.Search.Item("Status", "=", CByte(DTO.Table.VendorInvoiceImportFile.Status.UploadFailure),
+        vmifileArgs.SearchGroup.AddItemToSearch(New Utilities.Search.Item("Status", "=", CByte(DTO.Table.VendorInvoiceImportFile.Status.Ready_To_Import_Failures),
                                                  DbType.Byte, "", SimpleSqlFunctionType.NONE))
 
         Using cmd As New StandardLoadByCriteria(Of DTO.Table.VendorInvoiceImportFile.DTOBasic)(vmifileArgs)
@@ -248,9 +248,9 @@ Public Class InvoiceFileImport
 
 
                 'Import active call records for the met time limits
-                Dim lstFieldOrderInvoice As List(Of Guid) = GetVendorInvoiceImportFileAssociatedFiltersGUID(fileinfo.GUID, DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.FieldOrder)
-                Dim lstFieldOrderItem As List(Of Guid) = GetVendorInvoiceImportFileAssociatedFiltersGUID(fileinfo.GUID, DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.FieldOrderItem)
-                Dim lstFieldOrderCodes As List(Of Guid) = GetVendorInvoiceImportFileAssociatedFiltersGUID(fileinfo.GUID, DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.LineOfService)
+                Dim lstFieldOrderInvoice As List(Of Guid) = GetVendorInvoiceImportFileAssociatedFiltersGUID(fileinfo.GUID, DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.Site)
+                Dim lstFieldOrderItem As List(Of Guid) = GetVendorInvoiceImportFileAssociatedFiltersGUID(fileinfo.GUID, DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.Switch)
+                Dim lstFieldOrderCodes As List(Of Guid) = GetVendorInvoiceImportFileAssociatedFiltersGUID(fileinfo.GUID, DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType.CallType)
 
                 Dim activeCallCount As Integer = VendorInvoiceActiveCalls.ImportActiveCalls(fileinfo.GUID, queryStartDate, queryEndDate, lstFieldOrderInvoice,
                                                                                             lstFieldOrderItem, lstFieldOrderCodes)
@@ -264,7 +264,7 @@ Public Class InvoiceFileImport
                 End If
 
 
-                Dim activeCostValues As ActiveCallCostValues = VendorInvoiceActiveCalls.ListCostVendorCalls(fileinfo.GUID)
+                Dim activeCostValues As VendorInvoiceActiveCalls.VendorCallCosts = VendorInvoiceActiveCalls.ListCostVendorCalls(fileinfo.GUID)
                 fileinfo.RecordImportCount = activeCallCount / 2
                 fileinfo.ImportFailCount = fileinfo.RecordUploadCount - fileinfo.RecordImportCount
                 fileinfo.EstimatedTotalCost = activeCostValues.Cost
@@ -393,7 +393,7 @@ Public Class InvoiceFileImport
             End While
 
             watch.Stop()
-            Me.Progress.UpdateMessage("Final records read: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            Me.Progress.UpdateMessage("Final records read: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             watch.Restart()
 
             'Bulk insert for remaining rows
@@ -406,7 +406,7 @@ Public Class InvoiceFileImport
 
             watch.Stop()
 
-            Me.Progress.UpdateMessage("Inserted final block: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            Me.Progress.UpdateMessage("Inserted final block: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
         End Using
 
@@ -439,7 +439,7 @@ Public Class InvoiceFileImport
 
         Dim cesUploadFolderPath = StringManip.ObjectToCStr(LoadStandard.GetString("Bill Distribution Folder Path from CES"))
 
-        If thisFileInfo.TemplateManager.Template.MediaType = DTO.Table.VendorMediaImportTemplate.Media.Excel Then
+        If thisFileInfo.TemplateManager.Template.MediaType = DTO.Table.VendorMediaImportTemplate.MediaType.XLSX Then
 
             Me.ProcessSingleFile_UploadRawRows_XLSX(cesUploadFolderPath, thisFileInfo)
 
@@ -568,7 +568,7 @@ Public Class InvoiceFileImport
             End While
 
             watch.Stop()
-            Me.Progress.UpdateMessage("Final records read: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            Me.Progress.UpdateMessage("Final records read: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             watch.Restart()
 
             'Bulk insert for remaining rows
@@ -581,7 +581,7 @@ Public Class InvoiceFileImport
 
             watch.Stop()
 
-            Me.Progress.UpdateMessage("Inserted final block: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            Me.Progress.UpdateMessage("Inserted final block: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
             ' Failed rows are kept in memory for the whole file and inserted only at the end,
             ' after the file's counters are saved, and only if something failed.
@@ -651,7 +651,7 @@ Public Class InvoiceFileImport
             End While
 
             watch.Stop()
-            Me.Progress.UpdateMessage("Final records read: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            Me.Progress.UpdateMessage("Final records read: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             watch.Restart()
 
             'Bulk insert for remaining rows
@@ -664,7 +664,7 @@ Public Class InvoiceFileImport
 
             watch.Stop()
 
-            Me.Progress.UpdateMessage("Inserted final block: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            Me.Progress.UpdateMessage("Inserted final block: " & (watch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
             If objArgs.File.ImportFailCount > 0 Then
 
@@ -716,7 +716,7 @@ Public Class InvoiceFileImport
     Private Function GetVendorInvoiceImportFileAssociatedFiltersGUID(ByVal vmiFileGUID As Guid, ByVal filterType As DTO.Table.VendorInvoiceImportFileAssociatedFilters.FilterType) As List(Of Guid)
         Dim result As New List(Of Guid)
         Dim sch As New DTO.Table.VendorInvoiceImportFileAssociatedFilters.SchemaName
-        Dim args As New Utilities.Search.SearchGroup(SearchOperator.OpAND)
+        Dim args As New Utilities.Search.SearchGroup(SearchOperator.AND)
         ' Associations are matched on both the file GUID and the filter type.
         args.Items.Add(New Utilities.Search.Item(sch.FnVendorInvoiceImportFileGUID(False), " = ", vmiFileGUID, DbType.Guid, "", SimpleSqlFunctionType.NONE))
         args.Items.Add(New Utilities.Search.Item(sch.FnFilterType(False), " = ", filterType, DbType.Byte, "", SimpleSqlFunctionType.NONE))
@@ -746,7 +746,7 @@ Public Class InvoiceFileImport
         Dim objIferGUID As System.Guid = result.File.VendorMediaImportTemplateGUID
         result.TemplateManager = Template.VMITemplateManager.Load(objIferGUID)
 
-        result.UseEnhancedCustomerCodes = LoadStandard.GetBoolean("Use Enhanced Customer Codes").GetValueOrDefault(False)
+        result.UseEnhancedCustomerCodes = LoadStandard.GetBoolean("Use Enhanced Customer Codes", False)
 
         ' An exchange rate is attached only when the invoice names one, and its effective date is
         ' set to the invoice date.
@@ -857,7 +857,7 @@ Public Class InvoiceFileImport
 
                 'Insert block of rows
                 stopwatch.[Stop]()
-                Me.Progress.UpdateMessage(Me.RecordCount & " records read: " & (stopwatch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+                Me.Progress.UpdateMessage(Me.RecordCount & " records read: " & (stopwatch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
                 stopwatch.Restart()
 
                 ' Each full block is inserted and the file row saved, so the stored counts keep up
@@ -869,12 +869,12 @@ Public Class InvoiceFileImport
                 Me.UpdateFileCommand.Update(thisFileInfo.File, thisFileInfo.File)
 
                 stopwatch.[Stop]()
-                Me.Progress.UpdateMessage("Inserted block size of " & blockSize & " at " & Me.RecordCount & ": " & (stopwatch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+                Me.Progress.UpdateMessage("Inserted block size of " & blockSize & " at " & Me.RecordCount & ": " & (stopwatch.ElapsedMilliseconds / 1000) & "sec.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
                 stopwatch.Restart()
 
                 'Flag the file if any records failed to import
                 If thisFileInfo.File.ImportFailCount.Value > 0 Then
-                    Me.Progress.UpdateMessage(thisFileInfo.File.ImportFailCount.Value.ToString & " records failed: " & m_currentProgressInfo, DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+                    Me.Progress.UpdateMessage(thisFileInfo.File.ImportFailCount.Value.ToString & " records failed: " & m_currentProgressInfo, DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
                 End If
 
             End If

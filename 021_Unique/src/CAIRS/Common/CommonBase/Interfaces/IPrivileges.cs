@@ -47,5 +47,11 @@ namespace Unique.CAIRS.Common.CommonBase.Interfaces
         bool UseClientCertificate { get; set; }
         bool ServerUseCertificate { get; }
         string OperatorNumber { get; set; }
+        /// <summary>The first of the user's profiles that is in the list; Guid.Empty when none is.</summary>
+        Guid GetMatchingProfileGuid(List<Guid> lstProfileGuid);
+        /// <summary>Adds the user's site limit on fnSiteGUID to masterSearch when the user is limited by site.</summary>
+        void AddLimitBySiteIfApplicable(Unique.Utilities.Search.Group masterSearch, string tableName, string fnSiteGUID);
+        /// <summary>Adds the user's organization limit on fnOrgGUID to masterSearch when the user is limited by organization.</summary>
+        void AddLimitByOrgIfApplicable(Unique.Utilities.Search.Group masterSearch, string tableName, string fnOrgGUID);
     }
 }

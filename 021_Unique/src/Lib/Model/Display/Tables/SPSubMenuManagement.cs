@@ -15,6 +15,23 @@ namespace Unique.Lib.Model.Display
             GUID = Guid.NewGuid();
         }
 
+        /// <summary>
+        /// Gives each portal menu (SPMenuManagementGlobal) that has no sub menu yet its default sub
+        /// menu item: named as the menu, shown on the portal when the menu is visible by default,
+        /// package type 0, first in the sort order. Menus that have sub menus are left alone, so a
+        /// database already holding its defaults is not changed. Returns the items added.
+        /// </summary>
+        public static int MakeDefaultMenuItems(Unique.Lib.NPoco.Database db)
+        {
+            const string sub = Unique.Lib.Model.Constant.SPSubMenuManagement.TableName;
+            const string menu = Unique.Lib.Model.Constant.SPMenuManagementGlobal.TableName;
+            return db.Execute(
+                "INSERT INTO " + sub + " (GUID, PortalMenuName, PackageType, VisibleOnPortal, MainMenuKey, SortPosition)" +
+                " SELECT NEWID(), m.CustomMenuName, @0, m.DefaultVisible, m.MenuKey, @1 FROM " + menu + " m" +
+                " WHERE NOT EXISTS (SELECT 1 FROM " + sub + " s WHERE s.MainMenuKey = m.MenuKey)",
+                0, 0);
+        }
+
         private System.Guid _GUID;
         [Column("GUID")]
         public System.Guid GUID

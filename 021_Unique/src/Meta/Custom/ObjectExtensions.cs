@@ -1,6 +1,9 @@
-namespace Unique.Utilities
+using Unique.Utilities;
+
+namespace Unique.Meta.Custom
 {
     /// <summary>
+    /// In Unique.Meta.Custom, not Unique.Utilities: VB classes importing Unique.Utilities would bind an unqualified ObjectToString(x) to Me.ObjectToString() and index its text.
     /// Extension forms of StringManip.ObjectToString and ConvHelper.TryBoolean, as Generate calls
     /// them on a constraint's extended-property values (which may be missing, i.e. null).
     /// </summary>
